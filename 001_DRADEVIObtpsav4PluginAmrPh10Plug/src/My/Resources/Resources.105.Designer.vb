@@ -1,0 +1,593 @@
+Option Strict On
+Option Explicit On
+
+Imports System
+
+Namespace My.Resources
+
+    Partial Friend Module Resources
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_NoAccess() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_NoAccess", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_NoChecked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_NoChecked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_NoEdited() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_NoEdited", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_NoNumeric() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_NoNumeric", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_OverInspectLogLimit() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_OverInspectLogLimit", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_RegistName() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_RegistName", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SearchComplete() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SearchComplete", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SelectAddressItem() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SelectAddressItem", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SelectNetworkFolder() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SelectNetworkFolder", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SuperRestore_Delete() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SuperRestore_Delete", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SystemConnection_PrefixSuffix() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_SystemConnection_PrefixSuffix" & _
+                        "", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_Unit_MB() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_Unit_MB", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_Warning_DifAuthServer() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_Warning_DifAuthServer", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_WindowClose() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_WindowClose", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_WriteComplete() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_WriteComplete", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_WriteCompleteWithDevReset() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_WriteCompleteWithDevReset", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_WriteError() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Message_WriteError", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Minutes() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Minutes", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_MobilePrint() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_MobilePrint", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_120sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_120sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_150sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_150sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_180sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_180sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_210sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_210sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_240sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_240sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_270sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_270sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_300sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_300sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_30sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_30sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_60sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_60sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_90sec() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_90sec", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_Both() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_Both", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_Nds() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_Nds", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_V1() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_V1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_V1V2() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_V1V2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_V2() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_Mode_V2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_No_Limit_Setting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_No_Limit_Setting", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_No_Setting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_No_Setting", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NonPermission() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NonPermission", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NoSettingName() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NoSettingName", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NotEncodeMessage() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NotEncodeMessage", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NotFoundSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NotFoundSetting", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NotLimitsMessage() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_NotLimitsMessage", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OcrSetting_Precision() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OcrSetting_Precision", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OcrSetting_Speed() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OcrSetting_Speed", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_GenerationCopy() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_GenerationCopy", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_LowContrastOriginal() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_LowContrastOriginal", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_Map() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_Map", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_Photo() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_Photo", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_PrintedPhoto() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_PrintedPhoto", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_Text() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_Text", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_TextPhoto() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_TextPhoto", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_TextPrintedPhoto() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OriginalImage_TextPrintedPhoto", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OutlinePdf() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OutlinePdf", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OUTPUT_PAGE_MODE_ALLPAGE() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OUTPUT_PAGE_MODE_ALLPAGE", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OUTPUT_PAGE_MODE_PERPAGE() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OUTPUT_PAGE_MODE_PERPAGE", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OUTPUT_PAGE_MODE_SEPARATIONPAGE() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_OUTPUT_PAGE_MODE_SEPARATIONPAGE", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageCopyBind_Left() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageCopyBind_Left", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageCopyBind_Right() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageCopyBind_Right", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterSizePoint10() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterSizePoint10", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterSizePoint12() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterSizePoint12", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterSizePoint14() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterSizePoint14", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterSizePoint8() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterSizePoint8", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterTypeSerif_Abroad() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterTypeSerif_Abroad", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterTypeSerif_Japan() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterTypeSerif_Japan", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterTypeSunserif_Abroad() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterTypeSunserif_Abroad", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterTypeSunserif_Japan() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComCharacterTypeSunserif_Japan", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorBlack() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorBlack", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorBlue() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorBlue", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorCyan() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorCyan", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorGreen() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorGreen", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorMagenta() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorMagenta", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorRed() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorRed", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorYellow() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComColorYellow", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage1() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage2() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage3() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage3", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage4() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage4", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage5() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComDatePage5", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComHorizontalDirectionBottom() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComHorizontalDirectionBottom", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComHorizontalDirectionLeft() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComHorizontalDirectionLeft", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComHorizontalDirectionNone() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComHorizontalDirectionNone", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComHorizontalDirectionRight() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComHorizontalDirectionRight", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionCenterBottom() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionCenterBottom", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionCenterCenter() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionCenterCenter", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionCenterTop() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionCenterTop", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionLeftBottom() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionLeftBottom", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionLeftCenter() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionLeftCenter", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionLeftTop() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionLeftTop", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionRightBottom() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionRightBottom", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionRightCenter() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionRightCenter", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionRightTop() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComPositionRightTop", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCopyInsertFrontOff() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCopyInsertFrontOff", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCopyInsertOff() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCopyInsertOff", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCopyInsertOn() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCopyInsertOn", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCopyInsertSkip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCopyInsertSkip", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCoverFrontOff() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCoverFrontOff", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCoverNone() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCoverNone", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCoverOn() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_AmrPh10Plugin_PageStampComStampCoverOn", resourceCulture)
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,96 @@
+Namespace Wizard.common
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FEditMultiData
+    Inherits System.Windows.Forms.Form
+
+    'フォームがコンポーネントの一覧をクリーンアップするために dispose をオーバーライドします。
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FEditMultiData))
+        Me.chkSync = New System.Windows.Forms.CheckBox()
+        Me.btnOK = New System.Windows.Forms.Button()
+        Me.btnCancel = New System.Windows.Forms.Button()
+        Me.lnkHelp = New System.Windows.Forms.LinkLabel()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.HelpProvider1 = New System.Windows.Forms.HelpProvider()
+        Me.SuspendLayout()
+        '
+        'chkSync
+        '
+        resources.ApplyResources(Me.chkSync, "chkSync")
+        Me.chkSync.Name = "chkSync"
+        Me.HelpProvider1.SetShowHelp(Me.chkSync, CType(resources.GetObject("chkSync.ShowHelp"), Boolean))
+        Me.ToolTip1.SetToolTip(Me.chkSync, resources.GetString("chkSync.ToolTip"))
+        '
+        'btnOK
+        '
+        resources.ApplyResources(Me.btnOK, "btnOK")
+        Me.btnOK.Name = "btnOK"
+        Me.HelpProvider1.SetShowHelp(Me.btnOK, CType(resources.GetObject("btnOK.ShowHelp"), Boolean))
+        Me.ToolTip1.SetToolTip(Me.btnOK, resources.GetString("btnOK.ToolTip"))
+        '
+        'btnCancel
+        '
+        resources.ApplyResources(Me.btnCancel, "btnCancel")
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.Name = "btnCancel"
+        Me.HelpProvider1.SetShowHelp(Me.btnCancel, CType(resources.GetObject("btnCancel.ShowHelp"), Boolean))
+        Me.ToolTip1.SetToolTip(Me.btnCancel, resources.GetString("btnCancel.ToolTip"))
+        '
+        'lnkHelp
+        '
+        Me.lnkHelp.BackColor = System.Drawing.Color.Transparent
+        Me.lnkHelp.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        resources.ApplyResources(Me.lnkHelp, "lnkHelp")
+        Me.lnkHelp.Name = "lnkHelp"
+        Me.HelpProvider1.SetShowHelp(Me.lnkHelp, CType(resources.GetObject("lnkHelp.ShowHelp"), Boolean))
+        Me.lnkHelp.TabStop = True
+        Me.lnkHelp.Tag = "02611"
+        Me.ToolTip1.SetToolTip(Me.lnkHelp, resources.GetString("lnkHelp.ToolTip"))
+        '
+        'HelpProvider1
+        '
+        resources.ApplyResources(Me.HelpProvider1, "HelpProvider1")
+        '
+        'FEditMultiData
+        '
+        Me.AcceptButton = Me.btnOK
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.CancelButton = Me.btnCancel
+        resources.ApplyResources(Me, "$this")
+        Me.Controls.Add(Me.lnkHelp)
+        Me.Controls.Add(Me.btnCancel)
+        Me.Controls.Add(Me.btnOK)
+        Me.Controls.Add(Me.chkSync)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.HelpProvider1.SetHelpNavigator(Me, CType(resources.GetObject("$this.HelpNavigator"), System.Windows.Forms.HelpNavigator))
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "FEditMultiData"
+        Me.HelpProvider1.SetShowHelp(Me, CType(resources.GetObject("$this.ShowHelp"), Boolean))
+        Me.ShowInTaskbar = False
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents chkSync As System.Windows.Forms.CheckBox
+    Friend WithEvents btnOK As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents lnkHelp As System.Windows.Forms.LinkLabel
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Public WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+
+End Class
+End Namespace

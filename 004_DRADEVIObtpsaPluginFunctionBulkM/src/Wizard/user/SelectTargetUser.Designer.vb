@@ -1,0 +1,133 @@
+Namespace Wizard.user
+Partial Class SelectTargetUser
+    Inherits System.Windows.Forms.UserControl
+
+    'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblListCount As System.Windows.Forms.Label
+    Friend WithEvents ltvDeviceList As System.Windows.Forms.ListView
+
+    '注意: 以下のプロシージャは Windows フォーム デザイナで必要です。
+    'Windows フォーム デザイナを使用して変更できます。  
+    'コード エディタを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(SelectTargetUser))
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.btnSelect_Acs = New System.Windows.Forms.Button
+        Me.btnUnselect_Acs = New System.Windows.Forms.Button
+        Me.btnConfirmDevice_Acs = New System.Windows.Forms.Button
+        Me.btnSearch_Acs = New System.Windows.Forms.Button
+        Me.ltvDeviceList = New System.Windows.Forms.ListView
+        Me.ctmDataList = New System.Windows.Forms.ContextMenu
+        Me.ctmSelect = New System.Windows.Forms.MenuItem
+        Me.ctmUnselect = New System.Windows.Forms.MenuItem
+        Me.ctmSearch = New System.Windows.Forms.MenuItem
+        Me.ctmConfirmDevice = New System.Windows.Forms.MenuItem
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblListCount = New System.Windows.Forms.Label
+        Me.SuspendLayout()
+        '
+        'btnSelect_Acs
+        '
+        resources.ApplyResources(Me.btnSelect_Acs, "btnSelect_Acs")
+        Me.btnSelect_Acs.Name = "btnSelect_Acs"
+        Me.ToolTip1.SetToolTip(Me.btnSelect_Acs, resources.GetString("btnSelect_Acs.ToolTip"))
+        '
+        'btnUnselect_Acs
+        '
+        resources.ApplyResources(Me.btnUnselect_Acs, "btnUnselect_Acs")
+        Me.btnUnselect_Acs.Name = "btnUnselect_Acs"
+        Me.ToolTip1.SetToolTip(Me.btnUnselect_Acs, resources.GetString("btnUnselect_Acs.ToolTip"))
+        '
+        'btnConfirmDevice_Acs
+        '
+        resources.ApplyResources(Me.btnConfirmDevice_Acs, "btnConfirmDevice_Acs")
+        Me.btnConfirmDevice_Acs.Name = "btnConfirmDevice_Acs"
+        Me.ToolTip1.SetToolTip(Me.btnConfirmDevice_Acs, resources.GetString("btnConfirmDevice_Acs.ToolTip"))
+        '
+        'btnSearch_Acs
+        '
+        resources.ApplyResources(Me.btnSearch_Acs, "btnSearch_Acs")
+        Me.btnSearch_Acs.Name = "btnSearch_Acs"
+        Me.ToolTip1.SetToolTip(Me.btnSearch_Acs, resources.GetString("btnSearch_Acs.ToolTip"))
+        '
+        'ltvDeviceList
+        '
+        Me.ltvDeviceList.ContextMenu = Me.ctmDataList
+        resources.ApplyResources(Me.ltvDeviceList, "ltvDeviceList")
+        Me.ltvDeviceList.Name = "ltvDeviceList"
+        Me.ltvDeviceList.UseCompatibleStateImageBehavior = False
+        '
+        'ctmDataList
+        '
+        Me.ctmDataList.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.ctmSelect, Me.ctmUnselect, Me.ctmSearch, Me.ctmConfirmDevice})
+        '
+        'ctmSelect
+        '
+        Me.ctmSelect.Index = 0
+        resources.ApplyResources(Me.ctmSelect, "ctmSelect")
+        '
+        'ctmUnselect
+        '
+        Me.ctmUnselect.Index = 1
+        resources.ApplyResources(Me.ctmUnselect, "ctmUnselect")
+        '
+        'ctmSearch
+        '
+        Me.ctmSearch.Index = 2
+        resources.ApplyResources(Me.ctmSearch, "ctmSearch")
+        '
+        'ctmConfirmDevice
+        '
+        Me.ctmConfirmDevice.Index = 3
+        resources.ApplyResources(Me.ctmConfirmDevice, "ctmConfirmDevice")
+        '
+        'Label1
+        '
+        resources.ApplyResources(Me.Label1, "Label1")
+        Me.Label1.Name = "Label1"
+        '
+        'lblListCount
+        '
+        resources.ApplyResources(Me.lblListCount, "lblListCount")
+        Me.lblListCount.Name = "lblListCount"
+        '
+        'SelectTargetUser
+        '
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
+        Me.Controls.Add(Me.btnSearch_Acs)
+        Me.Controls.Add(Me.btnConfirmDevice_Acs)
+        Me.Controls.Add(Me.lblListCount)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.btnUnselect_Acs)
+        Me.Controls.Add(Me.btnSelect_Acs)
+        Me.Controls.Add(Me.ltvDeviceList)
+        Me.Name = "SelectTargetUser"
+        resources.ApplyResources(Me, "$this")
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents btnSelect_Acs As System.Windows.Forms.Button
+    Friend WithEvents btnUnselect_Acs As System.Windows.Forms.Button
+    Friend WithEvents btnSearch_Acs As System.Windows.Forms.Button
+    Friend WithEvents btnConfirmDevice_Acs As System.Windows.Forms.Button
+    Friend WithEvents ctmDataList As System.Windows.Forms.ContextMenu
+    Friend WithEvents ctmSelect As System.Windows.Forms.MenuItem
+    Friend WithEvents ctmUnselect As System.Windows.Forms.MenuItem
+    Friend WithEvents ctmSearch As System.Windows.Forms.MenuItem
+    Friend WithEvents ctmConfirmDevice As System.Windows.Forms.MenuItem
+End Class
+End Namespace

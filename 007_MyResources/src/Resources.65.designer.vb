@@ -1,0 +1,585 @@
+Namespace My.Resources
+
+    Partial Friend Module Resources
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AdminSetting_PowerManage_Template_FWeeklyTimerList_pnlButtons_lnkHelp (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AdminSetting_PowerManage_Template_FWeeklyTimerList_pnlButtons_lnkHelp() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AdminSetting_PowerManage_T" &
+                        "emplate_FWeeklyTimerList_pnlButtons_lnkHelp", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AdminSetting_PowerManage_Template_FWeeklyTimerList_pnlButtons_lnkHelp_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AdminSetting_PowerManage_Template_FWeeklyTimerList_pnlButtons_lnkHelp_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AdminSetting_PowerManage_T" &
+                        "emplate_FWeeklyTimerList_pnlButtons_lnkHelp_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDeviceInfo_grpBioDeviceSetting (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDeviceInfo_grpBioDeviceSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDevice" &
+                        "Info_grpBioDeviceSetting", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDeviceInfo_grpICCardDeviceSetting (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDeviceInfo_grpICCardDeviceSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDevice" &
+                        "Info_grpICCardDeviceSetting", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDeviceInfo_pnlTop_grpCommonSetting (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDeviceInfo_pnlTop_grpCommonSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDevice" &
+                        "Info_pnlTop_grpCommonSetting", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDeviceInfo_pnlTop_lblAuthDeviceInfo (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDeviceInfo_pnlTop_lblAuthDeviceInfo() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthDevice" &
+                        "Info_pnlTop_lblAuthDeviceInfo", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlAddressLock_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlAddressLock_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlAddressLock_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlAddressLock_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlAddressLock_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlAddressLock_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlAuthDataRegisterLock_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlAuthDataRegisterLock_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlAuthDataRegisterLock_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlAuthDataRegisterLock_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlAuthDataRegisterLock_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlAuthDataRegisterLock_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlDeleteJobLock_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlDeleteJobLock_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlDeleteJobLock_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlDeleteJobLock_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlDeleteJobLock_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlDeleteJobLock_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlFromAddressLock_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlFromAddressLock_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlFromAddressLock_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlFromAddressLock_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlFromAddressLock_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlFromAddressLock_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlMagnificationLock_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlMagnificationLock_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlMagnificationLock_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlMagnificationLock_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlMagnificationLock_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlMagnificationLock_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlOverlayLock_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlOverlayLock_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlOverlayLock_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlOverlayLock_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlOverlayLock_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlOverlayLock_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlPriorityJobChangeLock_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlPriorityJobChangeLock_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlPriorityJobChangeLock_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlPriorityJobChangeLock_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_grpSetting_ctlPriorityJobChangeLock_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_grpSetting_ctlPriorityJobChangeLock_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlDetail_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlDetail_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlMode_pnlDispMode_lblMode (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibitionSetting_pnlMode_pnlDispMode_lblMode() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthProhibi" &
+                        "tionSetting_pnlMode_pnlDispMode_lblMode", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_lblTitle_Acs_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_lblTitle_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_lblTitle_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_btnEdit_AcsD (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_btnEdit_AcsD() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_btnEdit_AcsD", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_btnEdit_AcsD_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_btnEdit_AcsD_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_btnEdit_AcsD_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_chkData_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_chkData_Acs_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblData (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblData() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_lblData", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblData_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblData_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_lblData_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblTitle (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblTitle_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_lblTitle_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_lblTitle_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_txtData_lblSupplement (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_txtData_lblSupplement_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlActDirectName_txtData_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlActDirectName_txtData_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlADReusableTime_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlADReusableTime_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlADReusableTime_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlADReusableTime_lblTitle (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlADReusableTime_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlADReusableTime_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlADReusableTime_txtData_lblSupplement (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlADReusableTime_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlADReusableTime_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlBox_chkData_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlBox_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlBox_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlBox_chkData_Acs_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlBox_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlBox_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlBox_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlBox_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlBox_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlConnect_chkData_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlConnect_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlConnect_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlConnect_chkData_Acs_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlConnect_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlConnect_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlConnect_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlConnect_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlConnect_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCopy_chkData_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCopy_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlCopy_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCopy_chkData_Acs_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCopy_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlCopy_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCopy_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCopy_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlCopy_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCounterLimitAction_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCounterLimitAction_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlCounterLimitAction_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCounterLimitAction_lblTitle_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCounterLimitAction_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlCounterLimitAction_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCounterLimitAction_lblTitle_Acs_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlCounterLimitAction_lblTitle_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlCounterLimitAction_lblTitle_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlEnableHomeAddress_chkData_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlEnableHomeAddress_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlEnableHomeAddress_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlEnableHomeAddress_chkData_Acs_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlEnableHomeAddress_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlEnableHomeAddress_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlEnableHomeAddress_lblDetail (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlEnableHomeAddress_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlEnableHomeAddress_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlFaxSend_chkData_Acs (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlFaxSend_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlFaxSend_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  一般に提供されている DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlFaxSend_chkData_Acs_ToolTip (System.String) のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetting_pnlDetail_grpSetting_ctlFaxSend_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_CtrPh20Plugin_GUI_MdiChild_AuthSetting_MfpAuthSetti" &
+                        "ng_pnlDetail_grpSetting_ctlFaxSend_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+    End Module
+End Namespace

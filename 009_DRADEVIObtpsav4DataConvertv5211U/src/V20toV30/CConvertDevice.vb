@@ -1,0 +1,17 @@
+Namespace V20toV30
+''' <summary>
+''' Both methods delegate to the DataConvertV30 V20toV30 converter instead of chaining through V23
+''' like the classes beside it.
+''' </summary>
+Public Class CConvertDevice
+
+    Public Shared Function DeviceToV30(ByVal _Device As DRADEVIO.bt.psa.v2.DataObject.CDevice) As DRADEVIO.bt.psa.v3.DataObjectV30.CDevice
+        Return DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V20toV30.CConvertDevice.DeviceToV30(_Device)
+    End Function
+
+    Public Shared Function DataDataToV30(ByVal source As DRADEVIO.bt.psa.v2.DataObject.Device.CDeviceData) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
+        Return DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V20toV30.CConvertDevice.DataDataToV30(source)
+    End Function
+
+End Class
+End Namespace

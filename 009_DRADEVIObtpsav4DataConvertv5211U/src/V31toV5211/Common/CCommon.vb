@@ -1,0 +1,49 @@
+Imports DRADEVIO.bt.psa.v4
+Namespace V31tov5211.Common
+	Public Class CCommon
+
+		''' <summary>
+		''' Convert EditFlag  from v31 to v5211
+		''' </summary>
+		Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
+
+			' Maps each v31 edit state to the v5211 member of the same name.
+			Select Case objEditFlag
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Updated
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Updated
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Fixed
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Fixed
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Added
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Checked
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Checked
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddErr
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.AddErr
+
+				Case Else
+					' An unknown value becomes the enum's default, the member equal to zero,
+					' rather than raising an error.
+					Return New v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
+			End Select
+		End Function
+
+		''' <summary>
+		''' Turns a saved flag text into a Boolean, treating Nothing or empty as False.
+		''' </summary>
+		Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+
+			' In VB, comparing a Nothing string with "" is True, so Nothing returns False here
+			' too.
+			If strParam = "" Then Return False
+			' CBool accepts "True"/"False" or numeric text and throws InvalidCastException on
+			' anything else.
+			Return CBool(strParam)
+
+		End Function
+
+	End Class
+End Namespace

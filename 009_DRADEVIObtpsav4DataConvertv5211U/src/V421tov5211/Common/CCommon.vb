@@ -1,0 +1,40 @@
+Namespace V421tov5211.Common
+''' <summary>
+''' Shared helpers for the V421 to V5211 conversion.
+''' </summary>
+Public Class CCommon
+
+    ''' <summary>   Geteditflag. </summary>
+    '''
+    ''' <remarks>   </remarks>
+    '''
+    ''' <param name="objEditFlag">  The object edit flag. </param>
+    '''
+    ''' <returns>   The editflag. </returns>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
+        ' Each V421 edit flag maps to the V5211 member of the same name. A value not listed here
+        ' trips the assert in debug builds. Otherwise the function ends without Return and yields
+        ' the enum's zero value, so add a case whenever the V421 enum gains a member.
+        Select Case objEditFlag
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Change
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Change
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ModifyEncrypted
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ModifyEncrypted
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.APEntryForEncrypted
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.APEntryForEncrypted
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.APEntry
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.APEntry
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.APDelete
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.APDelete
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.HDEntry
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.HDEntry
+            Case Else
+                Debug.Assert(False)
+        End Select
+
+    End Function
+
+End Class
+End Namespace

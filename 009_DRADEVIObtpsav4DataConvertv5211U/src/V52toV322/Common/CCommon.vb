@@ -1,0 +1,34 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine
+Namespace V52toV322.Common
+Public Class CCommon
+    ''' --------------------------------------------------------------------------------
+    ''' <summary>
+    '''     Convert Data From V52 To V322  </summary>
+    ''' <param name="objEditFlag">[In]Edit Flag of V52</param>
+    ''' <returns>V322</returns>
+    ''' --------------------------------------------------------------------------------
+    Public Shared Function GetEditFlag(ByVal objEditFlag As EEditFlag) As EEditFlag
+
+        ' Each known flag maps to the same flag. Any other value falls through, and Return Nothing
+        ' then yields the enum's zero value.
+        Select Case objEditFlag
+            Case EEditFlag.Edited
+                Return EEditFlag.Edited
+            Case EEditFlag.NotEdit
+                Return EEditFlag.NotEdit
+            Case EEditFlag.Add
+                Return EEditFlag.Add
+            Case EEditFlag.Delete
+                Return EEditFlag.Delete
+            Case EEditFlag.Invalid
+                Return EEditFlag.Invalid
+            Case EEditFlag.Valid
+                Return EEditFlag.Valid
+            Case EEditFlag.ValidOnly
+                Return EEditFlag.ValidOnly
+        End Select
+        Return Nothing
+    End Function
+
+End Class
+End Namespace

@@ -1,0 +1,42 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common
+
+Namespace v5211toV42.Common
+''' -----------------------------------------------------------------------------
+''' <summary>
+''' 1.設定値 内容一覧として汎用的に必要となる項目を定義する(v4)
+''' </summary>
+''' <remarks>
+''' </remarks>
+''' -----------------------------------------------------------------------------
+Public Class CCommon
+
+    '-------------------------------------------------------------------------
+    ' メソッド
+    '-------------------------------------------------------------------------
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag) _
+    As DataObjectV42.Device.Common.CEnumDefine.EEditFlag
+        ' Each value is matched by name rather than by number, so the two enums may number their
+        ' members differently. A value not listed here leaves the Select without a Return, and the
+        ' function then gives the V42 enum's zero value. A member added to the V5211 enum needs
+        ' its own Case here.
+        Select Case objEditFlag
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Added
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edited
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edited
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Equal
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Equal
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Init
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Init
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Moved
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Moved
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotFound
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotFound
+
+        End Select
+
+    End Function
+End Class
+End Namespace

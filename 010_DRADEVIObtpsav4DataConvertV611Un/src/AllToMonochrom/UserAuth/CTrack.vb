@@ -1,0 +1,28 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth
+
+Namespace AllToMonochrom.UserAuth
+    Public Class CTrack
+
+        ''' <summary>
+        ''' Updates every track entry in place. Each entry receives the option flag as bBlackToAll.
+        ''' </summary>
+        Public Shared Sub UpdateCollection(ByVal sourceList As CTrackInfoCollection, ByVal oAppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption)
+            For Each obj As CTrackInfo In sourceList
+                UpdateTrack(obj, oAppOption.BulkFunctionConvertBluckOnlyIsTrue)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' モノクロ対応版に変換する
+        ''' </summary>
+        ''' <param name="target">[IN] 変換先の CTrackInfo</param>
+        ''' <param name="bBlackToAll">[IN] タンデム機の機能制限全てをカラーとして解釈するフラグ</param>
+        Public Shared Sub UpdateTrack(ByVal target As CTrackInfo, ByVal bBlackToAll As Boolean)
+            ' Copy, print and print-send limits are mapped independently of each other, and a
+            ' Nothing value becomes an empty string.
+            target.TrackSetting.FunctionLimit.EnableCopy2 = Common.CCommon.ConvertFunctionLimitForMonochrom(target.TrackSetting.FunctionLimit.EnableCopy2, bBlackToAll)
+            target.TrackSetting.FunctionLimit.EnablePrint2 = Common.CCommon.ConvertFunctionLimitForMonochrom(target.TrackSetting.FunctionLimit.EnablePrint2, bBlackToAll)
+            target.TrackSetting.FunctionLimit.EnablePrintSend2 = Common.CCommon.ConvertFunctionLimitForMonochrom(target.TrackSetting.FunctionLimit.EnablePrintSend2, bBlackToAll)
+        End Sub
+    End Class
+End Namespace

@@ -1,0 +1,48 @@
+Namespace V30toV611.Common
+    Public Class CCommon
+        ''' <summary>
+        ''' 編集状態を2000用の情報に変換する
+        ''' </summary>
+        ''' <param name="objEditFlag">[in]編集状態</param>
+        ''' <returns>変換後の編集状態</returns>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag _
+                                           ) As v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag
+            ' Maps each V30 edit flag to the V611 value of the same name. A value not listed falls
+            ' through, and the function then returns the enum's default value.
+            Select Case objEditFlag
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ADD
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SELIALIZE
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.SELIALIZE
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.KEEP
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.KEEP
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE_SHORTCUT
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DELETE_SHORTCUT
+            End Select
+        End Function
+        ''' <summary>
+        ''' String型の値からBoolean型の値に変換する
+        ''' </summary>
+        ''' <param name="strParam">[in]String型の値</param>
+        ''' <returns>変換後のBoolean型の値</returns>
+        ''' <remarks></remarks>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+            ' In Visual Basic, comparing Nothing with "" gives True, so both a missing and an
+            ' empty value return False. Other text goes to CBool: "True" or "False" in any case
+            ' and numeric strings (zero is False) convert. Anything else throws
+            ' InvalidCastException.
+            If strParam = "" Then
+                Return False
+            Else
+                Return CBool(strParam)
+            End If
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,56 @@
+Namespace V51toV611.Common
+''' <summary>
+''' Helpers shared by the V51-to-V611 converters.
+''' </summary>
+Public Class CCommon
+
+    Public Shared Function GetEditFlag(ByVal objEditFlag As Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As Global.DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag
+        ' Each V51 edit flag maps to the V611 flag of the same name. For a value not listed, the
+        ' function ends without Return and gives the enum's default (zero) value.
+        Select Case objEditFlag
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                Return Global.DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NA
+                Return Global.DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NA
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return Global.DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Removed
+                Return Global.DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Removed
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                Return Global.DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Unchanged
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Remove_with_file
+                Return Global.DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Remove_with_file
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NA_with_file
+                Return Global.DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NA_with_file
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' モノクロ複合機に限り、機能制限値にBlackOnlyが存在しないため、AllかOffのみにする.
+    ''' </summary>
+    ''' <param name="source">機能制限値(All/BlackOnly/Off)</param>
+    ''' <returns>All or Off</returns>
+    ''' <remarks></remarks>
+    Public Shared Function ConvertFunctionLimitForMonochrom(ByVal source As String) As String
+        ' Nothing gives an empty string, not "Off".
+        If IsNothing(source) = True Then
+            Return ""
+        End If
+
+        Select Case source
+            Case "All"
+                Return source
+            ' BlackOnly becomes All, because a monochrome device has no black-only level. For
+            ' example, "BlackOnly" returns "All", "Off" stays "Off", and "" returns "Off".
+            Case "BlackOnly"
+                Return "All"
+            Case "Off"
+                Return source
+            Case Else
+                'All/BlackOnly/Off にかかわらずfaleのときはOffとする
+                Return "Off"
+        End Select
+    End Function
+
+End Class
+End Namespace

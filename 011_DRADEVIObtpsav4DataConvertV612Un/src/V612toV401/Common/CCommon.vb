@@ -1,0 +1,40 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV612
+Imports DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine
+
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine
+
+Namespace V612toV401.Common
+''' <summary>
+''' Shared helpers for mapping enums between the V612 and V401 data objects.
+''' </summary>
+Public Class CCommon
+
+    ''' <summary>
+    ''' V612的EditFlag转换为V401的
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag) As Global.DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag
+
+        ' Maps members by matching name. A value not listed here falls through without a Return
+        ' and yields the V401 enum's zero value. Any flag added to V612 needs its own Case.
+        Select Case objEditFlag
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NORMAL
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NORMAL
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CHANGE
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CHANGE
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD_CANCEL
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD_CANCEL
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CHANGE_CANCEL
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CHANGE_CANCEL
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DELETE_CANCEL
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE_CANCEL
+        End Select
+
+    End Function
+
+
+End Class
+End Namespace

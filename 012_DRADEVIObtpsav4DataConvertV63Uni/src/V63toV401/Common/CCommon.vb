@@ -1,0 +1,35 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine
+Namespace V63toV401.Common
+	Public Class CCommon
+
+		''' <summary>
+		''' 設定状態を返す
+		''' </summary>
+		''' <param name="objEditFlag"></param>
+		''' <returns></returns>
+		''' <remarks>
+		''' </remarks>
+		Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
+			' Maps each V63 edit flag to the V401 flag of the same name, one to one. A value with
+			' no matching Case falls out of the Select and returns the default (zero) value of the
+			' V401 EEditFlag.
+			Select Case objEditFlag
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Enable
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Enable
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Disable_Edit
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Disable_Edit
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Enable_Edit
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Enable_Edit
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Disable_Send
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Disable_Send
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Enable_Send
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Enable_Send
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Disable
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Disable
+			End Select
+
+		End Function
+	End Class
+End Namespace

@@ -1,0 +1,2 @@
+Namespace V20toV69.Admin
+End Namespace

@@ -1,0 +1,241 @@
+Namespace V511stoV69.UserAuth
+    ''' <summary>
+    ''' Converts user authentication settings. The V69 model adds string limits ("All", "BlackOnly",
+    ''' "Off") that are derived from the old boolean flags and print settings.
+    ''' </summary>
+    Public Class CAuthSetting
+        ''' <summary>
+        ''' When dest is Nothing a new object is created and returned through the ByRef argument.
+        ''' Every nested source object is dereferenced without checks.
+        ''' </summary>
+        Public Shared Function ConvertItem(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.CAuthSetting, ByRef dest As DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.CAuthSetting) As DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.CAuthSetting
+            Dim i As Integer = 0
+
+            If dest Is Nothing Then
+                dest = New DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.CAuthSetting
+            End If
+            With dest
+
+                With .CommonMode
+                    .LimitAction = source.CommonMode.LimitAction
+                    .IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn
+                    .IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn
+                End With
+
+                With .AuthMode
+                    .AuthType = source.AuthMode.AuthType
+                    .IsListOn = source.AuthMode.IsListOn
+                    .AssignedAuthUser = source.AuthMode.AssignedAuthUser
+                    .IsPublicUser = source.AuthMode.IsPublicUser
+                    .IsBoxAdmin = source.AuthMode.IsBoxAdmin
+
+                    With .ServerSetting
+                        .ServerType = source.AuthMode.ServerSetting.ServerType
+                        .ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain
+                        .NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain
+                        .NdsTree = source.AuthMode.ServerSetting.NdsTree
+                        .NdsContext = source.AuthMode.ServerSetting.NdsContext
+                        .AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword
+                        .DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain
+
+                        ' The domain list is rebuilt from scratch, so entries already on dest are
+                        ' discarded. An empty source list leaves it empty.
+                        .ActiveDirectoryDomainInfoList = New DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList
+                        For i = 0 To source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1
+                            .ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList(i)))
+                        Next
+
+
+                        With .FunctionLimit
+                            .IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint
+                            .IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan
+                            .IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend
+                            .IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy
+                            .IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend
+                            .IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox
+                            .IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb
+                            .IsEnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAddressManualInput
+                            .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
+                            .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
+                            .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
+                            .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+
+                            ' At server level the string limits come only from the boolean flags,
+                            ' so the result is always "All" or "Off" and never "BlackOnly".
+                            If source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = True Then
+                                .EnableCopy2 = "All"
+                            Else
+                                .EnableCopy2 = "Off"
+                            End If
+
+                            If source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = True Then
+                                .EnableScan2 = "All"
+                            Else
+                                .EnableScan2 = "Off"
+                            End If
+                            If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True Then
+                                .EnablePrintSend2 = "All"
+                            Else
+                                .EnablePrintSend2 = "Off"
+                            End If
+
+                            If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = True Then
+                                .EnableFaxSend2 = "All"
+                            Else
+                                .EnableFaxSend2 = "Off"
+                            End If
+
+                            If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = True Then
+                                .EnablePrint2 = "All"
+                            Else
+                                .EnablePrint2 = "Off"
+                            End If
+
+                        End With
+
+                    End With
+
+                End With
+
+                With .TrackMode
+                    .TrackType = source.TrackMode.TrackType
+                End With
+
+                With .PublicUserSetting
+                    .AuthNo = source.PublicUserSetting.AuthNo
+                    .UserType = source.PublicUserSetting.UserType
+                    .Address = source.PublicUserSetting.Address
+                    .UserName = source.PublicUserSetting.UserName
+                    .OverWritePassword = source.PublicUserSetting.OverWritePassword
+                    .Password = source.PublicUserSetting.Password
+                    .TargetTrackType = source.PublicUserSetting.TargetTrackType
+                    .TrackID = source.PublicUserSetting.TrackID
+                    .TrackName = source.PublicUserSetting.TrackName
+                    .IconID = source.PublicUserSetting.IconID
+
+                    With .TotalPrint
+                        .Limit = source.PublicUserSetting.TotalPrint.Limit
+                        .IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn
+                    End With
+
+                    With .BwPrint
+                        .IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn
+                        .IsPrint = source.PublicUserSetting.BwPrint.IsPrint
+                        .Limit = source.PublicUserSetting.BwPrint.Limit
+                    End With
+                    With .ColorPrint
+                        .IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn
+                        .IsPrint = source.PublicUserSetting.ColorPrint.IsPrint
+                        .Limit = source.PublicUserSetting.ColorPrint.Limit
+                    End With
+                    With .ColorSend
+                        .IsSend = source.PublicUserSetting.ColorSend.IsSend
+                    End With
+                    With .FunctionLimit
+                        .IsEnablePrint = source.PublicUserSetting.FunctionLimit.IsEnablePrint
+                        .IsEnableScan = source.PublicUserSetting.FunctionLimit.IsEnableScan
+                        .IsEnablePrintSend = source.PublicUserSetting.FunctionLimit.IsEnablePrintSend
+                        .IsEnableCopy = source.PublicUserSetting.FunctionLimit.IsEnableCopy
+                        .IsEnableFaxSend = source.PublicUserSetting.FunctionLimit.IsEnableFaxSend
+                        .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
+                        .IsEnableAddressManualInput = source.PublicUserSetting.FunctionLimit.IsEnableAddressManualInput
+                        .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
+                        .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                        .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                        .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                        .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
+
+                        ' For print, print-send and copy: a colour print permission gives "All",
+                        ' and otherwise a black-and-white one gives "BlackOnly". Example:
+                        ' IsEnablePrint True, ColorPrint.IsPrint False and BwPrint.IsPrint True
+                        ' give "BlackOnly". When the function is on but neither print flag is set,
+                        ' EnablePrint2 keeps whatever value dest already had.
+                        If source.PublicUserSetting.FunctionLimit.IsEnablePrint = True Then
+                            If source.PublicUserSetting.ColorPrint.IsPrint = True Then
+                                .EnablePrint2 = "All"
+                            ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
+                                .EnablePrint2 = "BlackOnly"
+
+                            End If
+
+                        Else
+
+                            .EnablePrint2 = "Off"
+                        End If
+
+                        ' Print-send follows the same colour-then-black rule as print. If neither
+                        ' print flag is set, EnablePrintSend2 keeps its previous value.
+                        If source.PublicUserSetting.FunctionLimit.IsEnablePrintSend = True Then
+
+                            If source.PublicUserSetting.ColorPrint.IsPrint = True Then
+                                .EnablePrintSend2 = "All"
+                            ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
+                                .EnablePrintSend2 = "BlackOnly"
+
+                            End If
+                        Else
+                            .EnablePrintSend2 = "Off"
+                        End If
+
+                        ' Scan and fax depend on ColorSend instead of the print flags. When
+                        ' enabled, they are always "All" or "BlackOnly" and are never left
+                        ' unchanged.
+                        If source.PublicUserSetting.FunctionLimit.IsEnableScan = True Then
+
+                            If source.PublicUserSetting.ColorSend.IsSend = True Then
+                                .EnableScan2 = "All"
+                            Else
+                                .EnableScan2 = "BlackOnly"
+                            End If
+                        Else
+                            .EnableScan2 = "Off"
+                        End If
+
+
+                        ' Copy uses the print flags, not ColorSend. If neither is set, EnableCopy2
+                        ' keeps its previous value.
+                        If source.PublicUserSetting.FunctionLimit.IsEnableCopy = True Then
+                            If source.PublicUserSetting.ColorPrint.IsPrint = True Then
+                                .EnableCopy2 = "All"
+                            ElseIf source.PublicUserSetting.BwPrint.IsPrint = True Then
+                                .EnableCopy2 = "BlackOnly"
+
+                            End If
+
+                        Else
+                            .EnableCopy2 = "Off"
+                        End If
+
+                        If source.PublicUserSetting.FunctionLimit.IsEnableFaxSend = True Then
+                            If source.PublicUserSetting.ColorSend.IsSend = True Then
+                                .EnableFaxSend2 = "All"
+                            Else
+                                .EnableFaxSend2 = "BlackOnly"
+                            End If
+
+                        Else
+                            .EnableFaxSend2 = "Off"
+                        End If
+
+                    End With
+                End With
+
+            End With
+
+            Return dest
+        End Function
+
+        ''' <summary>
+        ''' Creates a new V69 domain entry that copies the index, entry and domain name.
+        ''' </summary>
+        Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
+            Dim dest As New DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
+            With dest
+                .Index = source.Index
+                .Entry = source.Entry
+                .ActiveDirectoryDomain = source.ActiveDirectoryDomain
+            End With
+            Return dest
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,62 @@
+Imports DataObjectV53 = DRADEVIO.bt.psa.v4.DataObjectV53
+Imports DataObjectV69 = DRADEVIO.bt.psa.v4.DataObjectV69
+Imports DataObjectV31 = DRADEVIO.bt.psa.v3.DataObjectV31
+Imports DataObjectV30 = DRADEVIO.bt.psa.v3.DataObjectV30
+
+
+
+
+Namespace V53toV31.Common
+
+    Public Class CCommon
+        ''' <summary>
+        ''' Maps each V53 edit flag to the V31 member of the same name. A value with no case here
+        ''' leaves flgMode at the enum's zero value, so it is returned as that default.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV31.Device.Common.CEnumDefine.EEditFlag
+
+            Dim flgMode As DataObjectV31.Device.Common.CEnumDefine.EEditFlag
+
+            Select Case objEditFlag
+
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Pause
+
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Pause
+
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Inherit
+
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Inherit
+
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
+
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit
+
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Check
+
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Check
+
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Down
+
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Down
+
+            End Select
+
+            Return flgMode
+
+        End Function
+
+
+    End Class
+
+
+
+
+End Namespace

@@ -1,0 +1,42 @@
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Namespace V53toV52.Common
+    Public Class CCommon
+        ''' <summary>
+        ''' Maps each edit flag by member name, so the two enums need not share numeric values. A
+        ''' value not listed leaves the result at the V52 enum's zero value.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV52.Device.Common.CEnumDefine.EEditFlag
+            Dim retStrEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag
+            Select Case objEditFlag
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Non
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Non
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateAll
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UpdateAll
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddAll
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.AddAll
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+            End Select
+            Return retStrEditFlag
+        End Function
+        ''' <summary>
+        ''' Only the exact value "Off" stays "Off". Any other value, Nothing included, becomes "All"
+        ''' when the option treats true as color, otherwise "BlackOnly".
+        ''' </summary>
+        Public Shared Function ConvertFunctionLimitV53toV52forPrint(ByVal source As String, ByVal oAppOption As CAppOption) As String
+            If "Off".Equals(source) Then
+                Return "Off"
+            End If
+            If oAppOption.BulkFunctionConvertTrueIsColor Then
+                Return "All"
+            End If
+            Return "BlackOnly"
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,31 @@
+Option Strict On
+Option Explicit On
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine
+Namespace V69toV345.Common
+  ''' <summary>
+  ''' Maps edit flags between the two data models by name. Each V69 value listed here has a V345
+  ''' value of the same name.
+  ''' </summary>
+  Public Class CCommon
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag
+      ' A value not listed reaches End Function without throwing and returns the default value of
+      ' the V345 enum.
+      Select Case objEditFlag
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.[New]
+          Return EEditFlag.[New]
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
+          Return EEditFlag.None
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Changed
+          Return EEditFlag.Changed
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotChanged
+          Return EEditFlag.NotChanged
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Synchronized
+          Return EEditFlag.Synchronized
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return EEditFlag.Deleted
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Duplicate
+          Return EEditFlag.Duplicate
+      End Select
+    End Function
+  End Class
+End Namespace

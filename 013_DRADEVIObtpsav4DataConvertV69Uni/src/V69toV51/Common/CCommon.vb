@@ -1,0 +1,45 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common
+
+
+Namespace V69toV51.Common
+    Public Class CCommon
+
+        ''' <summary>
+        ''' Maps each V69 edit flag to the V51 flag of the same name. A value not listed falls
+        ''' through and returns the enum's zero value instead of raising an error.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag
+            Select Case objEditFlag
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.CHANGED
+                    Return CEnumDefine.EEditFlag.CHANGED
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.IGNORE
+                    Return CEnumDefine.EEditFlag.IGNORE
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Insert
+                    Return CEnumDefine.EEditFlag.Insert
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NIC
+                    Return CEnumDefine.EEditFlag.NIC
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE
+                    Return CEnumDefine.EEditFlag.NO_CHANGE
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE_NIC
+                    Return CEnumDefine.EEditFlag.NO_CHANGE_NIC
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETED
+                    Return CEnumDefine.EEditFlag.DELETED
+            End Select
+        End Function
+        ''Update by 20150710 For Setup List Function Modify(PDL->ALL) For Task 15227
+        Public Shared Function ConvertFunctionLimitV69toV51forPrint(ByVal source As String, ByVal oAppOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption) As String
+            ' Only exactly "Off" stays off, and Nothing counts as not off. Any other value,
+            ' including "BlackOnly", becomes "All" or "BlackOnly" by the option flag alone.
+            ' oAppOption is read only when the source is not "Off".
+            If "Off".Equals(source) Then
+                Return "Off"
+            Else
+                If oAppOption.BulkFunctionConvertTrueIsColor Then
+                    Return "All"
+                Else
+                    Return "BlackOnly"
+                End If
+            End If
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,47 @@
+Namespace V69toV55.Common
+    ''' <summary>
+    ''' Shared helpers for the newer-to-older conversion.
+    ''' </summary>
+    Public Class CCommon
+        ''' <summary>
+        ''' Maps each edit flag to the member of the same name. For a flag not listed here the
+        ''' return value is never assigned, so the result is the enum's default value (0).
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
+            Select Case objEditFlag
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Copy
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Copy
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Search
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Search
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Move
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Move
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Up
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Up
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Down
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Down
+            End Select
+        End Function
+
+        ''' <summary>
+        ''' Only an exact, case-sensitive "Off" stays "Off". Any other value, including Nothing,
+        ''' becomes "All" when the app option treats a converted True as color, otherwise
+        ''' "BlackOnly".
+        ''' </summary>
+        Public Shared Function ConvertFunctionLimitV69toV55forPrint(ByVal source As String, ByVal oAppOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption) As String
+            If "Off".Equals(source) Then
+                Return "Off"
+            End If
+
+            If oAppOption.BulkFunctionConvertTrueIsColor Then
+                Return "All"
+            End If
+
+            Return "BlackOnly"
+        End Function
+
+    End Class
+End Namespace

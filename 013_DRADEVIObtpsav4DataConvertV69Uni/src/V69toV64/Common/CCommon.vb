@@ -1,0 +1,57 @@
+Namespace V69toV64.Common
+''' <summary>
+''' Shared mapping helpers. In the print limit mapping only an exact, case-sensitive "Off" is kept.
+''' Every other value, including Nothing, becomes "All" when BulkFunctionConvertTrueIsColor is set
+''' and "BlackOnly" otherwise, whatever V69 held.
+''' </summary>
+Public Class CCommon
+
+    ''' <summary>
+    ''' 編集状態の正しい値を返します。
+    ''' </summary>
+    ''' <param name="objEditFlag"></param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag
+        ' Each V69 edit flag maps to the V64 flag of the same name. A value not listed matches no
+        ' Case, so the function returns the default value of the V64 enum.
+        Select Case objEditFlag
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddAndUpdate
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.AddAndUpdate
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UpdateAndDelete
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UpdateAndDelete
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' トラックモード管理ソフトV69で設定された文字列をV64へ変換する
+    '''　V69にてNoneが追加されたため、判定に該当しないものは「全部黒」に設定する。
+    ''' </summary>
+    ''' <param name="source">変換元</param>
+    ''' <param name="oAppOption"></param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Shared Function ConvertFunctionLimitV69toV64forPrint(ByVal source As String, ByVal oAppOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption) As String
+        'V69変換元「Off」なら判定せずに戻し
+        If "Off".Equals(source) Then Return "Off"
+
+        '機能一括管理ソフトでトラック機能「全部カラー」有効にするのチェックONの場合、「全部黒」は「全部カラー」に変換する
+        If oAppOption.BulkFunctionConvertTrueIsColor = True Then Return "All"
+
+        'チェックOFFの場合はV69で設定されている文字列に関わらず「全部黒」にする
+        Return "BlackOnly"
+
+    End Function
+
+End Class
+End Namespace

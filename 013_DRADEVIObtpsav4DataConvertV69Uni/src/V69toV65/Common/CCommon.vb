@@ -1,0 +1,50 @@
+Namespace V69toV65.Common
+Public Class CCommon
+    ''' <summary>
+    ''' Maps each edit flag one to one by name. A value with no matching case reaches End Function
+    ''' and returns the enum's default value, zero.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DataObjectV65.Device.Common.CEnumDefine.EEditFlag
+        Select Case objEditFlag
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADD
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DELETE
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE_COMPLETE
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DELETE_COMPLETE
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DUMMY
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DUMMY
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.MERGE_DESTINATION
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.MERGE_DESTINATION
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.MERGE_SOURCE
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.MERGE_SOURCE
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NONE
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' Converts the newer print function limit string to the older one. Only the exact string Off
+    ''' is kept as it is.
+    ''' </summary>
+    Public Shared Function ConvertFunctionLimitV69toV65forPrint(ByVal source As String, ByVal oAppOption As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption) As String
+        ' Calling Equals on the literal lets a Nothing source fall through to the else branch
+        ' instead of throwing. oAppOption is read only in that branch.
+        If "Off".Equals(source) Then
+            'なし
+            Return "Off"
+        Else
+            'Device Settings Profileの設定でFunctionLimitをAll(すべて)という
+            'Blacklimitation(白黒制限)してたらBlackonly(黒のみ)にするために使う
+            'すべて(All)
+            If oAppOption.BulkFunctionConvertTrueIsColor Then
+                Return "All"
+            Else
+                '黒のみ(Blackonly)
+                Return "BlackOnly"
+            End If
+        End If
+
+    End Function
+End Class
+End Namespace

@@ -1,0 +1,3 @@
+Namespace V69toV65.Common
+
+End Namespace

@@ -1,0 +1,51 @@
+Namespace V69toV66.Common
+  Public Class CCommon
+
+    ''' <summary>
+    ''' Maps edit flags one to one by name. A value outside the listed cases returns the older
+    ''' enum's zero value, because editFlag is then never assigned.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
+      Dim editFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
+
+      Select Case objEditFlag
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Noexec
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Noexec
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditAndDelete
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditAndDelete
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddAndEditAndDelete
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddAndEditAndDelete
+      End Select
+
+      Return editFlag
+    End Function
+
+    ''' <summary>
+    ''' Only an exact, case-sensitive "Off" is kept. Any other value, including Nothing or an empty
+    ''' string, becomes "All" when BulkFunctionConvertTrueIsColor is set and "BlackOnly" otherwise.
+    ''' For example, "Color" with the option off gives "BlackOnly".
+    ''' </summary>
+    Public Shared Function ConvertFunctionLimitV69toV66forPrint(ByVal source As String, ByVal oAppOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption) As String
+
+      If "Off".Equals(source) Then
+        Return "Off"
+      Else
+        If oAppOption.BulkFunctionConvertTrueIsColor Then
+          Return "All"
+        Else
+          Return "BlackOnly"
+        End If
+      End If
+
+    End Function
+
+  End Class
+End Namespace

@@ -1,0 +1,85 @@
+using System;
+
+using DataObjectV31 = DRADEVIO.bt.psa.v3.DataObjectV31;
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.Common
+{
+    /// <summary>
+    /// Shared helpers for the V31 to V716 conversion.
+    /// </summary>
+    public class CCommon
+    {
+        /// <summary>
+        /// EflagをUnity3.1からUnity7.16へ変換
+        /// </summary>
+        /// <param name="objEditFlag"></param>
+        /// <returns></returns>
+        public static DataObjectV716.Device.Common.CEnumDefine.EEditFlag GetEditFlag(DataObjectV31.Device.Common.CEnumDefine.EEditFlag objEditFlag)
+        {
+            // Each V31 edit flag maps to the V716 flag of the same name.
+            switch (objEditFlag)
+            {
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete:
+                    {
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Delete;
+                    }
+
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None:
+                    {
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.None;
+                    }
+
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Created:
+                    {
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Created;
+                    }
+
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Updated:
+                    {
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Updated;
+                    }
+
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.CreatedInContact:
+                    {
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.CreatedInContact;
+                    }
+
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UpdatedInContact:
+                    {
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.UpdatedInContact;
+                    }
+
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DeletedInContact:
+                    {
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.DeletedInContact;
+                    }
+
+                default:
+                    {
+                        // Any value not listed above is treated as Updated.
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Updated;
+                    }
+
+            }
+        }
+
+        /// <summary>
+        /// Booleanに文字列をぶち込む際の変換用static
+        /// 5.0からくるライターにはEnable情報には文字列送りつけてくるから・・・
+        /// </summary>
+        /// <param name="strParam"></param>
+        /// <returns></returns>
+        /// <remarks></remarks>
+        public static bool ChengeBoolean(string strParam)
+        {
+            // An empty string counts as false. Any other text goes to Convert.ToBoolean, which
+            // throws on anything but "True" or "False" in any letter case and returns false for
+            // null.
+            if (strParam == "")
+            {
+                return false;
+            }
+            return Convert.ToBoolean(strParam);
+        }
+    }
+}

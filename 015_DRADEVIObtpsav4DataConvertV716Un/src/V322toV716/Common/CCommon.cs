@@ -1,0 +1,60 @@
+using System;
+using DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common;
+
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Common
+{
+    /// <summary>
+    /// 共通クラス
+    /// </summary>
+    public class CCommon
+    {
+        /// <summary>
+        /// 個別アイテムの編集状態を返却します。
+        /// </summary>
+        /// <param name="objEditFlag">個別アイテムの編集区分</param>
+        /// <returns>個別アイテムの編集状態</returns>
+        public static CEnumDefine.EEditFlag GetEditFlag(DataObjectV322.Device.Common.CEnumDefine.EEditFlag objEditFlag)
+        {
+            // Maps each old edit flag to the new flag of the same name; any value not listed falls
+            // to Delete, so an unknown old flag marks the item for deletion rather than keeping
+            // it.
+            switch (objEditFlag)
+            {
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add:
+                    return CEnumDefine.EEditFlag.Add;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Unknow:
+                    return CEnumDefine.EEditFlag.Unknow;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change:
+                    return CEnumDefine.EEditFlag.Change;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete:
+                    return CEnumDefine.EEditFlag.Delete;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ProtectChange:
+                    return CEnumDefine.EEditFlag.ProtectChange;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ProtectDelete:
+                    return CEnumDefine.EEditFlag.ProtectDelete;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.CriptControl:
+                    return CEnumDefine.EEditFlag.CriptControl;
+                default:
+                    return CEnumDefine.EEditFlag.Delete;
+            }
+        }
+
+        /// <summary>
+        /// StringからBooleanへの変換
+        /// </summary>
+        /// <param name="strParam">変換文字列</param>
+        /// <returns>変換結果</returns>
+        public static Boolean ChengeBoolean(string strParam)
+        {
+            // An empty string counts as false, but null and any text other than "true" or "false"
+            // (case ignored) reach Convert.ToBoolean; null gives false and other text throws
+            // FormatException.
+            if (strParam == "")
+            {
+                return false;
+            }
+            return Convert.ToBoolean(strParam);
+        }
+    }
+}

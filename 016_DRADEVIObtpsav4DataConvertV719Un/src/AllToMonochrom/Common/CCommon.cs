@@ -1,0 +1,62 @@
+using EEditFlag = DRADEVIO.bt.psa.v4.DataObjectV719.Device.Common.CEnumDefine.EEditFlag;
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV719.UnityToUnity.AllToMonochrom.Common
+{
+    public class CCommon
+    {
+        /// <summary>
+        /// Each listed flag maps to itself. Any other value returns Target.
+        /// </summary>
+        public static EEditFlag GetEditFlag(EEditFlag objEditFlag)
+        {
+            switch (objEditFlag)
+            {
+                case EEditFlag.Unknown:
+                    return EEditFlag.Unknown;
+                case EEditFlag.None:
+                    return EEditFlag.None;
+                case EEditFlag.New:
+                    return EEditFlag.New;
+                case EEditFlag.Update:
+                    return EEditFlag.Update;
+                case EEditFlag.Delete:
+                    return EEditFlag.Delete;
+                case EEditFlag.Orginal:
+                    return EEditFlag.Orginal;
+                case EEditFlag.Source:
+                    return EEditFlag.Source;
+                default:
+                    return EEditFlag.Target;
+            }
+        }
+
+        /// <summary>
+        /// null gives "", and "All" and "Off" are kept. The string match is exact and
+        /// case-sensitive, so any unknown value, such as "blackonly", gives "Off".
+        /// </summary>
+        public static string ConvertFunctionLimitForMonochrom(string source, bool bBlackToAll)
+        {
+            if (source == null) { return ""; }
+
+            switch (source)
+            {
+                case "All":
+                    return source;
+                case "BlackOnly":
+                    if (bBlackToAll)
+                    {
+                        return "All";
+                    }
+                    break;
+                case "Off":
+                    return source;
+                default:
+                    return "Off";
+            }
+            // Reached only for "BlackOnly" with bBlackToAll false. For example, ("BlackOnly",
+            // false) gives "Off".
+            return "Off";
+        }
+
+    }
+}

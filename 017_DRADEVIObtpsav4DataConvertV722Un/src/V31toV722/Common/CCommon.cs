@@ -1,0 +1,45 @@
+using System;
+using DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common;
+using V31 = DRADEVIO.bt.psa.v3.DataObjectV31;
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.Common
+{
+    public class CCommon
+    {
+        /// <summary>
+        /// Maps V31 edit flags to their V722 counterparts by name. Any value not listed falls back
+        /// to RELOAD instead of throwing.
+        /// </summary>
+        public static CEnumDefine.EEditFlag GetEditFlag(DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag objEditFlag)
+        {
+            switch (objEditFlag)
+            {
+                case V31.Device.Common.CEnumDefine.EEditFlag.ADD:
+                    return CEnumDefine.EEditFlag.ADD;
+                case V31.Device.Common.CEnumDefine.EEditFlag.NONE:
+                    return CEnumDefine.EEditFlag.NONE;
+                case V31.Device.Common.CEnumDefine.EEditFlag.DOWNLOAD:
+                    return CEnumDefine.EEditFlag.DOWNLOAD;
+                case V31.Device.Common.CEnumDefine.EEditFlag.MULDATASEARCH:
+                    return CEnumDefine.EEditFlag.MULDATASEARCH;
+                case V31.Device.Common.CEnumDefine.EEditFlag.RELOAD:
+                    return CEnumDefine.EEditFlag.RELOAD;
+                case V31.Device.Common.CEnumDefine.EEditFlag.OMIT:
+                    return CEnumDefine.EEditFlag.OMIT;
+                case V31.Device.Common.CEnumDefine.EEditFlag.READ:
+                    return CEnumDefine.EEditFlag.READ;
+                default: return CEnumDefine.EEditFlag.RELOAD;
+            }
+        }
+
+        /// <summary>
+        /// An empty string gives false. Any other text goes to Convert.ToBoolean, so null gives
+        /// false and text other than "True" or "False" throws FormatException.
+        /// </summary>
+        public static Boolean ChengeBoolean(String strParam)
+        {
+            if (strParam == "") return false;
+            return Convert.ToBoolean(strParam);
+        }
+    }
+}

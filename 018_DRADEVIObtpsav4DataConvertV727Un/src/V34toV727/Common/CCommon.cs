@@ -1,0 +1,85 @@
+using System;
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV727.UnityToUnity.V34toV727.Common
+{
+    /// <summary>
+    /// 共通コンバートクラス
+    /// </summary>
+    public class CCommon
+    {
+        /// <summary>
+        ///  編集種別の変換
+        /// Edit type conversion
+        /// </summary>
+        /// <param name="objEditFlag">変換対象編集種別</param>
+        /// <returns></returns>
+        public static DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag GetEditFlag(DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag objEditFlag)
+        {
+            // Every known source flag maps to the destination flag of the same name.
+            DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.NONE;
+            switch (objEditFlag)
+            {
+                case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD:
+                    {
+                        enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.ADD;
+                        break;
+                    }
+                case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NONE:
+                    {
+                        enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.NONE;
+                        break;
+                    }
+                case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD_MODIFY:
+                    {
+                        enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.ADD_MODIFY;
+                        break;
+                    }
+                case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE_FLAG:
+                    {
+                        enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.DELETE_FLAG;
+                        break;
+                    }
+                case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.MODIFY_ONLY:
+                    {
+                        enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.MODIFY_ONLY;
+                        break;
+                    }
+                case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE_EXECUTE:
+                    {
+                        enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.DELETE_EXECUTE;
+                        break;
+                    }
+                case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD_MODIFY_EXECUTE:
+                    {
+                        enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.ADD_MODIFY_EXECUTE;
+                        break;
+                    }
+                default:
+                    {
+                        // Any value not listed, such as an undefined numeric cast, becomes
+                        // DELETE_FLAG rather than NONE.
+                        enumEditFlag = DRADEVIO.bt.psa.v4.DataObjectV727.Device.Common.CEnumDefine.EEditFlag.DELETE_FLAG;
+                        break;
+                    }
+            }
+
+            return enumEditFlag;
+        }
+
+        /// <summary>
+        /// 文字（True/False)をBool型に変更。
+        /// </summary>
+        /// <param name="strParam">文字</param>
+        /// <returns>True/False</returns>
+        public static bool ChengeBoolean(string strParam)
+        {
+            // An empty string gives false. Any other text goes to Convert.ToBoolean, which accepts
+            // "True" or "False" in any case with surrounding white space, returns false for null,
+            // and throws FormatException for anything else.
+            if (strParam == "") return false;
+
+            return System.Convert.ToBoolean(strParam);
+        }
+
+    }
+}

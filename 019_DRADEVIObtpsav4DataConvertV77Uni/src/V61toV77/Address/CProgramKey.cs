@@ -1,0 +1,47 @@
+using System;
+
+using V61 = DRADEVIO.bt.psa.v4.DataObjectV61;
+using V77 = DRADEVIO.bt.psa.v4.DataObjectV77;
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V61toV77.Address
+{
+	/// <summary>
+	/// CProgramKey
+	/// </summary>
+	public class CProgramKey
+	{
+		/// <summary>
+		/// Listで受け取ってListで帰す
+		/// </summary>
+		/// <param name="sourceList"></param>
+		/// <returns></returns>
+		public static V77.Device.Address.CProgramKeyCollection Convert(V61.Device.Address.CProgramKeyCollection sourceList)
+		{
+			// Every program key is converted; none are filtered by type.
+			V77.Device.Address.CProgramKeyCollection list = new V77.Device.Address.CProgramKeyCollection();
+			foreach (V61.Device.Address.CProgramKey item in sourceList)
+			{
+				list.Add(Convert(item));
+			}
+			return list;
+		}
+
+		/// <summary>
+		/// Convert
+		/// </summary>
+		/// <param name="source"></param>
+		/// <returns></returns>
+		public static V77.Device.Address.CProgramKey Convert(V61.Device.Address.CProgramKey source)
+		{
+			var dest = new V77.Device.Address.CProgramKey();
+			// Defaults first, so fields the reflective copy does not reach keep their defaults;
+			// the edit flag is mapped afterwards so it is never left as copied.
+			dest.SetDefault(true);
+			object intDest = dest;
+			CTransferByReflection.Transfer(source, ref intDest, CTransferByReflection.CopyMethod.PropToField);
+
+			dest.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag);
+			return dest;
+		}
+	}
+}

@@ -1,0 +1,68 @@
+using System;
+using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceInfo;
+using DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common;
+using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.Common
+{
+    /// <summary>
+    /// Convert Common
+    /// </summary>
+    public class CCommon
+    {
+        #region EditFlag
+        /// <summary>
+        /// EditFlag Convert
+        /// </summary>
+        /// <param name="objEditFlag">EditFlag</param>
+        public static DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag GetEditFlag(DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag objEditFlag)
+        {
+            // Each older edit flag maps to the same-named newer flag.
+            switch (objEditFlag)
+            {
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_ADD:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_ADD;  //0 本体追加
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_DELETE:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_DELETE; //1  本体削除
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_GET:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_GET;  //2   本体取得
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_UPDATE:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_UPDATE; //3 本体更新
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NONE;  //4  編集しない
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.REGIST:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.REGIST; //5   新規登録
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATE:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE;  //6    更新
+                // Any value outside the listed flags is treated as MODEL_UPDATE.
+                default:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_UPDATE;
+            }
+        }
+        #endregion
+
+        #region ChengeBoolean
+        /// <summary>
+        /// String -> bool
+        /// "" = false
+        /// "true" = true
+        /// </summary>
+        /// <param name="strParam">変換元文字列</param>
+        public static bool ChengeBoolean(string strParam)
+        {
+            // Only the exact empty string is treated as false; other text goes to
+            // Convert.ToBoolean, which accepts "true"/"false" in any case and throws
+            // FormatException on anything else.
+            if (strParam == "")
+            {
+                return false;
+            }
+            else
+            {
+                var retParam = Convert.ToBoolean(strParam);
+                return retParam;
+            }
+        }
+        #endregion
+    }
+}

@@ -1,0 +1,74 @@
+namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
+{
+    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
+    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter;
+    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.ServiceNetwork;
+    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Plugin;
+    using V79Address = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
+    using V65Address = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address;
+
+    /// <summary>
+    /// Converts V65 address groups to V79 field by field. It does no filtering, so group members
+    /// that refer to entries dropped from the abbreviated address book are still listed.
+    /// </summary>
+    public class CGroupAbbr
+    {
+        #region 公開メソッド
+
+        /// <summary>
+        /// 入力されたクラスを変換して返却
+        /// </summary>
+        /// <param name="sourceList">アドレス帳(略式)</param>
+        /// <returns>V79アドレス帳(略式)</returns>
+        public static CGroupAbbrCollection Convert(V65Address.CGroupAbbrCollection sourceList)
+        {
+            // An empty source gives an empty collection. A null source throws.
+            CGroupAbbrCollection destList = new CGroupAbbrCollection();
+
+            // リストに格納
+            foreach (V65Address.CGroupAbbr source in sourceList)
+            {
+                destList.Add(Convert(source));
+            }
+
+            return destList;
+        }
+        
+        /// <summary>
+        /// 入力されたクラスを変換して返却
+        /// </summary>
+        /// <param name="source">アドレス帳(略式)</param>
+        /// <returns>V79アドレス帳(略式)</returns>
+        public static V79Address.CGroupAbbr Convert(V65Address.CGroupAbbr source)
+        {
+            V79Address.CGroupAbbr dest = new V79Address.CGroupAbbr();
+
+            // デフォルト化
+            dest.SetDefault(true);
+
+            dest.GroupAbbrNo = source.GroupAbbrNo;
+            dest.Name = source.Name;
+            dest.SendGroup = source.SendGroup;
+            // Builds a new member list and copies the number strings one by one, so the V79 group
+            // does not share the V65 list object.
+            dest.AbbrNoList = new CAbbrNoList();
+            foreach (string temp in source.AbbrNoList)
+            {
+                dest.AbbrNoList.Add(temp);
+            }
+            dest.Model = source.Model;
+
+            // リファレンスライセンス
+            dest.ReferLicence.ReferGroupNo = source.ReferLicence.ReferGroupNo;
+            dest.ReferLicence.ReferPossibleLevel = source.ReferLicence.ReferPossibleLevel;
+            dest.ReferLicence.UseReferLicence = source.ReferLicence.UseReferLicence;
+
+            // プラグインデータ
+            dest.EditFlag = V65toV79.Common.CCommon.GetEditFlag(source.EditFlag);
+
+            return dest;
+        }
+
+        #endregion
+    }
+}

@@ -1,0 +1,3 @@
+Namespace UserAuth.Parameter
+
+End Namespace

@@ -1,0 +1,112 @@
+Imports System.Xml.Serialization
+
+Namespace AdminInfo.Comsumable
+
+    ''' <summary>
+    ''' Column CStartDate
+    ''' </summary>
+    <XmlTypeAttribute(NameSpace:="DataObjectV54.Device.AdminInfo.Comsumable")> _
+    Public Class CStartDate
+
+#Region "Field"
+
+        ''' <summary>
+        ''' The start date is held as three strings with no date validation. Each part is empty
+        ''' until set.
+        ''' </summary>
+        Private myYear As String
+        Private myMonth As String
+        Private myDay As String
+
+#End Region
+
+#Region "Properties"
+
+        Public Property Year() As String
+            Set(ByVal Value As String)
+                myYear = Value
+            End Set
+            Get
+                Return myYear
+            End Get
+        End Property
+
+
+        Public Property Month() As String
+            Set(ByVal Value As String)
+                myMonth = Value
+            End Set
+            Get
+                Return myMonth
+            End Get
+        End Property
+
+
+        Public Property Day() As String
+            Set(ByVal Value As String)
+                myDay = Value
+            End Set
+            Get
+                Return myDay
+            End Get
+        End Property
+
+#End Region
+
+#Region "Constructor"
+
+        Public Sub New()
+            myYear = ""
+            myMonth = ""
+            myDay = ""
+        End Sub
+
+
+#End Region
+
+#Region "Methods"
+
+        ''' <summary>
+        ''' Copy Method
+        ''' </summary>
+        Public Function Copy() As CStartDate
+
+            ' Assigning the immutable strings is enough for an independent copy.
+            Dim objInfo As New CStartDate
+            With objInfo
+                .Year = Me.Year
+                .Month = Me.Month
+                .Day = Me.Day
+            End With
+            Return objInfo
+        End Function
+
+        ''' <summary>
+        ''' Equals Method
+        ''' </summary>
+        Public Overloads Function Equals(ByVal objInfo As CStartDate) As Boolean
+            With objInfo
+                ' objInfo must not be Nothing. Day "7" and "07" compare unequal because the parts
+                ' are matched as text.
+                If Not Me.Year.Equals(.Year) Then
+                    Return False
+                End If
+
+                If Not Me.Month.Equals(.Month) Then
+                    Return False
+                End If
+
+                If Not Me.Day.Equals(.Day) Then
+                    Return False
+                End If
+
+            End With
+
+            Return True
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace

@@ -1,0 +1,78 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV61.Device.AdminSetting.Permanent.Parameter
+Imports ex = DRADEVIO.bt.psa.v4.Exception.ExceptionManager
+
+Namespace AdminSetting.Permanent
+    ''' <summary>
+    ''' Holds the data stamp list. The list is created with the field, so a fresh instance needs no
+    ''' set-up.
+    ''' </summary>
+    Public Class CFileListStamp
+
+        Private myRegistFileStampList As New CRegistFileStampList
+
+        ''' <summary>
+        ''' データスタンプリストを設定・取得します。
+        ''' </summary>
+        ''' <value></value>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Property RegistFileStampList() As CRegistFileStampList
+            Get
+                Return myRegistFileStampList
+            End Get
+            Set(ByVal value As CRegistFileStampList)
+                myRegistFileStampList = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' インスタンスを初期化します。
+        ''' </summary>
+        ''' <remarks></remarks>
+        Public Sub New()
+        End Sub
+
+        ''' <summary>
+        ''' オブジェクトの値をコピーする
+        ''' </summary>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Function Copy() As CFileListStamp
+            '初期化
+            Dim myObject As New CFileListStamp
+
+            '自己のコピーを作成する。
+            With myObject
+                ' Relies on the list's own Copy. Assigning Nothing to RegistFileStampList makes
+                ' this throw.
+                .RegistFileStampList = Me.RegistFileStampList.Copy
+            End With
+            Return myObject
+        End Function
+
+        ''' <summary>
+        ''' このオブジェクトと指定されたオブジェクトが同一かどうか
+        ''' </summary>
+        ''' <param name="objInfo"></param>
+        ''' <returns>true:同一 false:異なる</returns>
+        ''' <remarks></remarks>
+        Public Overloads Function Equals(ByVal objInfo As CFileListStamp) As Boolean
+
+            ' Equality is whatever CRegistFileStampList.Equals decides. This overload does not
+            ' replace Object.Equals, and objInfo must not be Nothing.
+            Dim myObject As CFileListStamp = objInfo
+
+            With myObject
+                'データスタンプリスト
+                If Me.RegistFileStampList.Equals(.RegistFileStampList) = False Then
+                    Return False
+                End If
+
+            End With
+
+            Return True
+
+        End Function
+
+    End Class
+End Namespace

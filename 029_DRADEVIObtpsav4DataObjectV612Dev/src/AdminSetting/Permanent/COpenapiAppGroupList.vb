@@ -1,0 +1,160 @@
+Option Explicit On 
+Option Strict On
+
+Namespace AdminSetting.Permanent
+
+
+    ''' <summary>
+    ''' Typed collection of Parameter.COpenapiAppGroup. Items enter only through typed members, so
+    ''' the cast in Item cannot fail.
+    ''' </summary>
+    Public Class COpenapiAppGroupList : Inherits CollectionBase
+
+        '==========================================================================
+        '
+        '   メソッド名  ：Item
+        '
+        '   機能        ：コレクション情報を取得・設定する
+        '
+        '   備考        ：
+        '
+        '==========================================================================
+        Default Public Property Item(ByVal index As Integer) As Parameter.COpenapiAppGroup
+            Get
+                ' An index below zero, or at or above Count, throws ArgumentOutOfRangeException.
+                Return CType(List(index), Parameter.COpenapiAppGroup)
+            End Get
+            Set(ByVal Value As Parameter.COpenapiAppGroup)
+                List(index) = Value
+            End Set
+        End Property
+
+        '==========================================================================
+        '
+        '   メソッド名  ：Add
+        '
+        '   機能        ：コレクション情報を追加する
+        '
+        '   備考        ：
+        '
+        '==========================================================================
+        Public Function Add(ByVal value As DRADEVIO.bt.psa.v4.DataObjectV612.Device.AdminSetting.Permanent.Parameter.COpenapiAppGroup) As Integer
+            ' Returns the zero-based position of the new item. CollectionBase rejects Nothing with
+            ' ArgumentNullException, so no slot is ever empty.
+            Return List.Add(value)
+        End Function
+
+        '==========================================================================
+        '
+        '   メソッド名  ：IndexOf
+        '
+        '   機能        ：コレクション情報のインデックスを取得する
+        '
+        '   備考        ：
+        '
+        '==========================================================================
+        Public Function IndexOf(ByVal value As DRADEVIO.bt.psa.v4.DataObjectV612.Device.AdminSetting.Permanent.Parameter.COpenapiAppGroup) As Integer
+            Return List.IndexOf(value)
+        End Function
+
+        '==========================================================================
+        '
+        '   メソッド名  ：Insert
+        '
+        '   機能        ：コレクションにアイテムを挿入する
+        '
+        '   備考        ：
+        '
+        '==========================================================================
+        Public Sub Insert(ByVal index As Integer, ByVal value As DRADEVIO.bt.psa.v4.DataObjectV612.Device.AdminSetting.Permanent.Parameter.COpenapiAppGroup)
+            ' An index equal to Count appends; a larger one throws ArgumentOutOfRangeException.
+            List.Insert(index, value)
+        End Sub
+
+        '==========================================================================
+        '
+        '   メソッド名  ：Remove
+        '
+        '   機能        ：コレクションからアイテムを削除する
+        '
+        '   備考        ：
+        '
+        '==========================================================================
+        Public Sub Remove(ByVal value As DRADEVIO.bt.psa.v4.DataObjectV612.Device.AdminSetting.Permanent.Parameter.COpenapiAppGroup)
+            ' Removes only the first match by the element's Equals(Object); a value not in the
+            ' list throws ArgumentException.
+            List.Remove(value)
+        End Sub
+
+        '==========================================================================
+        '
+        '   メソッド名  ：Contains
+        '
+        '   機能        ：コレクションに指定されたアイテムが含まれているかを判断する
+        '
+        '   備考        ：
+        '
+        '==========================================================================
+        Public Function Contains(ByVal value As DRADEVIO.bt.psa.v4.DataObjectV612.Device.AdminSetting.Permanent.Parameter.COpenapiAppGroup) As Boolean
+            Return List.Contains(value)
+        End Function
+
+        '==========================================================================
+        '
+        '   メソッド名  ：Copy
+        '
+        '   機能        ：オブジェクトのコピー
+        '
+        '   戻り値      : コピーされたオブジェクト
+        '
+        '   備考        ：
+        '
+        '==========================================================================
+        Public Function Copy() As COpenapiAppGroupList
+
+            Dim objInfo As New COpenapiAppGroupList
+            Dim i As Integer
+
+            ' Fills a new list, in the same order, with what each element's Copy returns; an empty
+            ' list gives an empty copy.
+            For i = 0 To Me.Count - 1
+                objInfo.Add(Me.Item(i).Copy())
+            Next
+
+            Copy = objInfo
+        End Function
+
+        '==========================================================================
+        '
+        '   メソッド名  ：Equals
+        '
+        '   機能        ：等しいかチェックする
+        '
+        '   戻り値      : True = 等しい、False = 異なる
+        '
+        '   備考        ：
+        '
+        '==========================================================================
+        Public Function Equals(ByVal objInfo As COpenapiAppGroupList) As Boolean
+
+            ' Nothing compares unequal rather than throwing.
+            If objInfo Is Nothing Then Return False
+
+            ' Checking Count first keeps the loop inside objInfo's range.
+            If objInfo.Count <> Me.Count Then Return False
+
+            Dim i As Integer
+
+            For i = 0 To Me.Count - 1
+                ' Elements are compared by position, so the same groups in another order are
+                ' unequal.
+                If objInfo.Item(i).Equals(Me.Item(i)) = False Then Return False
+            Next
+
+            Return True
+
+        End Function
+
+    End Class
+
+End Namespace

@@ -1,0 +1,559 @@
+Namespace My.Resources
+
+    Partial Friend Module Resources
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_grpSMime_lblSMimeStates”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_grpSMime_lblSMimeStates() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_grpSMime_lblSMimeStates", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblAddress_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblAddress_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblAddress_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblAddress_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblAddress_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblAddress_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblHelp_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblHelp_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_lblHelp_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_txtAddress_lblSupplement”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_txtAddress_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_txtAddress_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_txtAddress_lblSupplement_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_txtAddress_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlEmail_grpSetting_txtAddress_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkCheck_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkCheck_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_chkCheck_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkCheck_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkCheck_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_chkCheck_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkComm_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkComm_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_chkComm_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkComm_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkComm_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_chkComm_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkG3_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkG3_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_chkG3_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkG3_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_chkG3_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_chkG3_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_grpV34ECM", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoECM_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoECM_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_grpV34ECM_rdoECM_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoECM_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoECM_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_grpV34ECM_rdoECM_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoNoSetting_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoNoSetting_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_grpV34ECM_rdoNoSetting_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoNoSetting_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoNoSetting_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_grpV34ECM_rdoNoSetting_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoV34_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoV34_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_grpV34ECM_rdoV34_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoV34_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_grpV34ECM_rdoV34_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_grpV34ECM_rdoV34_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblLine_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblLine_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_lblLine_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblLine_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblLine_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_lblLine_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblNumber_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblNumber_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_lblNumber_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblNumber_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblNumber_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_lblNumber_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblNumberHelp_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_lblNumberHelp_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_lblNumberHelp_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_txtNumber_lblSupplement”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_txtNumber_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_txtNumber_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_txtNumber_lblSupplement_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFax_grpSetting_txtNumber_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFax_grpSetting_txtNumber_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkAnonymous_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkAnonymous_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_chkAnonymous_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkAnonymous_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkAnonymous_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_chkAnonymous_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkPassive_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkPassive_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_chkPassive_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkPassive_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkPassive_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_chkPassive_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkProxy_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkProxy_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_chkProxy_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkProxy_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_chkProxy_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_chkProxy_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblFilePath_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblFilePath_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblFilePath_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblFilePath_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblFilePath_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblFilePath_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblFilePathHelp_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblFilePathHelp_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblFilePathHelp_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblHost_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblHost_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblHost_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblHost_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblHost_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblHost_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblHostHelp_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblHostHelp_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblHostHelp_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPassword_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPassword_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblPassword_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPassword_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPassword_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblPassword_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPasswordHelp_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPasswordHelp_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblPasswordHelp_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPortNo_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPortNo_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblPortNo_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPortNo_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPortNo_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblPortNo_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPortNoHelp_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblPortNoHelp_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblPortNoHelp_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblUserID_Acs”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblUserID_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblUserID_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblUserID_Acs_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblUserID_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblUserID_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblUserIDHelp_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_lblUserIDHelp_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_lblUserIDHelp_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtFilePath_lblSupplement”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtFilePath_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_txtFilePath_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtFilePath_lblSupplement_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtFilePath_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_txtFilePath_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtHost_lblSupplement”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtHost_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_txtHost_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtHost_lblSupplement_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtHost_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_txtHost_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtPassword_lblSupplement”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtPassword_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_txtPassword_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtPassword_lblSupplement_ToolTip”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtPassword_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_txtPassword_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  检索类型为 System.String 且(名称为“DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtPortNo_lblSupplement”)的本地化字符串。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pnlMain_ctlFtp_grpSetting_txtPortNo_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_DenebRENNEVOPh10Plugin_GUI_Setting_Address_SpeedDial_FSingleEdit_pn" & _
+                        "lMain_ctlFtp_grpSetting_txtPortNo_lblSupplement", resourceCulture)
+            End Get
+        End Property
+    End Module
+End Namespace

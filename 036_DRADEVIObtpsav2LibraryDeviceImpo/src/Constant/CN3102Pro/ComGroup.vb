@@ -1,0 +1,11 @@
+Namespace Constant.CN3102Pro
+''' <summary>
+''' These are the same values as in the CN3101E and TSS2 ComGroup classes.
+''' </summary>
+Public Class ComGroup
+
+    Public Const TAN As String = "TAN"
+    Public Const GRP As String = "GRP"
+
+End Class
+End Namespace

@@ -1,0 +1,556 @@
+Option Strict On
+Option Explicit On
+
+Namespace My.Resources
+
+    Partial Friend Module Resources
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_Document() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_Document", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_DuplexTotal() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_DuplexTotal", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_Paper() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_Paper", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_Total() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_Total", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_TotalLarge() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Counter_TotalCounter_TotalLarge", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeleteAbbr() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeleteAbbr", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeleteAddressItem() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeleteAddressItem", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeleteAllAddress() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeleteAllAddress", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeleteGroup() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeleteGroup", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceAddress() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceAddress", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceCurrentStatus() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceCurrentStatus", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Adf() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Adf", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_AuthDevice_Type() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_AuthDevice_Type", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_AuthMethod_Type() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_AuthMethod_Type", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_BiometricAuth_OneOnMulti() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_BiometricAuth_OneOnMul" & _
+                        "ti", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_BiometricAuth_OneOnOne() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_BiometricAuth_OneOnOne", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CardAuth_Type() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CardAuth_Type", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CardAuth_Type_CardOnly() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CardAuth_Type_CardOnly", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CardAuth_Type_CardWithPassword() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CardAuth_Type_CardWith" & _
+                        "Password", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CenterStaple() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CenterStaple", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CornerStaple() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CornerStaple", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CoverInsert() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_CoverInsert", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_DeviceAuthMethod() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_DeviceAuthMethod", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Duplex() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Duplex", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Fax1() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Fax1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Fax2() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Fax2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HDD() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HDD", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HDD_Depo() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HDD_Depo", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HDD_Total() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HDD_Total", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HDD_Used() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HDD_Used", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HoldPrinter() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_HoldPrinter", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_FixedTray() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_FixedTray", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_Lcc() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_Lcc", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_Lct() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_Lct", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_MultiManual() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_MultiManual", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_UniversalTray() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Input_UniversalTray", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_InputTray() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_InputTray", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Installed() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Installed", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_InternetFax() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_InternetFax", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_IPAddressFax() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_IPAddressFax", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_LetterFold() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_LetterFold", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_MagazineFolding() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_MagazineFolding", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_MailBin() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_MailBin", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Memory() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Memory", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_NotInstalled() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_NotInstalled", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Punch2Point() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Punch2Point", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Punch3Point() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Punch3Point", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Punch4Point() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Punch4Point", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_SaddleStich() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_SaddleStich", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_SecurityLevel() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_SecurityLevel", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Shift() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_Shift", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_SideStaple() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_SideStaple", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_SIPFAX() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_SIPFAX", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Manual() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Manual", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_PaperInputTray1() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_PaperInputTray1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_PaperInputTray2() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_PaperInputTray2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray1() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray1", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray2() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray2", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray3() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray3", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray4() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray4", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray5() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_TrayID_Tray5", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_ZFold() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceOption_ZFold", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsAdminMode() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsAdminMode", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsDeviceLock() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsDeviceLock", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsInterrupt() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsInterrupt", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsLowPower() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsLowPower", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsProgramUpdate() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsProgramUpdate", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsServiceMode() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsServiceMode", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsSleep() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsSleep", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsSubPower() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsSubPower", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsTwainLock() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_IsTwainLock", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_PowerStatus() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_PowerStatus", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_Printer() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_Printer", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_Scanner() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_Scanner", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_SystemStatus() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DeviceStatus_SystemStatus", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DisableAddUserCozSeverMissing() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DisableAddUserCozSeverMissing", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DoDeleteGroup() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_DoDeleteGroup", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Duplicate_IcCard() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Duplicate_IcCard", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_FileSizeOver() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_FileSizeOver", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_SelectSameAuthMode() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_SelectSameAuthMode", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_TooMachTrackBox() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_TooMachTrackBox", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_TooMachTrackslist() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_TooMachTrackslist", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_TooMachUserBox() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_TooMachUserBox", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_TooMachUserslist() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_TooMachUserslist", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_Tracks() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_Tracks", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_UnselectableAuthMode() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_UnselectableAuthMode", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_Users() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_Error_Users", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_EthernetType() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_EthernetType", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_FailedAbbrListLimitOver() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_FailedAbbrListLimitOver", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_FailedDataLoad() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_MitaLio_Message_FailedDataLoad", resourceCulture)
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,155 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.UserComponent
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.GUI.Setting
+Imports DRADEVIO.bt.psa.v4.Plugin.GartaLia.Library
+Imports DRADEVIO.bt.psa.v4.DataObjectV42.Device
+
+
+Namespace GUI.Setting.Address.UserControl
+Partial Public Class UCtlEmail
+
+    '----- メンバー変数 -----
+    Private mySmimeSetting As CSMimeSetting = New CSMimeSetting
+    Private myOldSmimeSetting As CSMimeSetting = New CSMimeSetting
+
+    Private myBlnPrg As Boolean = False  'プログラム中
+    Private myAdrNo As String = ""   'アドレス帳番号
+    Private myMessageBox As CMessageBox
+    Private myDevDate As String
+    Private CanChangeSMIME As Boolean = False
+
+#Region " Windows フォーム デザイナで生成されたコード "
+
+    Public Sub New()
+        MyBase.New()
+
+        'この呼び出しは、Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+        '初期化を InitializeComponent() 呼び出しの後に追加します。
+        myInit()
+
+    End Sub
+
+#End Region
+
+
+    '****************************************************************
+    '   機能：  初期設定
+    '****************************************************************
+    Private Sub myInit()
+    End Sub
+
+    '   *********************************************************************************
+    '   機能:対象のメンバー変数の値をGUI項目へ表示
+    '
+    '   引数:(I)　CEmailMode objEmailMode　　対象の変数
+    '        (I)　Boolean objSMime　対象の SMime
+    '        (I)　Boolean blnProgram　対象の フラグ
+    '        (I)　CSMimeSetting objSMimeSetting　S/MIME設定
+    '        (I)　String adrNo　アドレス帳番号
+    '        (I)　CSMimeSetting objOldSMimeSetting　変更前のS/MIME設定
+    '        (I)　String devDate
+    '           
+    '   戻り値:なし
+    '   *********************************************************************************
+    Public Sub ObjectToGUI(ByVal objEmailMode As CEmailMode, ByVal objSMime As Boolean, ByVal blnProgram As Boolean, _
+                           ByVal objSMimeSetting As CSMimeSetting, ByVal adrNo As String, ByVal objOldSMimeSetting As CSMimeSetting, _
+                           ByVal devDate As String)
+        txtAddress.Text = objEmailMode.ToInfo
+        ' While S/MIME is in use the address is locked, so the certificate cannot end up paired
+        ' with a different address.
+        If objSMime Then
+            txtAddress.Enabled = False
+            CanChangeSMIME = False
+        Else
+            txtAddress.Enabled = True
+            CanChangeSMIME = True
+        End If
+        ' The delete button and GUIToObject act on this Copy; the caller's objSMimeSetting
+        ' reference is not kept.
+        mySmimeSetting = objSMimeSetting.Copy
+        myBlnPrg = blnProgram
+        myAdrNo = adrNo
+        ' Kept as passed, without Copy.
+        myOldSmimeSetting = objOldSMimeSetting
+        myDevDate = devDate
+        dispSMimeStatus()
+
+    End Sub
+
+
+    '   *********************************************************************************
+    '   機能:GUIの項目をメンバー変数へ代入
+    '
+    '   引数:(O)　CEmailMode objEmailMode　　対象の変数
+    '        (O)　CSMimeSetting objSMimeSetting　　対象の変数
+    '        (O)　Boolean smimeExit　証明書の有無
+    '           
+    '   戻り値:なし
+    '   *********************************************************************************
+    Public Sub GUIToObject(ByRef objEmailMode As CEmailMode, ByRef objSMimeSetting As CSMimeSetting, ByRef smimeExit As Boolean)
+        objEmailMode.ToInfo = txtAddress.Text
+        objSMimeSetting = mySmimeSetting.Copy
+        ' An empty certificate array counts as no certificate, the same as Nothing.
+        If IsNothing(mySmimeSetting.CertData) OrElse mySmimeSetting.CertData.Length = 0 Then
+            smimeExit = False
+        Else
+            smimeExit = True
+        End If
+    End Sub
+    '----- コントロール初期化処理関連 -----
+    '****************************************************************
+    '機能   : 初期化
+    '引数   :
+    '戻り値 :
+    '機能説明 : コントロール値の初期化を行う
+    '備考   :
+    '****************************************************************
+    Public Sub InitControl(ByVal objDefine As Define.Objects.Address.Parameter.Abbr.CEmailMode, _
+                           ByRef objLabelNecessary As Label, _
+                           ByRef objToolTip As ToolTip, ByVal msgTitle As String)
+        txtAddress.InitControl(objDefine.ToInfo, PsaInputText.ControlType.Text, lblAddress_Acs, objLabelNecessary, objToolTip)
+        ' myMessageBox stays Nothing until InitControl runs.
+        myMessageBox = New CMessageBox(msgTitle)
+    End Sub
+
+    Private Sub btnSMimeDelete_AcsD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSMimeDelete_AcsD.Click
+        ' Only the control's working setting is cleared; the caller sees the change after
+        ' GUIToObject.
+        mySmimeSetting.CertData = Nothing
+        dispSMimeStatus()
+    End Sub
+
+
+    Private Sub UCtlEmail_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+        myMessageBox = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Returns the value of the first "E=" part of a comma-separated certificate name, key matched
+    ''' without case; "" when none is found or cert is Nothing.
+    ''' </summary>
+    Private Function GetMailAddressFromCertName(ByVal cert As String) As String
+        Dim map As New Hashtable
+
+        Dim r As String
+        Dim kv As String
+        Dim kv2() As String
+        Try
+            For Each kv In cert.Split(","c)
+                kv2 = kv.Split("="c)
+                ' A part whose value holds another "=" splits into three pieces and is skipped.
+                If kv2.Length = 2 AndAlso "E".Equals(kv2(0).Trim.ToUpper) Then
+                    Return kv2(1)
+                End If
+            Next
+        Catch
+        End Try
+        Return ""
+    End Function
+
+
+End Class
+End Namespace

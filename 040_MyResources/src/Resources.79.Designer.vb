@@ -1,0 +1,402 @@
+Option Strict On
+Option Explicit On
+
+Imports System
+
+Namespace My.Resources
+
+    Partial Friend Module Resources
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlBoxLimit_UnChecked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlBoxLimit_UnChecked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlClickInfoOverwrite_Checked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlClickInfoOverwrite_Checked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlClickInfoOverwrite_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlClickInfoOverwrite_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlClickInfoOverwrite_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlClickInfoOverwrite_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlClickInfoOverwrite_UnChecked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlClickInfoOverwrite_UnChecked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlCollectionLimit_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlCollectionLimit_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlCollectionLimit_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlCollectionLimit_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlCollectionLimit_lblTitleName_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlCollectionLimit_lblTitleName_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlCollectionLimit_txtItem_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlCollectionLimit_txtItem_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlCollectionLimit_UnChecked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlCollectionLimit_UnChecked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimit_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimit_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimit_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimit_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimit_lblTitleName_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimit_lblTitleName_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimit_txtItem_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimit_txtItem_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimit_UnChecked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimit_UnChecked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitColor_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitColor_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitColor_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitColor_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitColor_lblTitleName_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitColor_lblTitleName_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitColor_txtItem_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitColor_txtItem_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitColor_UnChecked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitColor_UnChecked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_lblTitleName_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_lblTitleName_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_txtItem_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_txtItem_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_UnChecked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlPrintLimitMonochrome_UnChecked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlServerDownLimit_Checked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlServerDownLimit_Checked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlServerDownLimit_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlServerDownLimit_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlServerDownLimit_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlServerDownLimit_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_grpSetting_ctlServerDownLimit_UnChecked() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_grpSetting_ctlServerDownLimit_UnChecked", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlDetail_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlDetail_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSetting_pnlMode_pnlDispMode_lblMode() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpExServerDownSet" & _
+                        "ting_pnlMode_pnlDispMode_lblMode", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_chkEnablePassword_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_chkEnablePassword_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_chkEnablePassword_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_chkEnablePassword_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_lblAuthType_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_lblAuthType_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_lblDomainName_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_lblDomainName_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_lblPassword_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_lblPassword_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_lblUserName_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_lblUserName_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_txtDomainName_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_txtDomainName_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_txtPassword_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_txtPassword_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlLdapUser_txtUserName_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlLdapUser_txtUserName_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlPortNo_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlPortNo_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlPortNo_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlPortNo_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlPortNo_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlPortNo_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlReferral_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlReferral_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlReferral_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlReferral_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlReferral_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlReferral_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlSearchAttribute_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlSearchAttribute_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlSearchAttribute_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlSearchAttribute_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlSearchAttribute_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlSearchAttribute_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlSearchBase_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlSearchBase_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlSearchBase_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlSearchBase_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlSearchBase_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlSearchBase_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthentication_pnlDetail_grpSetting_ctlServerAddress_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_EaglePh10Plugin_GUI_MdiChild_AuthSetting_MfpPrintEasyAuthenti" & _
+                        "cation_pnlDetail_grpSetting_ctlServerAddress_lblDetail", resourceCulture)
+            End Get
+        End Property
+    End Module
+End Namespace

@@ -1,0 +1,31 @@
+Namespace V50toV72.Common
+  Public Class CCommon
+    ''' <summary>
+    ''' Maps each V50 edit flag to the V72 member of the same name.
+    ''' </summary>
+    Public Overloads Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
+      ' A value not matched below returns the zero value of the V72 enum, because retFlag starts
+      ' as its default.
+      Dim retFlag As New DataObjectV72.Device.Common.CEnumDefine.EEditFlag
+      ' Matching is by member, not by number, so the two enums may number their members
+      ' differently.
+      Select Case objEditFlag
+        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edited
+          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edited
+        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Copied
+          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Copied
+        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Temporary
+          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Temporary
+        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.FWLock
+          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.FWLock
+        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Discarded
+          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Discarded
+      End Select
+      Return retFlag
+    End Function
+  End Class
+End Namespace

@@ -1,0 +1,208 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth
+
+Namespace V63toV72.UserAuth
+Public Class CAuthSetting
+
+    ''' <summary>
+    ''' IsNeedTrack picks the V72 track type when the source says "UserSelect". A Nothing dest is
+    ''' replaced by a new object, which the caller also sees. The nested setting objects of dest
+    ''' must already exist.
+    ''' </summary>
+    Public Shared Function ConvertItem(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.CAuthSetting, ByRef dest As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CAuthSetting, ByVal IsNeedTrack As Boolean) As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CAuthSetting
+        Dim count As Integer = 0
+
+        If dest Is Nothing Then
+            dest = New DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CAuthSetting()
+        End If
+
+        With dest
+
+            With .CommonMode
+                .LimitAction = source.CommonMode.LimitAction
+                .IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn
+                .IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn
+            End With
+
+            With .AuthMode
+                ' When the source is "DeviceAndServer", its DefaultAuthType is stored instead, so
+                ' "DeviceAndServer" never reaches V72 from here.
+                If source.AuthMode.AuthType = "DeviceAndServer" Then
+                    .AuthType = source.AuthMode.DefaultAuthType
+                Else
+                    .AuthType = source.AuthMode.AuthType
+                End If
+
+                .IsListOn = source.AuthMode.IsListOn
+                .AssignedAuthUser = source.AuthMode.AssignedAuthUser
+                .IsPublicUser = source.AuthMode.IsPublicUser
+                .IsBoxAdmin = source.AuthMode.IsBoxAdmin
+
+                With .ServerSetting
+                    .ServerType = source.AuthMode.ServerSetting.ServerType
+                    .ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain
+                    .NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain
+                    .NdsTree = source.AuthMode.ServerSetting.NdsTree
+                    .NdsContext = source.AuthMode.ServerSetting.NdsContext
+                    .AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword
+
+
+                    .DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain
+                    ' The list is rebuilt on every call, so entries already in dest are dropped
+                    ' rather than merged. Source order is kept.
+                    .ActiveDirectoryDomainInfoList = New Parameter.CActiveDirectoryDomainInfoList
+
+                    For count = 0 To source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1 Step 1
+                        .ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList(count)))
+                    Next
+
+                    With .FunctionLimit
+                        .IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint
+                        .IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan
+                        .IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend
+
+                        .IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy
+                        .IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend
+
+                        .IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox
+                        .IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb
+                        .EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput
+                        .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
+                        .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
+                        .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
+                        .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                        .IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload
+                        .IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload
+
+                        ' These five checks run after the plain copies above and overwrite them.
+                        ' Any value other than exactly "Off", including Nothing or an empty
+                        ' string, ends up True. The order matters: moving them above the copies
+                        ' would let the copies win.
+                        With source.AuthMode.ServerSetting.FunctionLimit
+                            If .EnablePrint2 = "Off" Then
+                                ' Written through dest explicitly because the inner With refers to
+                                ' source.
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = True
+                            End If
+
+                            If .EnablePrintSend2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True
+                            End If
+
+                            If .EnableCopy2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = True
+                            End If
+
+                            If .EnableScan2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = True
+                            End If
+
+                            If .EnableFaxSend2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = True
+                            End If
+
+                        End With
+
+                    End With
+                End With
+
+            End With
+
+            With .TrackMode
+                .TrackType = source.TrackMode.TrackType
+                ' Only "UserSelect" is rewritten, and every other track type passes through
+                ' unchanged. For example, IsNeedTrack True gives "OnWithUserAuthentication" and
+                ' False gives "None".
+                If .TrackType = "UserSelect" Then
+                    If IsNeedTrack = True Then
+                        .TrackType = "OnWithUserAuthentication"
+                    Else
+                        .TrackType = "None"
+                    End If
+                End If
+            End With
+
+            With .PublicUserSetting
+                .AuthNo = source.PublicUserSetting.AuthNo
+                .UserType = source.PublicUserSetting.UserType
+                .Address = source.PublicUserSetting.Address
+                .UserName = source.PublicUserSetting.UserName
+                .OverWritePassword = source.PublicUserSetting.OverWritePassword
+                ' The password is copied as stored, alongside OverWritePassword.
+                .Password = source.PublicUserSetting.Password
+                .TargetTrackType = source.PublicUserSetting.TargetTrackType
+                .TrackID = source.PublicUserSetting.TrackID
+                .TrackName = source.PublicUserSetting.TrackName
+                .IconID = source.PublicUserSetting.IconID
+
+                With .TotalPrint
+                    .Limit = source.PublicUserSetting.TotalPrint.Limit
+                    .IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn
+                End With
+
+                With .BwPrint
+                    .IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn
+                    .IsPrint = source.PublicUserSetting.BwPrint.IsPrint
+                    .Limit = source.PublicUserSetting.BwPrint.Limit
+                End With
+
+                With .ColorPrint
+                    .IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn
+                    .IsPrint = source.PublicUserSetting.ColorPrint.IsPrint
+                    .Limit = source.PublicUserSetting.ColorPrint.Limit
+                End With
+
+                With .ColorSend
+                    .IsSend = source.PublicUserSetting.ColorSend.IsSend
+                End With
+
+                ' The first five limits are read from the server setting's function limit and the
+                ' rest from the public user's own.
+                With .FunctionLimit
+                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
+                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
+                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
+                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
+                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                    .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
+                    .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
+                    .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
+                    .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                    .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                    .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                    .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
+                    .IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload
+                    .IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload
+                End With
+
+            End With
+        End With
+        Return dest
+    End Function
+
+    ''' <summary>
+    ''' Copies one domain entry into a new V72 object. source must not be Nothing.
+    ''' </summary>
+    Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
+        Dim dest = New DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo With
+            {
+                .Index = source.Index,
+                .Entry = source.Entry,
+                .ActiveDirectoryDomain = source.ActiveDirectoryDomain
+            }
+
+        Return dest
+    End Function
+
+End Class
+End Namespace

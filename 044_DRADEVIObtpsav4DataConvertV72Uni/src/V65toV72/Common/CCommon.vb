@@ -1,0 +1,57 @@
+Namespace V65toV72.Common
+''' <summary>
+''' Shared helpers used across the V65 to V72 converters.
+''' </summary>
+Public Class CCommon
+
+    ''' <summary>
+    ''' 比較設定を展開するフラグの取得処理
+    ''' </summary>
+    ''' <param name="objEditFlag">読込設定</param>
+    ''' <returns>比較設定を展開するフラグ</returns>
+    ''' <remarks></remarks>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV65.Device.Common.CEnumDefine.EEditFlag) As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
+
+        'V65からV72への変換
+        Dim returnFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
+
+        ' Members are mapped by name, one to one. A V65 value not listed leaves returnFlag at its
+        ' default, the V72 member whose value is 0.
+        Select Case objEditFlag
+
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+
+                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
+
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
+
+                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
+
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Replace
+
+                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Replace
+
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+
+                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
+
+                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Merge
+
+                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Merge
+
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Connect
+
+                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Connect
+
+        End Select
+
+        Return returnFlag
+
+    End Function
+
+End Class
+End Namespace

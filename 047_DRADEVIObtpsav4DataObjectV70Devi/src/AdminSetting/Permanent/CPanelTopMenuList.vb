@@ -1,0 +1,129 @@
+Imports System.Xml.Serialization
+Imports DRADEVIO.bt.psa.v4.DataObjectV70.Device.AdminSetting.Permanent.Parameter
+
+Namespace AdminSetting.Permanent
+''' <summary>
+''' Typed list of CPanelTopMenu over CollectionBase. Items stay in insertion order, which Equals
+''' treats as significant.
+''' </summary>
+Public Class CPanelTopMenuList
+    Inherits System.Collections.CollectionBase
+
+
+    ''' <summary>
+    ''' For Indexer
+    ''' </summary>
+    ''' <param name="index"></param>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Default Public Property Item(ByVal index As Integer) As CPanelTopMenu
+        Get
+            ' CType throws InvalidCastException when an item of another type was added through the
+            ' untyped IList view.
+            Return CType(List.Item(index), CPanelTopMenu)
+        End Get
+        Set(ByVal Value As CPanelTopMenu)
+            List.Item(index) = Value
+        End Set
+    End Property
+
+
+    ''' <summary>
+    ''' For Add
+    ''' </summary>
+    ''' <param name="value"></param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Function Add(ByVal value As CPanelTopMenu) As Integer
+        Return (List.Add(value))
+    End Function
+
+    ''' <summary>
+    ''' For IndexOf
+    ''' </summary>
+    ''' <param name="value"></param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Function IndexOf(ByVal value As CPanelTopMenu) As Integer
+        Return (List.IndexOf(value))
+    End Function
+
+    ''' <summary>
+    ''' For Insert
+    ''' </summary>
+    ''' <param name="index"></param>
+    ''' <param name="value"></param>
+    ''' <remarks></remarks>
+    Public Sub Insert(ByVal index As Integer, ByVal value As CPanelTopMenu)
+        List.Insert(index, value)
+    End Sub
+
+    ''' <summary>
+    ''' For Remove
+    ''' </summary>
+    ''' <param name="value"></param>
+    ''' <remarks></remarks>
+    Public Sub Remove(ByVal value As CPanelTopMenu)
+        List.Remove(value)
+    End Sub
+
+    ''' <summary>
+    ''' For Contains
+    ''' </summary>
+    ''' <param name="value"></param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Function Contains(ByVal value As CPanelTopMenu) As Boolean
+        Return (List.Contains(value))
+    End Function
+
+    ''' <summary>
+    ''' To copy oneself
+    ''' </summary>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Shadows Function Copy() As CPanelTopMenuList
+        Dim objValue As New CPanelTopMenuList()
+        Dim iIndex As Integer
+
+        ' Each menu is replaced by the result of its own Copy, and a Nothing element throws
+        ' NullReferenceException. An empty list copies to an empty list.
+        For iIndex = 0 To Me.Count - 1
+            objValue.Add(Me.Item(iIndex).Copy())
+        Next
+
+        Return (objValue)
+    End Function
+
+    ''' <summary>
+    ''' To find whether data is equal to this instance
+    ''' </summary>
+    ''' <param name="objInfo"></param>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Overloads Function Equals(ByVal objInfo As CPanelTopMenuList) As Boolean
+        Dim iIndex As Integer
+
+        If (objInfo Is Nothing) Then
+            Return (False)
+        End If
+
+        ' Lists of different length are unequal before any element is compared, and two empty
+        ' lists are equal.
+        If (objInfo.Count <> Me.Count) Then
+            Return (False)
+        End If
+
+        ' Index-wise comparison: the same menus in another order are unequal. The objInfo element
+        ' is the receiver of Equals.
+        For iIndex = 0 To Me.Count - 1
+            If (objInfo.Item(iIndex).Equals(Me.Item(iIndex)) = False) Then
+                Return (False)
+            End If
+        Next
+
+        Return (True)
+    End Function
+End Class
+End Namespace

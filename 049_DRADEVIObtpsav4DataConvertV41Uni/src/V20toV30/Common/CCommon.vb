@@ -1,0 +1,10 @@
+Imports DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine
+
+
+Namespace V20toV30.Common
+	Public Class CCommon
+		Public Shared Function GetEditFlag(ByVal objEditFlag As psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag) As psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag
+
+		End Function
+	End Class
+End Namespace

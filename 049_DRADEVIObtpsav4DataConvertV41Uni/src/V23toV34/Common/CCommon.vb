@@ -1,0 +1,49 @@
+Namespace V23toV34.Common
+
+
+''' <summary>
+''' Edit flag and boolean helpers for the V23 to V34 path. They match the V401 helpers except for
+''' the target enum.
+''' </summary>
+Public Class CCommon
+
+
+    ''' <summary>
+    ''' Each V23 flag maps by name to the V34 flag. With no Case Else, an unlisted value returns the
+    ''' default zero V34 value, so add a case here when either enum gains a member.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag
+        Select Case (objEditFlag)
+            Case (DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add)
+                Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+            Case (DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete)
+                Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case (DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify)
+                Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
+            Case (DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Download)
+                Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Download
+            Case (DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DownUp)
+                Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DownUp
+            Case (DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Upload)
+                Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+            Case (DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.[ReadOnly])
+                Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.[ReadOnly]
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' "" and Nothing return False. "1" gives True and "0" gives False; text that is neither
+    ''' boolean nor numeric throws.
+    ''' </summary>
+    Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+        If strParam = "" Then
+            Return False
+        Else
+            Return (CBool(strParam))
+        End If
+    End Function
+
+End Class
+
+
+End Namespace

@@ -1,0 +1,31 @@
+Namespace V42toV50.Common
+    Public Class CCommon
+
+        ''' <summary>設定文字列の編集フラグ変換　V42　→　V50</summary>
+        ''' <param name="objEditFlag">1:Enable, 0:Disable, 2:Dependent, 3:Permission</param>
+        ''' <returns>フラグ　1:Enable, 0:Disable, 2:Dependent, 3:Permission</returns>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag) As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
+            ' Maps each V42 edit flag to the V50 member of the same name, matching by name rather
+            ' than numeric value. A value not listed reaches no Return, so the function yields the
+            ' enum's default value.
+            Select Case objEditFlag
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Enable
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Enable
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Disable
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Disable
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Dependent
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Dependent
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Permission
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Permission
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.[Error]
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.[Error]
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Auto
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Auto
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Move
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Move
+            End Select
+
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,39 @@
+Namespace V40toV55.Common
+    Public Class CCommon
+
+        ''' <summary>
+        ''' Maps a V40 edit flag to the V55 value of the same name. A value not listed matches no
+        ''' Case, so the function returns the V55 enum's zero value.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag
+            Select Case objEditFlag
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Skip_List_On_Panel
+                    Return DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Skip_List_On_Panel
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Check_Box
+                    Return DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Check_Box
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Radio_On
+                    Return DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Radio_On
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Radio_No_Default
+                    Return DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Radio_No_Default
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Input_Text
+                    Return DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Input_Text
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Input_Password
+                    Return DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Input_Password
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.SelectList
+                    Return DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.SelectList
+            End Select
+        End Function
+        ''' <summary>
+        ''' Turns a stored flag string into a Boolean. An empty string, and Nothing, which Visual
+        ''' Basic compares equal to "", give False. Other text goes through CBool, which accepts
+        ''' "True", "False" or a number and throws InvalidCastException otherwise.
+        ''' </summary>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+            If strParam = "" Then
+                Return False
+            Else
+                Return CBool(strParam)
+            End If
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,40 @@
+Namespace V50toV53.Common
+
+''' <summary>
+''' Converts edit flags from the V5.0 enum to the V5.3 enum.
+''' </summary>
+Public Class CCommon
+  ''' <summary>
+  ''' V5.3用に編集フラグを変換する
+  ''' </summary>
+  ''' <param name="objEditFlag"></param>
+  ''' <returns></returns>
+  ''' <remarks></remarks>
+  Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
+    ' Maps each flag by member name rather than by number, so the result does not rely on the two
+    ' enums sharing numeric values.
+    Select Case objEditFlag
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
+        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
+        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
+        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AddConfirm
+        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddConfirm
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UpdateConfirm
+        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateConfirm
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DeleteConfirm
+        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteConfirm
+      Case Else
+        ' Nothing returned as an enum is its zero value, not a null reference, so an unlisted flag
+        ' becomes whichever V5.3 member is zero.
+        Return Nothing
+    End Select
+  End Function
+
+End Class
+
+End Namespace

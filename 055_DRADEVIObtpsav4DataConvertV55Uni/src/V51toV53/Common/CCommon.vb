@@ -1,0 +1,51 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine
+Imports DRADEVIO.bt.psa.v4.DataObjectV51
+Imports DRADEVIO.bt.psa.v4.DataObjectV53
+Imports V53 = DRADEVIO.bt.psa.v4.DataObjectV53
+
+Namespace V51toV53.Common
+    Public Class CCommon
+        ''' <summary>
+        ''' Maps each member by name, so the result does not rely on the two enums sharing numeric
+        ''' values. A value outside the seven listed falls through and returns the V53 enum's zero
+        ''' value.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
+            Select Case objEditFlag
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DEFAULT_EMPTY
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.DEFAULT_EMPTY
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDITABLE
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.EDITABLE
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDITABLE_REGISTERED
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.EDITABLE_REGISTERED
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDITABLE_REQUIRED
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.EDITABLE_REQUIRED
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_EMPTY
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_EMPTY
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_NOT_REGISTERED
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_NOT_REGISTERED
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_NOT_REQUIRED
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_NOT_REQUIRED
+            End Select
+        End Function
+
+
+        ''' <summary>
+        ''' "BlackOnly" becomes "All", and "All" and "Off" pass through. Nothing yields "", but any
+        ''' other string, including "", yields "Off".
+        ''' </summary>
+        Public Shared Function ConvertFunctionLimitForMonochrom(ByVal source As String) As String
+            If source Is Nothing Then Return ""
+            Select Case source
+                Case "All"
+                    Return source
+                Case "BlackOnly"
+                    Return "All"
+                Case "Off"
+                    Return source
+                Case Else
+                    Return "Off"
+            End Select
+        End Function
+    End Class
+End Namespace

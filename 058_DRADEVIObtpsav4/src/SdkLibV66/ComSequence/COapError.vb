@@ -1,0 +1,18 @@
+Namespace SdkLibV66.ComSequence
+
+    ''' <summary>
+    ''' OAPプロトコルエラー定義クラス
+    ''' </summary>
+    Public Class COapError
+
+        ' パスワード間違い時
+        Public Shared PasswordMismatch As String = "OpenApiPasswordMismatch"
+
+        ' アドレス、グループアドレス、プログラムキー、アドレス帳のユーザー認証、追跡利用で使われる
+        ' 機器の限界値を超えてしまっている場合
+        Public Shared OverInspectLogLimit As String = "GeneralOverInspectLogLimit"
+
+    End Class
+
+
+End Namespace

@@ -1,0 +1,16 @@
+Namespace V20toV30
+''' <summary>
+''' Delegates directly to the DataConvertV30 implementation. There is no V23 stage in this class.
+''' </summary>
+Public Class CConvertDevice
+
+    Public Shared Function DeviceToV30(ByVal _Device As DRADEVIO.bt.psa.v2.DataObject.CDevice) As DRADEVIO.bt.psa.v3.DataObjectV30.CDevice
+        Return DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V20toV30.CConvertDevice.DeviceToV30(_Device)
+    End Function
+
+    Public Shared Function DataDataToV30(ByVal source As DRADEVIO.bt.psa.v2.DataObject.Device.CDeviceData) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
+        Return DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V20toV30.CConvertDevice.DataDataToV30(source)
+    End Function
+
+End Class
+End Namespace

@@ -1,0 +1,65 @@
+Option Strict On
+Namespace V30toV65.Common
+
+    ''' <summary>
+    ''' DataObjectV30の「ロケール間連携用設定情報」クラスをDataObjectV65の「ロケール間連携用設定情報」クラスに変換する
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Class CCommon
+
+        ''' <summary>
+        ''' ロケール間連携-データタグ変換機能 / ロケール間連携-設定値/挙動変更
+        ''' </summary>
+        ''' <param name="objEditFlag"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag
+
+            ' A value not listed here falls out of the Select, and the function then returns the
+            ' enum's default (zero). A new V30 member therefore needs its own case here.
+            Select Case objEditFlag
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NoEdit
+
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modify
+
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.GateClone
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.GateClone
+
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Replace
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Replace
+
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DeleteSync
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DeleteSync
+            End Select
+        End Function
+
+        ''' <summary>
+        ''' 文字列を真偽値に変換する
+        ''' </summary>
+        ''' <param name="strParam">判定する文字列</param>
+        ''' <returns>判定する文字列(※""の場合False)</returns>
+        ''' <remarks></remarks>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+            ' Nothing also compares equal to "" in Visual Basic, so both give False without
+            ' reaching CBool.
+            If strParam = "" Then
+                Return False
+            End If
+
+            ' CBool accepts "True"/"False" in any letter case and numeric text: "1" or "-1" gives
+            ' True and "0" gives False. Any other text throws InvalidCastException.
+            Return CBool(strParam)
+        End Function
+
+    End Class
+
+
+End Namespace

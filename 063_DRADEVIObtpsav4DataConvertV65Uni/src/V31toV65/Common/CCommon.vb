@@ -1,0 +1,45 @@
+Namespace V31toV65.Common
+
+    Public Class CCommon
+
+        ''' <summary>
+        ''' Maps each V31 edit flag to the V65 flag of the same name. An unmatched value returns the
+        ''' V65 enum's zero value.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag
+            Dim objTempEditFlag As DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag
+            Select Case objEditFlag
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
+                    Return DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Equal
+                    Return DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Equal
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Return DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NonApplicable
+                    Return DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NonApplicable
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Rewriting
+                    Return DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Rewriting
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Reference
+                    Return DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Reference
+                Case Else
+                    Return objTempEditFlag
+            End Select
+        End Function
+
+        ''' <summary>
+        ''' An empty string gives False, and so does Nothing, which Visual Basic compares equal to
+        ''' "". Otherwise CBool accepts "True" or "False" in any case, or a number with nonzero
+        ''' meaning True. Other text throws InvalidCastException.
+        ''' </summary>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+            If strParam = "" Then
+                Return Nothing
+            End If
+            Return CBool(strParam)
+        End Function
+
+    End Class
+
+End Namespace

@@ -1,0 +1,60 @@
+Option Explicit On
+Option Strict On
+
+Imports System
+Imports DRADEVIO.bt.psa.v4
+
+Namespace V322toV65.Common
+#Region "共通変換"
+
+    ''' <summary>
+    ''' Shared helpers that map V322 values onto V65 types.
+    ''' </summary>
+    Public Class CCommon
+
+        ''' <summary>
+        ''' Maps each edit flag to the V65 member of the same name. A value outside these seven
+        ''' cases matches no branch, and the function returns the enum's zero value.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag) _
+                                                                                              As DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag
+
+            Select Case objEditFlag
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eChanged
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eChanged
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eDefault
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eDefault
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eDeleted
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eDeleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eRegistered
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eNone
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eNone
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eDeletedForServer
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eDeletedForServer
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eInitialCopy
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eInitialCopy
+            End Select
+
+        End Function
+
+        ''' <summary>
+        ''' Turns an old string flag into a Boolean. Nothing and "" both give False, since VB
+        ''' compares Nothing as equal to "". Other text goes through CBool: "True", "False" or a
+        ''' number such as "0" or "1" converts, and anything else throws InvalidCastException.
+        ''' </summary>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+
+            If strParam = "" Then
+                Return False
+            Else
+                Return CBool(strParam)
+            End If
+
+        End Function
+
+    End Class
+
+#End Region
+
+End Namespace

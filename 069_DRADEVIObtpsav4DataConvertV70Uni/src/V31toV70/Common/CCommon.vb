@@ -1,0 +1,49 @@
+Namespace V31toV70.Common
+Public Class CCommon
+
+    ''' <summary>
+    ''' Maps each v3 edit flag to the v4 member of the same name. A value not listed returns the v4
+    ''' enum's zero value.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag
+
+        Select Case objEditFlag
+
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.CREATED
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.CREATED
+
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NOCHANCE
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NOCHANCE
+
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETED
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.DELETED
+
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDITED
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.EDITED
+
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INVALID
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.INVALID
+
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UNSOLVED
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UNSOLVED
+
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.WITHDRAWN
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.WITHDRAWN
+
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' An empty string or Nothing gives False. Other text goes to CBool: "True" or "False" in any
+    ''' case, or a number (nonzero is True), converts, and anything else throws
+    ''' InvalidCastException.
+    ''' </summary>
+    Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+        If strParam = "" Then
+            Return False
+        End If
+        Return CBool(strParam)
+    End Function
+
+End Class
+End Namespace

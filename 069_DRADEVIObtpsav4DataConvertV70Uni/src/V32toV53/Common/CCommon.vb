@@ -1,0 +1,79 @@
+Imports bt64To32 = DRADEVIO.bt.psa.v3.DataObjectV32
+Imports bt = DRADEVIO.bt.psa.v4.DataObjectV53
+
+Namespace V32toV53.Common
+
+	' ************************************************************************************************
+	''' <summary>
+	''' 共通クラス
+	''' </summary>
+	''' ************************************************************************************************
+	Public Class CCommon
+
+		' ************************************************************************************************
+		''' <summary>
+		'''   編集フラグチェンジ処理
+		''' </summary>
+		''' <param name="objEditFlag">編集フラグ</param>
+		''' <returns>編集フラグ</returns>
+		''' <remarks>
+		''' </remarks>
+		''' ************************************************************************************************
+		Public Overloads Shared Function GetEditFlag(ByVal objEditFlag As bt64To32.Device.Common.CEnumDefine.EEditFlag) As bt.Device.Common.CEnumDefine.EEditFlag
+
+			' Each old edit flag maps to the new flag of the same name. A value not listed here
+			' leaves the return value unassigned, so the caller gets the new enum's zero value.
+			Select Case objEditFlag
+				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.AFTER
+					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.AFTER
+
+				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.Before
+					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.Before
+
+				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.TmpAdded
+					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.TmpAdded
+
+				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.TmpDeleted
+					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.TmpDeleted
+
+				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.TmpEdited
+					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.TmpEdited
+
+				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.OffAddedDefault
+					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.OffAddedDefault
+
+				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.OffEditedDefault
+					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.OffEditedDefault
+
+			End Select
+
+		End Function
+
+		' ************************************************************************************************
+		''' <summary>
+		''' 文字列をブーリアンにチェンジ
+		''' </summary>
+		''' <param name="strParam">文字列</param>
+		''' <returns>フラグ</returns>
+		''' <remarks>
+		''' </remarks>
+		''' ************************************************************************************************
+		Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+
+			ChengeBoolean = False
+
+			' Nothing compares equal to an empty string in Visual Basic, so both give False
+			' instead of reaching CBool.
+			If strParam = "" Then
+				Return False
+			End If
+
+			' CBool accepts True or False in any case and numeric text, where any non-zero number
+			' gives True; other text throws InvalidCastException.
+			Return CBool(strParam)
+
+		End Function
+
+	End Class
+
+End Namespace

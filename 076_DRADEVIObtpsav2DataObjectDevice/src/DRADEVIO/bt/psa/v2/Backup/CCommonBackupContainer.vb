@@ -1,0 +1,21 @@
+Imports DRADEVIO.bt.psa.v2.DataObject.Device
+Imports DRADEVIO.bt.psa.v2.DataObject
+Imports DRADEVIO.bt.psa.v2.Backup.MfpData
+Namespace Global.DRADEVIO.bt.psa.v2.Backup
+''' <summary>
+''' インストール結果セーブコンテナ
+''' </summary>
+''' <remarks>共通</remarks>
+Public Class CCommonBackupContainer
+  
+    ''' <summary>
+    ''' ファイルヘッダー.
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public FileHeader As New CBackupHeader
+
+    'コンテナに複数Ｄｅｖｉｃｅを乗せるために配列にする
+    Public MfpDataList As New MfpData.MfpInfoList
+
+End Class
+End Namespace

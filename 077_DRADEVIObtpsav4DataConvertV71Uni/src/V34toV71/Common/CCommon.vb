@@ -1,0 +1,49 @@
+Imports WELTAREL = DRADEVIO.bt.psa.v4
+
+Namespace V34toV71.Common
+    ''' <summary>
+    ''' Shared helpers for the V3.4 to V7.1 conversion: edit-flag mapping and text-to-Boolean
+    ''' parsing.
+    ''' </summary>
+    Public Class CCommon
+        ''' <summary>
+        ''' V3.4 のEditFlagをV7.1 EditFlagに変換する
+        ''' </summary>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag
+            ' A V3.4 value not listed below leaves this at the V7.1 enum's zero value, and that
+            ' value is returned.
+            Dim enmEditFlag As WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag
+
+            Select Case objEditFlag
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added
+                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Added
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
+                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edited
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Allocated
+                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Allocated
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.AddedEdited
+                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddedEdited
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Backuped
+                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Backuped
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Defalt
+                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Defalt
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.MinimumUse
+                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.MinimumUse
+            End Select
+            Return (enmEditFlag)
+        End Function
+        ''' <summary>
+        ''' Empty text or Nothing gives False, because VB string "=" treats Nothing as "". Other
+        ''' text goes through CBool: "True" or "False" in any case, or a number where nonzero is
+        ''' True. Anything else throws InvalidCastException.
+        ''' </summary>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+            If strParam = "" Then
+                Return False
+            Else
+                Return CBool(strParam)
+            End If
+        End Function
+    End Class
+End Namespace

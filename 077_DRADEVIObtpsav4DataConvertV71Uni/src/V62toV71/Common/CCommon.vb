@@ -1,0 +1,66 @@
+Imports DRADEVIO.bt.psa.v4
+Imports DRADEVIO.bt.psa.v4.DataObjectV71
+Imports DRADEVIO.bt.psa.v4.DataObjectV62
+
+
+Namespace V62toV71.Common
+Public Class CCommon
+
+#Region "Const"
+#End Region
+
+#Region "Enum"
+#End Region
+
+#Region "Member"
+#End Region
+
+#Region "Construct"
+#End Region
+
+#Region "Function"
+
+    ''' <summary>
+    ''' Maps each flag by member name rather than by numeric value, so the two enums may number
+    ''' their members differently.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As v4.dataobjectv62.device.common.cenumdefine.eeditflag) As v4.dataobjectv71.device.common.cenumdefine.eeditflag
+        Select Case objEditFlag
+
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Normal
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Normal
+
+
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Edit
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Edit
+
+
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Delete
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Delete
+
+
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Add
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Add
+
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Apply
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Apply
+
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Import
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Import
+
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.BrokenData
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.BrokenData
+
+        End Select
+        ' Returning Nothing from an enum-typed function yields its zero value. An unmatched flag
+        ' therefore silently becomes whichever V71 member is 0.
+        Return Nothing
+    End Function
+
+#End Region
+
+#Region "Event"
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,218 @@
+#Region " Option & Imports "
+
+Option Strict Off
+Option Explicit On
+
+
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+
+Imports DRADEVIO.bt.psa.v4.DataObjectV34
+
+#End Region
+
+Namespace SdkLibV34.ComSequence
+  ''' <summary>デバイスの日時設定クラス</summary>
+  ''' <remarks></remarks>
+  Public Class CDateTimeSetSequence
+    Inherits CSdkSequence
+    Implements IComExecutable
+
+#Region " Delegate & Event宣言"
+    ''' <summary>処理進捗通知イベント</summary>
+    ''' <param name="percentage">進捗パーセント</param>
+    ''' <remarks></remarks>
+    Public Event OnProgress(ByVal percentage As Integer)
+#End Region
+
+#Region " Field宣言 "
+    Private m_SetToPcDateTime As Boolean
+
+    ''' <summary>操作対象となる装置（引数）</summary>
+    ''' <remarks></remarks>
+    Private m_ResultDevice As CDevice
+
+    ''' <summary>実行結果</summary>
+    ''' <remarks></remarks>
+    Private m_ExecuteResult As Boolean
+
+    ''' <summary>親を見つける</summary>
+    Private m_Parent As Form
+
+#End Region
+
+#Region " Interface実装部 "
+    ''' <summary>Progress Bar表示の通知</summary>
+    ''' <remarks></remarks>
+    Public Event NextProgress(ByVal progress As Double) Implements IComExecutable.NextProgress
+#End Region
+
+#Region " Method定義 "
+    ''' <summary>コンストラクタ</summary>
+    ''' <remarks></remarks>
+    Public Sub New(ByVal _LogFolder As String, ByVal _DataFolder As String, ByVal _SetToPcDateTime As Boolean)
+      MyBase.New(_LogFolder, _DataFolder)
+      m_SetToPcDateTime = _SetToPcDateTime
+
+    End Sub
+
+    ''' <summary>
+    ''' 工程実行用メソッド
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Sub Execute() Implements IComExecutable.Execute
+      ' Processes window messages already queued on the current thread, so the calling screen can
+      ' repaint before the progress event.
+      Application.DoEvents()
+
+      ' Progress goes straight to 100 because no device call is made between start and completion.
+      RaiseEvent NextProgress(100)
+
+      ' Raised last, so a listener can treat it as completion and then read the result and error
+      ' properties.
+      RaiseEvent TakEnd()
+    End Sub
+
+    Private Function SetDeviceDateTimeInfo() As Boolean
+      Return False
+		End Function
+
+#End Region
+
+#Region " IComExecutableのProperty実装 "
+		''' <summary>操作対象となる装置（引数）</summary>
+		''' <value></value>
+		''' <returns></returns>
+		''' <remarks></remarks>
+		Public Property Device() As CDevice Implements IComExecutable.Device
+			Get
+				' Backed by the base class device field, the same field the other step classes
+				' that use m_targetDevice read and write.
+				Return m_targetDevice
+			End Get
+			Set(ByVal Value As CDevice)
+				m_targetDevice = Value
+			End Set
+		End Property
+
+    ''' <summary>実行結果</summary>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
+      Get
+        ExecuteResult = m_ExecuteResult
+      End Get
+    End Property
+
+    ''' <summary>処理起動元Form</summary>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
+      Get
+        Parent = m_Parent
+      End Get
+      Set(ByVal Value As System.Windows.Forms.Form)
+        m_Parent = Value
+      End Set
+    End Property
+    Public Event PauseProgress(ByVal pauseFlag As Boolean) Implements IComExecutable.PauseProgress
+#End Region
+
+#Region " ICommandsのProperty継承実装 "
+    ''' <summary>処理実行中インジケータ</summary>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Event TakEnd() Implements IComExecutable.TakEnd
+
+    ''' <summary>デバイス管理情報（引数）</summary>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Property DeviceManagementInfo() As CDeviceManagementInfo
+      Get
+        ' Not part of IComExecutable, so a caller holding only the interface cannot set it.
+        Return m_DeviceManagementInfo
+      End Get
+      Set(ByVal Value As CDeviceManagementInfo)
+        m_DeviceManagementInfo = Value
+      End Set
+    End Property
+
+    ''' <summary>内部で保有するエラー情報の取得</summary>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
+      Get
+        ' Error code and error text live in the same base class fault object, so setting one
+        ' leaves the other as it was.
+        Return m_Fault.faultcode
+      End Get
+      Set(ByVal value As Integer)
+        m_Fault.faultcode = value
+      End Set
+    End Property
+
+    ''' <summary>SDKライブラリのエラー情報</summary>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
+      Get
+        Return m_LastError
+      End Get
+      Set(ByVal value As CSdkSequence.ESDKLIBERROR)
+        m_LastError = value
+      End Set
+    End Property
+
+    ''' <summary>内部で保有する詳細エラーの取得</summary>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks>それぞれのオペレーションでExceptionをThrowして、それをキャッチしたメソッドでメッセージを取得する。</remarks>
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
+      Get
+        Return m_Fault.faultstring
+      End Get
+      Set(ByVal value As String)
+        m_Fault.faultstring = value
+      End Set
+    End Property
+
+#End Region
+
+#Region " ログファイルプロパティ "
+    ''' <summary>ログファイル名</summary>
+    ''' <value></value>
+    ''' <returns></returns>
+    ''' <remarks></remarks>
+    ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
+      Get
+        ' Returns an empty string rather than Nothing when no logger exists, so callers can use
+        ' the value without a null check.
+        If myLogger Is Nothing Then
+          Return ""
+        Else
+          Return myLogger.FileName
+        End If
+      End Get
+    End Property
+
+#End Region
+
+    Private Sub progressSuspend()
+      RaiseEvent PauseProgress(False)
+      m_Parent.Enabled = False
+    End Sub
+
+    Private Sub progressResume()
+      m_Parent.Enabled = True
+      RaiseEvent PauseProgress(True)
+    End Sub
+
+	End Class ' CDateTimeSetSequence
+
+End Namespace

@@ -1,0 +1,18 @@
+Namespace V34toV53.DeviceManagement
+    Public Class CDeviceManagementInfo
+        ''' <summary>
+        ''' Returns dest, creating it when Nothing. No field of source is read, so no value is
+        ''' converted.
+        ''' </summary>
+        Public Shared Function ConvertItem(ByVal source As BackupV34.MfpData.DeviceManagement.CBackupDeviceManagementInfo, ByRef dest As BackupV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo) As BackupV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo
+            If (dest Is Nothing) Then
+                dest = New BackupV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo()
+            End If
+
+            With dest
+            End With
+
+            Return dest
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,36 @@
+Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports V54 = DRADEVIO.bt.psa.v4.DataObjectV54
+
+Namespace V401toV54.Common
+    Public Class CCommon
+
+        ''' <summary>
+        ''' EnumEditFlagを取得する
+        ''' </summary>
+        ''' <param name="objEditFlag">変換元のEnumEditFlag</param>
+        ''' <returns>変換後のEnumEditFlag</returns>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As V401.Device.Common.CEnumDefine.EEditFlag) As V54.Device.Common.CEnumDefine.EEditFlag
+            ' Members are matched by name, not by numeric value, so the mapping holds even if the
+            ' two enums number them differently. A value outside these seven cases matches no
+            ' branch and the function returns the default value of the V54 enum.
+            Select Case objEditFlag
+                Case V401.Device.Common.CEnumDefine.EEditFlag.All
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.All
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Normal
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Normal
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Add
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Add
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Remove
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Remove
+                Case V401.Device.Common.CEnumDefine.EEditFlag.DailyLoginLimit
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.DailyLoginLimit
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Reserve
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Reserve
+            End Select
+        End Function
+    End Class
+
+End Namespace

@@ -1,0 +1,54 @@
+Namespace V51toV54.Common
+Public Class CCommon
+
+    ''' <summary>
+    ''' Maps each V51 edit flag to the V54 member of the same name. A value outside these seven
+    ''' cases matches no branch and returns the V54 enum's default zero value.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag
+        Select Case objEditFlag
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.MMIDimmutable
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.MMIDimmutable
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DeviceDimmutable
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DeviceDimmutable
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Hidden
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Hidden
+            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Immutable
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Immutable
+            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Invisible
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Invisible
+            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.MMIDHidden
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.MMIDHidden
+            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Mutable
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Mutable
+        End Select
+
+    End Function
+
+    ''' <summary>
+    ''' Convert FunctionLimit for Monochrom device
+    ''' </summary>
+    Public Shared Function ConvertFunctionLimitForMonochrom(ByVal source As String) As String
+
+        ' A Nothing source yields an empty string rather than "Off".
+        If (source Is Nothing) Then
+            Return ""
+        End If
+
+        ' "All" and "Off" pass through and "BlackOnly" widens to "All". Every other value, an
+        ' empty string included, becomes "Off".
+        Select Case source
+            Case "All"
+                Return source
+            Case "BlackOnly"
+                Return "All"
+            Case "Off"
+                Return source
+            Case Else
+                Return "Off"
+        End Select
+
+    End Function
+
+End Class
+End Namespace

@@ -1,0 +1,33 @@
+Imports DRADEVIO.bt.psa.v2
+Imports DRADEVIO.bt.psa.v2.Diag
+Imports DRADEVIO.bt.psa.v2.DataObject
+Imports V2 = DRADEVIO.bt.psa.v2.DataObject
+Imports V3 = DRADEVIO.bt.psa.v3.DataObjectV30
+Imports V4 = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports V40Convert = DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V20toV40
+
+Namespace V20toV40
+
+	''' <summary>
+	''' Device records are not chained here; both methods forward to the same-named class under
+	''' DataConvertV40, not to this DataConvertV34 one, so the calls are not recursive.
+	''' </summary>
+	Public Class CConvertDevice
+
+		''' <summary>
+		''' Convert device info (v20->v40)
+		''' </summary>
+		Overloads Public Shared Function DeviceToV40(_Device As V2.CDevice) As V4.CDevice
+			DeviceToV40 = V40Convert.CConvertDevice.DeviceToV40(_Device)
+		End Function
+
+
+		''' <summary>
+		''' Convert device (v20->v40)
+		''' </summary>
+		Overloads Public Shared Function DataDataToV40(source As V2.Device.CDeviceData) As V4.Device.CDeviceData
+			DataDataToV40 = V40Convert.CConvertDevice.DataDataToV40(source)
+
+		End Function
+	End Class
+End Namespace

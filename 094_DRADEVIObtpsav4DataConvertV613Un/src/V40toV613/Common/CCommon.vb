@@ -1,0 +1,57 @@
+Namespace V40toV613.Common
+''' <summary>共通機能クラス</summary>
+'''--------------------------------------------
+'''<history>
+''' <para>
+''' Version       :V3.5    </para>
+''' <para>Created on    :2019/11/29  </para>
+''' <para>Description   :登場</para>
+'''</history>
+'''--------------------------------------------
+
+Public Class CCommon
+    ''' <summary>EditFlag変換処理</summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As _
+        v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag
+        '----------------------------------
+        'v3.5新規作成
+        '----------------------------------
+        Select Case objEditFlag
+            ' Maps each old edit flag to the new enum member of the same name. A value not listed
+            ' falls out of the Select, and the function then returns the new enum's zero value.
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AddDeleteUsed
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.AddDeleteUsed
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Compatible
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Compatible
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotUsed
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotUsed
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ReadOnly
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ReadOnly
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ReadWrite
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ReadWrite
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Used
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Used
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Hidden
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Hidden
+            Case Else
+        End Select
+    End Function
+
+
+    ''' <summary>True/False変換処理</summary>
+    Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+        '----------------------------------
+        'V30新規作成
+        '----------------------------------
+        If strParam = "" Then
+            ' Visual Basic treats Nothing as equal to an empty string, so both a missing value and
+            ' an empty value become False.
+            Return False
+        Else
+            ' CBool accepts "True" or "False" in any letter case, and numeric text where zero is
+            ' False. Any other text throws InvalidCastException.
+            Return CBool(strParam)
+        End If
+    End Function
+End Class
+End Namespace

@@ -1,0 +1,53 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine
+
+Namespace V30toV60.Common
+Public Class CCommon
+
+    ''' <summary>
+    ''' Maps each V30 flag to the V60 flag of the same name. A value not listed falls out of the
+    ''' Select, and the function then returns the enum's default (zero) value.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag
+
+        Select Case objEditFlag
+
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.add
+                Return (DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.add)
+
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.none
+                Return (DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.none)
+
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.edit
+                Return (DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.edit)
+
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.delete
+                Return (DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.delete)
+
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.disable
+                Return (DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.disable)
+
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.flgedit
+                Return (DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.flgedit)
+
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.flgedited
+                Return (DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.flgedited)
+        End Select
+
+    End Function
+
+    ''' <summary>
+    ''' Nothing also compares equal to "" in Visual Basic, so both give False. Other text goes
+    ''' through CBool: "True", "False" and numeric strings convert, with "0" giving False. Anything
+    ''' else throws InvalidCastException.
+    ''' </summary>
+    Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+        If (strParam = "") Then
+            Return (False)
+        Else
+            'strParam = "" には入らない!!!!!
+            Return (CBool(strParam))
+        End If
+    End Function
+
+End Class
+End Namespace

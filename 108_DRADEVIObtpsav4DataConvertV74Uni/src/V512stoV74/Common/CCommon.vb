@@ -1,0 +1,42 @@
+Namespace V512stoV74.Common
+    ''' <summary>
+    ''' Shared conversion helpers used across the V512s to V74 converters.
+    ''' </summary>
+    Public Class CCommon
+
+        ''' <summary>
+        ''' EditFlagの変換処理
+        ''' </summary>
+        ''' <param name="objEditFlag">変換前EditFlag</param>
+        ''' <returns>変換後EditFlag</returns>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV512s.Device.Common.CEnumDefine.EEditFlag) _
+                                                                   As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
+            ' Starts as the enum's default (zero) value. A source value matched by no Case below
+            ' is returned as this default instead of raising an error.
+            Dim objReturn As New DataObjectV74.Device.Common.CEnumDefine.EEditFlag()
+
+            ' Values are mapped by member name, not by number, so the two enums may number their
+            ' members differently.
+            Select Case (objEditFlag)
+
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
+                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
+                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update
+                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Merge
+                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Merge
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.All
+                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.All
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
+                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+            End Select
+
+            Return objReturn
+        End Function
+
+    End Class
+End Namespace

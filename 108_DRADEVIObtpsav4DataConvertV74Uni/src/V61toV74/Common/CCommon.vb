@@ -1,0 +1,35 @@
+Option Strict On
+Option Explicit On
+Option Infer Off
+
+Namespace V61toV74.Common
+    Public Class CCommon
+        ''' <summary>
+        ''' V6.1の編集情報からV7.4の編集情報に変換する
+        ''' </summary>
+        ''' <param name="objEditFlag"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV61.Device.Common.CEnumDefine.EEditFlag) As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
+            ' Each V61 edit flag maps to the V74 member of the same name. A value not listed here
+            ' falls out of the Select, and the function then returns the V74 enum's zero value. So
+            ' any further V61 member needs its own Case here.
+            Select Case objEditFlag
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Invalid
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Invalid
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.New_Reprint
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.New_Reprint
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit_Update
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit_Update
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edited_Update
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited_Update
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted_Update
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted_Update
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.New_Reprint_Confirm
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.New_Reprint_Confirm
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Disabled
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Disabled
+            End Select
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,42 @@
+Namespace V74toV322.Common
+    ''' <summary>
+    ''' Shared helpers for the newer-to-older conversion.
+    ''' </summary>
+    Public Class CCommon
+
+        ''' <summary>
+        ''' 編集フラグをV74用からV322用の編集フラグに変換します。
+        ''' </summary>
+        ''' <param name="objEditFlag">編集フラグ</param>
+        ''' <returns>編集フラグ</returns>
+        ''' <remarks>V74からV322の編集フラグ変換で、日付関連のValueは使用しないため</remarks>
+        Public Shared Function GetEditFlag( _
+            ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag) As _
+            DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag
+            ' Each member is matched by name, so the numeric values of the two enums need not
+            ' agree.
+            Dim outEditFlag As DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag
+            ' A value that no Case assigns leaves outEditFlag at the enum's default value.
+            Select Case objEditFlag
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoChange
+                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoChange
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.[New]
+                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.[New]
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
+                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.GroupMemberDelete
+                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.GroupMemberDelete
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.GroupMemberAdd
+                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.GroupMemberAdd
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Select
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+            End Select
+
+            Return outEditFlag
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,208 @@
+Option Strict On
+Option Explicit On
+Option Infer On
+
+Imports DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine
+
+#Region "Class"
+Namespace V74toV70.UserAuth
+    Public Class CAuthSetting
+        ''' <summary>
+        ''' Fills dest in place, or creates it when it is Nothing; the new object is stored back
+        ''' through the ByRef argument and also returned. Nested parts such as CommonMode, AuthMode,
+        ''' TrackMode and PublicUserSetting are not created here, so dest must already hold them.
+        ''' </summary>
+        Public Shared Function ConvertItem(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CAuthSetting, ByRef dest As DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.CAuthSetting, ByVal IsNeedTrack As Boolean) As DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.CAuthSetting
+
+            Dim i As Integer = 0
+
+            If (dest Is Nothing) Then
+                dest = New DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.CAuthSetting
+            End If
+
+            With dest
+                With .CommonMode
+                    .LimitAction = source.CommonMode.LimitAction
+                    .IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn
+                    .IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn
+                End With
+                With .AuthMode
+
+                    ' Only "DeviceAndExtServer" is changed, to "Device". Every other type,
+                    ' including "DeviceAndServer", is copied unchanged.
+                    If source.AuthMode.AuthType = "DeviceAndServer" Then
+                        .AuthType = source.AuthMode.AuthType
+                    ElseIf source.AuthMode.AuthType = "DeviceAndExtServer" Then
+                        .AuthType = "Device"
+                    Else
+                        .AuthType = source.AuthMode.AuthType
+                    End If
+
+                    .IsListOn = source.AuthMode.IsListOn
+                    .AssignedAuthUser = source.AuthMode.AssignedAuthUser
+                    .IsPublicUser = source.AuthMode.IsPublicUser
+                    .IsBoxAdmin = source.AuthMode.IsBoxAdmin
+                    With .ServerSetting
+                        .ServerType = source.AuthMode.ServerSetting.ServerType
+                        .ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain
+                        .NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain
+                        .NdsTree = source.AuthMode.ServerSetting.NdsTree
+                        .NdsContext = source.AuthMode.ServerSetting.NdsContext
+                        .AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword
+                        .DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain
+
+                        ' A new list is built on every call, which drops any domains dest held
+                        ' before. The source list must not be Nothing.
+                        .ActiveDirectoryDomainInfoList = New DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList
+                        For i = 0 To source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1 Step 1
+                            .ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList(i)))
+                        Next
+
+                        With .FunctionLimit
+                            .IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint
+                            .IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan
+                            .IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend
+                            .IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy
+                            .IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend
+                            .IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox
+                            .IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb
+                            .EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput
+                            .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
+                            .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
+                            .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
+                            .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                            .IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload
+                            .IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload
+
+
+                            ' These string settings overwrite five of the flags copied just above,
+                            ' so this block must stay after those copies. Only the exact text
+                            ' "Off" gives False; any other value, Nothing included, gives True.
+                            ' For example, IsEnablePrint True with EnablePrint2 "Off" ends as
+                            ' False.
+                            With source.AuthMode.ServerSetting.FunctionLimit
+                                If .EnablePrint2 = "Off" Then
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = False
+                                Else
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = True
+                                End If
+
+                                If .EnablePrintSend2 = "Off" Then
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = False
+                                Else
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True
+                                End If
+
+                                If .EnableCopy2 = "Off" Then
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = False
+                                Else
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = True
+                                End If
+
+                                If .EnableScan2 = "Off" Then
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = False
+                                Else
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = True
+                                End If
+
+                                If .EnableFaxSend2 = "Off" Then
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = False
+                                Else
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = True
+                                End If
+
+                            End With
+                        End With
+                    End With
+                End With
+
+                With .TrackMode
+
+                    .TrackType = source.TrackMode.TrackType
+
+                    ' "UserSelect" is resolved to a fixed type here: IsNeedTrack True gives
+                    ' "OnWithUserAuthentication" and False gives "None". All other types pass
+                    ' through unchanged.
+                    If .TrackType = "UserSelect" Then
+                        If (IsNeedTrack) Then
+                            .TrackType = "OnWithUserAuthentication"
+                        Else
+                            .TrackType = "None"
+                        End If
+                    End If
+                End With
+
+                With .PublicUserSetting
+                    .AuthNo = source.PublicUserSetting.AuthNo
+                    .UserType = source.PublicUserSetting.UserType
+                    .Address = source.PublicUserSetting.Address
+                    .UserName = source.PublicUserSetting.UserName
+                    .OverWritePassword = source.PublicUserSetting.OverWritePassword
+                    .Password = source.PublicUserSetting.Password
+                    .TargetTrackType = source.PublicUserSetting.TargetTrackType
+                    .TrackID = source.PublicUserSetting.TrackID
+                    .TrackName = source.PublicUserSetting.TrackName
+                    .IconID = source.PublicUserSetting.IconID
+
+                    With .TotalPrint
+                        .Limit = source.PublicUserSetting.TotalPrint.Limit
+                        .IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn
+                    End With
+
+                    With .BwPrint
+                        .IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn
+                        .IsPrint = source.PublicUserSetting.BwPrint.IsPrint
+                        .Limit = source.PublicUserSetting.BwPrint.Limit
+                    End With
+
+                    With .ColorPrint
+                        .IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn
+                        .IsPrint = source.PublicUserSetting.ColorPrint.IsPrint
+                        .Limit = source.PublicUserSetting.ColorPrint.Limit
+                    End With
+
+                    .ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend
+
+                    With .FunctionLimit
+                        ' These five strings come from the server-setting limits of source, not
+                        ' from the public user's limits. The flags from IsEnableBox onward are
+                        ' taken from PublicUserSetting.
+                        .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
+                        .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
+                        .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
+                        .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
+                        .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+
+                        .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
+                        .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
+                        .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
+                        .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                        .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                        .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                        .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
+                        .IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload
+                        .IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload
+
+                    End With
+                End With
+            End With
+
+            Return dest
+
+        End Function
+
+        ''' <summary>
+        ''' Copies Index, Entry and ActiveDirectoryDomain into a new V70 entry. source must not be
+        ''' Nothing.
+        ''' </summary>
+        Public Shared Function ConvertList(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
+
+            Dim returnValue As DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo = _
+                New DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo _
+                    With {.Index = source.Index, .Entry = source.Entry, .ActiveDirectoryDomain = source.ActiveDirectoryDomain}
+
+            Return returnValue
+        End Function
+    End Class
+End Namespace
+#End Region

@@ -1,0 +1,680 @@
+#Region " Imports "
+
+Imports System.Xml
+Imports System.IO
+Imports System.Xml.Serialization
+Imports DRADEVIO.bt.psa.v4.DataObjectV54
+
+#End Region
+
+Namespace Utility
+    Partial Public Class CMessageUtility
+
+#Region " Methods "
+
+        ''' <summary>
+        ''' decode xmlMessage to status information object
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="StatusInfo"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetDeviceStatus(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef StatusInfo As DataObjectV54.Device.AdminInfo.CDeviceStatusInfo) As Boolean
+            Dim doc As XmlDocument = New XmlDocument
+            ' With no resolver, DTDs and external entities named in the message are not fetched
+            ' during LoadXml.
+            doc.XmlResolver = Nothing
+            ' Malformed XML throws XmlException here. This method has no Try, so that exception
+            ' reaches the caller, as does any missing required element below.
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr = New XmlNamespaceManager(doc.NameTable)
+            ' The prefix is registered, but the paths below use none. Unprefixed XPath names match
+            ' only elements in no namespace.
+            nsmgr.AddNamespace("m", MessageNamespace)
+
+            Dim tmpNode As XmlNode
+
+            'create device object
+            tmpNode = doc.SelectSingleNode("//PrinterStatus")
+            ' Each required path must exist and hold a text node. Otherwise SelectSingleNode
+            ' returns Nothing and .Value throws NullReferenceException.
+            StatusInfo.PrinterStatus.State = doc.SelectSingleNode("//PrinterStatus/Status/text()", nsmgr).Value
+            StatusInfo.PrinterStatus.Detail = doc.SelectSingleNode("//PrinterStatus/Detail/text()", nsmgr).Value
+            tmpNode = doc.SelectSingleNode("//ScannerStatus")
+            StatusInfo.ScannerStatus.State = doc.SelectSingleNode("//ScannerStatus/Status/text()", nsmgr).Value
+            StatusInfo.ScannerStatus.Detail = doc.SelectSingleNode("//ScannerStatus/Detail/text()", nsmgr).Value
+            tmpNode = doc.SelectSingleNode("//SystemStatus")
+            StatusInfo.SystemStatus.AdminMode = doc.SelectSingleNode("//SystemStatus/AdminMode/text()", nsmgr).Value
+            StatusInfo.SystemStatus.DeviceLock = doc.SelectSingleNode("//SystemStatus/DeviceLock/text()", nsmgr).Value
+            StatusInfo.SystemStatus.Interrupt = doc.SelectSingleNode("//SystemStatus/Interrupt/text()", nsmgr).Value
+            StatusInfo.SystemStatus.ProgramUpdate = doc.SelectSingleNode("//SystemStatus/ProgramUpdate/text()", nsmgr).Value
+            StatusInfo.SystemStatus.ServiceMode = doc.SelectSingleNode("//SystemStatus/ServiceMode/text()", nsmgr).Value
+            StatusInfo.SystemStatus.TwainLock = doc.SelectSingleNode("//SystemStatus/TwainLock/text()", nsmgr).Value
+            tmpNode = doc.SelectSingleNode("//PowerStatus")
+            StatusInfo.PowerStatus.SubPower = doc.SelectSingleNode("//PowerStatus/SubPower/text()", nsmgr).Value
+            StatusInfo.PowerStatus.Sleep = doc.SelectSingleNode("//PowerStatus/Sleep/text()", nsmgr).Value
+            StatusInfo.PowerStatus.LowPower = doc.SelectSingleNode("//PowerStatus/LowPower/text()", nsmgr).Value
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/Tray1")
+            ' An empty element passes this check but has no text() child, so .Value still throws.
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/Tray1/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myTray2")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray2/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myTray3")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray3/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myTray4")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myTray4/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myLct")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myLct/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myIrEdh")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myIrEdh/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myManualTray")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myManualTray/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myYMCUnit")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myYMCUnit/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myAdf")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myAdf/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myHdd")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myHdd/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myPaperInputTray")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPaperInputTray/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myPunch")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPunch/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myPZFolder")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myPZFolder/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myFolder")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myFolder/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myFax")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myFax/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myNetwork")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myNetwork/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myParallel")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myParallel/text()", nsmgr).Value
+            End If
+
+            tmpNode = doc.SelectSingleNode("//TemporaryRescue/myUsb")
+            If Not tmpNode Is Nothing Then
+                StatusInfo.TemporaryRescue.Tray1 = doc.SelectSingleNode("//TemporaryRescue/myUsb/text()", nsmgr).Value
+            End If
+
+            ' True is returned only when every required read succeeded. Any failure throws instead
+            ' of returning False.
+            Return True
+
+        End Function
+
+        ''' <summary>
+        ''' decode xmlMessage to Alert Setting object
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="Alert"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetAlertSetting(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef Alert As DataObjectV54.Device.AdminSetting.Permanent.CAlert) As Boolean
+
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+            ' Parse errors happen before the Try and propagate. Only failures after this point
+            ' become False.
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+
+            Dim tmpNode As XmlNode
+            Try
+                'object processing
+                tmpNode = doc.SelectSingleNode("//Alert")
+                ' Without an Alert element nothing is changed and False is returned.
+                If tmpNode Is Nothing Then
+                    Return False
+                End If
+
+                ' Alert is updated in place. A missing child part-way leaves the earlier fields
+                ' set even though False is returned.
+                Alert.Enable = doc.SelectSingleNode("//Alert/Enable/text()", nsmgr).Value
+                Alert.ReportAddress = doc.SelectSingleNode("//Alert/ReportAddress/text()", nsmgr).Value
+                Alert.ReportTime = doc.SelectSingleNode("//Alert/ReportTime/text()", nsmgr).Value
+                Alert.ReportItem.Jam = doc.SelectSingleNode("//Alert/ReportItem/Jam/text()", nsmgr).Value
+                Alert.ReportItem.JobDone = doc.SelectSingleNode("//Alert/ReportItem/JobDone/text()", nsmgr).Value
+                Alert.ReportItem.Maintenance = doc.SelectSingleNode("//Alert/ReportItem/Maintenance/text()", nsmgr).Value
+                Alert.ReportItem.NoPaper = doc.SelectSingleNode("//Alert/ReportItem/NoPaper/text()", nsmgr).Value
+                Alert.ReportItem.NoStaple = doc.SelectSingleNode("//Alert/ReportItem/NoStaple/text()", nsmgr).Value
+                Alert.ReportItem.NoToner = doc.SelectSingleNode("//Alert/ReportItem/NoToner/text()", nsmgr).Value
+                Alert.ReportItem.OutputFull = doc.SelectSingleNode("//Alert/ReportItem/OutputFull/text()", nsmgr).Value
+                Alert.ReportItem.PunchDustFull = doc.SelectSingleNode("//Alert/ReportItem/PunchDustFull/text()", nsmgr).Value
+                Alert.ReportItem.ServiceCall = doc.SelectSingleNode("//Alert/ReportItem/ServiceCall/text()", nsmgr).Value
+                Alert.ReportItem.UnCompletedJob = doc.SelectSingleNode("//Alert/ReportItem/UnCompletedJob/text()", nsmgr).Value
+
+                Return True
+
+            Catch ex As Exception
+                tmpNode = Nothing
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' set copy configuration
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="CopyConfiguration"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetCopyConfiguration(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef CopyConfiguration As DataObjectV54.Device.Address.CCopyConfiguration) As Boolean
+
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+
+            Dim tmpNode As XmlNode
+
+            tmpNode = doc.SelectSingleNode("//CopyProgramInfo")
+            Try
+
+                ' If MaxValue is read and Support is missing, MaxValue stays updated while False
+                ' is returned.
+                CopyConfiguration.MaxValue = doc.SelectSingleNode("//CopyProgramInfo/MaxValue/text()", nsmgr).Value
+                CopyConfiguration.Support = doc.SelectSingleNode("//CopyProgramInfo/Support/text()", nsmgr).Value
+                Return True
+            Catch ex As Exception
+                tmpNode = Nothing
+
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' set power setting
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="Power"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetPowerSetting(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef Power As DataObjectV54.Device.AdminSetting.Permanent.CPower) As Boolean
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+
+            Dim tmpNode As XmlNode
+            ' A missing Power element leaves tmpNode as Nothing, and OuterXml then throws. There
+            ' is no Try, so the exception reaches the caller.
+            tmpNode = doc.SelectSingleNode("//Power")
+            ' The element's name and layout must match the XML mapping of CPower, or Deserialize
+            ' throws InvalidOperationException.
+            Dim powerSerializer As New XmlSerializer(GetType(DataObjectV54.Device.AdminSetting.Permanent.CPower))
+            Dim tmpPower = powerSerializer.Deserialize(New StringReader(tmpNode.OuterXml))
+            If Not tmpPower Is Nothing Then
+                ' Power is replaced by the new instance rather than updated. Other references to
+                ' the old object keep the old values.
+                Power = CType(tmpPower, DataObjectV54.Device.AdminSetting.Permanent.CPower)
+                Return True
+            Else
+                Return False
+            End If
+        End Function
+
+        ''' <summary>
+        ''' set weekly timer setting
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="WeeklyTimer"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetWeeklyTimer(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef WeeklyTimer As DataObjectV54.Device.AdminSetting.Permanent.CWeeklyTimer) As Boolean
+
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+
+            Dim tmpElement As DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
+            Dim tmpNodeList As XmlNodeList
+            ' Reads before the Try are required. A missing value throws to the caller instead of
+            ' returning False.
+            WeeklyTimer.Enable = doc.SelectSingleNode("//WeeklyTimer/Enable/text()", nsmgr).Value
+            Dim tmpNode As XmlNode = doc.SelectSingleNode("//WeeklyTimer/OffPowerMode")
+            If tmpNode IsNot Nothing Then
+                ' InnerText is used for optional elements, so an empty element gives an empty
+                ' string rather than an exception. An absent element keeps the previous value.
+                WeeklyTimer.OffPowerMode = tmpNode.InnerText
+            End If
+
+            WeeklyTimer.LunchTime.Enable = doc.SelectSingleNode("//WeeklyTimer/LunchTime/Enable/text()", nsmgr).Value
+            WeeklyTimer.LunchTime.OffTime.Hour = doc.SelectSingleNode("//WeeklyTimer/LunchTime/OffTime/Hour/text()", nsmgr).Value
+            WeeklyTimer.LunchTime.OffTime.Minute = doc.SelectSingleNode("//WeeklyTimer/LunchTime/OffTime/Minute/text()", nsmgr).Value
+            WeeklyTimer.LunchTime.OnTime.Hour = doc.SelectSingleNode("//WeeklyTimer/LunchTime/OnTime/Hour/text()", nsmgr).Value
+            WeeklyTimer.LunchTime.OnTime.Minute = doc.SelectSingleNode("//WeeklyTimer/LunchTime/OnTime/Minute/text()", nsmgr).Value
+            WeeklyTimer.OverTime.Enable = doc.SelectSingleNode("//WeeklyTimer/OverTime/Enable/text()", nsmgr).Value
+
+            tmpNode = doc.SelectSingleNode("//WeeklyTimer/OverTime/Password")
+            If tmpNode IsNot Nothing Then
+                WeeklyTimer.OverTime.Password = tmpNode.InnerText
+            End If
+
+            Try
+                'Set WeeklyTimer/WeeklyTimerSettingList information
+                tmpNodeList = doc.SelectNodes("//WeeklyTimer/WeeklyTimerSettingList/WeeklyTimerSetting")
+                WeeklyTimer.WeeklyTimerSettingList = Nothing
+                ' A fresh collection replaces the old one. A failure part-way leaves the list
+                ' holding only the settings read so far.
+                WeeklyTimer.WeeklyTimerSettingList = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection()
+                Dim i As Integer = 0
+                For Each item As XmlNode In tmpNodeList
+                    tmpElement = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting()
+                    ' The path starts with //, so it searches the whole document rather than under
+                    ' item, and Item(i) takes the i-th match in document order. The i-th values
+                    ' pair with the i-th setting only while every WeeklyTimerSetting has each
+                    ' child. If one is missing, a later index returns Nothing, .Value throws and
+                    ' the method returns False.
+                    tmpElement.Enable = item.SelectNodes("//WeeklyTimerSetting/Enable/text()").Item(i).Value
+                    tmpElement.Week = item.SelectNodes("//WeeklyTimerSetting/Week/text()").Item(i).Value
+                    tmpElement.OnTime.Hour = item.SelectNodes("//WeeklyTimerSetting/OnTime/Hour/text()").Item(i).Value
+                    tmpElement.OnTime.Minute = item.SelectNodes("//WeeklyTimerSetting/OnTime/Minute/text()").Item(i).Value
+                    tmpElement.OffTime.Hour = item.SelectNodes("//WeeklyTimerSetting/OffTime/Hour/text()").Item(i).Value
+                    tmpElement.OffTime.Minute = item.SelectNodes("//WeeklyTimerSetting/OffTime/Minute/text()").Item(i).Value
+
+                    WeeklyTimer.WeeklyTimerSettingList.Add(CType(tmpElement.Copy, DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting))
+                    i = i + 1
+                Next
+
+                tmpNode = doc.SelectSingleNode("//WeeklyTimer/LearningSetting/Enable/text()", nsmgr)
+                ' Without a learning Enable value, only IsEnable is cleared. Enable keeps whatever
+                ' it held before.
+                If (tmpNode Is Nothing) Then
+                    WeeklyTimer.LearningSetting.IsEnable = False
+                Else
+                    WeeklyTimer.LearningSetting.Enable = tmpNode.Value
+                End If
+
+                'Set WeeklyTimer/LearningSetting/AutoAdjustmentLevel information
+                tmpNode = doc.SelectSingleNode("//WeeklyTimer/LearningSetting/AutoAdjustmentLevel/text()", nsmgr)
+                ' Missing learning values get defaults instead of failing, unlike the weekly
+                ' settings above, which need every child.
+                If (tmpNode Is Nothing) Then
+                    WeeklyTimer.LearningSetting.AutoAdjustmentLevel = "1"
+                Else
+                    WeeklyTimer.LearningSetting.AutoAdjustmentLevel = tmpNode.Value
+                End If
+
+                tmpNodeList = doc.SelectNodes("//LearningSetting/LearningTimerList/LearningTimer")
+                WeeklyTimer.LearningSetting.LearningTimerList = Nothing
+                ' The learning list is also replaced before filling, so an empty match set leaves
+                ' it empty and still returns True.
+                WeeklyTimer.LearningSetting.LearningTimerList = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimerListCollection()
+                Dim tempElement As DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimer = Nothing
+
+                i = 0
+                For Each item1 As XmlNode In tmpNodeList
+                    tempElement = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimer
+                    ' This path also spans the whole document and is indexed by position. The
+                    ' default applies only when fewer than i+1 values exist. Example: with two
+                    ' timers where only the second has a Week, timer 0 takes that Week and timer 1
+                    ' gets "Sun".
+                    tmpNode = doc.SelectNodes("//LearningTimer/Week/text()", nsmgr).Item(i)
+                    If (tmpNode Is Nothing) Then
+                        tempElement.Week = "Sun"
+                    Else
+                        tempElement.Week = tmpNode.Value
+                    End If
+
+                    tmpNode = doc.SelectNodes("//LearningTimer/OnTime/Hour/text()", nsmgr).Item(i)
+                    If (tmpNode Is Nothing) Then
+                        tempElement.OnTime.Hour = "0"
+                    Else
+                        tempElement.OnTime.Hour = tmpNode.Value
+                    End If
+
+                    tmpNode = doc.SelectNodes("//LearningTimer/OnTime/Minute/text()", nsmgr).Item(i)
+                    If (tmpNode Is Nothing) Then
+                        tempElement.OnTime.Minute = "0"
+                    Else
+                        tempElement.OnTime.Minute = tmpNode.Value
+                    End If
+
+
+                    tmpNode = doc.SelectNodes("//LearningTimer/OffTime/Hour/text()", nsmgr).Item(i)
+                    If (tmpNode Is Nothing) Then
+                        tempElement.OffTime.Hour = "0"
+                    Else
+                        tempElement.OffTime.Hour = tmpNode.Value
+                    End If
+
+                    tmpNode = doc.SelectNodes("//LearningTimer/OffTime/Minute/text()", nsmgr).Item(i)
+                    If (tmpNode Is Nothing) Then
+                        tempElement.OffTime.Minute = "0"
+                    Else
+                        tempElement.OffTime.Minute = tmpNode.Value
+                    End If
+
+                    WeeklyTimer.LearningSetting.LearningTimerList.Add(CType(tempElement.Copy, DataObjectV54.Device.AdminSetting.Permanent.Parameter.CLearningTimer))
+
+                    i = i + 1
+                Next
+
+                Return True
+            Catch ex As Exception
+                tmpNode = Nothing
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' set working day setting
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="WorkingDaySetting"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetWorkingDaySetting(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef WorkingDaySetting As DataObjectV54.Device.AdminSetting.Permanent.CWorkingDaySetting) As Boolean
+
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+
+            Dim tmpSetting As DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWorkingDay
+            Dim tmpNodeList As XmlNodeList
+            Dim tmpYear As String = ""
+            Dim tmpMonth As String = ""
+            ' Parse errors from LoadXml propagate to the caller. Only failures inside the Try
+            ' become False.
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+            Dim tmpNode As XmlNode
+
+            tmpNode = doc.SelectSingleNode("//Year")
+            ' Year and Month come from the first match anywhere in the document and are copied to
+            ' every working day. A missing value throws here, before the Try.
+            tmpYear = doc.SelectSingleNode("//Year/text()").Value
+
+            tmpNode = doc.SelectSingleNode("//Month")
+            tmpMonth = doc.SelectSingleNode("//Month/text()").Value
+
+            Try
+                'object processing
+                'Set WorkingDaySetting/WorkingDay/WorkingDaySettingList information
+                Dim i As Integer = 0
+                tmpNodeList = doc.SelectNodes("//WorkingDaySettingList/WorkingDay")
+                For Each item As XmlNode In tmpNodeList
+                    tmpSetting = New DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWorkingDay()
+                    tmpSetting.Year = tmpYear
+                    tmpSetting.Month = tmpMonth
+                    ' These are document-wide paths indexed by position. The i-th Enable and Day
+                    ' texts go to the i-th WorkingDay, so each WorkingDay needs both children for
+                    ' the pairing to hold. If one is missing, .Value on Nothing throws and the
+                    ' method returns False.
+                    tmpSetting.Enable = item.SelectNodes("//WorkingDay/Enable/text()").Item(i).Value
+                    tmpSetting.Day = item.SelectNodes("//WorkingDay/Day/text()").Item(i).Value
+
+                    ' The list is only appended to in this method, never cleared. The caller must
+                    ' pass a created list, and repeated calls accumulate entries.
+                    WorkingDaySetting.WorkingDaySettingList.Add(CType(tmpSetting.Copy, DataObjectV54.Device.AdminSetting.Permanent.Parameter.CWorkingDay))
+                    i = i + 1
+                Next
+
+                Return True
+            Catch ex As Exception
+                tmpNode = Nothing
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' set device part status info, feed tray status
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="FeedTrayStatusList"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetDevicePartsStatus_FeedTray(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef FeedTrayStatusList As DataObjectV54.Device.AdminInfo.PartStatus.CFeedTrayStatusList) As Boolean
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+
+            Dim tmpElement As DataObjectV54.Device.AdminInfo.PartStatus.CFeedTrayStatus
+            Dim tmpNodeList As XmlNodeList
+
+            Dim tmpNode As XmlNode
+            Try
+                'Set FeedTray information
+                Dim i As Integer = 0
+                tmpNodeList = doc.SelectNodes("//OutputTrayStatusList/FeedTrayStatus")
+                FeedTrayStatusList = Nothing
+                ' The caller's reference is replaced even when nothing matches, leaving an empty
+                ' list and a True result.
+                FeedTrayStatusList = New DataObjectV54.Device.AdminInfo.PartStatus.CFeedTrayStatusList()
+                For Each item As XmlNode In tmpNodeList
+                    tmpElement = New DataObjectV54.Device.AdminInfo.PartStatus.CFeedTrayStatus()
+                    ' This is a document-wide path indexed by position. Item(i) returns Nothing
+                    ' rather than throwing when fewer than i+1 matches exist, and that Nothing is
+                    ' handed to isNullStr.
+                    tmpElement.Name = isNullStr(item.SelectNodes("//FeedTrayStatus/Name/text()", nsmgr).Item(i))
+                    tmpElement.PaperStatus = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperStatus/text()", nsmgr).Item(i))
+                    tmpElement.PaperType = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperType/text()", nsmgr).Item(i))
+                    tmpElement.Remain = isNullStr(item.SelectNodes("//FeedTrayStatus/Remain/text()", nsmgr).Item(i))
+                    tmpElement.TemporaryRescue = isNullStr(item.SelectNodes("//FeedTrayStatus/TemporaryRescue/text()", nsmgr).Item(i))
+                    tmpElement.Type = isNullStr(item.SelectNodes("//FeedTrayStatus/Type/text()", nsmgr).Item(i))
+
+                    'Set FeedTrayStatus/PaperSize/SizeCode information
+                    tmpElement.PaperSize.SizeCode = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperSize/SizeCode/text()", nsmgr).Item(i))
+
+                    'Set FeedTrayStatus/PaperSize/FeedDirection information
+                    tmpElement.PaperSize.FeedDirection = isNullStr(item.SelectNodes("//FeedTrayStatus/PaperSize/FeedDirection/text()", nsmgr).Item(i))
+
+                    ' On an exception part-way, the caller keeps the new list holding the trays
+                    ' added so far.
+                    FeedTrayStatusList.Add(CType(tmpElement.Copy, DataObjectV54.Device.AdminInfo.PartStatus.CFeedTrayStatus))
+                    i = i + 1
+                Next
+
+                Return True
+            Catch ex As Exception
+                tmpNode = Nothing
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' set device part status info, output tray status
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="OutputTrayStatusList"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetDevicePartsStatus_OutputTray(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef OutputTrayStatusList As DataObjectV54.Device.AdminInfo.PartStatus.COutputTrayStatusList) As Boolean
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+            Dim tmpYear As String = ""
+            Dim tmpMonth As String = ""
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+
+            Dim tmpElement As DataObjectV54.Device.AdminInfo.PartStatus.COutputTray
+            Dim tmpNodeList As XmlNodeList
+
+            'modify reference to BT-533
+            Dim tmpNode As XmlNode
+            Try
+                'Set OutputTray information
+                Dim i As Integer = 0
+                tmpNodeList = doc.SelectNodes("//Toner/TonerStatusList/OutputTrayStatus")
+                OutputTrayStatusList = Nothing
+                ' The caller's reference is replaced before reading. No matches give an empty list
+                ' and True, and a failure part-way leaves the items read so far.
+                OutputTrayStatusList = New DataObjectV54.Device.AdminInfo.PartStatus.COutputTrayStatusList()
+
+                For Each item As XmlNode In tmpNodeList
+                    tmpElement = New DataObjectV54.Device.AdminInfo.PartStatus.COutputTray()
+                    tmpElement.Status = isNullStr(item.SelectNodes("//OutputTrayStatus/Status/text()", nsmgr).Item(i))
+                    tmpElement.Type = isNullStr(item.SelectNodes("//OutputTrayStatus/Type/text()", nsmgr).Item(i))
+
+                    OutputTrayStatusList.Add(CType(tmpElement.Copy, DataObjectV54.Device.AdminInfo.PartStatus.COutputTray))
+                    i = i + 1
+                Next
+
+                Return True
+
+            Catch ex As Exception
+                tmpNode = Nothing
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' set device part status info, toner status
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="TonerStatusList"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetDevicePartsStatus_Toner(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef TonerStatusList As DataObjectV54.Device.AdminInfo.PartStatus.CTonerStatusList) As Boolean
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+            TonerStatusList = Nothing
+
+            Dim tmpElement As DataObjectV54.Device.AdminInfo.PartStatus.CTonerStatus
+            Dim tmpNodeList As XmlNodeList
+
+            Dim tmpNode As XmlNode
+            Try
+                'Set Toner/TonerStatusList information
+                Dim i As Integer = 0
+                tmpNodeList = doc.SelectNodes("//Toner/TonerStatusList/TonerStatus")
+                TonerStatusList = Nothing
+                ' The caller's reference is replaced before reading. No matches give an empty list
+                ' and True, and a failure part-way leaves the items read so far.
+                TonerStatusList = New DataObjectV54.Device.AdminInfo.PartStatus.CTonerStatusList()
+
+                For Each item As XmlNode In tmpNodeList
+                    tmpElement = New DataObjectV54.Device.AdminInfo.PartStatus.CTonerStatus()
+                    tmpElement.Color = isNullStr(item.SelectNodes("//TonerStatus/Color/text()", nsmgr).Item(i))
+                    tmpElement.Exist = isNullStr(item.SelectNodes("//TonerStatus/Exist/text()", nsmgr).Item(i))
+                    tmpElement.LevelPer = isNullStr(item.SelectNodes("//TonerStatus/LevelPer/text()", nsmgr).Item(i))
+                    tmpElement.Status = isNullStr(item.SelectNodes("//TonerStatus/Status/text()", nsmgr).Item(i))
+                    tmpElement.TemporaryRescue = isNullStr(item.SelectNodes("//TonerStatus/TemporaryRescue/text()", nsmgr).Item(i))
+
+                    TonerStatusList.Add(CType(tmpElement.Copy, DataObjectV54.Device.AdminInfo.PartStatus.CTonerStatus))
+                    i = i + 1
+                Next
+
+                Return True
+            Catch ex As Exception
+                tmpNode = Nothing
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>
+        ''' set device part status info, adf status
+        ''' </summary>
+        ''' <param name="xmlMessage"></param>
+        ''' <param name="MessageNamespace"></param>
+        ''' <param name="AdfStatus"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Overloads Shared Function SetDevicePartsStatus_Adf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef AdfStatus As DataObjectV54.Device.AdminInfo.PartStatus.CAdfStatus) As Boolean
+
+            Dim doc As XmlDocument = New XmlDocument
+            doc.XmlResolver = Nothing
+            doc.LoadXml(xmlMessage)
+            Dim nsmgr As New XmlNamespaceManager(doc.NameTable)
+            nsmgr.AddNamespace("m", MessageNamespace)
+
+            Dim tmpNode As XmlNode
+            Try
+                'Set Adf information
+                AdfStatus.Type = doc.SelectSingleNode("//Adf/Type/text()", nsmgr).Value
+                ' Open, PaperExist and TemporaryRescue are optional and read by InnerText. Absent
+                ' ones keep their previous values, and empty ones become empty strings.
+                tmpNode = doc.SelectSingleNode("//Adf/Open")
+                If tmpNode IsNot Nothing Then
+                    AdfStatus.Open = tmpNode.InnerText
+                End If
+                tmpNode = doc.SelectSingleNode("//Adf/PaperExist")
+                If tmpNode IsNot Nothing Then
+                    AdfStatus.PaperExist = tmpNode.InnerText
+                End If
+                tmpNode = doc.SelectSingleNode("//Adf/TemporaryRescue")
+                If tmpNode IsNot Nothing Then
+                    AdfStatus.TemporaryRescue = tmpNode.InnerText
+                End If
+
+                Return True
+            Catch ex As Exception
+                tmpNode = Nothing
+
+                Return False
+            End Try
+        End Function
+
+#End Region
+    End Class
+End Namespace

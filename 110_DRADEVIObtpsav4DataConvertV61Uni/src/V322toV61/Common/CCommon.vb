@@ -1,0 +1,62 @@
+Namespace V322toV61.Common
+Public Class CCommon
+
+    ''' <summary>
+    ''' データ編集フラグの設定
+    ''' </summary>
+    ''' <param name="objEditFlag"></param>
+    ''' <remarks></remarks>
+    Public Shared Function GetEditFlag _
+                            ( _
+                                ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag _
+                            ) As bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag
+        ' Each V322 flag maps to the V61 flag of the same name. Any other value falls through with
+        ' no Return, so the function yields the V61 enum's zero value.
+        Select Case objEditFlag
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Changed_Local
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Changed_Local
+
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
+
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddFromMfp
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.AddFromMfp
+
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteFromMfp
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DeleteFromMfp
+
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ModifiedFromMfp
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ModifiedFromMfp
+
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added_Local
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Added_Local
+
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted_Local
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted_Local
+
+            Case Else
+
+        End Select
+
+    End Function
+
+    ''' <summary>
+    ''' 文字列としてのBoolean型をBoolean型に変換
+    ''' </summary>
+    ''' <param name="strParam">文字列としてのBoolean型</param>
+    ''' <returns></returns>
+    Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+
+        ' In Visual Basic, comparing Nothing with "" is True, so both Nothing and empty text give
+        ' False.
+        If strParam = "" Then
+            Return False
+        End If
+
+        ' CBool accepts "True" or "False" in any case, and numeric text where "0" is False and "2"
+        ' is True. Any other text throws InvalidCastException.
+        Return CBool(strParam)
+
+    End Function
+End Class
+End Namespace

@@ -1,0 +1,41 @@
+Imports V40 = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports V61 = DRADEVIO.bt.psa.v4.DataObjectV61
+
+Namespace V40toV61.Common
+    Public Class CCommon
+        ''' <param name="objEditFlag">CEnumDefine.EEditFlag</param>
+        ''' <returns>Returns Edit Status.</returns>
+        ''' <remarks>変換用のメソッド(データを変換して、値を返す)</remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As V40.Device.Common.CEnumDefine.EEditFlag) As V61.Device.Common.CEnumDefine.EEditFlag
+            ' Declare
+            Dim EditFlag As V61.Device.Common.CEnumDefine.EEditFlag
+
+            ' Convert
+            Select Case objEditFlag
+                ' Each v4.0 flag maps to the v6.1 flag of the same name.
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Add : Return V61.Device.Common.CEnumDefine.EEditFlag.Add
+                Case V40.Device.Common.CEnumDefine.EEditFlag.None : Return V61.Device.Common.CEnumDefine.EEditFlag.None
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Delete : Return V61.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Modify : Return V61.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Copy : Return V61.Device.Common.CEnumDefine.EEditFlag.Copy
+                Case V40.Device.Common.CEnumDefine.EEditFlag.MoveUp : Return V61.Device.Common.CEnumDefine.EEditFlag.MoveUp
+                Case V40.Device.Common.CEnumDefine.EEditFlag.MoveDown : Return V61.Device.Common.CEnumDefine.EEditFlag.MoveDown
+            End Select
+
+            ' A value not listed returns EditFlag unassigned, which is the enum's zero value.
+            Return EditFlag
+        End Function
+
+        ''' <summary>
+        ''' For a String, Nothing = "" is True in Visual Basic, so both Nothing and empty give
+        ''' False. Other text goes to CBool, which throws InvalidCastException when it cannot parse
+        ''' it.
+        ''' </summary>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+            If strParam = "" Then
+                Return False
+            End If
+            Return CBool(strParam)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,31 @@
+Imports DataObjectV42 = DRADEVIO.bt.psa.v4.DataObjectV42
+Imports DataObjectV61 = DRADEVIO.bt.psa.v4.DataObjectV61
+Imports DataConvertV61 = DRADEVIO.bt.psa.v4.DataConvertV61
+Namespace V42toV61.Common
+Public Class CCommon
+    ''' <summary>
+    ''' Maps each V42 edit flag to the V61 member of the same name. A value not listed here matches
+    ''' no Case, so the function returns Nothing, which for an enum is its zero value.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag) _
+    As DataObjectV61.Device.Common.CEnumDefine.EEditFlag
+        Select Case objEditFlag
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Remove
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Remove
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.IsKey
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.IsKey
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Discard
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Discard
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.IsKeyUpdate
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.IsKeyUpdate
+        End Select
+    End Function
+
+End Class
+End Namespace

@@ -1,0 +1,846 @@
+Namespace My.Resources
+
+    Partial Friend Module Resources
+
+        '<summary>
+        '  Looks up a localized string similar to MlRcvSmtpSslPortNo.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_MlRcvSmtpSslPortNo() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_MlRcvSmtpSslPortNo", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to MlRcvSmtpSslType.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_MlRcvSmtpSslType() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_MlRcvSmtpSslType", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to MlRcvSmtpTimeOut.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_MlRcvSmtpTimeOut() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_MlRcvSmtpTimeOut", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NDSName.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NDSName() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NDSName", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NegPosReverse.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NegPosReverse() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NegPosReverse", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetBiosName.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetBiosName() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetBiosName", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetWarePrintMode.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetWarePrintMode() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetWarePrintMode", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkAutoConfig.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkAutoConfig() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkAutoConfig", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkFaxCompressMono.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxCompressMono() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxCompressMono", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkFaxError.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxError() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxError", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkFaxIPAdressFaxColorPermission.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxIPAdressFaxColorPermission() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxIPAdressFaxColorPermis" &
+                        "sion", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkFaxIPAdressFaxCompatibleSetting.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxIPAdressFaxCompatibleSetting() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxIPAdressFaxCompatibl" &
+                        "eSetting", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkFaxSipAdapterIPAddress.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxSipAdapterIPAddress() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxSipAdapterIPAddress" &
+                        "", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkFaxSipAdapterPortNo.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxSipAdapterPortNo() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxSipAdapterPortNo", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkFaxType.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxType() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkFaxType", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkGateway.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkGateway() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkGateway", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkIpAddress.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkIpAddress() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkIpAddress", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkIpDefinitionMethod.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkIpDefinitionMethod() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkIpDefinitionMethod", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkIpV6.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkIpV6() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkIpV6", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkServer.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkServer() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkServer", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkSettingFrameType.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkSettingFrameType() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkSettingFrameType", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NetworkSubnetmask.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkSubnetmask() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NetworkSubnetmask", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NoImageAreaErase.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NoImageAreaErase() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NoImageAreaErase", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NotSpecify.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NotSpecify() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NotSpecify", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NPrinterPrinterName.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NPrinterPrinterName() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NPrinterPrinterName", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NPrinterPrinterNo.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NPrinterPrinterNo() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NPrinterPrinterNo", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NtlmSetting.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtlmSetting() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtlmSetting", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NtlmUserAuth.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtlmUserAuth() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtlmUserAuth", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NtpAutoTimeSetting.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpAutoTimeSetting() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpAutoTimeSetting", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NtpEnable.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpEnable() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpEnable", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NtpPollingTime.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpPollingTime() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpPollingTime", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NtpPortNo.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpPortNo() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpPortNo", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NtpServerAddress.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpServerAddress() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NtpServerAddress", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to Number.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_Number() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_Number", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to NumberOfReceive.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NumberOfReceive() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_NumberOfReceive", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to OcrSetting.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OcrSetting() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OcrSetting", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to OnlineURL.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OnlineURL() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OnlineURL", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to OriginalImage.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OriginalImage() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OriginalImage", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to OverlayLock.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OverlayLock() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OverlayLock", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to OverSea.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OverSea() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_OverSea", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageCopy.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageCopy() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageCopy", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageCountAppoint.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageCountAppoint() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageCountAppoint", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageFormat.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageFormat() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageFormat", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampCharacterPoint.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampCharacterPoint() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampCharacterPoint", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampCharacterType.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampCharacterType() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampCharacterType", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampColor.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampColor() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampColor", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampEnable.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampEnable() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampEnable", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampHorizontal.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampHorizontal() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampHorizontal", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampHorizontalEnable.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampHorizontalEnable() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampHorizontalEnable", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampPosition.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampPosition() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampPosition", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampStampCopyInsert.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStampCopyInsert() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStampCopyInsert", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampStampCover.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStampCover() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStampCover", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampStartChapter.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStartChapter() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStartChapter", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampStartPage.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStartPage() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStartPage", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampStartPrint.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStartPrint() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampStartPrint", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampType.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampType() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampType", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampVertical.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampVertical() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampVertical", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PageStampVerticalEnable.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampVerticalEnable() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PageStampVerticalEnable", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PasswordAgreement.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PasswordAgreement() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PasswordAgreement", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PdfMergeTypeSetting.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PdfMergeTypeSetting() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PdfMergeTypeSetting", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PerfectForwardSecrecy.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PerfectForwardSecrecy() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PerfectForwardSecrecy", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PermitPrintLevel.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PermitPrintLevel() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PermitPrintLevel", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to Polling.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_Polling() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_Polling", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PortNo.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PortNo() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PortNo", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PreSharedKey.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PreSharedKey() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PreSharedKey", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrimaryWinsServerIpAddress.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrimaryWinsServerIpAddress() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrimaryWinsServerIpAddress", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrintColorJobLimit.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintColorJobLimit() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintColorJobLimit", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrintFunctionEnable.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintFunctionEnable() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintFunctionEnable", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrintReceiversName.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintReceiversName() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintReceiversName", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrintServiceEnable.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServiceEnable() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServiceEnable", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrintServiceName.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServiceName() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServiceName", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrintServicePlaceName.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServicePlaceName() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServicePlaceName", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrintServicePrinterInfo.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServicePrinterInfo() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServicePrinterInfo", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PrintServicePrinterName.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServicePrinterName() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PrintServicePrinterName", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PriorityJobChangeLock.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PriorityJobChangeLock() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PriorityJobChangeLock", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to ProductURL.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_ProductURL() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_ProductURL", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PServerFileServer.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerFileServer() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerFileServer", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PServerMode.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerMode() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerMode", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PServerNdsContext.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerNdsContext() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerNdsContext", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PServerNdsTree.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerNdsTree() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerNdsTree", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PServerPassword.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerPassword() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerPassword", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PServerQueueScanRate.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerQueueScanRate() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerQueueScanRate", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PServerServerName.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerServerName() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PServerServerName", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PublicBoxLimit.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PublicBoxLimit() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PublicBoxLimit", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PublicEnabled.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PublicEnabled() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PublicEnabled", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PublicFunc.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PublicFunc() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PublicFunc", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to PublicUser.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PublicUser() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_PublicUser", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to QuickSend.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_QuickSend() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_QuickSend", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to RawPort1.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort1() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort1", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to RawPort2.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort2() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort2", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to RawPort3.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort3() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort3", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to RawPort4.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort4() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort4", resourceCulture)
+            End Get
+        End Property
+
+        '<summary>
+        '  Looks up a localized string similar to RawPort5.
+        '</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort5() As String
+            Get
+                Return Global.My.Resources.Resources.ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_RallelorPh15Plugin_ColumnName_RawPort5", resourceCulture)
+            End Get
+        End Property
+
+    End Module
+End Namespace

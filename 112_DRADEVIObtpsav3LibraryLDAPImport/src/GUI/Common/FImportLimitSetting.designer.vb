@@ -1,0 +1,293 @@
+Namespace GUI.Common
+Partial Class FImportLimitSetting
+    Inherits DRADEVIO.bt.psa.v3.Library.LDAPImportLibEmPPh10.GUI.Base.FDialog
+
+    'Form は、コンポーネント一覧に後処理を実行するために dispose をオーバーライドします。
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'メモ: 以下のプロシージャは、Windows フォーム デザイナで必要です。
+    'Windows フォーム デザイナを使用して変更できます。
+    'コード エディタを使って変更しないでください。
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下のプロシージャは Windows フォーム デザイナで必要です。
+    'Windows フォーム デザイナを使って変更できます。  
+    'コード エディタを使って変更しないでください。
+    Friend WithEvents lnkHelp As System.Windows.Forms.LinkLabel
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents pnlImportRow As System.Windows.Forms.Panel
+    Friend WithEvents grpFromRowSetting As System.Windows.Forms.GroupBox
+    Friend WithEvents lblFromSelectRowCount_No As System.Windows.Forms.Label
+    Friend WithEvents lblFromSelectRowCount As System.Windows.Forms.Label
+    Friend WithEvents lblFromStartRowCount_No As System.Windows.Forms.Label
+    Friend WithEvents lblFromStartRowCount As System.Windows.Forms.Label
+    Friend WithEvents rdoFromSelectRowCount_Acs As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoFromStartRowCount_Acs As System.Windows.Forms.RadioButton
+    Friend WithEvents pnlSendModeSelect As System.Windows.Forms.Panel
+    Friend WithEvents grpSendMode As System.Windows.Forms.GroupBox
+    Friend WithEvents rdoIFax_Acs As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoFax_Acs As System.Windows.Forms.RadioButton
+    Friend WithEvents rdoEmail_Acs As System.Windows.Forms.RadioButton
+    Friend WithEvents btnBack_Acs As System.Windows.Forms.Button
+    Friend WithEvents btnNext_Acs As System.Windows.Forms.Button
+    Friend WithEvents pnlWizardBottom As System.Windows.Forms.Panel
+
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Me.pnlWizardBottom = New System.Windows.Forms.Panel
+        Me.lnkHelp = New System.Windows.Forms.LinkLabel
+        Me.btnBack_Acs = New System.Windows.Forms.Button
+        Me.btnNext_Acs = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
+        Me.rdoFromSelectRowCount_Acs = New System.Windows.Forms.RadioButton
+        Me.rdoFromStartRowCount_Acs = New System.Windows.Forms.RadioButton
+        Me.rdoIFax_Acs = New System.Windows.Forms.RadioButton
+        Me.rdoFax_Acs = New System.Windows.Forms.RadioButton
+        Me.rdoEmail_Acs = New System.Windows.Forms.RadioButton
+        Me.HelpProvider1 = New System.Windows.Forms.HelpProvider
+        Me.pnlImportRow = New System.Windows.Forms.Panel
+        Me.grpFromRowSetting = New System.Windows.Forms.GroupBox
+        Me.lblFromSelectRowCount_No = New System.Windows.Forms.Label
+        Me.lblFromSelectRowCount = New System.Windows.Forms.Label
+        Me.lblFromStartRowCount_No = New System.Windows.Forms.Label
+        Me.lblFromStartRowCount = New System.Windows.Forms.Label
+        Me.pnlSendModeSelect = New System.Windows.Forms.Panel
+        Me.grpSendMode = New System.Windows.Forms.GroupBox
+        Me.pnlWizardBottom.SuspendLayout()
+        Me.pnlImportRow.SuspendLayout()
+        Me.grpFromRowSetting.SuspendLayout()
+        Me.pnlSendModeSelect.SuspendLayout()
+        Me.grpSendMode.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'pnlWizardBottom
+        '
+        Me.pnlWizardBottom.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.pnlWizardBottom.Controls.Add(Me.lnkHelp)
+        Me.pnlWizardBottom.Controls.Add(Me.btnBack_Acs)
+        Me.pnlWizardBottom.Controls.Add(Me.btnNext_Acs)
+        Me.pnlWizardBottom.Controls.Add(Me.btnCancel)
+        Me.pnlWizardBottom.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.pnlWizardBottom.Location = New System.Drawing.Point(0, 360)
+        Me.pnlWizardBottom.Name = "pnlWizardBottom"
+        Me.pnlWizardBottom.Size = New System.Drawing.Size(594, 48)
+        Me.pnlWizardBottom.TabIndex = 2
+        '
+        'lnkHelp
+        '
+        Me.lnkHelp.BackColor = System.Drawing.Color.Transparent
+        Me.lnkHelp.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.lnkHelp.Location = New System.Drawing.Point(12, 16)
+        Me.lnkHelp.Name = "lnkHelp"
+        Me.lnkHelp.Size = New System.Drawing.Size(88, 16)
+        Me.lnkHelp.TabIndex = 3
+        Me.lnkHelp.TabStop = True
+        Me.lnkHelp.Tag = ""
+        Me.lnkHelp.Text = "Help"
+        Me.lnkHelp.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'btnBack_Acs
+        '
+        Me.btnBack_Acs.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnBack_Acs.Enabled = False
+        Me.btnBack_Acs.Location = New System.Drawing.Point(244, 12)
+        Me.btnBack_Acs.Name = "btnBack_Acs"
+        Me.btnBack_Acs.Size = New System.Drawing.Size(108, 23)
+        Me.btnBack_Acs.TabIndex = 2
+        Me.btnBack_Acs.Tag = ""
+        Me.btnBack_Acs.Text = "<戻る"
+        Me.ToolTip1.SetToolTip(Me.btnBack_Acs, "ToolTip")
+        '
+        'btnNext_Acs
+        '
+        Me.btnNext_Acs.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnNext_Acs.Location = New System.Drawing.Point(350, 12)
+        Me.btnNext_Acs.Name = "btnNext_Acs"
+        Me.btnNext_Acs.Size = New System.Drawing.Size(108, 23)
+        Me.btnNext_Acs.TabIndex = 0
+        Me.btnNext_Acs.Tag = ""
+        Me.btnNext_Acs.Text = "次へ>"
+        Me.ToolTip1.SetToolTip(Me.btnNext_Acs, "ToolTip")
+        '
+        'btnCancel
+        '
+        Me.btnCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.Location = New System.Drawing.Point(474, 12)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(108, 23)
+        Me.btnCancel.TabIndex = 1
+        Me.btnCancel.Tag = ""
+        Me.btnCancel.Text = "Cancel"
+        Me.ToolTip1.SetToolTip(Me.btnCancel, "ToolTip")
+        '
+        'rdoFromSelectRowCount_Acs
+        '
+        Me.rdoFromSelectRowCount_Acs.Checked = True
+        Me.rdoFromSelectRowCount_Acs.Location = New System.Drawing.Point(28, 70)
+        Me.rdoFromSelectRowCount_Acs.Name = "rdoFromSelectRowCount_Acs"
+        Me.rdoFromSelectRowCount_Acs.Size = New System.Drawing.Size(528, 16)
+        Me.rdoFromSelectRowCount_Acs.TabIndex = 3
+        Me.rdoFromSelectRowCount_Acs.TabStop = True
+        Me.rdoFromSelectRowCount_Acs.Text = "選択行から （編集画面の選択行以降の未登録行から編集を行う。）"
+        Me.ToolTip1.SetToolTip(Me.rdoFromSelectRowCount_Acs, "ToolTip")
+        '
+        'rdoFromStartRowCount_Acs
+        '
+        Me.rdoFromStartRowCount_Acs.Location = New System.Drawing.Point(28, 25)
+        Me.rdoFromStartRowCount_Acs.Name = "rdoFromStartRowCount_Acs"
+        Me.rdoFromStartRowCount_Acs.Size = New System.Drawing.Size(528, 16)
+        Me.rdoFromStartRowCount_Acs.TabIndex = 0
+        Me.rdoFromStartRowCount_Acs.Text = "先頭行から （先頭行の未登録行から編集を行う。）"
+        Me.ToolTip1.SetToolTip(Me.rdoFromStartRowCount_Acs, "ToolTip")
+        '
+        'rdoIFax_Acs
+        '
+        Me.rdoIFax_Acs.Location = New System.Drawing.Point(356, 26)
+        Me.rdoIFax_Acs.Name = "rdoIFax_Acs"
+        Me.rdoIFax_Acs.Size = New System.Drawing.Size(208, 16)
+        Me.rdoIFax_Acs.TabIndex = 2
+        Me.rdoIFax_Acs.Text = "ｲﾝﾀｰﾈｯﾄFAX"
+        Me.ToolTip1.SetToolTip(Me.rdoIFax_Acs, "ToolTip")
+        '
+        'rdoFax_Acs
+        '
+        Me.rdoFax_Acs.Location = New System.Drawing.Point(188, 28)
+        Me.rdoFax_Acs.Name = "rdoFax_Acs"
+        Me.rdoFax_Acs.Size = New System.Drawing.Size(160, 16)
+        Me.rdoFax_Acs.TabIndex = 1
+        Me.rdoFax_Acs.Text = "ファクス"
+        Me.ToolTip1.SetToolTip(Me.rdoFax_Acs, "ToolTip")
+        '
+        'rdoEmail_Acs
+        '
+        Me.rdoEmail_Acs.Checked = True
+        Me.rdoEmail_Acs.Location = New System.Drawing.Point(17, 28)
+        Me.rdoEmail_Acs.Name = "rdoEmail_Acs"
+        Me.rdoEmail_Acs.Size = New System.Drawing.Size(160, 16)
+        Me.rdoEmail_Acs.TabIndex = 0
+        Me.rdoEmail_Acs.TabStop = True
+        Me.rdoEmail_Acs.Text = "E-Mail"
+        Me.ToolTip1.SetToolTip(Me.rdoEmail_Acs, "ToolTip")
+        '
+        'pnlImportRow
+        '
+        Me.pnlImportRow.Controls.Add(Me.grpFromRowSetting)
+        Me.pnlImportRow.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlImportRow.Location = New System.Drawing.Point(0, 0)
+        Me.pnlImportRow.Name = "pnlImportRow"
+        Me.pnlImportRow.Size = New System.Drawing.Size(594, 132)
+        Me.pnlImportRow.TabIndex = 0
+        '
+        'grpFromRowSetting
+        '
+        Me.grpFromRowSetting.Controls.Add(Me.lblFromSelectRowCount_No)
+        Me.grpFromRowSetting.Controls.Add(Me.lblFromSelectRowCount)
+        Me.grpFromRowSetting.Controls.Add(Me.lblFromStartRowCount_No)
+        Me.grpFromRowSetting.Controls.Add(Me.lblFromStartRowCount)
+        Me.grpFromRowSetting.Controls.Add(Me.rdoFromSelectRowCount_Acs)
+        Me.grpFromRowSetting.Controls.Add(Me.rdoFromStartRowCount_Acs)
+        Me.grpFromRowSetting.Location = New System.Drawing.Point(8, 8)
+        Me.grpFromRowSetting.Name = "grpFromRowSetting"
+        Me.grpFromRowSetting.Size = New System.Drawing.Size(576, 120)
+        Me.grpFromRowSetting.TabIndex = 0
+        Me.grpFromRowSetting.TabStop = False
+        Me.grpFromRowSetting.Text = "取込み開始位置 （取込みデータを編集画面に登録する編集開始位置を指定してください。）"
+        '
+        'lblFromSelectRowCount_No
+        '
+        Me.lblFromSelectRowCount_No.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblFromSelectRowCount_No.Location = New System.Drawing.Point(185, 87)
+        Me.lblFromSelectRowCount_No.Name = "lblFromSelectRowCount_No"
+        Me.lblFromSelectRowCount_No.Size = New System.Drawing.Size(48, 23)
+        Me.lblFromSelectRowCount_No.TabIndex = 5
+        Me.lblFromSelectRowCount_No.Tag = ""
+        Me.lblFromSelectRowCount_No.Text = "0"
+        Me.lblFromSelectRowCount_No.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'lblFromSelectRowCount
+        '
+        Me.lblFromSelectRowCount.Location = New System.Drawing.Point(89, 91)
+        Me.lblFromSelectRowCount.Name = "lblFromSelectRowCount"
+        Me.lblFromSelectRowCount.Size = New System.Drawing.Size(92, 16)
+        Me.lblFromSelectRowCount.TabIndex = 4
+        Me.lblFromSelectRowCount.Text = "登録可能行数"
+        '
+        'lblFromStartRowCount_No
+        '
+        Me.lblFromStartRowCount_No.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
+        Me.lblFromStartRowCount_No.Location = New System.Drawing.Point(184, 44)
+        Me.lblFromStartRowCount_No.Name = "lblFromStartRowCount_No"
+        Me.lblFromStartRowCount_No.Size = New System.Drawing.Size(48, 23)
+        Me.lblFromStartRowCount_No.TabIndex = 2
+        Me.lblFromStartRowCount_No.Tag = ""
+        Me.lblFromStartRowCount_No.Text = "0"
+        Me.lblFromStartRowCount_No.TextAlign = System.Drawing.ContentAlignment.MiddleRight
+        '
+        'lblFromStartRowCount
+        '
+        Me.lblFromStartRowCount.Location = New System.Drawing.Point(88, 48)
+        Me.lblFromStartRowCount.Name = "lblFromStartRowCount"
+        Me.lblFromStartRowCount.Size = New System.Drawing.Size(92, 16)
+        Me.lblFromStartRowCount.TabIndex = 1
+        Me.lblFromStartRowCount.Text = "登録可能行数"
+        '
+        'pnlSendModeSelect
+        '
+        Me.pnlSendModeSelect.Controls.Add(Me.grpSendMode)
+        Me.pnlSendModeSelect.Dock = System.Windows.Forms.DockStyle.Top
+        Me.pnlSendModeSelect.Location = New System.Drawing.Point(0, 132)
+        Me.pnlSendModeSelect.Name = "pnlSendModeSelect"
+        Me.pnlSendModeSelect.Size = New System.Drawing.Size(594, 72)
+        Me.pnlSendModeSelect.TabIndex = 1
+        '
+        'grpSendMode
+        '
+        Me.grpSendMode.Controls.Add(Me.rdoIFax_Acs)
+        Me.grpSendMode.Controls.Add(Me.rdoFax_Acs)
+        Me.grpSendMode.Controls.Add(Me.rdoEmail_Acs)
+        Me.grpSendMode.Location = New System.Drawing.Point(8, 5)
+        Me.grpSendMode.Name = "grpSendMode"
+        Me.grpSendMode.Size = New System.Drawing.Size(576, 56)
+        Me.grpSendMode.TabIndex = 0
+        Me.grpSendMode.TabStop = False
+        Me.grpSendMode.Text = "取込み宛先区分"
+        '
+        'FImportLimitSetting
+        '
+        Me.AcceptButton = Me.btnNext_Acs
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 12)
+        Me.CancelButton = Me.btnCancel
+        Me.ClientSize = New System.Drawing.Size(594, 408)
+        Me.Controls.Add(Me.pnlSendModeSelect)
+        Me.Controls.Add(Me.pnlImportRow)
+        Me.Controls.Add(Me.pnlWizardBottom)
+        Me.HelpProvider1.SetHelpKeyword(Me, "/data/ABU2_ldapImport.html")
+        Me.HelpProvider1.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.Topic)
+        Me.KeyPreview = True
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "FImportLimitSetting"
+        Me.HelpProvider1.SetShowHelp(Me, True)
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "LDAPディレクトリからの検索　ウィザード　1/3"
+        Me.pnlWizardBottom.ResumeLayout(False)
+        Me.pnlImportRow.ResumeLayout(False)
+        Me.grpFromRowSetting.ResumeLayout(False)
+        Me.pnlSendModeSelect.ResumeLayout(False)
+        Me.grpSendMode.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+End Class
+End Namespace

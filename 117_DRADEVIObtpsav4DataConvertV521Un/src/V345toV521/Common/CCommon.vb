@@ -1,0 +1,33 @@
+Option Strict On
+
+Imports DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common
+Imports Ev521 = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common
+
+Namespace V345toV521.Common
+    ''' <summary>
+    ''' Maps each edit flag of the older format to the same-named flag of the newer one, by member
+    ''' rather than by numeric value.
+    ''' </summary>
+    Public Class CCommon
+        Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As Ev521.CEnumDefine.EEditFlag
+            ' A value not listed here leaves the Select without a Return, so the function gives
+            ' the enum's default value, zero.
+            Select Case objEditFlag
+                Case CEnumDefine.EEditFlag.AddItem
+                    Return Ev521.CEnumDefine.EEditFlag.AddItem
+                Case CEnumDefine.EEditFlag.None
+                    Return Ev521.CEnumDefine.EEditFlag.None
+                Case CEnumDefine.EEditFlag.Edited
+                    Return Ev521.CEnumDefine.EEditFlag.Edited
+                Case CEnumDefine.EEditFlag.DeleteItem
+                    Return Ev521.CEnumDefine.EEditFlag.DeleteItem
+                Case CEnumDefine.EEditFlag.Conflict
+                    Return Ev521.CEnumDefine.EEditFlag.Conflict
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return Ev521.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.AddItemEdited
+                    Return Ev521.CEnumDefine.EEditFlag.AddItemEdited
+            End Select
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,56 @@
+Namespace V422toV521.Common
+    '''**************************************************************************************************
+    '''   Project     :  BT-PSA-Device
+    '''   Description :  V422 - V521 データ変換時の共通処理
+    '''
+    ''' </summary>
+    ''' <remarks></remarks>
+    '''**************************************************************************************************
+    Public Class CCommon
+        ''' <summary>
+        ''' 編集フラグを変換する
+        ''' </summary>
+        ''' <param name="objEditFlag"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag) As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
+            ' Maps each V422 edit flag to the V521 member of the same name. A value with no
+            ' matching Case leaves ReturnEditFlag at its default, the V521 value whose underlying
+            ' number is 0. A V422 member added later needs its own Case, or it maps to that
+            ' default.
+            Dim ReturnEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
+
+            Select Case objEditFlag
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
+
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
+
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Normal
+
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Normal
+
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
+
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
+
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UpdateKey
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateKey
+
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Insert
+
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Insert
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                Case Else
+
+            End Select
+
+            Return ReturnEditFlag
+        End Function
+
+    End Class
+
+End Namespace

@@ -1,0 +1,111 @@
+Option Explicit On
+
+Imports DRADEVIO.bt.psa
+
+Namespace DataConvert
+    ''' <summary>
+    ''' V30からの変換
+    ''' </summary>
+    Public Class CAbbrConvert
+
+#Region "無印の変換"
+        ''' <summary>
+        ''' V30からの変換
+        ''' </summary>
+        ''' <param name="v30List">V30のデータ</param>
+        ''' <returns>V30Bのデータ</returns>
+        Public Shared Function v30ToV30B(ByVal v30List As v3.DataObjectV30.Device.Address.CAbbrCollection) As v3.DataObjectV30B.Device.Address.CAbbrCollection
+            ' Each input entry gives exactly one output entry, in the same order. An empty
+            ' collection gives an empty one.
+            Dim retList As New v3.DataObjectV30B.Device.Address.CAbbrCollection()
+            For Each v30Data As v3.DataObjectV30.Device.Address.CAbbr In v30List
+                retList.Add(v30ToV30B(v30Data))
+            Next
+            Return retList
+        End Function
+        ''' <summary>
+        ''' V30からの変換
+        ''' </summary>
+        ''' <param name="v30Data">V30のデータ</param>
+        ''' <returns>V30Bのデータ</returns>
+        Public Shared Function v30ToV30B(ByVal v30Data As v3.DataObjectV30.Device.Address.CAbbr) As v3.DataObjectV30B.Device.Address.CAbbr
+            Dim v30bDest As New v3.DataObjectV30B.Device.Address.CAbbr()
+            ' SetDefault(True) runs before the transfer, so any property that Transfer does not
+            ' set keeps its default value and not what the constructor left.
+            v30bDest.SetDefault(True)
+
+            ' The result is read back from this Object variable, not from v30bDest, so whatever
+            ' Transfer leaves in it is what gets returned.
+            Dim v30bDestObj As Object = v30bDest
+            Call CTransferByReflection.Transfer(v30Data, v30bDestObj)
+
+            ' DirectCast throws InvalidCastException if Transfer leaves an object of another type
+            ' in the variable.
+            Return DirectCast(v30bDestObj, v3.DataObjectV30B.Device.Address.CAbbr)
+        End Function
+#End Region '無印の変換
+
+#Region "V20.3からV30への変換"
+        ''' <summary>
+        ''' V20.3からの変換
+        ''' </summary>
+        ''' <param name="v23List">V20.3のデータ</param>
+        ''' <returns>V30のデータ</returns>
+        Public Shared Function v23toV30(ByVal v23List As v2.DataObjectV23.Device.Address.CAbbrCollection) As v3.DataObjectV30.Device.Address.CAbbrCollection
+            Dim retList As New v3.DataObjectV30.Device.Address.CAbbrCollection()
+            For Each v23Data As v2.DataObjectV23.Device.Address.CAbbr In v23List
+                retList.Add(v23toV30(v23Data))
+            Next
+            Return retList
+        End Function
+        ''' <summary>
+        ''' V20.3からの変換
+        ''' </summary>
+        ''' <param name="v23Data">V20.3のデータ</param>
+        ''' <returns>V30のデータ</returns>
+        Public Shared Function v23toV30(ByVal v23Data As v2.DataObjectV23.Device.Address.CAbbr) As v3.DataObjectV30.Device.Address.CAbbr
+            Dim v30Dest As New v3.DataObjectV30.Device.Address.CAbbr()
+            ' The order matches the V30 conversion: defaults are set first, then Transfer
+            ' overwrites the matching properties.
+            v30Dest.SetDefault(True)
+
+            Dim v30DestObj As Object = v30Dest
+            Call CTransferByReflection.Transfer(v23Data, v30DestObj)
+
+            Return DirectCast(v30DestObj, v3.DataObjectV30.Device.Address.CAbbr)
+        End Function
+#End Region 'V20.3からV30への変換
+
+#Region "V20からV30への変換"
+        ''' <summary>
+        ''' V20からの変換
+        ''' </summary>
+        ''' <param name="v20List">V20のデータ</param>
+        ''' <returns>V30のデータ</returns>
+        Public Shared Function v20toV30(ByVal v20List As v2.DataObject.Device.Address.CAbbrCollection) As v3.DataObjectV30.Device.Address.CAbbrCollection
+            Dim retList As New v3.DataObjectV30.Device.Address.CAbbrCollection()
+            For Each v20Data As v2.DataObject.Device.Address.CAbbr In v20List
+                retList.Add(v20toV30(v20Data))
+            Next
+            Return retList
+        End Function
+        ''' <summary>
+        ''' V20からの変換
+        ''' </summary>
+        ''' <param name="v20Data">V20のデータ</param>
+        ''' <returns>V30のデータ</returns>
+        Public Shared Function v20toV30(ByVal v20Data As v2.DataObject.Device.Address.CAbbr) As v3.DataObjectV30.Device.Address.CAbbr
+            Dim v30Dest As New v3.DataObjectV30.Device.Address.CAbbr()
+            ' Defaults are set first here as well. A V20 entry needs this conversion and then
+            ' v30ToV30B to reach V30B.
+            v30Dest.SetDefault(True)
+
+            Dim v30DestObj As Object = v30Dest
+            Call CTransferByReflection.Transfer(v20Data, v30DestObj)
+
+            Return DirectCast(v30DestObj, v3.DataObjectV30.Device.Address.CAbbr)
+        End Function
+#End Region 'V20からV30への変換
+
+    End Class
+End Namespace

@@ -1,0 +1,66 @@
+Namespace AdminInfo.Counter.Parameter
+#Region " CTotalCounterInfo "
+''' <summary>
+''' Class:CTotalCounterInfo
+''' </summary>
+<System.Xml.Serialization.XmlType(Namespace:="DataObjectV41.Device.AdminInfo.Counter.Parameter")> _
+Public Class CTotalCounterInfo
+
+
+    ''' <summary>
+    ''' Both fields start as "" so Equals works on a new object. Assigning Nothing to either makes
+    ''' Equals throw.
+    ''' </summary>
+    Private myType As String = ""
+    Private myCount As String = ""
+
+
+    ' プロパティ
+    Public Property Type() As String
+        Get
+            Return Me.myType
+        End Get
+        Set(ByVal Value As String)
+            Me.myType = Value
+        End Set
+    End Property
+    Public Property Count() As String
+        Get
+            Return Me.myCount
+        End Get
+        Set(ByVal Value As String)
+            Me.myCount = Value
+        End Set
+    End Property
+
+
+    ''' <summary>
+    ''' Public parameterless constructor required by XmlSerializer.
+    ''' </summary>
+    Public Sub New()
+    End Sub
+
+
+    ' メソッド
+    Public Function Copy() As CTotalCounterInfo
+        Dim objTo As New CTotalCounterInfo
+        With objTo
+            .Type = Me.Type
+            .Count = Me.Count
+        End With
+        Return objTo
+    End Function
+    ''' <summary>
+    ''' Compares Type and Count with ordinal, case-sensitive matching. objInfo must not be Nothing.
+    ''' </summary>
+    Public Function Equals(ByVal objInfo As CTotalCounterInfo) As Boolean
+        With objInfo
+            If Me.Type.Equals(.Type) = False Then Return False
+            If Me.Count.Equals(.Count) = False Then Return False
+        End With
+        Return True
+    End Function
+
+End Class
+#End Region
+End Namespace

@@ -1,0 +1,67 @@
+Imports System.Xml.Serialization
+
+Namespace DataObjectOpSpPh10.Device
+    ''' <summary>
+    ''' DeviceData
+    ''' </summary>
+    <XmlType(Namespace:="DataObjectOpSpPh10.Device")> _
+    Public Class CDeviceData
+        ''' <summary>
+        ''' Authentication
+        ''' </summary>
+        Private myAuthentication As New CAuthentication()
+        Public Property Authentication() As CAuthentication
+            Get
+                Return myAuthentication
+            End Get
+            Set(ByVal Value As CAuthentication)
+                myAuthentication = Value
+            End Set
+        End Property
+        ''' <summary>
+        ''' SystemInfo
+        ''' </summary>
+        Private mySystemInfo As New CSystemInfo()
+        Public Property SystemInfo() As CSystemInfo
+            Get
+                Return mySystemInfo
+            End Get
+            Set(ByVal Value As CSystemInfo)
+                mySystemInfo = Value
+            End Set
+        End Property
+        ''' <summary>
+        ''' Each child is replaced by what its own Copy returns, not by the child itself.
+        ''' </summary>
+        Public Function Copy() As CDeviceData
+            Dim objCopier As New CDeviceData()
+
+            With objCopier
+                .Authentication = Me.Authentication.Copy()
+                .SystemInfo = Me.SystemInfo.Copy()
+            End With
+
+            Return objCopier
+
+        End Function
+        ''' <summary>
+        ''' objInfo and both of its children must be non-Nothing. Authentication is checked before
+        ''' SystemInfo, and the first mismatch returns False.
+        ''' </summary>
+        Public Function Equals(ByVal objInfo As CDeviceData) As Boolean
+
+            With objInfo
+                If Me.Authentication.Equals(.Authentication) = False Then
+                    Return False
+                End If
+                If Me.SystemInfo.Equals(.SystemInfo) = False Then
+                    Return False
+                End If
+            End With
+
+            Return True
+
+        End Function
+    End Class
+
+End Namespace

@@ -1,0 +1,17 @@
+Namespace SdkLibV611.ComSequence
+    ''' <summary>
+    ''' OAPエラー定数クラス
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Class COapError
+
+        ''' <summary>パスワード不一致</summary>
+        ''' <remarks></remarks>
+        Public Shared PasswordMismatch As String = "OpenApiPasswordMismatch"
+
+        ''' <summary>ログが上限を越えた</summary>
+        ''' <remarks></remarks>
+        Public Shared OverInspectLogLimit As String = "GeneralOverInspectLogLimit"
+
+    End Class
+End Namespace

@@ -1,0 +1,353 @@
+Imports System.IO
+
+Imports DRADEVIO.bt.psa.v4.DataObjectV611.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV611.Device.AdminSetting.Permanent.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV611.Device.HddData
+Imports DRADEVIO.bt.psa.v4.DataObjectV611.Device.HddData.SecureBoot
+Imports DRADEVIO.bt.psa.v4.DataObjectV611.Device.HddData.Update
+Imports DRADEVIO.bt.psa.v4.DataObjectV611.Device.Status
+Imports DRADEVIO.bt.psa.v4.DataObjectV611.Plugin
+Imports DRADEVIO.bt.psa.v4.DataConvertV611
+
+Namespace Utility
+  Partial Public Class CMessageUtility
+
+    ''' <summary>
+    ''' Builds the authentication settings message from a copy of the argument. Sections that do not
+    ''' apply to AuthDataType are set to Nothing before serializing, and the XML text is adjusted
+    ''' afterwards.
+    ''' </summary>
+    Shared Function GetAuthDeviceSettingMessage(ByVal AuthDeviceSetting As DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting, ByVal MessageNamespace As String) As String
+      Dim stBuf As IO.StringWriter = New IO.StringWriter
+      Dim work As CAuthDeviceSetting = AuthDeviceSetting.Copy
+
+      Dim isUseFelica As Boolean = False
+      Dim isUseSsfc As Boolean = False
+      Dim isUseFcfGeneral As Boolean = False
+      Dim isUseFcfCampus As Boolean = False
+      Dim isUseFelicaPrivate As Boolean = False
+      Dim isUseMifare As Boolean = False
+      Dim isUseMifarePid As Boolean = False
+      Dim isUseNfc As Boolean = False
+
+      Try
+
+        ' Each mode keeps only the sections it uses. Of the attribute sections named here, e05
+        ' keeps MifarePid, e06 keeps LegicPid, e07 keeps Ssfc and e10 keeps HidIClass.
+        Select Case work.AuthDataType
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e00_None
+            work.CardAuthSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e01_SecurityCode
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e02_Password
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e04_UserNamePassword
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e10_AllUserInformation
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e03_BiometricAuthentication
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e13_LdapServerName, CAuthDeviceSetting.AuthDataTypeEnum.e14_IccAuthentication
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e05_card
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e06_CardAndPassword
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e07_CardAndUserID
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e08_CardOrPassword
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e09_CardOrUserID
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e12_WindowsAuthentication
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e11_CardAndBiometric
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
+
+          Case CAuthDeviceSetting.AuthDataTypeEnum.e15_CardAndBiometricOrBiometric
+            work.BiometricAuthSetting = Nothing
+            work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+
+          ' Other modes are changed only when the card type is an extra card type. Otherwise the
+          ' copy is sent as it is.
+          Case Else
+            ' エクストラカードの設定値を修正する
+            If work.CardAuthSetting.IsExtraCardType Then
+              work.BiometricAuthSetting = Nothing
+
+              ' The card section is taken again from the caller's object. The extra type name is
+              ' then mapped to a real one, and only that type's attribute section is kept. An
+              ' unknown extra type loses every attribute section.
+              work.CardAuthSetting = AuthDeviceSetting.CardAuthSetting.Copy()
+              ' The type is read from the caller's object, which holds the same name that was just
+              ' copied.
+              If AuthDeviceSetting.CardAuthSetting.CardType.Equals("ExtraCardType_120") Then
+                ' 120 MifareE
+                work.CardAuthSetting.CardType = "MiFareE"
+                work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
+                ' 120 MifareE
+              ElseIf AuthDeviceSetting.CardAuthSetting.CardType.Equals("ExtraCardType_121") Then
+                ' 121 HIDiClassE
+                work.CardAuthSetting.CardType = "HidIClassE"
+                work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
+                ' 121 HIDiClassE End
+              ElseIf AuthDeviceSetting.CardAuthSetting.CardType.Equals("ExtraCardType_122") Then
+                ' 122 HIDiClassSeos
+                work.CardAuthSetting.CardType = "HidIClassSeos"
+                work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.FelicaPrivate = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.MiFareE = Nothing
+                work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
+                ' 122 HIDiClassSeos End
+              Else
+                work.CardAuthSetting.CardAuthAttributeSetting = Nothing
+              End If
+            End If
+            ' エクストラカードの設定値修正 End
+
+        End Select
+
+        ' Only e00_None skips this block; its CardAuthSetting was cleared above.
+        If work.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.e00_None Then
+          ' An empty CardType2 is treated the same as an unset one.
+          If work.CardAuthSetting.CardType2 Is Nothing OrElse work.CardAuthSetting.CardType2.Length = 0 Then
+            work.CardAuthSetting.CardType2 = Nothing
+          End If
+          ' UsbDeviceIdentification is sent only for ExtraCardType_117. Calling Equals on the
+          ' literal gives False for a Nothing CardType instead of throwing.
+          If Not "ExtraCardType_117".Equals(work.CardAuthSetting.CardType) Then
+            work.CardAuthSetting.UsbDeviceIdentification = Nothing
+          End If
+          ' ICC authentication settings are sent only when several card types can be selected.
+          If Not work.CardAuthSetting.IsMultiCardTypeSelectEnable Then
+            work.IccAuthenticatonSetting = Nothing
+          End If
+          If work.CardAuthSetting.IsMultiCardTypeSelectEnable Then
+            'EnableCardTypeListに含まれない認証種別の情報を除去する。
+            For Each EnableCardTypeRow As CEnableCardType In work.CardAuthSetting.EnableCardTypeList
+              If EnableCardTypeRow.CardType.Equals("Felica") Then
+                'Felica
+                isUseFelica = True
+              End If
+              If EnableCardTypeRow.CardType.Equals("Ssfc") Then
+                'Ssfc
+                isUseSsfc = True
+              End If
+              If EnableCardTypeRow.CardType.Equals("FcfGeneral") Then
+                'FcfGeneral
+                isUseFcfGeneral = True
+              End If
+              If EnableCardTypeRow.CardType.Equals("FcfCampus") Then
+                'FcfCampus
+                isUseFcfCampus = True
+              End If
+              If EnableCardTypeRow.CardType.Equals("FelicaPrivate") Then
+                'FelicaPrivate
+                isUseFelicaPrivate = True
+              End If
+              If EnableCardTypeRow.CardType.Equals("Mifare") Then
+                'Mifare
+                isUseMifare = True
+              End If
+              If EnableCardTypeRow.CardType.Equals("MifarePid") Then
+                'MifarePid
+                isUseMifarePid = True
+              End If
+              If EnableCardTypeRow.CardType.Equals("Android") Then
+                'Nfc
+                isUseNfc = True
+              End If
+            Next
+            If Not isUseFelica Then
+              'Felica
+              work.IccAuthenticatonSetting.FelicaIdmAuthInfo = Nothing
+            End If
+            If Not isUseSsfc Then
+              'Ssfc
+              work.IccAuthenticatonSetting.SsfcAuthInfo = Nothing
+            End If
+            If Not isUseFcfGeneral Then
+              'FcfGeneral
+              work.IccAuthenticatonSetting.FcfAuthInfo = Nothing
+            End If
+            If Not isUseFcfCampus Then
+              'FcfCampus
+              work.IccAuthenticatonSetting.FcfCampusAuthInfo = Nothing
+            End If
+            If Not isUseFelicaPrivate Then
+              'FelicaPrivate
+              work.IccAuthenticatonSetting.FelicaPrivateAuthInfo = Nothing
+            End If
+            If Not isUseMifare Then
+              'Mifare
+              work.IccAuthenticatonSetting.MifareUidAuthInfo = Nothing
+            End If
+            If Not isUseMifarePid Then
+              'MifarePid
+              work.IccAuthenticatonSetting.MifarePidAuthInfo = Nothing
+            End If
+            If Not isUseNfc Then
+              'NFC
+              work.IccAuthenticatonSetting.NfcAuthInfo = Nothing
+            End If
+          End If
+          ' These are cleared only after the multi-select checks above have run. This leaves them
+          ' out of the serialized object.
+          work.CardAuthSetting.MultiCardTypeSelectEnable = Nothing
+          For Each EnableCardTypeRow As CEnableCardType In work.CardAuthSetting.EnableCardTypeList
+            EnableCardTypeRow.ExtraCardTypeName = Nothing
+          Next
+        End If
+
+        Dim msg As String = CXmlSerializeUtility.GetSerializedXml(work, GetType(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting), MessageNamespace)
+        ' For e07_CardAndUserID, the only card mode here that keeps Ssfc, the XML is edited after
+        ' serializing. A count element is put right after the opening DiscriminationCodeList tag,
+        ' and the CDiscriminationCodeinf wrapper tags are removed so the items sit directly in the
+        ' list. With 3 codes the start becomes "<DiscriminationCodeList><ArraySize>3</ArraySize>".
+        ' If Ssfc or its list is Nothing, the count is 0.
+        If work.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.e07_CardAndUserID Then
+          Dim arraySize As Integer = 0
+          If work.CardAuthSetting.CardAuthAttributeSetting IsNot Nothing _
+             AndAlso work.CardAuthSetting.CardAuthAttributeSetting.Ssfc IsNot Nothing _
+             AndAlso work.CardAuthSetting.CardAuthAttributeSetting.Ssfc.DiscriminationCodeList IsNot Nothing Then
+            arraySize = work.CardAuthSetting.CardAuthAttributeSetting.Ssfc.DiscriminationCodeList.Count
+          End If
+          Dim replaceString As String = "<DiscriminationCodeList><ArraySize>" & arraySize & "</ArraySize>"
+          msg = msg.Replace("<DiscriminationCodeList>", replaceString)
+          msg = msg.Replace("<CDiscriminationCodeinf>", "")
+          msg = msg.Replace("</CDiscriminationCodeinf>", "")
+        End If
+        ' This is a plain text replace over the whole message. Every occurrence changes, including
+        ' inside longer names or values.
+        msg = msg.Replace("EnableCardType2", "EnableCardType")
+
+        If Not work.CardAuthSetting Is Nothing _
+           AndAlso Not work.CardAuthSetting.EnableCardTypeList Is Nothing Then
+          ' With 2 enabled card types the list starts
+          ' "<EnableCardTypeList><ArraySize>2</ArraySize>".
+          Dim replaceString2 As String = "<EnableCardTypeList><ArraySize>" & work.CardAuthSetting.EnableCardTypeList.Count & "</ArraySize>"
+          msg = msg.Replace("<EnableCardTypeList>", replaceString2)
+        End If
+        Return msg
+      Catch ex As Exception
+        ' Any exception gives an empty string instead of an error, so callers must treat "" as
+        ' failure.
+        Return ""
+      Finally
+        If Not stBuf Is Nothing Then
+          stBuf.Close()
+        End If
+
+      End Try
+    End Function
+
+    ''' <summary>
+    ''' Builds the usage limit message from a copy. A limit whose switch is off has its value
+    ''' cleared before serializing. Any exception gives an empty string.
+    ''' </summary>
+    Shared Function GetTrackSettingMessage(ByVal TrackSetting As DataObjectV611.Device.UserAuth.Parameter.CTrackSetting, ByVal MessageNamespace As String) As String
+      Dim work As DataObjectV611.Device.UserAuth.Parameter.CTrackSetting = TrackSetting.Copy
+      Try
+        If Not work.BoxNumberLimit.IsLimitOn Then
+          work.BoxNumberLimit.Limit = Nothing
+        End If
+        If Not work.BwPrint.IsLimitOn Then
+          work.BwPrint.Limit = Nothing
+        End If
+        If Not work.ColorPrint.IsLimitOn Then
+          work.ColorPrint.Limit = Nothing
+        End If
+        If Not work.TotalPrint.IsLimitOn Then
+          work.TotalPrint.Limit = Nothing
+        End If
+        With work.FunctionLimit
+          ' チェックボックスON/OFF
+          .EnablePrint = .EnablePrint2
+          .EnablePrintSend = .EnablePrintSend2
+          .EnableScan = .EnableScan2
+          .EnableCopy = .EnableCopy2
+          .EnableFaxSend = .EnableFaxSend2
+        End With
+        Dim msg As String = CXmlSerializeUtility.GetSerializedXml(work, GetType(DataObjectV611.Device.UserAuth.Parameter.CTrackSetting), MessageNamespace)
+        Return msg
+      Catch ex As Exception
+        Return ""
+      Finally
+
+      End Try
+    End Function
+
+  End Class
+End Namespace

@@ -1,0 +1,2 @@
+Namespace V34toV20.Address
+End Namespace

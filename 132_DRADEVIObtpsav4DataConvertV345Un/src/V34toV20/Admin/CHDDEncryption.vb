@@ -1,0 +1,2 @@
+Namespace V34toV20.Admin
+End Namespace

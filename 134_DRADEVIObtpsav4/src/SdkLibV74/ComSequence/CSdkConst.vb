@@ -1,0 +1,57 @@
+Namespace SdkLibV74.ComSequence
+''' <summary>
+''' These arrays are Shared fields, not Const, so their elements can be changed at runtime. Each
+''' entry must match an API name exactly.
+''' </summary>
+Public Class CSdkConst
+
+    ''' <summary>
+    ''' The SDK version label, separate from the backup format "4.0" and the OAP version "3.2".
+    ''' </summary>
+    Public Const VERSION As String = "SDKV40"
+
+    ''' <summary>
+    ''' ostringstreamでデータを送るSetAPI名称を格納
+    ''' </summary>
+    Public Shared SetApiNames() As String = {
+        "Set_AdminPermanent_Setting",
+        "Set_System_Setting",
+        "Set_DateTime_Setting",
+        "Set_Scan_Setting",
+        "Set_Fax_Setting",
+        "Set_Power_Setting",
+        "Set_WeeklyTimer_Setting",
+        "Set_WorkingDay_Setting",
+        "Set_Network_Setting",
+        "Set_AuthPermanent_Setting",
+        "Set_UserAuth_Setting",
+        "Set_User_Counter_KM",
+        "Set_Track_Setting",
+        "Set_Track_Counter_KM",
+        "Set_Alert_Setting",
+        "Set_Device_General",
+        "Set_NetworkPermanent_Setting",
+        "Set_OperationLevel_Setting",
+        "Set_Tsi_Setting",
+        "Set_ReferLicence_Setting",
+        "Set_AuthDevice_Setting",
+        "Set_UserAuthData",
+        "Set_SMime",
+        "Set_Ifax_Setting",
+        "Set_NetworkFax_Setting",
+        "Create_UserBox",
+        "Change_Box_Owner",
+        "Regist_Abbr",
+        "Regist_GroupAbbr",
+        "Regist_ProgramKey"
+    }
+
+    ''' <summary>
+    ''' 適用するOAPバージョン
+    ''' </summary>
+    Public Shared TargetOAPVersions() As String = {
+        "3.2"
+    }
+
+End Class
+End Namespace

@@ -1,0 +1,62 @@
+Namespace AdminInfo.Counter.Parameter
+    ''' <summary>
+    ''' One counter as text: Type names it and Count holds its value. Both start as an empty string.
+    ''' </summary>
+    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV51.Device.AdminInfo.Counter.Parameter")> _
+    Public Class CCopyCounterInfo
+        ''' <summary>
+        ''' カウンタタイプ
+        ''' </summary>
+        Public Property Type() As String
+            Get
+                Return (myType)
+            End Get
+            Set(ByVal value As String)
+                myType = value
+            End Set
+        End Property
+        Private myType As String = ""
+
+        ''' <summary>
+        ''' プリント数
+        ''' </summary>
+        Public Property Count() As String
+            Get
+                Return (myCount)
+            End Get
+            Set(ByVal value As String)
+                myCount = value
+            End Set
+        End Property
+        Private myCount As String = ""
+
+        ''' <summary>
+        ''' コピーオブジェクトを返す
+        ''' </summary>
+        Public Function Copy() As CCopyCounterInfo
+            Dim _CCopyCounterInfo As New CCopyCounterInfo
+            With _CCopyCounterInfo
+                .Type = Me.Type
+                .Count = Me.Count
+            End With
+            Return (_CCopyCounterInfo)
+        End Function
+
+        ''' <summary>
+        ''' 等価判断
+        ''' </summary>
+        Public Overloads Function Equals(ByVal objInfo As CCopyCounterInfo) As Boolean
+            ' objInfo must not be Nothing, because With reads its members and would throw. String
+            ' comparison is ordinal and case-sensitive.
+            With objInfo
+                If Me.Type.Equals(.Type) = False Then
+                    Return (False)
+                End If
+                If Me.Count.Equals(.Count) = False Then
+                    Return (False)
+                End If
+            End With
+            Return (True)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,30 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address
+
+Namespace V30toV40.Address
+''' <summary>
+''' These calls forward to the v4 DataConvertV40 library, not the v3 one, because the targets are
+''' DataObjectV40 types.
+''' </summary>
+Public Class CAbbr
+
+    Public Shared Function CreateCollection(ByVal sourceList As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbrCollection) As CAbbrCollection
+        Return DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V30toV40.Address.CAbbr.CreateCollection(sourceList)
+    End Function
+
+    Public Shared Function MoveCollection(ByVal sourceList As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbrCollection, _
+                                          ByRef destList As CAbbrCollection, _
+                                          ByVal intStartIndex As Integer) As Integer
+
+        Return DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V30toV40.Address.CAbbr.MoveCollection(sourceList, destList, intStartIndex)
+    End Function
+
+    Public Shared Function ConvertItem(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr, _
+                                       ByRef dest As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr
+
+        ' dest is ByRef here. A replacement made by the library reaches the caller only if that
+        ' method also takes dest ByRef.
+        Return DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V30toV40.Address.CAbbr.ConvertItem(source, dest)
+    End Function
+
+End Class
+End Namespace

@@ -1,0 +1,21 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV401
+
+Namespace V20toV401.Common
+    ''' <summary>
+    ''' Shared helpers for the V2.0 to V4.01 route. They hold no state, so calls need no instance
+    ''' and no ordering.
+    ''' </summary>
+    Public Class CCommon
+
+        ''' <summary>
+        ''' 機能単位での編集可否オブジェクトの取得
+        ''' </summary>
+        ''' <param name="objEditFlag">DRADEVIO.bt.psa.v2.DataObjectのオブジェクト（機能単位の編集可否）</param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(objEditFlag As DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag) As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
+            Dim result As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
+            Return result
+        End Function
+    End Class
+End Namespace

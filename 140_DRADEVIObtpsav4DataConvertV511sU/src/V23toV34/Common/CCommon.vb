@@ -1,0 +1,48 @@
+Namespace V23toV34.Common
+    ''' <summary>
+    ''' Maps each V2.3 edit flag onto the V3.4 enum member of the same name, one to one.
+    ''' </summary>
+    Public Class CCommon
+        Public Shared Function GetEditFlag(ByVal objEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) _
+              As v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag
+
+            ' A value outside these seven cases leaves the Select without a Return, so the
+            ' function returns the V3.4 enum's default, the member with value zero.
+            Select Case (objEditFlag)
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Unknown _
+                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unknown
+
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Equal _
+                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Equal
+
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add _
+                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Change _
+                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change
+
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete _
+                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Internal _
+                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Internal
+
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotSupport _
+                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotSupport
+
+            End Select
+        End Function
+
+
+        ''' <summary>
+        ''' Empty text gives False, and so does Nothing, since VB compares Nothing equal to "".
+        ''' Other text goes through CBool: "True" or "1" gives True, "0" gives False, and "abc"
+        ''' throws InvalidCastException.
+        ''' </summary>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+            If (strParam = "") Then Return False
+            Return CBool(strParam)
+        End Function
+
+    End Class
+End Namespace

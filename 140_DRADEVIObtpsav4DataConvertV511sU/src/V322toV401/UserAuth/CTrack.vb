@@ -1,0 +1,73 @@
+Imports V322 = DRADEVIO.bt.psa.v4.DataObjectV322
+Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401
+
+Namespace V322toV401.UserAuth
+    ''' <summary>
+    ''' Every member forwards its arguments unchanged to the same-named method of the
+    ''' DataConvertV401 CTrack converter. This class holds no conversion logic, so behaviour changes
+    ''' belong in that converter.
+    ''' </summary>
+    Public Class CTrack
+
+        Public Shared Function CreateCollection( _
+                            ByVal sourceList As V322.Device.UserAuth.CTrackInfoCollection _
+                            ) As V401.Device.UserAuth.CTrackInfoCollection
+
+            Return DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V322toV401.UserAuth.CTrack.CreateCollection(sourceList)
+
+        End Function
+
+        ''' <summary>
+        ''' The source list, the destination list and the start index pass through untouched. The
+        ''' returned Integer is whatever the V401 converter reports.
+        ''' </summary>
+        Public Shared Function MoveCollection( _
+                            ByVal sourceList As V322.Device.UserAuth.CTrackInfoCollection _
+                            , ByRef destList As V401.Device.UserAuth.CTrackInfoCollection _
+                            , ByVal intStartIndex As Integer _
+                            ) As Integer
+            Return DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V322toV401.UserAuth.CTrack.MoveCollection(sourceList, destList, intStartIndex)
+
+        End Function
+
+        ''' <summary>
+        ''' dest is taken ByVal. If the converter swaps in another object, the caller sees it only
+        ''' through the return value.
+        ''' </summary>
+        Public Shared Function ConvertItem(ByVal source As V322.Device.UserAuth.CTrackInfo _
+                            , ByVal dest As V401.Device.UserAuth.CTrackInfo _
+                            ) As V401.Device.UserAuth.CTrackInfo
+
+            Return DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V322toV401.UserAuth.CTrack.ConvertItem(source, dest)
+
+        End Function
+
+        ''' <summary>
+        ''' Unlike ConvertItem, dest is ByRef here, and the caller's own variable is handed straight
+        ''' on to the converter.
+        ''' </summary>
+        Public Shared Function ConvertTrackSetting(ByVal source As V322.Device.UserAuth.Parameter.CTrackSetting _
+                                      , ByRef dest As V401.Device.UserAuth.Parameter.CTrackSetting _
+                         ) As V401.Device.UserAuth.Parameter.CTrackSetting
+
+            Return DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V322toV401.UserAuth.CTrack.ConvertTrackSetting(source, dest)
+        End Function
+
+        Public Shared Function ConvertTypeCounter(ByVal source As V322.Device.UserAuth.Parameter.CTypeCounter _
+                               , ByRef dest As V401.Device.UserAuth.Parameter.CTypeCounter _
+                  ) As V401.Device.UserAuth.Parameter.CTypeCounter
+
+            Return DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V322toV401.UserAuth.CTrack.ConvertTypeCounter(source, dest)
+
+        End Function
+
+        Public Shared Function ConvertSizeCounter(ByVal source As V322.Device.UserAuth.Parameter.CSizeCounter _
+                                     , ByRef dest As V401.Device.UserAuth.Parameter.CSizeCounter _
+                        ) As V401.Device.UserAuth.Parameter.CSizeCounter
+
+            Return DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V322toV401.UserAuth.CTrack.ConvertSizeCounter(source, dest)
+
+        End Function
+
+    End Class
+End Namespace

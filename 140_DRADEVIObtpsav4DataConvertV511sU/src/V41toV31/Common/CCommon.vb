@@ -1,0 +1,32 @@
+Namespace V41toV31.Common
+    Public Class CCommon
+
+        ''' <summary>
+        ''' Maps each V41 edit flag to the V31 flag of the same name, so the match is by member name
+        ''' and not by numeric value. Both enums must keep these seven names.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
+            Dim objRes As bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
+            Select Case objEditFlag
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
+                    objRes = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddForEnhance
+                    objRes = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddForEnhance
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteForSync
+                    objRes = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DeleteForSync
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
+                    objRes = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
+                    objRes = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UpdateForEnhance
+                    objRes = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UpdateForEnhance
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UpdateAndDeleteForEnhance
+                    objRes = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UpdateAndDeleteForEnhance
+            End Select
+            ' A V41 flag outside the seven cases leaves objRes unassigned, so the V31 enum's zero
+            ' value is returned and no error is raised. A new V41 flag needs its own case.
+            Return objRes
+        End Function
+
+    End Class
+End Namespace

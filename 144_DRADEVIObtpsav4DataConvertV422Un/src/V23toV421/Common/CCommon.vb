@@ -1,0 +1,45 @@
+Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine
+Imports DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common
+
+Namespace V23toV421.Common
+	''' <summary>
+	''' To Define common function
+	''' </summary>
+	Public Class CCommon
+		Public Shared Function GetEditFlag(ByVal objEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag
+			Dim tmpEditFlag As v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag
+			' Each 2.3 flag maps to the 4.2.1 member of the same name. A value outside these seven
+			' leaves tmpEditFlag at the enum's zero value.
+			Select Case objEditFlag
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
+					tmpEditFlag = CEnumDefine.EEditFlag.NOCHANGE
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CHANGE
+					tmpEditFlag = CEnumDefine.EEditFlag.CHANGE
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW_REGIST
+					tmpEditFlag = CEnumDefine.EEditFlag.NEW_REGIST
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW_BLANK
+					tmpEditFlag = CEnumDefine.EEditFlag.NEW_BLANK
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW_REV
+					tmpEditFlag = CEnumDefine.EEditFlag.NEW_REV
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MOVE_CHANGE
+					tmpEditFlag = CEnumDefine.EEditFlag.MOVE_CHANGE
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW_DEFAULT
+					tmpEditFlag = CEnumDefine.EEditFlag.NEW_DEFAULT
+			End Select
+			Return tmpEditFlag
+		End Function
+
+		''' <summary>
+		''' To change String to Boolean
+		''' </summary>
+		Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+			' In VB, Nothing also equals "", so Nothing and empty text both give False. Other text
+			' goes to CBool: "True" or "0" convert, while "yes" throws InvalidCastException.
+			If strParam = "" Then
+				Return False
+			End If
+			Return CBool(strParam)
+		End Function
+
+	End Class
+End Namespace

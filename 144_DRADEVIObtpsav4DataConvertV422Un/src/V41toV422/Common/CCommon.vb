@@ -1,0 +1,47 @@
+Namespace V41toV422.Common
+
+    ''' <summary>
+    ''' Maps each V4.1 edit-state flag onto the V4.2.2 enum member of the same name.
+    ''' </summary>
+    Public Class CCommon
+
+        ''' <summary>
+        ''' Commonのコンバート機能(From Ver4.1.0.0 to Ver4.2.2)
+        ''' </summary>
+        ''' <param name="objEditFlag"></param>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(objEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag) As DataObjectV422.Device.Common.CEnumDefine.EEditFlag
+
+            ' A value with no Case here leaves the result at the V4.2.2 enum's default, the member
+            ' whose underlying value is 0. When either enum gains a member, add a Case here too,
+            ' or the new flag is turned into that default.
+            Select Case objEditFlag
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Moved
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Moved
+
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Added
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Added
+
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Replaced
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Replaced
+
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Sorted
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Sorted
+
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteAdded
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeleteAdded
+
+            End Select
+
+        End Function
+
+    End Class
+
+End Namespace

@@ -1,0 +1,40 @@
+Option Strict Off
+Option Explicit On
+
+Imports DRADEVIO.bt.psa.v4
+Imports DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V421toV41
+Namespace V421toV41.Common
+''' <summary>
+''' Shared helpers used by the V421 to V41 conversion.
+''' </summary>
+Public Class CCommon
+
+    '------------------------------------------------------------------------------------
+    '   AddressAccess‚Ì’l“à•”ƒf[ƒ^‚Ì”CˆÓƒƒ“ƒoEditFlag’l‚ðŽæ“¾
+    '   Arguments   :   Œ»sEditFlag‚ÌŽæ“¾
+    '   return      :   
+    '   comment     :   None
+    '------------------------------------------------------------------------------------
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
+        ' Maps each edit flag by name, one to one. A value not listed here falls out of the
+        ' Select. The function then returns the default of the V41 enum, numeric zero.
+        Select Case objEditFlag
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ModelChange
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModelChange
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Unknown
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Unknown
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.MoveDown
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.MoveDown
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.MoveUp
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.MoveUp
+        End Select
+    End Function
+
+End Class
+End Namespace

@@ -1,0 +1,46 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine
+Imports DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine
+
+Namespace V32toV67.Common
+Public Class CCommon
+
+    ''' <summary>
+    ''' Maps each V32 edit flag to its V67 counterpart. Any value not listed returns Nothing, which
+    ''' VB turns into the V67 enum's default value rather than raising an error.
+    ''' </summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag
+        Select Case objEditFlag
+            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Additions
+                Return DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Addition
+            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Change
+                Return DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modification
+            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Collect
+                Return DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Collect
+            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Unnecessary
+                Return DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NoNeed
+            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deletion
+                Return DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Invalidate
+                Return DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Invalidate
+            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Complete
+                Return DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Complete
+            Case Else
+                Return Nothing
+        End Select
+    End Function
+
+    ''' <summary>
+    ''' An empty string, or Nothing (VB compares Nothing as equal to ""), gives False. Any other
+    ''' text goes through CBool, which accepts "True"/"False" or a number and throws
+    ''' InvalidCastException otherwise.
+    ''' </summary>
+    Public Shared Function ChengeBoolean(strParam As String) As Boolean
+        If strParam = "" Then
+            Return False
+        Else
+            Return CBool(strParam)
+        End If
+    End Function
+
+End Class
+End Namespace

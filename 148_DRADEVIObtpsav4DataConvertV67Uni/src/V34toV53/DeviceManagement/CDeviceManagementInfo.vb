@@ -1,0 +1,20 @@
+Namespace V34toV53.DeviceManagement
+
+    Public Class CDeviceManagementInfo
+
+        ''' <summary>
+        ''' Creates dest when the caller passes Nothing. The caller gets the same object both
+        ''' through ByRef dest and as the return value.
+        ''' </summary>
+        Public Overloads Shared Function ConvertItem(ByVal source As BackupV34.MfpData.DeviceManagement.CBackupDeviceManagementInfo, ByRef dest As BackupV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo) As BackupV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo
+            If (dest Is Nothing) Then
+                dest = New BackupV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo()
+            End If
+            With dest
+            End With
+            Return dest
+        End Function
+
+    End Class
+
+End Namespace

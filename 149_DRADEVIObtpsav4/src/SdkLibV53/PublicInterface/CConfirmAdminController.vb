@@ -1,0 +1,117 @@
+Option Strict On
+Option Explicit On
+
+Imports DRADEVIO.bt.psa.v4.DataObjectV53
+Imports DRADEVIO.bt.psa.v4.SdkLibV53.ComSequence
+Imports DRADEVIO.bt.psa.v4.SdkLibV53.Gui
+
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+
+
+Namespace SdkLibV53.PublicInterface
+    ''' <summary>
+    ''' Confirm administrator controller
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Class CConfirmAdminController
+
+        Private m_DeviceManagementInfo As CDeviceManagementInfo
+        Private m_LogFolderPath As String
+        Private m_DataFolderPath As String
+
+
+        Private m_ComExecutable As IComExecutable
+
+        ''' <summary>
+        ''' constructor
+        ''' </summary>
+        ''' <param name="_LogFolderPath"></param>
+        ''' <param name="_DataFolderPath"></param>
+        ''' <param name="_CryptoKey"></param>
+        ''' <param name="_DeviceManagementInfo"></param>
+        ''' <remarks></remarks>
+        Public Sub New(ByVal _LogFolderPath As String, ByVal _DataFolderPath As String, ByVal _CryptoKey As String, ByVal _DeviceManagementInfo As CDeviceManagementInfo)
+
+            Me.m_LogFolderPath = _LogFolderPath
+            Me.m_DataFolderPath = _DataFolderPath
+
+            m_ComExecutable = New CConfirmAdminSequence(_LogFolderPath, m_DataFolderPath, _CryptoKey)
+            Me.m_ComExecutable.DeviceManagementInfo = _DeviceManagementInfo
+        End Sub
+
+        ''' <summary>
+        ''' Excute your process.
+        ''' </summary>
+        ''' <remarks></remarks>
+        Public Sub Execute()
+
+            Dim _Progress As New FCommonProgress
+            _Progress.ComExecutable = Me.m_ComExecutable
+            Application.DoEvents()
+            _Progress.ShowDialog()
+        End Sub
+
+        ''' <summary>
+        ''' Devicemanagementinfo
+        ''' </summary>
+        ''' <value></value>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public ReadOnly Property DeviceManagementInfo() As CDeviceManagementInfo
+            Get
+                Return Me.m_ComExecutable.DeviceManagementInfo
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Loading result.
+        ''' </summary>
+        ''' <value></value>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public ReadOnly Property LoadResult() As Boolean
+
+            Get
+                Return Me.m_ComExecutable.ExecuteResult
+            End Get
+
+        End Property
+
+        ''' <summary>
+        ''' Error info
+        ''' </summary>
+        ''' <value></value>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public ReadOnly Property LastError() As CSdkSequence.ESDKLIBERROR
+            Get
+                Return Me.m_ComExecutable.LastErrorInfo
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Error info
+        ''' </summary>
+        ''' <value></value>
+        ''' <returns></returns>
+        ''' <remarks></remarks>
+        Public ReadOnly Property LastSdkError() As Integer
+            Get
+                Return CType(Me.m_ComExecutable.LastErrorInfo, Integer)
+            End Get
+        End Property
+
+
+        Public Property Device() As CDevice
+            Get
+                Return Me.m_ComExecutable.Device
+            End Get
+            Set(ByVal value As CDevice)
+                Me.m_ComExecutable.Device = value
+            End Set
+        End Property
+
+
+    End Class
+End Namespace

@@ -1,0 +1,71 @@
+Imports PO = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth
+Imports UO = DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth
+Imports POR = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter
+Imports UOR = DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter
+Imports CO = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
+Namespace V32toV23.UserAuth
+    Public Class CUser
+        ''' <summary>
+        ''' Every member of this class converts V32 to V30 first, then V30 to V23. The V30 objects
+        ''' exist only for the length of the call.
+        ''' </summary>
+        Public Shared Function CreateCollection(ByVal sourceList As UO.CUserInfoCollection) As CO.CUserInfoCollection
+            Dim wkV30 As PO.CUserInfoCollection
+
+            wkV30 = UnityToUnity.V32toV30.UserAuth.CUser.CreateCollection(sourceList)
+            Return UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(wkV30)
+        End Function
+        ''' <summary>
+        ''' The whole source is converted to a temporary V30 collection before moving. The handling
+        ''' of intStartIndex and the returned count both come from the V30-to-V23 MoveCollection.
+        ''' </summary>
+        Public Shared Function MoveCollection(ByVal sourceList As UO.CUserInfoCollection, ByRef destList As CO.CUserInfoCollection, ByVal intStartIndex As Integer) As Integer
+            Dim wkV30 As PO.CUserInfoCollection
+
+            wkV30 = UnityToUnity.V32toV30.UserAuth.CUser.CreateCollection(sourceList)
+            Return UnityToUnity.V30toV23.UserAuth.CUser.MoveCollection(wkV30, destList, intStartIndex)
+        End Function
+        Public Shared Function ConvertItem(ByVal source As UO.CUserInfo, ByVal dest As CO.CUserInfo) As CO.CUserInfo
+            Dim wkV30 As PO.CUserInfo
+            Dim wkV23 As CO.CUserInfo
+
+            ' Nothing makes the V30 step create a fresh object. The caller's dest is handed only
+            ' to the V23 step.
+            wkV30 = UnityToUnity.V32toV30.UserAuth.CUser.ConvertItem(source, Nothing)
+            wkV23 = UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(wkV30, dest)
+
+            Return wkV23
+        End Function
+        Public Shared Function ConvertAuthUserSetting(ByVal source As UOR.CAuthUserSetting, ByRef dest As CO.Parameter.CAuthUserSetting) As CO.Parameter.CAuthUserSetting
+            Dim wkV30 As POR.CAuthUserSetting
+            Dim wkV23 As CO.Parameter.CAuthUserSetting
+
+            ' The user setting takes the same two steps, and dest is passed on only at the V23
+            ' stage.
+            wkV30 = UnityToUnity.V32toV30.UserAuth.CUser.ConvertAuthUserSetting(source, Nothing)
+            wkV23 = UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(wkV30, dest)
+
+            Return wkV23
+        End Function
+
+        Public Shared Function ConvertTypeCounter(ByVal source As UOR.CTypeCounter, ByRef dest As CO.Parameter.CTypeCounter) As CO.Parameter.CTypeCounter
+            Dim wkV30 As POR.CTypeCounter
+            Dim wkV23 As CO.Parameter.CTypeCounter
+
+            ' The counter uses the CUser converters at both stages, not the CTrack ones.
+            wkV30 = UnityToUnity.V32toV30.UserAuth.CUser.ConvertTypeCounter(source, Nothing)
+            wkV23 = UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(wkV30, dest)
+
+            Return wkV23
+        End Function
+        Public Shared Function ConvertSizeCounter(ByVal source As UOR.CSizeCounter, ByRef dest As CO.Parameter.CSizeCounter) As CO.Parameter.CSizeCounter
+            Dim wkV30 As POR.CSizeCounter
+            Dim wkV23 As CO.Parameter.CSizeCounter
+
+            wkV30 = UnityToUnity.V32toV30.UserAuth.CUser.ConvertSizeCounter(source, Nothing)
+            wkV23 = UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(wkV30, dest)
+
+            Return wkV23
+        End Function
+    End Class
+End Namespace

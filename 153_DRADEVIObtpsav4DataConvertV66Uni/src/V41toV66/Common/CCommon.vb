@@ -1,0 +1,40 @@
+Imports V41 = DRADEVIO.bt.psa.v4.DataObjectV41
+
+Namespace V41toV66.Common
+    ''' <summary>
+    ''' Shared enum conversion used by the V41-to-V66 object converters listed below.
+    ''' </summary>
+    Public Class CCommon
+        ''' <summary>DataObjectV41=>DataObjectV66 オブジェクト型の列挙定数の変換
+        ''' </summary>
+        ''' <param name="objEditFlag">変換元オブジェクト</param>
+        ''' <returns>変換後オブジェクトの値</returns>
+        ''' <remarks>
+        ''' 共通仕様の定数定義を使用するフィールドを持つオブジェクト
+        ''' CDeviceHardInfo,CSwitchedAppInfo,CSwitchedPowerSave,CTime,
+        ''' CDeviceDateTime,CTimeAccessValue,CWeeklyTimerSetting
+        ''' </remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As V41.Device.Common.CEnumDefine.EEditFlag) _
+        As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
+            ' Values are matched by member name, so the numeric values of the V41 and V66 enums
+            ' need not agree. A member added to either enum needs its own Case here.
+            Select Case objEditFlag
+                Case V41.Device.Common.CEnumDefine.EEditFlag.ADD
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case V41.Device.Common.CEnumDefine.EEditFlag.ORIGINAL
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ORIGINAL
+                Case V41.Device.Common.CEnumDefine.EEditFlag.DEL
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DEL
+                Case V41.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                Case V41.Device.Common.CEnumDefine.EEditFlag.APPEND
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.APPEND
+                Case V41.Device.Common.CEnumDefine.EEditFlag.CurrentTimeGet
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CurrentTimeGet
+                Case V41.Device.Common.CEnumDefine.EEditFlag.CurrentTimeSet
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CurrentTimeSet
+                Case Else
+            End Select
+        End Function
+    End Class
+End Namespace

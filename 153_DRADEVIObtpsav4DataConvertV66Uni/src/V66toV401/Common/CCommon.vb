@@ -1,0 +1,41 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine
+Imports CommonObjectDefine
+Imports ProgramKeyCommon
+Imports DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine
+
+Namespace V66toV401.Common
+    ''' <summary>
+    ''' Shared helpers for mapping V66 enum values onto their V401 counterparts.
+    ''' </summary>
+    Public Class CCommon
+
+        ''' <summary>
+        ''' translate edit flag
+        ''' </summary>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag) As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
+            ' Values are matched by member name, not by number, so the two enums may number their
+            ' members differently. A value not listed falls out of the Select, and the function
+            ' returns the V401 enum's zero value without an error.
+            Select Case objEditFlag
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.New_
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.New_
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CompressionUpdate
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CompressionUpdate
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.FolderUpdate
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.FolderUpdate
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Refresh
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Refresh
+
+            End Select
+        End Function
+
+
+    End Class
+End Namespace

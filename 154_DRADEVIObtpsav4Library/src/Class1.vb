@@ -1,0 +1,8 @@
+Imports System.Windows.Forms
+Imports CardPluginLibrary
+Imports FuncDecode.clsDec
+Imports RTUAFileLib.Common
+
+Public Class Class1
+
+End Class

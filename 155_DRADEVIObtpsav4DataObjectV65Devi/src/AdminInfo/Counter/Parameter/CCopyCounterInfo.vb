@@ -1,0 +1,71 @@
+Imports System
+Imports System.Xml
+Imports System.Xml.Serialization
+
+Namespace AdminInfo.Counter.Parameter
+''' <summary>
+''' One copy counter. The type name and its count are both kept as text and start as empty strings.
+''' </summary>
+<Xml.Serialization.XmlType(Namespace:="DataObjectV65.Device.AdminInfo.Counter.Parameter")> _
+Public Class CCopyCounterInfo
+
+#Region " Member "
+    Private myType As String
+    Private myCount As String
+#End Region
+
+#Region " Property "
+    Public Property Type() As String
+        Get
+            Return myType
+        End Get
+        Set(ByVal Value As String)
+            myType = Value
+        End Set
+    End Property
+
+    Public Property Count() As String
+        Get
+            Return myCount
+        End Get
+        Set(ByVal Value As String)
+            myCount = Value
+        End Set
+    End Property
+
+#End Region
+
+#Region " Constructor "
+    Public Sub New()
+        myType = ""
+        myCount = ""
+    End Sub
+#End Region
+
+#Region " Copy Method "
+    Public Function Copy() As CCopyCounterInfo
+        Dim objCopy As New CCopyCounterInfo
+        With objCopy
+            .Type = Type
+            .Count = Count
+        End With
+        Return objCopy
+    End Function
+#End Region
+
+#Region " Equals method "
+    ''' <summary>
+    ''' Both fields are compared ordinally and case-sensitively, so "007" and "7" differ. A Nothing
+    ''' argument, or a field here that was set to Nothing, throws NullReferenceException.
+    ''' </summary>
+    Public Overloads Function equals(ByVal objInfo As CCopyCounterInfo) As Boolean
+        With objInfo
+            If Not Me.Type.Equals(.Type) Then Return False
+            If Not Me.Count.Equals(.Count) Then Return False
+        End With
+        Return True
+    End Function
+#End Region
+
+End Class
+End Namespace

@@ -1,0 +1,7 @@
+Namespace V20toV30.Common
+	Public Class CCommon
+		Shared Function GetEditFlag(ByVal objEditFlag As v2.DataObject.Device.Common.CEnumDefine.EEditFlag) As v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag
+
+		End Function
+	End Class
+End Namespace

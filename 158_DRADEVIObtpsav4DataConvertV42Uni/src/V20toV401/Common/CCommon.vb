@@ -1,0 +1,19 @@
+Namespace V20toV401.Common
+    ''' <summary>
+    ''' CommonNamespaceのクラスに共通したプロパティを集約したCommonクラス
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Class CCommon
+
+        ''' <summary>
+        ''' 編集フラグ取得メソッド
+        ''' </summary>
+        ''' <param name="objEditFlag">編集フラグ</param>
+        ''' <returns>V4編集フラグ</returns>
+        ''' <remarks></remarks>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag
+
+        End Function
+
+    End Class
+End Namespace

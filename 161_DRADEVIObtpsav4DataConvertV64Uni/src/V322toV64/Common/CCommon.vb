@@ -1,0 +1,63 @@
+Imports DRADEVIO.bt.psa.v4
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+
+Namespace V322toV64.Common
+
+    ''' <summary>
+    ''' デバイス向けツール
+    ''' </summary>
+    ''' <remarks></remarks>
+    Public Class CCommon
+
+#Region "変換関連"
+        ''' <summary>
+        ''' Maps each edit flag to the member of the same name in the new enum.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) _
+            As DataObjectV64.Device.Common.CEnumDefine.EEditFlag
+
+            Dim enmEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag
+
+            Select Case objEditFlag
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Change
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Find
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Find
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Replace
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
+                ' Any value not listed yields the enum's default (zero) value instead of raising
+                ' an exception.
+                Case Else
+                    Return enmEditFlag
+            End Select
+
+        End Function
+
+        ''' <summary>
+        ''' Converts stored flag text to Boolean. In Visual Basic, Nothing compares equal to "", so
+        ''' both Nothing and empty text give False.
+        ''' </summary>
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+
+            If strParam = "" Then
+                Return False
+            End If
+            ' CBool accepts "True"/"False" and numeric text, where nonzero is True. Any other text
+            ' throws InvalidCastException.
+            Return CBool(strParam)
+
+        End Function
+#End Region
+
+
+    End Class
+
+End Namespace

@@ -1,0 +1,45 @@
+Namespace GUI.Setting.Address.UserControl
+Partial Class UCtlIconListAddress
+    Inherits System.Windows.Forms.UserControl
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    'UserControl はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Windows フォーム デザイナーで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents imgSendMode As System.Windows.Forms.ImageList
+
+    'メモ: 以下のプロシージャは Windows フォーム デザイナーで必要です。
+    'Windows フォーム デザイナーを使用して変更できます。  
+    'コード エディターを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim resources As System.Resources.ResourceManager = New System.Resources.ResourceManager(GetType(UCtlIconListAddress))
+        Me.imgSendMode = New System.Windows.Forms.ImageList(Me.components)
+        '
+        'imgSendMode
+        '
+        Me.imgSendMode.ColorDepth = System.Windows.Forms.ColorDepth.Depth16Bit
+        Me.imgSendMode.ImageSize = New System.Drawing.Size(16, 16)
+        Me.imgSendMode.ImageStream = CType(resources.GetObject("imgSendMode.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        Me.imgSendMode.TransparentColor = System.Drawing.Color.Transparent
+        '
+        'UCtlIconListAddress
+        '
+        Me.Name = "UCtlIconListAddress"
+        Me.Size = New System.Drawing.Size(52, 36)
+
+    End Sub
+End Class
+End Namespace

@@ -1,0 +1,9 @@
+Option Strict On
+Option Explicit On 
+
+Namespace GUI.Setting.Address.UserControl
+Partial Public Class UCtlIconListAuth
+    Inherits System.Windows.Forms.UserControl
+
+End Class
+End Namespace

@@ -1,0 +1,565 @@
+Namespace My.Resources
+
+    Partial Friend Module Resources
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlAdminFtpPrintPassword.rdoInitialPassword」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlAdminFtpPrintPassword_rdoInitialPassword() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlAdminFtpPrintPassword_rdoInitialPassword", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlCommandProhibition.lblDetail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlCommandProhibition_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlCommandProhibition_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlCommandProhibition.lblTitle_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlCommandProhibition_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlCommandProhibition_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpPortNo.lblDetail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpPortNo.lblTitle」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpPortNo.lblTitle_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpPortNo.lblTitle_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblTitle_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblTitle_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpPortNo.lblTitle_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblTitle_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_lblTitle_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpPortNo.txtData_lblSupplement」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpPortNo.txtData_lblSupplement_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_txtData_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpPortNo_txtData_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpSending.chkData_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpSending_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpSending_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpSending.chkData_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpSending_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpSending_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpSending.lblDetail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpSending_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpSending_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpServer.chkData_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpServer_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpServer_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpServer.chkData_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpServer_chkData_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpServer_chkData_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpServer.lblDetail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpServer_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpServer_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpTimeOut.lblDetail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpTimeOut.lblTitle」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpTimeOut.lblTitle_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpTimeOut.lblTitle_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblTitle_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblTitle_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpTimeOut.lblTitle_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblTitle_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_lblTitle_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpTimeOut.txtData_lblSupplement」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlFtpTimeOut.txtData_lblSupplement_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_txtData_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlFtpTimeOut_txtData_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlPortCommandSecurity.chkData_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlPortCommandSecurity_chkData_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlPortCommandSecurity_chkData_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlPortCommandSecurity.lblDetail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlPortCommandSecurity_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlPortCommandSecurity_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyPortNo.lblDetail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyPortNo.lblTitle」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyPortNo.lblTitle_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyPortNo.lblTitle_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblTitle_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblTitle_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyPortNo.lblTitle_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblTitle_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_lblTitle_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyPortNo.txtData_lblSupplement」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyPortNo.txtData_lblSupplement_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_txtData_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyPortNo_txtData_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyServerAddress.lblDetail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyServerAddress.lblTitle」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblTitle() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblTitle", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyServerAddress.lblTitle_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblTitle_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblTitle_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyServerAddress.lblTitle_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblTitle_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblTitle_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyServerAddress.lblTitle_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblTitle_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_lblTitle_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyServerAddress.txtData_lblSupplement」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_txtData_lblSupplement() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_txtData_lblSupplement", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.grpSet
+        '''ting.ctlProxyServerAddress.txtData_lblSupplement_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_txtData_lblSupplement_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_grpSetting_ctlProxyServerAddress_txtData_lblSupplement_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.lblDet
+        '''ail」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_lblDetail() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_lblDetail", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlDetail.lblDet
+        '''ail_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_lblDetail_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlDetail_lblDetail_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlMode.lblName」
+        '''の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlMode_lblName() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlMode_lblName", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpFtpSetting.pnlMode.lblName_
+        '''ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlMode_lblName_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpFtpSetting_pnlMode_lblName_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpAdmiss
+        '''ion」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpAdmiss
+        '''ion.chkAdmissionEnable_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission_chkAdmissionEnable_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission_chkAdmissionEnable_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpAdmiss
+        '''ion.chkAdmissionEnable_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission_chkAdmissionEnable_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission_chkAdmissionEnable_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpAdmiss
+        '''ion.lblAdmissionEnable」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission_lblAdmissionEnable() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission_lblAdmissionEnable", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpAdmiss
+        '''ion.lblAdmissionEnable_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission_lblAdmissionEnable_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpAdmission_lblAdmissionEnable_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpReject
+        '''ion」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpReject
+        '''ion.chkRejectionEnable_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection_chkRejectionEnable_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection_chkRejectionEnable_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpReject
+        '''ion.chkRejectionEnable_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection_chkRejectionEnable_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection_chkRejectionEnable_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpReject
+        '''ion.lblRejectionEnable」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection_lblRejectionEnable() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection_lblRejectionEnable", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpReject
+        '''ion.lblRejectionEnable_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection_lblRejectionEnable_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpRejection_lblRejectionEnable_ToolTip", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpTempla
+        '''te」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpTemplate() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpTemplate", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpTempla
+        '''te.bntAddTemplate_Acs」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpTemplate_bntAddTemplate_Acs() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpTemplate_bntAddTemplate_Acs", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  「DRADEVIO.bt.psa.v4.Plugin.PelmeDor.GUI.MdiChild.AdminSetting.Network.MfpIPFilteringInfo.grpTempla
+        '''te.bntAddTemplate_Acs_ToolTip」の型のローカライズされた文字列を検索します。
+        '''</summary>
+        Friend ReadOnly Property DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpTemplate_bntAddTemplate_Acs_ToolTip() As String
+            Get
+                Return ResourceManager.GetString("DRADEVIO_bt_psa_v4_Plugin_PelmeDor_GUI_MdiChild_AdminSetting_Network_MfpIPFilteringInfo_grpTemplate_bntAddTemplate_Acs_ToolTip", resourceCulture)
+            End Get
+        End Property
+    End Module
+End Namespace

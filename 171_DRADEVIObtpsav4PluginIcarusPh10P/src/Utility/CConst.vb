@@ -1,0 +1,11 @@
+Namespace Utility
+    Public Class CConst
+
+        Public Shared MFP_FILE_EXT As String = "bin"
+        ''' <summary>
+        ''' The dialog filter pattern must use the same extension as MFP_FILE_EXT.
+        ''' </summary>
+        Public Shared MFP_FILE_FILTER As String = "MFP Backup File (*.bin)|*.bin"
+
+    End Class
+End Namespace

@@ -1,0 +1,146 @@
+Namespace GUI.Setting.Address.UserControl
+Public Class UCtlEmail
+
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    ' メンバー変数
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    Private mySmimeSetting As New DataObjectV67.Device.Address.Parameter.CSMimeSetting
+    Private myOldSmimeSetting As New DataObjectV67.Device.Address.Parameter.CSMimeSetting
+    Private myBlnPrg As Boolean = False
+    Private myAdrNo As String = ""
+    Private myMessageBox As Library.CMessageBox
+    Private myDevDate As String
+
+    Private CanChangeSMIME As Boolean = False
+
+    Public Sub New()
+        'この呼び出しは、Windows フォーム デザイナで必要です。
+        InitializeComponent()
+
+        '初期化(InitializeComponentの後に記述する。)
+        myInit()
+        AddHandler btnSMimeLoad_AcsD.Click, AddressOf btnSMimeLoad_Click
+    End Sub
+
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    ' 概要　：初期化処理
+    '　機能　：
+    '　備考　：
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    Private Sub myInit()
+
+    End Sub
+
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    ' 概要　：オブジェクトのデータをGUIへ
+    '　機能　：
+    '　備考　：
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    Public Sub ObjectToGUI(ByVal objEmailMode As DataObjectV67.Device.Address.Parameter.CEmailMode, _
+                           ByVal objSMime As Boolean, _
+                           ByVal blnProgram As Boolean, _
+                           ByVal objSMimeSetting As DataObjectV67.Device.Address.Parameter.CSMimeSetting, _
+                           ByVal adrNo As String, _
+                           ByVal objOldSMimeSetting As DataObjectV67.Device.Address.Parameter.CSMimeSetting,
+                           ByVal devDate As String)
+        With objEmailMode
+            txtAddress.Text = .ToInfo
+        End With
+        ' When the entry is flagged for S/MIME, the address is locked and CanChangeSMIME is
+        ' cleared.
+        If objSMime = True Then
+            txtAddress.Enabled = False
+            CanChangeSMIME = False
+        Else
+            txtAddress.Enabled = True
+            CanChangeSMIME = True
+        End If
+        mySmimeSetting = objSMimeSetting.Copy()
+        myBlnPrg = blnProgram
+        myAdrNo = adrNo
+        myOldSmimeSetting = objOldSMimeSetting
+        myDevDate = devDate
+        ' The setting fields are assigned before this call because the status shown depends on
+        ' mySmimeSetting.
+        Call dispSMimeStatus()
+    End Sub
+
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    ' 概要　：GUIのデータをオブジェクトへ
+    '　機能　：
+    '　備考　：
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    Public Sub GUIToObject(ByRef objEmailMode As DataObjectV67.Device.Address.Parameter.CEmailMode, _
+                           ByRef objSMimeSetting As DataObjectV67.Device.Address.Parameter.CSMimeSetting, _
+                           ByRef smimeExit As Boolean)
+        With objEmailMode
+            .ToInfo = txtAddress.Text
+        End With
+        objSMimeSetting = mySmimeSetting.Copy
+        ' A null CertData and an empty one both count as no certificate registered.
+        If IsNothing(mySmimeSetting.CertData) OrElse (mySmimeSetting.CertData.Length = 0) Then
+            smimeExit = False
+        Else
+            smimeExit = True
+        End If
+    End Sub
+
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    ' 概要　：初期化処理(画面表示時に1度呼ばれる)
+    '　機能　：
+    '　備考　：
+    '・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・・
+    Public Sub InitControl(ByVal objDefine As Define.Objects.Address.Parameter.Abbr.CEmailMode,
+                           ByRef objLabelNecessary As Label,
+                           ByRef objToolTip As ToolTip,
+                           ByVal msgTitle As String,
+                           ByVal IsInstalledHdd As Boolean)
+        txtAddress.InitControl(objDefine.ToInfo, _
+                               GUI.UserComponent.PsaInputText.ControlType.Type1, _
+                               lblAddress_Acs, _
+                               objLabelNecessary, _
+                               objToolTip)
+
+        myMessageBox = New Library.CMessageBox(msgTitle)
+
+        ' Without a hard disk the whole certificate area stays disabled.
+        grpSMime.Enabled = IsInstalledHdd
+    End Sub
+
+
+#Region "S/MIME"
+    Private Sub btnSMimeDelete_AcsD_Click(sender As System.Object, e As System.EventArgs) Handles btnSMimeDelete_AcsD.Click
+        ' Only the panel's own setting is cleared; the caller sees the removal only through
+        ' GUIToObject.
+        mySmimeSetting.CertData = Nothing
+        Call dispSMimeStatus()
+    End Sub
+
+    Private Sub UCtlEmail_Disposed(sender As System.Object, e As System.EventArgs) Handles Me.Disposed
+        myMessageBox = Nothing
+    End Sub
+    Private Function GetMailAddressFromCertName(cert As String) As String
+        Dim temp() As String
+        Dim result As String
+        Dim arraCert() As String
+        Dim hashCert As New Hashtable
+        Try
+            arraCert = cert.Split(",")
+            For Each item As String In arraCert
+                temp = item.Split("=")
+                ' Entries with no "=" or more than one are skipped, so "E=a=b" never matches.
+                If temp.Length = 2 AndAlso "E".Equals(temp(0).Trim().ToUpper()) Then
+                    result = temp(1)
+                    Exit Try
+                End If
+            Next
+            result = ""
+        Catch ex As Exception
+            result = ""
+        End Try
+        Return result
+    End Function
+#End Region
+
+End Class
+End Namespace

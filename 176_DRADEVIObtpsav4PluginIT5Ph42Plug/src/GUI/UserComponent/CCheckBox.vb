@@ -1,0 +1,27 @@
+Option Strict Off
+Option Explicit On 
+Imports System.Windows.Forms
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Namespace GUI.UserComponent
+	Public Class CCheckBox
+
+		'
+		' CheckBox control init
+		'
+		Public Shared Sub InitControl(ByVal objCheckBox As CheckBox, ByRef objToolTip As ToolTip)
+			' Failures only raise a message box naming this class, so form setup carries on.
+			Try
+				Dim strMessage As String 'To show on status bar and tooltip
+				Dim strTempMessage As String 'To editing message
+                strMessage = CResource.GetResource("ToolTipDefault_CheckBox_2", "", "")
+
+                ' Red-marking SPAN tags are stripped so the tooltip shows the plain item name.
+                Dim itemName As String = CTitle.GetItemName(objCheckBox.Text)
+                Call CTitle.DispToolTip(objCheckBox, objToolTip, itemName, strMessage)
+            Catch ex As Exception
+                MsgBox("CCheckBox")
+            End Try
+        End Sub
+
+    End Class
+End Namespace

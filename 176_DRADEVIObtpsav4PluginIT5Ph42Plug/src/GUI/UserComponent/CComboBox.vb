@@ -1,0 +1,36 @@
+Option Strict Off
+Option Explicit On 
+Imports System.Windows.Forms
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Library
+Imports DRADEVIO.bt.psa.v4.Plugin.IT5Ph42Plugin.Define.Objects.Defines.Parameter
+Namespace GUI.UserComponent
+	Public Class CComboBox
+
+		'
+		' ComboBox control init
+		'
+		Public Shared Sub InitControl(ByVal objDefineItem As CDefineItem, ByVal objComboBox As ComboBox, ByVal objLabelTitle As Label, ByRef objToolTip As ToolTip)
+			Try
+				Dim strMessage As String 'To show on status bar and tooltip
+				Dim strTempMessage As String 'To editing message
+                strMessage = CResource.GetResource("ToolTipDefault_ComboBox", "", "")
+
+                Dim itemName As String = CTitle.GetItemName(objLabelTitle.Text)
+                ' A trailing colon triggers the removal, but every colon in the name is then
+                ' removed, e.g. "Mode:" becomes "Mode".
+                If itemName.EndsWith(":") Then
+                    itemName = itemName.Replace(":", "")
+                End If
+                Call CTitle.DispToolTip(objComboBox, objToolTip, itemName, strMessage)
+                ' Without a define item the label is left as it is and never marked as required.
+                If objDefineItem IsNot Nothing Then
+                    Call CTitle.DispNecessary(objDefineItem, objLabelTitle)
+                End If
+
+            Catch ex As Exception
+			MsgBox("CComboBox")
+			End try
+		End Sub
+
+    End Class
+End Namespace

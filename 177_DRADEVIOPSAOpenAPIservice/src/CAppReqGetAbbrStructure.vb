@@ -1,0 +1,5 @@
+''' <summary>
+''' No members; the request body is an empty element.
+''' </summary>
+Public Class CAppReqGetAbbrStructure
+End Class

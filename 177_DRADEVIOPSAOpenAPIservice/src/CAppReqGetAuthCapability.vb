@@ -1,0 +1,6 @@
+''' <summary>
+''' Carries no parameters and serializes as an empty element.
+''' </summary>
+Public Class CAppReqGetAuthCapability
+
+End Class

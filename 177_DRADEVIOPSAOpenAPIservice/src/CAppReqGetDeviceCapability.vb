@@ -1,0 +1,5 @@
+''' <summary>
+''' No members; serializes as an empty element.
+''' </summary>
+Public Class CAppReqGetDeviceCapability
+End Class

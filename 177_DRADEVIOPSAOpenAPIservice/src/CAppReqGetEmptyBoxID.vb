@@ -1,0 +1,5 @@
+''' <summary>
+''' Takes no parameters and serializes as an empty element.
+''' </summary>
+Public Class CAppReqGetEmptyBoxID
+End Class

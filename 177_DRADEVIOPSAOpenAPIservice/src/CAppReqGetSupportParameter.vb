@@ -1,0 +1,5 @@
+''' <summary>
+''' Carries no parameters and serializes as an empty element.
+''' </summary>
+Public Class CAppReqGetSupportParameter
+End Class
