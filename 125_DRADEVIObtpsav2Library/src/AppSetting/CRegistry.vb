@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-Namespace Utility
+Namespace AppSetting
     '+--------------------------------------------------------------------------------------
     ' Class Name: CRegistry
     ' Function: accesses system registry

@@ -2,6 +2,7 @@ Imports System.IO
 Imports System.Security.Cryptography
 Imports System.Text
 
+Namespace Crypto
 
 ''' <summary>
 ''' Crypto を行うクラス
@@ -383,3 +384,4 @@ Public Class CCryptoControl
     End Sub
 
 End Class
+End Namespace
