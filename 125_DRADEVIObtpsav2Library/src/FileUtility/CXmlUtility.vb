@@ -247,7 +247,11 @@ Public Class CXmlUtility
         Catch ex As Exception
             Return Nothing
         Finally
-            If _stream IsNot Nothing Then _stream.Clear()
+            Try
+                ' After a wrong key, closing the stream fails on the final block.
+                If _stream IsNot Nothing Then _stream.Clear()
+            Catch ex As Exception
+            End Try
             Try
                 If myReader IsNot Nothing Then
                     myReader.Close()
