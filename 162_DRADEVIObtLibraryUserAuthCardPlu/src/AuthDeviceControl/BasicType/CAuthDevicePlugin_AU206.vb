@@ -132,7 +132,7 @@ Namespace AuthDeviceControl.BasicType
         ''' <returns>カード読み取りに成功した場合はTrue</returns>
         ''' <remarks>
         ''' </remarks>
-        Public Overrides Function GetCardID(ByVal parent As System.Windows.Forms.Form, ByVal ReadCardTypeList As System.Collections.Generic.List(Of BasicType.CCardTypeInfo.ECardType), ByVal Config As String, ByVal TimeOut As Integer) As Boolean
+        Public Overrides Function GetCardID(ByVal parent As System.Windows.Forms.Form, ByVal ReadCardTypeList As System.Collections.Generic.List(Of CCardTypeInfo.ECardType), ByVal Config As String, ByVal TimeOut As Integer) As Boolean
             Dim oDll As System.Reflection.Assembly = Nothing
             Dim ParameterHash As New Hashtable
 

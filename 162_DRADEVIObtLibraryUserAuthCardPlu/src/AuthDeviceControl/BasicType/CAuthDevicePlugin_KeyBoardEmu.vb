@@ -66,7 +66,7 @@ Namespace AuthDeviceControl.BasicType
         ''' <returns>カード読み取りに成功した場合はTrue</returns>
         ''' <remarks>
         ''' </remarks>
-        Public Overrides Function GetCardID(ByVal parent As System.Windows.Forms.Form, ByVal ReadCardTypeList As System.Collections.Generic.List(Of BasicType.CCardTypeInfo.ECardType), ByVal Config As String, ByVal TimeOut As Integer) As Boolean
+        Public Overrides Function GetCardID(ByVal parent As System.Windows.Forms.Form, ByVal ReadCardTypeList As System.Collections.Generic.List(Of CCardTypeInfo.ECardType), ByVal Config As String, ByVal TimeOut As Integer) As Boolean
             Dim frmInput As CardReaderDialog = New CardReaderDialog
             Dim HashParams As New Hashtable
             Try
