@@ -892,7 +892,7 @@ Public Class FICCardSerialRead
     ''' another type. An unknown CardType creates none.
     ''' </summary>
     Private Sub FSerialRead_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        CResourceUtility.SetResource(Me, ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, ToolTip1)
         Select Case m_CardType
             Case CARD_FELICA
                 m_ICPlugin = New CICCardPlugin()

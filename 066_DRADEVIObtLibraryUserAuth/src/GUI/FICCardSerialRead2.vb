@@ -145,7 +145,7 @@ Public Class FICCardSerialRead2
 
     Private Sub FSerialRead_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        CResourceUtility.SetResource(Me, ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, ToolTip1)
         AutoScaleMode = Windows.Forms.AutoScaleMode.None
         ' Set after SetResource, because the localized text decides the length of the link.
         lnkHelp.LinkArea = New LinkArea(0, lnkHelp.Text.Length)
@@ -242,12 +242,12 @@ Public Class FICCardSerialRead2
                 Dim frmSelectSsfc As New FSelectSsfc
                 frmSelectSsfc.IsSelectSsfc = m_IsSelectSsfc
                 If frmSelectSsfc.ShowDialog = Windows.Forms.DialogResult.OK Then
-                    If frmSelectSsfc.CardType.Equals(CCardTypeInfo.ECardType.CARD_TYPE_FCF_CAMPUS.ToString) Then
-                        m_DeviceCardTypeList.Add(CCardTypeInfo.ECardType.CARD_TYPE_FCF_CAMPUS)
-                        ' The Ssfc choice is kept only when campus is picked.
+                    If frmSelectSsfc.CardType.Equals(CCardTypeInfo.ECardType.Ssfc.ToString) Then
+                        m_DeviceCardTypeList.Add(CCardTypeInfo.ECardType.Ssfc)
+                        ' The Ssfc choice is kept only when Ssfc is picked.
                         m_IsSelectSsfc = frmSelectSsfc.IsSelectSsfc
                     Else
-                        m_DeviceCardTypeList.Add(CCardTypeInfo.ECardType.CARD_TYPE_TYPEA)
+                        m_DeviceCardTypeList.Add(CCardTypeInfo.ECardType.Mifare)
                     End If
                 Else
                     Exit Sub
@@ -257,7 +257,7 @@ Public Class FICCardSerialRead2
             ' Set on every read, so the KeyBoardEmulation switch below applies to this call only.
             m_AuthDeviceController.SelectedPluginID = m_PluginName
             ' Only when password is the sole type requested.
-            If ((m_DeviceCardTypeList.Count = 1) And m_DeviceCardTypeList.Contains(CCardTypeInfo.ECardType.CARD_TYPE_PASSWORD)) Then
+            If ((m_DeviceCardTypeList.Count = 1) And m_DeviceCardTypeList.Contains(CCardTypeInfo.ECardType.ExtraCardType_117)) Then
                 'パスワード認証時にKeyBoardEmulationとして動作する対応
                 m_AuthDeviceController.SelectedPluginID = "KeyBoardEmulation"
             End If
@@ -281,9 +281,9 @@ Public Class FICCardSerialRead2
                 IsUpdata = True   '追加
             Else
                 ' Other failed reads show no message.
-                If m_AuthDeviceController.GetSelectedPlugin().ReadResult = CAuthDevicePlugin.ReadResultEnum.FAILED_LOAD_DLL Then
+                If m_AuthDeviceController.GetSelectedPlugin().ReadResult = CAuthDevicePlugin.ReadResultEnum.CreatePluginInstanceError Then
                     MessageBox.Show(CResourceUtility.getResource("Message_LoadError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                ElseIf m_AuthDeviceController.GetSelectedPlugin().ReadResult = CAuthDevicePlugin.ReadResultEnum.FAILED_USB_NO_DEVICE Then
+                ElseIf m_AuthDeviceController.GetSelectedPlugin().ReadResult = CAuthDevicePlugin.ReadResultEnum.NotInstalledError Then
                     MessageBox.Show(CResourceUtility.getResource("Message_SelectedPluginError"), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             End If
