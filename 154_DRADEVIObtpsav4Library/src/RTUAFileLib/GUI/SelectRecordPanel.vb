@@ -168,16 +168,16 @@ Public Class SelectRecordPanel
             End If
         End If
         Select Case CardType.ToUpper
-            Case CCardTypeInfo.ECardType.FCF_Campus_Card.ToString.ToUpper
+            Case CCardTypeInfo.ECardType.FcfCampus.ToString.ToUpper
                 Dim fcfCardInfo As New CCardInfo_FcfCampus
                 cardName = fcfCardInfo.CardTypeInfo.DisplayCardName
-            Case CCardTypeInfo.ECardType.FCF_General_Card.ToString.ToUpper
+            Case CCardTypeInfo.ECardType.FcfGeneral.ToString.ToUpper
                 Dim fcfCardInfo As New CCardInfo_FcfGeneral
                 cardName = fcfCardInfo.CardTypeInfo.DisplayCardName
             Case CCardTypeInfo.ECardType.Felica.ToString.ToUpper
                 Dim felicaCardInfo As New CCardInfo_FeliCa
                 cardName = felicaCardInfo.CardTypeInfo.DisplayCardName
-            Case CCardTypeInfo.ECardType.Felica_Private.ToString.ToUpper
+            Case CCardTypeInfo.ECardType.FelicaPrivate.ToString.ToUpper
                 Dim felicaPCardInfo As New CCardInfo_FeliCaPrivate
                 cardName = felicaPCardInfo.CardTypeInfo.DisplayCardName
             ' "HID(Prox)" is an extra name for the same HID card.
@@ -186,7 +186,7 @@ Public Class SelectRecordPanel
                 Dim hidCardInfo As New CCardInfo_HID
                 cardName = hidCardInfo.CardTypeInfo.DisplayCardName
 
-            Case CCardTypeInfo.ECardType.HID_iClass.ToString.ToUpper
+            Case CCardTypeInfo.ECardType.HidIClass.ToString.ToUpper
                 Dim hidiClassCardInfo As New CCardInfo_HIDiClass
                 cardName = hidiClassCardInfo.CardTypeInfo.DisplayCardName
             Case CCardTypeInfo.ECardType.Ssfc.ToString.ToUpper

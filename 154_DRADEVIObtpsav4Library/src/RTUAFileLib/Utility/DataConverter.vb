@@ -243,14 +243,14 @@ Namespace RTUAFileLib.Utility
             stbText.Append(RTUAFileLibConst.TRIGGER_USERAUTH)
             ' Each row gets 21 fields in TITLE_USERAUTH_1 order, and every field is followed by a
             ' tab, so rows end in a tab before the newline. Reading back, that tab only adds an
-            ' empty trailing column.
-            stbText.Append(Environment.NewLine)
+            ' empty trailing column. Rows end in CRLF on every platform, as strFileToArray splits on it.
+            stbText.Append(vbCrLf)
 
             ''ヘッダー1行目を設定
             stbText.Append(RTUAFileLibConst.TITLE_USERAUTH_1)
-            stbText.Append(Environment.NewLine)
+            stbText.Append(vbCrLf)
             stbText.Append(RTUAFileLibConst.TITLE_USERAUTH_2)
-            stbText.Append(Environment.NewLine)
+            stbText.Append(vbCrLf)
 
             ' An empty list still writes the marker and both header lines.
             If 0 < colUser.Count Then
@@ -436,7 +436,7 @@ Namespace RTUAFileLib.Utility
                             stbText.Append("")
                             stbText.Append(vbTab)
                         End If
-                        stbText.Append(Environment.NewLine)
+                        stbText.Append(vbCrLf)
 
                     End With
                 Next
@@ -453,13 +453,13 @@ Namespace RTUAFileLib.Utility
             stbText.Append(RTUAFileLibConst.TRIGGER_TRACK)
             ' Writes the #Track section with one row per entry. Each row is four empty fields,
             ' whatever the Hashtable holds.
-            stbText.Append(Environment.NewLine)
+            stbText.Append(vbCrLf)
 
             ''ヘッダー1行目を設定
             stbText.Append(RTUAFileLibConst.TITLE_TRACK_1)
-            stbText.Append(Environment.NewLine)
+            stbText.Append(vbCrLf)
             stbText.Append(RTUAFileLibConst.TITLE_TRACK_2)
-            stbText.Append(Environment.NewLine)
+            stbText.Append(vbCrLf)
 
             If 0 < colTrack.Count Then
                 For index As Integer = 0 To colTrack.Count - 1
@@ -476,7 +476,7 @@ Namespace RTUAFileLib.Utility
                         'BoxLimitCount
                         stbText.Append("")
                         stbText.Append(vbTab)
-                        stbText.Append(Environment.NewLine)
+                        stbText.Append(vbCrLf)
 
                     End With
                 Next
