@@ -232,14 +232,14 @@ Public Class FWizardMain
 
 
     '読込済みカード情報
-    Public ReadOnly Property RegisteredCardDataList() As StringCollection
+    Public ReadOnly Property RegisteredCardDataList() As StringCollection Implements IWizardMain.RegisteredCardDataList
         Get
             Return m_RegisteredCardDataList
         End Get
     End Property
 
     '読込済みユーザー名
-    Public ReadOnly Property RegisteredUserNameList() As StringCollection
+    Public ReadOnly Property RegisteredUserNameList() As StringCollection Implements IWizardMain.RegisteredUserNameList
         Get
             Return m_RegisteredUserNameList
         End Get

@@ -288,19 +288,19 @@ Public Class FWizardMain
     ''' <summary>
     ''' Returns Nothing until RegisteredUserList has been set.
     ''' </summary>
-    Public ReadOnly Property RegisteredCardDataList() As System.Collections.Specialized.StringCollection
+    Public ReadOnly Property RegisteredCardDataList() As System.Collections.Specialized.StringCollection Implements IWizardMain.RegisteredCardDataList
         Get
             Return m_RegisteredCardDataList
         End Get
     End Property
 
-    Public ReadOnly Property RegisteredUserNameList() As System.Collections.Specialized.StringCollection
+    Public ReadOnly Property RegisteredUserNameList() As System.Collections.Specialized.StringCollection Implements IWizardMain.RegisteredUserNameList
         Get
             Return m_RegisteredUserNameList
         End Get
     End Property
 
-    Public Property DataLength() As Integer
+    Public Property DataLength() As Integer Implements IWizardMain.DataLength
         Get
             Return m_DataLength
         End Get
@@ -310,7 +310,7 @@ Public Class FWizardMain
     End Property
 
     ''イニシャライズで設定されてくる
-    Public Property CardType() As HIDCardTypes
+    Public Property CardType() As HIDCardTypes Implements IWizardMain.CardType
         Get
             Return myCardType
         End Get
