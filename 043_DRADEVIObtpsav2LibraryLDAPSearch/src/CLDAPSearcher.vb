@@ -357,6 +357,12 @@ Public Class CLDAPSearcher
                     Return Fixed.ESearchStatus.ERROR_OTHER
             End Select
 
+        Catch ex As Exception When ex.GetType.FullName = "Novell.Directory.Ldap.LdapException" '通信失敗(Mono)
+
+            strSearchArrayData = Nothing
+
+            Return GetLdapErrorStatus(ex)
+
         Catch ex As Exception 'その他(フィルタ不正、ADsPath不正、ServerAddress不正)
 
             strSearchArrayData = Nothing
@@ -513,6 +519,12 @@ Public Class CLDAPSearcher
                     Return Fixed.ESearchStatus.ERROR_OTHER
             End Select
 
+        Catch ex As Exception When ex.GetType.FullName = "Novell.Directory.Ldap.LdapException" '通信失敗(Mono)
+
+            strSearchArrayData = Nothing
+
+            Return GetLdapErrorStatus(ex)
+
         Catch ex As Exception 'その他(フィルタ不正、ADsPath不正、ServerAddress不正)
 
             strSearchArrayData = Nothing
@@ -521,6 +533,24 @@ Public Class CLDAPSearcher
 
         End Try
 
+    End Function
+
+    ''' <summary>
+    ''' Under Mono, System.DirectoryServices reports a failed connect, bind or search as
+    ''' Novell.Directory.Ldap.LdapException with the LDAP result code instead of the COMException
+    ''' that Windows raises; the codes map to the same statuses.
+    ''' </summary>
+    Private Shared Function GetLdapErrorStatus(ByVal ex As Exception) As Fixed.ESearchStatus
+        Select Case CInt(CObj(ex).ResultCode)
+            Case 91 'Connect Error
+                Return Fixed.ESearchStatus.ERROR_NO_SERVER
+            Case 49 'Invalid Credentials
+                Return Fixed.ESearchStatus.ERROR_ATTESTATION
+            Case 32 'No Such Object
+                Return Fixed.ESearchStatus.ERROR_NO_OBJECT
+            Case Else
+                Return Fixed.ESearchStatus.ERROR_OTHER
+        End Select
     End Function
 
     ''' <summary>
