@@ -143,7 +143,7 @@ Namespace Address
         End Property
 
 #Region " ICloneable/ ISerializable/ ICopyPastable の実装 "
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements ICopyPastable.VersionKey
             Return "DataObjectV2"
         End Function
 

@@ -59,6 +59,16 @@ Public Class CBackupConst
         ''' </summary>
         ''' <remarks></remarks>
         Backup = 3
+
+        ''' <summary>
+        ''' カウンタレンジ変更ウィザードのスーパーバックアップ (SdkLib の CChangeCounterWriteSequence が使う名前)
+        ''' </summary>
+        SYSTEM = ChangeCounterRangeWizard
+
+        ''' <summary>
+        ''' モード変更ウィザードのスーパーバックアップ (SdkLib の CChangeAuthModeWriteSequence が使う名前)
+        ''' </summary>
+        AllFunction = ChangeModeWizard
     End Enum
     ''' <summary>
     ''' バックアップ情報

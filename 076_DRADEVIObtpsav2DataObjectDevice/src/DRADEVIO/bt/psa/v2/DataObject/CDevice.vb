@@ -308,7 +308,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObject
         ''' </summary>
         ''' <returns>登録短縮数</returns>
         ''' <remarks></remarks>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
             ' When DeviceDataB02, its Address or the collection is Nothing, the function reaches
             ' its end without a Return and gives Integer's default, 0.
             If DeviceDataB02 IsNot Nothing AndAlso _
@@ -325,7 +325,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObject
         ''' </summary>
         ''' <returns>登録短縮数</returns>
         ''' <remarks></remarks>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
             ' As in GetAbbrCount, any missing link gives 0.
             If DeviceDataB02 IsNot Nothing AndAlso _
                DeviceDataB02.Address IsNot Nothing AndAlso _
@@ -342,7 +342,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObject
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
             ' As in GetAbbrCount, any missing link gives 0.
             If DeviceDataB02 IsNot Nothing AndAlso _
                DeviceDataB02.Address IsNot Nothing AndAlso _
