@@ -23,6 +23,17 @@ Namespace Constant
             ERROR_ATTESTATION
             ERROR_NO_OBJECT
             ERROR_OTHER
+            ' The names that 112's search forms read; the last four are never returned here.
+            SUCCESS = OK
+            NONE = OK
+            NO_DATA = ERROR_NO_DATA
+            ErrZeroHits = ERROR_NO_DATA
+            ERR_CONNECT = ERROR_NO_SERVER
+            ErrConnection = ERROR_NO_SERVER
+            ERR_MAX_SEARCH_SIZE_OVER = 6
+            ERR_SEARCH_TIME_LIMIT_EXCEEDINT = 7
+            ErrToManyHits = 8
+            ErrToManyItemSelect = 9
         End Enum
 
         Enum SEARCH_FILTER_MODE
@@ -30,6 +41,13 @@ Namespace Constant
             [SAME]
             FIRST
             LAST
+            ' The names that 112's search forms pass. SPACE_DATA goes with an empty value, which
+            ' GetItemFilter turns into a presence test whatever the mode.
+            FULLMATCH = [SAME]
+            PARTIALMATCH_LEFT = FIRST
+            PARTIALMATCH_RIGHT = LAST
+            PARTIALMATCH_BOTH = CONTAINS
+            SPACE_DATA = CONTAINS
         End Enum
 
         Public Shared Attributes As Parameter.Attributes

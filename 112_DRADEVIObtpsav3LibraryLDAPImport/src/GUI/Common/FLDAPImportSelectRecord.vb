@@ -493,7 +493,7 @@ Namespace GUI.Common
                         For i = 0 To Me.lstData.Items.Count - 1
                             If Me.lstData.Items(i).Text = SELECTED_TEXT_SELECT Then
                                 myTrack = New DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.CTrackInfo
-                                myTrack.EditFlag = CEnumDefine.EEditFlag.ADD    'EditFlag
+                                myTrack.EditFlag = CEnumDefine.EEditFlag.Appended    'EditFlag
                                 myTrack.TrackSetting.TrackName = Me.lstData.Items(i).SubItems(1).Text
                                 ' Column 2 is read only when the password column was added for
                                 ' TRACK.
@@ -528,7 +528,7 @@ Namespace GUI.Common
 
 
                                 myUserArray = New DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.CUserInfo
-                                myUserArray.EditFlag = CEnumDefine.EEditFlag.ADD     'EditFlag
+                                myUserArray.EditFlag = CEnumDefine.EEditFlag.Appended     'EditFlag
 
                                 ' Column 1 always holds the user name, whatever the password and
                                 ' track settings.
