@@ -1,5 +1,7 @@
 Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
 Imports DRADEVIO.bt.psda.Core.DeviceManager.Utility.OldVersion.DeviceManagement
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports PluginDeviceManagement = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
 Namespace Utility
     Public Class CConverter
@@ -26,5 +28,39 @@ Namespace Utility
             Next
             Return result
         End Function
+
+        ''' <summary>
+        ''' The device as its plugin sees it, with one load setting and one access permission for
+        ''' every function (plugins look them up without a check); CanOperate is the plugin's answer.
+        ''' </summary>
+        Public Shared Function BeanToDeviceManagement(ByVal device As Bean, ByVal keyIndex As Integer, ByVal plugin As AbstractDevicePlugin) As PluginDeviceManagement.CDeviceManagementInfo
+            Dim info As New PluginDeviceManagement.CDeviceManagementInfo()
+            info.KeyIndex = keyIndex
+            info.RegisterName = device.GetValueAsString("RegistrationName")
+            info.GroupName = device.GetValueAsString("GroupName")
+            info.HostAddress = device.GetValueAsString("HostAddress")
+            info.ModelName = device.GetValueAsString("ModelName")
+            info.SysObjectId = device.GetValueAsString("SysObjectId")
+            info.FWVersion = device.GetValueAsString("FWVersion")
+            info.MarketArea = device.GetValueAsString("MarketArea")
+            For Each func As CEnumDefine.EFunction In [Enum].GetValues(GetType(CEnumDefine.EFunction)).Cast(Of CEnumDefine.EFunction)().Distinct()
+                info.LoadConfigList.Add(New PluginDeviceManagement.CLoadConfig(func) With {.CanOperate = plugin.CanOperateFunctionEx(func, info.SysObjectId) OrElse plugin.CanOperateFunction(func, info.SysObjectId)})
+                info.AccessPermissionList.Add(New PluginDeviceManagement.CAccessPermission(func, True))
+            Next
+            Return info
+        End Function
+
+        ''' <summary>
+        ''' Writes what a plugin changed back into the device's bean.
+        ''' </summary>
+        Public Shared Sub DeviceManagementToBean(ByVal info As PluginDeviceManagement.CDeviceManagementInfo, ByVal device As Bean)
+            device.SetValue("RegistrationName", info.RegisterName)
+            device.SetValue("GroupName", info.GroupName)
+            device.SetValue("HostAddress", info.HostAddress)
+            device.SetValue("ModelName", info.ModelName)
+            device.SetValue("SysObjectId", info.SysObjectId)
+            device.SetValue("FWVersion", info.FWVersion)
+            device.SetValue("MarketArea", info.MarketArea)
+        End Sub
     End Class
 End Namespace

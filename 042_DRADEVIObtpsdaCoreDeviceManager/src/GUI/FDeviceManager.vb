@@ -1,0 +1,173 @@
+Imports DRADEVIO.bt.psda.Core.DataContainer.BeanDefine
+Imports DRADEVIO.bt.psda.Core.DeviceManager.AppUtility
+Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader.proxyclass
+Imports DRADEVIO.bt.psda.Core.DeviceManager.Utility
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+
+Namespace GUI
+    ''' <summary>
+    ''' Main window: the device list, its registration, and opening a device through its plugin.
+    ''' </summary>
+    Public Class FDeviceManager
+        Inherits Form
+
+#Region "変数"
+        Private m_DeviceListManager As CDeviceListManager
+        Private m_DeviceLockManager As CDeviceLockManager
+        Private m_Plugins As List(Of AbstractDevicePlugin)
+        Private WithEvents m_DeviceListView As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .MultiSelect = False, .HideSelection = False}
+        ''' <summary>
+        ''' The device whose plugin window is open; NotifyChangeDeviceManagement writes into it.
+        ''' </summary>
+        Private m_OpenDevice As Bean
+#End Region '変数
+
+#Region "Public Method"
+        Public Sub New(ByVal _AppContext As Bean, ByVal plugins As List(Of AbstractDevicePlugin))
+            m_Plugins = plugins
+            m_DeviceListManager = New CDeviceListManager(_AppContext, New List(Of CPluginManifest))
+            m_DeviceLockManager = New CDeviceLockManager(_AppContext)
+
+            Text = MyApp.Title
+            ClientSize = New Size(720, 400)
+            Dim menu As New MenuStrip()
+            Dim deviceMenu As New ToolStripMenuItem("&Device")
+            deviceMenu.DropDownItems.Add("&Open...", Nothing, AddressOf OpenMenu_Click)
+            deviceMenu.DropDownItems.Add("&Add...", Nothing, AddressOf AddMenu_Click)
+            deviceMenu.DropDownItems.Add("&Edit...", Nothing, AddressOf EditMenu_Click)
+            deviceMenu.DropDownItems.Add("De&lete", Nothing, AddressOf DeleteMenu_Click)
+            menu.Items.Add(deviceMenu)
+            Controls.Add(m_DeviceListView)
+            Controls.Add(menu)
+            MainMenuStrip = menu
+            For Each itemName As String In m_DeviceListManager.ItemNameList
+                m_DeviceListView.Columns.Add(itemName, CStr(m_DeviceListManager.ItemLabelTable(itemName)), 170)
+            Next
+            refreshDeviceList()
+        End Sub
+
+        Public ReadOnly Property DeviceListManager() As CDeviceListManager
+            Get
+                Return m_DeviceListManager
+            End Get
+        End Property
+        Public ReadOnly Property DeviceLockManager() As CDeviceLockManager
+            Get
+                Return m_DeviceLockManager
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Opens the device in the window of its plugin (notes: lock, configure the plugin,
+        ''' confirm the administrator, show the plugin's form, unlock). False when it did not open.
+        ''' </summary>
+        Public Function OpenDevice(ByVal device As Bean, ByVal password As String) As Boolean
+            Dim plugin As AbstractDevicePlugin = m_Plugins.Find(Function(p) p.GetType().FullName = device.GetValueAsString("PluginName"))
+            If plugin Is Nothing Then
+                MessageBox.Show("No plugin for the model of this device is installed.", Text)
+                Return False
+            End If
+            Dim lockObject As Bean = m_DeviceLockManager.GetLockObject()
+            lockObject.SetValue("Key", device.GetValueAsString("Key"))
+            lockObject.SetValue("JobID", CJobUtility.GetJobID())
+            If Not m_DeviceLockManager.CanEdit(lockObject.GetValueAsString("JobID"), lockObject.GetValueAsString("Key")) Then
+                MessageBox.Show("The device is in use by another job.", Text)
+                Return False
+            End If
+            m_DeviceLockManager.LockDevice(lockObject)
+            m_OpenDevice = device
+            AddHandler plugin.OnChangeDeviceManagement, AddressOf plugin_ChangeDeviceManagement
+            Try
+                plugin.DataFolderPath = MyApp.DataFolder + "\"
+                plugin.LogFolderPath = MyApp.LogFolder
+                plugin.HelpFolderPath = MyApp.HelpFolder
+                plugin.CryptoKey = MyApp.CryptoKey
+                plugin.MessageBoxTitle = MyApp.Title
+                plugin.AppOptionInfo = CAppOption.CreateInstance(MyApp.AppOptionFile)
+                plugin.TargetDeviceManagementInfo = CConverter.BeanToDeviceManagement(device, m_DeviceListManager.DeviceList.IndexOf(device), plugin)
+                If Not plugin.ConfirmAdmin(password, Me) Then
+                    MessageBox.Show("The administrator could not be confirmed.", Text)
+                    Return False
+                End If
+                Using deviceForm As Form = plugin.GetDeviceInfoForm()
+                    If deviceForm Is Nothing Then Return False
+                    deviceForm.ShowDialog(Me)
+                End Using
+                ' The plugins that stamp the access dates declare NotifyLastAccessDate themselves; the base class has no such member.
+                If plugin.GetType().GetMethod("NotifyLastAccessDate") IsNot Nothing Then
+                    Dim info As CDeviceManagementInfo = plugin.TargetDeviceManagementInfo
+                    CObj(plugin).NotifyLastAccessDate(info)
+                End If
+                Return True
+            Finally
+                RemoveHandler plugin.OnChangeDeviceManagement, AddressOf plugin_ChangeDeviceManagement
+                m_OpenDevice = Nothing
+                m_DeviceLockManager.UnlockDevice(lockObject)
+            End Try
+        End Function
+#End Region 'Public Method
+
+#Region "Private Method"
+        Private Sub refreshDeviceList()
+            m_DeviceListView.Items.Clear()
+            For Each device As Bean In m_DeviceListManager.DeviceList
+                Dim values As String() = m_DeviceListManager.ItemNameList.Cast(Of String)().Select(Function(n) If(device.GetValueAsString(n), "")).ToArray()
+                m_DeviceListView.Items.Add(New ListViewItem(values) With {.Tag = device})
+            Next
+        End Sub
+
+        Private Sub saveDeviceList()
+            If Not m_DeviceListManager.Save() Then MessageBox.Show("The device list could not be saved.", Text)
+            refreshDeviceList()
+        End Sub
+
+        Private Function selectedDevice() As Bean
+            If m_DeviceListView.SelectedItems.Count = 0 Then Return Nothing
+            Return CType(m_DeviceListView.SelectedItems(0).Tag, Bean)
+        End Function
+
+        Private Sub plugin_ChangeDeviceManagement(ByVal info As CDeviceManagementInfo)
+            CConverter.DeviceManagementToBean(info, m_OpenDevice)
+            saveDeviceList()
+        End Sub
+
+        Private Sub FDeviceManager_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+            CExtractResource.DebugResource(Me)
+        End Sub
+
+        Private Sub OpenMenu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles m_DeviceListView.ItemActivate
+            Dim device As Bean = selectedDevice()
+            If device Is Nothing Then Return
+            Dim password As String = FDeviceEdit.AskPassword(Me)
+            If password IsNot Nothing Then OpenDevice(device, password)
+        End Sub
+
+        Private Sub AddMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+            Dim device As Bean = m_DeviceListManager.CreateNewDeviceBean()
+            If New FDeviceEdit(device, m_Plugins).ShowDialog(Me) <> DialogResult.OK Then Return
+            m_DeviceListManager.DeviceList.Add(device)
+            saveDeviceList()
+        End Sub
+
+        Private Sub EditMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+            Dim device As Bean = selectedDevice()
+            If device Is Nothing Then Return
+            Dim edited As Bean = device.Copy()
+            If New FDeviceEdit(edited, m_Plugins).ShowDialog(Me) <> DialogResult.OK Then Return
+            m_DeviceListManager.DeviceList(m_DeviceListManager.DeviceList.IndexOf(device)) = edited
+            saveDeviceList()
+        End Sub
+
+        Private Sub DeleteMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+            Dim device As Bean = selectedDevice()
+            If device Is Nothing Then Return
+            If MessageBox.Show(String.Format("Delete {0}?", device.GetValueAsString("RegistrationName")), Text, MessageBoxButtons.YesNo) <> DialogResult.Yes Then Return
+            m_DeviceListManager.DeviceList.Remove(device)
+            saveDeviceList()
+        End Sub
+#End Region 'Private Method
+
+    End Class
+End Namespace
