@@ -201,6 +201,58 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
             Return CEnumDefine.EFunctionState.AVAILABLE
         End Function
 
+        ''' <summary>
+        ''' The device in the form the v2 backup files keep. Functions the backup does not know
+        ''' (values above BulkConfigFile) are left out of its lists.
+        ''' </summary>
+        Public Function ToBackupDeviceManagementInfo() As Backup.MfpData.DeviceManagement.CBackupDeviceManagementInfo
+            Dim result As New Backup.MfpData.DeviceManagement.CBackupDeviceManagementInfo
+            With result
+                .KeyIndex = KeyIndex
+                .ModelName = ModelName
+                .HostAddress = myHostAddress
+                .GroupName = GroupName
+                .RegisterName = RegisterName
+                .MacAddress = MacAddress
+                .ShowOnList = ShowOnList
+                .SysObjectId = SysObjectId
+                .SysName = SysName
+                .FWVersion = FWVersion
+                .IsSelected1 = IsSelected1
+                .IsSelected2 = IsSelected2
+                .Status = Status
+                .AccessLimitOn = AccessLimitOn
+                .IsLocalFileManagement = IsLocalFileManagement
+                .LocalFileName = LocalFileName
+                .MarketArea = MarketArea
+                .AdminInfo.SavePassword = AdminInfo.SavePassword
+                .AdminInfo.Password = AdminInfo.Password
+                .OpenApiInfo.IsConnected = OpenApiInfo.IsConnected
+                .OpenApiInfo.Port = OpenApiInfo.Port
+                .OpenApiInfo.SslPort = OpenApiInfo.SslPort
+                .OpenApiInfo.OpenApiUserName = OpenApiInfo.OpenApiUserName
+                .OpenApiInfo.OpenApiPassword = OpenApiInfo.OpenApiPassword
+                .OpenApiInfo.SaveOpenApiUserPassword = OpenApiInfo.SaveOpenApiUserPassword
+                .OpenApiInfo.SSLOn = OpenApiInfo.SSLOn
+                .OpenApiInfo.KMNetHttpdOpenAPiUri = OpenApiInfo.KMNetHttpdOpenAPiUri
+                .OpenApiInfo.KMNetHttpdOpenAPiSslUri = OpenApiInfo.KMNetHttpdOpenAPiSslUri
+            End With
+            For Each config As CLoadConfig In LoadConfigList
+                If config.FunctionKind <= CEnumDefine.EFunction.BulkConfigFile Then
+                    result.LoadConfigList.Add(New Backup.MfpData.DeviceManagement.CLoadConfig(CType(config.FunctionKind, Backup.MfpData.DeviceManagement.CEnumDefine.EFunction)) With {
+                        .CanOperate = config.CanOperate, .DoLoad = config.DoLoad, .DoWrite = config.DoWrite,
+                        .LastAccessDate = config.LastAccessDate,
+                        .LoadOption = CType(config.LoadOption, Backup.MfpData.DeviceManagement.CEnumDefine.ELoadOption)})
+                End If
+            Next
+            For Each permission As CAccessPermission In AccessPermissionList
+                If permission.FunctionKind <= CEnumDefine.EFunction.BulkConfigFile Then
+                    result.AccessPermissionList.Add(New Backup.MfpData.DeviceManagement.CAccessPermission(CType(permission.FunctionKind, Backup.MfpData.DeviceManagement.CEnumDefine.EFunction), permission.HavePermission))
+                End If
+            Next
+            Return result
+        End Function
+
     End Class
 
 End Namespace
