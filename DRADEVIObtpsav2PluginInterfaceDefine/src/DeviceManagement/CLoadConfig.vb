@@ -65,16 +65,21 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
         ''' <summary>
         ''' The stored item (not a copy) of the first entry for the function, or Nothing when the
-        ''' list has none. C# callers use get_ItemByFunction.
+        ''' list has none.
         ''' </summary>
-        Public ReadOnly Property ItemByFunction(ByVal func As CEnumDefine.EFunction) As CLoadConfig
-            Get
-                For Each config As CLoadConfig In List
-                    If config.FunctionKind = func Then Return config
-                Next
-                Return Nothing
-            End Get
-        End Property
+        Public Function ItemByFunction(ByVal func As CEnumDefine.EFunction) As CLoadConfig
+            For Each config As CLoadConfig In List
+                If config.FunctionKind = func Then Return config
+            Next
+            Return Nothing
+        End Function
+
+        ''' <summary>
+        ''' ItemByFunction under the name some VB and C# callers use.
+        ''' </summary>
+        Public Function get_ItemByFunction(ByVal func As CEnumDefine.EFunction) As CLoadConfig
+            Return ItemByFunction(func)
+        End Function
 
         ''' <summary>
         ''' True when no function was ever accessed, also for an empty list.
