@@ -23,21 +23,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
     End Class
 
     Public Class CDeviceKeyCollection
-        Inherits CollectionBase
-
-        Default Public Property Item(ByVal index As Integer) As CDeviceKey
-            Get
-                Return CType(List(index), CDeviceKey)
-            End Get
-            Set(ByVal value As CDeviceKey)
-                List(index) = value
-            End Set
-        End Property
-
-        Public Function Add(ByVal value As CDeviceKey) As Integer
-            Return List.Add(value)
-        End Function
-
+        Inherits CTypedCollection(Of CDeviceKey)
     End Class
 
 End Namespace

@@ -23,20 +23,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
     End Class
 
     Public Class CAccessPermissionCollection
-        Inherits CollectionBase
-
-        Default Public Property Item(ByVal index As Integer) As CAccessPermission
-            Get
-                Return CType(List(index), CAccessPermission)
-            End Get
-            Set(ByVal value As CAccessPermission)
-                List(index) = value
-            End Set
-        End Property
-
-        Public Function Add(ByVal value As CAccessPermission) As Integer
-            Return List.Add(value)
-        End Function
+        Inherits CTypedCollection(Of CAccessPermission)
 
         Public Function Copy() As CAccessPermissionCollection
             Dim result As New CAccessPermissionCollection

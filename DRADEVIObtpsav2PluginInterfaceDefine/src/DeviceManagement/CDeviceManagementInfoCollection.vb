@@ -4,20 +4,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
     ''' A list of devices, as the program hands it to a function plugin.
     ''' </summary>
     Public Class CDeviceManagementInfoCollection
-        Inherits CollectionBase
-
-        Default Public Property Item(ByVal index As Integer) As CDeviceManagementInfo
-            Get
-                Return CType(List(index), CDeviceManagementInfo)
-            End Get
-            Set(ByVal value As CDeviceManagementInfo)
-                List(index) = value
-            End Set
-        End Property
-
-        Public Function Add(ByVal value As CDeviceManagementInfo) As Integer
-            Return List.Add(value)
-        End Function
+        Inherits CTypedCollection(Of CDeviceManagementInfo)
 
         ''' <summary>
         ''' Each device is copied, so the new list shares no CDeviceManagementInfo with this one.

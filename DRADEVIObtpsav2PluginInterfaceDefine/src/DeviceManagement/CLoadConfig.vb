@@ -37,20 +37,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
     ''' The load settings of a device, one item a function.
     ''' </summary>
     Public Class CLoadConfigCollection
-        Inherits CollectionBase
-
-        Default Public Property Item(ByVal index As Integer) As CLoadConfig
-            Get
-                Return CType(List(index), CLoadConfig)
-            End Get
-            Set(ByVal value As CLoadConfig)
-                List(index) = value
-            End Set
-        End Property
-
-        Public Function Add(ByVal value As CLoadConfig) As Integer
-            Return List.Add(value)
-        End Function
+        Inherits CTypedCollection(Of CLoadConfig)
 
         ''' <summary>
         ''' Each item is copied, so the new collection shares no CLoadConfig with this one.

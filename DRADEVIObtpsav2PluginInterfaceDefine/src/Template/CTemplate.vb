@@ -100,20 +100,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.Template
     ''' A list of templates of one kind.
     ''' </summary>
     Public MustInherit Class CTemplateCollection(Of T As CTemplateItem)
-        Inherits CollectionBase
-
-        Default Public Property Item(ByVal index As Integer) As T
-            Get
-                Return CType(List(index), T)
-            End Get
-            Set(ByVal value As T)
-                List(index) = value
-            End Set
-        End Property
-
-        Public Function Add(ByVal value As T) As Integer
-            Return List.Add(value)
-        End Function
+        Inherits CTypedCollection(Of T)
 
         ''' <summary>
         ''' Position of the first default template; 0 when none is the default.
