@@ -37,20 +37,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
     ''' The load settings of a device, one item a function.
     ''' </summary>
     Public Class CLoadConfigCollection
-        Inherits CollectionBase
-
-        Default Public Property Item(ByVal index As Integer) As CLoadConfig
-            Get
-                Return CType(List(index), CLoadConfig)
-            End Get
-            Set(ByVal value As CLoadConfig)
-                List(index) = value
-            End Set
-        End Property
-
-        Public Function Add(ByVal value As CLoadConfig) As Integer
-            Return List.Add(value)
-        End Function
+        Inherits CTypedCollection(Of CLoadConfig)
 
         ''' <summary>
         ''' Each item is copied, so the new collection shares no CLoadConfig with this one.
@@ -65,16 +52,21 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 
         ''' <summary>
         ''' The stored item (not a copy) of the first entry for the function, or Nothing when the
-        ''' list has none. C# callers use get_ItemByFunction.
+        ''' list has none.
         ''' </summary>
-        Public ReadOnly Property ItemByFunction(ByVal func As CEnumDefine.EFunction) As CLoadConfig
-            Get
-                For Each config As CLoadConfig In List
-                    If config.FunctionKind = func Then Return config
-                Next
-                Return Nothing
-            End Get
-        End Property
+        Public Function ItemByFunction(ByVal func As CEnumDefine.EFunction) As CLoadConfig
+            For Each config As CLoadConfig In List
+                If config.FunctionKind = func Then Return config
+            Next
+            Return Nothing
+        End Function
+
+        ''' <summary>
+        ''' ItemByFunction under the name some VB and C# callers use.
+        ''' </summary>
+        Public Function get_ItemByFunction(ByVal func As CEnumDefine.EFunction) As CLoadConfig
+            Return ItemByFunction(func)
+        End Function
 
         ''' <summary>
         ''' True when no function was ever accessed, also for an empty list.
