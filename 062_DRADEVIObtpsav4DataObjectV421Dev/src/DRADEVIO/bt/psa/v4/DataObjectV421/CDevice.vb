@@ -387,7 +387,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV421
         '''<summary>
         ''' アドレス帳の登録数を取得します。
         ''' </summary>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements v2.DataObject.IDevice.GetAbbrCount
             ' Counts come only from DeviceDataB02. If any link is Nothing, the function ends
             ' without Return and yields 0, so 0 means either no entries or no address data.
             If Me.DeviceDataB02 IsNot Nothing AndAlso _
@@ -400,7 +400,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV421
         '''<summary>
         ''' アドレス帳のグループ数を取得します。
         ''' </summary>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements v2.DataObject.IDevice.GetGroupAbbrCount
             ' Same rule as GetAbbrCount: a Nothing link yields 0.
             If Me.DeviceDataB02 IsNot Nothing AndAlso _
                 Me.DeviceDataB02.Address IsNot Nothing AndAlso _
@@ -412,7 +412,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV421
         '''<summary>
         ''' アドレス帳のプログラムキー数を取得します。
         ''' </summary>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements v2.DataObject.IDevice.GetProgramKeyCount
             ' Same rule as GetAbbrCount: a Nothing link yields 0.
             If Me.DeviceDataB02 IsNot Nothing AndAlso _
                 Me.DeviceDataB02.Address IsNot Nothing AndAlso _
