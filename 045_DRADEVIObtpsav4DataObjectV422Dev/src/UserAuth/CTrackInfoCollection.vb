@@ -263,7 +263,7 @@ Namespace UserAuth
         ''' </summary>
         ''' <returns>count</returns>
         ''' <remarks></remarks>
-        Public Function DataCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.ICollection.DataCount
+        Public Function DataCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.DataCount
             ' Counts every element, including Deleted, error and not-registered entries.
             Return Count
         End Function
