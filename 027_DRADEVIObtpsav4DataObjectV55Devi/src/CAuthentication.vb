@@ -99,25 +99,25 @@ Public Class CAuthentication
 
     ''' <summary>
     ''' User entries allowed by the current simple mode: the capability's MaxEntry in
-    ''' UserAuthAndTrack, the AssignedAuthUser setting in UserAuthFunc, and 0 in every other
+    ''' UserAuth, the AssignedAuthUser setting in UserAuthAndTrack, and 0 in every other
     ''' mode.
     ''' </summary>
     Public Function GetUserMaxEntryCount() As Integer
 
         Select Case (Me.AuthSetting.SimpleAuthenticateMode)
-            Case UserAuth.CAuthSetting.EAuthModeSimple.Function
+            Case UserAuth.CAuthSetting.EAuthModeSimple.None
                 Return 0
-            Case UserAuth.CAuthSetting.EAuthModeSimple.Track
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
+                Return 0
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return 0
             Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
-                Return 0
-            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return Convert.ToInt32(Me.AuthCapability.MaxEntry)
-            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthFunc
+            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 ' AssignedAuthUser is text. Nothing converts to 0, and non-numeric text throws
                 ' FormatException.
                 Return Convert.ToInt32(Me.AuthSetting.AuthMode.AssignedAuthUser)
-            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAuth
+            Case UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                 Return 0
             Case Else
                 Return 0
@@ -149,29 +149,29 @@ Public Class CAuthentication
     End Sub
 
     ''' <summary>
-    ''' Track entries allowed: the whole MaxEntry in Track and UserAuth modes, MaxEntry minus
-    ''' AssignedAuthUser in UserAuthFunc, and 0 otherwise. With no Case Else, an unlisted mode
+    ''' Track entries allowed: the whole MaxEntry in the two Track modes, MaxEntry minus
+    ''' AssignedAuthUser in UserAuthAndTrack, and 0 otherwise. With no Case Else, an unlisted mode
     ''' also returns 0, the default Integer value.
     ''' </summary>
     Public Function GetTrackMaxEntryCount() As Integer
 
         Select Case Me.AuthSetting.SimpleAuthenticateMode
-            Case UserAuth.CAuthSetting.EAuthModeSimple.Function
+            Case UserAuth.CAuthSetting.EAuthModeSimple.None
                 Return 0
-            Case UserAuth.CAuthSetting.EAuthModeSimple.Track
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
+                Return Convert.ToInt32(Me.AuthCapability.MaxEntry)
+            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return Convert.ToInt32(Me.AuthCapability.MaxEntry)
             Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
-                Return Convert.ToInt32(Me.AuthCapability.MaxEntry)
-            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return 0
-            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthFunc
+            Case UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Dim total As Integer = Convert.ToInt32(Me.AuthCapability.MaxEntry)
                 Dim user As Integer = Convert.ToInt32(Me.AuthSetting.AuthMode.AssignedAuthUser)
                 ' Users and tracks share MaxEntry in this mode. For example, MaxEntry 1000
                 ' with 300 assigned users leaves 700. The result is negative if
                 ' AssignedAuthUser exceeds MaxEntry.
                 Return total - user
-            Case UserAuth.CAuthSetting.EAuthModeSimple.TrackAuth
+            Case UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                 Return 0
         End Select
     End Function

@@ -87,7 +87,7 @@ Namespace Address
         End Function
 
         ''' <summary>
-        ''' Only entries flagged Registered are counted. NotRegistered, Edited, Deleted and error
+        ''' Only entries flagged Registered are counted. NotRegistered, Modified, Deleted and error
         ''' entries are not.
         ''' </summary>
         Public Function GetEntryCount() As Integer
@@ -131,7 +131,7 @@ Namespace Address
             Return False
         End Function
 
-        Public Function IsEdited() As Boolean Implements v2.DataObject.ICopyPastable.IsEdited
+        Public Function IsEdited() As Boolean
             For i As Integer = 0 To Count - 1
                 If Me(i).IsEdited() Then
                     Return True
@@ -687,8 +687,8 @@ Namespace Address
         End Property
 
         ''' <summary>
-        ''' Deleted counts as an entry here but is not edited, and Edited is edited but not an
-        ''' entry. NotRegistered and Registered are both.
+        ''' Deleted counts as an entry here and is also edited. Modified and Appended are edited
+        ''' but not entries; NotRegistered and Registered are entries only.
         ''' </summary>
         Public Function IsEntry() As Boolean
             Select Case myEditFlag
@@ -700,19 +700,19 @@ Namespace Address
         End Function
         Public Function IsEdited() As Boolean
             Select Case myEditFlag
-                Case EEditFlag.NotRegistered, EEditFlag.Registered, EEditFlag.Edited
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
             End Select
         End Function
         ''' <summary>
-        ''' Only the two mismatch flags count as errors. Every other flag, including Deleted,
+        ''' Only OnError and OnErrorDuplicate count as errors. Every other flag, including Deleted,
         ''' returns False.
         ''' </summary>
         Public Function IsError() As Boolean
             Select Case myEditFlag
-                Case EEditFlag.UnMatchModel, EEditFlag.UnMatchSendType
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False
@@ -720,7 +720,7 @@ Namespace Address
         End Function
 
         Public Function IsExist() As Boolean
-            ' A group flagged Edited is neither an entry nor an error, so IsExist returns False
+            ' A group flagged Modified is neither an entry nor an error, so IsExist returns False
             ' for it. Or evaluates both calls, which is harmless because neither changes state.
             Return IsEntry() Or IsError()
         End Function

@@ -544,8 +544,8 @@ Namespace Address
         Public Function IsEntry() As Boolean
 
             Select Case myEditFlag
-                Case EEditFlag.NewRegistration, _
-                     EEditFlag.NotRegistered, _
+                Case EEditFlag.Modified, _
+                     EEditFlag.Appended, _
                      EEditFlag.Registered
                     Return True
                 Case Else
@@ -558,9 +558,9 @@ Namespace Address
         Public Function IsEdited() As Boolean
 
             Select Case myEditFlag
-                Case EEditFlag.NewRegistration, _
-                    EEditFlag.NotRegistered, _
-                    EEditFlag.Updated
+                Case EEditFlag.Modified, _
+                    EEditFlag.Appended, _
+                    EEditFlag.Deleted
 
                     Return True
 
@@ -575,8 +575,8 @@ Namespace Address
         Public Function IsError() As Boolean
 
             Select Case myEditFlag
-                Case EEditFlag.Deleted, _
-                    EEditFlag.Unsolved
+                Case EEditFlag.OnError, _
+                    EEditFlag.OnErrorDuplicate
 
                     Return True
                 Case Else

@@ -350,8 +350,8 @@ Namespace Address
         ''' <returns>True:データあり/False:データなし</returns>
         Public Function IsEntry() As Boolean
             Select Case Me.myEditFlag
-                Case Common.CEnumDefine.EEditFlag.SaveOnAdd, Common.CEnumDefine.EEditFlag.EditAtOld _
-                    , Common.CEnumDefine.EEditFlag.TempDeleteInEdit
+                Case Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Appended _
+                    , Common.CEnumDefine.EEditFlag.Registered
                     Return True
                 Case Else : Return False
             End Select
@@ -362,9 +362,7 @@ Namespace Address
         ''' <returns>True:編集 / False:未編集</returns>
         Public Function IsEdited() As Boolean
             Select Case Me.myEditFlag
-                ' None of these states appears in IsEntry or IsError. A key that reports True here
-                ' therefore reports False from IsExist.
-                Case Common.CEnumDefine.EEditFlag.NewAddForEntryEdit, Common.CEnumDefine.EEditFlag.SaveOnAddInEdit, Common.CEnumDefine.EEditFlag.EditAtOldInEdit
+                Case Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Deleted
                     Return True
                 Case Else : Return False
             End Select
@@ -375,7 +373,7 @@ Namespace Address
         ''' <returns>True:エラー / False:エラーでない</returns>
         Public Function IsError() As Boolean
             Select Case myEditFlag
-                Case Common.CEnumDefine.EEditFlag.DisplayOnlyEdit, Common.CEnumDefine.EEditFlag.DeletedInDisplay
+                Case Common.CEnumDefine.EEditFlag.OnError, Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
                     Return True
                 Case Else : Return False

@@ -363,9 +363,9 @@ Namespace Box
         'Date,Changes   : 2008/02/12
         '**********************************************************************
         Public Function IsEntry() As Boolean
-            ' A registered box is one whose state is Entry, Edit, Merge or CheckEntry.
+            ' A registered box is one whose state is Modified, Appended, Deleted or Registered.
             Select Case myEditFlag
-                Case EEditFlag.Entry, EEditFlag.Edit, EEditFlag.Merge, EEditFlag.CheckEntry
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Deleted, EEditFlag.Registered
                     Return True
                 Case Else
                     Return False
@@ -382,9 +382,9 @@ Namespace Box
         'Date,Changes   : 2008/02/12
         '**********************************************************************
         Public Function IsEdited() As Boolean
-            ' Like IsEntry but without CheckEntry: only Entry, Edit and Merge count as edited.
+            ' Like IsEntry but without Registered: only Modified, Appended and Deleted count as edited.
             Select Case myEditFlag
-                Case EEditFlag.Entry, EEditFlag.Edit, EEditFlag.Merge
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Deleted
                     Return True
                 Case Else
                     Return False
@@ -400,9 +400,9 @@ Namespace Box
         'Date,Changes   : 2010.02.10
         '**********************************************************************
         Public Function IsError() As Boolean
-            ' True for CheckEntry and ErrorEntry. CheckEntry is also true for IsEntry.
+            ' True for OnError and OnErrorDuplicate.
             Select Case myEditFlag
-                Case EEditFlag.CheckEntry, EEditFlag.ErrorEntry
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -798,10 +798,10 @@ Namespace UserAuth
 
 		''' <summary>設定値に異常があるとき　または複合機側登録失敗時　"True"</summary>
 		Public Function IsError() As Boolean
-			' InvalidValue (bad setting value) and RegistError (device write failed) both count as
+			' OnError and OnErrorDuplicate both count as
 			' errors. Registered and Modified do not.
 			Select Case Me.myEditFlag
-				Case EEditFlag.InvalidValue, EEditFlag.RegistError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False
@@ -825,7 +825,7 @@ Namespace UserAuth
 		''' </summary>
 		Public Function IsServerError() As Boolean
 			Select Case Me.myServerEditFlag
-				Case EEditFlag.InvalidValue, EEditFlag.RegistError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False
@@ -847,7 +847,7 @@ Namespace UserAuth
 		''' </summary>
 		Public Function IsServerDetailError() As Boolean
 			Select Case Me.myServerDetailEditFlag
-				Case EEditFlag.InvalidValue, EEditFlag.RegistError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False
@@ -869,7 +869,7 @@ Namespace UserAuth
 		''' </summary>
 		Public Function IsServerDownError() As Boolean
 			Select Case Me.myServerDownEditFlag
-				Case EEditFlag.InvalidValue, EEditFlag.RegistError
+				Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
 					Return True
 				Case Else
 					Return False

@@ -121,12 +121,12 @@ Namespace UserAuth
 
 
         ''' <summary>
-        ''' Deleted counts as an entry here, but IsEdited does not treat it as edited.
+        ''' Deleted counts as an entry here, and IsEdited treats it as edited too.
         ''' </summary>
         Public Function IsEntry() As Boolean
             With Me
                 Select Case .myEditFlag
-                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Changed, CEnumDefine.EEditFlag.Entried, CEnumDefine.EEditFlag.Deleted
+                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Registered
                         Return True
                     Case Else
                         Return False
@@ -137,7 +137,7 @@ Namespace UserAuth
 		Public Function IsEdited() As Boolean
             With Me
                 Select Case .myEditFlag
-                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Changed, CEnumDefine.EEditFlag.Entried
+                    Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
                         Return True
                     Case Else
                         Return False
@@ -146,12 +146,12 @@ Namespace UserAuth
 		End Function
 
 		''' <summary>
-		''' Only the two WithError states count. NotRegistered makes every Is* check return False.
+		''' Only OnError and OnErrorDuplicate count. NotRegistered makes every Is* check return False.
 		''' </summary>
 		Public Function IsError() As Boolean
             With Me
                 Select Case .myEditFlag
-                    Case CEnumDefine.EEditFlag.RegisteredWithError, CEnumDefine.EEditFlag.EntriedWithError
+                    Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
                         Return True
                     Case Else
                         Return False

@@ -201,10 +201,10 @@ Namespace UserAuth
             ' Registered counts here but not in IsEdited. Deleted counts in both, so a user marked
             ' for deletion is still an entry.
             Select Case myEditFlag
-                Case Common.CEnumDefine.EEditFlag.Registered, _
-                     Common.CEnumDefine.EEditFlag.Updated, _
-                     Common.CEnumDefine.EEditFlag.Added, _
-                     Common.CEnumDefine.EEditFlag.Deleted
+                Case Common.CEnumDefine.EEditFlag.Modified, _
+                     Common.CEnumDefine.EEditFlag.Appended, _
+                     Common.CEnumDefine.EEditFlag.Deleted, _
+                     Common.CEnumDefine.EEditFlag.Registered
 
                     Return True
 
@@ -225,8 +225,8 @@ Namespace UserAuth
         Public Function IsEdited() As Boolean
             Select Case myEditFlag
                 ' Only the flags for a pending change. Registered alone means unchanged.
-                Case Common.CEnumDefine.EEditFlag.Updated, _
-                     Common.CEnumDefine.EEditFlag.Added, _
+                Case Common.CEnumDefine.EEditFlag.Modified, _
+                     Common.CEnumDefine.EEditFlag.Appended, _
                      Common.CEnumDefine.EEditFlag.Deleted
 
                     Return True
@@ -248,8 +248,8 @@ Namespace UserAuth
         Public Function IsError() As Boolean
             Select Case myEditFlag
                 ' The error states are not entries, which is why IsExist checks both groups.
-                Case Common.CEnumDefine.EEditFlag.Unknown, _
-                     Common.CEnumDefine.EEditFlag.Fail
+                Case Common.CEnumDefine.EEditFlag.OnError, _
+                     Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
                     Return True
 
@@ -687,50 +687,50 @@ Namespace UserAuth
                             Return False
                         End If
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Card
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     ' Exactly 8 bytes, which is 16 hex digits.
                     If hexSize <> 8 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Code
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                     If hexSize <> 4 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.BasicCBT
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                     If hexSize <> 16 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.CasioNexTech
+                Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                     If hexSize <> 16 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.JISCBT
+                Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                     If hexSize <> 16 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.JPNKYBR
+                Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                     If hexSize <> 16 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.KddiCbt
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                     If hexSize <> 272 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.KddiDmbd
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     If hexSize <> 272 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.KddiRp
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     If hexSize <> 272 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.JCN
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     ' Any non-zero size passes. Empty data has already returned False, so only a
                     ' single hex digit (rounded to 0) is rejected here.
                     If hexSize = 0 Then
                         Return False
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.KddiIChomePasori
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                     If hexSize <> 16 Then
                         Return False
                     End If

@@ -98,20 +98,20 @@ Namespace Address.Parameter
         '' <returns>True:ݒΏ / False:ݒΏۊO</returns>
         '' <remarks>ݒMTvpԍi[̉ɂāAݒΏۂǂ̔f{Xvfł͖Aݒ肩ǂŔfB
         Public Function IsEntryByFlag() As Boolean
-            ' Only Added, Deleted or Registered with IsEntry True count as set. Any flag not
+            ' Only Modified, Appended or Registered with IsEntry True count as set. Any flag not
             ' listed falls through and returns False.
             Select Case myEditFlag
-                Case CEnumDefine.EEditFlag.Added _
-                    , CEnumDefine.EEditFlag.Deleted _
+                Case CEnumDefine.EEditFlag.Modified _
+                    , CEnumDefine.EEditFlag.Appended _
                     , CEnumDefine.EEditFlag.Registered
                     If Me.IsEntry = True Then
                         Return True
                     Else
                         Return False
                     End If
-                Case CEnumDefine.EEditFlag.AddedAndDeleted _
-                    , CEnumDefine.EEditFlag.Error_InvalidCharacter _
-                    , CEnumDefine.EEditFlag.Error_NotInputted _
+                Case CEnumDefine.EEditFlag.Deleted _
+                    , CEnumDefine.EEditFlag.OnError _
+                    , CEnumDefine.EEditFlag.OnErrorDuplicate _
                     , CEnumDefine.EEditFlag.NotRegistered
                     Return False
             End Select
@@ -120,16 +120,16 @@ Namespace Address.Parameter
         '' <summary>ҏW{^҂ݒ肳Ă邩Ԃ</summary>
         '' <returns>True:łɕҏWς݁BǂſBFalse:܂ҏW</returns>
         Public Function IsEdited() As Boolean
-            ' True only for Added, Deleted and AddedAndDeleted. Any other flag gives False.
+            ' True only for Modified, Appended and Deleted. Any other flag gives False.
             Select Case myEditFlag
-                Case CEnumDefine.EEditFlag.Added _
-                    , CEnumDefine.EEditFlag.Deleted _
-                    , CEnumDefine.EEditFlag.AddedAndDeleted
+                Case CEnumDefine.EEditFlag.Modified _
+                    , CEnumDefine.EEditFlag.Appended _
+                    , CEnumDefine.EEditFlag.Deleted
                     Return True
                 Case CEnumDefine.EEditFlag.NotRegistered _
                     , CEnumDefine.EEditFlag.Registered _
-                    , CEnumDefine.EEditFlag.Error_InvalidCharacter _
-                    , CEnumDefine.EEditFlag.Error_NotInputted
+                    , CEnumDefine.EEditFlag.OnError _
+                    , CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return False
             End Select
         End Function
@@ -137,16 +137,16 @@ Namespace Address.Parameter
         ''' <summary>΍ڂłANEg܂ь𗘗p͂ēo^OłɈُl܂܂Ă邩</summary>
         ''' <returns>True:ُlFalse:܂A壁̍ڂtalsebg</returns>
         Public Function IsError() As Boolean
-            ' Only the two Error_ flags return True.
+            ' Only OnError and OnErrorDuplicate return True.
             Select Case myEditFlag
-                Case CEnumDefine.EEditFlag.Error_InvalidCharacter _
-                    , CEnumDefine.EEditFlag.Error_NotInputted
+                Case CEnumDefine.EEditFlag.OnError _
+                    , CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case CEnumDefine.EEditFlag.NotRegistered _
                     , CEnumDefine.EEditFlag.Registered _
-                    , CEnumDefine.EEditFlag.Added _
-                    , CEnumDefine.EEditFlag.Deleted _
-                    , CEnumDefine.EEditFlag.AddedAndDeleted
+                    , CEnumDefine.EEditFlag.Modified _
+                    , CEnumDefine.EEditFlag.Appended _
+                    , CEnumDefine.EEditFlag.Deleted
                     Return False
             End Select
         End Function

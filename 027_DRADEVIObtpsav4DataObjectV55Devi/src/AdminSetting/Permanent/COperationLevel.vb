@@ -519,10 +519,10 @@ Private myEditFlag As CEnumDefine.EEditFlag
 
     '[Method]
 Public Function IsError() As Boolean
-' ErrorDel and ErrorExp are the only error states. Every other flag, including Modified, gives
+' OnError and OnErrorDuplicate are the only error states. Every other flag, including Modified, gives
 ' False.
 Select Case Me.myEditFlag
-Case CEnumDefine.EEditFlag.ErrorDel, CEnumDefine.EEditFlag.ErrorExp
+Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
 Return True
 Case Else
         Return False

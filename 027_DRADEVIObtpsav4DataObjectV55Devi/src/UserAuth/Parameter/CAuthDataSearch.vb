@@ -134,10 +134,10 @@ Namespace UserAuth.Parameter
         ''' <remarks></remarks>
         Public Function IsError() As Boolean
 
-            ' Only E10 and E700 count as errors. Every other flag, including Modified and
+            ' Only OnError and OnErrorDuplicate count as errors. Every other flag, including Modified and
             ' NotRegistered, returns False.
             Select Case Me.myEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.E10, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.E700
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -322,6 +322,8 @@ Namespace UserAuth.Parameter
         Public Const COMMON_ON As String = "On"
         '定型値 共通 無効
         Public Const COMMON_OFF As String = "Off"
+        '定数値 中継サーバー利用 有効 (CAuthSetting が MiddleServerUse と比べる)
+        Public Const MiddleServerUse_On As String = COMMON_ON
         '定型値　デフォルトログイン 本体
         Public Const DefaultAuthType_Device As String = "Device"
         '定型値 デフォルトログイン サーバー認証

@@ -225,7 +225,7 @@ Namespace UserAuth.Parameter
 
             ' Only live states count. NotRegistered, Deleted and both error states give False.
             Select Case Me.myEditFlag
-                Case EEditFlag.Created, EEditFlag.Registered, EEditFlag.Edited
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Registered
                     Return True
 
                 Case EEditFlag.Deleted
@@ -243,7 +243,7 @@ Namespace UserAuth.Parameter
         Public Function IsEdited() As Boolean
             ' Registered, NotRegistered and the error states give False.
             Select Case Me.myEditFlag
-                Case EEditFlag.Created, EEditFlag.Deleted, EEditFlag.Edited
+                Case EEditFlag.Modified, EEditFlag.Appended, EEditFlag.Deleted
                     Return True
 
                 Case Else
@@ -259,7 +259,7 @@ Namespace UserAuth.Parameter
             ' Only the two error states count. IsEntry and IsEdited return False for them, which
             ' is why IsExist checks this separately.
             Select Case myEditFlag
-                Case EEditFlag.ErrorCreated, EEditFlag.ErrorDeleted
+                Case EEditFlag.OnError, EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

@@ -156,7 +156,7 @@ Namespace UserAuth.Parameter
             ' Only these two flags count as an error. Modified, NotRegistered and every other flag
             ' return False.
             Select Case myEditFlag
-                Case CEnumDefine.EEditFlag.Error_AuthinfoConst, CEnumDefine.EEditFlag.Error_NeverRegisterd
+                Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
             End Select
 

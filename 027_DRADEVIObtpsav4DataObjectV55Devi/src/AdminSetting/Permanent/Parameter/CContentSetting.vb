@@ -169,11 +169,11 @@ Namespace AdminSetting.Permanent.Parameter
         ''' <returns>有効情報の場合 True</returns>
         Public Function IsEntryByFlag() As Boolean
             ' True only when the flag marks a live entry and Entry reads True. NotRegistered,
-            ' Deleted and the invalid flags give False.
+            ' Deleted and the error flags give False.
             Select Case myEditFlag
-                Case Common.CEnumDefine.EEditFlag.Registered, _
-                    Common.CEnumDefine.EEditFlag.Updated, _
-                    Common.CEnumDefine.EEditFlag.NotChanged
+                Case Common.CEnumDefine.EEditFlag.Modified, _
+                    Common.CEnumDefine.EEditFlag.Appended, _
+                    Common.CEnumDefine.EEditFlag.Registered
                     If IsEntry Then
                         Return True
                     Else
@@ -190,10 +190,10 @@ Namespace AdminSetting.Permanent.Parameter
         ''' <returns>編集されている場合 True</returns>
         Public Function IsEdited() As Boolean
             ' Deleted counts as an edit, so a removed entry still shows as a pending change.
-            ' NotChanged and NotRegistered do not count.
+            ' Registered and NotRegistered do not count.
             Select Case myEditFlag
-                Case Common.CEnumDefine.EEditFlag.Registered, _
-                    Common.CEnumDefine.EEditFlag.Updated, _
+                Case Common.CEnumDefine.EEditFlag.Modified, _
+                    Common.CEnumDefine.EEditFlag.Appended, _
                     Common.CEnumDefine.EEditFlag.Deleted
                     Return True
                 Case Else
@@ -206,10 +206,10 @@ Namespace AdminSetting.Permanent.Parameter
         ''' </summary>
         ''' <returns>エラーの場合 True</returns>
         Public Function IsError() As Boolean
-            ' Only the two Invalid flags count as errors, whatever Entry holds.
+            ' Only OnError and OnErrorDuplicate count as errors, whatever Entry holds.
             Select Case myEditFlag
-                Case Common.CEnumDefine.EEditFlag.InvalidRegistered, _
-                    Common.CEnumDefine.EEditFlag.InvalidUpdated
+                Case Common.CEnumDefine.EEditFlag.OnError, _
+                    Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
                 Case Else
                     Return False

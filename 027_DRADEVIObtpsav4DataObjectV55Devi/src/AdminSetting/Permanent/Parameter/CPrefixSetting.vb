@@ -94,14 +94,14 @@ Namespace AdminSetting.Permanent.Parameter
         End Function
 
         ''' <summary>
-        ''' AddEntry, DeleteEntry and UpdateEntry count as edits. The error states and NotRegistered
+        ''' Modified, Appended and Deleted count as edits. The error states and NotRegistered
         ''' do not.
         ''' </summary>
         Public Function IsEdited() As Boolean
             Select Case Me.myEditFlag
-                Case CEnumDefine.EEditFlag.AddEntry, CEnumDefine.EEditFlag.DeleteEntry, CEnumDefine.EEditFlag.UpdateEntry
+                Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
                     Return True
-                Case CEnumDefine.EEditFlag.AddEntryError, CEnumDefine.EEditFlag.UpdateEntryError, CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate, CEnumDefine.EEditFlag.NotRegistered
                     Return False
             End Select
         End Function
@@ -111,9 +111,9 @@ Namespace AdminSetting.Permanent.Parameter
         ''' </summary>
         Public Function IsError() As Boolean
             Select Case Me.myEditFlag
-                Case CEnumDefine.EEditFlag.AddEntryError, CEnumDefine.EEditFlag.UpdateEntryError
+                Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnErrorDuplicate
                     Return True
-                Case CEnumDefine.EEditFlag.AddEntry, CEnumDefine.EEditFlag.DeleteEntry, CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.UpdateEntry
+                Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.Appended
                     Return False
             End Select
         End Function

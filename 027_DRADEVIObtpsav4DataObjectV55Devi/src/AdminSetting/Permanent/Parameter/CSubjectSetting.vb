@@ -178,12 +178,12 @@ Namespace AdminSetting.Permanent.Parameter
         ''' <returns>True:登録あり/False:なし</returns>
         Public Function IsEntryByFlag() As Boolean
 
-            ' Registered means Add, Modify or RowAdded with the entry selected. Delete and the NG
+            ' Registered means Modified, Appended or Registered with the entry selected. Deleted and the error
             ' states count as unregistered even when IsEntry is True.
             Select Case myEditFlag
-                Case EEditFlag.Add, _
-                     EEditFlag.Modify, _
-                     EEditFlag.RowAdded
+                Case EEditFlag.Modified, _
+                     EEditFlag.Appended, _
+                     EEditFlag.Registered
 
                     If IsEntry = True Then
                         Return True
@@ -203,12 +203,12 @@ Namespace AdminSetting.Permanent.Parameter
         ''' <returns>True:編集あり/False:なし</returns>
         Public Function IsEdited() As Boolean
 
-            ' RowAdded is not an edit here, although IsEntryByFlag counts it as registered. Only
-            ' Add, Modify and Delete are edits.
+            ' Registered is not an edit here, although IsEntryByFlag counts it as registered. Only
+            ' Modified, Appended and Deleted are edits.
             Select Case myEditFlag
-                Case EEditFlag.Add, _
-                     EEditFlag.Modify, _
-                     EEditFlag.Delete
+                Case EEditFlag.Modified, _
+                     EEditFlag.Appended, _
+                     EEditFlag.Deleted
 
                     Return True
 
@@ -224,10 +224,10 @@ Namespace AdminSetting.Permanent.Parameter
         ''' <returns>True:エラーあり/False:なし</returns>
         Public Function IsError() As Boolean
 
-            ' Only the two NG states count as errors.
+            ' Only OnError and OnErrorDuplicate count as errors.
             Select Case myEditFlag
-                Case EEditFlag.NG_RowAdded, _
-                     EEditFlag.NG_Modify
+                Case EEditFlag.OnError, _
+                     EEditFlag.OnErrorDuplicate
 
                     Return True
 

@@ -107,11 +107,11 @@ Namespace AdminSetting.Permanent.Parameter
         ''' <returns>True:編集あり/False:なし</returns>
         Public Function IsEdited() As Boolean
 
-            ' RowAdded is not counted as an edit. Only Add, Modify and Delete are.
+            ' Registered is not counted as an edit. Only Modified, Appended and Deleted are.
             Select Case myEditFlag
-                Case EEditFlag.Add, _
-                     EEditFlag.Modify, _
-                     EEditFlag.Delete
+                Case EEditFlag.Modified, _
+                     EEditFlag.Appended, _
+                     EEditFlag.Deleted
 
                     Return True
 
@@ -127,11 +127,11 @@ Namespace AdminSetting.Permanent.Parameter
         ''' <returns>True:エラーあり/False:なし</returns>
         Public Function IsError() As Boolean
 
-            ' Only the two NG states count as errors, so an entry can be neither edited nor in
+            ' Only OnError and OnErrorDuplicate count as errors, so an entry can be neither edited nor in
             ' error.
             Select Case myEditFlag
-                Case EEditFlag.NG_RowAdded, _
-                     EEditFlag.NG_Modify
+                Case EEditFlag.OnError, _
+                     EEditFlag.OnErrorDuplicate
 
                     Return True
 

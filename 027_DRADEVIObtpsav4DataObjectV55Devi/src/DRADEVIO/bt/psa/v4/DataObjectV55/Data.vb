@@ -593,7 +593,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV55
       Return Me.Copy()
     End Function
 
-    Public Function Key() As String
+    Public Function Key() As String Implements IDevice.Key
       ' Fixed identifier. It is the same for every instance.
       Return "DataObjectV55"
     End Function
@@ -609,7 +609,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV55
     '*
     '* 備考 : 
     '****************************************************************************************
-    Public Function GetAbbrCount() As Integer
+    Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
       Dim iRet As Integer
 
       If Me.DeviceDataB02 IsNot Nothing Then
@@ -624,7 +624,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV55
       Return iRet
     End Function
 
-    Public Function GetGroupAbbrCount() As Integer
+    Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
       Dim iRet As Integer
 
       If Me.DeviceDataB02 IsNot Nothing Then
@@ -646,7 +646,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV55
     '*
     '* 備考 : 
     '****************************************************************************************
-    Public Function GetProgramKeyCount() As Integer
+    Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
       Dim iRet As Integer
 
       If Me.DeviceDataB02 IsNot Nothing Then
