@@ -130,7 +130,7 @@ Namespace UserAuth
         ''' VersionKey
         ''' </summary>
         ''' <returns>String</returns>
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements v2.DataObject.ICopyPastable.VersionKey
             Return "DataObjectV5211"
         End Function
 
@@ -147,7 +147,7 @@ Namespace UserAuth
         ''' <summary>
         ''' Includes unregistered and deleted entries, so it can exceed GetEntryCount.
         ''' </summary>
-        Public Function DataCount() As Integer Implements v2.DataObject.IDataObject.DataCount
+        Public Function DataCount() As Integer Implements v2.DataObject.ICopyPastable.DataCount
             Return Me.Count
         End Function
 #End Region

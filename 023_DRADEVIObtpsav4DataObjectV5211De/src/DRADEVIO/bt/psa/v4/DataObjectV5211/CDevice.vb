@@ -580,7 +580,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV5211
         ''' </summary>
         ''' <returns>個別短縮件数</returns>
         ''' <remarks></remarks>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
             ' Each link is checked, so missing address data yields a count instead of an
             ' exception.
             If (Me.DeviceDataB02 IsNot Nothing) AndAlso (Me.DeviceDataB02.Address IsNot Nothing) AndAlso (Me.DeviceDataB02.Address.AbbrCollection IsNot Nothing) Then
@@ -598,7 +598,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV5211
         ''' </summary>
         ''' <returns>グループ短縮件数</returns>
         ''' <remarks></remarks>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
             If (Me.DeviceDataB02 IsNot Nothing) AndAlso (Me.DeviceDataB02.Address IsNot Nothing) AndAlso (Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing) Then
                 Return Me.DeviceDataB02.Address.GroupAbbrCollection.GetEntryCount()
             Else
@@ -613,7 +613,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV5211
         ''' </summary>
         ''' <returns>プログラムキー件数</returns>
         ''' <remarks></remarks>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
             If (Me.DeviceDataB02 IsNot Nothing) AndAlso (Me.DeviceDataB02.Address IsNot Nothing) AndAlso (Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing) Then
                 Return Me.DeviceDataB02.Address.ProgramKeyCollection.GetEntryCount()
             Else
