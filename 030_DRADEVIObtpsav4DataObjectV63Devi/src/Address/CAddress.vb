@@ -180,7 +180,7 @@ Public Class CAbbrCollection
     ''' <summary>
     ''' Only the runtime type is recorded in info, and no member values are added.
     ''' </summary>
-    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
         info.SetType(Me.GetType())
     End Sub
 

@@ -867,7 +867,7 @@ Namespace UserAuth
 
 #Region "ISerializable メンバ"
 
-        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.GetObjectData
             info.SetType(GetType(CTrackInfoCollection))
         End Sub
 

@@ -25,7 +25,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
         Private myConstraintsDataList As Device.CConstraintsDataList
 
         ''' <summary>モデル名</summary>
-        Public Property ModelName() As String
+        Public Property ModelName() As String Implements IDevice.ModelName
             Get
                 Return myModelName
             End Get
@@ -36,7 +36,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
 
         '20141201 CHANGED S
         ' ''' <summary>ホストアドレス</summary>
-        Public Property HostAddress() As String
+        Public Property HostAddress() As String Implements IDevice.HostAddress
             '20141201 CHANGED E
             Get
                 Return myHostAddress
@@ -47,7 +47,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
         End Property
 
         ''' <summary>MAC Address</summary>
-        Public Property MacAddress() As String
+        Public Property MacAddress() As String Implements IDevice.MacAddress
             Get
                 Return myMacAddress
             End Get
@@ -57,7 +57,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
         End Property
 
         ''' <summary>sysObjectID</summary>
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements IDevice.SysObjectId
             Get
                 Return mySysObjectId
             End Get
@@ -70,7 +70,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
         End Property
 
         ''' <summary>SysName</summary>
-        Public Property SysName() As String
+        Public Property SysName() As String Implements IDevice.SysName
             Get
                 Return mySysName
             End Get
@@ -80,7 +80,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
         End Property
 
         ''' <summary>Firmware Version</summary>BSAアプリ用()
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements IDevice.FWVersion
             Get
                 Return myFWVersion
             End Get
@@ -475,11 +475,11 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
         ''' Returns the same string for every instance, so it names this data format, not a
         ''' particular device.
         ''' </summary>
-        Public Function Key() As String Implements PSLibrary.Data.INetData.Key
+        Public Function Key() As String Implements IDevice.Key
             Return "DataObjectV63"
         End Function
 
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
             ' If DeviceDataB02, Address or the collection is Nothing, the function ends without
             ' Return and yields 0. The two counters below behave the same way.
             If Not Me.DeviceDataB02 Is Nothing AndAlso _
@@ -489,7 +489,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
             End If
         End Function
 
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
             If Not Me.DeviceDataB02 Is Nothing AndAlso _
                 Not Me.DeviceDataB02.Address Is Nothing AndAlso _
                 Not Me.DeviceDataB02.Address.GroupAbbrCollection Is Nothing Then
@@ -497,7 +497,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV63
             End If
         End Function
 
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
             If Not Me.DeviceDataB02 Is Nothing AndAlso _
                 Not Me.DeviceDataB02.Address Is Nothing AndAlso _
                 Not Me.DeviceDataB02.Address.ProgramKeyCollection Is Nothing Then
