@@ -149,7 +149,7 @@ Namespace Address
         ''' <summary>
         ''' Returns a fixed key for this data object version, independent of the contents.
         ''' </summary>
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.VersionKey
             Const Pre_CollectionName As String = "DataObjectV52"
             Return Pre_CollectionName
         End Function
@@ -173,7 +173,7 @@ Namespace Address
         ''' <summary>
         ''' Same value as Count.
         ''' </summary>
-        Public Function DataCount() As Integer
+        Public Function DataCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.DataCount
             Return Me.Count
         End Function
 #End Region

@@ -19,7 +19,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV52
         ''' </summary>
         ''' <value>The name of the device model</value>
         ''' <returns>The name of the device model</returns>
-        Public Property ModelName() As String
+        Public Property ModelName() As String Implements IDevice.ModelName
             Set(ByVal Value As String)
                 myModelName = Value
             End Set
@@ -445,7 +445,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV52
         ''' Returns the number of registered destinations for the personal address book
         ''' </summary>
         ''' <returns>The number of registered destinations for personal address book</returns>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
             ' If DeviceDataB02, its Address or the collection is Nothing, the function ends
             ' without Return and yields 0.
             If Nothing IsNot Me.DeviceDataB02 AndAlso _
@@ -459,7 +459,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV52
         ''' Returns the number of registered destinations for the personal group address book
         ''' </summary>
         ''' <returns>The number of registered destinations for personal group address book</returns>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
             ' If any object in the chain is Nothing, the result is 0, the default Integer.
             If Nothing IsNot Me.DeviceDataB02 AndAlso _
                Nothing IsNot Me.DeviceDataB02.Address AndAlso _
@@ -472,7 +472,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV52
         ''' Returns the number of registered destinations for the personal Programme One-Touch
         ''' </summary>
         ''' <returns>The number of registered destinations for personal Programme One-Touch</returns>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
             ' If any object in the chain is Nothing, the result is 0, the default Integer.
             If Nothing IsNot Me.DeviceDataB02 AndAlso _
                Nothing IsNot Me.DeviceDataB02.Address AndAlso _
