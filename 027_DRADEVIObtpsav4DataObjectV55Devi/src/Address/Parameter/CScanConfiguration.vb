@@ -433,8 +433,8 @@ Public Class CScanConfiguration
 
     ''' <summary>
     ''' Boolean False assigned to a String field is stored as "False", which CBool in the Is*
-    ''' properties reads back as False. Of the fields set to "" here, Thick, NegPosReverse and
-    ''' NoImageAreaErase map empty to "false" in their getters.
+    ''' properties reads back as False. The fields set to "" here map empty to "false" in their
+    ''' getters.
     ''' </summary>
     Public Sub New()
         Me.myWithPrint = New CWithPrint
@@ -677,6 +677,8 @@ Public Class CScanConfiguration
     <System.Xml.Serialization.XmlIgnore()> _
     Public Property IsDividedReading() As Boolean
         Get
+            If myDividedReading Is Nothing OrElse myDividedReading.Length = 0 Then Return False
+
             Return CBool(myDividedReading)
         End Get
         Set(ByVal Value As Boolean)
@@ -686,6 +688,8 @@ Public Class CScanConfiguration
     <System.Xml.Serialization.XmlIgnore()> _
     Public Property IsDoneStamp() As Boolean
         Get
+            If myDoneStamp Is Nothing OrElse myDoneStamp.Length = 0 Then Return False
+
             Return CBool(myDoneStamp)
         End Get
         Set(ByVal Value As Boolean)

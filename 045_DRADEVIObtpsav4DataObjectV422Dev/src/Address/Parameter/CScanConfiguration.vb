@@ -855,8 +855,8 @@ Namespace Address.Parameter
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsDividedReading() As Boolean
             Get
-                ' There is no empty check here. The starting value "" makes CBool raise
-                ' InvalidCastException.
+                If myDividedReading Is Nothing OrElse myDividedReading.Length = 0 Then Return False
+
                 Return CBool(myDividedReading)
             End Get
             Set(ByVal value As Boolean)
@@ -870,8 +870,8 @@ Namespace Address.Parameter
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsDoneStamp() As Boolean
             Get
-                ' There is no empty check here. The starting value "" makes CBool raise
-                ' InvalidCastException.
+                If myDoneStamp Is Nothing OrElse myDoneStamp.Length = 0 Then Return False
+
                 Return CBool(myDoneStamp)
             End Get
             Set(ByVal value As Boolean)
