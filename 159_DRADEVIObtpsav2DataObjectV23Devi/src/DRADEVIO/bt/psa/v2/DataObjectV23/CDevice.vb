@@ -29,7 +29,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObjectV23
 		Private myDeviceVersionInf As Device.CDeviceVersionInf = New Device.CDeviceVersionInf
 		Private myConstraintsDataList As Device.CConstraintsDataList = New Device.CConstraintsDataList
 
-		Public Property ModelName() As String
+		Public Property ModelName() As String Implements IDevice.ModelName
 			Get
 				Return myModelName
 			End Get
@@ -38,7 +38,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObjectV23
 			End Set
 		End Property
 
-		Public Property HostAddress() As String
+		Public Property HostAddress() As String Implements IDevice.HostAddress
 			Get
 				Return myHostAddress
 			End Get
@@ -47,7 +47,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObjectV23
 			End Set
 		End Property
 
-		Public Property MacAddress() As String
+		Public Property MacAddress() As String Implements IDevice.MacAddress
 			Get
 				Return myMacAddress
 			End Get
@@ -56,7 +56,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObjectV23
 			End Set
 		End Property
 
-		Public Property SysObjectId() As String
+		Public Property SysObjectId() As String Implements IDevice.SysObjectId
 			Get
 				Return mySysObjectId
 			End Get
@@ -65,7 +65,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObjectV23
 			End Set
 		End Property
 
-		Public Property SysName() As String
+		Public Property SysName() As String Implements IDevice.SysName
 			Get
 				Return mySysName
 			End Get
@@ -74,7 +74,7 @@ Namespace Global.DRADEVIO.bt.psa.v2.DataObjectV23
 			End Set
 		End Property
 
-		Public Property FWVersion() As String
+		Public Property FWVersion() As String Implements IDevice.FWVersion
 			Get
 				Return myFWVersion
 			End Get
