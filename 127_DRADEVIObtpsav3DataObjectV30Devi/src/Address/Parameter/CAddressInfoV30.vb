@@ -152,6 +152,16 @@ Namespace Address.Parameter
                 End If
             End With
         End Function
+
+        ''' <summary>
+        ''' 初期化 (DateStamp, PageStamp, Stamp, HeaderFooterStamp)
+        ''' </summary>
+        Public Sub SetDefault()
+            myDateStamp.SetDefault()
+            myPageStamp.SetDefault()
+            myStamp.SetDefault()
+            myHeaderFooterStamp.SetDefault()
+        End Sub
     End Class
 
     '----------------------------------------

@@ -125,7 +125,7 @@ Namespace Global.DRADEVIO.bt.psa.v3.DataObjectV30
                 mySysObjectId = value
             End Set
         End Property
-        Public Property SysName() As String
+        Public Property SysName() As String Implements bt.psa.v2.DataObject.IDevice.SysName
             Get
                 Return mySysName
             End Get
@@ -401,7 +401,7 @@ Namespace Global.DRADEVIO.bt.psa.v3.DataObjectV30
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements bt.psa.v2.DataObject.IDevice.GetAbbrCount
             ' When any link in the chain is Nothing, execution leaves the If without a Return. The
             ' function then returns 0, the default for Integer.
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.AbbrCollection IsNot Nothing Then
@@ -416,7 +416,7 @@ Namespace Global.DRADEVIO.bt.psa.v3.DataObjectV30
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements bt.psa.v2.DataObject.IDevice.GetGroupAbbrCount
             ' As with GetAbbrCount, a missing link returns 0.
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
 
@@ -430,7 +430,7 @@ Namespace Global.DRADEVIO.bt.psa.v3.DataObjectV30
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements bt.psa.v2.DataObject.IDevice.GetProgramKeyCount
             ' As with GetAbbrCount, a missing link returns 0.
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
 
