@@ -235,5 +235,15 @@ Namespace Address.Parameter
 
             End With
         End Function
+
+        ''' <summary>
+        ''' 初期化 (DateStamp, PageStamp, Stamp, HeaderFooterStamp)
+        ''' </summary>
+        Public Sub SetDefault()
+            myDateStamp.SetDefault()
+            myPageStamp.SetDefault()
+            myStamp.SetDefault()
+            myHeaderFooterStamp.SetDefault()
+        End Sub
     End Class
 End Namespace

@@ -13,7 +13,7 @@ Public Class CDevice
     ''' <para>注意事項：</para>
     ''' </remarks>
     Private myModelName As String = ""
-    Public Property ModelName() As String
+    Public Property ModelName() As String Implements IDevice.ModelName
         Get
             Return Me.myModelName
         End Get
@@ -27,7 +27,7 @@ Public Class CDevice
     ''' <para>注意事項：</para>
     ''' </remarks>
     Private myHostAddress As String = ""
-    Public Property HostAddress() As String
+    Public Property HostAddress() As String Implements IDevice.HostAddress
         Get
             Return Me.myHostAddress
         End Get
@@ -42,7 +42,7 @@ Public Class CDevice
     ''' <para>注意事項：</para>
     ''' </remarks>
     Private myMacAddress As String = ""
-    Public Property MacAddress() As String
+    Public Property MacAddress() As String Implements IDevice.MacAddress
         Get
             Return Me.myMacAddress
         End Get
@@ -57,7 +57,7 @@ Public Class CDevice
     ''' <para>注意事項：</para>
     ''' </remarks>
     Private mySysObjectId As String = ""
-    Public Property SysObjectId() As String
+    Public Property SysObjectId() As String Implements IDevice.SysObjectId
         Get
             Return Me.mySysObjectId
         End Get
@@ -72,7 +72,7 @@ Public Class CDevice
     ''' <para>注意事項：</para>
     ''' </remarks>
     Private mySysName As String = ""
-    Public Property SysName() As String
+    Public Property SysName() As String Implements IDevice.SysName
         Get
             Return Me.mySysName
         End Get
@@ -87,7 +87,7 @@ Public Class CDevice
     ''' <para>注意事項：</para>
     ''' </remarks>
     Private myFWVersion As String = ""
-    Public Property FWVersion() As String
+    Public Property FWVersion() As String Implements IDevice.FWVersion
         Get
             Return Me.myFWVersion
         End Get
@@ -342,7 +342,7 @@ Public Class CDevice
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function GetAbbrCount() As Integer
+    Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
         ' The count comes from DeviceDataB02 only. When any link in the chain is Nothing, no
         ' Return runs and the function gives Integer's default, 0.
         If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.AbbrCollection IsNot Nothing Then
@@ -357,7 +357,7 @@ Public Class CDevice
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function GetGroupAbbrCount() As Integer
+    Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
         ' The count comes from DeviceDataB02 only, and the function returns 0 when any link in the
         ' chain is Nothing.
         If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
@@ -372,7 +372,7 @@ Public Class CDevice
     ''' </summary>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Function GetProgramKeyCount() As Integer
+    Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
         ' The count comes from DeviceDataB02 only, and the function returns 0 when any link in the
         ' chain is Nothing.
         If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
