@@ -170,7 +170,7 @@ Public Class CTrackInfoCollection
     ''' <summary>
     ''' 情報バージョンを返す
     ''' </summary>
-    Public Function VersionKey() As String
+    Public Function VersionKey() As String Implements ICopyPastable.VersionKey
         Return "DataObjectV32"
     End Function
 #End Region
@@ -179,7 +179,7 @@ Public Class CTrackInfoCollection
     ''' <summary>
     ''' 各データ項目をコピー
     ''' </summary>
-    Public Function Clone() As Object
+    Public Function Clone() As Object Implements ICloneable.Clone
 
         ' Returns the same deep copy as Copy, typed as Object.
         Return Copy()
@@ -192,7 +192,7 @@ Public Class CTrackInfoCollection
     ''' コピー元オブジェクトに対し、ディープコピーで複製する設定を行う
     ''' </summary>
     ''' <remarks>二重ディープコピーを行わないために使用</remarks>
-    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
         ' Only sets the target type. No member values are written to info.
         info.SetType(GetType(CTrackInfoCollection))
     End Sub
@@ -201,7 +201,7 @@ Public Class CTrackInfoCollection
     ''' <summary>
     ''' データ数を返す
     ''' </summary>
-    Public Function DataCount() As Integer
+    Public Function DataCount() As Integer Implements ICopyPastable.DataCount
 
         Return Me.Count
 

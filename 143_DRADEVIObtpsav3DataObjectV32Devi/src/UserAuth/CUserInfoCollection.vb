@@ -169,7 +169,7 @@ Public Class CUserInfoCollection
     ''' <summary>
     ''' 情報バージョンを返す
     ''' </summary>
-    Public Function VersionKey() As String
+    Public Function VersionKey() As String Implements ICopyPastable.VersionKey
         Return "DataObjectV32"
     End Function
 #End Region
@@ -178,7 +178,7 @@ Public Class CUserInfoCollection
     ''' <summary>
     ''' 各データ項目をコピー
     ''' </summary>
-    Public Function Clone() As Object
+    Public Function Clone() As Object Implements ICloneable.Clone
 
         Return Copy()
 
@@ -190,7 +190,7 @@ Public Class CUserInfoCollection
     ''' コピー元オブジェクトに対し、ディープコピーで複製する設定を行う
     ''' </summary>
     ''' <remarks>二重ディープコピーを行わないために使用</remarks>
-    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
         info.SetType(GetType(CUserInfoCollection))
     End Sub
 #End Region
@@ -198,7 +198,7 @@ Public Class CUserInfoCollection
     ''' <summary>
     ''' データ数を返す
     ''' </summary>
-    Public Function DataCount() As Integer
+    Public Function DataCount() As Integer Implements ICopyPastable.DataCount
 
         Return Me.Count
 
