@@ -130,7 +130,7 @@ Public Class CDevice
     ''' <summary>
     ''' SysName
     ''' </summary>
-    Public Property SysName() As String
+    Public Property SysName() As String Implements IDevice.SysName
         Set(ByVal value As String)
             mySysName = value
         End Set
@@ -142,7 +142,7 @@ Public Class CDevice
     ''' <summary>
     ''' FirmWare版数
     ''' </summary>
-    Public Property FWVersion() As String
+    Public Property FWVersion() As String Implements IDevice.FWVersion
         Set(ByVal value As String)
             myFWVersion = value
         End Set
@@ -257,7 +257,7 @@ Public Class CDevice
     ''' <summary>
     ''' 失敗した場合のエラー内容
     ''' </summary>
-    Public Property ErrMesResourceNo() As String Implements IDevice.ErrMesResourceNo
+    Public Property ErrMesResourceNo() As String
         Set(ByVal value As String)
             myErrMesResourceNo = value
         End Set
@@ -400,7 +400,7 @@ Public Class CDevice
     ''' キー作成
     ''' </summary>
     ''' <returns>String</returns>
-    Public Function Key() As String
+    Public Function Key() As String Implements IDevice.Key
 
         ' The same fixed string is returned for every instance, whatever the device fields hold.
         Key = "DataObjectOpSpPh10"
@@ -413,7 +413,7 @@ Public Class CDevice
     ''' 定型アドレス数を取得する
     ''' </summary>
     ''' <returns>Integer</returns>
-    Public Function GetAbbrCount() As Integer
+    Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
 
         ' Returns 0 for every instance. No field is consulted.
         GetAbbrCount = 0
@@ -426,7 +426,7 @@ Public Class CDevice
     ''' グループ数を取得する
     ''' </summary>
     ''' <returns>Integer</returns>
-    Public Function GetGroupAbbrCount() As Integer
+    Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
 
         ' Returns 0 for every instance. No field is consulted.
         GetGroupAbbrCount = 0
@@ -439,7 +439,7 @@ Public Class CDevice
     ''' Program数を取得する
     ''' </summary>
     ''' <returns>Integer</returns>
-    Public Function GetProgramKeyCount() As Integer
+    Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
 
         ' Returns 0 for every instance. No field is consulted.
         GetProgramKeyCount = 0
