@@ -118,7 +118,7 @@ Public Class CDeviceThm3
 	''' <summary>
 	''' 短縮件数を返す
 	''' </summary>
-	Public Function GetAbbrCount() As Integer
+	Public Function GetAbbrCount() As Integer Implements psa.v2.DataObject.IDevice.GetAbbrCount
 		' The abbreviation count is read only from DataInfoB02.
 		Return DataInfoB02.ABUDataCollection.EntryCount
 	End Function
@@ -126,14 +126,14 @@ Public Class CDeviceThm3
 	''' <summary>
 	''' グループ件数を返す
 	''' </summary>
-	Public Function GetGroupAbbrCount() As Integer
+	Public Function GetGroupAbbrCount() As Integer Implements psa.v2.DataObject.IDevice.GetGroupAbbrCount
 		Return 0
 	End Function
 
 	''' <summary>
 	''' プログラムキー件数を返す
 	''' </summary>
-	Public Function GetProgramKeyCount() As Integer
+	Public Function GetProgramKeyCount() As Integer Implements psa.v2.DataObject.IDevice.GetProgramKeyCount
 		Return 0
 	End Function
 
@@ -146,6 +146,78 @@ Public Class CDeviceThm3
 	Public Function Key() As String Implements psa.v2.DataObject.IDevice.Key
 		Return DEVICE_KEY
 	End Function
+
+	''' <summary>
+	''' 機種名 (ProductName)
+	''' </summary>
+	Private Property IDevice_ModelName() As String Implements psa.v2.DataObject.IDevice.ModelName
+		Get
+			Return ProductName
+		End Get
+		Set(ByVal value As String)
+			ProductName = value
+		End Set
+	End Property
+
+	''' <summary>
+	''' ホストアドレス (IPAddress)
+	''' </summary>
+	Private Property IDevice_HostAddress() As String Implements psa.v2.DataObject.IDevice.HostAddress
+		Get
+			Return IPAddress
+		End Get
+		Set(ByVal value As String)
+			IPAddress = value
+		End Set
+	End Property
+
+	''' <summary>
+	''' MACアドレス
+	''' </summary>
+	Private Property IDevice_MacAddress() As String Implements psa.v2.DataObject.IDevice.MacAddress
+		Get
+			Return MacAddress
+		End Get
+		Set(ByVal value As String)
+			MacAddress = value
+		End Set
+	End Property
+
+	''' <summary>
+	''' sysObjectID (ObjectID)
+	''' </summary>
+	Private Property IDevice_SysObjectId() As String Implements psa.v2.DataObject.IDevice.SysObjectId
+		Get
+			Return ObjectID
+		End Get
+		Set(ByVal value As String)
+			ObjectID = value
+		End Set
+	End Property
+
+	''' <summary>
+	''' sysName (DNSHostName)
+	''' </summary>
+	Private Property IDevice_SysName() As String Implements psa.v2.DataObject.IDevice.SysName
+		Get
+			Return DNSHostName
+		End Get
+		Set(ByVal value As String)
+			DNSHostName = value
+		End Set
+	End Property
+
+	''' <summary>
+	''' ファームウェアバージョン (Version)
+	''' </summary>
+	Private Property IDevice_FWVersion() As String Implements psa.v2.DataObject.IDevice.FWVersion
+		Get
+			Return Version
+		End Get
+		Set(ByVal value As String)
+			Version = value
+		End Set
+	End Property
 
 #End Region
 
