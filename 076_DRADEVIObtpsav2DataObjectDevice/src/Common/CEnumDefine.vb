@@ -73,6 +73,9 @@ Namespace Common
     			NotRegistered
     			BoxBody
     			BoxFiery
+    			GROUPHDD
+    			MAIL_HDD_FAX_GROUP
+    			FAX_HDD_GROUP
     		End Enum
 
     	End Class

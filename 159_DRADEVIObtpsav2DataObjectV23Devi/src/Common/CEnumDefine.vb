@@ -84,6 +84,7 @@ Namespace Common
     			BoxFiery
     			SipFax
     			IPAddressFax
+    			RemoteFolder
     		End Enum
 
     	End Class

@@ -3,50 +3,50 @@ Option Strict On
 
 Namespace Address.Parameter
     ''' <summary>
-    ''' Three Boolean flags kept as text. Only FaxOriginalWidth1 is on by default.
+    ''' Three Boolean flags kept as text. Only FaxOriginalWidthA4 is on by default.
     ''' </summary>
     <System.Xml.Serialization.XmlTypeAttribute(Namespace:="DataObject.Device.Address.Parameter")> _
     Public Class CPaperCapability
 
         ''' <summary>
-        ''' FaxOriginalWidth1
+        ''' FaxOriginalWidthA4
         ''' </summary>
-        Private myFaxOriginalWidth1 As String
+        Private myFaxOriginalWidthA4 As String
         ''' <summary>
-        ''' Stored as "True" or "False" for XmlSerializer. IsFaxOriginalWidth1 gives the Boolean view.
+        ''' Stored as "True" or "False" for XmlSerializer. IsFaxOriginalWidthA4 gives the Boolean view.
         ''' </summary>
-        Public Property FaxOriginalWidth1() As String
+        Public Property FaxOriginalWidthA4() As String
             Get
-                Return myFaxOriginalWidth1
+                Return myFaxOriginalWidthA4
             End Get
             Set(ByVal Value As String)
-                myFaxOriginalWidth1 = Value
+                myFaxOriginalWidthA4 = Value
             End Set
         End Property
 
         ''' <summary>
-        ''' FaxOriginalWidth2
+        ''' FaxOriginalWidthB4
         ''' </summary>
-        Private myFaxOriginalWidth2 As String
-        Public Property FaxOriginalWidth2() As String
+        Private myFaxOriginalWidthB4 As String
+        Public Property FaxOriginalWidthB4() As String
             Get
-                Return myFaxOriginalWidth2
+                Return myFaxOriginalWidthB4
             End Get
             Set(ByVal Value As String)
-                myFaxOriginalWidth2 = Value
+                myFaxOriginalWidthB4 = Value
             End Set
         End Property
 
         ''' <summary>
-        ''' FaxOriginalWidth3
+        ''' FaxOriginalWidthA3
         ''' </summary>
-        Private myFaxOriginalWidth3 As String
-        Public Property FaxOriginalWidth3() As String
+        Private myFaxOriginalWidthA3 As String
+        Public Property FaxOriginalWidthA3() As String
             Get
-                Return myFaxOriginalWidth3
+                Return myFaxOriginalWidthA3
             End Get
             Set(ByVal Value As String)
-                myFaxOriginalWidth3 = Value
+                myFaxOriginalWidthA3 = Value
             End Set
         End Property
 
@@ -56,9 +56,9 @@ Namespace Address.Parameter
         Public Sub New()
             ' Same defaults as SetDefault. Keep both in step so that a new instance and a reset one
             ' compare equal.
-            myFaxOriginalWidth1 = CStr(True)
-            myFaxOriginalWidth2 = CStr(False)
-            myFaxOriginalWidth3 = CStr(False)
+            myFaxOriginalWidthA4 = CStr(True)
+            myFaxOriginalWidthB4 = CStr(False)
+            myFaxOriginalWidthA3 = CStr(False)
         End Sub
         ''' <summary>
         ''' コピー
@@ -69,9 +69,9 @@ Namespace Address.Parameter
         Public Function Copy() As CPaperCapability
             Dim obj As New CPaperCapability
             With obj
-                .FaxOriginalWidth1 = FaxOriginalWidth1
-                .FaxOriginalWidth2 = FaxOriginalWidth2
-                .FaxOriginalWidth3 = FaxOriginalWidth3
+                .FaxOriginalWidthA4 = FaxOriginalWidthA4
+                .FaxOriginalWidthB4 = FaxOriginalWidthB4
+                .FaxOriginalWidthA3 = FaxOriginalWidthA3
             End With
             Copy = obj
         End Function
@@ -86,13 +86,13 @@ Namespace Address.Parameter
             With objInfo
                 ' Case-insensitive: "True" and "TRUE" compare equal after ToUpper. A field or argument
                 ' holding Nothing throws NullReferenceException.
-                If Not FaxOriginalWidth1.ToUpper.Equals(.FaxOriginalWidth1.ToUpper) Then
+                If Not FaxOriginalWidthA4.ToUpper.Equals(.FaxOriginalWidthA4.ToUpper) Then
                     Return False
                 End If
-                If Not FaxOriginalWidth2.ToUpper.Equals(.FaxOriginalWidth2.ToUpper) Then
+                If Not FaxOriginalWidthB4.ToUpper.Equals(.FaxOriginalWidthB4.ToUpper) Then
                     Return False
                 End If
-                If Not FaxOriginalWidth3.ToUpper.Equals(.FaxOriginalWidth3.ToUpper) Then
+                If Not FaxOriginalWidthA3.ToUpper.Equals(.FaxOriginalWidthA3.ToUpper) Then
                     Return False
                 End If
             End With
@@ -105,62 +105,62 @@ Namespace Address.Parameter
         ''' <remarks>
         ''' </remarks>
         Public Sub SetDefault()
-            myFaxOriginalWidth1 = CStr(True)
-            myFaxOriginalWidth2 = CStr(False)
-            myFaxOriginalWidth3 = CStr(False)
+            myFaxOriginalWidthA4 = CStr(True)
+            myFaxOriginalWidthB4 = CStr(False)
+            myFaxOriginalWidthA3 = CStr(False)
         End Sub
 
     #Region "中間情報"
 
-    #Region "FaxOriginalWidth1フラグ中間情報"
+    #Region "FaxOriginalWidthA4フラグ中間情報"
         ''' <summary>
-        ''' FaxOriginalWidth1フラグ中間情報
+        ''' FaxOriginalWidthA4フラグ中間情報
         ''' </summary>
-        ''' <returns>FaxOriginalWidth1フラグ</returns>
-        ''' <remarks>FaxOriginalWidth1フラグ中間情報</remarks>
+        ''' <returns>FaxOriginalWidthA4フラグ</returns>
+        ''' <remarks>FaxOriginalWidthA4フラグ中間情報</remarks>
         <System.Xml.Serialization.XmlIgnore()> _
-        Public Property IsFaxOriginalWidth1() As Boolean
+        Public Property IsFaxOriginalWidthA4() As Boolean
             Get
                 ' CBool accepts any letter case. Text that is neither a Boolean word nor a number
                 ' throws InvalidCastException, here and in the other two flag views.
-                Return CBool(myFaxOriginalWidth1)
+                Return CBool(myFaxOriginalWidthA4)
             End Get
             Set(ByVal Value As Boolean)
-                myFaxOriginalWidth1 = CStr(Value)
+                myFaxOriginalWidthA4 = CStr(Value)
             End Set
         End Property
     #End Region
 
-    #Region "FaxOriginalWidth2フラグ中間情報"
+    #Region "FaxOriginalWidthB4フラグ中間情報"
         ''' <summary>
-        ''' FaxOriginalWidth2フラグ中間情報
+        ''' FaxOriginalWidthB4フラグ中間情報
         ''' </summary>
-        ''' <returns>FaxOriginalWidth2フラグ</returns>
-        ''' <remarks>FaxOriginalWidth2フラグ中間情報</remarks>
+        ''' <returns>FaxOriginalWidthB4フラグ</returns>
+        ''' <remarks>FaxOriginalWidthB4フラグ中間情報</remarks>
         <System.Xml.Serialization.XmlIgnore()> _
-        Public Property IsFaxOriginalWidth2() As Boolean
+        Public Property IsFaxOriginalWidthB4() As Boolean
             Get
-                Return CBool(myFaxOriginalWidth2)
+                Return CBool(myFaxOriginalWidthB4)
             End Get
             Set(ByVal Value As Boolean)
-                myFaxOriginalWidth2 = CStr(Value)
+                myFaxOriginalWidthB4 = CStr(Value)
             End Set
         End Property
     #End Region
 
-    #Region "FaxOriginalWidth3フラグ中間情報"
+    #Region "FaxOriginalWidthA3フラグ中間情報"
         ''' <summary>
-        ''' FaxOriginalWidth3フラグ中間情報
+        ''' FaxOriginalWidthA3フラグ中間情報
         ''' </summary>
-        ''' <returns>FaxOriginalWidth3フラグ</returns>
-        ''' <remarks>FaxOriginalWidth3フラグ中間情報</remarks>
+        ''' <returns>FaxOriginalWidthA3フラグ</returns>
+        ''' <remarks>FaxOriginalWidthA3フラグ中間情報</remarks>
         <System.Xml.Serialization.XmlIgnore()> _
-        Public Property IsFaxOriginalWidth3() As Boolean
+        Public Property IsFaxOriginalWidthA3() As Boolean
             Get
-                Return CBool(myFaxOriginalWidth3)
+                Return CBool(myFaxOriginalWidthA3)
             End Get
             Set(ByVal Value As Boolean)
-                myFaxOriginalWidth3 = CStr(Value)
+                myFaxOriginalWidthA3 = CStr(Value)
             End Set
         End Property
     #End Region
