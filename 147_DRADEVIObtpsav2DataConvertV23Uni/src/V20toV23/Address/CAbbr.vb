@@ -73,7 +73,7 @@ Namespace V20toV23.Address
                     ' overwritten.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DataV23.Common.CEnumDefine.EEditFlag.Modify, DataV23.Common.CEnumDefine.EEditFlag.Add
+                            Case DataV23.Common.CEnumDefine.EEditFlag.Modified, DataV23.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve arrIndex(intCount)
                                 arrIndex(intCount) = intIndex
                                 intCount = intCount + 1
@@ -85,7 +85,7 @@ Namespace V20toV23.Address
                             Select Case objAbbr.EditFlag
                                 ' ChangeFromDPTool is accepted on the V2.0 side, although the V2.3
                                 ' slots were chosen only by Modify or Add.
-                                Case DataV20.Common.CEnumDefine.EEditFlag.Modify, DataV20.Common.CEnumDefine.EEditFlag.Add, DataV20.Common.CEnumDefine.EEditFlag.ChangeFromDPTool
+                                Case DataV20.Common.CEnumDefine.EEditFlag.Modified, DataV20.Common.CEnumDefine.EEditFlag.Appended
                                     ' Uses the same filter as CreateCollection, so dropped entries
                                     ' take no slot and the pairing stays consistent with the
                                     ' created collection.

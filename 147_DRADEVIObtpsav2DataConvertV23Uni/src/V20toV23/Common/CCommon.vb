@@ -18,29 +18,29 @@ Public Class CCommon
         ' A value matching none of the cases below leaves eReturn at the V23 enum's zero value.
         Dim eReturn As DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
+                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Edit
+            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
+                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.New_Entry
+            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.New_Entry
-            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.No_Change
+                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.No_Change
-            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.No_Data
+                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.No_Data
-            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Save_Complete
+                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Save_Complete
-            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Set_Data_After_Save_Complete
+                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Set_Data_After_Save_Complete
+                eReturn = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return eReturn

@@ -39,7 +39,7 @@ Public Class CTrack
                 '   Add / Modify
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case EEditFlag.eCreate, EEditFlag.eUpdate
+                        Case EEditFlag.Appended, EEditFlag.Modified
                             '   Add Index
                             ReDim Preserve intCollect(intCount)
                             intCollect(intCount) = i
@@ -52,9 +52,9 @@ Public Class CTrack
                     ' intCollect, because each one takes the next collected index.
                     For Each objV20Track As DataObjectV2.Device.UserAuth.CTrackInfo In objV20TrackCollection
                         Select Case objV20Track.EditFlag
-                            Case DataObjectV2.Device.Common.CEnumDefine.EEditFlag.eCreate, _
-                                 DataObjectV2.Device.Common.CEnumDefine.EEditFlag.eUpdate, _
-                                 DataObjectV2.Device.Common.CEnumDefine.EEditFlag.eConfirm
+                            Case DataObjectV2.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV2.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV2.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' Converts into the existing V23 object, so the item keeps its
                                 ' place in the collection.

@@ -72,8 +72,8 @@ Namespace V20toV23.UserAuth
                         ' Entries flagged DEL count as free slots as well as ADD ones, and their
                         ' positions are saved in ascending index order.
                         Select Case objV23UserCollection(i).EditFlag
-                            Case UnityToKM.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                UnityToKM.Device.Common.CEnumDefine.EEditFlag.DEL
+                            Case UnityToKM.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                UnityToKM.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ''追加データの場合
 
                                 ''追加された場合、追加された位置を保存する
@@ -98,9 +98,9 @@ Namespace V20toV23.UserAuth
                             Select Case objV20User.EditFlag
                                 ' ConvertItem writes into the existing V23 slot object in place,
                                 ' so its return value is not needed here.
-                                Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                    DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.DEL, _
-                                    DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.CONTROLLED_DATA_SYNCHRO
+                                Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ''追加もしくは制御データ同期データである場合
 
                                     ''データ移動

@@ -75,8 +75,8 @@ Namespace V23toV20.Address
                     ' flag are never written by this method.
                     Select Case .Item(intIndex).EditFlag
                         '削除・更新の項目について
-                        Case DataObject.Device.Common.CEnumDefine.EEditFlag.Del, _
-                             DataObject.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intAlteredIndex(intAlterCount)
                             intAlteredIndex(intAlterCount) = intIndex
                             intAlterCount = intAlterCount + 1
@@ -95,9 +95,8 @@ Namespace V23toV20.Address
 
                             ' V23 entries flagged Del match no case, so they do not advance
                             ' intObjectCounter and take no slot.
-                            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UnChange, _
-                                 DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Original
+                            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' ネットワークに対応する送信モードか確認
                                 If IsEnableSendMode(objV23Abbr) = True Then
@@ -130,9 +129,7 @@ Namespace V23toV20.Address
             ' Only the six modes below are rejected. Every other SendModeType value is accepted.
             Select Case objV23Abbr.WhatIsMySendMode()
                 ' InternetFax
-                Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.Intfax, _
-                     DataObjectV23.Device.Common.CEnumDefine.SendModeType.IfaxSmbc, _
-                     DataObjectV23.Device.Common.CEnumDefine.SendModeType.IfaxSmime
+                Case DataObjectV23.Device.Common.CEnumDefine.SendModeType.Ifax
                     ' Internet fax destinations, in any of the three variants, are not carried
                     ' into V20.
                     Return False

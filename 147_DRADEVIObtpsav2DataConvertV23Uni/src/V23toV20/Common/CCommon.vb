@@ -18,20 +18,20 @@ Namespace V23toV20.Common
             ' numbers. A value outside these seven leaves the Select with no Return, and the
             ' function yields the enum's default, zero.
             Select Case objEditFlag
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.BLANK
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.BLANK
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Use
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Use
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Lock
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Lock
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UnLock
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.UnLock
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -46,7 +46,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For intLoopCounter1 = intStartIndex To .Count - 1
                     Select Case .Item(intLoopCounter1).EditFlag
-                        Case DataObject.Device.Common.CEnumDefine.EEditFlag.Modify, DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObject.Device.Common.CEnumDefine.EEditFlag.Modified, DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' Collects, in ascending order, the indexes of target records flagged
                             ' Modify or Delete; these are the only slots that get overwritten.
@@ -62,7 +62,7 @@ Public Class CUser
                     ' çXêVã@éÌécâªÅAÇ‹ÇΩÇÕçÌèúã@éÌécâªÇ≤Ç∆ÇÃèdï°ÇÃâ”èäÇ™ë∂ç›Ç∑ÇÈ
                     For Each objV23User As DataObjectV23.Device.UserAuth.CUserInfo In objV23UserCollection
                         Select Case objV23User.EditFlag
-                            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotModify, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' More qualifying source users than collected slots makes
                                 ' intTmp(intNum) throw IndexOutOfRangeException partway through,
                                 ' after the earlier slots are already overwritten.

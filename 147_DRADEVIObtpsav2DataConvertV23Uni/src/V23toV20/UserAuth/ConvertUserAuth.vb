@@ -225,8 +225,8 @@ Namespace V23toV20.UserAuth
                         Select Case .Item(sngIndex).EditFlag
                             'D1.3.移行元データ編集フラグが”2：Entry Modify”
                             '          ”4：Entry Lock”なら、移行処理を実行する
-                            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                            DataObject.Device.Common.CEnumDefine.EEditFlag.Lock
+                            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                            DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ReDim Preserve grows the array by one per match. The array stays
                                 ' Nothing until the first match, which is why intCopyIndex is
                                 ' tested before the array is used.
@@ -251,9 +251,9 @@ Namespace V23toV20.UserAuth
                             Select Case objV23Track.EditFlag
                                 'D1.2.V23の編集フラグが”0：Blank” ”1：Entry Use” または
                                 '”3：Entry Delete”なら、移行処理を実行する
-                                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.BLANK, _
-                                     DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Use, _
-                                     DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
+                                     DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing slot object is passed in, so it is overwritten
                                     ' in place. Its TrackSetting is replaced and its EditFlag
                                     ' becomes the source flag, so the slot no longer reads Modify
