@@ -84,6 +84,8 @@ Namespace Common
     			BoxFiery
     			SipFax
     			IPAddressFax
+    			Printer
+    			IntegratedServer
     		End Enum
 
     		''' <summary>

@@ -85,6 +85,9 @@ Namespace Common
     			SipFax
     			IPAddressFax
     			RemoteFolder
+    			SMB_OFFICE
+    			WEB_DAV
+    			OFFICESERVER
     		End Enum
 
     	End Class
