@@ -51,8 +51,8 @@ Public Class CAbbr
                 ' becomes {2, 4, 5}.
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add,
-                            v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended,
+                            v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' editIndex grows by one slot per match and stays Nothing when none
                             ' match, which the i > 0 check covers.
@@ -70,9 +70,9 @@ Public Class CAbbr
                         Select Case source.EditFlag
                             ' Delete-flagged entries are included, and their flag is carried over
                             ' through GetEditFlag.
-                            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add,
-                                v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Change,
-                                v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 If (IsEnableSendMode(source)) Then
                                     ' 編集データが存在する場合レコードを更新する

@@ -19,20 +19,20 @@ Namespace V23toV30.Common
             ' Values are mapped by name, not by number, so each version can number its members
             ' differently.
             Select Case objEditFlag
-                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Add
-                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Non
-                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Non
-                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Update
-                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Exchange
-                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Exchange
-                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Move
-                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Move
-                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.UpdateList
-                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateList
+                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV20.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objEnumString = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objEnumString
 

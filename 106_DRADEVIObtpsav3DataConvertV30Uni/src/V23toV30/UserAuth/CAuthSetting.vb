@@ -318,8 +318,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
         ' Only Addition is changed, to None. Every other flag value is left as passed in.
         Select Case enmEditFlag
-            Case CEnumDefine.EEditFlag.Addition
-                enmEditFlag = CEnumDefine.EEditFlag.None
+            Case CEnumDefine.EEditFlag.Appended
+                enmEditFlag = CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 End Class

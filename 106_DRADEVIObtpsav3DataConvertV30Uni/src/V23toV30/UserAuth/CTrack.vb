@@ -1,5 +1,5 @@
-Imports v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth
-Imports v2 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
+Imports v3UserAuth = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth
+Imports v2UserAuth = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
 Imports v3Common = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common
 Imports v2Common = DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common
 Imports common = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V23toV30.Common.CCommon
@@ -16,11 +16,11 @@ Namespace V23toV30.UserAuth
         ''' </summary>
         ''' <param name="sourceList">変換元のV23 データオブジェクト</param>
         ''' <returns>変換先のV30 データオブジェクト</returns>
-        Public Shared Function CreateCollection(ByVal sourceList As v2.CTrackInfoCollection) As v3.CTrackInfoCollection
+        Public Shared Function CreateCollection(ByVal sourceList As v2UserAuth.CTrackInfoCollection) As v3UserAuth.CTrackInfoCollection
             ' The new list matches the source one for one and keeps its order. A source entry of
             ' Nothing adds Nothing, because ConvertItem returns Nothing for it.
-            Dim trackList As New v3.CTrackInfoCollection
-            For Each track As v2.CTrackInfo In sourceList
+            Dim trackList As New v3UserAuth.CTrackInfoCollection
+            For Each track As v2UserAuth.CTrackInfo In sourceList
                 trackList.Add(ConvertItem(track, Nothing))
             Next
             Return trackList
@@ -33,8 +33,8 @@ Namespace V23toV30.UserAuth
         ''' <param name="destList"></param>
         ''' <returns>編集フラグが設定されていないデータ数（処理件数）</returns>
         ''' <remarks></remarks>
-        Public Shared Function MoveCollection(ByVal sourceList As v2.CTrackInfoCollection, _
-                ByRef destList As v3.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
+        Public Shared Function MoveCollection(ByVal sourceList As v2UserAuth.CTrackInfoCollection, _
+                ByRef destList As v3UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
             Dim i As Integer
             Dim intEditFlaggedSettingIndicies() As Integer = Nothing
             Dim intEdditFlaggedSettingIndex As Integer = 0
@@ -50,7 +50,7 @@ Namespace V23toV30.UserAuth
                         ' intStartIndex onward, become slots. Their indices are collected in list
                         ' order.
                         Select Case .Item(i).EditFlag
-                            Case v3Common.CEnumDefine.EEditFlag.NEW_VALUE, v3Common.CEnumDefine.EEditFlag.EDIT_VALUE
+                            Case v3Common.CEnumDefine.EEditFlag.Appended, v3Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -63,7 +63,7 @@ Namespace V23toV30.UserAuth
 
                     ' When no slot was found the source list is not read and 0 is returned.
                     If intEdditFlaggedSettingIndex > 0 Then
-                        For Each track As v2.CTrackInfo In sourceList
+                        For Each track As v2UserAuth.CTrackInfo In sourceList
                             ' DELETE is accepted here as well, so a deleted source entry also uses
                             ' up a slot. The n-th flagged source entry overwrites the n-th slot:
                             ' with slots at indices 3 and 7, the first flagged source entry goes
@@ -71,7 +71,7 @@ Namespace V23toV30.UserAuth
                             ' entries than there are slots, or the lookup reads past the collected
                             ' indices.
                             Select Case track.EditFlag
-                                Case v2Common.CEnumDefine.EEditFlag.NEW_VALUE, v2Common.CEnumDefine.EEditFlag.EDIT_VALUE, v2Common.CEnumDefine.EEditFlag.DELETE
+                                Case v2Common.CEnumDefine.EEditFlag.Appended, v2Common.CEnumDefine.EEditFlag.Modified, v2Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(track, .Item(intEditFlaggedSettingIndicies(intListIndex)))
                                     intListIndex += 1
                             End Select
@@ -90,7 +90,7 @@ Namespace V23toV30.UserAuth
         ''' <param name="source">変換元のV23 データオブジェクト</param>
         ''' <param name="dest">変換先のV30 データオブジェクト</param>
         ''' <returns>変換結果のデータオブジェクト(v30)</returns>
-        Public Shared Function ConvertItem(ByVal source As v2.CTrackInfo, ByVal dest As v3.CTrackInfo) As v3.CTrackInfo
+        Public Shared Function ConvertItem(ByVal source As v2UserAuth.CTrackInfo, ByVal dest As v3UserAuth.CTrackInfo) As v3UserAuth.CTrackInfo
             ' A missing source yields Nothing, even when a destination was passed in.
             If source Is Nothing Then
                 Return Nothing
@@ -98,7 +98,7 @@ Namespace V23toV30.UserAuth
 
 
             If dest Is Nothing Then
-                dest = New v3.CTrackInfo()
+                dest = New v3UserAuth.CTrackInfo()
             End If
 
             With dest
@@ -114,33 +114,33 @@ Namespace V23toV30.UserAuth
                     ' Every counter list is rebuilt from scratch in source order, so an existing
                     ' destination loses its earlier counters. When the source counter is Nothing,
                     ' the destination counter is left as it was.
-                    .TrackCounter = New v3.Parameter.CTrackCounter()
+                    .TrackCounter = New v3UserAuth.Parameter.CTrackCounter()
                     With .TrackCounter
                         .TrackID = source.TrackCounter.TrackID
                         .TrackType = source.TrackCounter.TrackType
                         Dim intNo As Integer = 0
                         'トータルカウント
-                        .TotalCounterList = New v3.Parameter.CTypeCounterCollection()
+                        .TotalCounterList = New v3UserAuth.Parameter.CTypeCounterCollection()
                         For intNo = 0 To source.TrackCounter.TotalCounterList.Count - 1
                             .TotalCounterList.Add(ConvertTypeCounter(source.TrackCounter.TotalCounterList.Item(intNo), Nothing))
                         Next
                         'コピーカウント
-                        .CopyCounterList = New v3.Parameter.CTypeCounterCollection()
+                        .CopyCounterList = New v3UserAuth.Parameter.CTypeCounterCollection()
                         For intNo = 0 To source.TrackCounter.CopyCounterList.Count - 1
                             .CopyCounterList.Add(ConvertTypeCounter(source.TrackCounter.CopyCounterList.Item(intNo), Nothing))
                         Next
                         'プリントカウント
-                        .PrintCounterList = New v3.Parameter.CTypeCounterCollection()
+                        .PrintCounterList = New v3UserAuth.Parameter.CTypeCounterCollection()
                         For intNo = 0 To source.TrackCounter.PrintCounterList.Count - 1
                             .PrintCounterList.Add(ConvertTypeCounter(source.TrackCounter.PrintCounterList.Item(intNo), Nothing))
                         Next
                         'スキャンファックスカウント
-                        .ScanFaxCounterList = New v3.Parameter.CTypeCounterCollection()
+                        .ScanFaxCounterList = New v3UserAuth.Parameter.CTypeCounterCollection()
                         For intNo = 0 To source.TrackCounter.ScanFaxCounterList.Count - 1
                             .ScanFaxCounterList.Add(ConvertTypeCounter(source.TrackCounter.ScanFaxCounterList.Item(intNo), Nothing))
                         Next
                         'サイズトータルカウント
-                        .TotalSizeCounterList = New v3.Parameter.CSizeCounterCollection()
+                        .TotalSizeCounterList = New v3UserAuth.Parameter.CSizeCounterCollection()
                         For intNo = 0 To source.TrackCounter.TotalSizeCounterList.Count - 1
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.TrackCounter.TotalSizeCounterList.Item(intNo), Nothing))
                         Next
@@ -148,7 +148,7 @@ Namespace V23toV30.UserAuth
                 End If
                 ' The edit flag goes through the shared mapping rather than being copied as a raw
                 ' value.
-                .EditFlag = common.GetEditFlag(source.EditFlag)
+                .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
 
             End With
@@ -162,12 +162,12 @@ Namespace V23toV30.UserAuth
         ''' <param name="source">変換元のV23 データオブジェクト</param>
         ''' <param name="dest">変換先のV30 データオブジェクト</param>
         ''' <returns>変換結果のデータオブジェクト(V30)</returns>
-        Public Shared Function ConvertTrackSetting(ByVal source As v2.Parameter.CTrackSetting, _
-                      ByRef dest As v3.Parameter.CTrackSetting) As v3.Parameter.CTrackSetting
+        Public Shared Function ConvertTrackSetting(ByVal source As v2UserAuth.Parameter.CTrackSetting, _
+                      ByRef dest As v3UserAuth.Parameter.CTrackSetting) As v3UserAuth.Parameter.CTrackSetting
             ' dest is ByRef, so a caller that passes a variable holding Nothing gets the new
             ' object back in that variable as well as in the return value.
             If dest Is Nothing Then
-                dest = New v3.Parameter.CTrackSetting()
+                dest = New v3UserAuth.Parameter.CTrackSetting()
             End If
             With dest
                 .TrackID = source.TrackID   '必須項目（キー）
@@ -215,10 +215,10 @@ Namespace V23toV30.UserAuth
         ''' <param name="source">変換元のV23 データオブジェクト</param>
         ''' <param name="dest">変換先のV30 データオブジェクト</param>
         ''' <returns>変換結果のデータオブジェクト(V30)</returns>
-        Public Shared Function ConvertTypeCounter(ByVal source As v2.Parameter.CTypeCounter, _
-                      ByRef dest As v3.Parameter.CTypeCounter) As v3.Parameter.CTypeCounter
+        Public Shared Function ConvertTypeCounter(ByVal source As v2UserAuth.Parameter.CTypeCounter, _
+                      ByRef dest As v3UserAuth.Parameter.CTypeCounter) As v3UserAuth.Parameter.CTypeCounter
             If dest Is Nothing Then
-                dest = New v3.Parameter.CTypeCounter()
+                dest = New v3UserAuth.Parameter.CTypeCounter()
             End If
             With dest
                 .CounterType = source.CounterType
@@ -234,10 +234,10 @@ Namespace V23toV30.UserAuth
         ''' <param name="source">変換元のV23 データオブジェクト</param>
         ''' <param name="dest">変換先のV30 データオブジェクト</param>
         ''' <returns>変換結果のデータオブジェクト(V30)</returns>
-        Public Shared Function ConvertSizeCounter(ByVal source As v2.Parameter.CSizeCounter, _
-                      ByRef dest As v3.Parameter.CSizeCounter) As v3.Parameter.CSizeCounter
+        Public Shared Function ConvertSizeCounter(ByVal source As v2UserAuth.Parameter.CSizeCounter, _
+                      ByRef dest As v3UserAuth.Parameter.CSizeCounter) As v3UserAuth.Parameter.CSizeCounter
             If dest Is Nothing Then
-                dest = New v3.Parameter.CSizeCounter()
+                dest = New v3UserAuth.Parameter.CSizeCounter()
             End If
             With dest
                 .SizeCode = source.SizeCode

@@ -1,5 +1,5 @@
-Imports v3 = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth
-Imports v2 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
+Imports v3UserAuth = DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth
+Imports v2UserAuth = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
 Imports v3Common = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common
 Imports v2Common = DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common
 Imports common = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V23toV30.Common.CCommon
@@ -17,12 +17,12 @@ Namespace V23toV30.UserAuth
         ''' </summary>
         ''' <param name="sourceList">変換元のV23 データオブジェクト</param>
         ''' <returns>変換先のV30 データオブジェクト</returns>
-        Public Shared Function CreateCollection(ByVal sourceList As v2.CUserInfoCollection) As v3.CUserInfoCollection
+        Public Shared Function CreateCollection(ByVal sourceList As v2UserAuth.CUserInfoCollection) As v3UserAuth.CUserInfoCollection
 
             ' The new list matches the source one for one and keeps its order. A source entry of
             ' Nothing adds Nothing.
-            Dim userList As New v3.CUserInfoCollection
-            For Each User As v2.CUserInfo In sourceList
+            Dim userList As New v3UserAuth.CUserInfoCollection
+            For Each User As v2UserAuth.CUserInfo In sourceList
                 userList.Add(ConvertItem(User, Nothing))
             Next
 
@@ -36,8 +36,8 @@ Namespace V23toV30.UserAuth
         ''' <param name="destList"></param>
         ''' <returns>編集フラグが設定されていないデータ数（処理件数）</returns>
         ''' <remarks></remarks>
-        Public Shared Function MoveCollection(ByVal sourceList As v2.CUserInfoCollection, _
-                ByRef destList As v3.CUserInfoCollection, ByVal intStartIndex As Integer) As Integer
+        Public Shared Function MoveCollection(ByVal sourceList As v2UserAuth.CUserInfoCollection, _
+                ByRef destList As v3UserAuth.CUserInfoCollection, ByVal intStartIndex As Integer) As Integer
             Dim i As Integer
             Dim intEditFlaggedSettingIndicies() As Integer = Nothing
             Dim intEdditFlaggedSettingIndex As Integer = 0
@@ -52,7 +52,7 @@ Namespace V23toV30.UserAuth
                         ' Only destination entries flagged NEW_VALUE or EDIT_VALUE from
                         ' intStartIndex onward are collected as slots, in list order.
                         Select Case .Item(i).EditFlag
-                            Case v3Common.CEnumDefine.EEditFlag.NEW_VALUE, v3Common.CEnumDefine.EEditFlag.EDIT_VALUE
+                            Case v3Common.CEnumDefine.EEditFlag.Appended, v3Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -65,13 +65,13 @@ Namespace V23toV30.UserAuth
 
                     ' When no slot was found the source list is not read and 0 is returned.
                     If intEdditFlaggedSettingIndex > 0 Then
-                        For Each user As v2.CUserInfo In sourceList
+                        For Each user As v2UserAuth.CUserInfo In sourceList
                             Select Case user.EditFlag
                                 ' A DELETE entry also takes a slot. The n-th flagged source user
                                 ' overwrites the n-th slot, so the source must not hold more
                                 ' flagged users than there are slots, or the index lookup runs
                                 ' past the collected array.
-                                Case v2Common.CEnumDefine.EEditFlag.NEW_VALUE, v2Common.CEnumDefine.EEditFlag.EDIT_VALUE, v2Common.CEnumDefine.EEditFlag.DELETE
+                                Case v2Common.CEnumDefine.EEditFlag.Appended, v2Common.CEnumDefine.EEditFlag.Modified, v2Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(user, .Item(intEditFlaggedSettingIndicies(intListIndex)))
                                     intListIndex += 1
                             End Select
@@ -91,14 +91,14 @@ Namespace V23toV30.UserAuth
         ''' <param name="source">変換元のV23 データオブジェクト</param>
         ''' <param name="dest">変換先のV30 データオブジェクト</param>
         ''' <returns>変換結果のデータオブジェクト(V30)</returns>
-        Public Shared Function ConvertItem(ByVal source As v2.CUserInfo, ByVal dest As v3.CUserInfo) As v3.CUserInfo
+        Public Shared Function ConvertItem(ByVal source As v2UserAuth.CUserInfo, ByVal dest As v3UserAuth.CUserInfo) As v3UserAuth.CUserInfo
             If source Is Nothing Then
                 Return Nothing
             End If
 
 
             If dest Is Nothing Then
-                dest = New v3.CUserInfo()
+                dest = New v3UserAuth.CUserInfo()
             End If
 
 
@@ -117,33 +117,33 @@ Namespace V23toV30.UserAuth
                     ' Counter lists are rebuilt from scratch in source order, dropping any earlier
                     ' counters of an existing destination. When the source counter is Nothing, the
                     ' destination counter is left unchanged.
-                    .AuthCounter = New v3.Parameter.CAuthCounter()
+                    .AuthCounter = New v3UserAuth.Parameter.CAuthCounter()
                     With .AuthCounter
                         .AuthNo = source.AuthCounter.AuthNo
                         .UserType = source.AuthCounter.UserType
                         Dim intNo As Integer = 0
                         'トータルカウント
-                        .TotalCounterList = New v3.Parameter.CTypeCounterCollection()
+                        .TotalCounterList = New v3UserAuth.Parameter.CTypeCounterCollection()
                         For intNo = 0 To source.AuthCounter.TotalCounterList.Count - 1
                             .TotalCounterList.Add(ConvertTypeCounter(source.AuthCounter.TotalCounterList.Item(intNo), Nothing))
                         Next
                         'コピーカウント
-                        .CopyCounterList = New v3.Parameter.CTypeCounterCollection()
+                        .CopyCounterList = New v3UserAuth.Parameter.CTypeCounterCollection()
                         For intNo = 0 To source.AuthCounter.CopyCounterList.Count - 1
                             .CopyCounterList.Add(ConvertTypeCounter(source.AuthCounter.CopyCounterList.Item(intNo), Nothing))
                         Next
                         'プリントカウント
-                        .PrintCounterList = New v3.Parameter.CTypeCounterCollection()
+                        .PrintCounterList = New v3UserAuth.Parameter.CTypeCounterCollection()
                         For intNo = 0 To source.AuthCounter.PrintCounterList.Count - 1
                             .PrintCounterList.Add(ConvertTypeCounter(source.AuthCounter.PrintCounterList.Item(intNo), Nothing))
                         Next
                         'スキャンファックスカウント
-                        .ScanFaxCounterList = New v3.Parameter.CTypeCounterCollection()
+                        .ScanFaxCounterList = New v3UserAuth.Parameter.CTypeCounterCollection()
                         For intNo = 0 To source.AuthCounter.ScanFaxCounterList.Count - 1
                             .ScanFaxCounterList.Add(ConvertTypeCounter(source.AuthCounter.ScanFaxCounterList.Item(intNo), Nothing))
                         Next
                         'サイズトータルカウント
-                        .TotalSizeCounterList = New v3.Parameter.CSizeCounterCollection()
+                        .TotalSizeCounterList = New v3UserAuth.Parameter.CSizeCounterCollection()
                         For intNo = 0 To source.AuthCounter.TotalSizeCounterList.Count - 1
                             .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList.Item(intNo), Nothing))
                         Next
@@ -153,16 +153,16 @@ Namespace V23toV30.UserAuth
                 ' This reads the destination's setting, so AuthUserSetting and its ReferLicence
                 ' must exist by this point. That holds either from the conversion above or from an
                 ' existing destination.
-                Dim v23UserReferGroupSetting As v3.Parameter.CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
+                Dim v23UserReferGroupSetting As v3UserAuth.Parameter.CUserReferGroupSetting = .AuthUserSetting.ReferLicence.ReferGroupSetting
                 ' Only an empty group list is filled. A list holding any entry is kept exactly as
                 ' it is.
                 If v23UserReferGroupSetting.ReferGroupList.Count = 0 Then
                     Dim intOrderNo As Integer = 1
-                    Dim oV30UserReferLicenceGroup As v3.Parameter.CUserReferLicenceGroup
+                    Dim oV30UserReferLicenceGroup As v3UserAuth.Parameter.CUserReferLicenceGroup
                     ' The loop runs at least once and adds exactly 20 groups, numbered by their
                     ' string form "1" through "20" in that order.
                     Do
-                        oV30UserReferLicenceGroup = New v3.Parameter.CUserReferLicenceGroup()
+                        oV30UserReferLicenceGroup = New v3UserAuth.Parameter.CUserReferLicenceGroup()
                         oV30UserReferLicenceGroup.ReferGroupNo = intOrderNo.ToString
                         v23UserReferGroupSetting.ReferGroupList.Add(oV30UserReferLicenceGroup)
                         intOrderNo = intOrderNo + 1
@@ -171,7 +171,7 @@ Namespace V23toV30.UserAuth
 
                 ' The edit flag goes through the shared mapping rather than being copied as a raw
                 ' value.
-                .EditFlag = common.GetEditFlag(source.EditFlag)
+                .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
 
             End With
@@ -187,12 +187,12 @@ Namespace V23toV30.UserAuth
         ''' <param name="objV20AuthUserSetting">変換元のV23 データオブジェクト</param>
         ''' <param name="objV23AuthUserSetting">変換先のV30 データオブジェクト</param>
         ''' <returns>変換結果のデータオブジェクト(V30)</returns>
-        Public Shared Function ConvertAuthUserSetting(ByVal objV20AuthUserSetting As v2.Parameter.CAuthUserSetting, _
-                      ByRef objV23AuthUserSetting As v3.Parameter.CAuthUserSetting) As v3.Parameter.CAuthUserSetting
+        Public Shared Function ConvertAuthUserSetting(ByVal objV20AuthUserSetting As v2UserAuth.Parameter.CAuthUserSetting, _
+                      ByRef objV23AuthUserSetting As v3UserAuth.Parameter.CAuthUserSetting) As v3UserAuth.Parameter.CAuthUserSetting
             ' The destination is ByRef, so a caller's variable holding Nothing receives the new
             ' object.
             If objV23AuthUserSetting Is Nothing Then
-                objV23AuthUserSetting = New v3.Parameter.CAuthUserSetting()
+                objV23AuthUserSetting = New v3UserAuth.Parameter.CAuthUserSetting()
             End If
 
             With objV23AuthUserSetting
@@ -251,10 +251,10 @@ Namespace V23toV30.UserAuth
         ''' <param name="objV20UserTypeCounter">変換元のV23 データオブジェクト</param>
         ''' <param name="objV23UserTypeCounter">変換先のV30 データオブジェクト</param>
         ''' <returns>変換結果のデータオブジェクト(V30)</returns>
-        Public Shared Function ConvertTypeCounter(ByVal objV20UserTypeCounter As v2.Parameter.CTypeCounter, _
-                      ByRef objV23UserTypeCounter As v3.Parameter.CTypeCounter) As v3.Parameter.CTypeCounter
+        Public Shared Function ConvertTypeCounter(ByVal objV20UserTypeCounter As v2UserAuth.Parameter.CTypeCounter, _
+                      ByRef objV23UserTypeCounter As v3UserAuth.Parameter.CTypeCounter) As v3UserAuth.Parameter.CTypeCounter
             If objV23UserTypeCounter Is Nothing Then
-                objV23UserTypeCounter = New v3.Parameter.CTypeCounter()
+                objV23UserTypeCounter = New v3UserAuth.Parameter.CTypeCounter()
             End If
             With objV23UserTypeCounter
                 .CounterType = objV20UserTypeCounter.CounterType
@@ -270,10 +270,10 @@ Namespace V23toV30.UserAuth
         ''' <param name="objV20UserSizeCounter">変換元のV23 データオブジェクト</param>
         ''' <param name="objV23UserSizeCounter">変換先のV30 データオブジェクト</param>
         ''' <returns>変換結果のデータオブジェクト(V30)</returns>
-        Public Shared Function ConvertSizeCounter(ByVal objV20UserSizeCounter As v2.Parameter.CSizeCounter, _
-                      ByRef objV23UserSizeCounter As v3.Parameter.CSizeCounter) As v3.Parameter.CSizeCounter
+        Public Shared Function ConvertSizeCounter(ByVal objV20UserSizeCounter As v2UserAuth.Parameter.CSizeCounter, _
+                      ByRef objV23UserSizeCounter As v3UserAuth.Parameter.CSizeCounter) As v3UserAuth.Parameter.CSizeCounter
             If objV23UserSizeCounter Is Nothing Then
-                objV23UserSizeCounter = New v3.Parameter.CSizeCounter()
+                objV23UserSizeCounter = New v3UserAuth.Parameter.CSizeCounter()
             End If
 
             With objV23UserSizeCounter

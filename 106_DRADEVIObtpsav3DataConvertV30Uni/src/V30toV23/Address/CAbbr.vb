@@ -61,7 +61,7 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For intCountItem1 = intStartIndex To .Count - 1
                     Select Case .Item(intCountItem1).EditFlag
-                        Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Send_Modify
+                        Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one slot per match and keeps the target positions
                             ' in ascending order. For example, matches at positions 3 and 4 give
                             ' {3, 4}.
@@ -79,7 +79,7 @@ Public Class CAbbr
                             ' also pass the send mode filter take a target. They fill the targets
                             ' in order: the first qualifying source goes to the first collected
                             ' position.
-                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AllCreate, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Send_Modify
+                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
                                     ' A non-Nothing dest makes ConvertItem write into the existing
                                     ' V23 object in place.

@@ -15,20 +15,20 @@ Namespace V30toV23.Common
             Dim EditFlag As DataObjectV23.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag                                            'V31 2008.11.07 Mod Start '>>>
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edited
-                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Reserve
-                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Reserve
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Share
-                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Share
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EDT_UNSET_EDIT
-                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDT_UNSET_EDIT
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EDT_UNSET_NEW
-                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDT_UNSET_NEW
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select                                                         'V31 2008.11.07 Mod End '<<<
 
             Return EditFlag

@@ -57,8 +57,7 @@ Namespace V30toV23.UserAuth
                         ' Only entries already flagged Edit or ClearCounter become write slots;
                         ' all other entries are skipped and left untouched.
                         Select Case destList.Item(intIndex).EditFlag
-                            Case V20.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ClearCounter, _
-                                    V20.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case V20.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -75,9 +74,9 @@ Namespace V30toV23.UserAuth
                         ' aryIndexes(1), and so on. Source entries with other flags are skipped.
                         For Each targetItem As V30.DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                             Select Case targetItem.EditFlag
-                                Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                        V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ClearCounter
+                                Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                        V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed because ConvertItem writes
                                     ' into the existing list entry, a reference object. That
                                     ' entry's EditFlag is replaced by the one mapped from the

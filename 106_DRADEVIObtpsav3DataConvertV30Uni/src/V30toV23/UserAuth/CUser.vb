@@ -58,8 +58,7 @@ Namespace V30toV23.UserAuth
                         ' Only entries already flagged Edit or ClearCounter become write slots;
                         ' every other entry is skipped and left as it is.
                         Select Case destList.Item(intIndex).EditFlag
-                            Case V20.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ClearCounter, _
-                                    V20.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case V20.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -76,9 +75,9 @@ Namespace V30toV23.UserAuth
                         ' source entries with other flags are skipped.
                         For Each targetItem As V30.DataObjectV30.Device.UserAuth.CUserInfo In sourceList
                             Select Case targetItem.EditFlag
-                                Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                        V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ClearCounter
+                                Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                        V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The result is not needed because the existing list entry, a
                                     ' reference object, is written in place. Its EditFlag is
                                     ' overwritten with the one mapped from the source.
