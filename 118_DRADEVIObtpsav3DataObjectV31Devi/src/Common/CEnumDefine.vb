@@ -84,6 +84,8 @@ Namespace Common
     			BoxFiery
     			SipFax
     			IPAddressFax
+    			DtcpIP
+    			PrivateScan
     		End Enum
 
     		''' <summary>

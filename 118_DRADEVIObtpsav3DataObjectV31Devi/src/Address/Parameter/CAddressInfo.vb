@@ -79,6 +79,10 @@ Namespace Address.Parameter
 
         Private myIfaxMode As New CIfaxMode
 
+        Private mySipFaxMode As New CSipFaxMode
+
+        Private myIPAddressFaxMode As New CIPAddressFaxMode
+
         ''' <summary>
         ''' Number kept as text. Equals reads it only through DispAbbrNo, its zero-padded display
         ''' form.
@@ -150,6 +154,24 @@ Namespace Address.Parameter
             End Set
         End Property
 
+        Public Property SipFaxMode() As CSipFaxMode
+            Get
+                Return mySipFaxMode
+            End Get
+            Set(ByVal Value As CSipFaxMode)
+                mySipFaxMode = Value
+            End Set
+        End Property
+
+        Public Property IPAddressFaxMode() As CIPAddressFaxMode
+            Get
+                Return myIPAddressFaxMode
+            End Get
+            Set(ByVal Value As CIPAddressFaxMode)
+                myIPAddressFaxMode = Value
+            End Set
+        End Property
+
         Public Property AbbrNo() As String                      '2009.10.18 #05
             Get
                 Return myAbbrNo
@@ -186,6 +208,8 @@ Namespace Address.Parameter
                 .BoxMode = Me.BoxMode.Copy
                 .FaxMode = Me.FaxMode.Copy
                 .IfaxMode = Me.IfaxMode.Copy
+                .SipFaxMode = Me.SipFaxMode.Copy
+                .IPAddressFaxMode = Me.IPAddressFaxMode.Copy
                 .AbbrNo = Me.AbbrNo                                 '2009.10.18 #05
                 .GroupAbbrNo = Me.GroupAbbrNo                                 '2009.11.04 #03
             End With
@@ -206,6 +230,8 @@ Namespace Address.Parameter
                 If Me.BoxMode.Equals(.BoxMode) = False Then Return False
                 If Me.FaxMode.Equals(.FaxMode) = False Then Return False
                 If Me.IfaxMode.Equals(.IfaxMode) = False Then Return False
+                If Me.SipFaxMode.Equals(.SipFaxMode) = False Then Return False
+                If Me.IPAddressFaxMode.Equals(.IPAddressFaxMode) = False Then Return False
                 If Me.DispAbbrNo.Equals(.DispAbbrNo) = False Then Return False                                 '2009.10.18 #05
                 If Me.DispGroupAbbrNo.Equals(.DispGroupAbbrNo) = False Then Return False                                 '2009.11.04 #03
             End With
@@ -224,6 +250,8 @@ Namespace Address.Parameter
             Me.myBoxMode.SetDefault()
             Me.myFaxMode.SetDefault()
             Me.myIfaxMode.SetDefault()
+            Me.mySipFaxMode.SetDefault()
+            Me.myIPAddressFaxMode.SetDefault()
             myAbbrNo = "0"                                  '2009.10.18 #05
             myGroupAbbrNo = "0"                                  '2009.11.04 #03
         End Sub
