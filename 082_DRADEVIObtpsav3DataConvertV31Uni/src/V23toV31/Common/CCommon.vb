@@ -7,20 +7,20 @@ Namespace V23toV31.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.INSERT
-                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INSERT
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.RENEW
-                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.RENEW
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.INITIALIZE
-                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INITIALIZE
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OVERWRITEINIT
-                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OVERWRITEINIT
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
         ''' <summary>

@@ -11,20 +11,20 @@ Namespace V30toV31.Common
 
             Dim mEditFlag As DataObjectV31.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Added
-                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                     mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                     mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddedModified
-                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddedModified
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddedDeleted
-                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddedDeleted
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ModifiedDeleted
-                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ModifiedDeleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    mEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return mEditFlag
         End Function

@@ -250,9 +250,9 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV31.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
 
-            Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Forbidden
+            Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 ''SVGasで編集不可の項目には変更を禁止するため，None設定
-                enmEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
+                enmEditFlag = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 End Class

@@ -63,8 +63,8 @@ Namespace V30toV31.UserAuth
                         ' Only destination rows flagged as additional or update are collected, as
                         ' slots that may be overwritten.
                         Select Case .Item(idx).EditFlag
-                            Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.additional, _
-                                 DataObjectV31.Device.Common.CEnumDefine.EEditFlag.update
+                            Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element for each slot found, and ReDim
                                 ' Preserve keeps the indices already collected.
                                 ReDim Preserve destIndex(validCount)
@@ -82,9 +82,9 @@ Namespace V30toV31.UserAuth
                             ' written in source order. The n-th such row goes into the n-th
                             ' collected slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.nochange, _
-                                     DataObjectV30.Device.Common.CEnumDefine.EEditFlag.delete, _
-                                     DataObjectV30.Device.Common.CEnumDefine.EEditFlag.additional_immidiate
+                                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing destination object is passed in, so it is
                                     ' updated in place rather than replaced in the list.
                                     ConvertItem(sourceItem, .Item(destIndex(idxCount)))

@@ -45,7 +45,7 @@ Namespace V31toV30.Address
                 ' flags Add, None, Modify, Add at 2 to 5 gives slots 2, 4 and 5.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag()
-                        Case Obj30Common.CEnumDefine.EEditFlag.Add, Obj30Common.CEnumDefine.EEditFlag.Modify
+                        Case Obj30Common.CEnumDefine.EEditFlag.Appended, Obj30Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -63,7 +63,7 @@ Namespace V31toV30.Address
                     ' no slot.
                     For Each source As Obj.CAbbr In sourceList
                         Select Case source.EditFlag()
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.None
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) Then
                                     ConvertItem(source, destList(intIndex(ret)))
                                     ret += 1
