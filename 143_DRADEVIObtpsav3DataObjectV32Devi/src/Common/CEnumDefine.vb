@@ -85,6 +85,10 @@ Namespace Common
     			SipFax
     			IPAddressFax
     			WebDav
+    			_19_FileBox
+    			_20_File
+    			_25_Copy
+    			_31_RemoteScan
     		End Enum
 
     		''' <summary>

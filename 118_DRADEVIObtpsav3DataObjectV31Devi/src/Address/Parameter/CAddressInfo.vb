@@ -83,6 +83,8 @@ Namespace Address.Parameter
 
         Private myIPAddressFaxMode As New CIPAddressFaxMode
 
+        Private mySmimeSetting As New CSMimeSetting
+
         ''' <summary>
         ''' Number kept as text. Equals reads it only through DispAbbrNo, its zero-padded display
         ''' form.
@@ -172,6 +174,15 @@ Namespace Address.Parameter
             End Set
         End Property
 
+        Public Property SmimeSetting() As CSMimeSetting
+            Get
+                Return mySmimeSetting
+            End Get
+            Set(ByVal Value As CSMimeSetting)
+                mySmimeSetting = Value
+            End Set
+        End Property
+
         Public Property AbbrNo() As String                      '2009.10.18 #05
             Get
                 Return myAbbrNo
@@ -210,6 +221,7 @@ Namespace Address.Parameter
                 .IfaxMode = Me.IfaxMode.Copy
                 .SipFaxMode = Me.SipFaxMode.Copy
                 .IPAddressFaxMode = Me.IPAddressFaxMode.Copy
+                .SmimeSetting = Me.SmimeSetting.Copy
                 .AbbrNo = Me.AbbrNo                                 '2009.10.18 #05
                 .GroupAbbrNo = Me.GroupAbbrNo                                 '2009.11.04 #03
             End With
@@ -232,6 +244,7 @@ Namespace Address.Parameter
                 If Me.IfaxMode.Equals(.IfaxMode) = False Then Return False
                 If Me.SipFaxMode.Equals(.SipFaxMode) = False Then Return False
                 If Me.IPAddressFaxMode.Equals(.IPAddressFaxMode) = False Then Return False
+                If Me.SmimeSetting.Equals(.SmimeSetting) = False Then Return False
                 If Me.DispAbbrNo.Equals(.DispAbbrNo) = False Then Return False                                 '2009.10.18 #05
                 If Me.DispGroupAbbrNo.Equals(.DispGroupAbbrNo) = False Then Return False                                 '2009.11.04 #03
             End With
@@ -252,6 +265,7 @@ Namespace Address.Parameter
             Me.myIfaxMode.SetDefault()
             Me.mySipFaxMode.SetDefault()
             Me.myIPAddressFaxMode.SetDefault()
+            Me.mySmimeSetting = New CSMimeSetting
             myAbbrNo = "0"                                  '2009.10.18 #05
             myGroupAbbrNo = "0"                                  '2009.11.04 #03
         End Sub

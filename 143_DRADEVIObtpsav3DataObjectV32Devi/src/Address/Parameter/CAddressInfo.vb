@@ -79,6 +79,12 @@ Namespace Address.Parameter
 
         Private myIfaxMode As New CIfaxMode
 
+        Private mySipFaxMode As New CSipFaxMode
+
+        Private myIPAddressFaxMode As New CIPAddressFaxMode
+
+        Private mySmimeSetting As New CSMimeSetting
+
         ''' <summary>
         ''' Number kept as text. Equals reads it only through DispAbbrNo, its zero-padded display
         ''' form.
@@ -150,6 +156,33 @@ Namespace Address.Parameter
             End Set
         End Property
 
+        Public Property SipFaxMode() As CSipFaxMode
+            Get
+                Return mySipFaxMode
+            End Get
+            Set(ByVal Value As CSipFaxMode)
+                mySipFaxMode = Value
+            End Set
+        End Property
+
+        Public Property IPAddressFaxMode() As CIPAddressFaxMode
+            Get
+                Return myIPAddressFaxMode
+            End Get
+            Set(ByVal Value As CIPAddressFaxMode)
+                myIPAddressFaxMode = Value
+            End Set
+        End Property
+
+        Public Property SmimeSetting() As CSMimeSetting
+            Get
+                Return mySmimeSetting
+            End Get
+            Set(ByVal Value As CSMimeSetting)
+                mySmimeSetting = Value
+            End Set
+        End Property
+
         Public Property AbbrNo() As String                      '2009.10.18 #05
             Get
                 Return myAbbrNo
@@ -186,6 +219,9 @@ Namespace Address.Parameter
                 .BoxMode = Me.BoxMode.Copy
                 .FaxMode = Me.FaxMode.Copy
                 .IfaxMode = Me.IfaxMode.Copy
+                .SipFaxMode = Me.SipFaxMode.Copy
+                .IPAddressFaxMode = Me.IPAddressFaxMode.Copy
+                .SmimeSetting = Me.SmimeSetting.Copy
                 .AbbrNo = Me.AbbrNo                                 '2009.10.18 #05
                 .GroupAbbrNo = Me.GroupAbbrNo                                 '2009.11.04 #03
             End With
@@ -206,6 +242,9 @@ Namespace Address.Parameter
                 If Me.BoxMode.Equals(.BoxMode) = False Then Return False
                 If Me.FaxMode.Equals(.FaxMode) = False Then Return False
                 If Me.IfaxMode.Equals(.IfaxMode) = False Then Return False
+                If Me.SipFaxMode.Equals(.SipFaxMode) = False Then Return False
+                If Me.IPAddressFaxMode.Equals(.IPAddressFaxMode) = False Then Return False
+                If Me.SmimeSetting.Equals(.SmimeSetting) = False Then Return False
                 If Me.DispAbbrNo.Equals(.DispAbbrNo) = False Then Return False                                 '2009.10.18 #05
                 If Me.DispGroupAbbrNo.Equals(.DispGroupAbbrNo) = False Then Return False                                 '2009.11.04 #03
             End With
@@ -224,6 +263,9 @@ Namespace Address.Parameter
             Me.myBoxMode.SetDefault()
             Me.myFaxMode.SetDefault()
             Me.myIfaxMode.SetDefault()
+            Me.mySipFaxMode.SetDefault()
+            Me.myIPAddressFaxMode.SetDefault()
+            Me.mySmimeSetting = New CSMimeSetting
             myAbbrNo = "0"                                  '2009.10.18 #05
             myGroupAbbrNo = "0"                                  '2009.11.04 #03
         End Sub

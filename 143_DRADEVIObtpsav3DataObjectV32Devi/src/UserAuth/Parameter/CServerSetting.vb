@@ -1,7 +1,7 @@
 Namespace UserAuth.Parameter
     ''' <summary>
     ''' External authentication server: type, NTLM/NDS/Active Directory data, password mode, a
-    ''' function-limit set, and a domain list with a default pick.
+    ''' function-limit set, a domain list with a default pick, and the server list with a default.
     ''' </summary>
     <System.Xml.Serialization.XmlType(Namespace:="DataObjectV32.Device.UserAuth.Parameter")> _
     Public Class CServerSetting
@@ -30,6 +30,8 @@ Namespace UserAuth.Parameter
         Private myFunctionLimit As CFunctionLimit
         Private myDefaultActiveDirectoryDomain As String
         Private myActiveDirectoryDomainInfoList As CActiveDirectoryDomainInfoList
+        Private myDefaultServer As String
+        Private myAuthenticationServerInfoList As CAuthenticationServerInfoList
 
         Public Property ServerType() As String
             Get
@@ -113,6 +115,27 @@ Namespace UserAuth.Parameter
         End Property
 
         ''' <summary>
+        ''' The default entry of AuthenticationServerInfoList, a 1-based position held as text.
+        ''' </summary>
+        Public Property DefaultServer() As String
+            Get
+                Return myDefaultServer
+            End Get
+            Set(ByVal value As String)
+                myDefaultServer = value
+            End Set
+        End Property
+
+        Public Property AuthenticationServerInfoList() As CAuthenticationServerInfoList
+            Get
+                Return myAuthenticationServerInfoList
+            End Get
+            Set(ByVal value As CAuthenticationServerInfoList)
+                myAuthenticationServerInfoList = value
+            End Set
+        End Property
+
+        ''' <summary>
         ''' コンストラクタ
         ''' </summary>
         Public Sub New()
@@ -128,6 +151,8 @@ Namespace UserAuth.Parameter
             ' first entry.
             myDefaultActiveDirectoryDomain = CStr(1)
             myActiveDirectoryDomainInfoList = New CActiveDirectoryDomainInfoList
+            myDefaultServer = "1"
+            myAuthenticationServerInfoList = New CAuthenticationServerInfoList
         End Sub
 
         ''' <summary>
@@ -149,6 +174,8 @@ Namespace UserAuth.Parameter
                 .FunctionLimit = FunctionLimit.Copy
                 .DefaultActiveDirectoryDomain = DefaultActiveDirectoryDomain
                 .ActiveDirectoryDomainInfoList = ActiveDirectoryDomainInfoList.Copy()
+                .DefaultServer = DefaultServer
+                .AuthenticationServerInfoList = AuthenticationServerInfoList.Copy()
             End With
 
             Return retObj
@@ -173,6 +200,8 @@ Namespace UserAuth.Parameter
                 If FunctionLimit.Equals(.FunctionLimit) = False Then Return False
                 If DefaultActiveDirectoryDomain.Equals(.DefaultActiveDirectoryDomain) = False Then Return False
                 If ActiveDirectoryDomainInfoList.Equals(.ActiveDirectoryDomainInfoList) = False Then Return False
+                If DefaultServer.Equals(.DefaultServer) = False Then Return False
+                If AuthenticationServerInfoList.Equals(.AuthenticationServerInfoList) = False Then Return False
 
             End With
 
