@@ -14,6 +14,7 @@ Namespace UserAuth.Parameter
         Private myEnableFaxSend As String
         Private myEnableBox As String
         Private myEnableOther As String
+        Private myEnableScanToUsb As String
 
         Public Property EnablePrint() As String
             Get
@@ -78,6 +79,15 @@ Namespace UserAuth.Parameter
             End Set
         End Property
 
+        Public Property EnableScanToUsb() As String
+            Get
+                Return myEnableScanToUsb
+            End Get
+            Set(ByVal value As String)
+                myEnableScanToUsb = value
+            End Set
+        End Property
+
         ''' <summary>
         ''' Every function starts allowed.
         ''' </summary>
@@ -89,6 +99,7 @@ Namespace UserAuth.Parameter
             myEnableFaxSend = CStr(True)
             myEnableBox = CStr(True)
             myEnableOther = CStr(True)
+            myEnableScanToUsb = CStr(False)
         End Sub
 
         Public Function Copy() As CFunctionLimit
@@ -102,13 +113,14 @@ Namespace UserAuth.Parameter
                 .EnableFaxSend = EnableFaxSend
                 .EnableBox = EnableBox
                 .EnableOther = EnableOther
+                .EnableScanToUsb = EnableScanToUsb
             End With
 
             Return retObj
         End Function
 
         ''' <summary>
-        ''' Ordinal compare of all seven flags, so "True" and "true" count as different. objInfo and
+        ''' Ordinal compare of all eight flags, so "True" and "true" count as different. objInfo and
         ''' its flags must be non-Nothing.
         ''' </summary>
         Public Overloads Function Equals(ByVal objInfo As CFunctionLimit) As Boolean
@@ -122,6 +134,7 @@ Namespace UserAuth.Parameter
                 If EnableFaxSend.Equals(.EnableFaxSend) = False Then Return False
                 If EnableBox.Equals(.EnableBox) = False Then Return False
                 If EnableOther.Equals(.EnableOther) = False Then Return False
+                If EnableScanToUsb.Equals(.EnableScanToUsb) = False Then Return False
 
             End With
 
@@ -143,6 +156,7 @@ Namespace UserAuth.Parameter
             myEnableFaxSend = CStr(True)
             myEnableBox = CStr(True)
             myEnableOther = CStr(True)
+            myEnableScanToUsb = CStr(False)
 
         End Sub
 
@@ -246,6 +260,19 @@ Namespace UserAuth.Parameter
 
                 Me.myEnableOther = CStr(value)
 
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Scan to USB memory starts forbidden, as in the later versions.
+        ''' </summary>
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsEnableScanToUsb() As Boolean
+            Get
+                Return CBool(Me.myEnableScanToUsb)
+            End Get
+            Set(ByVal value As Boolean)
+                Me.myEnableScanToUsb = CStr(value)
             End Set
         End Property
     End Class
