@@ -1,5 +1,5 @@
 Imports V20toV23 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23
-Imports v2 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports v2Device = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports v3_0 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
 Imports v3_2 = DRADEVIO.bt.psa.v3.DataObjectV32.Device
 
@@ -11,7 +11,7 @@ Namespace V20toV32.Address
         ''' <summary>
         ''' Create new v3.2 AbbrCollection object from v2.0 data.
         ''' </summary>
-        Public Shared Function CreateCollection(ByVal sourceList As v2.Address.CAbbrCollection) As v3_2.Address.CAbbrCollection
+        Public Shared Function CreateCollection(ByVal sourceList As v2Device.Address.CAbbrCollection) As v3_2.Address.CAbbrCollection
             ' The innermost call runs first: v2.0 to v2.3, then v2.3 to v3.0, then v3.0 to v3.2.
             ' Each step takes the type the previous step returns, so this order is fixed.
             Dim objConvertList As v3_2.Address.CAbbrCollection = _
@@ -23,7 +23,7 @@ Namespace V20toV32.Address
         ''' <summary>
         ''' Move v2.0 data into v3.2 AbbrCollection object.
         ''' </summary>
-        Public Shared Function MoveCollection(ByVal sourceList As v2.Address.CAbbrCollection, _
+        Public Shared Function MoveCollection(ByVal sourceList As v2Device.Address.CAbbrCollection, _
                                               ByRef destList As v3_2.Address.CAbbrCollection, _
                                               ByVal intStartIndex As Integer) As Integer
             ' Only the first two steps build new collections. The caller's destList is filled by
@@ -37,7 +37,7 @@ Namespace V20toV32.Address
         ''' <summary>
         ''' v2.0 item class convert into v3.2 item class.
         ''' </summary>
-        Public Shared Function ConvertItem(ByVal source As v2.Address.CAbbr, _
+        Public Shared Function ConvertItem(ByVal source As v2Device.Address.CAbbr, _
                                             ByRef dest As v3_2.Address.CAbbr) As v3_2.Address.CAbbr
             ' The intermediate steps get Nothing as destination, so only the final step receives
             ' the caller's dest.

@@ -1,5 +1,5 @@
 Imports V20toV23 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23
-Imports v2 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports v2Device = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports v3_2 = DRADEVIO.bt.psa.v3.DataObjectV32.Device
 
 Namespace V20toV32.Admin
@@ -10,7 +10,7 @@ Namespace V20toV32.Admin
         ''' <summary>
         ''' v2.0 item class convert into v3.2 item class.
         ''' </summary>
-        Public Shared Function ConvertItem(ByVal source As v2.AdminSetting.Network.CIPFiltering, _
+        Public Shared Function ConvertItem(ByVal source As v2Device.AdminSetting.Network.CIPFiltering, _
                                             ByRef dest As v3_2.AdminSetting.Network.CIPFiltering) As v3_2.AdminSetting.Network.CIPFiltering
             ' Only the last step sees the caller's dest. The earlier steps are given Nothing.
             Return V30toV32.Admin.CIPFiltering.ConvertItem( _
@@ -20,7 +20,7 @@ Namespace V20toV32.Admin
         ''' <summary>
         ''' Convert IPv4 address filtering setting from Unity data object v2.0 to v3.2.
         ''' </summary>
-        Public Overloads Shared Function ConvertList(ByVal source As v2.AdminSetting.Network.Parameter.CFilteringAddressRange) _
+        Public Overloads Shared Function ConvertList(ByVal source As v2Device.AdminSetting.Network.Parameter.CFilteringAddressRange) _
         As v3_2.AdminSetting.Network.Parameter.CFilteringAddressRange
             ' Address ranges pass through each intermediate version, because there is no direct
             ' v2.0-to-v3.2 mapping.

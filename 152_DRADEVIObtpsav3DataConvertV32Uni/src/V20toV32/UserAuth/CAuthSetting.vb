@@ -1,5 +1,5 @@
 Imports V20toV23 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23
-Imports v2 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports v2Device = DRADEVIO.bt.psa.v2.DataObject.Device
 Imports v3_2 = DRADEVIO.bt.psa.v3.DataObjectV32.Device
 
 Namespace V20toV32.UserAuth
@@ -10,7 +10,7 @@ Namespace V20toV32.UserAuth
         ''' <summary>
         ''' v2.0 item class convert into v3.2 item class.
         ''' </summary>
-        Public Shared Function ConvertItem(ByVal source As v2.UserAuth.CAuthSetting, _
+        Public Shared Function ConvertItem(ByVal source As v2Device.UserAuth.CAuthSetting, _
                                             ByRef dest As v3_2.UserAuth.CAuthSetting) As v3_2.UserAuth.CAuthSetting
             ' Only the last step receives the caller's dest. The intermediate steps get Nothing.
             Return V30toV32.UserAuth.CAuthSetting.ConvertItem( _
@@ -20,7 +20,7 @@ Namespace V20toV32.UserAuth
         ''' <summary>
         ''' Convert domain information of active directory list from Unity data object v2.0 to v3.2.
         ''' </summary>
-        Public Shared Function ConvertList(ByVal source As v2.UserAuth.Parameter.CActiveDirectoryDomainInfo, _
+        Public Shared Function ConvertList(ByVal source As v2Device.UserAuth.Parameter.CActiveDirectoryDomainInfo, _
                                         ByRef dest As v3_2.UserAuth.Parameter.CActiveDirectoryDomainInfo) As v3_2.UserAuth.Parameter.CActiveDirectoryDomainInfo
             ' Active Directory domain info follows the same three-step chain and the same
             ' destination rule.

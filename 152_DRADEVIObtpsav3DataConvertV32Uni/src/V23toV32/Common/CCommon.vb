@@ -15,20 +15,20 @@ Namespace V23toV32.Common
 			' members differently. A value not listed falls through to End Function and returns
 			' the V3.2 enum's zero value.
 			Select Case objEditFlag
-				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Empty
-					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Empty
-				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Disable
-					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Disable
-				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EnableImmediately
-					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EnableImmediately
-				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EnablePeriodically
-					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EnablePeriodically
-				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.FixedValue
-					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.FixedValue
-				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.FixedValueUndefined
-					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.FixedValueUndefined
-				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotSupported
-					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotSupported
+				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 		Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
