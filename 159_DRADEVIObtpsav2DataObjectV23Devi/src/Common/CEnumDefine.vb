@@ -84,6 +84,10 @@ Namespace Common
     			BoxFiery
     			SipFax
     			IPAddressFax
+    			RemoteFolder
+    			SMB_OFFICE
+    			WEB_DAV
+    			OFFICESERVER
     		End Enum
 
     	End Class
