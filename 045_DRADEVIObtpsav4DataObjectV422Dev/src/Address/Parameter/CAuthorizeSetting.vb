@@ -16,7 +16,7 @@ Namespace Address.Parameter
         Private myExtractImage As String
 
         ''' <summary>
-        ''' 印刷許容レベル(Bizhub)
+        ''' 印刷許容レベル
         ''' </summary>
         ''' <remarks></remarks>
         Public Const PermitPrintLevel_Deneid As String = "deneid"

@@ -260,7 +260,7 @@ Namespace Address.Parameter
             End Set
         End Property
         ''' <summary>
-        ''' åˆ†å‰²read[Bizhub only]
+        ''' åˆ†å‰²read
         ''' </summary>
         Public Property DividedReading() As String
             Get
@@ -271,7 +271,7 @@ Namespace Address.Parameter
             End Set
         End Property
         ''' <summary>
-        ''' åš ç´™[Bizhub only]
+        ''' åš ç´™
         ''' </summary>
         Public Property Thick() As String
             Get
@@ -298,7 +298,7 @@ Namespace Address.Parameter
             End Set
         End Property
         ''' <summary>
-        ''' ãƒã‚¬ãƒã‚¸åè»¢[Bizhub only]
+        ''' ãƒã‚¬ãƒã‚¸åè»¢
         ''' </summary>
         Public Property NegPosReverse() As String
             Get
@@ -314,7 +314,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' è‰²åè»¢[Bizhub only]
+        ''' è‰²åè»¢
         ''' </summary>
         Public Property NoImageAreaErase() As String
             Get
@@ -798,7 +798,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' åš ç´™[Bizhub only]
+        ''' åš ç´™
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsThick() As Boolean
@@ -816,7 +816,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' ãƒã‚¬ãƒã‚¸åè»¢[Bizhub only]
+        ''' ãƒã‚¬ãƒã‚¸åè»¢
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsNegPosReverse() As Boolean
@@ -833,7 +833,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' è‰²åè»¢[Bizhub only]
+        ''' è‰²åè»¢
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsNoImageAreaErase() As Boolean
@@ -850,7 +850,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' åˆ†å‰²read[Bizhub only]
+        ''' åˆ†å‰²read
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsDividedReading() As Boolean

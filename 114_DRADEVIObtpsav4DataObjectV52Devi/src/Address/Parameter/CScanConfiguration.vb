@@ -261,7 +261,7 @@ Namespace Address.Parameter
             End Set
         End Property
         ''' <summary>
-        ''' åˆ†å‰²read[Bizhub only]
+        ''' åˆ†å‰²read
         ''' </summary>
         Public Property DividedReading() As String
             Get
@@ -272,7 +272,7 @@ Namespace Address.Parameter
             End Set
         End Property
         ''' <summary>
-        ''' åš ç´™[Bizhub only]
+        ''' åš ç´™
         ''' </summary>
         Public Property Thick() As String
             Get
@@ -299,7 +299,7 @@ Namespace Address.Parameter
             End Set
         End Property
         ''' <summary>
-        ''' ãƒã‚¬ãƒã‚¸åè»¢[Bizhub only]
+        ''' ãƒã‚¬ãƒã‚¸åè»¢
         ''' </summary>
         Public Property NegPosReverse() As String
             Get
@@ -315,7 +315,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' è‰²åè»¢[Bizhub only]
+        ''' è‰²åè»¢
         ''' </summary>
         Public Property NoImageAreaErase() As String
             Get
@@ -797,7 +797,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' åš ç´™[Bizhub only]
+        ''' åš ç´™
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsThick() As Boolean
@@ -815,7 +815,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' ãƒã‚¬ãƒã‚¸åè»¢[Bizhub only]
+        ''' ãƒã‚¬ãƒã‚¸åè»¢
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsNegPosReverse() As Boolean
@@ -832,7 +832,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' è‰²åè»¢[Bizhub only]
+        ''' è‰²åè»¢
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsNoImageAreaErase() As Boolean
@@ -849,7 +849,7 @@ Namespace Address.Parameter
         End Property
 
         ''' <summary>
-        ''' åˆ†å‰²read[Bizhub only]
+        ''' åˆ†å‰²read
         ''' </summary>
         <System.Xml.Serialization.XmlIgnore()> _
         Public Property IsDividedReading() As Boolean

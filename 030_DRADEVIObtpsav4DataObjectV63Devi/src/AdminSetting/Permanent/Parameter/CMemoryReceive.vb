@@ -26,7 +26,7 @@ Namespace AdminSetting.Permanent.Parameter
             End Set
         End Property
         ''' <summary>
-        ''' 送信中のメモリ受信(有効/無効)/(Bizhub用)
+        ''' 送信中のメモリ受信(有効/無効)
         ''' </summary>
         Public Property ReceiveOn2() As String
             Get
