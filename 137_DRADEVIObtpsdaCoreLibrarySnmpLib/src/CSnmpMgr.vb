@@ -45,6 +45,8 @@ Public Class CSnmpMgr
     ''' parsed.
     ''' </summary>
     Public Event OnGetIpResponse(ByVal ip As String, ByVal subnet As String, ByVal gateway As String, ByVal bootProtocolEnable As Integer)
+    ''' <summary>The agent's UDP port.</summary>
+    Public Property Port As Integer = 161
 #End Region
 
     ''' <summary>
@@ -58,7 +60,7 @@ Public Class CSnmpMgr
     Public Sub SetValue(ByVal IP As String, ByVal Community As String, ByVal Oid As String, ByVal Value As Object, ByVal objectType As EObjectType)
         Try
             Dim vList As New List(Of Variable)
-            Dim devicepoint As New IPEndPoint(System.Net.IPAddress.Parse(IP), 0)
+            Dim devicepoint As New IPEndPoint(System.Net.IPAddress.Parse(IP), Port)
             Dim comm As New OctetString(Community)
             Dim timeout As Integer = 0
             Dim version As VersionCode = VersionCode.V1 '固定でV1
@@ -96,7 +98,7 @@ Public Class CSnmpMgr
     Public Sub GetIP(ByVal TargetIp As String, ByVal Community As String)
         Try
             Dim vList As New List(Of Variable)
-            Dim devicepoint As New IPEndPoint(System.Net.IPAddress.Parse(TargetIp), 0)
+            Dim devicepoint As New IPEndPoint(System.Net.IPAddress.Parse(TargetIp), Port)
             Dim comm As New OctetString(Community)
             Dim timeout As Integer = 0
 
