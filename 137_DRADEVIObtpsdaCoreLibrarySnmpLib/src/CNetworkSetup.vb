@@ -45,6 +45,9 @@ Public Class CNetworkSetup
         m_WriteCommunityName = writeCommunityName
     End Sub
 
+    ''' <summary>The agent's UDP port.</summary>
+    Public Property Port As Integer = 161
+
     ''' <summary>
     ''' 登録実行
     ''' </summary>
@@ -52,7 +55,7 @@ Public Class CNetworkSetup
         Dim variables As New List(Of Variable)()
         ' Parsing happens outside the Try, so a malformed or missing address throws from Execute
         ' instead of returning False.
-        Dim targetEndpoint = New IPEndPoint(IPAddress.Parse(m_SourceIP), 0)
+        Dim targetEndpoint = New IPEndPoint(IPAddress.Parse(m_SourceIP), Port)
         Dim community As OctetString = New OctetString(m_WriteCommunityName)
 
         'タイムアウト値

@@ -29,6 +29,9 @@ Public Class CSetTcpToDHCP
         m_WriteCommunityName = writeCommunityName
     End Sub
 
+    ''' <summary>The agent's UDP port.</summary>
+    Public Property Port As Integer = 161
+
     ''' <summary>
     ''' SNMPセット実行
     ''' </summary>
@@ -37,7 +40,7 @@ Public Class CSetTcpToDHCP
     Public Function Execute() As Boolean
         Try
             Dim vList As New List(Of Variable)
-            Dim devicepoint As New IPEndPoint(IPAddress.Parse(m_SourceIP), 0)
+            Dim devicepoint As New IPEndPoint(IPAddress.Parse(m_SourceIP), Port)
             Dim writeCommunityName As New OctetString(m_WriteCommunityName)
             Dim timeout As Integer = 60000  'タイムアウト１分
             Dim version As VersionCode = VersionCode.V1 '固定でV1

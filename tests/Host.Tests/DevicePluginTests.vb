@@ -47,4 +47,22 @@ Public Class DevicePluginTests
         Dim reread As New CDeviceListManager(context, New List(Of CPluginManifest))
         Assert.Equal("Renamed", Assert.Single(reread.DeviceList).GetValueAsString("RegistrationName"))
     End Sub
+
+    <Fact>
+    Public Sub ExternalApplicationsOfTheRuntimeFolderStartWithTheDevice()
+        Dim runtime As String = NewFolder()
+        File.Copy(GetType(CTestLauncher).Assembly.Location, Path.Combine(runtime, "Host.Tests.dll"))
+        Dim launcher = Assert.IsType(Of CTestLauncher)(Assert.Single(CDevicePluginLoader.LoadExternalAppLaunchers(runtime)))
+
+        Dim context As New Bean("AppContext")
+        context.SetValue("AppSystemFolder", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Systemdata"))
+        context.SetValue("CoreDocumentFolder", NewFolder())
+        Using host As New FDeviceManager(context, New List(Of AbstractDevicePlugin))
+            Dim device As Bean = host.DeviceListManager.CreateNewDeviceBean()
+            device.SetValue("HostAddress", "127.0.0.1")
+            device.SetValue("RegistrationName", "Lobby")
+            host.LaunchExternalApp(launcher, device, "admin")
+        End Using
+        Assert.Equal({"127.0.0.1", "Lobby", "", "True", "admin"}, launcher.Given)
+    End Sub
 End Class

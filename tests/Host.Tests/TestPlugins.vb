@@ -65,3 +65,32 @@ Public Class CTestPlugin
         Return deviceForm
     End Function
 End Class
+
+''' <summary>An external application that keeps what it was started with.</summary>
+Public Class CTestLauncher
+    Implements DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher
+
+    Public Given As String()
+
+    Public ReadOnly Property ApplicationName As String Implements DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher.ApplicationName
+        Get
+            Return "Test utility"
+        End Get
+    End Property
+    Public ReadOnly Property RegistryName As String Implements DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher.RegistryName
+        Get
+            Return "TestUtility"
+        End Get
+    End Property
+    Public Property Language As String Implements DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher.Language
+    Public ReadOnly Property LastError As DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher.EEXECUTE_ERROR Implements DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher.LastError
+    Public Function Installed() As Boolean Implements DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher.Installed
+        Return True
+    End Function
+    Public Function CanLaunch(ByVal _SysOID As String, ByVal _OpenApiVersion As String) As Boolean Implements DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher.CanLaunch
+        Return True
+    End Function
+    Public Sub Execute(ByVal HostAddress As String, ByVal RegisterName As String, ByVal MacAddress As String, ByVal SetPassword As Boolean, ByVal Password As String) Implements DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine.IExternalAppLauncher.Execute
+        Given = {HostAddress, RegisterName, MacAddress, SetPassword.ToString(), Password}
+    End Sub
+End Class

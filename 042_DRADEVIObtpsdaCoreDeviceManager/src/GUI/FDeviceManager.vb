@@ -5,6 +5,8 @@ Imports DRADEVIO.bt.psda.Core.DeviceManager.Utility
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+Imports DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine
+Imports DRADEVIO.bt.psda.Core.DeviceManager.plugin.loader
 
 Namespace GUI
     ''' <summary>
@@ -17,6 +19,9 @@ Namespace GUI
         Private m_DeviceListManager As CDeviceListManager
         Private m_DeviceLockManager As CDeviceLockManager
         Private m_Plugins As List(Of AbstractDevicePlugin)
+        ''' <summary>The external applications found in the runtime folder.</summary>
+        Private m_Launchers As List(Of IExternalAppLauncher)
+        Private WithEvents m_ExternalAppMenu As New ToolStripMenuItem("E&xternal applications")
         Private WithEvents m_DeviceListView As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True, .MultiSelect = False, .HideSelection = False}
         ''' <summary>
         ''' The device whose plugin window is open; NotifyChangeDeviceManagement writes into it.
@@ -38,7 +43,11 @@ Namespace GUI
             deviceMenu.DropDownItems.Add("&Add...", Nothing, AddressOf AddMenu_Click)
             deviceMenu.DropDownItems.Add("&Edit...", Nothing, AddressOf EditMenu_Click)
             deviceMenu.DropDownItems.Add("De&lete", Nothing, AddressOf DeleteMenu_Click)
+            deviceMenu.DropDownItems.Add("&Network settings...", Nothing, AddressOf NetworkMenu_Click)
             menu.Items.Add(deviceMenu)
+            m_Launchers = CDevicePluginLoader.LoadExternalAppLaunchers(MyApp.PluginFolder)
+            m_ExternalAppMenu.DropDownItems.Add("(none)").Enabled = False
+            menu.Items.Add(m_ExternalAppMenu)
             Controls.Add(m_DeviceListView)
             Controls.Add(menu)
             MainMenuStrip = menu
@@ -107,6 +116,18 @@ Namespace GUI
                 m_DeviceLockManager.UnlockDevice(lockObject)
             End Try
         End Function
+
+        ''' <summary>
+        ''' Starts an external application for a device with the administrator password given
+        ''' (Nothing: cancelled); reports the launcher's error, if any.
+        ''' </summary>
+        Public Sub LaunchExternalApp(ByVal launcher As IExternalAppLauncher, ByVal device As Bean, ByVal password As String)
+            If password Is Nothing Then Return
+            launcher.Execute(device.GetValueAsString("HostAddress"), device.GetValueAsString("RegistrationName"), "", password <> "", password)
+            If launcher.LastError <> IExternalAppLauncher.EEXECUTE_ERROR.NONE Then
+                MessageBox.Show(String.Format("{0} could not be started ({1}).", launcher.ApplicationName, launcher.LastError), Text)
+            End If
+        End Sub
 #End Region 'Public Method
 
 #Region "Private Method"
@@ -166,6 +187,32 @@ Namespace GUI
             If MessageBox.Show(String.Format("Delete {0}?", device.GetValueAsString("RegistrationName")), Text, MessageBoxButtons.YesNo) <> DialogResult.Yes Then Return
             m_DeviceListManager.DeviceList.Remove(device)
             saveDeviceList()
+        End Sub
+
+        Private Sub NetworkMenu_Click(ByVal sender As Object, ByVal e As EventArgs)
+            Dim device As Bean = selectedDevice()
+            If device Is Nothing Then Return
+            Using f As New FNetworkSetting(device)
+                f.ShowDialog(Me)
+            End Using
+        End Sub
+
+        ''' <summary>
+        ''' Lists the external applications that are installed and accept the selected device's
+        ''' model (its sysObjectID; the device list keeps no OpenAPI version).
+        ''' </summary>
+        Private Sub m_ExternalAppMenu_DropDownOpening(ByVal sender As Object, ByVal e As EventArgs) Handles m_ExternalAppMenu.DropDownOpening
+            m_ExternalAppMenu.DropDownItems.Clear()
+            Dim device As Bean = selectedDevice()
+            If device IsNot Nothing Then
+                For Each launcher As IExternalAppLauncher In m_Launchers
+                    If launcher.Installed() AndAlso launcher.CanLaunch(device.GetValueAsString("SysObjectId"), String.Empty) Then
+                        Dim target As IExternalAppLauncher = launcher
+                        m_ExternalAppMenu.DropDownItems.Add(launcher.ApplicationName, Nothing, Sub() LaunchExternalApp(target, device, FDeviceEdit.AskPassword(Me)))
+                    End If
+                Next
+            End If
+            If m_ExternalAppMenu.DropDownItems.Count = 0 Then m_ExternalAppMenu.DropDownItems.Add("(none)").Enabled = False
         End Sub
 #End Region 'Private Method
 

@@ -1,16 +1,26 @@
 Imports System.IO
 Imports System.Reflection
 Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v3.ExternalAppInterface.InterfaceDefine
 
 Namespace plugin.loader
     ''' <summary>
-    ''' Finds the device plugins: one instance of every non-abstract AbstractDevicePlugin subclass
-    ''' in the *.dll files of a folder.
+    ''' Finds what the runtime folder offers: one instance of every non-abstract device plugin
+    ''' (AbstractDevicePlugin subclass), and of every external application launcher
+    ''' (IExternalAppLauncher), in the *.dll files of a folder.
     ''' </summary>
     Public Class CDevicePluginLoader
 
         Public Shared Function LoadDevicePlugins(ByVal pluginFolder As String) As List(Of AbstractDevicePlugin)
-            Dim result As New List(Of AbstractDevicePlugin)
+            Return LoadInstances(Of AbstractDevicePlugin)(pluginFolder)
+        End Function
+
+        Public Shared Function LoadExternalAppLaunchers(ByVal pluginFolder As String) As List(Of IExternalAppLauncher)
+            Return LoadInstances(Of IExternalAppLauncher)(pluginFolder)
+        End Function
+
+        Private Shared Function LoadInstances(Of T)(ByVal pluginFolder As String) As List(Of T)
+            Dim result As New List(Of T)
             If Not Directory.Exists(pluginFolder) Then Return result
             For Each fileName As String In Directory.GetFiles(pluginFolder, "*.dll")
                 Dim types As Type()
@@ -23,9 +33,9 @@ Namespace plugin.loader
                     ' Not a .NET assembly.
                     Continue For
                 End Try
-                For Each t As Type In types
-                    If t IsNot Nothing AndAlso Not t.IsAbstract AndAlso t.IsSubclassOf(GetType(AbstractDevicePlugin)) Then
-                        result.Add(CType(Activator.CreateInstance(t), AbstractDevicePlugin))
+                For Each candidate As Type In types
+                    If candidate IsNot Nothing AndAlso candidate.IsClass AndAlso Not candidate.IsAbstract AndAlso GetType(T).IsAssignableFrom(candidate) Then
+                        result.Add(CType(Activator.CreateInstance(candidate), T))
                     End If
                 Next
             Next
