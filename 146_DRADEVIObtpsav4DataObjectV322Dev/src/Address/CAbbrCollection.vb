@@ -204,7 +204,7 @@ Namespace Address
         ''' バージョン管理用キーを取得します。
         ''' </summary>
         ''' <returns>バージョン管理用キー(System.String)</returns>
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements v2.DataObject.ICopyPastable.VersionKey
 
             ' The same text as the version part of this namespace and of the XmlType namespaces
             ' here.
@@ -219,7 +219,7 @@ Namespace Address
         ''' <summary>
         ''' Returns the same result as Copy, typed as Object.
         ''' </summary>
-        Public Function Clone() As Object
+        Public Function Clone() As Object Implements System.ICloneable.Clone
             Return Copy()
         End Function
 
@@ -231,7 +231,7 @@ Namespace Address
         ''' シリアライズ処理
         ''' </summary>
         Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, _
-                                 ByVal context As System.Runtime.Serialization.StreamingContext)
+                                 ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
 
             '実行時の型をシリアライズ対象として保存する
             info.SetType(Me.GetType())
@@ -247,7 +247,7 @@ Namespace Address
         ''' <summary>
         ''' データ件数を返します。
         ''' </summary>
-        Public Function DataCount() As Integer Implements v2.DataObject.IPackageData.DataCount
+        Public Function DataCount() As Integer Implements v2.DataObject.ICopyPastable.DataCount
 
             ' Counts all entries whatever their EditFlag. GetEntryCount gives the registered count
             ' instead.
