@@ -234,7 +234,7 @@ Namespace Address
         ''' <returns></returns>
         ''' <remarks></remarks>
 
-        Public Function VersionKey() As String Implements CheckData.ICheckData.VersionKey
+        Public Function VersionKey() As String Implements ICopyPastable.VersionKey
             Return "DataObjectV40"
         End Function
 
@@ -265,7 +265,7 @@ Namespace Address
         ''' </summary>
         ''' <returns>項目数</returns>
         ''' <remarks></remarks>
-        Public Function DataCount() As Integer Implements Packaging.IPackageDataCount.DataCount
+        Public Function DataCount() As Integer Implements ICopyPastable.DataCount
             ' Every item is counted whatever its EditFlag, including Deleted and error entries.
             ' This differs from GetEntryCount, which counts only Registered ones.
             Return Me.Count

@@ -346,7 +346,7 @@ Public Class CDevice
     ''' オブジェクトのキーを作成する
     ''' </summary>
     ''' <returns>キー値</returns>
-    Public Function Key() As String Implements IKey.Key
+    Public Function Key() As String Implements IDevice.Key
         ' Every instance returns the same constant, so this key cannot tell devices apart.
         Return "DataObjectV40"
     End Function
@@ -355,17 +355,17 @@ Public Class CDevice
     ''' If DeviceDataB02, Address or the collection is Nothing, the function ends without Return and
     ''' VB yields 0. The two functions below behave the same way.
     ''' </summary>
-    Public Function GetAbbrCount() As Integer
+    Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
         If Not DeviceDataB02 Is Nothing AndAlso Not DeviceDataB02.Address Is Nothing AndAlso Not DeviceDataB02.Address.AbbrCollection Is Nothing Then
             Return DeviceDataB02.Address.AbbrCollection.GetEntryCount()
         End If
     End Function
-    Public Function GetGroupAbbrCount() As Integer
+    Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
         If Not DeviceDataB02 Is Nothing AndAlso Not DeviceDataB02.Address Is Nothing AndAlso Not DeviceDataB02.Address.GroupAbbrCollection Is Nothing Then
             Return DeviceDataB02.Address.GroupAbbrCollection.GetEntryCount()
         End If
     End Function
-    Public Function GetProgramKeyCount() As Integer
+    Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
         If Not DeviceDataB02 Is Nothing AndAlso Not DeviceDataB02.Address Is Nothing AndAlso Not DeviceDataB02.Address.ProgramKeyCollection Is Nothing Then
             Return DeviceDataB02.Address.ProgramKeyCollection.GetEntryCount()
         End If
