@@ -148,7 +148,7 @@ Namespace Address
         ' Return  : (string) VersionKey
         ' 機能説明: バージョン不一致が起きた場合、エラー返却する値
         '-----------------------------------------------------------------------------------
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.VersionKey
             Return "DataObjectV41"
         End Function
 #Region "ICopyPastable メンバー"

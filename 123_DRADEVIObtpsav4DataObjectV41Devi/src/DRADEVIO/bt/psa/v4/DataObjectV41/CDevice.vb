@@ -36,7 +36,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV41
         Private myConstraintsDataList As New Device.CConstraintsDataList
 
 
-        Public Property ModelName() As String
+        Public Property ModelName() As String Implements IDevice.ModelName
             Get
                 Return Me.myModelName
             End Get
@@ -45,7 +45,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV41
             End Set
         End Property
 
-        Public Property HostAddress() As String
+        Public Property HostAddress() As String Implements IDevice.HostAddress
             Get
                 Return Me.myHostAddress
             End Get
@@ -56,7 +56,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV41
         End Property
 
 
-        Public Property MacAddress() As String
+        Public Property MacAddress() As String Implements IDevice.MacAddress
             Get
                 Return Me.myMacAddress
             End Get
@@ -65,7 +65,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV41
             End Set
         End Property
 
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements IDevice.SysObjectId
             Get
                 Return Me.mySysObjectId
             End Get
@@ -74,7 +74,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV41
             End Set
         End Property
 
-        Public Property SysName() As String
+        Public Property SysName() As String Implements IDevice.SysName
             Get
                 Return Me.mySysName
             End Get
@@ -83,7 +83,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV41
             End Set
         End Property
 
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements IDevice.FWVersion
             Get
                 Return Me.myFWVersion
             End Get
