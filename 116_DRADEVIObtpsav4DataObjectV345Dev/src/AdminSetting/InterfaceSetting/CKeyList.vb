@@ -16,7 +16,7 @@ Namespace AdminSetting.InterfaceSetting
 		''' <value>instance value.</value>
 		''' <returns>Value of instance.</returns>
 		''' <remarks></remarks>
-		Public Property Item(ByVal index As Integer) As CKey
+		Default Public Property Item(ByVal index As Integer) As CKey
 			Get
 				' Index must be 0 to Count-1, otherwise ArgumentOutOfRangeException.
 				' CollectionBase throws ArgumentNullException when Nothing is stored.

@@ -16,7 +16,7 @@ Namespace AdminSetting.DetailInfo.Parameter
 		''' <value>instance value.</value>
 		''' <returns>Value of instance.</returns>
 		''' <remarks></remarks>
-		Public Property Item(ByVal index As Integer) As String
+		Default Public Property Item(ByVal index As Integer) As String
 			Get
 				' Items come in through the String-typed Add, Insert and setter, and
 				' CollectionBase throws ArgumentNullException for Nothing. An index outside 0 to

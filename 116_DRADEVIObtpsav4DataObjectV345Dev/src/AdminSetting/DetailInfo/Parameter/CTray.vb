@@ -207,7 +207,7 @@ Namespace AdminSetting.DetailInfo.Parameter
 		''' <value>instance value.</value>
 		''' <returns>Value of instance.</returns>
 		''' <remarks></remarks>
-		Public Property Item(ByVal index As Integer) As CTray
+		Default Public Property Item(ByVal index As Integer) As CTray
 			Get
 				' Index must be 0 to Count-1, otherwise ArgumentOutOfRangeException.
 				' CollectionBase throws ArgumentNullException when Nothing is added, inserted or

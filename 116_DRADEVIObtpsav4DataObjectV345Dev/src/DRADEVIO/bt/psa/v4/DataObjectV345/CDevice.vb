@@ -328,7 +328,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV345
             Return "DataObjectV345"
         End Function
 
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements DataObject.IDevice.GetAbbrCount
             Dim ret As Integer
 
             ' If DeviceDataB02, its Address or the collection is Nothing, the count is 0 rather
@@ -341,7 +341,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV345
             Return ret
         End Function
 
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements DataObject.IDevice.GetGroupAbbrCount
             Dim ret As Integer
 
             If (Me.DeviceDataB02 IsNot Nothing) AndAlso _
@@ -353,7 +353,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV345
 
         End Function
 
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements DataObject.IDevice.GetProgramKeyCount
             Dim ret As Integer
 
             If (Me.DeviceDataB02 IsNot Nothing) AndAlso _
