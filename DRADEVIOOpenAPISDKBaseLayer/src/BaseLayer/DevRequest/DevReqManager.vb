@@ -12,7 +12,7 @@ Namespace BaseLayer.DevRequest
 
     ''' <summary>
     ''' One report: its message name (such as DevRptSetPackageDataResult), its message element and
-    ''' the device it came from (IPAddress is the sender's address).
+    ''' the device it came from, as its handler was registered.
     ''' </summary>
     Public Class DevReqCallbackArg
         Inherits EventArgs
@@ -44,14 +44,15 @@ Namespace BaseLayer.DevRequest
     ''' <summary>
     ''' The PC's listener for device reports. A device POSTs a SOAP envelope whose body holds one
     ''' DevRpt* message; the handler registered for that message name, the sender's address and the
-    ''' port is called, and the device gets HTTP 200 with an empty envelope (404 when no handler
+    ''' port is called (a device address "address:port", as a host address may be, matches by its
+    ''' address), and the device gets HTTP 200 with an empty envelope (404 when no handler
     ''' waits for it). Over SSL the listener presents CertificateFile (PKCS#12 without password).
     ''' </summary>
     Public Class DevReqManager
 
         Private ReadOnly m_Lock As New Object
         Private ReadOnly m_Listeners As New Dictionary(Of Integer, TcpListener)
-        Private ReadOnly m_Handlers As New Dictionary(Of String, DevRptHandler)
+        Private ReadOnly m_Handlers As New Dictionary(Of String, KeyValuePair(Of DevRptHandler, DataModels.DeviceNetDescription))
         Private m_CallBackTimeout As Integer = 600000
 
         Public Property IsSSL As Boolean
@@ -75,7 +76,6 @@ Namespace BaseLayer.DevRequest
         Public Sub AddDevReqCallback(ByVal msgName As String, ByVal handler As DevRptHandler, _
                                      ByVal dev As DataModels.DeviceNetDescription, ByVal port As Integer)
             SyncLock m_Lock
-                m_Handlers(HandlerKey(msgName, dev.IPAddress, port)) = handler
                 If Not m_Listeners.ContainsKey(port) Then
                     Dim listener As New TcpListener(Net.IPAddress.Any, port)
                     listener.Start()
@@ -86,6 +86,7 @@ Namespace BaseLayer.DevRequest
                     thread.IsBackground = True
                     thread.Start()
                 End If
+                m_Handlers(HandlerKey(msgName, dev.IPAddress, port)) = New KeyValuePair(Of DevRptHandler, DataModels.DeviceNetDescription)(handler, dev)
             End SyncLock
         End Sub
 
@@ -108,6 +109,12 @@ Namespace BaseLayer.DevRequest
         End Sub
 
         Private Shared Function HandlerKey(ByVal msgName As String, ByVal address As String, ByVal port As Integer) As String
+            Dim colon As Integer = address.LastIndexOf(":"c)
+            If address.StartsWith("[") Then
+                address = address.Substring(1, address.IndexOf("]"c) - 1)
+            ElseIf colon >= 0 AndAlso colon = address.IndexOf(":"c) Then
+                address = address.Substring(0, colon)
+            End If
             Return msgName & "|" & address & "|" & port.ToString()
         End Function
 
@@ -172,19 +179,17 @@ Namespace BaseLayer.DevRequest
             Dim message As XmlNode = doc.SelectSingleNode("/env:Envelope/env:Body/*", nsmgr)
             If message Is Nothing Then Return False
 
-            Dim handler As DevRptHandler = Nothing
+            Dim registered As KeyValuePair(Of DevRptHandler, DataModels.DeviceNetDescription)
             SyncLock m_Lock
-                If Not m_Handlers.TryGetValue(HandlerKey(message.LocalName, address, port), handler) Then
+                If Not m_Handlers.TryGetValue(HandlerKey(message.LocalName, address, port), registered) Then
                     Return False
                 End If
             End SyncLock
-            Dim device As New DataModels.DeviceNetDescription
-            device.IPAddress = address
             Dim arg As New DevReqCallbackArg
-            arg.DeviceInfo = device
+            arg.DeviceInfo = registered.Value
             arg.OpenAPIMsgName = message.LocalName
             arg.OpenAPIMessage = message
-            handler(Me, arg)
+            registered.Key.Invoke(Me, arg)
             Return True
         End Function
 

@@ -1,0 +1,392 @@
+' Stand-in (stubs/): the data and rules of a stand-in OpenAPI device, for the SdkLibs to talk to
+' where no printer can be had. Not a device's firmware: it keeps what it is sent and answers from it.
+'
+' The first state comes from a data file (device.xml beside the program). /Device/Items holds one
+' element per message family (AppReqGet<F>, AppReqSet<F>, AppReqDelete<F>):
+'   - a setting family holds <Item Name="<RequestItem>"> elements: a Set stores its payload under
+'     the RequestItem it names ("" without one), a Get returns what is stored for each RequestItem;
+'   - a list family (attributes List = the entry's element, Key = its key element) holds entries:
+'     a Set adds or replaces entries by key, a Get returns them filtered by its *ListCondition and
+'     paged by OffsetRange Start (1-based) and Length, a Delete removes one by key or all (AllItem).
+' A Set that carries a file stores the file with its payload; a Get of the same family whose
+' fields all match those of a stored file returns the payload and the file.
+' Login and ConfirmConnect check the administrator password of the data file; Login hands out an
+' auth key that every later request with OperatorInfo/AuthKey must carry; EnterDeviceLock hands
+' out the lock key that a request's LockKey must match. SetPackageData keeps the uploaded package;
+' with StartFlag On and ReportInfo Enable On the kept packages are reported to the PC
+' (DevRptSetPackageDataStatus and DevRptSetPackageDataResult each, then a Result with FileID 9999).
+
+Imports System.Text.RegularExpressions
+
+''' <summary>
+''' What the device answers: the reply's content, or a fault; a file to send back; reports for the PC.
+''' </summary>
+Public Class DeviceReply
+    Public ReadOnly Content As New List(Of XmlNode)
+    ''' <summary>Nothing for an ack, else the fault's ErrorDetails.</summary>
+    Public ErrorDetails As String
+    Public ErrorDescription As String
+    Public Attachment As Byte()
+    Public ReportAddress As String
+    Public ReportPort As Integer
+    ''' <summary>DevRpt messages (unqualified) to send to ReportAddress:ReportPort after the reply.</summary>
+    Public ReadOnly Reports As New List(Of XmlElement)
+End Class
+
+Public Class DeviceState
+
+    Public Const PasswordMismatch As String = "OpenApiPasswordMismatch"
+    Public Const AuthKeyMismatch As String = "GeneralAuthKeyMismatch"
+    Public Const LockKeyMismatch As String = "GeneralLockKeyMismatch"
+    Public Const DeviceLocked As String = "GeneralDeviceLocked"
+    Public Const NotSupported As String = "GeneralNotSupported"
+    Public Const NotFound As String = "GeneralNotFound"
+    Private Const FILEID_LAST As String = "9999"
+
+    ''' <summary>Request elements that steer a request and are not stored.</summary>
+    Private Shared ReadOnly ControlElements As String() = {"OperatorInfo", "LockKey", "RequestItem", "CreateCondition", "BackUp", "BackUpPassword", "AllItem"}
+    ''' <summary>List condition elements that are not entry fields.</summary>
+    Private Shared ReadOnly ConditionControls As String() = {"ObtainCondition", "BackUp", "BackUpPassword", "SearchKey", "WellUse"}
+
+    Private ReadOnly m_Lock As New Object
+    Private ReadOnly m_Data As New XmlDocument
+    Private ReadOnly m_Items As XmlElement
+    Private ReadOnly m_Sessions As New HashSet(Of String)
+    Private m_LockKey As String
+    Private ReadOnly m_Files As New List(Of StoredFile)
+    Private ReadOnly m_Packages As New List(Of StoredFile)
+
+    Private Class StoredFile
+        Public Family As String
+        Public Payload As List(Of XmlElement)
+        Public Data As Byte()
+    End Class
+
+    Public Sub New(ByVal dataFile As String)
+        m_Data.Load(dataFile)
+        m_Items = CType(m_Data.SelectSingleNode("/Device/Items"), XmlElement)
+    End Sub
+
+    Private ReadOnly Property AdminPassword As String
+        Get
+            Return m_Data.SelectSingleNode("/Device/AdminPassword").InnerText
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The device description (/Device/Description's element) with PortNo set to port.
+    ''' </summary>
+    Public Function GetDescription(ByVal port As Integer) As XmlDocument
+        Dim doc As New XmlDocument
+        SyncLock m_Lock
+            doc.AppendChild(doc.ImportNode(m_Data.SelectSingleNode("/Device/Description/*"), True))
+        End SyncLock
+        For Each node As XmlNode In doc.SelectNodes("//*[local-name()='OpenApiConfiguration']/*[local-name()='PortNo']")
+            node.InnerText = port.ToString()
+        Next
+        Return doc
+    End Function
+
+    ''' <summary>
+    ''' Answers one request message (the SOAP body's element) and the file sent with it, if any.
+    ''' </summary>
+    Public Function Handle(ByVal message As XmlElement, ByVal attachment As Byte()) As DeviceReply
+        SyncLock m_Lock
+            Dim name As String = message.LocalName
+            Dim operatorInfo As XmlNode = message.SelectSingleNode("OperatorInfo")
+            If operatorInfo IsNot Nothing AndAlso operatorInfo.SelectSingleNode("Password") Is Nothing _
+               AndAlso Not m_Sessions.Contains(TextOf(operatorInfo, "AuthKey")) Then
+                Return Fault(AuthKeyMismatch, "No session has this auth key.")
+            End If
+            Dim lockKey As String = TextOf(message, "LockKey")
+            If lockKey <> "" AndAlso lockKey <> m_LockKey Then
+                Return Fault(LockKeyMismatch, "The device is not locked with this lock key.")
+            End If
+
+            Dim reply As New DeviceReply
+            Select Case name
+                Case "AppReqConfirmConnect", "AppReqLogin"
+                    If TextOf(operatorInfo, "UserType") <> "Admin" OrElse TextOf(operatorInfo, "Password") <> AdminPassword Then
+                        Return Fault(PasswordMismatch, "The administrator password does not match.")
+                    End If
+                    If name = "AppReqLogin" Then
+                        Dim key As String = Guid.NewGuid().ToString("N")
+                        m_Sessions.Add(key)
+                        reply.Content.Add(MakeElement("AuthKey", key))
+                    End If
+                Case "AppReqLogout"
+                    m_Sessions.Remove(TextOf(operatorInfo, "AuthKey"))
+                Case "AppReqDisconnect"
+                Case "AppReqEnterDeviceLock"
+                    If m_LockKey IsNot Nothing Then
+                        Return Fault(DeviceLocked, "The device is locked.")
+                    End If
+                    m_LockKey = Guid.NewGuid().ToString("N")
+                    reply.Content.Add(MakeElement("LockKey", m_LockKey))
+                Case "AppReqExitDeviceLock"
+                    If m_LockKey Is Nothing OrElse lockKey <> m_LockKey Then
+                        Return Fault(LockKeyMismatch, "The device is not locked with this lock key.")
+                    End If
+                    m_LockKey = Nothing
+                Case "AppReqReboot"
+                    m_Sessions.Clear()
+                    m_LockKey = Nothing
+                Case "AppReqSetPackageData"
+                    SetPackageData(message, attachment, reply)
+                Case Else
+                    Dim m As Match = Regex.Match(name, "^AppReq(Get|Set|Delete)(.+)$")
+                    If Not m.Success Then
+                        Return Fault(NotSupported, name & " is not supported.")
+                    End If
+                    Select Case m.Groups(1).Value
+                        Case "Get"
+                            Return GetData(m.Groups(2).Value, message)
+                        Case "Set"
+                            Return SetData(m.Groups(2).Value, message, attachment)
+                        Case Else
+                            Return DeleteData(m.Groups(2).Value, message)
+                    End Select
+            End Select
+            Return reply
+        End SyncLock
+    End Function
+
+    Private Function GetData(ByVal family As String, ByVal message As XmlElement) As DeviceReply
+        Dim reply As New DeviceReply
+        Dim fields As List(Of XmlElement) = PayloadOf(message)
+        For i As Integer = m_Files.Count - 1 To 0 Step -1
+            ' The latest file whose fields hold all of the request's.
+            If m_Files(i).Family = family AndAlso Matches(m_Files(i).Payload, fields) Then
+                For Each field As XmlElement In m_Files(i).Payload
+                    reply.Content.Add(field.CloneNode(True))
+                Next
+                reply.Attachment = m_Files(i).Data
+                Return reply
+            End If
+        Next
+
+        Dim group As XmlElement = m_Items.Item(family)
+        If group Is Nothing Then
+            Return Fault(NotSupported, family & " is not kept by this device.")
+        End If
+        If group.HasAttribute("List") Then
+            Dim condition As XmlNode = message.SelectSingleNode("*[substring(local-name(), string-length(local-name()) - 12) = 'ListCondition']")
+            Dim entries As New List(Of XmlNode)
+            For Each entry As XmlNode In group.SelectNodes(group.GetAttribute("List"))
+                If condition Is Nothing OrElse MatchesCondition(entry, condition) Then
+                    entries.Add(entry)
+                End If
+            Next
+            Dim start As Integer = 1
+            Dim length As Integer = entries.Count
+            If condition IsNot Nothing AndAlso condition.SelectSingleNode("ObtainCondition/OffsetRange") IsNot Nothing Then
+                start = Integer.Parse(TextOf(condition, "ObtainCondition/OffsetRange/Start"))
+                length = Integer.Parse(TextOf(condition, "ObtainCondition/OffsetRange/Length"))
+            End If
+            For i As Integer = Math.Max(start, 1) - 1 To Math.Min(start - 1 + length, entries.Count) - 1
+                reply.Content.Add(entries(i).CloneNode(True))
+            Next
+            Return reply
+        End If
+
+        Dim requested As New List(Of String)
+        For Each item As XmlNode In message.SelectNodes("RequestItem")
+            requested.Add(item.InnerText)
+        Next
+        If requested.Count = 0 Then requested.Add("")
+        For Each itemName As String In requested
+            Dim stored As XmlElement = FindItem(group, itemName)
+            If stored Is Nothing Then
+                Return Fault(NotSupported, family & " " & itemName & " is not kept by this device.")
+            End If
+            For Each child As XmlNode In stored.ChildNodes
+                reply.Content.Add(child.CloneNode(True))
+            Next
+        Next
+        Return reply
+    End Function
+
+    Private Function SetData(ByVal family As String, ByVal message As XmlElement, ByVal attachment As Byte()) As DeviceReply
+        Dim payload As List(Of XmlElement) = PayloadOf(message)
+        If attachment IsNot Nothing Then
+            m_Files.RemoveAll(Function(f) f.Family = family AndAlso Matches(payload, f.Payload))
+            m_Files.Add(New StoredFile With {.Family = family, .Payload = Import(payload), .Data = attachment})
+            Return New DeviceReply
+        End If
+
+        Dim group As XmlElement = m_Items.Item(family)
+        If group Is Nothing Then
+            Return Fault(NotSupported, family & " is not kept by this device.")
+        End If
+        If group.HasAttribute("List") Then
+            Dim keyName As String = group.GetAttribute("Key")
+            For Each entry As XmlElement In payload
+                If entry.LocalName <> group.GetAttribute("List") Then Continue For
+                Dim existing As XmlNode = FindEntry(group, keyName, TextOf(entry, keyName))
+                Dim copy As XmlNode = m_Data.ImportNode(entry, True)
+                If existing Is Nothing Then
+                    group.AppendChild(copy)
+                Else
+                    group.ReplaceChild(copy, existing)
+                End If
+            Next
+            Return New DeviceReply
+        End If
+
+        Dim itemName As String = TextOf(message, "RequestItem")
+        Dim stored As XmlElement = FindItem(group, itemName)
+        If stored Is Nothing Then
+            stored = m_Data.CreateElement("Item")
+            stored.SetAttribute("Name", itemName)
+            group.AppendChild(stored)
+        End If
+        stored.IsEmpty = True
+        For Each element As XmlElement In Import(payload)
+            stored.AppendChild(element)
+        Next
+        Return New DeviceReply
+    End Function
+
+    Private Function DeleteData(ByVal family As String, ByVal message As XmlElement) As DeviceReply
+        Dim payload As List(Of XmlElement) = PayloadOf(message)
+        If m_Files.RemoveAll(Function(f) f.Family = family AndAlso Matches(f.Payload, payload)) > 0 Then
+            Return New DeviceReply
+        End If
+
+        Dim group As XmlElement = m_Items.Item(family)
+        If group Is Nothing Then
+            group = CType(m_Items.SelectSingleNode("*[@List='" & family & "']"), XmlElement)
+        End If
+        If group Is Nothing OrElse Not group.HasAttribute("List") Then
+            Return Fault(NotSupported, family & " is not kept by this device.")
+        End If
+        If TextOf(message, "AllItem") = "true" Then
+            For Each entry As XmlNode In group.SelectNodes(group.GetAttribute("List"))
+                group.RemoveChild(entry)
+            Next
+            Return New DeviceReply
+        End If
+        Dim keyName As String = group.GetAttribute("Key")
+        Dim existing As XmlNode = FindEntry(group, keyName, TextOf(message, keyName))
+        If existing Is Nothing Then
+            Return Fault(NotFound, family & " " & TextOf(message, keyName) & " does not exist.")
+        End If
+        group.RemoveChild(existing)
+        Return New DeviceReply
+    End Function
+
+    Private Sub SetPackageData(ByVal message As XmlElement, ByVal attachment As Byte(), ByVal reply As DeviceReply)
+        If attachment IsNot Nothing Then
+            m_Packages.Add(New StoredFile With {.Family = TextOf(message, "RequestItem"), .Payload = Import(PayloadOf(message)), .Data = attachment})
+        End If
+        If TextOf(message, "StartFlag") <> "On" Then Return
+
+        Dim processed As List(Of StoredFile) = New List(Of StoredFile)(m_Packages)
+        m_Packages.Clear()
+        If TextOf(message, "ReportInfo/Enable") <> "On" Then Return
+        reply.ReportAddress = TextOf(message, "ReportInfo/Address")
+        reply.ReportPort = Integer.Parse(TextOf(message, "ReportInfo/PortNo"))
+        Dim mac As String = m_Data.SelectSingleNode("/Device/MacAddress").InnerText
+        For Each package As StoredFile In processed
+            Dim fileId As String = ""
+            For Each field As XmlElement In package.Payload
+                If field.LocalName = "FileID" Then fileId = field.InnerText
+            Next
+            reply.Reports.Add(MakeReport("DevRptSetPackageDataStatus", package.Family, fileId, mac))
+            reply.Reports.Add(MakeReport("DevRptSetPackageDataResult", package.Family, fileId, mac))
+        Next
+        reply.Reports.Add(MakeReport("DevRptSetPackageDataResult", TextOf(message, "RequestItem"), FILEID_LAST, mac))
+    End Sub
+
+    Private Function MakeReport(ByVal name As String, ByVal requestItem As String, ByVal fileId As String, ByVal mac As String) As XmlElement
+        Dim report As XmlElement = m_Data.CreateElement(name)
+        report.AppendChild(MakeElement("RequestItem", requestItem))
+        report.AppendChild(MakeElement("FileID", fileId))
+        report.AppendChild(MakeElement("MacAddress", mac))
+        If name = "DevRptSetPackageDataResult" Then
+            Dim result As XmlElement = m_Data.CreateElement("ResultInfo")
+            result.AppendChild(MakeElement("Result", "Success"))
+            result.AppendChild(MakeElement("FileErrorCode", "None"))
+            report.AppendChild(result)
+        End If
+        Return report
+    End Function
+
+    ''' <summary>
+    ''' True when every leaf field of wanted has the same text in have.
+    ''' </summary>
+    Private Shared Function Matches(ByVal have As List(Of XmlElement), ByVal wanted As List(Of XmlElement)) As Boolean
+        For Each field As XmlElement In wanted
+            Dim found As Boolean = False
+            For Each other As XmlElement In have
+                If other.LocalName = field.LocalName AndAlso other.InnerText = field.InnerText Then found = True
+            Next
+            If Not found Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' True when no field of the condition names an entry field with another value.
+    ''' </summary>
+    Private Shared Function MatchesCondition(ByVal entry As XmlNode, ByVal condition As XmlNode) As Boolean
+        For Each field As XmlNode In condition.ChildNodes
+            If field.NodeType <> XmlNodeType.Element OrElse Array.IndexOf(ConditionControls, field.LocalName) >= 0 Then Continue For
+            Dim value As XmlNode = entry.SelectSingleNode(field.LocalName)
+            If value IsNot Nothing AndAlso value.InnerText <> field.InnerText Then Return False
+        Next
+        Return True
+    End Function
+
+    Private Shared Function PayloadOf(ByVal message As XmlElement) As List(Of XmlElement)
+        Dim payload As New List(Of XmlElement)
+        For Each child As XmlNode In message.ChildNodes
+            If child.NodeType = XmlNodeType.Element AndAlso Array.IndexOf(ControlElements, child.LocalName) < 0 Then
+                payload.Add(CType(child, XmlElement))
+            End If
+        Next
+        Return payload
+    End Function
+
+    Private Function Import(ByVal elements As List(Of XmlElement)) As List(Of XmlElement)
+        Dim copies As New List(Of XmlElement)
+        For Each element As XmlElement In elements
+            copies.Add(CType(m_Data.ImportNode(element, True), XmlElement))
+        Next
+        Return copies
+    End Function
+
+    Private Shared Function FindItem(ByVal group As XmlElement, ByVal itemName As String) As XmlElement
+        For Each item As XmlElement In group.SelectNodes("Item")
+            If item.GetAttribute("Name") = itemName Then Return item
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function FindEntry(ByVal group As XmlElement, ByVal keyName As String, ByVal key As String) As XmlNode
+        For Each entry As XmlNode In group.SelectNodes(group.GetAttribute("List"))
+            If TextOf(entry, keyName) = key Then Return entry
+        Next
+        Return Nothing
+    End Function
+
+    Private Shared Function TextOf(ByVal node As XmlNode, ByVal path As String) As String
+        If node Is Nothing Then Return ""
+        Dim found As XmlNode = node.SelectSingleNode(path)
+        Return If(found Is Nothing, "", found.InnerText)
+    End Function
+
+    Private Function MakeElement(ByVal name As String, ByVal text As String) As XmlElement
+        Dim element As XmlElement = m_Data.CreateElement(name)
+        element.InnerText = text
+        Return element
+    End Function
+
+    Private Shared Function Fault(ByVal errorDetails As String, ByVal description As String) As DeviceReply
+        Dim reply As New DeviceReply
+        reply.ErrorDetails = errorDetails
+        reply.ErrorDescription = description
+        Return reply
+    End Function
+
+End Class
