@@ -158,12 +158,12 @@ Namespace Address
         Public Function Clone() As Object Implements System.ICloneable.Clone
             Return Copy()
         End Function
-        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
             ' Only the type is recorded. No entry data is written into info.
             info.SetType(GetType(CAbbrCollection))
         End Sub
 
-        Public Function DataCount() As Integer
+        Public Function DataCount() As Integer Implements ICopyPastable.DataCount
             Return Me.Count
         End Function
 

@@ -168,15 +168,15 @@ Namespace UserAuth
         ''' <summary>
         ''' Returns the same deep copy as Copy, typed as Object.
         ''' </summary>
-        Public Function Clone() As Object
+        Public Function Clone() As Object Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.Clone
             Return Copy()
         End Function
 
-        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.GetObjectData
             info.SetType(GetType(CTrackInfoCollection))
         End Sub
 
-        Public Function DataCount() As Integer
+        Public Function DataCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.DataCount
             Return Me.Count
         End Function
 

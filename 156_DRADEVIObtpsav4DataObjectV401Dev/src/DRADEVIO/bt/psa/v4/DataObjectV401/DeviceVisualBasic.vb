@@ -31,7 +31,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV401
         Private myConstraintsDataList As CConstraintsDataList
         '======================================================================================
 
-        Public Property ModelName() As String
+        Public Property ModelName() As String Implements IDevice.ModelName
             Get
                 Return myModelName
             End Get
@@ -49,7 +49,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV401
             End Set
         End Property
 
-        Public Property MacAddress() As String
+        Public Property MacAddress() As String Implements IDevice.MacAddress
             Get
                 Return myMacAddress
             End Get
@@ -58,7 +58,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV401
             End Set
         End Property
 
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements IDevice.SysObjectId
             Get
                 Return mySysObjectId
             End Get
@@ -67,7 +67,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV401
             End Set
         End Property
 
-        Public Property SysName() As String
+        Public Property SysName() As String Implements IDevice.SysName
             Get
                 Return mySysName
             End Get
@@ -77,7 +77,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV401
         End Property
 
         '20070901追加
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements IDevice.FWVersion
             Get
                 Return myFWVersion
             End Get
@@ -139,7 +139,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV401
 
         'Discription：追加 (20090715)
         '======================================================================================
-        Public Property ConstraintsDataList() As CConstraintsDataList Implements IDevice.ConstraintsDataList
+        Public Property ConstraintsDataList() As CConstraintsDataList
             Get
                 Return myConstraintsDataList
             End Get
@@ -358,7 +358,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV401
         ''' <summary>
         ''' This returns the same deep copy as Copy, typed as Object.
         ''' </summary>
-        Public Function Clone() As Object
+        Public Function Clone() As Object Implements ICloneable.Clone
             Return Me.Copy()
         End Function
 
