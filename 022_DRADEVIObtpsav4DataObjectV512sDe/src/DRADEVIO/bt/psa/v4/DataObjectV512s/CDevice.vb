@@ -24,7 +24,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV512s
         Private myDeviceVersionInf As CDeviceVersionInf
         Private myConstraintsDataList As CConstraintsDataList
 
-        Public Property ModelName() As String
+        Public Property ModelName() As String Implements IDevice.ModelName
             Get
                 Return myModelName
             End Get
@@ -33,7 +33,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV512s
             End Set
         End Property
 
-        Public Property HostAddress() As String
+        Public Property HostAddress() As String Implements IDevice.HostAddress
             Get
                 Return myHostAddress
             End Get
@@ -42,7 +42,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV512s
             End Set
         End Property
 
-        Public Property MacAddress() As String
+        Public Property MacAddress() As String Implements IDevice.MacAddress
             Get
                 Return myMacAddress
             End Get
@@ -51,7 +51,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV512s
             End Set
         End Property
 
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements IDevice.SysObjectId
             Get
                 Return mySysObjectId
             End Get
@@ -66,7 +66,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV512s
             End Set
         End Property
 
-        Public Property SysName() As String
+        Public Property SysName() As String Implements IDevice.SysName
             Get
                 Return mySysName
             End Get
@@ -75,7 +75,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV512s
             End Set
         End Property
 
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements IDevice.FWVersion
             Get
                 Return myFWVersion
             End Get
