@@ -12,7 +12,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         Implements IDevice
 
         Dim myModelName As String
-        Public Property ModelName() As String
+        Public Property ModelName() As String Implements IDevice.ModelName
             Get
                 Return myModelName
             End Get
@@ -22,7 +22,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         End Property
 
         Dim myHostAddress As String
-        Public Property HostAddress() As String
+        Public Property HostAddress() As String Implements IDevice.HostAddress
             Get
                 Return myHostAddress
             End Get
@@ -32,7 +32,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         End Property
 
         Dim myMacAddress As String
-        Public Property MacAddress() As String
+        Public Property MacAddress() As String Implements IDevice.MacAddress
             Get
                 Return myMacAddress
             End Get
@@ -42,7 +42,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         End Property
 
         Dim mySysObjectId As String
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements IDevice.SysObjectId
             Get
                 Return mySysObjectId
             End Get
@@ -52,7 +52,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         End Property
 
         Dim mySysName As String
-        Public Property SysName() As String
+        Public Property SysName() As String Implements IDevice.SysName
             Get
                 Return mySysName
             End Get
@@ -62,7 +62,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         End Property
 
         Dim myFWVersion As String
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements IDevice.FWVersion
             Get
                 Return myFWVersion
             End Get
@@ -318,7 +318,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         ''' If any link in the chain is Nothing, the function reaches its end and returns the
         ''' Integer default, 0. So 0 also means "no data".
         ''' </summary>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
             If Not DeviceDataB02 Is Nothing Then
                 If Not DeviceDataB02.Address Is Nothing Then
                     If Not DeviceDataB02.Address.AbbrCollection Is Nothing Then
@@ -331,7 +331,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         ''' <summary>
         ''' Returns 0 when any link in the chain is Nothing, the same as GetAbbrCount.
         ''' </summary>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
             If Not DeviceDataB02 Is Nothing Then
                 If Not DeviceDataB02.Address Is Nothing Then
                     If Not DeviceDataB02.Address.GroupAbbrCollection Is Nothing Then
@@ -344,7 +344,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV34
         ''' <summary>
         ''' Returns 0 when any link in the chain is Nothing, the same as GetAbbrCount.
         ''' </summary>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
             If Not DeviceDataB02 Is Nothing Then
                 If Not DeviceDataB02.Address Is Nothing Then
                     If Not DeviceDataB02.Address.ProgramKeyCollection Is Nothing Then
