@@ -611,7 +611,7 @@ Namespace UserAuth
         End Function
 
 
-        Public Function VersionKey() As String Implements IDataObject.VersionKey
+        Public Function VersionKey() As String Implements ICopyPastable.VersionKey
             Return "DataObjectV50"
         End Function
 
@@ -628,7 +628,7 @@ Namespace UserAuth
         ''' データ数を返します。
         ''' </summary>
         ''' <returns>データ数</returns>
-        Public Function DataCount() As Integer Implements IDataCount.DataCount
+        Public Function DataCount() As Integer Implements ICopyPastable.DataCount
             ' This matches the CollectionBase Count, with deleted-flagged and error items
             ' included.
             Return Me.Count

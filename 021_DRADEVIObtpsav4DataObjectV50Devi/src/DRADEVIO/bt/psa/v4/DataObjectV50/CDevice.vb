@@ -396,7 +396,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV50
         ''' 汎用機を表すFlagの取得をする
         ''' </summary>
         ''' <returns>SysObjectIdがGeneric機を表す場合、True</returns>
-        Public Function IsGeneric() As Boolean Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.IsGeneric
+        Public Function IsGeneric() As Boolean
             ' A SysObjectId of Nothing throws here, so only an empty string is a safe "unknown"
             ' value.
             If mySysObjectId.StartsWith(sGenericSysOId) Then
@@ -475,7 +475,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV50
         ''' <summary>
         ''' デバイスに応じた登録台帳リソース数取得
         ''' </summary>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
             ' The address book counts are read only from the DeviceDataB02 backup, never from
             ' DeviceData. If any link in the chain is Nothing, the function ends without a Return
             ' and VB yields 0.
@@ -489,7 +489,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV50
         ''' Like GetAbbrCount, this reads from DeviceDataB02 and yields 0 when any part of the chain
         ''' is Nothing.
         ''' </summary>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
             If Me.DeviceDataB02 IsNot Nothing AndAlso _
                     Me.DeviceDataB02.Address IsNot Nothing AndAlso _
                     Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
@@ -500,7 +500,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV50
         ''' Like GetAbbrCount, this reads from DeviceDataB02 and yields 0 when any part of the chain
         ''' is Nothing.
         ''' </summary>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
             If Me.DeviceDataB02 IsNot Nothing AndAlso _
                     Me.DeviceDataB02.Address IsNot Nothing AndAlso _
                     Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
