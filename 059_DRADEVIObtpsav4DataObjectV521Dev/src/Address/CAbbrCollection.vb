@@ -163,12 +163,12 @@ Namespace Address
 
 #Region "I Data Collection"
 
-    Public Function VersionKey() As String
+    Public Function VersionKey() As String Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.VersionKey
         Return "DataObjectV521"
     End Function
 
 
-    Public Function Clone() As Object
+    Public Function Clone() As Object Implements System.ICloneable.Clone
         ' Clone returns the same result as Copy.
         Return Copy()
     End Function
@@ -178,7 +178,7 @@ Namespace Address
     ''' </summary>
     ''' <param name="info">データを格納するSerializationInfo</param>
     ''' <param name="context">送り先および送り元を指定するStreamingContext</param>
-    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+    Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
         ' Only the runtime type is recorded here. No member values are added to info.
         info.SetType(GetType(CAbbrCollection))
 
@@ -186,7 +186,7 @@ Namespace Address
 
     ''' <summary>データ配列の実数（単純Count）が返る。上限を超えていてもすべて返す</summary>
     ''' <remarks>完全に空なら0が返る</remarks>
-    Public Function DataCount() As Integer
+    Public Function DataCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.DataCount
         Return Me.Count
     End Function
 #End Region

@@ -347,7 +347,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV521
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetAbbrCount
             ' A missing B02 part, address part or collection counts as zero entries instead of
             ' throwing.
             If DeviceDataB02 Is Nothing _
@@ -364,7 +364,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV521
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetGroupAbbrCount
             ' A missing B02 part, address part or collection counts as zero entries.
             If DeviceDataB02 Is Nothing _
             OrElse DeviceDataB02.Address Is Nothing _
@@ -380,7 +380,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV521
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetProgramKeyCount
             ' A missing B02 part, address part or collection counts as zero entries.
             If DeviceDataB02 Is Nothing _
             OrElse DeviceDataB02.Address Is Nothing _
@@ -483,7 +483,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV521
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property HostAddress() As String
+        Public Property HostAddress() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.HostAddress
             Get
                 Return myHostAddress
             End Get
@@ -532,7 +532,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV521
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property SysName() As String
+        Public Property SysName() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.SysName
             Get
                 Return mySysName
             End Get
@@ -547,7 +547,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV521
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.FWVersion
             Get
                 Return myFWVersion
             End Get
