@@ -160,7 +160,7 @@ Namespace Address
             End Get
         End Property
 
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements ICopyPastable.VersionKey
             Return "DataObjectV60"
         End Function
 

@@ -131,12 +131,13 @@ Namespace AdminSetting.Permanent
             HidIClass
             Multiple
             ''' <summary>
-            ''' FelicaPrivate, TouchCardCac, TouchCardPiv and ExtraCardType have no Is function in
-            ''' this class, so AuthDataType asks CardAuthSetting for them directly.
+            ''' FelicaPrivate, TouchCardCac, TouchCardPiv, Android and ExtraCardType have no Is
+            ''' function in this class, so AuthDataType asks CardAuthSetting for them directly.
             ''' </summary>
             FelicaPrivate
             TouchCardCac
             TouchCardPiv
+            Android
             ExtraCardType
         End Enum
 #End Region
@@ -375,6 +376,9 @@ Namespace AdminSetting.Permanent
 
                 ElseIf Me.IsMultiple = True Then
                     Return AuthDataTypeEnum.Multiple
+
+                ElseIf Me.CardAuthSetting.IsAndroid = True Then
+                    Return AuthDataTypeEnum.Android
 
                 ElseIf Me.CardAuthSetting.IsFelicaPrivate = True Then
                     Return AuthDataTypeEnum.FelicaPrivate

@@ -525,7 +525,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV60
         ''' get Address Book Count 
         ''' </summary>
         ''' <returns>Integer</returns>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements v2.DataObject.IDevice.GetAbbrCount
             ' If B02, its Address, or the abbreviation collection is missing, the function ends
             ' without a Return and yields 0.
             If Not DeviceDataB02 Is Nothing AndAlso Not DeviceDataB02.Address Is Nothing AndAlso Not DeviceDataB02.Address.AbbrCollection Is Nothing Then
@@ -537,7 +537,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV60
         ''' get GroupAddress Book Count 
         ''' </summary>
         ''' <returns>Integer</returns>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements v2.DataObject.IDevice.GetGroupAbbrCount
             ' Yields 0 when any link in the chain is missing.
             If Not DeviceDataB02 Is Nothing AndAlso Not DeviceDataB02.Address Is Nothing AndAlso Not DeviceDataB02.Address.GroupAbbrCollection Is Nothing Then
                 Return Me.DeviceDataB02.Address.GroupAbbrCollection.GetEntryCount()
@@ -548,7 +548,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV60
         ''' get ProgramKeyCollection Count 
         ''' </summary>
         ''' <returns>Integer</returns>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements v2.DataObject.IDevice.GetProgramKeyCount
             ' Yields 0 when any link in the chain is missing.
             If Not DeviceDataB02 Is Nothing AndAlso Not DeviceDataB02.Address Is Nothing AndAlso Not DeviceDataB02.Address.ProgramKeyCollection Is Nothing Then
                 Return Me.DeviceDataB02.Address.ProgramKeyCollection.GetEntryCount()
@@ -573,7 +573,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV60
         ''' Every instance returns the same key, so it identifies the data-object version, not an
         ''' individual device.
         ''' </summary>
-        Public Function Key() As String Implements v2.DataObject.IKey.Key
+        Public Function Key() As String Implements v2.DataObject.IDevice.Key
             Return "DataObjectV60"
         End Function
 
