@@ -116,7 +116,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV61
         Undetermine = 6
     End Enum
 
-    Public Property ModelName() As String
+    Public Property ModelName() As String Implements v2.DataObject.IDevice.ModelName
         Get
             Return myModelName
         End Get
@@ -125,7 +125,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV61
         End Set
     End Property
 
-    Public Property HostAddress() As String
+    Public Property HostAddress() As String Implements v2.DataObject.IDevice.HostAddress
         Get
             Return myHostAddress
         End Get
@@ -134,7 +134,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV61
         End Set
     End Property
 
-    Public Property MacAddress() As String
+    Public Property MacAddress() As String Implements v2.DataObject.IDevice.MacAddress
         Get
             Return myMacAddress
         End Get
@@ -143,7 +143,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV61
         End Set
     End Property
 
-    Public Property SysObjectId() As String
+    Public Property SysObjectId() As String Implements v2.DataObject.IDevice.SysObjectId
         Get
             Return mySysObjectId
         End Get
@@ -155,7 +155,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV61
         End Set
     End Property
 
-    Public Property SysName() As String
+    Public Property SysName() As String Implements v2.DataObject.IDevice.SysName
         Get
             Return mySysName
         End Get
@@ -164,7 +164,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV61
         End Set
     End Property
 
-    Public Property FWVersion() As String
+    Public Property FWVersion() As String Implements v2.DataObject.IDevice.FWVersion
         Get
             Return myFWVersion
         End Get
@@ -470,19 +470,19 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV61
     ''' If DeviceDataB02, Address or the collection is Nothing, the function falls through and
     ''' returns 0, the same result as an empty collection.
     ''' </summary>
-    Public Function GetAbbrCount() As Integer
+    Public Function GetAbbrCount() As Integer Implements v2.DataObject.IDevice.GetAbbrCount
         If DeviceDataB02 IsNot Nothing AndAlso DeviceDataB02.Address IsNot Nothing AndAlso DeviceDataB02.Address.AbbrCollection IsNot Nothing Then
             Return DeviceDataB02.Address.AbbrCollection.GetEntryCount()
         End If
     End Function
 
-    Public Function GetGroupAbbrCount() As Integer
+    Public Function GetGroupAbbrCount() As Integer Implements v2.DataObject.IDevice.GetGroupAbbrCount
         If DeviceDataB02 IsNot Nothing AndAlso DeviceDataB02.Address IsNot Nothing AndAlso DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
             Return DeviceDataB02.Address.GroupAbbrCollection.GetEntryCount()
         End If
     End Function
 
-    Public Function GetProgramKeyCount() As Integer
+    Public Function GetProgramKeyCount() As Integer Implements v2.DataObject.IDevice.GetProgramKeyCount
         If DeviceDataB02 IsNot Nothing AndAlso DeviceDataB02.Address IsNot Nothing AndAlso DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
             Return DeviceDataB02.Address.ProgramKeyCollection.GetEntryCount()
         End If
