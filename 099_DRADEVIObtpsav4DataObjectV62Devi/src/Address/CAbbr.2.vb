@@ -65,7 +65,7 @@ Namespace Address
         ''' Each item is copied through its own Copy, so editing the new list or its items leaves
         ''' this one unchanged.
         ''' </summary>
-        Public Function Copy() As CAbbrCollection Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.Copy
+        Public Function Copy() As CAbbrCollection
             Dim col As New CAbbrCollection
             For i As Integer = 0 To Me.Count - 1
                 col.Add(Me.Item(i).Copy())
@@ -77,7 +77,7 @@ Namespace Address
         ''' The comparison is by position, so the same entries in a different order are not equal.
         ''' Each pair is compared with the other collection's item as the receiver.
         ''' </summary>
-        Public Function Equals(ByVal objInfo As CAbbrCollection) As Boolean Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.Equals
+        Public Function Equals(ByVal objInfo As CAbbrCollection) As Boolean
             If objInfo Is Nothing Then Return False                             ' 相手がいなければ False
             If objInfo.Count <> Me.Count Then Return False
             For i As Integer = 0 To Me.Count - 1
@@ -134,7 +134,7 @@ Namespace Address
             Return False
         End Function
 
-        Public Function VersionKey() As String    ' タグの頭に入る文字列
+        Public Function VersionKey() As String Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.VersionKey    ' タグの頭に入る文字列
             Return "DataObjectV62"
         End Function
 

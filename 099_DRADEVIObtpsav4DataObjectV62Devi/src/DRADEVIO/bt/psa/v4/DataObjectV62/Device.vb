@@ -464,7 +464,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV62
             Return "DataObjectV62"
         End Function
 
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements bt.psa.v2.DataObject.IDevice.GetAbbrCount
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.AbbrCollection IsNot Nothing Then
                 Return Me.DeviceDataB02.Address.AbbrCollection.GetEntryCount
             End If
@@ -472,13 +472,13 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV62
             ' empty one, and the same holds for the two counters below.
             Return Nothing
         End Function
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements bt.psa.v2.DataObject.IDevice.GetGroupAbbrCount
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
                 Return Me.DeviceDataB02.Address.GroupAbbrCollection.GetEntryCount
             End If
             Return Nothing
         End Function
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements bt.psa.v2.DataObject.IDevice.GetProgramKeyCount
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
                 Return Me.DeviceDataB02.Address.ProgramKeyCollection.GetEntryCount
             End If

@@ -1,0 +1,82 @@
+Imports System.Xml.Serialization
+
+Namespace AdminSetting.Network.Parameter
+
+    <XmlType(Namespace:="DataObjectV62.Device.AdminSetting.Network.Parameter")> _
+    Public Class CNPrinterList
+        Inherits System.Collections.CollectionBase
+
+        Public Sub New()
+            MyBase.New()
+        End Sub
+
+        Public Default Property Item(ByVal index As Integer) As CNPrinter
+            Get
+                Return CType(MyBase.List.Item(index), CNPrinter)
+            End Get
+            Set(ByVal Value As CNPrinter)
+                MyBase.List.Item(index) = Value
+            End Set
+        End Property
+
+        Public Function Add(ByVal value As CNPrinter) As Integer
+            Return MyBase.List.Add(value)
+        End Function
+
+        Public Function IndexOf(ByVal value As CNPrinter) As Integer
+            Return MyBase.List.IndexOf(value)
+        End Function
+
+        Public Sub Insert(ByVal index As Integer, ByVal value As CNPrinter)
+            MyBase.List.Insert(index, value)
+        End Sub
+
+        Public Sub Remove(ByVal value As CNPrinter)
+            MyBase.List.Remove(value)
+        End Sub
+
+        Public Function Contains(ByVal value As CNPrinter) As Boolean
+            Return MyBase.List.Contains(value)
+        End Function
+
+        Public Function Copy() As CNPrinterList
+            Dim tmp As New CNPrinterList
+            Dim intLoop As Integer
+            For intLoop = 0 To Me.Count - 1 Step 1
+                tmp.Add(Me.Item(intLoop).Copy)
+            Next
+            Return tmp
+        End Function
+
+        Public Overloads Function Equals(ByVal objInfo As CNPrinterList) As Boolean
+            If objInfo Is Nothing Then
+                Return False
+            End If
+            If objInfo.Count <> Me.Count Then
+                Return False
+            End If
+            Dim intLoop As Integer
+            For intLoop = 0 To Me.Count - 1 Step 1
+                If objInfo.Item(intLoop).Equals(Me.Item(intLoop)) = False Then
+                    Return False
+                End If
+            Next
+            Return True
+        End Function
+
+        ''' <summary>
+        ''' Matches on the Index text, not on list position, and returns the first match or Nothing.
+        ''' The item returned is the one held in the list, so changing it changes the list.
+        ''' </summary>
+        Public Function GetItemByIndex(ByVal _Index As String) As CNPrinter
+            Dim intLoop As Integer
+            For intLoop = 0 To Me.Count - 1 Step 1
+                If Me.Item(intLoop).Index = _Index Then
+                    Return Me.Item(intLoop)
+                End If
+            Next
+            Return Nothing
+        End Function
+    End Class
+
+End Namespace

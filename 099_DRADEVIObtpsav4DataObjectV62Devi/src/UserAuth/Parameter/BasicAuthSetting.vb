@@ -1,0 +1,396 @@
+Imports System.Xml.Serialization
+
+Namespace UserAuth.Parameter
+    ''' <summary>
+    ''' サーバー設定 モデル
+    ''' </summary>
+    <XmlTypeAttribute(TypeName:="ServerSetting")> _
+    Public Class CServerSetting
+
+#Region " Constant "
+        ''' <summary>
+        ''' These are the canonical spellings the Boolean setters write. Reading compares them
+        ''' case-insensitively.
+        ''' </summary>
+        Public Const COMMON_ON As String = "On"
+        Public Const COMMON_OFF As String = "Off"
+
+        ''' <summary>
+        ''' ServerType is stored as free text. Nothing in this class checks it against these names.
+        ''' </summary>
+        Public Const ServerType_Ntlm As String = "Ntlm"
+        Public Const ServerType_Nds As String = "Nds"
+        Public Const ServerType_ActiveDirectory As String = "ActiveDirectory"
+        'V8.4.0 (IC-301)
+        Public Const AuthenticationWithPassword_Input As String = "Input"
+        Public Const AuthenticationWithPassword_UserAuthentication As String = "UserAuthentication"
+        Public Const AuthenticationWithPassword_DynamicAuthentication As String = "DynamicAuthentication"
+        'V10.2
+        Public Const ServerType_NdsOverTcpIp As String = "NdsOverTcpIp"
+#End Region
+
+        'サーバー設定
+        Private myServerType As String
+        'V8.4.0 (IC-301)
+        Private myActiveDirectoryDomain As String
+        'V8.5.0 (IC-302)
+        Private myNtlmDomain As String
+        Private myNdsTree As String
+        Private myNdsContext As String
+        Private myAuthenticationWithPassword As String
+
+        'サーバー再接続
+        Private myServerReconnectSetting As CServerReconnectSetting
+
+        '機能制限
+        Private myFunctionLimit As CFunctionLimit
+
+        '代替サーバー設定
+        Private myAlternativeServerSetting As CAlternativeServerSetting         'V7.1（IC-300）
+        Private myAlternativeServerModifyFlag As Boolean '代替サーバー設定を変更したフラグ     'V7.1（IC-300）
+
+        '認証サーバー追加情報
+        Private myAuthenticationServerInfoList As CAuthenticationServerInfoList    'V17.1.0(IC-610)
+
+        'V8.4.0 (IC-301)
+        Private myDefaultActiveDirectoryDomain As String
+        Private myActiveDirectoryDomainInfoList As CActiveDirectoryDomainInfoList
+
+        '読み込み時に使用する端末標準のサーバー番号
+        Private myDefaultServer As String
+
+        'Active Directory法利用時の保持情報
+        Private myActiveDirectoryTicket As CActiveDirectoryTicket
+
+        'V8.4.0 (IC-302)
+        Private mySearchAttributeAuthPermission As String
+
+        '標準サーバー設定を変更したフラグ
+        Private myDefaultServerModifyFlag As Boolean
+
+        ''' <summary>
+        ''' Every child object is created here because Copy and Equals call into them without
+        ''' Nothing checks. These values also stand as defaults when the XML lacks an element.
+        ''' </summary>
+        Public Sub New()
+            myServerType = ""
+            myActiveDirectoryDomain = ""
+            myNtlmDomain = ""
+            myNdsTree = ""
+            myNdsContext = ""
+            myAuthenticationWithPassword = AuthenticationWithPassword_Input
+            myServerReconnectSetting = New CServerReconnectSetting()
+            myFunctionLimit = New CFunctionLimit()
+            ' "1" is a one-based position. DefaultActiveDirectoryDomainInfo maps it to list index
+            ' 0.
+            myDefaultActiveDirectoryDomain = "1"
+            myActiveDirectoryDomainInfoList = New CActiveDirectoryDomainInfoList()
+            ' "1" makes DefaultServerNumber return 1.
+            myDefaultServer = "1"
+            myActiveDirectoryTicket = New CActiveDirectoryTicket()
+            mySearchAttributeAuthPermission = COMMON_OFF
+            myAuthenticationServerInfoList = New CAuthenticationServerInfoList()    'V17.1.0(IC-610)
+
+            myAlternativeServerSetting = New CAlternativeServerSetting()        'V7.1（IC-300）
+            myAlternativeServerModifyFlag = False      'V7.1（IC-300）
+        End Sub
+        ''' <summary>
+        ''' Deep copy: child objects go through their own Copy, so editing the copy leaves this
+        ''' object's children untouched. Strings are shared because they are immutable.
+        ''' </summary>
+        Public Function Copy() As CServerSetting
+            Dim objInfo As New CServerSetting
+            With objInfo
+                .ServerType = ServerType
+                'V8.4.0 (IC-301)
+                .ActiveDirectoryDomain = ActiveDirectoryDomain
+                'V8.5.0 (IC-302)
+                .NtlmDomain = NtlmDomain
+                .NdsTree = NdsTree
+                .NdsContext = NdsContext
+                .AuthenticationWithPassword = AuthenticationWithPassword
+                .ServerReconnectSetting = ServerReconnectSetting.Copy()
+                .FunctionLimit = FunctionLimit.Copy()
+                .DefaultActiveDirectoryDomain = DefaultActiveDirectoryDomain
+                .ActiveDirectoryDomainInfoList = ActiveDirectoryDomainInfoList.Copy()
+                .DefaultServer = DefaultServer           'V8.4.0 (IC-302)
+                .ActiveDirectoryTicket = ActiveDirectoryTicket.Copy()   'V8.5.0 (IC-302)
+                .SearchAttributeAuthPermission = SearchAttributeAuthPermission  'V8.5.0 (IC-302)
+                .AuthenticationServerInfoList = AuthenticationServerInfoList.Copy() ' V17.1.0(IC-610) 
+                ' Writes the field directly, which is allowed inside the same class. The result is
+                ' the same as setting the property.
+                .myAlternativeServerSetting = AlternativeServerSetting.Copy()       'V7.1（IC-300）
+                .AlternateServerModifyFlag = AlternateServerModifyFlag              'V7.1（IC-300）
+            End With
+            Return objInfo
+        End Function
+        ''' <summary>
+        ''' Stops at the first difference, in the order listed below. objInfo must not be Nothing,
+        ''' and each compared member on this side must be set, or the call throws
+        ''' NullReferenceException.
+        ''' </summary>
+        Public Overloads Function Equals(ByVal objInfo As CServerSetting) As Boolean
+            With objInfo
+                If Not Me.ServerReconnectSetting.Equals(.ServerReconnectSetting) Then Return False
+                If Not Me.FunctionLimit.Equals(.FunctionLimit) Then Return False
+                If Not Me.DefaultServer.Equals(.DefaultServer) Then Return False        'V8.4.0 (IC-302)
+                If Not Me.ActiveDirectoryTicket.Equals(.ActiveDirectoryTicket) Then Return False      'V8.5.0 (IC-302)
+                If Not Me.SearchAttributeAuthPermission.Equals(.SearchAttributeAuthPermission) Then Return False  'V8.5.0 (IC-302)
+                If Not Me.AuthenticationServerInfoList.Equals(.AuthenticationServerInfoList) Then Return False    ' V17.1.0(IC-610) 
+                If Not Me.AlternativeServerSetting.Equals(.AlternativeServerSetting) Then Return False              'V7.1（IC-300）
+                If Not Me.AlternateServerModifyFlag.Equals(.AlternateServerModifyFlag) Then Return False            'V7.1（IC-300）
+            End With
+            Return True
+        End Function
+
+        'V8.4.0 (IC-301)
+        'サーバーの種類
+        Public Property ServerType() As String
+            Get
+                Return myServerType
+            End Get
+            Set(ByVal Value As String)
+                myServerType = Value
+            End Set
+        End Property
+
+        'V8.4.0 (IC-301)
+        'Active Directory サーバー設定(標準Active Directoryドメインのインデックス)
+        Public Property ActiveDirectoryDomain() As String
+            Get
+                Return myActiveDirectoryDomain
+            End Get
+            Set(ByVal Value As String)
+                myActiveDirectoryDomain = Value
+            End Set
+        End Property
+
+        'V8.5.0 (IC-302)
+        'NTLM ドメイン
+        Public Property NtlmDomain() As String
+            Get
+                Return myNtlmDomain
+            End Get
+            Set(ByVal Value As String)
+                myNtlmDomain = Value
+            End Set
+        End Property
+
+        'V8.5.0 (IC-302)
+        'NDS tree
+        Public Property NdsTree() As String
+            Get
+                Return myNdsTree
+            End Get
+            Set(ByVal Value As String)
+                myNdsTree = Value
+            End Set
+        End Property
+
+        'V8.5.0 (IC-302)
+        'NDS context
+        Public Property NdsContext() As String
+            Get
+                Return myNdsContext
+            End Get
+            Set(ByVal Value As String)
+                myNdsContext = Value
+            End Set
+        End Property
+
+        'V8.4.0 (IC-301)
+        'サーバー認証時のパスワード
+        Public Property AuthenticationWithPassword() As String
+            Get
+                Return myAuthenticationWithPassword
+            End Get
+            Set(ByVal Value As String)
+                myAuthenticationWithPassword = Value
+            End Set
+        End Property
+
+        'サーバー再接続
+        Public Property ServerReconnectSetting() As CServerReconnectSetting
+            Get
+                Return myServerReconnectSetting
+            End Get
+            Set(ByVal Value As CServerReconnectSetting)
+                myServerReconnectSetting = Value
+            End Set
+        End Property
+
+        '機能制限
+        Public Property FunctionLimit() As CFunctionLimit
+            Get
+                Return myFunctionLimit
+            End Get
+            Set(ByVal Value As CFunctionLimit)
+                myFunctionLimit = Value
+            End Set
+        End Property
+
+        '代替サーバー設定
+        Public Property AlternativeServerSetting() As CAlternativeServerSetting
+            Get
+                Return myAlternativeServerSetting
+            End Get
+            Set(ByVal value As CAlternativeServerSetting)
+                myAlternativeServerSetting = value
+            End Set
+        End Property
+
+        'V7.1（IC-300）
+        '代替サーバー設定を変更したフラグ
+        Public Property AlternateServerModifyFlag() As Boolean
+            Get
+                Return myAlternativeServerModifyFlag
+            End Get
+            Set(ByVal value As Boolean)
+                myAlternativeServerModifyFlag = value
+            End Set
+        End Property
+
+        'V8.4.0 (IC-301)
+        '標準 Active Directory ドメイン (標準Active Directoryドメインのインデックス)
+        Public Property DefaultActiveDirectoryDomain() As String
+            Get
+                Return myDefaultActiveDirectoryDomain
+            End Get
+            Set(ByVal value As String)
+                myDefaultActiveDirectoryDomain = value
+            End Set
+        End Property
+
+        'V8.4.0 (IC-301)
+        '標準Active Directoryドメインのリスト
+        Public Property ActiveDirectoryDomainInfoList() As CActiveDirectoryDomainInfoList
+            Get
+                Return myActiveDirectoryDomainInfoList
+            End Get
+            Set(ByVal value As CActiveDirectoryDomainInfoList)
+                myActiveDirectoryDomainInfoList = value
+            End Set
+        End Property
+
+        'V8.4.0 (IC-301)
+        '認証サーバー設定のデータが作成された時に使用する端末標準のサーバー番号
+        Public Property DefaultServer() As String
+            Get
+                Return myDefaultServer
+            End Get
+            Set(ByVal value As String)
+                myDefaultServer = value
+            End Set
+        End Property
+
+        'V8.5.0 (IC-302)
+        'Active Directory法利用時の保持情報クラス
+        Public Property ActiveDirectoryTicket() As CActiveDirectoryTicket
+            Get
+                Return myActiveDirectoryTicket
+            End Get
+            Set(ByVal value As CActiveDirectoryTicket)
+                myActiveDirectoryTicket = value
+            End Set
+        End Property
+
+        'V8.5.0 (IC-302)
+        '属性照会時に認証権限を取得する設定
+        Public Property SearchAttributeAuthPermission() As String
+            Get
+                Return mySearchAttributeAuthPermission
+            End Get
+            Set(ByVal value As String)
+                mySearchAttributeAuthPermission = value
+            End Set
+        End Property
+
+        ' V17.1.0(IC-610)-START
+        '認証サーバー追加情報
+        Public Property AuthenticationServerInfoList() As CAuthenticationServerInfoList
+            Get
+                Return myAuthenticationServerInfoList
+            End Get
+            Set(ByVal value As CAuthenticationServerInfoList)
+                myAuthenticationServerInfoList = value
+            End Set
+        End Property
+        ' V17.1.0(IC-610)-END
+
+        '標準サーバー設定を変更したフラグ
+        Public Property DefaultServerModifyFlag() As Boolean
+            Get
+                Return myDefaultServerModifyFlag
+            End Get
+            Set(ByVal value As Boolean)
+                myDefaultServerModifyFlag = value
+            End Set
+        End Property
+
+        'V8.4.0 (IC-301)
+        '読み込み時に標準Active Directoryドメインのインデックスが一有効範囲外の時の対応
+        'Active Directoryドメインの設定値名称を返す
+        Public Function DefaultActiveDirectoryDomainInfo() As String
+            ' Converts the one-based setting to a list index. For example, "2" gives index 1 and
+            ' returns that entry's ActiveDirectoryDomain. Non-numeric text, "0" or a negative
+            ' number leave the result empty.
+            Dim myActiveDirectoryDomainInfo As String = ""
+            Dim idxInfoList As Integer
+            If IsNumeric(myDefaultActiveDirectoryDomain) Then
+                ' CInt rounds fractional text half to even, so "1.5" and "2.5" both become 2,
+                ' which is index 1.
+                idxInfoList = CInt(myDefaultActiveDirectoryDomain) - 1
+                ' Values below one return the empty string instead of indexing the list.
+                If idxInfoList > -1 Then
+                    myActiveDirectoryDomainInfo = myActiveDirectoryDomainInfoList(idxInfoList).ActiveDirectoryDomain
+                End If
+            End If
+            Return myActiveDirectoryDomainInfo
+        End Function
+
+        'V8.4.0 (IC-301)
+        '読み込み時に認証サーバー設定のデータが作成された時に使用する端末標準のサーバー番号が一有効範囲外の時の対応
+        '読み込み時に認証設定のデータが作成された時に使用する端末標準のサーバー番号を返す
+        Public Function DefaultServerNumber() As Integer
+            ' Non-numeric text, empty or Nothing gives 0. Numeric text outside the Integer range,
+            ' such as "3000000000", makes CInt throw OverflowException.
+            If Not IsNumeric(myDefaultServer) Then Return 0
+            Return CInt(myDefaultServer)
+        End Function
+
+        'V8.5.0 (IC-302)
+        '属性照会時に認証権限を取得する設定
+        <XmlIgnoreAttribute()> _
+        Public Property IsSearchAttributeAuthPermission() As Boolean
+            Get
+                ' Reading normalises a Nothing or empty value to "Off" in the field itself, so a
+                ' later read of SearchAttributeAuthPermission, or an Equals call, sees "Off".
+                If mySearchAttributeAuthPermission Is Nothing OrElse mySearchAttributeAuthPermission.Length = 0 Then mySearchAttributeAuthPermission = COMMON_OFF
+                ' Case-insensitive, so "on" and "ON" both count as enabled.
+                If mySearchAttributeAuthPermission.ToUpper.Equals(COMMON_ON.ToUpper) Then
+                    Return True
+                Else
+                    Return False
+                End If
+            End Get
+            Set(ByVal value As Boolean)
+                If value Then
+                    mySearchAttributeAuthPermission = COMMON_ON
+                Else
+                    mySearchAttributeAuthPermission = COMMON_OFF
+                End If
+            End Set
+        End Property
+
+        'V7.1（IC-300）
+        '代替サーバー番号が範囲外の場合の対応
+        Public Function GetAlternativeServerNumber() As Integer
+            ' Same rule as DefaultServerNumber: non-numeric selection text gives 0, and numeric
+            ' text outside the Integer range throws OverflowException.
+            If Not IsNumeric(myAlternativeServerSetting.Detail.AlternativeServerSelect) Then Return 0
+            Return CInt(myAlternativeServerSetting.Detail.AlternativeServerSelect)
+        End Function
+
+    End Class
+End Namespace
+
