@@ -167,7 +167,7 @@ Namespace Address
             Return Copy()
         End Function
 
-        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements v2.DataObject.ICopyPastable.GetObjectData
             info.SetType(GetType(CAbbrCollection))
         End Sub
 

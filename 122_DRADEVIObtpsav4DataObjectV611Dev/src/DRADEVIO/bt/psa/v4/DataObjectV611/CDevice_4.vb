@@ -527,7 +527,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV611
         ''' <summary>
         ''' Returns the same fixed key for every instance, whatever the device data holds.
         ''' </summary>
-        Public Function Key() As String Implements IDataObject.Key
+        Public Function Key() As String Implements IDevice.Key
             Return "DataObjectV611"
         End Function
 
@@ -536,7 +536,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV611
         ''' </summary>
         ''' <returns>mib件数</returns>
         ''' <remarks></remarks>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
             ' If any link in the chain is Nothing, the function ends without a Return and gives 0.
             ' Zero therefore means either no entries or no data.
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.AbbrCollection IsNot Nothing Then
@@ -549,7 +549,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV611
         ''' </summary>
         ''' <returns>mib件数</returns>
         ''' <remarks></remarks>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
             ' Same as GetAbbrCount: a missing chain gives 0.
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
                 Return Me.DeviceDataB02.Address.GroupAbbrCollection.GetEntryCount
@@ -561,7 +561,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV611
         ''' </summary>
         ''' <returns>mib件数</returns>
         ''' <remarks></remarks>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
             ' Same as GetAbbrCount: a missing chain gives 0.
             If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
                 Return Me.DeviceDataB02.Address.ProgramKeyCollection.GetEntryCount
