@@ -218,7 +218,7 @@ Public Class CAbbrCollection
         ''' Get object key.
         ''' </summary>
         ''' <returns>Key string(don't change to Const)</returns>
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements ICopyPastable.VersionKey
             Dim strLocal As String
             strLocal = "DataObjectV51"
             VersionKey = strLocal
@@ -228,7 +228,7 @@ Public Class CAbbrCollection
         ''' Clone an instance of this object
         ''' </summary>
         ''' <returns>New instance</returns>
-        Public Function Clone() As Object
+        Public Function Clone() As Object Implements ICopyPastable.Clone
             ' Same result as Copy(), returned as Object.
             Dim myClone As CAbbrCollection = Copy()
             Clone = myClone
@@ -247,7 +247,7 @@ Public Class CAbbrCollection
         ''' Return data count in Data array
         ''' </summary>
         ''' <returns>Data count in Data array</returns>
-        Public Function DataCount() As Integer
+        Public Function DataCount() As Integer Implements ICopyPastable.DataCount
             ' Always equal to Count.
             Return Count
         End Function

@@ -183,7 +183,7 @@ Namespace UserAuth
         ''' <summary>バージョンキー取得定義</summary>
         ''' <returns>保存したバージョンキー</returns>
         ''' <remarks></remarks>
-        Function VersionKey() As String Implements ICopyable.VersionKey, v2.DataObject.ICopyable.VersionKey
+        Function VersionKey() As String Implements v2.DataObject.ICopyPastable.VersionKey
             ' This key is constant, so every collection of this class reports the same key.
             Return "DataObjectV51"
         End Function
@@ -193,7 +193,7 @@ Namespace UserAuth
         ''' <summary>クローン作成定義</summary>
         ''' <returns>クラス情報</returns>
         ''' <remarks></remarks>
-        Function [Clone]() As Object Implements ICopyable.Clone, v2.DataObject.ICopyable.Clone
+        Function [Clone]() As Object Implements v2.DataObject.ICopyPastable.Clone
             ' Returns the result of Copy, so entries are copied rather than shared with the clone.
             Return Copy()
         End Function

@@ -28,7 +28,7 @@ Public Class CDevice
     ''' </summary>
     Private Const sGenericSysOId As String = "1.3.6.1.4.1.18334.1.2"
 
-    Public Property ModelName() As String
+    Public Property ModelName() As String Implements IDevice.ModelName
         Get
             Return myModelName
         End Get
@@ -36,7 +36,7 @@ Public Class CDevice
             myModelName = Value
         End Set
     End Property
-    Public Property HostAddress() As String
+    Public Property HostAddress() As String Implements IDevice.HostAddress
         Get
             Return myHostAddress
         End Get
@@ -44,7 +44,7 @@ Public Class CDevice
             myHostAddress = Value
         End Set
     End Property
-    Public Property MacAddress() As String
+    Public Property MacAddress() As String Implements IDevice.MacAddress
         Get
             Return myMacAddress
         End Get
@@ -52,7 +52,7 @@ Public Class CDevice
             myMacAddress = Value
         End Set
     End Property
-    Public Property SysObjectId() As String
+    Public Property SysObjectId() As String Implements IDevice.SysObjectId
         Get
             Return mySysObjectId
         End Get
@@ -60,7 +60,7 @@ Public Class CDevice
             mySysObjectId = Value
         End Set
     End Property
-    Public Property SysName() As String
+    Public Property SysName() As String Implements IDevice.SysName
         Get
             Return mySysName
         End Get
@@ -68,7 +68,7 @@ Public Class CDevice
             mySysName = Value
         End Set
     End Property
-    Public Property FWVersion() As String
+    Public Property FWVersion() As String Implements IDevice.FWVersion
         Get
             Return myFWVersion
         End Get
@@ -338,7 +338,7 @@ Public Class CDevice
     ''' If DeviceDataB02, Address or AbbrCollection is Nothing, no Return runs and the function
     ''' yields the Integer default 0.
     ''' </summary>
-    Public Function GetAbbrCount() As Integer
+    Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
         If Me.DeviceDataB02 IsNot Nothing AndAlso _
             Me.DeviceDataB02.Address IsNot Nothing AndAlso _
             Me.DeviceDataB02.Address.AbbrCollection IsNot Nothing Then
@@ -348,7 +348,7 @@ Public Class CDevice
     ''' <summary>
     ''' Returns 0 when any link in the chain is Nothing, as GetAbbrCount does.
     ''' </summary>
-    Public Function GetGroupAbbrCount() As Integer
+    Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
         If Me.DeviceDataB02 IsNot Nothing AndAlso _
             Me.DeviceDataB02.Address IsNot Nothing AndAlso _
             Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
@@ -358,7 +358,7 @@ Public Class CDevice
     ''' <summary>
     ''' Returns 0 when any link in the chain is Nothing, as GetAbbrCount does.
     ''' </summary>
-    Public Function GetProgramKeyCount() As Integer
+    Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
         If Me.DeviceDataB02 IsNot Nothing AndAlso _
             Me.DeviceDataB02.Address IsNot Nothing AndAlso _
             Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
