@@ -27,6 +27,10 @@ Public Class CAddress
     Private myCopyConfiguration As CCopyConfiguration
     ''' <summary>プログラムキー名称情報</summary>
     Private myProgramPageNameInf As CProgramPageNameInf
+    ''' <summary>
+    ''' 読込継続位置
+    ''' </summary>
+    Private myContinueReadIndex As Integer
 #End Region
 
 #Region "Property"
@@ -135,6 +139,18 @@ Public Class CAddress
         End Get
         Set(ByVal Value As CProgramPageNameInf)
             myProgramPageNameInf = Value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' 読込継続位置
+    ''' </summary>
+    Public Property ContinueReadIndex() As Integer
+        Get
+            Return myContinueReadIndex
+        End Get
+        Set(ByVal Value As Integer)
+            myContinueReadIndex = Value
         End Set
     End Property
 

@@ -197,9 +197,18 @@ Namespace Address
         End Property
 
         ''' <summary>
+        ''' アドレス番号を用いてアドレス帳を検索 (EditFlag を問わず全件が対象)
+        ''' </summary>
+        Public ReadOnly Property ItemByAbbrNoIncludeOmitting(ByVal key As String) As CAbbr
+            Get
+                Return ItemByAbbrNo(key)
+            End Get
+        End Property
+
+        ''' <summary>
         ''' バージョン情報を返却する(v.2.6.0.xxx)
         ''' </summary>
-        Public Function VersionKey() As String Implements v2.DataObject.IPackage.VersionKey
+        Public Function VersionKey() As String Implements v2.DataObject.ICopyPastable.VersionKey
             ' Constant key that does not depend on the collection's contents.
             Return "DataObjectV64"
         End Function
@@ -226,7 +235,7 @@ Namespace Address
         ''' <summary>
         ''' データ件数返却
         ''' </summary>
-        Public Function DataCount() As Integer Implements v2.DataObject.IPackage.DataCount
+        Public Function DataCount() As Integer Implements v2.DataObject.ICopyPastable.DataCount
             ' Counts every entry whatever its EditFlag, unlike GetEntryCount.
             Return Me.Count
         End Function

@@ -157,7 +157,7 @@ Public Class CDevice
     End Property
 
 
-    Public Property HostAddress() As String
+    Public Property HostAddress() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.HostAddress
         Get
             Return myHostAddress
         End Get
@@ -166,7 +166,7 @@ Public Class CDevice
         End Set
     End Property
 
-    Public Property MacAddress() As String
+    Public Property MacAddress() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.MacAddress
         Get
             Return myMacAddress
         End Get
@@ -176,7 +176,7 @@ Public Class CDevice
     End Property
 
 
-    Public Property SysObjectId() As String
+    Public Property SysObjectId() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.SysObjectId
         Get
             Return mySysObjectId
         End Get
@@ -189,7 +189,7 @@ Public Class CDevice
     End Property
 
 
-    Public Property SysName() As String
+    Public Property SysName() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.SysName
         Get
             Return mySysName
         End Get
@@ -199,7 +199,7 @@ Public Class CDevice
     End Property
 
 
-    Public Property FWVersion() As String
+    Public Property FWVersion() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.FWVersion
         Get
             Return myFWVersion
         End Get
@@ -576,7 +576,7 @@ Public Class CDevice
     ''' When DeviceDataB02, Address or the collection is Nothing, the function reaches its end and
     ''' returns 0.
     ''' </summary>
-    Public Function GetAbbrCount() As Integer
+    Public Function GetAbbrCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetAbbrCount
         If Me.DeviceDataB02 IsNot Nothing _
             AndAlso Me.DeviceDataB02.Address IsNot Nothing _
             AndAlso Me.DeviceDataB02.Address.AbbrCollection IsNot Nothing Then
@@ -587,7 +587,7 @@ Public Class CDevice
     ''' <summary>
     ''' Returns 0 when any link in the chain is Nothing.
     ''' </summary>
-    Public Function GetGroupAbbrCount() As Integer
+    Public Function GetGroupAbbrCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetGroupAbbrCount
         If Me.DeviceDataB02 IsNot Nothing _
             AndAlso Me.DeviceDataB02.Address IsNot Nothing _
             AndAlso Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
@@ -598,7 +598,7 @@ Public Class CDevice
     ''' <summary>
     ''' Returns 0 when any link in the chain is Nothing.
     ''' </summary>
-    Public Function GetProgramKeyCount() As Integer
+    Public Function GetProgramKeyCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetProgramKeyCount
         If Me.DeviceDataB02 IsNot Nothing _
             AndAlso Me.DeviceDataB02.Address IsNot Nothing _
             AndAlso Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
