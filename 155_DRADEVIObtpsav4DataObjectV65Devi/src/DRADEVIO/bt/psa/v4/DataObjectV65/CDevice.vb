@@ -19,7 +19,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV65
         Private myConstraintsDataList As Device.CConstraintsDataList
 
 
-        Public Property ModelName() As String
+        Public Property ModelName() As String Implements bt.psa.v2.DataObject.IDevice.ModelName
             Get
                 Return myModelName
             End Get
@@ -28,7 +28,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV65
             End Set
         End Property
 
-        Public Property HostAddress() As String
+        Public Property HostAddress() As String Implements bt.psa.v2.DataObject.IDevice.HostAddress
             Get
                 Return myHostAddress
             End Get
@@ -37,7 +37,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV65
             End Set
         End Property
 
-        Public Property MacAddress() As String
+        Public Property MacAddress() As String Implements bt.psa.v2.DataObject.IDevice.MacAddress
             Get
                 Return myMacAddress
             End Get
@@ -46,7 +46,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV65
             End Set
         End Property
 
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements bt.psa.v2.DataObject.IDevice.SysObjectId
             Get
                 Return mySysObjectId
             End Get
@@ -58,7 +58,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV65
                 mySysObjectId = value
             End Set
         End Property
-        Public Property SysName() As String
+        Public Property SysName() As String Implements bt.psa.v2.DataObject.IDevice.SysName
             Get
                 Return mySysName
             End Get
@@ -67,7 +67,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV65
             End Set
         End Property
 
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements bt.psa.v2.DataObject.IDevice.FWVersion
             Get
                 Return myFWVersion
             End Get
