@@ -26,6 +26,12 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.Template
         Public Property WeeklyTimerTemplateList As New CWeeklyTimerTemplateCollection
         Public Property IPFilteringTemplateList As New CIPFilteringTemplateCollection
         Public Property IPv6FilteringTemplateList As New CIPv6FilteringTemplateCollection
+        ''' <summary>
+        ''' The user and account track templates in the V50 form, kept in the order of
+        ''' UserTemplateList and TrackTemplateList: entry N is template N of the older list.
+        ''' </summary>
+        Public Property UserTemplateListV50 As New CUserSettingTemplateCollectionV50
+        Public Property TrackTemplateListV50 As New CTrackSettingTemplateCollectionV50
 
         ''' <summary>
         ''' The templates of the file, or none when the file does not exist yet; Save writes them
@@ -135,6 +141,27 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.Template
         End Function
     End Class
 
+    ''' <summary>
+    ''' The V50 templates hold their settings in their own Template property, not through
+    ''' CTemplateItem(Of T): XmlSerializer names a generic base after its argument's class name
+    ''' alone, which the v2 templates already use.
+    ''' </summary>
+    Public Class CUserSettingTemplateV50
+        Inherits CTemplateItem
+        Public Property Template As New v4.DataObjectV50.Device.UserAuth.CUserInfo
+        Public Function Copy() As CUserSettingTemplateV50
+            Return CTemplate.DeepCopy(Me)
+        End Function
+    End Class
+
+    Public Class CTrackSettingTemplateV50
+        Inherits CTemplateItem
+        Public Property Template As New v4.DataObjectV50.Device.UserAuth.CTrackInfo
+        Public Function Copy() As CTrackSettingTemplateV50
+            Return CTemplate.DeepCopy(Me)
+        End Function
+    End Class
+
     Public Class CAuthSettingTemplate
         Inherits CTemplateItem(Of DataObject.Device.UserAuth.CAuthSetting)
         Public Function Copy() As CAuthSettingTemplate
@@ -169,6 +196,14 @@ Namespace Global.DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.Template
 
     Public Class CTrackSettingTemplateCollection
         Inherits CTemplateCollection(Of CTrackSettingTemplate)
+    End Class
+
+    Public Class CUserSettingTemplateCollectionV50
+        Inherits CTemplateCollection(Of CUserSettingTemplateV50)
+    End Class
+
+    Public Class CTrackSettingTemplateCollectionV50
+        Inherits CTemplateCollection(Of CTrackSettingTemplateV50)
     End Class
 
     Public Class CAuthSettingCollection
