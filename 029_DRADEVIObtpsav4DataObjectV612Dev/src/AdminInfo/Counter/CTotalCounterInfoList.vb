@@ -77,7 +77,7 @@ Namespace AdminInfo.Counter
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Item(ByVal index As Integer) As Parameter.CTotalCounterInfo
+        Default Public Property Item(ByVal index As Integer) As Parameter.CTotalCounterInfo
             Get
                 ' An index outside 0 to Count - 1 throws ArgumentOutOfRangeException.
                 Return CType(Me.List(index), Parameter.CTotalCounterInfo)

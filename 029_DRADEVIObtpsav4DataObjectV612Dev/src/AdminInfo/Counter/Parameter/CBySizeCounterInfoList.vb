@@ -63,7 +63,7 @@ Namespace AdminInfo.Counter.Parameter
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Item(ByVal index As Integer) As CBySizeCounterInfo
+        Default Public Property Item(ByVal index As Integer) As CBySizeCounterInfo
             Get
                 ' An index outside 0 to Count - 1 throws ArgumentOutOfRangeException.
                 Return CType(Me.List(index), CBySizeCounterInfo)

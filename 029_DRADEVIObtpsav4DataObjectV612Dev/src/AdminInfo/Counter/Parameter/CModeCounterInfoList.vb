@@ -14,7 +14,7 @@ Namespace AdminInfo.Counter.Parameter
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Item(ByVal index As Integer) As CModeCounterInfo
+        Default Public Property Item(ByVal index As Integer) As CModeCounterInfo
             Get
                 ' An index outside 0 to Count - 1 throws ArgumentOutOfRangeException.
                 Return CType(Me.List(index), CModeCounterInfo)

@@ -176,7 +176,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
 
 
         ''' <summary>Model Name</summary>
-        Public Property ModelName() As String
+        Public Property ModelName() As String Implements v2.DataObject.IDevice.ModelName
             Get
                 Return myModelName
             End Get
@@ -186,7 +186,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
         End Property
 
         ''' <summary>Host Address</summary>
-        Public Property HostAddress() As String
+        Public Property HostAddress() As String Implements v2.DataObject.IDevice.HostAddress
             Get
                 Return myHostAddress
             End Get
@@ -196,7 +196,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
         End Property
 
         ''' <summary>MAC Address</summary>
-        Public Property MacAddress() As String
+        Public Property MacAddress() As String Implements v2.DataObject.IDevice.MacAddress
             Get
                 Return myMacAddress
             End Get
@@ -206,7 +206,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
         End Property
 
         ''' <summary>SysObjectId</summary>
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements v2.DataObject.IDevice.SysObjectId
             Get
                 Return mySysObjectId
             End Get
@@ -220,7 +220,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
         End Property
 
         ''' <summary>SysName</summary>
-        Public Property SysName() As String
+        Public Property SysName() As String Implements v2.DataObject.IDevice.SysName
             Get
                 Return mySysName
             End Get
@@ -230,7 +230,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
         End Property
 
         ''' <summary>FWVersion</summary>
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements v2.DataObject.IDevice.FWVersion
             Get
                 Return myFWVersion
             End Get
@@ -655,7 +655,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
 #Region "Get Abbr count"
 
         'Added method to count abbrCollection
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements v2.DataObject.IDevice.GetAbbrCount
             If (DeviceDataB02 IsNot Nothing) AndAlso (DeviceDataB02.Address IsNot Nothing) AndAlso (DeviceDataB02.Address.AbbrCollection IsNot Nothing) Then
                 Return DeviceDataB02.Address.AbbrCollection.GetEntryCount
             End If
@@ -668,7 +668,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
 
 #Region "Get Group Abbr count"
 
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements v2.DataObject.IDevice.GetGroupAbbrCount
             If (DeviceDataB02 IsNot Nothing) AndAlso (DeviceDataB02.Address IsNot Nothing) AndAlso (DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing) Then
                 Return DeviceDataB02.Address.GroupAbbrCollection.GetEntryCount
             End If
@@ -680,7 +680,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV612
 
 #Region "Get Pkey count"
 
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements v2.DataObject.IDevice.GetProgramKeyCount
             If (DeviceDataB02 IsNot Nothing) AndAlso (DeviceDataB02.Address IsNot Nothing) AndAlso (DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing) Then
                 Return DeviceDataB02.Address.ProgramKeyCollection.GetEntryCount
             End If
