@@ -51,7 +51,7 @@ Namespace Utility
                 sub_pg.SendConfiguration.AddressInfo.PhotoData = Nothing
                 ' PhotoEditFlag is an enum, so it is reset to None rather than cleared like the
                 ' other photo fields.
-                sub_pg.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                sub_pg.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                 sub_pg.SendConfiguration.AddressInfo.PhotoSize = Nothing
 
                 ' SendMode is matched as an exact, case-sensitive string. A value not listed here,

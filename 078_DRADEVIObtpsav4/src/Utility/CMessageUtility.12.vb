@@ -152,7 +152,7 @@ Partial Public Class CMessageUtility
                         End With
                     Case CEnumDefine.AuthServerType.Nds
                         aOrgInfo.NdsInfo = oOrgInfo.NdsInfo
-                    Case CEnumDefine.AuthServerType.Ntlm_Domain, CEnumDefine.AuthServerType.Ntlm_Server
+                    Case CEnumDefine.AuthServerType.Ntlm, CEnumDefine.AuthServerType.Ntlmv2
                         aOrgInfo.NtlmInfo = oOrgInfo.NtlmInfo
                 End Select
                 serverSetting.AuthenticationServerInfoList.Add(aOrgInfo)

@@ -316,45 +316,11 @@ Namespace Utility
 
                 ' Each authentication type keeps only the blocks that apply to it. A type not
                 ' listed here is serialized with every block except SecurityLevel.
-                ' NoAuthentication keeps the biometric block without BioActionSetting.
-                ' MarkvisionAuth drops both the card and the biometric blocks. The Getsu, Legic
-                ' and business-card cases each also drop one attribute: MifarePid, LegicPid or
-                ' Ssfc. The card cases assume CardAuthSetting is not Nothing; otherwise the method
-                ' returns "".
+                ' None keeps the biometric block without BioActionSetting.
                 Select Case deviceSetting.AuthDataType
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoAuthentication
+                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         deviceSetting.CardAuthSetting = Nothing
                         deviceSetting.BiometricAuthSetting.BioActionSetting = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuthentication_General
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting.CardType = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuthentication_Plustrack
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting.CardType = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuthentication_All
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting.CardType = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MarkvisionAuth
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuthentication_GetsuSSFC
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
-                        deviceSetting.CardAuthSetting.CardType = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuthentication_LegicSSFC
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
-                        deviceSetting.CardAuthSetting.CardType = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuthentication_machinebusinessCard
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
-                        deviceSetting.CardAuthSetting.CardType = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.OpenAPIsIDm_and_WIMjunctionAuth
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting.CardType = Nothing
-                    Case DataObject.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.OpenAPIAuthentication
-                        deviceSetting.BiometricAuthSetting = Nothing
-                        deviceSetting.CardAuthSetting.CardType = Nothing
                 End Select
 
                 Dim strxml As String

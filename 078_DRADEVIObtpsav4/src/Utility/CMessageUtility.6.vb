@@ -829,7 +829,7 @@ Partial Public Class CMessageUtility
 
         If AbbrBody IsNot Nothing Then
             Abbr = CType(AbbrBody, DataObjectV34.Device.Address.CAbbr)
-            Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
+            Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Return True
         Else
             Return False

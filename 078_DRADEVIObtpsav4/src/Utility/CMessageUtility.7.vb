@@ -23,7 +23,7 @@ Namespace Utility
 
             If Not (obj Is Nothing) Then
                 GroupAbbr = DirectCast(obj, DataObjectV34.Device.Address.CGroupAbbr)
-                GroupAbbr.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Set
+                GroupAbbr.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 Return True
             Else
@@ -67,7 +67,7 @@ Namespace Utility
                         End If
                     End With
                 End If
-                ProgramKey.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Set
+                ProgramKey.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 Return True
             Else
@@ -100,13 +100,13 @@ Namespace Utility
 
             If Not (obj Is Nothing) Then
                 AuthSetting = DirectCast(obj, CAuthSetting)
-                AuthSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Set
+                AuthSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 ' Only entries with IsEntryInfo True are marked Set. The others keep the flag
                 ' deserialization gave them.
                 For i = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).IsEntryInfo = True Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Set
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                     End If
                 Next
 
@@ -432,7 +432,7 @@ Namespace Utility
             Dim xmlStampNode As XmlNode
             Dim xmlStampNodeList As XmlNodeList
             Dim xmlDoc As XmlDocument = New XmlDocument()
-            Dim element As CHeaderFooterStamp
+            Dim element As DataObjectV34.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp
             Dim Index As Integer = 0
             Dim xmlNsMgr As XmlNamespaceManager
 
@@ -453,14 +453,14 @@ Namespace Utility
                     ' element outside HeaderFooterStampList comes before it.
                     xmlStampNode = xmlStampNode.SelectNodes("//HeaderFooterStamp").Item(Index)
 
-                    element = New CHeaderFooterStamp
+                    element = New DataObjectV34.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp
 
-                    Dim SerialzedObject As New XmlSerializer(GetType(CHeaderFooterStamp))
+                    Dim SerialzedObject As New XmlSerializer(GetType(DataObjectV34.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp))
                     Dim obj As Object
                     obj = SerialzedObject.Deserialize(New StringReader(xmlStampNode.OuterXml))
 
                     If Not (obj Is Nothing) Then
-                        element = DirectCast(obj, CHeaderFooterStamp)
+                        element = DirectCast(obj, DataObjectV34.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp)
                     Else
                         Return False
                     End If

@@ -241,13 +241,13 @@ Partial Public Class CMessageUtility
 
         '認証データ種別に応じてファイルサイズが決定している
         Select Case userInfo.UserAuthData.AuthDataType
-            Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BiometricAuth
+            Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                 size = 376
-            Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaID
+            Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                 size = 8
-            Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifareNC
+            Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                 size = 4
-            Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneric
+            Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                 size = 272
             Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                 size = 272
@@ -274,13 +274,13 @@ Partial Public Class CMessageUtility
             ' The same hex text is also copied into the field specific to the data type, so the
             ' generic and per-type values match after a read.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BiometricAuth
+                Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                     userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
-                Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaID
+                Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                     userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
-                Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifareNC
+                Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                     userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                 Case DataObjectV34.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                     userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
@@ -479,7 +479,7 @@ Partial Public Class CMessageUtility
             abbr.SendConfiguration.AddressInfo.PhotoSize = read.ToString()
             ' The photo is marked as modified only after the data and size are set. A failed read
             ' leaves the flag unchanged.
-            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = Common.CEnumDefine.EEditFlag.Modify
+            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = Common.CEnumDefine.EEditFlag.Modified
 
         Catch e As Exception
         Finally
@@ -752,8 +752,8 @@ Partial Public Class CMessageUtility
             For Each oTrackInfo In oTrackInfoCollection
                 ' Only records flagged Add or Nothing are written. Records with any other edit
                 ' flag are left out of the package.
-                If oTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.Add OrElse _
-                    oTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.[Nothing] Then
+                If oTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    oTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.Registered Then
 
                     ' Each record passes through normalizedForPackageData before it is written.
                     sw.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord))

@@ -35,8 +35,8 @@ Namespace Utility
                 For Each oUserInfo As CUserInfo In oUserInfoCollection
                     ' Only users with the Added or None flag are exported. Users with any other
                     ' flag are left out of the file.
-                    If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Added _
-                           OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended _
+                           OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         '読み込まれたか追加されたユーザが対象
                         writer.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord()))
                     End If
@@ -77,8 +77,8 @@ Namespace Utility
                 writer.WriteLine(CUserInfo.GetAuthDataPackageHeader())
 
                 For Each oUserInfo As CUserInfo In oUserInfoCollection
-                    If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Added _
-                           OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended _
+                           OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         '読み込まれたか追加されたユーザが対象
                         If (oUserInfo.HasAuthData(deviceAuthType)) Then
                             writer.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord()))
@@ -121,8 +121,8 @@ Namespace Utility
 
                 Dim certificationData As String
                 For Each oAbbr As CAbbr In oAbbrCollection
-                    If oAbbr.EditFlag = CEnumDefine.EEditFlag.Added _
-                      OrElse oAbbr.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If oAbbr.EditFlag = CEnumDefine.EEditFlag.Appended _
+                      OrElse oAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         '読み込まれたか追加されたユーザが対象
                         certificationData = oAbbr.SendConfiguration.AddressInfo.CertificationData
                         ' A Nothing or zero-length CertificationData means the entry has no
@@ -167,8 +167,8 @@ Namespace Utility
 
                 Dim certificationData As String
                 For Each oProgramKey As CProgramKey In oProgramKeyCollection
-                    If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Added _
-                      OrElse oProgramKey.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended _
+                      OrElse oProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         '読み込まれたか追加されたユーザが対象
                         certificationData = oProgramKey.SendConfiguration.AddressInfo.CertificationData
                         If Not certificationData Is Nothing AndAlso certificationData.Length > 0 Then
@@ -229,8 +229,8 @@ Namespace Utility
                 writer.WriteLine(CAbbr.GetPackageHeader())
 
                 For Each abbr As CAbbr In oAbbrCollection
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.Added _
-                       OrElse abbr.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.Appended _
+                       OrElse abbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         '読み込まれたか追加された宛先(単宛先)が対象
 
                         writer.WriteLine(normalizedForPackageData(abbr.GetPackageDataRecord()))
@@ -271,8 +271,8 @@ Namespace Utility
                 writer.WriteLine(CGroupAbbr.GetPackageHeader())
 
                 For Each oGroupAbbr As CGroupAbbr In oGroupAbbrCollection
-                    If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Added _
-                       OrElse oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended _
+                       OrElse oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         '読み込まれたか追加された宛先(グループ)が対象
 
                         writer.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord()))
@@ -313,8 +313,8 @@ Namespace Utility
                 writer.WriteLine(CProgramKey.GetPackageHeader())
 
                 For Each oProgramKey As CProgramKey In oProgramKeyCollection
-                    If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Added _
-                      OrElse oProgramKey.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended _
+                      OrElse oProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         '読み込まれたか追加された宛先(プログラム)が対象
                         writer.WriteLine(normalizedForPackageData(oProgramKey.GetPackageDataRecord()))
                     End If
@@ -426,7 +426,7 @@ Namespace Utility
                 UserInfo.AuthUserSetting = DirectCast(oObject, CAuthUserSetting)
                 ' The Edited flag keeps this user out of the package exports above, which take
                 ' only the Added and None flags.
-                UserInfo.EditFlag = CEnumDefine.EEditFlag.Edited
+                UserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                 If Not UserInfo.AuthUserSetting.UserName Is Nothing AndAlso UserInfo.AuthUserSetting.UserName.Trim.Equals("") Then
                     '何もしない
                 End If
@@ -447,7 +447,7 @@ Namespace Utility
             oObject = oXmlSerializer.Deserialize(New System.IO.StringReader(xmlMessage))
             If Not oObject Is Nothing Then
                 TrackInfo.TrackSetting = DirectCast(oObject, CTrackSetting)
-                TrackInfo.EditFlag = CEnumDefine.EEditFlag.Edited
+                TrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                 Return True
             Else
                 Return False

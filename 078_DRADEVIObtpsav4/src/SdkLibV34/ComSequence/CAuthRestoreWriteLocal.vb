@@ -5,7 +5,7 @@ Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
 Namespace SdkLibV34.ComSequence
 Public Class CAuthRestoreWriteLocal
     Inherits CSdkSequence
-    Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable
+    Implements IComExecutable
 #Region "Declarations"
 
     Private m_ResultDevice As CDevice
@@ -42,7 +42,7 @@ Public Class CAuthRestoreWriteLocal
 
 #Region "Methods"
 
-    Public Property Device() As CDevice
+    Public Property Device() As CDevice Implements IComExecutable.Device
         Get
             Return Me.m_ResultDevice
         End Get
@@ -51,7 +51,7 @@ Public Class CAuthRestoreWriteLocal
         End Set
     End Property
 
-    Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             Return m_DeviceManagementInfo
         End Get
@@ -67,7 +67,7 @@ Public Class CAuthRestoreWriteLocal
 
 #Region "ICOMExecutable member"
 
-    Public Sub Execute() Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.Execute
+    Public Sub Execute() Implements IComExecutable.Execute
 
         ' Lets the parent form process pending messages before progress is reported.
         Application.DoEvents()
@@ -108,13 +108,13 @@ Public Class CAuthRestoreWriteLocal
         RaiseEvent TakEnd()
     End Sub
 
-    Public ReadOnly Property ExecuteResult() As Boolean Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.ExecuteResult
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_ExecuteResult
         End Get
     End Property
 
-    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.LastErrorInfo
+    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return m_LastError
         End Get
@@ -128,7 +128,7 @@ Public Class CAuthRestoreWriteLocal
     ''' </summary>
     ''' <returns>直前に発生したSDK関連例外の種別を表す整数値 (Integer)。
     ''' </returns>
-    Public Property LastSdkErrorInfo() As Integer Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.LastSdkErrorInfo
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             ' CInt throws if the stored fault code is not numeric text.
             Return CInt(m_Fault.faultcode)
@@ -145,7 +145,7 @@ Public Class CAuthRestoreWriteLocal
     ''' <para>直前に発生したOpenAPI関連の例外の詳細情報を含む文字列を返す。</para>
     ''' <para>未定義の場合は null を返す。</para>
     ''' </returns>
-    Public Property LastOpenAPIErrorDetail() As String Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.LastOpenAPIErrorDetail
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_LastErrorApi
         End Get
@@ -153,7 +153,7 @@ Public Class CAuthRestoreWriteLocal
             m_LastErrorApi = value
         End Set
     End Property
-    Public ReadOnly Property LogFileName As String Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.LogFileName
+    Public ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
         Get
             ' An empty name means no logger was created.
             If myLogger Is Nothing Then Return ""
@@ -161,9 +161,9 @@ Public Class CAuthRestoreWriteLocal
         End Get
     End Property
 
-    Public Event NextProgress(ByVal nextValue As Double) Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.NextProgress
+    Public Event NextProgress(ByVal nextValue As Double) Implements IComExecutable.NextProgress
 
-    Public Property Parent() As System.Windows.Forms.Form Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.Parent
+    Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
         Get
             Return m_Parent
         End Get
@@ -172,9 +172,9 @@ Public Class CAuthRestoreWriteLocal
         End Set
     End Property
 
-    Public Event PauseProgress() Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.PauseProgress
+    Public Event PauseProgress(ByVal pauseFlag As Boolean) Implements IComExecutable.PauseProgress
 
-    Public Event TakEnd() Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.IComExecutable.TakEnd
+    Public Event TakEnd() Implements IComExecutable.TakEnd
 
 #End Region
 
@@ -232,14 +232,14 @@ Public Class CAuthRestoreWriteLocal
             ' No simple sign-in mode keeps both user and track entries.
             Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
 
-            Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.Login_PW_Local, _
-                 DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.Login_PW_Server
+            Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, _
+                 DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
 
                 ' ユーザの登録を消す
                 Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
             ' Local IC card mode keeps the user entries and drops only the card tracks.
-            Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.IC_Card_Local
+            Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
 
                 ' トラックの登録を消す
                 Me.m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()

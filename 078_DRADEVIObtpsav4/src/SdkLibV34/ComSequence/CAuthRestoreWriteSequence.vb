@@ -67,7 +67,7 @@ Namespace SdkLibV34.ComSequence
         ''' Device returns the result copy built in Execute, not the target passed to New. It is
         ''' Nothing until Execute runs unless set here.
         ''' </summary>
-        Public Property Device() As DataObjectV34.CDevice
+        Public Property Device() As DataObjectV34.CDevice Implements IComExecutable.Device
             Get
                 Return Me.m_ResultDevice
             End Get
@@ -76,7 +76,7 @@ Namespace SdkLibV34.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return Me.m_DeviceManagementInfo
             End Get
@@ -183,7 +183,7 @@ Namespace SdkLibV34.ComSequence
         End Sub
 
         '' Function結果(成否情報のみ)
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return Me.m_ExecuteResult
             End Get

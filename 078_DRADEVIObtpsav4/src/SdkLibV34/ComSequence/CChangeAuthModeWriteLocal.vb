@@ -40,11 +40,11 @@ Public Class CChangeAuthModeWriteLocal
         '簿记就都以TMG为准,同时Info设置为Name（请参考LightSet定义）
         Old_AuthMode = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
         New_AuthMode = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-        If Old_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimpleAuthenticateName AndAlso _
-            New_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimpleAuthenticatePassword Then
+        If Old_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account AndAlso _
+            New_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
             isSeetingChanged = True
-        ElseIf Old_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimpleAuthenticatePassword AndAlso _
-            New_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimpleAuthenticateName Then
+        ElseIf Old_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password AndAlso _
+            New_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
             isSeetingChanged = True
         End If
 
@@ -58,7 +58,7 @@ Public Class CChangeAuthModeWriteLocal
         For iIdx = 0 To ListTrack.Count - 1
             ' Switching to Name mode: each track's old password becomes its name and its info is
             ' emptied. Switching to Password mode: the name is copied into both password and info.
-            If New_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimpleAuthenticateName Then
+            If New_AuthMode = DataObjectV34.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
                 'Track信息用PIR（或者TMG）中的password 
                 '替换UserPIR（或者TMG）中的Name。
                 ListTrack(iIdx).TrackSetting.TrackName = ListTrack(iIdx).TrackSetting.TrackPassword
@@ -132,16 +132,16 @@ Public Class CChangeAuthModeWriteLocal
             ' GENERAL keeps the user list, both LDAP-sync modes clear it, and TRACK clears the
             ' track list. Any other mode leaves both lists as they are.
             Select Case (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode)
-                Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_AUTH_GENERAL
+                Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     '请求16924未修改
                     '利用Nvram导出,B01为NVRAM数据,PD02为实体数据,			NvramB01和实体PD02都清除userPIR，
-                Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_AUTH_OPEN_API_ALONE_AND_SYNC_WITH_LDAP, _
-                     DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_AUTH_ID_NUMBER_LOCAL_AND_SYNC_WITH_LDAP
+                Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer, _
+                     DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     '利用Nvram导出,B01为NVRAM数据,PD02为实体数据,			NvramB01和实体PD02都清除userPIR，
 
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
-                Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_AUTH_TRACK
+                Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
 
@@ -205,7 +205,7 @@ Public Class CChangeAuthModeWriteLocal
             m_DeviceManagementInfo = value
         End Set
     End Property
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             ' CInt throws if faultcode is not numeric text.
             Return CInt(m_Fault.faultcode)
@@ -215,7 +215,7 @@ Public Class CChangeAuthModeWriteLocal
         End Set
     End Property
 
-    Public Property LastOpenAPIErrorDetail() As String Implements IMYSENDCOMMON.LastOpenAPIErrorDetail
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_Fault.faultstring
         End Get
@@ -268,7 +268,7 @@ Public Class CChangeAuthModeWriteLocal
         RaiseEvent PauseProgress(True)
     End Sub
 
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             ' Gives an empty string when no logger exists.
             If Me.myLogger Is Nothing Then

@@ -345,7 +345,7 @@ Public Class CChangeAuthModeWriteSequence
             End If
             ' Group boxes are handed to their tracks whenever the new simple track mode is
             ' anything but OFF, even if the user branch above was skipped.
-            If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.OFF Then
+            If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                 ret = Me.ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
 
                 If ret = False Then
@@ -467,11 +467,11 @@ Public Class CChangeAuthModeWriteSequence
         Dim newTrackSimple As CAuthSetting.ETrackModeSimple
         oldTrackSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
         newTrackSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-        If oldTrackSimple = CAuthSetting.ETrackModeSimple.PasswordSimple AndAlso _
-           newTrackSimple = CAuthSetting.ETrackModeSimple.NameSimple Then
+        If oldTrackSimple = CAuthSetting.ETrackModeSimple.Password AndAlso _
+           newTrackSimple = CAuthSetting.ETrackModeSimple.Account Then
             oldTrackMode = True
-        ElseIf oldTrackSimple = CAuthSetting.ETrackModeSimple.NameSimple AndAlso _
-           newTrackSimple = CAuthSetting.ETrackModeSimple.PasswordSimple Then
+        ElseIf oldTrackSimple = CAuthSetting.ETrackModeSimple.Account AndAlso _
+           newTrackSimple = CAuthSetting.ETrackModeSimple.Password Then
             oldTrackMode = True
         Else
             Return
@@ -483,7 +483,7 @@ Public Class CChangeAuthModeWriteSequence
             ' For example, switching to NameSimple with the name "Sales" gives password "Sales"
             ' and info "Sales". Switching to PasswordSimple copies the password into the name and
             ' blanks the info.
-            If newTrackSimple = CAuthSetting.ETrackModeSimple.PasswordSimple Then
+            If newTrackSimple = CAuthSetting.ETrackModeSimple.Password Then
                 newCol(i).TrackSetting.TrackName = newCol(i).TrackSetting.TrackPassword
                 newCol(i).TrackSetting.TrackInfo = ""
             Else
@@ -690,7 +690,7 @@ Public Class CChangeAuthModeWriteSequence
             oTrackInfoCollection(i).TrackSetting.TrackID = afterID
             oTrackInfoCollection(i).TrackCounter.TrackID = afterID
             ' Marking each entry as Edit makes every renumbered track count as changed.
-            oTrackInfoCollection(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
+            oTrackInfoCollection(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
             oTrackIDLinkTable(beforeID) = afterID
         Next
     End Sub
@@ -723,13 +723,13 @@ Public Class CChangeAuthModeWriteSequence
             Dim afterID As String = (i + 1).ToString
             oUserInfoCollection(i).AuthUserSetting.AuthNo = afterID
             oUserInfoCollection(i).AuthCounter.AuthNo = afterID
-            oUserInfoCollection(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
+            oUserInfoCollection(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
         Next
     End Sub
 
 #End Region
 
-    Public Property Device() As DataObjectV34.CDevice
+    Public Property Device() As DataObjectV34.CDevice Implements IComExecutable.Device
         Get
             Return Me.m_ResultDevice
         End Get
@@ -738,13 +738,13 @@ Public Class CChangeAuthModeWriteSequence
         End Set
     End Property
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return Me.m_ExecuteResult
         End Get
     End Property
 
-    Public Property Parent() As System.Windows.Forms.Form
+    Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
         Get
             Return Me.m_Parent
         End Get
@@ -753,7 +753,7 @@ Public Class CChangeAuthModeWriteSequence
         End Set
     End Property
 
-    Public Property DeviceManagementInfo() As CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             Return Me.m_DeviceManagementInfo
         End Get
@@ -765,7 +765,7 @@ Public Class CChangeAuthModeWriteSequence
     ''' <summary>
     ''' Needs m_Fault to be set and faultcode to be numeric. CInt throws otherwise.
     ''' </summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             Return CInt(m_Fault.faultcode)
         End Get
@@ -774,7 +774,7 @@ Public Class CChangeAuthModeWriteSequence
         End Set
     End Property
 
-    Public Property LastErrorInfo() As ESDKLIBERROR
+    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return m_LastError
         End Get
@@ -783,7 +783,7 @@ Public Class CChangeAuthModeWriteSequence
         End Set
     End Property
 
-    Public Property LastOpenAPIErrorDetail() As String
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             ' Returns an empty string when no fault has been recorded.
             If m_Fault Is Nothing Then
@@ -837,7 +837,7 @@ Public Class CChangeAuthModeWriteSequence
         RaiseEvent PauseProgress(True)
     End Sub
 
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             If myLogger Is Nothing Then
                 Return ""

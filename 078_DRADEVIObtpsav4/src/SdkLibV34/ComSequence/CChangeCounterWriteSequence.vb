@@ -658,7 +658,7 @@ Namespace SdkLibV34.ComSequence
                 _TrackID = (i + 1).ToString
                 oTrackInfoCollection(i).TrackSetting.TrackID = _TrackID
                 oTrackInfoCollection(i).TrackCounter.TrackID = _TrackID
-                oTrackInfoCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.EDIT
+                oTrackInfoCollection(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable.Item(_BeforeTrackID) = _TrackID
             Next
 
@@ -698,7 +698,7 @@ Namespace SdkLibV34.ComSequence
                 _AuthNo = (i + 1).ToString
                 oUserInfoCollection(i).AuthUserSetting.AuthNo = _AuthNo
                 oUserInfoCollection(i).AuthCounter.AuthNo = _AuthNo
-                oUserInfoCollection(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.EDIT
+                oUserInfoCollection(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 #End Region
@@ -710,7 +710,7 @@ Namespace SdkLibV34.ComSequence
             End Get
         End Property
         ''' <summary>結果更新</summary>
-        Public Property Device() As DataObjectV34.CDevice
+        Public Property Device() As DataObjectV34.CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get

@@ -143,10 +143,8 @@ Namespace SdkLibV34.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
-                ' Not part of IComExecutable, so a caller holding only the interface cannot set
-                ' it. Set it through this class before Execute.
                 Return m_DeviceManagementInfo
             End Get
             Set(ByVal Value As CDeviceManagementInfo)

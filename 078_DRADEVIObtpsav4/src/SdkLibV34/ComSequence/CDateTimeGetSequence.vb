@@ -143,9 +143,8 @@ Namespace SdkLibV34.ComSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property DeviceManagementInfo() As CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
       Get
-        ' Not part of IComExecutable, so set it through this class when it is needed.
         Return m_DeviceManagementInfo
       End Get
       Set(ByVal Value As CDeviceManagementInfo)

@@ -131,9 +131,8 @@ Namespace SdkLibV34.ComSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property DeviceManagementInfo() As CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
       Get
-        ' Not part of IComExecutable, so a caller holding only the interface cannot set it.
         Return m_DeviceManagementInfo
       End Get
       Set(ByVal Value As CDeviceManagementInfo)

@@ -481,7 +481,7 @@ Namespace SdkLibV34.ComSequence
 
 #Region "<Property>"
 
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -490,7 +490,7 @@ Namespace SdkLibV34.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -498,7 +498,7 @@ Namespace SdkLibV34.ComSequence
 
         ''' <summary>OpenAPI が失敗した場合的レスポンスエラー情報を取得する
         ''' </summary>
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' Returns -1 when no API fault has been recorded.
                 If m_Fault Is Nothing Then Return -1
@@ -509,7 +509,7 @@ Namespace SdkLibV34.ComSequence
             End Set
         End Property
 
-        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -517,7 +517,7 @@ Namespace SdkLibV34.ComSequence
                 m_LastError = Value
             End Set
         End Property
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 ' Returns an empty string when no API fault has been recorded.
                 If m_Fault Is Nothing Then Return ""
@@ -528,7 +528,7 @@ Namespace SdkLibV34.ComSequence
             End Set
         End Property
 
-        Public Property Parent() As System.Windows.Forms.Form
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return System.Windows.Forms.Form.ActiveForm
             End Get
@@ -544,7 +544,7 @@ Namespace SdkLibV34.ComSequence
         Private Event TaskEnd() Implements IComExecutable.TakEnd
 
         'Window初期表示用パラメータ
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -585,7 +585,7 @@ Namespace SdkLibV34.ComSequence
 
 #End Region
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     Return ""

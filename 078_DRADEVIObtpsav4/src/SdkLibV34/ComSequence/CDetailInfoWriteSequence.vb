@@ -242,7 +242,7 @@ Public Class CDetailInfoWriteSequence
                 If Not (isAuthDataWrite) Then
                     Dim UserIndex As Integer
                     For UserIndex = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                        If m_targetDevice.DeviceData.Authentication.UserCollection(UserIndex).EditFlag = EEditFlag.Modify Then
+                        If m_targetDevice.DeviceData.Authentication.UserCollection(UserIndex).EditFlag = EEditFlag.Modified Then
                             isAuthDataWrite = True
                         End If
                     Next UserIndex
@@ -250,7 +250,7 @@ Public Class CDetailInfoWriteSequence
                 If Not (isAuthDataWrite) Then
                     Dim TrackIndex As Integer
                     For TrackIndex = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                        If m_targetDevice.DeviceData.Authentication.TrackCollection(TrackIndex).EditFlag = EEditFlag.Modify Then
+                        If m_targetDevice.DeviceData.Authentication.TrackCollection(TrackIndex).EditFlag = EEditFlag.Modified Then
                             isAuthDataWrite = True
                         End If
                     Next TrackIndex
@@ -350,7 +350,7 @@ Public Class CDetailInfoWriteSequence
 
     End Function
 
-    Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV34.CDevice
+    Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV34.CDevice Implements IComExecutable.Device
         Get
             Return m_ResultDevice
         End Get
@@ -359,7 +359,7 @@ Public Class CDetailInfoWriteSequence
         End Set
     End Property
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_ExecuteResult
         End Get
@@ -368,7 +368,7 @@ Public Class CDetailInfoWriteSequence
     ''' <summary>
     ''' Returns -1 when no fault has been recorded. The setter needs an existing fault.
     ''' </summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             If Me.m_Fault IsNot Nothing Then
                 Return Me.m_Fault.faultcode
@@ -381,7 +381,7 @@ Public Class CDetailInfoWriteSequence
         End Set
 
     End Property
-    Public Property LastErrorInfo() As ESDKLIBERROR
+    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return m_LastError
         End Get
@@ -393,7 +393,7 @@ Public Class CDetailInfoWriteSequence
     ''' <summary>
     ''' Returns a single space, not an empty string, when no fault has been recorded.
     ''' </summary>
-    Public Property LastOpenAPIErrorDetail() As String
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             If Me.m_Fault Is Nothing Then
                 Return " "
@@ -407,7 +407,7 @@ Public Class CDetailInfoWriteSequence
         End Set
     End Property
 
-    Public Property Parent() As System.Windows.Forms.Form
+    Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
         Get
             Return m_Parent
         End Get
@@ -420,7 +420,7 @@ Public Class CDetailInfoWriteSequence
 
     Public Event TakEnd() Implements IComExecutable.TakEnd
 
-    Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             Return m_DeviceManagementInfo
         End Get
@@ -466,7 +466,7 @@ Public Class CDetailInfoWriteSequence
     ''' <summary>
     ''' Empty when no logger exists.
     ''' </summary>
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             If myLogger Is Nothing Then
                 Return ""
@@ -503,8 +503,8 @@ Public Class CDetailInfoWriteSequence
 
         ' While simple authentication or track mode is on, the edited auth mode must pass
         ' IsSameAuthModeForDetailWrite against the device's mode, otherwise nothing is written.
-        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Off OrElse _
-           m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.Off Then
+        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse _
+           m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
             If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                 Me.LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                 Return False
@@ -553,7 +553,7 @@ Public Class CDetailInfoWriteSequence
             deleteTrackList = CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 
             '認証設定の書き込み
-            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Update AndAlso Me.WriteDevicePermanentSetting_Authentication() = False Then
+            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Modified AndAlso Me.WriteDevicePermanentSetting_Authentication() = False Then
                 Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                 Return False
             End If
@@ -711,7 +711,7 @@ Public Class CDetailInfoWriteSequence
             End If
 
             '部門が存在しない、または削除対象の場合はリンクを解除
-            If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Modify Then
+            If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Modified Then
                 userInfo.AuthUserSetting.TrackName = ""
                 userInfo.AuthUserSetting.TrackID = ""
             End If

@@ -157,7 +157,7 @@ Namespace SdkLibV34.ComSequence
                         ' 2000 stays "2000". The loop counts of 2000, 100 and 400 must match the
                         ' MaxValue strings set above.
                         AbbrItem.AbbrNo = i.ToString("D3")
-                        AbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.New
+                        AbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                         ' The copy is added, and every slot starts flagged New, so the table
                         ' always holds a full, numbered set.
                         .AbbrCollection.Add(AbbrItem.Copy)
@@ -166,14 +166,14 @@ Namespace SdkLibV34.ComSequence
                     For i As Integer = 1 To 100
                         Dim GroupAbbrItem As New DataObjectV34.Device.Address.CGroupAbbr
                         GroupAbbrItem.GroupAbbrNo = i.ToString("D3")
-                        GroupAbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.New
+                        GroupAbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                         .GroupAbbrCollection.Add(GroupAbbrItem.Copy)
                     Next
                     ' プログラムキー宛先の作成
                     For i As Integer = 1 To 400
                         Dim ProgramKeyItem As New DataObjectV34.Device.Address.CProgramKey
                         ProgramKeyItem.KeyNo = i.ToString("D3")
-                        ProgramKeyItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.New
+                        ProgramKeyItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                         .ProgramKeyCollection.Add(ProgramKeyItem.Copy)
                     Next
                 End With
@@ -241,13 +241,13 @@ Namespace SdkLibV34.ComSequence
                 For i As Integer = iAbbrIndex To _Device.DeviceData.Address.AbbrCollection.Count - 1
                     Dim _Abbr As DataObjectV34.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
                     Select Case _Abbr.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.none, Device.Common.CEnumDefine.EEditFlag.Edit
-                            _Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.changed
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            _Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Device.Common.CEnumDefine.EEditFlag.deleted
                             ' 削除されたデータは空の新規データとしてセットしておく
                             Dim AbbrItem As New DataObjectV34.Device.Address.CAbbr
                             AbbrItem.AbbrNo = _Abbr.AbbrNo
-                            AbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.New
+                            AbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                             _Abbr = AbbrItem
                     End Select
                     _Device.DeviceData.Address.AbbrCollection.Item(i) = _Abbr
@@ -258,13 +258,13 @@ Namespace SdkLibV34.ComSequence
                 For i As Integer = iGroupAbbrIndex To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
                     Dim _GroupAbbr As DataObjectV34.Device.Address.CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection.Item(i)
                     Select Case _GroupAbbr.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.none, Device.Common.CEnumDefine.EEditFlag.Edit
-                            _GroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.changed
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            _GroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Device.Common.CEnumDefine.EEditFlag.deleted
                             ' 削除されたデータは空の新規データとしてセットしておく
                             Dim GroupAbbrItem As New DataObjectV34.Device.Address.CGroupAbbr
                             GroupAbbrItem.GroupAbbrNo = _GroupAbbr.GroupAbbrNo
-                            GroupAbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.New
+                            GroupAbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                             _GroupAbbr = GroupAbbrItem
                     End Select
                     _Device.DeviceData.Address.GroupAbbrCollection.Item(i) = _GroupAbbr
@@ -274,13 +274,13 @@ Namespace SdkLibV34.ComSequence
                 For i As Integer = iProgramKey To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
                     Dim _ProgramKey As DataObjectV34.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(i)
                     Select Case _ProgramKey.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.none, Device.Common.CEnumDefine.EEditFlag.Edit
-                            _ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.changed
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            _ProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Device.Common.CEnumDefine.EEditFlag.deleted
                             ' 削除されたデータは空の新規データとしてセットしておく
                             Dim ProgramKeyItem As New DataObjectV34.Device.Address.CProgramKey
                             ProgramKeyItem.KeyNo = _ProgramKey.KeyNo
-                            ProgramKeyItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.New
+                            ProgramKeyItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
                             _ProgramKey = ProgramKeyItem
                     End Select
                     _Device.DeviceData.Address.ProgramKeyCollection.Item(i) = _ProgramKey
@@ -290,8 +290,8 @@ Namespace SdkLibV34.ComSequence
                 For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                     Dim _User As DataObjectV34.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
                     Select Case _User.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.none, Device.Common.CEnumDefine.EEditFlag.Edit, Device.Common.CEnumDefine.EEditFlag.changed
-                            _User.EditFlag = Device.Common.CEnumDefine.EEditFlag.changed
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Modified
+                            _User.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                     _Device.DeviceData.Authentication.UserCollection.Item(i) = _User
                 Next
@@ -316,8 +316,8 @@ Namespace SdkLibV34.ComSequence
                 For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                     Dim _Track As DataObjectV34.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(i)
                     Select Case _Track.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.none, Device.Common.CEnumDefine.EEditFlag.Edit, Device.Common.CEnumDefine.EEditFlag.changed
-                            _Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.changed
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Modified
+                            _Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                     _Device.DeviceData.Authentication.TrackCollection.Item(i) = _Track
                 Next

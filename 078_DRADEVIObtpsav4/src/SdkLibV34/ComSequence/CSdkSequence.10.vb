@@ -21,6 +21,11 @@ Imports DRADEVIO.OpenAPISDK.BaseLayer
 Namespace SdkLibV34.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
+        ''' <summary>
+        ''' The timeout the user and track requests here pass (ms), as the other requests do.
+        ''' </summary>
+        Protected Const defaultTimeout As Integer = 1000
+
 
         ' ユーザー認証		ユーザー削除(リクエスト)
         Public Function DeleteUserAll() As Boolean
@@ -179,7 +184,7 @@ Namespace SdkLibV34.ComSequence
                     oneTrackInfo = _TrackInfoCollection.Item(trackIndex)
 
                     ' Entries with any other EditFlag are skipped without a request or a log line.
-                    If oneTrackInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    If oneTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
 
                         Dim settingsMessage As String = CMessageUtility.GetTrackSettingMessage(oneTrackInfo.TrackSetting, m_MessageNamespace)
@@ -369,7 +374,7 @@ Namespace SdkLibV34.ComSequence
                 For trackIndex = 0 To _TrackInfoCollection.Count - 1
                     oneTrackInfo = _TrackInfoCollection.Item(trackIndex)
 
-                    If oneTrackInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                    If oneTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' This changes the caller's entry: its TrackID becomes "0" before the
                         ' message is built.
                         oneTrackInfo.TrackSetting.TrackID = "0"

@@ -63,7 +63,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Entries with any other edit flag are passed over without a request or a log
                 ' line.
-                If CType(abbrOnce.EditFlag, CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.DirectEditSettings Then
+                If CType(abbrOnce.EditFlag, CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.Modified Then
 
                     ' An entry whose send mode the device cannot take is logged as registered
                     ' without being sent.
@@ -649,7 +649,7 @@ Partial Public MustInherit Class CSdkSequence
 
 
                 ' Groups with any other edit flag are not sent.
-                If CType(grpAbbrOnce.EditFlag, CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.AutoManualSelection Then
+                If CType(grpAbbrOnce.EditFlag, CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.Modified Then
 
                     index = index + 1
 

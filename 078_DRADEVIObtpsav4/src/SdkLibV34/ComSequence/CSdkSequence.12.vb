@@ -285,7 +285,7 @@ Partial Public MustInherit Class CSdkSequence
 
         ' Only entries whose EditFlag is None are sent. Entries flagged otherwise are skipped
         ' here.
-        If pg.EditFlag = CEnumDefine.EEditFlag.None Then
+        If pg.EditFlag = CEnumDefine.EEditFlag.Registered Then
 
           executedErrCount += 1
 
@@ -521,7 +521,7 @@ Partial Public MustInherit Class CSdkSequence
       For i As Integer = 0 To m_targetDevice.DeviceData.Address.AbbrCollection.Count - 1
         abbr = m_targetDevice.DeviceData.Address.AbbrCollection.Item(i)
         'ユーザーボックス指定がないければ次へ
-        If abbr.EditFlag <> CEnumDefine.EEditFlag.Add OrElse (Not abbr.IsSendModeTypeBox()) Then
+        If abbr.EditFlag <> CEnumDefine.EEditFlag.Appended OrElse (Not abbr.IsSendModeTypeBox()) Then
           Continue For
         End If
 
@@ -615,7 +615,7 @@ Partial Public MustInherit Class CSdkSequence
       For Each abbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
 
         '修正された短縮宛先に対してチェックをつける
-        If abbr.EditFlag = CEnumDefine.EEditFlag.Edit Then
+        If abbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
           If tsi.IsLinkedToAbbr(abbr.AbbrNo) Then
             abbr.IsLinkedToTsi = True
           End If
@@ -645,7 +645,7 @@ Partial Public MustInherit Class CSdkSequence
   ''' </summary>
   Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
 
-    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.PrivilegedMode Then
+    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuth Then
       Return False
     End If
 

@@ -9,21 +9,6 @@ Namespace SdkLibV34.ComSequence
 
 Partial Public MustInherit Class CSdkSequence
 
-    ''' <summary>
-    ''' Returns the request text with the authentication key hidden, for logging
-    ''' </summary>
-    Private Function MaskAuthKeyForLog(ByVal req As String) As String
-        ' A Nothing request is passed through unchanged, so logging a missing request does not
-        ' throw.
-        If req Is Nothing Then
-            Return req
-        End If
-        ' Masking matches the exact text the request builders produce, the key placed verbatim
-        ' between AuthKey tags. If a builder ever escapes or reformats the key, this replace no
-        ' longer matches and the key is logged in clear.
-        Return req.Replace("<AuthKey>" & m_AuthKey & "</AuthKey>", "<AuthKey>****</AuthKey>")
-    End Function
-
 #Region "NetworkSetting Data"
 
     ''' <summary>

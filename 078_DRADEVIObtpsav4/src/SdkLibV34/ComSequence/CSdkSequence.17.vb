@@ -117,11 +117,11 @@ Namespace SdkLibV34.ComSequence
         ''' </summary>
         Protected Function isUserAuthOn(ByVal target As CAuthSetting) As Boolean
             'ユーザー認証
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.User Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return True
             End If
             'ユーザー認証
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAndTrack Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
             Return False
@@ -132,16 +132,16 @@ Namespace SdkLibV34.ComSequence
         ''' other mode gives False.
         ''' </summary>
         Protected Function isTrackManagementOn(ByVal target As CAuthSetting) As Boolean
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackBinding Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return True
             End If
 
             '暫定対応（ZMS単体で扱わない）
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAndTrackBinding Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
 
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAndTrack Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
             Return False
@@ -462,14 +462,14 @@ Exit_Function:
                 ' Missing user authentication support is logged and reported as success, not as an
                 ' error.
                 Dim errMsg = "Non Supported:WriteUserAuthData(Local-Auth only)"
-                log(errMsg)
+                log(errMsg, True)
                 Return True
             End If
 
             'CT設定の確認
             If Not isSupportAuthDevice() Then
                 Dim errMsg = "Non Supported:WriteUserAuthData( AuthDeviceSetting only)"
-                log(errMsg)
+                log(errMsg, True)
                 Return True
             End If
 
@@ -494,7 +494,7 @@ Exit_Function:
                     auth = _UserInfoCollection.Item(idx)
                     authType = ""
                     Select Case authDataType
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRIC_AUTH
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             authType = "BiometricAuth"
                             cardtype = ""
                             ' Sizes here are byte counts times two: biometric 376, Felica, Mifare
@@ -517,28 +517,6 @@ Exit_Function:
                             authType = "CardAuth"
                             cardtype = "Hid"
                             authSize = 8 * 2
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FCF_GENERAL
-                            authType = "CardAuth"
-                            cardtype = "FcfGeneral"
-                            authSize = 136 * 2
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FCF_CAMPUS
-                            authType = "CardAuth"
-                            cardtype = "FcfCampus"
-                            authSize = 136 * 2
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.SSFC
-                            authType = "CardAuth"
-                            cardtype = "Ssfc"
-                            authSize = 136 * 2
-                        Case ((CAuthDeviceSetting.AuthDataTypeEnum.LEGIC_PID))                             'Legic
-                            authType = "CardAuth"                       'Legic
-                            cardtype = "LegicPid"                       'Legic
-                            ' LegicPid and MifarePid use 16 directly, the same value the 8 * 2
-                            ' cases give.
-                            authSize = 16
-                        Case ((CAuthDeviceSetting.AuthDataTypeEnum.MIFARE_PID))                            'MiFare-PID
-                            authType = "CardAuth"                       'MiFare-PID
-                            cardtype = "MifarePid"                       'MiFare-PID
-                            authSize = 16
                     End Select
 
                     ' A user is skipped with no request and no failure when the data type matched
@@ -564,7 +542,7 @@ Exit_Function:
 
 
                         appName = String.Format(appName, m_AuthKey, m_LockKey, auth.AuthUserSetting.AuthNo, authType, cardtype, authSize)
-                        If authDataType = CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRIC_AUTH Then
+                        If authDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                             ' For biometric data cardtype is empty, so the format leaves an empty
                             ' CardType element, which is removed here so the request has no
                             ' CardType at all. This only matches while the element text stays

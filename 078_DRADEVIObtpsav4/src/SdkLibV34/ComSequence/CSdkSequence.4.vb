@@ -244,7 +244,7 @@ Namespace SdkLibV34.ComSequence
             Try
                 ' With AuthDataType NoneUsers, nothing is sent and nothing is logged, and the call
                 ' counts as success. m_Response and m_Fault keep their previous values.
-                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = bt.psa.v4.DataObjectV34.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoneUsers Then
+                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = bt.psa.v4.DataObjectV34.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                     Return True
                 End If
                 ' The source is DeviceData, not the DeviceDataB02 tree that

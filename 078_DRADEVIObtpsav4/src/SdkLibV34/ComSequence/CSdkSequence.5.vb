@@ -61,7 +61,7 @@ Namespace SdkLibV34.ComSequence
 
         Protected Function isSupportUserAuthAndTrack() As Boolean
             ' True only in the combined user-and-track mode. Plain User or Track mode gives False.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAndTrack Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return False
             End If
             Return True
@@ -85,13 +85,13 @@ Namespace SdkLibV34.ComSequence
                 ' Only modes outside Admin, None, User and Track consult IsPublicUser. Any
                 ' exception while reading the settings gives False.
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case CAuthSetting.EAuthModeSimple.Admin
+                    Case CAuthSetting.EAuthModeSimple.None
                         Return False
                     Case CAuthSetting.EAuthModeSimple.None
                         Return False
-                    Case CAuthSetting.EAuthModeSimple.User
+                    Case CAuthSetting.EAuthModeSimple.UserAuth
                         Return False
-                    Case CAuthSetting.EAuthModeSimple.Track
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
                     Case Else
                         Return m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsPublicUser
@@ -586,12 +586,6 @@ Namespace SdkLibV34.ComSequence
             Dim userNum As Integer = 100
             Dim tempFilePath As String = ""
             Dim prevAuthDataType As Boolean = False
-            ' Only the Account data type sets this flag. It is passed through to Request
-            ' unchanged.
-            Dim dataType As CAuthDeviceSetting.AuthDataTypeEnum = Me.GetAuthDataType()
-            If dataType = CAuthDeviceSetting.AuthDataTypeEnum.Account Then
-                prevAuthDataType = True
-            End If
 
             Try
                 For i = 0 To m_targetDevice.DeviceDataB02.Authentication.UserCollection.Count - 1

@@ -88,7 +88,7 @@ Namespace SdkLibV34.ComSequence
                 'ユーザー情報を追加するだけ
                 For i As Integer = 0 To _UserInfoCollection.Count - 1
                     UserInfo = _UserInfoCollection(i)
-                    If UserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    If UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         'HDコピー用抹消者設定に対するエラー状況を回避するための処理
                         'json送る時にauthNoを削除してしまうと、HDからデータが削除されてしまうので
                         'わざと送ることで対処
@@ -367,15 +367,15 @@ Namespace SdkLibV34.ComSequence
                     userOrg = m_targetDevice.DeviceDataB02.Authentication.UserCollection(i)
 
                     '更新データ、または元々の認証データと内容に差異がある場合
-                    If (user.EditFlag = CEnumDefine.EEditFlag.Update And Not (user.UserAuthData.AuthData Is Nothing)) OrElse _
-                    (user.EditFlag = CEnumDefine.EEditFlag.None And Not (user.UserAuthData.AuthData Is Nothing) And _
+                    If (user.EditFlag = CEnumDefine.EEditFlag.Modified And Not (user.UserAuthData.AuthData Is Nothing)) OrElse _
+                    (user.EditFlag = CEnumDefine.EEditFlag.Registered And Not (user.UserAuthData.AuthData Is Nothing) And _
                      Not (user.UserAuthData.AuthData = userOrg.UserAuthData.AuthData)) Then
                         Dim sendCardTypeXML As String = ""
 
                         ' An auth type not listed leaves sendCardTypeXML empty, so the user is
                         ' skipped below without a request and without counting as a failure.
                         Select Case _EAuthDataType
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 sendCardTypeXML = "BiometricAuth"
                                 cardType = ""
                                 iSize = 376
@@ -390,26 +390,6 @@ Namespace SdkLibV34.ComSequence
                             Case CAuthDeviceSetting.AuthDataTypeEnum.HID
                                 sendCardTypeXML = "CardAuth"
                                 cardType = "Hid"
-                                iSize = 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.FCF_General
-                                sendCardTypeXML = "CardAuth"
-                                cardType = "FcfGeneral"
-                                iSize = 272
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.FCF_Campus
-                                sendCardTypeXML = "CardAuth"
-                                cardType = "FcfCampus"
-                                iSize = 272
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.SecuredFcf
-                                sendCardTypeXML = "CardAuth"
-                                cardType = "Ssfc"
-                                iSize = 272
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
-                                sendCardTypeXML = "CardAuth"
-                                cardType = "LegicPid"
-                                iSize = 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
-                                sendCardTypeXML = "CardAuth"
-                                cardType = "MifarePid"
                                 iSize = 16
                             Case Else
                                 Exit Select
@@ -429,7 +409,7 @@ Namespace SdkLibV34.ComSequence
                             Dim strData As String = String.Format("<AppReqSetUserAuthData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AuthNo>{2}</AuthNo><DeviceAuthMethod>{3}</DeviceAuthMethod><CardType>{4}</CardType><AuthDataSize>{5}</AuthDataSize></AppReqSetUserAuthData>", Me.m_AuthKey, Me.m_LockKey, user.AuthUserSetting.AuthNo, sendCardTypeXML, cardType, iSize)
                             ' Biometric requests carry no card type, so the empty CardType element
                             ' is removed rather than sent.
-                            If (_EAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth) Then
+                            If (_EAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric) Then
                                 strData = strData.Replace("<CardType></CardType>", "")
                             End If
 

@@ -57,7 +57,7 @@ Namespace SdkLibV34.ComSequence
                     Select Case abbr.SendConfiguration.AddressInfo.PhotoEditFlag
                         Case CEnumDefine.EEditFlag.deleted
                             ' PhotoDataはNoneだから、何もしない
-                        Case CEnumDefine.EEditFlag.added, CEnumDefine.EEditFlag.modified
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.modified
                             Dim phData As String = abbr.SendConfiguration.AddressInfo.PhotoData
                             If phData Is Nothing OrElse phData.Length <= 0 Then
                                 ' Exit Select only skips this entry; the loop goes on with the
@@ -155,7 +155,7 @@ Namespace SdkLibV34.ComSequence
                 For i = 0 To Me.m_targetDevice.DeviceData.Address.ProgramKeyCollection.Count - 1
                     Dim programKey As CProgramKey = Me.m_targetDevice.DeviceData.Address.ProgramKeyCollection(i)
                     ' Deleted and unchanged program keys are not sent.
-                    If programKey.EditFlag = CEnumDefine.EEditFlag.added OrElse programKey.EditFlag = CEnumDefine.EEditFlag.modified Then
+                    If programKey.EditFlag = CEnumDefine.EEditFlag.Appended OrElse programKey.EditFlag = CEnumDefine.EEditFlag.modified Then
 
                         Dim certData As String = programKey.SendConfiguration.AddressInfo.CertificationData
                         If certData Is Nothing OrElse certData.Length <= 0 Then
@@ -248,27 +248,12 @@ Namespace SdkLibV34.ComSequence
                 For j = 0 To _UserInfoCollection.Count - 1
                     Dim userInfo As CUserInfo = _UserInfoCollection(j)
                     strDeviceAuthMethod = ""
-                    ' LocalBiometricAuth maps to "BiometricAuth" and every other listed type maps
-                    ' to "CardAuth". Any auth type not listed leaves the string empty, so no
+                    ' Biometric maps to "BiometricAuth" and the card types map to "CardAuth". Any auth type not listed leaves the string empty, so no
                     ' request is sent for that user and the method can still return True.
                     Select Case iDeviceAuthMethod
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.LocalBiometricAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             strDeviceAuthMethod = "BiometricAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.LocalCardAuth
-                            strDeviceAuthMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.LDAP
-                            strDeviceAuthMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.SSO_H
-                            strDeviceAuthMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.WebService
-                            strDeviceAuthMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IDM
-                            strDeviceAuthMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCube
-                            strDeviceAuthMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Domain
-                            strDeviceAuthMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.VidmUserPass
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Felica, CAuthDeviceSetting.AuthDataTypeEnum.Mifare, CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             strDeviceAuthMethod = "CardAuth"
                     End Select
 
@@ -342,14 +327,12 @@ Namespace SdkLibV34.ComSequence
             Try
                 req.OperatorInfo.AuthKey = Me.m_AuthKey
                 req.LockKey = Me.m_LockKey
-                ' RequestItem is set only for these three auth types. For any other type it keeps
+                ' RequestItem is set only for biometric and card auth types. For any other type it keeps
                 ' the value given by the CAppReqSetPackageData constructor.
                 Select Case iDeviceAuthMethod
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.LocalBiometricAuth
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         req.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.LocalCardAuth
-                        req.RequestItem = CAppReqSetPackageData.RequestItemEnum.CardAuthData
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.LDAP
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica, CAuthDeviceSetting.AuthDataTypeEnum.Mifare, CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         req.RequestItem = CAppReqSetPackageData.RequestItemEnum.CardAuthData
                 End Select
                 ' ReportInfo sends the device's report for this package to m_MyAddress on

@@ -701,7 +701,7 @@ Namespace SdkLibV34.ComSequence
         ' ãyÉöﬂìYÇ◊22èëä∑ 
         Public Event NextProgress(ByVal percentage As Double) Implements IComExecutable.NextProgress
 
-        Public Property Parent() As System.Windows.Forms.Form
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return Me.m_Parent
             End Get

@@ -45,17 +45,17 @@ Namespace SdkLibV34.Converter
                 Select Case oNewAbbr.EditFlag
                     ' A DASH slot is never registered. Whether it must be deleted is decided in
                     ' CreateDeleteAbbrList.
-                    Case CEnumDefine.EEditFlag.DASH
+                    Case CEnumDefine.EEditFlag.NotRegistered
 
-                    Case CEnumDefine.EEditFlag.ADD, CEnumDefine.EEditFlag.EDIT
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         oChangedAbbrList.Add(oNewAbbr.Copy())
 
-                    Case CEnumDefine.EEditFlag.REGISTED
+                    Case CEnumDefine.EEditFlag.Registered
                         ' A slot that is REGISTED in both collections is skipped as unchanged. If
                         ' it went from DASH in DeviceDataB02 to REGISTED in DeviceData, it is
                         ' registered. For example, original DASH and new REGISTED is added;
                         ' original REGISTED and new REGISTED is not.
-                        If oOriginalAbbr.EditFlag = CEnumDefine.EEditFlag.DASH Then
+                        If oOriginalAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                             oChangedAbbrList.Add(oNewAbbr.Copy())
                         End If
                 End Select
@@ -91,7 +91,7 @@ Namespace SdkLibV34.Converter
                 Select Case refAbbr.EditFlag
                     ' Only entries flagged ADD or EDIT can ask for a new box. REGISTED, DASH and
                     ' DELETE entries are skipped even if they name a box without an ID.
-                    Case CEnumDefine.EEditFlag.ADD, CEnumDefine.EEditFlag.EDIT
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         '追加されている内容のみを見る
                     Case Else
                         Continue For
@@ -144,7 +144,7 @@ Namespace SdkLibV34.Converter
 
                 '追加された内容のみを見る
                 Select Case refAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.ADD, CEnumDefine.EEditFlag.EDIT
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         '追加されている内容のみを見る
                     Case Else
                         Continue For
@@ -203,15 +203,15 @@ Namespace SdkLibV34.Converter
                 Select Case oNewGroupAbbr.EditFlag
                     ' A DASH slot is never registered. Whether it must be deleted is decided in
                     ' CreateDeleteGroupAbbrList.
-                    Case CEnumDefine.EEditFlag.DASH
+                    Case CEnumDefine.EEditFlag.NotRegistered
 
-                    Case CEnumDefine.EEditFlag.ADD, CEnumDefine.EEditFlag.EDIT
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         oChangedGroupAbbrList.Add(oNewGroupAbbr.Copy())
 
-                    Case CEnumDefine.EEditFlag.REGISTED
+                    Case CEnumDefine.EEditFlag.Registered
                         ' A group that stays REGISTED is skipped. It is registered only if it went
                         ' from DASH in DeviceDataB02 to REGISTED in DeviceData.
-                        If oOriginalGroupAbbr.EditFlag = CEnumDefine.EEditFlag.DASH Then
+                        If oOriginalGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                             oChangedGroupAbbrList.Add(oNewGroupAbbr.Copy())
                         End If
                 End Select
@@ -256,15 +256,15 @@ Namespace SdkLibV34.Converter
                 Select Case oNewProgramKey.EditFlag
                     ' A DASH slot is never registered. Whether it must be deleted is decided in
                     ' CreateDeleteProgramKeyList.
-                    Case CEnumDefine.EEditFlag.DASH
+                    Case CEnumDefine.EEditFlag.NotRegistered
 
-                    Case CEnumDefine.EEditFlag.ADD, CEnumDefine.EEditFlag.EDIT
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         oChangedProgramKeyList.Add(oNewProgramKey.Copy())
 
-                    Case CEnumDefine.EEditFlag.REGISTED
+                    Case CEnumDefine.EEditFlag.Registered
                         ' A program key that stays REGISTED is skipped. It is registered only if
                         ' it went from DASH in DeviceDataB02 to REGISTED in DeviceData.
-                        If oOriginalProgramKey.EditFlag = CEnumDefine.EEditFlag.DASH Then
+                        If oOriginalProgramKey.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                             oChangedProgramKeyList.Add(oNewProgramKey.Copy())
                         End If
                 End Select
@@ -309,9 +309,9 @@ Namespace SdkLibV34.Converter
                     ' A slot is deleted only if it was REGISTED in DeviceDataB02 and is now DELETE
                     ' or DASH in DeviceData. A slot that was DASH before and is still DASH is not
                     ' reported. The copy is taken from the edited entry, not the original one.
-                    Case CEnumDefine.EEditFlag.DELETE, CEnumDefine.EEditFlag.DASH
+                    Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
                         '削除
-                        If oOriginalAbbr.EditFlag = CEnumDefine.EEditFlag.REGISTED Then
+                        If oOriginalAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                             oChangedAbbrList.Add(oNewAbbr.Copy())
                         End If
 
@@ -359,9 +359,9 @@ Namespace SdkLibV34.Converter
                 Select Case oNewGroupAbbr.EditFlag
                     ' A group is deleted only if it was REGISTED in DeviceDataB02 and is now
                     ' DELETE or DASH. The copy is taken from the edited entry.
-                    Case CEnumDefine.EEditFlag.DELETE, CEnumDefine.EEditFlag.DASH
+                    Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
                         '削除
-                        If oOriginalGroupAbbr.EditFlag = CEnumDefine.EEditFlag.REGISTED Then
+                        If oOriginalGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                             oChangedGroupAbbrList.Add(oNewGroupAbbr.Copy())
                         End If
 
@@ -404,9 +404,9 @@ Namespace SdkLibV34.Converter
                 Select Case oNewProgramKey.EditFlag
                     ' A program key is deleted only if it was REGISTED in DeviceDataB02 and is now
                     ' DELETE or DASH. The copy is taken from the edited entry.
-                    Case CEnumDefine.EEditFlag.DELETE, CEnumDefine.EEditFlag.DASH
+                    Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
                         '削除
-                        If oOriginalProgramKey.EditFlag = CEnumDefine.EEditFlag.REGISTED Then
+                        If oOriginalProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered Then
                             oChangedProgramKeyList.Add(oNewProgramKey.Copy())
                         End If
                     Case Else
@@ -427,7 +427,7 @@ Namespace SdkLibV34.Converter
             For i As Integer = 0 To _AbbrCollection.Count - 1
                 ' Only REGISTED entries are kept. ADD, EDIT, DELETE and DASH entries are all
                 ' dropped, and the result holds copies rather than the input entries.
-                If _AbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.REGISTED Then
+                If _AbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
                     oAbbrCollection.Add(_AbbrCollection.Item(i).Copy())
                 End If
             Next
@@ -444,7 +444,7 @@ Namespace SdkLibV34.Converter
             Dim oGroupAbbrCollection As New DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.CGroupAbbrCollection
 
             For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-                If _GroupAbbrCollection(i).EditFlag = CEnumDefine.EEditFlag.REGISTED Then
+                If _GroupAbbrCollection(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
                     oGroupAbbrCollection.Add(_GroupAbbrCollection(i).Copy())
                 End If
             Next
@@ -461,7 +461,7 @@ Namespace SdkLibV34.Converter
             Dim oProgramKeyCollection As New DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.CProgramKeyCollection
 
             For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-                If _ProgramKeyCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.REGISTED Then
+                If _ProgramKeyCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
                     oProgramKeyCollection.Add(_ProgramKeyCollection.Item(i).Copy())
                 End If
             Next

@@ -22,8 +22,8 @@ Namespace SdkLibV34.Converter
 
             For i As Integer = 0 To allUserList.Count - 1
                 userInfo = allUserList.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.NEW OrElse _
-                    userInfo.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                    userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     If (userInfo.AuthUserSetting.AuthNo Is Nothing) OrElse _
                         (userInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) Then
                         ' "0" marks a user with no device-assigned number. It is written into the
@@ -57,15 +57,15 @@ Namespace SdkLibV34.Converter
             For i As Integer = 0 To allUserList.Count - 1
                 tergetRegistUser = True
                 userInfo = allUserList.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.NEW OrElse _
-                    userInfo.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                    userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' NEW users always get "0", even if a number was entered, and are always
                     ' registered, because there is no device-side entry to compare with. The "0"
                     ' is written into the device's own collection, not only into the copy.
                     If ((userInfo.AuthUserSetting.AuthNo Is Nothing) OrElse _
                       (userInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) OrElse _
                       (userInfo.AuthUserSetting.AuthNo = "0")) OrElse _
-                      (userInfo.EditFlag = CEnumDefine.EEditFlag.NEW) Then
+                      (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     Else
                         Dim tmpUserInfo As UserAuth.CUserInfo
@@ -122,10 +122,10 @@ Namespace SdkLibV34.Converter
                         Continue For
                     End If
 
-                    If targetUserInfo.EditFlag = CEnumDefine.EEditFlag.NEW Then
+                    If targetUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         appendUserList.Add(targetUserInfo.Copy)
 
-                    ElseIf targetUserInfo.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                    ElseIf targetUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         ' Convert.ToInt32 gives 0 for a Nothing AuthNo and throws FormatException
                         ' for non-numeric text. The source entry and its UserAuthData are used
                         ' without a null check, so an EDIT user must already be in sourceUserList.
@@ -155,10 +155,10 @@ Namespace SdkLibV34.Converter
                         Continue For
                     End If
 
-                    If targetUserInfo.EditFlag = CEnumDefine.EEditFlag.NEW Then
+                    If targetUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         appendUserList.Add(targetUserInfo.Copy)
 
-                    ElseIf targetUserInfo.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                    ElseIf targetUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         ' The source entry is used without a null check, so an EDIT user must
                         ' already be in sourceUserList. Only a changed AuthData causes
                         ' re-registration.
@@ -181,8 +181,8 @@ Namespace SdkLibV34.Converter
             For Each targetUserInfo As UserAuth.CUserInfo In userList
                 ' NEW users have no source entry to remove, and DELETE users are excluded. Unlike
                 ' the register lists, matching users are added without Copy.
-                If targetUserInfo.EditFlag <> CEnumDefine.EEditFlag.NEW AndAlso _
-                   targetUserInfo.EditFlag <> CEnumDefine.EEditFlag.DELETE Then
+                If targetUserInfo.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso _
+                   targetUserInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     ' Nothing and empty AuthData both mean the user now has no biometric data. It
                     ' counts as a deletion only when the source entry with the same AuthNo still
                     ' has data.
@@ -215,8 +215,8 @@ Namespace SdkLibV34.Converter
             For Each targetUserInfo As UserAuth.CUserInfo In userList
                 ' Only users already on the device and not being deleted are checked. Matching
                 ' users are added without Copy.
-                If targetUserInfo.EditFlag <> CEnumDefine.EEditFlag.NEW AndAlso _
-                   targetUserInfo.EditFlag <> CEnumDefine.EEditFlag.DELETE Then
+                If targetUserInfo.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso _
+                   targetUserInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     ' Nothing and empty AuthData both mean the user now has no IC card data. It
                     ' counts as a deletion only when the source entry with the same AuthNo still
                     ' has data.
@@ -254,7 +254,7 @@ Namespace SdkLibV34.Converter
                 userInfo = allUserList.Item(i)
                 ' Only NEW users are collected. Their AuthNo defaults to "0" in the source
                 ' collection, as in CreateRegistUserList.
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.NEW Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If (userInfo.AuthUserSetting.AuthNo Is Nothing) OrElse _
                         (userInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) Then
                         userInfo.AuthUserSetting.AuthNo = "0"
@@ -366,8 +366,8 @@ Namespace SdkLibV34.Converter
 
             For i As Integer = 0 To allTrackList.Count - 1
                 tackAuth = allTrackList.Item(i)
-                If tackAuth.EditFlag = CEnumDefine.EEditFlag.EDIT Or _
-                   tackAuth.EditFlag = CEnumDefine.EEditFlag.NEW Then
+                If tackAuth.EditFlag = CEnumDefine.EEditFlag.Modified Or _
+                   tackAuth.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' An unnumbered track gets "0" in the source collection as well as in the
                     ' copy.
                     If (tackAuth.TrackSetting.TrackID Is Nothing) OrElse _
@@ -392,7 +392,7 @@ Namespace SdkLibV34.Converter
 
             For i As Integer = 0 To allTrackList.Count - 1
                 tackAuth = allTrackList.Item(i)
-                If tackAuth.EditFlag = CEnumDefine.EEditFlag.NEW Then
+                If tackAuth.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' An unnumbered new track gets "0" in the source collection as well as in the
                     ' copy.
                     If (tackAuth.TrackSetting.TrackID Is Nothing) OrElse _
@@ -416,7 +416,7 @@ Namespace SdkLibV34.Converter
 
             For i As Integer = 0 To allUserList.Count - 1
                 userInfo = allUserList.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.DELETE Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     ' A deleted user with no real number was never registered, so there is nothing
                     ' to delete on the device.
                     If (userInfo.AuthUserSetting.AuthNo IsNot Nothing) AndAlso _
@@ -443,7 +443,7 @@ Namespace SdkLibV34.Converter
             For i As Integer = 0 To _UserCollection.Count - 1
                 Dim _UserInfo As UserAuth.CUserInfo
                 _UserInfo = _UserCollection.Item(i)
-                If (_UserInfo.EditFlag = CEnumDefine.EEditFlag.DELETE) AndAlso _
+                If (_UserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) AndAlso _
                    (_UserInfo.AuthUserSetting.AuthNo IsNot Nothing) AndAlso _
                    (Not _UserInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) AndAlso _
                    (Not _UserInfo.AuthUserSetting.AuthNo.Equals("0")) Then
@@ -471,7 +471,7 @@ Namespace SdkLibV34.Converter
             For i As Integer = 0 To _TrackCollection.Count - 1
                 Dim _TrackInfo As UserAuth.CTrackInfo
                 _TrackInfo = _TrackCollection.Item(i)
-                If (_TrackInfo.EditFlag = CEnumDefine.EEditFlag.DELETE) AndAlso _
+                If (_TrackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) AndAlso _
                    (_TrackInfo.TrackSetting.TrackID IsNot Nothing) AndAlso _
                    (Not _TrackInfo.TrackSetting.TrackID.Equals(String.Empty)) AndAlso _
                    (Not _TrackInfo.TrackSetting.TrackID.Equals("0")) Then
@@ -499,7 +499,7 @@ Namespace SdkLibV34.Converter
 
             For i As Integer = 0 To allTrackList.Count - 1
                 tackAuth = allTrackList.Item(i)
-                If tackAuth.EditFlag = CEnumDefine.EEditFlag.DELETE Then
+                If tackAuth.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     ' A deleted track with no real ID was never registered, so there is nothing to
                     ' delete on the device.
                     If (tackAuth.TrackSetting.TrackID IsNot Nothing) AndAlso _
@@ -566,8 +566,8 @@ Namespace SdkLibV34.Converter
                 userInfo = appendUserList.Item(i)
 
                 ' ユーザーのボックス個数制限チェックをする 
-                If (userInfo.EditFlag = CEnumDefine.EEditFlag.NEW) OrElse _
-                   (userInfo.EditFlag = CEnumDefine.EEditFlag.EDIT) Then
+                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse _
+                   (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                     ' A box is made when the limit is off, or on with a value above zero. For
                     ' example, IsLimitOn True with LimitValue 0 gives no box, while IsLimitOn
                     ' False with LimitValue 0 still gives one.

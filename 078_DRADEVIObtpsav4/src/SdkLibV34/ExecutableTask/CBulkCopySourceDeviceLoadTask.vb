@@ -136,8 +136,8 @@ Namespace SdkLibV34.ExecutableTask
                     '認証-アプリケーション認証-簡易 連動
                     ''コピー先で自動設定する設定に伴い、データ変換を新規に実施するため
 
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.NamePass OrElse _
-                        m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.PIN Then
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount OrElse _
+                        m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                         m_ExecuteResult = False
                         m_DeviceManagementInfo.FaultStatus = DeviceManagement.CDeviceManagementInfo.EFaultStatus.SIMPLE_AUTHDATA
                     ElseIf m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer Then
@@ -301,7 +301,7 @@ Namespace SdkLibV34.ExecutableTask
                             '基本機能ユーザ設定-簡易アプリケーション認証
                             '基本機能ユーザ設定-サーバー認証の競合
                             '上記2点をチェックする
-                            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.PIN Then
+                            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                                 Me.LastError = DRADEVIO.bt.psa.v4.SdkLibV34.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA
                                 Return False
                             ElseIf m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer() Then
