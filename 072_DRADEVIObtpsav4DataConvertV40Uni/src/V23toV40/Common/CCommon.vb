@@ -19,20 +19,20 @@ Public Class CCommon
         Select Case objEditFlag
             ' CEnumDefine here is the V2.3 type from the Device.Common import, matching the
             ' parameter.
-            Case CEnumDefine.EEditFlag.Add
-                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-            Case CEnumDefine.EEditFlag.Delete
-                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case CEnumDefine.EEditFlag.Edit
-                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case CEnumDefine.EEditFlag.NoEditFlag
-                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoEditFlag
-            Case CEnumDefine.EEditFlag.ConfirmDelete
-                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ConfirmDelete
-            Case CEnumDefine.EEditFlag.EditCancel
-                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditCancel
-            Case CEnumDefine.EEditFlag.EditFail
-                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditFail
+            Case CEnumDefine.EEditFlag.Appended
+                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Deleted
+                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Modified
+                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CEnumDefine.EEditFlag.Registered
+                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.NotRegistered
+                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Case CEnumDefine.EEditFlag.OnError
+                returnValue = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
         End Select
         Return returnValue
     End Function

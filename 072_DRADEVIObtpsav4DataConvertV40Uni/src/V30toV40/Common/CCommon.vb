@@ -17,20 +17,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditFlag_NO_EDIT
-                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditFlag_NO_EDIT
-            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditFlag_ADD_NO_EDIT
-                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditFlag_ADD_NO_EDIT
-            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditFlag_DELETE
-                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditFlag_DELETE
-            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditFlag_EDIT
-                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditFlag_EDIT
-            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditFlag_UP
-                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditFlag_UP
-            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditFlag_DOWN
-                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditFlag_DOWN
-            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditFlag_INITIALIZED
-                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditFlag_INITIALIZED
+            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Case V30.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                GetEditFlag = V40.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
         End Select
     End Function
 

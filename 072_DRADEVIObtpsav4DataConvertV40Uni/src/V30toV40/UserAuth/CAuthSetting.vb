@@ -276,12 +276,12 @@ Public Class CAuthSetting
     End Function
 
     ''' <summary>
-    ''' Only INITIALIZED becomes EDIT; every other flag is left as it is.
+    ''' Only NotRegistered becomes Modified; every other flag is left as it is.
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As V40.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case V40.Device.Common.CEnumDefine.EEditFlag.EditFlag_INITIALIZED
-                enmEditFlag = V40.Device.Common.CEnumDefine.EEditFlag.EditFlag_EDIT
+            Case V40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                enmEditFlag = V40.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 End Class

@@ -16,22 +16,22 @@ Public Class CCommon
         ' Each v3 flag maps to the v4 member of the same name, so a member added on either side
         ' needs its own case here.
         Select Case objEditFlag
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE
-                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EXIST
-                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EXIST
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NEW
-                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NEW
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.MODIFY
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE
-                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EXIST_DELETE
-                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EXIST_DELETE
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NEW_DELETE
-                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NEW_DELETE
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                enmRev = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
         End Select
 

@@ -300,13 +300,13 @@ Public Class CAuthSetting
     End Function
 
     ''' <summary>
-    ''' Changes only DELETE to NONE, so a newly built entry is never marked for deletion; every
+    ''' Changes only Deleted to Registered, so a newly built entry is never marked for deletion; every
     ''' other flag is kept.
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE
-                enmEditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE
+            Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 

@@ -19,20 +19,20 @@ Namespace V32toV40.Common
             Dim _ReturnEditFlag As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Added
-                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                     _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edited
-                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotApply
-                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotApply
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotSupport
-                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotSupport
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Restricited
-                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Restricited
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    _ReturnEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
             End Select
 
             Return _ReturnEditFlag

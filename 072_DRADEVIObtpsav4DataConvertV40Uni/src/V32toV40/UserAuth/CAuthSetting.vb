@@ -196,7 +196,7 @@ Namespace V32toV40.UserAuth
         ''' Copies Index, Entry and the domain, creating the V40 object when it is Nothing. The
         ''' object is also written back to the caller's variable.
         ''' </summary>
-        Public Shared Function ConvertList(ByVal objV32ActiveDirectoryDomainInfo As DataObjectV32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo, _
+        Public Shared Function ConvertList(ByVal objV32ActiveDirectoryDomainInfo As v3.DataObjectV32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo, _
                                   ByRef objV40ActiveDirectoryDomainInfo As DataObjectV40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV40.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
 
 
@@ -283,13 +283,13 @@ Namespace V32toV40.UserAuth
         End Function
 
         ''' <summary>
-        ''' Only NotSupport is changed, to Added; every other flag is left as it is. This is applied
+        ''' Only OnErrorDuplicate is changed, to Appended; every other flag is left as it is. This is applied
         ''' to each newly built server entry.
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotSupport
-                    enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 
