@@ -230,7 +230,7 @@ Namespace Address
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function DataCount() As Integer
+        Public Function DataCount() As Integer Implements ICopyPastable.DataCount
             Return Me.Count
         End Function
 

@@ -734,10 +734,9 @@ Namespace UserAuth
 
 #Region "IDataCountable 実装"
         ''' <summary>
-        ''' ICopyPastable must include IDataCountable, because this class declares no other
-        ''' interface.
+        ''' The number of users held; ICopyPastable's DataCount.
         ''' </summary>
-        Public Function DataCount() As Integer Implements IDataCountable.DataCount
+        Public Function DataCount() As Integer Implements ICopyPastable.DataCount
             DataCount = Count
         End Function
 

@@ -1,0 +1,247 @@
+Imports System.Xml.Serialization
+
+
+Namespace AdminInfo.ExternalCertificateInfo
+
+    ''' <summary>
+    ''' Issuer name split into parts and named Issuer in XML. Every part is text and starts as "".
+    ''' </summary>
+    <XmlType(TypeName:="Issuer")> _
+    Public Class CIssuer
+        Private myCommonName As String = ""
+        Private myOrganization As String = ""
+        Private myOrganizationUnit As String = ""
+        Private myCityName As String = ""
+        Private myStateName As String = ""
+        Private myCountryCode As String = ""
+
+        Public Property CommonName() As String
+            Get
+                Return myCommonName
+            End Get
+            Set(ByVal value As String)
+                myCommonName = value
+            End Set
+        End Property
+
+        Public Property Organization() As String
+            Get
+                Return myOrganization
+            End Get
+            Set(ByVal value As String)
+                myOrganization = value
+            End Set
+        End Property
+
+        Public Property OrganizationUnit() As String
+            Get
+                Return myOrganizationUnit
+            End Get
+            Set(ByVal value As String)
+                myOrganizationUnit = value
+            End Set
+        End Property
+
+        Public Property CityName() As String
+            Get
+                Return myCityName
+            End Get
+            Set(ByVal value As String)
+                myCityName = value
+            End Set
+        End Property
+
+        Public Property StateName() As String
+            Get
+                Return myStateName
+            End Get
+            Set(ByVal value As String)
+                myStateName = value
+            End Set
+        End Property
+
+        Public Property CountryCode() As String
+            Get
+                Return myCountryCode
+            End Get
+            Set(ByVal value As String)
+                myCountryCode = value
+            End Set
+        End Property
+
+        Public Sub New()
+
+        End Sub
+
+        ''' <summary>
+        ''' All parts are strings, so assigning them gives an independent copy.
+        ''' </summary>
+        Public Function Copy() As CIssuer
+            Dim objNewInfo As New CIssuer
+
+            With objNewInfo
+                .CommonName = Me.CommonName
+                .Organization = Me.Organization
+                .OrganizationUnit = Me.OrganizationUnit
+                .CityName = Me.CityName
+                .StateName = Me.StateName
+                .CountryCode = Me.CountryCode
+            End With
+
+            Return objNewInfo
+        End Function
+
+        ''' <summary>
+        ''' Ordinal, case-sensitive comparison of all six parts, so "jp" and "JP" as CountryCode
+        ''' differ. The argument must not be Nothing. A Nothing part on this side throws, while one
+        ''' on the argument only compares unequal.
+        ''' </summary>
+        Public Overloads Function Equals(ByVal objInfo As CIssuer) As Boolean
+
+            With objInfo
+
+                'CommonName
+                If Me.CommonName.Equals(.CommonName) = False Then Return False
+
+                'Organization
+                If Me.Organization.Equals(.Organization) = False Then Return False
+
+                'OrganizationUnit
+                If Me.OrganizationUnit.Equals(.OrganizationUnit) = False Then Return False
+
+                'CityName
+                If Me.CityName.Equals(.CityName) = False Then Return False
+
+                'StateName
+                If Me.StateName.Equals(.StateName) = False Then Return False
+
+                'CountryCode
+                If Me.CountryCode.Equals(.CountryCode) = False Then Return False
+            End With
+
+            Return True
+        End Function
+
+    End Class
+
+    ''' <summary>
+    ''' Date and time of a validity bound, kept as six separate strings with no parsing or range
+    ''' check, so any text is accepted. It has no XmlType attribute and is written under the element
+    ''' names chosen by the properties that hold it.
+    ''' </summary>
+    Public Class CValidDate
+        Private myYear As String = ""
+        Private myMonth As String = ""
+        Private myDay As String = ""
+        Private myHour As String = ""
+        Private myMinute As String = ""
+        Private mySecond As String = ""
+
+        Public Property Year() As String
+            Get
+                Return myYear
+            End Get
+            Set(ByVal value As String)
+                myYear = value
+            End Set
+        End Property
+
+        Public Property Month() As String
+            Get
+                Return myMonth
+            End Get
+            Set(ByVal value As String)
+                myMonth = value
+            End Set
+        End Property
+
+        Public Property Day() As String
+            Get
+                Return myDay
+            End Get
+            Set(ByVal value As String)
+                myDay = value
+            End Set
+        End Property
+
+        Public Property Hour() As String
+            Get
+                Return myHour
+            End Get
+            Set(ByVal value As String)
+                myHour = value
+            End Set
+        End Property
+
+        Public Property Minute() As String
+            Get
+                Return myMinute
+            End Get
+            Set(ByVal value As String)
+                myMinute = value
+            End Set
+        End Property
+
+        Public Property Second() As String
+            Get
+                Return mySecond
+            End Get
+            Set(ByVal value As String)
+                mySecond = value
+            End Set
+        End Property
+
+        Public Sub New()
+
+        End Sub
+
+        ''' <summary>
+        ''' Copies all six parts; strings need no deeper copy.
+        ''' </summary>
+        Public Function Copy() As CValidDate
+            Dim objNewInfo As New CValidDate
+
+            With objNewInfo
+                .Year = Me.Year
+                .Month = Me.Month
+                .Day = Me.Day
+                .Hour = Me.Hour
+                .Minute = Me.Minute
+                .Second = Me.Second
+            End With
+
+            Return objNewInfo
+        End Function
+
+        ''' <summary>
+        ''' Compares the parts as text, not as a point in time. Hour "9" and "09" differ, and an
+        ''' empty Second differs from "0". Returns False at the first mismatch.
+        ''' </summary>
+        Public Overloads Function Equals(ByVal objInfo As CValidDate) As Boolean
+
+            With objInfo
+                'Year
+                If Me.Year.Equals(.Year) = False Then Return False
+
+                'Month
+                If Me.Month.Equals(.Month) = False Then Return False
+
+                'Day
+                If Me.Day.Equals(.Day) = False Then Return False
+
+                'Hour
+                If Me.Hour.Equals(.Hour) = False Then Return False
+
+                'Minute
+                If Me.Minute.Equals(.Minute) = False Then Return False
+
+                'Second
+                If Me.Second.Equals(.Second) = False Then Return False
+            End With
+
+            Return True
+        End Function
+
+    End Class
+
+End Namespace

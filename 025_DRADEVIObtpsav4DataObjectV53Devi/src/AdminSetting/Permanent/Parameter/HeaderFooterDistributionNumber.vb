@@ -1,0 +1,72 @@
+Namespace AdminSetting.Permanent.Parameter
+  ''' <summary>
+  ''' Whether the distribution number is stamped; on by default.
+  ''' </summary>
+  Public Class CHeaderFooterDistributionNumber
+    Property Enable() As String = "On"
+
+    Public Function Copy() As CHeaderFooterDistributionNumber
+      Dim obj As New CHeaderFooterDistributionNumber
+
+      With obj
+        .Enable = Enable
+      End With
+
+      Return (obj)
+    End Function
+
+    Public Function Equals(ByVal objInfo As CHeaderFooterDistributionNumber) As Boolean
+      With objInfo
+        If Enable.Equals(.Enable) = False Then
+          Return (False)
+        End If
+      End With
+
+      Return (True)
+    End Function
+
+  End Class
+
+  ''' <summary>
+  ''' Distribution number layout. The first number is stored as text, "1" by default, and nothing
+  ''' here checks that it is numeric.
+  ''' </summary>
+  Public Class CHeaderFooterDistributionNumberInf
+    Property NumberString() As String = ""
+    Property FormNumber() As String = "Variable"
+    Property StartNumber() As String = "1"
+
+    Public Function Copy() As CHeaderFooterDistributionNumberInf
+      Dim obj As New CHeaderFooterDistributionNumberInf
+
+      With obj
+        .NumberString = NumberString
+        .FormNumber = FormNumber
+        .StartNumber = StartNumber
+      End With
+
+      Return (obj)
+    End Function
+
+    ''' <summary>
+    ''' Text comparison, so a StartNumber of "01" and one of "1" differ.
+    ''' </summary>
+    Public Function Equals(ByVal objInfo As CHeaderFooterDistributionNumberInf) As Boolean
+      With objInfo
+        If NumberString.Equals(.NumberString) = False Then
+          Return (False)
+        End If
+        If FormNumber.Equals(.FormNumber) = False Then
+          Return (False)
+        End If
+        If StartNumber.Equals(.StartNumber) = False Then
+          Return (False)
+        End If
+      End With
+
+      Return (True)
+    End Function
+
+  End Class
+
+End Namespace
