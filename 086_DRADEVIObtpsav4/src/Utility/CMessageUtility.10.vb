@@ -51,7 +51,7 @@ Partial Public Class CMessageUtility
                 .PrintConfiguration.TextPrintInfo.Watermark = Nothing
                 'アドレス 顔写真項目は設定取得対象外
                 .SendConfiguration.AddressInfo.PhotoData = Nothing
-                .SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Off
+                .SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Registered
                 .SendConfiguration.AddressInfo.PhotoSize = Nothing
 
                 '宛先指定

@@ -64,7 +64,7 @@ Partial Public Class CMessageUtility
 
             normalizeEmptyAuthServer(copyAuthSetting.AuthMode.ServerSetting)
 
-            Dim buf As String = GetSerializedXml(copyAuthSetting, GetType(CAuthSetting), MessageNamespace)
+            Dim buf As String = CXmlSerializeUtility.GetSerializedXml(copyAuthSetting, GetType(CAuthSetting), MessageNamespace)
             buf = appendArraySizeTag(buf, "ActiveDirectoryDomainInfo")
             buf = appendArraySizeTag(buf, "AuthenticationServerInfo")
             buf = delTag(buf, "PublicUserSetting")
@@ -403,7 +403,7 @@ Partial Public Class CMessageUtility
 
         End With
 
-        Dim retMessage As String = GetSerializedXml(copyScan, GetType(CScan), MessageNamespace)
+        Dim retMessage As String = CXmlSerializeUtility.GetSerializedXml(copyScan, GetType(CScan), MessageNamespace)
 
         retMessage = retMessage.Replace(linefeedStr, ControlChars.CrLf)
 

@@ -297,36 +297,36 @@ Namespace Utility
                     Case CAuthDeviceSetting.AuthDataTypeEnum.None
                         'CardAuthSetting要素を削除する
                         working.CardAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BIO
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BIO_NO
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BIO_SECURE
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BIO_SECURE_NO
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CARDANDBIO
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
                         'CardAuthSetting要素を削除する
                         working.CardAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CARDANDBIO_SECURE
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CARDANDBIO_SECURE_NO
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CARDANDPW
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CARDANDPW_NO
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CARDANDPW_SIMPLY
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         'BiometricAuthSetting要素を削除する
                         working.BiometricAuthSetting = Nothing
                 End Select
@@ -339,7 +339,7 @@ Namespace Utility
                 End If
 
                 Dim resultMessage As String = CXmlSerializeUtility.GetSerializedXml(working, GetType(CAuthDeviceSetting), MessageNamespace)
-                If working.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.CARDANDPW_SIMPLY Then
+                If working.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Ssfc Then
                     Dim discriminationCodeCount As Integer = 0
                     If working.CardAuthSetting.CardAuthAttributeSetting IsNot Nothing Then
                         If working.CardAuthSetting.CardAuthAttributeSetting.Ssfc IsNot Nothing Then

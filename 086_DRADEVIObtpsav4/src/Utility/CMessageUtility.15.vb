@@ -539,7 +539,7 @@ Partial Public Class CMessageUtility
             For Each oAbbr As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CAbbr In oAbbrCollection
                 ' Entries with any other EditFlag are skipped. With no deleted entries the file
                 ' still holds the three header lines and @End, and the table stays empty.
-                If (oAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE) Then
+                If (oAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                     Call sw.WriteLine(normalizedForPackageData(oAbbr.GetPackageDataRecord()))
                     idx += 1
                     ' Keys are 1-based record positions, counting only written records. For
@@ -591,7 +591,7 @@ Partial Public Class CMessageUtility
 
             '登録情報削除対象の出力
             For Each oGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CGroupAbbr In oGroupAbbrCollection
-                If (oGroupAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE) Then
+                If (oGroupAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                     Call sw.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord()))
                     idx += 1
                     htIDTable(idx) = oGroupAbbr.GroupAbbrNo
@@ -637,7 +637,7 @@ Partial Public Class CMessageUtility
 
             '登録情報削除対象の出力
             For Each oProgramKey As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CProgramKey In oProgramKeyCollection
-                If (oProgramKey.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE) Then
+                If (oProgramKey.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                     Call sw.WriteLine(normalizedForPackageData(oProgramKey.GetPackageDataRecord()))
                     idx += 1
                     htIDTable(idx) = oProgramKey.KeyNo

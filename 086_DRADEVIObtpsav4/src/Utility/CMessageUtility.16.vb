@@ -198,7 +198,7 @@ Namespace Utility
                 For Each oAbbr As DataObjectV42.Device.Address.CAbbr In oAbbrCollection
                     ' Only the EditObj and NoEditObj flags qualify; an entry with any other photo
                     ' flag is never written.
-                    If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditObj OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NoEditObj Then
+                    If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         oPhotoData = oAbbr.SendConfiguration.AddressInfo.PhotoData
                         ' Photo data that is Nothing or empty produces no record and takes no
                         ' table key.
@@ -264,7 +264,7 @@ Namespace Utility
                 oSw.WriteLine(DataObjectV42.Device.UserAuth.CTrackInfo.GetPackageHeader)
                 For Each oTrackInfo As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CTrackInfo In oTrackInfoCollection
 
-                    If oTrackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DeleteObj Then
+                    If oTrackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         'ƒƒR[ƒhƒƒR[ƒh'false‚ÍŽæ‚¾‚·‚ÆID—p
                         oSw.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
                         nRecordCount += 1
@@ -327,7 +327,7 @@ Namespace Utility
                 oSw.WriteLine(DataObjectV42.Device.UserAuth.CUserInfo.GetPackageHeader)
                 For Each oUserInfo As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CUserInfo In oUserInfoCollection
 
-                    If oUserInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DeleteObj Then
+                    If oUserInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         'ƒƒR[ƒhƒƒR[ƒh'false‚ÍŽæ‚¾‚·‚ÆID—p
                         oSw.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
                         nRecordCount += 1

@@ -155,7 +155,7 @@ Partial Public Class CMessageUtility
             ' PhotoSize is the decimal count of bytes kept: a 5000-byte file gives "5000", a
             ' 20000-byte file gives "8192".
             abbr.SendConfiguration.AddressInfo.PhotoSize = dataLen.ToString
-            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = Common.CEnumDefine.EEditFlag.enumAdd
+            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = Common.CEnumDefine.EEditFlag.Appended
         Catch ex As Exception
         Finally
             If Not (fs Is Nothing) Then
@@ -273,10 +273,10 @@ Partial Public Class CMessageUtility
                 If Not newDoc.SelectSingleNode("//Name/text()") Is Nothing Then
                     prgPage.Name = newDoc.SelectSingleNode("//Name/text()").Value
                     prgPage.IsEntry = True
-                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.enumAdd
+                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.Appended
                 Else
                     prgPage.Name = ""
-                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.enumDelete
+                    prgPage.EditFlag = Common.CEnumDefine.EEditFlag.Deleted
                 End If
                 ProgramPageNameInf.ProgramPageNameList.Add(prgPage)
 
@@ -399,13 +399,13 @@ Partial Public Class CMessageUtility
             outStream.WriteLine(DataObjectV42.Device.UserAuth.CTrackInfo.GetPackageHeader)
 
             For Each trackInfo As DataObjectV42.Device.UserAuth.CTrackInfo In oTrackInfoCollection
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.enumModAdd Then
+                If (trackInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
                     outStream.WriteLine(normalizedForPackageData(trackInfo.GetPackageDataRecord(True))) ' Mod
                     cntOutput += 1
                     ' Key is the 1-based position among written records, value is the track name.
                     ' Example: Keep A, a deleted B, Mod/Add C give {1: A, 2: C}.
                     htIDTable(cntOutput) = trackInfo.TrackSetting.TrackName ' Set ID (cntID + 1)-th display name with index to update a new display name later.
-                ElseIf trackInfo.EditFlag = CEnumDefine.EEditFlag.enumKeep Then
+                ElseIf trackInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     outStream.WriteLine(normalizedForPackageData(trackInfo.GetPackageDataRecord(False))) ' Keep
                     cntOutput += 1
                     htIDTable(cntOutput) = trackInfo.TrackSetting.TrackName ' Keep ID (display name and index for Keep are the same.)
@@ -468,7 +468,7 @@ Partial Public Class CMessageUtility
             ' This job is needed because duplicated validate user cause error.
             ' Therefore, when-error-occurs is reduced.
             For Each userInfo As DataObjectV42.Device.UserAuth.CUserInfo In oUserInfoCollection
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.enumKeep Then ' Keep.
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then ' Keep.
                     ' Keep users with a numeric AuthNo claim that number before any Mod/Add user
                     ' is placed, so Mod/Add users are moved off those numbers. A Keep user whose
                     ' AuthNo is not numeric is still written below but gets no table entry.
@@ -485,7 +485,7 @@ Partial Public Class CMessageUtility
                 ' Records follow collection order, with Mod/Add and Keep users mixed. The table
                 ' key here is the auth number, not the record position as in the track and auth
                 ' data files.
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.enumModAdd Then ' Mod/Add
+                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then ' Mod/Add
                     Dim tmpID As Integer = -1
                     ' An AuthNo that is not a number, or is below 1, means no number yet. The
                     ' record is written with True, and the user takes the lowest number from 1 to
@@ -529,7 +529,7 @@ Partial Public Class CMessageUtility
                     End If
                     ' Update value by key. (If key exist, update. If key does not exist, add.)
                     htIDTable(cntOutput) = userInfo.AuthUserSetting.UserName
-                ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.enumKeep Then ' Keep
+                ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then ' Keep
                     ' Keep numbers were claimed in the first pass, so nothing is added to the
                     ' table here.
                     outStream.WriteLine(normalizedForPackageData(userInfo.GetPackageDataRecord(False))) ' Keep
@@ -587,8 +587,8 @@ Partial Public Class CMessageUtility
             outStream.WriteLine(DataObjectV42.Device.UserAuth.CUserInfo.GetAuthDataPackageHeader)
 
             For Each userInfo As DataObjectV42.Device.UserAuth.CUserInfo In oUserInfoCollection
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.enumModAdd OrElse _
-                userInfo.EditFlag = CEnumDefine.EEditFlag.enumKeep Then
+                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse _
+                userInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     ' A user is written at most once: first by the device auth type and bio type,
                     ' otherwise by the second card type. Keys are record positions, as in the
                     ' track file.
@@ -600,7 +600,7 @@ Partial Public Class CMessageUtility
                     Else
                         ' Case: If a user has the same auth, output to a authdata file card type 2.
                         If deviceCardType2 = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NONE _
-                        OrElse deviceCardType2 = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDPSWD Then
+                        OrElse deviceCardType2 = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                             ' With no second card type, or with ID and password as that type,
                             ' users lacking the device auth data are left out.
                             Continue For

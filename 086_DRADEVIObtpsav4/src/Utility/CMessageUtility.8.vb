@@ -127,7 +127,7 @@ Namespace Utility
 				StreamWriter.WriteLine(CAbbr.GetPackageHeader())
 				For Each oAbbr As CAbbr In oAbbrCollection
 					'レコードの状態で処理を分ける
-					If (oAbbr.EditFlag = CEnumDefine.EEditFlag.eAdd OrElse oAbbr.EditFlag = CEnumDefine.EEditFlag.eNONE) Then
+					If (oAbbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse oAbbr.EditFlag = CEnumDefine.EEditFlag.Registered) Then
 						' This mutates the collection item: a "Photo" image type is written as an
 						' empty value.
 						If oAbbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then
@@ -195,7 +195,7 @@ Namespace Utility
 
 				For Each oGroupAbbr As CGroupAbbr In oGroupAbbrCollection
 					'レコードの状態で処理を分ける
-					If (oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.eAdd OrElse oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.eNONE) Then
+					If (oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered) Then
 						StreamWriter.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord()))
 						RegCount += 1
 						htIDTable(RegCount) = oGroupAbbr.GroupAbbrNo
@@ -253,7 +253,7 @@ Namespace Utility
 
 				For Each oProgramKey As CProgramKey In oProgramKeyCollection
 					'削除されている場合はレコードを作成しない
-					If (oProgramKey.EditFlag = CEnumDefine.EEditFlag.eAdd OrElse oProgramKey.EditFlag = CEnumDefine.EEditFlag.eNONE) Then
+					If (oProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended OrElse oProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered) Then
 						'オプション レコードの状態で処理を分ける
 
 						oProgramKey.SendConfiguration.SendGroup = "Send"
@@ -406,7 +406,7 @@ Namespace Utility
 			If authUserSettingObject IsNot Nothing Then
 				UserInfo.AuthUserSetting = DirectCast(authUserSettingObject, CAuthUserSetting)
 				'デフォルトは登録扱い
-				UserInfo.EditFlag = CEnumDefine.EEditFlag.eChange
+				UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
 				If UserInfo.AuthUserSetting.UserName IsNot Nothing AndAlso UserInfo.AuthUserSetting.UserName.Trim().Equals("") Then
 				End If
 				'パスワードがない場合は空文字
@@ -434,7 +434,7 @@ Namespace Utility
 			trackSettingObject = trackSettingXmlSzr.Deserialize(New StringReader(xmlMessage))
 			If trackSettingObject IsNot Nothing Then
 				TrackInfo.TrackSetting = DirectCast(trackSettingObject, CTrackSetting)
-				TrackInfo.EditFlag = CEnumDefine.EEditFlag.eChange
+				TrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified
 				Return True
 			End If
 			Return False

@@ -644,13 +644,13 @@ Namespace Utility
             ' The length is chosen after the values above are assigned, so it reflects what this
             ' message supplied.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case CUserAuthData.AuthDataTypeEnum.BiometricAuth
+                Case CUserAuthData.AuthDataTypeEnum.Biometric
                     iLength = 376       ' Modify 2020/04/01 for redmine #21025
                 Case CUserAuthData.AuthDataTypeEnum.Felica
                     iLength = 8
                 Case CUserAuthData.AuthDataTypeEnum.Mifare
                     iLength = 4
-                Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     iLength = 272
                 Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                     iLength = 272
@@ -678,13 +678,13 @@ Namespace Utility
 
                 ' The same hex string is also copied into the field for its data type.
                 Select Case userInfo.UserAuthData.AuthDataType
-                    Case CUserAuthData.AuthDataTypeEnum.BiometricAuth
+                    Case CUserAuthData.AuthDataTypeEnum.Biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.Felica
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData

@@ -559,7 +559,7 @@ Public Class CVersionConvertUtility
         End If
         ' IsPublicUser is cleared only when all four conditions hold. Any other combination leaves
         ' the setting as it is.
-        If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.PublicUserOnly AndAlso _
+        If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
             targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() = False AndAlso _
             targetAuth.AuthSetting.IsTrackWithAuthentication = False AndAlso _
             targetAuth.AuthSetting.AuthMode.IsPublicUser = True Then
@@ -613,31 +613,31 @@ Public Class CVersionConvertUtility
             ' kept only if the target's type is one of those two. Each rejection sets "None" and
             ' resets CardAuthSetting. A source type not listed here keeps its card settings.
             Select Case sourceAuth.AuthDataType
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareCardIdm
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                     If Not oCanCard.EnableMifare Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) OrElse _
-                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid) Then
+                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaCardIdm
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     If Not oCanCard.EnableFelica Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) OrElse _
-                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid) Then
+                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                     ' Only Minor 2 and Minor 25 of Major 3 are rejected here. 3.0 never gets this
                     ' far because the CardAuth version check already returned. 3.1 and 3.3 go on.
                     If (oapVersion.Major = 3 AndAlso oapVersion.Minor = 2) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
@@ -650,13 +650,13 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If (Not targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) AndAlso _
-                        Not targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid)) Then
+                    If (Not targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) AndAlso _
+                        Not targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass)) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Au102CardPid
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     ' Minor is compared as a whole number, so a Minor of 25 is above 4 and passes
                     ' the "< 4" test. It is therefore listed on its own. Example: 3.3 and 3.25 are
                     ' rejected, 3.4 and 3.10 go on to the option check.
@@ -670,13 +670,13 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) OrElse _
-                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid) Then
+                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Au201CardPid
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -687,14 +687,14 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) OrElse _
-                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid) Then
+                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
 
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SsfcCardPid
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                     If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -705,13 +705,13 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) OrElse _
-                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid) Then
+                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePidCardPid
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                     If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -722,13 +722,13 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) OrElse _
-                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid) Then
+                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPid
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                     If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -739,13 +739,13 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) OrElse _
-                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid) Then
+                    If targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                        targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid
+                Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                     ' Needs Major 4 or higher; every 3.x is rejected whatever its Minor.
                     If (oapVersion.Major < 4) Then
                         sourceAuth.DeviceAuthMethod = "None"
@@ -757,8 +757,8 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return
                     End If
-                    If (Not targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCardPid) AndAlso _
-                        Not targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidClassCardPid)) Then
+                    If (Not targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) AndAlso _
+                        Not targetAuth.AuthDataType.Equals(DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass)) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New DataObjectV42.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                         Return

@@ -65,7 +65,7 @@ Namespace SdkLibV42.ComSequence
         ''' <value></value>
         ''' <returns>Result device object</returns>
         ''' <remarks></remarks>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -166,7 +166,7 @@ Namespace SdkLibV42.ComSequence
         ''' <value></value>
         ''' <returns>Success:True Failed:False</returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -236,8 +236,8 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>
         ''' Execute reports progress of 10 at the start, and WriteDeviceInfo reports 100.
         ''' </summary>
-        Public Event NextProgress(ByVal Position As Double) Implements ComHelper.IComExecutable.NextProgress
-        Public Property Parent() As System.Windows.Forms.Form Implements ComHelper.IComExecutable.Parent
+        Public Event NextProgress(ByVal Position As Double) Implements IComExecutable.NextProgress
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -245,7 +245,7 @@ Namespace SdkLibV42.ComSequence
                 m_Parent = value
             End Set
         End Property
-        Public Event PauseProgress() Implements ComHelper.IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal pause As Boolean) Implements IComExecutable.PauseProgress
         ''' <summary>
         ''' Raised at the end of Execute whether or not the write succeeded; callers read
         ''' ExecuteResult to tell the difference.
@@ -322,17 +322,17 @@ Namespace SdkLibV42.ComSequence
             ' clear
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                 ' With no simple authentication, neither list is cleared.
-                Case DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthNone
+                Case DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
 
                 ' Card and local modes keep only the track list; the user list is cleared.
-                Case DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthCard, DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthLocal
+                Case DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     '-----------------------------------------------
                     ' ADD START 2017-03-21
                     '-----------------------------------------------
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
                 ' List mode keeps only the user list; the track list is cleared.
-                Case DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthList
+                Case DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     '-----------------------------------------------
                     ' 2017-03-21
                     '-----------------------------------------------
@@ -350,7 +350,7 @@ Namespace SdkLibV42.ComSequence
 
 
 #Region "Event"
-        Public Event NextDevice(ByVal device As DataObjectV42.CDevice) Implements ComHelper.IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 #End Region
 
     End Class

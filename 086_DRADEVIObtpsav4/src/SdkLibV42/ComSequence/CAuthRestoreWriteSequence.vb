@@ -44,7 +44,7 @@ Namespace SdkLibV42.ComSequence
             Me.m_CanRestoreUserAuthData = _CanRestoreUserAuthData
 		End Sub
 
-		Public Property Device As CDevice
+		Public Property Device As CDevice Implements IComExecutable.Device
 			Get
 				Return m_ResultDevice
 			End Get
@@ -657,7 +657,7 @@ Namespace SdkLibV42.ComSequence
       End Try
     End Function
 
-		Public Event NextDevice() Implements IComExecutable.NextDevice
+		Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As Device.UserAuth.CUserInfo, ByVal _CurrentDevice As DataObjectV42.Device.CDeviceData) As Boolean
 

@@ -109,12 +109,12 @@ Namespace SdkLibV42.ComSequence
 
                 ' LocalAdmin keeps both lists. Modes not listed here clear nothing.
                 Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case CAuthSetting.EAuthModeSimple.Auth_LocalAdmin
+                    Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 
-                    Case CAuthSetting.EAuthModeSimple.Auth_AccessControlOrClose _
-                       , CAuthSetting.EAuthModeSimple.Auth_Track
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount _
+                       , CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                    Case CAuthSetting.EAuthModeSimple.Auth_Track_Or_LocalUser
+                    Case CAuthSetting.EAuthModeSimple.UserAuth
                         Me.m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
                 End Select
 
@@ -145,9 +145,9 @@ Namespace SdkLibV42.ComSequence
             oldtype = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             newtype = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-            If oldtype = CAuthSetting.ETrackModeSimple.Track_ID AndAlso newtype = CAuthSetting.ETrackModeSimple.Track_Password Then
+            If oldtype = CAuthSetting.ETrackModeSimple.Account AndAlso newtype = CAuthSetting.ETrackModeSimple.Password Then
                 convert_flg = True
-            ElseIf oldtype = CAuthSetting.ETrackModeSimple.Track_Password AndAlso newtype = CAuthSetting.ETrackModeSimple.Track_ID Then
+            ElseIf oldtype = CAuthSetting.ETrackModeSimple.Password AndAlso newtype = CAuthSetting.ETrackModeSimple.Account Then
                 convert_flg = True
             End If
 
@@ -164,7 +164,7 @@ Namespace SdkLibV42.ComSequence
                 ' Switching to ID mode: the name takes the old password and the info is cleared.
                 ' Switching to password mode: an entry named "1234" gets password "1234" and info
                 ' "1234".
-                If newtype = CAuthSetting.ETrackModeSimple.Track_ID Then
+                If newtype = CAuthSetting.ETrackModeSimple.Account Then
                     ' ID入りに変更
                     'PWリスト>ID to PW情報
                     trackinfoCollection.Item(idx).TrackSetting.TrackName = trackinfoCollection.Item(idx).TrackSetting.TrackPassword
@@ -180,7 +180,7 @@ Namespace SdkLibV42.ComSequence
 
         End Sub
 
-        Public Property Device() As CDevice Implements IComSequence.Device
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -196,7 +196,7 @@ Namespace SdkLibV42.ComSequence
             End Get
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComSequence.LastErrorInfo
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -219,7 +219,7 @@ Namespace SdkLibV42.ComSequence
         Public Event PauseProgress(ByVal Onoff As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
 
-        Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComSequence.DeviceManagementInfo
+        Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -228,7 +228,7 @@ Namespace SdkLibV42.ComSequence
             End Set
         End Property
 
-        Public Property LastSdkErrorInfo As Integer Implements IComSequence.LastSdkErrorInfo
+        Public Property LastSdkErrorInfo As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' faultcode is stored as text, so CInt requires it to hold a number.
                 Return CInt(Me.m_Fault.faultcode)
@@ -238,7 +238,7 @@ Namespace SdkLibV42.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail As String Implements IComSequence.LastOpenAPIErrorDetail
+        Public Property LastOpenAPIErrorDetail As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return Me.m_Fault.faultstring
             End Get
@@ -296,7 +296,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>
         ''' profileライターのログファイル名を返す
         ''' </summary>
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' Returns an empty name when no logger exists.
                 If Me.myLogger Is Nothing Then
@@ -311,6 +311,6 @@ Namespace SdkLibV42.ComSequence
 #End Region
 
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
     End Class
 End Namespace

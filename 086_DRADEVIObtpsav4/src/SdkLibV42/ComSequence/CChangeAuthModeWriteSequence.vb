@@ -312,7 +312,7 @@ Namespace SdkLibV42.ComSequence
 
                 ' Group boxes get a Track owner again whenever the new simple track mode is not
                 ' Off. This does not depend on user authentication.
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.Off Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                     _ret = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If Not _ret Then
                         LastError = CSdkSequence.ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -435,9 +435,9 @@ Namespace SdkLibV42.ComSequence
             Dim _beforeMode As CAuthSetting.ETrackModeSimple = oDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             _afterMode = oDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-            If _beforeMode = CAuthSetting.ETrackModeSimple.PasswordOnly AndAlso _afterMode = CAuthSetting.ETrackModeSimple.NameAndPassword Then
+            If _beforeMode = CAuthSetting.ETrackModeSimple.Password AndAlso _afterMode = CAuthSetting.ETrackModeSimple.Account Then
                 _needConvert = True
-            ElseIf _beforeMode = CAuthSetting.ETrackModeSimple.NameAndPassword AndAlso _afterMode = CAuthSetting.ETrackModeSimple.PasswordOnly Then
+            ElseIf _beforeMode = CAuthSetting.ETrackModeSimple.Account AndAlso _afterMode = CAuthSetting.ETrackModeSimple.Password Then
                 _needConvert = True
             End If
             If Not _needConvert Then
@@ -446,7 +446,7 @@ Namespace SdkLibV42.ComSequence
 
             Dim _trackCollection As CTrackInfoCollection = oDevice.DeviceData.Authentication.TrackCollection
             For _index As Integer = 0 To _trackCollection.Count - 1
-                If _afterMode = CAuthSetting.ETrackModeSimple.PasswordOnly Then
+                If _afterMode = CAuthSetting.ETrackModeSimple.Password Then
                     _trackCollection.Item(_index).TrackSetting.TrackName = _trackCollection.Item(_index).TrackSetting.TrackPassword
                     _trackCollection.Item(_index).TrackSetting.TrackInfo = ""
                 Else
@@ -646,7 +646,7 @@ Namespace SdkLibV42.ComSequence
                 oTrackInfoCollection.Item(_index).TrackSetting.TrackID = _newTrackID
                 oTrackInfoCollection.Item(_index).TrackCounter.TrackID = _newTrackID
                 ' Marks each track as modified so that registration writes every renumbered entry.
-                oTrackInfoCollection.Item(_index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modify
+                oTrackInfoCollection.Item(_index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(_oldTrackID) = _newTrackID
             Next
         End Sub
@@ -685,13 +685,13 @@ Namespace SdkLibV42.ComSequence
                 _authNo = (_index + 1).ToString()
                 oUserInfoCollection.Item(_index).AuthUserSetting.AuthNo = _authNo
                 oUserInfoCollection.Item(_index).AuthCounter.AuthNo = _authNo
-                oUserInfoCollection.Item(_index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modify
+                oUserInfoCollection.Item(_index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 
 #Region "Property"
         '結果のデバイスを外部に返すようのProperty
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -700,13 +700,13 @@ Namespace SdkLibV42.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Property Parent() As Form
+        Public Property Parent() As Form Implements IComExecutable.Parent
             Get
                 Return Me.m_Parent
             End Get
@@ -758,7 +758,7 @@ Namespace SdkLibV42.ComSequence
         End Property
 
         Public Shadows Event NextProgress(ByVal completedPercentage As Double) Implements IComExecutable.NextProgress
-        Public Shadows Event NextDevice() Implements IComExecutable.NextDevice
+        Public Shadows Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 
         Private m_ResultDevice As CDevice
@@ -820,7 +820,7 @@ Namespace SdkLibV42.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        ReadOnly Property LogFileName As String
+        ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
             Get
                 If (myLogger Is Nothing) Then
                     Return ""

@@ -751,7 +751,7 @@ Namespace SdkLibV42.ComSequence
                 ' Setting and counter get the same ID, so SetTrackCounter matches each counter to
                 ' its track.
                 oTrackInfoCollection(_index).TrackCounter.TrackID = _afterNo
-                oTrackInfoCollection(_index).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.New_
+                oTrackInfoCollection(_index).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(_beforeNo) = _afterNo
 
             Next _index
@@ -793,11 +793,11 @@ Namespace SdkLibV42.ComSequence
 
                 oUserInfoCollection(_index).AuthUserSetting.AuthNo = _afterNo
                 oUserInfoCollection(_index).AuthCounter.AuthNo = _afterNo
-                oUserInfoCollection(_index).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.New_
+                oUserInfoCollection(_index).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
             Next _index
         End Sub
 
-        Public Property Device() As DataObjectV42.CDevice
+        Public Property Device() As DataObjectV42.CDevice Implements IComExecutable.Device
             Get
                 Return Me.m_ResultDevice
             End Get
@@ -806,7 +806,7 @@ Namespace SdkLibV42.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get

@@ -14,7 +14,7 @@ Namespace SdkLibV42.ComSequence
     ''' 機器の管理者確認シーケンスクラス
     ''' </remarks>
     Public Class CConfirmAdminSequence
-        Inherits available.CSdkSequence
+        Inherits CSdkSequence
         Implements IComExecutable
 
         Public Event OnProgress(ByVal percentage As Integer)
@@ -36,7 +36,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>NextProgress[_ChangeProgress]</summary>
         Public Event NextProgress(ByVal percentage As Double) Implements IComExecutable.NextProgress
         ''' <summary>NextDevice[_ChangeDeviceLabels]</summary>
-        Public Event NextDevice(ByVal _devicedata As v4.DataObjectV42.CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' コンストラクタ
@@ -54,7 +54,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>
         ''' 実行処理
         ''' </summary>
-        Public Sub Execute()
+        Public Sub Execute() Implements IComExecutable.Execute
             ' DoEvents runs queued window messages, including input handlers, on this thread.
             ' Caller state can therefore change before the first progress report.
             System.Windows.Forms.Application.DoEvents()
@@ -77,10 +77,34 @@ Namespace SdkLibV42.ComSequence
         ''' <param name="m_DeviceManagementInfo">バックアップ用デバイスマネージメントインフォ</param>
         ''' <returns>対象機器の管理者であればTrueを返す</returns>
         Public Function ConfirmAdmin(ByVal m_DeviceManagementInfo As CDeviceManagementInfo) As Boolean
+            MyBase.m_LastError = ESDKLIBERROR.NO_ERROR
+            Try
+                ' 装置に接続(管理者パスワードで接続確認)
+                If Not MyBase.Connect(m_DeviceManagementInfo) Then
+                    MyBase.m_LastError = ESDKLIBERROR.CONNECT
+                    Return False
+                End If
+                ' 管理者ログイン
+                If Not MyBase.Login() Then
+                    MyBase.m_LastError = ESDKLIBERROR.LOGIN
+                    Return False
+                End If
+                Return True
+            Catch ex As Exception
+                MyBase.m_LastError = ESDKLIBERROR.UNKNOWN
+                Return False
+            Finally
+                ' ログアウトしてログを閉じる
+                Try
+                    If Not String.IsNullOrEmpty(MyBase.m_AuthKey) Then MyBase.Logout()
+                    MyBase.myLogger.Close()
+                Catch ex As Exception
+                End Try
+            End Try
         End Function
 
         ''' <summary>Properties受渡し用デバイス情報</summary>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Set(ByVal value As CDevice)
                 Me.m_ResultDevice = value
             End Set
@@ -92,7 +116,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>
         ''' Properties実行結果取得セッタ
         ''' </summary>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return Me.m_ExecuteResult
             End Get
@@ -228,7 +252,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>
         ''' Properties処理シーケンスのログファイル名取得
         ''' </summary>
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If MyBase.myLogger Is Nothing Then
                     ' This returns an empty string rather than Nothing when there is no logger, so

@@ -13,7 +13,7 @@ Namespace SdkLibV42.ComSequence
     ''' 日時取得シーケンスクラス
     ''' </remarks>
     Public Class CDateTimeGetSequence
-        Inherits available.CSdkSequence
+        Inherits CSdkSequence
         Implements IComExecutable
 
         ''' <param name="percentage"></param>
@@ -34,7 +34,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>NextProgress[_ChangeProgress]</summary>
         Public Event NextProgress(ByVal percentage As Double) Implements IComExecutable.NextProgress
         ''' <summary>NextDevice[_ChangeDeviceLabels]</summary>
-        Public Event NextDevice(ByVal _devicedata As v4.DataObjectV42.CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' コンストラクタ
@@ -49,7 +49,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>
         ''' 実行処理
         ''' </summary>
-        Public Sub Execute()
+        Public Sub Execute() Implements IComExecutable.Execute
             ' Queued window messages, including input handlers, run here before progress is
             ' reported.
             System.Windows.Forms.Application.DoEvents()
@@ -82,7 +82,7 @@ Namespace SdkLibV42.ComSequence
         End Function
 
         ''' <summary>Properties処理対象デバイス、設定済みであることが前提</summary>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Set(ByVal value As CDevice)
                 ' This writes the inherited m_targetDevice, which Execute overwrites.
                 Me.m_targetDevice = value
@@ -95,7 +95,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>
         ''' Properties実行結果取得セッタ
         ''' </summary>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return Me.m_ExecuteResult
             End Get
@@ -178,7 +178,7 @@ Namespace SdkLibV42.ComSequence
         ''' <summary>
         ''' Properties処理シーケンスのログファイル名取得
         ''' </summary>
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If MyBase.myLogger Is Nothing Then
                     ' This returns an empty string instead of Nothing when no logger exists.

@@ -319,7 +319,7 @@ Namespace SdkLibV42.ComSequence
                         ' found no difference.
                         For index As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
 
-                            If m_targetDevice.DeviceData.Authentication.UserCollection(index).EditFlag = EEditFlag.EDIT_DELETE Then
+                            If m_targetDevice.DeviceData.Authentication.UserCollection(index).EditFlag = EEditFlag.Deleted Then
                                 IsEditUser = True
                             End If
                         Next
@@ -329,7 +329,7 @@ Namespace SdkLibV42.ComSequence
                     If Not IsEditUser Then
                         For index As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
 
-                            If m_targetDevice.DeviceData.Authentication.TrackCollection(index).EditFlag = EEditFlag.EDIT_DELETE Then
+                            If m_targetDevice.DeviceData.Authentication.TrackCollection(index).EditFlag = EEditFlag.Deleted Then
                                 IsEditUser = True
                             End If
 
@@ -463,7 +463,7 @@ Namespace SdkLibV42.ComSequence
         End Function
 
 
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -474,13 +474,13 @@ Namespace SdkLibV42.ComSequence
         End Property
 
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return Me.m_ExecuteResult
             End Get
         End Property
 
-        Public Overloads Property LastSdkErrorInfo() As Integer
+        Public Overloads Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' -1 when no OpenAPI fault was recorded.
                 If Not Me.m_Fault Is Nothing Then
@@ -494,7 +494,7 @@ Namespace SdkLibV42.ComSequence
 
         End Property
 
-        Public Overloads Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Public Overloads Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -503,7 +503,7 @@ Namespace SdkLibV42.ComSequence
             End Set
         End Property
 
-        Public Overloads Property LastOpenAPIErrorDetail() As String
+        Public Overloads Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 If Me.m_Fault Is Nothing Then
                     ' A single space, not an empty string, when no fault was recorded.
@@ -520,7 +520,7 @@ Namespace SdkLibV42.ComSequence
         ''' Owner for the audit-log dialogs. progressSuspend and progressResume dereference it, so
         ''' it must be set before Execute whenever the audit log may be full or near full.
         ''' </summary>
-        Public Property Parent() As Form
+        Public Property Parent() As Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -538,7 +538,7 @@ Namespace SdkLibV42.ComSequence
         Private Event TaskEnd() Implements IComExecutable.TakEnd
 
 
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return Me.m_DeviceManagementInfo
             End Get
@@ -601,7 +601,7 @@ Namespace SdkLibV42.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     Return ""
@@ -653,8 +653,8 @@ Namespace SdkLibV42.ComSequence
             End If
 
             ' シンプルモード以外で認証モードが異なっていた場合、転送処理を中断する
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.[Public] OrElse _
-                m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.[True] Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse _
+                m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                 ' The detailed mode comparison is skipped only when simple authentication is
                 ' Public and simple track mode is True. Any other combination requires the edited
                 ' mode to match the device's.
@@ -747,7 +747,7 @@ Namespace SdkLibV42.ComSequence
                 ' ICカードを省いたリストを作成
                 _UserList = CAuthDataUtility.CreateRegistUserListOmitIcCard(m_targetDevice)
                 ' 認証設定反映
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.EDIT_NON Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
                     ' Runs only while EditFlag is EDIT_NON. Afterwards B02 takes a copy of the
                     ' edited setting, so later steps compare against what was written.
                     If Me.WriteDevicePermanentSetting_Authentication = False Then
@@ -962,7 +962,7 @@ Namespace SdkLibV42.ComSequence
                 End If
 
                 ' トラックが存在しない場合(含む削除している場合)
-                If _track Is Nothing OrElse _track.EditFlag = EEditFlag.EDIT_DELETE Then
+                If _track Is Nothing OrElse _track.EditFlag = EEditFlag.Deleted Then
                     ' トラック情報は消しておく
                     _user.AuthUserSetting.TrackName = ""
                     ' Name and ID are both cleared, so neither can point at a missing track.
@@ -2217,8 +2217,8 @@ Namespace SdkLibV42.ComSequence
             End If
 
             ' シンプルモード以外で認証モードが異なっていた場合、転送処理を中断する
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.[Public] OrElse _
-                m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.[True] Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse _
+                m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                 ' Same rule as in WriteAuthData: only the Public and True simple-mode pair skips
                 ' the mode comparison.
                 If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
@@ -2335,7 +2335,7 @@ Namespace SdkLibV42.ComSequence
                 '================================================
 
                 ' 認証設定反映
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.EDIT_NON Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
                     ' Runs only while the authentication setting's EditFlag is EDIT_NON.
                     ' Afterwards B02 takes a copy of the edited setting, so later steps compare
                     ' against what was written.

@@ -147,7 +147,7 @@ Public Class CLocalFileConctol
             For num1 As Integer = 1 To 2000
                 newAbbr = New CAbbr()
                 newAbbr.AbbrNo = num1.ToString("D3")
-                newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Lock
+                newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 ' Every blank slot starts as Lock.
                 .AbbrCollection.Add(newAbbr.Copy)
             Next
@@ -156,7 +156,7 @@ Public Class CLocalFileConctol
             For num1 As Integer = 1 To 100
                 newGroupAbbr = New CGroupAbbr()
                 newGroupAbbr.GroupAbbrNo = num1.ToString("D3")
-                newGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Lock
+                newGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 .GroupAbbrCollection.Add(newGroupAbbr.Copy)
             Next
 
@@ -164,7 +164,7 @@ Public Class CLocalFileConctol
             For num1 As Integer = 1 To 400
                 newProgramKey = New CProgramKey()
                 newProgramKey.KeyNo = num1.ToString("D3")
-                newProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Lock
+                newProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 .ProgramKeyCollection.Add(newProgramKey.Copy)
             Next
 
@@ -240,12 +240,12 @@ Public Class CLocalFileConctol
                     ' the same number, so the collection keeps its size and slot order. Lock and
                     ' New entries are left unchanged.
                     Select Case tgt.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.UnLock, Device.Common.CEnumDefine.EEditFlag.Modify
-                            tgt.EditFlag = Device.Common.CEnumDefine.EEditFlag.[New]
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            tgt.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim newAbbr As New CAbbr
                             newAbbr.AbbrNo = tgt.AbbrNo
-                            newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Lock
+                            newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                             tgt = newAbbr
                     End Select
@@ -259,12 +259,12 @@ Public Class CLocalFileConctol
 
                     ' Same flag rules as for abbreviation entries.
                     Select Case tgtA2.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.UnLock, Device.Common.CEnumDefine.EEditFlag.Modify
-                            tgtA2.EditFlag = Device.Common.CEnumDefine.EEditFlag.[New]
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            tgtA2.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim newAbbr As New CGroupAbbr
                             newAbbr.GroupAbbrNo = tgtA2.GroupAbbrNo
-                            newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Lock
+                            newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                             tgtA2 = newAbbr
                     End Select
@@ -278,12 +278,12 @@ Public Class CLocalFileConctol
 
                     ' Same flag rules as for abbreviation entries.
                     Select Case tgtA3.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.UnLock, Device.Common.CEnumDefine.EEditFlag.Modify
-                            tgtA3.EditFlag = Device.Common.CEnumDefine.EEditFlag.[New]
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            tgtA3.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim newAbbr As New CProgramKey
                             newAbbr.KeyNo = tgtA3.KeyNo
-                            newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Lock
+                            newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             tgtA3 = newAbbr
                     End Select
 
@@ -305,8 +305,8 @@ Public Class CLocalFileConctol
                 traget38User = _Device.DeviceData.Authentication.UserCollection.Item(num1)
 
                 Select Case traget38User.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.UnLock, Device.Common.CEnumDefine.EEditFlag.Modify, Device.Common.CEnumDefine.EEditFlag.[New]
-                        traget38User.EditFlag = Device.Common.CEnumDefine.EEditFlag.[New]
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Modified
+                        traget38User.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End Select
 
                 _Device.DeviceData.Authentication.UserCollection.Item(num1) = traget38User
@@ -319,7 +319,7 @@ Public Class CLocalFileConctol
                 traget38User = _Device.DeviceData.Authentication.UserCollection.Item(num1)
 
                 Select Case traget38User.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(num1)
                 End Select
 
@@ -344,8 +344,8 @@ Public Class CLocalFileConctol
                 traget38Track = _Device.DeviceData.Authentication.TrackCollection.Item(num1)
 
                 Select Case traget38Track.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.UnLock, Device.Common.CEnumDefine.EEditFlag.Modify, Device.Common.CEnumDefine.EEditFlag.[New]
-                        traget38Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.[New]
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Modified
+                        traget38Track.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End Select
 
                 _Device.DeviceData.Authentication.TrackCollection.Item(num1) = traget38Track
@@ -356,7 +356,7 @@ Public Class CLocalFileConctol
                 traget38Track = _Device.DeviceData.Authentication.TrackCollection.Item(num1)
 
                 Select Case traget38Track.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(num1)
                 End Select
 

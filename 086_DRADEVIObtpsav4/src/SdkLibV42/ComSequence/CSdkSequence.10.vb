@@ -136,7 +136,7 @@ Partial Public MustInherit Class CSdkSequence
                 Dim user As CUserInfo = _UserInfoCollection.Item(indexCount)
 
                 ' ユーザー追加の場合を処理
-                If user.EditFlag = CEnumDefine.EEditFlag.Added Then
+                If user.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                     ' AuthNo is reset to "0" and Auto is sent as true. On an ack, the number is
                     ' read back from the response at the next step, so the user object ends up
@@ -528,14 +528,14 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' An Added user is sent whenever it has data. An Updated user is sent only if its
                 ' data differs from the DeviceDataB02 copy at the same index.
-                If (accessUser.EditFlag = CEnumDefine.EEditFlag.Added And Not accessUser.UserAuthData.AuthData Is Nothing) OrElse _
-                        (accessUser.EditFlag = CEnumDefine.EEditFlag.Updated And Not accessUser.UserAuthData.AuthData Is Nothing And Not accessUser.UserAuthData.AuthData = accessUserB02.UserAuthData.AuthData) Then
+                If (accessUser.EditFlag = CEnumDefine.EEditFlag.Appended And Not accessUser.UserAuthData.AuthData Is Nothing) OrElse _
+                        (accessUser.EditFlag = CEnumDefine.EEditFlag.Modified And Not accessUser.UserAuthData.AuthData Is Nothing And Not accessUser.UserAuthData.AuthData = accessUserB02.UserAuthData.AuthData) Then
 
                     DeviceAuthMethod = ""
 
                     Select Case AUTHDATATYPE
 
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             ' 生態認証データ
                             DeviceAuthMethod = "BiometricAuth"
                             cardType = ""
@@ -637,7 +637,7 @@ Partial Public MustInherit Class CSdkSequence
                                                     BID_length)
 
                         ' 認証デバイスが生態認証で書き込みようのデバイスの場合の為にCardTypeのが空の場合は
-                        If AUTHDATATYPE = CAuthDeviceSetting.AuthDataTypeEnum.BioAuth Then
+                        If AUTHDATATYPE = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                             ' BioAuth always leaves cardType empty, so this Replace drops the
                             ' whole CardType element instead of sending it empty.
                             BodyMessage = BodyMessage.Replace("<CardType></CardType>", "")

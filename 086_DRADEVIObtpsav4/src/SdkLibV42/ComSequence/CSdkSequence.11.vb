@@ -175,7 +175,7 @@ Namespace SdkLibV42.ComSequence
                     ' skipped with no log. Progress uses the list index, so with 5 entries it can
                     ' show 2/5 and then 4/5.
                     Select Case cAbbr.SendConfiguration.AddressInfo.PhotoEditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.PhotoAdd, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.PhotoUpdate
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                             Dim data As String = cAbbr.SendConfiguration.AddressInfo.PhotoData
                             ' A flagged entry with no photo data is skipped rather than treated as
                             ' a failure.
@@ -271,7 +271,7 @@ Namespace SdkLibV42.ComSequence
                     cProgramKey = m_targetDevice.DeviceData.Address.ProgramKeyCollection(intAuthNo)
                     ' Program keys are selected by the PhotoAdd and PhotoUpdate edit flags. Keys
                     ' with any other flag, or with empty certificate data, are skipped.
-                    If cProgramKey.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.PhotoAdd OrElse cProgramKey.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.PhotoUpdate Then
+                    If cProgramKey.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended OrElse cProgramKey.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         Dim data As String = cProgramKey.SendConfiguration.AddressInfo.CertificationData
                         If data IsNot Nothing AndAlso data.Length > 0 Then
                             '添付ファイルを仮作成
@@ -360,7 +360,7 @@ Namespace SdkLibV42.ComSequence
             ' _UserInfoCollection must not be Nothing, because Count is read here outside the Try.
             Dim strCountResource As String = "/" + CStr(_UserInfoCollection.Count)
 
-            _UserAuthDataAuthDataType = DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.No
+            _UserAuthDataAuthDataType = DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
 
             Dim cpAuthNo As Integer = 0
             Try
@@ -400,34 +400,34 @@ Namespace SdkLibV42.ComSequence
                     ' Biometrics maps to BiometricAuth, and every other listed type maps to
                     ' CardAuth. Any unlisted type leaves DeviceAuthMethod empty.
                     Select Case _AuthDataType
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometrics
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             DeviceAuthMethod = "BiometricAuth"
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardLocal
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             DeviceAuthMethod = "CardAuth"
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardValidPwdLocal
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             DeviceAuthMethod = "CardAuth"
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardInvalidPwdExtfilePwdcsvLocal
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             DeviceAuthMethod = "CardAuth"
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardInvalidPwdExtfilePwdcsvServer
-                            DeviceAuthMethod = "CardAuth"
-
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricsCardLocal, DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PkiCard, DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricsPkicard, DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricsCardValidPwdLocal
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             DeviceAuthMethod = "CardAuth"
 
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricsWithoutPwdCardValidPwdLocal, DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PkiWithoutPwdCardLocal
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid, DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc, DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral, DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                            DeviceAuthMethod = "CardAuth"
+
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass, DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             DeviceAuthMethod = "CardAuth"
 
 
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricsWithoutPwdCardInvalidPwdExtfilePwdcsvLocal
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             DeviceAuthMethod = "CardAuth"
 
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricsPkicardInvalidPwdExtfilePwdcsvLocal
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             DeviceAuthMethod = "CardAuth"
 
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricsWithoutPwdCardInvalidPwdExtfilePwdcsvServer
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             DeviceAuthMethod = "CardAuth"
 
-                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricsWithoutPwdCardLocal
+                        Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                             DeviceAuthMethod = "CardAuth"
 
                     End Select
@@ -555,9 +555,9 @@ Namespace SdkLibV42.ComSequence
                 message.OperatorInfo.AuthKey = m_AuthKey
                 message.LockKey = m_LockKey
                 Select Case _AuthDataType
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometrics
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         message.RequestItem = Utility.Message.CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.No
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         ' Returning here still runs the Finally block. No package has been built
                         ' yet, so the Exists check there finds nothing to delete.
                         Return True

@@ -576,7 +576,7 @@ Partial Public MustInherit Class CSdkSequence
 
             For cnt = 0 To _TrackInfoCollection.Count - 1
                 _Item = _TrackInfoCollection(cnt)
-                If _Item.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If _Item.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                     RaiseEvent NowExcutingStatus(_NowExcutingStatus & (cnt + 1).ToString & _NowExcutingStatusTotal)
 
@@ -843,7 +843,7 @@ Partial Public MustInherit Class CSdkSequence
 
             For cnt = 0 To _TrackInfoCollection.Count - 1
                 _Item = _TrackInfoCollection(cnt)
-                If _Item.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If _Item.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                     RaiseEvent NowExcutingStatus(_NowExcutingStatus & (cnt + 1).ToString & _NowExcutingStatusTotal)
                     _Item.TrackSetting.TrackID = "0"

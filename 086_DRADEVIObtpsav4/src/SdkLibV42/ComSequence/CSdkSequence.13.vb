@@ -398,7 +398,7 @@ Namespace SdkLibV42.ComSequence
 
                     ' Items without the Register flag are skipped with no request and no log
                     ' entry.
-                    If item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Register Then
+                    If item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                         If isSupportedSendMode(item) Then
 

@@ -309,7 +309,7 @@ Namespace SdkLibV42.ComSequence
 				For i As Integer = 0 To grpList.Count - 1
 					grpData = grpList.Item(i)
 					'// Genericには削除ステータスがない
-					If (CInt(grpData.EditFlag) = CEnumDefine.EEditFlag.Delete) Then
+					If (CInt(grpData.EditFlag) = CEnumDefine.EEditFlag.Deleted) Then
 						faultGrpNum += 1
 						grpMSG = grpMSG.Replace("<SendGroup />", "")
 						' This assignment fully replaces grpMSG, so the Replace on the line above

@@ -56,7 +56,7 @@ Namespace SdkLibV42.ComSequence
                     Dim prg As DataObjectV42.Device.Address.CProgramKey = pgList.Item(i)
                     ' Only entries flagged CREATE are sent. UPDATE and other flags are skipped
                     ' here.
-                    If CType(prg.EditFlag, DataObjectV42.Device.Common.CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.CREATE Then
+                    If CType(prg.EditFlag, DataObjectV42.Device.Common.CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.Appended Then
 
                         ' This counter is raised for every CREATE entry before its request is
                         ' sent, so after the loop it holds the number of entries tried.
@@ -284,7 +284,7 @@ Namespace SdkLibV42.ComSequence
                 For i As Integer = 0 To m_targetDevice.DeviceData.Address.AbbrCollection.Count - 1
                     Dim abbr As Address.CAbbr = m_targetDevice.DeviceData.Address.AbbrCollection.Item(i)
                     ' Only new entries whose send mode type is Box get a public box.
-                    If CType(abbr.EditFlag, CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.CREATE _
+                    If CType(abbr.EditFlag, CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.Appended _
                         AndAlso abbr.IsSendModeTypeBox = True Then
 
                         ' Progress advances before the request, so an entry whose box creation
@@ -362,7 +362,7 @@ Namespace SdkLibV42.ComSequence
                 For Each abbr As CAbbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
                     ' Only UPDATE entries are examined. Flags are only ever set to True here,
                     ' never cleared, so a link set earlier stays set.
-                    If CEnumDefine.EEditFlag.UPDATE = abbr.EditFlag Then
+                    If CEnumDefine.EEditFlag.Modified = abbr.EditFlag Then
                         If tsiSetting.IsLinkedToAbbr(abbr.AbbrNo) Then
                             abbr.IsLinkedToTsi = True
                         End If
@@ -391,7 +391,7 @@ Namespace SdkLibV42.ComSequence
             ' [ジョブボックスモードA使用可]かつ
             ' [トラックモードA使用可]かつ
             ' [デバイス認証設定A有効]
-            If Not Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.TRACK Then
+            If Not Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 ' A conflict needs all four: the simple auth mode is TRACK, track mode is not
                 ' combined with user authentication, the device supports auth devices, and printer
                 ' job store mode is on. Any other combination returns False.

@@ -11,18 +11,6 @@ Namespace SdkLibV42.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
         ''' <summary>
-        ''' 要求オブジェクト
-        ''' </summary>
-        <CLSCompliantAttribute(False)>
-        Protected m_Req As BaseLayer.AppRequest.AppRequest
-
-        ''' <summary>
-        ''' OpenApiのVersion
-        ''' </summary>
-        <CLSCompliantAttribute(False)>
-        Protected m_OapVersion As BaseLayer.DataModels.ExVersion
-
-        ''' <summary>
         ''' WSDL情報を取得するAPIを行う
         ''' </summary>
         ''' <returns>成否</returns>

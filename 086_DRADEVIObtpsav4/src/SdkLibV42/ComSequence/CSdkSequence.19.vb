@@ -399,31 +399,31 @@ Partial Public MustInherit Class CSdkSequence
                                         As DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum
         ' Any user type not listed below returns Unknown, which makes WriteUserAuthData skip that
         ' user.
-        Dim oResult As DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Unknown
+        Dim oResult As DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
         Select Case oUserDeviceType
-            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BiometricAuth
-                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
+                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
             Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                 oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
-            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Fcf_StandardSS
-                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fcf_StandardSS
-            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaCard
-                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaCard
+            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
+                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
+                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
             Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate
                 oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
-            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidProximity
-                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProximity
+            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid
+                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
             Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidICLass
                 oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidICLass
             Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LEGICPid
                 oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LEGICPid
-            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifareCard
-                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareCard
+            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
+                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
             Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
                 oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
-            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.NecStandardSS
-                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NecStandardSS
+            Case DataObjectV42.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
+                oResult = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
         End Select
 
         Return oResult
@@ -474,23 +474,23 @@ Partial Public MustInherit Class CSdkSequence
                 myAuthDeviceType = ConvertAuthDataType(myAuthDeviceType, myUserInfo.UserAuthData.AuthDataType)
 
                 Select Case myAuthDeviceType
-                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         myDeviceAuthMethod = "BiometricAuth"
                         myCardType = ""
                         myBioAuthType = GetBioAuthType(myAttatchDataLength)
-                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaCard
+                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         myDeviceAuthMethod = "CardAuth"
                         myCardType = "Felica"
                         myAttatchDataLength = 16 ' 8 * 2 
-                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareCard
+                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         myDeviceAuthMethod = "CardAuth"
                         myCardType = "Mifare"
                         myAttatchDataLength = 16 ' 8 * 2 
-                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProximity
+                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         myDeviceAuthMethod = "CardAuth"
                         myCardType = "Hid"
                         myAttatchDataLength = 16
-                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fcf_StandardSS
+                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         myDeviceAuthMethod = "CardAuth"
                         myCardType = "FcfGeneral"
                         myAttatchDataLength = 272 ' 136 * 2 
@@ -498,7 +498,7 @@ Partial Public MustInherit Class CSdkSequence
                         myDeviceAuthMethod = "CardAuth"
                         myCardType = "FcfCampus"
                         myAttatchDataLength = 272 ' 136 * 2 
-                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NecStandardSS
+                    Case DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         myDeviceAuthMethod = "CardAuth"
                         myCardType = "Ssfc"
                         myAttatchDataLength = 272 ' 136 * 2 
@@ -550,7 +550,7 @@ Partial Public MustInherit Class CSdkSequence
                                                                 "</AppReqSetUserAuthData>", _
                                                                 m_AuthKey, m_LockKey, myUserInfo.AuthUserSetting.AuthNo, myDeviceAuthMethod, myCardType, myBioAuthType, myAttatchDataLength)
                         '指紋認証の場合はCardTypeは指定してはならない
-                        If myAuthDeviceType = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+                        If myAuthDeviceType = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                             ' Only the empty element form is removed, so the biometric branch must
                             ' keep myCardType as "".
                             myRequest = myRequest.Replace("<CardType></CardType>", "")

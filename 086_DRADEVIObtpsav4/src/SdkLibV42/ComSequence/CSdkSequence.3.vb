@@ -13,25 +13,6 @@ Namespace SdkLibV42.ComSequence
 #End Region
 
         ''' <summary>
-        ''' Hide the authentication and lock keys of a request before it is logged.
-        ''' </summary>
-        ''' <param name="data">Request message.</param>
-        ''' <returns>Request message with the keys hidden.</returns>
-        ''' <remarks></remarks>
-        Private Function MaskKeysForLog(ByVal data As String) As String
-            ' Null or empty input is returned unchanged, because Regex.Replace throws on a null
-            ' input and logging must not fail here.
-            If String.IsNullOrEmpty(data) Then
-                Return data
-            End If
-            ' Each AuthKey or LockKey element has its text replaced by four asterisks. The
-            ' backreference makes the closing tag match the opening one, so
-            ' "<AuthKey>abc</AuthKey>" becomes "<AuthKey>****</AuthKey>", and "<Name>abc</Name>"
-            ' is left as it is. Only element text without a "<" is matched.
-            Return Regex.Replace(data, "<(AuthKey|LockKey)>[^<]*</\1>", "<$1>****</$1>")
-        End Function
-
-        ''' <summary>
         '''  Write System Setting.
         ''' </summary>
         ''' <returns></returns>

@@ -45,7 +45,7 @@ Namespace SdkLibV42.ComSequence
             Dim msg As String
             Try
                 ' AuthKey 認証 時、AuthDeviceは書き込まない. '(v3.01)
-                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.aukey _
+                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV42.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
                     Then
                     ' When the card data type is aukey, nothing is sent and success is returned,
                     ' so m_Response and m_Fault keep the values of the previous request.
@@ -518,7 +518,7 @@ Namespace SdkLibV42.ComSequence
                 ' Free and None rule out a public user whatever IsPublicUser holds. Any exception
                 ' while reading the setting also gives False.
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.Free, _
+                    Case DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.None, _
                          DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                         Return False
                     Case Else

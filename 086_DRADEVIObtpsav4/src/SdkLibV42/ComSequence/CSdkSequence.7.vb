@@ -15,11 +15,6 @@ Namespace SdkLibV42.ComSequence
 
 #Region "メンバ定義"
 
-        ''' <summary>
-        ''' CLSCompliant(False) exempts this protected field from the assembly's CLS checks.
-        ''' </summary>
-        <CLSCompliantAttribute(False)> _
-        Protected m_Req As AppRequest
 
 #End Region
 

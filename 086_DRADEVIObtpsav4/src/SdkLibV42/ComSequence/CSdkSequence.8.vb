@@ -66,7 +66,7 @@ Namespace SdkLibV42.ComSequence
                 For i As Integer = 0 To _UserInfoCollection.Count - 1
                     Dim _UserInfo As CUserInfo = _UserInfoCollection.Item(i)
                     'EditFlag Delete の場合は飛ばす
-                    If CInt(_UserInfo.EditFlag) = CInt(CEnumDefine.EEditFlag.Delete) Then
+                    If CInt(_UserInfo.EditFlag) = CInt(CEnumDefine.EEditFlag.Deleted) Then
                         ' Users marked Delete are skipped here. RegistUserAuthSetting has no such
                         ' check and sends them like any other user.
                         Continue For

@@ -718,8 +718,8 @@ Partial Public MustInherit Class CSdkSequence
     Protected Function isUserAuthOn(ByVal target As DataObjectV42.Device.UserAuth.CAuthSetting) As Boolean
 
         'USERAUTHON
-        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndAlways Then Return True
-        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndPartially Then Return True
+        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then Return True
+        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then Return True
 
         Return False
     End Function
@@ -727,11 +727,11 @@ Partial Public MustInherit Class CSdkSequence
     Protected Function isTrackManagementOn(ByVal target As DataObjectV42.Device.UserAuth.CAuthSetting) As Boolean
 
         'TRACKON
-        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.AccountTrackAndAlways Then Return True
-        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.AccountTrackAndPartially Then Return True
+        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then Return True
+        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then Return True
         ' UserAuthAndPartially also counts as track management here, so that mode makes both
         ' isUserAuthOn and isTrackManagementOn return True.
-        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndPartially Then Return True
+        If target.SimpleAuthenticateMode = DataObjectV42.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then Return True
 
         Return False
     End Function

@@ -55,7 +55,7 @@ Namespace SdkLibV42.ComSequence
                         ' the response of the entry that failed.
                         Me.m_Response = response
                         'レスポンス解析
-                        If IsAck(response, Me.m_MessageNamespace) = True Then
+                        If CMessageUtility.IsAck(response, Me.m_MessageNamespace) = True Then
                             ' The log label is TrackName when it is neither Nothing nor empty;
                             ' otherwise TrackInfo is logged in its place.
                             If _TrackInfoCollection(i).TrackSetting.TrackName Is Nothing = False AndAlso _TrackInfoCollection(i).TrackSetting.TrackName.Equals("") = False Then
@@ -64,7 +64,7 @@ Namespace SdkLibV42.ComSequence
                                 Me.log("ClearTrackCounter", True, _TrackInfoCollection(i).TrackSetting.TrackInfo)
                             End If
                         Else
-                            Me.m_Fault = GetFault(response, Me.m_MessageNamespace)
+                            Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                             Me.GetOpenApiError()
 
                             If _TrackInfoCollection(i).TrackSetting.TrackName Is Nothing = False AndAlso _TrackInfoCollection(i).TrackSetting.TrackName.Equals("") = False Then
@@ -91,20 +91,6 @@ Namespace SdkLibV42.ComSequence
             Finally
             End Try
             Return ret
-        End Function
-
-        ''' <summary>
-        ''' ログ出力用に認証キーとロックキーを伏せる
-        ''' </summary>
-        Private Function MaskKeysForLog(ByVal xml As String) As String
-            ' Masks every occurrence of the key values, wherever they appear in the XML, not only
-            ' inside the key elements.
-            If xml Is Nothing Then Return xml
-            ' Empty keys are skipped because String.Replace throws on an empty or Nothing search
-            ' value.
-            If Not String.IsNullOrEmpty(Me.m_AuthKey) Then xml = xml.Replace(Me.m_AuthKey, "****")
-            If Not String.IsNullOrEmpty(Me.m_LockKey) Then xml = xml.Replace(Me.m_LockKey, "****")
-            Return xml
         End Function
 
 
@@ -514,10 +500,10 @@ Namespace SdkLibV42.ComSequence
                 Me.myLogger.XmlLog("WriteOperationLevelSetting_Out", response)
                 Me.m_Response = response
                 'レスポンス解析
-                If IsAck(response, Me.m_MessageNamespace) = True Then
+                If CMessageUtility.IsAck(response, Me.m_MessageNamespace) = True Then
                     Me.log("WriteOperationLevelSetting", True)
                 Else
-                    Me.m_Fault = GetFault(response, Me.m_MessageNamespace)
+                    Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                     Me.GetOpenApiError()
 
                     Me.log("WriteOperationLevelSetting", False)
@@ -560,15 +546,15 @@ Namespace SdkLibV42.ComSequence
                 Me.myLogger.XmlLog("AppReqGetEnableFunctionInfo2_Out", response)
                 Me.m_Response = response
                 'レスポンス解析
-                If IsAck(response, Me.m_MessageNamespace) = True Then
+                If CMessageUtility.IsAck(response, Me.m_MessageNamespace) = True Then
                     ' An acknowledged response can still fail here if SetEnableFunctionInfo2
                     ' rejects it. In that case no fault is extracted and the LastOapError fields
                     ' are untouched.
-                    If Not SetEnableFunctionInfo2(response, Me.m_MessageNamespace, Me.m_targetDevice.AdminDeviceInfo.EnableFunctionInfo2) Then
+                    If Not CMessageUtility.SetEnableFunctionInfo2(response, Me.m_MessageNamespace, Me.m_targetDevice.AdminDeviceInfo.EnableFunctionInfo2) Then
                         Return False
                     End If
                 Else
-                    Me.m_Fault = GetFault(response, Me.m_MessageNamespace)
+                    Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                     Me.GetOpenApiError()
 
                     Return False
@@ -598,13 +584,13 @@ Namespace SdkLibV42.ComSequence
                 Me.myLogger.XmlLog("GetDeviceInfoDetail_Ieee8021x_Out", response)
                 Me.m_Response = response
                 'レスポンス解析
-                If IsAck(response, Me.m_MessageNamespace) = True Then
+                If CMessageUtility.IsAck(response, Me.m_MessageNamespace) = True Then
                     ' The result of SetIeee8021xSettingEnable is not checked, so an acknowledged
                     ' response always yields True. The parsed values go into the DeviceDataB02
                     ' network setting.
-                    SetIeee8021xSettingEnable(response, Me.m_MessageNamespace, Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
+                    CMessageUtility.SetIeee8021xSettingEnable(response, Me.m_MessageNamespace, Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
                 Else
-                    Me.m_Fault = GetFault(response, Me.m_MessageNamespace)
+                    Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                     Me.GetOpenApiError()
                     Return False
                 End If
@@ -629,12 +615,12 @@ Namespace SdkLibV42.ComSequence
                 Me.myLogger.XmlLog("GetDeviceInfoDetail_CertificateVerificationSetting_Out", response)
                 Me.m_Response = response
                 'レスポンス解析
-                If IsAck(response, Me.m_MessageNamespace) = True Then
+                If CMessageUtility.IsAck(response, Me.m_MessageNamespace) = True Then
                     ' As with the 802.1X read, the setter's result is ignored and the values land
                     ' in DeviceDataB02.
-                    SetCertificateVerificationSettingEnable(response, Me.m_MessageNamespace, Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
+                    CMessageUtility.SetCertificateVerificationSettingEnable(response, Me.m_MessageNamespace, Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
                 Else
-                    Me.m_Fault = GetFault(response, Me.m_MessageNamespace)
+                    Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                     Me.GetOpenApiError()
                     Return False
                 End If
@@ -654,7 +640,7 @@ Namespace SdkLibV42.ComSequence
 
             Try
 
-                Dim Ieee8021x As String = GetDeviceNetworkSetting_Ieee8021x( _
+                Dim Ieee8021x As String = CMessageUtility.GetDeviceNetworkSetting_Ieee8021x( _
                                         m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, _
                                         m_MessageNamespace)
                 '送信するXMLの生成
@@ -666,7 +652,7 @@ Namespace SdkLibV42.ComSequence
                 Me.myLogger.XmlLog("WriteNetworkIeee8021x_Out", response)
                 Me.m_Response = response
                 'レスポンス解析
-                If IsAck(response, Me.m_MessageNamespace) = True Then
+                If CMessageUtility.IsAck(response, Me.m_MessageNamespace) = True Then
                     ' The ack, fault and exception lines of both write methods below are logged
                     ' under "WriteNetworkWindowsNetwork". Only the XmlLog entries carry this
                     ' method's own name.
@@ -677,7 +663,7 @@ Namespace SdkLibV42.ComSequence
                     ' reaches the log line and the False return. If GetFault throws, m_Fault keeps
                     ' the fault of an earlier request.
                     Try
-                        Me.m_Fault = GetFault(response, Me.m_MessageNamespace)
+                        Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                         Me.GetOpenApiError()
                     Catch ex As Exception
                         '何もしない
@@ -705,7 +691,7 @@ Namespace SdkLibV42.ComSequence
 
             Try
 
-                Dim CertificateVerification As String = GetDeviceNetworkSetting_CertificateVerification( _
+                Dim CertificateVerification As String = CMessageUtility.GetDeviceNetworkSetting_CertificateVerification( _
                                         m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, _
                                         m_MessageNamespace)
                 '送信するXMLの生成
@@ -717,14 +703,14 @@ Namespace SdkLibV42.ComSequence
                 Me.myLogger.XmlLog("WriteNetworkCertificateVerification_Out", response)
                 Me.m_Response = response
                 'レスポンス解析
-                If IsAck(response, Me.m_MessageNamespace) = True Then
+                If CMessageUtility.IsAck(response, Me.m_MessageNamespace) = True Then
                     Me.log("WriteNetworkWindowsNetwork", True)
                 Else
 
                     ' Guarded for the same reason as in WriteNetworkIeee8021x: a parse failure
                     ' must not skip the False return.
                     Try
-                        Me.m_Fault = GetFault(response, Me.m_MessageNamespace)
+                        Me.m_Fault = CMessageUtility.GetFault(response, Me.m_MessageNamespace)
                         Me.GetOpenApiError()
                     Catch ex As Exception
                         '何もしない

@@ -653,7 +653,7 @@ Namespace SdkLibV42.ComSequence
         ''' <returns>Integer</returns>
         ''' <remarks></remarks>
         ''' --------------------------------------------------------------------------------
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' faultcode must hold digits, or CType throws. Nothing converts to 0. The setter
                 ' stores the decimal text, for example 42 as "42".
@@ -664,7 +664,7 @@ Namespace SdkLibV42.ComSequence
             End Set
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -673,7 +673,7 @@ Namespace SdkLibV42.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return m_Fault.faultstring
             End Get
@@ -681,7 +681,7 @@ Namespace SdkLibV42.ComSequence
                 m_Fault.faultstring = Value
             End Set
         End Property
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' Gives "" when there is no logger.
                 If myLogger Is Nothing Then

@@ -21,16 +21,16 @@ Namespace SdkLibV42.Converter
         Public Shared Sub SetToScanSettingFromSdk(ByRef dest As DataObjectV42.Device.AdminSetting.Permanent.CScan)
             For intIndex As Integer = 0 To dest.SubjectSettingList.Count - 1
                 If dest.SubjectSettingList.Item(intIndex).IsEntry Then
-                    dest.SubjectSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                    dest.SubjectSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 Else
-                    dest.SubjectSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                    dest.SubjectSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                 End If
             Next
             For intIndex As Integer = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList.Item(intIndex).IsEntry Then
-                    dest.ContentSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                    dest.ContentSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 Else
-                    dest.ContentSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                    dest.ContentSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                 End If
             Next
@@ -41,18 +41,18 @@ Namespace SdkLibV42.Converter
                 If dest.PrefixSettingList.Item(intIndex).Prefix Is Nothing OrElse _
                     "".Equals(dest.PrefixSettingList.Item(intIndex).Prefix) Then
 
-                    dest.PrefixSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                    dest.PrefixSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Else
-                    dest.PrefixSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                    dest.PrefixSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 
             For intIndex As Integer = 0 To dest.SuffixSettingList.Count - 1
                 If dest.SuffixSettingList.Item(intIndex).Suffix Is Nothing OrElse _
                     "".Equals(dest.SuffixSettingList.Item(intIndex).Suffix) Then
-                    dest.SuffixSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                    dest.SuffixSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Else
-                    dest.SuffixSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                    dest.SuffixSettingList.Item(intIndex).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 

@@ -51,22 +51,22 @@ Namespace SdkLibV42.Converter
         ' Normal and Add are always registered. Closed is registered only when the earlier entry
         ' was DeletedNotProgramKey. Deleted and every other flag are skipped.
         Select Case bcurrentAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.DeletedNotProgramKey
+          Case CEnumDefine.EEditFlag.NotRegistered
             '削除時も削除データの一覧はB02処理時来ないので、でスキップ
             Continue For
-          Case CEnumDefine.EEditFlag.Normal, CEnumDefine.EEditFlag.Add
+          Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
             wregistAbbrList.Add(bcurrentAbbr.Copy())
             Continue For
           ' This empty case leaves the Select without skipping, so only Closed entries reach the
           ' check on the earlier flag below.
-          Case CEnumDefine.EEditFlag.Closed
+          Case CEnumDefine.EEditFlag.Registered
           Case Else
             Continue For
         End Select
 
         ' Example: earlier DeletedNotProgramKey and now Closed, so the entry is registered again.
         ' Earlier Closed and now Closed, so nothing is added.
-        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.DeletedNotProgramKey Then
+        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
           wregistAbbrList.Add(bcurrentAbbr.Copy())
         End If
 
@@ -102,7 +102,7 @@ Namespace SdkLibV42.Converter
         wAbbr = list.Item(i)
 
         Select Case wAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Normal, CEnumDefine.EEditFlag.Add
+          Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
           Case Else
             Continue For
         End Select
@@ -154,7 +154,7 @@ Namespace SdkLibV42.Converter
         wAbbr = list.Item(i)
 
         Select Case wAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Normal, CEnumDefine.EEditFlag.Add
+          Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
           Case Else
             Continue For
         End Select
@@ -219,19 +219,19 @@ Namespace SdkLibV42.Converter
         bcurrentAbbr = bafterAbbrList.Item(k)
 
         Select Case bcurrentAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.DeletedNotProgramKey
+          Case CEnumDefine.EEditFlag.NotRegistered
             '削除時も削除データの一覧はB02処理時来ないのでスキップ
             Continue For
-          Case CEnumDefine.EEditFlag.Normal, CEnumDefine.EEditFlag.Add
+          Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
             wregistAbbrList.Add(bcurrentAbbr.Copy())
             Continue For
           ' Only Closed falls through to the check on the earlier flag.
-          Case CEnumDefine.EEditFlag.Closed
+          Case CEnumDefine.EEditFlag.Registered
           Case Else
             Continue For
         End Select
 
-        If aCurrentGroupAbbr.EditFlag = CEnumDefine.EEditFlag.DeletedNotProgramKey Then
+        If aCurrentGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
 
           wregistAbbrList.Add(bcurrentAbbr.Copy())
 
@@ -278,18 +278,18 @@ Namespace SdkLibV42.Converter
         bcurrentAbbr = bafterAbbrList.Item(k)
 
         Select Case bcurrentAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.DeletedNotProgramKey
+          Case CEnumDefine.EEditFlag.NotRegistered
             '削除時も削除データの一覧はB02処理時来ないので、でスキップ
             Continue For
-          Case CEnumDefine.EEditFlag.Normal, CEnumDefine.EEditFlag.Add
+          Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
             wregistAbbrList.Add(bcurrentAbbr.Copy())
             Continue For
-          Case CEnumDefine.EEditFlag.Closed
+          Case CEnumDefine.EEditFlag.Registered
           Case Else
             Continue For
         End Select
 
-        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.DeletedNotProgramKey Then
+        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
           wregistAbbrList.Add(bcurrentAbbr.Copy())
         End If
 
@@ -335,14 +335,14 @@ Namespace SdkLibV42.Converter
         bcurrentAbbr = bafterAbbrList.Item(k)
 
         Select Case bcurrentAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.DeletedNotProgramKey
+          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
           Case Else
             Continue For
         End Select
 
         ' Example: earlier Closed and now Deleted, so the entry is deleted. Earlier Add and now
         ' Deleted, so nothing is added, because that entry was never on the device.
-        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.Closed Then
+        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
           wdeleteAbbrList.Add(bcurrentAbbr.Copy())
         End If
 
@@ -386,12 +386,12 @@ Namespace SdkLibV42.Converter
         bcurrentAbbr = bafterAbbrList.Item(k)
 
         Select Case bcurrentAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.DeletedNotProgramKey
+          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
           Case Else
             Continue For
         End Select
 
-        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.Closed Then
+        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
           wdeleteAbbrList.Add(bcurrentAbbr.Copy())
         End If
 
@@ -435,12 +435,12 @@ Namespace SdkLibV42.Converter
         bcurrentAbbr = bafterAbbrList.Item(k)
 
         Select Case bcurrentAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.DeletedNotProgramKey
+          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
           Case Else
             Continue For
         End Select
 
-        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.Closed Then
+        If wcurrentAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
           wdeleteAbbrList.Add(bcurrentAbbr.Copy())
         End If
 
@@ -461,7 +461,7 @@ Namespace SdkLibV42.Converter
       ' fails on Count.
       Dim tempCollection As New DataObjectV42.Device.Address.CAbbrCollection()
       For i As Integer = 0 To _AbbrCollection.Count - 1
-        If _AbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Closed Then
+        If _AbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
           tempCollection.Add(_AbbrCollection.Item(i).Copy())
         End If
       Next i
@@ -478,7 +478,7 @@ Namespace SdkLibV42.Converter
       ' Keeps only Closed group entries, in their original order.
       Dim tempCollection As New DataObjectV42.Device.Address.CGroupAbbrCollection()
       For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-        If _GroupAbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Closed Then
+        If _GroupAbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
           tempCollection.Add(_GroupAbbrCollection.Item(i).Copy())
         End If
       Next i
@@ -495,7 +495,7 @@ Namespace SdkLibV42.Converter
       ' Keeps only Closed program keys, in their original order.
       Dim tempCollection As New DataObjectV42.Device.Address.CProgramKeyCollection()
       For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-        If _ProgramKeyCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Closed Then
+        If _ProgramKeyCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
           tempCollection.Add(_ProgramKeyCollection.Item(i).Copy())
         End If
       Next i

@@ -27,8 +27,8 @@ Namespace SdkLibV42.Converter
                 Dim userInfo As CUserInfo = currentUserList.Item(intUser)
 
                 ' 変更が無ければスルー
-                If (userInfo.EditFlag <> DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append AndAlso _
-                    userInfo.EditFlag <> DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified) Then
+                If (userInfo.EditFlag <> DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended AndAlso _
+                    userInfo.EditFlag <> DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     Continue For
                 End If
 
@@ -84,8 +84,8 @@ Namespace SdkLibV42.Converter
                 userInfo = currentUserList.Item(intUser)
 
                 ' 変更が無ければスルー
-                If (userInfo.EditFlag <> DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append AndAlso _
-                    userInfo.EditFlag <> DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified) Then
+                If (userInfo.EditFlag <> DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended AndAlso _
+                    userInfo.EditFlag <> DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     Continue For
                 End If
 
@@ -93,7 +93,7 @@ Namespace SdkLibV42.Converter
                 '追加シートから変更なしでページを跨ぐと、カード認証_外部の値が設定されていない(ブランク/0)にも関わらず。チェック処理をかけ差分があるにも関わらず登録されない時があるため追加
                 '取得した番号が0の場合でも登録を行い、0の場合は許可・遮断の0から対象177の遮断が解除される不具合があった為処理を追加。
                 If (userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") OrElse _
-                    userInfo.AuthUserSetting.AuthNo = "0" OrElse userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append) Then
+                    userInfo.AuthUserSetting.AuthNo = "0" OrElse userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     ' Appended users are always reset to "0" here, even when they carry a number.
                     ' They are registered as new and never compared with the previous state.
                     userInfo.AuthUserSetting.AuthNo = "0"
@@ -149,14 +149,14 @@ Namespace SdkLibV42.Converter
                     End If
 
                     '新規登録の場合は登録対象
-                    If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append Then
+                    If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         userAuthList.Add(userAuth.Copy)
                         Continue For
                     End If
 
                     ' Flags other than Append and Modified, including Delete, never reach the
                     ' list.
-                    If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified Then
+                    If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' 編集フラグが編集でも、生体認証データに変更が無ければスルー
                         sourceUserAuth = sourceUserList.ItemByAuthNo(Convert.ToInt32(userAuth.AuthUserSetting.AuthNo))
 
@@ -200,12 +200,12 @@ Namespace SdkLibV42.Converter
                     End If
 
                     '新規登録の場合は登録対象
-                    If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append Then
+                    If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         userAuthList.Add(userAuth.Copy)
                         Continue For
                     End If
 
-                    If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified Then
+                    If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' 編集フラグが編集でも、ICカード認証データに変更が無ければスルー
                         sourceUserAuth = sourceUserList.ItemByAuthNo(Convert.ToInt32(userAuth.AuthUserSetting.AuthNo))
 
@@ -238,8 +238,8 @@ Namespace SdkLibV42.Converter
             For Each userAuth As CUserInfo In userList
 
                 '新規登録の場合は何もしない
-                If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append OrElse _
-                    userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Delete Then
+                If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     ' Delete-flagged users are skipped too. Only existing users whose data is now
                     ' empty are considered.
                     Continue For
@@ -280,8 +280,8 @@ Namespace SdkLibV42.Converter
             For Each userAuth As CUserInfo In userList
 
                 '新規登録の場合は何もしない
-                If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append OrElse _
-                    userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Delete Then
+                If userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     ' Delete-flagged users are skipped too. Only existing users whose data is now
                     ' empty are considered.
                     Continue For
@@ -319,7 +319,7 @@ Namespace SdkLibV42.Converter
             For intUser As Integer = 0 To currentUserList.Count - 1
                 Dim userInfo As CUserInfo = currentUserList.Item(intUser)
                 ' Only Append users are taken. Modified users are not included.
-                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append) Then
+                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     If (userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("")) Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     End If
@@ -425,7 +425,7 @@ Namespace SdkLibV42.Converter
             For intTrack As Integer = 0 To currentTrackList.Count - 1
                 Dim trackInfo As CTrackInfo = currentTrackList.Item(intTrack)
 
-                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified Or trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append) Then
+                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified Or trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     If (trackInfo.TrackSetting.TrackID Is Nothing OrElse trackInfo.TrackSetting.TrackID.Equals("")) Then
                         trackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -460,7 +460,7 @@ Namespace SdkLibV42.Converter
             For intTrack As Integer = 0 To currentTrackList.Count - 1
                 Dim trackInfo As CTrackInfo = currentTrackList.Item(intTrack)
                 ' Only Append tracks are taken. Modified tracks are not included.
-                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append) Then
+                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     If (trackInfo.TrackSetting.TrackID Is Nothing OrElse trackInfo.TrackSetting.TrackID.Equals("")) Then
                         trackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -482,7 +482,7 @@ Namespace SdkLibV42.Converter
 
             For intUser As Integer = 0 To currentUserList.Count - 1
                 Dim userInfo As CUserInfo = currentUserList.Item(intUser)
-                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Delete) Then
+                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                     ' Delete-flagged users that never got a number are dropped. Only numbered
                     ' users are sent for deletion.
                     If (Not (userInfo.AuthUserSetting.AuthNo Is Nothing)) Then
@@ -510,7 +510,7 @@ Namespace SdkLibV42.Converter
 
             For intUser As Integer = 0 To currentUserList.Count - 1
                 Dim userInfo As CUserInfo = currentUserList.Item(intUser)
-                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Delete) Then
+                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                     If (Not (userInfo.AuthUserSetting.AuthNo Is Nothing)) Then
                         If (Not (userInfo.AuthUserSetting.AuthNo.Equals(""))) Then
                             If (Not (userInfo.AuthUserSetting.AuthNo.Equals("0"))) Then
@@ -541,7 +541,7 @@ Namespace SdkLibV42.Converter
 
             For intTrack As Integer = 0 To currentTrackColl.Count - 1
                 Dim trackInfo As CTrackInfo = currentTrackColl.Item(intTrack)
-                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Delete) Then
+                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                     If (Not (trackInfo.TrackSetting.TrackID Is Nothing)) Then
                         If (Not (trackInfo.TrackSetting.TrackID.Equals(""))) Then
                             If (Not (trackInfo.TrackSetting.TrackID.Equals("0"))) Then
@@ -572,7 +572,7 @@ Namespace SdkLibV42.Converter
 
             For intUser As Integer = 0 To currentUserList.Count - 1
                 Dim trackInfo As CTrackInfo = currentUserList.Item(intUser)
-                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Delete) Then
+                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                     If (Not (trackInfo.TrackSetting.TrackID Is Nothing)) Then
                         If (Not (trackInfo.TrackSetting.TrackID.Equals(""))) Then
                             ' Delete-flagged tracks without an ID are dropped. Only tracks with an
@@ -640,8 +640,8 @@ Namespace SdkLibV42.Converter
             For i As Integer = 0 To appendUserList.Count - 1
                 Dim userAuth As CUserInfo = appendUserList.Item(i)
 
-                If (userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append OrElse _
-                         userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified) Then
+                If (userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                         userAuth.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     ' A box is created when the box limit is off, or when it is on with a value
                     ' above zero. A limit of zero gives the user no box.
                     If (Not userAuth.AuthUserSetting.BoxNumberLimit.IsLimitOn) OrElse _
@@ -703,11 +703,11 @@ Namespace SdkLibV42.Converter
 
             ' Nothing changes unless the previous simple mode is Password, NoPass or PassExtn. For
             ' those three, FromAddressLock2 is always set, whatever AfterAuthSetting holds.
-            If ((BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Password) AndAlso (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.NoPass) AndAlso (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.PassExtn)) Then
+            If ((BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackPasswordOnly) AndAlso (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackAccount) AndAlso (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuthAndTrack)) Then
                 Return
             End If
 
-            If ((AfterAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserCode) AndAlso (AfterAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.DeptCode) AndAlso (AfterAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserOrDept)) Then
+            If ((AfterAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuth) AndAlso (AfterAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackAccount) AndAlso (AfterAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack)) Then
             End If
 
             OperationLevel.FromAddressLock2 = "PriorityUserAddr"
@@ -745,8 +745,8 @@ Namespace SdkLibV42.Converter
                     trackInfo.TrackSetting.TrackID = "0"
                 Else
                     Select Case trackInfo.EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_NotChanged, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_AppendNotChanged, _
-                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_ModifiedNotChanged
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Only these four flags reserve an ID. Entries flagged Append or
                             ' Delete leave their number in the pool. An ID outside 1 to MaxEntry
                             ' is not in the list, so Remove has no effect.
@@ -766,7 +766,7 @@ Namespace SdkLibV42.Converter
             For intTrack As Integer = 0 To currentTrackList.Count - 1
                 Dim trackInfo As CTrackInfo = currentTrackList.Item(intTrack)
 
-                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified Or trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append) Then
+                If (trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified Or trackInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     ' A track keeps its ID unless it is still "0". A "0" track gets the smallest
                     ' ID left in the pool. When the pool is empty it stays at "0", and the lookup
                     ' below runs with ID 0.
@@ -808,8 +808,8 @@ Namespace SdkLibV42.Converter
             For intUser As Integer = 0 To currentUserList.Count - 1
                 Dim userInfo As CUserInfo = currentUserList.Item(intUser)
 
-                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append OrElse _
-                    userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified) Then
+                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified) Then
 
                     ' Unlike CreateRegistUserList, AuthNo is not defaulted here. It must already
                     ' hold a number that CInt can convert.
@@ -861,8 +861,8 @@ Namespace SdkLibV42.Converter
                     userInfo.AuthUserSetting.AuthNo = "0"
                 Else
                     Select Case userInfo.EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_NotChanged, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_AppendNotChanged, _
-                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_ModifiedNotChanged
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                             If Integer.TryParse(userInfo.AuthUserSetting.AuthNo, userID) Then
                                 '登録済みIDは、未使用のID候補から除く
                                 userIDList.Remove(userID)
@@ -876,12 +876,12 @@ Namespace SdkLibV42.Converter
                 Dim registFlg As Boolean = True
                 Dim userInfo As CUserInfo = currentUserList.Item(intUser)
 
-                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append OrElse userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Modified) Then
+                If (userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified) Then
 
                     ' Appended users always draw a fresh number from the pool, even if they
                     ' already carry one.
                     If (userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") OrElse _
-                        userInfo.AuthUserSetting.AuthNo = "0" OrElse userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CE_EF_Append) Then
+                        userInfo.AuthUserSetting.AuthNo = "0" OrElse userInfo.EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                         ' With an empty pool the user keeps its current AuthNo, which may still be
                         ' "0".
                         If userIDList.Count > 0 Then

@@ -137,7 +137,7 @@ Namespace SdkLibV42.ExecutableTask
                     ' This check runs on m_ResultDevice whichever source filled it, cache or
                     ' device, and can turn an earlier success into a failure. It tests DoLoad
                     ' only, not LoadOption.
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ApLock OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ApConflict Then
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                         'データ作成権限なし
                         'ロード失敗
                         m_ExecuteResult = False
@@ -347,7 +347,7 @@ Namespace SdkLibV42.ExecutableTask
                         Return False
                     End If
                     ' An AP conflict stops the load with CONFLICT_AUTHDATA.
-                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ApConflict Then
+                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                         'AP競合の場合
                         'ロックをかけた場合
                         'エラー   
