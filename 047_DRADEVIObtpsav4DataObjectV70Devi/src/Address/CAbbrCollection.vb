@@ -174,13 +174,13 @@ Namespace Address
 #End Region 'ItemByAbbrNo
 
 #Region " VersionKey "
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.VersionKey
             Return "DataObjectV70"
         End Function
 #End Region
 
 #Region " Clone "
-        Public Function Clone() As Object
+        Public Function Clone() As Object Implements System.ICloneable.Clone
             Return Copy()
         End Function
 #End Region
@@ -188,7 +188,7 @@ Namespace Address
 #Region " GetObjectData "
         Public Sub GetObjectData(
              ByVal info As System.Runtime.Serialization.SerializationInfo,
-             ByVal context As System.Runtime.Serialization.StreamingContext)
+             ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
 
             ' Only the type is recorded. No member values, ItemFailedCount included, are added to
             ' info.

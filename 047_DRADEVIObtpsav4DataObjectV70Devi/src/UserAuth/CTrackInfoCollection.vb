@@ -424,7 +424,7 @@ Namespace UserAuth
         '-------------------------------------------------------------------------------------------------------------------------------------------------
 #End Region
 
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements ICopyPastable.VersionKey
             Return ("DataObjectV70")
         End Function
 

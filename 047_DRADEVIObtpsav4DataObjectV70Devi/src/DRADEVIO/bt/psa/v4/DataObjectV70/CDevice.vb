@@ -828,7 +828,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV70
 		''' Get number of address books in a device
 		''' </summary>
 		''' <returns>Number of address books.</returns>
-		Public Function GetAbbrCount() As Integer
+		Public Function GetAbbrCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetAbbrCount
 			' If any link in this chain is Nothing, the function ends without Return and yields 0,
 			' the Integer default.
 			If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.AbbrCollection IsNot Nothing Then
@@ -841,7 +841,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV70
 		''' Get number of groups in a device
 		''' </summary>
 		''' <returns>Number of groups.</returns>
-		Public Function GetGroupAbbrCount() As Integer
+		Public Function GetGroupAbbrCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetGroupAbbrCount
 			' If any link is Nothing, the function returns 0.
 			If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.GroupAbbrCollection IsNot Nothing Then
 
@@ -853,7 +853,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV70
 		''' Get number of programkey in a device
 		''' </summary>
 		''' <returns>Number of programkeys.</returns>
-		Public Function GetProgramKeyCount() As Integer
+		Public Function GetProgramKeyCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetProgramKeyCount
 			' If any link is Nothing, the function returns 0.
 			If Me.DeviceDataB02 IsNot Nothing AndAlso Me.DeviceDataB02.Address IsNot Nothing AndAlso Me.DeviceDataB02.Address.ProgramKeyCollection IsNot Nothing Then
 
