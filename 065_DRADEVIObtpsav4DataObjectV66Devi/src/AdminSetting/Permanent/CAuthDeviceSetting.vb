@@ -14,6 +14,15 @@ Namespace AdminSetting.Permanent
         Public Const DeviceAuthMethod_CardAuth As String = "CardAuth"
         Public Const DeviceAuthMethod_BiometricAuth As String = "BiometricAuth"
         Public Const DeviceAuthMethod_None As String = "None"
+
+        ''' <summary>
+        ''' The same values by name: the auth restore compares DeviceAuthMethod with their ToString.
+        ''' </summary>
+        Public Enum EnumAuthDeviceMethodName
+            None
+            CardAuth
+            BiometricAuth
+        End Enum
 #End Region
 
 #Region "CardType"
