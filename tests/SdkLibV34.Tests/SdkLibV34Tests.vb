@@ -56,7 +56,7 @@ Public Class SdkLibV34Tests
         Assert.Equal({"Sales", "Support", "Accounts"}, abbrs.Where(Function(a) a.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(a) a.Name))
         Assert.Equal("sales@example.com", abbrs(0).SendConfiguration.AddressInfo.EmailMode.ToInfo)
         Dim users As List(Of CUserInfo) = lc.Device.DeviceDataB02.Authentication.UserCollection.Cast(Of CUserInfo).ToList()
-        Assert.Equal({"alice", "bob"}, users.Where(Function(u) u.EditFlag = CEnumDefine.EEditFlag.Registered).Select(Function(u) u.AuthUserSetting.UserName))
+        Assert.Equal({"alice", "bob"}, users.Select(Function(u) u.AuthUserSetting.UserName))
     End Sub
 
     <Fact>

@@ -134,9 +134,9 @@ Namespace Utility
                     ' Nothing. It must therefore decide the type from fields that are still set,
                     ' not from those info objects.
                     Select Case tmpAuthenticationServerInfo.WhatIsMyServerType()
-                        Case Device.Common.CEnumDefine.AuthServerType.Type_ActiveDirectory
+                        Case Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                             tmpAuthenticationServerInfo.ActiveDirectoryInfo = tmpSetting.ActiveDirectoryInfo
-                        Case Device.Common.CEnumDefine.AuthServerType.Type_DirectoryLDAP
+                        Case Device.Common.CEnumDefine.AuthServerType.Ldap
                             tmpAuthenticationServerInfo.LdapServerInfo = tmpSetting.LdapServerInfo
                             With tmpAuthenticationServerInfo.LdapServerInfo
                                 ' TimeOut, SslPortNo and PortNo must not be Nothing here, because
@@ -152,12 +152,12 @@ Namespace Utility
                                     .PortNo = Nothing
                                 End If
                             End With
-                        Case Device.Common.CEnumDefine.AuthServerType.Type_DirectoryNDS, _
-                             Device.Common.CEnumDefine.AuthServerType.Type_DirectoryNDSLDAP
+                        Case Device.Common.CEnumDefine.AuthServerType.Nds, _
+                             Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             tmpAuthenticationServerInfo.NdsInfo = tmpSetting.NdsInfo
-                        Case Device.Common.CEnumDefine.AuthServerType.Type_MfpNTLM
+                        Case Device.Common.CEnumDefine.AuthServerType.Ntlm
                             tmpAuthenticationServerInfo.NtlmInfo = tmpSetting.NtlmInfo
-                        Case Device.Common.CEnumDefine.AuthServerType.Type_NtlmDomain
+                        Case Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             tmpAuthenticationServerInfo.NtlmInfo = tmpSetting.NtlmInfo
                         Case Else
                             'Nop

@@ -248,19 +248,19 @@ Namespace Utility
                 ' dereference Nothing.
                 Select Case AuthDeviceSetting_tmp.AuthDataType
 
-                    ' Name_ID keeps BiometricAuthSetting without BioActionSetting and sends no
+                    ' None keeps BiometricAuthSetting without BioActionSetting and sends no
                     ' card settings.
-                    Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Name_ID
+                    Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         AuthDeviceSetting_tmp.CardAuthSetting = Nothing
                         AuthDeviceSetting_tmp.BiometricAuthSetting.BioActionSetting = Nothing
 
-                    ' The card types (IDC, JIS, FeliCa) keep CardAuthSetting without CardType and
+                    ' The card types (Mifare, Hid, FeliCa) keep CardAuthSetting without CardType and
                     ' send no biometric settings.
-                    Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDC_Card
+                    Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         AuthDeviceSetting_tmp.BiometricAuthSetting = Nothing
                         AuthDeviceSetting_tmp.CardAuthSetting.CardType = Nothing
 
-                    Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.JIS_Card
+                    Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         AuthDeviceSetting_tmp.BiometricAuthSetting = Nothing
                         AuthDeviceSetting_tmp.CardAuthSetting.CardType = Nothing
 
@@ -268,9 +268,9 @@ Namespace Utility
                         AuthDeviceSetting_tmp.BiometricAuthSetting = Nothing
                         AuthDeviceSetting_tmp.CardAuthSetting.CardType = Nothing
 
-                    ' Fingerprint sends neither card nor biometric sub-settings. An AuthDataType
+                    ' Biometric sends neither card nor biometric sub-settings. An AuthDataType
                     ' not listed here keeps both.
-                    Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fingerprint
+                    Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         AuthDeviceSetting_tmp.BiometricAuthSetting = Nothing
                         AuthDeviceSetting_tmp.CardAuthSetting = Nothing
 

@@ -825,7 +825,7 @@ Partial Public Class CMessageUtility
             ' passed-in instance is lost.
             Abbr = CType(test_OBJ, Device.Address.CAbbr)
             ' Every deserialized entry is marked Update, whatever the reply says.
-            Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
+            Abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             Return True
         Else
             Return False

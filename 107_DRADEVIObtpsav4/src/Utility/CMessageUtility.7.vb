@@ -40,7 +40,7 @@ Namespace Utility
                 GroupAbbr = DirectCast(obj, CGroupAbbr)
                 ' Both the Add and Update bits are set, so a caller testing either bit sees this
                 ' object.
-                GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Add Or CEnumDefine.EEditFlag.Update
+                GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered
                 Return True
             End If
             ' This is reached only if the serializer returns Nothing; parse errors surface as
@@ -97,7 +97,7 @@ Namespace Utility
                         End If
                     End With
                 End If
-                ProgramKey.EditFlag = CEnumDefine.EEditFlag.Add Or CEnumDefine.EEditFlag.Update
+                ProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
                 Return True
             End If
             Return False
@@ -132,13 +132,13 @@ Namespace Utility
             If Not obj Is Nothing Then
                 '-- Set Sdk object
                 AuthSetting = DirectCast(obj, CAuthSetting)
-                AuthSetting.EditFlag = CEnumDefine.EEditFlag.Add Or CEnumDefine.EEditFlag.Update
+                AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered
 
                 ' Only server entries with IsEntryInfo set are marked for add and update; the
                 ' others keep the flag the serializer gave them.
                 For i As Integer = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).IsEntryInfo Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).EditFlag = CEnumDefine.EEditFlag.Add Or CEnumDefine.EEditFlag.Update
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).EditFlag = CEnumDefine.EEditFlag.Registered
                     End If
                 Next
                 With AuthSetting.AuthMode.ServerSetting.FunctionLimit
@@ -479,7 +479,7 @@ Namespace Utility
         Public Shared Function SetHeaderFooterInf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef HeaderFooterInf As CHeaderFooterInf) As Boolean
             Dim xmlDoc As XmlDocument = New XmlDocument
             xmlDoc.XmlResolver = Nothing
-            Dim regStampList As CHeaderFooterStamp
+            Dim regStampList As AdminSetting.Permanent.Parameter.CHeaderFooterStamp
             Dim indexNo As Integer = 0
             Dim xmlNode As XmlNode
 
@@ -501,13 +501,13 @@ Namespace Utility
                     ' is xNode only while all such elements sit under HeaderFooterStampList.
                     xmlNode = xNode.SelectNodes("//HeaderFooterStamp").Item(indexNo)
 
-                    regStampList = New CHeaderFooterStamp
+                    regStampList = New AdminSetting.Permanent.Parameter.CHeaderFooterStamp
                     '--- Set HeaderFooterStamp
-                    Dim xmlSerializer As New XmlSerializer(GetType(CHeaderFooterStamp))
+                    Dim xmlSerializer As New XmlSerializer(GetType(AdminSetting.Permanent.Parameter.CHeaderFooterStamp))
                     Dim obj As Object = xmlSerializer.Deserialize(New StringReader(xmlNode.OuterXml))
                     If Not obj Is Nothing Then
                         '-- Set  Sdk object
-                        regStampList = DirectCast(obj, CHeaderFooterStamp)
+                        regStampList = DirectCast(obj, AdminSetting.Permanent.Parameter.CHeaderFooterStamp)
                     Else
                         Return False
                     End If

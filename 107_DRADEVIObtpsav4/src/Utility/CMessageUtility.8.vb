@@ -223,9 +223,9 @@ Namespace Utility
             Select Case userInfo.UserAuthData.AuthDataType
                 Case CUserAuthData.AuthDataTypeEnum.Biometric
                     lenToRead = 376
-                Case CUserAuthData.AuthDataTypeEnum.CardFelica
+                Case CUserAuthData.AuthDataTypeEnum.Felica
                     lenToRead = 8
-                Case CUserAuthData.AuthDataTypeEnum.CardMifare
+                Case CUserAuthData.AuthDataTypeEnum.Mifare
                     lenToRead = 4
                 ' Any other type leaves lenToRead at 0, so the read below yields an empty array.
                 Case Else
@@ -247,9 +247,9 @@ Namespace Utility
                 Select Case userInfo.UserAuthData.AuthDataType
                     Case CUserAuthData.AuthDataTypeEnum.Biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.CardFelica
+                    Case CUserAuthData.AuthDataTypeEnum.Felica
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.CardMifare
+                    Case CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
                     Case Else
                         'Do nothing
@@ -446,7 +446,7 @@ Namespace Utility
                 ' file.
                 abbr.SendConfiguration.AddressInfo.PhotoSize = totalRead.ToString()
                 ' Set last, so a failed open or read leaves the flag unchanged.
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Add
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Appended
             Catch exp As Exception
             Finally
                 If Not fsb Is Nothing Then
@@ -737,8 +737,8 @@ Namespace Utility
                 For Each oTrackInfo As bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfo In oTrackInfoCollection
                     ' Only OverWrite and NotChange records are written. Any other edit flag is
                     ' left out of the package.
-                    If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.OverWrite OrElse _
-                       oTrackInfo.EditFlag = CEnumDefine.EEditFlag.NotChange Then
+                    If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                       oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         sw.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord))
                     End If
                 Next
@@ -802,8 +802,8 @@ Namespace Utility
 
                 For Each oUserInfo As bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo In oUserInfoCollection
                     ' Only OverWrite and NotChange users are written.
-                    If oUserInfo.EditFlag = CEnumDefine.EEditFlag.OverWrite OrElse _
-                       oUserInfo.EditFlag = CEnumDefine.EEditFlag.NotChange Then
+                    If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                       oUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         sw.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord))
                     End If
                 Next
@@ -862,8 +862,8 @@ Namespace Utility
                 sw.WriteLine(bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo.GetAuthDataPackageHeader)
 
                 For Each oUserInfo As bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo In oUserInfoCollection
-                    If oUserInfo.EditFlag = CEnumDefine.EEditFlag.OverWrite OrElse _
-                       oUserInfo.EditFlag = CEnumDefine.EEditFlag.NotChange Then
+                    If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                       oUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         ' Users with no auth data for deviceAuthType are skipped, even when their
                         ' edit flag qualifies.
                         If oUserInfo.HasAuthData(deviceAuthType) Then

@@ -34,8 +34,8 @@ Partial Public Class CMessageUtility
                 'EditFlag= 1:新規 MakeSmimeData=True の場合、
                 'EditFlag= 0:編集 MakeSmimeData=True の場合、
                 'EditFlag= 9:削除 MakeSmimeData未設定                
-                If oAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.[New] OrElse _
-                   oAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag._Unspecified Then
+                If oAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                   oAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     ' A missing SendConfiguration or AddressInfo throws here, and the method
                     ' returns False.
                     Dim str As String = oAbbr.SendConfiguration.AddressInfo.CertificationData
@@ -101,8 +101,8 @@ Partial Public Class CMessageUtility
                 'EditFlag= 1:新規 MakeSmimeData=True の場合、
                 'EditFlag= 0:編集 MakeSmimeData=True の場合、
                 'EditFlag= 9:削除 MakeSmimeData未設定                
-                If oGrouAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.[New] OrElse _
-                   oGrouAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag._Unspecified Then
+                If oGrouAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                   oGrouAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     Dim str As String = oGrouAbbr.SendConfiguration.AddressInfo.CertificationData
 
                     If Not str Is Nothing AndAlso str.Length > 0 Then
@@ -172,8 +172,8 @@ Partial Public Class CMessageUtility
             For Each oAbbr As Address.CAbbr In oAbbrCollection
                 ' Only New and _Unspecified entries are written. Entries with any other EditFlag
                 ' are left out of the package.
-                If oAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.[New] OrElse _
-                   oAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag._Unspecified Then
+                If oAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                   oAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     outputFile.WriteLine(normalizedForPackageData(oAbbr.GetPackageDataRecord))
                 End If
             Next
@@ -219,8 +219,8 @@ Partial Public Class CMessageUtility
 
             'データ部の出力
             For Each oGroupAbbr As Address.CGroupAbbr In oGroupAbbrCollection
-                If oGroupAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.[New] OrElse _
-                   oGroupAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag._Unspecified Then
+                If oGroupAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                   oGroupAbbr.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     outputFile.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
                 End If
             Next
@@ -266,8 +266,8 @@ Partial Public Class CMessageUtility
 
             'データ部の出力
             For Each oProgramKey As Address.CProgramKey In oProgramKeyCollection
-                If oProgramKey.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.[New] OrElse _
-                   oProgramKey.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag._Unspecified Then
+                If oProgramKey.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                   oProgramKey.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     outputFile.WriteLine(normalizedForPackageData(oProgramKey.GetPackageDataRecord))
                 End If
             Next

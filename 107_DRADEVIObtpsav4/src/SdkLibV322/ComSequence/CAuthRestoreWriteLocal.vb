@@ -24,7 +24,7 @@ Public Class CAuthRestoreWriteLocal
         m_CanRestoreReferLicence = _CanRestoreReferLicence
     End Sub
 
-    Public Property Device As v4.DataObjectV322.CDevice
+    Public Property Device As v4.DataObjectV322.CDevice Implements IComExecutable.Device
         Get
             Return m_ResultDevice
         End Get
@@ -33,7 +33,7 @@ Public Class CAuthRestoreWriteLocal
         End Set
     End Property
 
-    Public Property DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+    Public Property DeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             Return m_DeviceManagementInfo
         End Get
@@ -75,7 +75,7 @@ Public Class CAuthRestoreWriteLocal
         ' Raised whether or not the write succeeded.
         RaiseEvent TakEnd()
     End Sub
-    Public ReadOnly Property ExecuteResult As Boolean
+    Public ReadOnly Property ExecuteResult As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_ExecuteResult
 
@@ -91,7 +91,7 @@ Public Class CAuthRestoreWriteLocal
         End Set
     End Property
 
-    Public Property LastSdkErrorInfo As Integer
+    Public Property LastSdkErrorInfo As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             Return CInt(m_Fault.faultcode)
         End Get
@@ -100,7 +100,7 @@ Public Class CAuthRestoreWriteLocal
         End Set
     End Property
 
-    Public Property LastOpenAPIErrorDetail As String
+    Public Property LastOpenAPIErrorDetail As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_LastErrorApi
         End Get
@@ -133,7 +133,7 @@ Public Class CAuthRestoreWriteLocal
         End Set
     End Property
 
-    Public Event PauseProgress() Implements IComExecutable.PauseProgress
+    Public Event PauseProgress(ByVal pauseFlag As Boolean) Implements IComExecutable.PauseProgress
 
     Public Event TakEnd() Implements IComExecutable.TakEnd
 
@@ -177,14 +177,14 @@ Public Class CAuthRestoreWriteLocal
             m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting = m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting.Copy()
         End If
 
-        ' FLT keeps both lists. IDPW and WST clear the user list. CARD clears the track list. Any
+        ' UserAuthAndTrack keeps both lists. UserAuth and MiddleServer clear the user list. Any
         ' other mode keeps both lists.
         Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-            Case v4.DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.FLT
+            Case v4.DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 
-            Case v4.DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.IDPW, v4.DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.WST
+            Case v4.DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, v4.DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                 m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-            Case v4.DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.CARD
+            Case v4.DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
         End Select
 

@@ -20,9 +20,9 @@ Public Class CChangeAuthModeWriteLocal
 
 		' Only a switch between TRACK and PASSWORD needs conversion; any other pair, including no
 		' change, returns without touching the entries.
-		If (beforeDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.TRACK) AndAlso (afterDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.PASSWORD) Then
+		If (beforeDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account) AndAlso (afterDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.PASSWORD) Then
 			isSwitchTrackAndPass = True
-		ElseIf (beforeDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.PASSWORD) AndAlso (afterDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.TRACK) Then
+		ElseIf (beforeDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.PASSWORD) AndAlso (afterDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account) Then
 			isSwitchTrackAndPass = True
 		Else
 			Return
@@ -35,7 +35,7 @@ Public Class CChangeAuthModeWriteLocal
 			' Entering TRACK mode moves the old password into the name and clears the info.
 			' Entering PASSWORD mode copies the name into both password and info, so a name "A"
 			' gives password "A" and info "A".
-			If afterDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.TRACK Then
+			If afterDataSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account Then
 				trackInfoList(i).TrackSetting.TrackName = trackInfoList(i).TrackSetting.TrackPassword
 				trackInfoList(i).TrackSetting.TrackInfo = ""
 			Else
@@ -104,13 +104,13 @@ Public Class CChangeAuthModeWriteLocal
 
 			m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy
 
-			' OFF keeps both collections. LDAP and DCALL drop the user list, and TRACK drops the
+			' None keeps both collections. MiddleServer and UserAuth drop the user list, and TrackAccount drops the
 			' track list.
 			Select Case CType(m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode, CAuthSetting.EAuthModeSimple)
-				Case CAuthSetting.EAuthModeSimple.OFF
-				Case CAuthSetting.EAuthModeSimple.LDAP, CAuthSetting.EAuthModeSimple.DCALL
+				Case CAuthSetting.EAuthModeSimple.None
+				Case CAuthSetting.EAuthModeSimple.MiddleServer, CAuthSetting.EAuthModeSimple.UserAuth
 					m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-				Case CAuthSetting.EAuthModeSimple.TRACK
+				Case CAuthSetting.EAuthModeSimple.TrackAccount
 					m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
 			End Select
 
@@ -127,7 +127,7 @@ Public Class CChangeAuthModeWriteLocal
 		End Try
 	End Function
 
-	Public Property Device() As CDevice
+	Public Property Device() As CDevice Implements IComExecutable.Device
 		Get
 			Device = m_ResultDevice
 		End Get
@@ -242,7 +242,7 @@ Public Class CChangeAuthModeWriteLocal
 		RaiseEvent PauseProgress(True)
 	End Sub
 
-	Public ReadOnly Property LogFileName() As String
+	Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
 		Get
 			If (myLogger Is Nothing) Then
 				' This gives an empty name when no logger exists.

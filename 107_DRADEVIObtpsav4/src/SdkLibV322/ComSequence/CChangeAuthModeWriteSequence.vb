@@ -406,7 +406,7 @@ Public Class CChangeAuthModeWriteSequence
             End If
 
             'トラック管理がONの場合の処理
-            If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.TRACK_MODE_NONE Then
+            If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
 
                 result = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
 
@@ -534,11 +534,11 @@ Public Class CChangeAuthModeWriteSequence
         Dim afterSimpleTrackMode As CAuthSetting.ETrackModeSimple _
             = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-        If beforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.TRACK_MODE_USERNAME_PASSWORD _
-            AndAlso afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.TRACK_MODE_USERNAME Then
+        If beforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.Password _
+            AndAlso afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account Then
             needToConvert = True
-        ElseIf beforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.TRACK_MODE_USERNAME _
-            AndAlso afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.TRACK_MODE_USERNAME_PASSWORD Then
+        ElseIf beforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account _
+            AndAlso afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Password Then
             needToConvert = True
         End If
 
@@ -548,7 +548,7 @@ Public Class CChangeAuthModeWriteSequence
 
         Dim trackInfoColl As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
         For i As Integer = 0 To trackInfoColl.Count - 1
-            If afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.TRACK_MODE_USERNAME Then
+            If afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account Then
                 trackInfoColl.Item(i).TrackSetting.TrackName = trackInfoColl.Item(i).TrackSetting.TrackPassword
                 trackInfoColl.Item(i).TrackSetting.TrackInfo = ""
             Else
@@ -802,7 +802,7 @@ Public Class CChangeAuthModeWriteSequence
             newTrackID = (i + 1).ToString
             oTrackInfoCollection.Item(i).TrackSetting.TrackID = newTrackID
             oTrackInfoCollection.Item(i).TrackCounter.TrackID = newTrackID
-            oTrackInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.EDIT_MODIFIED
+            oTrackInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Modified
             oTrackIDLinkTable.Item(oldTrackID) = newTrackID
         Next
     End Sub
@@ -848,7 +848,7 @@ Public Class CChangeAuthModeWriteSequence
             authNo = (i + 1).ToString
             oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = authNo
             oUserInfoCollection.Item(i).AuthCounter.AuthNo = authNo
-            oUserInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.EDIT_MODIFIED
+            oUserInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Modified
         Next
     End Sub
 
@@ -858,7 +858,7 @@ Public Class CChangeAuthModeWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property Device() As DataObjectV322.CDevice
+    Public Property Device() As DataObjectV322.CDevice Implements IComExecutable.Device
 
         Get
             ' Returns Nothing until Execute has run with a target device.
@@ -875,7 +875,7 @@ Public Class CChangeAuthModeWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
 
         Get
             Return Me.m_ExecuteResult
@@ -889,7 +889,7 @@ Public Class CChangeAuthModeWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property Parent() As Form
+    Public Property Parent() As Form Implements IComExecutable.Parent
 
         Get
             Return Me.m_Parent
@@ -1008,7 +1008,7 @@ Public Class CChangeAuthModeWriteSequence
         RaiseEvent PauseProgress(True)
     End Sub
 
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             If myLogger Is Nothing Then
                 Return ""

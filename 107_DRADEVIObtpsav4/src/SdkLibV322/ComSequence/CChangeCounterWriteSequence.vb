@@ -366,7 +366,7 @@ Namespace SdkLibV322.ComSequence
                 End If
                 'XH57-000,XH57-407 両対応
                 'バックアップデータに対してトラック統合モードの場合Groupボックスへ変更
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.NON Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                     result = Me.ChangeBoxTypeToGroup(Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If Not result Then
                         Me.LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -870,7 +870,7 @@ Namespace SdkLibV322.ComSequence
                 ' leaves the table empty.
                 oTrackInfoCollection.Item(i).TrackSetting.TrackID = sTrackIDAfter
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = sTrackIDAfter
-                oTrackInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDITED
+                oTrackInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 oTrackIDLinkTable.Item(sTrackIDBefore) = sTrackIDAfter
 
@@ -914,7 +914,7 @@ Namespace SdkLibV322.ComSequence
                 sAuthNo = (i + 1).ToString
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = sAuthNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = sAuthNo
-                oUserInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDITED
+                oUserInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
 
         End Sub
@@ -929,7 +929,7 @@ Namespace SdkLibV322.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
 
             Get
                 ' This stays Nothing until Execute passes its target check.
@@ -948,7 +948,7 @@ Namespace SdkLibV322.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
 
             Get
                 ExecuteResult = m_ExecuteResult
@@ -962,7 +962,7 @@ Namespace SdkLibV322.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Parent() As System.Windows.Forms.Form
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return Me.m_Parent
             End Get
@@ -1049,7 +1049,7 @@ Namespace SdkLibV322.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If Me.myLogger Is Nothing Then
                     Return ""

@@ -157,7 +157,7 @@ Namespace SdkLibV322.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' Gives an empty name rather than failing when no logger exists.
                 If Me.myLogger Is Nothing = True Then Return ""

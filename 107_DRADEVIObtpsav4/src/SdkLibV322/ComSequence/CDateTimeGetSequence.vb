@@ -124,7 +124,7 @@ Namespace SdkLibV322.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' Returns an empty name instead of an error when no logger exists.
                 If Me.myLogger Is Nothing = True Then Return ""

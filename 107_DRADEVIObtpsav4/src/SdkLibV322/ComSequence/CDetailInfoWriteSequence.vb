@@ -215,7 +215,7 @@ Public Class CDetailInfoWriteSequence
 
                 If Not isConflict Then
                     For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                        If m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = DataEnum.EEditFlag.Delete Then
+                        If m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = DataEnum.EEditFlag.Deleted Then
                             isConflict = True
                         End If
                     Next
@@ -223,7 +223,7 @@ Public Class CDetailInfoWriteSequence
 
                 If Not isConflict Then
                     For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                        If m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = DataEnum.EEditFlag.Delete Then
+                        If m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = DataEnum.EEditFlag.Deleted Then
                             isConflict = True
                         End If
                     Next
@@ -357,7 +357,7 @@ Public Class CDetailInfoWriteSequence
     ''' <summary>
     ''' 標準SDKライブラリでは、SDKError値を返却するため、Integer型で設定
     ''' </summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             ' Returns -1 when no fault is held. CInt throws if faultcode is not numeric.
             If m_Fault IsNot Nothing Then
@@ -419,7 +419,6 @@ Public Class CDetailInfoWriteSequence
     ''' </summary>
     Private Event TaskEnd() Implements IComExecutable.TakEnd
 
-    Dim m_DeviceManagementInfo As DeviceManagement.CDeviceManagementInfo
     Public Property DeviceManagementInfo() As DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             Return m_DeviceManagementInfo
@@ -479,7 +478,7 @@ Public Class CDetailInfoWriteSequence
     ''' <summary>
     ''' ログファイル名
     ''' </summary>
-    Public ReadOnly Property LogFileName As String
+    Public ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
         Get
             ' Returns an empty string until a logger exists.
             If myLogger Is Nothing Then
@@ -590,7 +589,7 @@ Public Class CDetailInfoWriteSequence
             deleteTrackList = Converter.CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 
             '認証設定 書込
-            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataEnum.EEditFlag.NoEdit Then
+            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataEnum.EEditFlag.Registered Then
                 If Not WriteDevicePermanentSetting_Authentication() Then
                     LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False
@@ -779,7 +778,7 @@ Public Class CDetailInfoWriteSequence
                 trackData = trackList.ItemByTrackID(Convert.ToInt32(userData.AuthUserSetting.TrackID))
             End If
 
-            If trackData Is Nothing OrElse trackData.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete Then
+            If trackData Is Nothing OrElse trackData.EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                 '紐付くトラックがない場合、または紐付くトラック情報が削除ならば、トラック名なしにする（ユーザーはなしでも追加可能のため）
                 userData.AuthUserSetting.TrackName = ""
                 userData.AuthUserSetting.TrackID = ""

@@ -293,9 +293,9 @@ Namespace SdkLibV322.ComSequence
                     ' and the collection keeps its length.
                     Dim LoopAbbr As CAbbr = _Device.DeviceData.Address.AbbrCollection(LoopCount)
                     Select Case LoopAbbr.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.EDNone, Common.CEnumDefine.EEditFlag.EDAppend
-                            LoopAbbr.EditFlag = Common.CEnumDefine.EEditFlag.EDCurrent
-                        Case Common.CEnumDefine.EEditFlag.EDSubTracted
+                        Case Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Appended
+                            LoopAbbr.EditFlag = Common.CEnumDefine.EEditFlag.Registered
+                        Case Common.CEnumDefine.EEditFlag.Deleted
                             Dim _abbr As New CAbbr
                             _abbr.AbbrNo = LoopAbbr.AbbrNo
                             _abbr.EditFlag = 4
@@ -312,9 +312,9 @@ Namespace SdkLibV322.ComSequence
                     ' GroupAbbrNo is kept.
                     Dim LoopGroup As CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(LoopCount)
                     Select Case LoopGroup.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.EDNone, Common.CEnumDefine.EEditFlag.EDAppend
-                            LoopGroup.EditFlag = Common.CEnumDefine.EEditFlag.EDCurrent
-                        Case Common.CEnumDefine.EEditFlag.EDSubTracted
+                        Case Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Appended
+                            LoopGroup.EditFlag = Common.CEnumDefine.EEditFlag.Registered
+                        Case Common.CEnumDefine.EEditFlag.Deleted
                             Dim _groupAbbr As New CGroupAbbr
                             _groupAbbr.GroupAbbrNo = LoopGroup.GroupAbbrNo
                             _groupAbbr.EditFlag = 4
@@ -330,9 +330,9 @@ Namespace SdkLibV322.ComSequence
                     ' kept.
                     Dim LoopProgram As CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(LoopCount)
                     Select Case LoopProgram.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.EDNone, Common.CEnumDefine.EEditFlag.EDAppend
-                            LoopProgram.EditFlag = Common.CEnumDefine.EEditFlag.EDCurrent
-                        Case Common.CEnumDefine.EEditFlag.EDSubTracted
+                        Case Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Appended
+                            LoopProgram.EditFlag = Common.CEnumDefine.EEditFlag.Registered
+                        Case Common.CEnumDefine.EEditFlag.Deleted
                             Dim _ProgramKey As New CProgramKey
                             _ProgramKey.KeyNo = LoopProgram.KeyNo
                             _ProgramKey.EditFlag = 4
@@ -348,8 +348,8 @@ Namespace SdkLibV322.ComSequence
                     ' the next loop.
                     Dim LoopUserInfo As CUserInfo = _Device.DeviceData.Authentication.UserCollection(LoopCount)
                     Select Case LoopUserInfo.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.EDNone, Common.CEnumDefine.EEditFlag.EDAppend, Common.CEnumDefine.EEditFlag.EDCurrent
-                            LoopUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.EDCurrent
+                        Case Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Registered
+                            LoopUserInfo.EditFlag = Common.CEnumDefine.EEditFlag.Registered
                     End Select
                     _Device.DeviceData.Authentication.UserCollection(LoopCount) = LoopUserInfo
                 Next
@@ -358,7 +358,7 @@ Namespace SdkLibV322.ComSequence
                 For LoopCount As Integer = .Authentication.UserCollection.Count - 1 To 0 Step -1
                     Dim LoopUserInfo As CUserInfo = _Device.DeviceData.Authentication.UserCollection(LoopCount)
                     Select Case LoopUserInfo.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.EDSubTracted
+                        Case Common.CEnumDefine.EEditFlag.Deleted
                             _Device.DeviceData.Authentication.UserCollection.RemoveAt(LoopCount)
                     End Select
                 Next
@@ -375,8 +375,8 @@ Namespace SdkLibV322.ComSequence
                     ' removed, and the rest are renumbered.
                     Dim loopTrackInfo As CTrackInfo = _Device.DeviceData.Authentication.TrackCollection(LoopCount)
                     Select Case loopTrackInfo.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.EDNone, Common.CEnumDefine.EEditFlag.EDAppend, Common.CEnumDefine.EEditFlag.EDCurrent
-                            loopTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.EDCurrent
+                        Case Common.CEnumDefine.EEditFlag.Registered, Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Registered
+                            loopTrackInfo.EditFlag = Common.CEnumDefine.EEditFlag.Registered
                     End Select
                     _Device.DeviceData.Authentication.TrackCollection(LoopCount) = loopTrackInfo
                 Next
@@ -384,7 +384,7 @@ Namespace SdkLibV322.ComSequence
                 For LoopCount As Integer = .Authentication.TrackCollection.Count - 1 To 0 Step -1
                     Dim loopTrackInfo As CTrackInfo = _Device.DeviceData.Authentication.TrackCollection(LoopCount)
                     Select Case loopTrackInfo.EditFlag
-                        Case Common.CEnumDefine.EEditFlag.EDSubTracted
+                        Case Common.CEnumDefine.EEditFlag.Deleted
                             _Device.DeviceData.Authentication.TrackCollection.RemoveAt(LoopCount)
                     End Select
                 Next

@@ -256,7 +256,7 @@ Namespace SdkLibV322.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Device() As DataObjectV322.CDevice
+        Public Property Device() As DataObjectV322.CDevice Implements IComExecutable.Device
             Get
                 ' Both Get and Set go through Copy rather than returning or storing the given
                 ' instance itself.
@@ -273,7 +273,7 @@ Namespace SdkLibV322.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Overloads Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Public Overloads Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return (MyBase.m_DeviceManagementInfo.Copy())
             End Get
@@ -553,7 +553,7 @@ Namespace SdkLibV322.ComSequence
             End Set
         End Property
 
-        Public Overrides Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return (Me.m_LastError)
             End Get

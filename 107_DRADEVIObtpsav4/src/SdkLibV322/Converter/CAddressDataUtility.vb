@@ -32,18 +32,18 @@ Namespace SdkLibV322.Converter
                 oMFPAbbr = oMFPAbbrCollection.Item(i)
 
                 Select Case oMFPAbbr.EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Item_30
+                    Case Common.CEnumDefine.EEditFlag.NotRegistered
                         '【Sequence Check】
                         Continue For
 
-                    Case Common.CEnumDefine.EEditFlag.Item_00, Common.CEnumDefine.EEditFlag.Item_01
+                    Case Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Appended
                         oListAbbrCollection.Add(oMFPAbbr.Copy)
 
-                    Case Common.CEnumDefine.EEditFlag.Item_03
+                    Case Common.CEnumDefine.EEditFlag.Registered
                         ' An Item_03 entry is listed again only when the baseline slot at the same
                         ' index was Item_30. Item_03 over any other baseline flag is left out, and
                         ' flags not named in this Select are never added.
-                        If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Item_30 Then
+                        If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered Then
                             oListAbbrCollection.Add(oMFPAbbr.Copy)
                         End If
                 End Select
@@ -76,7 +76,7 @@ Namespace SdkLibV322.Converter
                 Select Case oAbbr.EditFlag
                     ' Only Item_00 and Item_01 entries can need a new box; every other flag is
                     ' skipped.
-                    Case Common.CEnumDefine.EEditFlag.Item_00, Common.CEnumDefine.EEditFlag.Item_01
+                    Case Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Appended
                     Case Else
                         Continue For
                 End Select
@@ -125,7 +125,7 @@ Namespace SdkLibV322.Converter
                 Dim oProgramKey As Address.CProgramKey = list.Item(i)
                 '【Sequence Check】無処理の場合、空データの場合はBox作成しない。
                 Select Case oProgramKey.EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Item_00, Common.CEnumDefine.EEditFlag.Item_01
+                    Case Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Appended
                     Case Else
                         Continue For
                 End Select
@@ -172,17 +172,17 @@ Namespace SdkLibV322.Converter
                 oMFPAbbr = oMFPAbbrCollection(i)
 
                 Select Case oMFPAbbr.EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Item_30
+                    Case Common.CEnumDefine.EEditFlag.NotRegistered
                         '【Sequence Check】
                         Continue For
 
-                    Case Common.CEnumDefine.EEditFlag.Item_00, Common.CEnumDefine.EEditFlag.Item_01
+                    Case Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Appended
                         oListAbbrCollection.Add(oMFPAbbr.Copy)
 
-                    Case Common.CEnumDefine.EEditFlag.Item_03
+                    Case Common.CEnumDefine.EEditFlag.Registered
                         ' Item_03 is listed only over an Item_30 baseline slot, as for the address
                         ' book.
-                        If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Item_30 Then
+                        If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered Then
                             oListAbbrCollection.Add(oMFPAbbr.Copy)
                         End If
                 End Select
@@ -213,17 +213,17 @@ Namespace SdkLibV322.Converter
                 oMFPAbbr = oMFPAbbrCollection.Item(i)
 
                 Select Case oMFPAbbr.EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Item_30
+                    Case Common.CEnumDefine.EEditFlag.NotRegistered
                         '【Sequence Check】
                         Continue For
 
-                    Case Common.CEnumDefine.EEditFlag.Item_00, Common.CEnumDefine.EEditFlag.Item_01
+                    Case Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Appended
                         oListAbbrCollection.Add(oMFPAbbr.Copy)
 
-                    Case Common.CEnumDefine.EEditFlag.Item_03
+                    Case Common.CEnumDefine.EEditFlag.Registered
                         ' Item_03 is listed only over an Item_30 baseline slot, as for the address
                         ' book.
-                        If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Item_30 Then
+                        If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.NotRegistered Then
                             oListAbbrCollection.Add(oMFPAbbr.Copy)
                         End If
                 End Select
@@ -260,14 +260,14 @@ Namespace SdkLibV322.Converter
                 ' flag is skipped before the baseline is read.
                 Select Case oMFPAbbr.EditFlag
                     Case _
-                      Common.CEnumDefine.EEditFlag.Item_02, _
-                      Common.CEnumDefine.EEditFlag.Item_30
+                      Common.CEnumDefine.EEditFlag.Deleted, _
+                      Common.CEnumDefine.EEditFlag.NotRegistered
 
                     Case Else
                         Continue For
                 End Select
 
-                If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Item_03 Then
+                If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Registered Then
                     oRetVal.Add(oMFPAbbr.Copy)
                 End If
             Next
@@ -302,14 +302,14 @@ Namespace SdkLibV322.Converter
                 ' Item_03.
                 Select Case oMFPAbbr.EditFlag
                     Case _
-                      Common.CEnumDefine.EEditFlag.Item_02, _
-                      Common.CEnumDefine.EEditFlag.Item_30
+                      Common.CEnumDefine.EEditFlag.Deleted, _
+                      Common.CEnumDefine.EEditFlag.NotRegistered
 
                     Case Else
                         Continue For
                 End Select
 
-                If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Item_03 Then
+                If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Registered Then
                     oRetVal.Add(oMFPAbbr.Copy)
                 End If
             Next
@@ -344,14 +344,14 @@ Namespace SdkLibV322.Converter
                 ' Item_03.
                 Select Case oMFPAbbr.EditFlag
                     Case _
-                      Common.CEnumDefine.EEditFlag.Item_02, _
-                      Common.CEnumDefine.EEditFlag.Item_30
+                      Common.CEnumDefine.EEditFlag.Deleted, _
+                      Common.CEnumDefine.EEditFlag.NotRegistered
 
                     Case Else
                         Continue For
                 End Select
 
-                If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Item_03 Then
+                If oMFPB02Abbr.EditFlag = Common.CEnumDefine.EEditFlag.Registered Then
                     oRetVal.Add(oMFPAbbr.Copy)
                 End If
             Next
@@ -368,7 +368,7 @@ Namespace SdkLibV322.Converter
             ' Nothing, because Count is read directly.
             For i = 0 To _AbbrCollection.Count - 1
                 Select Case _AbbrCollection.Item(i).EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Item_03
+                    Case Common.CEnumDefine.EEditFlag.Registered
                         oReturn.Add(_AbbrCollection.Item(i).Copy)
                 End Select
             Next
@@ -382,7 +382,7 @@ Namespace SdkLibV322.Converter
 
             For i = 0 To _GroupAbbrCollection.Count - 1
                 Select Case _GroupAbbrCollection.Item(i).EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Item_03
+                    Case Common.CEnumDefine.EEditFlag.Registered
                         oReturn.Add(_GroupAbbrCollection.Item(i).Copy)
                 End Select
             Next
@@ -396,7 +396,7 @@ Namespace SdkLibV322.Converter
 
             For i = 0 To _ProgramKeyCollection.Count - 1
                 Select Case _ProgramKeyCollection.Item(i).EditFlag
-                    Case Common.CEnumDefine.EEditFlag.Item_03
+                    Case Common.CEnumDefine.EEditFlag.Registered
                         oReturn.Add(_ProgramKeyCollection.Item(i).Copy)
                 End Select
             Next

@@ -19,7 +19,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To source.Count - 1
                 Dim userInfo As CUserInfo = source.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Change Or userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If (userInfo.AuthUserSetting.AuthNo Is Nothing) Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     ElseIf userInfo.AuthUserSetting.AuthNo.Equals("") Then
@@ -50,11 +50,11 @@ Namespace SdkLibV322.Converter
                 result = True
                 Dim userInfo As CUserInfo
                 userInfo = source.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Change Or userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If (Not userInfo.AuthUserSetting.AuthNo Is Nothing) Then
                         If Not userInfo.AuthUserSetting.AuthNo.Equals("") Then
                             If Not userInfo.AuthUserSetting.AuthNo = "0" Then
-                                If Not userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                                If Not userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                                     Dim pInfo As CUserInfo
                                     Dim bInfo As CUserInfo
                                     pInfo = userInfo.Copy
@@ -113,9 +113,9 @@ Namespace SdkLibV322.Converter
                     If "".Equals(align.UserAuthData.AuthData) Then
                         Continue For
                     End If
-                    If align.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If align.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         retList.Add(align.Copy)
-                    ElseIf align.EditFlag = CEnumDefine.EEditFlag.Change Then
+                    ElseIf align.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         ' Change entries must exist in sourceUserList under the same AuthNo, or
                         ' the compare below fails on Nothing. Convert.ToInt32 turns a Nothing
                         ' AuthNo into 0 and throws FormatException on an empty one.
@@ -139,9 +139,9 @@ Namespace SdkLibV322.Converter
                     If "".Equals(align.UserAuthData.AuthData) Then
                         Continue For
                     End If
-                    If align.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If align.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         retList.Add(align.Copy)
-                    ElseIf align.EditFlag = CEnumDefine.EEditFlag.Change Then
+                    ElseIf align.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         Dim sourceAlign As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(align.AuthUserSetting.AuthNo))
                         If Not (align.UserAuthData.AuthData.Equals(sourceAlign.UserAuthData.AuthData)) Then
                             retList.Add(align.Copy)
@@ -161,7 +161,7 @@ Namespace SdkLibV322.Converter
             Dim retUserList As New DataObjectV322.Device.UserAuth.CUserInfoCollection()
             Dim sourceAlign As CUserInfo
             For Each align As CUserInfo In userList
-                If align.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso align.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If align.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso align.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If align.UserAuthData.AuthData Is Nothing OrElse "".Equals(align.UserAuthData.AuthData) Then
                         sourceAlign = sourceUserList.ItemByAuthNo(Convert.ToInt32(align.AuthUserSetting.AuthNo))
                         If Not sourceAlign Is Nothing AndAlso Not sourceAlign.UserAuthData Is Nothing AndAlso Not "".Equals(sourceAlign.UserAuthData.AuthData) Then
@@ -182,7 +182,7 @@ Namespace SdkLibV322.Converter
             Dim retUserList As New DataObjectV322.Device.UserAuth.CUserInfoCollection()
             Dim sourceAlign As CUserInfo
             For Each align As CUserInfo In userList
-                If align.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso align.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If align.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso align.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If align.UserAuthData.AuthData Is Nothing OrElse "".Equals(align.UserAuthData.AuthData) Then
                         sourceAlign = sourceUserList.ItemByAuthNo(Convert.ToInt32(align.AuthUserSetting.AuthNo))
                         If Not sourceAlign Is Nothing AndAlso Not sourceAlign.UserAuthData Is Nothing AndAlso Not "".Equals(sourceAlign.UserAuthData.AuthData) Then
@@ -205,7 +205,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To source.Count - 1
                 Dim userInfo As CUserInfo = source.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then '定義変更（appendからaddへ）
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then '定義変更（appendからaddへ）
                     If (userInfo.AuthUserSetting.AuthNo Is Nothing) Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     ElseIf userInfo.AuthUserSetting.AuthNo.Equals("") Then
@@ -297,7 +297,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To source.Count - 1
                 Dim tInfo As CTrackInfo = source.Item(i)
-                If tInfo.EditFlag = CEnumDefine.EEditFlag.Add Or tInfo.EditFlag = CEnumDefine.EEditFlag.Change Then
+                If tInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or tInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     If (tInfo.TrackSetting.TrackID Is Nothing) Then
                         tInfo.TrackSetting.TrackID = "0"
                     ElseIf tInfo.TrackSetting.TrackID.Equals("") Then
@@ -317,7 +317,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To source.Count - 1
                 Dim tInfo As CTrackInfo = source.Item(i)
-                If tInfo.EditFlag = CEnumDefine.EEditFlag.Add Then '定義変更（appendからaddへ）
+                If tInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then '定義変更（appendからaddへ）
                     If (tInfo.TrackSetting.TrackID Is Nothing) Then
                         tInfo.TrackSetting.TrackID = "0"
                     ElseIf tInfo.TrackSetting.TrackID.Equals("") Then
@@ -341,7 +341,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To source.Count - 1
                 Dim userInfo As CUserInfo = source.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If (Not userInfo.AuthUserSetting.AuthNo Is Nothing) Then
                         If (Not userInfo.AuthUserSetting.AuthNo.Equals("")) Then
                             If (Not userInfo.AuthUserSetting.AuthNo.Equals("0")) Then
@@ -366,7 +366,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To source.Count - 1
                 Dim userInfo As CUserInfo = source.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If Not userInfo.AuthUserSetting.AuthNo Is Nothing Then
                         If Not userInfo.AuthUserSetting.AuthNo.Equals("") Then
                             If Not userInfo.AuthUserSetting.AuthNo.Equals("0") Then
@@ -395,7 +395,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To source.Count - 1
                 Dim trackInfo As CTrackInfo = source.Item(i)
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If Not trackInfo.TrackSetting.TrackID Is Nothing Then
                         If Not trackInfo.TrackSetting.TrackID.Equals("") Then
                             If Not trackInfo.TrackSetting.TrackID.Equals("0") Then
@@ -427,7 +427,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To source.Count - 1
                 Dim track As CTrackInfo = source.Item(i)
-                If track.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If track.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If Not track.TrackSetting.TrackID Is Nothing Then
                         If Not track.TrackSetting.TrackID.Equals("") Then
                             If Not track.TrackSetting.TrackID.Equals("0") Then
@@ -473,7 +473,7 @@ Namespace SdkLibV322.Converter
             Dim i As Integer
             For i = 0 To appendUserList.Count - 1
                 Dim userInfo As CUserInfo = appendUserList.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add Or userInfo.EditFlag = CEnumDefine.EEditFlag.Change Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' A box is made when the limit is off, or when it is on with LimitValue above
                     ' 0; a limit of 0 or below means the user gets no box.
                     If Not userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn OrElse (userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn And userInfo.AuthUserSetting.BoxNumberLimit.LimitValue > 0) Then
