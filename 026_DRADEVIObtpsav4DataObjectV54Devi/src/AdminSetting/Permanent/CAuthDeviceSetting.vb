@@ -100,6 +100,9 @@ Namespace AdminSetting.Permanent
             TouchCardCac = 12
             TouchCardPiv = 13
             ExtraCardType = 14
+            ' Card types CUserInfo's data-size check names (CCardAuthSetting.IsMultiple, IsAndroid).
+            Multiple = 15
+            Android = 16
         End Enum
 #End Region
 

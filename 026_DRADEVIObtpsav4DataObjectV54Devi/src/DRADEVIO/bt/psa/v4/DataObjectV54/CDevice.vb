@@ -84,7 +84,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV54
         ''' <summary>
         ''' SysObjectID
         ''' </summary>
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements v2.DataObject.IDevice.SysObjectId
             Get
                 Return mySysObjectId
             End Get
