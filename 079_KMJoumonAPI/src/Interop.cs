@@ -61,6 +61,14 @@ namespace KMJoumonAPI {
 		[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		public virtual extern double GetVersion();
 		
+		[DispId(2)]
+		public virtual extern SecurityLevelEnum SecurityLevel {
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			set;
+		}
+		
 		[DispId(3)]
 		[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		public virtual extern bool SelectValidTemplate();
@@ -115,6 +123,22 @@ namespace KMJoumonAPI {
 		[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		public virtual extern bool CreateTemplate();
 		
+		[DispId(15)]
+		public virtual extern TargetCPUEnum TargetCPU {
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			set;
+		}
+		
+		[DispId(16)]
+		public virtual extern int DeviceType {
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			set;
+		}
+		
 		/// <summary>
 		/// Adds one template to the list that VerifyMatchN checks against. The list lives inside
 		/// the control until ClearForVerifyList empties it.
@@ -152,11 +176,14 @@ namespace KMJoumonAPI {
 		[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		[return: MarshalAs(UnmanagedType.BStr)]
 		public virtual extern string ConvertMfpMatchingTemplate([In()] [MarshalAs(UnmanagedType.BStr)] string MfpTemplate, [In()] ConvertDirectionEnum direction);
+		
+		public virtual extern event _IJoumonControlEvents_OnCaptureEventHandler OnCapture;
 	}
 	
 	/// <summary>
 	/// The values are implicit: Success 0, Timeout 1, Nocamera 2, CameraGetout 3, UnknownError 4.
-	/// Inserting or reordering members changes the numbers the control sends.
+	/// Inserting or reordering members changes the numbers the control sends. CaptureStatusOK and
+	/// CaptureStatusNG are the names the enrolment form reads: 0 succeeded, 1 did not.
 	/// </summary>
 	public enum CaptureStatusEnum {
 		Success = 0,
@@ -164,6 +191,8 @@ namespace KMJoumonAPI {
 		Nocamera,
 		CameraGetout,
 		UnknownError,
+		CaptureStatusOK = 0,
+		CaptureStatusNG = 1,
 	}
 	
 	public enum ConvertDirectionEnum {
@@ -183,6 +212,14 @@ namespace KMJoumonAPI {
 		[DispId(1)]
 		[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		double GetVersion();
+		
+		[DispId(2)]
+		SecurityLevelEnum SecurityLevel {
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			set;
+		}
 		
 		[DispId(3)]
 		[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
@@ -234,6 +271,22 @@ namespace KMJoumonAPI {
 		[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		bool CreateTemplate();
 		
+		[DispId(15)]
+		TargetCPUEnum TargetCPU {
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			set;
+		}
+		
+		[DispId(16)]
+		int DeviceType {
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
+			set;
+		}
+		
 		[DispId(18)]
 		[MethodImpl(MethodImplOptions.InternalCall, MethodCodeType=MethodCodeType.Runtime)]
 		bool AddStoredTemplateForVerify([In()] [MarshalAs(UnmanagedType.BStr)] string _StoredTemplate);
@@ -278,8 +331,7 @@ namespace KMJoumonAPI {
 	}
 	
 	/// <summary>
-	/// Levels are spaced by 10 from LOW_LEVEL (10) to HIGH_LEVEL (50). No member shown here takes
-	/// this type.
+	/// Levels are spaced by 10 from LOW_LEVEL (10) to HIGH_LEVEL (50).
 	/// </summary>
 	public enum SecurityLevelEnum {
 		HIGH_LEVEL = 50,
@@ -289,9 +341,13 @@ namespace KMJoumonAPI {
 		LOW_LEVEL = 10,
 	}
 	
+	/// <summary>
+	/// TARGET_CPU_EXTERNAL (1) has the external matching chip match the templates.
+	/// </summary>
 	public enum TargetCPUEnum {
 		PowerPC = 0,
 		Pentium,
+		TARGET_CPU_EXTERNAL = 1,
 	}
 	
 	/// <summary>
@@ -313,6 +369,24 @@ namespace KMJoumonAPI {
 	/// Hidden from COM. It exists only so the managed side can hold the OnCapture callback.
 	/// </summary>
 	[ComVisible(false)]
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	public delegate void _IJoumonControlEvents_OnCaptureEventHandler([In()] CaptureStatusEnum Status);
+	
+	/// <summary>
+	/// The control's coclass as an interface, so callers can write new CJoumonControl().
+	/// </summary>
+	[ComImport()]
+	[Guid("1764EE8F-727A-4B76-AC4F-23E719B6A568")]
+	[CoClass(typeof(CJoumonControlClass))]
+	public interface CJoumonControl : IJoumonControl, _IJoumonControlEvents_Event {
+	}
+	
+	/// <summary>
+	/// The managed form of _IJoumonControlEvents: one event per callback.
+	/// </summary>
+	[ComVisible(false)]
+	[TypeLibType(TypeLibTypeFlags.FHidden)]
+	public interface _IJoumonControlEvents_Event {
+		
+		event _IJoumonControlEvents_OnCaptureEventHandler OnCapture;
+	}
 }
