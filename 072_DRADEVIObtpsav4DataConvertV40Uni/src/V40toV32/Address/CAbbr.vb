@@ -2,8 +2,8 @@ Imports DRADEVIO.bt.psa.v3
 
 Namespace V40toV32.Address
 ''' <summary>
-''' Converts address book entries from the V40 model to V32. CreateCollection and MoveCollection
-''' drop entries whose send mode V32 cannot hold. Convert does not drop them.
+''' Converts address book entries from the V40 model to V32. Every V40 send mode exists in V32, so no entry
+''' is dropped.
 ''' </summary>
 Public Class CAbbr
 
