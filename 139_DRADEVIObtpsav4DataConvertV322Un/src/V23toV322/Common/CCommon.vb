@@ -42,20 +42,20 @@ Namespace V23toV322.Common
             ' Each V23 flag maps to the V322 flag of the same name. A flag added to the V23 enum
             ' needs its own Case here.
             Select Case objEditFlag
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.C_FLAG_ADD
-                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_FLAG_ADD
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.C_FLAG_NONE
-                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_FLAG_NONE
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.C_FLAG_UPDATE_DELETE_ONLY
-                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_FLAG_UPDATE_DELETE_ONLY
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.C_FLAG_UPDATE_INSERT
-                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_FLAG_UPDATE_INSERT
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.C_FRAG_UPDATE_ADD_ONLY
-                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_FRAG_UPDATE_ADD_ONLY
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.C_FLAG_DELETE
-                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_FLAG_DELETE
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.C_FLAG_UPDATE
-                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_FLAG_UPDATE
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objReturn = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
             Return objReturn

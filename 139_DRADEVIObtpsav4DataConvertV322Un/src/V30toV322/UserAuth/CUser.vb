@@ -46,7 +46,7 @@ Namespace V30toV322.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.EDIT_ADD, CEnumDefine.EEditFlag.EDIT_UPDATE
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                 'SetImformation
 
                                 ReDim Preserve intDestList(intDestListCount)
@@ -68,9 +68,9 @@ Namespace V30toV322.UserAuth
                                 ' The number of matching source items must not exceed
                                 ' intDestListCount, or intDestList(intCurrentIndex) is out of
                                 ' range.
-                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EDIT_NON _
-                                        , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EDIT_ADD _
-                                        , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EDIT_UPDATE
+                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                        , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                        , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The return value is ignored because the slot object is
                                     ' filled in place. Example: slots at indexes 3 and 5, source

@@ -57,8 +57,8 @@ Namespace V31toV322.UserAuth
                         ' Add and Mod have empty bodies, so they fall through to recording the
                         ' index. Every other flag is skipped.
                         Select Case .Item(once).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Mod
+                            Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -84,9 +84,9 @@ Namespace V31toV322.UserAuth
                                 ' targets, otherwise targetIndex(i) throws
                                 ' IndexOutOfRangeException. Items are converted in place, so
                                 ' ConvertItem's return value is not needed.
-                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Read_Only, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NODATA, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Del
+                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' データコピー
                                     ConvertItem(_sourceItem, .Item(targetIndex(i)))
                                     ' カウントアップ

@@ -49,8 +49,8 @@ Namespace V322toV40.UserAuth
                 ' are marked modified or deleted. Updates may only go to these slots.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.C_EDIT_FLAG_MODIFIED
-                        Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.C_EDIT_FLAG_DELETED
+                        Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -68,9 +68,9 @@ Namespace V322toV40.UserAuth
                         ' items overwrite them and 2 is returned. If more source items qualify
                         ' than there are slots, the array index throws.
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_EDIT_FLAG_UNKNOWN, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_EDIT_FLAG_ADDED, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.C_EDIT_FLAG_MODIFIED
+                            Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '更新情報を適用
                                 Call CUser.ConvertItem(sourceItem, destList.Item(intEditFlagIndex(intSearchCount)))
                                 intSearchCount += 1

@@ -10,20 +10,20 @@ Public Class CCommon
 	Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag
 		Dim eEdit As v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag
 		Select Case CInt(objEditFlag)
-			Case EEditFlag.New_add
-				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.New_add
-			Case EEditFlag.Non_e
-				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Non_e
-			Case EEditFlag.Editing
-				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Editing
-			Case EEditFlag.Update
-				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-			Case EEditFlag.Delete
-				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-			Case EEditFlag.Link
-				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Link
-			Case EEditFlag.Dis_connect
-				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Dis_connect
+			Case EEditFlag.Appended
+				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+			Case EEditFlag.Registered
+				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+			Case EEditFlag.NotRegistered
+				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			Case EEditFlag.Modified
+				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+			Case EEditFlag.Deleted
+				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+			Case EEditFlag.OnError
+				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+			Case EEditFlag.OnErrorDuplicate
+				eEdit = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 		End Select
 		Return eEdit
 

@@ -61,7 +61,7 @@ Namespace V32toV322.UserAuth
                 For intIndex = intStartIndex To .Count - 1
                     ' Annotation(Check) -- Only update modified, added item
                     Select Case .Item(intIndex).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddRecord, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ModifyRecord
+                        Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -84,7 +84,7 @@ Namespace V32toV322.UserAuth
                             ' source items must not exceed the slots gathered, or the index runs
                             ' past the end of intDestArray. ConvertItem's return value is dropped
                             ' because it changes the destination object passed to it.
-                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddRecord, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ModifyRecord, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Annotation(Convert) -- Call create item to update value
                                 ConvertItem(item, .Item(intDestArray(intSourceArrayIndex)))
                                 ' The final count is returned. It is the number of source items
