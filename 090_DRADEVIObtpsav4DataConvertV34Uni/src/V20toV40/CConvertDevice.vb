@@ -1,9 +1,9 @@
 Imports DRADEVIO.bt.psa.v2
 Imports DRADEVIO.bt.psa.v2.Diag
 Imports DRADEVIO.bt.psa.v2.DataObject
-Imports V2 = DRADEVIO.bt.psa.v2.DataObject
+Imports v2DataObject = DRADEVIO.bt.psa.v2.DataObject
 Imports V3 = DRADEVIO.bt.psa.v3.DataObjectV30
-Imports V4 = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports v4DataObject = DRADEVIO.bt.psa.v4.DataObjectV40
 Imports V40Convert = DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V20toV40
 
 Namespace V20toV40
@@ -17,7 +17,7 @@ Namespace V20toV40
 		''' <summary>
 		''' Convert device info (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function DeviceToV40(_Device As V2.CDevice) As V4.CDevice
+		Overloads Public Shared Function DeviceToV40(_Device As v2DataObject.CDevice) As v4DataObject.CDevice
 			DeviceToV40 = V40Convert.CConvertDevice.DeviceToV40(_Device)
 		End Function
 
@@ -25,7 +25,7 @@ Namespace V20toV40
 		''' <summary>
 		''' Convert device (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function DataDataToV40(source As V2.Device.CDeviceData) As V4.Device.CDeviceData
+		Overloads Public Shared Function DataDataToV40(source As v2DataObject.Device.CDeviceData) As v4DataObject.Device.CDeviceData
 			DataDataToV40 = V40Convert.CConvertDevice.DataDataToV40(source)
 
 		End Function

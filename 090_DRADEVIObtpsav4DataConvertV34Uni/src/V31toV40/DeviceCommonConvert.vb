@@ -16,20 +16,20 @@ Namespace V31toV40
             Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag
                 Dim ret As v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag
                 Select Case objEditFlag
-                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ALL
-                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ALL
-                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ADD_OR_EDIT
-                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD_OR_EDIT
-                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE
-                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE_CREATE
-                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE_CREATE
-                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE
-                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                        ret = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                 End Select
                 Return ret
             End Function

@@ -1,7 +1,7 @@
 Imports DRADEVIO.bt.psa.v2
 Imports DRADEVIO.bt.psa.v2.Diag
 Imports DRADEVIO.bt.psa.v2.DataObject
-Imports V2 = DRADEVIO.bt.psa.v2.DataObject.Device.Address
+Imports v2Address = DRADEVIO.bt.psa.v2.DataObject.Device.Address
 Imports V20Convert = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address
 Imports V23Convert = DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V23toV30
@@ -23,7 +23,7 @@ Namespace V20toV40.Address
 		''' <summary>
 		''' Create collection (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function CreateCollection(sourceList As V2.CAbbrCollection) As V40.CAbbrCollection
+		Overloads Public Shared Function CreateCollection(sourceList As v2Address.CAbbrCollection) As V40.CAbbrCollection
 
 			' Each stage consumes the previous stage's output, so the v23, v30, v40 order is
 			' fixed.
@@ -37,7 +37,7 @@ Namespace V20toV40.Address
 		''' <summary>
 		''' Move collection (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function MoveCollection(sourceList As V2.CAbbrCollection,
+		Overloads Public Shared Function MoveCollection(sourceList As v2Address.CAbbrCollection,
 			ByRef destList As V40.CAbbrCollection, intStartIndex As Integer) As Integer
 
 			Dim obj3 As V30.CAbbrCollection = V23Convert.Address.CAbbr.CreateCollection(
@@ -51,7 +51,7 @@ Namespace V20toV40.Address
 		''' <summary>
 		''' Convert item (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function ConvertItem(source As V2.CAbbr, ByRef dest As V40.CAbbr) As V40.CAbbr
+		Overloads Public Shared Function ConvertItem(source As v2Address.CAbbr, ByRef dest As V40.CAbbr) As V40.CAbbr
 
 			' v20->v23
 			Dim objV23 As V23.CAbbr = Nothing

@@ -1,7 +1,7 @@
 Imports DRADEVIO.bt.psa.v2
 Imports DRADEVIO.bt.psa.v2.Diag
 Imports DRADEVIO.bt.psa.v2.DataObject
-Imports V2 = DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting
+Imports v2AdminSetting = DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting
 Imports Parameter2 = DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Permanent.Parameter
 Imports V20Convert = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent
@@ -24,7 +24,7 @@ Namespace V20toV40.Admin
 		''' <summary>
 		''' Convert item (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function ConvertItem(source As V2.Permanent.CWeeklyTimer,
+		Overloads Public Shared Function ConvertItem(source As v2AdminSetting.Permanent.CWeeklyTimer,
 			ByRef dest As V40.CWeeklyTimer) As V40.CWeeklyTimer
 
 			' v20->v23
@@ -45,7 +45,7 @@ Namespace V20toV40.Admin
 		''' <summary>
 		''' Convert list (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function ConvertList(source As V2.Permanent.Parameter.CWeeklyTimerSettingCollection) _
+		Overloads Public Shared Function ConvertList(source As v2AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection) _
 			As V40.Parameter.CWeeklyTimerSettingCollection
 
 			' v20 -> v30
@@ -59,7 +59,7 @@ Namespace V20toV40.Admin
 		''' <summary>
 		''' Convert lunch time (v20->v40)
 		''' </summary>
-		Overloads Shared Function ConvertLunchTime(source As V2.Permanent.Parameter.CLunchTime,
+		Overloads Shared Function ConvertLunchTime(source As v2AdminSetting.Permanent.Parameter.CLunchTime,
 			ByRef dest As V40.Parameter.CLunchTime) As V40.Parameter.CLunchTime
 
 			' v20->v23
@@ -82,7 +82,7 @@ Namespace V20toV40.Admin
 		''' <summary>
 		''' Convert over time (v20->v40)
 		''' </summary>
-		Overloads Shared Function ConvertOverTime(source As V2.Permanent.Parameter.COverTime,
+		Overloads Shared Function ConvertOverTime(source As v2AdminSetting.Permanent.Parameter.COverTime,
 			ByRef dest As V40.Parameter.COverTime) As V40.Parameter.COverTime
 
 			' v20->v23

@@ -4,7 +4,7 @@ Imports DRADEVIO.bt.psa.v2.DataObject
 Imports V20Convert = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23
 Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine
 Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
-Imports V2 = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth
+Imports v2UserAuth = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
 Imports V23Convert = DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V23toV30
 Imports DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity
@@ -24,7 +24,7 @@ Namespace V20toV40.UserAuth
 		''' <summary>
 		''' Convert item (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function ConvertItem(source As V2.CAuthSetting, _
+		Overloads Public Shared Function ConvertItem(source As v2UserAuth.CAuthSetting, _
 		                                             ByRef dest As V40.CAuthSetting) As V40.CAuthSetting
 
 			' v20->v23
@@ -47,7 +47,7 @@ Namespace V20toV40.UserAuth
 		''' <summary>
 		''' Convert list (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function ConvertList(source As V2.Parameter.CActiveDirectoryDomainInfo, _
+		Overloads Public Shared Function ConvertList(source As v2UserAuth.Parameter.CActiveDirectoryDomainInfo, _
 		                                             ByRef dest As V40.Parameter.CActiveDirectoryDomainInfo) As V40.Parameter.CActiveDirectoryDomainInfo
 
 			' v20->v23

@@ -4,7 +4,7 @@ Imports DRADEVIO.bt.psa.v2.DataObject
 Imports V20Convert = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23
 Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine
 Imports DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
-Imports V2 = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth
+Imports v2UserAuth = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth
 Imports V2_Parameter = DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth
 Imports V23Convert = DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V23toV30
@@ -27,7 +27,7 @@ Namespace V20toV40.UserAuth
 		''' <summary>
 		''' Convert colleciton (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function CreateCollection(sourceList As V2.CTrackInfoCollection) As V40.CTrackInfoCollection
+		Overloads Public Shared Function CreateCollection(sourceList As v2UserAuth.CTrackInfoCollection) As V40.CTrackInfoCollection
 
 			' Each collection stage builds from the previous one, so the v23 and v30 collections
 			' exist only inside this call.
@@ -40,7 +40,7 @@ Namespace V20toV40.UserAuth
 		''' <summary>
 		''' Move collection (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function MoveCollection(sourceList As V2.CTrackInfoCollection,
+		Overloads Public Shared Function MoveCollection(sourceList As v2UserAuth.CTrackInfoCollection,
 			ByRef destList As V40.CTrackInfoCollection, intStartIndex As Integer) As Integer
 
 			Dim obj30 As V30.CTrackInfoCollection = V23Convert.UserAuth.CTrack.CreateCollection(
@@ -54,7 +54,7 @@ Namespace V20toV40.UserAuth
 		''' <summary>
 		''' Convert item (v20->v40)
 		''' </summary>
-		Overloads Public Shared Function ConvertItem(source As V2.CTrackInfo, dest As V40.CTrackInfo) As V40.CTrackInfo
+		Overloads Public Shared Function ConvertItem(source As v2UserAuth.CTrackInfo, dest As V40.CTrackInfo) As V40.CTrackInfo
 
 			' v20->v23
 			' NOTE: Param v23 is passed Nothing to use default value of v23 if there are some item are ADDED in v23 but they don't exist on v20

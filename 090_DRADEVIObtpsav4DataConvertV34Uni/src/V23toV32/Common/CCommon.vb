@@ -14,20 +14,20 @@ Namespace V23toV32.Common
             Dim objRet As DataObjectV32.Device.Common.CEnumDefine.EEditFlag
             ' Each V23 edit flag maps to the V32 member of the same name.
             Select Case objEditFlag
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NODATA
-                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NODATA
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NONE
-                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ADD
-                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.REJECT_ADD
-                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.REJECT_ADD
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.REJECT_UPDATE
-                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.REJECT_UPDATE
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objRet
         End Function

@@ -17,20 +17,20 @@ Namespace V23toV34.Common
 			' Each V2.3 flag maps to the V3.4 flag of the same name. A value outside these seven
 			' leaves the Select without a Return, so the function yields the enum's default, 0.
 			Select Case objEditFlag
-				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Removed
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Removed
-				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Unchanged
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unchanged
-				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Updated
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Updated
+				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
 				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
 					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
-				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Interchange
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Interchange
-				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MultipleChange
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.MultipleChange
-				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Failure
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Failure
+				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
 			End Select
 
 		End Function

@@ -13,20 +13,20 @@ Namespace V23toV40.Common
             ' Members are matched by name, so the two enums need not share numeric values. A value
             ' with no Case leaves retValue at its default, the zero value of the V40 enum.
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteFlag
-                    retValue = testTarget.EEditFlag.DeleteFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                    retValue = testTarget.EEditFlag.None
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NewFlag
-                    retValue = testTarget.EEditFlag.NewFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EditFlag
-                    retValue = testTarget.EEditFlag.EditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DoneFlag
-                    retValue = testTarget.EEditFlag.DoneFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CancelFlag
-                    retValue = testTarget.EEditFlag.CancelFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IsEntity
-                    retValue = testTarget.EEditFlag.IsEntity
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    retValue = testTarget.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retValue = testTarget.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retValue = testTarget.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    retValue = testTarget.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    retValue = testTarget.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    retValue = testTarget.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    retValue = testTarget.EEditFlag.OnErrorDuplicate
             End Select
             Return retValue
         End Function

@@ -21,20 +21,20 @@ Namespace V30toV34.Common
 
             Select Case objEditFlag
 
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Base
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Base
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Empty
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Empty
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.FromPaste
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.FromPaste
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ManualEdit
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ManualEdit
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             GetEditFlag = enmEditFlag

@@ -250,8 +250,8 @@ Namespace V30toV34.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ManualEdit
-                    enmEditFlag = bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmEditFlag = bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -11,20 +11,20 @@ Namespace V30toV40.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ERROR
-                    Return CEnumDefine.EEditFlag.ERROR
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EXIST
-                    Return CEnumDefine.EEditFlag.EXIST
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.LIMIT
-                    Return CEnumDefine.EEditFlag.LIMIT
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NO_DATA
-                    Return CEnumDefine.EEditFlag.NO_DATA
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SET
-                    Return CEnumDefine.EEditFlag.SET
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NO_SETTING
-                    Return CEnumDefine.EEditFlag.NO_SETTING
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -306,8 +306,8 @@ Namespace V30toV40.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
             ' Only NO_DATA is rewritten, to DELETE; every other flag is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NO_DATA
-                    enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
         End Sub
     End Class

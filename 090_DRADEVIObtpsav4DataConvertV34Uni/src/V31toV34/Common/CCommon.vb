@@ -10,20 +10,20 @@ Namespace V31toV34.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Executed
-                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Executed
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Addressing
-                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Addressing
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddressingPasswd
-                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.AddressingPasswd
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
         '2013/12/24 ボタン設定を有効に変更 コンバータ作成 Start

@@ -259,8 +259,8 @@ Namespace V31toV34.UserAuth
 
             ' Only Overwrite is changed, to Add; every other flag is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

@@ -254,8 +254,8 @@ Namespace V31toV40.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    enmEditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD_OR_EDIT
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

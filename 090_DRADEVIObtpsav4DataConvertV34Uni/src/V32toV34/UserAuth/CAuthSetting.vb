@@ -284,8 +284,8 @@ Namespace V32toV34.UserAuth
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
 			' Only Erased is changed, to Added; every other flag is left as it is.
 			Select Case enmEditFlag
-				Case CEnumDefine.EEditFlag.Erased
-					enmEditFlag = CEnumDefine.EEditFlag.Added
+				Case CEnumDefine.EEditFlag.Deleted
+					enmEditFlag = CEnumDefine.EEditFlag.Appended
 					Exit Select
 				Case Else
 					Exit Select

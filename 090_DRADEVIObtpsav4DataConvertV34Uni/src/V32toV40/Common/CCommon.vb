@@ -12,20 +12,20 @@ Namespace V32toV40.Common
 
 			'指定されたオブジェクトのEditFlagをV4用に変換する
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Selected
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Selected
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotSelected
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotSelected
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Imported
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Imported
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotApplied
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotApplied
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Added
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ImportAdded
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ImportAdded
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ImportNotApplied
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ImportNotApplied
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -359,9 +359,9 @@ Namespace V32toV40.UserAuth
 			Select Case enmEditFlag
 				' Only Added is rewritten, becoming Selected. Every other flag value is left as it
 				' is.
-				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Added
+				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 					'新規に追加された
-					enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Selected
+					enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 			End Select
 
 		End Sub

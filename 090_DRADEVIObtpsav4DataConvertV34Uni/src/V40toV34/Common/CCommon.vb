@@ -10,20 +10,20 @@ Namespace V40toV34.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DataObjectV34.Device.Common.CEnumDefine.EEditFlag
             Dim flag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag
             Select Case (objEditFlag)
-                Case (DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify)
-                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case (DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None)
-                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                Case (DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add)
-                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Case (DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete)
-                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Move
-                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Move
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Copy
-                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Change
-                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change
+                Case (DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified)
+                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case (DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case (DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended)
+                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case (DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted)
+                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    flag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return flag
         End Function

@@ -360,8 +360,8 @@ Namespace V40toV34.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Move
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Sub

@@ -1,0 +1,20 @@
+
+Namespace V31toV34.Address
+    ''' <summary>
+    ''' V3.1 data reaches V3.4 through V4.0: the V31toV40 step, then this part's V40toV34 step.
+    ''' </summary>
+    Public Class CAbbr
+
+        Public Shared Function CreateCollection(ByVal sourceList As v3.DataObjectV31.Device.Address.CAbbrCollection) As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.CAbbrCollection
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.Address.CAbbr.CreateCollection(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V31toV40.Address.CAbbr.CreateCollection(sourceList))
+        End Function
+
+        Public Shared Function MoveCollection( ByVal sourceList As v3.DataObjectV31.Device.Address.CAbbrCollection, ByRef destList As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.Address.CAbbr.MoveCollection(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V31toV40.Address.CAbbr.CreateCollection(sourceList), destList, intStartIndex)
+        End Function
+
+        Public Overloads Shared Function ConvertItem( ByVal source As v3.DataObjectV31.Device.Address.CAbbr, ByRef dest As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.CAbbr) As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.CAbbr
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V31toV40.Address.CAbbr.ConvertItem(source, Nothing), dest)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,36 @@
+Imports SrcUserAuth = DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth
+Imports DstUserAuth = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth
+Imports SrcCommon = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common
+Imports DstCommon = DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common
+
+Namespace V32toV34.UserAuth
+    ''' <summary>
+    ''' V3.2 data reaches V3.4 through V4.0: the V32toV40 step, then this part's V40toV34 step.
+    ''' </summary>
+    Public Class CTrack
+
+        Public Shared Function CreateCollection(ByVal sourceList As SrcUserAuth.CTrackInfoCollection) As DstUserAuth.CTrackInfoCollection
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.UserAuth.CTrack.CreateCollection(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V32toV40.UserAuth.CTrack.CreateCollection(sourceList))
+        End Function
+
+        Public Shared Function MoveCollection(ByVal sourceList As SrcUserAuth.CTrackInfoCollection, ByRef destList As DstUserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.UserAuth.CTrack.MoveCollection(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V32toV40.UserAuth.CTrack.CreateCollection(sourceList), destList, intStartIndex)
+        End Function
+
+        Public Shared Function ConvertItem(ByVal source As SrcUserAuth.CTrackInfo, ByVal dest As DstUserAuth.CTrackInfo) As DstUserAuth.CTrackInfo
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.UserAuth.CTrack.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V32toV40.UserAuth.CTrack.ConvertItem(source, Nothing), dest)
+        End Function
+
+        Public Shared Function ConvertTrackSetting(ByVal source As SrcUserAuth.Parameter.CTrackSetting, ByRef dest As DstUserAuth.Parameter.CTrackSetting) As DstUserAuth.Parameter.CTrackSetting
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.UserAuth.CTrack.ConvertTrackSetting(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V32toV40.UserAuth.CTrack.ConvertTrackSetting(source, Nothing), dest)
+        End Function
+
+        Public Shared Function ConvertTypeCounter(ByVal source As SrcUserAuth.Parameter.CTypeCounter, ByRef dest As DstUserAuth.Parameter.CTypeCounter) As DstUserAuth.Parameter.CTypeCounter
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.UserAuth.CTrack.ConvertTypeCounter(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V32toV40.UserAuth.CTrack.ConvertTypeCounter(source, Nothing), dest)
+        End Function
+
+        Public Shared Function ConvertSizeCounter(ByVal source As SrcUserAuth.Parameter.CSizeCounter, ByRef dest As DstUserAuth.Parameter.CSizeCounter) As DstUserAuth.Parameter.CSizeCounter
+            Return DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.UserAuth.CTrack.ConvertSizeCounter(DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V32toV40.UserAuth.CTrack.ConvertSizeCounter(source, Nothing), dest)
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,33 @@
+Imports System
+
+Namespace V40toV322.UserAuth
+    ''' <summary>
+    ''' Forwards each member to this class in DataConvertV322.
+    ''' </summary>
+    Public Class CTrack
+
+        Public Shared Function CreateCollection(ByVal sourceList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfoCollection) As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfoCollection
+            Return DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.UserAuth.CTrack.CreateCollection(sourceList)
+        End Function
+
+        Public Shared Function MoveCollection( ByVal sourceList As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfoCollection, ByRef destList As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfoCollection, ByVal intStartIndex As Integer) As Integer
+            Return DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.UserAuth.CTrack.MoveCollection(sourceList, destList, intStartIndex)
+        End Function
+
+        Public Shared Function ConvertItem( ByVal source As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo, ByVal dest As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfo) As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfo
+            Return DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.UserAuth.CTrack.ConvertItem(source, dest)
+        End Function
+
+        Public Shared Function ConvertTrackSetting(ByVal objV40TrackSetting As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CTrackSetting, ByRef objV322TrackSetting As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CTrackSetting) As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CTrackSetting
+            Return DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.UserAuth.CTrack.ConvertTrackSetting(objV40TrackSetting, objV322TrackSetting)
+        End Function
+
+        Public Shared Function ConvertTypeCounter(ByVal objV40TrackTypeCounter As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CTypeCounter, ByRef objV322TrackTypeCounter As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CTypeCounter) As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CTypeCounter
+            Return DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.UserAuth.CTrack.ConvertTypeCounter(objV40TrackTypeCounter, objV322TrackTypeCounter)
+        End Function
+
+        Public Shared Function ConvertSizeCounter(ByVal objV40TrackSizeCounter As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter.CSizeCounter, ByRef objV322TrackSizeCounter As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CSizeCounter) As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CSizeCounter
+            Return DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.UserAuth.CTrack.ConvertSizeCounter(objV40TrackSizeCounter, objV322TrackSizeCounter)
+        End Function
+    End Class
+End Namespace
