@@ -16,7 +16,7 @@ Namespace AdminInfo
         End Sub
 #End Region
 #Region "property"
-        Public Property Item(ByVal index As Integer) As Comsumable.CConsumable
+        Default Public Property Item(ByVal index As Integer) As Comsumable.CConsumable
             Get
                 Return CType(Me.List(index), Comsumable.CConsumable)
             End Get

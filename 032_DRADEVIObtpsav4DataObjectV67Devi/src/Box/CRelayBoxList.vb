@@ -25,7 +25,7 @@ Namespace Box
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property [Item](ByVal index As Integer) As CBoxInfo
+        Default Public Property [Item](ByVal index As Integer) As CBoxInfo
             Get
                 Return CType(List(index), CBoxInfo)
             End Get

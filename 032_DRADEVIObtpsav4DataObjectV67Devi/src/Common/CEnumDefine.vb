@@ -51,6 +51,13 @@ Public Class CEnumDefine
         NotRegistered
         OnError
         OnErrorDuplicate
+        ' The states that the packet filter's address ranges (AdminSetting.Network.Parameter.CAddressRange) use.
+        NotEdited
+        Creation
+        Changed
+        Acquired
+        Getting
+        Failure
         EmptyPacketFilterData
     End Enum
 

@@ -511,7 +511,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV67
             Return Me.Copy
         End Function
 
-        Public Function Key() As String
+        Public Function Key() As String Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.Key
             Return "DataObjectV67"
         End Function
 
@@ -520,7 +520,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV67
         ''' the function returns Nothing, which as Integer is 0, the same as an empty collection.
         ''' The next two functions behave the same way.
         ''' </summary>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetAbbrCount
             If Not DeviceDataB02 Is Nothing Then
                 If Not DeviceDataB02.Address Is Nothing Then
                     If Not DeviceDataB02.Address.AbbrCollection Is Nothing Then
@@ -531,7 +531,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV67
             Return Nothing
         End Function
 
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetGroupAbbrCount
             If Not DeviceDataB02 Is Nothing Then
                 If Not DeviceDataB02.Address Is Nothing Then
                     If Not DeviceDataB02.Address.GroupAbbrCollection Is Nothing Then
@@ -542,7 +542,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV67
             Return Nothing
         End Function
 
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.IDevice.GetProgramKeyCount
             If Not DeviceDataB02 Is Nothing Then
                 If Not DeviceDataB02.Address Is Nothing Then
                     If Not DeviceDataB02.Address.ProgramKeyCollection Is Nothing Then
