@@ -228,7 +228,7 @@ Namespace Address
         ''' </summary>
         ''' <returns>バージョンキー取得</returns>
         ''' <remarks> 本定義を継承している全てクラスに対して必須定義。</remarks>
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.VersionKey
             ' This is a fixed tag naming the data object version, the same DataObjectV69 used in
             ' the XmlType namespace.
             Return "DataObjectV69"
@@ -251,7 +251,7 @@ Namespace Address
         ''' <remarks></remarks>
         <System.Security.Permissions.SecurityPermission( _
             System.Security.Permissions.SecurityAction.Demand, SerializationFormatter:=True)> _
-        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext)
+        Public Sub GetObjectData(ByVal info As System.Runtime.Serialization.SerializationInfo, ByVal context As System.Runtime.Serialization.StreamingContext) Implements System.Runtime.Serialization.ISerializable.GetObjectData
             Call info.SetType(GetType(CAbbrCollection))
         End Sub
 
@@ -260,7 +260,7 @@ Namespace Address
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Function DataCount() As Integer
+        Public Function DataCount() As Integer Implements DRADEVIO.bt.psa.v2.DataObject.ICopyPastable.DataCount
             Return Me.Count
         End Function
 

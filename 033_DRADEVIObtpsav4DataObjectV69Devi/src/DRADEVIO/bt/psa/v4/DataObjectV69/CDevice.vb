@@ -77,7 +77,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV69
             End Get
         End Property
 
-        Public Property MacAddress() As String
+        Public Property MacAddress() As String Implements IDevice.MacAddress
             Set(ByVal Value As String)
                 myMacAddress = Value
             End Set
@@ -86,7 +86,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV69
             End Get
         End Property
 
-        Public Property SysObjectId() As String
+        Public Property SysObjectId() As String Implements IDevice.SysObjectId
             Set(ByVal Value As String)
                 ' chkMono gets the new value as its argument, so running it before the store is
                 ' fine. XmlSerializer and Copy both assign through this setter, which rebuilds the
@@ -100,7 +100,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV69
             End Get
         End Property
 
-        Public Property SysName() As String
+        Public Property SysName() As String Implements IDevice.SysName
             Set(ByVal Value As String)
                 mySysName = Value
             End Set
@@ -109,7 +109,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV69
             End Get
         End Property
 
-        Public Property FWVersion() As String
+        Public Property FWVersion() As String Implements IDevice.FWVersion
             Set(ByVal Value As String)
                 myFWVersion = Value
             End Set
@@ -538,7 +538,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV69
 
 #Region " Count for Address Version Up "
 
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements IDevice.GetAbbrCount
             ' When DeviceDataB02, its Address or the collection is Nothing, the function ends
             ' without Return and gives the Integer default, 0. The same holds for the two count
             ' functions below.
@@ -551,7 +551,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV69
             End If
         End Function
 
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements IDevice.GetGroupAbbrCount
             If Not DeviceDataB02 Is Nothing Then
                 If Not DeviceDataB02.Address Is Nothing Then
                     If Not DeviceDataB02.Address.GroupAbbrCollection Is Nothing Then
@@ -561,7 +561,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV69
             End If
         End Function
 
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements IDevice.GetProgramKeyCount
             If Not DeviceDataB02 Is Nothing Then
                 If Not DeviceDataB02.Address Is Nothing Then
                     If Not DeviceDataB02.Address.ProgramKeyCollection Is Nothing Then
