@@ -207,7 +207,7 @@ Namespace Address
         ''' 現在のバージョン番号を返します.
         ''' </summary>
         ''' <returns>バージョン番号</returns>
-        Public Function VersionKey() As String
+        Public Function VersionKey() As String Implements v2.DataObject.ICopyPastable.VersionKey
             ' Matches the DataObjectV71 part of the XML type namespace used by these classes.
             Return "DataObjectV71"
         End Function
@@ -235,7 +235,7 @@ Namespace Address
         ''' データが格納されているレコード数を返します
         ''' </summary>
         ''' <returns>データが格納されているレコード数</returns>
-        Public Function DataCount() As Integer
+        Public Function DataCount() As Integer Implements v2.DataObject.ICopyPastable.DataCount
             Return Me.Count
         End Function
 #End Region

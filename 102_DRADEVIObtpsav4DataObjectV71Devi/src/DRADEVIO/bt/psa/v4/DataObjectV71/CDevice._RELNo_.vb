@@ -972,7 +972,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV71
             Return Me.Copy()
         End Function
 
-        Public Function Key() As String
+        Public Function Key() As String Implements v2.DataObject.IDevice.Key
             ' A fixed tag for this data-object version, identical for every instance.
             Return "DataObjectV71"
         End Function
@@ -981,7 +981,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV71
         ''' アドレス帳機能によって登録された短縮宛先のエントリ数を取得します
         ''' </summary>
         ''' <returns>登録されているエントリ数</returns>
-        Public Function GetAbbrCount() As Integer
+        Public Function GetAbbrCount() As Integer Implements v2.DataObject.IDevice.GetAbbrCount
             Dim count As Integer = 0
 
             ' Counts come only from DeviceDataB02. A Nothing at any level along the path gives 0
@@ -997,7 +997,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV71
         ''' アドレス帳機能によって登録された短縮宛先グループのエントリ数を取得します
         ''' </summary>
         ''' <returns>登録されているエントリ数</returns>
-        Public Function GetGroupAbbrCount() As Integer
+        Public Function GetGroupAbbrCount() As Integer Implements v2.DataObject.IDevice.GetGroupAbbrCount
             Dim count As Integer = 0
 
             ' Same guard as GetAbbrCount, applied to the group collection.
@@ -1012,7 +1012,7 @@ Namespace Global.DRADEVIO.bt.psa.v4.DataObjectV71
         ''' プログラムキーのエントリ数を取得します
         ''' </summary>
         ''' <returns>登録されているエントリ数</returns>
-        Public Function GetProgramKeyCount() As Integer
+        Public Function GetProgramKeyCount() As Integer Implements v2.DataObject.IDevice.GetProgramKeyCount
             Dim count As Integer = 0
 
             ' Same guard, applied to the program-key collection.
