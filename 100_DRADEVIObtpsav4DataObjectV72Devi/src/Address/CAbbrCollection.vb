@@ -258,7 +258,7 @@ Namespace Address
         '========================================================================
         '   IDataObjectCollection
         '========================================================================
-        Public Function DataCount() As Integer
+        Public Function DataCount() As Integer Implements ICopyPastable.DataCount
 
             ' Same value as Count.
             Return Me.Count

@@ -30,6 +30,7 @@ Namespace AdminSetting.Network.Parameter
         ''' <summary>アドレス範囲リスト</summary>
         ''' <value></value>
         ''' <remarks></remarks>
+        <XmlArrayItem("AddressRange")> _
         Public Property AddressRangeList() As CFilteringAddressRangeList
             Get
                 Return Me.myAddressRangeList

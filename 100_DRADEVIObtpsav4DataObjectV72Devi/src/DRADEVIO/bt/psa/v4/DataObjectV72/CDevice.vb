@@ -65,7 +65,7 @@ Public Class CDevice
     Private myDeviceDataB01VLAN As v4.DataObjectV72.Device.CDeviceData
     Private myDeviceDataB02VLAN As v4.DataObjectV72.Device.CDeviceData
 
-    Public Property ModelName() As String
+    Public Property ModelName() As String Implements bt.psa.v2.DataObject.IDevice.ModelName
         Get
             Return myModelName
         End Get
@@ -74,7 +74,7 @@ Public Class CDevice
         End Set
     End Property
 
-    Public Property HostAddress() As String
+    Public Property HostAddress() As String Implements bt.psa.v2.DataObject.IDevice.HostAddress
         Get
             Return myHostAddress
         End Get
@@ -83,7 +83,7 @@ Public Class CDevice
         End Set
     End Property
 
-    Public Property MacAddress() As String
+    Public Property MacAddress() As String Implements bt.psa.v2.DataObject.IDevice.MacAddress
         Get
             Return myMacAddress
         End Get
@@ -92,7 +92,7 @@ Public Class CDevice
         End Set
     End Property
 
-    Public Property SysObjectId() As String
+    Public Property SysObjectId() As String Implements bt.psa.v2.DataObject.IDevice.SysObjectId
         Get
             Return mySysObjectId
         End Get
@@ -105,7 +105,7 @@ Public Class CDevice
         End Set
     End Property
 
-    Public Property SysName() As String
+    Public Property SysName() As String Implements bt.psa.v2.DataObject.IDevice.SysName
         Get
             Return mySysName
         End Get
@@ -114,7 +114,7 @@ Public Class CDevice
         End Set
     End Property
 
-    Public Property FWVersion() As String
+    Public Property FWVersion() As String Implements bt.psa.v2.DataObject.IDevice.FWVersion
         Get
             Return myFWVersion
         End Get

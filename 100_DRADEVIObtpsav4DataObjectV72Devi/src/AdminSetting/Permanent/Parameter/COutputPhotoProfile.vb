@@ -1,0 +1,81 @@
+Imports System.Xml.Serialization
+
+Namespace AdminSetting.Permanent.Parameter
+    ''' <summary>
+    ''' Class to store information: print rendering.
+    ''' </summary>
+    Public Class COutputPhotoProfile
+
+#Region "Member"
+        ''' <summary>Print rendering profile ID.</summary>
+        Private myProfileID As String = ""
+#End Region
+
+#Region "Property Set/Get Area"
+        ''' <summary>Print rendering profile ID.</summary>
+        Public Property ProfileID() As String
+            Get
+                ' ProfileID is held as text with default "". The setter does no format check.
+                Return Me.myProfileID
+            End Get
+
+            Set(ByVal Value As String)
+                Me.myProfileID = Value
+            End Set
+        End Property
+#End Region
+
+#Region "Constructor and Destructor"
+        ''' -----------------------------------------------------------------------------
+        ''' <summary>
+        '''     Constructor of COutputPhotoProfile class.</summary>
+        ''' -----------------------------------------------------------------------------
+        Public Sub New()
+
+        End Sub
+#End Region
+
+#Region "Method"
+        ''' -----------------------------------------------------------------------------
+        ''' <summary>
+        '''     Create copy of instance.</summary>
+        ''' <returns>
+        '''     Copy of instance.</returns>
+        ''' -----------------------------------------------------------------------------
+        Public Function Copy() As COutputPhotoProfile
+            ' The single member is a string, so direct assignment gives an independent copy.
+            Dim wkInstance As New COutputPhotoProfile
+
+            With wkInstance
+                .ProfileID = Me.ProfileID
+            End With
+
+            Return wkInstance
+        End Function
+
+        ''' -----------------------------------------------------------------------------
+        ''' <summary>
+        '''     Compare self and input value.</summary>
+        ''' <param name="objInfo">
+        '''     Target to compare.</param>
+        ''' <returns>
+        '''     Result of Compare. Same data: True, Other: False</returns>
+        ''' <remarks>
+        ''' </remarks>
+        ''' -----------------------------------------------------------------------------
+        Public Overloads Function Equals(ByVal objInfo As COutputPhotoProfile) As Boolean
+            ' objInfo and ProfileID must not be Nothing. Comparison is ordinal and case-sensitive.
+            ' COutputProfile.Equals depends on this typed overload, not on Object.Equals.
+            With objInfo
+                If (Me.ProfileID.Equals(.ProfileID) = False) Then
+                    Return (False)
+                End If
+            End With
+
+            Return (True)
+        End Function
+#End Region
+
+    End Class
+
+End Namespace
