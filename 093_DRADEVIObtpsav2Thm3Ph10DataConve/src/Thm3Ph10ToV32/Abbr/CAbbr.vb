@@ -72,7 +72,7 @@ Namespace Thm3Ph10ToV32.Abbr
 					' Only slots flagged Delete or Overwrite are taken as reusable targets; all
 					' other slots are left untouched.
 					Select Case objTarget.Item(intLoop).EditFlag
-						Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Overwrite
+						Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
 							' The array grows by one element per match, so it ends up holding
 							' exactly intTargetCount slot indices, in ascending order.
 							ReDim Preserve intTargetIndex(intTargetCount)
@@ -132,15 +132,15 @@ Namespace Thm3Ph10ToV32.Abbr
 			' 編集フラグ
 			Select Case objTigrisAbbr.EditMode
 				Case 2
-					objItem.EditFlag = CEnumDefine.EEditFlag.Add
+					objItem.EditFlag = CEnumDefine.EEditFlag.Appended
 				Case 4
-					objItem.EditFlag = CEnumDefine.EEditFlag.Delete
+					objItem.EditFlag = CEnumDefine.EEditFlag.Deleted
 				Case 1
-					objItem.EditFlag = CEnumDefine.EEditFlag.Change
+					objItem.EditFlag = CEnumDefine.EEditFlag.Modified
 				Case 0
-					objItem.EditFlag = CEnumDefine.EEditFlag.Overwrite
+					objItem.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 				Case 3
-					objItem.EditFlag = CEnumDefine.EEditFlag.NoEdit
+					objItem.EditFlag = CEnumDefine.EEditFlag.Registered
 			End Select
 
 			' 名前

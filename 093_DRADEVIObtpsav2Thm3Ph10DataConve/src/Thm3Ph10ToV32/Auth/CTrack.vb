@@ -37,7 +37,7 @@ Public Class CTrack
             '編集対象(ADD/MODIFY)となっているものについて個数とインデックスを求める
             For intCnt1 As Integer = intStartIndex To objUnityTrackCollection.Count - 1
                 Select Case objUnityTrackCollection.Item(intCnt1).EditFlag()
-                    Case DataObject.Device.Common.CEnumDefine.EEditFlag.FM_ADD, DataObject.Device.Common.CEnumDefine.EEditFlag.FM_MODIFY
+                    Case DataObject.Device.Common.CEnumDefine.EEditFlag.Appended, DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one per ADD or MODIFY slot, so it stays exactly that
                         ' long and keeps the indexes in ascending order.
                         ReDim Preserve intReplaceTargetList(intReplaceTargetCounter)
@@ -84,9 +84,9 @@ Public Class CTrack
             If objTigrisTrack.TrackName = "" Then
                 ' Both callers in this class pass only named records, so from them the flag is
                 ' always FM_CONVERT.
-                .EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.FM_BLANK
+                .EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Else
-                .EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.FM_CONVERT
+                .EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
 
             'TrackSettingの作成

@@ -37,7 +37,7 @@ Public Class CUser
             '編集対象(ADD/MODIFY)となっているものについて個数とインデックスを求める
             For intCnt1 As Integer = intStartIndex To objUnityUserCollection.Count - 1
                 Select Case objUnityUserCollection.Item(intCnt1).EditFlag()
-                    Case DataObject.Device.Common.CEnumDefine.EEditFlag.FM_ADD, DataObject.Device.Common.CEnumDefine.EEditFlag.FM_MODIFY
+                    Case DataObject.Device.Common.CEnumDefine.EEditFlag.Appended, DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one per ADD or MODIFY slot, so its length equals the
                         ' number of overwritable slots and its indexes stay in ascending order.
                         ReDim Preserve intReplaceTargetList(intReplaceTargetCounter)
@@ -85,9 +85,9 @@ Public Class CUser
             If objTigrisUser.UserName = "" Then
                 ' Both callers in this class pass only named users, so from them the flag is
                 ' always FM_CONVERT.
-                .EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.FM_BLANK
+                .EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             Else
-                .EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.FM_CONVERT
+                .EditFlag = v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
 
             'AuthUserSettingの作成

@@ -62,8 +62,8 @@ Namespace Thm3Ph10ToV40.Abbr
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoChange
+                            Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                                 ' Grows the array by one for each match and keeps the indexes
                                 ' already stored. It stays Nothing when no slot matches, so it is
@@ -129,15 +129,15 @@ Namespace Thm3Ph10ToV40.Abbr
 
                 Select Case objTigrisAbbr.EditMode
                     Case CABUDataInfo.EEditMode.Change
-                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Change
+                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case CABUDataInfo.EEditMode.Delete
-                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Case CABUDataInfo.EEditMode.Add
-                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case CABUDataInfo.EEditMode.None
-                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoChange
+                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Case CABUDataInfo.EEditMode.Read
-                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
+                        .EditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                 End Select
 
                 '***************************************************************

@@ -64,7 +64,7 @@ Namespace Thm3Ph10ToV40.Auth
                 If intStartIndex < .Count - 1 Then
                     For intUserIndexCheck = intStartIndex To .Count - 1
                         Select Case .Item(intUserIndexCheck).EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Insert
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Appended
                                 ' Records, in list order, the index of every Add or Insert slot
                                 ' from the start index onward.
                                 ReDim Preserve intUserMoveCheck(intUserMoveCheckCount)
@@ -106,9 +106,9 @@ Namespace Thm3Ph10ToV40.Auth
                 ' MoveCollection scan does not pick a filled slot again. An empty name marks the
                 ' target for deletion, but the remaining fields are still copied.
                 If objTigrisUser.UserName = "" Then
-                    .EditFlag = CEnumDefine.EEditFlag.Delete
+                    .EditFlag = CEnumDefine.EEditFlag.Deleted
                 Else
-                    .EditFlag = CEnumDefine.EEditFlag.Update
+                    .EditFlag = CEnumDefine.EEditFlag.Modified
                 End If
                 '[ユーザー名]と[パスワード]
                 With .AuthUserSetting
@@ -187,7 +187,7 @@ Namespace Thm3Ph10ToV40.Auth
                 If intStartIndex < .Count - 1 Then
                     For intTrackIndexCheck = intStartIndex To .Count - 1
                         Select Case .Item(intTrackIndexCheck).EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Insert
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve intTrackMoveCheck(intTrackMoveCheckCount)
                                 intTrackMoveCheck(intTrackMoveCheckCount) = intTrackIndexCheck
                                 intTrackMoveCheckCount += 1
@@ -222,9 +222,9 @@ Namespace Thm3Ph10ToV40.Auth
                 ' Setting Update or Delete here also keeps a filled slot out of later Add or
                 ' Insert scans.
                 If objTigrisTrack.TrackName = "" Then
-                    .EditFlag = CEnumDefine.EEditFlag.Delete
+                    .EditFlag = CEnumDefine.EEditFlag.Deleted
                 Else
-                    .EditFlag = CEnumDefine.EEditFlag.Update
+                    .EditFlag = CEnumDefine.EEditFlag.Modified
                 End If
                 '[Track ID]と[パスワード]
                 .TrackSetting.TrackName = objTigrisTrack.TrackName

@@ -34,8 +34,8 @@ Namespace V32ToThm3Ph10.Abbr
                 ' Only None, Add and Update entries are converted. Delete and any other flag are
                 ' left out of the result.
                 Select Case objUnityAddress.EditFlag
-                    Case DataObject.Device.Common.CEnumDefine.EEditFlag.None, _
-                        DataObject.Device.Common.CEnumDefine.EEditFlag.Add, DataObject.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        DataObject.Device.Common.CEnumDefine.EEditFlag.Appended, DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' blnFromDeviceImport is False here, so entries with send mode "None"
                         ' never receive scanner settings in a new collection.
                         objTigrisAbbrCollection.Add(ConvertItem(objUnityAddress, objTigrisAbbr, objTigrisDeviceInfo, False, eumSelectFaxType))
@@ -88,8 +88,8 @@ Namespace V32ToThm3Ph10.Abbr
                                 ' Entries pass the same flag filter as in CreateCollection. Each
                                 ' entry that passes takes the next recorded slot, so there must be
                                 ' at least as many recorded slots as such entries.
-                                Case DataObject.Device.Common.CEnumDefine.EEditFlag.None, _
-                                        DataObject.Device.Common.CEnumDefine.EEditFlag.Add, DataObject.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObject.Device.Common.CEnumDefine.EEditFlag.Appended, DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(objUnityAbbr, .Item(intAbbrMoveCheck(intMoveCounter)), objTigrisDeviceInfo, blnFromDeviceImport, eumSelectFaxType)
                                     intMoveCounter += 1
                                 Case Else

@@ -28,9 +28,9 @@ Namespace V32ToThm3Ph10.Auth
 				' one instance.
 				objTigrisTrack = New KM.v3.PsaV1Plus.Thames3.Auth.Data.Info.CTrackInfo
 				Select Case objUnityTrack.EditFlag
-					Case KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Add _
-					  , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Edit _
-					  , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+					Case KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended _
+					  , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified _
+					  , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 						objTigrisTrackCollection.Add(CTrack.ConvertItem(objUnityTrack, objTigrisTrack))
 					Case Else
 				End Select
@@ -61,11 +61,11 @@ Namespace V32ToThm3Ph10.Auth
 					' ç°âÒÇıEDëŒè€ÉRÉåÉNÉVÉáÉōÇÃXÉCÉìÉfÉbÉNÉXÇÃHashtableçÏê¨
 					For intIndex = intStartIndex To .Count - 1
 						Select Case .Item(intIndex).EditFlag
-							Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Add _
-							  , KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.None
-								' Slots flagged Add or None from the start index on count as free,
+							Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Appended _
+							  , KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.NotRegistered
+								' Slots flagged Appended or NotRegistered from the start index on count as free,
 								' and their indices are collected in list order, growing the array
-								' by one each time. Example: start 2 with flags Add, Edit, None at
+								' by one each time. Example: start 2 with flags Appended, Modified, NotRegistered at
 								' 2 to 4 gives indices 2 and 4.
 								ReDim Preserve intTargetIndex(intTargetCount)
 								intTargetIndex(intTargetCount) = intIndex
@@ -77,9 +77,9 @@ Namespace V32ToThm3Ph10.Auth
 					If intTargetCount > 0 Then
 						For Each objUnityTrack As KM.v2.DataObject.Device.UserAuth.CTrackInfo In objUnityTrackCollection
 							Select Case objUnityTrack.EditFlag
-								Case KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Add _
-								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Edit _
-								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended _
+								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified _
+								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Taken-over records fill the free slots in the order both are
 									' met, so in the example above the first two go to slots 2 and
 									' 4.
@@ -113,13 +113,13 @@ Namespace V32ToThm3Ph10.Auth
 				' leaves it.
 				.SetDefault()
 
-				' A None slot becomes Edit and an Add slot becomes Clean, while Edit and Delete
-				' keep their flag.
+				' An empty (NotRegistered) slot becomes Appended and an Appended one stays so, while Modified
+				' keeps its flag.
 				Select Case .EditFlag
-					Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.None
-						.EditFlag = KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Edit
-					Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Add
-						.EditFlag = KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Clean
+					Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.NotRegistered
+						.EditFlag = KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Appended
+					Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Appended
+						.EditFlag = KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Appended
 					Case Else
 						' Å÷Edit, Deleteèàóùñ≥Çµ.
 				End Select

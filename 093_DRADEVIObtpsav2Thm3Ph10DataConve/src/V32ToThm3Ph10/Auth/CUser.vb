@@ -30,9 +30,9 @@ Namespace V32ToThm3Ph10.Auth
 				' one instance.
 				objTigrisUser = New KM.v3.PsaV1Plus.Thames3.Auth.Data.Info.CUserInfo
 				Select Case objUnityUser.EditFlag
-					Case KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Add _
-					  , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Edit _
-					  , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+					Case KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended _
+					  , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified _
+					  , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 						objTigrisUserCollection.Add(CUser.ConvertItem(objUnityUser, objTigrisUser, objTigrisTrackCollection))
 					Case Else
 				End Select
@@ -65,11 +65,11 @@ Namespace V32ToThm3Ph10.Auth
 					' ç°âÒÇıEDëŒè€ÉRÉåÉNÉVÉáÉōÇÃXÉCÉìÉfÉbÉNÉXÇÃHashtableçÏê¨
 					For intIndex = intStartIndex To .Count - 1
 						Select Case .Item(intIndex).EditFlag
-							Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Add _
-							  , KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.None
-								' Slots flagged Add or None from the start index on count as free,
+							Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Appended _
+							  , KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.NotRegistered
+								' Slots flagged Appended or NotRegistered from the start index on count as free,
 								' and their indices are collected in list order. Example: start 1
-								' with flags None, Delete, Add at 1 to 3 gives indices 1 and 3.
+								' with flags NotRegistered, Modified, Appended at 1 to 3 gives indices 1 and 3.
 								ReDim Preserve intTargetIndex(intTargetCount)
 								intTargetIndex(intTargetCount) = intIndex
 								intTargetCount += 1
@@ -80,9 +80,9 @@ Namespace V32ToThm3Ph10.Auth
 					If intTargetCount > 0 Then
 						For Each objUnityUser As KM.v2.DataObject.Device.UserAuth.CUserInfo In objUnityUserCollection
 							Select Case objUnityUser.EditFlag
-								Case KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Add _
-								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Edit _
-								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended _
+								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified _
+								   , KM.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Taken-over users fill the free slots in the order both are
 									' met, and every one is given the same track collection.
 									CUser.ConvertItem(objUnityUser, .Item(intTargetIndex(intFormIndex)), objTigrisTrackCollection)
@@ -117,13 +117,13 @@ Namespace V32ToThm3Ph10.Auth
 				' leaves it.
 				.SetDefault()
 
-				' A None slot becomes Edit and an Add slot becomes Clean, while Edit and Delete
-				' keep their flag.
+				' An empty (NotRegistered) slot becomes Appended and an Appended one stays so, while Modified
+				' keeps its flag.
 				Select Case .EditFlag
-					Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.None
-						.EditFlag = KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Edit
-					Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Add
-						.EditFlag = KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Clean
+					Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.NotRegistered
+						.EditFlag = KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Appended
+					Case KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Appended
+						.EditFlag = KM.v3.PsaV1Plus.Common.CEnumDefine.EDirtyFlag.Appended
 					Case Else
 						' Å÷Edit, Deleteèàóùñ≥Çµ.
 				End Select

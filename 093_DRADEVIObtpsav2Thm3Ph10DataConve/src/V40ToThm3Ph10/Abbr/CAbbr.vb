@@ -1,7 +1,7 @@
 Imports DRADEVIO.bt.psa.v3.PsaV1Plus.Thames3.ABU.Data
 Imports DRADEVIO.bt.psa.v3.PsaV1Plus.Thames3.ABU.Data.Info
 Imports DRADEVIO.bt.psa.v3.PsaV1Plus.Thames3.ABU.Data.Info.Parameter
-Imports v4 = DRADEVIO.bt.psa.v4.DataObjectV40
+Imports v40 = DRADEVIO.bt.psa.v4.DataObjectV40
 
 Namespace V40ToThm3Ph10.Abbr
     ''' <summary>
@@ -24,20 +24,20 @@ Namespace V40ToThm3Ph10.Abbr
         ''' <param name="objUnityAbbrCollection">UnityAbbr Collection</param>
         ''' <param name="objTigrisDeviceInfo">TigrisDeviceInfo</param>
         ''' <param name="eumSelectFaxType">SelectFaxType</param>
-        Public Shared Function CreateCollection(ByVal objUnityAbbrCollection As v4.Device.Address.CAbbrCollection _
+        Public Shared Function CreateCollection(ByVal objUnityAbbrCollection As v40.Device.Address.CAbbrCollection _
                                                 , ByVal objTigrisDeviceInfo As v3.PsaV1Plus.Thames3.ABU.Data.Info.Parameter.CABUDeviceInformation _
                                                 , ByVal eumSelectFaxType As SelectFaxType) As CABUDataCollection
             ' Entries that are not converted leave no gap, so the result can be shorter than the
             ' input, and an empty input gives an empty collection.
             Dim objAbbrCollection As New CABUDataCollection
-            For Each objUnityAbbr As v4.Device.Address.CAbbr In objUnityAbbrCollection
+            For Each objUnityAbbr As v40.Device.Address.CAbbr In objUnityAbbrCollection
                 ' Each record starts from the device information. Import is passed as False, so a
                 ' "None" entry gets no scanner settings here.
                 Dim objAbbrInfo As New CABUDataInfo(objTigrisDeviceInfo)
                 ' Only default, added and changed entries are converted; any other edit flag is
                 ' skipped.
                 Select Case objUnityAbbr.EditFlag
-                    Case v4.Device.Common.CEnumDefine.EEditFlag.eDefault, v4.Device.Common.CEnumDefine.EEditFlag.eAdd, v4.Device.Common.CEnumDefine.EEditFlag.eChange
+                    Case v40.Device.Common.CEnumDefine.EEditFlag.Registered, v40.Device.Common.CEnumDefine.EEditFlag.Appended, v40.Device.Common.CEnumDefine.EEditFlag.Modified
                         objAbbrCollection.Add(ConvertItem(objUnityAbbr, objAbbrInfo, objTigrisDeviceInfo, False, eumSelectFaxType))
                 End Select
             Next
@@ -49,7 +49,7 @@ Namespace V40ToThm3Ph10.Abbr
         ''' <summary>
         ''' Move Collection TAB to TIGRIS(CARD) 
         ''' </summary>
-        Public Shared Function MoveCollection_TAB(ByVal objUnityAbbrCollection As v4.Device.Address.CAbbrCollection _
+        Public Shared Function MoveCollection_TAB(ByVal objUnityAbbrCollection As v40.Device.Address.CAbbrCollection _
                                                   , ByVal objTigrisAbbrCollection As CABUDataCollection _
                                                   , ByVal objTigrisDeviceInfo As v3.PsaV1Plus.Thames3.ABU.Data.Info.Parameter.CABUDeviceInformation _
                                                   , ByVal intStartIndex As Integer, ByVal blnFromDeviceImport As Boolean _
@@ -77,9 +77,9 @@ Namespace V40ToThm3Ph10.Abbr
                         ' The n-th convertible source entry goes into the n-th collected slot.
                         ' There must be at least as many slots as convertible entries, or the slot
                         ' array index throws.
-                        For Each objUnityAbbr As v4.Device.Address.CAbbr In objUnityAbbrCollection
+                        For Each objUnityAbbr As v40.Device.Address.CAbbr In objUnityAbbrCollection
                             Select Case objUnityAbbr.EditFlag
-                                Case v4.Device.Common.CEnumDefine.EEditFlag.eDefault, v4.Device.Common.CEnumDefine.EEditFlag.eAdd, v4.Device.Common.CEnumDefine.EEditFlag.eChange
+                                Case v40.Device.Common.CEnumDefine.EEditFlag.Registered, v40.Device.Common.CEnumDefine.EEditFlag.Appended, v40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is discarded, so the record is changed only
                                     ' through the item passed in; unlike the BIN variant, nothing
                                     ' is written back.
@@ -100,7 +100,7 @@ Namespace V40ToThm3Ph10.Abbr
         ''' Same slot selection and pairing as MoveCollection_TAB, but it converts a copy of each
         ''' record and stores the result back into the slot.
         ''' </summary>
-        Public Shared Function MoveCollection_BIN(ByVal objUnityAbbrCollection As v4.Device.Address.CAbbrCollection _
+        Public Shared Function MoveCollection_BIN(ByVal objUnityAbbrCollection As v40.Device.Address.CAbbrCollection _
                                               , ByVal objTigrisAbbrCollection As CABUDataCollection _
                                               , ByVal objTigrisDeviceInfo As v3.PsaV1Plus.Thames3.ABU.Data.Info.Parameter.CABUDeviceInformation _
                                               , ByVal intStartIndex As Integer, ByVal blnFromDeviceImport As Boolean _
@@ -124,9 +124,9 @@ Namespace V40ToThm3Ph10.Abbr
                     'data exists with edit status
 
                     If intTigrisIndex > 0 Then
-                        For Each objUnityAbbr As v4.Device.Address.CAbbr In objUnityAbbrCollection
+                        For Each objUnityAbbr As v40.Device.Address.CAbbr In objUnityAbbrCollection
                             Select Case objUnityAbbr.EditFlag
-                                Case v4.Device.Common.CEnumDefine.EEditFlag.eDefault, v4.Device.Common.CEnumDefine.EEditFlag.eAdd, v4.Device.Common.CEnumDefine.EEditFlag.eChange
+                                Case v40.Device.Common.CEnumDefine.EEditFlag.Registered, v40.Device.Common.CEnumDefine.EEditFlag.Appended, v40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The copy, not the slot's record, is converted, and the
                                     ' result is assigned back through Item.
                                     objAbbrInfo = .Item(intTigrisIndexArr(intIndex)).Copy()
@@ -146,7 +146,7 @@ Namespace V40ToThm3Ph10.Abbr
         ''' <summary>
         ''' Convert Item (T3ph10 -> TIGRIS(CARD)) 
         ''' </summary>
-        Public Shared Function ConvertItem(ByVal objUnityAbbr As v4.Device.Address.CAbbr _
+        Public Shared Function ConvertItem(ByVal objUnityAbbr As v40.Device.Address.CAbbr _
                                            , ByVal objTigrisAbbr As CABUDataInfo _
                                            , ByVal objTigrisDeviceInfo As v3.PsaV1Plus.Thames3.ABU.Data.Info.Parameter.CABUDeviceInformation _
                                            , ByVal blnFromDeviceImport As Boolean _
@@ -261,7 +261,7 @@ Namespace V40ToThm3Ph10.Abbr
 
                             ' Compares against the enum member's name as text. Any other value,
                             ' empty included, becomes black and white.
-                            If objUnityAbbr.FaxConfiguration.NetworkFaxMode.Model = v4.Device.Common.CEnumDefine.TargetModelType.eColor.ToString Then
+                            If objUnityAbbr.FaxConfiguration.NetworkFaxMode.Model = v40.Device.Common.CEnumDefine.TargetModelType.Color.ToString Then
                                 .ColorAbility = "Color"
                             Else
                                 .ColorAbility = "Black and White"
@@ -274,7 +274,7 @@ Namespace V40ToThm3Ph10.Abbr
                         Rem SipFax setting 
                         With .Abbr.SendInfo.SipFax
                             .Phone = objUnityAbbr.SendConfiguration.AddressInfo.SipFaxMode.PhoneNumber
-                            If objUnityAbbr.FaxConfiguration.NetworkFaxMode.Model = v4.Device.Common.CEnumDefine.TargetModelType.eColor.ToString Then
+                            If objUnityAbbr.FaxConfiguration.NetworkFaxMode.Model = v40.Device.Common.CEnumDefine.TargetModelType.Color.ToString Then
                                 .ColorAbility = "Color"
                             Else
                                 .ColorAbility = "Black and White"

@@ -21,7 +21,7 @@ Namespace V40ToThm3Ph10.Auth
                 ' Only default, added and changed entries are converted; others are skipped, so
                 ' the output can be shorter.
                 Select Case objUnityTrack.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.eDefault, Device.Common.CEnumDefine.EEditFlag.eAdd, Device.Common.CEnumDefine.EEditFlag.eChange
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                         objTrackCollection.Add(ConvertItem(objUnityTrack, objTrackInfo))
                 End Select
             Next
@@ -46,10 +46,10 @@ Namespace V40ToThm3Ph10.Auth
                 ' A start index at or past the end changes nothing and returns 0.
                 If intStartIndex < .Count Then
                     For i As Integer = intStartIndex To .Count - 1
-                        ' Only records flagged Insert or Update are taken as slots, in collection
+                        ' Only records flagged Appended or NotRegistered are taken as slots, in collection
                         ' order.
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EDirtyFlag.Insert, CEnumDefine.EDirtyFlag.Update
+                            Case CEnumDefine.EDirtyFlag.Appended, CEnumDefine.EDirtyFlag.NotRegistered
                             Case Else
                                 Continue For
                         End Select
@@ -63,7 +63,7 @@ Namespace V40ToThm3Ph10.Auth
                         ' least as many slots as convertible entries, or the index throws.
                         For Each objUnityTrack As Device.UserAuth.CTrackInfo In objUnityTrackCollection
                             Select Case objUnityTrack.EditFlag
-                                Case Device.Common.CEnumDefine.EEditFlag.eDefault, Device.Common.CEnumDefine.EEditFlag.eAdd, Device.Common.CEnumDefine.EEditFlag.eChange
+                                Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(objUnityTrack, .Item(intTigrisIndexArr(intIndex)))
                                     intIndex += 1
                             End Select
@@ -89,12 +89,12 @@ Namespace V40ToThm3Ph10.Auth
                 ' the mapping below sees whatever value SetDefault leaves.
                 .SetDefault()
 
-                ' Update becomes Delete and Insert becomes All; any other flag is kept.
+                ' An empty (NotRegistered) slot becomes Appended; any other flag is kept.
                 Select Case .EditFlag
-                    Case CEnumDefine.EDirtyFlag.Update
-                        .EditFlag = CEnumDefine.EDirtyFlag.Delete
-                    Case CEnumDefine.EDirtyFlag.Insert
-                        .EditFlag = CEnumDefine.EDirtyFlag.All
+                    Case CEnumDefine.EDirtyFlag.NotRegistered
+                        .EditFlag = CEnumDefine.EDirtyFlag.Appended
+                    Case CEnumDefine.EDirtyFlag.Appended
+                        .EditFlag = CEnumDefine.EDirtyFlag.Appended
                 End Select
 
                 .TrackName = objUnityTrack.TrackSetting.TrackName

@@ -19,7 +19,7 @@ Namespace V40ToThm3Ph10.Auth
 
                 Dim objCreateData As New TigrisUserInfo
                 Select Case objUnityUser.EditFlag
-                    Case EEditFlag.IsUndefine, EEditFlag.IsAdd, EEditFlag.IsUpdate
+                    Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                         objTigrisCollection.Add(ConvertItem(objUnityUser, objCreateData, objTigrisTrackCollection))
                     Case Else
                 End Select
@@ -31,7 +31,7 @@ Namespace V40ToThm3Ph10.Auth
 
         ''' <summary>
         ''' Overwrites pending entries at or after intStartIndex with converted users and returns
-        ''' how many were overwritten. For example, with a start of 2 and Add or Update flags at 3
+        ''' how many were overwritten. For example, with a start of 2 and Appended or NotRegistered flags at 3
         ''' and 5, the first two convertible users go to entries 3 and 5.
         ''' </summary>
         Public Shared Function MoveCollection(ByVal objUnityUserCollection As CUserInfoCollection, ByVal objTigrisUserCollection As CUserDataCollection, ByVal intStartIndex As Integer, ByVal objTigrisTrackCollection As CTrackDataCollection) As Integer
@@ -46,7 +46,7 @@ Namespace V40ToThm3Ph10.Auth
                 If (intStartIndex < .Count) Then
                     For intTarget = intStartIndex To .Count - 1
                         Select Case .Item(intTarget).EditFlag
-                            Case EDirtyFlag.Add, EDirtyFlag.Update
+                            Case EDirtyFlag.Appended, EDirtyFlag.NotRegistered
                                 ReDim Preserve intTargetArray(intMoveTargetCount)
                                 intTargetArray(intMoveTargetCount) = intTarget
                                 intMoveTargetCount += 1
@@ -54,7 +54,7 @@ Namespace V40ToThm3Ph10.Auth
                         End Select
                     Next
 
-                    ' With no Add or Update entries, intTargetArray stays unallocated, so this
+                    ' With no Appended or NotRegistered entries, intTargetArray stays unallocated, so this
                     ' check must come before it is read.
                     If (intMoveTargetCount > 0) Then
 
@@ -62,7 +62,7 @@ Namespace V40ToThm3Ph10.Auth
 
                             With objUnityUser
                                 Select Case objUnityUser.EditFlag
-                                    Case EEditFlag.IsUndefine, EEditFlag.IsAdd, EEditFlag.IsUpdate
+                                    Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
 
                                         ' Users are paired with the collected entries in order, so
                                         ' the nth convertible user fills the nth slot.
@@ -91,13 +91,13 @@ Namespace V40ToThm3Ph10.Auth
 
                 .SetDefault()
 
-                ' The Update flag becomes NoChange and Add becomes Undefine. Other flags are left
+                ' An empty (NotRegistered) slot becomes Appended and an Appended one stays so. Other flags are left
                 ' unchanged.
                 Select Case .EditFlag
-                    Case (EDirtyFlag.Update)
-                        .EditFlag = EDirtyFlag.NoChange
-                    Case (EDirtyFlag.Add)
-                        .EditFlag = EDirtyFlag.Undefine
+                    Case (EDirtyFlag.NotRegistered)
+                        .EditFlag = EDirtyFlag.Appended
+                    Case (EDirtyFlag.Appended)
+                        .EditFlag = EDirtyFlag.Appended
                 End Select
 
                 .UserName = objUnityUser.AuthUserSetting.UserName

@@ -6,6 +6,17 @@ Namespace ABU.Data.Info
 	''' status, and an optional nested sub-address entry.
 	''' </summary>
 	Public Class CABUDataInfo
+		''' <summary>
+		''' The values EditMode holds: 0 empty slot, 1 changed, 2 added, 3 read from the device, 4 deleted.
+		''' </summary>
+		Public Enum EEditMode
+			None = 0
+			Change = 1
+			Add = 2
+			Read = 3
+			Delete = 4
+		End Enum
+
 		Public Entry As Boolean = False
 		Public EditMode As Integer = 0
 		Public Info As New Parameter.CCommonInfo
