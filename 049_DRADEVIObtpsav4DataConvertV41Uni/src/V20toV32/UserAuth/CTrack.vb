@@ -66,7 +66,7 @@ Public Class CTrack
         Dim cResult32 As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo = _
             DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V30toV32.UserAuth.CTrack.ConvertItem( _
             DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertItem( _
-                DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertItem(source), Nothing), dest)
+                DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertItem(source, Nothing), Nothing), dest)
 
         'Return
         Return cResult32

@@ -64,7 +64,7 @@ Public Class CUser
         Dim cResult32 As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo = _
             DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V30toV32.UserAuth.CUser.ConvertItem( _
             DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V23toV30.UserAuth.CUser.ConvertItem( _
-                DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertItem(source), Nothing), dest)
+                DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertItem(source, Nothing), Nothing), dest)
 
         'Return
         Return cResult32

@@ -23,21 +23,28 @@ Namespace V23toV32.Common
             ' in the V32 enum.
             Select Case objEditFlag
 
-                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.ADD
-                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.REFERENCE
-                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Reference
-                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.REQUEST
-                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Request
+                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.OnError
                 '2012/04/26 DataObject.Device.Common.EditFlagにStatusが追加されたため修正 ↓
-                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.CONFIRM
-                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.Confirm
-                Case DataObjectV2_V23.Device.Common.CEnumDefine.EEditFlag.INPROGRESS
-                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.InProgress
+                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objRet = DataObjectV3_V32.Device.Common.CEnumDefine.EEditFlag.OnError
                 '2012/04/26 DataObject.Device.Common.EditFlagにStatusが追加されたため修正 ↑
             End Select
 

@@ -28,20 +28,20 @@ Public Class CCommon
         ' Each V23 flag is mapped by member name, not by number. A value outside the listed cases
         ' leaves the Select, and the function then returns the V40 enum's zero value.
         Select Case objEditFlag
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.[Enable]
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.[Enable]
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.[ReadOnly]
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.[ReadOnly]
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Undefined
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Undefined
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -16,20 +16,20 @@ Public Class CCommon
         ' There is no Case Else. A flag not listed falls off the end of the function and returns
         ' the zero value of the V41 enum rather than raising an error.
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CREATECOMMAND
-                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CREATECOMMAND
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NOOPERATION
-                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NOOPERATION
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CSV_IMPORT_ADD
-                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CSV_IMPORT_ADD
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CSV_IMPORT_OVER_WRITE_NOT_PASSWORD_SET
-                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CSV_IMPORT_OVER_WRITE_NOT_PASSWORD_SET
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CSV_IMPORT_OVER_WRITE_PASSWORD_SET
-                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CSV_IMPORT_OVER_WRITE_PASSWORD_SET
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DEVICE_EXCHANGE_ADD
-                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DEVICE_EXCHANGE_ADD
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DEVICE_EXCHANGE_OVER_WRITE
-                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DEVICE_EXCHANGE_OVER_WRITE
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

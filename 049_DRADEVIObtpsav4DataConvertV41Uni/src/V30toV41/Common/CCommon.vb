@@ -14,20 +14,20 @@ Namespace V30toV41.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV30.Device.Common.CEnumDefine.EEditFlag) _
          As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ID_ADD
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_ADD
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ID_CHG
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_CHG
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ID_DEL
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_DEL
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ID_MOVE
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_MOVE
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ID_COPY
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_COPY
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ID_RENAME
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_RENAME
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ID_NONE
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_NONE
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
 

@@ -302,8 +302,8 @@ Namespace V30toV41.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_MOVE
-                    enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ID_ADD
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

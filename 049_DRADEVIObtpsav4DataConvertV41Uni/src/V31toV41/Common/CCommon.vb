@@ -12,26 +12,33 @@ Namespace V31toV41.Common
             Dim enmEditFlag As v4DataObjectV41.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.None
-                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.None
+                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4DataObjectV41.Common.CEnumDefine.EEditFlag.Modified
+                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4DataObjectV41.Common.CEnumDefine.EEditFlag.Appended
+                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4DataObjectV41.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4DataObjectV41.Common.CEnumDefine.EEditFlag.Registered
+                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4DataObjectV41.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4DataObjectV41.Common.CEnumDefine.EEditFlag.OnError
+                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4DataObjectV41.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Registered
 
-                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Add
+                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Appended
 
-                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.Copy
-                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Copy
+                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Appended
 
-                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Delete
+                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.Replace
-                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Replace
+                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Modified
 
-                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.DeleteAndAdd
-                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.DeleteAndAdd
+                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Appended
 
-                Case v3DataObjectV31.Common.CEnumDefine.EEditFlag.ReplaceAndAdd
-                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.ReplaceAndAdd
+                    enmEditFlag = v4DataObjectV41.Common.CEnumDefine.EEditFlag.Appended
 
             End Select
             Return enmEditFlag

@@ -360,8 +360,8 @@ Namespace V31toV41.UserAuth
 
             ' DeleteAndAdd becomes Add; every other flag is left unchanged.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteAndAdd
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
         

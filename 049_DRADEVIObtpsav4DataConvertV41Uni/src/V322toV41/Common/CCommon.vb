@@ -21,34 +21,41 @@ Namespace V322toV41.Common
             Select Case objEditFlag
 
                 'Modify
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     ' Only Edit changes its name; every other member maps to the one of the same
                     ' name.
-                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edited
+                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
                     'Add 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
+                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
                     'Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     'Added and Deleted (No Action)
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddDelete
+                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     'Edited and Added
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EditAdd
-                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditAdd
+                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
                     'Edited and Deleted
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EditDelete
-                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditDelete
+                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     'Non Edit
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NonEdit
-                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NonEdit
+                    objFalgType = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
 
             End Select
 

@@ -309,8 +309,8 @@ Namespace V322toV41.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
 
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditAdd
-                    enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edited
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -45,8 +45,8 @@ Namespace V322toV41.UserAuth
                         ' intStartIndex onward that are marked Added or Changed. Those are the
                         ' slots the second pass writes into.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Added
-                            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Changed
+                            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -65,8 +65,8 @@ Namespace V322toV41.UserAuth
                         ' range.
                         For Each objSource As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserInfo In sourceList
                             Select Case objSource.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Changed, _
+                                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     CUser.ConvertItem(objSource, destList.Item(intDestIndexBuff(intRet)))
                                     intRet += 1

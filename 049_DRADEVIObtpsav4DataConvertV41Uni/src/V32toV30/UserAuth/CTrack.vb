@@ -42,11 +42,8 @@ Namespace V32toV30.UserAuth
                                               ByRef destList As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfoCollection,
                                               ByVal intStartIndex As Integer) As Integer
 
-            ' 移し替えたTrackCounter情報を格納するリストを作成する。
-            Dim objMovedTrack As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfoCollection = CTrack.CreateCollection(sourceList)
-
             ' 移し替える。
-            Return CTransferByReflection.MoveCollection(objMovedTrack, destList, intStartIndex)
+            Return UnityToUnity.V31toV30.UserAuth.CTrack.MoveCollection(UnityToUnity.V32toV31.UserAuth.CTrack.CreateCollection(sourceList), destList, intStartIndex)
 
         End Function
 
@@ -61,12 +58,9 @@ Namespace V32toV30.UserAuth
                                            ByVal dest As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo
 
             ' TrackInfo情報の変換
-            Dim _destTrackInfo As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfo = CType(dest, DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfo)
             ' The V32-to-V31 converter does all the track field mapping. This class adds no
             ' mapping of its own, so changes to track fields belong in that converter.
-            _destTrackInfo = UnityToUnity.V32toV31.UserAuth.CTrack.ConvertItem(source, _destTrackInfo)
-
-            Return dest
+            Return UnityToUnity.V31toV30.UserAuth.CTrack.ConvertItem(UnityToUnity.V32toV31.UserAuth.CTrack.ConvertItem(source, Nothing), dest)
 
         End Function
 
@@ -80,12 +74,9 @@ Namespace V32toV30.UserAuth
         Public Shared Function ConvertTrackSetting(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CTrackSetting,
                                                    ByRef dest As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTrackSetting) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTrackSetting
 
-            Dim _destTrackSetting As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CTrackSetting = CType(dest, DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CTrackSetting)
             ' Track settings are mapped by the V32-to-V31 converter. Only the declared types
             ' differ here.
-            _destTrackSetting = UnityToUnity.V32toV31.UserAuth.CTrack.ConvertTrackSetting(source, _destTrackSetting)
-
-            Return dest
+            Return UnityToUnity.V31toV30.UserAuth.CTrack.ConvertTrackSetting(UnityToUnity.V32toV31.UserAuth.CTrack.ConvertTrackSetting(source, Nothing), dest)
 
         End Function
 
@@ -99,12 +90,9 @@ Namespace V32toV30.UserAuth
         Public Shared Function ConvertTypeCounter(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CTypeCounter,
                                                   ByRef dest As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter
 
-            Dim _destTypeCounter As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CTypeCounter = CType(dest, DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CTypeCounter)
             ' TypeCounter conversion goes through the V32-to-V31 track converter. This class holds
             ' no counter mapping.
-            _destTypeCounter = UnityToUnity.V32toV31.UserAuth.CTrack.ConvertTypeCounter(source, _destTypeCounter)
-
-            Return dest
+            Return UnityToUnity.V31toV30.UserAuth.CTrack.ConvertTypeCounter(UnityToUnity.V32toV31.UserAuth.CTrack.ConvertTypeCounter(source, Nothing), dest)
 
         End Function
 
@@ -118,12 +106,9 @@ Namespace V32toV30.UserAuth
         Public Shared Function ConvertSizeCounter(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.Parameter.CSizeCounter,
                                                   ByRef dest As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter
 
-            Dim _destSizeCounter As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CSizeCounter = CType(dest, DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CSizeCounter)
             ' SizeCounter conversion goes through the V32-to-V31 track converter. This class holds
             ' no counter mapping.
-            _destSizeCounter = UnityToUnity.V32toV31.UserAuth.CTrack.ConvertSizeCounter(source, _destSizeCounter)
-
-            Return dest
+            Return UnityToUnity.V31toV30.UserAuth.CTrack.ConvertSizeCounter(UnityToUnity.V32toV31.UserAuth.CTrack.ConvertSizeCounter(source, Nothing), dest)
 
         End Function
 

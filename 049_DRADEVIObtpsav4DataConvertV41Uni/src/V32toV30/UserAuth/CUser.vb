@@ -43,11 +43,8 @@ Namespace V32toV30.UserAuth
                                               ByRef destList As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfoCollection,
                                               ByVal intStartIndex As Integer) As Integer
 
-            ' 移し替えたユーザー情報を格納するリストを作成する。
-            Dim objMovedUsers As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfoCollection = CUser.CreateCollection(sourceList)
-
             ' 移し替える。
-            Return CTransferByReflection.MoveCollection(objMovedUsers, destList, intStartIndex)
+            Return UnityToUnity.V31toV30.UserAuth.CUser.MoveCollection(UnityToUnity.V32toV31.UserAuth.CUser.CreateCollection(sourceList), destList, intStartIndex)
 
         End Function
 
@@ -62,12 +59,9 @@ Namespace V32toV30.UserAuth
                                            ByVal dest As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo
 
             ' ユーザー情報セクションの変換
-            Dim _destUserInfoSection As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo = CType(dest, DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo)
             ' The V32-to-V31 converter does all the field mapping. This class adds no mapping of
             ' its own, so changes to user fields belong in that converter.
-            _destUserInfoSection = UnityToUnity.V32toV31.UserAuth.CUser.ConvertItem(source, _destUserInfoSection)
-
-            Return dest
+            Return UnityToUnity.V31toV30.UserAuth.CUser.ConvertItem(UnityToUnity.V32toV31.UserAuth.CUser.ConvertItem(source, Nothing), dest)
         End Function
 
         ''' <summary>
@@ -81,12 +75,9 @@ Namespace V32toV30.UserAuth
                                                       ByRef dest As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting
 
             ' ローカル認証用ユーザー情報
-            Dim _destAuthUserSetting As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CAuthUserSetting = CType(dest, DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CAuthUserSetting)
             ' The local-auth user settings are mapped by the V32-to-V31 converter. Only the
             ' declared types differ here.
-            _destAuthUserSetting = UnityToUnity.V32toV31.UserAuth.CUser.ConvertAuthUserSetting(source, _destAuthUserSetting)
-
-            Return dest
+            Return UnityToUnity.V31toV30.UserAuth.CUser.ConvertAuthUserSetting(UnityToUnity.V32toV31.UserAuth.CUser.ConvertAuthUserSetting(source, Nothing), dest)
 
         End Function
 
@@ -102,10 +93,7 @@ Namespace V32toV30.UserAuth
 
             ' TypeCounter conversion goes through the same V32-to-V31 path as the user info. This
             ' class holds no counter mapping.
-            Dim _destTypeCounter As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CTypeCounter = CType(dest, DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CTypeCounter)
-            _destTypeCounter = UnityToUnity.V32toV31.UserAuth.CUser.ConvertTypeCounter(source, _destTypeCounter)
-
-            Return dest
+            Return UnityToUnity.V31toV30.UserAuth.CUser.ConvertTypeCounter(UnityToUnity.V32toV31.UserAuth.CUser.ConvertTypeCounter(source, Nothing), dest)
 
         End Function
 
@@ -121,10 +109,7 @@ Namespace V32toV30.UserAuth
 
             ' SizeCounter conversion goes through the same V32-to-V31 path as the user info. This
             ' class holds no counter mapping.
-            Dim _destSizeCounter As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CSizeCounter = CType(dest, DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.Parameter.CSizeCounter)
-            _destSizeCounter = UnityToUnity.V32toV31.UserAuth.CUser.ConvertSizeCounter(source, _destSizeCounter)
-
-            Return dest
+            Return UnityToUnity.V31toV30.UserAuth.CUser.ConvertSizeCounter(UnityToUnity.V32toV31.UserAuth.CUser.ConvertSizeCounter(source, Nothing), dest)
 
         End Function
 

@@ -7,20 +7,27 @@ Namespace V32toV41.Common
             Dim nEditFlag As Device.Common.CEnumDefine.EEditFlag
             ' Values are matched by name, so the two enums may number their members differently.
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OverWrite
-                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.OverWrite
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotSet
-                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.NotSet
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddNotExist
-                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.AddNotExist
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddForce
-                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.AddForce
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddForceWin
-                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.AddForceWin
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OverWriteWin
-                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.OverWriteWin
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
+                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
+                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
+                    nEditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
             ' A value not listed above leaves the enum's default of zero.
             Return nEditFlag

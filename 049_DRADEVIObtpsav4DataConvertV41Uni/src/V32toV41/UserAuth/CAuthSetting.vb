@@ -258,8 +258,8 @@ Namespace V32toV41.UserAuth
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag)
       Select Case enmEditFlag
-        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Create
-          enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
+        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+          enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
       End Select
     End Sub
 

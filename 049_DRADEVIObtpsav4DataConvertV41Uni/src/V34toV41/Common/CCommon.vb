@@ -18,26 +18,33 @@ Namespace V34toV41.Common
 
             Select Case objEditFlag
 
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoChange
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
+                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
+                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edit
+                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.SystemDelete
-                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.SystemDelete
+                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditDelete
-                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditDelete
+                    iEditFlag = bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
             End Select
 

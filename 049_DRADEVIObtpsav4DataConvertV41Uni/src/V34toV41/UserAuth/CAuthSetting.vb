@@ -299,8 +299,8 @@ Namespace V34toV41.UserAuth
 
             Select Case enmEditFlag
 
-                Case CEnumDefine.EEditFlag.Edit
-                    enmEditFlag = CEnumDefine.EEditFlag.NoChange
+                Case CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = CEnumDefine.EEditFlag.Registered
 
             End Select
 

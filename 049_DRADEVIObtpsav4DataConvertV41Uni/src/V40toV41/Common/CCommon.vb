@@ -8,27 +8,27 @@ Namespace V40toV41.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD_DEL
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ADD_DEL
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ADD
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.CHANGE
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CHANGE
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.CHGDEL
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CHGDEL
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DEL
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DEL
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NONE
 
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NOTHING
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NOTHING
 
             End Select
         End Function

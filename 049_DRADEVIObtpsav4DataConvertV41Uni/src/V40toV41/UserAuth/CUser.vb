@@ -61,7 +61,7 @@ Public Class CUser
                 ' are never touched.
                 For lngCnt = intStartIndex To .Count - 1
                     Select Case .Item(lngCnt).EditFlag
-                        Case v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Enable, v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' ReDim Preserve grows the array by one slot per match and keeps the
                             ' indexes already collected.
@@ -82,7 +82,7 @@ Public Class CUser
                         ' collected slot; for example, slots {2, 5} take the first and second
                         ' qualifying entries.
                         Select Case itm.EditFlag
-                            Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None, v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(itm, .Item(strOverwriteList(intCnt)))
                                 intCnt += 1
                         End Select
