@@ -200,11 +200,11 @@ Namespace Utility
                 Case CUserAuthData.AuthDataTypeEnum.biometric
                     ' Biometric data is always 376 bytes here, whatever the device type.
                     sz = 376
-                Case CUserAuthData.AuthDataTypeEnum.felica_unencrypted
+                Case CUserAuthData.AuthDataTypeEnum.Felica
                     sz = 8
                 Case CUserAuthData.AuthDataTypeEnum.mifare
                     sz = 4
-                Case CUserAuthData.AuthDataTypeEnum.fcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     sz = 272
                 Case CUserAuthData.AuthDataTypeEnum.fcfCampus
                     sz = 272
@@ -237,11 +237,11 @@ Namespace Utility
                 Select Case userInfo.UserAuthData.AuthDataType
                     Case CUserAuthData.AuthDataTypeEnum.biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.felica_unencrypted
+                    Case CUserAuthData.AuthDataTypeEnum.Felica
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.fcfGeneric
+                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.fcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
@@ -253,7 +253,7 @@ Namespace Utility
                         userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.android
                         userInfo.UserAuthData.AuthDataAndroid = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.androidPid
+                    Case CUserAuthData.AuthDataTypeEnum.Android
                     Case Else
                 End Select
 
@@ -424,7 +424,7 @@ Namespace Utility
                 ' exceeds 8192.
                 abbr.SendConfiguration.AddressInfo.PhotoSize = i.ToString
                 ' Set last, so a failed read leaves the edit flag as it was.
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = eEditFlag.editSetting
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.Modified
 
             Catch ex As System.Exception
                 Dim selectedNode As System.Xml.XmlNode = Nothing
@@ -552,10 +552,10 @@ Namespace Utility
                     If xml2.SelectSingleNode("//Name/text()") IsNot Nothing Then
                         newProgramPageName.Name = xml2.SelectSingleNode("//Name/text()").Value
                         newProgramPageName.IsEntry = True
-                        newProgramPageName.EditFlag = eEditFlag.editSetting
+                        newProgramPageName.EditFlag = EEditFlag.Modified
                     Else
                         newProgramPageName.Name = ""
-                        newProgramPageName.EditFlag = eEditFlag.editNoneSetting
+                        newProgramPageName.EditFlag = EEditFlag.Registered
                     End If
 
                     ProgramPageNameInf.ProgramPageNameList.Add(newProgramPageName)

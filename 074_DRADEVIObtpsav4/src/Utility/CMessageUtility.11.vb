@@ -59,7 +59,7 @@ Namespace Utility
                     ' Only Add and None entries are written: Add goes out with
                     ' GetPackageDataRecord(True), None with False. Any other edit flag gets
                     ' neither a record nor a table entry.
-                    If oTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add Then
+                    If oTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         '新規追加の場合、未設定にする
                         swFile.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(True)))
 
@@ -67,7 +67,7 @@ Namespace Utility
 
                         htIDTable(iLine) = oTrackInfo.TrackSetting.TrackName
 
-                    ElseIf oTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None Then
+                    ElseIf oTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         swFile.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
 
@@ -145,7 +145,7 @@ Namespace Utility
                     ' that number in the table. This stops an added user from being given a number
                     ' an existing user already holds. Unchanged users with a non-numeric AuthNo
                     ' are still written below, but they get no table entry.
-                    If oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None _
+                    If oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered _
                         AndAlso Integer.TryParse(oUserInfo.AuthUserSetting.AuthNo, No) Then
                         'Update
                         htIDTable.Item(No) = oUserInfo.AuthUserSetting.UserName
@@ -156,7 +156,7 @@ Namespace Utility
                 'Add / Update を出力
                 For Each oUserInfo As DataObjectV55.Device.UserAuth.CUserInfo In oUserInfoCollection
 
-                    If oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add Then
+                    If oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                         Dim iUserNo As Integer = -1
 
@@ -206,7 +206,7 @@ Namespace Utility
                         ' earlier ones through it.
                         htIDTable.Item(No) = oUserInfo.AuthUserSetting.UserName
 
-                    ElseIf oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None Then
+                    ElseIf oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         ' Unchanged users are written in this second pass, in collection order and
                         ' mixed in with the adds; their numbers were reserved in the first pass.
@@ -285,8 +285,8 @@ Namespace Utility
 
                     ' Only added and unchanged users are considered; other edit flags produce no
                     ' record and no table entry.
-                    If oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                        oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                        oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         ' Each user is written at most once, and the primary type is tried first,
                         ' together with sBioType.
@@ -546,8 +546,8 @@ Namespace Utility
                 ' Only added and unchanged entries are written; key n of the table holds the
                 ' AbbrNo of the n-th record.
                 For Each oAbbr As DataObjectV55.Device.Address.CAbbr In oAbbrCollection
-                    If oAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                            oAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If oAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                            oAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         ' An image type of "Photo" is cleared before GetPackageDataRecord is
                         ' called; other values pass through unchanged.
@@ -617,8 +617,8 @@ Namespace Utility
                 swFile.WriteLine(DataObjectV55.Device.Address.CGroupAbbr.GetPackageHeader)
 
                 For Each oGroupAbbr As DataObjectV55.Device.Address.CGroupAbbr In oGroupAbbrCollection
-                    If oGroupAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                            oGroupAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If oGroupAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                            oGroupAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         swFile.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
 
@@ -681,8 +681,8 @@ Namespace Utility
                 swFile.WriteLine(DataObjectV55.Device.Address.CProgramKey.GetPackageHeader)
 
                 For Each oProgramKey As DataObjectV55.Device.Address.CProgramKey In oProgramKeyCollection
-                    If oProgramKey.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                            oProgramKey.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If oProgramKey.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                            oProgramKey.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         ' Every written program key has SendGroup set to "Send" before its record
                         ' is built, whatever it held before.

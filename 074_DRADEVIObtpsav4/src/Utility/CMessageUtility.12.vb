@@ -38,7 +38,7 @@ Partial Public Class CMessageUtility
             ' UserInfo must already exist, because this assigns into it and does not create it.
             ' EditFlag ALL marks every field as changed.
             UserInfo.AuthUserSetting = DirectCast(Obj, DataObjectV55.Device.UserAuth.Parameter.CAuthUserSetting)
-            UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ALL
+            UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
             'キーはUserNameとする。
             'Null/EmptyはDBへ保存する際、自動で空("")文字となるのでここで設定しない。
             If UserInfo.AuthUserSetting.UserName IsNot Nothing AndAlso UserInfo.AuthUserSetting.UserName.Trim().Equals("") Then
@@ -85,7 +85,7 @@ Partial Public Class CMessageUtility
         '★3キャスト
         If Obj IsNot Nothing Then
             TrackInfo.TrackSetting = DirectCast(Obj, DataObjectV55.Device.UserAuth.Parameter.CTrackSetting)
-            TrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ALL
+            TrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
             '機能制限内容を変換
             With TrackInfo.TrackSetting
                 ConvertTrackFunction(.FunctionLimit)

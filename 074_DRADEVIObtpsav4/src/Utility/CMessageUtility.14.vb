@@ -491,14 +491,14 @@ Namespace Utility
                             End With
 
                         ' Both NDS types use the same NdsInfo block.
-                        Case Device.Common.CEnumDefine.AuthServerType.NDSBind, Device.Common.CEnumDefine.AuthServerType.NDSBinary
+                        Case Device.Common.CEnumDefine.AuthServerType.Nds, Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             serverInfo.NdsInfo = originalAuthServer.NdsInfo
 
                         Case Device.Common.CEnumDefine.AuthServerType.NTLM
                             serverInfo.NtlmInfo = originalAuthServer.NtlmInfo
 
                         ' WindowsADNTLM is sent with the NTLM block.
-                        Case Device.Common.CEnumDefine.AuthServerType.WindowsADNTLM
+                        Case Device.Common.CEnumDefine.AuthServerType.Ntlm
                             serverInfo.NtlmInfo = originalAuthServer.NtlmInfo
 
                     End Select
@@ -517,7 +517,7 @@ Namespace Utility
 
                     serverInfo.ServerName = Nothing
                     serverInfo.ServerType = Nothing
-                    serverInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.DEFAULT '0指定
+                    serverInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified '0指定
 
                     serverSetting.AuthenticationServerInfoList.Add(serverInfo)
 

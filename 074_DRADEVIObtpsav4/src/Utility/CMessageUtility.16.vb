@@ -316,55 +316,55 @@ Partial Public Class CMessageUtility
             ' that clear CardAuthAttributeSetting need CardAuthSetting to be non-null. Otherwise
             ' the exception is caught and the method returns an empty string.
             Select Case oDeviceAuthData.AuthDataType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.IDAndPassword
+                Case CAuthDeviceSetting.AuthDataTypeEnum.None
                     'CardAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.CardAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Fingerprint
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Vein
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.RFID_HID
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Iris
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.BarCode
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
                     oDeviceAuthData.CardAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.IDPWandBarCode, CAuthDeviceSetting.AuthDataTypeEnum.FingerprintAndBarCode
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple, CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
                     'CardAuthAttributeSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.SmartCard
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Dual_HID_Fingerprint
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaMifare
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.JIS2
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.MifareFingerprint
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaFingerprint
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.SmartCardFingerprint
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
                     'CardAuthAttributeSettingはすべての項目が必要無いため削除
                     '常に存在していること
                     oDeviceAuthData.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.NFC
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     'BioMetricAuthSettingはすべての項目が必要無いため削除
                     oDeviceAuthData.BiometricAuthSetting = Nothing
                 ' Types not listed here are changed only when IsExtraCardType is true. Any other
@@ -382,7 +382,7 @@ Partial Public Class CMessageUtility
 
             'CardType2は’Default’の状態
 
-            If oDeviceAuthData.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.IDAndPassword Then
+            If oDeviceAuthData.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None Then
                 If oDeviceAuthData.CardAuthSetting.CardType2 Is Nothing OrElse oDeviceAuthData.CardAuthSetting.CardType2.Length = 0 Then
                     oDeviceAuthData.CardAuthSetting.CardType2 = Nothing
                 End If
@@ -392,7 +392,7 @@ Partial Public Class CMessageUtility
             oXml = CXmlSerializeUtility.GetSerializedXml(oDeviceAuthData, GetType(CAuthDeviceSetting), MessageNamespace)
 
             'AuthDataTypeがFelicaMifareの場合、DiscriminationCodeListの配列数を出力する
-            If oDeviceAuthData.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.FelicaMifare Then
+            If oDeviceAuthData.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Felica Then
                 'DiscriminationCodeListを取り出す
                 Dim lngCount As Integer = 0
                 If Not oDeviceAuthData.CardAuthSetting.CardAuthAttributeSetting Is Nothing Then

@@ -450,7 +450,7 @@ Namespace Utility
                         GoTo JumpNext
                     End If
 
-                    For Each HeaderFooterStamp As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                    For Each HeaderFooterStamp As DataObjectV55.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
 
                         ' The match needs the same HeaderFooterID and a stamp Enable of exactly
                         ' "Off" (case-sensitive). The first match clears the key's stamp and ends

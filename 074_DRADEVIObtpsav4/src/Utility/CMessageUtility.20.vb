@@ -563,7 +563,7 @@ Namespace Utility
                 sw.WriteLine(dhead.GetLine)
                 sw.WriteLine(Device.Address.CAbbr.GetPackageHeader)
                 For Each target As Device.Address.CAbbr In oAbbrCollection
-                    If (target.EditFlag = Device.Common.CEnumDefine.EEditFlag.Remove) Then
+                    If (target.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         sw.WriteLine(normalizedForPackageData(target.GetPackageDataRecord))
                         cnt += 1
                         ' cnt is raised before storing, so keys start at 1 and follow record order
@@ -617,7 +617,7 @@ Namespace Utility
                 sw.WriteLine(dhead.GetLine)
                 sw.WriteLine(Device.Address.CGroupAbbr.GetPackageHeader)
                 For Each target As Device.Address.CGroupAbbr In oGroupAbbrCollection
-                    If (target.EditFlag = Device.Common.CEnumDefine.EEditFlag.Remove) Then
+                    If (target.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         sw.WriteLine(normalizedForPackageData(target.GetPackageDataRecord))
                         cnt += 1
                         ' Keys are Integer and start at 1 in file order, matching the records
@@ -664,7 +664,7 @@ Namespace Utility
                 sw.WriteLine(dhead.GetLine)
                 sw.WriteLine(Device.Address.CProgramKey.GetPackageHeader)
                 For Each target As Device.Address.CProgramKey In oProgramKeyCollection
-                    If (target.EditFlag = Device.Common.CEnumDefine.EEditFlag.Remove) Then
+                    If (target.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         sw.WriteLine(normalizedForPackageData(target.GetPackageDataRecord))
                         cnt += 1
                         ' Keys are Integer and start at 1 in file order, matching the records

@@ -209,7 +209,7 @@ Partial Public Class CMessageUtility
             For Each oAbbr As CAbbr In oAbbrCollection
                 ' Only records flagged New_ or NotUpdate are candidates. Any other edit flag
                 ' leaves the photo out of the package.
-                If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.New_ OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotUpdate Then
+                If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     'データが存在する場合だけ出力する
                     strImageData = oAbbr.SendConfiguration.AddressInfo.PhotoData
                     ' A Nothing or zero-length PhotoData writes no line and takes no ID slot, even
@@ -279,7 +279,7 @@ Partial Public Class CMessageUtility
             For Each oTrackInfo As DataObjectV55.Device.UserAuth.CTrackInfo In oTrackInfoCollection
                 ' Only tracks flagged Delete are written. All other tracks in the collection are
                 ' passed over.
-                If oTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If oTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     writer.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
                     intDataCount = intDataCount + 1
 
@@ -342,7 +342,7 @@ Partial Public Class CMessageUtility
             For Each oUserInfo As DataObjectV55.Device.UserAuth.CUserInfo In oUserInfoCollection
                 ' Only users flagged Delete are written. All other users in the collection are
                 ' passed over.
-                If oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If oUserInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     writer.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
                     intDataCount = intDataCount + 1
 
@@ -391,7 +391,7 @@ Partial Public Class CMessageUtility
         Dim intDataCount As Integer = 0
         ' Any enum value other than BiometricAuth produces "CardAuth".
         Dim sAuthDataType As String = "CardAuth"
-        If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+        If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
             sAuthDataType = "BiometricAuth"
         End If
         Try

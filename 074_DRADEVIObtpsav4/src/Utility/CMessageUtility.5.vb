@@ -631,7 +631,7 @@ Namespace Utility
         ''' Fills the storage lists of the passed CStorageInf. Every HardDisk needs Name, Size and
         ''' Used, and every Ram needs Size, StorageType and Used, or the method returns False.
         ''' </summary>
-        Public Shared Function SetStorageInf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef StorageInf As CStorageInf) As Boolean
+        Public Shared Function SetStorageInf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef StorageInf As DataObjectV55.Device.AdminInfo.CStorageInf) As Boolean
             Dim doc As New XmlDocument()
             Dim Node As XmlNode
             Dim NodeList As XmlNodeList

@@ -253,7 +253,7 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 			If Not data Is Nothing Then
 				Abbr = CType(data, CAbbr)
 				' Every object loaded in this file leaves marked ePost.
-				Abbr.EditFlag = CEnumDefine.EEditFlag.ePost
+				Abbr.EditFlag = CEnumDefine.EEditFlag.Registered
 				Return True
 			Else
 				Return False
@@ -274,7 +274,7 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 			Dim data As Object = xs.Deserialize(New System.IO.StringReader(xmlMessage))
 			If Not data Is Nothing Then
 				GroupAbbr = CType(data, CGroupAbbr)
-				GroupAbbr.EditFlag = CEnumDefine.EEditFlag.ePost
+				GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered
 				Return True
 			Else
 				Return False
@@ -329,7 +329,7 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 					End With
 				End If
 
-				ProgramKey.EditFlag = CEnumDefine.EEditFlag.ePost
+				ProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
 				Return True
 			Else
 				Return False
@@ -371,9 +371,9 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 			If Not data Is Nothing Then
 				'キャスト
 				AuthSetting = CType(data, CAuthSetting)
-				AuthSetting.EditFlag = CEnumDefine.EEditFlag.ePost
-				AuthSetting.ServerEditFlag = CEnumDefine.EEditFlag.ePost
-				AuthSetting.AuthDataSearch.EditFlag = CEnumDefine.EEditFlag.ePost
+				AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered
+				AuthSetting.ServerEditFlag = CEnumDefine.EEditFlag.Registered
+				AuthSetting.AuthDataSearch.EditFlag = CEnumDefine.EEditFlag.Registered
 				'Copy処理にてIC カード設定のコピーが処理されず、更新されない。リストを一度クリアし、再度コピーする。
 				'IP範囲設定をリストに追加する。
 				Dim AddressRangeList As System.Xml.XmlNodeList = xmlDoc.SelectNodes("//AuthSetting/CommonMode/IPAddressRangeSettings/IPAddressRangeList/AddressRange")
@@ -423,7 +423,7 @@ ByRef ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection
 					If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(AuthenticationInfoindex).IsEntryInfo = True Then
 						'使用するサーバー一覧設定の会員情報があるサーバー情報保持クラスの編集フラグをポスト
 						' A.CH.3.1 2013/11/08 DO差分 Start
-						AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(AuthenticationInfoindex).EditFlag = CEnumDefine.EEditFlag.ePost
+						AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(AuthenticationInfoindex).EditFlag = CEnumDefine.EEditFlag.Registered
 						' A.CH.3.1 2013/11/08 DO差分 End
 					End If
 				Next

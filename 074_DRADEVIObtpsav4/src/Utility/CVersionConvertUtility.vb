@@ -506,7 +506,7 @@ Public Class CVersionConvertUtility
         If oapVersion.Major = 4 AndAlso oapVersion.Minor >= 1 Then Return
 
         'userauth convert
-        If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.DeviceMIBAuthentication AndAlso _
+        If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
         Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer AndAlso Not targetAuth.AuthSetting.IsTrackWithAuthentication AndAlso targetAuth.AuthSetting.AuthMode.IsPublicUser Then
 
             targetAuth.AuthSetting.AuthMode.IsPublicUser = False
@@ -630,7 +630,7 @@ Public Class CVersionConvertUtility
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting
                                 End If
-                            Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Pid
+                            Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                                 If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting
@@ -665,20 +665,20 @@ Public Class CVersionConvertUtility
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting
                                 End If
-                            Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultipleType
+                            Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                 If oapVersion.Major < 4 Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting
                                 ElseIf Not oCanCard.EnableMultiple Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting
-                                ElseIf targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultipleType) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultipleType) Then
+                                ElseIf targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) Then
                                     '' nothing change
                                 Else
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting
                                 End If
-                            Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AndroidQCard
+                            Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
                                 If oapVersion.Major < 6 Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting
@@ -688,8 +688,8 @@ Public Class CVersionConvertUtility
                                 End If
                             ' These types, and any type not listed, leave sourceAuth unchanged,
                             ' with no version or card flag check.
-                            Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MES, Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MSEDesfire, Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MSEPlus, _
-                                Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Legic
+                            Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare, Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare, Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare, _
+                                Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         End Select
                     End If
                 End If

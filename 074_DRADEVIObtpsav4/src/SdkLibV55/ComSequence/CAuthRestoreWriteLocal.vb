@@ -65,7 +65,7 @@ Public Class CAuthRestoreWriteLocal
     ''' <summary>
     '''処理結果の取得、参照
     ''' </summary>
-    Public Property Device() As CDevice
+    Public Property Device() As CDevice Implements IComExecutable.Device
         Get
             Return m_ResultDevice
         End Get
@@ -73,7 +73,7 @@ Public Class CAuthRestoreWriteLocal
             m_ResultDevice = value
         End Set
     End Property
-    Public Property DeviceManagementInfo() As CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             Return Me.m_DeviceManagementInfo
         End Get
@@ -125,7 +125,7 @@ Public Class CAuthRestoreWriteLocal
         RaiseEvent TakEnd()
     End Sub
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return Me.m_ExecuteResult
         End Get
@@ -186,7 +186,7 @@ Public Class CAuthRestoreWriteLocal
             Me.m_Parent = value
         End Set
     End Property
-    Public Event PauseProgress() Implements IComExecutable.PauseProgress
+    Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
     ''' <summary>
     '''処理終了通知
     ''' </summary>
@@ -232,14 +232,14 @@ Public Class CAuthRestoreWriteLocal
         ' and DeviceData keeps its users and tracks.
         Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
             ' With no simple login mode, no users or tracks are removed.
-            Case CAuthSetting.EAuthModeSimple.EAms_None
-            Case CAuthSetting.EAuthModeSimple.EAms_Card, _
-                 CAuthSetting.EAuthModeSimple.EAms_IDPassword
+            Case CAuthSetting.EAuthModeSimple.None
+            Case CAuthSetting.EAuthModeSimple.UserAuth, _
+                 CAuthSetting.EAuthModeSimple.UserAuth
                 'カード おまかせ
                 'カードを消去する
                 m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
-            Case CAuthSetting.EAuthModeSimple.EAms_IC
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 'ICカード　クリア
                 'ICカードを消去する
                 m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
@@ -249,7 +249,7 @@ Public Class CAuthRestoreWriteLocal
         Return True
     End Function
 
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
     Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption
         Set(ByVal value As CSdkSequence.EUserBoxDeleteOption)
             Me.myBoxDeleteOption = value

@@ -825,7 +825,7 @@ Namespace SdkLibV55.ComSequence
         End Function
 
         ''' <summary>次のデバイス（複数対応を容易にするために追加）</summary>
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As CUserInfo, _
                                                              ByVal _CurrentDevice As CDeviceData) As Boolean
@@ -933,56 +933,56 @@ Namespace SdkLibV55.ComSequence
                                              ByVal deviceAuthType As CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
             '使用できるカード種類
             Select Case deviceAuthType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.IDandPass
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.IDandPass Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.None
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.None Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Card_Felica Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Felica Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Card_Mifare Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Mifare Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthData_Hid Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Hid Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Card_FcfGeneral Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Card_FcfCampus Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.SmartSocializationFramework
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Card_Ssfc Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Ssfc Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthData_LegicPid Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.LegicPid Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthData_MifarePid Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.MifarePid Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Card_FelicaPrivate Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthData_HidIClass Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.HidIClass Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthData_CardGeneral Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.ExtraCardType Then
                         Return True
                     End If
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Android
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthData_Android Then
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Android Then
                         Return True
                     End If
             End Select
@@ -1008,11 +1008,11 @@ Namespace SdkLibV55.ComSequence
 
                         authMethodOfFunc = GetAuthDataType()
                         authMethodOfDev = GetAuthDataType2()
-                        targetAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.IDandPass
+                        targetAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.None
 
                         '認証方式を優先して判断
                         Select Case authMethodOfFunc
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 ' ADD 2013/03/18 ScanとCopyの指紋IDを別にして登録できるように修正
                                 If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType <> _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
                                     userInfo.AuthUserSetting.CardAuthData = Nothing
@@ -1020,7 +1020,7 @@ Namespace SdkLibV55.ComSequence
                                     userInfo.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardAuth
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                 '  カードの場合で対応することはない
                             Case Else
 
@@ -1028,7 +1028,7 @@ Namespace SdkLibV55.ComSequence
                                 If UserEditForCardType(userInfo, authMethodOfFunc) Then
                                     targetAuthDataType = authMethodOfFunc
                                 ElseIf authMethodOfDev = CAuthDeviceSetting.AuthDataTypeEnum.None OrElse _
-                                       authMethodOfDev = CAuthDeviceSetting.AuthDataTypeEnum.IDandPass Then
+                                       authMethodOfDev = CAuthDeviceSetting.AuthDataTypeEnum.None Then
                                     If UserEditForCardType(userInfo, authMethodOfDev) Then
                                         targetAuthDataType = authMethodOfDev
                                     End If
@@ -1037,7 +1037,7 @@ Namespace SdkLibV55.ComSequence
                                 Select Case targetAuthDataType
                                     'MEMO:上記のCase文では必ず以下の値が選ばれる
                                     Case CAuthDeviceSetting.AuthDataTypeEnum.None
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.IDandPass
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.None
                                         '選択なしはIDandPassとして処理
                                     Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                         ' For card types, data is kept only when the user's
@@ -1082,7 +1082,7 @@ Namespace SdkLibV55.ComSequence
                                             userInfo.AuthUserSetting.BiometricAuthData = Nothing
                                             userInfo.UserAuthData.AuthData = ""
                                         End If
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.SmartSocializationFramework
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                                         If userInfo.UserAuthData.CardType = "Ssfc" Then
                                             ' Do Nothing
                                         Else
@@ -1138,9 +1138,9 @@ Namespace SdkLibV55.ComSequence
                                             userInfo.AuthUserSetting.BiometricAuthData = Nothing
                                             userInfo.UserAuthData.AuthData = ""
                                         End If
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.MfiCX
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.MfiFX
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.MfiCT
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                 End Select
                         End Select
 

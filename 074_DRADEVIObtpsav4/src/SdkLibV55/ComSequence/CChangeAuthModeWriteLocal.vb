@@ -16,7 +16,7 @@ Namespace SdkLibV55.ComSequence
         Event PauseProgress(ByVal continute As Boolean) Implements IComExecutable.PauseProgress
         Event TakEnd() Implements IComExecutable.TakEnd
         Event NextProgress(ByVal percentage As Double) Implements IComExecutable.NextProgress
-        Event NextDevice() Implements IComExecutable.NextDevice
+        Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
@@ -38,11 +38,11 @@ Namespace SdkLibV55.ComSequence
             originalMode = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             modifiedMode = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-            If originalMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.RemoteAuth _
-                AndAlso modifiedMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.LocalAuth Then
+            If originalMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account _
+                AndAlso modifiedMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
                 bEnableConvert = True
-            ElseIf originalMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.LocalAuth _
-               AndAlso modifiedMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.RemoteAuth Then
+            ElseIf originalMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password _
+               AndAlso modifiedMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
                 bEnableConvert = True
             Else
                 Return
@@ -52,7 +52,7 @@ Namespace SdkLibV55.ComSequence
             Dim i As Integer = 0
             For i = 0 To track_coll.Count - 1
 
-                If modifiedMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.RemoteAuth Then
+                If modifiedMode = DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
                     ' For RemoteAuth, the name takes the old password and TrackInfo is emptied.
                     ' For example, name "A" with password "1" becomes name "1".
                     track_coll(i).TrackSetting.TrackName = track_coll(i).TrackSetting.TrackPassword
@@ -154,7 +154,7 @@ Namespace SdkLibV55.ComSequence
                     ' With no authentication, boxes and both lists are kept as they are.
                     Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                         ' do nothing
-                    Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserNameNPassword, DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserNumberNPassword
+                    Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                         'add user box delete action
                         For i = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             ' The list is walked from the end so RemoveAt only shifts entries that
@@ -177,7 +177,7 @@ Namespace SdkLibV55.ComSequence
                         'メイン：クリア
                         m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
-                    Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.LocalAuth
+                    Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                         'add user box delete action
                         For j = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             ' In LocalAuth mode, private group boxes are handled instead of user
@@ -346,7 +346,7 @@ Namespace SdkLibV55.ComSequence
         ''' <summary>
         ''' This returns an empty string when no logger exists.
         ''' </summary>
-        ReadOnly Property LogFileName() As String
+        ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     Return ""

@@ -419,7 +419,7 @@ Namespace SdkLibV55.ComSequence
                 ' Runs whenever the new settings use a simple track mode, independent of the
                 ' user-authentication block above. It works on the box list from DeviceDataB02,
                 ' which is not reloaded until GetBoxData further down.
-                If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.NO_SETTING Then
+                If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None Then
                     'ボックスオーナー属性をprivateからグループに戻す
 
                     _bool = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
@@ -558,11 +558,11 @@ Namespace SdkLibV55.ComSequence
 
             ' Only a switch between NAME and PASSWORD converts; every other pair of modes leaves
             ' the tracks as they are. The collection converted is the one already renumbered.
-            If _oldMode = CAuthSetting.ETrackModeSimple.NAME AndAlso _
+            If _oldMode = CAuthSetting.ETrackModeSimple.Account AndAlso _
                 _newMode = CAuthSetting.ETrackModeSimple.PASSWORD Then
                 _needConvert = True
             ElseIf _oldMode = CAuthSetting.ETrackModeSimple.PASSWORD AndAlso _
-                _newMode = CAuthSetting.ETrackModeSimple.NAME Then
+                _newMode = CAuthSetting.ETrackModeSimple.Account Then
                 _needConvert = True
             End If
 
@@ -577,7 +577,7 @@ Namespace SdkLibV55.ComSequence
                 ' NAME→PASSWORD is handled in the Else branch: TrackName is copied into
                 ' TrackPassword and TrackInfo. PASSWORD→NAME copies TrackPassword into TrackName
                 ' and clears TrackInfo.
-                If _newMode = CAuthSetting.ETrackModeSimple.NAME Then
+                If _newMode = CAuthSetting.ETrackModeSimple.Account Then
                     _tracklist.Item(i).TrackSetting.TrackName = _tracklist.Item(i).TrackSetting.TrackPassword
                     _tracklist.Item(i).TrackSetting.TrackInfo = ""
                 Else
@@ -783,7 +783,7 @@ Namespace SdkLibV55.ComSequence
                 Dim newTrackID As String = (i + 1).ToString
                 oTrackInfoCollection.Item(i).TrackSetting.TrackID = newTrackID
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = newTrackID
-                oTrackInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD
+                oTrackInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                 oTrackIDLinkTable(oldTrackID) = newTrackID
             Next
         End Sub
@@ -824,7 +824,7 @@ Namespace SdkLibV55.ComSequence
                 Dim newAuthNo As String = (i + 1).ToString
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = newAuthNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = newAuthNo
-                oUserInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD
+                oUserInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
             Next
         End Sub
 
@@ -973,7 +973,7 @@ Namespace SdkLibV55.ComSequence
             m_Parent.Enabled = IsEnable
         End Sub
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' The default is E_Public. Only E_Delete makes the delete calls remove user info too.

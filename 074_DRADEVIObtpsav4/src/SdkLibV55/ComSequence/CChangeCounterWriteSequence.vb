@@ -321,7 +321,7 @@ Namespace SdkLibV55.ComSequence
 
                 ' Group boxes get a track owner only when simple track mode is on. Otherwise they
                 ' stay Public from step 1.
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.OFF Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                     saveresult = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If saveresult = False Then
                         LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -671,7 +671,7 @@ Namespace SdkLibV55.ComSequence
 
                 oTrackInfoCollection(i).TrackSetting.TrackID = after_trackid
                 oTrackInfoCollection(i).TrackCounter.TrackID = after_trackid
-                oTrackInfoCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Dirty
+                oTrackInfoCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 oTrackIDLinkTable.Item(before_trackid) = after_trackid
             Next
@@ -691,7 +691,7 @@ Namespace SdkLibV55.ComSequence
                 Dim authno As String = (i + 1).ToString
                 oUserInfoCollection(i).AuthUserSetting.AuthNo = authno
                 oUserInfoCollection(i).AuthCounter.AuthNo = authno
-                oUserInfoCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Dirty
+                oUserInfoCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 
@@ -741,7 +741,7 @@ Namespace SdkLibV55.ComSequence
 
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
 
-        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
             Set(ByVal value As EUserBoxDeleteOption)
                 myBoxDeleteOption = value
             End Set
@@ -757,7 +757,7 @@ Namespace SdkLibV55.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSDKError
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' Requires m_Fault to be set and its faultcode to hold an integer string.
                 Return CInt(m_Fault.faultcode)
@@ -767,7 +767,7 @@ Namespace SdkLibV55.ComSequence
             End Set
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastError
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get

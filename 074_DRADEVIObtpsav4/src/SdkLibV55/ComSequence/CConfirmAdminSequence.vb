@@ -150,18 +150,18 @@ Namespace SdkLibV55.ComSequence
         ''' <param name="_DeviceManagementInfo">調査対象のインスタンス : CDeviceManagementInfo</param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Private Function isLoadFromDevice(ByVal _DeviceManagementInfo As CDeviceManagementInfo) As Boolean
+        Private Function isLoadFromDevice(ByVal _DeviceManagementInfo As DeviceManagement.CDeviceManagementInfo) As Boolean
             ' Returns True as soon as address book, device setting or paper setting is set to load
             ' from the device. Later functions are not checked once one matches.
-            Dim _return As Boolean = isLoadFromDevice(_DeviceManagementInfo, EFunction.AddressBook)
+            Dim _return As Boolean = isLoadFromDevice(_DeviceManagementInfo, v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.AddressBook)
             If _return Then
                 Return True
             End If
-            _return = isLoadFromDevice(_DeviceManagementInfo, EFunction.DeviceSetting)
+            _return = isLoadFromDevice(_DeviceManagementInfo, v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.DeviceSetting)
             If _return Then
                 Return True
             End If
-            _return = isLoadFromDevice(_DeviceManagementInfo, EFunction.PaperSetting)
+            _return = isLoadFromDevice(_DeviceManagementInfo, v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.PaperSetting)
             If _return Then
                 Return True
             End If
@@ -176,14 +176,14 @@ Namespace SdkLibV55.ComSequence
         ''' <param name="_Function"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Private Function isLoadFromDevice(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _Function As EFunction) As Boolean
+        Private Function isLoadFromDevice(ByVal _DeviceManagementInfo As DeviceManagement.CDeviceManagementInfo, ByVal _Function As v2.Plugin.InterfaceDefine.CEnumDefine.EFunction) As Boolean
             ' The item is used without a Nothing check. LoadConfigList must exist and hold an
             ' entry for every function asked for, or this throws.
-            Dim _LoadConfig As CLoadConfig = _DeviceManagementInfo.LoadConfigList.ItemByFunction(_Function)
+            Dim _LoadConfig As v2.Plugin.InterfaceDefine.DeviceManagement.CLoadConfig = _DeviceManagementInfo.LoadConfigList.ItemByFunction(_Function)
 
             ' Both conditions are needed. DoLoad set with any LoadOption other than Device gives
             ' False.
-            If _LoadConfig.DoLoad AndAlso _LoadConfig.LoadOption = ELoadOption.Device Then
+            If _LoadConfig.DoLoad AndAlso _LoadConfig.LoadOption = v2.Plugin.InterfaceDefine.CEnumDefine.ELoadOption.Device Then
                 Return True
             End If
             Return False
@@ -226,9 +226,9 @@ Namespace SdkLibV55.ComSequence
             End Get
         End Property
 
-        Public Event NextDevice(ByVal device As CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
-        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
             Set(ByVal value As EUserBoxDeleteOption)
                 myBoxDeleteOption = value
             End Set

@@ -177,9 +177,9 @@ Namespace SdkLibV55.ComSequence
             End Get
         End Property
 
-        Public Event NextDevice(ByVal device As CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
-        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
             Set(ByVal value As EUserBoxDeleteOption)
                 myBoxDeleteOption = value
             End Set

@@ -516,7 +516,7 @@ Namespace SdkLibV55.ComSequence
         ''' 結果
         ''' </summary>
         '''==========================================================================
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get

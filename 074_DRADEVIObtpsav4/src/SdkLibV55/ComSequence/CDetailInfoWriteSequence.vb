@@ -226,8 +226,8 @@ Namespace SdkLibV55.ComSequence
                         ' Setting EditFlag to NOT_EDIT here is what makes WriteAuthData write the
                         ' permanent authentication setting. WriteAuthData calls
                         ' WriteDevicePermanentSetting_Authentication only for NOT_EDIT.
-                        If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.NOT_EDIT Then
-                            m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NOT_EDIT
+                        If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.Registered Then
+                            m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered
                         End If
                     End If
 
@@ -482,7 +482,7 @@ Namespace SdkLibV55.ComSequence
             Me.m_Parent.Enabled = True
             RaiseEvent PauseProgress(True)
         End Sub
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' Returns "" when no logger exists.
                 If Me.myLogger Is Nothing Then
@@ -523,8 +523,8 @@ Namespace SdkLibV55.ComSequence
                 LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
                 Return False
             End If
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.Inherit OrElse _
-                Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.Inherit Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.None OrElse _
+                Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.None Then
                 If Not Me.m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                     LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                     Return False
@@ -604,7 +604,7 @@ Namespace SdkLibV55.ComSequence
 
                 ' Only NOT_EDIT triggers this write. WriteDeviceInfo sets that flag when the
                 ' edited Authentication differs from the device data.
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NOT_EDIT Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
                     If Me.WriteDevicePermanentSetting_Authentication() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False
@@ -1831,8 +1831,8 @@ Namespace SdkLibV55.ComSequence
                 LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
                 Return False
             End If
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.Inherit OrElse _
-                Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.Inherit Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.None OrElse _
+                Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV55.Device.UserAuth.CAuthSetting.ETrackModeSimple.None Then
                 If Not Me.m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                     LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                     Return False
@@ -1910,7 +1910,7 @@ Namespace SdkLibV55.ComSequence
                 listDelUser = Converter.CAuthDataUtility.CreateDeleteUserList(Me.m_targetDevice)
                 listDelTrack = Converter.CAuthDataUtility.CreateDeleteTrackList(Me.m_targetDevice)
 
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NOT_EDIT Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
                     If Me.WriteDevicePermanentSetting_Authentication() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False

@@ -11,7 +11,7 @@ Namespace SdkLibV55.ComSequence
     ''' </summary>
     Public Class CDeviceRestartSequence
         Inherits CSdkSequence
-        Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ComExecutable.IComExecutable
+        Implements IComExecutable
 
         '結果デバイス情報
         Private m_ResultDevice As DataObjectV55.CDevice
@@ -23,13 +23,13 @@ Namespace SdkLibV55.ComSequence
         Private m_Parent As Form
 
         'イベント
-        Public Event NextProgress(ByVal NowValue As Double) Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ComExecutable.IComExecutable.NextProgress
-        Public Event PauseProgress(ByVal bPause As Boolean) Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ComExecutable.IComExecutable.PauseProgress
+        Public Event NextProgress(ByVal NowValue As Double) Implements IComExecutable.NextProgress
+        Public Event PauseProgress(ByVal bPause As Boolean) Implements IComExecutable.PauseProgress
         ''' <summary>
         ''' Raised only from Execute's Finally block, so listeners see exactly one TaskEnd per
         ''' Execute.
         ''' </summary>
-        Private Event TaskEnd() Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ComExecutable.IComExecutable.TakEnd
+        Private Event TaskEnd() Implements IComExecutable.TakEnd
 
 
         ''' <summary>
@@ -55,7 +55,7 @@ Namespace SdkLibV55.ComSequence
         ''' <summary>
         ''' 結果デバイス情報
         ''' </summary>
-        Public Property Device() As DataObjectV55.CDevice
+        Public Property Device() As DataObjectV55.CDevice Implements IComExecutable.Device
             Get
                 Return Me.m_ResultDevice
             End Get
@@ -68,7 +68,7 @@ Namespace SdkLibV55.ComSequence
         ''' <summary>
         ''' 認証情報を設定
         ''' </summary>
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return Me.m_DeviceManagementInfo
             End Get
@@ -80,7 +80,7 @@ Namespace SdkLibV55.ComSequence
         ''' <summary>
         ''' デバイスの再起動
         ''' </summary>
-        Public Sub Execute() Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ComExecutable.IComExecutable.Execute
+        Public Sub Execute() Implements IComExecutable.Execute
             ' Exceptions are swallowed, so ExecuteResult keeps its last assigned value. TaskEnd is
             ' raised in every case.
             Try
@@ -111,7 +111,7 @@ Namespace SdkLibV55.ComSequence
         ''' <summary>
         ''' 実行結果を返す
         ''' </summary>
-        Public ReadOnly Property ExecuteResult() As Boolean Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ComExecutable.IComExecutable.ExecuteResult
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return Me.m_ExecuteResult
             End Get
@@ -122,7 +122,7 @@ Namespace SdkLibV55.ComSequence
         ''' </summary>
         ''' <value>直近エラー コード</value>
         ''' <returns>直近エラー コード</returns>
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -135,7 +135,7 @@ Namespace SdkLibV55.ComSequence
         ''' </summary>
         ''' <value>直近エラー要因</value>
         ''' <returns>直近エラー要因</returns>
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 If Me.m_Fault Is Nothing Then
                     ' Returns a single space, not an empty string, when no fault is recorded.
@@ -154,7 +154,7 @@ Namespace SdkLibV55.ComSequence
         ''' 直近のSDKエラー コードを取得する (getter)
         ''' </summary>
         ''' <value>直近のSDKエラー コード</value>
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 If (Not (m_Fault Is Nothing)) Then
                     Return CInt(m_Fault.faultcode)
@@ -168,7 +168,7 @@ Namespace SdkLibV55.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If Me.myLogger Is Nothing Then
                     ' Returns an empty string before a logger exists.
@@ -178,7 +178,7 @@ Namespace SdkLibV55.ComSequence
             End Get
         End Property
 
-        Public Property Parent() As System.Windows.Forms.Form Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ComExecutable.IComExecutable.Parent
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -352,7 +352,7 @@ Namespace SdkLibV55.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public Event NextDevice(ByVal sStatus As String) Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ComExecutable.IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         Public Sub OnNextDevice(ByVal sStatus As String)
             RaiseEvent NextDevice(sStatus)

@@ -160,29 +160,29 @@ Namespace SdkLibV55.ComSequence
             End With
             'アドレス帳にデフォルトデータ
             With pCreateDevice.DeviceDataB02.Address
-                Dim pAbbreviations As CAbbr
+                Dim pAbbreviations As DataObjectV55.Device.Address.CAbbr
                 ' This loop bound must match the MaxValue set above. D3 pads to at least three
                 ' digits: 1 gives "001", and 2000 gives "2000".
                 For aryAbbrIndex As Integer = 1 To 2000
-                    pAbbreviations = New CAbbr()
+                    pAbbreviations = New DataObjectV55.Device.Address.CAbbr()
                     pAbbreviations.AbbrNo = aryAbbrIndex.ToString("D3")
-                    pAbbreviations.EditFlag = Device.Common.CEnumDefine.EEditFlag.Init
+                    pAbbreviations.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     .AbbrCollection.Add(pAbbreviations.Copy())
                 Next
-                Dim pGroupAbbreviations As CGroupAbbr
+                Dim pGroupAbbreviations As DataObjectV55.Device.Address.CGroupAbbr
                 ' Same numbering as the abbreviations: 1 to 100 gives "001" to "100".
                 For aryGroupAbbrIndex As Integer = 1 To 100
-                    pGroupAbbreviations = New CGroupAbbr()
+                    pGroupAbbreviations = New DataObjectV55.Device.Address.CGroupAbbr()
                     pGroupAbbreviations.GroupAbbrNo = aryGroupAbbrIndex.ToString("D3")
-                    pGroupAbbreviations.EditFlag = Device.Common.CEnumDefine.EEditFlag.Init
+                    pGroupAbbreviations.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     .GroupAbbrCollection.Add(pGroupAbbreviations.Copy())
                 Next
-                Dim pProgramKey As CProgramKey
+                Dim pProgramKey As DataObjectV55.Device.Address.CProgramKey
                 ' Same numbering again: 1 to 400 gives "001" to "400".
                 For aryProgramKeyIndex As Integer = 1 To 400
-                    pProgramKey = New CProgramKey()
+                    pProgramKey = New DataObjectV55.Device.Address.CProgramKey()
                     pProgramKey.KeyNo = aryProgramKeyIndex.ToString("D3")
-                    pProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Init
+                    pProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     .ProgramKeyCollection.Add(pProgramKey.Copy())
                 Next
             End With
@@ -244,14 +244,14 @@ Namespace SdkLibV55.ComSequence
                 ' fresh one that keeps only its number and is flagged Init, so the slot count
                 ' never shrinks. Init and Update entries are left as they are.
                 Select Case pAbbr.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NoEdit, Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
                         '変更があった物は変更後フラグにする
-                        pAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        pAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         '削除する場合は状態を初期化する（初期化後フラグにする）
                         Dim pNewAbbr = New DRADEVIO.bt.psa.v4.DataObjectV55.Device.Address.CAbbr
                         pNewAbbr.AbbrNo = pAbbr.AbbrNo
-                        pNewAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Init
+                        pNewAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                         pAbbr = pNewAbbr
                     Case Else
                 End Select
@@ -265,14 +265,14 @@ Namespace SdkLibV55.ComSequence
                 ' Same rules as the address entries, keyed by GroupAbbrNo.
                 Dim pAbbr = _Device.DeviceData.Address.GroupAbbrCollection.Item(nGroupAbbrIndex)
                 Select Case pAbbr.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NoEdit, Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
                         '変更があった物は変更後フラグにする
-                        pAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        pAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         '削除する場合は状態を初期化する（初期化後フラグにする）
                         Dim pNewAbbr = New DRADEVIO.bt.psa.v4.DataObjectV55.Device.Address.CGroupAbbr
                         pNewAbbr.GroupAbbrNo = pAbbr.GroupAbbrNo
-                        pNewAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Init
+                        pNewAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                         pAbbr = pNewAbbr
                     Case Else
                 End Select
@@ -285,14 +285,14 @@ Namespace SdkLibV55.ComSequence
                 ' Same rules as the address entries, keyed by KeyNo.
                 Dim pProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(nProgramKeyIndex)
                 Select Case pProgramKey.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NoEdit, Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
                         '変更があった物は変更後フラグにする
-                        pProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        pProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         '削除する場合は状態を初期化する（初期化後フラグにする）
                         Dim pNewProgramKey = New DRADEVIO.bt.psa.v4.DataObjectV55.Device.Address.CProgramKey
                         pNewProgramKey.KeyNo = pProgramKey.KeyNo
-                        pNewProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Init
+                        pNewProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                         pProgramKey = pNewProgramKey
                     Case Else
                 End Select
@@ -306,8 +306,8 @@ Namespace SdkLibV55.ComSequence
                 ' Unlike address entries, users flagged Delete are left untouched here, and the
                 ' next pass removes them.
                 Select Case pUserInfo.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NoEdit, Device.Common.CEnumDefine.EEditFlag.Edit, Device.Common.CEnumDefine.EEditFlag.Update
-                        pUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Modified
+                        pUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End Select
                 _Device.DeviceData.Authentication.UserCollection.Item(nAuthIndex) = pUserInfo
             Next
@@ -322,7 +322,7 @@ Namespace SdkLibV55.ComSequence
                 ' visited.
                 Dim pUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(nAuthIndex)
                 Select Case pUserInfo.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(nAuthIndex)
                 End Select
             Next
@@ -341,8 +341,8 @@ Namespace SdkLibV55.ComSequence
                 ' Tracks follow the same rules as users: Delete is kept for the removal pass
                 ' below.
                 Select Case pTrackInfo.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.NoEdit, Device.Common.CEnumDefine.EEditFlag.Edit, Device.Common.CEnumDefine.EEditFlag.Update
-                        pTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
+                    Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Modified
+                        pTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                 End Select
                 _Device.DeviceData.Authentication.TrackCollection.Item(nTrackIndex) = pTrackInfo
             Next
@@ -352,7 +352,7 @@ Namespace SdkLibV55.ComSequence
                 ' Backward removal, as for users.
                 Dim pTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(nTrackIndex)
                 Select Case pTrackInfo.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(nTrackIndex)
                 End Select
             Next

@@ -167,7 +167,7 @@ Partial Public MustInherit Class CSdkSequence
                 ' Photos are uploaded only for entries flagged None or Update. Entries with any
                 ' other edit flag are skipped.
                 Select Case _Abbr.SendConfiguration.AddressInfo.PhotoEditFlag
-                    Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Update
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
 
                         Dim bAbbrPhoto As String = _Abbr.SendConfiguration.AddressInfo.PhotoData ' 20140522 Jフェーズ修正
                         ' Entries with no photo are skipped without raising a progress event, so
@@ -224,7 +224,7 @@ Partial Public MustInherit Class CSdkSequence
 
         Catch ex As Exception
             log("WriteAbbrPhoto", False, "Exception") ' 20140522 ログ関数修正
-            myLogger.log(ex.Message, "WriteAbbrPhoto")
+            myLogger.log(ex.Message, "WriteAbbrPhoto", "")
             Return False
         Finally
             _Abbr = Nothing
@@ -252,7 +252,7 @@ Partial Public MustInherit Class CSdkSequence
             For i As Integer = 0 To Me.m_targetDevice.DeviceData.Address.ProgramKeyCollection.Count - 1
                 Dim _programKey = Me.m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(i)
                 ' Unlike the photo upload, only keys flagged Add or Update are sent.
-                If _programKey.EditFlag = CEnumDefine.EEditFlag.Add OrElse _programKey.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If _programKey.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _programKey.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     Dim Data As String = _programKey.SendConfiguration.AddressInfo.CertificationData
                     If Not Data Is Nothing AndAlso Data.Length > 0 Then
                         Dim certname As String = String.Format(m_DataFolder + "\progrcerttemp_{0}{1}.bin", _programKey.KeyNo, m_rnd.Next()) ' 20140522 Jフェーズ対応
@@ -307,7 +307,7 @@ Partial Public MustInherit Class CSdkSequence
 
         Catch ex As Exception
             log("WriteProgramKeySmime", False, "Exception")
-            myLogger.log(ex.Message, "WriteProgramKeySmime")
+            myLogger.log(ex.Message, "WriteProgramKeySmime", "")
             Return False
 
         Finally
@@ -343,7 +343,7 @@ Partial Public MustInherit Class CSdkSequence
         ' collection throws to the caller.
         Dim total As String = "/" & _UserInfoCollection.Count
 
-        Dim _AuthDataType2 As CUserAuthData.AuthDataTypeEnum = CUserAuthData.AuthDataTypeEnum.CardAuth
+        Dim _AuthDataType2 As CUserAuthData.AuthDataTypeEnum = CUserAuthData.AuthDataTypeEnum.ExtraCardType
         Dim _authNo As Integer = 0
         Try
             For i = 0 To _UserInfoCollection.Count - 1
@@ -366,33 +366,33 @@ Partial Public MustInherit Class CSdkSequence
                 ' Biometric types map to BiometricAuth and the listed card types map to CardAuth.
                 ' Any other value leaves _targetAuthNo empty, and that user is skipped below.
                 Select Case _AuthDataType
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         _targetAuthNo = "BiometricAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.WhtOn
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.HitachiAero
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.OmronSleeveV2
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.OmronV3_KeyboardOff
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Fujitsu
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.EM
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Valid_IDm_T_EM_Mifare_KeyboardOn
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Valid_IDm_T_EM_Mifare
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.HID_38Bit
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Valid_IDm_T_EM_Mifare_KeyboardOff
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.HID_26Bit
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Valid_NOT_IDm_T_EM_EMSECURE_Mifare_DESFIRE
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         _targetAuthNo = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Valid_NOT_IDm_T_EM_EMSECURE_Mifare_DESFIRE_KeyboardOn
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         _targetAuthNo = "CardAuth"
                 End Select
                 ' IDを解釈して項目へ
@@ -477,9 +477,9 @@ Partial Public MustInherit Class CSdkSequence
             ' Non means nothing is sent and the method reports success. Biometric gets its own
             ' request item, and every other type is sent as card data.
             Select Case _AuthDataType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     _appReqSetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Non
+                Case CAuthDeviceSetting.AuthDataTypeEnum.None
                     Return True
                 Case Else
                     _appReqSetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.CardAuthData

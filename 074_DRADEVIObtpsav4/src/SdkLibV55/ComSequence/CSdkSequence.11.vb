@@ -399,7 +399,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only entries not marked Add are sent here. The status counter still uses the
                 ' list position, so the shown numbers can jump, e.g. 1/5 then 3/5.
-                If req.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add Then
+                If req.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Continue For
                 Else
                     RaiseEvent NowExcutingStatus(message & (loop_cnt + 1) & total_count)

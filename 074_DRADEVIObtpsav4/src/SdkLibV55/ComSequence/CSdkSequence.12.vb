@@ -412,7 +412,7 @@ Namespace SdkLibV55.ComSequence
                     info = grpList(iIdx)
                     ' Entries with any other EditFlag are skipped without a request or a log
                     ' entry.
-                    If info.EditFlag <> CEnumDefine.EEditFlag.Update Then Continue For
+                    If info.EditFlag <> CEnumDefine.EEditFlag.Modified Then Continue For
 
                     iFailureCnt += 1
 

@@ -157,7 +157,7 @@ Partial Public MustInherit Class CSdkSequence
             For i As Integer = 0 To pgList.Count - 1
                 pg = pgList.Item(i)
 
-                If CType(pg.EditFlag, CEnumDefine.EEditFlag) = CEnumDefine.EEditFlag.Add Then
+                If CType(pg.EditFlag, DataObjectV55.Device.Common.CEnumDefine.EEditFlag) = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     ' Counted for every Add key before it is sent, whatever the result.
                     failKey += 1
 
@@ -383,7 +383,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 Dim abbr As CAbbr = m_targetDevice.DeviceData.Address.AbbrCollection.Item(i)
 
-                If abbr.EditFlag = CEnumDefine.EEditFlag.Add AndAlso abbr.IsSendModeTypeBox() Then
+                If abbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended AndAlso abbr.IsSendModeTypeBox() Then
                     ' m_ProgressValue is a member, so the progress keeps adding up across calls.
                     ' It advances only for abbreviations that actually get a box.
                     m_ProgressValue += dProgressValue
@@ -454,7 +454,7 @@ Partial Public MustInherit Class CSdkSequence
             Dim forwardingSetting As CForwarding = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax.Forwarding
 
             For Each abbr As CAbbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
-                If abbr.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If abbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     If tsiSetting.IsLinkedToAbbr(abbr.AbbrNo) Then
                         abbr.IsLinkedToTsi = True
                     End If
@@ -479,7 +479,7 @@ Partial Public MustInherit Class CSdkSequence
     ''' on.
     ''' </summary>
     Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
-        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackMode Then
+        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then
             ''Track on
             If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication = False Then
                 If isSupportAuthDevice() Then

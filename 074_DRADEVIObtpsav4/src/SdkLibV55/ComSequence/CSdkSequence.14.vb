@@ -183,17 +183,6 @@ Namespace SdkLibV55.ComSequence
         End Function
 
         ''' <summary>
-        ''' Replaces the exact element text the requests build with String.Format, so it matches
-        ''' only while the key is inserted unchanged and the tag is spelled the same. A message of
-        ''' Nothing is returned as is. If m_AuthKey is Nothing, String.Format inserts an empty
-        ''' string, so the request holds an empty AuthKey element and the pattern still matches it.
-        ''' </summary>
-        Private Function MaskAuthKeyForLog(ByVal message As String) As String
-            If message Is Nothing Then Return message
-            Return message.Replace("<AuthKey>" & m_AuthKey & "</AuthKey>", "<AuthKey>***</AuthKey>")
-        End Function
-
-        ''' <summary>
         ''' Fetches the AppleTalk item with AppReqGetDeviceInfoDetail and writes it into the target
         ''' device's NetworkSetting. Returns True only when the reply is an ack and parsing raised
         ''' no exception. A non-ack reply records m_Fault and calls GetOpenApiError before returning

@@ -583,10 +583,10 @@ Partial Public MustInherit Class CSdkSequence
     Protected Function isUserAuthOn(ByVal target As DataObjectV55.Device.UserAuth.CAuthSetting) As Boolean
 
         ' Only the two user modes count; every other SimpleAuthenticateMode value returns False.
-        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserNumberAuthenticate Then
+        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
             Return True
         End If
-        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserPasswordAuthenticate Then
+        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
             Return True
         End If
         Return False
@@ -596,13 +596,13 @@ Partial Public MustInherit Class CSdkSequence
 
         ' UserPasswordAuthenticate is listed here as well as in isUserAuthOn, so in that mode both
         ' checks return True.
-        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackManagementNumberAmAndCodeAuthenticate Then
+        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
             Return True
         End If
-        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackManagementNumberAmButCodeDmAuthenticate Then
+        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
             Return True
         End If
-        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserPasswordAuthenticate Then
+        If target.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
             Return True
         End If
         Return False

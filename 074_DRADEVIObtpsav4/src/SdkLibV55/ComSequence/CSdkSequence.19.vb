@@ -406,44 +406,44 @@ Namespace SdkLibV55.ComSequence
 
         Private Function ConvertAuthDataType(ByVal oDeviceType As DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum, ByVal oUserDeviceType As DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum) As DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum
             Dim retType As DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = _
-                DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Drivers_ActiveDirectory
+                DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
             'パスワード設定の場合
-            If oDeviceType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Password Then
-                Return DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Password
+            If oDeviceType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
+                Return DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
             End If
             ' Each listed user type maps to the device type of the same name. Any type not listed
             ' falls to Drivers_ActiveDirectory, the same value retType starts with.
             Select Case oUserDeviceType
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AppAuth
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AppAuth
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExternalServer
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExternalServer
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.File
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.File
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HTTP
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HTTP
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.IC_Type_B
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IC_Type_B
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.IC_Type_C
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IC_Type_C
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LDAP
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LDAP
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LocalDevice
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LocalDevice
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.OpenAPI
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.OpenAPI
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.PageScope_WEB_Connection
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PageScope_WEB_Connection
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.User
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.User
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.PSWC
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PSWC
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.sProfessional
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.sProfessional
-                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LDAP_Integration
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LDAP_Integration
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case DataObjectV55.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                 Case Else
-                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Drivers_ActiveDirectory
+                    retType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
             End Select
             Return retType
         End Function

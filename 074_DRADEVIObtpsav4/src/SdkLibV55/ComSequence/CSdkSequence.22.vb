@@ -364,7 +364,7 @@ Namespace SdkLibV55.ComSequence
                 appReq.LockKey = Me.m_LockKey
 
                 Select Case authDataType
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioData
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         appReq.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                     Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         ' No auth data type means there is nothing to delete. This returns before

@@ -488,7 +488,7 @@ Namespace SdkLibV55.ComSequence
             Dim timeout As Integer = 0
 
             'NoAuthモードであればSSP_SETはAll_No(5)とする
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.All_No Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                 Return True
             End If
 
@@ -535,7 +535,7 @@ Namespace SdkLibV55.ComSequence
 
             Try
                 'AuthenticationがNoAuthであればAuthDeviceSetting送信無し
-                If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoAuth Then
+                If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV55.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                     Return True
                 End If
 

@@ -383,7 +383,7 @@ Namespace SdkLibV55.ComSequence
         Protected Function isSupportUserAuthAndTrack() As Boolean
             Dim eAuthmode As DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple = m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
             ' True only in UserAndTrack mode.
-            If eAuthmode <> DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack Then
+            If eAuthmode <> DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return False
             End If
             Return True
@@ -398,15 +398,15 @@ Namespace SdkLibV55.ComSequence
 
             ' Any mode not listed here leaves result at its default of False.
             Select Case eAuthmode
-                Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAndPublic
+                Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     result = False
-                Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAndExternalServer
+                Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                     result = False
                 Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     result = False
-                Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.Public
+                Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     result = True
-                Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack
+                Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     result = True
             End Select
 
@@ -419,9 +419,9 @@ Namespace SdkLibV55.ComSequence
                 ' Every mode except the two Track modes, None included, allows public users. A
                 ' failure while reading the mode returns False.
                 Select Case eAuthmode
-                    Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAndPublic
+                    Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
-                    Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAndExternalServer
+                    Case DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                         Return False
                     Case Else
                         Return True
@@ -561,7 +561,7 @@ Namespace SdkLibV55.ComSequence
                 Return False
             End If
             Dim eAuthmode As DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple = m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-            If eAuthmode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAndExternalServer Then
+            If eAuthmode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer Then
                 Return False
             End If
             Return True

@@ -193,7 +193,7 @@ Namespace SdkLibV55.ComSequence
                     Dim targetUserInfo As Device.UserAuth.CUserInfo = _UserInfoCollection.Item(idx)
 
                     'Append の場合、編集フラグ = Add を対象とする
-                    If targetUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add Then
+                    If targetUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                         ' 命令パケット生成
                         targetUserInfo.AuthUserSetting.AuthNo = "0" 'ユーザー認証設定の採番はしないので、OAPIの仕様に従い 0を設定する
                         Dim authSetting As String = CMessageUtility.GetAuthUserSettingMessage(targetUserInfo.AuthUserSetting, _
@@ -312,7 +312,7 @@ Namespace SdkLibV55.ComSequence
                 Dim response As String = Me.m_Req.Request("AppReqSetPackageData", nocsEnable, nocsTimeout, CSVAppReq, attachedFile, result)
                 Me.myLogger.XmlLog("WriteUserByPackage_Out", response)
                 Me.m_Response = response
-                Me.myLogger.log(attachedFile, "WriteUserByPackage_AttachmentFile")
+                Me.myLogger.log(attachedFile, "WriteUserByPackage_AttachmentFile", "")
                 message.Add("RegistUserAuthSettingMsg", dictionaryHashTable)
                 ' The table is stored before the reply is checked, so a rejected package still
                 ' leaves an entry. The indexer replaces any earlier entry with the same ID.
@@ -542,13 +542,13 @@ Namespace SdkLibV55.ComSequence
                     ' otherwise Item throws and the method returns False. And does not
                     ' short-circuit, so targetUser.UserAuthData is read for every user the first
                     ' clause does not catch.
-                    If ((sourceUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add) And (sourceUser.UserAuthData.AuthData IsNot Nothing)) _
-                    OrElse ((sourceUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoEdit) And ((sourceUser.UserAuthData.AuthData IsNot Nothing) And (sourceUser.UserAuthData.AuthData <> targetUser.UserAuthData.AuthData))) Then
+                    If ((sourceUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) And (sourceUser.UserAuthData.AuthData IsNot Nothing)) _
+                    OrElse ((sourceUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered) And ((sourceUser.UserAuthData.AuthData IsNot Nothing) And (sourceUser.UserAuthData.AuthData <> targetUser.UserAuthData.AuthData))) Then
 
                         ' There is no Case Else, so any other AuthDataType leaves bodyType empty,
                         ' and the user is skipped by the check below.
                         Select Case AuthType
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 bodyType = "BiometricAuth"
                                 cardType = ""
                                 ' The length is the byte size of the attachment, and AuthData is
@@ -644,7 +644,7 @@ Namespace SdkLibV55.ComSequence
 
                                 ' Biometric data carries no card type, so the empty CardType
                                 ' element is dropped. BiometricAuthDeviceType is always sent.
-                                If AuthType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+                                If AuthType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                                     requestBody = requestBody.Replace("<CardType></CardType>", "")
                                 End If
 
@@ -656,7 +656,7 @@ Namespace SdkLibV55.ComSequence
 
                                 myLogger.XmlLog("WriteUserAuthData_Out", responseBody)
                                 m_Response = responseBody
-                                myLogger.log(tempFilePath, "WriteUserAuthData_AttachmentFile")
+                                myLogger.log(tempFilePath, "WriteUserAuthData_AttachmentFile", "")
 
                                 ' The temp file is removed whether or not the device accepted it.
                                 ' A failed delete is swallowed so that it cannot turn a good write

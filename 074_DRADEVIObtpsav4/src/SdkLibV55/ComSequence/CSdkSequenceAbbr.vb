@@ -121,7 +121,7 @@ Partial Public MustInherit Class CSdkSequence
         Try
             For i As Integer = 0 To abbrList.Count - 1
                 objCAbbr = abbrList.Item(i)
-                If objCAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD Then
+                If objCAbbr.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     If Me.isSupportedSendMode(objCAbbr) Then
                         ' Only entries actually sent count toward the 20-entry pause.
                         sleepCount = sleepCount + 1

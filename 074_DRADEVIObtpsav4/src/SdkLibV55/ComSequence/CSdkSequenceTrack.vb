@@ -59,7 +59,7 @@ Partial Public MustInherit Class CSdkSequence
         Try
             For lnLoop = 0 To _TrackInfoCollection.Count - 1
                 objCTrackInfo = _TrackInfoCollection.Item(lnLoop)
-                If objCTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD Then
+                If objCTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     RaiseEvent NowExcutingStatus(lstrNowExecutingStstusMessage & CStr(lnLoop + 1) & lstrCount)
                     '係KVSP用 20130813 トラックIDを採番してもらう
                     objCTrackInfo.TrackSetting.TrackID = "0"

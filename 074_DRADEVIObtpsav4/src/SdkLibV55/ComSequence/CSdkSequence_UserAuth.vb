@@ -634,7 +634,7 @@ Namespace SdkLibV55.ComSequence
                 For iCount = 0 To _UserInfoCollection.Count - 1
                     Dim oUserInfo As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CUserInfo = _UserInfoCollection.Item(iCount)
                     ' Only users marked as changed are sent. Unchanged users cost no request.
-                    If oUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NO_CHANGE Then
+                    If oUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         Continue For
                     End If
 

@@ -12,7 +12,7 @@ Namespace SdkLibV55.ComSequence
 ''' form's thread through Invoke, and progress goes out through NextProgress and OnProgress.
 ''' </summary>
 Public Class CSuperRestoreSequence
-    Inherits SdkLibV55.CSdkSequence
+    Inherits CSdkSequence
     Implements SdkLibV55.ComSequence.IComExecutable
 
     Private m_result As Boolean
@@ -796,7 +796,7 @@ Public Class CSuperRestoreSequence
         End Set
     End Property
 
-    Public Shadows Property LastErrorInfo() As SdkLibV55.CSdkSequence.ESDKLIBERROR Implements SdkLibV55.ComSequence.IComExecutable.LastErrorInfo
+    Public Shadows Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements SdkLibV55.ComSequence.IComExecutable.LastErrorInfo
         Get
             Return m_LastError
         End Get
@@ -867,7 +867,7 @@ Public Class CSuperRestoreSequence
         MyDialogResult = frmCommunicationSetting.ShowDialog(m_Parent)
     End Sub
 
-    Public Shadows Event NextDevice() Implements ComSequence.IComExecutable.NextDevice
+    Public Shadows Event NextDevice(ByVal sStatus As String) Implements ComSequence.IComExecutable.NextDevice
 
     Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption
         Set(ByVal value As CSdkSequence.EUserBoxDeleteOption)

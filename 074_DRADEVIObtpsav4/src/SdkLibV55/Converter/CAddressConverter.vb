@@ -11,17 +11,17 @@ Public Class CAddressConverter
         Dim i As Integer
         For i = 0 To dest.SubjectSettingList.Count - 1
             If dest.SubjectSettingList(i).IsEntry Then
-                dest.SubjectSettingList(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange
+                dest.SubjectSettingList(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
             Else
-                dest.SubjectSettingList(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete
+                dest.SubjectSettingList(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
             End If
         Next
         Dim j As Integer
         For j = 0 To dest.ContentSettingList.Count - 1
             If dest.ContentSettingList(j).IsEntry Then
-                dest.ContentSettingList(j).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange
+                dest.ContentSettingList(j).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
             Else
-                dest.ContentSettingList(j).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete
+                dest.ContentSettingList(j).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
             End If
         Next
         Dim k As Integer
@@ -29,17 +29,17 @@ Public Class CAddressConverter
             ' Both Nothing and "" mark the prefix for deletion. Whitespace-only text counts as
             ' content and is kept as eNoChange.
             If dest.PrefixSettingList(k).Prefix Is Nothing OrElse "".Equals(dest.PrefixSettingList(k).Prefix) Then
-                dest.PrefixSettingList(k).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete
+                dest.PrefixSettingList(k).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
             Else
-                dest.PrefixSettingList(k).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange
+                dest.PrefixSettingList(k).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
             End If
         Next
         Dim l As Integer
         For l = 0 To dest.SuffixSettingList.Count - 1
             If dest.SuffixSettingList(l).Suffix Is Nothing OrElse "".Equals(dest.SuffixSettingList(l).Suffix) Then
-                dest.SuffixSettingList(l).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete
+                dest.SuffixSettingList(l).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
             Else
-                dest.SuffixSettingList(l).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange
+                dest.SuffixSettingList(l).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
             End If
         Next
     End Sub

@@ -3,9 +3,9 @@ Public Class CAddressDataUtility
 
     ''' <summary>
     ''' Pairs DeviceDataB02 (latest) with DeviceData (original) by position, so index idx must refer
-    ''' to the same entry in both collections. The result holds originals that are flagged eAdd or
-    ''' eEdit, plus eNoChange originals whose latest counterpart is eDelete. Any other original
-    ''' flag, such as eNone, adds nothing.
+    ''' to the same entry in both collections. The result holds originals that are flagged Appended or
+    ''' Modified, plus Registered originals whose latest counterpart is Deleted. Any other original
+    ''' flag, such as NotRegistered, adds nothing.
     ''' </summary>
     Public Shared Function CreateRegistAbbrList(ByVal device As DataObjectV55.CDevice) As DataObjectV55.Device.Address.CAbbrCollection
         Dim abbrLatest As DataObjectV55.Device.Address.CAbbrCollection = device.DeviceDataB02.Address.AbbrCollection
@@ -22,17 +22,17 @@ Public Class CAddressDataUtility
         For idx As Integer = 0 To abbrLatest.Count - 1
             Dim abbrLatestProperty As DataObjectV55.Device.Address.CAbbr = abbrLatest(idx)
             Dim abbrOriginalProperty As DataObjectV55.Device.Address.CAbbr = abbrOriginal(idx)
-            If abbrOriginalProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete Then Continue For
+            If abbrOriginalProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then Continue For
 
             Select Case abbrOriginalProperty.EditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eEdit
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                     registAbbrList.Add(abbrOriginalProperty.Copy)
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange
-                    ' An entry left untouched in the original but flagged eDelete in the latest
-                    ' read is registered again. For example, original eNoChange with latest
-                    ' eDelete is added, and original eNoChange with latest eNoChange is not.
-                    If abbrLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete Then
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    ' An entry left untouched in the original but flagged Deleted in the latest
+                    ' read is registered again. For example, original Registered with latest
+                    ' Deleted is added, and original Registered with latest Registered is not.
+                    If abbrLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                         registAbbrList.Add(abbrOriginalProperty.Copy)
                     End If
@@ -44,7 +44,7 @@ Public Class CAddressDataUtility
 
 
     ''' <summary>
-    ''' Collects a new box for each eAdd or eEdit entry whose SendMode is "Box" and that has no
+    ''' Collects a new box for each Appended or Modified entry whose SendMode is "Box" and that has no
     ''' BoxID yet. Null or empty input returns an empty list, not Nothing. linkList must not be
     ''' Nothing once any box is created, and it is not cleared here.
     ''' </summary>
@@ -57,12 +57,12 @@ Public Class CAddressDataUtility
         For i As Integer = 0 To list.Count - 1
             Dim abbr As DataObjectV55.Device.Address.CAbbr = list(i)
             Select Case abbr.EditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eEdit
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case Else
                     Continue For
             End Select
 
-            ' SendMode must not be Nothing for any eAdd or eEdit entry, or the Equals call below
+            ' SendMode must not be Nothing for any Appended or Modified entry, or the Equals call below
             ' throws.
             Dim abbrMode As String = abbr.SendConfiguration.AddressInfo.SendMode
 
@@ -101,7 +101,7 @@ Public Class CAddressDataUtility
         For i As Integer = 0 To list.Count - 1
             Dim programKey As DataObjectV55.Device.Address.CProgramKey = list(i)
             Select Case programKey.EditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eEdit
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case Else
                     Continue For
             End Select
@@ -149,14 +149,14 @@ Public Class CAddressDataUtility
         For idx As Integer = 0 To groupAbbrLatest.Count - 1
             Dim groupAbbrLatestProperty As DataObjectV55.Device.Address.CGroupAbbr = groupAbbrLatest(idx)
             Dim groupAbbrOriginalProperty As DataObjectV55.Device.Address.CGroupAbbr = groupAbbrOriginal(idx)
-            If groupAbbrOriginalProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete Then Continue For
+            If groupAbbrOriginalProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then Continue For
 
             Select Case groupAbbrOriginalProperty.EditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eEdit
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                     registGroupAbbrList.Add(groupAbbrOriginalProperty.Copy)
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange
-                    If groupAbbrLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete Then
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    If groupAbbrLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                         registGroupAbbrList.Add(groupAbbrOriginalProperty.Copy)
                     End If
@@ -188,14 +188,14 @@ Public Class CAddressDataUtility
         For idx As Integer = 0 To programKeyLatest.Count - 1
             Dim programKeyLatestProperty As DataObjectV55.Device.Address.CProgramKey = programKeyLatest(idx)
             Dim programKeyOriginalProperty As DataObjectV55.Device.Address.CProgramKey = programKeyOriginal(idx)
-            If programKeyOriginalProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete Then Continue For
+            If programKeyOriginalProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then Continue For
 
             Select Case programKeyOriginalProperty.EditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eEdit
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                     registProgramKeyList.Add(programKeyOriginalProperty.Copy)
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange
-                    If programKeyLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete Then
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    If programKeyLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                         registProgramKeyList.Add(programKeyOriginalProperty.Copy)
                     End If
@@ -212,9 +212,9 @@ Public Class CAddressDataUtility
     ''' <returns>1.Only data to delete. 2.Nothing if the difference occurs between latest data and original data.</returns>
     ''' <remarks></remarks>
     Public Shared Function CreateDeleteAbbrList(ByVal device As DataObjectV55.CDevice) As DataObjectV55.Device.Address.CAbbrCollection
-        ' An entry goes to the delete list only when its original flag is eNone or eDelete and its
-        ' latest counterpart is eNoChange. For example, original eDelete with latest eNoChange is
-        ' included, while original eDelete with latest eDelete is not. Unequal counts return
+        ' An entry goes to the delete list only when its original flag is NotRegistered or Deleted and its
+        ' latest counterpart is Registered. For example, original Deleted with latest Registered is
+        ' included, while original Deleted with latest Deleted is not. Unequal counts return
         ' Nothing.
         Dim abbrLatest As DataObjectV55.Device.Address.CAbbrCollection = device.DeviceDataB02.Address.AbbrCollection
         Dim abbrOriginal As DataObjectV55.Device.Address.CAbbrCollection = device.DeviceData.Address.AbbrCollection
@@ -229,14 +229,14 @@ Public Class CAddressDataUtility
             Dim abbrLatestProperty As DataObjectV55.Device.Address.CAbbr = abbrLatest(idx)
             Dim abbrOriginalProperty As DataObjectV55.Device.Address.CAbbr = abbrOriginal(idx)
             Select Case abbrOriginalProperty.EditFlag
-                ' eNone and eDelete fall through to the check below. eAdd, eEdit and eNoChange
+                ' NotRegistered and Deleted fall through to the check below. Appended, Modified and Registered
                 ' originals are never deleted here.
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNone, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case Else
                     Continue For
             End Select
 
-            If abbrLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange Then
+            If abbrLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 deleteAbbrList.Add(abbrOriginalProperty.Copy)
 
             End If
@@ -266,12 +266,12 @@ Public Class CAddressDataUtility
             Dim groupAbbrLatestProperty As DataObjectV55.Device.Address.CGroupAbbr = groupAbbrLatest(idx)
             Dim groupAbbrOriginalProperty As DataObjectV55.Device.Address.CGroupAbbr = groupAbbrOriginal(idx)
             Select Case groupAbbrOriginalProperty.EditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNone, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case Else
                     Continue For
             End Select
 
-            If groupAbbrLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange Then
+            If groupAbbrLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 deleteGroupAbbrList.Add(groupAbbrOriginalProperty.Copy)
 
             End If
@@ -301,12 +301,12 @@ Public Class CAddressDataUtility
             Dim programKeyLatestProperty As DataObjectV55.Device.Address.CProgramKey = programKeyLatest(idx)
             Dim programKeyOriginalProperty As DataObjectV55.Device.Address.CProgramKey = programKeyOriginal(idx)
             Select Case programKeyOriginalProperty.EditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNone, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case Else
                     Continue For
             End Select
 
-            If programKeyLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange Then
+            If programKeyLatestProperty.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 deleteProgramKeyList.Add(programKeyOriginalProperty.Copy)
 
             End If
@@ -316,14 +316,14 @@ Public Class CAddressDataUtility
     End Function
 
     ''' <summary>
-    ''' Keeps only eNoChange entries, so eAdd and eEdit entries are left out. The collection must
+    ''' Keeps only Registered entries, so Appended and Modified entries are left out. The collection must
     ''' not be Nothing, because Count is read without a check.
     ''' </summary>
     Public Shared Function GetRegisteredData(ByVal _AbbrCollection As DataObjectV55.Device.Address.CAbbrCollection) As DataObjectV55.Device.Address.CAbbrCollection
         Dim registeredAbbrList As New DataObjectV55.Device.Address.CAbbrCollection
 
         For i As Integer = 0 To _AbbrCollection.Count - 1
-            If _AbbrCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange Then
+            If _AbbrCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 registeredAbbrList.Add(_AbbrCollection(i).Copy)
             End If
         Next
@@ -332,13 +332,13 @@ Public Class CAddressDataUtility
     End Function
 
     ''' <summary>
-    ''' Keeps only eNoChange group entries, and the collection must not be Nothing.
+    ''' Keeps only Registered group entries, and the collection must not be Nothing.
     ''' </summary>
     Public Shared Function GetRegisteredData(ByVal _GroupAbbrCollection As DataObjectV55.Device.Address.CGroupAbbrCollection) As DataObjectV55.Device.Address.CGroupAbbrCollection
         Dim registeredGroupAbbrList As New DataObjectV55.Device.Address.CGroupAbbrCollection
 
         For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-            If _GroupAbbrCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange Then
+            If _GroupAbbrCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 registeredGroupAbbrList.Add(_GroupAbbrCollection(i).Copy)
             End If
         Next
@@ -347,13 +347,13 @@ Public Class CAddressDataUtility
     End Function
 
     ''' <summary>
-    ''' Keeps only eNoChange program keys, and the collection must not be Nothing.
+    ''' Keeps only Registered program keys, and the collection must not be Nothing.
     ''' </summary>
     Public Shared Function GetRegisteredData(ByVal _ProgramKeyCollection As DataObjectV55.Device.Address.CProgramKeyCollection) As DataObjectV55.Device.Address.CProgramKeyCollection
         Dim registeredProgramKeyList As New DataObjectV55.Device.Address.CProgramKeyCollection
 
         For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-            If _ProgramKeyCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNoChange Then
+            If _ProgramKeyCollection(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 registeredProgramKeyList.Add(_ProgramKeyCollection(i).Copy)
             End If
         Next

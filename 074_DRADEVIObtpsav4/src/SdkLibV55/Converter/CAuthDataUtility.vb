@@ -24,8 +24,8 @@ Namespace SdkLibV55.Converter
             Dim setuserinfo As Device.UserAuth.CUserInfo
             For idx As Integer = 0 To UserInfoCol.Count - 1
                 setuserinfo = UserInfoCol(idx)
-                If setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD _
-                    OrElse setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Then
+                If setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' This sets "0" so that CInt below does not throw on "". The value is written
                     ' back to the item in the source collection.
                     If (setuserinfo.AuthUserSetting.AuthNo Is Nothing OrElse setuserinfo.AuthUserSetting.AuthNo.Equals("")) Then
@@ -69,10 +69,10 @@ Namespace SdkLibV55.Converter
             For idx As Integer = 0 To UserInfoCol.Count - 1
                 AppendFlag = True
                 setuserinfo = UserInfoCol(idx)
-                If setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD _
-                    OrElse setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Then
+                If setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' An ADD user always gets "0", even if it already carries an AuthNo.
-                    If setuserinfo.AuthUserSetting.AuthNo Is Nothing OrElse setuserinfo.AuthUserSetting.AuthNo.Equals("") OrElse setuserinfo.AuthUserSetting.AuthNo = "0" OrElse setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD Then
+                    If setuserinfo.AuthUserSetting.AuthNo Is Nothing OrElse setuserinfo.AuthUserSetting.AuthNo.Equals("") OrElse setuserinfo.AuthUserSetting.AuthNo = "0" OrElse setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         setuserinfo.AuthUserSetting.AuthNo = "0"
                     Else
                         work = setuserinfo.Copy
@@ -131,9 +131,9 @@ Namespace SdkLibV55.Converter
                     If item.UserAuthData IsNot Nothing AndAlso item.UserAuthData.CardType = "Multiple" Then
                         item.UserAuthData.CardType = "ExtraCardType_143"
                     End If
-                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD Then
+                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                         destCol.Add(item.Copy)
-                    ElseIf item.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Then
+                    ElseIf item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' Convert.ToInt32 returns 0 for Nothing and throws for "". The matching
                         ' sourceUser must exist, because its AuthData is read directly.
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(item.AuthUserSetting.AuthNo))
@@ -166,7 +166,7 @@ Namespace SdkLibV55.Converter
 
             Dim sourceUser As Device.UserAuth.CUserInfo
             For Each item As Device.UserAuth.CUserInfo In userList
-                If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD OrElse item.EditFlag = Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                 Else
                     If item.UserAuthData.AuthData Is Nothing OrElse "".Equals(item.UserAuthData.AuthData) Then
@@ -203,10 +203,10 @@ Namespace SdkLibV55.Converter
             For Each item As Device.UserAuth.CUserInfo In userList
                 If item.UserAuthData.AuthData Is Nothing OrElse "".Equals(item.UserAuthData.AuthData) Then
                 Else
-                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD Then
+                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                         item.UserAuthData.AuthDataArea = "FirstArea"
                         destCol.Add(item.Copy())
-                    ElseIf item.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Then
+                    ElseIf item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' For a MODIFY item, sourceUser must exist, because its UserAuthData is
                         ' read without a Nothing check.
                         Dim sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(item.AuthUserSetting.AuthNo))
@@ -221,10 +221,10 @@ Namespace SdkLibV55.Converter
                 ' appears twice, first with FirstArea and then with SecondArea.
                 If item.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(item.UserAuthData.AuthData2) Then
                 Else
-                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD Then
+                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                         item.UserAuthData.AuthDataArea = "SecondArea"
                         destCol.Add(item.Copy())
-                    ElseIf item.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Then
+                    ElseIf item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                         Dim sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(item.AuthUserSetting.AuthNo))
                         If item.UserAuthData.AuthData2.Equals(sourceUser.UserAuthData.AuthData2) Then
                         Else
@@ -253,7 +253,7 @@ Namespace SdkLibV55.Converter
 
             Dim sourceUser As Device.UserAuth.CUserInfo
             For Each item As Device.UserAuth.CUserInfo In userList
-                If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD OrElse item.EditFlag = Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                 Else
                     If item.UserAuthData.AuthData Is Nothing OrElse "".Equals(item.UserAuthData.AuthData) Then
@@ -268,7 +268,7 @@ Namespace SdkLibV55.Converter
 
                 ' The flag test is repeated so that the second area is judged separately from the
                 ' first.
-                If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD OrElse item.EditFlag = Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                 Else
                     If item.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(item.UserAuthData.AuthData2) Then
@@ -298,7 +298,7 @@ Namespace SdkLibV55.Converter
 
             For idx As Integer = 0 To userInfoCol.Count - 1
                 Dim settingUser As Device.UserAuth.CUserInfo = userInfoCol.Item(idx)
-                If settingUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD Then
+                If settingUser.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     If settingUser.AuthUserSetting.AuthNo Is Nothing OrElse settingUser.AuthUserSetting.AuthNo.Equals("") Then
                         settingUser.AuthUserSetting.AuthNo = "0"
                     End If
@@ -422,7 +422,7 @@ Namespace SdkLibV55.Converter
             Dim dup As Device.UserAuth.CTrackInfo
             For idx As Integer = 0 To TrackInfoCol.Count - 1
                 Dim innerTrackInfo As Device.UserAuth.CTrackInfo = TrackInfoCol.Item(idx)
-                If (innerTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Or innerTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD) Then
+                If (innerTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified Or innerTrackInfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     If (innerTrackInfo.TrackSetting.TrackID Is Nothing OrElse innerTrackInfo.TrackSetting.TrackID.Equals("")) Then
                         innerTrackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -455,7 +455,7 @@ Namespace SdkLibV55.Converter
 
             For idx As Integer = 0 To trackInfoCol.Count - 1
                 Dim settingTrack As Device.UserAuth.CTrackInfo = trackInfoCol.Item(idx)
-                If settingTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD Then
+                If settingTrack.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     If settingTrack.TrackSetting.TrackID Is Nothing OrElse settingTrack.TrackSetting.TrackID.Equals("") Then
                         settingTrack.TrackSetting.TrackID = "0"
                     End If
@@ -481,7 +481,7 @@ Namespace SdkLibV55.Converter
 
             For idx As Integer = 0 To userInfoCol.Count - 1
                 Dim settingUser As Device.UserAuth.CUserInfo = userInfoCol.Item(idx)
-                If settingUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.DELETE _
+                If settingUser.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted _
                     AndAlso Not settingUser.AuthUserSetting.AuthNo Is Nothing _
                     AndAlso Not settingUser.AuthUserSetting.AuthNo.Equals("") _
                     AndAlso Not settingUser.AuthUserSetting.AuthNo.Equals("0") Then
@@ -505,7 +505,7 @@ Namespace SdkLibV55.Converter
 
             For idx As Integer = 0 To userInfoCol.Count - 1
                 Dim settingUser As Device.UserAuth.CUserInfo = userInfoCol.Item(idx)
-                If settingUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.DELETE _
+                If settingUser.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted _
                     AndAlso Not settingUser.AuthUserSetting.AuthNo Is Nothing _
                     AndAlso Not settingUser.AuthUserSetting.AuthNo.Equals("") _
                     AndAlso Not settingUser.AuthUserSetting.AuthNo.Equals("0") Then
@@ -527,7 +527,7 @@ Namespace SdkLibV55.Converter
             Dim destCol As New Device.Box.CUserBoxList
             For idx As Integer = 0 To trackCol.Count - 1
                 Dim setTrack As Device.UserAuth.CTrackInfo = trackCol.Item(idx)
-                If setTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.DELETE _
+                If setTrack.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted _
                     AndAlso Not setTrack.TrackSetting.TrackID Is Nothing _
                     AndAlso Not setTrack.TrackSetting.TrackID.Equals("") _
                     AndAlso Not setTrack.TrackSetting.TrackID.Equals("0") Then
@@ -554,7 +554,7 @@ Namespace SdkLibV55.Converter
             Dim destCol As New Device.UserAuth.CTrackInfoCollection
             For idx As Integer = 0 To trackCol.Count - 1
                 Dim setTrack As Device.UserAuth.CTrackInfo = trackCol.Item(idx)
-                If setTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.DELETE _
+                If setTrack.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted _
                     AndAlso Not setTrack.TrackSetting.TrackID Is Nothing _
                     AndAlso Not setTrack.TrackSetting.TrackID.Equals("") _
                     AndAlso Not setTrack.TrackSetting.TrackID.Equals("0") Then
@@ -622,7 +622,7 @@ Namespace SdkLibV55.Converter
 
             For idx As Integer = 0 To appendUserList.Count - 1
                 Dim settingUser As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CUserInfo = appendUserList.Item(idx)
-                If settingUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD OrElse settingUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Then
+                If settingUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse settingUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' A box is made when the limit is off, or when it is on with a LimitValue
                     ' above 0. A limit of 0 or less means no box.
                     If settingUser.AuthUserSetting.BoxNumberLimit.IsLimitOn = False OrElse (settingUser.AuthUserSetting.BoxNumberLimit.IsLimitOn And settingUser.AuthUserSetting.BoxNumberLimit.LimitValue > 0) Then
@@ -695,17 +695,17 @@ Namespace SdkLibV55.Converter
                                                     ByVal AfterAuthSetting As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CAuthSetting)
 
             '認証機能OFFまたは前回認証機能ON時管理者権限に設定された場合
-            If BeforeAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.アドレス帳操作 _
-            AndAlso BeforeAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.セキュリティBOX操作 _
-            AndAlso BeforeAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.PC操作 Then
+            If BeforeAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth _
+            AndAlso BeforeAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack _
+            AndAlso BeforeAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer Then
                 ' This returns unless the previous simple auth mode was one of these three values.
                 Exit Sub
             End If
 
             '今回も全ユーザー操作禁止 [Enable/Disable]の場合
-            If AfterAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.登録ユーザー操作 AndAlso _
-               AfterAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.登録未登録ユーザー操作 AndAlso _
-               AfterAuthSetting.SimpleAuthenticateMode = Device.UserAuth.CAuthSetting.EAuthModeSimple.管理者権限 Then
+            If AfterAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
+               AfterAuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack AndAlso _
+               AfterAuthSetting.SimpleAuthenticateMode = Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
             End If
             ' This is set whenever the previous mode was one of the three modes checked above,
             ' whatever AfterAuthSetting holds.
@@ -760,10 +760,10 @@ Namespace SdkLibV55.Converter
                     Select Case master_Track.EditFlag
                         ' Only these four flags hold their id. Any other flag, ADD included, skips
                         ' removal and leaves its id in the pool.
-                        Case Device.Common.CEnumDefine.EEditFlag.NO_CHANGE
-                        Case Device.Common.CEnumDefine.EEditFlag.REGISTED
-                        Case Device.Common.CEnumDefine.EEditFlag.MODIFY
-                        Case Device.Common.CEnumDefine.EEditFlag.DELETED
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETED
                             '1	既存 Track ID との処理
                             '  Trackパスワードは操作承認なしで消去
                         Case Else
@@ -782,7 +782,7 @@ Namespace SdkLibV55.Converter
             For idx As Integer = 0 To TrackInfoCol.Count - 1
                 Dim settingTrack As Device.UserAuth.CTrackInfo = TrackInfoCol.Item(idx)
                 '編集ステータスが追加または変更のデータをアップロード対象とする
-                If (settingTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY Or settingTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD) Then
+                If (settingTrack.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified Or settingTrack.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended) Then
                     '3　新規 Track ID	 空きTrack IDを使用しパスワード無し。
                     If settingTrack.TrackSetting.TrackID = "0" AndAlso emptyIdList.Count > 0 Then
                         settingTrack.TrackSetting.TrackID = emptyIdList(0).ToString
@@ -826,7 +826,7 @@ Namespace SdkLibV55.Converter
             Dim dup As Device.UserAuth.CUserInfo
             For idx As Integer = 0 To UserInfoCol.Count - 1
                 Dim setuserinfo As Device.UserAuth.CUserInfo = UserInfoCol.Item(idx)
-                If (setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD OrElse setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY) Then
+                If (setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     dup = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(setuserinfo.AuthUserSetting.AuthNo))
                     If (dup Is Nothing) Then
                     Else
@@ -897,10 +897,10 @@ Namespace SdkLibV55.Converter
                     ' Only these four flags hold their number. Any other flag, ADD included,
                     ' leaves its number in the pool.
                     Select Case settingUserInfo.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.NO_CHANGE
-                        Case Device.Common.CEnumDefine.EEditFlag.REGISTED
-                        Case Device.Common.CEnumDefine.EEditFlag.MODIFY
-                        Case Device.Common.CEnumDefine.EEditFlag.DELETED
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETED
                         Case Else
                             '対象外
                             Continue For
@@ -918,12 +918,12 @@ Namespace SdkLibV55.Converter
 
                 AppendFlag = True
                 Dim setuserinfo As Device.UserAuth.CUserInfo = UserInfoCol.Item(idx)
-                If (setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD OrElse setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.MODIFY) Then
+                If (setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified) Then
 
                     ' ADD users are renumbered from the pool even when they already hold an
                     ' AuthNo. When the pool is empty, they keep what they had, and blank has
                     ' already become "0".
-                    If setuserinfo.AuthUserSetting.AuthNo Is Nothing OrElse setuserinfo.AuthUserSetting.AuthNo.Equals("") OrElse setuserinfo.AuthUserSetting.AuthNo = "0" OrElse setuserinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.ADD Then
+                    If setuserinfo.AuthUserSetting.AuthNo Is Nothing OrElse setuserinfo.AuthUserSetting.AuthNo.Equals("") OrElse setuserinfo.AuthUserSetting.AuthNo = "0" OrElse setuserinfo.EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                         'ICカード登録者を除く
                         '1.AuthNoが"0"の新規ユーザは空いている番号に更新する

@@ -1,0 +1,28 @@
+' Shared by SdkLibV55 (074), SdkLibV63 (113) and SdkLibV422 (071): each compiles this file with its version's symbol.
+#If SDKLIBV63 Then
+Namespace SdkLibV63.Logger
+#ElseIf SDKLIBV422 Then
+Namespace SdkLibV422.Logger
+#Else
+Namespace SdkLibV55.Logger
+#End If
+
+    ''' <summary>
+    ''' 通信ログの出力先
+    ''' </summary>
+    Public Interface ILogger
+
+        ReadOnly Property FileName() As String
+        ''' <summary>送受信したXMLを出力する</summary>
+        Sub XmlLog(ByVal tag As String, ByVal xml As String)
+        ''' <summary>添付ファイルの名前を出力する</summary>
+        Sub log(ByVal fileName As String, ByVal tag As String, ByVal message As String)
+        ''' <summary>ユーザー向けの処理結果を出力する(lev: I=成功, E=失敗)</summary>
+        Sub UserLog(ByVal hostAddress As String, ByVal modelName As String, ByVal message As String, ByVal lev As String)
+        Sub LogHeader(ByVal title As String)
+        Sub LogFooter(ByVal message As String)
+        Sub Close()
+
+    End Interface
+
+End Namespace
