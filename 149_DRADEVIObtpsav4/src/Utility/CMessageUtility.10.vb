@@ -43,17 +43,17 @@ Namespace Utility
 
             ' A type not listed here leaves fileSize at 0, so the buffer below is empty.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometrics
+                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                     fileSize = 376
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                     fileSize = 8
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                     fileSize = 4
-                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     fileSize = 272
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                     fileSize = 272
-                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.SsfcIcCard
+                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
                     fileSize = 272
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
                     fileSize = 16
@@ -77,17 +77,17 @@ Namespace Utility
                 ' The hex string is copied only into the field for the current type; the other
                 ' type-specific fields are left as they were.
                 Select Case userInfo.UserAuthData.AuthDataType
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometrics
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
                     Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                     Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                     Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.SsfcIcCard
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
                         userInfo.UserAuthData.AuthDataSsfc = userInfo.UserAuthData.AuthData
                     Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
                         userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
@@ -250,7 +250,7 @@ Namespace Utility
                 ' PhotoSize is the number of bytes read, as text. It and the Edited flag are set
                 ' only when the file opens and reads.
                 abbr.SendConfiguration.AddressInfo.PhotoSize = readSize.ToString
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Edited
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Modified
             Catch ex As Exception
                 Exit Try
             Finally
@@ -370,7 +370,7 @@ Namespace Utility
                     If x_docPrgPage.SelectSingleNode("//Name/text()") Is Nothing = False Then
                         oPrgPageName.Name = x_docPrgPage.SelectSingleNode("//Name/text()").Value
                         oPrgPageName.IsEntry = True
-                        oPrgPageName.EditFlag = CEnumDefine.EEditFlag.Edited
+                        oPrgPageName.EditFlag = CEnumDefine.EEditFlag.Modified
                     Else
                         oPrgPageName.Name = ""
                         oPrgPageName.EditFlag = CEnumDefine.EEditFlag.Deleted
@@ -510,11 +510,11 @@ Namespace Utility
                 ' Only new and unchanged entries are written, and new ones pass True. htIDTable
                 ' keys run 1, 2, 3 in write order, each mapped to the track name.
                 For Each user As Device.UserAuth.CTrackInfo In oTrackInfoCollection
-                    If user.EditFlag = CEnumDefine.EEditFlag.New_Created Then
+                    If user.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         sr.WriteLine(normalizedForPackageData(user.GetPackageDataRecord(True)))
                         iCounter += 1
                         htIDTable.Item(iCounter) = user.TrackSetting.TrackName
-                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.None Then
+                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                         sr.WriteLine(normalizedForPackageData(user.GetPackageDataRecord(False)))
                         iCounter += 1
                         htIDTable.Item(iCounter) = user.TrackSetting.TrackName
@@ -566,7 +566,7 @@ Namespace Utility
                     ' The first pass marks every number already held by an unchanged user, so new
                     ' users below cannot be given one of them. Example: unchanged users hold 1, 2
                     ' and 4; a new user asking for 2 is written with True and gets 3.
-                    If user.EditFlag = CEnumDefine.EEditFlag.None Then      '{{{2018/03/30 PJ-MSU対応 CHG START
+                    If user.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then      '{{{2018/03/30 PJ-MSU対応 CHG START
                         ' iCounter doubles as the parse target. A failed parse sets it to 0, but
                         ' nothing is stored then.
                         If Integer.TryParse(user.AuthUserSetting.AuthNo, iCounter) Then
@@ -576,7 +576,7 @@ Namespace Utility
                 Next
 
                 For Each user As Device.UserAuth.CUserInfo In oUserInfoCollection
-                    If user.EditFlag = CEnumDefine.EEditFlag.New_Created Then      '{{{2018/03/30 PJ-MSU対応 CHG START
+                    If user.EditFlag = CEnumDefine.EEditFlag.Appended Then      '{{{2018/03/30 PJ-MSU対応 CHG START
                         Dim iTmpID As Integer = -1
                         '新規登録するユーザー
                         If Integer.TryParse(user.AuthUserSetting.AuthNo, iTmpID) AndAlso iTmpID >= 1 Then
@@ -607,7 +607,7 @@ Namespace Utility
                         ' new users never get the same free slot. In the Else branch this repeats
                         ' the store just made.
                         htIDTable.Item(iCounter) = user.AuthUserSetting.UserName
-                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.None Then      '{{{2018/03/30 PJ-MSU対応 CHG END
+                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then      '{{{2018/03/30 PJ-MSU対応 CHG END
                         ' Unchanged users are written in this pass too, mixed with new ones in
                         ' collection order. Entries with any other flag are left out of the file.
                         sr.WriteLine(normalizedForPackageData(user.GetPackageDataRecord(False)))

@@ -60,7 +60,7 @@ Namespace Utility
                 For Each objItem As CUserInfo In oUserInfoCollection
                     ' Only entries flagged Add or NoEdit are exported. Entries with any other
                     ' flag, including Modify, are left out.
-                    If objItem.EditFlag = CEnumDefine.EEditFlag.Add OrElse objItem.EditFlag = CEnumDefine.EEditFlag.NoEdit Then
+                    If objItem.EditFlag = CEnumDefine.EEditFlag.Appended OrElse objItem.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         'データ有
                         If objItem.HasAuthData(deviceAuthType, sBioType) = True Then
                             writer.WriteLine(normalizedForPackageData(objItem.GetAuthDataPackageDataRecord(card_type)))
@@ -273,7 +273,7 @@ Namespace Utility
                 writer.WriteLine(CAbbr.GetPackageHeader)
                 '取出し
                 For Each objItem As CAbbr In oAbbrCollection
-                    If (objItem.EditFlag = CEnumDefine.EEditFlag.Add) OrElse (objItem.EditFlag = CEnumDefine.EEditFlag.NoEdit) Then
+                    If (objItem.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (objItem.EditFlag = CEnumDefine.EEditFlag.Registered) Then
 
                         ' "Photo" is cleared on the caller's object, not on a copy, so the change
                         ' is still there after the call returns.
@@ -330,7 +330,7 @@ Namespace Utility
                 writer.WriteLine(CGroupAbbr.GetPackageHeader)
                 '取出し
                 For Each objItem As CGroupAbbr In oGroupAbbrCollection
-                    If (objItem.EditFlag = CEnumDefine.EEditFlag.Add) OrElse (objItem.EditFlag = CEnumDefine.EEditFlag.NoEdit) Then
+                    If (objItem.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (objItem.EditFlag = CEnumDefine.EEditFlag.Registered) Then
                         writer.WriteLine(normalizedForPackageData(objItem.GetPackageDataRecord))
                         countData += 1
                         htIDTable(countData) = objItem.GroupAbbrNo
@@ -380,7 +380,7 @@ Namespace Utility
                 writer.WriteLine(CProgramKey.GetPackageHeader)
                 '取出し
                 For Each objItem As CProgramKey In oProgramKeyCollection
-                    If (objItem.EditFlag = CEnumDefine.EEditFlag.Add) OrElse (objItem.EditFlag = CEnumDefine.EEditFlag.NoEdit) Then
+                    If (objItem.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (objItem.EditFlag = CEnumDefine.EEditFlag.Registered) Then
                         '送信グループ設定削除(barabara判定でのEツ対策)
                         objItem.SendConfiguration.SendGroup = "Send"
                         ' The SendGroup overwrite above also stays on the caller's object after
@@ -507,7 +507,7 @@ Namespace Utility
                 UserInfo.AuthUserSetting = CType(r, DataObjectV53.Device.UserAuth.Parameter.CAuthUserSetting)
                 ' The user is marked Modify, so the package writer above will not export it until
                 ' the flag is changed back to Add or NoEdit.
-                UserInfo.EditFlag = CEnumDefine.EEditFlag.Modify
+                UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                 If UserInfo.AuthUserSetting.UserName IsNot Nothing Then
                     If UserInfo.AuthUserSetting.UserName.Trim.Equals("") Then
                     End If
@@ -544,7 +544,7 @@ Namespace Utility
 
             If Not i Is Nothing Then
                 TrackInfo.TrackSetting = CType(i, DataObjectV53.Device.UserAuth.Parameter.CTrackSetting)
-                TrackInfo.EditFlag = CEnumDefine.EEditFlag.Modify
+                TrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified
 
                 With TrackInfo.TrackSetting
                     ' After deserialization, FunctionLimit must be present or this call throws.

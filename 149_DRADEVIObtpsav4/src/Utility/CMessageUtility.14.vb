@@ -588,15 +588,15 @@ Namespace Utility
                                 End If
                             End With
 
-                        Case DataObjectV53.Device.Common.CEnumDefine.AuthServerType.NetWare, _
-                             DataObjectV53.Device.Common.CEnumDefine.AuthServerType.NetWareNds
+                        Case DataObjectV53.Device.Common.CEnumDefine.AuthServerType.Nds, _
+                             DataObjectV53.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             svr.NdsInfo = emptySvr.NdsInfo
 
                         Case DataObjectV53.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             svr.NtlmInfo = emptySvr.NtlmInfo
 
                         ' KerberosV5 servers keep NtlmInfo; no other block is restored for them.
-                        Case DataObjectV53.Device.Common.CEnumDefine.AuthServerType.KerberosV5
+                        Case DataObjectV53.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                             svr.NtlmInfo = emptySvr.NtlmInfo
 
                     End Select
@@ -628,7 +628,7 @@ Namespace Utility
                     ' ¡Â¡¤?¨º????¨ª¡êNull?e?D?¡Á?1?¨º|2??????¦Ì??¨¢?-
                     svr.ServerName = Nothing
                     svr.ServerType = Nothing
-                    svr.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
+                    svr.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
                     '¨²?¨º|2?¡ÂD?¦Ì¨°¨®?
                     serverSetting.AuthenticationServerInfoList.Add(svr)

@@ -351,36 +351,36 @@ Partial Public Class CMessageUtility
             Select Case Tmp.AuthDataType
                 ' Unknown is the only case that drops the card setting while keeping the biometric
                 ' one.
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Unknown
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     Tmp.CardAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.StarAuthenticationCommon_V4
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.StarAuthenticationOriginal_V4
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.StarAuthenticationCommon_V45_Z8
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.StarAuthenticationOriginal_V45_Z8
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndStarAuthenticationCommon_V4
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac
                     Tmp.BiometricAuthSetting = Nothing
                     Tmp.CardAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndStarAuthenticationCommon_V45_Z8, _
-                        DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndStarAuthenticationOriginal_V45_Z8
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral, _
+                        DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     Tmp.BiometricAuthSetting = Nothing
                     ' These types keep the card setting but drop its attribute block. A Nothing
                     ' CardAuthSetting throws here, and the function returns "".
                     Tmp.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndPINcode
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndPasswordViaUserAuthSetting
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Discrimination
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndLoginID
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FingerprintAuthentication_V410
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv
                     Tmp.BiometricAuthSetting = Nothing
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Proximity
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     Tmp.BiometricAuthSetting = Nothing
                     Tmp.CardAuthSetting.CardAuthAttributeSetting = Nothing
                 Case Else
@@ -396,7 +396,7 @@ Partial Public Class CMessageUtility
             ' Every type but Unknown needs CardAuthSetting to be non-null here. Only Unknown
             ' clears it above, which is why it is left out. An empty CardType2 is treated the same
             ' as a missing one.
-            If Tmp.AuthDataType <> DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Unknown Then
+            If Tmp.AuthDataType <> DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                 If Tmp.CardAuthSetting.CardType2 Is Nothing OrElse Tmp.CardAuthSetting.CardType2.Length = 0 Then
                     Tmp.CardAuthSetting.CardType2 = Nothing
                 End If
@@ -405,7 +405,7 @@ Partial Public Class CMessageUtility
 
             Message = CXmlSerializeUtility.GetSerializedXml(Tmp, GetType(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting), MessageNamespace)
             '認証切替方式が"Discrimination"の場合
-            If Tmp.AuthDataType = DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Discrimination Then
+            If Tmp.AuthDataType = DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc Then
                 Dim iArraySize As Integer = 0
                 If (Not (Tmp.CardAuthSetting.CardAuthAttributeSetting) Is Nothing) AndAlso _
                    (Not (Tmp.CardAuthSetting.CardAuthAttributeSetting.Ssfc) Is Nothing) AndAlso _

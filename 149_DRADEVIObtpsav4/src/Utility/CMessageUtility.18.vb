@@ -70,7 +70,7 @@ Namespace Utility
                     End With
                 Next
 
-                _Message = GetSerializedXml(_copy.Snmp, GetType(CSnmp), MessageNamespace)
+                _Message = CXmlSerializeUtility.GetSerializedXml(_copy.Snmp, GetType(CSnmp), MessageNamespace)
 
                 _xmlDoc.LoadXml(_Message)
                 _xmlNsMgr = New XmlNamespaceManager(_xmlDoc.NameTable)
@@ -345,7 +345,7 @@ Namespace Utility
                     Next
                     _ProtocolList.Clear()
                 End If
-                _Message = GetSerializedXml(_copy.TcpipGeneral, GetType(CTcpipGeneral), MessageNamespace)
+                _Message = CXmlSerializeUtility.GetSerializedXml(_copy.TcpipGeneral, GetType(CTcpipGeneral), MessageNamespace)
 
                 _xmlDoc.LoadXml(_Message)
                 _xmlNsMgr = New XmlNamespaceManager(_xmlDoc.NameTable)
@@ -517,8 +517,8 @@ Namespace Utility
                 Dim _xmlElements As XmlElement
                 Dim _xmlParentNode As XmlNode
                 Dim _xmlNodeList As XmlNodeList
-                _Message = GetSerializedXml(_copy.TcpipGeneral, GetType(CTcpipGeneral), MessageNamespace)
-                _Message = GetSerializedXml(_copy.TcpipGeneral, GetType(CTcpipGeneral), MessageNamespace)
+                _Message = CXmlSerializeUtility.GetSerializedXml(_copy.TcpipGeneral, GetType(CTcpipGeneral), MessageNamespace)
+                _Message = CXmlSerializeUtility.GetSerializedXml(_copy.TcpipGeneral, GetType(CTcpipGeneral), MessageNamespace)
 
 
                 _xmlDoc = New XmlDocument
@@ -561,7 +561,7 @@ Namespace Utility
             ) As String
             ' Serialized as is; nothing is removed and no ArraySize is added.
             Try
-                Dim _Message As String = GetSerializedXml(target.TcpSocket, GetType(CTcpSocket), MessageNamespace)
+                Dim _Message As String = CXmlSerializeUtility.GetSerializedXml(target.TcpSocket, GetType(CTcpSocket), MessageNamespace)
                 Return _Message
             Catch ex As System.Exception
                 Return Nothing
@@ -590,7 +590,7 @@ Namespace Utility
                 ' CN is cleared on the caller's target itself, not on a copy, so it stays Nothing
                 ' after the call.
                 target.WebService.WebService.VerificationStrength.CN = Nothing
-                _Message = GetSerializedXml(target.WebService, GetType(CWebServiceSetting), MessageNamespace)
+                _Message = CXmlSerializeUtility.GetSerializedXml(target.WebService, GetType(CWebServiceSetting), MessageNamespace)
                 _xmlDoc.LoadXml(_Message)
                 _xmlNodeList = _xmlDoc.SelectNodes("//ProxySettingList/ProxySetting")
                 ' Item(0) is Nothing when there is no ProxySetting, so the next line throws and
@@ -603,7 +603,7 @@ Namespace Utility
                 ' Unlike the other builders, the whole document is kept, including its root
                 ' element.
                 _Message = _xmlDoc.InnerXml
-                _Message += GetSerializedXml(target, GetType(CWebDavSetting), MessageNamespace)
+                _Message += CXmlSerializeUtility.GetSerializedXml(target, GetType(CWebDavSetting), MessageNamespace)
 
                 Return _Message
             Catch ex As System.Exception

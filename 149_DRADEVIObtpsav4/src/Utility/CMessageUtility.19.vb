@@ -236,7 +236,7 @@ Namespace Utility
                 ' whose header/footer stamp is enabled are checked.
                 For Each ProgramKey1 As CProgramKey In Terget
                     If ProgramKey1.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable = True Then
-                        For Each Temp As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                        For Each Temp As DataObjectV53.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                             ' The match is case-sensitive: only an Enable of exactly "Off"
                             ' disables the stamp. Exit For stops at the first matching stamp.
                             If ProgramKey1.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(Temp.HeaderFooterID) = True AndAlso Temp.Enable.Equals("Off") = True Then

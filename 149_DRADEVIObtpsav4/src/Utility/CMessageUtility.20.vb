@@ -83,7 +83,7 @@ Partial Public Class CMessageUtility
         Try
             ' Serialization errors are swallowed and Nothing is returned, so callers must check
             ' for Nothing rather than catch.
-            Dim serializatedXml As String = DRADEVIO.bt.psa.v4.Utility.XmlSerialize.CXmlSerializeUtility.GetSerializedXml(target.Ieee8021x, GetType(DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminSetting.Network.CIeee8021x), MessageNamespace)
+            Dim serializatedXml As String = DRADEVIO.bt.psa.v4.Utility.CXmlSerializeUtility.GetSerializedXml(target.Ieee8021x, GetType(DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminSetting.Network.CIeee8021x), MessageNamespace)
             Return serializatedXml
         Catch ex As Exception
             Return Nothing
@@ -96,7 +96,7 @@ Partial Public Class CMessageUtility
     Public Shared Function GetDeviceNetworkSetting_CertificateVerification(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminSetting.CDeviceNetworkSetting, ByVal MessageNamespace As String) As String
 
         Try
-            Dim serializatedXml As String = DRADEVIO.bt.psa.v4.Utility.XmlSerialize.CXmlSerializeUtility.GetSerializedXml(target.CertificateVerification, GetType(DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminSetting.Network.CCertificateVerification), MessageNamespace)
+            Dim serializatedXml As String = DRADEVIO.bt.psa.v4.Utility.CXmlSerializeUtility.GetSerializedXml(target.CertificateVerification, GetType(DRADEVIO.bt.psa.v4.DataObjectV53.Device.AdminSetting.Network.CCertificateVerification), MessageNamespace)
             Return serializatedXml
         Catch ex As Exception
             Return Nothing
@@ -326,7 +326,7 @@ Partial Public Class CMessageUtility
             objStreamWriter.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr.GetPackageHeader())
 
             For Each objAbbr As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr In oAbbrCollection
-                If objAbbr.EditFlag = CEnumDefine.EEditFlag.DELETE Then
+                If objAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     objStreamWriter.WriteLine(normalizedForPackageData(objAbbr.GetPackageDataRecord()))
                     lineCount += 1
                     ' Keys are 1-based positions among the data records only, with headers not
@@ -372,7 +372,7 @@ Partial Public Class CMessageUtility
             objStreamWriter.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CGroupAbbr.GetPackageHeader())
 
             For Each objGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CGroupAbbr In oGroupAbbrCollection
-                If objGroupAbbr.EditFlag = CEnumDefine.EEditFlag.DELETE Then
+                If objGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     objStreamWriter.WriteLine(normalizedForPackageData(objGroupAbbr.GetPackageDataRecord()))
                     lineCount += 1
                     ' Same layout as the Abbr delete package, with keys mapping record position to
@@ -413,7 +413,7 @@ Partial Public Class CMessageUtility
             objStreamWriter.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CProgramKey.GetPackageHeader())
 
             For Each objProgramKey As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CProgramKey In oProgramKeyCollection
-                If objProgramKey.EditFlag = CEnumDefine.EEditFlag.DELETE Then
+                If objProgramKey.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     objStreamWriter.WriteLine(normalizedForPackageData(objProgramKey.GetPackageDataRecord()))
                     lineCount += 1
                     ' Same layout as the Abbr delete package, with keys mapping record position to

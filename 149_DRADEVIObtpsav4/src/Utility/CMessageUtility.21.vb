@@ -53,8 +53,8 @@ Partial Public Class CMessageUtility
             sw.WriteLine(CAbbr.GetPhotoPackageHeader())
             For Each oAbbr As CAbbr In oAbbrCollection
                 ' 編集情報が"登録"あるいは"編集"のデータ
-                If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Add _
-                    OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.None Then
+                If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Appended _
+                    OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                     photoData = oAbbr.SendConfiguration.AddressInfo.PhotoData
                     ' A Nothing or empty photo writes no record and takes no ID number.
                     If photoData IsNot Nothing AndAlso 0 < photoData.Length Then
@@ -124,7 +124,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(CTrackInfo.GetPackageHeader())
             For Each oTrackInfo As CTrackInfo In oTrackInfoCollection
                 ' 編集情報が"Delete"のデータ
-                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
                     intID += 1
                     htIDTable(intID) = oTrackInfo.TrackSetting.TrackName
@@ -183,7 +183,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(CUserInfo.GetPackageHeader())
             For Each oUserInfo As CUserInfo In oUserInfoCollection
                 ' 編集情報が"Delete"のデータ
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
                     intID += 1
                     htIDTable(intID) = oUserInfo.AuthUserSetting.UserName
@@ -231,7 +231,7 @@ Partial Public Class CMessageUtility
         ' Every auth type other than BiometricAuth is written as "CardAuth". The string is fixed
         ' before the loop, so all records share it.
         Dim AuthDataTypeStr As String = "CardAuth"
-        If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+        If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
             AuthDataTypeStr = "BiometricAuth"
         End If
 

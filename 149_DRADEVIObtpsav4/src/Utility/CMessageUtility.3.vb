@@ -317,7 +317,7 @@ Partial Public Class CMessageUtility
         Dim retObject As Object
         Dim serializer As System.Xml.Serialization.XmlSerializer
         xmlRoot = xmlDoc.SelectSingleNode("//Slp")
-        serializer = New System.Xml.Serialization.XmlSerializer(GetType(Network.CSlp))
+        serializer = New System.Xml.Serialization.XmlSerializer(GetType(Network.CSlp), New System.Xml.Serialization.XmlRootAttribute("Slp"))
         retObject = serializer.Deserialize(New System.IO.StringReader(xmlRoot.OuterXml))
         If Not (retObject Is Nothing) Then
             DeviceNetworkSetting.Slp = retObject
@@ -363,7 +363,7 @@ Partial Public Class CMessageUtility
         Dim retObject As Object
         Dim serializer As System.Xml.Serialization.XmlSerializer
         xmlRoot = xmlDoc.SelectSingleNode("//Snmp")
-        serializer = New System.Xml.Serialization.XmlSerializer(GetType(Network.CSnmp))
+        serializer = New System.Xml.Serialization.XmlSerializer(GetType(Network.CSnmp), New System.Xml.Serialization.XmlRootAttribute("Snmp"))
         retObject = serializer.Deserialize(New System.IO.StringReader(xmlRoot.OuterXml))
         If Not (retObject Is Nothing) Then
             DeviceNetworkSetting.Snmp = retObject

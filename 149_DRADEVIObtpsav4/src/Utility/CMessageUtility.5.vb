@@ -743,7 +743,7 @@ Partial Public Class CMessageUtility
     ''' Replaces the disk and RAM lists on StorageInf. It returns False when there is no Storage
     ''' element.
     ''' </summary>
-    Public Shared Function SetStorageInf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef StorageInf As CStorageInf) As Boolean
+    Public Shared Function SetStorageInf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef StorageInf As DataObjectV53.Device.AdminInfo.CStorageInf) As Boolean
 
         Dim soapXmlDoc As New Xml.XmlDocument()
         soapXmlDoc.XmlResolver = Nothing

@@ -214,7 +214,7 @@ Namespace Utility
                 Abbr = DirectCast(xmlObj, DataObjectV53.Device.Address.CAbbr)
                 ' Set after deserialization, so any EditFlag value carried in the XML is
                 ' overwritten.
-                Abbr.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Edit_Update
+                Abbr.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Modified
                 Return True
             Else
                 Return False
@@ -231,7 +231,7 @@ Namespace Utility
 
             If xmlObj IsNot Nothing Then
                 GroupAbbr = DirectCast(xmlObj, DataObjectV53.Device.Address.CGroupAbbr)
-                GroupAbbr.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Edit_Update
+                GroupAbbr.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Modified
                 Return True
             Else
                 Return False
@@ -274,7 +274,7 @@ Namespace Utility
                         scanConfig.FileFormat = "Pdf"
                     End If
                 End If
-                ProgramKey.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Edit_Update
+                ProgramKey.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Modified
                 Return True
             Else
                 Return False
@@ -307,9 +307,9 @@ Namespace Utility
             retobj = xmlSerializer.Deserialize(New StringReader(xmlNodeApp.OuterXml))
             If retobj IsNot Nothing Then
                 AuthSetting = DirectCast(retobj, DataObjectV53.Device.UserAuth.CAuthSetting)
-                AuthSetting.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Edit_Update
-                AuthSetting.ServerEditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Edit_Update
-                AuthSetting.AuthDataSearch.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Edit_Update
+                AuthSetting.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Modified
+                AuthSetting.ServerEditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Modified
+                AuthSetting.AuthDataSearch.EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Modified
 
                 xmlNodeList = xmlDoc.SelectNodes("//AuthSetting/CommonMode/IPAddressRangeSettings/IPAddressRangeList/AddressRange")
                 ' Cleared first so the list holds exactly one entry per AddressRange element of
@@ -350,7 +350,7 @@ Namespace Utility
                 ' deserialized with.
                 For i As Integer = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).IsEntryInfo Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Edit_Update
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV53LibCommon.CEnumDefine.EEditFlag.Modified
                     End If
                 Next
                 With AuthSetting.AuthMode.ServerSetting.FunctionLimit

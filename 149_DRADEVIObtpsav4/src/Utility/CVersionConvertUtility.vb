@@ -620,7 +620,7 @@ Namespace Utility
             End If
 
             '詳細設定モードがSimpleAuthenticateModeで、パブリックの有効/無効が無効の場合
-            If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.Password AndAlso
+            If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso
                targetAuth.AuthSetting.AuthMode.IsAuthTypeServer = False AndAlso
                targetAuth.AuthSetting.IsTrackWithAuthentication = False Then
                 ' Only the public user flag changes, and only when password-only simple
@@ -730,7 +730,7 @@ Namespace Utility
                                     End If
                                 End If
                             End If
-                        Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_Campus
+                        Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             '【Ver3.25、Ver3.3.0未満】
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse
                                (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
@@ -755,7 +755,7 @@ Namespace Utility
                                     End If
                                 End If
                             End If
-                        Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_General
+                        Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             '【Ver3.25、Ver3.3.0未満】
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse
                                (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then

@@ -53,7 +53,7 @@ Namespace SdkLibV53.ComSequence
         '''--------------------------------------------------------------------------------
         ''' <summary>情報の復元が完了した機器のインスタンス</summary>
         '''--------------------------------------------------------------------------------
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -174,7 +174,7 @@ Namespace SdkLibV53.ComSequence
             End Set
         End Property
 
-        Public Event PauseProgress(ByVal sender As Object, ByVal e As EventArgs) Implements IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
 
 
         Public Event TakEnd() Implements IComExecutable.TakEnd
@@ -228,10 +228,10 @@ Namespace SdkLibV53.ComSequence
             ' modes drop the users, and LocalAuthTrack drops the tracks. Any other mode leaves
             ' both untouched.
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.LocalAuthUser
-                Case CAuthSetting.EAuthModeSimple.EnhanceLocalAuthUser, CAuthSetting.EAuthModeSimple.EnhanceLocalAuthUserOrNetworkAuthUser
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case CAuthSetting.EAuthModeSimple.TrackAccount, CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case CAuthSetting.EAuthModeSimple.LocalAuthTrack
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Me.m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
 
@@ -239,9 +239,9 @@ Namespace SdkLibV53.ComSequence
             Return (True)
         End Function
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
-        Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption
             Set(value As EUserBoxDeleteOption)
                 myBoxDeleteOption = value
             End Set

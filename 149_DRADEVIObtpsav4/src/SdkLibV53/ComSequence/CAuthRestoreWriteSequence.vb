@@ -51,7 +51,7 @@ Namespace SdkLibV53.ComSequence
 #End Region
 
 #Region "Properties"
-        Public Property Device As DataObjectV53.CDevice
+        Public Property Device As DataObjectV53.CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -64,7 +64,7 @@ Namespace SdkLibV53.ComSequence
         ''' Must be set before Execute. WriteDeviceInfo connects with it and builds the backup file
         ''' name from its HostAddress.
         ''' </summary>
-        Public Property DeviceManagementInfo As InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Public Property DeviceManagementInfo As InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -832,59 +832,59 @@ Namespace SdkLibV53.ComSequence
         ''' </summary>
         Private Function UserEditForCardType(ByRef _User As DataObjectV53.Device.UserAuth.CUserInfo, ByVal deviceAuthType As DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
             Select Case deviceAuthType
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioInfomation
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BioInfomation Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_Felica
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_Felica Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_Mifaire
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_Mifaire Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_Hid
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_Hid Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_FcfGeneral
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_FcfGeneral Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_FcfCampus
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_FcfCampus Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_Ssfc
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_Ssfc Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_LegicPid
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_LegicPid Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_MifarePid
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_MifarePid Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
                         Return True
                     End If
 
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_HidIClass
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_HidIClass Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
                         Return True
                     End If
 
-                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_FelicaPrivate
-                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthCard_FelicaPrivate Then
+                Case DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                    If _User.UserAuthData.AuthDataType = DataObjectV53.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
             End Select
@@ -910,10 +910,10 @@ Namespace SdkLibV53.ComSequence
                         Dim typeDevice2 As CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType2() '書き込み可能デバイスタイプ
                         ' Stays IDandPass when neither device type matches the user's data, and in
                         ' that case the user's data is kept.
-                        Dim resultDivece As CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDandPass 'データが見つかった場合の最初に見つかったデバイスタイプ
+                        Dim resultDivece As CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None 'データが見つかった場合の最初に見つかったデバイスタイプ
 
                         Select Case typeDevice
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.BioInfomation '生体認証データ
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric '生体認証データ
                                 'デバイスのタイプが変わっていたらデータ削除
                                 If Not _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType = _
                                         _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
@@ -922,14 +922,14 @@ Namespace SdkLibV53.ComSequence
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.IDandPass '認証デバイスはID&パスワード
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.None '認証デバイスはID&パスワード
 
                             Case Else
                                 '現在利用可能なカードで情報を見る
                                 If UserEditForCardType(_user, typeDevice) Then
                                     resultDivece = typeDevice
-                                ElseIf typeDevice2 = CAuthDeviceSetting.AuthDataTypeEnum.IDandPass OrElse _
-                                    typeDevice2 = CAuthDeviceSetting.AuthDataTypeEnum.BioInfomation Then
+                                ElseIf typeDevice2 = CAuthDeviceSetting.AuthDataTypeEnum.None OrElse _
+                                    typeDevice2 = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                                     If UserEditForCardType(_user, typeDevice2) Then
                                         resultDivece = typeDevice2
                                     End If
@@ -938,72 +938,72 @@ Namespace SdkLibV53.ComSequence
                         End Select
 
                         Select Case resultDivece
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.IDandPass
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.None
                                 ' OK なにもしない
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_Felica
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                 If Not _user.UserAuthData.CardType = "Felica" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_Mifaire
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                 If Not _user.UserAuthData.CardType = "Mifare" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_Hid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                                 If Not _user.UserAuthData.CardType = "Hid" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_FcfGeneral
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                 If Not _user.UserAuthData.CardType = "FcfGeneral" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_FcfCampus
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                 If Not _user.UserAuthData.CardType = "FcfCampus" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_Ssfc
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                                 If Not _user.UserAuthData.CardType = "Ssfc" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_LegicPid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                                 If Not _user.UserAuthData.CardType = "LegicPid" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_MifarePid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                                 If Not _user.UserAuthData.CardType = "MifarePid" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_FelicaPrivate
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                                 If Not _user.UserAuthData.CardType = "FelicaPrivate" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing
                                     _user.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthCard_HidIClass
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                 If Not _user.UserAuthData.CardType = "HidIClass" Then
                                     _user.AuthUserSetting.CardAuthData = Nothing
                                     _user.AuthUserSetting.BiometricAuthData = Nothing

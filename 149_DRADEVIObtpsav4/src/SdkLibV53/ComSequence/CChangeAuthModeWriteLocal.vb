@@ -30,7 +30,7 @@ Namespace SdkLibV53.ComSequence
         Public Event PauseProgress(ByVal IsProgress As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
         Public Event NextProgress(ByVal oneTailLength As Double) Implements IComExecutable.NextProgress
-        Public Event NextDevice(ByVal oneTailLength As Double, ByVal source As Object) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 #End Region
 
@@ -54,13 +54,13 @@ Namespace SdkLibV53.ComSequence
 
 
             ' 認証モードがユーザTrackならトラックモードを変換する
-            If (beforeMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.E_User) AndAlso _
-               (latestMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.E_Track) Then
+            If (beforeMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account) AndAlso _
+               (latestMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password) Then
 
                 TrackModeConvertFlag = True
 
-            ElseIf (beforeMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.E_Track) AndAlso _
-                   (latestMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.E_User) Then
+            ElseIf (beforeMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password) AndAlso _
+                   (latestMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account) Then
 
                 TrackModeConvertFlag = True
 
@@ -78,7 +78,7 @@ Namespace SdkLibV53.ComSequence
 
             For i As Integer = 0 To leng
 
-                If (latestMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.E_User) Then
+                If (latestMode = DataObjectV53.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account) Then
 
                     ' Track to User example: password "P1" becomes the name "P1", and the info is
                     ' emptied.
@@ -183,10 +183,10 @@ Namespace SdkLibV53.ComSequence
                 Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
 
                     ' No authentication needs no box or collection changes.
-                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_NoAuthentication
+                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
 
-                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_User_FileNameGuestUser, _
-                         DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_User_MyFolderGuestUser
+                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, _
+                         DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 
                         '認証モードを　　ユーザ→部門管理、ユーザ→ユーザフォルダ に変更時には
                         'ユーザボックスの公開に変更し、ローカルのボックスリスト画面で表示する
@@ -218,7 +218,7 @@ Namespace SdkLibV53.ComSequence
                         Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
 
-                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_User
+                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
 
                         ''認証モードを　　ユーザ→トラック に変更時には
                         ''ユーザボックスの公開に変更し、ローカルのボックスリスト画面で表示する
@@ -356,7 +356,7 @@ Namespace SdkLibV53.ComSequence
                 _DeviceManagementInfo.LoadConfigList.ItemByFunction(_Function)
 
             If loc_LoadConfig.DoLoad Then
-                If loc_LoadConfig.LoadOption = EFromToSelect.FROM_DEVICE Then
+                If loc_LoadConfig.LoadOption = InterfaceDefine.CEnumDefine.ELoadOption.FROM_DEVICE Then
                     Return True
                 End If
             End If

@@ -553,9 +553,9 @@ Namespace SdkLibV53.ComSequence
 
             Dim curModeSimple As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim nextModeSimple As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-            If curModeSimple = CAuthSetting.ETrackModeSimple.UserName AndAlso nextModeSimple = CAuthSetting.ETrackModeSimple.SimplePassword Then
+            If curModeSimple = CAuthSetting.ETrackModeSimple.Account AndAlso nextModeSimple = CAuthSetting.ETrackModeSimple.Password Then
                 convertFlag = True
-            ElseIf curModeSimple = CAuthSetting.ETrackModeSimple.SimplePassword AndAlso nextModeSimple = CAuthSetting.ETrackModeSimple.UserName Then
+            ElseIf curModeSimple = CAuthSetting.ETrackModeSimple.Password AndAlso nextModeSimple = CAuthSetting.ETrackModeSimple.Account Then
                 convertFlag = True
             End If
 
@@ -563,7 +563,7 @@ Namespace SdkLibV53.ComSequence
 
             Dim trackInfoList As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
             For i As Integer = 0 To trackInfoList.Count - 1
-                If nextModeSimple = CAuthSetting.ETrackModeSimple.UserName Then
+                If nextModeSimple = CAuthSetting.ETrackModeSimple.Account Then
                     trackInfoList(i).TrackSetting.TrackName = trackInfoList(i).TrackSetting.TrackPassword
                     trackInfoList(i).TrackSetting.TrackInfo = ""
                 Else
@@ -803,7 +803,7 @@ Namespace SdkLibV53.ComSequence
                 ' The counter keeps the same ID as its setting, so SetTrackCounter matches each
                 ' counter to its renumbered track.
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = newTrackID
-                oTrackInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                oTrackInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 oTrackIDLinkTable(oldTrackID) = newTrackID
             Next
 
@@ -868,7 +868,7 @@ Namespace SdkLibV53.ComSequence
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = newAuthNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = newAuthNo
                 ' Flagged Add because all users were deleted from the device before registration.
-                oUserInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                oUserInfoCollection.Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             Next
 
         End Sub
@@ -879,7 +879,7 @@ Namespace SdkLibV53.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return Me.m_ResultDevice
             End Get
@@ -894,7 +894,7 @@ Namespace SdkLibV53.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return Me.m_ExecuteResult
             End Get
@@ -907,7 +907,7 @@ Namespace SdkLibV53.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Parent() As System.Windows.Forms.Form
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return Me.m_Parent
             End Get

@@ -66,7 +66,7 @@ Namespace SdkLibV53.ComSequence
         ''' the text is not numeric. Getter and setter both need m_Fault set;
         ''' LastOpenAPIErrorDetail's getter instead returns "" when m_Fault is Nothing.
         ''' </summary>
-        Property LastSdkErrorInfo() As Integer
+        Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 Return CInt(m_Fault.faultcode)
             End Get
@@ -82,7 +82,7 @@ Namespace SdkLibV53.ComSequence
                 m_LastError = value
             End Set
         End Property
-        Property LastOpenAPIErrorDetail() As String
+        Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 If m_Fault Is Nothing Then
                     Return ""
@@ -508,7 +508,7 @@ Namespace SdkLibV53.ComSequence
                 End If
 
                 '７ チェンジカウンタ現場の場合、Boxのグループで設定（最後にするとこ）
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.DoNotUse Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                     ' Group owners are set only when a simple track mode is in use. This step
                     ' comes after the private owners and before the public user.
                     If Not ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList) Then
@@ -786,7 +786,7 @@ Namespace SdkLibV53.ComSequence
                 oTrackInfoCollection.Item(i).TrackSetting.TrackID = NewTrackID
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = NewTrackID
                 ' Every track is flagged add_update, whatever its earlier flag.
-                oTrackInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.add_update
+                oTrackInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Modified
                 ' デバイス上の削除時IDがキー
                 oTrackIDLinkTable(BeforeTrackID) = NewTrackID
             Next
@@ -812,7 +812,7 @@ Namespace SdkLibV53.ComSequence
                 NewAuthNo = (i + 1).ToString
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = NewAuthNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = NewAuthNo
-                oUserInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.add_update
+                oUserInfoCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Modified
             Next
         End Sub
     End Class

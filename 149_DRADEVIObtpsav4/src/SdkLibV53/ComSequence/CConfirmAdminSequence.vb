@@ -196,14 +196,14 @@ Public Class CConfirmAdminSequence
 
     End Property
 
-    Public Event NextDevice(maxProgess As Integer) Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' Public boxes are the default until the caller sets the write-only BoxDeleteOption.
     ''' </summary>
     Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
 
-    Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption
         Set(value As EUserBoxDeleteOption)
             myBoxDeleteOption = value
         End Set

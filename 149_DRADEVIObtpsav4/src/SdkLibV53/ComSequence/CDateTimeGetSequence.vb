@@ -170,14 +170,14 @@ Public Class CDateTimeGetSequence
 
     End Property
 
-    Public Event NextDevice(maxProgess As Integer) Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' Public boxes are the default until the write-only BoxDeleteOption is set.
     ''' </summary>
     Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
 
-    Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption
         Set(value As EUserBoxDeleteOption)
             myBoxDeleteOption = value
         End Set

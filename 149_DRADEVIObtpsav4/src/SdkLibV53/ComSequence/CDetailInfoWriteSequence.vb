@@ -26,6 +26,8 @@ Namespace SdkLibV53.ComSequence
 Public Class CDetailInfoWriteSequence
     Inherits CSdkSequence
     Implements IComExecutable
+    ' 障害未記録時の値
+    Private Const INT_MINUS1 As Integer = -1
 #Region "Event"
     ''' <summary>
     ''' 機器への書き込みの前後で、進捗状況の更新が必要な時に発生するイベントです。
@@ -311,15 +313,15 @@ Public Class CDetailInfoWriteSequence
                     ' Resetting EditFlag to None is what makes WriteAuthData send the permanent
                     ' authentication setting, because it writes that setting only when EditFlag is
                     ' None.
-                    If Not Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.None Then
-                        Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.None
+                    If Not Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NotRegistered Then
+                        Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NotRegistered
                     End If
                 End If
                 If Not existAuthData Then
                     ' Only users and tracks flagged Write count as changes here. Entries flagged
                     ' Delete do not start the write on their own.
                     For AuthIndex As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                        If Me.m_targetDevice.DeviceData.Authentication.UserCollection.Item(AuthIndex).EditFlag = EEditFlag.Write Then
+                        If Me.m_targetDevice.DeviceData.Authentication.UserCollection.Item(AuthIndex).EditFlag = EEditFlag.Modified Then
                             existAuthData = True
                         End If
                     Next
@@ -327,7 +329,7 @@ Public Class CDetailInfoWriteSequence
 
                 If Not existAuthData Then
                     For AuthIndex As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                        If Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Item(AuthIndex).EditFlag = EEditFlag.Write Then
+                        If Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Item(AuthIndex).EditFlag = EEditFlag.Modified Then
                             existAuthData = True
                         End If
                     Next
@@ -476,7 +478,7 @@ Public Class CDetailInfoWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks>書込みに失敗した場合、書込み前のデバイスが返されます。</remarks>
-    Public Property Device() As v4.DataObjectV53.CDevice
+    Public Property Device() As v4.DataObjectV53.CDevice Implements IComExecutable.Device
         Get
             ' Nothing until Execute has run.
             Return m_ResultDevice
@@ -493,7 +495,7 @@ Public Class CDetailInfoWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_ExecuteResult
         End Get
@@ -508,7 +510,7 @@ Public Class CDetailInfoWriteSequence
     ''' <returns>
     ''' エラーが発生していない場合は-1、発生している場合はOpenAPIのｴﾗｰｺｰﾄﾞ。
     ''' </returns>
-    Public Overloads Property LastSdkErrorInfo() As Integer
+    Public Overloads Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             If m_Fault IsNot Nothing Then
                 Return m_Fault.faultcode
@@ -531,7 +533,7 @@ Public Class CDetailInfoWriteSequence
     ''' <returns>
     ''' エラーが発生していない場合は-1、発生している場合はOpenAPIのｴﾗｰｺｰﾄﾞ。
     ''' </returns>
-    Public Overloads Property LastErrorInfo() As ESDKLIBERROR
+    Public Overloads Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return Me.m_LastError
         End Get
@@ -546,7 +548,7 @@ Public Class CDetailInfoWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Overloads Property LastOpenAPIErrorDetail() As String
+    Public Overloads Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             If m_Fault Is Nothing Then
                 ' With no fault this returns a single space, not an empty string.
@@ -678,7 +680,7 @@ Public Class CDetailInfoWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             If Me.myLogger Is Nothing Then
                 Return ""
@@ -814,7 +816,7 @@ Public Class CDetailInfoWriteSequence
             '          IC　登録種別=未設定,ユーザー存在：ユーザー情報」の初期化　未設定値の挿入
             '          IC　登録種別=削除, ユーザー存在：ユーザー情報の削除
             '          IC　登録種別=未設定, ユーザー未登録:：処理なし
-            If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.None Then
+            If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NotRegistered Then
                 If Not Me.WriteDevicePermanentSetting_Authentication Then
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False
@@ -996,7 +998,7 @@ Public Class CDetailInfoWriteSequence
 
             ' TrackName and TrackID are always cleared together, so a user never keeps half a
             ' link.
-            If objTrack Is Nothing OrElse objTrack.EditFlag = EEditFlag.Delete Then
+            If objTrack Is Nothing OrElse objTrack.EditFlag = EEditFlag.Deleted Then
                 objUser.AuthUserSetting.TrackName = ""
                 objUser.AuthUserSetting.TrackID = ""
             End If
@@ -2077,7 +2079,7 @@ WRITE_PROGRAM_PAGE_NAME:
             '          IC　登録種別=未設定,ユーザー存在：ユーザー情報」の初期化　未設定値の挿入
             '          IC　登録種別=削除, ユーザー存在：ユーザー情報の削除
             '          IC　登録種別=未設定, ユーザー未登録:：処理なし
-            If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.None Then
+            If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NotRegistered Then
                 If Not Me.WriteDevicePermanentSetting_Authentication Then
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False

@@ -145,7 +145,7 @@ Public Class CLocalFileConctol
                 ' D3 pads to at least three digits, so 7 becomes "007" while 1000 stays "1000".
                 newAbbr.AbbrNo = abbrIndex.ToString("D3")
                 ' NewData marks each placeholder as not yet present on the device.
-                newAbbr.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewData
+                newAbbr.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 .AbbrCollection.Add(newAbbr.Copy)
             Next
 
@@ -153,7 +153,7 @@ Public Class CLocalFileConctol
             For groupAbbrIndex = 1 To 100
                 Dim newGroupAbbr As New DataObjectV53.Device.Address.CGroupAbbr
                 newGroupAbbr.GroupAbbrNo = groupAbbrIndex.ToString("D3")
-                newGroupAbbr.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewData
+                newGroupAbbr.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 .GroupAbbrCollection.Add(newGroupAbbr.Copy)
             Next
 
@@ -161,7 +161,7 @@ Public Class CLocalFileConctol
             For programkeyIndex = 1 To 400
                 Dim newProgramKey As New DataObjectV53.Device.Address.CProgramKey
                 newProgramKey.KeyNo = programkeyIndex.ToString("D3")
-                newProgramKey.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewData
+                newProgramKey.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 .ProgramKeyCollection.Add(newProgramKey.Copy)
             Next
         End With
@@ -231,12 +231,12 @@ Public Class CLocalFileConctol
             For addressIndex = 0 To .AbbrCollection.Count - 1
                 Dim abbrObject As DataObjectV53.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection.Item(addressIndex)
                 Select Case abbrObject.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoCheck
-                        abbrObject.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditData
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        abbrObject.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim copyData As New DataObjectV53.Device.Address.CAbbr
                         copyData.AbbrNo = abbrObject.AbbrNo
-                        copyData.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewData
+                        copyData.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                         abbrObject = copyData
                     Case Else
                 End Select
@@ -247,12 +247,12 @@ Public Class CLocalFileConctol
             For addressIndex = 0 To .GroupAbbrCollection.Count - 1
                 Dim groupabbrObject As DataObjectV53.Device.Address.CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection.Item(addressIndex)
                 Select Case groupabbrObject.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoCheck
-                        groupabbrObject.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditData
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        groupabbrObject.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim copyData As New DataObjectV53.Device.Address.CGroupAbbr
                         copyData.GroupAbbrNo = groupabbrObject.GroupAbbrNo
-                        copyData.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewData
+                        copyData.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                         groupabbrObject = copyData
                     Case Else
                 End Select
@@ -263,12 +263,12 @@ Public Class CLocalFileConctol
             For addressIndex = 0 To .ProgramKeyCollection.Count - 1
                 Dim programkeyObject As DataObjectV53.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(addressIndex)
                 Select Case programkeyObject.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoCheck
-                        programkeyObject.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditData
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        programkeyObject.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Dim copyData As New DataObjectV53.Device.Address.CProgramKey
                         copyData.KeyNo = programkeyObject.KeyNo
-                        copyData.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewData
+                        copyData.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                         programkeyObject = copyData
                     Case Else
                 End Select
@@ -284,8 +284,8 @@ Public Class CLocalFileConctol
             Dim UserItem As DataObjectV53.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(index)
             With UserItem
                 Select Case .EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoCheck, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditData
-                        .EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditData
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                        .EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                 End Select
                 _Device.DeviceData.Authentication.UserCollection.Item(index) = UserItem
@@ -298,7 +298,7 @@ Public Class CLocalFileConctol
             Dim UserItem As DataObjectV53.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(index)
             With UserItem
                 Select Case .EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(index)
                     Case Else
                 End Select
@@ -324,8 +324,8 @@ Public Class CLocalFileConctol
             Dim TrackItem As DataObjectV53.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(index)
             With TrackItem
                 Select Case .EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoCheck, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditData
-                        .EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditData
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                        .EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                 End Select
                 _Device.DeviceData.Authentication.TrackCollection.Item(index) = TrackItem
@@ -337,7 +337,7 @@ Public Class CLocalFileConctol
             Dim TrackItem As DataObjectV53.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(index)
             With TrackItem
                 Select Case .EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(index)
                     Case Else
                 End Select

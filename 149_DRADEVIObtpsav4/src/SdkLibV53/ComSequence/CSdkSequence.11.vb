@@ -158,7 +158,7 @@ Partial Public MustInherit Class CSdkSequence
                 userInfo = _UserInfoCollection.Item(i)
                 ' Only users flagged Add are sent; every other flag is left untouched by this
                 ' method.
-                If userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add Then
+                If userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                     ' 本処理直前に古いAuthNoが残っていた場合でも処理を中断させないため
                     userInfo.AuthUserSetting.AuthNo = "0"
                     deleteSetting = CMessageUtility.GetAuthUserSettingMessage(userInfo.AuthUserSetting, m_MessageNamespace, isSupportUserAuthAndTrack(), IsDeletePassword(_AuthMode))
@@ -501,7 +501,7 @@ Partial Public MustInherit Class CSdkSequence
                 DataType = ""
                 cardIdType = ""
                 ' Added users without AuthData are passed over here.
-                If userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add And userInfo.UserAuthData.AuthData IsNot Nothing Then
+                If userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended And userInfo.UserAuthData.AuthData IsNot Nothing Then
                     cardIdType = ""
                     setAuthDataType = GetAuthDataType()
                     Select Case setAuthDataType
@@ -523,11 +523,11 @@ Partial Public MustInherit Class CSdkSequence
                             DataType = "CardAuth"
                             cardIdType = "Hid"
                             dataSize = 16
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_GENERAL
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             DataType = "CardAuth"
                             cardIdType = "FcfGeneral"
                             dataSize = 272
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_CAMPUS
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             DataType = "CardAuth"
                             cardIdType = "FcfCampus"
                             dataSize = 272
@@ -535,11 +535,11 @@ Partial Public MustInherit Class CSdkSequence
                             DataType = "CardAuth"
                             cardIdType = "Ssfc"
                             dataSize = 272
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Legic_PID
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             DataType = "CardAuth"
                             cardIdType = "LegicPid"
                             dataSize = 16
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifire_PID
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             DataType = "CardAuth"
                             cardIdType = "MifarePid"
                             dataSize = 16
@@ -615,7 +615,7 @@ Partial Public MustInherit Class CSdkSequence
                             Return False
                         End If
                     End If
-                ElseIf userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit And userInfo.UserAuthData.AuthData IsNot Nothing And (Not userInfo.UserAuthData.AuthData = uiDataBefour.UserAuthData.AuthData) Then
+                ElseIf userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified And userInfo.UserAuthData.AuthData IsNot Nothing And (Not userInfo.UserAuthData.AuthData = uiDataBefour.UserAuthData.AuthData) Then
                     cardIdType = ""
 
                     ' This mapping repeats the one in the Add branch; type names and sizes must
@@ -639,11 +639,11 @@ Partial Public MustInherit Class CSdkSequence
                             DataType = "CardAuth"
                             cardIdType = "Hid"
                             dataSize = 16
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_GENERAL
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             DataType = "CardAuth"
                             cardIdType = "FcfGeneral"
                             dataSize = 272
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_CAMPUS
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             DataType = "CardAuth"
                             cardIdType = "FcfCampus"
                             dataSize = 272
@@ -651,11 +651,11 @@ Partial Public MustInherit Class CSdkSequence
                             DataType = "CardAuth"
                             cardIdType = "Ssfc"
                             dataSize = 272
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Legic_PID
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             DataType = "CardAuth"
                             cardIdType = "LegicPid"
                             dataSize = 16
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifire_PID
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             DataType = "CardAuth"
                             cardIdType = "MifarePid"
                             dataSize = 16

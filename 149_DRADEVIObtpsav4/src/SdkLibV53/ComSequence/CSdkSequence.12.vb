@@ -186,7 +186,7 @@ Partial Public MustInherit Class CSdkSequence
                 ' Only photos flagged Add or Edit are sent. Any other flag skips the entry without
                 ' a request.
                 Select Case _abbr.SendConfiguration.AddressInfo.PhotoEditFlag
-                    Case Common.CEnumDefine.EEditFlag.Add, Common.CEnumDefine.EEditFlag.Edit
+                    Case Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Modified
                         data = _abbr.SendConfiguration.AddressInfo.PhotoData
                         ' An entry with no photo data is skipped before the progress event fires,
                         ' so the shown counter can jump, for example from "1/10" to "3/10".
@@ -292,7 +292,7 @@ Partial Public MustInherit Class CSdkSequence
                 _key = Me.m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(i)
                 ' Only keys flagged Add or Edit that carry certificate data are sent. Keys that
                 ' are skipped are not counted in executedCount.
-                If (_key.EditFlag = Common.CEnumDefine.EEditFlag.Add OrElse _key.EditFlag = Common.CEnumDefine.EEditFlag.Edit) Then
+                If (_key.EditFlag = Common.CEnumDefine.EEditFlag.Appended OrElse _key.EditFlag = Common.CEnumDefine.EEditFlag.Modified) Then
                     data = _key.SendConfiguration.AddressInfo.CertificationData
                     If data Is Nothing OrElse data.Length <= 0 Then Continue For
 
@@ -388,7 +388,7 @@ Partial Public MustInherit Class CSdkSequence
         ' Nothing, the exception goes straight to the caller instead of becoming a False return.
         Dim maxCount As String = "/" + _UserInfoCollection.Count.ToString
         Dim strMessage As String = CResourceUtility.GetResourceMessage("DeleteUserAuthDataMsg")
-        AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.SystemData
+        AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
         Dim authNo As Integer = 0
 
         Try
@@ -414,31 +414,31 @@ Partial Public MustInherit Class CSdkSequence
                 ' "CardAuth". Any other type leaves the method empty, and no delete is sent for
                 ' that user.
                 Select Case convertedAuthDataType
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         userAuthMethod = "BiometricAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica1
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica2
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareDESFire
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaAndProximity
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareDESFireMIO3Standard
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareDESFireMIO3Twin
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Proximity3Card
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Proximity
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.EmbedProximity
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareDESFireMIO3Standard256
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareDESFireMIO3Twin256
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac
                         userAuthMethod = "CardAuth"
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaEV
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv
                         userAuthMethod = "CardAuth"
 
                 End Select
@@ -540,9 +540,9 @@ Partial Public MustInherit Class CSdkSequence
             req.LockKey = Me.m_LockKey
 
             Select Case convertedAuthDataType
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     req.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SystemData
+                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                     ' SystemData sends nothing and counts as success. The Finally still runs, and
                     ' File.Exists covers the case where no file was made.
                     Return True

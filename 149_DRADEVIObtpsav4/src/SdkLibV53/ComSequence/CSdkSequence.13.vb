@@ -475,7 +475,7 @@ Namespace SdkLibV53.ComSequence
 					' READ_ONLY entries are skipped without a request or a progress event.
 					' Progress still uses the list position, so the count can jump, for example
 					' from 2/5 to 4/5.
-					If trackInfo.EditFlag <> EEditFlag.READ_ONLY Then
+					If trackInfo.EditFlag <> EEditFlag.Registered Then
 						RaiseEvent NowExcutingStatus(NowMessage & CStr(i + 1) & TrackTotal)
 
 						trackInfoMsg = CMessageUtility.GetTrackSettingMessage(trackInfo.TrackSetting, m_MessageNamespace)

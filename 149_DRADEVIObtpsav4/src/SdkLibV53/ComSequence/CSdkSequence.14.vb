@@ -73,7 +73,7 @@ Namespace SdkLibV53.ComSequence
                     Dim CurrentTrackItem As CTrackInfo = _TrackInfoCollection.Item(i)
 
                     ' Items marked for deletion are skipped and get no request.
-                    If CurrentTrackItem.EditFlag = EEditFlag.del Then
+                    If CurrentTrackItem.EditFlag = EEditFlag.Deleted Then
                         Continue For
                     Else
                         ' Progress is shown as position i + 1 over the full count, and deleted
@@ -487,7 +487,7 @@ Namespace SdkLibV53.ComSequence
 
                     Dim CurrentAbbrItem As CAbbr = abbrList.Item(i)
 
-                    If CurrentAbbrItem.EditFlag = EEditFlag.del Then
+                    If CurrentAbbrItem.EditFlag = EEditFlag.Deleted Then
                         Continue For
                     Else
 

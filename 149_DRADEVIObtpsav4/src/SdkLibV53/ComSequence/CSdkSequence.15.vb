@@ -14,8 +14,6 @@ Namespace SdkLibV53.ComSequence
 
     Partial Public MustInherit Class CSdkSequence
 
-        <CLSCompliantAttribute(False)>
-        Protected m_OapVersion As ExVersion
 
 #Region "SetAbbr"
 
@@ -347,7 +345,7 @@ Namespace SdkLibV53.ComSequence
 
                     ' Only entries flagged FlagAdd are sent; every other entry is skipped without
                     ' a request.
-                    If grp.EditFlag = CEnumDefine.EEditFlag.FlagAdd Then         'Temporary Addresses for UpdateAbbr
+                    If grp.EditFlag = CEnumDefine.EEditFlag.Appended Then         'Temporary Addresses for UpdateAbbr
                         nWriteCount = nWriteCount + 1
                         strData = strData.Replace("<SendGroup />", "")
                         ' The message is rebuilt from each group, so nothing from the previous

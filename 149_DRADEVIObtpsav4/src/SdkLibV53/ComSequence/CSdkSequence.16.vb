@@ -156,7 +156,7 @@ Namespace SdkLibV53.ComSequence
                     tmpProgKey = pgList(i)
 
                     ' Only entries marked Modify are sent. Other entries cause no request.
-                    If tmpProgKey.EditFlag <> EEditFlag.Modify Then
+                    If tmpProgKey.EditFlag <> EEditFlag.Modified Then
                         Continue For
                     End If
 
@@ -411,7 +411,7 @@ Namespace SdkLibV53.ComSequence
                     unitAbbr = m_targetDevice.DeviceData.Address.AbbrCollection(i)
 
                     ' Only new entries whose send mode is Box get a public box.
-                    If unitAbbr.EditFlag <> EEditFlag.Create Then
+                    If unitAbbr.EditFlag <> EEditFlag.Appended Then
                         Continue For
                     End If
 
@@ -502,7 +502,7 @@ Namespace SdkLibV53.ComSequence
                 For Each abbrData As CAbbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
                     ' Only entries marked Modify are checked. The flags are only ever set to True
                     ' here, so a flag that is already True stays True.
-                    If abbrData.EditFlag = EEditFlag.Modify Then
+                    If abbrData.EditFlag = EEditFlag.Modified Then
                         If tsi.IsLinkedToAbbr(abbrData.AbbrNo) Then
                             abbrData.IsLinkedToTsi = True
                         End If
@@ -524,7 +524,7 @@ Namespace SdkLibV53.ComSequence
         ''' authentication, the device supports auth devices, and printer job store mode is on.
         ''' </summary>
         Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> EAuthModeSimple.Track Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> EAuthModeSimple.TrackAccount Then
                 Return False
             End If
             If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication Then

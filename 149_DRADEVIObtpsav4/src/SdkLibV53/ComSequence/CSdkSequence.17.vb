@@ -7,12 +7,6 @@ Namespace SdkLibV53.ComSequence
 
 #Region "Member"
 
-        ''' <summary>
-        ''' Application Communication Interface
-        ''' </summary>
-        ''' <remarks></remarks>
-        <System.CLSCompliant(False)>
-        Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
 #End Region
 

@@ -12,11 +12,6 @@ Namespace SdkLibV53.ComSequence
 
     Partial Public MustInherit Class CSdkSequence
 
-        ''' <summary>
-        ''' Set only on the fault paths and in GetBoxData. Successful calls do not clear it, so it
-        ''' can still hold an error from an earlier call.
-        ''' </summary>
-        Public Property LastError As ESDKLIBERROR
 
 #Region "CommandList(AdminDeviceIno) "
 
@@ -497,7 +492,7 @@ Namespace SdkLibV53.ComSequence
             ' UAWithoutPrintAuth is treated as user authentication being on, the same as UserAuth.
             If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UAWithoutPrintAuth Then
+            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
             Return False
@@ -506,11 +501,11 @@ Namespace SdkLibV53.ComSequence
         Protected Function isTrackManagementOn(ByVal target As CAuthSetting) As Boolean
             ' UAWithoutPrintAuth also counts as track management here, so it is on in both this
             ' check and isUserAuthOn.
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackCodeManage Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackCodeManageV2 Then
+            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UAWithoutPrintAuth Then
+            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
             Return False

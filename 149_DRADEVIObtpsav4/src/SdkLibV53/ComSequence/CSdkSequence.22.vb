@@ -438,39 +438,39 @@ Namespace SdkLibV53.ComSequence
                     ByVal oDeviceType As CAuthDeviceSetting.AuthDataTypeEnum, _
                         ByVal oUserDeviceType As CUserAuthData.AuthDataTypeEnum) As CAuthDeviceSetting.AuthDataTypeEnum
 
-            Dim oNewDeType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.GrpAuth
-            If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.LDWD Then
-                Return CAuthDeviceSetting.AuthDataTypeEnum.LDWD
+            Dim oNewDeType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None
+            If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
+                Return CAuthDeviceSetting.AuthDataTypeEnum.Biometric
             Else
                 Select Case oUserDeviceType
-                    Case CUserAuthData.AuthDataTypeEnum.LDWD
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.LDWD
-                    Case CUserAuthData.AuthDataTypeEnum.LDAPGSS
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.LDAPGSS
-                    Case CUserAuthData.AuthDataTypeEnum.LDAPTLS
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.LDAPTLS
-                    Case CUserAuthData.AuthDataTypeEnum.WD
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.WD
-                    Case CUserAuthData.AuthDataTypeEnum.Ver3xWD
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Ver3xWD
-                    Case CUserAuthData.AuthDataTypeEnum.Ver4xWD
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Ver4xWD
-                    Case CUserAuthData.AuthDataTypeEnum.AuthenticateUserID
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.AuthenticateUserID
-                    Case CUserAuthData.AuthDataTypeEnum.NtlmV1
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.NtlmV1
-                    Case CUserAuthData.AuthDataTypeEnum.Ntlmv2
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Ntlmv2
-                    Case CUserAuthData.AuthDataTypeEnum.Kdc
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Kdc
-                    Case CUserAuthData.AuthDataTypeEnum.SSO_H
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.SSO_H
-                    Case CUserAuthData.AuthDataTypeEnum.UserCertificate
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.UserCertificate
+                    Case CUserAuthData.AuthDataTypeEnum.Biometric
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                    Case CUserAuthData.AuthDataTypeEnum.Felica
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                    Case CUserAuthData.AuthDataTypeEnum.Mifare
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                    Case CUserAuthData.AuthDataTypeEnum.Hid
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                    Case CUserAuthData.AuthDataTypeEnum.MifarePid
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                    Case CUserAuthData.AuthDataTypeEnum.LegicPid
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                    Case CUserAuthData.AuthDataTypeEnum.Ssfc
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    Case CUserAuthData.AuthDataTypeEnum.FcfCampus
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    Case CUserAuthData.AuthDataTypeEnum.HidIClass
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                    Case CUserAuthData.AuthDataTypeEnum.FelicaPrivate
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                    Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     ' Any user type not listed, including values added to the enum later, falls
                     ' back to GrpAuth.
                     Case Else
-                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.GrpAuth
+                        oNewDeType = CAuthDeviceSetting.AuthDataTypeEnum.None
                 End Select
                 Return oNewDeType
             End If

@@ -35,8 +35,6 @@ Namespace SdkLibV53.ComSequence
 
 #Region "SEQUENCEの中で共通して使うデータ定義＆プロパティ"
 
-        <System.CLSCompliant(False)> _
-        Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
 #End Region
 
@@ -91,7 +89,7 @@ Namespace SdkLibV53.ComSequence
                     AuthDataTypeEnum = ConvertAuthDataType(AuthDataTypeEnum, userInfo.UserAuthData.AuthDataType)
 
                     Select Case AuthDataTypeEnum
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             authtype = "BiometricAuth"
                             cardtype = ""
                             ' sCmdNo fills BiometricAuthDeviceType for every user. It holds
@@ -149,7 +147,7 @@ Namespace SdkLibV53.ComSequence
                             cardtype = "FelicaPrivate"
                             bt = 16
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.GeneralCard
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authtype = "CardAuth"
                             ' For GeneralCard the card type comes from the target device's current
                             ' card setting, not from the user, and the size comes from the data
@@ -193,7 +191,7 @@ Namespace SdkLibV53.ComSequence
                     ' only the CardType element is removed afterwards.
                     Dim TEMPLATE_STRING As String = "<AppReqSetUserAuthData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AuthNo>{2}</AuthNo><DeviceAuthMethod>{3}</DeviceAuthMethod><CardType>{4}</CardType><BiometricAuthDeviceType>{5}</BiometricAuthDeviceType><AuthDataArea>{6}</AuthDataArea><AuthDataSize>{7}</AuthDataSize></AppReqSetUserAuthData>"
                     RequestString = String.Format(TEMPLATE_STRING, m_AuthKey, m_LockKey, userInfo.AuthUserSetting.AuthNo, authtype, cardtype, sCmdNo, userInfo.UserAuthData.AuthDataArea, bt)
-                    If AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+                    If AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                         ' Biometric users have an empty cardtype, which formats as an empty
                         ' CardType element, so that element is dropped from the request.
                         RequestString = RequestString.Replace("<CardType></CardType>", "")

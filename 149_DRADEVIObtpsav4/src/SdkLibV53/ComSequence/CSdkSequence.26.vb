@@ -274,15 +274,10 @@ Namespace SdkLibV53.ComSequence
                 SetPackageData.LockKey = m_LockKey
 
                 Select Case AuthDataType
-                    Case AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuthData
+                    Case AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         SetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuthData
+                    Case AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         SetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.CardAuthData
-                    ' When both biometric and card data are in use, nothing is sent and True is
-                    ' returned. Finally still runs, but no attachment has been written yet.
-                    Case AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Both
-                        'v9.1.213
-                        Return True
                     ' Any auth data type not listed above is treated as card authentication data.
                     Case Else
                         SetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.CardAuthData

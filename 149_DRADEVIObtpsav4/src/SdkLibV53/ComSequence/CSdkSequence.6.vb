@@ -499,7 +499,7 @@ Partial Public MustInherit Class CSdkSequence
 
 
         ' SATICOの場合、カードタイプ取得しない
-        If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.CardAuthWrog Then
+        If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer Then
             Return True
         End If
 

@@ -402,7 +402,7 @@ Namespace SdkLibV53.ComSequence
             ' Only UserAndTrackAuth counts here. UserOnlyAuth returns False, unlike in
             ' isSupportUser.
             If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> _
-                DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrackAuth Then
+                DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return False
             End If
 
@@ -421,10 +421,10 @@ Namespace SdkLibV53.ComSequence
             ' False, the default for Boolean.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                 Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.None : Return False
-                Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackOnlyAuth : Return False
-                Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.BiometricOnly : Return False
-                Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserOnlyAuth : Return True
-                Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrackAuth : Return True
+                Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount : Return False
+                Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly : Return False
+                Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth : Return True
+                Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack : Return True
             End Select
         End Function
 
@@ -442,8 +442,8 @@ Namespace SdkLibV53.ComSequence
                 ' not named here.
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                     Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.None : bRet = False
-                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackOnlyAuth : bRet = False
-                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.BiometricOnly : bRet = False
+                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount : bRet = False
+                    Case DataObjectV53.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly : bRet = False
                     Case Else : bRet = True
                 End Select
 
@@ -476,9 +476,9 @@ Namespace SdkLibV53.ComSequence
             ' DeviceAuth無効時はログインを行わない
             If authDeviceType Is Nothing OrElse "".Equals(authDeviceType) Then
                 Return False
-            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDeviceMethodEnum.BiometricAuth) Then
+            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_BiometricAuth) Then
                 Return True
-            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDeviceMethodEnum.CardAuth) Then
+            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_CardAuth) Then
                 Return True
             End If
 
@@ -510,7 +510,7 @@ Namespace SdkLibV53.ComSequence
             ' DeviceAuth無効時はログインを行わない
             If authDeviceType Is Nothing OrElse "".Equals(authDeviceType) Then
                 Return False
-            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDeviceMethodEnum.BiometricAuth) Then
+            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_BiometricAuth) Then
                 Return True
             End If
 
@@ -528,7 +528,7 @@ Namespace SdkLibV53.ComSequence
             ' DeviceAuth無効時はログインを行わない
             If authDeviceType Is Nothing OrElse "".Equals(authDeviceType) Then
                 Return False
-            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDeviceMethodEnum.CardAuth) Then
+            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_CardAuth) Then
                 Return True
             End If
 
@@ -544,9 +544,9 @@ Namespace SdkLibV53.ComSequence
             Dim authDeviceType As String = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
             If authDeviceType Is Nothing OrElse "".Equals(authDeviceType) Then
                 Return ""
-            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDeviceMethodEnum.BiometricAuth) Then
+            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_BiometricAuth) Then
                 Return ""
-            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDeviceMethodEnum.CardAuth) Then
+            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_CardAuth) Then
                 Return m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
             End If
 
@@ -560,9 +560,9 @@ Namespace SdkLibV53.ComSequence
             Dim authDeviceType As String = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod
             If authDeviceType Is Nothing OrElse "".Equals(authDeviceType) Then
                 Return ""
-            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDeviceMethodEnum.BiometricAuth) Then
+            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_BiometricAuth) Then
                 Return ""
-            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDeviceMethodEnum.CardAuth) Then
+            ElseIf authDeviceType.Equals(DataObjectV53.Device.AdminSetting.Permanent.CAuthDeviceSetting.DeviceAuthMethod_CardAuth) Then
                 Return m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType2
             End If
 
@@ -580,7 +580,7 @@ Namespace SdkLibV53.ComSequence
             Dim trackType As String = m_targetDevice.DeviceDataB02.Authentication.AuthSetting.TrackMode.TrackType
             ' TrackType must not be Nothing. Equals is called on it directly, so the exception
             ' reaches the caller.
-            If trackType.Equals(DataObjectV53.Device.UserAuth.CTrackModeType.EnumTrackType.None) Then
+            If trackType.Equals(DataObjectV53.Device.UserAuth.Parameter.CTrackMode.TrackType_None) Then
                 Return False
             End If
 
@@ -599,7 +599,7 @@ Namespace SdkLibV53.ComSequence
         ''' <remarks></remarks>
         Protected Function isTrackTypePasswordOnly() As Boolean
             Dim trackType As String = m_targetDevice.DeviceDataB02.Authentication.AuthSetting.TrackMode.TrackType
-            If trackType.Equals(DataObjectV53.Device.UserAuth.CTrackModeType.EnumTrackType.Password) Then
+            If trackType.Equals(DataObjectV53.Device.UserAuth.Parameter.CTrackMode.TrackType_Password) Then
                 Return True
             End If
 

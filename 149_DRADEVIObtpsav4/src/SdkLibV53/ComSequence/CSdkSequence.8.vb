@@ -636,7 +636,7 @@ Namespace SdkLibV53.ComSequence
                     Dim userInfo As Device.UserAuth.CUserInfo = _UserInfoCollection(ifor)
 
                     '②メッセージ用に編集処理を行う
-                    If userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NO Then
+                    If userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                         Dim strXMLUserInfo As String = _
                         CMessageUtility.GetAuthUserSettingMessage(userInfo.AuthUserSetting, m_MessageNamespace, _
                                                                   isSupportUserAuthAndTrack(), _

@@ -293,7 +293,7 @@ Namespace SdkLibV53.ComSequence
             Return iRet
         End Function
 
-        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV53.CDevice
+        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV53.CDevice Implements IComExecutable.Device
             Get
                 ' Both the getter and the setter go through Copy, so the caller and the sequence
                 ' never share the same CDevice reference.
@@ -316,7 +316,7 @@ Namespace SdkLibV53.ComSequence
         End Property
 
 
-        Public Sub Execute()
+        Public Sub Execute() Implements IComExecutable.Execute
 
 
             Dim auditLogStatus As EAuditLogStatus
@@ -688,7 +688,7 @@ Namespace SdkLibV53.ComSequence
 
 #Region "INextDeviceExecutable"
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 
 
@@ -696,7 +696,7 @@ Namespace SdkLibV53.ComSequence
         ''' Defaults to E_Public until a caller sets it. The property is write-only.
         ''' </summary>
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
-        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
             Set(ByVal value As EUserBoxDeleteOption)
                 myBoxDeleteOption = value
             End Set

@@ -23,32 +23,32 @@ Namespace SdkLibV53.Converter
             ' alone.
             For i = 0 To dest.SubjectSettingList.Count - 1
                 If dest.SubjectSettingList(i).IsEntry Then
-                    dest.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag._Initial
+                    dest.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
-                    dest.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag._None
+                    dest.SubjectSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next i
             For i = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList(i).IsEntry Then
-                    dest.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag._Initial
+                    dest.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
-                    dest.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag._None
+                    dest.ContentSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next i
             For i = 0 To dest.PrefixSettingList.Count - 1
                 ' Prefix and suffix have no entry marker, so Nothing and an empty string both
                 ' count as unset. The Nothing test must stay because "".Equals(Nothing) is False.
                 If dest.PrefixSettingList(i).Prefix Is Nothing OrElse "".Equals(dest.PrefixSettingList(i).Prefix) Then
-                    dest.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag._None
+                    dest.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Else
-                    dest.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag._Initial
+                    dest.PrefixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next i
             For i = 0 To dest.SuffixSettingList.Count - 1
                 If dest.SuffixSettingList(i).Suffix Is Nothing OrElse "".Equals(dest.SuffixSettingList(i).Suffix) Then
-                    dest.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag._None
+                    dest.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Else
-                    dest.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag._Initial
+                    dest.SuffixSettingList(i).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next i
         End Sub

@@ -39,17 +39,17 @@ Namespace SdkLibV53.Converter
                 ' (_None, _Initial) is listed, and (_Initial, _Initial) is not. Any pair with
                 ' destination _None, _Delete or another value is not listed.
                 Select Case oDest.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         ' Destが未登録ならば、該当Indexは対象外
                         Continue For
 
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Add _
-                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Modify
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Destが新規登録 or 更新ならば、SDKのみに要素があるため追加して次へ
                         oReturn.Add(oDest.Copy)
                         Continue For
 
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                         ' Destが変更がない場合は処理続行
 
                     Case Else
@@ -59,7 +59,7 @@ Namespace SdkLibV53.Converter
 
                 ' 変更がない場合
 
-                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None Then
+                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     ' Srcのみで未登録の場合、新規登録に存在する内容をセットする
 
                     oReturn.Add(oDest.Copy)
@@ -94,8 +94,8 @@ Namespace SdkLibV53.Converter
 
                 ' メモリ操作が"Add"又は"Modify"でないならば、処理対象ではない
                 Select Case oAbbr.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Add _
-                        , DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Modify
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                        , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' 処理対象
                     Case Else
                         ' 処理対象外
@@ -148,8 +148,8 @@ Namespace SdkLibV53.Converter
 
                 ' メモリ操作が"Add"又は"Modify"でないならば、処理対象ではない
                 Select Case oProgramKey.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Add _
-                        , DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Modify
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                        , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' 処理対象
                     Case Else
                         ' 処理対象外
@@ -203,17 +203,17 @@ Namespace SdkLibV53.Converter
                 Dim oDest As DataObjectV53.Device.Address.CGroupAbbr = oDestGroupAbbrCollection.Item(i)
 
                 Select Case oDest.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         ' Destが未登録ならば、該当Indexは対象外
                         Continue For
 
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Add _
-                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Modify
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Destが新規登録 or 更新ならば、SDKのみに要素があるため追加して次へ
                         oReturn.Add(oDest.Copy)
                         Continue For
 
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                         ' Destが変更がない場合は処理続行
 
                     Case Else
@@ -223,7 +223,7 @@ Namespace SdkLibV53.Converter
 
                 ' 変更がない場合
 
-                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None Then
+                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     ' Srcのみで未登録の場合、新規登録に存在する内容をセットする
 
                     oReturn.Add(oDest.Copy)
@@ -259,17 +259,17 @@ Namespace SdkLibV53.Converter
                 Dim oDest As DataObjectV53.Device.Address.CProgramKey = oDestProgramKeyCollection.Item(i)
 
                 Select Case oDest.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         ' Destが未登録ならば、該当Indexは対象外
                         Continue For
 
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Add _
-                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Modify
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Destが新規登録 or 更新ならば、SDKのみに要素があるため追加して次へ
                         oReturn.Add(oDest.Copy)
                         Continue For
 
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                         ' Destが変更がない場合は処理続行
 
                     Case Else
@@ -279,7 +279,7 @@ Namespace SdkLibV53.Converter
 
                 ' 変更がない場合
 
-                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None Then
+                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                     ' Srcのみで未登録の場合、新規登録に存在する内容をセットする
 
                     oReturn.Add(oDest.Copy)
@@ -324,15 +324,15 @@ Namespace SdkLibV53.Converter
                 Select Case oDest.EditFlag
                     ' _None counts as well as _Delete, so an entry registered only in
                     ' DeviceDataB02 is deleted even without an explicit delete mark.
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Delete _
-                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         ' 処理対象
                     Case Else
                         ' 処理対象外
                         Continue For
                 End Select
 
-                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial Then
+                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     'Srcで登録済みなら削除対象
                     oReturn.Add(oDest.Copy)
 
@@ -367,15 +367,15 @@ Namespace SdkLibV53.Converter
                 Dim oDest As DataObjectV53.Device.Address.CGroupAbbr = oDestGroupAbbrCollection.Item(i)
 
                 Select Case oDest.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Delete _
-                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         ' 処理対象
                     Case Else
                         ' 処理対象外
                         Continue For
                 End Select
 
-                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial Then
+                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     'Srcで登録済みなら削除対象
                     oReturn.Add(oDest.Copy)
 
@@ -410,15 +410,15 @@ Namespace SdkLibV53.Converter
                 Dim oDest As DataObjectV53.Device.Address.CProgramKey = oDestProgramKeyCollection.Item(i)
 
                 Select Case oDest.EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Delete _
-                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag._None
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         ' 処理対象
                     Case Else
                         ' 処理対象外
                         Continue For
                 End Select
 
-                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial Then
+                If oSrc.EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     'Srcで登録済みなら削除対象
                     oReturn.Add(oDest.Copy)
 
@@ -450,7 +450,7 @@ Namespace SdkLibV53.Converter
                 ' Only _Initial survives; _Add, _Modify, _Delete and _None items are all dropped.
                 ' Items are appended without gaps, so positions shift: flags [_Initial, _None,
                 ' _Initial] give two items, and input item 2 becomes item 1.
-                If _AbbrCollection.Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial Then
+                If _AbbrCollection.Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     oResult.Add(_AbbrCollection.Item(i).Copy)      '次回処理時に残る
                 End If
             Next
@@ -473,7 +473,7 @@ Namespace SdkLibV53.Converter
             Dim oResult As New DataObjectV53.Device.Address.CGroupAbbrCollection
 
             For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-                If _GroupAbbrCollection.Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial Then
+                If _GroupAbbrCollection.Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     oResult.Add(_GroupAbbrCollection.Item(i).Copy)      '次回処理時に残る
                 End If
             Next
@@ -496,7 +496,7 @@ Namespace SdkLibV53.Converter
             Dim oResult As New DataObjectV53.Device.Address.CProgramKeyCollection
 
             For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-                If _ProgramKeyCollection.Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag._Initial Then
+                If _ProgramKeyCollection.Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     oResult.Add(_ProgramKeyCollection.Item(i).Copy)      '次回処理時に残る
                 End If
             Next

@@ -25,7 +25,7 @@ Public Class CAuthDataUtility
 
         For i As Integer = 0 To userList.Count - 1
             userInfo = userList.Item(i)
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Or userInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") Then
                     ' Blank numbers become "0" so Integer.Parse below has digits to read. This
                     ' value is written back into the edited user.
@@ -60,11 +60,11 @@ Public Class CAuthDataUtility
         For i As Integer = 0 To userList.Count - 1
             flag = True
             userInfo = userList.Item(i)
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Or userInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse
                   userInfo.AuthUserSetting.AuthNo.Equals("") OrElse
                   userInfo.AuthUserSetting.AuthNo = "0" OrElse
-                  userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+                  userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' New users go with AuthNo "0" even if they already had a number. They skip
                     ' the comparison below with flag still True.
                     userInfo.AuthUserSetting.AuthNo = "0"
@@ -117,9 +117,9 @@ NEXT_LABEL:
             If userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData) Then
                 Continue For
             End If
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 destUserList.Add(userInfo.Copy)
-            ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+            ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 ' Convert.ToInt32 maps a Nothing AuthNo to 0, but empty or non-numeric text
                 ' throws.
                 beforeUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -144,7 +144,7 @@ NEXT_LABEL:
         Dim destUserList As New CUserInfoCollection
         Dim beforeUserInfo As CUserInfo
         For Each userInfo As CUserInfo In userList
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.eDelete Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                 Continue For
             End If
             If userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData) Then
@@ -184,12 +184,12 @@ NEXT_LABEL:
 
                 Else
 
-                    If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         '処理する
                         userInfo.UserAuthData.AuthDataArea = "FirstArea"
                         destUserList.Add(userInfo.Copy)
 
-                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         ' Each area is compared with its own column of the before-state, so a
                         ' change in one area does not resend the other.
                         beforeUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -215,12 +215,12 @@ SECORND_ROW:
                     Continue For
 
                 Else
-                    If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         '処理する
                         userInfo.UserAuthData.AuthDataArea = "SecondArea"
                         destUserList.Add(userInfo.Copy)
 
-                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         beforeUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
 
                         If userInfo.UserAuthData.AuthData2.Equals(beforeUserInfo.UserAuthData.AuthData2) = False Then
@@ -253,7 +253,7 @@ SECORND_ROW:
         For Each userInfo As CUserInfo In userList
 
             '1列目
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.eDelete Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
             Else
 
                 If userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData) Then
@@ -273,7 +273,7 @@ SECORND_ROW:
             End If
 
             '2列目
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.eDelete Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
             Else
 
                 If userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData2) Then
@@ -308,7 +308,7 @@ SECORND_ROW:
 
         For i As Integer = 0 To userList.Count - 1
             userinfo = userList.Item(i)
-            If userinfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+            If userinfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 If userinfo.AuthUserSetting.AuthNo Is Nothing OrElse userinfo.AuthUserSetting.AuthNo.Equals("") Then
                     userinfo.AuthUserSetting.AuthNo = "0"
                 End If
@@ -371,7 +371,7 @@ SECOND_ROW:
 
         For i As Integer = 0 To userList.Count - 1
             userInfo = userList.Item(i)
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Or userInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 ' There is no blank-to-"0" step here, so AuthNo must already hold a number;
                 ' Integer.Parse throws on Nothing or empty text.
                 beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(Integer.Parse(userInfo.AuthUserSetting.AuthNo))
@@ -425,10 +425,10 @@ SECOND_ROW:
             Else
                 ' Only users being kept or added reserve their number. A number held by an eDelete
                 ' user, or by any other flag, stays in the pool and can be given to a new user.
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.eEdit OrElse
-                   userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd OrElse
-                   userInfo.EditFlag = CEnumDefine.EEditFlag.eCopyAdd OrElse
-                   userInfo.EditFlag = CEnumDefine.EEditFlag.eMoveAdd Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse
+                   userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse
+                   userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse
+                   userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If Integer.TryParse(userInfo.AuthUserSetting.AuthNo, auNo) = True Then
                         deviceAuthNoList.Remove(auNo)
                     End If
@@ -438,11 +438,11 @@ SECOND_ROW:
         For i As Integer = 0 To userList.Count - 1
             flag = True
             userInfo = userList.Item(i)
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Or userInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse
                   userInfo.AuthUserSetting.AuthNo.Equals("") OrElse
                   userInfo.AuthUserSetting.AuthNo = "0" OrElse
-                  userInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+                  userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' New users take the lowest free number, in list order. An eAdd user gets a
                     ' new number even if it already had one; its old number was removed from the
                     ' pool above and is not given out here. When the pool is used up, the user
@@ -586,7 +586,7 @@ NEXT_LABEL:
         For i As Integer = 0 To trackList.Count - 1
             trackCompletedInfo = trackList.Item(i)
             '追加
-            If trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.eCopyAdd Or trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.eMoveAdd Or trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+            If trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 If trackCompletedInfo.TrackSetting.TrackID Is Nothing OrElse trackCompletedInfo.TrackSetting.TrackID.Equals("") Then
                     trackCompletedInfo.TrackSetting.TrackID = "0"
                 End If
@@ -597,7 +597,7 @@ NEXT_LABEL:
                 End If
                 destTrackList.Add(trackCompletedInfo.Copy)
                 '編集
-            ElseIf trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+            ElseIf trackCompletedInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 'MFD上で、更新時、同じパスワードの場合、MFD側のパスワードを変更せず、異なる場合、新しいパスワードを設定する。
                 beforeTrackInfo = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(Integer.Parse(trackCompletedInfo.TrackSetting.TrackID))
                 If beforeTrackInfo IsNot Nothing AndAlso trackCompletedInfo.TrackSetting.TrackPassword.Equals(beforeTrackInfo.TrackSetting.TrackPassword) Then
@@ -619,7 +619,7 @@ NEXT_LABEL:
 
         For i As Integer = 0 To trackList.Count - 1
             trackinfo = trackList.Item(i)
-            If trackinfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+            If trackinfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                 If trackinfo.TrackSetting.TrackID Is Nothing OrElse trackinfo.TrackSetting.TrackID.Equals("") Then
                     trackinfo.TrackSetting.TrackID = "0"
                 End If
@@ -641,7 +641,7 @@ NEXT_LABEL:
 
         For i As Integer = 0 To userList.Count - 1
             userInfo = userList.Item(i)
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eDelete Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                 If userInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso Not userInfo.AuthUserSetting.AuthNo.Equals("") AndAlso Not userInfo.AuthUserSetting.AuthNo.Equals("0") Then
                     destUserList.Add(userInfo.Copy)
                 End If
@@ -666,7 +666,7 @@ NEXT_LABEL:
         Dim userBox As CBoxInfo
         For i As Integer = 0 To userList.Count - 1
             userInfo = userList.Item(i)
-            If userInfo.EditFlag = CEnumDefine.EEditFlag.eMoveToPublic Then
+            If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                 If userInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso Not userInfo.AuthUserSetting.AuthNo.Equals("") AndAlso Not userInfo.AuthUserSetting.AuthNo.Equals("0") Then
                     userString = userInfo.AuthUserSetting.AuthNo
 
@@ -683,41 +683,6 @@ NEXT_LABEL:
     End Function
 
 
-    ''' <summary>
-    ''' ユーザーグループ（カードID：トラックID）公共ユーザーに変更のユーザーリスト作成
-    ''' </summary>
-    ''' <remarks>ボックス一覧にユーザーボックスがあれば変更する</remarks>
-    Public Shared Function CreateChangeGroupToPublicUserBoxList(ByVal device As DataObjectV53.CDevice) As CUserBoxList
-
-        Dim trackList As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
-        Dim userBoxList As New CUserBoxList
-        Dim trackInfo As CTrackInfo
-
-        Dim trackID As String
-        Dim userBoxes As CUserBoxList
-        Dim userBox As CBoxInfo
-        For i As Integer = 0 To trackList.Count - 1
-            trackInfo = trackList.Item(i)
-            If trackInfo.EditFlag = CEnumDefine.EEditFlag.eMoveToPublic Then
-                ' Groups are handled only when CheckAllowGroup accepts the model code; otherwise
-                ' the list comes back empty.
-                If trackInfo.TrackSetting.TrackID IsNot Nothing AndAlso _
-                    Not trackInfo.TrackSetting.TrackID.Equals("") AndAlso _
-                    Not trackInfo.TrackSetting.TrackID.Equals("0") AndAlso _
-                    GroupConvert.CheckAllowGroup(device.DeviceDataB02.ModelID.ModelCode) Then
-                    trackID = trackInfo.TrackSetting.TrackID
-                    'オーナー一致のボックスをBoxInfo、ユーザーショートカットから探す
-                    userBoxes = device.DeviceDataB02.DeviceBox.UserBoxList.ItemByTrackID(trackID)
-
-                    For Each userBox In userBoxes
-                        userBoxList.Add(userBox.Copy)
-                    Next
-                End If
-            End If
-        Next
-        Return userBoxList
-    End Function
-
 
     ''' <summary>
     ''' トラックID削除対象リスト作成
@@ -729,7 +694,7 @@ NEXT_LABEL:
 
         For i As Integer = 0 To trackList.Count - 1
             trackInfo = trackList.Item(i)
-            If trackInfo.EditFlag = CEnumDefine.EEditFlag.eDelete Then
+            If trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                 If trackInfo.TrackSetting.TrackID IsNot Nothing AndAlso Not trackInfo.TrackSetting.TrackID.Equals("") AndAlso Not trackInfo.TrackSetting.TrackID.Equals("0") Then
                     destTrackList.Add(trackInfo.Copy)
                 End If
@@ -784,7 +749,7 @@ NEXT_LABEL:
         For i As Integer = 0 To appendUserList.Count - 1
             Dim userInfo As CUserInfo = appendUserList.Item(i)
 
-            If userInfo.EditFlag <> CEnumDefine.EEditFlag.eAdd AndAlso userInfo.EditFlag <> CEnumDefine.EEditFlag.eCopyAdd Then
+            If userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended Then
                 Continue For
             End If
 
@@ -821,15 +786,15 @@ NEXT_LABEL:
     Public Shared Sub ForceChangeForFromAddress(ByVal OperationLevel As Device.AdminSetting.Permanent.COperationLevel, ByVal BeforeAuthSetting As CAuthSetting, ByVal AfterAuthSetting As CAuthSetting)
         ' Nothing changes unless the previous simple authentication mode was one of the three
         ' StandBy modes.
-        If BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.StandByON AndAlso _
-           BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.StandByOFFInputAuthnDataDestination AndAlso _
-           BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.StandByOFFUse_Not_NoAuthPrint Then
+        If BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
+           BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackPasswordOnly AndAlso _
+           BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackAccount Then
             Return
         End If
 
-        If AfterAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.enable AndAlso _
-           AfterAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.disable_SimpleAuth_Not_NoAuthPrint AndAlso _
-           AfterAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.PCFollowerOnOnTime Then
+        If AfterAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuthAndTrack AndAlso _
+           AfterAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.MiddleServer AndAlso _
+           AfterAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ErrorMode Then
         End If
 
         OperationLevel.FromAddressLock2 = "PriorityUserAddr"
@@ -862,8 +827,8 @@ NEXT_LABEL:
                 trackInfo.TrackSetting.TrackID = "0"
             Else
                 Select Case trackInfo.EditFlag
-                    Case CEnumDefine.EEditFlag.eAdd, CEnumDefine.EEditFlag.eCopyAdd, CEnumDefine.EEditFlag.eMoveAdd,
-                         CEnumDefine.EEditFlag.eEdit
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Appended,
+                         CEnumDefine.EEditFlag.Modified
                         If Integer.TryParse(trackInfo.TrackSetting.TrackID, beforeTrackID) Then
                             deviceCollection.Remove(beforeTrackID)
                         End If
@@ -877,8 +842,8 @@ NEXT_LABEL:
         For i As Integer = 0 To trackList.Count - 1
             trackInfo = trackList.Item(i)
             '追加
-            If trackInfo.EditFlag = CEnumDefine.EEditFlag.eCopyAdd Or trackInfo.EditFlag = CEnumDefine.EEditFlag.eMoveAdd _
-                Or trackInfo.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+            If trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended _
+                Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                 ' Only a TrackID of "0" draws from the pool, so an added group that already has an
                 ' ID keeps it. When the pool is empty the ID stays "0".
@@ -892,7 +857,7 @@ NEXT_LABEL:
                 End If
                 destTrackList.Add(trackInfo.Copy)
                 '編集
-            ElseIf trackInfo.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+            ElseIf trackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                 'MFD上で、更新時、同じパスワードの場合、MFD側のパスワードを変更せず、異なる場合、新しいパスワードを設定する。
 
                 beforeTrackInfo = device.DeviceDataB02.Authentication.TrackCollection.ItemByTrackID(Integer.Parse(trackInfo.TrackSetting.TrackID))
