@@ -91,7 +91,7 @@ Public Class DeviceServer
 
             Dim envelope As New XmlDocument
             envelope.XmlResolver = Nothing
-            envelope.LoadXml(Encoding.UTF8.GetString(envelopeBytes))
+            envelope.Load(New MemoryStream(envelopeBytes))
             Dim nsmgr As New XmlNamespaceManager(envelope.NameTable)
             nsmgr.AddNamespace("env", NS_SOAP_ENV)
             Dim message As XmlElement = CType(envelope.SelectSingleNode("/env:Envelope/env:Body/*", nsmgr), XmlElement)
@@ -198,6 +198,9 @@ Public Class DeviceServer
     End Sub
 
     Private Shared Sub Write(ByVal response As HttpListenerResponse, ByVal status As Integer, ByVal contentType As String, ByVal data As Byte())
+        ' As the device does, the connection closes after each reply: OpenAPI 1.0's socket transport
+        ' (part 177) reads the reply until then.
+        response.KeepAlive = False
         response.StatusCode = status
         response.ContentType = contentType
         response.ContentLength64 = data.Length

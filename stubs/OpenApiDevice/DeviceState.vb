@@ -7,10 +7,12 @@
 '     the RequestItem it names ("" without one), a Get returns what is stored for each RequestItem;
 '   - a list family (attributes List = the entry's element, Key = its key element) holds entries:
 '     a Set adds or replaces entries by key, a Get returns them filtered by its *ListCondition and
-'     paged by OffsetRange Start (1-based) and Length, a Delete removes one by key or all (AllItem).
+'     paged by OffsetRange Start (1-based) and Length, a Delete removes one by key or all (AllItem);
+'     with a Wrap attribute a Get returns them inside that element (OpenAPI 1.0's AbbrList).
 ' A Set that carries a file stores the file with its payload; a Get of the same family whose
 ' fields all match those of a stored file returns the payload and the file.
-' Login and ConfirmConnect check the administrator password of the data file; Login hands out an
+' Login and ConfirmConnect check the administrator password of the data file, and so does
+' ConfirmAdmin (OpenAPI 1.0) by its Password element; Login hands out an
 ' auth key that every later request with OperatorInfo/AuthKey must carry; EnterDeviceLock hands
 ' out the lock key that a request's LockKey must match. SetPackageData keeps the uploaded package;
 ' with StartFlag On and ReportInfo Enable On the kept packages are reported to the PC
@@ -114,6 +116,10 @@ Public Class DeviceState
                         m_Sessions.Add(key)
                         reply.Content.Add(MakeElement("AuthKey", key))
                     End If
+                Case "AppReqConfirmAdmin"
+                    If TextOf(message, "Password") <> AdminPassword Then
+                        Return Fault(PasswordMismatch, "The administrator password does not match.")
+                    End If
                 Case "AppReqLogout"
                     m_Sessions.Remove(TextOf(operatorInfo, "AuthKey"))
                 Case "AppReqDisconnect"
@@ -183,8 +189,17 @@ Public Class DeviceState
                 start = Integer.Parse(TextOf(condition, "ObtainCondition/OffsetRange/Start"))
                 length = Integer.Parse(TextOf(condition, "ObtainCondition/OffsetRange/Length"))
             End If
+            Dim list As XmlNode = Nothing
+            If group.HasAttribute("Wrap") Then
+                list = m_Data.CreateElement(group.GetAttribute("Wrap"))
+                reply.Content.Add(list)
+            End If
             For i As Integer = Math.Max(start, 1) - 1 To Math.Min(start - 1 + length, entries.Count) - 1
-                reply.Content.Add(entries(i).CloneNode(True))
+                If list Is Nothing Then
+                    reply.Content.Add(entries(i).CloneNode(True))
+                Else
+                    list.AppendChild(entries(i).CloneNode(True))
+                End If
             Next
             Return reply
         End If

@@ -433,7 +433,7 @@ Namespace Global.DRADEVIO.WELRATIX.OpenAPI
         ''' <returns></returns>
         ''' <remarks></remarks>
         Public Function ContainsCertificate(ByVal certificate As X509Certificate) As Boolean
-            mySoapController.ContainsCertificate(certificate)
+            Return mySoapController.ContainsCertificate(certificate)
         End Function
 
         ''' <summary>

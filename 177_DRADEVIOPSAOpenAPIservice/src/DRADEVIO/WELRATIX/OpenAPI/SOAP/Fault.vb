@@ -21,10 +21,10 @@ End Class
 <System.Xml.Serialization.SoapTypeAttribute([Namespace]:="http://schemas.xmlsoap.org/soap/envelope/")>
 Public Class FaultDetail
     <System.Xml.Serialization.XmlElementAttribute([Namespace]:="http://www.dradevio.com/service/OpenAPI-1-0")> _
-    Public Result As DRADEVIO.WELRATIX.OpenAPI.service.parameter.CResult
+    Public Result As DRADEVIO.PSA.OpenAPI.service.parameter.CResult
 
     Public Sub New()
-        Result = New DRADEVIO.WELRATIX.OpenAPI.service.parameter.CResult
+        Result = New DRADEVIO.PSA.OpenAPI.service.parameter.CResult
     End Sub
 End Class
 

@@ -1,7 +1,7 @@
 Imports DRADEVIO.PSA.OpenAPI.service
 Imports System.Xml.Schema
 Imports System.Xml.Serialization
-Namespace Global.DRADEVIO.WELRATIX.OpenAPI.service.parameter
+Namespace Global.DRADEVIO.PSA.OpenAPI.service.parameter
 
 ''' <summary>
 ''' String fields left as Nothing are omitted from the serialized XML. A missing element

@@ -1,7 +1,7 @@
 Imports DRADEVIO.PSA.OpenAPI.service
 Imports System.Xml.Serialization
 
-Namespace Global.DRADEVIO.WELRATIX.OpenAPI.service.parameter
+Namespace Global.DRADEVIO.PSA.OpenAPI.service.parameter
 '''<summary>
 '''정액기구가 있는 기기의 정액별 카운터 정보가 저장된다.
 '''</summary>

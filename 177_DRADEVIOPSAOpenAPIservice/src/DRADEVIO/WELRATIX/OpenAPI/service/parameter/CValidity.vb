@@ -1,7 +1,7 @@
 Imports DRADEVIO.PSA.OpenAPI.service
 Imports System.Xml.Serialization
 
-Namespace Global.DRADEVIO.WELRATIX.OpenAPI.service.parameter
+Namespace Global.DRADEVIO.PSA.OpenAPI.service.parameter
 Public Class CValidity
     ''' <summary>
     ''' 유효기간
