@@ -15,20 +15,20 @@ Namespace V23toV32.Common
             ' matches no case, and the function then returns the 3.2 enum's default, its zero
             ' value.
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eCREATED
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eCREATED
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eDELETED
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eDELETED
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eMODIFIED_INIT
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eMODIFIED_INIT
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eMODIFIED
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eMODIFIED
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eNONE
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eNONE
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eUNKNOWN
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eUNKNOWN
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eUPDATE_VAL_INIT
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eUPDATE_VAL_INIT
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -24,33 +24,33 @@ Namespace V23toV322.Common
             ' Case.
             Select Case objEditFlag
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eNoChanged
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eNoChanged
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eMarkDeleted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eMarkDeleted
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eModefied
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eModefied
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eNew
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eNew
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eSystemDefine
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eSystemDefine
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eDirectlyAdded
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eDirectlyAdded
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eMarkInserted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eMarkInserted
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
 
 
             End Select

@@ -14,20 +14,27 @@ Namespace V23toV345.Common
             ' differently. A value not listed here leaves enumV345 at zero, and the V345 value 0
             ' is returned.
             Select Case objEditFlag
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Nomal
-                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Nomal, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify
-                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modify, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Error
-                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Error, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotExecute
-                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotExecute, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IllegalData
-                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.IllegalData, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
+                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
+                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
+                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
+                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
+                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
+                    enumV345 = CType(psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError, psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
             End Select
 
             Return (enumV345)

@@ -17,26 +17,33 @@ Namespace V23toV40.Common
             Dim EditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag = Nothing
             Select Case objEditFlag
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Original
-                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Original
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.New
-                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.New
+                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit
+                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Default
-                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Default
+                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
+                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UnKnown
-                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UnKnown
+                    EditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
             End Select
             Return EditFlag

@@ -16,26 +16,33 @@ Public Class CCommon
         Dim objResult As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ADD
-                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CHANGE
-                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CHANGE
+                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE
-                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE
+                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.INHERIT
-                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.INHERIT
+                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NO_CHENGE
-                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NO_CHENGE
+                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NO_CHENGE_DEVICE
-                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NO_CHENGE_DEVICE
+                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NO_DEVICE
-                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NO_DEVICE
+                objResult = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
         End Select
 
         Return (objResult)

@@ -22,20 +22,20 @@ Namespace V30toV345.Common
                 ' Each V30 flag maps to the V345 value of the same name. A value not listed falls
                 ' through the Select, and the function then returns the enum's default (zero)
                 ' value.
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Del
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Wait_AddUpdate
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Wait_AddUpdate
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Wait_Del
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Wait_Del
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Wait_Update
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Wait_Update
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Wait_Wakeup
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Wait_Wakeup
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -378,8 +378,8 @@ Namespace V30toV345.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

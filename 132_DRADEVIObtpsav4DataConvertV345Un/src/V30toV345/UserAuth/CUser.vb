@@ -58,11 +58,11 @@ Public Class CUser
         If intStartIndex < destList.Count - 1 Then            'コピー先にコピー可能なアイテムがある
             '-- 新規コピー必要な項目数のカウント(ダミーレコードを除き対象外は以下条件に含まないこと --
             For index As Integer = intStartIndex To destList.Count - 1
-                ' Only destination slots whose flag is Edit or Add from intStartIndex on count as
-                ' free. For example, flags Add, other, Edit from the start give free slots at
+                ' Only destination slots whose flag is Modified or Appended from intStartIndex on count as
+                ' free. For example, flags Appended, other, Modified from the start give free slots at
                 ' offsets 0 and 2.
                 Select Case destList.Item(index).EditFlag
-                    Case Edit, Add
+                    Case Modified, Appended
                         ReDim Preserve idxCopy(idxCount)
                         idxCopy(idxCount) = index
                         idxCount = idxCount + 1
@@ -76,9 +76,9 @@ Public Class CUser
                     ' and do not use up a destination slot. For example, source flags Edit, other,
                     ' Add fill offsets 0 and 2 and return 2.
                     Select Case item.EditFlag
-                        Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                             DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoneCommand
+                        Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                             'コピー先に空きがなければ終了
                             If idxDest >= idxCount Then Exit For
                             'コピー実行 --------------------------------------------------

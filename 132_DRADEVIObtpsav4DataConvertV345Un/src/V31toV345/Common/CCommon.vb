@@ -16,26 +16,26 @@ Namespace V31toV345.Common
 
             Select Case objEditFlag
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Del
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Pwd
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Pwd
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Set
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Set
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.SetV10
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.SetV10
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ServerComplete
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ServerComplete
 
             End Select
 

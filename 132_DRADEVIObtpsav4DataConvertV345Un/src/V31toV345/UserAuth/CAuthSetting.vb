@@ -310,8 +310,8 @@ Namespace V31toV345.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ServerComplete
-                    enmEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
                     ' 何もしない
             End Select

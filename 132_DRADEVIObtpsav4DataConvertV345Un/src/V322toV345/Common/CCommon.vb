@@ -13,20 +13,27 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As DataObjectV345.Device.Common.CEnumDefine.EEditFlag
         Dim ret As DataObjectV345.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added
-                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Added
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Non
-                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Non
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
-                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
             Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                 ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Copied
-                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Copied
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Recover
-                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Recover
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Moved
-                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Moved
+                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                ret = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
         Return ret
     End Function

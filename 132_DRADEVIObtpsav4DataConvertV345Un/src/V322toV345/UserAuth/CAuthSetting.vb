@@ -259,8 +259,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Copied
-                enmEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Added
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 

@@ -9,20 +9,27 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag
         Dim retEditFlag As V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EditedWithSC
-                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EditedWithSC
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DeletedWithSC
-                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DeletedWithSC
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoEntry
-                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NoEntry
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edited
-                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edited
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NeedToCheck
-                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NeedToCheck
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CheckFinished
-                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.CheckFinished
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                retEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
 
         Return retEditFlag

@@ -260,11 +260,11 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case EEditFlag.EditedWithSC
+            Case EEditFlag.Modified
                 Exit Sub
-            Case EEditFlag.Edited
-                enmEditFlag = EEditFlag.EditedWithSC
-            Case EEditFlag.None
+            Case EEditFlag.Modified
+                enmEditFlag = EEditFlag.Modified
+            Case EEditFlag.Registered
                 Exit Sub
         End Select
     End Sub

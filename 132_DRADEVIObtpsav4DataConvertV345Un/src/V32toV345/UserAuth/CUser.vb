@@ -39,7 +39,7 @@ Public Class CUser
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
 
-                        Case V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, V4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' Records, in list order, the positions of destination entries flagged
                             ' Add or Change. Only these slots are filled from the source.
@@ -51,7 +51,7 @@ Public Class CUser
                 If cnt > 0 Then
                     For Each element As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                         Select Case element.EditFlag
-                            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADD, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CHANGE, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NOTCHANGE
+                            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Qualifying source items are matched to those slots in order.
                                 ' There must be no more ADD, CHANGE or NOTCHANGE source items than
                                 ' collected slots, or addIndex(setIndex) goes out of range.

@@ -12,20 +12,20 @@ Namespace V345toV34.Common
 			' Each flag maps to the member of the same name in the older format, so both enums
 			' must keep these members in step.
 			Select Case objEditFlag
-				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DeviceApply
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeviceApply
-				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Change
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change
-				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Normal
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Normal
-				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.RowAdd
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.RowAdd
+				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

@@ -296,8 +296,8 @@ Namespace V345toV34.UserAuth
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag)
 			' Only RowAdd is changed, to Normal. Every other flag is left as it is.
 			Select Case enmEditFlag
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.RowAdd
-					enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Normal
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+					enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
 			End Select
 		End Sub
 	End Class

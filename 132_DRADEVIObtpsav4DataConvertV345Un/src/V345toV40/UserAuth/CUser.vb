@@ -58,8 +58,8 @@ Namespace V345toV40.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For i As Integer = intStartIndex To (.Count - 1) Step 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intDestListNewAddedItemIndex(intNewAddedItemIndex)
                                 intDestListNewAddedItemIndex(intNewAddedItemIndex) = i
                                 intNewAddedItemIndex += 1
@@ -82,9 +82,9 @@ Namespace V345toV40.UserAuth
                                         In sourceList
 
                             Select Case item.EditFlag
-                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Invalid, _
-                                        DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                        DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
+                                        DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '-----------------------------------------
                                     'update the new added data
                                     '-----------------------------------------

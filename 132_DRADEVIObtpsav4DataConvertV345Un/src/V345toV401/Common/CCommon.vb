@@ -13,20 +13,27 @@ Namespace V345toV401.Common
             ' There is no Case Else, so a value not listed here returns the V401 enum's zero
             ' value.
             Select Case objEditFlag
-                Case V34.CEnumDefine.EEditFlag.Add
-                    newEditFlag = V40.CEnumDefine.EEditFlag.Add
-                Case V34.CEnumDefine.EEditFlag.AddError
-                    newEditFlag = V40.CEnumDefine.EEditFlag.AddError
-                Case V34.CEnumDefine.EEditFlag.None
-                    newEditFlag = V40.CEnumDefine.EEditFlag.None
-                Case V34.CEnumDefine.EEditFlag.NotExist
-                    newEditFlag = V40.CEnumDefine.EEditFlag.NotExist
-                Case V34.CEnumDefine.EEditFlag.NotSend
-                    newEditFlag = V40.CEnumDefine.EEditFlag.NotSend
-                Case V34.CEnumDefine.EEditFlag.Update
-                    newEditFlag = V40.CEnumDefine.EEditFlag.Update
-                Case V34.CEnumDefine.EEditFlag.UpdateError
-                    newEditFlag = V40.CEnumDefine.EEditFlag.UpdateError
+                Case V34.CEnumDefine.EEditFlag.Modified
+                    Return V40.CEnumDefine.EEditFlag.Modified
+                Case V34.CEnumDefine.EEditFlag.Appended
+                    Return V40.CEnumDefine.EEditFlag.Appended
+                Case V34.CEnumDefine.EEditFlag.Deleted
+                    Return V40.CEnumDefine.EEditFlag.Deleted
+                Case V34.CEnumDefine.EEditFlag.Registered
+                    Return V40.CEnumDefine.EEditFlag.Registered
+                Case V34.CEnumDefine.EEditFlag.NotRegistered
+                    Return V40.CEnumDefine.EEditFlag.NotRegistered
+                Case V34.CEnumDefine.EEditFlag.OnError
+                    Return V40.CEnumDefine.EEditFlag.OnError
+                Case V34.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V40.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    newEditFlag = V40.CEnumDefine.EEditFlag.Appended
+                    newEditFlag = V40.CEnumDefine.EEditFlag.OnError
+                    newEditFlag = V40.CEnumDefine.EEditFlag.Registered
+                    newEditFlag = V40.CEnumDefine.EEditFlag.NotRegistered
+                    newEditFlag = V40.CEnumDefine.EEditFlag.NotRegistered
+                    newEditFlag = V40.CEnumDefine.EEditFlag.Modified
+                    newEditFlag = V40.CEnumDefine.EEditFlag.OnError
             End Select
 
             Return newEditFlag

@@ -7,20 +7,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Del
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditCopyToFav
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EditCopyToFav
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditMoveToFav
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EditMoveToFav
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditMoveToNormal
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EditMoveToNormal
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Unknown
+            Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -15,20 +15,20 @@ Public Class CCommon
         ' Each V40 flag maps to the V345 flag of the same name. Any other value falls through to
         ' the end of the function, which then returns the default value of the V345 enum.
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.Added
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Added
-            Case CEnumDefine.EEditFlag.None
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-            Case CEnumDefine.EEditFlag.Deleted
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
             Case CEnumDefine.EEditFlag.Modified
                 Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
-            Case CEnumDefine.EEditFlag.NoEdit
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NoEdit
-            Case CEnumDefine.EEditFlag.Updated
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Updated
-            Case CEnumDefine.EEditFlag.Enable
-                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Enable
+            Case CEnumDefine.EEditFlag.Appended
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Registered
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case CEnumDefine.EEditFlag.OnError
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
         End Select
     End Function

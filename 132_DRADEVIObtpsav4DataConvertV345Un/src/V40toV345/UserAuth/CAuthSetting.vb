@@ -291,8 +291,8 @@ Public Class CAuthSetting
         ' V345 Add EditFlag
         Select Case enmEditFlag
             ' Only NoEdit is changed, to Added. All other flags stay as they are.
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                enmEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Added
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 
     End Sub

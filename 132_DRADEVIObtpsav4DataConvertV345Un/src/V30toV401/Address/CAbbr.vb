@@ -1,0 +1,24 @@
+Imports Src = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports Dst = DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports ToV40 = DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V30toV40
+Imports ToV401 = DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V40toV401
+Imports ToV40Obj = DRADEVIO.bt.psa.v4.DataObjectV40.Device
+
+Namespace V30toV401.Address
+    ''' <summary>V3.0 to V4.01: Abbr through V30toV40, V40toV401.</summary>
+    Public Class CAbbr
+
+        Public Shared Function CreateCollection(ByVal sourceList As Src.Address.CAbbrCollection) As Dst.Address.CAbbrCollection
+            Return ToV401.Address.CAbbr.CreateCollection(ToV40.Address.CAbbr.CreateCollection(sourceList))
+        End Function
+
+        Public Shared Function MoveCollection(ByVal sourceList As Src.Address.CAbbrCollection, ByRef destList As Dst.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
+            Return ToV401.Address.CAbbr.MoveCollection(ToV40.Address.CAbbr.CreateCollection(sourceList), destList, intStartIndex)
+        End Function
+
+        Public Shared Function ConvertItem(ByVal source As Src.Address.CAbbr, ByRef dest As Dst.Address.CAbbr) As Dst.Address.CAbbr
+            Return ToV401.Address.CAbbr.ConvertItem(ToV40.Address.CAbbr.ConvertItem(source, New ToV40Obj.Address.CAbbr), dest)
+        End Function
+
+    End Class
+End Namespace
