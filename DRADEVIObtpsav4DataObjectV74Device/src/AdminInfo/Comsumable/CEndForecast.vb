@@ -1,0 +1,75 @@
+Imports System.Xml.Serialization
+
+Namespace AdminInfo.Comsumable
+    ''' <summary>
+    ''' Year, month and day are kept as separate unparsed strings. No range or calendar check is
+    ''' made, so any text is stored as given.
+    ''' </summary>
+    <XmlType(Namespace:="DataObjectV74.Device.AdminInfo.Comsumable")> _
+    Public Class CEndForecast
+        ' Member Variables
+        Private myYear As String
+        Private myMonth As String
+        Private myDay As String
+
+        ' Properties
+        ' Property
+        Public Property Year() As String
+            Get
+                Return myYear
+            End Get
+            Set(ByVal value As String)
+                myYear = value
+            End Set
+        End Property
+
+        Public Property Month() As String
+            Get
+                Return myMonth
+            End Get
+            Set(ByVal value As String)
+                myMonth = value
+            End Set
+        End Property
+
+        Public Property Day() As String
+            Get
+                Return myDay
+            End Get
+            Set(ByVal value As String)
+                myDay = value
+            End Set
+        End Property
+
+        Public Sub New()
+            myYear = ""
+            myMonth = ""
+            myDay = ""
+        End Sub
+
+        Public Function Copy() As CEndForecast
+            Dim _obj As CEndForecast = New CEndForecast
+            With Me
+                _obj.Year = .Year
+                _obj.Month = .Month
+                _obj.Day = .Day
+            End With
+
+            Return _obj
+        End Function
+
+        ''' <summary>
+        ''' Parts are compared as text, so "3" and "03" for the same month are unequal. objInfo must
+        ''' not be Nothing.
+        ''' </summary>
+        Public Function Equals(ByVal objInfo As CEndForecast) As Boolean
+            With objInfo
+                If Me.Year.Equals(.Year) = False Then Return False
+                If Me.Month.Equals(.Month) = False Then Return False
+                If Me.Day.Equals(.Day) = False Then Return False
+            End With
+            Return True
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,89 @@
+Imports System.Xml.Serialization
+
+Namespace AdminSetting.Network.Parameter
+
+    ''' <summary>XML_LAN_IPA ReceptionRestriction</summary>
+    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV74.Device.AdminSetting.Network.Parameter")> _
+    Public Class CPrintLimitList
+        Inherits System.Collections.CollectionBase
+
+#Region " Constructor"
+        ''' <summary>Constructor</summary>
+        Public Sub New()
+        End Sub
+#End Region ' Constructor
+
+#Region " Methods"
+        ''' <summary>Access the item of the instance.</summary>
+        <System.Xml.Serialization.XmlElement(ElementName:="PermissionAddress")> _
+        Default Public Property Item(ByVal index As Integer) As CPrintLimit
+            Get
+                ' Throws ArgumentOutOfRangeException for an index outside 0 to Count - 1.
+                Return (DirectCast(Me.List(index), CPrintLimit))
+            End Get
+            Set(ByVal Value As CPrintLimit)
+                Me.List(index) = Value
+            End Set
+        End Property
+
+        ''' <summary>Add one instance.</summary>
+        Public Function Add(ByVal value As CPrintLimit) As Integer
+            Return (Me.List.Add(value))
+        End Function
+
+        ''' <summary>Identify the index of the instance.</summary>
+        Public Function IndexOf(ByVal value As CPrintLimit) As Integer
+            ' IndexOf, Contains and Remove match with each entry's Equals(Object), not the typed
+            ' Equals used by this list's Equals.
+            Return (Me.List.IndexOf(value))
+        End Function
+
+        ''' <summary>Insert one instance.</summary>
+        Public Sub Insert(ByVal index As Integer, ByVal value As CPrintLimit)
+            Me.List.Insert(index, value)
+        End Sub
+
+        ''' <summary>Remove one instance.</summary>
+        Public Sub Remove(ByVal value As CPrintLimit)
+            ' Throws ArgumentException when the entry is not in the list.
+            Me.List.Remove(value)
+        End Sub
+
+        ''' <summary>Identify if it is included.</summary>
+        Public Function Contains(ByVal value As CPrintLimit) As Boolean
+            Return (Me.List.Contains(value))
+        End Function
+
+        ''' <summary>Copy the instance.</summary>
+        Public Function Copy() As CPrintLimitList
+            Dim objNew As New CPrintLimitList
+            ' Each entry is copied through its own Copy. A Nothing entry throws here.
+            For cnt As Integer = 0 To Me.Count - 1
+                objNew.Add(Me.Item(cnt).Copy)
+            Next
+            Return (objNew)
+        End Function
+
+        ''' <summary>Match the contents of and the instance.</summary>
+        Public Overloads Function Equals(ByVal objInfo As CPrintLimitList) As Boolean
+            ' Order matters, so the same entries in another order compare unequal. Nothing or a
+            ' different count returns False.
+            Dim pos As Integer
+
+            If (objInfo Is Nothing) Then
+                Return (False)
+            End If
+            If (objInfo.Count <> Me.Count) Then
+                Return (False)
+            End If
+            For pos = 0 To Me.Count - 1
+                If (objInfo.Item(pos).Equals(Me.Item(pos)) = False) Then
+                    Return (False)
+                End If
+            Next
+            Return (True)
+        End Function
+#End Region ' Methods
+    End Class
+
+End Namespace
