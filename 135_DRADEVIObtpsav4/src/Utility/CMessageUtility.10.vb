@@ -39,11 +39,11 @@ Namespace Utility
                 For Each oTrackInfo As CTrackInfo In oTrackInfoCollection
                     ' Only ADD and NONE entries are written. New entries pass True and unchanged
                     ' ones pass False. Entries with other flags get no record and no number.
-                    If oTrackInfo.EditFlag = EEditFlag.ADD Then
+                    If oTrackInfo.EditFlag = EEditFlag.Appended Then
                         swStreamWriter.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(True)))
                         iId = iId + 1
                         htIDTable(iId) = oTrackInfo.TrackSetting.TrackName
-                    ElseIf oTrackInfo.EditFlag = EEditFlag.NONE Then
+                    ElseIf oTrackInfo.EditFlag = EEditFlag.Registered Then
                         swStreamWriter.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
                         iId = iId + 1
                         htIDTable(iId) = oTrackInfo.TrackSetting.TrackName
@@ -93,7 +93,7 @@ Namespace Utility
                     ' a numeric AuthNo, so new users below cannot take them. An unchanged user
                     ' whose AuthNo does not parse gets no entry here, but its record is still
                     ' written in the second pass.
-                    If oUserInfo.EditFlag = EEditFlag.NONE AndAlso Integer.TryParse(oUserInfo.AuthUserSetting.AuthNo, iId) Then
+                    If oUserInfo.EditFlag = EEditFlag.Registered AndAlso Integer.TryParse(oUserInfo.AuthUserSetting.AuthNo, iId) Then
                         htIDTable(iId) = oUserInfo.AuthUserSetting.UserName
                     End If
                 Next
@@ -102,7 +102,7 @@ Namespace Utility
                 ' entries were made in the first pass. Entries with any other edit flag are
                 ' skipped.
                 For Each oUserInfo As CUserInfo In oUserInfoCollection
-                    If oUserInfo.EditFlag = EEditFlag.ADD Then
+                    If oUserInfo.EditFlag = EEditFlag.Appended Then
                         Dim iTempId As Integer = -1
                         ' A new user with no usable AuthNo (not numeric, or below 1) is written
                         ' with the True flag and mapped to the lowest free number. The search
@@ -148,7 +148,7 @@ Namespace Utility
                         ' This runs for all three branches above, so iId must already hold the
                         ' number chosen by the branch that ran.
                         htIDTable(iId) = oUserInfo.AuthUserSetting.UserName
-                    ElseIf oUserInfo.EditFlag = EEditFlag.NONE Then
+                    ElseIf oUserInfo.EditFlag = EEditFlag.Registered Then
                         swStreamWriter.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
                     End If
                 Next
@@ -180,7 +180,7 @@ Namespace Utility
             ' The data type label depends only on deviceAuthType. Users matched through
             ' deviceCardType2 are also written under this label.
             Dim sDataType As String = "CardAuth"
-            If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRICS Then
+            If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                 sDataType = "BiometricAuth"
             End If
             Try
@@ -195,12 +195,12 @@ Namespace Utility
                 swStreamWriter.WriteLine(CUserInfo.GetAuthDataPackageHeader)
                 For Each oUserInfo As CUserInfo In oUserInfoCollection
                     ' Users flagged for anything other than ADD or NONE are never written.
-                    If oUserInfo.EditFlag = EEditFlag.ADD OrElse oUserInfo.EditFlag = EEditFlag.NONE Then
+                    If oUserInfo.EditFlag = EEditFlag.Appended OrElse oUserInfo.EditFlag = EEditFlag.Registered Then
                         If oUserInfo.HasAuthData(deviceAuthType, sBioType) Then
                             swStreamWriter.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord(sDataType)))
                             iId = iId + 1
                             htIDTable(iId) = oUserInfo.AuthUserSetting.UserName
-                        ElseIf deviceCardType2 = CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRICS OrElse deviceCardType2 = CAuthDeviceSetting.AuthDataTypeEnum.KEY_CARD_BINARY Then
+                        ElseIf deviceCardType2 = CAuthDeviceSetting.AuthDataTypeEnum.Biometric OrElse deviceCardType2 = CAuthDeviceSetting.AuthDataTypeEnum.None Then
                             Continue For
                         ElseIf oUserInfo.HasAuthData(deviceCardType2, "") Then
                             swStreamWriter.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord(sDataType)))
@@ -356,7 +356,7 @@ Namespace Utility
                 For Each oAbbr As CAbbr In oAbbrCollection
                     ' Entries flagged for anything other than ADD or NONE are skipped and get no
                     ' number.
-                    If oAbbr.EditFlag = EEditFlag.ADD OrElse oAbbr.EditFlag = EEditFlag.NONE Then
+                    If oAbbr.EditFlag = EEditFlag.Appended OrElse oAbbr.EditFlag = EEditFlag.Registered Then
                         ' This changes the caller's entry, not a copy. The ImageType stays cleared
                         ' after the file is written.
                         If oAbbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then
@@ -401,7 +401,7 @@ Namespace Utility
                 For Each oGroupAbbr As CGroupAbbr In oGroupAbbrCollection
                     ' Entries flagged for anything other than ADD or NONE are skipped and get no
                     ' number.
-                    If oGroupAbbr.EditFlag = EEditFlag.ADD OrElse oGroupAbbr.EditFlag = EEditFlag.NONE Then
+                    If oGroupAbbr.EditFlag = EEditFlag.Appended OrElse oGroupAbbr.EditFlag = EEditFlag.Registered Then
                         swStreamWriter.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
                         iId = iId + 1
                         htIDTable(iId) = oGroupAbbr.GroupAbbrNo
@@ -441,7 +441,7 @@ Namespace Utility
                 For Each oProgramKey As CProgramKey In oProgramKeyCollection
                     ' Entries flagged for anything other than ADD or NONE are skipped and get no
                     ' number.
-                    If oProgramKey.EditFlag = EEditFlag.ADD OrElse oProgramKey.EditFlag = EEditFlag.NONE Then
+                    If oProgramKey.EditFlag = EEditFlag.Appended OrElse oProgramKey.EditFlag = EEditFlag.Registered Then
                         ' This changes the caller's entry, not a copy. SendGroup stays "Send"
                         ' after the file is written.
                         oProgramKey.SendConfiguration.SendGroup = "Send"

@@ -25,7 +25,7 @@ Partial Public Class CMessageUtility
         If auth IsNot Nothing Then
             UserInfo.AuthUserSetting = auth
             ' A successfully deserialized user is always marked Add.
-            UserInfo.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
+            UserInfo.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
             If UserInfo.AuthUserSetting.UserName IsNot Nothing Then
                 If UserInfo.AuthUserSetting.UserName.Trim.Equals("") Then
                 End If
@@ -64,7 +64,7 @@ Partial Public Class CMessageUtility
         If track IsNot Nothing Then
             TrackInfo.TrackSetting = track
             ' A successfully deserialized track is always marked Add.
-            TrackInfo.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
+            TrackInfo.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
             With TrackInfo.TrackSetting
                 ' This runs after the assignment, so the merged-item conversion applies to the
                 ' newly deserialized FunctionLimit.

@@ -415,13 +415,13 @@ Namespace Utility
                         ' NDS and BNDS share the NdsInfo block. Both NTLM kinds below restore
                         ' NtlmInfo.
                         Case DataObjectV50.Device.Common.CEnumDefine.AuthServerType.NDS _
-                            , DataObjectV50.Device.Common.CEnumDefine.AuthServerType.BNDS
+                            , DataObjectV50.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             authenticationServerInfo.NdsInfo = cp.NdsInfo
 
-                        Case DataObjectV50.Device.Common.CEnumDefine.AuthServerType.NTLM_v1
+                        Case DataObjectV50.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             authenticationServerInfo.NtlmInfo = cp.NtlmInfo
 
-                        Case DataObjectV50.Device.Common.CEnumDefine.AuthServerType.NTLM_v1_v2
+                        Case DataObjectV50.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             authenticationServerInfo.NtlmInfo = cp.NtlmInfo
 
                         Case Else
@@ -446,7 +446,7 @@ Namespace Utility
                     authenticationServerInfo.ServerName = Nothing
                     authenticationServerInfo.ServerType = Nothing
 
-                    authenticationServerInfo.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
+                    authenticationServerInfo.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     serverSetting.AuthenticationServerInfoList.Add(authenticationServerInfo)
 

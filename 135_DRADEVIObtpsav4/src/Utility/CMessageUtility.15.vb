@@ -41,34 +41,19 @@ Namespace Utility
 
                     ' Each case clears the sub-settings this authentication type does not send. A
                     ' type with no case keeps both CardAuthSetting and BiometricAuthSetting.
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_ICCLASS80BIT
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの1件目を使用
                         'カード認証
                         ads.CardAuthSetting = Nothing
-
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FINGER_VEIN
-                        '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの2件目を使用
-                        '生体情報認証
-                        ads.BiometricAuthSetting = Nothing
 
                     Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRIC
                         '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの2件目を使用
                         '生体情報認証
                         ads.BiometricAuthSetting = Nothing
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PKI_MULTICARD
-                        '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの3件目を使用
-                        'PKI(ﾏﾙﾁｶｰﾄﾞ)
-                        ads.BiometricAuthSetting = Nothing
-
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ICREADER80BIT_TOUCHSCREEN
-                        '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの4件目を使用
-                        'カード認証＋ｶｰﾄﾞ情報取得（ﾀｯﾁﾊﾟﾈﾙ版、追加）
-                        ads.BiometricAuthSetting = Nothing
-
                     ' This is the only case that clears both sub-settings. CardAuthSetting is then
                     ' Nothing, so the CardType2 step below is skipped.
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_ICCLASS80BIT_SSFC
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの5件目を使用
                         'HID_ICCLASS80BIT_SSFC
                         '認証要素を取得するのはタッチパネルのみ、
@@ -77,37 +62,7 @@ Namespace Utility
                         ads.BiometricAuthSetting = Nothing
                         ads.CardAuthSetting = Nothing
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NFC_NDEF
-                        '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの6件目を使用
-                        'NFC_NDEF
-                        '認証要素を取得するのはタッチパネルのみ、
-                        '生体情報認証を設定できるのはカード認証とバイオメトリクス認証のみ
-                        'タッチパネルでNFC_NDEFならすべて削除して可
-                        ads.BiometricAuthSetting = Nothing
-
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NOT_AUTH_BIOMETRIC
-                        '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの8件目を使用
-                        'バイオメトリクスしたが'認証
-                        '生体情報認証を設定できるのはカード認証とバイオメトリクス認証のみ
-                        ads.BiometricAuthSetting = Nothing
-
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NFC_NDEF_PRINCIPAL
-                        '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの9件目を使用
-                        'NFC_NDEF_PRINCIPAL
-                        '認証要素を取得するのはタッチパネルのみ、
-                        '生体情報認証を設定できるのはカード認証とバイオメトリクス認証のみ
-                        'タッチパネルでNFC_NDEF_PRINCIPALならすべて削除して可
-                        ads.BiometricAuthSetting = Nothing
-
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_ICCLASS80BIT_SSFC_PRINCIPAL
-                        '59005:ｶｰﾄﾞ認証DBﾃﾞｰﾀの10件目を使用
-                        'HID_ICCLASS80BIT_SSFC_PRINCIPAL
-                        '認証要素を取得するのはタッチパネルのみ、
-                        '生体情報認証を設定できるのはカード認証とバイオメトリクス認証のみ
-                        'タッチパネルでHID_SSFC_PRINCIPALならすべて削除して可
-                        ads.BiometricAuthSetting = Nothing
-
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FELICA_IDM
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         '生体情報認証を設定できるのはカード認証とバイオメトリクス認証のみ
                         ads.BiometricAuthSetting = Nothing
 

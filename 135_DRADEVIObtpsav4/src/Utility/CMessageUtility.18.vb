@@ -173,7 +173,7 @@ Namespace Utility
                 For Each Program As DataObjectV50.Device.Address.CProgramKey In Terget
                     If Program.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
                         '更新前有効になっている場合
-                        For Each HeaderFooterStamp As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                        For Each HeaderFooterStamp As DataObjectV50.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                             If Program.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(HeaderFooterStamp.HeaderFooterID) Then
                                 ' The comparison is exact and case-sensitive, so only "Off"
                                 ' disables; "off" or "OFF" leaves the program unchanged.

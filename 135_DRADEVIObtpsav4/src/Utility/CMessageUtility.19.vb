@@ -232,7 +232,7 @@ Namespace Utility
    ' ABBRAPPOINTMENT Title
    fs.WriteLine(CAbbr.GetPackageHeader())
    For Each oNode As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr In oAbbrCollection
-    If oNode.EditFlag = EEditFlag.DELETE Then
+    If oNode.EditFlag = EEditFlag.Deleted Then
      fs.WriteLine(normalizedForPackageData(oNode.GetPackageDataRecord))
      Count = Count + 1
      ' Keys run 1, 2, 3 in the order records are written, so key n names the nth record after the
@@ -287,7 +287,7 @@ Namespace Utility
    ' GROUPABBRAPPOINTMENT Title
    fs.WriteLine(CGroupAbbr.GetPackageHeader())
    For Each oNode As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CGroupAbbr In oGroupAbbrCollection
-    If oNode.EditFlag = EEditFlag.DELETE Then
+    If oNode.EditFlag = EEditFlag.Deleted Then
      fs.WriteLine(normalizedForPackageData(oNode.GetPackageDataRecord))
      Count = Count + 1
      htIDTable(Count) = oNode.GroupAbbrNo
@@ -334,7 +334,7 @@ Namespace Utility
    ' PROGRAMKEY Title
    fs.WriteLine(CProgramKey.GetPackageHeader())
    For Each oNode As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CProgramKey In oProgramKeyCollection
-    If oNode.EditFlag = EEditFlag.DELETE Then
+    If oNode.EditFlag = EEditFlag.Deleted Then
      fs.WriteLine(normalizedForPackageData(oNode.GetPackageDataRecord))
      Count = Count + 1
      htIDTable(Count) = oNode.KeyNo
@@ -501,8 +501,8 @@ Namespace Utility
    ' PHOTO Title
    fs.WriteLine(CAbbr.GetPhotoPackageHeader())
    For Each oNode As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr In oAbbrCollection
-    If oNode.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.ADD OrElse _
-     oNode.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.UNDEFINE Then
+    If oNode.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.Appended OrElse _
+     oNode.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.Modified Then
 
      PhotoData = oNode.SendConfiguration.AddressInfo.PhotoData
      ' Entries with no photo data are skipped and take no key, so the keys stay contiguous.
@@ -555,7 +555,7 @@ Namespace Utility
    ' TRACK Title
    fs.WriteLine(CTrackInfo.GetPackageHeader())
    For Each oNode As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo In oTrackInfoCollection
-    If oNode.EditFlag = EEditFlag.DELETE Then
+    If oNode.EditFlag = EEditFlag.Deleted Then
      fs.WriteLine(normalizedForPackageData(oNode.GetPackageDataRecord(False)))
      Count = Count + 1
      ' Unlike the other builders, the value stored here is the track name, not a number.

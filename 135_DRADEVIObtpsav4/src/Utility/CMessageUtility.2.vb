@@ -15,6 +15,15 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter
 Namespace Utility
     Partial Public Class CMessageUtility
 
+        ''' <summary>トラックカウンタ取得失敗時の戻り値(取得件数0)</summary>
+        Private Const TRACKINFO_ERROR As Integer = 0
+
+        ''' <summary>解析失敗を出力し、取得件数0を返す</summary>
+        Private Shared Function SetFalse(ByVal sPlace As String, ByVal sMessage As String) As Integer
+            Debug.WriteLine(sPlace & ": " & sMessage)
+            Return TRACKINFO_ERROR
+        End Function
+
 #Region "View"
         ''' <summary>
         ''' Fills the per-account counter lists in trackLst from a TrackCounterList reply. It

@@ -40,7 +40,7 @@ Namespace Utility
                 For Each ui As Device.UserAuth.CUserInfo In oUserInfoCollection
 
                     '情報削除ならば出力
-                    If ui.EditFlag = Common.CEnumDefine.EEditFlag.DELPHID Then
+                    If ui.EditFlag = Common.CEnumDefine.EEditFlag.Deleted Then
                         ' Users not marked DELPHID get no row and no number, so numbers stay
                         ' contiguous. For users A (delete), B (kept) and C (delete), the table
                         ' holds 1 for A and 2 for C.
@@ -85,7 +85,7 @@ Namespace Utility
 
             ' Every device type other than BIO is written as "CardAuth".
             Dim authData As String = "CardAuth"
-            If deviceAuthType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIO Then
+            If deviceAuthType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                 authData = "BiometricAuth"
             End If
 

@@ -192,7 +192,7 @@ Partial Public Class CMessageUtility
     ''' <param name="MessageNamespace"></param>
     ''' <param name="StorageInf"></param>
     ''' <returns></returns>
-    Public Shared Function SetStorageInf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef StorageInf As CStorageInf) As Boolean
+    Public Shared Function SetStorageInf(ByVal xmlMessage As String, ByVal MessageNamespace As String, ByRef StorageInf As DataObjectV50.Device.AdminInfo.CStorageInf) As Boolean
         Dim xmlDoc As New System.Xml.XmlDocument
         xmlDoc.LoadXml(xmlMessage)
 

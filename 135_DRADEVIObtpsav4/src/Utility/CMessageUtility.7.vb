@@ -472,7 +472,7 @@ Namespace Utility
             If Not AbbrSerializer Is Nothing Then
                 Abbr = CType(AbbrSerializer, CAbbr)
                 Dim Abbr_ As CAbbr = Abbr
-                Abbr_.EditFlag = EEditFlag.Insert Or EEditFlag.Delete
+                Abbr_.EditFlag = EEditFlag.Appended Or EEditFlag.Deleted
                 Return True
             End If
 
@@ -490,7 +490,7 @@ Namespace Utility
             If Not GroupAbbrSerializer Is Nothing Then
                 GroupAbbr = CType(GroupAbbrSerializer, CGroupAbbr)
                 Dim GroupAbbr_ As CGroupAbbr = GroupAbbr
-                GroupAbbr_.EditFlag = EEditFlag.Insert Or EEditFlag.Delete
+                GroupAbbr_.EditFlag = EEditFlag.Appended Or EEditFlag.Deleted
                 Return True
             End If
             Return False
@@ -535,7 +535,7 @@ Namespace Utility
                 ' Both names refer to the same object, so the flag set here is visible through the
                 ' ByRef argument.
                 Dim ProgramKey_ As CProgramKey = ProgramKey
-                ProgramKey_.EditFlag = EEditFlag.Insert Or EEditFlag.Delete
+                ProgramKey_.EditFlag = EEditFlag.Appended Or EEditFlag.Deleted
                 Return True
             End If
 
@@ -561,9 +561,9 @@ Namespace Utility
 
             If Not authserializer Is Nothing Then
                 AuthSetting = CType(authserializer, CAuthSetting)
-                AuthSetting.EditFlag = EEditFlag.Insert Or EEditFlag.Delete
-                AuthSetting.ServerEditFlag = EEditFlag.Insert Or EEditFlag.Delete
-                AuthSetting.AuthDataSearch.EditFlag = EEditFlag.Insert Or EEditFlag.Delete
+                AuthSetting.EditFlag = EEditFlag.Appended Or EEditFlag.Deleted
+                AuthSetting.ServerEditFlag = EEditFlag.Appended Or EEditFlag.Deleted
+                AuthSetting.AuthDataSearch.EditFlag = EEditFlag.Appended Or EEditFlag.Deleted
 
                 '対策30193 Whitespace Strings in XML Are Deleted Start
                 Dim i As Integer
@@ -571,7 +571,7 @@ Namespace Utility
                 ' deserializer gave them.
                 For i = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).IsEntryInfo Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = EEditFlag.Insert Or EEditFlag.Delete
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = EEditFlag.Appended Or EEditFlag.Deleted
 
                     End If
                 Next

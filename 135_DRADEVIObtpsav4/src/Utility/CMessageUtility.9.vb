@@ -335,14 +335,14 @@ Namespace Utility
             ' The size comes only from AuthDataType. Bio is always 376 here, and UNDEFINED or any
             ' unlisted type leaves the size at 0, which makes AuthData "".
             Select Case userInfo.UserAuthData.AuthDataType
-                Case CUserAuthData.AuthDataTypeEnum.Bio
+                Case CUserAuthData.AuthDataTypeEnum.Biometric
                     AuthDateSize = 376
                 Case CUserAuthData.AuthDataTypeEnum.Felica
                     AuthDateSize = 8
                 Case CUserAuthData.AuthDataTypeEnum.Mifare
                     AuthDateSize = 4
                     'ver.S.AFES2.0 QVニーズ2190
-                Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     AuthDateSize = 272
                 Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                     AuthDateSize = 272
@@ -353,7 +353,7 @@ Namespace Utility
                 Case CUserAuthData.AuthDataTypeEnum.MifarePid
                     'ver.S.AFES2.0 QVニーズ2190 Mifare Nid 対応
                     AuthDateSize = 16
-                Case CUserAuthData.AuthDataTypeEnum.UNDEFINED
+                Case CUserAuthData.AuthDataTypeEnum.None
 
             End Select
 
@@ -375,14 +375,14 @@ Namespace Utility
                 ' The hex string is also copied into the property for the current type. Types not
                 ' listed here get only AuthData.
                 Select Case userInfo.UserAuthData.AuthDataType
-                    Case CUserAuthData.AuthDataTypeEnum.Bio
+                    Case CUserAuthData.AuthDataTypeEnum.Biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.Felica
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
                         'ver.S.AFES2.0 QVニーズ2190
-                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
@@ -625,7 +625,7 @@ Namespace Utility
                 abbr.SendConfiguration.AddressInfo.PhotoSize = lFileLength.ToString
                 ' The edit flag is set only after the data and size are stored. A failed open or
                 ' read leaves all three unchanged.
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.Set
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.Registered
 
             Catch ex As Exception
 
@@ -775,10 +775,10 @@ Namespace Utility
                     If Not programPageNameInfDoc.SelectSingleNode("//Name/text()") Is Nothing Then
                         ProgramPageName.Name = programPageNameInfDoc.SelectSingleNode("//Name/text()").Value
                         ProgramPageName.IsEntry = True
-                        ProgramPageName.EditFlag = EEditFlag.Set
+                        ProgramPageName.EditFlag = EEditFlag.Registered
                     Else
                         ProgramPageName.Name = ""
-                        ProgramPageName.EditFlag = EEditFlag.Unregistered
+                        ProgramPageName.EditFlag = EEditFlag.NotRegistered
                     End If
 
                     ProgramPageNameInf.ProgramPageNameList.Add(ProgramPageName)

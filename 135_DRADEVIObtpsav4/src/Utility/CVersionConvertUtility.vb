@@ -516,7 +516,7 @@ Public Class CVersionConvertUtility
         End If
         ' The public user is switched off only for simple authentication without a server and
         ' without tracking.
-        If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.SimpleAuthenticate AndAlso
+        If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth AndAlso
                 Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer AndAlso
                 Not targetAuth.AuthSetting.IsTrackWithAuthentication AndAlso
                  targetAuth.AuthSetting.AuthMode.IsPublicUser Then
@@ -575,26 +575,26 @@ Public Class CVersionConvertUtility
                         Return
                     Else
                         ' A Mifare source is rejected when the target uses an HID card type.
-                        If targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass) Then
+                        If targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
                     End If
-                Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaLite 'Add FeliCa card type
+                Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica 'Add FeliCa card type
                     If Not oCanCard.EnableFelica Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                         Return
                     Else
-                        If targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass) Then
+                        If targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
                     End If
 
-                Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx
+                Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                     ' Minor 25 is compared as the number 25, so 3.25 is treated as its own version
                     ' and not as 3.2.
                     If ((oapVersion.Major = 3 AndAlso oapVersion.Minor = 2) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25)) Then
@@ -608,7 +608,7 @@ Public Class CVersionConvertUtility
                     Else
                         ' For HID sources the check is reversed: the target itself must use an HID
                         ' type.
-                        If (Not targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) AndAlso Not targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
+                        If (Not targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) AndAlso Not targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                             Return
@@ -625,7 +625,7 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                         Return
                     Else
-                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
+                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
                             '' The cardType of Auth.xml is not the same with which of AdminSetting.xml.
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
@@ -643,7 +643,7 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                         Return
                     Else
-                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
+                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
                             '' The cardType of Auth.xml is not the same with which of AdminSetting.xml.
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
@@ -661,7 +661,7 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                         Return
                     Else
-                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
+                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
                             '' The cardType of Auth.xml is not the same with which of AdminSetting.xml.
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
@@ -679,7 +679,7 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                         Return
                     Else
-                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
+                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
                             '' The cardType of Auth.xml is not the same with which of AdminSetting.xml.
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
@@ -697,7 +697,7 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                         Return
                     Else
-                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
+                        If (targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
                             '' The cardType of Auth.xml is not the same with which of AdminSetting.xml.
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
@@ -715,14 +715,14 @@ Public Class CVersionConvertUtility
                         sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                         Return
                     Else
-                        If (Not targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidProx) AndAlso Not targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
+                        If (Not targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) AndAlso Not targetAuth.AuthDataType.Equals(Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidiClass)) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
                     End If
                 ' An unknown or unlisted card type keeps its card settings unchanged.
-                Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Unknown
+                Case Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                     'do nothing
                 Case Else
                     'do nothing

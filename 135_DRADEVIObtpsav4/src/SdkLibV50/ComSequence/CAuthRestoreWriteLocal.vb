@@ -42,7 +42,7 @@ Namespace SdkLibV50.ComSequence
 
         End Sub
 
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Device = m_ResultDevice
             End Get
@@ -51,7 +51,7 @@ Namespace SdkLibV50.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -100,13 +100,13 @@ Namespace SdkLibV50.ComSequence
             RaiseEvent TakEnd()
         End Sub
 
-        Public ReadOnly Property ExecuteResult As Boolean
+        Public ReadOnly Property ExecuteResult As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Property LastErrorInfo As ESDKLIBERROR
+        Public Property LastErrorInfo As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -115,7 +115,7 @@ Namespace SdkLibV50.ComSequence
             End Set
         End Property
 
-        Public Property LastSdkErrorInfo As Integer
+        Public Property LastSdkErrorInfo As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 Return m_Fault.faultcode
             End Get
@@ -124,7 +124,7 @@ Namespace SdkLibV50.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail As String
+        Public Property LastOpenAPIErrorDetail As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return m_LastErrorApi
             End Get
@@ -133,7 +133,7 @@ Namespace SdkLibV50.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property LogFileName As String
+        Public ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
             Get
                 ' Returns an empty name when no logger exists.
                 If myLogger Is Nothing Then
@@ -154,7 +154,7 @@ Namespace SdkLibV50.ComSequence
             End Set
         End Property
 
-        Public Event PauseProgress(Type As Integer) Implements IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
 
         Public Event TakEnd() Implements IComExecutable.TakEnd
 
@@ -213,9 +213,9 @@ Namespace SdkLibV50.ComSequence
                 Case CAuthSetting.EAuthModeSimple.None
                     '処理なし　認証なし
 
-                Case CAuthSetting.EAuthModeSimple.IDM, CAuthSetting.EAuthModeSimple.FascaAndIDM
+                Case CAuthSetting.EAuthModeSimple.TrackAccount, CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case CAuthSetting.EAuthModeSimple.KeyData
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
 
             End Select
@@ -225,7 +225,7 @@ Namespace SdkLibV50.ComSequence
             Return True
         End Function
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption
             Set(value As EUserBoxDeleteOption)

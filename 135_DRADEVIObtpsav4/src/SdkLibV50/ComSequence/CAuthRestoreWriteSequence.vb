@@ -46,7 +46,7 @@ Namespace SdkLibV50.ComSequence
 
         End Sub
 
-        Public Property Device() As CDevice Implements IBackupRestore.Device
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
 
@@ -58,7 +58,7 @@ Namespace SdkLibV50.ComSequence
 
 
         Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo _
-                                             Implements IBackupRestore.DeviceManagementInfo
+                                             Implements IComExecutable.DeviceManagementInfo
             Get
                 Return Me.m_DeviceManagementInfo
             End Get
@@ -90,9 +90,9 @@ Namespace SdkLibV50.ComSequence
                 'AuthCounter削除
                 Dim targetAuth As Device.CAuthentication = Me.m_targetDevice.DeviceData.Authentication
 
-                Dim modifyUserCollection As New Device.UserAuth.CUserInfoCollection
+                Dim modifyUserCollection As New DataObjectV50.Device.UserAuth.CUserInfoCollection
 
-                For Each user As Device.UserAuth.CUserInfo In targetAuth.UserCollection
+                For Each user As DataObjectV50.Device.UserAuth.CUserInfo In targetAuth.UserCollection
 
                     Dim AuthNo As String = user.AuthCounter.AuthNo
                     Dim UserType As String = user.AuthCounter.UserType
@@ -116,9 +116,9 @@ Namespace SdkLibV50.ComSequence
 
 
                 'TrackCollection削除
-                Dim modifyTrackCollection As New Device.UserAuth.CTrackInfoCollection
+                Dim modifyTrackCollection As New DataObjectV50.Device.UserAuth.CTrackInfoCollection
 
-                For Each track As Device.UserAuth.CTrackInfo In targetAuth.TrackCollection
+                For Each track As DataObjectV50.Device.UserAuth.CTrackInfo In targetAuth.TrackCollection
 
                     Dim TrackID As String = track.TrackCounter.TrackID
                     Dim TrackType As String = track.TrackCounter.TrackType
@@ -206,13 +206,13 @@ Namespace SdkLibV50.ComSequence
             RaiseEvent TakEnd()
         End Sub
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR Implements IBackupRestore.LastErrorInfo
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -225,7 +225,7 @@ Namespace SdkLibV50.ComSequence
         ''' faultcode is held as a string and converted with CType on read, so it must hold an
         ''' integer string or the read throws.
         ''' </summary>
-        Public Property LastSdkErrorInfo() As Integer Implements IBackupRestore.LastSdkErrorInfo
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 Return CType(Me.m_Fault.faultcode, Integer)
             End Get
@@ -245,7 +245,7 @@ Namespace SdkLibV50.ComSequence
         ''' <summary>
         ''' Empty string when no logger exists.
         ''' </summary>
-        Public ReadOnly Property LogFileName() As String Implements IBackupRestore.LogFileName
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     Return ""
@@ -586,7 +586,7 @@ Namespace SdkLibV50.ComSequence
                            DeviceAuthMethod.Equals("BiometricAuth") Then
 
                         ' 生体認証(Webサービスが変わるため、別関数とする)
-                        Dim oColBiometricUserInfo As Device.UserAuth.CUserInfoCollection = Nothing
+                        Dim oColBiometricUserInfo As DataObjectV50.Device.UserAuth.CUserInfoCollection = Nothing
                         '########## ユーザ認証データ転送 ##########
                         oColBiometricUserInfo = Converter.CAuthDataUtility.CreateBiometricRegiserUserList_Au102_Restore(m_targetDevice.DeviceData.Authentication.UserCollection)
                         blnRet = WriteUserAuthData(oColBiometricUserInfo)
@@ -622,7 +622,7 @@ Namespace SdkLibV50.ComSequence
 
                     '共有の登録
                     'Targetのデータに合わせて処理を行う
-                    Dim regdata As Device.UserAuth.CUserInfo = Converter.CAuthDataUtility.CreateRegistPublicUserSetting(m_targetDevice)
+                    Dim regdata As DataObjectV50.Device.UserAuth.CUserInfo = Converter.CAuthDataUtility.CreateRegistPublicUserSetting(m_targetDevice)
                     blnRet = WritePublicUser(regdata)
                     If blnRet = False Then
                         ' 認証設定の登録に失敗しました
@@ -863,10 +863,10 @@ Namespace SdkLibV50.ComSequence
 
         End Function
 
-        Public Event NextDevice(ByVal percentage As Double) _
+        Public Event NextDevice(ByVal sStatus As String) _
             Implements IComExecutable.nextDevice
 
-        Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As Device.UserAuth.CUserInfo, _
+        Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As DataObjectV50.Device.UserAuth.CUserInfo, _
                                                              ByVal _CurrentDevice As Device.CDeviceData) As Boolean
 
             Return False
@@ -1040,51 +1040,51 @@ Namespace SdkLibV50.ComSequence
         ''' True only when the user's AuthDataType equals the given device type; None and unlisted
         ''' values give False. The user is not changed, despite ByRef.
         ''' </summary>
-        Private Function UserEditForCardType(ByRef _User As Device.UserAuth.CUserInfo, _
-                                             ByVal deviceAuthType As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
+        Private Function UserEditForCardType(ByRef _User As DataObjectV50.Device.UserAuth.CUserInfo, _
+                                             ByVal deviceAuthType As DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
             Select Case deviceAuthType
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BiometricAuth Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc Then
                         Return True
                     End If
-                Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
-                    If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
+                Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                    If _User.UserAuthData.AuthDataType = DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
             End Select
@@ -1098,21 +1098,21 @@ Namespace SdkLibV50.ComSequence
 
             Try
 
-                For Each user As Device.UserAuth.CUserInfo In _Device.DeviceData.Authentication.UserCollection
+                For Each user As DataObjectV50.Device.UserAuth.CUserInfo In _Device.DeviceData.Authentication.UserCollection
 
                     If Not user.UserAuthData.AuthData Is Nothing AndAlso _
                        user.UserAuthData.AuthData.Length > 0 Then
 
-                        Dim DeviceAuthType As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType()
-                        Dim DeviceAuthType2 As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType2()
+                        Dim DeviceAuthType As DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType()
+                        Dim DeviceAuthType2 As DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType2()
 
-                        Dim eType As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                        Dim eType As DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
                         Select Case DeviceAuthType
                             ' Primary type biometric: data is cleared when the backup's biometric
                             ' device type differs from that in DeviceDataB02. eType stays None, so
                             ' these users skip the second Select.
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 '生体認証データの場合、機種が変更する場合クリアする
                                 If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType <> _
                                    _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
@@ -1123,7 +1123,7 @@ Namespace SdkLibV50.ComSequence
 
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
                             ' The second type is tried only when it is biometric or None. None
                             ' never matches, so only biometric data is caught this way.
@@ -1131,8 +1131,8 @@ Namespace SdkLibV50.ComSequence
                                 'カードのAuthDataの場合
                                 If UserEditForCardType(user, DeviceAuthType) Then
                                     eType = DeviceAuthType
-                                ElseIf DeviceAuthType2 = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth OrElse _
-                                       DeviceAuthType2 = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
+                                ElseIf DeviceAuthType2 = DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric OrElse _
+                                       DeviceAuthType2 = DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                                     If UserEditForCardType(user, DeviceAuthType2) Then
                                         eType = DeviceAuthType2
                                     End If
@@ -1143,14 +1143,14 @@ Namespace SdkLibV50.ComSequence
                         '2.1 以降は常に残しておく
                         Select Case eType
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 '認証情報の比較の為残しておく
                                 Continue For
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                                 Continue For
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
 
                                 If Not user.UserAuthData.CardType = "Felica" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1159,7 +1159,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
 
                                 If Not user.UserAuthData.CardType = "Mifare" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1168,7 +1168,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
 
                                 If Not user.UserAuthData.CardType = "Hid" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1177,7 +1177,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
 
                                 If Not user.UserAuthData.CardType = "FcfGeneral" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1186,7 +1186,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
 
                                 If Not user.UserAuthData.CardType = "FcfCampus" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1195,7 +1195,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
 
                                 If Not user.UserAuthData.CardType = "Ssfc" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1204,7 +1204,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
 
                                 If Not user.UserAuthData.CardType = "LegicPid" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1213,7 +1213,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
 
                                 If Not user.UserAuthData.CardType = "MifarePid" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1222,7 +1222,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
 
                                 If Not user.UserAuthData.CardType = "FelicaPrivate" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
@@ -1231,7 +1231,7 @@ Namespace SdkLibV50.ComSequence
                                     Continue For
                                 End If
 
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                            Case DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                 If Not user.UserAuthData.CardType = "HidIClass" Then
                                     user.AuthUserSetting.CardAuthData = Nothing
                                     user.AuthUserSetting.BiometricAuthData = Nothing

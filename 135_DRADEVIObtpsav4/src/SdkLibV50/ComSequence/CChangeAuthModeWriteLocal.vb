@@ -21,7 +21,7 @@ Namespace SdkLibV50.ComSequence
         ''' <value></value>
         ''' <returns>m_ResultDevice:処理結果のデバイス</returns>
         ''' <remarks></remarks>
-        Public Property Device() As DataObjectV50.CDevice Implements IComExecutable.DeviceV50
+        Public Property Device() As DataObjectV50.CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -125,11 +125,11 @@ Namespace SdkLibV50.ComSequence
             Dim bConvert As Boolean = False
             Dim currentTrackMode As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim resultTrackMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-            If currentTrackMode = CAuthSetting.ETrackModeSimple.UserName AndAlso _
+            If currentTrackMode = CAuthSetting.ETrackModeSimple.Account AndAlso _
                    resultTrackMode = CAuthSetting.ETrackModeSimple.Password Then
                 bConvert = True
             ElseIf currentTrackMode = CAuthSetting.ETrackModeSimple.Password AndAlso _
-                   resultTrackMode = CAuthSetting.ETrackModeSimple.UserName Then
+                   resultTrackMode = CAuthSetting.ETrackModeSimple.Account Then
                 bConvert = True
             End If
             If bConvert = False Then
@@ -139,7 +139,7 @@ Namespace SdkLibV50.ComSequence
             Dim trackList As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
             Dim trackCount As Integer = 0
             For trackCount = 0 To trackList.Count - 1
-                If resultTrackMode = CAuthSetting.ETrackModeSimple.UserName Then
+                If resultTrackMode = CAuthSetting.ETrackModeSimple.Account Then
                     ' To UserName mode, the name takes the old password and the info is cleared.
                     ' For example, password "1234" gives name "1234" and empty info.
                     trackList.Item(trackCount).TrackSetting.TrackName = trackList.Item(trackCount).TrackSetting.TrackPassword
@@ -183,7 +183,7 @@ Namespace SdkLibV50.ComSequence
                         Exit Select
                     ' User modes act only on private boxes of type "User". All users are removed,
                     ' and the track list is left intact.
-                    Case CAuthSetting.EAuthModeSimple.UserPassword, CAuthSetting.EAuthModeSimple.UserBypass
+                    Case CAuthSetting.EAuthModeSimple.UserAuth, CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                         ' Walks backwards so that RemoveAt(i) only shifts entries that have
                         ' already been visited.
                         For i As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
@@ -206,7 +206,7 @@ Namespace SdkLibV50.ComSequence
                         m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
                     ' TrackID mode acts only on private boxes of type "Group". All track entries
                     ' are removed, and the user list is left intact.
-                    Case CAuthSetting.EAuthModeSimple.TrackID
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount
                         For i As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" _
                                             AndAlso m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.BoxType = "Group" Then
@@ -355,7 +355,7 @@ Namespace SdkLibV50.ComSequence
         ''' 次デバイスへ移動した旨を通知します。
         ''' </summary>
         ''' <remarks></remarks>
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
         ''' <summary>

@@ -580,11 +580,11 @@ Public Class CChangeAuthModeWriteSequence
         Dim AfterSimpleTrackMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
         '単純トラックのタイプが「トラックID」⇔「トラック名」である場合、入れ替え操作を行う
-        If BeforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.E_TRACK_ID AndAlso AfterSimpleTrackMode = CAuthSetting.ETrackModeSimple.E_TRACK_NAME Then
+        If BeforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account AndAlso AfterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Password Then
 
             ConvertTrackFlg = True
 
-        ElseIf BeforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.E_TRACK_NAME AndAlso AfterSimpleTrackMode = CAuthSetting.ETrackModeSimple.E_TRACK_ID Then
+        ElseIf BeforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.Password AndAlso AfterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account Then
 
             ConvertTrackFlg = True
 
@@ -602,7 +602,7 @@ Public Class CChangeAuthModeWriteSequence
 
             ' When switching to ID mode, the name takes the password value and the info is
             ' cleared. When switching to name mode, the password and info take the name.
-            If AfterSimpleTrackMode = CAuthSetting.ETrackModeSimple.E_TRACK_ID Then
+            If AfterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account Then
 
                 ' シンプル トラック認証書き込み後の設定が単純トラックIDであれば、
                 ' 強制設定により入れ替え後の値をセット
@@ -919,7 +919,7 @@ Public Class CChangeAuthModeWriteSequence
             ' The counter must carry the same ID as the setting so that the counter reset matches
             ' each track.
             oTrackInfoCollection.Item(index).TrackCounter.TrackID = after
-            oTrackInfoCollection.Item(index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.E_UPDATE
+            oTrackInfoCollection.Item(index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
             oTrackIDLinkTable.Item(before) = after
 
@@ -975,7 +975,7 @@ Public Class CChangeAuthModeWriteSequence
 
             oUserInfoCollection.Item(index).AuthUserSetting.AuthNo = after
             oUserInfoCollection.Item(index).AuthCounter.AuthNo = after
-            oUserInfoCollection.Item(index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.E_UPDATE
+            oUserInfoCollection.Item(index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
         Next
 
@@ -988,7 +988,7 @@ Public Class CChangeAuthModeWriteSequence
     ''' <summary>
     ''' Returns the result device built by Execute, not the device passed to the constructor.
     ''' </summary>
-    Public Property Device() As CDevice
+    Public Property Device() As CDevice Implements IComExecutable.Device
 
         Get
             Return m_ResultDevice
@@ -1002,7 +1002,7 @@ Public Class CChangeAuthModeWriteSequence
 
     End Property
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
 
         Get
             Return m_ExecuteResult
@@ -1012,7 +1012,7 @@ Public Class CChangeAuthModeWriteSequence
 
     End Property
 
-    Public Property Parent() As Form
+    Public Property Parent() As Form Implements IComExecutable.Parent
 
         Get
 
@@ -1161,7 +1161,7 @@ Public Class CChangeAuthModeWriteSequence
     End Sub
 
 
-    Public Event NextDevice(ByVal DeviceManagementInfo As CDeviceManagementInfo) Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' Defaults to E_Public, so boxes are deleted only when E_Delete is set explicitly.

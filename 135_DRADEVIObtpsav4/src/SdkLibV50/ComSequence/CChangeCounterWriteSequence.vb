@@ -25,10 +25,10 @@ Namespace SdkLibV50.ComSequence
 
         Private m_ExecuteResult As Boolean
         Private m_Parent As System.Windows.Forms.Form
-        Public Event PauseProgress(ByVal [Resume] As Boolean) Implements SdkLibV50.IComExecutable.PauseProgress
-        Public Event TakEnd() Implements SdkLibV50.IComExecutable.TakEnd
+        Public Event PauseProgress(ByVal [Resume] As Boolean) Implements IComExecutable.PauseProgress
+        Public Event TakEnd() Implements IComExecutable.TakEnd
         Public Event NextProgress(ByVal percent As Double) Implements IComExecutable.NextProgress
-        Public Event NextDevice(ByVal oDevice As CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' The crypto key is only used to encrypt the recovery backup written before any change is
@@ -341,7 +341,7 @@ Namespace SdkLibV50.ComSequence
                 End If
 
                 'SimpleTrackMode
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.OFF Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                     finish = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If Not finish Then
                         LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -661,7 +661,7 @@ NextUserBox:
                 oTrackInfoCollection(i).TrackCounter.TrackID = newTrackID
                 ' Every track is flagged EDIT so all of them are registered again after the
                 ' deletion.
-                oTrackInfoCollection(i).EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDIT
+                oTrackInfoCollection(i).EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 ' If two tracks shared an old ID, the later mapping overwrites the earlier one.
                 oTrackIDLinkTable(orgTrackID) = newTrackID
@@ -700,14 +700,14 @@ NextUserBox:
 
                 oUserInfoCollection(i).AuthUserSetting.AuthNo = newAuthNo
                 oUserInfoCollection(i).AuthCounter.AuthNo = newAuthNo
-                oUserInfoCollection(i).EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDIT
+                oUserInfoCollection(i).EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
             Next
 
         End Sub
 
 
-        Public Property Device() As DataObjectV50.CDevice
+        Public Property Device() As DataObjectV50.CDevice Implements IComExecutable.Device
 
             Get
                 Return m_ResultDevice
@@ -718,7 +718,7 @@ NextUserBox:
         End Property
 
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
 
             Get
                 Return m_ExecuteResult
@@ -726,7 +726,7 @@ NextUserBox:
 
         End Property
 
-        Public Property Parent() As System.Windows.Forms.Form
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
 
             Get
                 Return m_Parent
@@ -737,7 +737,7 @@ NextUserBox:
         End Property
 
 #Region "インターフェース"
-        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements SdkLibV50.IComExecutable.DeviceManagementInfo
+        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -746,7 +746,7 @@ NextUserBox:
             End Set
         End Property
 
-        Public Property LastSdkErrorInfo() As Integer Implements SdkLibV50.IComExecutable.LastSdkErrorInfo
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' faultcode must hold an integer string, or CInt throws.
                 Return CInt(m_Fault.faultcode)
@@ -756,7 +756,7 @@ NextUserBox:
             End Set
         End Property
 
-        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements SdkLibV50.IComExecutable.LastErrorInfo
+        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -765,7 +765,7 @@ NextUserBox:
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String Implements SdkLibV50.IComExecutable.LastOpenAPIErrorDetail
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 ' An empty string means no fault has been recorded.
                 If m_Fault Is Nothing Then
@@ -821,7 +821,7 @@ NextUserBox:
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' The logger is not created until a sequence runs, so an empty string is returned
                 ' until then.
@@ -844,7 +844,7 @@ NextUserBox:
         ''' Defaults to E_Public until the caller sets it through BoxDeleteOption.
         ''' </summary>
         Private myBoxDeleteOption As CSdkSequence.EUserBoxDeleteOption = CSdkSequence.EUserBoxDeleteOption.E_Public
-        Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption Implements SdkLibV50.IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption
             Set(ByVal value As CSdkSequence.EUserBoxDeleteOption)
                 myBoxDeleteOption = value
             End Set

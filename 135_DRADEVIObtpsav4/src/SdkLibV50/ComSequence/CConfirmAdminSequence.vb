@@ -328,16 +328,13 @@ Namespace SdkLibV50.ComSequence
         ''' 次の機器への処理を通知する。
         ''' </summary>
         ''' <remarks></remarks>
-        Public Event NextDevice(ByVal device As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, _
-                                      ByVal ResultDevice As CDevice, _
-                                      ByVal executeResult As Boolean, _
-                                      ByVal error_device As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo) Implements ComSequence.IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements ComSequence.IComExecutable.NextDevice
 
         ''' <summary>
         ''' HDDデータの個人BOXの削除オプションを設定する。
         ''' </summary>
         ''' <value></value>
-        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements ComSequence.IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
             Set(ByVal value As EUserBoxDeleteOption)
                 ' The property is write-only: the caller sets the value and cannot read it back.
                 myBoxDeleteOption = value

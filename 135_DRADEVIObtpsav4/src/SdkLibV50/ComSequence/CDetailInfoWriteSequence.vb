@@ -250,14 +250,14 @@ Namespace SdkLibV50.ComSequence
                         ' WriteAuthData writes the permanent authentication setting only when this
                         ' flag is NoEdit. Resetting it here, whenever the authentication data
                         ' differs from the device copy, is what triggers that write.
-                        If Not m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit Then
-                            m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit
+                        If Not m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
+                            m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered
                         End If
                     End If
 
                     If Not bIsAuthDataEdited Then
                         For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                            If m_targetDevice.DeviceData.Authentication.UserCollection.Item(i).EditFlag = EEditFlag.Edited Then
+                            If m_targetDevice.DeviceData.Authentication.UserCollection.Item(i).EditFlag = EEditFlag.Modified Then
                                 bIsAuthDataEdited = True
                             End If
                         Next i
@@ -265,7 +265,7 @@ Namespace SdkLibV50.ComSequence
 
                     If Not bIsAuthDataEdited Then
                         For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                            If m_targetDevice.DeviceData.Authentication.TrackCollection.Item(i).EditFlag = EEditFlag.Edited Then
+                            If m_targetDevice.DeviceData.Authentication.TrackCollection.Item(i).EditFlag = EEditFlag.Modified Then
                                 bIsAuthDataEdited = True
                             End If
                         Next i
@@ -520,8 +520,8 @@ Namespace SdkLibV50.ComSequence
 
             ' The authentication mode comparison applies only when simple authentication or simple
             ' track mode is on. With both off, a changed mode is not checked.
-            If Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.E_AuthOff) OrElse
-                Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.E_TrackOff) Then
+            If Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None) OrElse
+                Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None) Then
                 If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                     LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                     Return False
@@ -599,7 +599,7 @@ Namespace SdkLibV50.ComSequence
 
                 userList = Converter.CAuthDataUtility.CreateRegistUserListOmitIcCard(m_targetDevice)
 
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
                     If Not WriteDevicePermanentSetting_Authentication() Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False
@@ -766,7 +766,7 @@ Namespace SdkLibV50.ComSequence
                     trackInfo = trackList.ItemByTrackID(Convert.ToInt32(userInfo.AuthUserSetting.TrackID))
                 End If
 
-                If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Edited Then
+                If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Modified Then
 
                     userInfo.AuthUserSetting.TrackName = ""
                     userInfo.AuthUserSetting.TrackID = ""
@@ -1739,8 +1739,8 @@ Namespace SdkLibV50.ComSequence
                 Return False
             End If
 
-            If Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.E_AuthOff) OrElse
-                Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.E_TrackOff) Then
+            If Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None) OrElse
+                Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None) Then
                 If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                     LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                     Return False
@@ -1818,7 +1818,7 @@ Namespace SdkLibV50.ComSequence
                 deleteUserList = Converter.CAuthDataUtility.CreateDeleteUserList(m_targetDevice)
 
                 deleteTrackList2 = Converter.CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoEdit Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
                     If Not WriteDevicePermanentSetting_Authentication() Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False

@@ -142,19 +142,19 @@ Public Class CLocalFileConctol
                 _AbbrData.AbbrNo = index.ToString("D3")
                 ' Each pre-filled slot is marked as an add, so it is still to be registered on the
                 ' MFP.
-                _AbbrData.EditFlag = EEditFlag.Add_Data_Act_On_MFP
+                _AbbrData.EditFlag = EEditFlag.Appended
                 .AbbrCollection.Add(_AbbrData.Copy)
             Next
             For index As Integer = 1 To 100
                 Dim _GroupAbbrData As New CGroupAbbr
                 _GroupAbbrData.GroupAbbrNo = index.ToString("D3")
-                _GroupAbbrData.EditFlag = EEditFlag.Add_Data_Act_On_MFP
+                _GroupAbbrData.EditFlag = EEditFlag.Appended
                 .GroupAbbrCollection.Add(_GroupAbbrData.Copy)
             Next
             For index As Integer = 1 To 400
                 Dim _ProgramKeyData As New CProgramKey
                 _ProgramKeyData.KeyNo = index.ToString("D3")
-                _ProgramKeyData.EditFlag = EEditFlag.Add_Data_Act_On_MFP
+                _ProgramKeyData.EditFlag = EEditFlag.Appended
                 .ProgramKeyCollection.Add(_ProgramKeyData.Copy)
             Next
         End With
@@ -212,19 +212,19 @@ Public Class CLocalFileConctol
 
                     'ローカルファイル上のデータは「2：アプリ上で新規追加、MFPへの登録なし」または「3：アプリ上で新規追加し、既にMFPへ登録済み」がありうる。
                     'ローカルファイル上のデータを書き替える時には、「3：アプリ上で新規追加し、既にMFPへ登録済み」への変更無しとする。
-                    Case EEditFlag.Keep_Data_Act_On_MFP, EEditFlag.Edit_Data_Act_On_MFP_Only
+                    Case EEditFlag.Registered, EEditFlag.Modified
 
                         ' Keep and Edit_Only both become a plain edit; add flags are left as they
                         ' are.
-                        _CAbbr.EditFlag = EEditFlag.Edit_Data_Act_On_MFP
+                        _CAbbr.EditFlag = EEditFlag.Modified
 
-                    Case EEditFlag.Delete_Data_Act_On_MFP
+                    Case EEditFlag.Deleted
                         'PCサーバー上のみ残った、すでに削除されたデータの対応
                         Dim _cAbbr2 As New CAbbr
                         ' A deleted entry is replaced by an empty one with the same number and an
                         ' add flag. The slot stays, and address collections never shrink.
                         _cAbbr2.AbbrNo = _CAbbr.AbbrNo
-                        _cAbbr2.EditFlag = EEditFlag.Add_Data_Act_On_MFP
+                        _cAbbr2.EditFlag = EEditFlag.Appended
                         _CAbbr = _cAbbr2
 
                 End Select
@@ -242,15 +242,15 @@ Public Class CLocalFileConctol
 
                     'ローカルファイル上のデータは「2：アプリ上で新規追加、MFPへの登録なし」または「3：アプリ上で新規追加し、既にMFPへ登録済み」がありうる。
                     'ローカルファイル上のデータを書き替える時には、「3：アプリ上で新規追加し、既にMFPへ登録済み」への変更無しとする。
-                    Case EEditFlag.Keep_Data_Act_On_MFP, EEditFlag.Edit_Data_Act_On_MFP_Only
+                    Case EEditFlag.Registered, EEditFlag.Modified
 
-                        _CGroupAbbr.EditFlag = EEditFlag.Edit_Data_Act_On_MFP
+                        _CGroupAbbr.EditFlag = EEditFlag.Modified
 
-                    Case EEditFlag.Delete_Data_Act_On_MFP
+                    Case EEditFlag.Deleted
                         'PCサーバー上のみ残った、すでに削除されたデータの対応
                         Dim _cGroupAbbr2 As New CGroupAbbr
                         _cGroupAbbr2.GroupAbbrNo = _CGroupAbbr.GroupAbbrNo
-                        _cGroupAbbr2.EditFlag = EEditFlag.Add_Data_Act_On_MFP
+                        _cGroupAbbr2.EditFlag = EEditFlag.Appended
                         _CGroupAbbr = _cGroupAbbr2
 
                 End Select
@@ -266,15 +266,15 @@ Public Class CLocalFileConctol
 
                     'ローカルファイル上のデータは「2：アプリ上で新規追加、MFPへの登録なし」または「3：アプリ上で新規追加し、既にMFPへ登録済み」がありうる。
                     'ローカルファイル上のデータを書き替える時には、「3：アプリ上で新規追加し、既にMFPへ登録済み」への変更無しとする。
-                    Case EEditFlag.Keep_Data_Act_On_MFP, EEditFlag.Edit_Data_Act_On_MFP_Only
+                    Case EEditFlag.Registered, EEditFlag.Modified
 
-                        _CProgramKey.EditFlag = EEditFlag.Edit_Data_Act_On_MFP
+                        _CProgramKey.EditFlag = EEditFlag.Modified
 
-                    Case EEditFlag.Delete_Data_Act_On_MFP
+                    Case EEditFlag.Deleted
                         'PCサーバー上のみ残った、すでに削除されたデータの対応
                         Dim _CProgramKey2 As New CProgramKey
                         _CProgramKey2.KeyNo = _CProgramKey.KeyNo
-                        _CProgramKey2.EditFlag = EEditFlag.Add_Data_Act_On_MFP
+                        _CProgramKey2.EditFlag = EEditFlag.Appended
                         _CProgramKey = _CProgramKey2
 
                 End Select
@@ -288,11 +288,11 @@ Public Class CLocalFileConctol
                 Select Case _CUserInfo.EditFlag
                     ' Unlike address slots, deleted users are removed rather than blanked. This
                     ' pass only normalises the flags of kept entries.
-                    Case EEditFlag.Edit_Data_Act_On_MFP, _
-                         EEditFlag.Keep_Data_Act_On_MFP, _
-                         EEditFlag.Edit_Data_Act_On_MFP_Only
+                    Case EEditFlag.Modified, _
+                         EEditFlag.Registered, _
+                         EEditFlag.Modified
 
-                        _CUserInfo.EditFlag = EEditFlag.Edit_Data_Act_On_MFP
+                        _CUserInfo.EditFlag = EEditFlag.Modified
 
                 End Select
                 _Device.DeviceData.Authentication.UserCollection.Item(_Index) = _CUserInfo
@@ -304,7 +304,7 @@ Public Class CLocalFileConctol
                 Dim _CUserInfo As CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(_Index)
 
                 Select Case _CUserInfo.EditFlag
-                    Case EEditFlag.Delete_Data_Act_On_MFP
+                    Case EEditFlag.Deleted
                         '削除
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(_Index)
                 End Select
@@ -323,11 +323,11 @@ Public Class CLocalFileConctol
                 Dim _CTrackInfo As CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(_Index)
 
                 Select Case _CTrackInfo.EditFlag
-                    Case EEditFlag.Edit_Data_Act_On_MFP, _
-                         EEditFlag.Keep_Data_Act_On_MFP, _
-                         EEditFlag.Edit_Data_Act_On_MFP_Only
+                    Case EEditFlag.Modified, _
+                         EEditFlag.Registered, _
+                         EEditFlag.Modified
 
-                        _CTrackInfo.EditFlag = EEditFlag.Edit_Data_Act_On_MFP
+                        _CTrackInfo.EditFlag = EEditFlag.Modified
 
                 End Select
                 _Device.DeviceData.Authentication.TrackCollection.Item(_Index) = _CTrackInfo
@@ -338,7 +338,7 @@ Public Class CLocalFileConctol
                 Dim _CTrackInfo As CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(_Index)
 
                 Select Case _CTrackInfo.EditFlag
-                    Case EEditFlag.Delete_Data_Act_On_MFP
+                    Case EEditFlag.Deleted
                         '削除
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(_Index)
                 End Select

@@ -102,7 +102,7 @@ Namespace SdkLibV50.ComSequence
                     Select Case item.SendConfiguration.AddressInfo.PhotoEditFlag
                         ' Only ReadWrite and Undefined entries are written. Any other flag falls
                         ' to Case Else and is skipped silently.
-                        Case Device.Common.CEnumDefine.EEditFlag.ReadWrite, Device.Common.CEnumDefine.EEditFlag.Undefined
+                        Case Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                             '顔写真情報
                             base64photo = item.SendConfiguration.AddressInfo.PhotoData
 
@@ -242,7 +242,7 @@ Namespace SdkLibV50.ComSequence
                     programKey = m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(index)
 
                     '変更可能
-                    If programKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.ReadWrite OrElse programKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Undefined Then
+                    If programKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified OrElse programKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                         '証明書情報
                         base64cert = programKey.SendConfiguration.AddressInfo.CertificationData
 
@@ -357,7 +357,7 @@ Namespace SdkLibV50.ComSequence
             Dim msgTotal As String = "/" & _UserInfoCollection.Count
             Dim userInfo As Device.UserAuth.CUserInfo
 
-            authDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardAuth
+            authDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
             Dim _AuthNo As Integer = 0
             Dim bioUser As Device.UserAuth.CUserInfo
             Dim type As String
@@ -389,27 +389,27 @@ Namespace SdkLibV50.ComSequence
                     ' type, BiometricCardAuth included, maps to "CardAuth". Any other value leaves
                     ' type empty, and the user is skipped below.
                     Select Case AuthType
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             type = "BiometricAuth" '指静脈種別
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricCardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardBioAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardPassOfficeAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardWithMinimumPass
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardWithPass
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardWithShowMinimumPass
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardWithShowPass
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.SelectCardPassAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             type = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.SelectCardPassBioAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             type = "CardAuth"
                     End Select
 
@@ -541,7 +541,7 @@ Namespace SdkLibV50.ComSequence
                 ' Only BiometricAuth selects the biometric package. None sends nothing. Every
                 ' other type uploads card data.
                 Select Case AuthType
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         dataInfo.RequestItem = Message.CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                     Case CAuthDeviceSetting.AuthDataTypeEnum.None
                         ' Returning from inside the Try still runs the Finally, which deletes the

@@ -372,7 +372,7 @@ Namespace SdkLibV50.ComSequence
                     ' Only entries flagged TYPE_UPDATE are sent, but progress still uses the
                     ' collection index. With five entries where only the 2nd and 5th are flagged,
                     ' it shows "2/5" and then "5/5".
-                    If myTrackInfo.EditFlag = CEnumDefine.EEditFlag.TYPE_UPDATE Then
+                    If myTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         RaiseEvent NowExcutingStatus(ProgressMessage & CStr(intIndex + 1) & result_TotalCounts)
 
                         ' SettingMessage is placed verbatim as {4}, so it must be a complete XML
@@ -577,7 +577,7 @@ Namespace SdkLibV50.ComSequence
                     myTrackInfo = _TrackInfoCollection.Item(intIndex)
                     ' Only TYPE_ADD entries are sent. Progress uses the collection index, so
                     ' skipped entries leave gaps in the numbers shown.
-                    If myTrackInfo.EditFlag = CEnumDefine.EEditFlag.TYPE_ADD Then
+                    If myTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         RaiseEvent NowExcutingStatus(ProgressMessage & CStr(intIndex + 1) & result_TotalCounts)
                         ' Every appended entry is sent with TrackID "0". The caller's TrackSetting
                         ' keeps "0" after the call, whatever it held before.

@@ -314,7 +314,7 @@ Namespace SdkLibV50.ComSequence
                 For index As Integer = 0 To abbrList.Count - 1
                     abbr = abbrList.Item(index)
 
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         If isSupportedSendMode(abbr) Then
                             ' Only requests that are actually sent count toward the every-20th
                             ' pause.

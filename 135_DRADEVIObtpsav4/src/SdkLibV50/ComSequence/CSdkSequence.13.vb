@@ -16,6 +16,9 @@ Namespace SdkLibV50.ComSequence
 
     Partial Public MustInherit Class CSdkSequence
 
+        ' 処理結果の初期値
+        Private Const CST_TRUE As Boolean = True
+        Private Const CST_FALSE As Boolean = False
 
 
 
@@ -360,7 +363,7 @@ Namespace SdkLibV50.ComSequence
                 For i As Integer = 0 To grpList.Count - 1
                     groupabbr = grpList.Item(i)
 
-                    If groupabbr.EditFlag = CEnumDefine.EEditFlag.[New] Then
+                    If groupabbr.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ngcount = ngcount + 1
 
                         groupAbbrString = groupAbbrString.Replace("<SendGroup />", "")

@@ -42,7 +42,7 @@ Namespace SdkLibV50.ComSequence
             Try
                 For i As Integer = 0 To pgList.Count - 1
                     pg = pgList(i)
-                    If pg.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+                    If pg.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         executedCount += 1
                         Dim temp As String = CMessageUtility.GetProgramKeyMessage(pg, m_MessageNamespace)
                         ' Boolean.ToString gives "True"/"False", but the message needs lower-case
@@ -236,7 +236,7 @@ Namespace SdkLibV50.ComSequence
             Try
                 For i As Integer = 0 To m_targetDevice.DeviceData.Address.AbbrCollection.Count - 1
                     abbr = m_targetDevice.DeviceData.Address.AbbrCollection(i)
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.eEdit Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         If abbr.IsSendModeTypeBox Then
                             ' Progress advances before each creation attempt by dProgressValue,
                             ' which defaults to 0.
@@ -306,7 +306,7 @@ Namespace SdkLibV50.ComSequence
                 For Each abbr As CAbbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
                     ' Only entries being deleted are checked. The flags are set to True when
                     ' linked and never cleared here, so a True from an earlier run stays.
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.eDelete Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         If tsi.IsLinkedToAbbr(abbr.AbbrNo) Then
                             abbr.IsLinkedToTsi = True
                         End If
@@ -328,7 +328,7 @@ Namespace SdkLibV50.ComSequence
         ''' </summary>
         Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
             If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode _
-                <> CAuthSetting.EAuthModeSimple.eTrack Then
+                <> CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return False
             End If
 

@@ -651,11 +651,11 @@ Partial Public MustInherit Class CSdkSequence
     End Function
 
     Protected Function isUserAuthOn(ByVal target As DataObjectV50.Device.UserAuth.CAuthSetting) As Boolean
-        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.[On] Then
+        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
             Return True
         End If
         ' OnWithPassword is also treated as track management in isTrackManagementOn.
-        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.[OnWithPassword] Then
+        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
             Return True
         End If
 
@@ -663,13 +663,13 @@ Partial Public MustInherit Class CSdkSequence
     End Function
 
     Protected Function isTrackManagementOn(ByVal target As DataObjectV50.Device.UserAuth.CAuthSetting) As Boolean
-        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.OnSimpleManagement Then
+        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
             Return True
         End If
-        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.OnSimpleManagementWithAuthentication Then
+        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
             Return True
         End If
-        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.[OnWithPassword] Then
+        If target.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
             Return True
         End If
 

@@ -342,14 +342,14 @@ Partial Public MustInherit Class CSdkSequence
             DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
         '//デバイス設定が生体認証だった場合、戻り値は必ず生体認証にする
-        If oDeviceType = DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth Then
-            Return DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
+        If oDeviceType = DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
+            Return DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
         End If
 
         ' Types not listed here leave oRet as None, which makes WriteUserAuthData skip that user.
         Select Case oUserDeviceType
-            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BioAuth
-                oRet = DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
+            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
+                oRet = DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
             Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                 oRet = DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
             Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
@@ -435,7 +435,7 @@ Partial Public MustInherit Class CSdkSequence
                 oAuthDataType = ConvertAuthDataType(oAuthDataType, oUserInfo.UserAuthData.AuthDataType)
 
                 Select Case oAuthDataType
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         strAuthKey = "BiometricAuth"
                         strCardType = ""
                         ' This branch does not assign nDataSize itself. AuthDataSize and the
@@ -538,7 +538,7 @@ Partial Public MustInherit Class CSdkSequence
 
 
                 '//生体型の場合は<CardType></CardType>という余計なものが入るので追加で消す
-                If oAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.BioAuth Then
+                If oAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                     ' String.Format always emits a CardType element. It is empty here because the
                     ' BioAuth branch clears strCardType, so removing it leaves only the biometric
                     ' device type.

@@ -17,8 +17,6 @@ Partial Public MustInherit Class CSdkSequence
     ' 設定を行う機器に対する設定データ（ターゲットデバイスに書き込むデータ）
 
     ' リクエスト
-    <System.CLSCompliant(False)>
-    Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
     ' レスポンス
 
@@ -27,8 +25,6 @@ Partial Public MustInherit Class CSdkSequence
     ' ロックキー
 
     ' OAPバージョン
-    <System.CLSCompliant(False)>
-    Protected m_OapVersion As DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion
 
     ' OAPバージョンに依存する名前空間
 

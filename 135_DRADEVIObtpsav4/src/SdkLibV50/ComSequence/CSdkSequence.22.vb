@@ -586,7 +586,7 @@ Namespace SdkLibV50.ComSequence
                 ' added later, falls to CardAuthData. The same authType is passed to
                 ' MakeAuthDataPackageDataForDelete below.
                 Select Case authType
-                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Bio
+                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         lstParams.RequestItem = DRADEVIO.bt.psa.v4.Utility.Message.CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
 
                     Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None

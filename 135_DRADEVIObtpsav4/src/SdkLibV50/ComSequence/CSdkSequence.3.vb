@@ -52,7 +52,7 @@ Namespace SdkLibV50.ComSequence
                 ' Only an Ack counts as success. Any other reply is parsed as a fault, then
                 ' GetOpenApiError runs.
                 If CMessageUtility.IsAck(_response, m_MessageNamespace) Then
-                    log("WritePowerSetting")
+                    log("WritePowerSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(_response, m_MessageNamespace)
 
@@ -210,7 +210,7 @@ Namespace SdkLibV50.ComSequence
                         m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Admin)) Then
                         Return False
                     End If
-                    log("GetAdminPermanentSetting")
+                    log("GetAdminPermanentSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(_response, m_MessageNamespace)
 
@@ -359,7 +359,7 @@ Namespace SdkLibV50.ComSequence
                 m_Response = _response
 
                 If CMessageUtility.IsAck(_response, m_MessageNamespace) Then
-                    log("WriteReferLicenceSetting")
+                    log("WriteReferLicenceSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(_response, m_MessageNamespace)
 
@@ -403,7 +403,7 @@ Namespace SdkLibV50.ComSequence
                 m_Response = _response
 
                 If CMessageUtility.IsAck(_response, m_MessageNamespace) Then
-                    log("WriteWeeklyTimerSetting")
+                    log("WriteWeeklyTimerSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(_response, m_MessageNamespace)
 
@@ -463,7 +463,7 @@ Namespace SdkLibV50.ComSequence
                         m_Response = _response
 
                         If CMessageUtility.IsAck(_response, m_MessageNamespace) Then
-                            log("WriteTsiSetting")
+                            log("WriteTsiSetting", True)
                         Else
                             m_Fault = CMessageUtility.GetFault(_response, m_MessageNamespace)
 
@@ -493,7 +493,7 @@ Namespace SdkLibV50.ComSequence
                         m_Response = _response
 
                         If CMessageUtility.IsAck(_response, m_MessageNamespace) Then
-                            log("WriteTsiSetting")
+                            log("WriteTsiSetting", True)
                         Else
                             m_Fault = CMessageUtility.GetFault(_response, m_MessageNamespace)
 
@@ -552,7 +552,7 @@ Namespace SdkLibV50.ComSequence
                         m_Response = _response
 
                         If CMessageUtility.IsAck(_response, m_MessageNamespace) Then
-                            log("WriteWorkingDaySetting")
+                            log("WriteWorkingDaySetting", True)
                         Else
                             m_Fault = CMessageUtility.GetFault(_response, m_MessageNamespace)
 
@@ -621,7 +621,7 @@ Namespace SdkLibV50.ComSequence
                         m_Response = _response
 
                         If CMessageUtility.IsAck(_response, m_MessageNamespace) Then
-                            log("WriteProgramPageName")
+                            log("WriteProgramPageName", True)
                         Else
                             m_Fault = CMessageUtility.GetFault(_response, m_MessageNamespace)
 

@@ -546,7 +546,7 @@ Namespace SdkLibV50.ComSequence
           "</AppReqGetDevicePermanentSetting>"
 
             '2016.07.26 Printing Function
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.Unknown Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode Then
                 Return True
             End If
 
@@ -611,7 +611,7 @@ Namespace SdkLibV50.ComSequence
             Try
                 ' A CardIDHash data type is never written back. The method returns True without
                 ' sending anything.
-                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardIDHash Then
+                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV50.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                     Return True
                 End If
 

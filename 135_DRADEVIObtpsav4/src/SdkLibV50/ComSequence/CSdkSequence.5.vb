@@ -384,7 +384,7 @@ Namespace SdkLibV50.ComSequence
         '=============================================================================================
         Protected Function isSupportUserAuthAndTrack() As Boolean
             'Simple しか持っていないのは、IOT以外なので、現在は、IOTだけに対応する
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.DeviceAndUser Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 ' Only DeviceAndUser passes. DeviceOnly, UserOnly, Disable and Unknown all give
                 ' False.
                 Return False
@@ -409,9 +409,9 @@ Namespace SdkLibV50.ComSequence
             ' UserOnly, Disable, Unknown and any other mode return False, and the caller then
             ' skips the user request.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.DeviceAndUser
+                Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
-                Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.DeviceOnly
+                Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
                 Case Else
                     Return False
@@ -434,11 +434,11 @@ Namespace SdkLibV50.ComSequence
                 ' This is an exclusion list. Unknown, UserOnly and Disable give False, and every
                 ' other mode gives True, including any mode added to the enum later.
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.Unknown
+                    Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                         Return False
-                    Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserOnly
+                    Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
-                    Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.Disable
+                    Case DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                         Return False
                     Case Else
                         Return True
@@ -626,7 +626,7 @@ Namespace SdkLibV50.ComSequence
             End If
 
             ' UserOnly mode turns track support off even when a track type is set.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserOnly Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return False
             End If
             Return True

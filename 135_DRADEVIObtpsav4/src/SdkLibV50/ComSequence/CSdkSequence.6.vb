@@ -683,7 +683,7 @@ Namespace SdkLibV50.ComSequence
             Try
                 For i As Integer = 0 To _UserInfoCollection.Count - 1
                     Dim userInfo As CUserInfo = _UserInfoCollection.Item(i)
-                    If userInfo.EditFlag = CEnumDefine.EEditFlag.EFNone Then
+                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                         Dim SetUserAuthSetting As String = CMessageUtility.GetAuthUserSettingMessage( _
                                                         userInfo.AuthUserSetting, _
                                                         m_MessageNamespace, _

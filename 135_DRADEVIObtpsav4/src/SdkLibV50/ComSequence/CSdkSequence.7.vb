@@ -33,19 +33,6 @@ Partial Public MustInherit Class CSdkSequence
     '----------------------------------------------
     ' logger instance.
 
-    ''' <summary>Hides the authentication key in a request before it is logged.</summary>
-    Private Function MaskAuthKeyForLog(ByVal text As String) As String
-        ' String.Replace throws ArgumentException when the value to find is empty, so an empty or
-        ' Nothing key must skip masking. In that case the text is logged as built, and Nothing
-        ' text is returned as Nothing.
-        If String.IsNullOrEmpty(text) OrElse String.IsNullOrEmpty(m_AuthKey) Then
-            Return text
-        End If
-        ' Every occurrence of the key text is replaced, including any that appear inside setting
-        ' values. A logged request can therefore differ from the one actually sent.
-        Return text.Replace(m_AuthKey, "****")
-    End Function
-
     ''' <summary>
     ''' Writes each network kind flagged as modified, one request per kind, in the fixed order
     ''' below. The first failure returns False at once, and later kinds are not sent. Kinds already

@@ -59,7 +59,7 @@ Namespace SdkLibV50.ComSequence
           Dim _userinfo As CUserInfo = _UserInfoCollection.Item(i)
 
           ' Only entries flagged Add are sent. Update and Delete entries are left unchanged.
-          If _userinfo.EditFlag <> CEnumDefine.EEditFlag.Add Then
+          If _userinfo.EditFlag <> CEnumDefine.EEditFlag.Appended Then
             Continue For
           End If
 
@@ -459,8 +459,8 @@ Namespace SdkLibV50.ComSequence
 
           '編集フラグが「追加」 かつ 認証スイッチのデータがある or
           '編集フラグが「変更」 かつ 認証スイッチのデータがある（既存データと異なる場合）
-          If _userinfo.EditFlag = CEnumDefine.EEditFlag.Add And _userinfo.UserAuthData.AuthData IsNot Nothing OrElse
-            _userinfo.EditFlag = CEnumDefine.EEditFlag.Update And _userinfo.UserAuthData.AuthData IsNot Nothing And _userinfo.UserAuthData.AuthData <> _userinfoB02.UserAuthData.AuthData Then
+          If _userinfo.EditFlag = CEnumDefine.EEditFlag.Appended And _userinfo.UserAuthData.AuthData IsNot Nothing OrElse
+            _userinfo.EditFlag = CEnumDefine.EEditFlag.Modified And _userinfo.UserAuthData.AuthData IsNot Nothing And _userinfo.UserAuthData.AuthData <> _userinfoB02.UserAuthData.AuthData Then
           Else
             Continue For
           End If
@@ -468,7 +468,7 @@ Namespace SdkLibV50.ComSequence
           Dim DeviceRegiType As String = ""
           '認証方式 毎に処理
           Select Case myAuthDataType
-            Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
               DeviceRegiType = "BiometricAuth"
               myExternalDeviceRegiType = ""
               authDataSize = 47 * 8
@@ -488,11 +488,11 @@ Namespace SdkLibV50.ComSequence
               DeviceRegiType = "CardAuth"
               myExternalDeviceRegiType = "Hid"
               authDataSize = 2 * 8
-            Case CAuthDeviceSetting.AuthDataTypeEnum.Fcf
+            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
               DeviceRegiType = "CardAuth"
               myExternalDeviceRegiType = "FcfGeneral"
               authDataSize = 34 * 8
-            Case CAuthDeviceSetting.AuthDataTypeEnum.Fcf_Campus
+            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
               DeviceRegiType = "CardAuth"
               myExternalDeviceRegiType = "FcfCampus"
               authDataSize = 34 * 8
@@ -532,7 +532,7 @@ Namespace SdkLibV50.ComSequence
 
             strMessage = String.Format("<AppReqSetUserAuthData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AuthNo>{2}</AuthNo><DeviceAuthMethod>{3}</DeviceAuthMethod><CardType>{4}</CardType><BiometricAuthDeviceType>{5}</BiometricAuthDeviceType><AuthDataSize>{6}</AuthDataSize></AppReqSetUserAuthData>", m_AuthKey, m_LockKey, _userinfo.AuthUserSetting.AuthNo, DeviceRegiType, myExternalDeviceRegiType, _authDeviceType, authDataSize)
 
-            If myAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+            If myAuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
               ' A biometric request has no card type, so the empty CardType element is removed
               ' rather than sent.
               strMessage = strMessage.Replace("<CardType></CardType>", "")

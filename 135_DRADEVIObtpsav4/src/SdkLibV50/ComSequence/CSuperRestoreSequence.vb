@@ -361,7 +361,7 @@ Public Class CSuperRestoreSequence
     ''' TypeLのDeviceオブジェクトを指定した場合は内部的にS506に変換されます。
     ''' </summary>
     ''' <remarks>TypeLのDeviceデータをS506形式に変換し設定します。</remarks>
-    Public Property Device As DataObjectV50.CDevice
+    Public Property Device As DataObjectV50.CDevice Implements IComExecutable.Device
         Get
             ' Both accessors copy, so callers never share the device object held here.
             Return m_targetDevice.Copy
@@ -376,7 +376,7 @@ Public Class CSuperRestoreSequence
     ''' </summary>
     ''' <value></value>
     ''' <remarks></remarks>
-    Public Property DeviceManagementInfo As InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+    Public Property DeviceManagementInfo As InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             ' Both accessors copy, so later edits by the caller do not reach this sequence.
             Return m_DeviceManagementInfo.Copy()
@@ -640,7 +640,7 @@ Public Class CSuperRestoreSequence
         RaiseEvent PauseProgress(True)
     End Sub
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_result
         End Get
@@ -649,7 +649,7 @@ Public Class CSuperRestoreSequence
     ''' <summary>
     ''' faultcode is kept as a string; the getter converts it with CInt and the setter with CStr.
     ''' </summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             Return CInt(Me.m_Fault.faultcode)
         End Get
@@ -657,7 +657,7 @@ Public Class CSuperRestoreSequence
             Me.m_Fault.faultcode = CStr(value)
         End Set
     End Property
-    Public Property LastErrorInfo() As ESDKLIBERROR
+    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return Me.m_LastError
         End Get
@@ -665,7 +665,7 @@ Public Class CSuperRestoreSequence
             Me.m_LastError = value
         End Set
     End Property
-    Public Property LastOpenAPIErrorDetail() As String
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return Me.m_Fault.faultstring
         End Get
@@ -673,7 +673,7 @@ Public Class CSuperRestoreSequence
             Me.m_Fault.faultstring = Value
         End Set
     End Property
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             ' Returns an empty string when no logger exists.
             If myLogger Is Nothing Then
@@ -740,7 +740,7 @@ Public Class CSuperRestoreSequence
 
 #End Region
 #Region "Event for Next Device"
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 #End Region
 
     Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption

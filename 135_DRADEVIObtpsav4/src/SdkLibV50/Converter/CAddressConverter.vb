@@ -16,18 +16,18 @@ Public Class CAddressConverter
 		' becomes NONE, so no earlier flag survives this call.
 		For iLoop As Integer = 0 To dest.SubjectSettingList.Count - 1
 			If dest.SubjectSettingList.Item(iLoop).IsEntry = True Then
-				dest.SubjectSettingList.Item(iLoop).EditFlag = EEditFlag.REGIST
+				dest.SubjectSettingList.Item(iLoop).EditFlag = EEditFlag.Registered
 			Else
-				dest.SubjectSettingList.Item(iLoop).EditFlag = EEditFlag.NONE
+				dest.SubjectSettingList.Item(iLoop).EditFlag = EEditFlag.NotRegistered
 
 			End If
 		Next
 
 		For iLoop As Integer = 0 To dest.ContentSettingList.Count - 1
 			If dest.ContentSettingList.Item(iLoop).IsEntry = True Then
-				dest.ContentSettingList.Item(iLoop).EditFlag = EEditFlag.REGIST
+				dest.ContentSettingList.Item(iLoop).EditFlag = EEditFlag.Registered
 			Else
-				dest.ContentSettingList.Item(iLoop).EditFlag = EEditFlag.NONE
+				dest.ContentSettingList.Item(iLoop).EditFlag = EEditFlag.NotRegistered
 
 			End If
 		Next
@@ -37,18 +37,18 @@ Public Class CAddressConverter
 		' other text means REGIST.
 		For iLoop As Integer = 0 To dest.PrefixSettingList.Count - 1
 			If dest.PrefixSettingList.Item(iLoop).Prefix Is Nothing OrElse "".Equals(dest.PrefixSettingList.Item(iLoop).Prefix) Then
-				dest.PrefixSettingList.Item(iLoop).EditFlag = EEditFlag.NONE
+				dest.PrefixSettingList.Item(iLoop).EditFlag = EEditFlag.NotRegistered
 			Else
-				dest.PrefixSettingList.Item(iLoop).EditFlag = EEditFlag.REGIST
+				dest.PrefixSettingList.Item(iLoop).EditFlag = EEditFlag.Registered
 			End If
 
 		Next
 		
 		For iLoop As Integer = 0 To dest.SuffixSettingList.Count - 1
 			If dest.SuffixSettingList.Item(iLoop).Suffix Is Nothing OrElse "".Equals(dest.SuffixSettingList.Item(iLoop).Suffix) Then
-				dest.SuffixSettingList.Item(iLoop).EditFlag = EEditFlag.NONE
+				dest.SuffixSettingList.Item(iLoop).EditFlag = EEditFlag.NotRegistered
 			Else
-				dest.SuffixSettingList.Item(iLoop).EditFlag = EEditFlag.REGIST
+				dest.SuffixSettingList.Item(iLoop).EditFlag = EEditFlag.Registered
 			End If
 
 		Next

@@ -48,20 +48,20 @@ Public Class CAddressDataUtility
 			result = compareList.Item(current)
 
 			Select Case result.EditFlag
-				Case EEditFlag.NONE
+				Case EEditFlag.NotRegistered
 					'データ追加しない
 					Continue For
 
 				' Inserted or updated entries are sent whatever the DeviceDataB02 copy holds.
-				Case EEditFlag.INSERT, EEditFlag.UPDATE
+				Case EEditFlag.Appended, EEditFlag.Modified
 					'追加／Copyする
 					oResult.Add(result.Copy)
 
 				' A REGIST entry is sent only when its DeviceDataB02 item is NONE. For example,
 				' REGIST paired with NONE is sent, but REGIST paired with REGIST is skipped.
-				Case EEditFlag.REGIST
+				Case EEditFlag.Registered
 					'更新されていれば登録する
-					If compareItem.EditFlag = EEditFlag.NONE Then
+					If compareItem.EditFlag = EEditFlag.NotRegistered Then
 						oResult.Add(result.Copy)
 					End If
 
@@ -96,7 +96,7 @@ Public Class CAddressDataUtility
 			Dim item As CAbbr = list.Item(iLoop)
 
 			Select Case item.EditFlag
-				Case EEditFlag.INSERT, EEditFlag.UPDATE
+				Case EEditFlag.Appended, EEditFlag.Modified
 					'Continue process
 
 				Case Else
@@ -142,7 +142,7 @@ Public Class CAddressDataUtility
 			Dim item As DataObjectV50.Device.Address.CProgramKey = list.Item(iLoop)
 
 			Select Case item.EditFlag
-				Case EEditFlag.INSERT, EEditFlag.UPDATE
+				Case EEditFlag.Appended, EEditFlag.Modified
 					'Continue process
 
 				Case Else
@@ -201,17 +201,17 @@ Public Class CAddressDataUtility
 			result = compareList.Item(current)
 
 			Select Case result.EditFlag
-				Case EEditFlag.NONE
+				Case EEditFlag.NotRegistered
 					'データ追加しない
 					Continue For
 
-				Case EEditFlag.INSERT, EEditFlag.UPDATE
+				Case EEditFlag.Appended, EEditFlag.Modified
 					'追加／Copyする
 					oResult.Add(result.Copy)
 
-				Case EEditFlag.REGIST
+				Case EEditFlag.Registered
 					'更新されていれば登録する
-					If compareItem.EditFlag = EEditFlag.NONE Then
+					If compareItem.EditFlag = EEditFlag.NotRegistered Then
 						oResult.Add(result.Copy)
 					End If
 
@@ -257,17 +257,17 @@ Public Class CAddressDataUtility
 			result = compareList.Item(current)
 
 			Select Case result.EditFlag
-				Case EEditFlag.NONE
+				Case EEditFlag.NotRegistered
 					'データ追加しない
 					Continue For
 
-				Case EEditFlag.INSERT, EEditFlag.UPDATE
+				Case EEditFlag.Appended, EEditFlag.Modified
 					'追加／Copyする
 					oResult.Add(result.Copy)
 
-				Case EEditFlag.REGIST
+				Case EEditFlag.Registered
 					'更新されていれば登録する
-					If compareItem.EditFlag = EEditFlag.NONE Then
+					If compareItem.EditFlag = EEditFlag.NotRegistered Then
 						oResult.Add(result.Copy)
 					End If
 
@@ -307,9 +307,9 @@ Public Class CAddressDataUtility
 			result = compareList.Item(iLoop)
 
 			Select Case result.EditFlag
-				Case EEditFlag.DELETE, EEditFlag.NONE
+				Case EEditFlag.Deleted, EEditFlag.NotRegistered
 					'登録済みであれば削除対象とする
-					If compareItem.EditFlag = EEditFlag.REGIST Then
+					If compareItem.EditFlag = EEditFlag.Registered Then
 						' The DeviceData item is copied, not the DeviceDataB02 one.
 						oResult.Add(result.Copy)
 						End If
@@ -347,9 +347,9 @@ Public Class CAddressDataUtility
 
 			Select Case result.EditFlag
 				
-				Case EEditFlag.DELETE, EEditFlag.NONE
+				Case EEditFlag.Deleted, EEditFlag.NotRegistered
 					'登録済みであれば削除対象とする
-					If compareItem.EditFlag = EEditFlag.REGIST Then
+					If compareItem.EditFlag = EEditFlag.Registered Then
 
 						oResult.Add(result.Copy)
 					End If
@@ -394,9 +394,9 @@ Public Class CAddressDataUtility
 
 
 			Select Case result.EditFlag
-				Case EEditFlag.DELETE, EEditFlag.NONE
+				Case EEditFlag.Deleted, EEditFlag.NotRegistered
 					'登録済みであれば削除対象とする
-					If compareItem.EditFlag = EEditFlag.REGIST Then
+					If compareItem.EditFlag = EEditFlag.Registered Then
 
 						oResult.Add(result.Copy)
 					End If
@@ -413,7 +413,7 @@ Public Class CAddressDataUtility
 		oAbbr = New CAbbrCollection()
 
 		For counter As Integer = 0 To _AbbrCollection.Count - 1
-			If _AbbrCollection(counter).EditFlag = EEditFlag.REGIST Then
+			If _AbbrCollection(counter).EditFlag = EEditFlag.Registered Then
 				oAbbr.Add(_AbbrCollection(counter).Copy)
 
 			End If
@@ -428,7 +428,7 @@ Public Class CAddressDataUtility
 		oAbbr = New DataObjectV50.Device.Address.CGroupAbbrCollection()
 
 		For counter As Integer = 0 To _GroupAbbrCollection.Count - 1
-			If _GroupAbbrCollection(counter).EditFlag = EEditFlag.REGIST Then
+			If _GroupAbbrCollection(counter).EditFlag = EEditFlag.Registered Then
 				oAbbr.Add(_GroupAbbrCollection(counter).Copy)
 
 			End If
@@ -443,7 +443,7 @@ Public Class CAddressDataUtility
 		oProgramKey = New DataObjectV50.Device.Address.CProgramKeyCollection()
 
 		For counter As Integer = 0 To _ProgramKeyCollection.Count - 1
-			If _ProgramKeyCollection(counter).EditFlag = EEditFlag.REGIST Then
+			If _ProgramKeyCollection(counter).EditFlag = EEditFlag.Registered Then
 				oProgramKey.Add(_ProgramKeyCollection(counter).Copy)
 
 			End If

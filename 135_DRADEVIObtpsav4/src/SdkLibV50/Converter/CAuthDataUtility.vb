@@ -30,7 +30,7 @@ Namespace SdkLibV50.Converter
 
                 ' Only Create and Modify entries are returned; NONE and Delete entries are
                 ' skipped.
-                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Modify OrElse sourceUser.EditFlag = CEnumDefine.EEditFlag.Create Then
+                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Modified OrElse sourceUser.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' A missing AuthNo is written as "0" on the DeviceData entry itself so the
                     ' Integer conversion below succeeds. Elsewhere in this class "0" means not
                     ' registered.
@@ -79,7 +79,7 @@ Namespace SdkLibV50.Converter
                 isModified = True
                 sourceUser = sourceUserList.Item(i)
 
-                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Modify OrElse sourceUser.EditFlag = CEnumDefine.EEditFlag.Create Then
+                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Modified OrElse sourceUser.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' An AuthNo of "0" counts as new, just like a missing one. Such a user is
                     ' never compared and always added, because isModified stays True.
                     If sourceUser.AuthUserSetting.AuthNo Is Nothing OrElse sourceUser.AuthUserSetting.AuthNo.Equals("") OrElse sourceUser.AuthUserSetting.AuthNo = "0" Then
@@ -142,10 +142,10 @@ Namespace SdkLibV50.Converter
                         Continue For
                     End If
 
-                    If CEnumDefine.EEditFlag.Create = targetUser.EditFlag Then
+                    If CEnumDefine.EEditFlag.Appended = targetUser.EditFlag Then
                         resultUserList.Add(targetUser.Copy)
                         ' 以下、modify時の処理
-                    ElseIf CEnumDefine.EEditFlag.Modify = targetUser.EditFlag Then
+                    ElseIf CEnumDefine.EEditFlag.Modified = targetUser.EditFlag Then
                         ' Convert.ToInt32 returns 0 for a Nothing string and throws
                         ' FormatException for non-numeric text.
                         sourceUser = sourceUserList.ItemByAuthNo(System.Convert.ToInt32(targetUser.AuthUserSetting.AuthNo))
@@ -179,7 +179,7 @@ Namespace SdkLibV50.Converter
             ' entry with the same AuthNo in sourceUserList has AuthData. Example: AuthNo 5 with
             ' card data in sourceUserList and "" in userList is listed.
             For Each targetUser In userList
-                If targetUser.EditFlag = CEnumDefine.EEditFlag.Create OrElse targetUser.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If targetUser.EditFlag = CEnumDefine.EEditFlag.Appended OrElse targetUser.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
 
@@ -227,14 +227,14 @@ Namespace SdkLibV50.Converter
                         GoTo NEXT_SECOND
                     End If
 
-                    If CEnumDefine.EEditFlag.Create = targetUser.EditFlag Then
+                    If CEnumDefine.EEditFlag.Appended = targetUser.EditFlag Then
                         ' The area tag is written on the userList entry itself before the Copy, so
                         ' each copy carries its own tag. The userList entry keeps the last tag
                         ' written.
                         targetUser.UserAuthData.AuthDataArea = "FirstArea"
                         resultUserList.Add(targetUser.Copy)
                         ' 以下、modify時の処理
-                    ElseIf CEnumDefine.EEditFlag.Modify = targetUser.EditFlag Then
+                    ElseIf CEnumDefine.EEditFlag.Modified = targetUser.EditFlag Then
                         sourceUser = sourceUserList.ItemByAuthNo(System.Convert.ToInt32(targetUser.AuthUserSetting.AuthNo))
                         If Not targetUser.UserAuthData.AuthData.Equals(sourceUser.UserAuthData.AuthData) Then
                             targetUser.UserAuthData.AuthDataArea = "FirstArea"
@@ -250,11 +250,11 @@ NEXT_SECOND:
                         Continue For
                     End If
 
-                    If CEnumDefine.EEditFlag.Create = targetUser.EditFlag Then
+                    If CEnumDefine.EEditFlag.Appended = targetUser.EditFlag Then
                         targetUser.UserAuthData.AuthDataArea = "SecondArea"
                         resultUserList.Add(targetUser.Copy)
                         ' 以下、modify時の処理
-                    ElseIf CEnumDefine.EEditFlag.Modify = targetUser.EditFlag Then
+                    ElseIf CEnumDefine.EEditFlag.Modified = targetUser.EditFlag Then
                         sourceUser = sourceUserList.ItemByAuthNo(System.Convert.ToInt32(targetUser.AuthUserSetting.AuthNo))
                         If Not targetUser.UserAuthData.AuthData2.Equals(sourceUser.UserAuthData.AuthData2) Then
                             targetUser.UserAuthData.AuthDataArea = "SecondArea"
@@ -289,7 +289,7 @@ NEXT_SECOND:
             ' with the same AuthNo in sourceUserList has data there. A user cleared in both slots
             ' gives two entries, tagged FirstArea and SecondArea.
             For Each targetUser In userList
-                If targetUser.EditFlag = CEnumDefine.EEditFlag.Create OrElse targetUser.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If targetUser.EditFlag = CEnumDefine.EEditFlag.Appended OrElse targetUser.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
 
@@ -302,7 +302,7 @@ NEXT_SECOND:
                         resultUserList.Add(targetUser.Copy)
                     End If
                 End If
-                If targetUser.EditFlag = CEnumDefine.EEditFlag.Create OrElse targetUser.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If targetUser.EditFlag = CEnumDefine.EEditFlag.Appended OrElse targetUser.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
 
@@ -339,7 +339,7 @@ NEXT_SECOND:
                 ' Only Create entries are listed. They have no device counterpart, so no password
                 ' comparison is made. A missing AuthNo is still written as "0" on the source
                 ' entry.
-                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Create Then
+                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If sourceUser.AuthUserSetting.AuthNo Is Nothing OrElse sourceUser.AuthUserSetting.AuthNo.Equals("") Then
                         sourceUser.AuthUserSetting.AuthNo = "0"
                     End If
@@ -505,7 +505,7 @@ NEXT_SECOND:
             For i = 0 To trackList.Count - 1
                 sourceTrack = trackList.Item(i)
 
-                If sourceTrack.EditFlag = CEnumDefine.EEditFlag.Modify Or sourceTrack.EditFlag = CEnumDefine.EEditFlag.Create Then
+                If sourceTrack.EditFlag = CEnumDefine.EEditFlag.Modified Or sourceTrack.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If sourceTrack.TrackSetting.TrackID Is Nothing OrElse sourceTrack.TrackSetting.TrackID.Equals("") Then
                         sourceTrack.TrackSetting.TrackID = "0"
                     End If
@@ -545,7 +545,7 @@ NEXT_SECOND:
 
                 ' Only Create entries are listed, and a missing TrackID is written as "0" on the
                 ' source entry.
-                If sourceTrack.EditFlag = CEnumDefine.EEditFlag.Create Then
+                If sourceTrack.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If sourceTrack.TrackSetting.TrackID Is Nothing OrElse sourceTrack.TrackSetting.TrackID.Equals("") Then
                         sourceTrack.TrackSetting.TrackID = "0"
                     End If
@@ -578,7 +578,7 @@ NEXT_SECOND:
 
                 ' Only Delete entries that have a real AuthNo are listed. One with an empty AuthNo
                 ' or "0" has no number to delete by and is dropped.
-                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If Not sourceUser.AuthUserSetting.AuthNo Is Nothing AndAlso Not sourceUser.AuthUserSetting.AuthNo.Equals("") AndAlso _
                         Not sourceUser.AuthUserSetting.AuthNo.Equals("0") Then
                         '基本的に削除対象については、操作パネル上であらかじめ削除されている 
@@ -615,7 +615,7 @@ NEXT_SECOND:
 
                 ' Boxes are found by the deleted user's UserName, not by AuthNo. If two Delete
                 ' entries share a name, their boxes are collected twice.
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If Not userInfo.AuthUserSetting.AuthNo Is Nothing AndAlso Not userInfo.AuthUserSetting.AuthNo.Equals("") AndAlso _
                         Not userInfo.AuthUserSetting.AuthNo.Equals("0") Then
                         boxAuthNo = userInfo.AuthUserSetting.AuthNo
@@ -657,7 +657,7 @@ NEXT_SECOND:
 
                 ' Boxes are found by the deleted track's TrackID string. An empty TrackID or "0"
                 ' collects nothing.
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If Not trackInfo.TrackSetting.TrackID Is Nothing AndAlso Not trackInfo.TrackSetting.TrackID.Equals("") AndAlso _
                         Not trackInfo.TrackSetting.TrackID.Equals("0") Then
                         trackID = trackInfo.TrackSetting.TrackID
@@ -696,7 +696,7 @@ NEXT_SECOND:
 
                 ' Only Delete entries that have a real TrackID are listed. Ones with an empty
                 ' TrackID or "0" are dropped.
-                If sourceTrack.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If sourceTrack.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If Not sourceTrack.TrackSetting.TrackID Is Nothing AndAlso Not sourceTrack.TrackSetting.TrackID.Equals("") AndAlso _
                         Not sourceTrack.TrackSetting.TrackID.Equals("0") Then
                         '基本的に削除対象については、操作パネル上であらかじめ削除されている 
@@ -769,7 +769,7 @@ NEXT_SECOND:
 
             For i As Integer = 0 To appendUserList.Count - 1
                 Dim userInfo As DataObjectV50.Device.UserAuth.CUserInfo = appendUserList.Item(i)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Create OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modify Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' A box is made unless the box limit is on with a value of 0 or less. Limit
                     ' off gives a box, limit on at 3 gives a box, limit on at 0 gives none.
                     If Not userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn OrElse _
@@ -822,17 +822,17 @@ NEXT_SECOND:
 
 
             ' 認証対象が変わっていない場合
-            If BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ModeA AndAlso _
-                    BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ModeD AndAlso _
-                    BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ModeC Then
+            If BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
+                    BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly AndAlso _
+                    BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 ' When the earlier SimpleAuthenticateMode is none of ModeA, ModeC or ModeD, the
                 ' operation setting is left as it is.
                 Return
             End If
 
-            If AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ModeB AndAlso _
-                    AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ModeE AndAlso _
-                    AfterAuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ModeF Then
+            If AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack AndAlso _
+                    AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer AndAlso _
+                    AfterAuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode Then
             End If
 
             ' 操作設定の「ロック対象」＝「優先順位の高いユーザアドレス」へ変更する
@@ -886,10 +886,10 @@ NEXT_SECOND:
                     ' never handed to a new track. Example: with MaxEntry "5" and tracks holding 2
                     ' and 4, the free list is 1, 3, 5.
                     Select Case sourceTrack.EditFlag
-                        Case CEnumDefine.EEditFlag.NONE, _
-                                CEnumDefine.EEditFlag.Modify, _
-                                CEnumDefine.EEditFlag.Create, _
-                                CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Registered, _
+                                CEnumDefine.EEditFlag.Modified, _
+                                CEnumDefine.EEditFlag.Appended, _
+                                CEnumDefine.EEditFlag.Deleted
                             isParseSucc = Integer.TryParse(sourceTrack.TrackSetting.TrackID, presentEntryCount)
                             If (isParseSucc = True) Then
                                 ' List.Remove takes out only the first match and ignores a value
@@ -904,7 +904,7 @@ NEXT_SECOND:
             For i As Integer = 0 To trackList.Count - 1
                 Dim sourceTrack As DataObjectV50.Device.UserAuth.CTrackInfo = trackList.Item(i)
 
-                If sourceTrack.EditFlag = CEnumDefine.EEditFlag.Create OrElse sourceTrack.EditFlag = CEnumDefine.EEditFlag.Modify Then
+                If sourceTrack.EditFlag = CEnumDefine.EEditFlag.Appended OrElse sourceTrack.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' New tracks get the smallest free IDs in list order. Example: with 1, 3, 5
                     ' free, two new tracks become 1 and 3. When the list is empty the track keeps
                     ' "0" and is still added.
@@ -949,7 +949,7 @@ NEXT_SECOND:
             For j As Integer = 0 To sourceUserList.Count - 1
                 Dim sourceUser As DataObjectV50.Device.UserAuth.CUserInfo = sourceUserList.Item(j)
 
-                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Create OrElse sourceUser.EditFlag = CEnumDefine.EEditFlag.Modify Then
+                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Appended OrElse sourceUser.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     Dim oldUser As DataObjectV50.Device.UserAuth.CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CType(sourceUser.AuthUserSetting.AuthNo, Integer))
                     ' A Nothing password is skipped. A password equal to the one in DeviceDataB02
                     ' is cleared on the source entry before the Copy.
@@ -1002,10 +1002,10 @@ NEXT_SECOND:
                     sourceUser.AuthUserSetting.AuthNo = "0"
                 Else
                     Select Case sourceUser.EditFlag
-                        Case CEnumDefine.EEditFlag.NONE, _
-                                CEnumDefine.EEditFlag.Modify, _
-                                CEnumDefine.EEditFlag.Create, _
-                                CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Registered, _
+                                CEnumDefine.EEditFlag.Modified, _
+                                CEnumDefine.EEditFlag.Appended, _
+                                CEnumDefine.EEditFlag.Deleted
 
                             isParseSucc = Integer.TryParse(sourceUser.AuthUserSetting.AuthNo, presentEntryCount)
                             If (isParseSucc = True) Then
@@ -1021,7 +1021,7 @@ NEXT_SECOND:
                 isModified = True
                 Dim sourceUser As DataObjectV50.Device.UserAuth.CUserInfo = sourceUserList.Item(j)
 
-                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Create OrElse sourceUser.EditFlag = CEnumDefine.EEditFlag.Modify Then
+                If sourceUser.EditFlag = CEnumDefine.EEditFlag.Appended OrElse sourceUser.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' A new user gets the smallest free AuthNo, in the same way as tracks in
                     ' CreateRegistTrackListForPackage. If none is left it keeps "0". It is added
                     ' either way, without the comparison below.
