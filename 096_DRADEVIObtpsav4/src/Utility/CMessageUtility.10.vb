@@ -55,21 +55,21 @@ Namespace Utility
             ' earlier fields keep their new values and later ones keep their old values. The size
             ' comes from the AuthDataType already set on userInfo, not from the XML.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case CUserAuthData.AuthDataTypeEnum.Biometrics
+                Case CUserAuthData.AuthDataTypeEnum.Biometric
                     datasize = 376
                 Case CUserAuthData.AuthDataTypeEnum.Felica
                     datasize = 8
-                Case CUserAuthData.AuthDataTypeEnum.MifareIso14443a
+                Case CUserAuthData.AuthDataTypeEnum.Mifare
                     datasize = 4
-                Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     datasize = 272
                 Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                     datasize = 272
-                Case CUserAuthData.AuthDataTypeEnum.ShieldSecureFelicaCrypto
+                Case CUserAuthData.AuthDataTypeEnum.Ssfc
                     datasize = 272
-                Case CUserAuthData.AuthDataTypeEnum.LEGIC
+                Case CUserAuthData.AuthDataTypeEnum.LegicPid
                     datasize = 16
-                Case CUserAuthData.AuthDataTypeEnum.ProximityMifare
+                Case CUserAuthData.AuthDataTypeEnum.MifarePid
                     datasize = 16
             End Select
 
@@ -92,28 +92,28 @@ Namespace Utility
                 Select Case userInfo.UserAuthData.AuthDataType
                     ' This Select must list the same types as the size Select above. AuthData
                     ' itself is set for every type.
-                    Case CUserAuthData.AuthDataTypeEnum.Biometrics
+                    Case CUserAuthData.AuthDataTypeEnum.Biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
 
                     Case CUserAuthData.AuthDataTypeEnum.Felica
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
 
-                    Case CUserAuthData.AuthDataTypeEnum.MifareIso14443a
+                    Case CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
 
-                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
 
                     Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
 
-                    Case CUserAuthData.AuthDataTypeEnum.ShieldSecureFelicaCrypto
+                    Case CUserAuthData.AuthDataTypeEnum.Ssfc
                         userInfo.UserAuthData.AuthDataSsfc = userInfo.UserAuthData.AuthData
 
-                    Case CUserAuthData.AuthDataTypeEnum.LEGIC
+                    Case CUserAuthData.AuthDataTypeEnum.LegicPid
                         userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
 
-                    Case CUserAuthData.AuthDataTypeEnum.ProximityMifare
+                    Case CUserAuthData.AuthDataTypeEnum.MifarePid
                         userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
                 End Select
 
@@ -311,7 +311,7 @@ Namespace Utility
                 ' "8192".
                 abbr.SendConfiguration.AddressInfo.PhotoSize = size.ToString
                 ' Nothing on abbr changes unless the open, read and conversion all succeed.
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Edit
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Modified
 
             Catch ex As Exception
 
@@ -454,12 +454,12 @@ Namespace Utility
                     If xmlDoc2.SelectSingleNode("//Name/text()") IsNot Nothing Then
                         ProgramPageName.Name = xmlDoc2.SelectSingleNode("//Name/text()").Value
                         ProgramPageName.IsEntry = True
-                        ProgramPageName.EditFlag = CEnumDefine.EEditFlag.Edit
+                        ProgramPageName.EditFlag = CEnumDefine.EEditFlag.Modified
                     Else
                         ' A missing or empty Name (an empty element has no text node) marks the
                         ' entry for deletion. IsEntry is left as SetDefault set it.
                         ProgramPageName.Name = ""
-                        ProgramPageName.EditFlag = CEnumDefine.EEditFlag.Delete
+                        ProgramPageName.EditFlag = CEnumDefine.EEditFlag.Deleted
                     End If
                     'プログラムページ名設定一覧に追加
                     ProgramPageNameInf.ProgramPageNameList.Add(ProgramPageName)
@@ -619,7 +619,7 @@ Namespace Utility
                 For Each track As CTrackInfo In oTrackInfoCollection
                     ' Only Add and None records are written. Any other flag leaves the track out
                     ' of both the file and htIDTable.
-                    If track.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If track.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                         sw.WriteLine(normalizedForPackageData(track.GetPackageDataRecord(True)))
                         ' IDs count 1, 2, 3 in write order, so key n is the nth record written.
@@ -627,7 +627,7 @@ Namespace Utility
                         i_ID += 1
                         htIDTable.Item(i_ID) = track.TrackSetting.TrackName
 
-                    ElseIf track.EditFlag = CEnumDefine.EEditFlag.None Then
+                    ElseIf track.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
 
                         sw.WriteLine(normalizedForPackageData(track.GetPackageDataRecord(False)))
                         i_ID += 1
@@ -697,7 +697,7 @@ Namespace Utility
                     ' added user is given an ID, so an added user cannot take an ID an existing
                     ' user holds. Zero and negative numbers are reserved too, and users with other
                     ' flags reserve nothing.
-                    If user.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If user.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
 
                         If Integer.TryParse(user.AuthUserSetting.AuthNo, i_ID) Then
                             htIDTable.Item(i_ID) = user.AuthUserSetting.UserName
@@ -712,7 +712,7 @@ Namespace Utility
                 ' out of the file.
                 For Each user As CUserInfo In oUserInfoCollection
 
-                    If user.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If user.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                         Dim i_TmpID As Integer = -1
                         ' Example: unchanged users hold 1 and 3. An added user with AuthNo "abc"
@@ -756,7 +756,7 @@ Namespace Utility
                         ' Claiming the ID here marks it as taken for the added users that follow.
                         htIDTable.Item(i_ID) = user.AuthUserSetting.UserName
 
-                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.None Then
+                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
 
                         '既存の編集
                         sw.WriteLine(normalizedForPackageData(user.GetPackageDataRecord(False)))

@@ -53,8 +53,8 @@ Namespace Utility
 
                 For Each oUserInfo As DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.CUserInfo In oUserInfoCollection
                     'ユーザ情報を出力
-                    If oUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                       oUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If oUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       oUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                         If oUserInfo.HasAuthData(deviceAuthType, sBioType) Then
                             fw.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord(tmpType)))
                             packageDataMessageCount += 1
@@ -257,8 +257,8 @@ Namespace Utility
                 fw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbr.GetPackageHeader)
 
                 For Each oAbbr As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbr In oAbbrCollection
-                    If oAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                       oAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If oAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       oAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
 
                         ' The record is built after this change, so "Photo" never reaches the
                         ' package. The caller's entry keeps the cleared value afterwards.
@@ -311,8 +311,8 @@ Namespace Utility
 
                 For Each oGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CGroupAbbr In oGroupAbbrCollection
 
-                    If oGroupAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                       oGroupAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If oGroupAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       oGroupAbbr.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
 
                         fw.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
                         packageDataMessageCount += 1
@@ -360,8 +360,8 @@ Namespace Utility
 
                 For Each oProgramKey As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CProgramKey In oProgramKeyCollection
 
-                    If oProgramKey.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                       oProgramKey.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If oProgramKey.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       oProgramKey.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
 
                         ' Forced on the caller's object before the record is built, so every
                         ' exported program key carries SendGroup "Send" whatever it held before.
@@ -494,7 +494,7 @@ Namespace Utility
                 UserInfo.AuthUserSetting = DirectCast(obj, DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CAuthUserSetting)
                 ' Marked Change whatever flag the entry had before, so the package writers above
                 ' skip it.
-                UserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Change
+                UserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 ' A missing password element deserializes to Nothing. It is stored as "" so later
                 ' string use does not fail.
@@ -524,7 +524,7 @@ Namespace Utility
                 ' A root element that does not match CTrackSetting throws from Deserialize and is
                 ' not caught here. SetTrackList's Catch handles it for list loads.
                 TrackInfo.TrackSetting = DirectCast(obj, DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.Parameter.CTrackSetting)
-                TrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Change
+                TrackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 With TrackInfo.TrackSetting
                     '文字列ならセットされているはず

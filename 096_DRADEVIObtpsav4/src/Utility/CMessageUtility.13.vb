@@ -61,7 +61,7 @@ Partial Class CMessageUtility
             work.PrintConfiguration.TextPrintInfo.Watermark = Nothing    'Null設定
 
             work.SendConfiguration.AddressInfo.PhotoData = Nothing
-            work.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.None   'Null設定
+            work.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.NotRegistered   'Null設定
             work.SendConfiguration.AddressInfo.PhotoSize = Nothing
 
             ' "None" and any unlisted SendMode restore nothing, so every mode block above stays

@@ -486,19 +486,19 @@ Namespace Utility
 
                         ' NDS and NDSBindery share NdsInfo. NTDomain and NTLMMulti below both use
                         ' NtlmInfo.
-                        Case DataObjectV521.Device.Common.CEnumDefine.AuthServerType.NDS, DataObjectV521.Device.Common.CEnumDefine.AuthServerType.NDSBindery
+                        Case DataObjectV521.Device.Common.CEnumDefine.AuthServerType.NDS, DataObjectV521.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             ' NDSまたはNDSBinderyの場合
 
                             ' NDSを代入
                             authServerInfo.NdsInfo = orgAuthServerInfo.NdsInfo
 
-                        Case DataObjectV521.Device.Common.CEnumDefine.AuthServerType.NTDomain
+                        Case DataObjectV521.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             ' NT Domainの場合
 
                             ' NTマルチドメインを代入
                             authServerInfo.NtlmInfo = orgAuthServerInfo.NtlmInfo
 
-                        Case DataObjectV521.Device.Common.CEnumDefine.AuthServerType.NTLMMulti
+                        Case DataObjectV521.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             ' マルチドメインの場合
 
                             ' NTマルチドメインを代入
@@ -531,7 +531,7 @@ Namespace Utility
                     ' サーバ種別
                     authServerInfo.ServerType = Nothing
                     ' 編集フラグ
-                    authServerInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NONE
+                    authServerInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                     serverSetting.AuthenticationServerInfoList.Add(authServerInfo)
 
                     ' デフォルトサーバの場合

@@ -305,26 +305,26 @@ Namespace Utility
                 Select Case TempAuthDeviceSetting.AuthDataType
                     Case CAuthDeviceSetting.AuthDataTypeEnum.None
                         TempAuthDeviceSetting.CardAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Finger
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Palm
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.FingerPro
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Face
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Card
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
                         TempAuthDeviceSetting.CardAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.P01
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.P02
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.P03
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.P08
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.P09
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         TempAuthDeviceSetting.BiometricAuthSetting = Nothing
                     Case Else
                         ' For any other type, CardAuthSetting must not be Nothing. A Nothing value
@@ -349,7 +349,7 @@ Namespace Utility
                 ' wrapper tag is removed, so the entries sit directly under the list. For example,
                 ' two wrapped entries become "<DiscriminationCodeList><ArraySize>2</ArraySize>"
                 ' followed by the two bare entries.
-                If TempAuthDeviceSetting.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.P03 Then
+                If TempAuthDeviceSetting.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Ssfc Then
                     ' The count stays 0 when CardAuthAttributeSetting, Ssfc or
                     ' DiscriminationCodeList is Nothing, so ArraySize is still written in that
                     ' case.

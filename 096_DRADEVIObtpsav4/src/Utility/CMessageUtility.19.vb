@@ -272,7 +272,7 @@ Namespace Utility
                     ' set to "Off" disables the key's stamp and clears its ID in place, and Exit
                     ' For stops at the first match.
                     If ProgramKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
-                        For Each CheckHeaderFooterStamp As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                        For Each CheckHeaderFooterStamp As DataObjectV521.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                             If ProgramKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(CheckHeaderFooterStamp.HeaderFooterID) AndAlso CheckHeaderFooterStamp.Enable.Equals("Off") Then
                                 ProgramKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable = False
                                 ProgramKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID = ""

@@ -458,7 +458,7 @@ Namespace Utility
 				For Each abbr As CAbbr In oAbbrCollection
 					' Only items flagged DELETE are written. Other edit states are skipped and get
 					' no row.
-					If abbr.EditFlag = EEditFlag.DELETE Then
+					If abbr.EditFlag = EEditFlag.Deleted Then
 
 						sw.WriteLine(normalizedForPackageData(abbr.GetPackageDataRecord()))
 						' The key is the 1-based position of the written record, not the position
@@ -536,7 +536,7 @@ Namespace Utility
 				sw.WriteLine(CGroupAbbr.GetPackageHeader())
 
 				For Each groupAbbr As CGroupAbbr In oGroupAbbrCollection
-					If groupAbbr.EditFlag = EEditFlag.DELETE Then
+					If groupAbbr.EditFlag = EEditFlag.Deleted Then
 
 						sw.WriteLine(normalizedForPackageData(groupAbbr.GetPackageDataRecord()))
 						' Keys count only written rows and start at 1. Each key is the row number
@@ -610,7 +610,7 @@ Namespace Utility
 				For Each programKey As CProgramKey In oProgramKeyCollection
 					' Only DELETE-flagged program keys are written. The key is the 1-based row
 					' number and the value is the KeyNo.
-					If programKey.EditFlag = EEditFlag.DELETE Then
+					If programKey.EditFlag = EEditFlag.Deleted Then
 
 						sw.WriteLine(normalizedForPackageData(programKey.GetPackageDataRecord()))
 						cIndex += 1

@@ -50,8 +50,8 @@ Partial Public Class CMessageUtility
 
                 ' Only addresses whose photo flag is HaveChange or None are sent; any other flag,
                 ' such as TobeDelete, is skipped.
-                If abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.HaveChange OrElse _
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.None Then
+                If abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Modified OrElse _
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                     Dim photoData As String = abbr.SendConfiguration.AddressInfo.PhotoData
                     ' An address with a null or empty photo gets no record and no table entry.
                     If Not photoData Is Nothing AndAlso photoData.Length > 0 Then
@@ -111,7 +111,7 @@ Partial Public Class CMessageUtility
             For Each track As CTrackInfo In oTrackInfoCollection
                 ' Tracks with any other edit flag are left out of the delete package and do not
                 ' use a table key.
-                If track.EditFlag <> CEnumDefine.EEditFlag.TobeDelete Then
+                If track.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
 
@@ -159,7 +159,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(Device.UserAuth.CUserInfo.GetPackageHeader())
 
             For Each userInfo As CUserInfo In oUserInfoCollection
-                If userInfo.EditFlag <> CEnumDefine.EEditFlag.TobeDelete Then
+                If userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
                 sw.WriteLine(normalizedForPackageData(userInfo.GetPackageDataRecord(False)))
@@ -193,7 +193,7 @@ Partial Public Class CMessageUtility
         Dim vCount As Integer = 0
         ' Any auth type other than BiometricAuth is written as "CardAuth".
         Dim strAuthType As String = "CardAuth"
-        If deviceAuthType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then strAuthType = "BiometricAuth"
+        If deviceAuthType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then strAuthType = "BiometricAuth"
         Try
             Dim fileHeader As FileHeader = New FileHeader(OapMajor, OapMinor, inProductName)
             Dim dataHeader As DataHeader = New DataHeader(CCommon.DataTypeEnum.AuthData)

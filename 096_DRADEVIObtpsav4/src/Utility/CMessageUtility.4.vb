@@ -47,7 +47,7 @@ Namespace Utility
             ' False, and sections assigned before that point stay assigned.
             If xmlNode IsNot Nothing Then
 
-                Dim serializer = New XmlSerializer(GetType(CWebService))
+                Dim serializer = New XmlSerializer(GetType(CWebService), New XmlRootAttribute("WebService"))
 
                 ' Deserialize throws InvalidOperationException when the fragment does not fit
                 ' CWebService. With no Try here, that exception reaches the caller instead of
@@ -95,7 +95,7 @@ Namespace Utility
             xmlNode = xmlDocument.SelectSingleNode("//DistributedScanSetting")
             If xmlNode IsNot Nothing Then
 
-                Dim serializer = New XmlSerializer(GetType(CDistributedScanSetting))
+                Dim serializer = New XmlSerializer(GetType(CDistributedScanSetting), New XmlRootAttribute("DistributedScanSetting"))
 
                 Dim obj = serializer.Deserialize(New StringReader(xmlNode.OuterXml))
                 If obj IsNot Nothing Then

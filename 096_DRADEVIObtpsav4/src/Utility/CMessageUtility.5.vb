@@ -274,7 +274,7 @@ Namespace Utility
             Dim ns As New XmlNamespaceManager(xmlDocument.NameTable)
             ns.AddNamespace("m", MessageNamespace)
 
-            Dim xnl_Child As Xml.XmlNode
+            Dim xnl_Child As System.Xml.XmlNode
 
             Try
                 DeviceNodeList = xmlDocument.SelectNodes("//GroupAffiliationApp")
@@ -594,8 +594,8 @@ Namespace Utility
             Dim ns As New XmlNamespaceManager(xmlDocument.NameTable)
             ns.AddNamespace("m", MessageNamespace)
 
-            Dim xnl_Child As Xml.XmlNode
-            Dim xnl_ChildList As Xml.XmlNodeList
+            Dim xnl_Child As System.Xml.XmlNode
+            Dim xnl_ChildList As System.Xml.XmlNodeList
 
             Dim NewProtectCopyProgram As DataObjectV521.Device.AdminSetting.Permanent.Parameter.CProtectCopyProgram
 
@@ -646,7 +646,7 @@ Namespace Utility
                 OperationLevel.ProtectCopyProgramList = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CProtectCopyProgramCollection
 
                 ' nodeの数だけLoop処理
-                For Each xnl_ProgramNode As Xml.XmlNode In xnl_ChildList
+                For Each xnl_ProgramNode As System.Xml.XmlNode In xnl_ChildList
 
                     ' データクラスを宣言
                     NewProtectCopyProgram = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CProtectCopyProgram

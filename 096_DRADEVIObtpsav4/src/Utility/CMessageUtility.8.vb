@@ -223,7 +223,7 @@ Namespace Utility
             If deserializeResultObj IsNot Nothing Then
                 Abbr = CType(deserializeResultObj, CAbbr)
                 ' Abbr is replaced wholesale, and every field is marked as edited.
-                Abbr.EditFlag = EEditFlag.All_Value
+                Abbr.EditFlag = EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -245,7 +245,7 @@ Namespace Utility
             Dim deserializeResultObj As Object = CGroupAbbrSerializer.Deserialize(New StringReader(xmlMessage))
             If deserializeResultObj IsNot Nothing Then
                 GroupAbbr = CType(deserializeResultObj, CGroupAbbr)
-                GroupAbbr.EditFlag = EEditFlag.All_Value
+                GroupAbbr.EditFlag = EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -291,7 +291,7 @@ Namespace Utility
 
                 ' All_Value marks every field as edited, because the whole key was rebuilt from
                 ' the message.
-                ProgramKey.EditFlag = EEditFlag.All_Value
+                ProgramKey.EditFlag = EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -319,15 +319,15 @@ Namespace Utility
             Dim obj As Object = XSerializer.Deserialize(New StringReader(authTargetNode.OuterXml))
             If obj IsNot Nothing Then
                 AuthSetting = CType(obj, DataObjectV521.Device.UserAuth.CAuthSetting)
-                AuthSetting.EditFlag = EEditFlag.All_Value
-                AuthSetting.ServerEditFlag = EEditFlag.All_Value
-                AuthSetting.AuthDataSearch.EditFlag = EEditFlag.All_Value
+                AuthSetting.EditFlag = EEditFlag.Registered
+                AuthSetting.ServerEditFlag = EEditFlag.Registered
+                AuthSetting.AuthDataSearch.EditFlag = EEditFlag.Registered
 
                 For i As Integer = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     ' Only server entries with IsEntryInfo True are marked as edited. The rest
                     ' keep the flag the serializer left.
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).IsEntryInfo = True Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = EEditFlag.All_Value
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = EEditFlag.Registered
                     End If
                 Next
 

@@ -574,7 +574,7 @@ Namespace Utility
             If oapVersion.Major = 4 AndAlso oapVersion.Minor >= 1 Then Return
 
             'Move to LocalAccount
-            If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.PublicUser AndAlso Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() AndAlso Not targetAuth.AuthSetting.IsTrackWithAuthentication AndAlso targetAuth.AuthSetting.AuthMode.IsPublicUser Then
+            If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() AndAlso Not targetAuth.AuthSetting.IsTrackWithAuthentication AndAlso targetAuth.AuthSetting.AuthMode.IsPublicUser Then
                 targetAuth.AuthSetting.AuthMode.IsPublicUser = False
             End If
         End Sub
@@ -623,7 +623,7 @@ Namespace Utility
                             If Not oCanCard.EnableMifare Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid) Then
+                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             End If
@@ -631,7 +631,7 @@ Namespace Utility
                             If Not oCanCard.EnableFelica Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid) Then
+                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             End If
@@ -645,7 +645,7 @@ Namespace Utility
                             ElseIf Not oCanCard.EnableHid Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                            ElseIf Not (targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid)) Then
+                            ElseIf Not (targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass)) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             End If
@@ -658,18 +658,18 @@ Namespace Utility
                             ElseIf Not oCanCard.EnableFcfCampus Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid) Then
+                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             End If
-                        Case DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fcf '8
+                        Case DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral '8
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             ElseIf Not oCanCard.EnableFcfGeneral Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid) Then
+                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             End If
@@ -680,18 +680,18 @@ Namespace Utility
                             ElseIf Not oCanCard.EnableSsfc Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid) Then
+                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             End If
-                        Case DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDmifarePid '5
+                        Case DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid '5
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             ElseIf Not oCanCard.EnableMifarePid Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid) Then
+                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             End If
@@ -702,11 +702,11 @@ Namespace Utility
                             ElseIf Not oCanCard.EnableLegicPid Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid) Then
+                            ElseIf targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             End If
-                        Case DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid '10
+                        Case DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass '10
                             ' HIDIclassPid needs Major 4 or later.
                             If oapVersion.Major < 4 Then
                                 sourceAuth.DeviceAuthMethod = "None"
@@ -715,7 +715,7 @@ Namespace Utility
                                 If Not oCanCard.EnableHidiClass Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
-                                ElseIf Not (targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDIclassPid)) Then
+                                ElseIf Not (targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass)) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV521.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                                 End If

@@ -266,7 +266,7 @@ Namespace SdkLibV521.ComSequence
                 m_Parent = Value
             End Set
         End Property
-        Public Event PauseProgress() Implements IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
 
         ''' <summary>
@@ -332,12 +332,12 @@ Namespace SdkLibV521.ComSequence
             ' E_User_Name clear only the user list, so track IDs survive even with E_Both.
             ' E_Track_Id clears only the track list.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case V521.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_Temp
+                Case V521.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 
-                Case V521.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_Both, V521.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_User_Name
+                Case V521.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, V521.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
-                Case V521.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_Track_Id
+                Case V521.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
 
             End Select
@@ -349,7 +349,7 @@ Namespace SdkLibV521.ComSequence
         End Function
 
         ''' <summary>対象装置の処理が完了した事を通知する</summary>
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>ユーザーボックスを保持するかを指定する</summary>
         ''' <remarks>機器リストア時に一覧表示にかかる機器負荷軽減</remarks>

@@ -222,7 +222,7 @@ Public Class CAuthRestoreWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastError
+    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return LastError
         End Get
@@ -237,7 +237,7 @@ Public Class CAuthRestoreWriteSequence
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkError
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             ' faultcode is kept as a string. CInt throws if it holds no number.
             Return CInt(m_Fault.faultcode)
@@ -619,7 +619,7 @@ Public Class CAuthRestoreWriteSequence
                     End If
                 ElseIf m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.DeviceAuthMethod.Equals("BiometricAuth") Then
                     '生体認証設定
-                    Dim UserListForCardSetting As Device.UserAuth.CUserInfoCollection = Nothing
+                    Dim UserListForCardSetting As DataObjectV521.Device.UserAuth.CUserInfoCollection = Nothing
                     UserListForCardSetting = CAuthDataUtility.CreateBiometricRegiserUserList_Au102_Restore(m_targetDevice.DeviceData.Authentication.UserCollection)
 
                     AuthBackupResult = WriteUserAuthData(UserListForCardSetting)
@@ -647,7 +647,7 @@ Public Class CAuthRestoreWriteSequence
 
             'Publicユーザー
             If isPublicOn(m_targetDevice.DeviceData.Authentication.AuthSetting) Then
-                Dim PublicUserSetting As Device.UserAuth.CUserInfo = CAuthDataUtility.CreateRegistPublicUserSetting(m_targetDevice)
+                Dim PublicUserSetting As DataObjectV521.Device.UserAuth.CUserInfo = CAuthDataUtility.CreateRegistPublicUserSetting(m_targetDevice)
                 AuthBackupResult = WritePublicUser(PublicUserSetting)
                 If (Not AuthBackupResult) Then
                     LastError = ESDKLIBERROR.SET_AUTHSETTING
@@ -867,7 +867,7 @@ Public Class CAuthRestoreWriteSequence
     ''' <param name="_CurrentDevice">現在ログインしている装置の設定情報</param>
     ''' <returns>False:異常,True:正常</returns>
     ''' <remarks></remarks>
-    Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As Device.UserAuth.CUserInfo, ByVal _CurrentDevice As Device.CDeviceData) As Boolean
+    Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As DataObjectV521.Device.UserAuth.CUserInfo, ByVal _CurrentDevice As Device.CDeviceData) As Boolean
         Dim ResultFlg As Boolean
         Return ResultFlg
     End Function
@@ -974,61 +974,61 @@ Public Class CAuthRestoreWriteSequence
     ''' </summary>
     ''' <param name="_User"></param>
     ''' <remarks></remarks>
-    Private Function UserEditForCardType(ByRef _User As Device.UserAuth.CUserInfo, ByVal deviceAuthType As DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
+    Private Function UserEditForCardType(ByRef _User As DataObjectV521.Device.UserAuth.CUserInfo, ByVal deviceAuthType As DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
 
         ' Returns True only when the user's AuthDataType equals the given device type.
         ' IDwithPassword and any type not listed give False.
         Select Case deviceAuthType
-            Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+            Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                 '生体認証基本
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BiometricAuth Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric Then
                     Return True
                 Else
                 End If
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                 'Felica
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
                     Return True
                 Else
                 End If
 
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                 'Mifare
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
                     Return True
                 Else
                 End If
 
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                 'Hid 
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid Then
                     Return True
                 Else
                 End If
 
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                 'FCF-General 
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                     Return True
                 Else
                 End If
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                 'FCF-Campus 
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                     Return True
                 Else
                 End If
 
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                 'SSFC 
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc Then
                     Return True
                 Else
                 End If
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                 'Addition:5.2.2.6
                 'Legic
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid Then
                     Return True
                 Else
                 End If
@@ -1036,7 +1036,7 @@ Public Class CAuthRestoreWriteSequence
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                 'Addition:5.2.2.6
                 'MifarePid
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
                     Return True
                 Else
                 End If
@@ -1044,14 +1044,14 @@ Public Class CAuthRestoreWriteSequence
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                 'Addition:5.5.6.2
                 'HidIClass
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
                     Return True
                 Else
                 End If
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                 'Addition:5.5.6.2
                 'FelicaPrivate
-                If _User.UserAuthData.AuthDataType = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
+                If _User.UserAuthData.AuthDataType = DataObjectV521.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                     Return True
                 Else
                 End If
@@ -1085,9 +1085,9 @@ Public Class CAuthRestoreWriteSequence
 
                     'ユーザーのカードタイプが現在設定の使用可能なカードタイプでなかった場合、その情報を削除する
                     'FcfGeneralとFcfCampusは併用不可なためcase判定で処理
-                    Dim checkAuthDevice As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.IDwithPassword
+                    Dim checkAuthDevice As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None
                     Select Case NowAuthfDevice
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             '現在の設定が生体認証基本かつカードタイプの認証方式IDも一致
                             If Not _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType = _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
                                 userinfo.AuthUserSetting.CardAuthData = Nothing
@@ -1095,7 +1095,7 @@ Public Class CAuthRestoreWriteSequence
                                 userinfo.UserAuthData.AuthData = ""
                             Else
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IDwithPassword
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.None
                             'パスワード認証
                         Case Else
                             ' A user matching neither the primary type nor a biometric or password
@@ -1104,7 +1104,7 @@ Public Class CAuthRestoreWriteSequence
                             If UserEditForCardType(userinfo, NowAuthfDevice) Then
                                 checkAuthDevice = NowAuthfDevice
                             Else
-                                If NowAuthfDevice2 = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth OrElse NowAuthfDevice2 = CAuthDeviceSetting.AuthDataTypeEnum.IDwithPassword Then
+                                If NowAuthfDevice2 = CAuthDeviceSetting.AuthDataTypeEnum.Biometric OrElse NowAuthfDevice2 = CAuthDeviceSetting.AuthDataTypeEnum.None Then
 
                                     If UserEditForCardType(userinfo, NowAuthfDevice2) Then
                                         checkAuthDevice = NowAuthfDevice2
@@ -1121,9 +1121,9 @@ Public Class CAuthRestoreWriteSequence
                     ' For card types, the data is cleared when the user's CardType string differs
                     ' from the chosen type, e.g. "Mifare" data under Felica.
                     Select Case checkAuthDevice
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             '生体認証基本
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IDwithPassword
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.None
                             'パスワード認証
                         Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             If userinfo.UserAuthData.CardType = "Felica" Then
@@ -1236,7 +1236,7 @@ Public Class CAuthRestoreWriteSequence
     ''' <summary>
     ''' ユーザーボックス削除オプション
     ''' </summary>
-    Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption
         Set(ByVal value As CSdkSequence.EUserBoxDeleteOption)
             myBoxDeleteOption = value
         End Set

@@ -29,11 +29,11 @@ Public Class CChangeAuthModeWriteLocal
         Dim afterSimpleTrackMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
         ' Only a switch between UserName and Password changes entries; any other pair, or no
         ' change, leaves the track list as it is.
-        If beforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.UserName _
+        If beforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account _
         AndAlso afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Password Then
             tmpBoolean = True
         ElseIf beforeSimpleTrackMode = CAuthSetting.ETrackModeSimple.Password _
-        AndAlso afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.UserName Then
+        AndAlso afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account Then
             tmpBoolean = True
         End If
         If Not tmpBoolean Then
@@ -42,7 +42,7 @@ Public Class CChangeAuthModeWriteLocal
 
         Dim tmpCollection As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
         For tmpCount As Integer = 0 To tmpCollection.Count - 1
-            If afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.UserName Then
+            If afterSimpleTrackMode = CAuthSetting.ETrackModeSimple.Account Then
                 ' In name mode the old password becomes the name and TrackInfo is emptied.
                 ' Example: password "1234" gives name "1234".
                 tmpCollection(tmpCount).TrackSetting.TrackName = tmpCollection(tmpCount).TrackSetting.TrackPassword
@@ -128,10 +128,10 @@ Public Class CChangeAuthModeWriteLocal
 
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
 
-                Case CAuthSetting.EAuthModeSimple.NoAuth
+                Case CAuthSetting.EAuthModeSimple.None
                 'nop
 
-                Case CAuthSetting.EAuthModeSimple.BasicStandby, CAuthSetting.EAuthModeSimple.Basic
+                Case CAuthSetting.EAuthModeSimple.UserAuth, CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     ' Counts down because RemoveAt shifts later entries forward; counting up would
                     ' skip the box after each removed one.
                     For ii = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
@@ -153,7 +153,7 @@ Public Class CChangeAuthModeWriteLocal
                     ' the user list change.
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
-                Case CAuthSetting.EAuthModeSimple.User
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     For jj = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                         If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(jj).ComInf.BoxAttribute.Attribute = "Private" _
                             AndAlso m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(jj).ComInf.BoxAttribute.BoxType = "Group" Then

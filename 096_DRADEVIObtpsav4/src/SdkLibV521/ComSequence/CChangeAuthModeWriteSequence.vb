@@ -600,9 +600,9 @@ Namespace SdkLibV521.ComSequence
 
 			' Conversion is needed only when switching between TrackOnlyTrackPass and
 			' TrackOnlyTrackName; every other pair returns unchanged.
-			If sourceMode = CAuthSetting.ETrackModeSimple.TrackOnlyTrackPass And targetMode = CAuthSetting.ETrackModeSimple.TrackOnlyTrackName Then
+			If sourceMode = CAuthSetting.ETrackModeSimple.Password And targetMode = CAuthSetting.ETrackModeSimple.Account Then
 				bConvertFlg = True
-			ElseIf sourceMode = CAuthSetting.ETrackModeSimple.TrackOnlyTrackName And targetMode = CAuthSetting.ETrackModeSimple.TrackOnlyTrackPass Then
+			ElseIf sourceMode = CAuthSetting.ETrackModeSimple.Account And targetMode = CAuthSetting.ETrackModeSimple.Password Then
 				bConvertFlg = True
 			End If
 
@@ -614,7 +614,7 @@ Namespace SdkLibV521.ComSequence
 				' Switching to by-name copies the old password into the name and blanks the info.
 				' For example, password "123" gives name "123" and info "". Switching to
 				' by-password copies the name into both the password and the info.
-				If targetMode = CAuthSetting.ETrackModeSimple.TrackOnlyTrackName Then
+				If targetMode = CAuthSetting.ETrackModeSimple.Account Then
 					'by パスワードの場合、トラック名にトラックパスワードを設定する
 					trackInfoCollection(i).TrackSetting.TrackName = trackInfoCollection(i).TrackSetting.TrackPassword
 					trackInfoCollection(i).TrackSetting.TrackInfo = ""
@@ -842,7 +842,7 @@ Namespace SdkLibV521.ComSequence
 				oTrackInfoCollection(i).TrackSetting.TrackID = TrackID_Number
 				oTrackInfoCollection(i).TrackCounter.TrackID = TrackID_Number
 				' Force marks every track for writing, even one whose data did not change.
-				oTrackInfoCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Force
+				oTrackInfoCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 				oTrackIDLinkTable.Item(oldTrackID_Number) = TrackID_Number
 			Next
 
@@ -899,7 +899,7 @@ Namespace SdkLibV521.ComSequence
 				Dim AuthNo_Number As String = (i + 1).ToString()
 				oUserInfoCollection(i).AuthUserSetting.AuthNo = AuthNo_Number
 				oUserInfoCollection(i).AuthCounter.AuthNo = AuthNo_Number
-				oUserInfoCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Force
+				oUserInfoCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 			Next
 		End Sub
 #End Region
@@ -1042,7 +1042,7 @@ Namespace SdkLibV521.ComSequence
 			RaiseEvent PauseProgress(True) '復帰
 		End Sub
 
-		Public ReadOnly Property LogFileName() As String
+		Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
 			Get
 				' Returns "" until a logger exists.
 				If myLogger Is Nothing Then Return ""
@@ -1054,7 +1054,7 @@ Namespace SdkLibV521.ComSequence
 		Private Sub ParentEnable(ByVal IsEnable As Boolean)
 			Me.m_Parent.Enabled = IsEnable
 		End Sub
-		Public Event NextDevice() Implements IComExecutable.NextDevice
+		Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 		''' <summary>
 		''' The default is E_Public. Only E_Delete deletes boxes when a mode is switched off.

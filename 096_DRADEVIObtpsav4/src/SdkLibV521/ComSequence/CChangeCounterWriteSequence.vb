@@ -310,7 +310,7 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
 
             ' Group boxes are given back to their tracks only when SimpleTrackMode is not OFF;
             ' otherwise they stay Public.
-            If (m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.OFF) Then
+            If (m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None) Then
                 bResult = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                 If (Not bResult) Then
                     LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -557,7 +557,7 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
             _newID = (i + 1).ToString()
             oTrackInfoCollection(i).TrackSetting.TrackID = _newID
             oTrackInfoCollection(i).TrackCounter.TrackID = _newID
-            oTrackInfoCollection(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETE_INSERT_ADD
+            oTrackInfoCollection(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
             oTrackIDLinkTable(_tmpTrackID) = _newID
         Next
     End Sub
@@ -586,7 +586,7 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
             _newNo = (i + 1).ToString()
             oUserInfoCollection(i).AuthUserSetting.AuthNo = _newNo
             oUserInfoCollection(i).AuthCounter.AuthNo = _newNo
-            oUserInfoCollection(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETE_INSERT_ADD
+            oUserInfoCollection(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
         Next
     End Sub
 #End Region
@@ -730,7 +730,7 @@ Public Class CChangeCounterWriteSequence : Inherits CSdkSequence : Implements IC
     End Sub
 
 
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' Defaults to E_Public until a caller sets BoxDeleteOption.

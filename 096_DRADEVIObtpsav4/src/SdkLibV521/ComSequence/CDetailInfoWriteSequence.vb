@@ -266,8 +266,8 @@ Authentication:
             If Not m_targetDevice.DeviceData.Authentication.Equals(m_targetDevice.DeviceDataB02.Authentication) Then
                 ' If Authentication setting are changed,
                 isModifiedUser = True
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Ignore Then
-                    m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Ignore
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                    m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             End If
 
@@ -276,7 +276,7 @@ Authentication:
             If Not isModifiedUser Then
                 ' If there is the modified user setting.
                 For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                    If m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Yes Then
+                    If m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         isModifiedUser = True
                     End If
                 Next
@@ -285,7 +285,7 @@ Authentication:
             If Not isModifiedUser Then
                 ' If there is the modified track setting.
                 For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                    If m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Yes Then
+                    If m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         isModifiedUser = True
                     End If
                 Next
@@ -414,7 +414,7 @@ Box:
     End Function
 
     'Added By V6 Start
-    Public Property Device As DataObjectV521.CDevice
+    Public Property Device As DataObjectV521.CDevice Implements IComExecutable.Device
         Get
             Device = Me.m_ResultDevice
         End Get
@@ -423,7 +423,7 @@ Box:
         End Set
     End Property
 
-    Public ReadOnly Property ExecuteResult As Boolean
+    Public ReadOnly Property ExecuteResult As Boolean Implements IComExecutable.ExecuteResult
         Get
             ExecuteResult = m_ExecuteResult
         End Get
@@ -432,7 +432,7 @@ Box:
     ''' <summary>
     ''' Returns -1 when no device fault has been recorded.
     ''' </summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Set(ByVal Value As Integer)
             Me.m_Fault.faultcode = Value
         End Set
@@ -444,7 +444,7 @@ Box:
         End Get
     End Property
 
-    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorId
+    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Set(ByVal Value As ESDKLIBERROR)
             Me.m_LastError = Value
         End Set
@@ -454,7 +454,7 @@ Box:
     End Property
 
 
-    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastErrorDetail
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Set(ByVal Value As String)
             Me.m_Fault.faultstring = Value
         End Set
@@ -468,7 +468,7 @@ Box:
         End Get
     End Property
 
-    Public Property Parent() As System.Windows.Forms.Form
+    Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
         Set(ByVal Value As System.Windows.Forms.Form)
             m_Parent = Value
         End Set
@@ -530,7 +530,7 @@ Box:
     ''' <summary>
     ''' Returns an empty string when no logger exists.
     ''' </summary>
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
 
             If myLogger Is Nothing Then
@@ -583,8 +583,8 @@ Box:
 
         ' The auth mode check applies only when a simple authentication or track mode is set. With
         ' both NotSet, a change of auth mode is allowed.
-        If ((m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.NotSet) OrElse _
-            (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV521.Device.UserAuth.CAuthSetting.ETrackModeSimple.NotSet)) Then
+        If ((m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.None) OrElse _
+            (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV521.Device.UserAuth.CAuthSetting.ETrackModeSimple.None)) Then
             If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                 Me.LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                 Return False
@@ -674,7 +674,7 @@ Box:
 
             ' The permanent authentication setting is written only when the setting was marked
             ' Ignore during the change check in WriteDeviceInfo.
-            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Ignore Then
+            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 If Not WriteDevicePermanentSetting_Authentication() Then
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False
@@ -877,7 +877,7 @@ Box:
             End If
 
             If track Is Nothing _
-            OrElse track.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.No Then
+            OrElse track.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 user.AuthUserSetting.TrackName = ""
                 user.AuthUserSetting.TrackID = ""
             End If
@@ -1849,8 +1849,8 @@ CheckCertificate:
         End If
 
         'JSA_COMV1_0071
-        If ((m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.NotSet) OrElse _
-            (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV521.Device.UserAuth.CAuthSetting.ETrackModeSimple.NotSet)) Then
+        If ((m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.None) OrElse _
+            (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV521.Device.UserAuth.CAuthSetting.ETrackModeSimple.None)) Then
             If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                 Me.LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                 Return False
@@ -1953,7 +1953,7 @@ CheckCertificate:
             deleteList = CAuthDataUtility.CreateDeleteUserList(m_targetDevice)
             deleteTrackList = CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 
-            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Ignore Then
+            If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 If Not WriteDevicePermanentSetting_Authentication() Then
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False
@@ -2164,7 +2164,7 @@ CheckCertificate:
 
 #Region "Export/Import Writing"
 
-    Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
         Set(ByVal value As EUserBoxDeleteOption)
             Me.myBoxDeleteOption = value
         End Set

@@ -207,7 +207,7 @@ Namespace SdkLibV521.ComSequence
                     tmpAbbreviationAddress = New DataObjectV521.Device.Address.CAbbr()
                     tmpAbbreviationAddress.AbbrNo = i.ToString("D3")
                     '以降、EnumDefineTypeを文字列から数値及び依存するEnum定義に一括変更| Start SDKV40 Change
-                    tmpAbbreviationAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ADDED
+                    tmpAbbreviationAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                     ' A Copy of each entry is added. Every slot starts flagged ADDED as an empty
                     ' entry.
                     .AbbrCollection.Add(tmpAbbreviationAddress.Copy())
@@ -217,7 +217,7 @@ Namespace SdkLibV521.ComSequence
                     tmpGroupAbbreviationAddress = New DataObjectV521.Device.Address.CGroupAbbr()
                     tmpGroupAbbreviationAddress.GroupAbbrNo = i.ToString("D3")
                     '以降、EnumDefineTypeを文字列から数値及び依存するEnum定義に一括変更| Start SDKV40 Change
-                    tmpGroupAbbreviationAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ADDED
+                    tmpGroupAbbreviationAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                     .GroupAbbrCollection.Add(tmpGroupAbbreviationAddress.Copy())
                 Next
 
@@ -225,7 +225,7 @@ Namespace SdkLibV521.ComSequence
                     tmpProgramKey = New DataObjectV521.Device.Address.CProgramKey()
                     tmpProgramKey.KeyNo = i.ToString("D3")
                     '以降、EnumDefineTypeを文字列から数値及び依存するEnum定義に一括変更| Start SDKV40 Change
-                    tmpProgramKey.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ADDED
+                    tmpProgramKey.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                     .ProgramKeyCollection.Add(tmpProgramKey.Copy())
                 Next
             End With
@@ -298,12 +298,12 @@ Namespace SdkLibV521.ComSequence
                     Dim tmpAbbrInfo As DataObjectV521.Device.Address.CAbbr
                     tmpAbbrInfo = .DeviceData.Address.AbbrCollection(i)
                     Select Case tmpAbbrInfo.EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CREATED
-                            tmpAbbrInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDITED
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                            tmpAbbrInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETED
                             tmpAbbrInfo = New DataObjectV521.Device.Address.CAbbr
                             tmpAbbrInfo.AbbrNo = .DeviceData.Address.AbbrCollection(i).AbbrNo
-                            tmpAbbrInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ADDED
+                            tmpAbbrInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             '' 上記以外は処理なし
                     End Select
@@ -318,12 +318,12 @@ Namespace SdkLibV521.ComSequence
                     Dim tmpGroupAbbrAddress As DataObjectV521.Device.Address.CGroupAbbr
                     tmpGroupAbbrAddress = .DeviceData.Address.GroupAbbrCollection(i)
                     Select Case tmpGroupAbbrAddress.EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CREATED
-                            tmpGroupAbbrAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDITED
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                            tmpGroupAbbrAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETED
                             tmpGroupAbbrAddress = New DataObjectV521.Device.Address.CGroupAbbr
                             tmpGroupAbbrAddress.GroupAbbrNo = .DeviceData.Address.GroupAbbrCollection(i).GroupAbbrNo
-                            tmpGroupAbbrAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ADDED
+                            tmpGroupAbbrAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             '' 上記以外は処理なし
                     End Select
@@ -335,12 +335,12 @@ Namespace SdkLibV521.ComSequence
                     Dim tmpProgramKeyAddress As DataObjectV521.Device.Address.CProgramKey
                     tmpProgramKeyAddress = .DeviceData.Address.ProgramKeyCollection(i)
                     Select Case tmpProgramKeyAddress.EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CREATED
-                            tmpProgramKeyAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDITED
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                            tmpProgramKeyAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETED
                             tmpProgramKeyAddress = New DataObjectV521.Device.Address.CProgramKey
                             tmpProgramKeyAddress.KeyNo = .DeviceData.Address.ProgramKeyCollection(i).KeyNo
-                            tmpProgramKeyAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ADDED
+                            tmpProgramKeyAddress.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             '' 上記以外は処理なし
                     End Select
@@ -353,8 +353,8 @@ Namespace SdkLibV521.ComSequence
                 For i As Integer = .DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                     tmpUserInfo = .DeviceData.Authentication.UserCollection(i)
                     Select Case tmpUserInfo.EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CREATED, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDITED
-                            tmpUserInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDITED
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                            tmpUserInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             ' 上記以外は処理なし
                     End Select
@@ -385,8 +385,8 @@ Namespace SdkLibV521.ComSequence
                 For i As Integer = .DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                     tmpTrackInfo = .DeviceData.Authentication.TrackCollection(i)
                     Select Case tmpTrackInfo.EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CREATED, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDITED
-                            tmpTrackInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDITED
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                            tmpTrackInfo.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             ' 上記以外は処理なし
                     End Select

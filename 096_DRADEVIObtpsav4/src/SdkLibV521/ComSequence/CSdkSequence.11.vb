@@ -56,7 +56,7 @@ Namespace SdkLibV521.ComSequence
                     Dim userInfo As CUserInfo = _UserInfoCollection(i)
                     ' Only users flagged Add are sent. Others are skipped without a log entry and
                     ' are not counted.
-                    If userInfo.EditFlag = EEditFlag.Add Then
+                    If userInfo.EditFlag = EEditFlag.Appended Then
                         ' The request goes out with AuthNo "0" and Auto true, and on ack the
                         ' number from the reply replaces it. WriteUserAuthData sends
                         ' AuthUserSetting.AuthNo, so that number has to be in place before auth
@@ -405,11 +405,11 @@ Namespace SdkLibV521.ComSequence
                     ' DeviceDataB02's collection is read at the same index, so it must hold at
                     ' least as many users, in the same order; otherwise the exception ends the run
                     ' with False.
-                    If (userInfo.EditFlag = EEditFlag.Add) And (Not userInfo.UserAuthData.AuthData Is Nothing) OrElse _
-                        (userInfo.EditFlag = EEditFlag.None) And (Not userInfo.UserAuthData.AuthData Is Nothing) And (userInfo.UserAuthData.AuthData <> userInfoOrg.UserAuthData.AuthData) Then
+                    If (userInfo.EditFlag = EEditFlag.Appended) And (Not userInfo.UserAuthData.AuthData Is Nothing) OrElse _
+                        (userInfo.EditFlag = EEditFlag.NotRegistered) And (Not userInfo.UserAuthData.AuthData Is Nothing) And (userInfo.UserAuthData.AuthData <> userInfoOrg.UserAuthData.AuthData) Then
                         Dim strProcessType As String = ""
                         Select Case AuthType
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 'biometric
                                 strProcessType = "BiometricAuth"
 
@@ -536,7 +536,7 @@ Namespace SdkLibV521.ComSequence
                                           strProcessType, strAuthType, UserAuthData, bioAuthType)
 
                         ' NWC-505 add end 20170517
-                        If AuthType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+                        If AuthType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                             ' For biometric data strAuthType is "", which leaves an empty CardType
                             ' element. It is dropped so the request carries no card type.
                             requestXml = requestXml.Replace("<CardType></CardType>", "")

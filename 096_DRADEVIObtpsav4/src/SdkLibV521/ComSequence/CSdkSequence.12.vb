@@ -115,7 +115,7 @@ Namespace SdkLibV521.ComSequence
 
                 sendConfig = abbrList(intDevice)
                 Select Case sendConfig.SendConfiguration.AddressInfo.PhotoEditFlag
-                    Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         photoData = sendConfig.SendConfiguration.AddressInfo.PhotoData
 
                         ' 写真データが設定されていれば、処理対象
@@ -252,8 +252,8 @@ Namespace SdkLibV521.ComSequence
                 sendConfig = m_targetDevice.DeviceData.Address.ProgramKeyCollection(intDevice)
                 ' The flag is read from the program key itself, not from its address info as in
                 ' the photo writer.
-                If (sendConfig.EditFlag = CEnumDefine.EEditFlag.Add OrElse _
-                           sendConfig.EditFlag = CEnumDefine.EEditFlag.Update) Then
+                If (sendConfig.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                           sendConfig.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                     CertData = sendConfig.SendConfiguration.AddressInfo.CertificationData
 
                     ' 証明書データが設定されていれば、処理対象
@@ -411,27 +411,27 @@ Namespace SdkLibV521.ComSequence
                 Select Case DeviceType
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         DeviceAuthMethod = "BiometricAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifareAndPrivilege
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifareAndFelica
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifareAndHID
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifareAndIClass
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifareAndPrivilegeIC
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaAndPrivilegeIC
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaAndMifare
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidAndPrivilege
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidAndMifare
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.IClassAndPrivilege
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                         DeviceAuthMethod = "CardAuth"
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.IClassAndMifare
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         DeviceAuthMethod = "CardAuth"
                     Case Else
                 End Select

@@ -329,8 +329,8 @@ Namespace SdkLibV521.ComSequence
                     ' Only Add and Edit entries are sent. Skipped entries still count in the
                     ' "/total" of the progress text, and the shown position is the index in the
                     ' whole collection.
-                    If info.EditFlag = CEnumDefine.EEditFlag.Add OrElse _
-                       info.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    If info.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                       info.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         RaiseEvent NowExcutingStatus(String.Concat(CurrentMsg, CStr(idx + 1), Msg))
 
                         Dim sendTag As String = CMessageUtility.GetTrackSettingMessage(info.TrackSetting, m_MessageNamespace)
@@ -510,7 +510,7 @@ Namespace SdkLibV521.ComSequence
 
                     ' Only entries flagged Add are sent. Others are skipped but still count in the
                     ' progress total.
-                    If info.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If info.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         RaiseEvent NowExcutingStatus(String.Concat(CurrentMsg, CStr(idx + 1), Msg))
 
                         ' TrackID is forced to "0" on the caller's object before the tag is built.

@@ -446,7 +446,7 @@ Namespace SdkLibV521.ComSequence
                 For cnt As Integer = 0 To abbrList.Count - 1
                     Dim abbr As CAbbr = abbrList(cnt)
                     ' Entries with any other EditFlag are skipped without a request or a log line.
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.ADDED Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         '' Remove must  have data regulation,
                         If isSupportedSendMode(abbr) Then
                             ' Only entries that are actually sent count toward the pause every 20

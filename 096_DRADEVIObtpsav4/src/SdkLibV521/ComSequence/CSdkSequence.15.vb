@@ -363,7 +363,7 @@ Partial Public MustInherit Class CSdkSequence
                 ''''''''''''2.Send Request
                 grp = grpList(iGrp)
                 ' Send Request
-                If grp.EditFlag = CEnumDefine.EEditFlag.NewData Then
+                If grp.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     abbrNumPart = abbrNumPart + 1
                     strMsg = strMsg.Replace("<SendGroup />", "")
                     strMsg = CMessageUtility.GetGroupAbbrMessage(grp, m_MessageNamespace)

@@ -81,7 +81,7 @@ Namespace SdkLibV521.ComSequence
 
                     ' Only items flagged Update are sent. Items with any other flag are skipped
                     ' here.
-                    If pg.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    If pg.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                         addressCountSetData += 1
 
@@ -320,7 +320,7 @@ Namespace SdkLibV521.ComSequence
                 ' Addressを列挙する
                 For i = 0 To m_targetDevice.DeviceData.Address.AbbrCollection.Count - 1
                     Dim item As CAbbr = m_targetDevice.DeviceData.Address.AbbrCollection.Item(i)
-                    If item.EditFlag = CEnumDefine.EEditFlag.Create AndAlso item.IsSendModeTypeBox Then
+                    If item.EditFlag = CEnumDefine.EEditFlag.Appended AndAlso item.IsSendModeTypeBox Then
                         ' プログレス値を渡す場合
                         m_ProgressValue = m_ProgressValue + dProgressValue
                         RaiseProgressEvent(m_ProgressValue)
@@ -389,7 +389,7 @@ Namespace SdkLibV521.ComSequence
                     ' Only entries unchanged from the device (EditFlag None) are examined. The
                     ' link flags are only ever set to True here, never cleared, so a True from an
                     ' earlier pass stays.
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                         If tsi.IsLinkedToAbbr(abbr.AbbrNo) Then
                             abbr.IsLinkedToTsi = True
                         End If

@@ -12,11 +12,6 @@ Partial Public MustInherit Class CSdkSequence
 #Region " 変数定義 "
 #End Region
 
-    ''' <summary>
-    ''' This is set only when the device answers with something other than Ack, and successful calls
-    ''' never clear it. Check the Boolean result before reading it.
-    ''' </summary>
-    Public Property LastError As ESDKLIBERROR
 
     ' 2018.02.27 UK Step2~3 マルチジャンルアカウント対応 
     '*****************************************************************************************************************

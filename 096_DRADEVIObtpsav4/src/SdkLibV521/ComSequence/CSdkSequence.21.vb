@@ -400,8 +400,8 @@ Namespace SdkLibV521.ComSequence
         ''' <returns></returns>
         ''' <remarks></remarks>
         Protected Function isUserAuthOn(target As CAuthSetting) As Boolean
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.uon Then Return True
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ucustom Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then Return True
             Return False
         End Function
         ''' <summary>
@@ -411,10 +411,10 @@ Namespace SdkLibV521.ComSequence
         ''' <returns></returns>
         ''' <remarks></remarks>
         Protected Function isTrackManagementOn(target As CAuthSetting) As Boolean
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ton Then Return True
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.tcustom Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then Return True
             ' ucustom is treated as on here as well as in isUserAuthOn.
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ucustom Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then Return True
             Return False
         End Function
         ''' <summary>

@@ -408,28 +408,28 @@ Partial Public MustInherit Class CSdkSequence
         Select Case oUserDeviceType
             Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BIOMETRIC
                 DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRIC
-            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCF_CAMPUS
-                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_CAMPUS
-            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCF_GENERAL
-                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_GENERAL
+            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
+                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
+                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
             Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FELICA
                 DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FELICA
-            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FELICA_PRIVATE
-                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FELICA_PRIVATE
+            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate
+                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
             Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HID
                 DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID
-            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HID_ICLASS
-                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_ICLASS
-            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LEGIC_PID
-                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LEGIC_PID
+            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass
+                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
+                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
             Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MIFARE
                 DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MIFARE
-            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MIFARE_PID
-                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MIFARE_PID
+            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
+                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
             Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.SSFC
                 DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC
-            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.NEXT_GENERATION
-                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NEXT_GENERATION
+            Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType
+                DeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
             ' Unmapped user types give NONE. The caller then leaves _authDataType empty and treats
             ' the user as not applicable.
             Case Else
@@ -533,12 +533,12 @@ Partial Public MustInherit Class CSdkSequence
                         _DeviceType2 = "Hid"
                         _AuthDataSize = 16
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_GENERAL
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         _authDataType = "CardAuth"
                         _DeviceType2 = "FcfGeneral"
                         _AuthDataSize = 272
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_CAMPUS
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         _authDataType = "CardAuth"
                         _DeviceType2 = "FcfCampus"
                         _AuthDataSize = 272
@@ -548,27 +548,27 @@ Partial Public MustInherit Class CSdkSequence
                         _DeviceType2 = "Ssfc"
                         _AuthDataSize = 272
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LEGIC_PID
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         _authDataType = "CardAuth"
                         _DeviceType2 = "LegicPid"
                         _AuthDataSize = 16
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MIFARE_PID
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                         _authDataType = "CardAuth"
                         _DeviceType2 = "MifarePid"
                         _AuthDataSize = 16
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_ICLASS
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         _authDataType = "CardAuth"
                         _DeviceType2 = "HidIClass"
                         _AuthDataSize = 16
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FELICA_PRIVATE
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                         _authDataType = "CardAuth"
                         _DeviceType2 = "FelicaPrivate"
                         _AuthDataSize = 16
 
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NEXT_GENERATION
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         _authDataType = "CardAuth"
                         ' The NEXT_GENERATION card type is read from the target device's card auth
                         ' setting instead of being fixed, so m_targetDevice must be loaded before

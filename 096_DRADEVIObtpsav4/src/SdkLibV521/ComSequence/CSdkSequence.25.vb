@@ -108,9 +108,9 @@ Namespace SdkLibV521.ComSequence
                 pAppReqSetPackageData.LockKey = Me.m_LockKey
                 '認証方式に応じた操作種別
                 Select Case AuthDataType
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.IdmOnly
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         pAppReqSetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CertificationOnly
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.None
                         '更新対象がクライアント証明書の場合、処理を行わずSUCCESSを返す
                         Return True
                     Case Else

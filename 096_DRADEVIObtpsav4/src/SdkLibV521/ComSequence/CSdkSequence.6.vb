@@ -418,7 +418,7 @@ Namespace SdkLibV521.ComSequence
             ' This decision reads DeviceDataB02, so GetDevicePermanentSetting_Authentication must
             ' have run first for it to reflect the device. In AdvancedAuthentication mode nothing
             ' is requested and the call reports success.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.AdvancedAuthentication Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer Then
                 Return True
             End If
             ' cardType stays empty when card authentication is not supported. This happens outside

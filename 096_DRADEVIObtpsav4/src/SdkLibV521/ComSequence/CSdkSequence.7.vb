@@ -282,7 +282,7 @@ Namespace SdkLibV521.ComSequence
         Protected Function isSupportUserAuthAndTrack() As Boolean
             ' True only for public mode with both user and track authentication. Every other mode,
             ' including device mode, gives False.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Simple_PublicMode_UserAndTrackAuth Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return False
             End If
             Return True
@@ -297,15 +297,15 @@ Namespace SdkLibV521.ComSequence
             EMode = m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.AuthType
 
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.Simple_PublicMode_TrackAuth
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
-                Case CAuthSetting.EAuthModeSimple.Simple_PublicMode_UserAuth
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
-                Case CAuthSetting.EAuthModeSimple.Simple_None
+                Case CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.Simple_DeviceMode
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case CAuthSetting.EAuthModeSimple.Simple_PublicMode_UserAndTrackAuth
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
             End Select
         End Function
@@ -318,13 +318,13 @@ Namespace SdkLibV521.ComSequence
             ' True. An exception while reading the setting chain returns False.
             Try
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case CAuthSetting.EAuthModeSimple.Simple_PublicMode_TrackAuth
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
-                    Case CAuthSetting.EAuthModeSimple.Simple_PublicMode_UserAuth
+                    Case CAuthSetting.EAuthModeSimple.MiddleServer
                         Return False
-                    Case CAuthSetting.EAuthModeSimple.Simple_None
+                    Case CAuthSetting.EAuthModeSimple.None
                         Return False
-                    Case CAuthSetting.EAuthModeSimple.Simple_PublicMode_UserAndTrackAuth
+                    Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                         Return True
                 End Select
 
@@ -490,7 +490,7 @@ Namespace SdkLibV521.ComSequence
 
             If ETrackType.Equals("None") Then
                 Return False
-            ElseIf (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Simple_PublicMode_UserAuth) Then
+            ElseIf (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer) Then
                 Return False
             Else
                 Return True

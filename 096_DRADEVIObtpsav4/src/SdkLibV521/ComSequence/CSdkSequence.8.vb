@@ -641,7 +641,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only users flagged Added are sent. Every other edit state is passed over without
                 ' a request.
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Added Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                     ' The password handling in the message depends on the auth mode given to this
                     ' call and applies to every user.

@@ -33,7 +33,7 @@ Public Class CSuperRestoreSequence
     Private frmCommunicationSetting As DRADEVIO.bt.psa.v4.SdkLibV521.Gui.FCommunicationSetting
 
     Public Delegate Sub showMessageDelegate()
-    Event NextDevice() Implements IComExecutable.NextDevice
+    Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
 
@@ -615,7 +615,7 @@ Public Class CSuperRestoreSequence
     ''' <summary>
     ''' 申請モジュールでエラーが発生した場合（エラーコードを取得するプロパティ）
     ''' </summary>
-    Property LastSdkErrorInfo() As Integer
+    Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             Return m_Fault.faultcode
         End Get
@@ -627,7 +627,7 @@ Public Class CSuperRestoreSequence
     ''' <summary>
     ''' SDKでエラーが発生した場合（エラーコードを取得するプロパティ）
     ''' </summary>
-    Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+    Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return m_LastError
         End Get
@@ -639,7 +639,7 @@ Public Class CSuperRestoreSequence
     ''' <summary>
     ''' 申請モジュールでエラーが発生した場合（エラーメッセージを取得するプロパティ）
     ''' </summary>
-    Property LastOpenAPIErrorDetail() As String
+    Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_Fault.faultstring
         End Get

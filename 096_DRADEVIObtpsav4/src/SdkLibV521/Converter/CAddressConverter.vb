@@ -20,18 +20,18 @@ Namespace SdkLibV521.Converter
                 ' Subject entries are flagged only from IsEntry, and their earlier EditFlag is
                 ' overwritten. Every item ends up either Reflected or Unregistered.
                 If dest.SubjectSettingList(i).IsEntry Then
-                    dest.SubjectSettingList(i).EditFlag = EEditFlag.Reflected
+                    dest.SubjectSettingList(i).EditFlag = EEditFlag.Registered
                 Else
-                    dest.SubjectSettingList(i).EditFlag = EEditFlag.Unregistered
+                    dest.SubjectSettingList(i).EditFlag = EEditFlag.NotRegistered
                 End If
             Next
 
             ' Body entries follow the same IsEntry rule as the subject list.
             For i As Integer = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList(i).IsEntry Then
-                    dest.ContentSettingList(i).EditFlag = EEditFlag.Reflected
+                    dest.ContentSettingList(i).EditFlag = EEditFlag.Registered
                 Else
-                    dest.ContentSettingList(i).EditFlag = EEditFlag.Unregistered
+                    dest.ContentSettingList(i).EditFlag = EEditFlag.NotRegistered
                 End If
             Next
 
@@ -39,18 +39,18 @@ Namespace SdkLibV521.Converter
                 ' Prefix has no IsEntry, so a Nothing or empty string counts as unregistered. Any
                 ' other text, even a single space, counts as reflected.
                 If dest.PrefixSettingList(i).Prefix Is Nothing OrElse "".Equals(dest.PrefixSettingList(i).Prefix) Then
-                    dest.PrefixSettingList(i).EditFlag = EEditFlag.Unregistered
+                    dest.PrefixSettingList(i).EditFlag = EEditFlag.NotRegistered
                 Else
-                    dest.PrefixSettingList(i).EditFlag = EEditFlag.Reflected
+                    dest.PrefixSettingList(i).EditFlag = EEditFlag.Registered
                 End If
             Next
 
             For i As Integer = 0 To dest.SuffixSettingList.Count - 1
                 ' Suffix uses the same empty-text rule as prefix.
                 If dest.SuffixSettingList(i).Suffix Is Nothing OrElse "".Equals(dest.SuffixSettingList(i).Suffix) Then
-                    dest.SuffixSettingList(i).EditFlag = EEditFlag.Unregistered
+                    dest.SuffixSettingList(i).EditFlag = EEditFlag.NotRegistered
                 Else
-                    dest.SuffixSettingList(i).EditFlag = EEditFlag.Reflected
+                    dest.SuffixSettingList(i).EditFlag = EEditFlag.Registered
                 End If
 
             Next

@@ -35,14 +35,14 @@ Namespace SdkLibV521.Converter
                 ' is included only when the DeviceDataB02 item at the same index is Unregistered.
                 ' Delete and any other flag are left to CreateDeleteAbbrList.
                 Select Case sa.EditFlag
-                    Case EEditFlag.Unregistered
+                    Case EEditFlag.NotRegistered
                         Continue For
-                    Case EEditFlag.Register, EEditFlag.Override
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         ' The result holds what Copy() returns, not the DeviceData items
                         ' themselves.
                         dstl.Add(sa.Copy())
-                    Case EEditFlag.Reflected
-                        If src.EditFlag = EEditFlag.Unregistered Then
+                    Case EEditFlag.Registered
+                        If src.EditFlag = EEditFlag.NotRegistered Then
                             dstl.Add(sa.Copy())
                         End If
                     Case Else
@@ -77,7 +77,7 @@ Namespace SdkLibV521.Converter
                 ' skipped even when their BoxID is empty.
                 Select Case srcAbbr.EditFlag
 
-                    Case EEditFlag.Register, EEditFlag.Override
+                    Case EEditFlag.Appended, EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -125,7 +125,7 @@ Namespace SdkLibV521.Converter
                 ' stored instead.
                 Select Case srcAbbr.EditFlag
 
-                    Case EEditFlag.Register, EEditFlag.Override
+                    Case EEditFlag.Appended, EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -166,12 +166,12 @@ Namespace SdkLibV521.Converter
                 ' Same flag table as for CAbbr. Example: DeviceDataB02 is Unregistered and
                 ' DeviceData is Reflected, so the item is included.
                 Select Case salAbbr.EditFlag
-                    Case EEditFlag.Unregistered
+                    Case EEditFlag.NotRegistered
                         Continue For
-                    Case EEditFlag.Register, EEditFlag.Override
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         dstAbbrList.Add(salAbbr.Copy())
-                    Case EEditFlag.Reflected
-                        If srcAbbr.EditFlag = EEditFlag.Unregistered Then
+                    Case EEditFlag.Registered
+                        If srcAbbr.EditFlag = EEditFlag.NotRegistered Then
                             dstAbbrList.Add(salAbbr.Copy())
                         End If
                     Case Else
@@ -199,12 +199,12 @@ Namespace SdkLibV521.Converter
                 Dim salProgKey As CProgramKey = salProgKeyList(i)
                 ' Same flag table as for CAbbr, applied to program keys.
                 Select Case salProgKey.EditFlag
-                    Case EEditFlag.Unregistered
+                    Case EEditFlag.NotRegistered
                         Continue For
-                    Case EEditFlag.Register, EEditFlag.Override
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         dstProgKeyList.Add(salProgKey.Copy())
-                    Case EEditFlag.Reflected
-                        If srcProgKey.EditFlag = EEditFlag.Unregistered Then
+                    Case EEditFlag.Registered
+                        If srcProgKey.EditFlag = EEditFlag.NotRegistered Then
                             dstProgKeyList.Add(salProgKey.Copy())
                         End If
                     Case Else
@@ -239,8 +239,8 @@ Namespace SdkLibV521.Converter
                 ' DeviceData and Reflected in DeviceDataB02. Unregistered on both sides is not
                 ' listed. The copy is taken from DeviceData.
                 Select Case sa.EditFlag
-                    Case EEditFlag.Delete, EEditFlag.Unregistered
-                        If src.EditFlag = EEditFlag.Reflected Then
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                        If src.EditFlag = EEditFlag.Registered Then
                             dstList.Add(sa.Copy())
                         End If
                     Case Else
@@ -272,8 +272,8 @@ Namespace SdkLibV521.Converter
                 src = srcList(i)
                 sa = saList(i)
                 Select Case sa.EditFlag
-                    Case EEditFlag.Delete, EEditFlag.Unregistered
-                        If src.EditFlag = EEditFlag.Reflected Then
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                        If src.EditFlag = EEditFlag.Registered Then
                             dstList.Add(sa.Copy())
                         End If
                     Case Else
@@ -305,8 +305,8 @@ Namespace SdkLibV521.Converter
                 src = srcList(i)
                 sa = saList(i)
                 Select Case sa.EditFlag
-                    Case EEditFlag.Delete, EEditFlag.Unregistered
-                        If src.EditFlag = EEditFlag.Reflected Then
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
+                        If src.EditFlag = EEditFlag.Registered Then
                             dstList.Add(sa.Copy())
                         End If
                     Case Else
@@ -324,7 +324,7 @@ Namespace SdkLibV521.Converter
             Dim abbrs As CAbbrCollection = New CAbbrCollection()
             Dim i As Integer
             For i = 0 To _AbbrCollection.Count - 1
-                If _AbbrCollection.Item(i).EditFlag = EEditFlag.Reflected Then
+                If _AbbrCollection.Item(i).EditFlag = EEditFlag.Registered Then
                     abbrs.Add(_AbbrCollection.Item(i).Copy())
                 End If
             Next
@@ -338,7 +338,7 @@ Namespace SdkLibV521.Converter
             Dim abbrs As CGroupAbbrCollection = New CGroupAbbrCollection()
             Dim i As Integer
             For i = 0 To _GroupAbbrCollection.Count - 1
-                If _GroupAbbrCollection(i).EditFlag = EEditFlag.Reflected Then
+                If _GroupAbbrCollection(i).EditFlag = EEditFlag.Registered Then
                     abbrs.Add(_GroupAbbrCollection(i).Copy())
                 End If
             Next
@@ -352,7 +352,7 @@ Namespace SdkLibV521.Converter
             Dim abbrs As CProgramKeyCollection = New CProgramKeyCollection()
             Dim i As Integer
             For i = 0 To _ProgramKeyCollection.Count - 1
-                If _ProgramKeyCollection.Item(i).EditFlag = EEditFlag.Reflected Then
+                If _ProgramKeyCollection.Item(i).EditFlag = EEditFlag.Registered Then
                     abbrs.Add(_ProgramKeyCollection.Item(i).Copy())
                 End If
             Next

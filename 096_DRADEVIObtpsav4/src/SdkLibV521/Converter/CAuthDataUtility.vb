@@ -51,7 +51,7 @@ Namespace SdkLibV521.Converter
                 Dim activeUser As CUserInfo = activeUserInfoCollection.Item(i)
 
                 ' 変更・追加以外は登録しない
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Modify Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Modified Then
                     Continue For
                 End If
 
@@ -120,7 +120,7 @@ Namespace SdkLibV521.Converter
                 Dim activeUser As CUserInfo = activeUserInfoCollection.Item(i)
 
                 ' 変更・追加以外は登録しない
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Modify Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Modified Then
                     Continue For
                 End If
 
@@ -129,7 +129,7 @@ Namespace SdkLibV521.Converter
                 If activeUser.AuthUserSetting.AuthNo Is Nothing OrElse _
                    activeUser.AuthUserSetting.AuthNo.Equals("") OrElse _
                     activeUser.AuthUserSetting.AuthNo = "0" OrElse _
-                    activeUser.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    activeUser.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' Add users and users without a number are registered with AuthNo "0", even if
                     ' they had a number, and skip the comparison.
                     activeUser.AuthUserSetting.AuthNo = "0"
@@ -208,14 +208,14 @@ Namespace SdkLibV521.Converter
                     Dim orgUser As CUserInfo
 
                     ' 新規追加の場合登録する
-                    If activeUser.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If activeUser.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' New users are registered without comparison. Modify users are registered
                         ' only when the card data differs from the source entry. Any other flag is
                         ' ignored.
                         registDevice.Add(activeUser.Copy())
 
                         ' 変更の場合、元デバイスのICカード認証データと違う場合登録する
-                    ElseIf activeUser.EditFlag = CEnumDefine.EEditFlag.Modify Then
+                    ElseIf activeUser.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                         ' Convert.ToInt32 throws FormatException if AuthNo is not numeric text.
                         orgUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(activeUser.AuthUserSetting.AuthNo))
@@ -256,7 +256,7 @@ Namespace SdkLibV521.Converter
 
                 ' Only users flagged neither Add nor Delete can lose card data here. Nothing and
                 ' "" both count as cleared.
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If activeUser.UserAuthData.AuthData Is Nothing OrElse "".Equals(activeUser.UserAuthData.AuthData) Then
                         ' 空にされた場合、もしくは値がKey以外でnullの場合
 
@@ -313,7 +313,7 @@ Namespace SdkLibV521.Converter
                     Dim orgUser As CUserInfo
 
                     ' 新規追加の場合登録する
-                    If activeUser.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If activeUser.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' AuthDataArea is set before each Copy. A user with both areas to send
                         ' therefore yields two entries, one tagged "FirstArea" and one
                         ' "SecondArea". activeUser itself keeps the last tag written.
@@ -321,7 +321,7 @@ Namespace SdkLibV521.Converter
                         registDevice.Add(activeUser.Copy())
 
                         ' 変更の場合、元デバイスのICカード認証データと違う場合登録する
-                    ElseIf activeUser.EditFlag = CEnumDefine.EEditFlag.Modify Then
+                    ElseIf activeUser.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                         orgUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(activeUser.AuthUserSetting.AuthNo))
 
@@ -345,12 +345,12 @@ secondArea:
                     Dim orgUser As CUserInfo
 
                     ' 新規追加の場合登録する
-                    If activeUser.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If activeUser.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         activeUser.UserAuthData.AuthDataArea = "SecondArea"
                         registDevice.Add(activeUser.Copy())
 
                         ' 変更の場合、元デバイスのICカード認証データと違う場合登録する
-                    ElseIf activeUser.EditFlag = CEnumDefine.EEditFlag.Modify Then
+                    ElseIf activeUser.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                         orgUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(activeUser.AuthUserSetting.AuthNo))
 
@@ -391,7 +391,7 @@ secondArea:
 
                 ' Only users flagged neither Add nor Delete are checked. Nothing and "" both count
                 ' as cleared.
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If activeUser.UserAuthData.AuthData Is Nothing OrElse "".Equals(activeUser.UserAuthData.AuthData) Then
                         ' 空にされた場合、もしくは値がKey以外でnullの場合
 
@@ -414,7 +414,7 @@ secondArea:
 
                 ' The second area is checked separately, so one user can appear in this list
                 ' twice, once per area. Each copy carries its own AuthDataArea.
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If activeUser.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(activeUser.UserAuthData.AuthData2) Then
                         ' 空にされた場合、もしくは値がKey以外でnullの場合
 
@@ -465,7 +465,7 @@ secondArea:
                 Dim activeUser As CUserInfo = activeUserInfoCollection.Item(i)
 
                 ' 追加以外は除く
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Add Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Appended Then
                     Continue For
                 End If
 
@@ -674,7 +674,7 @@ secondArea:
                 Dim activeTrack As CTrackInfo = activeTrackInfoCollection.Item(i)
 
                 ' 変更・追加以外は登録しない
-                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Modify AndAlso activeTrack.EditFlag <> CEnumDefine.EEditFlag.Add Then
+                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Modified AndAlso activeTrack.EditFlag <> CEnumDefine.EEditFlag.Appended Then
                     Continue For
                 End If
 
@@ -723,7 +723,7 @@ secondArea:
                 Dim activeTrack As CTrackInfo = activeTrackInfoCollection.Item(i)
 
                 ' 追加以外は除く
-                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Add Then
+                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Appended Then
                     Continue For
                 End If
 
@@ -766,7 +766,7 @@ secondArea:
                 Dim activeUser As CUserInfo = activeUserInfoCollection.Item(i)
 
                 ' 削除以外は除く
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     ' Only Delete entries with a real AuthNo, not Nothing, "" or "0", are listed.
                     ' An entry that never had a number is left out.
                     Continue For
@@ -803,7 +803,7 @@ secondArea:
                 Dim activeUser As CUserInfo = activeUserInfoCollection.Item(i)
 
                 ' 削除以外は除く
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
 
@@ -847,7 +847,7 @@ secondArea:
                 Dim activeTrack As CTrackInfo = activeTrackInfoCollection.Item(i)
 
                 ' 削除以外は除く
-                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
 
@@ -896,7 +896,7 @@ secondArea:
                 Dim activeTrack As CTrackInfo = activeTrackInfoCollection.Item(i)
 
                 ' 削除以外は除く
-                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
 
@@ -990,7 +990,7 @@ secondArea:
                 Dim activeUser As CUserInfo = appendUserList.Item(i)
 
                 ' 追加と変更以外は除く
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Modify Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Modified Then
                     Continue For
                 End If
 
@@ -1070,9 +1070,9 @@ secondArea:
 
 
             '変更前、承認なし
-            If BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.NoAuth AndAlso _
-                BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.AutoRegister AndAlso _
-                BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Extensible Then
+            If BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
+                BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackPasswordOnly AndAlso _
+                BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackAccount Then
                 ' Only a before-mode of NoAuth, AutoRegister or Extensible goes on to set
                 ' FromAddressLock2. Every other mode returns with OperationLevel untouched.
                 Return '何もしない
@@ -1134,17 +1134,17 @@ secondArea:
                 Else
 
                     Select Case activeTrack.EditFlag
-                        Case CEnumDefine.EEditFlag.Modify, _
-                             CEnumDefine.EEditFlag.None, _
-                             CEnumDefine.EEditFlag.Except, _
-                             CEnumDefine.EEditFlag.Before
+                        Case CEnumDefine.EEditFlag.Modified, _
+                             CEnumDefine.EEditFlag.Registered, _
+                             CEnumDefine.EEditFlag.Appended, _
+                             CEnumDefine.EEditFlag.Deleted
                             ' Only TrackIDs held by Modify, None, Except and Before entries are
                             ' reserved. Add and Delete entries leave theirs free.
                             If int32.TryParse(activeTrack.TrackSetting.TrackID, ID) Then
                                 num.Remove(ID)
                             End If
-                        Case CEnumDefine.EEditFlag.Add, _
-                             CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Appended, _
+                             CEnumDefine.EEditFlag.Deleted
                             '何もしない
                         Case Else
                             '有り得ないけど念のため 上の処理に影響は及ぼさないので無視 
@@ -1161,7 +1161,7 @@ secondArea:
                 activeTrack = activeTrackInfoCollection.Item(i)
 
                 ' 変更・追加以外は登録しない
-                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso activeTrack.EditFlag <> CEnumDefine.EEditFlag.Modify Then
+                If activeTrack.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso activeTrack.EditFlag <> CEnumDefine.EEditFlag.Modified Then
                     Continue For
                 End If
                 ' Only tracks whose TrackID is "0" get a number, so an Add track that already has
@@ -1233,7 +1233,7 @@ secondArea:
                 activeUser = activeUserInfoCollection.Item(i)
 
                 ' 変更・追加以外は登録しない
-                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Modify Then
+                If activeUser.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso activeUser.EditFlag <> CEnumDefine.EEditFlag.Modified Then
                     Continue For
                 End If
 
@@ -1329,10 +1329,10 @@ secondArea:
                 Else
 
                     Select Case activeUser.EditFlag
-                        Case CEnumDefine.EEditFlag.Modify, _
-                             CEnumDefine.EEditFlag.None, _
-                             CEnumDefine.EEditFlag.Except, _
-                             CEnumDefine.EEditFlag.Before
+                        Case CEnumDefine.EEditFlag.Modified, _
+                             CEnumDefine.EEditFlag.Registered, _
+                             CEnumDefine.EEditFlag.Appended, _
+                             CEnumDefine.EEditFlag.Deleted
                             If Integer.TryParse(activeUser.AuthUserSetting.AuthNo, ID) Then
                                 ' Only entries that keep their number (Modify, None, Except,
                                 ' Before) take it out of the free list. Add and Delete entries
@@ -1341,8 +1341,8 @@ secondArea:
                                 ' the list as it was.
                                 num.Remove(ID)
                             End If
-                        Case CEnumDefine.EEditFlag.Add, _
-                             CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Appended, _
+                             CEnumDefine.EEditFlag.Deleted
                             '何もしない
                         Case Else
                             '有り得ないけど念のため 上の処理に影響は及ぼさないので無視 
@@ -1361,14 +1361,14 @@ secondArea:
                 activeUser = activeUserInfoCollection.Item(i)
 
                 ' 変更・追加された場合登録キューに積む
-                If (activeUser.EditFlag = CEnumDefine.EEditFlag.Add OrElse activeUser.EditFlag = CEnumDefine.EEditFlag.Modify) = False Then
+                If (activeUser.EditFlag = CEnumDefine.EEditFlag.Appended OrElse activeUser.EditFlag = CEnumDefine.EEditFlag.Modified) = False Then
                     Continue For
                 End If
 
                 ' AuthNoが無かったら新仕様とみなし、新規エントリーを試みる
                 If activeUser.AuthUserSetting.AuthNo Is Nothing OrElse activeUser.AuthUserSetting.AuthNo.Equals("") OrElse _
                     activeUser.AuthUserSetting.AuthNo = "0" OrElse _
-                    activeUser.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    activeUser.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                     ' Add users take a new number here even when they already carry a nonzero
                     ' AuthNo, because that number was not reserved above. When no free numbers are
