@@ -1,4 +1,4 @@
-Namespace SdkLibV66
+Namespace SdkLibV66.Converter
     Public Class CAddressDataUtility
 
        ''' <summary>
@@ -25,18 +25,18 @@ Namespace SdkLibV66
                 currentOneAbbr = currentList(num)
 
                 Select Case currentOneAbbr.EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                     ' Inserted or updated entries are always sent, whatever the registered copy
                     ' holds.
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                         registAbbrCollection.Add(currentOneAbbr.Copy)
 
                     ' An Entry is sent only when the registered slot is NON, meaning it was
                     ' registered since the device data was read. An Entry present on both sides is
                     ' left alone.
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry
-                        If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON) Then
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                        If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered) Then
                             registAbbrCollection.Add(currentOneAbbr.Copy)
                         End If
 
@@ -66,7 +66,7 @@ Namespace SdkLibV66
 
 
                 Select Case oneAbbr.EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -106,7 +106,7 @@ Namespace SdkLibV66
 
 
                 Select Case oneAbbr.EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -147,13 +147,13 @@ Namespace SdkLibV66
 
                 Select Case currentOneAbbr.EditFlag
                     ' NON slots are never sent.
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                         registGroupAbbrCollection.Add(currentOneAbbr.Copy)
 
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry
-                        If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON) Then
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                        If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered) Then
                             registGroupAbbrCollection.Add(currentOneAbbr.Copy)
                         End If
 
@@ -183,13 +183,13 @@ Namespace SdkLibV66
                 currentOneAbbr = currentList(num)
 
                 Select Case currentOneAbbr.EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                         registProgramKeyCollection.Add(currentOneAbbr.Copy)
 
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry
-                        If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON) Then
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                        If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered) Then
                             registProgramKeyCollection.Add(currentOneAbbr.Copy)
                         End If
 
@@ -220,8 +220,8 @@ Namespace SdkLibV66
                 currentOneAbbr = currentList(num)
 
                 Select Case currentOneAbbr.EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     ' Insert, Update and Entry are skipped here because they belong to the
                     ' register list.
                     Case Else
@@ -229,7 +229,7 @@ Namespace SdkLibV66
                 End Select
                 ' Only slots the device holds as Entry can be deleted, so a slot marked Delete
                 ' that was never registered is dropped.
-                If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry) Then
+                If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered) Then
                     deleteAbbrCollection.Add(currentOneAbbr.Copy)
                 End If
             Next
@@ -256,12 +256,12 @@ Namespace SdkLibV66
                 currentOneAbbr = currentList(num)
 
                 Select Case currentOneAbbr.EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Case Else
                         Continue For
                 End Select
-                If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry) Then
+                If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered) Then
                     deleteAbbrCollection.Add(currentOneAbbr.Copy)
                 End If
             Next
@@ -289,12 +289,12 @@ Namespace SdkLibV66
                 currentOneAbbr = currentList(num)
 
                 Select Case currentOneAbbr.EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Case Else
                         Continue For
                 End Select
-                If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry) Then
+                If (registOneAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered) Then
                     deleteAbbrCollection.Add(currentOneAbbr.Copy)
                 End If
             Next
@@ -309,7 +309,7 @@ Namespace SdkLibV66
             Dim registedList As New DataObjectV66.Device.Address.CAbbrCollection
             Dim num As Integer
             For num = 0 To _AbbrCollection.Count - 1
-                If (_AbbrCollection(num).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry) Then
+                If (_AbbrCollection(num).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered) Then
                     registedList.Add(_AbbrCollection(num).Copy)
                 End If
             Next
@@ -320,7 +320,7 @@ Namespace SdkLibV66
             Dim registedList As New DataObjectV66.Device.Address.CGroupAbbrCollection
             Dim num As Integer
             For num = 0 To _GroupAbbrCollection.Count - 1
-                If (_GroupAbbrCollection(num).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry) Then
+                If (_GroupAbbrCollection(num).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered) Then
                     registedList.Add(_GroupAbbrCollection(num).Copy)
                 End If
             Next
@@ -331,7 +331,7 @@ Namespace SdkLibV66
             Dim registedList As New DataObjectV66.Device.Address.CProgramKeyCollection
             Dim num As Integer
             For num = 0 To _ProgramKeyCollection.Count - 1
-                If (_ProgramKeyCollection(num).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry) Then
+                If (_ProgramKeyCollection(num).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered) Then
                     registedList.Add(_ProgramKeyCollection(num).Copy)
                 End If
             Next

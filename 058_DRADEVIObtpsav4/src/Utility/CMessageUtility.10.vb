@@ -242,17 +242,17 @@ Namespace Utility
             ' Types not listed here, such as EBioData's 536-byte variant or Hid, leave the size at
             ' 0.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case CUserAuthData.AuthDataTypeEnum.EBioData
+                Case CUserAuthData.AuthDataTypeEnum.Biometric
                     nBioDataByteSize = 376
                 Case CUserAuthData.AuthDataTypeEnum.Felica
                     nBioDataByteSize = 8
                 Case CUserAuthData.AuthDataTypeEnum.Mifare
                     nBioDataByteSize = 4
-                Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     nBioDataByteSize = 272
                 Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                     nBioDataByteSize = 272
-                Case CUserAuthData.AuthDataTypeEnum.AuthDataSsfc
+                Case CUserAuthData.AuthDataTypeEnum.Ssfc
                     nBioDataByteSize = 272
                 Case CUserAuthData.AuthDataTypeEnum.LegicPid
                     nBioDataByteSize = 16
@@ -286,17 +286,17 @@ Namespace Utility
                 ' The value is copied into the field for its type, and AuthData keeps the same
                 ' string.
                 Select Case userInfo.UserAuthData.AuthDataType
-                    Case CUserAuthData.AuthDataTypeEnum.EBioData
+                    Case CUserAuthData.AuthDataTypeEnum.Biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.Felica
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthDataSsfc
+                    Case CUserAuthData.AuthDataTypeEnum.Ssfc
                         userInfo.UserAuthData.AuthDataSsfc = userInfo.UserAuthData.AuthData
                     Case CUserAuthData.AuthDataTypeEnum.LegicPid
                         userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
@@ -476,7 +476,7 @@ Namespace Utility
                 abbr.SendConfiguration.AddressInfo.PhotoData = sPhotoData
                 ' PhotoSize is the byte count before hex conversion, stored as a string.
                 abbr.SendConfiguration.AddressInfo.PhotoSize = nWkLength.ToString()
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Change
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Registered
             Catch ex As Exception
             Finally
 
@@ -601,11 +601,11 @@ Namespace Utility
 
                             tmpPageName.Name = tmpObjDomDoc.SelectSingleNode("//Name/text()").Value
                             tmpPageName.IsEntry = True
-                            tmpPageName.EditFlag = CEnumDefine.EEditFlag.Change
+                            tmpPageName.EditFlag = CEnumDefine.EEditFlag.Registered
 
                         Else
                             tmpPageName.Name = ""
-                            tmpPageName.EditFlag = CEnumDefine.EEditFlag.Remove
+                            tmpPageName.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
                         End If
 

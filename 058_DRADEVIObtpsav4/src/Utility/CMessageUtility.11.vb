@@ -50,11 +50,11 @@ Partial Public Class CMessageUtility
             For Each info As DataObjectV66.Device.UserAuth.CTrackInfo In oTrackInfoCollection
                 ' True is passed only for entries marked Add. Entries with any other flag are
                 ' neither written nor counted.
-                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add Then
+                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     sw.WriteLine(normalizedForPackageData(info.GetPackageDataRecord(True))) '2013/02/27 1-310 メンテ対応)#211排他削除  '#195 (2012/09/13)
                     line = line + 1
                     htIDTable(line) = info.TrackSetting.TrackName
-                ElseIf info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.View Then
+                ElseIf info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     sw.WriteLine(normalizedForPackageData(info.GetPackageDataRecord(False)))
                     line = line + 1
                     htIDTable(line) = info.TrackSetting.TrackName
@@ -110,7 +110,7 @@ Partial Public Class CMessageUtility
                 ' First pass: reserve the numbers of existing users, so that numbers handed out to
                 ' new users in the second pass cannot collide with them. Unparsable AuthNo values
                 ' reserve nothing.
-                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.View Then
+                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' A failed parse sets line to 0, and nothing is stored for it. line is always
                     ' reset before it is read again.
                     If Integer.TryParse(info.AuthUserSetting.AuthNo, line) Then
@@ -122,7 +122,7 @@ Partial Public Class CMessageUtility
             ' Second pass: records are written in collection order. Add entries are resolved
             ' against the numbers taken so far, including numbers given to earlier Add entries.
             For Each info As DataObjectV66.Device.UserAuth.CUserInfo In oUserInfoCollection
-                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add Then
+                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Dim oldID As Integer = -1
 
                     ' The comparison with 1 runs only after a successful parse, because of OrElse.
@@ -154,7 +154,7 @@ Partial Public Class CMessageUtility
                     End If
                     htIDTable(line) = info.AuthUserSetting.UserName
 
-                ElseIf info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.View Then
+                ElseIf info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' Existing users are only written here. Their numbers were already entered in
                     ' the first pass.
                     sw.WriteLine(normalizedForPackageData(info.GetPackageDataRecord(False)))
@@ -181,7 +181,7 @@ Partial Public Class CMessageUtility
         ' Every record in this file uses the same label. FingerPrint selects "BiometricAuth";
         ' every other type selects "CardAuth".
         Dim cardType As String = "CardAuth"
-        If deviceAuthType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FingerPrint Then
+        If deviceAuthType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
             cardType = "BiometricAuth"
         End If
         Try
@@ -199,8 +199,8 @@ Partial Public Class CMessageUtility
 
             For Each info As DataObjectV66.Device.UserAuth.CUserInfo In oUserInfoCollection
                 '新規追加、更新(View)の対象ユーザー
-                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                   info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.View Then
+                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                   info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     '対象の認証データを保持している場合に出力する
                     If info.HasAuthData(deviceAuthType, sBioType) = True Then
                         ' A user produces at most one record, even when both device types match.
@@ -208,8 +208,8 @@ Partial Public Class CMessageUtility
                         sw.WriteLine(normalizedForPackageData(info.GetAuthDataPackageDataRecord(cardType)))
                         line = line + 1
                         htIDTable(line) = info.AuthUserSetting.UserName
-                    ElseIf deviceCardType2 <> DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FingerPrint AndAlso _
-                           deviceCardType2 <> DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.User Then
+                    ElseIf deviceCardType2 <> DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric AndAlso _
+                           deviceCardType2 <> DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                         ' The second type is tried only when the first did not match and the
                         ' second is neither FingerPrint nor User. No biometric subtype is passed
                         ' for it.
@@ -366,7 +366,7 @@ Partial Public Class CMessageUtility
 			sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr.GetPackageHeader())
 
             For Each info As DataObjectV66.Device.Address.CAbbr In oAbbrCollection
-                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add OrElse info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.View Then
+                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended OrElse info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' "Photo" is cleared on the caller's object before writing, and the cleared
                     ' value stays after the call.
                     If info.SendConfiguration.AddressInfo.ImageType = "Photo" Then
@@ -416,7 +416,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CGroupAbbr.GetPackageHeader())
 
             For Each info As DataObjectV66.Device.Address.CGroupAbbr In oGroupAbbrCollection
-                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add OrElse info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.View Then
+                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended OrElse info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     sw.WriteLine(normalizedForPackageData(info.GetPackageDataRecord()))
                     line = line + 1
                     htIDTable(line) = info.GroupAbbrNo
@@ -461,7 +461,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CProgramKey.GetPackageHeader)
 
             For Each info As DataObjectV66.Device.Address.CProgramKey In oProgramKeyCollection
-                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add OrElse info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.View Then
+                If info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended OrElse info.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' This assignment persists on the caller's program key object.
                     info.SendConfiguration.SendGroup = "Send" 'グループ名は、送信に固定
                     sw.WriteLine(normalizedForPackageData(info.GetPackageDataRecord()))

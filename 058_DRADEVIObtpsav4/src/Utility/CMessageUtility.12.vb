@@ -29,7 +29,7 @@ Namespace Utility
                 UserInfo.AuthUserSetting = DirectCast(userAuthXml, DataObjectV66.Device.UserAuth.Parameter.CAuthUserSetting)
                 ' The deserialized setting replaces the previous AuthUserSetting object entirely,
                 ' and the entry is flagged for update.
-                UserInfo.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                UserInfo.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                 If UserInfo.AuthUserSetting.UserName Is Nothing = False Then
                     UserInfo.AuthUserSetting.UserName.Trim().Equals("")
                 End If
@@ -63,7 +63,7 @@ Namespace Utility
                 ' is normalised afterwards on the new instance.
                 TrackInfo.TrackSetting = DirectCast(XmlTrackInfo, DataObjectV66.Device.UserAuth.Parameter.CTrackSetting)
                 ' Like SetUserInfo, a successful read marks the entry for update.
-                TrackInfo.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                TrackInfo.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                 With TrackInfo.TrackSetting
                     ConvertTrackFunction(.FunctionLimit)
                 End With

@@ -520,7 +520,7 @@ Partial Public Class CMessageUtility
                 server.LdapServerInfo = Nothing
                 server.NtlmInfo = Nothing
                 Select Case server.WhatIsMyServerType
-                    Case DataObjectV66.Device.Common.CEnumDefine.AuthServerType.AD
+                    Case DataObjectV66.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                         server.ActiveDirectoryInfo = bakupServerInfo.ActiveDirectoryInfo
                     Case DataObjectV66.Device.Common.CEnumDefine.AuthServerType.Ldap
                         server.LdapServerInfo = bakupServerInfo.LdapServerInfo
@@ -541,7 +541,7 @@ Partial Public Class CMessageUtility
 
                         End With
 
-                    Case DataObjectV66.Device.Common.CEnumDefine.AuthServerType.Nt4
+                    Case DataObjectV66.Device.Common.CEnumDefine.AuthServerType.Ntlm
                         server.NtlmInfo = bakupServerInfo.NtlmInfo
                     Case DataObjectV66.Device.Common.CEnumDefine.AuthServerType.NTLM
                         server.NtlmInfo = bakupServerInfo.NtlmInfo

@@ -127,40 +127,40 @@ Partial Public Class CMessageUtility
                 Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NONE
                     'カードも生体情報も指定がない場合はカード情報をクリアする
                     wObj.CardAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDM
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IC_CARD
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CARD_AND_BIO
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PCSC_BIO
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIO_INFO
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     'カード情報無し,生体認証情報のみ
                     wObj.BiometricAuthSetting = Nothing
                     wObj.CardAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PCSC_AND_IDM, _
-                     DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CARD_AND_PCSC
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv, _
+                     DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv
                     wObj.BiometricAuthSetting = Nothing
                     ' This assumes CardAuthSetting is set. If it is Nothing, the exception is
                     ' caught and the method returns "".
                     wObj.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDM_AND_BIO
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IC_CARD_AND_BIO
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC_CARD
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC_CARD_AND_BIO
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC_AND_IDM
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PCSC_CARD
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac
                     wObj.BiometricAuthSetting = Nothing
                     wObj.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CARD_AND_SSFC
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                     wObj.BiometricAuthSetting = Nothing
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIO_AND_PCSC
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                     wObj.BiometricAuthSetting = Nothing
 
                 ' For any other value, settings are cleared only when IsExtraCardType is true.
@@ -190,7 +190,7 @@ Partial Public Class CMessageUtility
             ret = CXmlSerializeUtility.GetSerializedXml(wObj, GetType(DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting), MessageNamespace)
             ' SSFCカードの場合は、DiscriminationCodeListにArraySizeを付加する
             '変更管理表No.020
-            If wObj.AuthDataType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC_CARD Then
+            If wObj.AuthDataType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc Then
                 ' The count stays 0 when any link in the attribute chain is missing, so ArraySize
                 ' 0 is written wherever the list tag appears.
                 Dim discriminationCodeArraySize As Integer = 0

@@ -268,7 +268,7 @@ Partial Public Class CMessageUtility
                 'ヘッダー・フッター'
                 If data.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
 
-                    For Each headerfoot As DRADEVIO.bt.psa.v4.DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                    For Each headerfoot As DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                         ' The match is case-sensitive: only an Enable value of exactly "Off"
                         ' disables the stamp. A program key whose ID is in no list entry keeps its
                         ' setting.

@@ -262,7 +262,7 @@ Namespace Utility
                 ' item data
                 For Each oAbbr As CAbbr In oAbbrCollection
                     'if EditFlag=Delete, Output PackageData 
-                    If oAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                    If oAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         fileStream.WriteLine(normalizedForPackageData(oAbbr.GetPackageDataRecord))
                         ' The key is assigned only after the record line is written. If a write
                         ' throws, the table has no key for that record.
@@ -323,7 +323,7 @@ Namespace Utility
                 ' item data
                 For Each oGroupAbbr As CGroupAbbr In oGroupAbbrCollection
                     'if EditFlag=Delete, Output PackageData 
-                    If oGroupAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                    If oGroupAbbr.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         fileStream.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
                         idTableNo += 1
                         htIDTable(idTableNo) = oGroupAbbr.GroupAbbrNo
@@ -378,7 +378,7 @@ Namespace Utility
                 ' item data
                 For Each oProgramKey As CProgramKey In oProgramKeyCollection
                     'if EditFlag=Delete, Output PackageData 
-                    If oProgramKey.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                    If oProgramKey.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         fileStream.WriteLine(normalizedForPackageData(oProgramKey.GetPackageDataRecord))
                         idTableNo += 1
                         htIDTable(idTableNo) = oProgramKey.KeyNo
@@ -579,8 +579,8 @@ Namespace Utility
                 ' item data
                 For Each oAbbr As CAbbr In oAbbrCollection
                     'if EditFlag=UPDATE, Output PackageData 
-                    If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NEW_OR_CHANGE _
-                    OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DO_NOTHING Then
+                    If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         fileData = oAbbr.SendConfiguration.AddressInfo.PhotoData
                         ' An entry whose PhotoData is Nothing or empty gets no record and no key,
                         ' even when its flag qualifies.
@@ -651,7 +651,7 @@ Namespace Utility
                 ' item data
                 For Each oTrack As CTrackInfo In oTrackInfoCollection
                     'if EditFlag=Delete, Output PackageData 
-                    If oTrack.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                    If oTrack.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         ' Only tracking entries flagged DELETE are written. An empty collection
                         ' still produces the headers and "@End".
                         fileStream.WriteLine(normalizedForPackageData(oTrack.GetPackageDataRecord(False)))

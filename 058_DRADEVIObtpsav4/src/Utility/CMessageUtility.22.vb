@@ -41,7 +41,7 @@ Partial Public Class CMessageUtility
             'PackageDataの作成
             'Create PackageData
             Dim oFileHeader As New PackageData.FileHeader(OapMajor, OapMinor, inProductName)
-            Dim oDataHeader As New PackageData.DataHeader(PackageData.CCommon.DataTypeEnum.UserAuth)
+            Dim oDataHeader As New PackageData.DataHeader(Utility.PackageData.CCommon.DataTypeEnum.UserAuth)
 
             ' The caller's table is replaced only once the headers have been built. If building a
             ' header throws, the caller keeps its old table. A failure after this point leaves a
@@ -59,7 +59,7 @@ Partial Public Class CMessageUtility
             For Each oUserInfo As DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.CUserInfo In oUserInfoCollection
                 ' Only users flagged for deletion go into the body. Users with any other edit flag
                 ' are skipped and get no key in htIDTable.
-                If (oUserInfo.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Del) Then
+                If (oUserInfo.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                     sw.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
 
                     '更新用ID情報についてもテーブルに保持しておく
@@ -125,7 +125,7 @@ Partial Public Class CMessageUtility
         Dim authDataType As String = "CardAuth"
         ' Any auth type other than BiometricAuth, including card auth, produces the "CardAuth"
         ' record format.
-        If (deviceAuthType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth) Then
+        If (deviceAuthType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric) Then
             authDataType = "BiometricAuth"
         End If
 
@@ -134,7 +134,7 @@ Partial Public Class CMessageUtility
             'PackageDataの作成
             'Create PackageData
             Dim oFileHeader As New PackageData.FileHeader(OapMajor, OapMinor, inProductName)
-            Dim oDataHeader As New PackageData.DataHeader(PackageData.CCommon.DataTypeEnum.AuthData)
+            Dim oDataHeader As New PackageData.DataHeader(Utility.PackageData.CCommon.DataTypeEnum.AuthData)
 
             ' The caller's table is replaced only after the headers are built. A failure while
             ' writing leaves a partly filled table.
@@ -209,7 +209,7 @@ Partial Public Class CMessageUtility
             'PackageDataの作成
             'Create PackageData
             Dim oFileHeader As New PackageData.FileHeader(OapMajor, OapMinor, inProductName)
-            Dim oDataHeader As New PackageData.DataHeader(PackageData.CCommon.DataTypeEnum.UserBox)
+            Dim oDataHeader As New PackageData.DataHeader(Utility.PackageData.CCommon.DataTypeEnum.UserBox)
 
             ' The caller's table is replaced only after the headers are built. A failure while
             ' writing leaves a partly filled table.

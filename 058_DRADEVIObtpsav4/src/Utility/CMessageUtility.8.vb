@@ -205,7 +205,7 @@ Namespace Utility
             If Not (msgData Is Nothing) Then
                 Abbr = DirectCast(msgData, CAbbr)
                 ' Both flags are set, overwriting any EditFlag value the XML carried.
-                Abbr.EditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
+                Abbr.EditFlag = CEnumDefine.EEditFlag.Registered
                 Return True
             End If
             Return False
@@ -233,7 +233,7 @@ Namespace Utility
             msgData = ser.Deserialize(New StringReader(xmlMessage))
             If Not (msgData Is Nothing) Then
                 GroupAbbr = DirectCast(msgData, CGroupAbbr)
-                GroupAbbr.EditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
+                GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered
                 Return True
             End If
             Return False
@@ -287,7 +287,7 @@ Namespace Utility
                     End With
                 End If
 
-                ProgramKey.EditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
+                ProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
                 Return True
             End If
             Return False
@@ -324,12 +324,12 @@ Namespace Utility
 
             If Not IsNothing(msgData) Then
                 AuthSetting = DirectCast(msgData, CAuthSetting)
-                AuthSetting.EditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
-                AuthSetting.ServerEditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
-                AuthSetting.ExtensionServerEditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
-                AuthSetting.JobExecutionEditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
-                AuthSetting.AuthDataSearch.EditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
-                AuthSetting.StrengthenAuthSetting.EditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
+                AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered
+                AuthSetting.ServerEditFlag = CEnumDefine.EEditFlag.Registered
+                AuthSetting.ExtensionServerEditFlag = CEnumDefine.EEditFlag.Registered
+                AuthSetting.JobExecutionEditFlag = CEnumDefine.EEditFlag.Registered
+                AuthSetting.AuthDataSearch.EditFlag = CEnumDefine.EEditFlag.Registered
+                AuthSetting.StrengthenAuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered
                 Dim rootRange As System.Xml.XmlNodeList = xmlDoc.SelectNodes("//AuthSetting/CommonMode/IPAddressRangeSettings/IPAddressRangeList/AddressRange")
                 Dim xmlDocTemp As XmlDocument
                 Dim nodeTemp As XmlNode
@@ -367,7 +367,7 @@ Namespace Utility
                     ' Entries not registered through the UI keep the EditFlag they had after
                     ' deserialization.
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(cnt).IsEntryInfo = True Then    'UIモデル登録された場合のみ編集対象
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(cnt).EditFlag = CEnumDefine.EEditFlag.CREATE Or CEnumDefine.EEditFlag.UPDATE
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(cnt).EditFlag = CEnumDefine.EEditFlag.Registered
                     End If
                 Next
                 Dim csfl As CFunctionLimit = AuthSetting.AuthMode.ServerSetting.FunctionLimit

@@ -616,7 +616,7 @@ Namespace Utility
             End If
 
             ' 4.0への補正
-            If targetAuth.AuthSetting.SimpleAuthenticateMode() = DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.UseDevice Then
+            If targetAuth.AuthSetting.SimpleAuthenticateMode() = DRADEVIO.bt.psa.v4.DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
 
                 If Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() Then
                     If (targetAuth.AuthSetting.IsTrackWithAuthentication = False) Then
@@ -682,33 +682,33 @@ Namespace Utility
                     ' its oCanCard flag, then a check against the target card type. Failing any
                     ' step sets source to "None" with a fresh CCardAuthSetting.
                     Select Case sourceAuth.AuthDataType
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeMifare
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             If Not oCanCard.EnableMifare Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
                                 ' A Mifare source is dropped when the target reads Hid or
                                 ' HidiClass cards.
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeFeliCa
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             If Not oCanCard.EnableFelica Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             ' For Hid the version check is an exact match: minors 2 and 25 of
                             ' major 3 reset, and every other version goes on.
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor = 2) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
@@ -721,8 +721,8 @@ Namespace Utility
                                 ' Hid is kept only when the target type is Hid or HidiClass, the
                                 ' reverse of the rule for the other card types. Exit Sub leaves
                                 ' source unchanged.
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     Exit Sub
                                 Else
                                     sourceAuth.DeviceAuthMethod = "None"
@@ -730,7 +730,7 @@ Namespace Utility
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeFcfCampus
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             ' Minor 25 is tested on its own because it is larger than 4 and would
                             ' pass the first test alone. Example: 3.2 and 3.25 reset, 3.4 goes on,
                             ' and major 4 or more skips the gate.
@@ -741,14 +741,14 @@ Namespace Utility
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeFcfGeneral
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
@@ -756,14 +756,14 @@ Namespace Utility
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeSsfc
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
@@ -771,14 +771,14 @@ Namespace Utility
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeMifarePID
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
@@ -786,14 +786,14 @@ Namespace Utility
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                 targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                 targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeLegicPID
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
@@ -801,14 +801,14 @@ Namespace Utility
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             ' HidiClass needs major version 4 or more.
                             If oapVersion.Major < 4 Then
                                 sourceAuth.DeviceAuthMethod = "None"
@@ -817,8 +817,8 @@ Namespace Utility
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHid) OrElse _
-                                        targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeHidiClass) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse _
+                                        targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                     Exit Sub
                                 Else
                                     sourceAuth.DeviceAuthMethod = "None"
@@ -826,7 +826,7 @@ Namespace Utility
                                 End If
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeMultiple
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             If oapVersion.Major < 4 Then
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
@@ -834,15 +834,15 @@ Namespace Utility
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             Else
-                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeMultiple) OrElse _
-                                        targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeMultiple) Then
+                                If targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) OrElse _
+                                        targetAuth.AuthDataType.Equals(DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) Then
                                     Exit Sub
                                 Else
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV66.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                                 End If
                             End If
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TypeFcfAndroid
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
                             '3.0,3.2,3.2.5ではありえないはず
                             If oapVersion.Major < 6 Then
                                 sourceAuth.DeviceAuthMethod = "None"

@@ -250,12 +250,12 @@ Namespace SdkLibV66.ComSequence
             ' empty its user collection, and device mode empties its track collection. Any other
             ' mode leaves both collections as copied.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.AUTH_SETTING_USER_ID, DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.AUTH_SETTING_USER_PASSWORD
+                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     '「ユーザー名」：指定
                     '「ユーザー名」＋「パスワード」に変更し場合
                     'ユーザー情報の削除
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.AUTH_SETTING_DEVICE
+                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     '５）オブジェクトのコレクションのクリア
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
@@ -273,7 +273,7 @@ Namespace SdkLibV66.ComSequence
         ''' <summary>
         ''' 次デバイスへ処理を移すことを通知
         ''' </summary>
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         'ボックス削除オプション
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public

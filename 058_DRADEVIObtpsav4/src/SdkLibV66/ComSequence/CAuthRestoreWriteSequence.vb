@@ -53,7 +53,7 @@ Namespace SdkLibV66.ComSequence
 			'//++++タスク管理ID【p0002-1】--end 2014.07.09
 		End Sub
 
-		Public Property Device() As CDevice
+		Public Property Device() As CDevice Implements IComExecutable.Device
 			Get
 				Return Me.m_ResultDevice
 			End Get
@@ -130,8 +130,8 @@ Namespace SdkLibV66.ComSequence
 			'//++タスク管理ID【FB065】 2013.02.21 START
 			Me.m_NoAuthDevice = Me.m_targetDevice.Copy
 			With Me.m_NoAuthDevice.DeviceData.Authentication.AuthSetting
-				.AuthMode.AuthType = DataObjectV66.Device.UserAuth.AuthenticationSetting.EnumAuthTypeName.None.ToString()
-				.TrackMode.TrackType = DataObjectV66.Device.UserAuth.AuthenticationSetting.EnumTrackTypeName.None.ToString()
+				.AuthMode.AuthType = "None"
+				.TrackMode.TrackType = "None"
 			End With
 			'//++タスク管理ID【FB065】 2013.02.21 END
 
@@ -169,7 +169,7 @@ Namespace SdkLibV66.ComSequence
 			RaiseEvent TakEnd()
 		End Sub
 
-		Public ReadOnly Property ExecuteResult() As Boolean
+		Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
 			Get
 				Return Me.m_ExecuteResult
 			End Get
@@ -422,7 +422,7 @@ Namespace SdkLibV66.ComSequence
 				Converter.CAuthDataUtility.ForceChangeForSecurityHigh(Me.m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security, Me.m_targetDevice.DeviceData.Authentication.AuthSetting)
 
 				'//++タスク管理ID【DT101】 2013.03.06 START
-				If Not m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.AuthType.Equals(DataObjectV66.Device.UserAuth.AuthenticationSetting.AuthModeSetting.EnumAuthTypeName.DeviceAndExtServer.ToString) Then
+				If Not m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.AuthType.Equals("DeviceAndExtServer") Then
 
 					'認証設定【None】
 					Result = Me.WriteAuthentication(m_NoAuthDevice, allowIPFilterSetting)
@@ -769,9 +769,9 @@ Namespace SdkLibV66.ComSequence
 				For index As Integer = 0 To oUserBoxList.Count - 1
 					Dim box As DataObjectV66.Device.Box.CBoxInfo = oUserBoxList.Item(index)
 
-					If (box.ComInf.BoxAttribute.Attribute = DataObjectV66.Device.Box.BoxAttribute.GroupEnum.Group.ToString() Or box.ComInf.BoxAttribute.Attribute = DataObjectV66.Device.Box.BoxAttribute.GroupEnum.Private.ToString()) Then
+					If (box.ComInf.BoxAttribute.Attribute = "Group" Or box.ComInf.BoxAttribute.Attribute = "Private") Then
 						Dim TrackID As String
-						If box.ComInf.BoxAttribute.Attribute = DataObjectV66.Device.Box.BoxAttribute.GroupEnum.Private.ToString() Then
+						If box.ComInf.BoxAttribute.Attribute = "Private" Then
 							TrackID = "1"
 						Else
 							TrackID = box.TrackID
@@ -817,7 +817,7 @@ Namespace SdkLibV66.ComSequence
 		Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
 		'//++タスク管理ID【FE043】 2013.02.10 END
 
-        Public Event NextDevice(ByVal status As Integer) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal status As String) Implements IComExecutable.NextDevice
 
         Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As DataObjectV66.Device.UserAuth.CUserInfo, ByVal _CurrentDevice As DataObjectV66.Device.CDeviceData) As Boolean
 
@@ -932,8 +932,8 @@ Namespace SdkLibV66.ComSequence
 
             Select Case deviceAuthType
 
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PinOnly
-                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.PinOnly Then
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None Then
                         Return True
                     End If
                 Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FeliCa
@@ -954,22 +954,22 @@ Namespace SdkLibV66.ComSequence
                     If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MIFARE Then
                         Return True
                     End If
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_General
-                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCF_General Then
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_Campus
-                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCF_Campus Then
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
                     '//++タスク管理ID【D0009】 START	
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPIDM
-                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPIDM Then
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid Then
                         Return True
                     End If
                     '//++タスク管理ID【D0009】 END	
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePIDM
-                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePIDM Then
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
                         Return True
                     End If
                 Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
@@ -980,8 +980,8 @@ Namespace SdkLibV66.ComSequence
                     If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
-                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDI_Class ''⑨Edition
-                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HIDI_Class Then
+                Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass ''⑨Edition
+                    If _User.UserAuthData.AuthDataType = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
                         Return True
                     End If
                 Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple ''//++マルチスロット 2014.08.09
@@ -1020,7 +1020,7 @@ Namespace SdkLibV66.ComSequence
                         Dim realLoadCardType As DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NONE
 
                         Select Case deviceAuthType1
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PinOnly
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                                 ' In PinOnly mode card types are not compared. Data is cleared
                                 ' only when the restored biometric device type differs from the
                                 ' device's.
@@ -1037,7 +1037,7 @@ Namespace SdkLibV66.ComSequence
                                 If UserEditForCardType(_User, deviceAuthType1) = True Then
                                     realLoadCardType = deviceAuthType1
                                 Else
-                                    If deviceAuthType2 = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PinOnly OrElse deviceAuthType2 = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NONE Then
+                                    If deviceAuthType2 = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None OrElse deviceAuthType2 = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NONE Then
                                         If UserEditForCardType(_User, deviceAuthType2) = True Then
                                             realLoadCardType = deviceAuthType2
                                         End If
@@ -1049,14 +1049,14 @@ Namespace SdkLibV66.ComSequence
                         ' Card, biometric and auth data are cleared when the user's card type name
                         ' differs from the reader picked above. PinOnly and NONE keep everything.
                         Select Case realLoadCardType
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PinOnly
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                                 'Do Nothing
                                 '//++++タスク管理ID【p0002-1】--start 2014.07.09
                             Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NONE
                                 'Do Nothing
                                 '//++++タスク管理ID【p0002-1】--end 2014.07.09
                             Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FeliCa
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.Felica.ToString Then
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1065,7 +1065,7 @@ Namespace SdkLibV66.ComSequence
                                 End If
 
                             Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MIFARE
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.Mifare.ToString Then
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1073,21 +1073,21 @@ Namespace SdkLibV66.ComSequence
 
                                 End If
                             Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID ''//++V4.0.0.0_対応 2013.08.12
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.Hid.ToString Then
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid.ToString Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_General
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.FcfGeneral.ToString Then
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
 
                                 End If
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF_Campus
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.FcfCampus.ToString Then
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1095,7 +1095,7 @@ Namespace SdkLibV66.ComSequence
 
                                 End If
                             Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.Ssfc.ToString Then
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1103,8 +1103,8 @@ Namespace SdkLibV66.ComSequence
 
                                 End If
 
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPIDM                      ''//++DefectNo.D0010 2014.07.23
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.LegicPid.ToString Then
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid                      ''//++DefectNo.D0010 2014.07.23
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1112,8 +1112,8 @@ Namespace SdkLibV66.ComSequence
 
                                 End If
 
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePIDM                    ''//++DefectNo.D0011 2014.07.23
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.MifarePid.ToString Then
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid                    ''//++DefectNo.D0011 2014.07.23
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1123,7 +1123,7 @@ Namespace SdkLibV66.ComSequence
 
                             ''⑨Edition Start
                             Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate                   ''//++DefectNo.D0026 2014.07.28 
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.FelicaPrivate.ToString Then
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1131,8 +1131,8 @@ Namespace SdkLibV66.ComSequence
 
                                 End If
 
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDI_Class                     ''//++DefectNo.D0026 2014.07.28 
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.HidIClass.ToString Then
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass                     ''//++DefectNo.D0026 2014.07.28 
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1141,7 +1141,7 @@ Namespace SdkLibV66.ComSequence
                                 End If
 
                             Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple                      ''//++マルチスロット 2014.08.09
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.Multiple.ToString Then
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Multiple.ToString Then
 
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
@@ -1150,14 +1150,12 @@ Namespace SdkLibV66.ComSequence
                                 End If
 
                             Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android                        ''//++DefectNo.D0026 2014.07.28 
-                                If _User.UserAuthData.CardType <> CEnumParameter.CardTypeName.Android.ToString Then
+                                If _User.UserAuthData.CardType <> DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android.ToString Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
 
                                 End If
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SinglueSignon
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.DeviceAndExtServer
                         End Select
                     Else
                         _User.AuthUserSetting.CardAuthData = Nothing

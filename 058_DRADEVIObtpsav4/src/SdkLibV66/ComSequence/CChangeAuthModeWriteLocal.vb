@@ -86,9 +86,9 @@ Public Class CChangeAuthModeWriteLocal
 
         ' Only a switch between Password and NameAndPassword converts tracks; an equal mode or any
         ' other pair leaves them untouched.
-        If panelMode = CAuthSetting.ETrackModeSimple.Password AndAlso localMode = CAuthSetting.ETrackModeSimple.NameAndPassword Then
+        If panelMode = CAuthSetting.ETrackModeSimple.Password AndAlso localMode = CAuthSetting.ETrackModeSimple.Account Then
             isConvert = True
-        ElseIf panelMode = CAuthSetting.ETrackModeSimple.NameAndPassword AndAlso localMode = CAuthSetting.ETrackModeSimple.Password Then
+        ElseIf panelMode = CAuthSetting.ETrackModeSimple.Account AndAlso localMode = CAuthSetting.ETrackModeSimple.Password Then
             isConvert = True
         End If
 
@@ -142,7 +142,7 @@ Public Class CChangeAuthModeWriteLocal
 
                 Case CAuthSetting.EAuthModeSimple.None
 
-                Case CAuthSetting.EAuthModeSimple.Friends, CAuthSetting.EAuthModeSimple.UserBox
+                Case CAuthSetting.EAuthModeSimple.TrackAccount, CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     'Boxをチェックする
                     For iIndex As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                         ' Walking the list from the end lets RemoveAt drop a box without shifting
@@ -163,7 +163,7 @@ Public Class CChangeAuthModeWriteLocal
                     ' The user collection is cleared after the boxes are handled, in both Friends
                     ' and UserBox modes.
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case CAuthSetting.EAuthModeSimple.Track
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     'Boxをチェックする
                     For iIndex As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                         ' In Track mode only private boxes of type "Group" are handled; private
@@ -204,7 +204,7 @@ Public Class CChangeAuthModeWriteLocal
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property Device() As CDevice
+    Public Property Device() As CDevice Implements IComExecutable.Device
 
         Get
             Return m_ResultDevice
@@ -277,7 +277,7 @@ Public Class CChangeAuthModeWriteLocal
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property DeviceManagementInfo() As CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             Return m_DeviceManagementInfo
         End Get
@@ -308,7 +308,7 @@ Public Class CChangeAuthModeWriteLocal
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property LastOpenAPIErrorDetail() As String
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_Fault.faultstring
         End Get
@@ -322,7 +322,7 @@ Public Class CChangeAuthModeWriteLocal
     ''' <value></value>
     ''' <returns></returns>
     ''' <remarks></remarks>
-    Public Property Parent() As Form
+    Public Property Parent() As Form Implements IComExecutable.Parent
 
         Get
             Return m_Parent
@@ -393,7 +393,7 @@ Public Class CChangeAuthModeWriteLocal
     ''' <value></value>
     ''' <returns>ログのフルパス</returns>
     ''' <remarks></remarks>
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             ' With no logger an empty string is returned instead of a path.
             If myLogger Is Nothing Then
@@ -409,7 +409,7 @@ Public Class CChangeAuthModeWriteLocal
     ''' 次のデバイスに実行対象を移す時と処理終了時に発生するイベントを通知するイベントハンドラ
     ''' </summary>
     ''' <remarks>  </remarks>
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' 非公開ユーザーBOXの扱いを指定します

@@ -376,7 +376,7 @@ Namespace SdkLibV66.ComSequence
 
                 ' Group boxes are re-owned only when a simple track mode is in use under the new
                 ' mode.
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.e_None Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.None Then
                     isSuccess = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If Not isSuccess Then
                         LastError = CSdkSequence.ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -508,11 +508,11 @@ Namespace SdkLibV66.ComSequence
             Dim oldMode As DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             newMode = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-            If oldMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.e_PasswordOnly AndAlso _
-                newMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.e_NameAndPassword Then
+            If oldMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password AndAlso _
+                newMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
                 isConvert = True
-            ElseIf oldMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.e_NameAndPassword AndAlso _
-                newMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.e_PasswordOnly Then
+            ElseIf oldMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account AndAlso _
+                newMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
                 isConvert = True
             End If
 
@@ -525,7 +525,7 @@ Namespace SdkLibV66.ComSequence
                 ' Switching to PasswordOnly: the name takes the password value and TrackInfo is
                 ' cleared. Switching to NameAndPassword: the password and TrackInfo both take the
                 ' name value. For example, name "Sales" becomes password "Sales" and info "Sales".
-                If newMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.e_PasswordOnly Then
+                If newMode = DataObjectV66.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
                     trackList.Item(i).TrackSetting.TrackName = trackList.Item(i).TrackSetting.TrackPassword
                     trackList.Item(i).TrackSetting.TrackInfo = ""
                 Else
@@ -729,7 +729,7 @@ Namespace SdkLibV66.ComSequence
                 newTrackID = (i + 1).ToString()
                 oTrackInfoCollection.Item(i).TrackSetting.TrackID = newTrackID
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = newTrackID
-                oTrackInfoCollection.Item(i).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.e_Modify
+                oTrackInfoCollection.Item(i).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(oldTrackID) = newTrackID
             Next
         End Sub
@@ -761,7 +761,7 @@ Namespace SdkLibV66.ComSequence
                 authNo = (i + 1).ToString()
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = authNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = authNo
-                oUserInfoCollection.Item(i).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.e_Modify
+                oUserInfoCollection.Item(i).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 
@@ -904,7 +904,7 @@ Namespace SdkLibV66.ComSequence
         End Sub
 
 #Region " NextDeviceイベント利用せず this method so implement. Bug No.1087"
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 #End Region
 
 #End Region

@@ -26,7 +26,7 @@ Public Class CChangeCounterWriteSequence
     Event PauseProgress(ByVal [Continue] As Boolean) Implements IComExecutable.PauseProgress
     Event TakEnd() Implements IComExecutable.TakEnd
     Event NextProgress(ByVal percentage As Double) Implements IComExecutable.NextProgress
-    Event NextDevice(ByVal percentage As Double) Implements IComExecutable.NextDevice
+    Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     Dim myBoxDeleteOption As CSdkSequence.EUserBoxDeleteOption = CSdkSequence.EUserBoxDeleteOption.E_Public
 
@@ -552,7 +552,7 @@ Public Class CChangeCounterWriteSequence
             oTrackInfoCollection.Item(i).TrackSetting.TrackID = afTrackID
             oTrackInfoCollection.Item(i).TrackCounter.TrackID = afTrackID
             ' Marking Update makes RegistTrackSetting resend every track, not only edited ones.
-            oTrackInfoCollection.Item(i).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+            oTrackInfoCollection.Item(i).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
             oTrackIDLinkTable.Item(bfTrackID) = afTrackID
         Next
     End Sub
@@ -576,11 +576,11 @@ Public Class CChangeCounterWriteSequence
             afAuthNo = (i + 1).ToString
             oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = afAuthNo
             oUserInfoCollection.Item(i).AuthCounter.AuthNo = afAuthNo
-            oUserInfoCollection.Item(i).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+            oUserInfoCollection.Item(i).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
         Next
     End Sub
 
-    Public Property Device() As DataObjectV66.CDevice
+    Public Property Device() As DataObjectV66.CDevice Implements IComExecutable.Device
         Get
             Return Me.m_ResultDevice
         End Get
@@ -703,7 +703,7 @@ Public Class CChangeCounterWriteSequence
         Me.m_Parent.Enabled = IsEnable
     End Sub
 
-    Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption
         Set(value As EUserBoxDeleteOption)
             myBoxDeleteOption = value
         End Set

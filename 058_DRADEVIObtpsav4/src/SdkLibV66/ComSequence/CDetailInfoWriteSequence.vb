@@ -231,14 +231,14 @@ Namespace SdkLibV66.ComSequence
                         ' WriteAuthDataByPackage send the permanent authentication setting only
                         ' when this flag equals NoChange, so this assignment is what gets a
                         ' changed setting written.
-                        If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.NoChange Then
-                            Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoChange
+                        If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.Registered Then
+                            Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered
                         End If
                     End If
 
                     If Not bolAuthChanged Then
                         For i As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                            If Me.m_targetDevice.DeviceData.Authentication.UserCollection.Item(i).EditFlag = EEditFlag.Delete Then
+                            If Me.m_targetDevice.DeviceData.Authentication.UserCollection.Item(i).EditFlag = EEditFlag.Deleted Then
                                 bolAuthChanged = True
                             End If
                         Next
@@ -246,7 +246,7 @@ Namespace SdkLibV66.ComSequence
                     If Not bolAuthChanged Then
 
                         For i As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                            If Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Item(i).EditFlag = EEditFlag.Delete Then
+                            If Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Item(i).EditFlag = EEditFlag.Deleted Then
                                 bolAuthChanged = True
                             End If
                         Next
@@ -565,8 +565,8 @@ Namespace SdkLibV66.ComSequence
             End If
 
             '２：５　認証を行わない設定の場合、ユーザ情報は削除する
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.AuthTypeNone OrElse
-               m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.TrackTypeNone Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse
+               m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
 
                 '基本設定が簡易設定になっている場合は、簡易安全設定で設定できる組み合わせになっていること
                 If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
@@ -667,7 +667,7 @@ Namespace SdkLibV66.ComSequence
                 oTmpRegistUserList = CAuthDataUtility.CreateRegistUserListOmitIcCard(m_targetDevice)
 
                 '新しい認証設定を書き込み
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoChange AndAlso
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered AndAlso
                    Not Me.WriteDevicePermanentSetting_Authentication() Then
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False
@@ -868,10 +868,10 @@ Namespace SdkLibV66.ComSequence
                 oUserInfo = userList.Item(i)
                 ' A track name takes precedence over a track ID. The ID is used only when it is
                 ' present and valid.
-                If CSdkSequence.isGoodKey(oUserInfo.AuthUserSetting.TrackName) Then
+                If isGoodKey(oUserInfo.AuthUserSetting.TrackName) Then
                     oTrackInfo = trackList.ItemByTrackName(oUserInfo.AuthUserSetting.TrackName)
-                ElseIf CSdkSequence.isGoodKey(oUserInfo.AuthUserSetting.TrackID) AndAlso
-                    CSdkSequence.isGoodId(oUserInfo.AuthUserSetting.TrackID) Then
+                ElseIf isGoodKey(oUserInfo.AuthUserSetting.TrackID) AndAlso
+                    isGoodId(oUserInfo.AuthUserSetting.TrackID) Then
 
                     oTrackInfo = trackList.ItemByTrackID(Convert.ToInt32(oUserInfo.AuthUserSetting.TrackID))
                 End If
@@ -879,7 +879,7 @@ Namespace SdkLibV66.ComSequence
                 ' A user whose track was not found, or whose track is marked Delete, loses both
                 ' name and ID, so it is registered without a track.
                 If oTrackInfo Is Nothing OrElse
-                   oTrackInfo.EditFlag = EEditFlag.Delete Then
+                   oTrackInfo.EditFlag = EEditFlag.Deleted Then
                     oUserInfo.AuthUserSetting.TrackName = ""
                     oUserInfo.AuthUserSetting.TrackID = ""
                 End If
@@ -1845,8 +1845,8 @@ Namespace SdkLibV66.ComSequence
             End If
 
             '２：５　認証を行わない設定の場合、ユーザ情報は削除する
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.AuthTypeNone OrElse
-               m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.TrackTypeNone Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse
+               m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
 
                 '基本設定が簡易設定になっている場合は、簡易安全設定で設定できる組み合わせになっていること
                 If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
@@ -1946,7 +1946,7 @@ Namespace SdkLibV66.ComSequence
                 oDeleteTrackList = CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 
                 '新しい認証設定を書き込み
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.NoChange AndAlso
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered AndAlso
                    Not Me.WriteDevicePermanentSetting_Authentication() Then
                     Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False

@@ -186,21 +186,21 @@ Namespace SdkLibV66.ComSequence
                 For index As Integer = 1 To 2000
                     ab = New CAbbr
                     ab.AbbrNo = index.ToString("D3")
-                    ab.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                    ab.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .AbbrCollection.Add(ab.Copy)
                 Next
 
                 For index As Integer = 1 To 100
                     gab = New CGroupAbbr
                     gab.GroupAbbrNo = index.ToString("D3")
-                    gab.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                    gab.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .GroupAbbrCollection.Add(gab.Copy)
                 Next
 
                 For index As Integer = 1 To 400
                     pk = New CProgramKey
                     pk.KeyNo = index.ToString("D3")
-                    pk.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                    pk.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .ProgramKeyCollection.Add(pk.Copy)
                 Next
             End With
@@ -271,12 +271,12 @@ Namespace SdkLibV66.ComSequence
                     ' slot count never shrinks. Add and Change pass through unchanged.
                     Dim _Data = _Device.DeviceData.Address.AbbrCollection.Item(lpcnt)
                     Select Case _Data.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.Current
-                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Change
-                        Case Device.Common.CEnumDefine.EEditFlag.Discard
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim _NewData As New DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr
                             _NewData.AbbrNo = _Data.AbbrNo
-                            _NewData.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                            _NewData.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             _Data = _NewData
                     End Select
                     ' The write-back is needed because _Data may now be a new object.
@@ -285,12 +285,12 @@ Namespace SdkLibV66.ComSequence
                 For lpcnt As Integer = 0 To (.DeviceData.Address.GroupAbbrCollection.Count - 1)
                     Dim _Data = _Device.DeviceData.Address.GroupAbbrCollection.Item(lpcnt)
                     Select Case _Data.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.Current
-                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Change
-                        Case Device.Common.CEnumDefine.EEditFlag.Discard
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim _NewData As New DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CGroupAbbr
                             _NewData.GroupAbbrNo = _Data.GroupAbbrNo
-                            _NewData.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                            _NewData.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             _Data = _NewData
                     End Select
                     _Device.DeviceData.Address.GroupAbbrCollection.Item(lpcnt) = _Data
@@ -298,12 +298,12 @@ Namespace SdkLibV66.ComSequence
                 For lpcnt As Integer = 0 To (.DeviceData.Address.ProgramKeyCollection.Count - 1)
                     Dim _Data = _Device.DeviceData.Address.ProgramKeyCollection.Item(lpcnt)
                     Select Case _Data.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.Current
-                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Change
-                        Case Device.Common.CEnumDefine.EEditFlag.Discard
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim _NewData As New DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CProgramKey
                             _NewData.KeyNo = _Data.KeyNo
-                            _NewData.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                            _NewData.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             _Data = _NewData
                     End Select
                     _Device.DeviceData.Address.ProgramKeyCollection.Item(lpcnt) = _Data
@@ -317,9 +317,9 @@ Namespace SdkLibV66.ComSequence
 
                     'ユーザー認証
                     Select Case _Data.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.Current, Device.Common.CEnumDefine.EEditFlag.Change
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Modified
                             '保持分・変更分：変更確定(Change)に変換
-                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Change
+                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                     'ユーザー認証
                     _Device.DeviceData.Authentication.UserCollection.Item(lpcnt) = _Data
@@ -330,7 +330,7 @@ Namespace SdkLibV66.ComSequence
                 For lpcnt As Integer = (_Device.DeviceData.Authentication.UserCollection.Count - 1) To 0 Step -1
 
                     Select Case _Device.DeviceData.Authentication.UserCollection.Item(lpcnt).EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Discard
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             '廃棄分：削除
                             _Device.DeviceData.Authentication.UserCollection.RemoveAt(lpcnt)
                     End Select
@@ -354,9 +354,9 @@ Namespace SdkLibV66.ComSequence
 
                     'ユーザー追跡
                     Select Case _Data.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.Current, Device.Common.CEnumDefine.EEditFlag.Change
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Modified
                             '保持分・変更分：変更確定(Change)に変換
-                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Change
+                            _Data.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                     'ユーザー追跡
                     _Device.DeviceData.Authentication.TrackCollection.Item(lpcnt) = _Data
@@ -365,7 +365,7 @@ Namespace SdkLibV66.ComSequence
                 For lpcnt As Integer = (_Device.DeviceData.Authentication.TrackCollection.Count - 1) To 0 Step -1
 
                     Select Case _Device.DeviceData.Authentication.TrackCollection.Item(lpcnt).EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Discard
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             '廃棄分：削除
                             _Device.DeviceData.Authentication.TrackCollection.RemoveAt(lpcnt)
                     End Select

@@ -292,7 +292,7 @@ FuncExit:
                     uinfo = _UserInfoCollection(i)
                     ' Only entries flagged Add are sent. Entries with any other edit flag are
                     ' skipped without a log line or a change to the count.
-                    If uinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add Then
+                    If uinfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                         ' New users go out with AuthNo "0". On an ack it is overwritten with the
                         ' number the device returns. On a failure the entry in the caller's
                         ' collection is left at "0".

@@ -76,11 +76,11 @@ Namespace SdkLibV66.ComSequence
                     ' is evaluated for every user whatever its edit flag. An update is sent only
                     ' when its auth data differs from the B02 copy; an add is sent whenever auth
                     ' data is present.
-                    If (userinfo.EditFlag = CEnumDefine.EEditFlag.ADD And userinfo.UserAuthData.AuthData Is Nothing = False) Or
-                       (userinfo.EditFlag = CEnumDefine.EEditFlag.Update And userinfo.UserAuthData.AuthData Is Nothing = False And userinfo.UserAuthData.AuthData <> userinfob02.UserAuthData.AuthData) Then
+                    If (userinfo.EditFlag = CEnumDefine.EEditFlag.Appended And userinfo.UserAuthData.AuthData Is Nothing = False) Or
+                       (userinfo.EditFlag = CEnumDefine.EEditFlag.Modified And userinfo.UserAuthData.AuthData Is Nothing = False And userinfo.UserAuthData.AuthData <> userinfob02.UserAuthData.AuthData) Then
                         cardTypeforlog = ""
                         Select Case authdataType
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.BiometSubstance
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 cardTypeforlog = "BiometricAuth"
                                 cardtype = ""
                                 ' Biometric data is padded to 94 * 2 * 2 = 376 characters; card
@@ -165,7 +165,7 @@ Namespace SdkLibV66.ComSequence
                             ' For biometric data cardtype is empty, so the empty CardType element
                             ' is removed rather than sent. The replaced text must match the format
                             ' string exactly or the element stays.
-                            If authdataType = CAuthDeviceSetting.AuthDataTypeEnum.BiometSubstance Then
+                            If authdataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                                 msg = msg.Replace("<CardType></CardType>", "")
                             End If
                             myLogger.XmlLog("WriteUserAuthData_In", msg)
@@ -362,7 +362,7 @@ Namespace SdkLibV66.ComSequence
                 For i = 0 To abbrList.Count - 1
                     abbrInfo = abbrList.Item(i)
                     Select Case abbrInfo.SendConfiguration.AddressInfo.PhotoEditFlag
-                        Case CEnumDefine.EEditFlag.ADD, CEnumDefine.EEditFlag.Update
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             photoData = abbrInfo.SendConfiguration.AddressInfo.PhotoData
                             If photoData IsNot Nothing AndAlso photoData.Length > 0 Then
                                 ' As with user auth, progress numbers count all entries and skip
@@ -468,7 +468,7 @@ Namespace SdkLibV66.ComSequence
             Try
                 For i = 0 To m_targetDevice.DeviceData.Address.ProgramKeyCollection.Count - 1
                     progKey = m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(i)
-                    If (progKey.EditFlag = CEnumDefine.EEditFlag.ADD) OrElse (progKey.EditFlag = CEnumDefine.EEditFlag.Update) Then
+                    If (progKey.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (progKey.EditFlag = CEnumDefine.EEditFlag.Modified) Then
 
                         certData = progKey.SendConfiguration.AddressInfo.CertificationData
                         If certData IsNot Nothing AndAlso certData.Length > 0 Then

@@ -60,7 +60,7 @@ Namespace SdkLibV66.ComSequence
             ' For a five-user collection this is "/5".
             Dim EndState As String = "/" & _UserInfoCollection.Count
 
-            _AuthItemTargetDeviceCommon = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Card
+            _AuthItemTargetDeviceCommon = DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
             iAuthNo = 0
 
             Try
@@ -87,33 +87,33 @@ Namespace SdkLibV66.ComSequence
                         ' Any value not listed, such as None, leaves AuthType empty, and the user
                         ' is skipped at the check below without a request.
                         Select Case _AuthDataTypeTemp
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Bio
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 AuthType = "BiometricAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDCard
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Extended
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Others
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDAndPass
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDCardAndIDAndPass
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDCardAndPass
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDCardOrIDAndPass
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDCardOrPass
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NumOfUser9Digits
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NumOfUser6Digits
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NumOfUser
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NumOfUser15Digits
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                                 AuthType = "CardAuth"
-                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NumOfUser8Digits
+                            Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
                                 AuthType = "CardAuth"
 
                         End Select
@@ -250,7 +250,7 @@ Namespace SdkLibV66.ComSequence
                 ' to write, so the call returns True. The Finally block still runs, and the
                 ' File.Exists check covers a file that was never created.
                 Select Case _AuthDataType
-                    Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Bio
+                    Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         _request.RequestItem = Utility.Message.CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                     Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         Return True

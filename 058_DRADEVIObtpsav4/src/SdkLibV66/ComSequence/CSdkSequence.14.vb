@@ -75,14 +75,14 @@ Namespace SdkLibV66.ComSequence
 
                     ' Only items flagged UNREGIST are sent here. Every other item is skipped with
                     ' no request, progress event or log entry.
-                    If CType(myTrackInfo.EditFlag, EEditFlag) = EEditFlag.UNREGIST Then
+                    If CType(myTrackInfo.EditFlag, EEditFlag) = EEditFlag.Modified Then
 
                         RaiseEvent NowExcutingStatus(msg + CStr(i + 1) + ofCnt)
 
                         'AppReq 送信メッセージのセット
                         msgBody = _
                              CMessageUtility.GetTrackSettingMessage( _
-                                                    DirectCast(myTrackInfo.TrackSetting, CTrackSetting), _
+                                                    DirectCast(myTrackInfo.TrackSetting, DataObjectV66.Device.UserAuth.Parameter.CTrackSetting), _
                                                     m_MessageNamespace)
 
                         ' Boolean.ToString gives "True" or "False", and ToLower turns this into
@@ -221,7 +221,7 @@ Namespace SdkLibV66.ComSequence
                     'AppReq 送信メッセージのセット
                     msgBody =
                          CMessageUtility.GetTrackSettingMessage(
-                                                DirectCast(myTrackInfo.TrackSetting, CTrackSetting),
+                                                DirectCast(myTrackInfo.TrackSetting, DataObjectV66.Device.UserAuth.Parameter.CTrackSetting),
                                                 m_MessageNamespace)
 
                     request = String.Format(
@@ -334,7 +334,7 @@ Namespace SdkLibV66.ComSequence
 
                     ' Only items flagged REGIST are sent; other items are skipped with no progress
                     ' event or log entry.
-                    If CType(myTrackInfo.EditFlag, EEditFlag) = EEditFlag.REGIST Then
+                    If CType(myTrackInfo.EditFlag, EEditFlag) = EEditFlag.Appended Then
 
                         RaiseEvent NowExcutingStatus(msg + CStr(i + 1) + ofCnt)
 
@@ -344,7 +344,7 @@ Namespace SdkLibV66.ComSequence
                         myTrackInfo.TrackSetting.TrackID = "0"
 
                         'AppReq 送信メッセージのセット
-                        msgBody = CMessageUtility.GetTrackSettingMessage(DirectCast(myTrackInfo.TrackSetting, CTrackSetting), m_MessageNamespace)
+                        msgBody = CMessageUtility.GetTrackSettingMessage(DirectCast(myTrackInfo.TrackSetting, DataObjectV66.Device.UserAuth.Parameter.CTrackSetting), m_MessageNamespace)
 
                         request = String.Format( _
                             "<AppReqSetTrackSetting>" & _

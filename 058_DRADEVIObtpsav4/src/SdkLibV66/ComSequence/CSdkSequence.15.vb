@@ -59,7 +59,7 @@ Namespace SdkLibV66.ComSequence
                     'Abbr情報を取得
                     Dim abbrData As CAbbr = abbrList.Item(index)
                     '登録・更新するもの
-                    If abbrData.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If abbrData.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                         'SendmodeがSupportされているかチェック。Supportしてない場合は登録対象外
                         If Me.isSupportedSendMode(abbrData) Then
@@ -260,7 +260,7 @@ Namespace SdkLibV66.ComSequence
             Const STARTNO As Integer = 0
             Const ENDNO As Integer = 1000
             Dim nAllItem As Boolean = False
-            Dim addressKind As String = CEnumDefine.EAddressKind.Public.ToString
+            Dim addressKind As String = "Public"
 
 
             Dim abbr As CAbbr
@@ -586,7 +586,7 @@ Namespace SdkLibV66.ComSequence
                 For index As Integer = 0 To grpList.Count - 1
                     grpData = grpList.Item(index)
                     ' Only entries flagged Update are sent; all other edit flags are passed over.
-                    If grpData.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    If grpData.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         updateCount += 1
                         message = message.Replace("<SendGroup />", "")
                         message = CMessageUtility.GetGroupAbbrMessage(grpData, m_MessageNamespace)

@@ -508,7 +508,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 '>>>>>V55対応 REDMINE-739 ADD START 2014/11/12
                 ' 新規の場合、設定なしの場合は前のプログラムを上書きするため（編集）
-                If (progKey.EditFlag <> CEnumDefine.EEditFlag.NoSet) Then
+                If (progKey.EditFlag <> CEnumDefine.EEditFlag.Appended) Then
                     Continue For
                 End If
                 '<<<<<V55対応 REDMINE-739 ADD END 2014/11/12
@@ -820,7 +820,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only new entries whose send mode is a box get a box. Progress advances only for
                 ' these entries, not for every entry in the address book.
-                If ((objAbbr.EditFlag = CEnumDefine.EEditFlag.NewEdit) AndAlso _
+                If ((objAbbr.EditFlag = CEnumDefine.EEditFlag.Appended) AndAlso _
                     (objAbbr.IsSendModeTypeBox() = True)) Then
 
                     ' Progress advances before the request, so an entry whose creation fails has
@@ -925,18 +925,6 @@ Partial Public MustInherit Class CSdkSequence
 #End Region 'アドレス帳系書き込み処理
 
 #End Region '管理台帳系 書き込み処理
-
-    ''' <summary>ログ出力用にリクエスト本文の認証キーを伏せる</summary>
-    Private Function MaskAuthKey(ByVal body As String) As String
-        ' String.Replace throws ArgumentException when the text to replace is empty, so an empty
-        ' or Nothing key returns the body unchanged. A Nothing body is also returned as is.
-        If String.IsNullOrEmpty(body) OrElse String.IsNullOrEmpty(m_AuthKey) Then
-            Return body
-        End If
-        ' Every occurrence of the key text is masked, including any that happens to appear inside
-        ' the address data. Only the log copy changes; the body that is sent is untouched.
-        Return body.Replace(m_AuthKey, "********")
-    End Function
 
 End Class
 End Namespace

@@ -45,7 +45,7 @@ Namespace SdkLibV66.ComSequence
                 For Each abbr As DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr In _
                     m_targetDevice.DeviceDataB02.Address.AbbrCollection
                     ' update only if abbr registrations are modified or newly added
-                    If (abbr.EditFlag = (CEnumDefine.EEditFlag.New_Data Or _
+                    If (abbr.EditFlag = (CEnumDefine.EEditFlag.Appended Or _
                         CEnumDefine.EEditFlag.Modified)) Then
                         ' These only ever set the link flags to True. An abbr whose link was
                         ' removed keeps its earlier True value.
@@ -72,7 +72,7 @@ Namespace SdkLibV66.ComSequence
         ''' earlier checks pass.
         ''' </summary>
         Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackMode Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return False
             End If
             If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication Then

@@ -287,11 +287,11 @@ Namespace SdkLibV66.ComSequence
 
             ' Only AuthNASAuth and AuthadAuth count as user authentication. Every other mode
             ' returns False.
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.AuthNASAuth Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return (True)
             End If
 
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.AuthadAuth Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return (True)
             End If
 
@@ -310,15 +310,15 @@ Namespace SdkLibV66.ComSequence
         Protected Function isTrackManagementOn(ByVal target As UserAuth.CAuthSetting) As Boolean
 
             ' AuthadAuth is counted here as well as in isUserAuthOn.
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.AuthServerAdmin Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return (True)
             End If
 
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.AuthServerPrintOnly Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return (True)
             End If
 
-            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.AuthadAuth Then
+            If target.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return (True)
             End If
 

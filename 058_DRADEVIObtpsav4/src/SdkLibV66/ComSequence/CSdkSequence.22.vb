@@ -15,7 +15,7 @@ Namespace SdkLibV66.ComSequence
                                       ByVal oUserDeviceType As DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum) _
                                As DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum
 
-            Dim oDeviceSettingUserType As DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Standard
+            Dim oDeviceSettingUserType As DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
             ' When the device has no card authentication type, every user is treated as biometric,
             ' whatever type the user record holds.
@@ -50,12 +50,12 @@ Namespace SdkLibV66.ComSequence
                     oDeviceSettingUserType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                 Case DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android
                     oDeviceSettingUserType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
-                Case DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType_117
-                    oDeviceSettingUserType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType_117
+                Case DataObjectV66.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType
+                    oDeviceSettingUserType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                 ' Unmapped user types become Standard. No case in WriteUserAuthData matches
                 ' Standard, so DeviceAuthMethod stays "" for those users.
                 Case Else
-                    oDeviceSettingUserType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Standard
+                    oDeviceSettingUserType = DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
             End Select
 
             Return oDeviceSettingUserType
@@ -184,7 +184,7 @@ Namespace SdkLibV66.ComSequence
                             DeviceAuthMethod = "CardAuth"
                             cardidentify = "Android"
                             authdatasize = 16
-                        Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType_117
+                        Case DataObjectV66.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             DeviceAuthMethod = "CardAuth"
                             ' This type has no fixed name: the card type configured on the device
                             ' is sent as it stands.

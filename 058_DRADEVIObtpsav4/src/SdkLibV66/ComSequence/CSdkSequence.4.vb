@@ -73,7 +73,7 @@ Namespace SdkLibV66.ComSequence
                 m_Response = permanentSettingScanSettingResponseMsg
 
                 'ACKか否か
-                If IsAck(permanentSettingScanSettingResponseMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(permanentSettingScanSettingResponseMsg, m_MessageNamespace) Then
                     log("WriteScanSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(permanentSettingScanSettingResponseMsg, m_MessageNamespace)
@@ -142,7 +142,7 @@ Namespace SdkLibV66.ComSequence
                 m_Response = permanentSettingAbbrScanSettingResponseMsg
 
                 'ACKか否か
-                If IsAck(permanentSettingAbbrScanSettingResponseMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(permanentSettingAbbrScanSettingResponseMsg, m_MessageNamespace) Then
                     ' The log tag is "WriteScanSetting", so entries from this method share the
                     ' name used by WriteScanSetting.
                     log("WriteScanSetting", True)
@@ -208,7 +208,7 @@ Namespace SdkLibV66.ComSequence
                 m_Response = permanentSettingFaxSettingResponseMsg
 
                 'ACKか否か
-                If IsAck(permanentSettingFaxSettingResponseMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(permanentSettingFaxSettingResponseMsg, m_MessageNamespace) Then
                     log("WriteFaxSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(permanentSettingFaxSettingResponseMsg, m_MessageNamespace)
@@ -269,7 +269,7 @@ Namespace SdkLibV66.ComSequence
                 m_Response = permanentSettingCommonPaperHandlingSettingResponseMsg
 
                 'ACKか否か
-                If IsAck(permanentSettingCommonPaperHandlingSettingResponseMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(permanentSettingCommonPaperHandlingSettingResponseMsg, m_MessageNamespace) Then
                     log("WriteCommonPaperHandlingSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(permanentSettingCommonPaperHandlingSettingResponseMsg, m_MessageNamespace)
@@ -329,7 +329,7 @@ Namespace SdkLibV66.ComSequence
                 m_Response = permanentSettingPowerSettingResponseMsg
 
                 'ACKか否か
-                If IsAck(permanentSettingPowerSettingResponseMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(permanentSettingPowerSettingResponseMsg, m_MessageNamespace) Then
                     log("WritePowerSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(permanentSettingPowerSettingResponseMsg, m_MessageNamespace)
@@ -384,10 +384,10 @@ Namespace SdkLibV66.ComSequence
                 m_Response = response
 
                 'データ変換を行う
-                If IsAck(response, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(response, m_MessageNamespace) Then
                     ' A False from SetFwVersion returns False without touching m_Fault, and
                     ' m_ProductName keeps its old value.
-                    If SetFwVersion(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo) Then
+                    If CMessageUtility.SetFwVersion(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo) Then
 
                         m_ProductName = m_targetDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.DeviceGeneralInfo.ProductName '[v4-0000278] SDKの対象機種のMy名刺API Ver.1の対象機種を、My名刺API Ver.1.5と同じにする
 
@@ -444,8 +444,8 @@ Namespace SdkLibV66.ComSequence
                 m_Response = response
 
                 'データ変換を行う
-                If IsAck(response, m_MessageNamespace) Then
-                    SetSensorColorSpace(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo)
+                If CMessageUtility.IsAck(response, m_MessageNamespace) Then
+                    CMessageUtility.SetSensorColorSpace(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo)
                 Else
                     m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
                     GetOpenApiError()
@@ -494,8 +494,8 @@ Namespace SdkLibV66.ComSequence
                 m_Response = response
 
                 'データ変換を行う
-                If IsAck(response, m_MessageNamespace) Then
-                    SetWebDavSettingEnable(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
+                If CMessageUtility.IsAck(response, m_MessageNamespace) Then
+                    CMessageUtility.SetWebDavSettingEnable(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
                 Else
                     m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
                     GetOpenApiError()
@@ -544,10 +544,10 @@ Namespace SdkLibV66.ComSequence
                 m_Response = response
 
                 'データ変換を行う
-                If IsAck(response, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(response, m_MessageNamespace) Then
                     ' A False from the parser returns False with no log entry and no change to
                     ' LastError.
-                    If (SetAdminPermanentSetting(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Admin) = False) Then
+                    If (CMessageUtility.SetAdminPermanentSetting(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Admin) = False) Then
                         Return False
                     End If
 
@@ -606,8 +606,8 @@ Namespace SdkLibV66.ComSequence
                 m_Response = response
 
                 'データ変換を行う
-                If IsAck(response, m_MessageNamespace) Then
-                    If (SetSecuritySetting(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security) = False) Then
+                If CMessageUtility.IsAck(response, m_MessageNamespace) Then
+                    If (CMessageUtility.SetSecuritySetting(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Security) = False) Then
                         Return False
                     End If
 
@@ -661,12 +661,12 @@ Namespace SdkLibV66.ComSequence
                 m_Response = response
 
                 'データ変換を行う
-                If IsAck(response, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(response, m_MessageNamespace) Then
                     ' A new object replaces the old one before parsing, so groups from an earlier
                     ' read do not remain in the result.
                     m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting = Nothing
                     m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting = New DataObjectV66.Device.AdminSetting.Permanent.CReferLicenceSetting
-                    nRet = SetReferLicenceSetting(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting)
+                    nRet = CMessageUtility.SetReferLicenceSetting(response, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.ReferLicenceSetting)
 
                 Else
                     ' A failure while parsing the fault stays inside this branch and is recorded
@@ -737,7 +737,7 @@ Namespace SdkLibV66.ComSequence
                 m_Response = referlicenceSettingResponseMsg
 
                 'ACKか否か
-                If IsAck(referlicenceSettingResponseMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(referlicenceSettingResponseMsg, m_MessageNamespace) Then
                     log("WriteReferLicenceSetting", True)
                 Else
                     '2017.03.28 インデックス６のエラー時に count が負の数になるバグ対応 START
@@ -799,7 +799,7 @@ Namespace SdkLibV66.ComSequence
                 m_Response = permanentSettingWeeklyTimerSettingResponseMsg
 
                 'ACKか否か
-                If IsAck(permanentSettingWeeklyTimerSettingResponseMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(permanentSettingWeeklyTimerSettingResponseMsg, m_MessageNamespace) Then
                     log("WriteWeeklyTimerSetting", True)
                 Else
                     m_Fault = CMessageUtility.GetFault(permanentSettingWeeklyTimerSettingResponseMsg, m_MessageNamespace)

@@ -51,7 +51,7 @@ Namespace SdkLibV66.ComSequence
                         m_Response = response
 
                         If CMessageUtility.IsAck(response, m_MessageNamespace) Then
-                            log("WriteTsiSetting")
+                            log("WriteTsiSetting", True)
                         Else
                             '' エラーの場合 WriteTsiとアプリケーション登録設定に失敗していたが復旧不要
                             m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
@@ -88,7 +88,7 @@ Namespace SdkLibV66.ComSequence
                         m_Response = response
 
                         If CMessageUtility.IsAck(response, m_MessageNamespace) Then
-                            log("WriteTsiSetting")
+                            log("WriteTsiSetting", True)
                         Else
                             '' エラーの場合 WriteTsiとアプリケーション登録設定に失敗していたが復旧不要
                             m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
@@ -140,7 +140,7 @@ Namespace SdkLibV66.ComSequence
                     myLogger.XmlLog("WriteWorkingDaySetting_Out", response)
                     m_Response = response
                     If CMessageUtility.IsAck(response, m_MessageNamespace) Then
-                        log("WriteWorkingDaySetting")
+                        log("WriteWorkingDaySetting", True)
                     Else
                         '' エラーの場合 WriteworkingSettingとアプリケーション登録設定に失敗していたが復旧不要
                         m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
@@ -194,7 +194,7 @@ Namespace SdkLibV66.ComSequence
                         m_Response = response
 
                         If CMessageUtility.IsAck(response, m_MessageNamespace) Then
-                            log("WriteProgramPageName")
+                            log("WriteProgramPageName", True)
                         Else
                             '' エラーの場合
                             m_Fault = CMessageUtility.GetFault(response, m_MessageNamespace)
@@ -764,14 +764,14 @@ Namespace SdkLibV66.ComSequence
                             End If
 
                             request = String.Format("<AppReqGetSMime><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><AddressType>{1}</AddressType><AddressNo>{2}</AddressNo></AppReqGetSMime>", _
-                                                    m_AuthKey, CStr(DRADEVIO.bt.psa.v4.Data.Define.AddressType.Abbr), abbr.AbbrNo)
+                                                    m_AuthKey, "Abbr", abbr.AbbrNo)
 
                             myLogger.XmlLog("GetAbbrSmime_In", request)
                             response = m_Req.Request("AppReqGetSMime", timeout, timeoutOpe, request, tmp, wellused)
                             myLogger.XmlLog("GetAbbrSmime_Out", response)
                             m_Response = response
 
-                            myLogger.log(tmp, "GetAbbrSmime_AttachmentFile")
+                            myLogger.log(tmp, "GetAbbrSmime_AttachmentFile", "")
 
                             If (CMessageUtility.IsAck(response, m_MessageNamespace)) Then
                                 CMessageUtility.SetAbbrSmime(response, m_MessageNamespace, tmp, abbr)

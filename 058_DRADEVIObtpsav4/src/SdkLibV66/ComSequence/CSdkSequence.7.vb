@@ -465,13 +465,13 @@ Namespace SdkLibV66.ComSequence
             Dim _AuthType As String = Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.AuthType
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
 
-                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.Simple_Local_Validity_NoAuthPrint
+                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
 
-                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.Simple_External_Validity_NoAuthPrint
+                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
 
-                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.NoCertification
+                Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return False
 
                 Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
@@ -490,10 +490,10 @@ Namespace SdkLibV66.ComSequence
             Try
                 Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
 
-                    Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.Simple_Local_Validity_NoAuthPrint
+                    Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
 
-                    Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.Simple_External_Validity_NoAuthPrint
+                    Case DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         Return False
 
                     Case Else

@@ -33,7 +33,7 @@ Namespace SdkLibV66.ComSequence
                 Return False
             End If
 
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.SystemManagementMode Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV66.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                 Return False
             End If
 

@@ -168,7 +168,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only users whose EditFlag is None are sent; every other user is skipped without
                 ' a request.
-                If (userInfo.EditFlag = CEnumDefine.EEditFlag.None) Then
+                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                     'メッセージの作成
                     Dim Buffer As String = CMessageUtility.GetAuthUserSettingMessage(userInfo.AuthUserSetting, m_MessageNamespace, isSupportUserAuthAndTrack(), IsDeletePassword(_AuthMode))
                     ' The request carries the current m_AuthKey and m_LockKey, so both must be set

@@ -620,11 +620,11 @@ Namespace SdkLibV66.ComSequence
                 'パッケージデータ種別
                 Select Case authDataType
                     ' Biometric data maps to its own request item.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuthData
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         appReqSetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                     ' NFC card IDm data is not deleted by package. This returns True before FileID
                     ' is advanced or any file is written.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.NfcCardIDm
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         Return True
                     ' Every type other than biometric and NFC IDm is sent as card auth data.
                     Case Else

@@ -546,7 +546,7 @@ Public Class CSuperRestoreSequence
                         Exit Sub
                     End If
                     progressResume()
-                Case EAuditLogStatus.Enable
+                Case EAuditLogStatus.Normal
                     ' 何もしない
             End Select
 
@@ -694,13 +694,13 @@ Public Class CSuperRestoreSequence
         myDialogResult = frmCommunicationSetting.ShowDialog(m_Parent)
     End Sub
 
-    Public Event NextDevice(ByVal ToNextDevice As Boolean) Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 #End Region
 
 #Region "IComExecutable メンバー"
 
-    Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
         Set(ByVal value As EUserBoxDeleteOption)
             myBoxDeleteOption = value
         End Set

@@ -9,17 +9,17 @@ Namespace SdkLibV66.Converter
 
             For idx As Integer = 0 To dest.SubjectSettingList.Count - 1
                 If dest.SubjectSettingList(idx).IsEntry Then
-                    dest.SubjectSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry
+                    dest.SubjectSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
-                    dest.SubjectSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    dest.SubjectSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
             For idx As Integer = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList(idx).IsEntry Then
-                    dest.ContentSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry
+                    dest.ContentSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
-                    dest.ContentSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    dest.ContentSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
             Next
 
@@ -27,17 +27,17 @@ Namespace SdkLibV66.Converter
                 ' Here registration follows the text, not IsEntry: Nothing and "" both give NON,
                 ' and any other prefix or suffix gives Entry.
                 If ((dest.PrefixSettingList(idx).Prefix Is Nothing) OrElse ("".Equals(dest.PrefixSettingList(idx).Prefix))) Then
-                    dest.PrefixSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    dest.PrefixSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Else
-                    dest.PrefixSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry
+                    dest.PrefixSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For idx As Integer = 0 To dest.SuffixSettingList.Count - 1
                 If ((dest.SuffixSettingList(idx).Suffix Is Nothing) OrElse ("".Equals(dest.SuffixSettingList(idx).Suffix))) Then
-                    dest.SuffixSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NON
+                    dest.SuffixSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 Else
-                    dest.SuffixSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Entry
+                    dest.SuffixSettingList(idx).EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
         End Sub

@@ -33,7 +33,7 @@ Namespace SdkLibV66.Converter
       DestList = New CUserInfoCollection()
       For UserCount = 0 To (DeleteUserList.Count - 1)
         DeleteUserInfo = DeleteUserList.Item(UserCount)
-        If ((DeleteUserInfo.EditFlag = EEditFlag.eNew) OrElse (DeleteUserInfo.EditFlag = EEditFlag.eEdit)) Then
+        If ((DeleteUserInfo.EditFlag = EEditFlag.Appended) OrElse (DeleteUserInfo.EditFlag = EEditFlag.Modified)) Then
           '新規、又は変更のリストの場合更新テーブルの内容をコピー
           If ((DeleteUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse DeleteUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) Then
             ' An empty number becomes "0" so that CInt below has a value to parse. "0" is the mark
@@ -69,13 +69,13 @@ Namespace SdkLibV66.Converter
         bAdd = True
 
         DeleteUserInfo = DeleteUserList.Item(UserCount)
-        If ((DeleteUserInfo.EditFlag = EEditFlag.eNew) OrElse (DeleteUserInfo.EditFlag = EEditFlag.eEdit)) Then
+        If ((DeleteUserInfo.EditFlag = EEditFlag.Appended) OrElse (DeleteUserInfo.EditFlag = EEditFlag.Modified)) Then
           '新規、又は変更のリストの場合更新テーブルの内容をコピー
 
           If ((DeleteUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse _
                 DeleteUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty) OrElse _
                 DeleteUserInfo.AuthUserSetting.AuthNo = "0" OrElse _
-                DeleteUserInfo.EditFlag = EEditFlag.eNew) Then
+                DeleteUserInfo.EditFlag = EEditFlag.Appended) Then
 
             ' New users always get "0" here, even if they already carried a number, so they take
             ' part in number assignment rather than keeping a stale one.
@@ -138,9 +138,9 @@ Namespace SdkLibV66.Converter
               userInfo.UserAuthData.CardType = "ExtraCardType_143"
             End If
           End If
-          If userInfo.EditFlag = EEditFlag.eNew Then
+          If userInfo.EditFlag = EEditFlag.Appended Then
             retUserList.Add(userInfo.Copy)
-          ElseIf userInfo.EditFlag = EEditFlag.eEdit Then
+          ElseIf userInfo.EditFlag = EEditFlag.Modified Then
             Dim srcUserinfo As CUserInfo
             srcUserinfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
             If Not userInfo.UserAuthData.AuthData.Equals(srcUserinfo.UserAuthData.AuthData) Then
@@ -166,7 +166,7 @@ Namespace SdkLibV66.Converter
                                                             userList As CUserInfoCollection) As CUserInfoCollection
       Dim retUserList As New CUserInfoCollection
       For Each userInfo As CUserInfo In userList
-        If userInfo.EditFlag <> EEditFlag.eNew AndAlso userInfo.EditFlag <> EEditFlag.eDelete _
+        If userInfo.EditFlag <> EEditFlag.Appended AndAlso userInfo.EditFlag <> EEditFlag.Deleted _
           AndAlso (userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData)) Then
           Dim srcUserinfo As CUserInfo
           srcUserinfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -199,12 +199,12 @@ Namespace SdkLibV66.Converter
         If userInfo.UserAuthData.AuthData IsNot Nothing Then
           If Not "".Equals(userInfo.UserAuthData.AuthData) Then
 
-            If userInfo.EditFlag = EEditFlag.eNew Then
+            If userInfo.EditFlag = EEditFlag.Appended Then
               ' The area is set on the shared entry before Copy, so each copy keeps its own area.
               ' Changing this order would give both copies the last area set.
               userInfo.UserAuthData.AuthDataArea = "FirstArea"
               retUserList.Add(userInfo.Copy)
-            ElseIf userInfo.EditFlag = EEditFlag.eEdit Then
+            ElseIf userInfo.EditFlag = EEditFlag.Modified Then
               Dim srcUserinfo As CUserInfo
               srcUserinfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
               If Not userInfo.UserAuthData.AuthData.Equals(srcUserinfo.UserAuthData.AuthData) Then
@@ -222,10 +222,10 @@ Namespace SdkLibV66.Converter
             Continue For
           End If
 
-          If userInfo.EditFlag = EEditFlag.eNew Then
+          If userInfo.EditFlag = EEditFlag.Appended Then
             userInfo.UserAuthData.AuthDataArea = "SecondArea"
             retUserList.Add(userInfo.Copy)
-          ElseIf userInfo.EditFlag = EEditFlag.eEdit Then
+          ElseIf userInfo.EditFlag = EEditFlag.Modified Then
             Dim srcUserinfo As CUserInfo
             srcUserinfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
             If Not userInfo.UserAuthData.AuthData2.Equals(srcUserinfo.UserAuthData.AuthData2) Then
@@ -249,7 +249,7 @@ Namespace SdkLibV66.Converter
       Dim retUserList As New CUserInfoCollection
 
       For Each userInfo As CUserInfo In userList
-        If userInfo.EditFlag <> EEditFlag.eNew AndAlso userInfo.EditFlag <> EEditFlag.eDelete _
+        If userInfo.EditFlag <> EEditFlag.Appended AndAlso userInfo.EditFlag <> EEditFlag.Deleted _
 AndAlso (userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData)) Then
           Dim srcUserinfo As CUserInfo
           srcUserinfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -261,7 +261,7 @@ AndAlso (userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.Use
           End If
         End If
 
-        If userInfo.EditFlag <> EEditFlag.eNew AndAlso userInfo.EditFlag <> EEditFlag.eDelete _
+        If userInfo.EditFlag <> EEditFlag.Appended AndAlso userInfo.EditFlag <> EEditFlag.Deleted _
 AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData2)) Then
           Dim srcUserinfo As CUserInfo
           srcUserinfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -290,7 +290,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
       DestList = New CUserInfoCollection()
       For UserCount = 0 To (UserList.Count - 1)
         DeleteUserInfo = UserList.Item(UserCount)
-        If (DeleteUserInfo.EditFlag = EEditFlag.eNew) Then
+        If (DeleteUserInfo.EditFlag = EEditFlag.Appended) Then
           If ((DeleteUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse DeleteUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) Then
             DeleteUserInfo.AuthUserSetting.AuthNo = String.Empty + "0"
           End If
@@ -396,7 +396,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
       DestList = New CTrackInfoCollection()
       For TrackCount = 0 To (TrackingList.Count - 1)
         DeleteTrackInfo = TrackingList.Item(TrackCount)
-        If (DeleteTrackInfo.EditFlag = EEditFlag.eNew Or DeleteTrackInfo.EditFlag = EEditFlag.eEdit) Then
+        If (DeleteTrackInfo.EditFlag = EEditFlag.Appended Or DeleteTrackInfo.EditFlag = EEditFlag.Modified) Then
           '新規、又は変更のリストの場合更新テーブルの内容をコピー
           If ((DeleteTrackInfo.TrackSetting.TrackID Is Nothing) OrElse DeleteTrackInfo.TrackSetting.TrackID.Equals(String.Empty)) Then
             DeleteTrackInfo.TrackSetting.TrackID = String.Empty + "0"
@@ -421,7 +421,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
       DestList = New CTrackInfoCollection()
       For TrackCount = 0 To (TrackingList.Count - 1)
         DeleteTrackInfo = TrackingList.Item(TrackCount)
-        If (DeleteTrackInfo.EditFlag = EEditFlag.eNew) Then
+        If (DeleteTrackInfo.EditFlag = EEditFlag.Appended) Then
           If ((DeleteTrackInfo.TrackSetting.TrackID Is Nothing) OrElse DeleteTrackInfo.TrackSetting.TrackID.Equals(String.Empty)) Then
             DeleteTrackInfo.TrackSetting.TrackID = String.Empty + "0"
           End If
@@ -444,7 +444,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
       DestList = New CUserInfoCollection()
       For UserCount = 0 To (UserList.Count - 1)
         DeleteUserInfo = UserList.Item(UserCount)
-        If (DeleteUserInfo.EditFlag = EEditFlag.eDelete) Then
+        If (DeleteUserInfo.EditFlag = EEditFlag.Deleted) Then
           If ((DeleteUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse _
           DeleteUserInfo.AuthUserSetting.AuthNo.Equals("") OrElse _
           DeleteUserInfo.AuthUserSetting.AuthNo.Equals("0")) Then
@@ -469,7 +469,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
       CreateChangeToPublicUserList = New CUserBoxList
       For UserCount = 0 To (UserList.Count - 1)
         DeleteUserInfo = UserList.Item(UserCount)
-        If (DeleteUserInfo.EditFlag = EEditFlag.eDelete) Then
+        If (DeleteUserInfo.EditFlag = EEditFlag.Deleted) Then
           If ((DeleteUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse _
                 DeleteUserInfo.AuthUserSetting.AuthNo.Equals("") OrElse _
                 DeleteUserInfo.AuthUserSetting.AuthNo.Equals("0")) Then
@@ -499,7 +499,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
       CreateChangeGroupToPublicUserBoxList = New CUserBoxList
       For TrackCount = 0 To (TrackList.Count - 1)
         DeleteTrackInfo = TrackList.Item(TrackCount)
-        If (DeleteTrackInfo.EditFlag = EEditFlag.eDelete) Then
+        If (DeleteTrackInfo.EditFlag = EEditFlag.Deleted) Then
           If ((DeleteTrackInfo.TrackSetting.TrackID Is Nothing) OrElse _
           DeleteTrackInfo.TrackSetting.TrackID.Equals("") OrElse _
           DeleteTrackInfo.TrackSetting.TrackID.Equals("0")) Then
@@ -524,7 +524,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
       DestList = New CTrackInfoCollection()
       For TrackCount = 0 To (TrackList.Count - 1)
         DeleteTrackInfo = TrackList.Item(TrackCount)
-        If (DeleteTrackInfo.EditFlag = EEditFlag.eDelete) Then
+        If (DeleteTrackInfo.EditFlag = EEditFlag.Deleted) Then
           If ((DeleteTrackInfo.TrackSetting.TrackID Is Nothing) OrElse _
           DeleteTrackInfo.TrackSetting.TrackID.Equals("") OrElse _
           DeleteTrackInfo.TrackSetting.TrackID.Equals("0")) Then
@@ -582,7 +582,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
         Dim userInfo As CUserInfo = appendUserList(rowIdx)
 
         '登録または更新
-        If userInfo.EditFlag = EEditFlag.eNew OrElse userInfo.EditFlag = EEditFlag.eEdit Then
+        If userInfo.EditFlag = EEditFlag.Appended OrElse userInfo.EditFlag = EEditFlag.Modified Then
           ' A box is made unless the limit is on with a value of 0 or less.
           If userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn = False OrElse (userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn And userInfo.AuthUserSetting.BoxNumberLimit.LimitValue > 0) Then
             Dim boxInfo As CBoxInfo = New CBoxInfo
@@ -625,9 +625,9 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
     Public Shared Sub ForceChangeForFromAddress(ByVal OperationLevel As COperationLevel, ByVal BeforeAuthSetting As CAuthSetting, ByVal AfterAuthSetting As CAuthSetting)
       ' The from-address lock is forced only when the earlier setting is one of these three simple
       ' modes.
-      If Not (BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.eUsernameOnlyAuth OrElse _
-            BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.eIDPasswordAuth OrElse _
-            BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.eIDOrIcCardAuth) Then
+      If Not (BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth OrElse _
+            BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack OrElse _
+            BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer) Then
         Return
       End If
 
@@ -672,7 +672,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
 
         Select Case srcTrackinfo.EditFlag
           ' Only these flags keep their ID. IDs of new or deleted tracks stay free for reuse.
-          Case EEditFlag.eNone, EEditFlag.eEdit, EEditFlag.eReplace, EEditFlag.eAllUpdate
+          Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Modified, EEditFlag.Modified
           Case Else
             Continue For
         End Select
@@ -687,7 +687,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
 
         srcTrackinfo = trackInfoCollection.Item(tidx)
 
-        If srcTrackinfo.EditFlag = EEditFlag.eNew OrElse srcTrackinfo.EditFlag = EEditFlag.eEdit Then
+        If srcTrackinfo.EditFlag = EEditFlag.Appended OrElse srcTrackinfo.EditFlag = EEditFlag.Modified Then
 
           ' Unlike the user version, a new track that already has a non-zero ID keeps it.
           If srcTrackinfo.TrackSetting.TrackID = "0" Then
@@ -729,7 +729,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
       destUserList = New CUserInfoCollection()
       For UserCount = 0 To (srcUserList.Count - 1)
         deleteUserInfo = srcUserList.Item(UserCount)
-        If (deleteUserInfo.EditFlag = EEditFlag.eNew) OrElse (deleteUserInfo.EditFlag = EEditFlag.eEdit) Then
+        If (deleteUserInfo.EditFlag = EEditFlag.Appended) OrElse (deleteUserInfo.EditFlag = EEditFlag.Modified) Then
           '新規、又は変更のリストの場合更新テーブルの内容をコピー
           srcUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(deleteUserInfo.AuthUserSetting.AuthNo))
           If srcUserInfo IsNot Nothing AndAlso _
@@ -784,7 +784,7 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
         End If
 
         Select Case deleteUserInfo.EditFlag
-          Case EEditFlag.eNone, EEditFlag.eEdit, EEditFlag.eReplace, EEditFlag.eAllUpdate
+          Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Modified, EEditFlag.Modified
 
           Case Else
             Continue For
@@ -802,13 +802,13 @@ AndAlso (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.Us
         bAdd = True
 
         deleteUserInfo = srcUserList.Item(UserCount)
-        If deleteUserInfo.EditFlag = EEditFlag.eNew OrElse (deleteUserInfo.EditFlag = EEditFlag.eEdit) Then
+        If deleteUserInfo.EditFlag = EEditFlag.Appended OrElse (deleteUserInfo.EditFlag = EEditFlag.Modified) Then
           '新規、又は変更のリストの場合更新テーブルの内容をコピー
 
           If (deleteUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse _
               deleteUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty) OrElse _
               deleteUserInfo.AuthUserSetting.AuthNo = "0" OrElse _
-              deleteUserInfo.EditFlag = EEditFlag.eNew Then
+              deleteUserInfo.EditFlag = EEditFlag.Appended Then
 
             If replaceAuthNoList.Count > 0 Then
               deleteUserInfo.AuthUserSetting.AuthNo = replaceAuthNoList(0).ToString
