@@ -56,7 +56,7 @@ Namespace Utility
                     SET_SIZE = 8
                 Case DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MIFARE
                     SET_SIZE = 4
-                Case DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCFGENERIC
+                Case DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     SET_SIZE = 272
                 Case DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCFCAMPUS
                     SET_SIZE = 272
@@ -87,7 +87,7 @@ Namespace Utility
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                     Case DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MIFARE
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                    Case DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCFGENERIC
+                    Case DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                     Case DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCFCAMPUS
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
@@ -254,7 +254,7 @@ Namespace Utility
                 abbr.SendConfiguration.AddressInfo.PhotoData = strCertData
                 abbr.SendConfiguration.AddressInfo.PhotoSize = bufSize.ToString
                 ' This is set last, so a failed open or read leaves the previous flag unchanged.
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UpdateWithData
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
 
             Catch ex As Exception
             Finally
@@ -393,12 +393,12 @@ Namespace Utility
                         programPageName.IsEntry = True '登録
 
                         ' 編集フラグを"Request"にする
-                        programPageName.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UpdateWithData
+                        programPageName.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
                         ' サービス情報が存在しない場合
                         programPageName.Name = ""
                         ' 編集フラグを"Remove"にする
-                        programPageName.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Remove
+                        programPageName.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
 
                     ' Listに追加
@@ -590,13 +590,13 @@ Namespace Utility
                     ' Only Update and Create entries are written and numbered; other flags are
                     ' skipped and use no number. For example, flags Update, Remove, Create give
                     ' IDs 1 and 2.
-                    If oTrackInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update Then
+                    If oTrackInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' 編集フラグが「新規または変更/Request」の場合はデータを書き込む
                         writer.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(True)))
                         trackID += 1
                         htIDTable.Item(trackID) = oTrackInfo.TrackSetting.TrackName
 
-                    ElseIf oTrackInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Create Then
+                    ElseIf oTrackInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         ' 編集フラグが「Create」の場合
                         writer.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
                         trackID += 1
@@ -677,7 +677,7 @@ Namespace Utility
                 For Each oUserInfo As DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CUserInfo In oUserInfoCollection
 
                     '編集フラグが「Create」のユーザだけセット
-                    If oUserInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Create Then
+                    If oUserInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                         ' A Create user whose AuthNo is not an integer is written but never put in
                         ' the table.
@@ -697,7 +697,7 @@ Namespace Utility
                     ' Second pass: writes the records in collection order and assigns Update users
                     ' a number. Only numbers already in the table count as taken, so the result
                     ' depends on order.
-                    If oUserInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update Then
+                    If oUserInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                         intAuthNo = -1
 
@@ -760,7 +760,7 @@ Namespace Utility
                         ' it as taken.
                         htIDTable.Item(userNo) = oUserInfo.AuthUserSetting.UserName
 
-                    ElseIf oUserInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Create Then
+                    ElseIf oUserInfo.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         ' 編集フラグが「Create」の場合
                         writer.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
 

@@ -50,8 +50,8 @@ Partial Public Class CMessageUtility
             For Each UserInfo As CUserInfo In oUserInfoCollection
                 ' Only New or Init records are exported. Users loaded through SetUserInfo are
                 ' marked NoChangeFlag and are skipped unless their flag is changed.
-                If UserInfo.EditFlag = CEnumDefine.EEditFlag.NewFlag OrElse _
-                        UserInfo.EditFlag = CEnumDefine.EEditFlag.InitFlag Then
+                If UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                        UserInfo.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     If UserInfo.HasAuthData(deviceAuthType, sBioType) = True Then
                         writer.WriteLine(normalizedForPackageData(UserInfo.GetAuthDataPackageDataRecord(column)))
 
@@ -271,8 +271,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DataObjectV54.Device.Address.CAbbr.GetPackageHeader)
 
             For Each oAbbr As CAbbr In oAbbrCollection
-                If oAbbr.EditFlag = CEnumDefine.EEditFlag.NewFlag OrElse _
-                        oAbbr.EditFlag = CEnumDefine.EEditFlag.InitFlag Then
+                If oAbbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                        oAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     ' This clears the image type on the caller's object itself, and the cleared
                     ' value remains after export.
                     If oAbbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then
@@ -326,8 +326,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DataObjectV54.Device.Address.CGroupAbbr.GetPackageHeader)
 
             For Each oGroupAbbr As CGroupAbbr In oGroupAbbrCollection
-                If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NewFlag OrElse _
-                        oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.InitFlag Then
+                If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                        oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     writer.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
                     cnt += 1
 
@@ -375,8 +375,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DataObjectV54.Device.Address.CProgramKey.GetPackageHeader)
 
             For Each oProgramKey As CProgramKey In oProgramKeyCollection
-                If oProgramKey.EditFlag = CEnumDefine.EEditFlag.NewFlag OrElse _
-                        oProgramKey.EditFlag = CEnumDefine.EEditFlag.InitFlag Then
+                If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                        oProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered Then
                     ' SendGroup is overwritten on the caller's object for every exported key, and
                     ' the new value remains after the call.
                     oProgramKey.SendConfiguration.SendGroup = "Send"
@@ -505,7 +505,7 @@ Partial Public Class CMessageUtility
 
         If result IsNot Nothing Then
             UserInfo.AuthUserSetting = CType(result, CAuthUserSetting)
-            UserInfo.EditFlag = CEnumDefine.EEditFlag.NoChangeFlag
+            UserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
             If UserInfo.AuthUserSetting.UserName IsNot Nothing Then
                 UserInfo.AuthUserSetting.UserName.Trim.Equals("")
             End If
@@ -543,7 +543,7 @@ Partial Public Class CMessageUtility
         If result IsNot Nothing Then
             ' The deserialized object replaces the whole TrackSetting instance.
             TrackInfo.TrackSetting = CType(result, CTrackSetting)
-            TrackInfo.EditFlag = CEnumDefine.EEditFlag.NoChangeFlag
+            TrackInfo.EditFlag = CEnumDefine.EEditFlag.Registered
 
             With TrackInfo.TrackSetting
                 ConvertTrackFunction(.FunctionLimit)

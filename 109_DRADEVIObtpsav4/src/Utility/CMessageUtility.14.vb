@@ -425,15 +425,15 @@ Namespace Utility
                             End With
 
                         Case DataObjectV54.Device.Common.CEnumDefine.AuthServerType.NDS, _
-                                DataObjectV54.Device.Common.CEnumDefine.AuthServerType.eDirectory
+                                DataObjectV54.Device.Common.CEnumDefine.AuthServerType.NdsOverTcpIp
                             authServerSetting.NdsInfo = wkEditAuthSvInfo.NdsInfo
 
-                        Case DataObjectV54.Device.Common.CEnumDefine.AuthServerType.Windows
+                        Case DataObjectV54.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             authServerSetting.NtlmInfo = wkEditAuthSvInfo.NtlmInfo
 
                         ' KerberosOrWindows keeps NtlmInfo, the same block as Windows. NDS and
                         ' eDirectory both keep NdsInfo.
-                        Case DataObjectV54.Device.Common.CEnumDefine.AuthServerType.KerberosOrWindows
+                        Case DataObjectV54.Device.Common.CEnumDefine.AuthServerType.ActiveDirectory
                             authServerSetting.NtlmInfo = wkEditAuthSvInfo.NtlmInfo
 
                     End Select

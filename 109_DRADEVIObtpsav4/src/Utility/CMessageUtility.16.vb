@@ -407,33 +407,33 @@ Partial Public Class CMessageUtility
                 ' Every other listed type drops the biometric settings.
                 Case CAuthDeviceSetting.AuthDataTypeEnum.NONE
                     SaveSetting.CardAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.CARD
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     SaveSetting.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.CARD_AND_PIN
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                     SaveSetting.BiometricAuthSetting = Nothing
                 Case CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRIC
                     SaveSetting.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRIC_AND_PIN
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     SaveSetting.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.PIN
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                     SaveSetting.BiometricAuthSetting = Nothing
                     SaveSetting.CardAuthSetting = Nothing
                 ' The card attribute settings are dropped for these types and for EX_TYPE. This
                 ' needs CardAuthSetting to be present.
-                Case CAuthDeviceSetting.AuthDataTypeEnum.CARD_ATTR_1, CAuthDeviceSetting.AuthDataTypeEnum.CARD_ATTR_2
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Hid, CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                     SaveSetting.BiometricAuthSetting = Nothing
                     SaveSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.EX_QR_SSFC
+                Case CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac
                     SaveSetting.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.EX_QR_SSFC_PIN
+                Case CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv
                     SaveSetting.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.EX_SSFC_IDm
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                     SaveSetting.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.EX_SSFC_IDm_PIN
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     SaveSetting.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.EX_SSFC_FEID
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     SaveSetting.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.EX_TYPE
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     SaveSetting.BiometricAuthSetting = Nothing
                     SaveSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
                 Case Else
@@ -461,7 +461,7 @@ Partial Public Class CMessageUtility
             '/*****************************************************/
             '/* R2VC5080 Start                                    */
             '/*****************************************************/
-            If SaveSetting.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.EX_SSFC_IDm Then
+            If SaveSetting.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Ssfc Then
                 Dim DiscriminationCodeAryCount As Integer = 0
                 If Not SaveSetting.CardAuthSetting.CardAuthAttributeSetting Is Nothing AndAlso
                    Not SaveSetting.CardAuthSetting.CardAuthAttributeSetting.Ssfc Is Nothing AndAlso

@@ -316,7 +316,7 @@ Partial Public Class CMessageUtility
                 ' header or footer whose Enable is exactly "Off", and this comparison is
                 ' case-sensitive.
                 If Item.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
-                    For Each HeaderFooterStamp As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                    For Each HeaderFooterStamp As DataObjectV54.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                         If Item.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(HeaderFooterStamp.HeaderFooterID) Then
                             If HeaderFooterStamp.Enable.Equals("Off") Then
                                 Item.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable = False

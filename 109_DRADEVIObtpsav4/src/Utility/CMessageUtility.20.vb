@@ -340,7 +340,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(Address.CAbbr.GetPackageHeader)
 
             For Each oAbbr As Address.CAbbr In oAbbrCollection
-                If oAbbr.EditFlag = Common.CEnumDefine.EEditFlag.Del Then
+                If oAbbr.EditFlag = Common.CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(oAbbr.GetPackageDataRecord))
                     ' The counter moves only after the record line is written, so a write that
                     ' throws never leaves a table entry for a record that is missing from the
@@ -396,7 +396,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(Address.CGroupAbbr.GetPackageHeader)
 
             For Each oGroupAbbr As Address.CGroupAbbr In oGroupAbbrCollection
-                If oGroupAbbr.EditFlag = Common.CEnumDefine.EEditFlag.Del Then
+                If oGroupAbbr.EditFlag = Common.CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
                     currentNo += 1
                     htIDTable(currentNo) = oGroupAbbr.GroupAbbrNo
@@ -440,7 +440,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(Address.CProgramKey.GetPackageHeader)
 
             For Each oProgramKey As Address.CProgramKey In oProgramKeyCollection
-                If oProgramKey.EditFlag = Common.CEnumDefine.EEditFlag.Del Then
+                If oProgramKey.EditFlag = Common.CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(oProgramKey.GetPackageDataRecord))
                     currentNo += 1
                     htIDTable(currentNo) = oProgramKey.KeyNo

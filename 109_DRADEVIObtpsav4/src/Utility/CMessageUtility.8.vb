@@ -227,7 +227,7 @@ Partial Public Class CMessageUtility
         Dim obj = xs.Deserialize(xmlNodeReader)
         If Not obj Is Nothing Then
             Abbr = CType(obj, DataObjectV54.Device.Address.CAbbr)
-            Abbr.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE
+            Abbr.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
             Return True
         End If
         Return False
@@ -246,7 +246,7 @@ Partial Public Class CMessageUtility
         Dim obj = xs.Deserialize(New System.IO.StringReader(xmlMessage))
         If Not obj Is Nothing Then
             GroupAbbr = CType(obj, DataObjectV54.Device.Address.CGroupAbbr)
-            GroupAbbr.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE
+            GroupAbbr.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
             Return True
         End If
         Return False
@@ -293,7 +293,7 @@ Partial Public Class CMessageUtility
                 End With
             End If
 
-            ProgramKey.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE
+            ProgramKey.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
             Return True
         End If
         Return False
@@ -324,9 +324,9 @@ Partial Public Class CMessageUtility
             AuthSetting = CType(obj, DataObjectV54.Device.UserAuth.CAuthSetting)
             ' All three edit flags are set so the setting, its server part and the search setting
             ' are all marked for writing back.
-            AuthSetting.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE
-            AuthSetting.ServerEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE
-            AuthSetting.AuthDataSearch.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE
+            AuthSetting.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+            AuthSetting.ServerEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+            AuthSetting.AuthDataSearch.EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
 
             Dim AddressRange As DataObjectV54.Device.UserAuth.Parameter.CAddressRange
             Dim xmlChildDocument As System.Xml.XmlDocument
@@ -366,7 +366,7 @@ Partial Public Class CMessageUtility
             ' flag deserialization left.
             For i As Integer = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                 If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).IsEntryInfo Then
-                    AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
 

@@ -57,8 +57,8 @@ Partial Public Class CMessageUtility
         ' Only photos being updated or kept unchanged are written. Any other edit flag leaves the
         ' entry out of both the file and the ID table.
         If _
-          (abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.update) OrElse _
-          (abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.unchanged) _
+          (abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified) OrElse _
+          (abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered) _
         Then
           photoData = abbr.SendConfiguration.AddressInfo.PhotoData
           If Not photoData Is Nothing Then
@@ -145,7 +145,7 @@ Partial Public Class CMessageUtility
       For Each trackInfo As DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CTrackInfo In oTrackInfoCollection
         ' Only entries flagged clear are written, because this file lists tracks to delete.
         ' Entries with other flags get no record and no ID.
-        If (trackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.clear) Then
+        If (trackInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
           sw.WriteLine(normalizedForPackageData(trackInfo.GetPackageDataRecord(False)))
           id += 1
           ' ID N maps to the track name of the Nth written record.
@@ -211,7 +211,7 @@ Partial Public Class CMessageUtility
       'データの書き込み
       For Each userInfo As DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CUserInfo In oUserInfoCollection
         ' Same rule as for tracks: only entries flagged clear are written and numbered.
-        If (userInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.clear) Then
+        If (userInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
           sw.WriteLine(normalizedForPackageData(userInfo.GetPackageDataRecord(False)))
           id += 1
           ' ID N maps to the user name of the Nth written record.
@@ -265,7 +265,7 @@ Partial Public Class CMessageUtility
 
     ' The type string is chosen once, before the Try block, so the same value applies to every
     ' record.
-    If deviceAuthType = DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+    If deviceAuthType = DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
       authType = "BiometricAuth"
     End If
 

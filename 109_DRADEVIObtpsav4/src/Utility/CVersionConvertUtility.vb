@@ -614,7 +614,7 @@ Public Class CVersionConvertUtility
             Return
         End If
 
-        If (targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.USE_LOCAL_ACCOUNT AndAlso
+        If (targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso
             targetAuth.AuthSetting.AuthMode.IsAuthTypeServer = False AndAlso
             targetAuth.AuthSetting.IsTrackWithAuthentication = False AndAlso
             targetAuth.AuthSetting.AuthMode.IsPublicUser) Then
@@ -795,7 +795,7 @@ Public Class CVersionConvertUtility
                 End If
 
                 'Generic card is mapping to generic HID
-            Case DataObjectV54.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Generic
+            Case DataObjectV54.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
             ' Generic and any unlisted card type leave sourceAuth unchanged; Debug.Print runs in
             ' debug builds only.
             Case Else

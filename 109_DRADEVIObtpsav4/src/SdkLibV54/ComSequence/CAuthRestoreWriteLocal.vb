@@ -78,7 +78,7 @@ Namespace SdkLibV54.ComSequence
         ''' 手動モードで一時停止する場合に呼ばれる
         ''' </summary>
         ''' --------------------------------------------------------------------------
-        Public Event PauseProgress(ByVal EndTime As DateTime) Implements IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
 
         ''' --------------------------------------------------------------------------
         ''' <summary>
@@ -92,7 +92,7 @@ Namespace SdkLibV54.ComSequence
         ''' デバイスの実行が終わった時に呼ばれる
         ''' </summary>
         ''' --------------------------------------------------------------------------
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 #End Region
 
@@ -124,7 +124,7 @@ Namespace SdkLibV54.ComSequence
         ''' 変更を反映させたデバイスパラメータ
         ''' </summary>
         ''' --------------------------------------------------------------------------
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 ' Nothing until Execute has run. After a successful run it holds the copy with the
                 ' restored settings.
@@ -135,7 +135,7 @@ Namespace SdkLibV54.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return Me.m_DeviceManagementInfo
             End Get
@@ -198,7 +198,7 @@ Namespace SdkLibV54.ComSequence
         ''' 実行結果
         ''' </summary>
         ''' --------------------------------------------------------------------------
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 ' False until Execute runs and WriteDeviceInfo returns True.
                 Return Me.m_ExecuteResult
@@ -252,7 +252,7 @@ Namespace SdkLibV54.ComSequence
         ''' 親フォーム
         ''' </summary>
         ''' --------------------------------------------------------------------------
-        Public Property Parent() As System.Windows.Forms.Form
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return Me.m_Parent
             End Get
@@ -323,10 +323,10 @@ Namespace SdkLibV54.ComSequence
             ' Card_And_ID and Card_Or_ID empty the user list. Card empties the track list. Any
             ' other mode leaves both lists as they are.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.ID
-                Case DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.Card_And_ID, DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.Card_Or_ID
+                Case DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
+                Case DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.Card
+                Case DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
             Return True

@@ -667,7 +667,7 @@ Namespace SdkLibV54.ComSequence
             Return Ret
         End Function
 
-		Public Event NextDevice(ByVal index As Integer) Implements IComExecutable.NextDevice
+		Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 		Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As CUserInfo, _
 															 ByVal _CurrentDevice As CDeviceData) As Boolean
@@ -759,8 +759,8 @@ Namespace SdkLibV54.ComSequence
 		''' </summary>
 		Private Function UserEditForCardType(ByRef _User As CUserInfo, ByVal deviceAuthType As CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
 			Select Case deviceAuthType
-				Case CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
-					If _User.UserAuthData.AuthDataType = DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BioAuth Then
+				Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+					If _User.UserAuthData.AuthDataType = DataObjectV54.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric Then
 						Return True
 					End If
 				Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
@@ -824,21 +824,21 @@ Namespace SdkLibV54.ComSequence
                         If _User.UserAuthData.AuthData.Length > 0 Then
                             Dim deviceAuthDataType As CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType()     '現在の設定値を取得する
                             Dim deviceAuhtDataType2 As CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType2()
-                            Dim useAuthDataType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.Other
+                            Dim useAuthDataType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None
                             Select Case deviceAuthDataType
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                     If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType <> _
                                         _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
                                         _User.AuthUserSetting.CardAuthData = Nothing
                                         _User.AuthUserSetting.BiometricAuthData = Nothing
                                         _User.UserAuthData.AuthData = ""
                                     End If
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.Other
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.None
                                     '処理なし
                                 Case Else
                                     If UserEditForCardType(_User, deviceAuthDataType) Then
                                         useAuthDataType = deviceAuthDataType
-                                    ElseIf deviceAuhtDataType2 = CAuthDeviceSetting.AuthDataTypeEnum.BioAuth OrElse deviceAuhtDataType2 = CAuthDeviceSetting.AuthDataTypeEnum.Other Then
+                                    ElseIf deviceAuhtDataType2 = CAuthDeviceSetting.AuthDataTypeEnum.Biometric OrElse deviceAuhtDataType2 = CAuthDeviceSetting.AuthDataTypeEnum.None Then
                                         If UserEditForCardType(_User, deviceAuhtDataType2) Then
                                             useAuthDataType = deviceAuhtDataType2
                                         End If
@@ -846,8 +846,8 @@ Namespace SdkLibV54.ComSequence
                             End Select
 
                             Select Case useAuthDataType
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.Other
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.None
                                 Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                     If _User.UserAuthData.CardType = "Felica" Then
                                     Else
@@ -935,7 +935,7 @@ Namespace SdkLibV54.ComSequence
             Return ret
         End Function
 
-        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
             Set(ByVal value As EUserBoxDeleteOption)
                 Me.myBoxDeleteOption = value
             End Set

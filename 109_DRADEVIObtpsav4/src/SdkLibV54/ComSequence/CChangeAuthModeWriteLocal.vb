@@ -42,7 +42,7 @@ Public Class CChangeAuthModeWriteLocal
 
 #Region "公開メソッド"
 
-	Public Sub Execute()
+	Public Sub Execute() Implements IComExecutable.Execute
 
 
 		' Let the UI process pending messages before progress events start.
@@ -104,10 +104,10 @@ Public Class CChangeAuthModeWriteLocal
 			' lists untouched.
 			Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
 
-				Case BaseObject.Device.UserAuth.CAuthSetting.EAuthModeSimple.OFF
+				Case BaseObject.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
 
-				Case BaseObject.Device.UserAuth.CAuthSetting.EAuthModeSimple.KON_EXT_USER, _
-					   BaseObject.Device.UserAuth.CAuthSetting.EAuthModeSimple.KON_INT_USER
+				Case BaseObject.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, _
+					   BaseObject.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
 					'Userボックス,トラック管理付きUserボックスをデバイスの値に書き換え
 					'（フォームで書き換えを行おうとするといろいろと問題がある）
 					For i = Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
@@ -134,7 +134,7 @@ Public Class CChangeAuthModeWriteLocal
 					Next
 					Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
-				Case BaseObject.Device.UserAuth.CAuthSetting.EAuthModeSimple.KON_INT_TRACK
+				Case BaseObject.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
 					'トラック管理付きUserボックスをデバイスの値に書き換え
 					'（フォームで書き換えを行おうとするといろいろと問題がある）
 					For i = Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
@@ -177,7 +177,7 @@ Public Class CChangeAuthModeWriteLocal
 	''' <summary>
 	''' デバイスデータの設定
 	''' </summary>
-	Public Property Device() As BaseObject.CDevice
+	Public Property Device() As BaseObject.CDevice Implements IComExecutable.Device
 		Get
 			Return Me.m_ResultDevice
 		End Get
@@ -189,13 +189,13 @@ Public Class CChangeAuthModeWriteLocal
 	''' <summary>
 	''' 設定可否外部呼び出し用
 	''' </summary>
-	Public ReadOnly Property ExecuteResult() As Boolean
+	Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
 		Get
 			Return Me.m_ExecuteResult
 		End Get
 	End Property
 
-	Public Property LastErrorInfo() As ESDKLIBERROR
+	Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
 		Get
 			Return Me.m_LastError
 		End Get
@@ -207,7 +207,7 @@ Public Class CChangeAuthModeWriteLocal
 	''' <summary>
 	''' 親フォーム情報
 	''' </summary>
-	Public Property Parent() As Form
+	Public Property Parent() As Form Implements IComExecutable.Parent
 		Get
 			Return Me.m_Parent
 		End Get
@@ -277,11 +277,11 @@ Public Class CChangeAuthModeWriteLocal
 
 		' Conversion happens only between PASSWORD_ONLY and NAME_ONLY, in either direction. Any
 		' other pair returns without changes.
-		If beforeMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.PASSWORD_ONLY AndAlso _
-			afterMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.NAME_ONLY Then
+		If beforeMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password AndAlso _
+			afterMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
 			isConvert = True
-		ElseIf beforeMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.NAME_ONLY AndAlso _
-			afterMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.PASSWORD_ONLY Then
+		ElseIf beforeMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account AndAlso _
+			afterMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
 			isConvert = True
 		End If
 
@@ -294,7 +294,7 @@ Public Class CChangeAuthModeWriteLocal
 		' "". Switched to NAME_ONLY, they become password "A" and info "A".
 		Dim trackList As BaseObject.Device.UserAuth.CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
 		For i As Integer = 0 To trackList.Count - 1
-			If afterMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.PASSWORD_ONLY Then
+			If afterMode = BaseObject.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
 				trackList.Item(i).TrackSetting.TrackName = trackList.Item(i).TrackSetting.TrackPassword
 				trackList.Item(i).TrackSetting.TrackInfo = ""
 			Else
@@ -384,7 +384,7 @@ Public Class CChangeAuthModeWriteLocal
 	End Property
 
 
-	Public Event NextDevice(ByVal devicemanaegementInfo As Def2.CDeviceManagementInfo) _
+	Public Event NextDevice(ByVal sStatus As String) _
 		Implements IComExecutable.NextDevice
 
 	Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public

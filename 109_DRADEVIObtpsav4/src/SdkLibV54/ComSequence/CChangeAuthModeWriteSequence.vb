@@ -524,9 +524,9 @@ Namespace SdkLibV54.ComSequence
             Dim bNeedConvert As Boolean = False
             Dim oBeforeSimpleMode As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim oAfterSimpleMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-            If ((oBeforeSimpleMode = CAuthSetting.ETrackModeSimple.ID_PASS) AndAlso (oAfterSimpleMode = CAuthSetting.ETrackModeSimple.USERNAME)) Then
+            If ((oBeforeSimpleMode = CAuthSetting.ETrackModeSimple.Password) AndAlso (oAfterSimpleMode = CAuthSetting.ETrackModeSimple.Account)) Then
                 bNeedConvert = True
-            ElseIf ((oBeforeSimpleMode = CAuthSetting.ETrackModeSimple.USERNAME) AndAlso (oAfterSimpleMode = CAuthSetting.ETrackModeSimple.ID_PASS)) Then
+            ElseIf ((oBeforeSimpleMode = CAuthSetting.ETrackModeSimple.Account) AndAlso (oAfterSimpleMode = CAuthSetting.ETrackModeSimple.Password)) Then
                 bNeedConvert = True
             End If
             If (bNeedConvert = False) Then
@@ -534,7 +534,7 @@ Namespace SdkLibV54.ComSequence
             End If
             Dim oTrackCollection As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
             For idx As Integer = 0 To oTrackCollection.Count - 1
-                If (oAfterSimpleMode = CAuthSetting.ETrackModeSimple.USERNAME) Then
+                If (oAfterSimpleMode = CAuthSetting.ETrackModeSimple.Account) Then
                     oTrackCollection(idx).TrackSetting.TrackName = oTrackCollection(idx).TrackSetting.TrackPassword
                     oTrackCollection(idx).TrackSetting.TrackInfo = ""
                 Else
@@ -733,7 +733,7 @@ Namespace SdkLibV54.ComSequence
                 Dim newTrackID As String = (idx + 1).ToString()
                 oTrackInfoCollection(idx).TrackSetting.TrackID = newTrackID
                 oTrackInfoCollection(idx).TrackCounter.TrackID = newTrackID
-                oTrackInfoCollection(idx).EditFlag = EEditFlag.C_REGIST
+                oTrackInfoCollection(idx).EditFlag = EEditFlag.Modified
                 oTrackIDLinkTable(oldTrackID) = newTrackID
             Next
         End Sub
@@ -771,7 +771,7 @@ Namespace SdkLibV54.ComSequence
                 Dim newAuthNo As String = (idx + 1).ToString()
                 oUserInfoCollection(idx).AuthUserSetting.AuthNo = newAuthNo
                 oUserInfoCollection(idx).AuthCounter.AuthNo = newAuthNo
-                oUserInfoCollection(idx).EditFlag = EEditFlag.C_REGIST
+                oUserInfoCollection(idx).EditFlag = EEditFlag.Modified
             Next
         End Sub
 
@@ -787,7 +787,7 @@ Namespace SdkLibV54.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -802,7 +802,7 @@ Namespace SdkLibV54.ComSequence
         ''' <value></value>
         ''' <returns>正常終了ならTrue</returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -814,7 +814,7 @@ Namespace SdkLibV54.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public Property Parent() As Form
+        Public Property Parent() As Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -911,7 +911,7 @@ Namespace SdkLibV54.ComSequence
             m_Parent.Invoke(New EnablerDelegate(AddressOf ParentEnable), New Object() {True})
             RaiseEvent PauseProgress(True)
         End Sub
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If ((myLogger Is Nothing) = True) Then
                     Return ""
@@ -925,7 +925,7 @@ Namespace SdkLibV54.ComSequence
         Private Sub ParentEnable(ByVal IsEnable As Boolean)
             m_Parent.Enabled = IsEnable
         End Sub
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 #End Region
 

@@ -764,7 +764,7 @@ Namespace SdkLibV54.ComSequence
 
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = strNEW  '連動
 
-                oTrackInfoCollection.Item(i).EditFlag = EEditFlag.Modify  '編集領域を更新
+                oTrackInfoCollection.Item(i).EditFlag = EEditFlag.Modified  '編集領域を更新
 
                 oTrackIDLinkTable(strOLD) = strNEW
             Next i
@@ -801,7 +801,7 @@ Namespace SdkLibV54.ComSequence
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = strNEW
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = strNEW  '連動
 
-                oUserInfoCollection.Item(i).EditFlag = EEditFlag.Modify  '編集領域を更新
+                oUserInfoCollection.Item(i).EditFlag = EEditFlag.Modified  '編集領域を更新
             Next i
         End Sub
 
@@ -937,13 +937,13 @@ Namespace SdkLibV54.ComSequence
         End Sub
 
 
-        Public Event NextDevice(ByVal _ComExecutable As IComExecutable) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' Defaults to E_Public until set through the interface.
         ''' </summary>
         Private myBoxDeleteOption As CSdkSequence.EUserBoxDeleteOption = CSdkSequence.EUserBoxDeleteOption.E_Public
-        Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption
             Set(ByVal Value As CSdkSequence.EUserBoxDeleteOption)
                 myBoxDeleteOption = Value
             End Set

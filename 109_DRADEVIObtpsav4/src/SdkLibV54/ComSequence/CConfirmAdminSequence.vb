@@ -57,7 +57,7 @@ Public Class CConfirmAdminSequence
         Return False
     End Function
 
-    Public Property Device() As CDevice Implements IComUpdatable.Device
+    Public Property Device() As CDevice Implements IComExecutable.Device
         Get
             Return Me.m_ResultDevice
         End Get
@@ -109,7 +109,7 @@ Public Class CConfirmAdminSequence
             m_LastError = value
         End Set
     End Property
-    Public Shadows Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastErrorDetail
+    Public Shadows Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_Fault.faultstring
         End Get
@@ -175,7 +175,7 @@ Public Class CConfirmAdminSequence
             Return myLogger.FileName
         End Get
     End Property
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' Write-only; it stays E_Public unless set.

@@ -71,7 +71,7 @@ Public Class CDateTimeGetSequence
         Return False
     End Function
 
-    Public Property Device() As CDevice Implements IComUpdatable.Device
+    Public Property Device() As CDevice Implements IComExecutable.Device
         Get
             ' Device is backed by the base class's m_targetDevice, so Execute overwrites any value
             ' set through this property.
@@ -128,7 +128,7 @@ Public Class CDateTimeGetSequence
 
         End Set
     End Property
-    Public Shadows Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastErrorDetail
+    Public Shadows Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_Fault.faultstring
 
@@ -170,7 +170,7 @@ Public Class CDateTimeGetSequence
             Return myLogger.FileName
         End Get
     End Property
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
         Set(ByVal value As EUserBoxDeleteOption)

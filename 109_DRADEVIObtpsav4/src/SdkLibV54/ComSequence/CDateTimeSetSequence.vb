@@ -57,7 +57,7 @@ Public Class CDateTimeSetSequence
 #End Region
 
 #Region "    プロパティ"
-    Public Property Device() As CDevice Implements IComUpdatable.Device
+    Public Property Device() As CDevice Implements IComExecutable.Device
         Get
             ' Backed by the base class's m_targetDevice, not by m_ResultDevice.
             Return Me.m_targetDevice
@@ -112,7 +112,7 @@ Public Class CDateTimeSetSequence
 
         End Set
     End Property
-    Public Shadows Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastErrorDetail
+    Public Shadows Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_Fault.faultstring
 
@@ -154,7 +154,7 @@ Public Class CDateTimeSetSequence
             Return myLogger.FileName
         End Get
     End Property
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
         Set(ByVal value As EUserBoxDeleteOption)

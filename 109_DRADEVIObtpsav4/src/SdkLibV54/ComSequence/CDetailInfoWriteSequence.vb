@@ -280,11 +280,11 @@ Namespace SdkLibV54.ComSequence
                     If Not m_targetDevice.DeviceData.Authentication.Equals(Me.m_targetDevice.DeviceDataB02.Authentication) Then
                         bolModified = True
                         'for iM operation memory unnecessary action
-                        If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.Non Then
+                        If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.Registered Then
                             ' Setting EditFlag to Non is what makes WriteAuthData write the
                             ' permanent authentication setting, since that write runs only when
                             ' EditFlag is Non.
-                            Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Non
+                            Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered
                         End If
                     End If
 
@@ -292,7 +292,7 @@ Namespace SdkLibV54.ComSequence
                         ' Even without such a difference, any user or track marked Write, or a
                         ' changed operation level, still counts as a modification.
                         For i As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                            If Me.m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = EEditFlag.Write Then
+                            If Me.m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = EEditFlag.Modified Then
                                 bolModified = True
                             End If
                         Next
@@ -300,7 +300,7 @@ Namespace SdkLibV54.ComSequence
 
                     If Not bolModified Then
                         For i As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                            If Me.m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = EEditFlag.Write Then
+                            If Me.m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = EEditFlag.Modified Then
                                 bolModified = True
                             End If
                         Next
@@ -436,7 +436,7 @@ Namespace SdkLibV54.ComSequence
         ''' <value>last sdk error code</value>
         ''' <remarks>
         ''' </remarks>
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' -1 means no fault is recorded; a non-numeric faultcode throws from CInt.
                 If Me.m_Fault Is Nothing Then
@@ -456,7 +456,7 @@ Namespace SdkLibV54.ComSequence
         ''' <value>wrapper of m_lasterror</value>
         ''' <remarks>
         ''' </remarks>
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -465,7 +465,7 @@ Namespace SdkLibV54.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 If Me.m_Fault Is Nothing Then
                     ' Returns a single space, not an empty string, when no fault is recorded.
@@ -478,7 +478,7 @@ Namespace SdkLibV54.ComSequence
                 Me.m_Fault.faultstring = Value
             End Set
         End Property
-        Public Property Parent() As System.Windows.Forms.Form
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -530,7 +530,7 @@ Namespace SdkLibV54.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If Me.myLogger Is Nothing Then
                     Return ""
@@ -573,8 +573,8 @@ Namespace SdkLibV54.ComSequence
             End If
 
             'v2.10.0 <要求#112-B02> 簡易設定無しの時のみ機能間整合性チェック実施
-            If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.Disable OrElse _
-            Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV54.Device.UserAuth.CAuthSetting.ETrackModeSimple.Disable) Then
+            If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.None OrElse _
+            Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV54.Device.UserAuth.CAuthSetting.ETrackModeSimple.None) Then
                 'v2.11.0(4-99099) FreeModeから書き込まれた設定と一致している場合に書き込めないため上記にてB01と比較した
                 If Not Me.m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                     ' Reached only when either simple mode is not Disable. The edited auth mode
@@ -671,7 +671,7 @@ Namespace SdkLibV54.ComSequence
                 myUserListRegist = Converter.CAuthDataUtility.CreateRegistUserListOmitIcCard(Me.m_targetDevice)
 
                 '***** DeviceAuthentication ***********************************************************************************
-                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Non Then
+                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
                     ' The permanent authentication setting is written only when EditFlag is Non;
                     ' WriteDeviceInfo sets Non whenever the edited Authentication differs from
                     ' B02.
@@ -851,7 +851,7 @@ Namespace SdkLibV54.ComSequence
                 End If
                 ' A link that finds no track, or finds a track marked Write, has both TrackName
                 ' and TrackID blanked before the user is registered.
-                If oTrack Is Nothing OrElse oTrack.EditFlag = EEditFlag.Write Then
+                If oTrack Is Nothing OrElse oTrack.EditFlag = EEditFlag.Modified Then
                     oAuth.AuthUserSetting.TrackName = ""
                     oAuth.AuthUserSetting.TrackID = ""
                 End If
@@ -1812,8 +1812,8 @@ Namespace SdkLibV54.ComSequence
             '' ------------------------------------------------------------
             '+ <3.0.0> <7-99014>シンプル設定が無効の場合にのみ機能間の整合性をチェックする処理
             'v2.9.0 <要求仕様 No.53>
-            If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.Disable OrElse _
-                Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV54.Device.UserAuth.CAuthSetting.ETrackModeSimple.Disable) Then
+            If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV54.Device.UserAuth.CAuthSetting.EAuthModeSimple.None OrElse _
+                Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV54.Device.UserAuth.CAuthSetting.ETrackModeSimple.None) Then
                 'v2.11.0(4-99099) FreeModeから書き込まれた設定と一致している場合に書き込めないため上記にてB01と比較した
                 If Not Me.m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                     Me.LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
@@ -1901,7 +1901,7 @@ Namespace SdkLibV54.ComSequence
                 myTrackListDelete = Converter.CAuthDataUtility.CreateDeleteTrackList(Me.m_targetDevice)
 
                 '***** DeviceAuthentication ***********************************************************************************
-                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Non Then
+                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Registered Then
                     If Not Me.WriteDevicePermanentSetting_Authentication() Then
                         Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False

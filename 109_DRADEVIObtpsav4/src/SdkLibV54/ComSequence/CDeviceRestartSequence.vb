@@ -59,7 +59,7 @@ Namespace SdkLibV54.ComSequence
         ''' <summary>
         ''' 初期化済みデバイスの形式で結果を取得する
         ''' </summary>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return Me.m_ResultDevice
             End Get
@@ -68,7 +68,7 @@ Namespace SdkLibV54.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get

@@ -197,7 +197,7 @@ Namespace SdkLibV54.ComSequence
                         ' D3 pads to at least three digits: 7 becomes "007", while 2000 stays
                         ' "2000".
                         .AbbrNo = i.ToString("D3")
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     End With
                     .AbbrCollection.Add(_Abbr.Copy)
                 Next
@@ -207,7 +207,7 @@ Namespace SdkLibV54.ComSequence
                     _GroupAbbr = New Device.Address.CGroupAbbr
                     With _GroupAbbr
                         .GroupAbbrNo = i.ToString("D3")
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     End With
                     .GroupAbbrCollection.Add(_GroupAbbr.Copy)
                 Next
@@ -217,7 +217,7 @@ Namespace SdkLibV54.ComSequence
                     _ProgramKey = New Device.Address.CProgramKey
                     With _ProgramKey
                         .KeyNo = i.ToString("D3")
-                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
+                        .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     End With
                     .ProgramKeyCollection.Add(_ProgramKey.Copy)
                 Next
@@ -297,14 +297,14 @@ Namespace SdkLibV54.ComSequence
                     Dim abbr As Device.Address.CAbbr
                     abbr = _Device.DeviceData.Address.AbbrCollection(i)
                     Select Case abbr.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.None
-                            abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            abbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' A fresh object replaces the deleted entry so none of its data is
                             ' kept. Only the slot number is carried over.
                             Dim newAbbr As New Device.Address.CAbbr
                             newAbbr.AbbrNo = abbr.AbbrNo
-                            newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
+                            newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                             abbr = newAbbr
                     End Select
                     _Device.DeviceData.Address.AbbrCollection.Item(i) = abbr
@@ -314,12 +314,12 @@ Namespace SdkLibV54.ComSequence
                     Dim groupAbbr As Device.Address.CGroupAbbr
                     groupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
                     Select Case groupAbbr.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.None
-                            groupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            groupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim newGroupAbbr As New Device.Address.CGroupAbbr
                             newGroupAbbr.GroupAbbrNo = groupAbbr.GroupAbbrNo
-                            newGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
+                            newGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                             groupAbbr = newGroupAbbr
                     End Select
                     _Device.DeviceData.Address.GroupAbbrCollection.Item(i) = groupAbbr
@@ -329,12 +329,12 @@ Namespace SdkLibV54.ComSequence
                     Dim progKey As Device.Address.CProgramKey
                     progKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
                     Select Case progKey.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.None
-                            progKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            progKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim newProgKey As New Device.Address.CProgramKey
                             newProgKey.KeyNo = progKey.KeyNo
-                            newProgKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
+                            newProgKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                             progKey = newProgKey
                     End Select
                     _Device.DeviceData.Address.ProgramKeyCollection.Item(i) = progKey
@@ -345,8 +345,8 @@ Namespace SdkLibV54.ComSequence
                     Dim userInfo As Device.UserAuth.CUserInfo
                     userInfo = _Device.DeviceData.Authentication.UserCollection(i)
                     Select Case userInfo.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.Update
-                            userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.NotRegistered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                     _Device.DeviceData.Authentication.UserCollection.Item(i) = userInfo
                 Next
@@ -356,7 +356,7 @@ Namespace SdkLibV54.ComSequence
                     Dim userInfo As Device.UserAuth.CUserInfo
                     userInfo = _Device.DeviceData.Authentication.UserCollection(i)
                     Select Case userInfo.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             _Device.DeviceData.Authentication.UserCollection.RemoveAt(i)
                     End Select
                 Next
@@ -376,8 +376,8 @@ Namespace SdkLibV54.ComSequence
                     Dim trackInfo As Device.UserAuth.CTrackInfo
                     trackInfo = _Device.DeviceData.Authentication.TrackCollection(i)
                     Select Case trackInfo.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.None, Device.Common.CEnumDefine.EEditFlag.Update
-                            trackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.NotRegistered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            trackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     End Select
                     _Device.DeviceData.Authentication.TrackCollection.Item(i) = trackInfo
                 Next
@@ -387,7 +387,7 @@ Namespace SdkLibV54.ComSequence
                     Dim trackInfo As Device.UserAuth.CTrackInfo
                     trackInfo = _Device.DeviceData.Authentication.TrackCollection(i)
                     Select Case trackInfo.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             _Device.DeviceData.Authentication.TrackCollection.RemoveAt(i)
                     End Select
                 Next

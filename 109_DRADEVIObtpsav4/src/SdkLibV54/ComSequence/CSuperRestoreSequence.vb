@@ -48,7 +48,7 @@ Public Class CSuperRestoreSequence
 
 
     '<summary>次の機器の処理に移行する通知用デリゲート</summary>
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     Private myBoxDeleteOption As CSdkSequence.EUserBoxDeleteOption = CSdkSequence.EUserBoxDeleteOption.E_Public
 
@@ -358,7 +358,7 @@ Public Class CSuperRestoreSequence
     ''' <value>CDevice</value>
     ''' <returns>CDevice</returns>
     ''' <remarks>新規設計で追加</remarks>
-    Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV54.CDevice
+    Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV54.CDevice Implements IComExecutable.Device
         Set(ByVal Value As DRADEVIO.bt.psa.v4.DataObjectV54.CDevice)
             ' Value must not be Nothing, since Copy is called on it. Set stores Value.Copy and Get
             ' returns m_targetDevice.Copy rather than the field itself.
@@ -378,7 +378,7 @@ Public Class CSuperRestoreSequence
     ''' <value>CDeviceManagementInfo</value>
     ''' <returns>CDeviceManagementInfo</returns>
     ''' <remarks>新規設計で追加</remarks>
-    Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Set(ByVal Value As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo)
             ' Value must not be Nothing, since Copy is called on it; both accessors go through
             ' Copy.
@@ -397,7 +397,7 @@ Public Class CSuperRestoreSequence
     ''' <para>シーケンスの開始トリガとなるメソッドであり、１機器に対する各プラグインの処理を同期的に呼び出す。</para>
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub Execute()
+    Public Sub Execute() Implements IComExecutable.Execute
 
         '10%
         RaiseEvent OnProgress(10)
@@ -680,7 +680,7 @@ Public Class CSuperRestoreSequence
 #End Region
 
 #Region "IExecutable"
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_result
         End Get
@@ -689,7 +689,7 @@ Public Class CSuperRestoreSequence
     ''' faultcode is held as a string; the getter throws InvalidCastException when it is not
     ''' numeric.
     ''' </summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             Return CInt(m_Fault.faultcode)
         End Get
@@ -697,7 +697,7 @@ Public Class CSuperRestoreSequence
             m_Fault.faultcode = CStr(Value)
         End Set
     End Property
-    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return m_LastError
         End Get
@@ -709,7 +709,7 @@ Public Class CSuperRestoreSequence
 #End Region
 
 #Region "IComExecutable"
-    Public Property LastOpenAPIErrorDetail() As String
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_Fault.faultstring
         End Get
@@ -717,7 +717,7 @@ Public Class CSuperRestoreSequence
             m_Fault.faultstring = Value
         End Set
     End Property
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             ' Returns "" when no logger exists.
             If myLogger Is Nothing Then
@@ -726,7 +726,7 @@ Public Class CSuperRestoreSequence
             Return myLogger.FileName
         End Get
     End Property
-    Public Property Parent() As System.Windows.Forms.Form
+    Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
         Get
             Return m_Parent
         End Get

@@ -19,17 +19,17 @@ Namespace SdkLibV54.Converter
             ' NoEdit and the rest become None.
             For loop1 As Integer = 0 To dest.SubjectSettingList.Count - 1
                 If dest.SubjectSettingList.Item(loop1).IsEntry = True Then
-                    dest.SubjectSettingList.Item(loop1).EditFlag = EEditFlag.NoEdit
+                    dest.SubjectSettingList.Item(loop1).EditFlag = EEditFlag.Registered
                 Else
-                    dest.SubjectSettingList.Item(loop1).EditFlag = EEditFlag.None
+                    dest.SubjectSettingList.Item(loop1).EditFlag = EEditFlag.NotRegistered
                 End If
             Next
 
             For loop1 As Integer = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList.Item(loop1).IsEntry = True Then
-                    dest.ContentSettingList.Item(loop1).EditFlag = EEditFlag.NoEdit
+                    dest.ContentSettingList.Item(loop1).EditFlag = EEditFlag.Registered
                 Else
-                    dest.ContentSettingList.Item(loop1).EditFlag = EEditFlag.None
+                    dest.ContentSettingList.Item(loop1).EditFlag = EEditFlag.NotRegistered
                 End If
             Next
 
@@ -38,18 +38,18 @@ Namespace SdkLibV54.Converter
             For loop1 As Integer = 0 To dest.PrefixSettingList.Count - 1
                 If dest.PrefixSettingList.Item(loop1).Prefix Is Nothing OrElse _
                     "".Equals(dest.PrefixSettingList.Item(loop1).Prefix) Then
-                    dest.PrefixSettingList.Item(loop1).EditFlag = EEditFlag.None
+                    dest.PrefixSettingList.Item(loop1).EditFlag = EEditFlag.NotRegistered
                 Else
-                    dest.PrefixSettingList.Item(loop1).EditFlag = EEditFlag.NoEdit
+                    dest.PrefixSettingList.Item(loop1).EditFlag = EEditFlag.Registered
                 End If
             Next
 
             For loop1 As Integer = 0 To dest.SuffixSettingList.Count - 1
                 If dest.SuffixSettingList.Item(loop1).Suffix Is Nothing OrElse _
                     "".Equals(dest.SuffixSettingList.Item(loop1).Suffix) Then
-                    dest.SuffixSettingList.Item(loop1).EditFlag = EEditFlag.None
+                    dest.SuffixSettingList.Item(loop1).EditFlag = EEditFlag.NotRegistered
                 Else
-                    dest.SuffixSettingList.Item(loop1).EditFlag = EEditFlag.NoEdit
+                    dest.SuffixSettingList.Item(loop1).EditFlag = EEditFlag.Registered
                 End If
             Next
         End Sub

@@ -38,13 +38,13 @@ Namespace SdkLibV54.Converter
                 ' NoEdit registers only when the DeviceDataB02 entry is None. None, Delete and any
                 ' other flag add nothing, since there is no Case Else.
                 Select Case _OldAbbr.EditFlag
-                    Case EEditFlag.None
+                    Case EEditFlag.NotRegistered
                         Continue For
-                    Case EEditFlag.Add, EEditFlag.Modify
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         _RegistList.Add(_OldAbbr.Copy)
                         Continue For
-                    Case EEditFlag.NoEdit
-                        If _NewAbbr.EditFlag = EEditFlag.None Then
+                    Case EEditFlag.Registered
+                        If _NewAbbr.EditFlag = EEditFlag.NotRegistered Then
                             _RegistList.Add(_OldAbbr.Copy)
                         End If
                         Continue For
@@ -73,7 +73,7 @@ Namespace SdkLibV54.Converter
             For _i As Integer = 0 To list.Count - 1
                 Dim _OldAbbr As CAbbr = list(_i)
 
-                If Not (_OldAbbr.EditFlag = EEditFlag.Add OrElse _OldAbbr.EditFlag = EEditFlag.Modify) Then
+                If Not (_OldAbbr.EditFlag = EEditFlag.Appended OrElse _OldAbbr.EditFlag = EEditFlag.Modified) Then
                     Continue For
                 End If
 
@@ -110,7 +110,7 @@ Namespace SdkLibV54.Converter
             For _i As Integer = 0 To list.Count - 1
                 Dim _OldAbbr As CProgramKey = list(_i)
 
-                If Not (_OldAbbr.EditFlag = EEditFlag.Add OrElse _OldAbbr.EditFlag = EEditFlag.Modify) Then
+                If Not (_OldAbbr.EditFlag = EEditFlag.Appended OrElse _OldAbbr.EditFlag = EEditFlag.Modified) Then
                     Continue For
                 End If
 
@@ -152,13 +152,13 @@ Namespace SdkLibV54.Converter
                 _NewAbbr = _OldList.Item(intIndex)
                 _OldAbbr = _NewList.Item(intIndex)
                 Select Case _OldAbbr.EditFlag
-                    Case EEditFlag.None
+                    Case EEditFlag.NotRegistered
                         Continue For
-                    Case EEditFlag.Add, EEditFlag.Modify
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         _RegistList.Add(_OldAbbr.Copy)
                         Continue For
-                    Case EEditFlag.NoEdit
-                        If _NewAbbr.EditFlag = EEditFlag.None Then
+                    Case EEditFlag.Registered
+                        If _NewAbbr.EditFlag = EEditFlag.NotRegistered Then
                             _RegistList.Add(_OldAbbr.Copy)
                         End If
                         Continue For
@@ -191,13 +191,13 @@ Namespace SdkLibV54.Converter
                 _NewKey = _OldList.Item(intIndex)
                 _OldAbbr = _NewList.Item(intIndex)
                 Select Case _OldAbbr.EditFlag
-                    Case EEditFlag.None
+                    Case EEditFlag.NotRegistered
                         Continue For
-                    Case EEditFlag.Add, EEditFlag.Modify
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         _RegistList.Add(_OldAbbr.Copy)
                         Continue For
-                    Case EEditFlag.NoEdit
-                        If _NewKey.EditFlag = EEditFlag.None Then
+                    Case EEditFlag.Registered
+                        If _NewKey.EditFlag = EEditFlag.NotRegistered Then
                             _RegistList.Add(_OldAbbr.Copy)
                         End If
                         Continue For
@@ -234,12 +234,12 @@ Namespace SdkLibV54.Converter
                 ' Delete and None fall through to the check below. Every other flag skips the
                 ' entry.
                 Select Case _OldAbbr.EditFlag
-                    Case EEditFlag.Delete, EEditFlag.None
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
                     Case Else
                         Continue For
                 End Select
 
-                If _NewAbbr.EditFlag = EEditFlag.NoEdit Then
+                If _NewAbbr.EditFlag = EEditFlag.Registered Then
                     _DeleteList.Add(_OldAbbr.Copy)
                 End If
             Next
@@ -269,12 +269,12 @@ Namespace SdkLibV54.Converter
                 _NewAbbr = _OldList.Item(intIndex)
                 _OldAbbr = _NewList.Item(intIndex)
                 Select Case _OldAbbr.EditFlag
-                    Case EEditFlag.Delete, EEditFlag.None
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
                     Case Else
                         Continue For
                 End Select
 
-                If _NewAbbr.EditFlag = EEditFlag.NoEdit Then
+                If _NewAbbr.EditFlag = EEditFlag.Registered Then
                     _DeleteList.Add(_OldAbbr.Copy)
                 End If
             Next
@@ -304,12 +304,12 @@ Namespace SdkLibV54.Converter
                 _NewKey = _OldList.Item(intIndex)
                 _OldAbbr = _NewList.Item(intIndex)
                 Select Case _OldAbbr.EditFlag
-                    Case EEditFlag.Delete, EEditFlag.None
+                    Case EEditFlag.Deleted, EEditFlag.NotRegistered
                     Case Else
                         Continue For
                 End Select
 
-                If _NewKey.EditFlag = EEditFlag.NoEdit Then
+                If _NewKey.EditFlag = EEditFlag.Registered Then
                     _DeleteList.Add(_OldAbbr.Copy)
                 End If
             Next
@@ -327,7 +327,7 @@ Namespace SdkLibV54.Converter
             Dim _RegistList As New CAbbrCollection
 
             For i As Integer = 0 To _AbbrCollection.Count - 1
-                If _AbbrCollection.Item(i).EditFlag = EEditFlag.NoEdit Then
+                If _AbbrCollection.Item(i).EditFlag = EEditFlag.Registered Then
                     _RegistList.Add(_AbbrCollection.Item(i).Copy)
                 End If
             Next
@@ -339,7 +339,7 @@ Namespace SdkLibV54.Converter
             Dim _RegistList As New CGroupAbbrCollection
 
             For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-                If _GroupAbbrCollection.Item(i).EditFlag = EEditFlag.NoEdit Then
+                If _GroupAbbrCollection.Item(i).EditFlag = EEditFlag.Registered Then
                     _RegistList.Add(_GroupAbbrCollection.Item(i).Copy)
                 End If
             Next
@@ -351,7 +351,7 @@ Namespace SdkLibV54.Converter
             Dim _RegistList As New CProgramKeyCollection
 
             For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-                If _ProgramKeyCollection.Item(i).EditFlag = EEditFlag.NoEdit Then
+                If _ProgramKeyCollection.Item(i).EditFlag = EEditFlag.Registered Then
                     _RegistList.Add(_ProgramKeyCollection.Item(i).Copy)
                 End If
             Next

@@ -24,7 +24,7 @@ Namespace SdkLibV54.Converter
             Dim registUserInfo As CUserInfo
             For ii As Integer = 0 To userList.Count - 1
                 registUserInfo = userList.Item(ii)
-                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry) OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Then
+                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                     ' An empty auth number is stored as "0" on the caller's item. That is the
                     ' value GetRegisteredData and CreateDeleteUserList treat as not registered.
                     If (registUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse (registUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) Then
@@ -53,10 +53,10 @@ Namespace SdkLibV54.Converter
             For ii As Integer = 0 To userList.Count - 1
                 allowAddList = True
                 registUserInfo = userList.Item(ii)
-                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry) OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Then
+                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                     ' Entry users and users without a number always go into the list with number
                     ' "0". Only existing users are compared with the device.
-                    If (registUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse (registUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) OrElse (registUserInfo.AuthUserSetting.AuthNo = "0") OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                    If (registUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse (registUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) OrElse (registUserInfo.AuthUserSetting.AuthNo = "0") OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
                         ' **** タスクエントリーの場合は、認証情報が空か、未存在のケースなので、一旦0をセットしておく ****
                         registUserInfo.AuthUserSetting.AuthNo = "0"
                         ' 登録なので、SDK_REGISTERでOKとする ****
@@ -103,11 +103,11 @@ Namespace SdkLibV54.Converter
                 ' same number.
                 If (userInfo.UserAuthData.AuthData IsNot Nothing) AndAlso (Not userInfo.UserAuthData.AuthData.Equals(String.Empty)) Then
 
-                    If (userInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                    If (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
 
                         CreateIcCardRegiserUserList.Add(userInfo.Copy)
 
-                    ElseIf (userInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Then
+                    ElseIf (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
 
                         ' Convert.ToInt32 throws on a non-numeric auth number and turns Nothing
                         ' into 0.
@@ -131,7 +131,7 @@ Namespace SdkLibV54.Converter
             For Each userInfo As CUserInfo In userList
                 ' Only users that neither are new nor are being deleted, and whose card data is
                 ' now empty, are candidates for removing card data.
-                If (userInfo.EditFlag <> CEnumDefine.EEditFlag.Entry) AndAlso (userInfo.EditFlag <> CEnumDefine.EEditFlag.Delete) AndAlso (userInfo.UserAuthData.AuthData Is Nothing OrElse userInfo.UserAuthData.AuthData.Equals(String.Empty)) Then
+                If (userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended) AndAlso (userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted) AndAlso (userInfo.UserAuthData.AuthData Is Nothing OrElse userInfo.UserAuthData.AuthData.Equals(String.Empty)) Then
                     ' Convert.ToInt32 throws on a non-numeric auth number and turns Nothing into
                     ' 0.
                     sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -159,11 +159,11 @@ Namespace SdkLibV54.Converter
             For Each userInfo As CUserInfo In userList
                 'first
                 If (userInfo.UserAuthData.AuthData IsNot Nothing) AndAlso (Not userInfo.UserAuthData.AuthData.Equals(String.Empty)) Then
-                    If (userInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                    If (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
                         userInfo.UserAuthData.AuthDataArea = "FirstArea"
                         CreateBiometricRegiserUserList_Au102.Add(userInfo.Copy)
 
-                    ElseIf (userInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Then
+                    ElseIf (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                         ' An edited user is added for an area only when that area's data differs
                         ' from the source entry with the same number.
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -176,11 +176,11 @@ Namespace SdkLibV54.Converter
 
                 'second
                 If (userInfo.UserAuthData.AuthData2 IsNot Nothing) AndAlso (Not userInfo.UserAuthData.AuthData2.Equals(String.Empty)) Then
-                    If (userInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                    If (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
                         userInfo.UserAuthData.AuthDataArea = "SecondArea"
                         CreateBiometricRegiserUserList_Au102.Add(userInfo.Copy)
 
-                    ElseIf (userInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Then
+                    ElseIf (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                         sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                         If Not userInfo.UserAuthData.AuthData2.Equals(sourceUserInfo.UserAuthData.AuthData2) Then
                             userInfo.UserAuthData.AuthDataArea = "SecondArea"
@@ -202,7 +202,7 @@ Namespace SdkLibV54.Converter
             ' still holds data for it. Entry and Delete users are never listed.
             For Each userInfo As CUserInfo In userList
                 'first
-                If (userInfo.EditFlag <> CEnumDefine.EEditFlag.Entry) AndAlso (userInfo.EditFlag <> CEnumDefine.EEditFlag.Delete) AndAlso _
+                If (userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended) AndAlso (userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted) AndAlso _
                   (userInfo.UserAuthData.AuthData Is Nothing OrElse userInfo.UserAuthData.AuthData.Equals(String.Empty)) Then
                     sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                     If (Not sourceUserInfo Is Nothing) AndAlso (Not sourceUserInfo.UserAuthData Is Nothing) AndAlso (Not "".Equals(sourceUserInfo.UserAuthData.AuthData)) Then
@@ -212,7 +212,7 @@ Namespace SdkLibV54.Converter
                 End If
 
                 'second
-                If (userInfo.EditFlag <> CEnumDefine.EEditFlag.Entry) AndAlso (userInfo.EditFlag <> CEnumDefine.EEditFlag.Delete) AndAlso _
+                If (userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended) AndAlso (userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted) AndAlso _
                   (userInfo.UserAuthData.AuthData2 Is Nothing OrElse userInfo.UserAuthData.AuthData2.Equals(String.Empty)) Then
                     sourceUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                     If (Not sourceUserInfo Is Nothing) AndAlso (Not sourceUserInfo.UserAuthData Is Nothing) AndAlso (Not "".Equals(sourceUserInfo.UserAuthData.AuthData2)) Then
@@ -234,7 +234,7 @@ Namespace SdkLibV54.Converter
                 registUserInfo = userList.Item(ii)
                 ' Only new users are listed; Edit users are neither included nor given a default
                 ' number here.
-                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
 
                     If (registUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse (registUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) Then
                         registUserInfo.AuthUserSetting.AuthNo = "0"
@@ -334,7 +334,7 @@ Namespace SdkLibV54.Converter
             Dim registTrackInfo As CTrackInfo
             For ii As Integer = 0 To trackList.Count - 1
                 registTrackInfo = trackList.Item(ii)
-                If (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Or (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                If (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Or (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
                     ' A new or edited group without an ID is stored as "0" on the caller's item.
                     If (registTrackInfo.TrackSetting.TrackID Is Nothing) OrElse (registTrackInfo.TrackSetting.TrackID.Equals(String.Empty)) Then
                         registTrackInfo.TrackSetting.TrackID = "0"
@@ -361,7 +361,7 @@ Namespace SdkLibV54.Converter
             For ii As Integer = 0 To trackList.Count - 1
                 registTrackInfo = trackList.Item(ii)
                 ' Only new groups are listed, and a missing ID becomes "0" on the caller's item.
-                If (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                If (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
                     If (registTrackInfo.TrackSetting.TrackID Is Nothing) OrElse (registTrackInfo.TrackSetting.TrackID.Equals(String.Empty)) Then
                         registTrackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -382,7 +382,7 @@ Namespace SdkLibV54.Converter
                 userInfo = userInfoCollection.Item(ii)
                 ' Only a Delete user with a real number is removed. One still numbered "0" is
                 ' dropped.
-                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Then
+                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Then
                     If Not userInfo.AuthUserSetting.AuthNo Is Nothing Then
                         If Not userInfo.AuthUserSetting.AuthNo.Equals(String.Empty) Then
                             If Not userInfo.AuthUserSetting.AuthNo.Equals("0") Then
@@ -404,7 +404,7 @@ Namespace SdkLibV54.Converter
             Dim userInfo As CUserInfo
             For ii As Integer = 0 To userInfoCollection.Count - 1
                 userInfo = userInfoCollection.Item(ii)
-                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Then
+                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Then
                     If Not userInfo.AuthUserSetting.AuthNo Is Nothing Then
                         If Not userInfo.AuthUserSetting.AuthNo.Equals(String.Empty) Then
                             If Not userInfo.AuthUserSetting.AuthNo.Equals("0") Then
@@ -435,7 +435,7 @@ Namespace SdkLibV54.Converter
             Dim trackInfo As CTrackInfo
             For ii As Integer = 0 To trackInfoCollection.Count - 1
                 trackInfo = trackInfoCollection.Item(ii)
-                If (trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Then
+                If (trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Then
                     If (Not trackInfo.TrackSetting.TrackID Is Nothing) AndAlso (Not trackInfo.TrackSetting.TrackID.Equals(String.Empty)) AndAlso (Not trackInfo.TrackSetting.TrackID.Equals("0")) Then
                         Dim strTrackID As String = trackInfo.TrackSetting.TrackID
 
@@ -460,7 +460,7 @@ Namespace SdkLibV54.Converter
             For ii As Integer = 0 To trackInfoCollection.Count - 1
                 trackInfo = trackInfoCollection.Item(ii)
                 ' Only a Delete group with a real ID is removed. One with no ID or "0" is dropped.
-                If (trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Then
+                If (trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Then
                     If (Not trackInfo.TrackSetting.TrackID Is Nothing) AndAlso (Not trackInfo.TrackSetting.TrackID.Equals(String.Empty)) AndAlso (Not trackInfo.TrackSetting.TrackID.Equals("0")) Then
                         CreateDeleteTrackList.Add(trackInfo.Copy)
                     End If
@@ -508,7 +508,7 @@ Namespace SdkLibV54.Converter
 
             For ii As Integer = 0 To appendUserList.Count - 1
                 Dim appendUser As CUserInfo = appendUserList.Item(ii)
-                If (appendUser.EditFlag = CEnumDefine.EEditFlag.Entry) OrElse (appendUser.EditFlag = CEnumDefine.EEditFlag.Edit) Then
+                If (appendUser.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (appendUser.EditFlag = CEnumDefine.EEditFlag.Modified) Then
 
                     ' ユーザーボックス制限が有る場合で、制限数が０の場合　--> ユーザーボックスの作成対象外
                     If appendUser.AuthUserSetting.BoxNumberLimit.IsLimitOn AndAlso (appendUser.AuthUserSetting.BoxNumberLimit.LimitValue <= 0) Then
@@ -545,8 +545,8 @@ Namespace SdkLibV54.Converter
             ' The lock is set only when the previous simple mode is None, AllUser or PublicUser.
             ' Any other mode leaves OperationLevel as it is.
             If (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None) AndAlso _
-               (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.AllUser) AndAlso _
-               (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.PublicUser) Then Exit Sub
+               (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuth) AndAlso _
+               (BeforeAuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuth) Then Exit Sub
 
             OperationLevel.FromAddressLock2 = "PriorityUserAddr"
         End Sub
@@ -579,7 +579,7 @@ Namespace SdkLibV54.Converter
                     registTrackInfo.TrackSetting.TrackID = "0"
                 Else
                     Select Case registTrackInfo.EditFlag
-                        Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Noop, CEnumDefine.EEditFlag.Edit, CEnumDefine.EEditFlag.Unknown
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                             If Integer.TryParse(registTrackInfo.TrackSetting.TrackID, idInt) Then
                                 AvailableNumberList.Remove(idInt)
                             End If
@@ -593,7 +593,7 @@ Namespace SdkLibV54.Converter
 
             For ii As Integer = 0 To trackList.Count - 1
                 registTrackInfo = trackList.Item(ii)
-                If (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Or (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                If (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Or (registTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
 
                     'IDが0(新規登録)でAvailableNumberListに空きが有る場合
                     If registTrackInfo.TrackSetting.TrackID = "0" AndAlso (AvailableNumberList.Count > 0) Then
@@ -629,7 +629,7 @@ Namespace SdkLibV54.Converter
 
             For ii As Integer = 0 To userList.Count - 1
                 registUserInfo = userList.Item(ii)
-                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry) OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Then
+                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
 
                     ' The number is not defaulted here, so a user without one is looked up as it
                     ' stands.
@@ -696,7 +696,7 @@ Namespace SdkLibV54.Converter
                 ' users leave theirs in the pool, so a deleted user's number can go to a new one.
                 ' A number outside the pool is ignored by Remove.
                 Select Case registUserInfo.EditFlag
-                    Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Noop, CEnumDefine.EEditFlag.Edit, CEnumDefine.EEditFlag.Unknown
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
 
                         If Integer.TryParse(registUserInfo.AuthUserSetting.AuthNo, idInt) Then
                             availNumListForAuNo.Remove(idInt)
@@ -710,14 +710,14 @@ Namespace SdkLibV54.Converter
             For ii As Integer = 0 To userList.Count - 1
                 allowAddList = True
                 registUserInfo = userList.Item(ii)
-                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry) OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit) Then
+                If (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended) OrElse (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
 
 
                     '* 認証番号が設定されていない場合または"0"のもの、EditFlag= Registで認証情報設定があるものを対象にする。
                     '* unknownはユーザー追加、削除時にのみ設定されるので、ここではスルー
                     If (registUserInfo.AuthUserSetting.AuthNo Is Nothing) OrElse (registUserInfo.AuthUserSetting.AuthNo.Equals(String.Empty)) OrElse _
                        (registUserInfo.AuthUserSetting.AuthNo = "0") OrElse _
-                       (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Entry) Then
+                       (registUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended) Then
 
                         '*空き番号が存在する場合は空き番号を設定
                         If availNumListForAuNo.Count > 0 Then
