@@ -45,8 +45,8 @@ Namespace SdkLibV66.ComSequence
                 For Each abbr As DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr In _
                     m_targetDevice.DeviceDataB02.Address.AbbrCollection
                     ' update only if abbr registrations are modified or newly added
-                    If (abbr.EditFlag = (CEnumDefine.EEditFlag.Appended Or _
-                        CEnumDefine.EEditFlag.Modified)) Then
+                    If (abbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                        abbr.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                         ' These only ever set the link flags to True. An abbr whose link was
                         ' removed keeps its earlier True value.
                         If (tsiSetting.IsLinkedToAbbr(abbr.AbbrNo)) Then
