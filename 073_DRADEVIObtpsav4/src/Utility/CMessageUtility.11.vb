@@ -291,7 +291,7 @@ Namespace Utility
                     SupportLen = 8
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                     SupportLen = 4
-                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     SupportLen = 272
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                     SupportLen = 272
@@ -334,7 +334,7 @@ Namespace Utility
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                     Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                     Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
@@ -560,7 +560,7 @@ Namespace Utility
                 ' any file of 8192 bytes or more gives "8192".
                 abbr.SendConfiguration.AddressInfo.PhotoSize = readLen.ToString()
                 ' Marks the photo as edited so the new data is treated as a change.
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
 
             Catch ex As Exception
             Finally
@@ -702,10 +702,10 @@ Namespace Utility
                     If (xmlDocPageName.SelectSingleNode("//Name/text()") IsNot Nothing) Then
                         userInfo.Name = xmlDocPageName.SelectSingleNode("//Name/text()").Value
                         userInfo.IsEntry = True
-                        userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Edit
+                        userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
                         userInfo.Name = ""
-                        userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                        userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     End If
                     ProgramPageNameInf.ProgramPageNameList.Add(userInfo)
                     listCount = listCount + 1

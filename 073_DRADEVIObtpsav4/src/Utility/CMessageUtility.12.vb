@@ -60,11 +60,11 @@ Partial Public Class CMessageUtility
             For Each currentInfo As CTrackInfo In oTrackInfoCollection
                 ' Added tracks are written as new records (True) and edited tracks as existing
                 ' ones (False). Unchanged tracks are left out.
-                If currentInfo.EditFlag = CEnumDefine.EEditFlag.ADD Then
+                If currentInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     atnWriter.WriteLine(normalizedForPackageData(currentInfo.GetPackageDataRecord(True)))
                     recordNo += 1
                     htIDTable(recordNo) = currentInfo.TrackSetting.TrackName
-                ElseIf currentInfo.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                ElseIf currentInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     atnWriter.WriteLine(normalizedForPackageData(currentInfo.GetPackageDataRecord(False)))
                     recordNo += 1
                     htIDTable(recordNo) = currentInfo.TrackSetting.TrackName
@@ -127,7 +127,7 @@ Partial Public Class CMessageUtility
 
             '↓変更データがIDを保持
             For Each currentInfo As CUserInfo In oUserInfoCollection
-                If currentInfo.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                If currentInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' First pass reserves the numbers of edited users before any added user is
                     ' placed, so an added user can never take an edited user's number.
                     If Integer.TryParse(currentInfo.AuthUserSetting.AuthNo, recordNo) Then
@@ -137,7 +137,7 @@ Partial Public Class CMessageUtility
             Next
 
             For Each currentInfo As CUserInfo In oUserInfoCollection
-                If currentInfo.EditFlag = CEnumDefine.EEditFlag.ADD Then
+                If currentInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     Dim noInfo As Integer = -1
                     ' An added user with no number, an unparsable number or a number below 1 is
                     ' written as a new entry and mapped to the lowest free number from 1 to 1000.
@@ -171,7 +171,7 @@ Partial Public Class CMessageUtility
                     End If
                     htIDTable(recordNo) = currentInfo.AuthUserSetting.UserName
 
-                ElseIf currentInfo.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                ElseIf currentInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' Already mapped in the first pass, so only the record is written here.
                     atnWriter.WriteLine(normalizedForPackageData(currentInfo.GetPackageDataRecord(False)))
                 End If
@@ -217,7 +217,7 @@ Partial Public Class CMessageUtility
         ' Every record carries this label, including records written for the fallback type below.
         ' Any type other than AuthBio is labelled as a card.
         Dim deviceCardType As String = "CardAuth"
-        If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.AuthBio Then
+        If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
             deviceCardType = "BiometricAuth"
         End If
 
@@ -236,7 +236,7 @@ Partial Public Class CMessageUtility
             For Each currentInfo As CUserInfo In oUserInfoCollection
                 ' Only added and edited users are written. Record numbers count written records
                 ' only, so a skipped user takes no number.
-                If currentInfo.EditFlag = CEnumDefine.EEditFlag.ADD OrElse currentInfo.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                If currentInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse currentInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     If currentInfo.HasAuthData(deviceAuthType, sBioType) Then
                         atnWriter.WriteLine(normalizedForPackageData(currentInfo.GetAuthDataPackageDataRecord(deviceCardType)))
                         recordNo += 1
@@ -246,9 +246,9 @@ Partial Public Class CMessageUtility
                         ' AuthMifare. For those two, a user without data of the main type is
                         ' skipped.
                         Select Case deviceCardType2
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthBio
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 Continue For
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthMifare
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                 Continue For
                         End Select
                         ' The fallback check passes an empty biometric type.
@@ -470,8 +470,8 @@ Partial Public Class CMessageUtility
             atnWriter.WriteLine(CAbbr.GetPackageHeader)
 
             For Each oAbbr As CAbbr In oAbbrCollection
-                If oAbbr.EditFlag = CEnumDefine.EEditFlag.ADD OrElse _
-                        oAbbr.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                If oAbbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                        oAbbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' "Photo" is written as an empty image type. The object keeps the cleared
                     ' value after this call.
                     If oAbbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then
@@ -536,8 +536,8 @@ Partial Public Class CMessageUtility
             atnWriter.WriteLine(CGroupAbbr.GetPackageHeader)
 
             For Each oGroupAbbr As CGroupAbbr In oGroupAbbrCollection
-                If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.ADD OrElse _
-                   oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                   oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     atnWriter.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
                     recordNo += 1
                     htIDTable(recordNo) = oGroupAbbr.GroupAbbrNo
@@ -596,8 +596,8 @@ Partial Public Class CMessageUtility
             atnWriter.WriteLine(CProgramKey.GetPackageHeader)
 
             For Each oProgramKey As CProgramKey In oProgramKeyCollection
-                If oProgramKey.EditFlag = CEnumDefine.EEditFlag.ADD OrElse _
-                   oProgramKey.EditFlag = CEnumDefine.EEditFlag.EDIT Then
+                If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                   oProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' Every program is written with the send group "Send", and the object keeps
                     ' this value after the call.
                     oProgramKey.SendConfiguration.SendGroup = "Send"

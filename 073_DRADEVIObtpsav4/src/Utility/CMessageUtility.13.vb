@@ -31,7 +31,7 @@ Namespace Utility
 
             ' EditFlag is set only after deserialization succeeds. A False return leaves the
             ' previous flag in place.
-            UserInfo.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add_And_Update
+            UserInfo.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
 
             If (UserInfo.AuthUserSetting.UserName IsNot Nothing) Then
                 If UserInfo.AuthUserSetting.UserName.Trim().Equals("") Then
@@ -78,7 +78,7 @@ Namespace Utility
                 Return False
             End If
 
-            TrackInfo.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add_And_Update
+            TrackInfo.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
 
             With TrackInfo.TrackSetting
                 ' This runs after deserialization, so it rewrites the values that arrived in the

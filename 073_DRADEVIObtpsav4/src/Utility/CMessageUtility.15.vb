@@ -599,10 +599,10 @@ Namespace Utility
                                     .PortNo = Nothing
                                 End If
                             End With
-                        Case CEnumDefine.AuthServerType.NTLMFixed               'OK
+                        Case CEnumDefine.AuthServerType.Ntlm               'OK
                             server.NtlmInfo = original.NtlmInfo
 
-                        Case CEnumDefine.AuthServerType.NTLMInputDomain         'OK
+                        Case CEnumDefine.AuthServerType.Ntlmv2         'OK
                             server.NtlmInfo = original.NtlmInfo
 
                     End Select
@@ -620,7 +620,7 @@ Namespace Utility
                     server.NtlmInfo = Nothing
                     server.ServerName = Nothing
                     server.ServerType = Nothing
-                    server.EditFlag = CEnumDefine.EEditFlag.Free
+                    server.EditFlag = CEnumDefine.EEditFlag.NotRegistered
 
                     serverSetting.AuthenticationServerInfoList.Add(server)
 

@@ -168,38 +168,38 @@ Namespace Utility
             ' settings but drop their attribute part. The other listed types drop the biometric
             ' settings.
             Select Case target.AuthDataType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.User
+                Case CAuthDeviceSetting.AuthDataTypeEnum.None
                     target.CardAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Finger
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Palm
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Extra10
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Jis2
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.NoCard
+                Case CAuthDeviceSetting.AuthDataTypeEnum.None
                     target.BiometricAuthSetting = Nothing
                     target.CardAuthSetting = Nothing
                 Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare, CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     target.BiometricAuthSetting = Nothing
                     target.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Face
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Feid
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Certification
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Vein
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Iris
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Fcf
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     target.BiometricAuthSetting = Nothing
                     target.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.DoP
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     target.BiometricAuthSetting = Nothing
-                Case CAuthDeviceSetting.AuthDataTypeEnum.Registration_Only
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     target.BiometricAuthSetting = Nothing
                 Case Else
                     ' Types not listed above are trimmed only when the card type is an extra card
@@ -213,7 +213,7 @@ Namespace Utility
 
             ' CardAuthSetting was cleared for User above, so it is read only for the other types.
             ' An empty or Nothing CardType2 is left out of the message.
-            If target.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.User Then
+            If target.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None Then
                 If target.CardAuthSetting.CardType2 Is Nothing OrElse target.CardAuthSetting.CardType2.Length = 0 Then
                     target.CardAuthSetting.CardType2 = Nothing
                 End If
@@ -231,7 +231,7 @@ Namespace Utility
             Dim xmlString As String = CXmlSerializeUtility.GetSerializedXml( _
                 target, GetType(CAuthDeviceSetting), MessageNamespace)
 
-            If target.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Certification Then
+            If target.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType Then
 
                 ' [DiscriminationCodeList]を配列形式に修正
                 ' itemtype collection行数取得の前に、Ssfc及び配下項目の存在チェックを行う

@@ -295,7 +295,7 @@ Namespace Utility
                     ' Only entries flagged DELETEED are written. An empty collection still
                     ' produces the three header lines and "@End", with an empty table, and returns
                     ' True.
-                    If Abbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DELETEED Then
+                    If Abbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         'データー行を作成
                         swWriter.WriteLine(normalizedForPackageData(Abbr.GetPackageDataRecord()))
                         count += 1
@@ -363,7 +363,7 @@ Namespace Utility
 
                 '削除対象のIDを全て加える
                 For Each aGroupy As DataObjectV64.Device.Address.CGroupAbbr In oGroupAbbrCollection
-                    If aGroupy.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DELETEED Then
+                    If aGroupy.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         'データー行を作成
                         swWriter.WriteLine(normalizedForPackageData(aGroupy.GetPackageDataRecord()))
                         count += 1
@@ -425,7 +425,7 @@ Namespace Utility
 
                 '削除対象のIDを全て加える
                 For Each Program As DataObjectV64.Device.Address.CProgramKey In oProgramKeyCollection
-                    If Program.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DELETEED Then
+                    If Program.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         'データー行を作成
                         swWriter.WriteLine(normalizedForPackageData(Program.GetPackageDataRecord()))
                         count += 1
@@ -635,8 +635,8 @@ Namespace Utility
                 For Each Abbr As DataObjectV64.Device.Address.CAbbr In oAbbrCollection
                     ' Only photos waiting to be added or edited are written; other flags are
                     ' ignored.
-                    If Abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.WAIT_ADD _
-                                OrElse Abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.EDITED Then
+                    If Abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                OrElse Abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         photo = Abbr.SendConfiguration.AddressInfo.PhotoData
                         ' A flagged entry whose PhotoData is Nothing or empty is skipped, so a
                         ' cleared photo produces no row and no table entry.
@@ -701,7 +701,7 @@ Namespace Utility
 
                 '削除対象のIDを全て加える
                 For Each TrackInfo As DataObjectV64.Device.UserAuth.CTrackInfo In oTrackInfoCollection
-                    If TrackInfo.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DELETEED Then
+                    If TrackInfo.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         'データー行を作成
                         swWriter.WriteLine(normalizedForPackageData(TrackInfo.GetPackageDataRecord(False)))
                         count += 1

@@ -37,7 +37,7 @@ Partial Public Class CMessageUtility
             For Each userinfo As DataObjectV64.Device.UserAuth.CUserInfo In oUserInfoCollection
                 ' Only users flagged Delete become records; all others are skipped and take no
                 ' record number.
-                If userinfo.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If userinfo.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     oSW.WriteLine(normalizedForPackageData(userinfo.GetPackageDataRecord(False)))
                     RecordNum += 1
                     ' Keys start at 1 and follow the order in which records are written after the

@@ -175,7 +175,7 @@ Namespace Utility
                 ' The serializer builds a new object, so fields absent from the XML take
                 ' constructor defaults, not the old values of Abbr.
                 Abbr = DirectCast(info, CAbbr)
-                Abbr.EditFlag = EEditFlag.RewriteFlag
+                Abbr.EditFlag = EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -190,7 +190,7 @@ Namespace Utility
 
             If info IsNot Nothing Then
                 GroupAbbr = DirectCast(info, CGroupAbbr)
-                GroupAbbr.EditFlag = EEditFlag.RewriteFlag
+                GroupAbbr.EditFlag = EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -230,7 +230,7 @@ Namespace Utility
                     End With
                 End If
                 ' EditFlag is always RewriteFlag, whatever the message held.
-                ProgramKey.EditFlag = EEditFlag.RewriteFlag
+                ProgramKey.EditFlag = EEditFlag.Registered
                 Return True
             Else
                 Return False
@@ -260,12 +260,12 @@ Namespace Utility
                 ' below. If one of those throws, the caller already holds the new, partly adjusted
                 ' object.
                 AuthSetting = DirectCast(info, CAuthSetting)
-                AuthSetting.EditFlag = EEditFlag.RewriteFlag
-                AuthSetting.ServerEditFlag = EEditFlag.RewriteFlag
-                AuthSetting.ExtensionServerEditFlag = EEditFlag.RewriteFlag
-                AuthSetting.JobExecutionEditFlag = EEditFlag.RewriteFlag
-                AuthSetting.AuthDataSearch.EditFlag = EEditFlag.RewriteFlag
-                AuthSetting.StrengthenAuthSetting.EditFlag = EEditFlag.RewriteFlag
+                AuthSetting.EditFlag = EEditFlag.Registered
+                AuthSetting.ServerEditFlag = EEditFlag.Registered
+                AuthSetting.ExtensionServerEditFlag = EEditFlag.Registered
+                AuthSetting.JobExecutionEditFlag = EEditFlag.Registered
+                AuthSetting.AuthDataSearch.EditFlag = EEditFlag.Registered
+                AuthSetting.StrengthenAuthSetting.EditFlag = EEditFlag.Registered
 
                 ' Add IPAddressRangeof common settings for new IP version
                 Dim listAddressRange As XmlNodeList = xmlDocument.SelectNodes("//AuthSetting/CommonMode/IPAddressRangeSettings/IPAddressRangeList/AddressRange")
@@ -298,7 +298,7 @@ Namespace Utility
                 ' they were deserialized with.
                 For k = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(k).IsEntryInfo Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(k).EditFlag = EEditFlag.RewriteFlag
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(k).EditFlag = EEditFlag.Registered
                     End If
                 Next
 

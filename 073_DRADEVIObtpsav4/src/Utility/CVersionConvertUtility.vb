@@ -625,7 +625,7 @@ Namespace Utility
                 ' Public user access is turned off only when all four conditions hold: simple mode
                 ' is ExternalServerAuth, the auth type is not server, tracking is not tied to
                 ' authentication, and public user is currently on.
-                If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.ExternalServerAuth Then
+                If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer Then
                     If targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() = False Then
                         If targetAuth.AuthSetting.IsTrackWithAuthentication = False Then
                             If targetAuth.AuthSetting.AuthMode.IsPublicUser = True Then
@@ -834,7 +834,7 @@ Namespace Utility
                                 End If
                             End If
                         End If
-                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultiCard
+                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         ' MultiCard needs major 4 or later and is kept only when the target type
                         ' is also MultiCard.
                         If oapVersion.Major < 4 Then
@@ -845,14 +845,14 @@ Namespace Utility
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV64.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Else
-                                If Not (targetAuth.AuthDataType.Equals(DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultiCard) OrElse _
-                                        targetAuth.AuthDataType.Equals(DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultiCard)) Then
+                                If Not (targetAuth.AuthDataType.Equals(DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) OrElse _
+                                        targetAuth.AuthDataType.Equals(DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple)) Then
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV64.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                                 End If
                             End If
                         End If
-                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AndroidApp
+                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
                         ' AndroidApp needs major 6 or later and does not depend on the target's
                         ' card type.
                         If oapVersion.Major < 6 Then
@@ -867,11 +867,11 @@ Namespace Utility
                     ' These types, and any type not listed, pass through unchanged.
                     Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         'nothing
-                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.JIS1
+                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         'nothing
-                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.JIS2
+                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         'nothing
-                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ISO
+                    Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         'nothing
                 End Select
             End If

@@ -42,7 +42,7 @@ Namespace SdkLibV64.ComSequence
 
 
       ''' <summary>履歴参照のために情報を履歴に書き込む処理で使用</summary>
-      Public Property Device As DataObjectV64.CDevice
+      Public Property Device As DataObjectV64.CDevice Implements IComExecutable.Device
          Get
             ' This stays Nothing until Execute has passed the null check on the target device.
             Return m_ResultDevice
@@ -52,7 +52,7 @@ Namespace SdkLibV64.ComSequence
          End Set
       End Property
 
-      Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+      Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
          Get
             Return m_DeviceManagementInfo
          End Get
@@ -162,7 +162,7 @@ Namespace SdkLibV64.ComSequence
          End Get
       End Property
 
-      Public Event PauseProgress() Implements IComExecutable.PauseProgress
+      Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
       ''' <summary>終了イベント. </summary>
       Public Event TakEnd() Implements IComExecutable.TakEnd
 
@@ -218,13 +218,13 @@ Namespace SdkLibV64.ComSequence
          ' external management drop the user list, card management drops the track list, and other
          ' modes leave both lists unchanged.
          Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-            Case CAuthSetting.EAuthModeSimple.MODE_DISABLE     'そもそもログインの必要がない
+            Case CAuthSetting.EAuthModeSimple.None     'そもそもログインの必要がない
 
-            Case CAuthSetting.EAuthModeSimple.MODE_LOCALUSER_MANAGEMENT, _
-                  CAuthSetting.EAuthModeSimple.MODE_EXTERNERNAL_MANAGEMENT
+            Case CAuthSetting.EAuthModeSimple.TrackAccount, _
+                  CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
 
-            Case CAuthSetting.EAuthModeSimple.MODE_CARD_MANAGEMENT
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                Me.m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
 
             Case Else
@@ -236,9 +236,9 @@ Namespace SdkLibV64.ComSequence
          Return True
       End Function
 
-      Public Event NextDevice(ByVal obj As NextDesKey) Implements IComExecutable.NextDevice
+      Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
-      Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+      Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption
          Set(value As EUserBoxDeleteOption)
             myBoxDeleteOption = value
          End Set

@@ -813,7 +813,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
 
     End Function
 
-    Public Event NextDevice(ByVal _DeviceManagementInfo As PluginInterface.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal _NextProgress As Double) Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As DataObjectV64.Device.UserAuth.CUserInfo,
                                            ByVal _CurrentDevice As DataObjectV64.Device.CDeviceData) As Boolean
@@ -928,59 +928,59 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
     Private Function UserEditForCardType(ByRef _User As DataObjectV64.Device.UserAuth.CUserInfo, ByVal deviceAuthType As DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
         Select Case deviceAuthType
 
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PassWord
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.PassWord Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardFelica
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardFelica Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardMif
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardMif Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardHid
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardHid Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardFcfGeneral
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardFcfGeneral Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardFcfCampus
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardFcfCampus Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardSsfc
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardSsfc Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardLegicPid
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardLegicPid Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardMifPid
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardMifPid Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardFelicaPrivate
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardFelicaPrivate Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                     Return True
                 End If
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardHidIClass
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardHidIClass Then
-                    Return True
-                End If
-
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardMulti
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardMulti Then
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
                     Return True
                 End If
 
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Multiple Then
+                    Return True
+                End If
 
-            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndroid
-                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.CardAndroid Then
+
+            Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
+                If _User.UserAuthData.AuthDataType = DataObjectV64.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android Then
                     Return True
                 End If
 
@@ -1046,7 +1046,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                         Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             Continue For
 
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardFelica
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             '/// [x.x.x]FELICA_PRIVATEをFELICAに置き換える
 
                             If _User.UserAuthData.CardType = "Felica" Then
@@ -1056,7 +1056,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
 
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardMif
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             If _User.UserAuthData.CardType = "Mifare" Then
                                 Continue For
                             End If
@@ -1064,7 +1064,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
 
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardHid
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             If _User.UserAuthData.CardType = "Hid" Then
                                 Continue For
                             End If
@@ -1072,49 +1072,49 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
                             '----------------
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardFcfGeneral
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             If _User.UserAuthData.CardType = "FcfGeneral" Then
                                 Continue For
                             End If
                             _User.AuthUserSetting.CardAuthData = Nothing
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardFcfCampus
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             If _User.UserAuthData.CardType = "FcfCampus" Then
                                 Continue For
                             End If
                             _User.AuthUserSetting.CardAuthData = Nothing
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardSsfc
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                             If _User.UserAuthData.CardType = "Ssfc" Then
                                 Continue For
                             End If
                             _User.AuthUserSetting.CardAuthData = Nothing
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardLegicPid
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             If _User.UserAuthData.CardType = "LegicPid" Then
                                 Continue For
                             End If
                             _User.AuthUserSetting.CardAuthData = Nothing
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardMifPid
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             If _User.UserAuthData.CardType = "MifarePid" Then
                                 Continue For
                             End If
                             _User.AuthUserSetting.CardAuthData = Nothing
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardFelicaPrivate
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             If _User.UserAuthData.CardType = "FelicaPrivate" Then
                                 Continue For
                             End If
                             _User.AuthUserSetting.CardAuthData = Nothing
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardHidIClass
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             If _User.UserAuthData.CardType = "HidIClass" Then
                                 Continue For
                             End If
@@ -1122,7 +1122,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                             _User.AuthUserSetting.BiometricAuthData = Nothing
                             _User.UserAuthData.AuthData = ""
 
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardMulti
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             If _User.UserAuthData.CardType = "Multiple" Then
                                 Continue For
                             End If
@@ -1131,7 +1131,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
                             _User.UserAuthData.AuthData = ""
 
 
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndroid
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
                             If _User.UserAuthData.CardType = "Android" Then
                                 Continue For
                             End If
@@ -1163,7 +1163,7 @@ Public Class CAuthRestoreWriteSequence : Inherits CSdkSequence : Implements ICom
     Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
 
 
-    Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
         Set(ByVal value As EUserBoxDeleteOption)
             Me.myBoxDeleteOption = value
         End Set

@@ -23,7 +23,7 @@ Namespace SdkLibV64.ComSequence
         Public Event PauseProgress(ByVal _continue As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
         Public Event NextProgress(ByVal partes As Double) Implements IComExecutable.NextProgress
-        Public Event NextDevice(ByVal newdevice As CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
         ''' <summary>
         ''' 「ユーザーボックスを含めすべて」ボタン押下の場合：Public
         ''' 「ユーザーボックスのみ」ボタン押下の場合：Delete
@@ -42,9 +42,9 @@ Namespace SdkLibV64.ComSequence
             Dim _afterMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
             ' Only a switch between Name and Password tracking triggers a conversion. Any other
             ' pair of modes, including an unchanged one, returns below with no edits.
-            If _bforeMode = CAuthSetting.ETrackModeSimple.Name AndAlso _afterMode = CAuthSetting.ETrackModeSimple.Password Then
+            If _bforeMode = CAuthSetting.ETrackModeSimple.Account AndAlso _afterMode = CAuthSetting.ETrackModeSimple.Password Then
                 _change = True
-            ElseIf _bforeMode = CAuthSetting.ETrackModeSimple.Password AndAlso _afterMode = CAuthSetting.ETrackModeSimple.Name Then
+            ElseIf _bforeMode = CAuthSetting.ETrackModeSimple.Password AndAlso _afterMode = CAuthSetting.ETrackModeSimple.Account Then
                 _change = True
             End If
 
@@ -54,7 +54,7 @@ Namespace SdkLibV64.ComSequence
 
             Dim _track As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
             For i As Integer = 0 To _track.Count - 1
-                If _afterMode = CAuthSetting.ETrackModeSimple.Name Then
+                If _afterMode = CAuthSetting.ETrackModeSimple.Account Then
                     ' Password to Name: the old password becomes the name and the info is blanked.
                     ' For example, password "1234" gives name "1234" and info "".
                     _track.Item(i).TrackSetting.TrackName = _track.Item(i).TrackSetting.TrackPassword
@@ -133,9 +133,9 @@ Namespace SdkLibV64.ComSequence
                 m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                     ' In this mode boxes, users and departments are all kept.
-                    Case CAuthSetting.EAuthModeSimple.AdministratorsOnly
+                    Case CAuthSetting.EAuthModeSimple.None
                         '何もしない
-                    Case CAuthSetting.EAuthModeSimple.LocalDevice, CAuthSetting.EAuthModeSimple.ServerDevice
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount, CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         'Privateな*Userboxを削除(すべて)、認証機能関連無効
                         For i = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             ' Only Private boxes of type "User" are affected here. Group and
@@ -159,7 +159,7 @@ Namespace SdkLibV64.ComSequence
                         ' The user list is emptied in Local and Server modes, whatever the box
                         ' option is.
                         m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                    Case CAuthSetting.EAuthModeSimple.GroupUser
+                    Case CAuthSetting.EAuthModeSimple.UserAuth
                         '認証機能関連無効
                         For i = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" Then
@@ -206,7 +206,7 @@ Namespace SdkLibV64.ComSequence
             End Get
         End Property
 
-        Public Property LastErrorInfo As ESDKLIBERROR Implements IComExecutable.LastError
+        Public Property LastErrorInfo As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get

@@ -372,7 +372,7 @@ Namespace SdkLibV64.ComSequence
                 End If
 
                 ' Any SimpleTrackMode other than Off reassigns Group boxes to their tracks.
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.Off Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                     blnDoSetAuth = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If (blnDoSetAuth = False) Then
                         LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -784,7 +784,7 @@ Namespace SdkLibV64.ComSequence
                 oTrackInfoCollection(i).TrackSetting.TrackID = strNewTrackID
                 oTrackInfoCollection(i).TrackCounter.TrackID = strNewTrackID
                 ' The Edit flag marks every track for writing, even when its ID did not change.
-                oTrackInfoCollection(i).EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit
+                oTrackInfoCollection(i).EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(strOldTrackID) = strNewTrackID
             Next
         End Sub
@@ -840,7 +840,7 @@ Namespace SdkLibV64.ComSequence
                 strAuthNo = (i + 1).ToString
                 oUserInfoCollection(i).AuthUserSetting.AuthNo = strAuthNo
                 oUserInfoCollection(i).AuthCounter.AuthNo = strAuthNo
-                oUserInfoCollection(i).EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit
+                oUserInfoCollection(i).EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 
@@ -874,7 +874,7 @@ Namespace SdkLibV64.ComSequence
 
         Public Event TakEnd() Implements ComSequence.IComExecutable.TakEnd
 
-        Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -883,7 +883,7 @@ Namespace SdkLibV64.ComSequence
             End Set
         End Property
 
-        Public Property LastSdkErrorInfo As Integer
+        Public Property LastSdkErrorInfo As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' Requires m_Fault to be set. CInt throws when faultcode is not numeric.
                 Return CInt(Me.m_Fault.faultcode)
@@ -893,7 +893,7 @@ Namespace SdkLibV64.ComSequence
             End Set
         End Property
 
-        Public Property LastErrorInfo As CSdkSequence.ESDKLIBERROR
+        Public Property LastErrorInfo As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -902,7 +902,7 @@ Namespace SdkLibV64.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail As String
+        Public Property LastOpenAPIErrorDetail As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 ' Unlike the other fault accessors, this getter returns "" when there is no fault.
                 ' The setter still requires m_Fault to be set.
@@ -963,7 +963,7 @@ Namespace SdkLibV64.ComSequence
             Me.m_Parent.Invoke(New EnablerDelegate(AddressOf ParentEnable), True)
             RaiseEvent PauseProgress(True)
         End Sub
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     Return ""
@@ -975,7 +975,7 @@ Namespace SdkLibV64.ComSequence
         Private Sub ParentEnable(ByVal IsEnable As Boolean)
             m_Parent.Enabled = IsEnable
         End Sub
-        Public Event NextDevice() Implements ComSequence.IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements ComSequence.IComExecutable.NextDevice
         ''' <summary>
         ''' Only E_Delete changes behavior, and it also deletes boxes when tracking or user
         ''' authentication turns off. The default is E_Public.

@@ -691,7 +691,7 @@ Namespace SdkLibV64.ComSequence
                 oTrackInfoCollection(i).TrackSetting.TrackID = strTrackID
                 oTrackInfoCollection(i).TrackCounter.TrackID = strTrackID
 
-                oTrackInfoCollection(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                oTrackInfoCollection(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(oCurTrackID) = strTrackID
             Next
         End Sub
@@ -726,7 +726,7 @@ Namespace SdkLibV64.ComSequence
                 oUserInfoCollection(i).AuthUserSetting.AuthNo = strAuthNo
                 oUserInfoCollection(i).AuthCounter.AuthNo = strAuthNo
 
-                oUserInfoCollection(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                oUserInfoCollection(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
 
             Next
         End Sub
@@ -863,7 +863,7 @@ Namespace SdkLibV64.ComSequence
         Private Sub ParentEnable(ByVal IsEnable As Boolean)
             m_Parent.Enabled = IsEnable
         End Sub
-        Public Event NextDevice(ByVal DeviceStatus As String, ByVal BoxNumber As Integer) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 
         Public WriteOnly Property BoxDeleteOption As CSdkSequence.EUserBoxDeleteOption

@@ -606,7 +606,7 @@ Namespace SdkLibV64.ComSequence
         ''' <summary>
         ''' This is Nothing until Execute has run.
         ''' </summary>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
 
             Get
                 Return m_ResultDevice
@@ -617,7 +617,7 @@ Namespace SdkLibV64.ComSequence
 
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean Implements DeviceSetting.IExecuteResult.ExecuteResult
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -627,7 +627,7 @@ Namespace SdkLibV64.ComSequence
         ''' The getter returns -1 when no fault was recorded. faultcode is converted with CInt, so a
         ''' non-numeric code throws. The setter needs m_Fault to exist.
         ''' </summary>
-        Public Property LastSdkErrorInfo() As Integer Implements DeviceSetting.IExecuteResult.LastSdkErrorInfo
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 If m_Fault Is Nothing Then
                     Return -1
@@ -639,7 +639,7 @@ Namespace SdkLibV64.ComSequence
             End Set
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR Implements DeviceSetting.IExecuteResult.LastErrorInfo
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -653,7 +653,7 @@ Namespace SdkLibV64.ComSequence
         ''' The getter returns an empty string when no fault was recorded, and the setter needs
         ''' m_Fault to exist.
         ''' </summary>
-        Public Property LastOpenAPIErrorDetail() As String Implements DeviceSetting.IExecuteResult.LastOpenAPIErrorDetail
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 If m_Fault Is Nothing Then
                     Return ""

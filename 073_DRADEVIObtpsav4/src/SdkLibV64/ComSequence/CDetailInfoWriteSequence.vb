@@ -24,6 +24,9 @@ Namespace SdkLibV64.ComSequence
     ''' </summary>
     Private IsModedOperation As Boolean = False
     Private m_DevReqManager As OpenAPISDK.BaseLayer.DevRequest.DevReqManager
+    Private m_CacheBoxData As DataObjectV64.Device.Box.CUserBoxList
+    ''' <summary>書き込み後のボックス情報</summary>
+    Public Property CacheBoxData As DataObjectV64.Device.Box.CUserBoxList
     ''' <summary>
     ''' Set by DevRptCallBack when the report with FILEID_LAST arrives. It ends the package wait
     ''' loop.
@@ -252,12 +255,12 @@ Namespace SdkLibV64.ComSequence
             bDoWriteAuthData = True
             ' NODATA here is the marker that WriteAuthData and WriteAuthDataByPackage test before
             ' writing the permanent authentication setting.
-            If Not (m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.NODATA) Then m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.NODATA
+            If Not (m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered) Then m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered
           End If
 
           If Not bDoWriteAuthData Then
             For iIndex As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-              If m_targetDevice.DeviceData.Authentication.UserCollection(iIndex).EditFlag = CEnumDefine.EEditFlag.UPDATED Then
+              If m_targetDevice.DeviceData.Authentication.UserCollection(iIndex).EditFlag = CEnumDefine.EEditFlag.Modified Then
                 bDoWriteAuthData = True
               End If
             Next
@@ -265,7 +268,7 @@ Namespace SdkLibV64.ComSequence
 
           If Not bDoWriteAuthData Then
             For iIndex As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-              If m_targetDevice.DeviceData.Authentication.TrackCollection(iIndex).EditFlag = CEnumDefine.EEditFlag.UPDATED Then
+              If m_targetDevice.DeviceData.Authentication.TrackCollection(iIndex).EditFlag = CEnumDefine.EEditFlag.Modified Then
                 bDoWriteAuthData = True
               End If
             Next
@@ -488,7 +491,7 @@ Namespace SdkLibV64.ComSequence
 
 #Region "Write"
 
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
       Get
         ' An empty name is returned until a logger exists.
         If Me.myLogger Is Nothing Then
@@ -609,7 +612,7 @@ Namespace SdkLibV64.ComSequence
 
         ' NODATA is the marker set in WriteDeviceInfo when the edited Authentication differs from
         ' the device's. Only then is the permanent authentication setting written.
-        If (m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.NODATA) Then
+        If (m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered) Then
           If Not WriteDevicePermanentSetting_Authentication() Then
             LastError = ESDKLIBERROR.SET_AUTHSETTING
             Return False
@@ -1790,7 +1793,7 @@ Namespace SdkLibV64.ComSequence
         colDeleteTrackList = Converter.CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 
         ' Write AuthSetting before any process StartUp mode is changed
-        If (Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.NODATA) Then
+        If (Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered) Then
           If Not WriteDevicePermanentSetting_Authentication() Then
             LastError = ESDKLIBERROR.SET_AUTHSETTING
             Return False

@@ -164,21 +164,21 @@ Namespace SdkLibV64.ComSequence
                         AddressData.AbbrNo = CStr(idx).PadLeft(3, "0"c)
                         ' Empty marks an unused slot, and WriteToLocalFile leaves Empty entries as
                         ' they are.
-                        AddressData.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Empty
+                        AddressData.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         .AbbrCollection.Add(AddressData.Copy)
                     Next
                     'グループアドレス帳
                     For idx = 1 To 100
                         Dim GroupAddressData As New DataObjectV64.Device.Address.CGroupAbbr
                         GroupAddressData.GroupAbbrNo = CStr(idx).PadLeft(3, "0"c)
-                        GroupAddressData.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Empty
+                        GroupAddressData.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         .GroupAbbrCollection.Add(GroupAddressData.Copy)
                     Next
                     'プログラムキー
                     For idx = 1 To 400
                         Dim ProgramKeyData As New DataObjectV64.Device.Address.CProgramKey
                         ProgramKeyData.KeyNo = CStr(idx).PadLeft(3, "0"c)
-                        ProgramKeyData.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Empty
+                        ProgramKeyData.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         .ProgramKeyCollection.Add(ProgramKeyData.Copy)
                     Next
                 End With
@@ -241,16 +241,16 @@ Namespace SdkLibV64.ComSequence
                 For counter = 0 To .DeviceData.Address.AbbrCollection.Count - 1
                     Dim workAbbr As DataObjectV64.Device.Address.CAbbr = .DeviceData.Address.AbbrCollection.Item(counter)
                     Select Case workAbbr.EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-                            workAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                            workAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' A deleted address slot is not removed. It is replaced by a blank
                             ' Empty entry that keeps only its number, so the collection length and
                             ' slot positions stay the same.
                             Dim newAbbr As New DataObjectV64.Device.Address.CAbbr
                             newAbbr.AbbrNo = workAbbr.AbbrNo
-                            newAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Empty
+                            newAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             workAbbr = newAbbr
                     End Select
                     ' The item is written back because workAbbr may now be a different object from
@@ -260,13 +260,13 @@ Namespace SdkLibV64.ComSequence
                 For counter = 0 To .DeviceData.Address.GroupAbbrCollection.Count - 1
                     Dim workAbbr As DataObjectV64.Device.Address.CGroupAbbr = .DeviceData.Address.GroupAbbrCollection.Item(counter)
                     Select Case workAbbr.EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-                            workAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                            workAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim newAbbr As New DataObjectV64.Device.Address.CGroupAbbr
                             newAbbr.GroupAbbrNo = workAbbr.GroupAbbrNo
-                            newAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Empty
+                            newAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             workAbbr = newAbbr
                     End Select
                     .DeviceData.Address.GroupAbbrCollection.Item(counter) = workAbbr
@@ -274,13 +274,13 @@ Namespace SdkLibV64.ComSequence
                 For counter = 0 To .DeviceData.Address.ProgramKeyCollection.Count - 1
                     Dim workAbbr As DataObjectV64.Device.Address.CProgramKey = .DeviceData.Address.ProgramKeyCollection.Item(counter)
                     Select Case workAbbr.EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-                            workAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                            workAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim newAbbr As New DataObjectV64.Device.Address.CProgramKey
                             newAbbr.KeyNo = workAbbr.KeyNo
-                            newAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Empty
+                            newAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             workAbbr = newAbbr
                     End Select
                     .DeviceData.Address.ProgramKeyCollection.Item(counter) = workAbbr
@@ -290,11 +290,11 @@ Namespace SdkLibV64.ComSequence
                 For counter = .DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                     usr = .DeviceData.Authentication.UserCollection(counter)
                     Select Case usr.EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None, _
-                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
-                            usr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                            usr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'Nothing
                     End Select
                     .DeviceData.Authentication.UserCollection(counter) = usr
@@ -305,9 +305,9 @@ Namespace SdkLibV64.ComSequence
                 For counter = .DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                     usr = .DeviceData.Authentication.UserCollection(counter)
                     Select Case usr.EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                             'Nothing
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .DeviceData.Authentication.UserCollection.RemoveAt(counter)
                     End Select
                 Next
@@ -323,11 +323,11 @@ Namespace SdkLibV64.ComSequence
                 For counter = .DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                     uct = .DeviceData.Authentication.TrackCollection(counter)
                     Select Case uct.EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None, _
-                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
-                            uct.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                            uct.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'Nothing
                     End Select
                     .DeviceData.Authentication.TrackCollection(counter) = uct
@@ -338,9 +338,9 @@ Namespace SdkLibV64.ComSequence
                 For counter = .DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                     uct = .DeviceData.Authentication.TrackCollection(counter)
                     Select Case uct.EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                             'Nothing
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .DeviceData.Authentication.TrackCollection.RemoveAt(counter)
                     End Select
                 Next

@@ -157,7 +157,7 @@ Partial Public MustInherit Class CSdkSequence
                 userInfo = _UserInfoCollection.Item(i)
 
                 ' Only entries flagged Add are sent; others in the collection are passed over.
-                If userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add Then
+                If userInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                     userInfo.AuthUserSetting.AuthNo = "0"
 
                     strTargetUserName = CMessageUtility.GetAuthUserSettingMessage(userInfo.AuthUserSetting, m_MessageNamespace, Me.isSupportUserAuthAndTrack(), Me.IsDeletePassword(_AuthMode))
@@ -493,12 +493,12 @@ Partial Public MustInherit Class CSdkSequence
                 ' UserB02.UserAuthData.AuthData is read for every user that is not an Add with
                 ' data, including deleted ones. DeviceDataB02 must therefore list the same users
                 ' in the same order, none of them Nothing.
-                If User.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add And Not User.UserAuthData.AuthData Is Nothing OrElse
-                    User.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update And (Not User.UserAuthData.AuthData Is Nothing And Not User.UserAuthData.AuthData = UserB02.UserAuthData.AuthData) Then
+                If User.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended And Not User.UserAuthData.AuthData Is Nothing OrElse
+                    User.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified And (Not User.UserAuthData.AuthData Is Nothing And Not User.UserAuthData.AuthData = UserB02.UserAuthData.AuthData) Then
 
                     Dim VerifyAuthType As String = ""
                     Select Case AuthDataType
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             VerifyAuthType = "BiometricAuth"
                             'Image Replace
                             TempUser = ""
@@ -542,7 +542,7 @@ Partial Public MustInherit Class CSdkSequence
                             VerifyAuthType = "CardAuth"
                             TempUser = "HidIClass"
                             DataSize = 16
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.OpticalRecognition
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             VerifyAuthType = "CardAuth"
                             TempUser = "Android"
                             DataSize = 16
@@ -588,7 +588,7 @@ Partial Public MustInherit Class CSdkSequence
                             ' card types.
                             strReqXml = String.Format("<AppReqSetUserAuthData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AuthNo>{2}</AuthNo><DeviceAuthMethod>{3}</DeviceAuthMethod><CardType>{4}</CardType><BiometricAuthDeviceType>{5}</BiometricAuthDeviceType><AuthDataSize>{6}</AuthDataSize></AppReqSetUserAuthData>", m_AuthKey, m_LockKey, User.AuthUserSetting.AuthNo, VerifyAuthType, TempUser, type, DataSize)
 
-                            If (AuthDataType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth) Then
+                            If (AuthDataType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric) Then
                                 'Image Replace
                                 strReqXml = strReqXml.Replace("<CardType></CardType>", "")
                             End If

@@ -225,8 +225,8 @@ Namespace SdkLibV64.ComSequence
                         ' Only entries whose photo edit flag is Nothing or Overwrite, and that
                         ' hold non-empty photo data, are sent. All others are skipped without a
                         ' progress event.
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-                            DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Overwrite
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                             'èëÇ´çûÇ›ëŒè€ÇæÇ¡ÇΩÇÁ X
 
                             strCertData = abbr.SendConfiguration.AddressInfo.PhotoData
@@ -381,8 +381,8 @@ Namespace SdkLibV64.ComSequence
                     progKey = m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(count)
 
                     '¡ìoòÀÇ©ÇÁêVãKìoò^ì«Ç›çûÇ›Ç≈ÅAèëÇ´çûÇ›ëŒè€ÇæÇ¡ÇΩèÍçáÇæÇØÉèÅ[ÉNÇÉNÉäÉAÉâÉCÉìÉgì‡Ç≈à€â£
-                    If progKey.EditFlag = CEnumDefine.EEditFlag.Overwrite OrElse _
-                       progKey.EditFlag = CEnumDefine.EEditFlag.Nothing Then
+                    If progKey.EditFlag = CEnumDefine.EEditFlag.Modified OrElse _
+                       progKey.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         'èëÇ´çûÇ›ëŒè€ÇæÇ¡ÇΩÇÁ
                     Else
                         ' Only keys flagged Nothing or Overwrite are sent.
@@ -562,27 +562,27 @@ Namespace SdkLibV64.ComSequence
                     Select Case authType2
                         Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             authDataType = "BiometricAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IdmCard_IdmOnly
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IdmCard_HashOnly
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.EnhancedIdmCardLevel1
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.EnhancedIdmCardLevel2
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.EnhancedIdmCardLevel0
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IdAndPasswordCard_Level1
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IdAndPasswordCard_Level2
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IdmCard_Level3
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IdAndPasswordCard_Level3
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Card_MifareDesfireAes
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             authDataType = "CardAuth"
-                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hitachi2k
+                        Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDataType = "CardAuth"
                         Case DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             authDataType = "CardAuth"
@@ -729,7 +729,7 @@ Namespace SdkLibV64.ComSequence
                         Case AuthDataTypeEnum.Biometric
                             .RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
 
-                        Case AuthDataTypeEnum.Nothing
+                        Case AuthDataTypeEnum.None
                             ' Returns success without sending. The Finally below still runs, but
                             ' no package file has been written yet at this point.
                             Return True
@@ -820,5 +820,11 @@ Namespace SdkLibV64.ComSequence
 
         End Function
 
+        ''' <summary>
+        ''' 開始コールバック通知: これから送る要求の電文名を実行状況として通知する
+        ''' </summary>
+        Protected Sub SetStartCallBack(ByVal messageName As String)
+            RaiseEvent NowExcutingStatus(messageName)
+        End Sub
     End Class
 End Namespace

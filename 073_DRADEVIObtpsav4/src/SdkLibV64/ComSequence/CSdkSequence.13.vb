@@ -458,7 +458,7 @@ Namespace SdkLibV64.ComSequence
 					' Only entries flagged EditFlag_New are sent; others are skipped silently. The
 					' progress count (i + 1 of the full total) can therefore jump, e.g. 1/5 then
 					' 4/5.
-					If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.EditFlag_New Then
+					If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 						RaiseEvent NowExcutingStatus(NowExcutingStatusMessage & (i + 1) & Allnum)
 						strBody = CMessageUtility.GetTrackSettingMessage(_TrackInfo.TrackSetting, Me.m_MessageNamespace)
 						'Init xml body

@@ -92,7 +92,7 @@ Namespace SdkLibV64.ComSequence
                     loopTrackInfo = _TrackInfoCollection.Item(iLoop)
 
                     ''編集したトラックのみ書き込む
-                    If (loopTrackInfo.EditFlag = CEnumDefine.EEditFlag.Update) Then
+                    If (loopTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
 
                         RaiseEvent NowExcutingStatus(strLabel & CStr(iLoop + 1) & strResource)
 
@@ -654,7 +654,7 @@ Namespace SdkLibV64.ComSequence
                 ' A Nothing abbrList throws inside the Try and returns False.
                 For i As Integer = 0 To abbrList.Count - 1
                     myInfo = abbrList(i)
-                    If (myInfo.EditFlag = CEnumDefine.EEditFlag.Update) Then
+                    If (myInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                     Else
                         Continue For
                     End If
@@ -968,22 +968,6 @@ Namespace SdkLibV64.ComSequence
             Finally
             End Try
 
-        End Function
-
-        ''' <summary>
-        ''' ログ出力用に認証キーを伏せる
-        ''' </summary>
-        ''' <param name="xml">ログに出力するXML</param>
-        ''' <returns>認証キーを伏せたXML</returns>
-        Private Function MaskAuthKeyForLog(ByVal xml As String) As String
-            ' String.Replace throws on an empty search string, so an empty or missing key returns
-            ' the XML unchanged.
-            If xml Is Nothing OrElse String.IsNullOrEmpty(m_AuthKey) Then
-                Return xml
-            End If
-            ' Replaces every occurrence of the key text anywhere in the XML, not only inside
-            ' AuthKey.
-            Return xml.Replace(m_AuthKey, "****")
         End Function
 
 #End Region

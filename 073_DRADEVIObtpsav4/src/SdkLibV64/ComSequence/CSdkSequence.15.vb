@@ -415,7 +415,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only entries flagged Add are sent; other entries are skipped with no request and
                 ' no progress event.
-                If grpObj.EditFlag = CEnumDefine.EEditFlag.Eeditflag_Add Then
+                If grpObj.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     doingNo = doingNo + 1
 
                     msgDetail = msgDetail.Replace("<SendGroup />", "")
@@ -748,25 +748,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #End Region
 
-    ''' <summary>
-    ''' ログ出力用に認証キー・ロックキーを伏せ字にする
-    ''' </summary>
-    Private Function MaskKeysForLog(ByVal text As String) As String
-        ' Empty keys are skipped because String.Replace throws ArgumentException on an empty
-        ' search string. Every occurrence of the key text is hidden, wherever it appears in the
-        ' message. Only requests are masked; responses are logged as received.
-        If text Is Nothing Then
-            Return text
-        End If
-        Dim masked As String = text
-        If Not String.IsNullOrEmpty(m_AuthKey) Then
-            masked = masked.Replace(m_AuthKey, "********")
-        End If
-        If Not String.IsNullOrEmpty(m_LockKey) Then
-            masked = masked.Replace(m_LockKey, "********")
-        End If
-        Return masked
-    End Function
 
 End Class
 End Namespace

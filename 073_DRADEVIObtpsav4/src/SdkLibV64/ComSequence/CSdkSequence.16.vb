@@ -119,7 +119,7 @@ Namespace SdkLibV64.ComSequence
                 For i As Integer = 0 To pgList.Count - 1
                     progKeyObject = pgList(i)
 
-                    If progKeyObject.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If progKeyObject.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         nExecutedCount = nExecutedCount + 1
                         Const SetProgramConditionXml As String = "<AppReqSetProgramKey><RequestItem>ProgramKey</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><CreateCondition><Auto>{1}</Auto><OverWrite>{2}</OverWrite></CreateCondition><LockKey>{3}</LockKey>{4}</AppReqSetProgramKey>"
                         Dim ProgramKeyConfigurationXml = Utility.CMessageUtility.GetProgramKeyMessage(progKeyObject, m_MessageNamespace, isMact)
@@ -319,7 +319,7 @@ Namespace SdkLibV64.ComSequence
                     Dim objAbbr As DataObjectV64.Device.Address.CAbbr = m_targetDevice.DeviceData.Address.AbbrCollection(i)
 
                     'Sequence yang diubah adalah yang diedit saja
-                    If objAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Insert AndAlso objAbbr.IsSendModeTypeBox() Then
+                    If objAbbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended AndAlso objAbbr.IsSendModeTypeBox() Then
 
                         ' Progress advances before the request, so a failed entry still counts
                         ' toward the bar.
@@ -394,7 +394,7 @@ Namespace SdkLibV64.ComSequence
 
                 For Each abbr In Me.m_targetDevice.DeviceDataB02.Address.AbbrCollection
                     'Sequence yang diubah adalah yang diedit saja
-                    If abbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace Then
+                    If abbr.EditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         If tsi.IsLinkedToAbbr(abbr.AbbrNo) Then
                             abbr.IsLinkedToTsi = True
                         End If

@@ -130,19 +130,6 @@ Namespace SdkLibV64.ComSequence
 			Return Today.Year
 		End Function
 
-		''' <summary>
-		''' ログ出力用に認証キーを伏せ字にします.
-		''' </summary>
-		''' <param name="xml">リクエストXML</param>
-		''' <returns>認証キーを伏せ字にしたXML</returns>
-		Private Function MaskAuthKeyForLog(ByVal xml As String) As String
-			' String.Replace throws on an empty search value, so an empty key returns the XML
-			' unchanged. Every occurrence of the key text is masked, not only the AuthKey element.
-			If String.IsNullOrEmpty(xml) OrElse String.IsNullOrEmpty(Me.m_AuthKey) Then
-				Return xml
-			End If
-			Return xml.Replace(Me.m_AuthKey, "********")
-		End Function
 #End Region
 #Region "メソッド：イベント"
 		''' <summary>

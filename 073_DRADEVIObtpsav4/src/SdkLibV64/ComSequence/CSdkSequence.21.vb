@@ -10,11 +10,6 @@ Namespace SdkLibV64.ComSequence
 #Region "変数"
 #Region "送信処理に使用する変数"
 
-        ''' <summary>
-        ''' 送信用リクエスト
-        ''' </summary>
-        <CLSCompliantAttribute(False)> _
-        Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
 #End Region
 #Region "エラー処理に使用する変数"
@@ -695,7 +690,7 @@ Namespace SdkLibV64.ComSequence
             ' mode makes both checks true.
             If target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth_TrackManagement Then
+            ElseIf target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
             Return False
@@ -708,11 +703,11 @@ Namespace SdkLibV64.ComSequence
         Protected Function isTrackManagementOn(ByVal target As DataObjectV64.Device.UserAuth.CAuthSetting) As Boolean
             ' Three modes count as on: TrackManagement, TrackManagement_UserAuth and
             ' UserAuth_TrackManagement.
-            If target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackManagement Then
+            If target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackManagement_UserAuth Then
+            ElseIf target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth_TrackManagement Then
+            ElseIf target.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
             Return False

@@ -499,41 +499,41 @@ Namespace SdkLibV64.ComSequence
             Dim enuOut As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None
 
             ' This check runs before the Select, so oUserDeviceType is ignored in this case.
-            If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.UserName Then
-                Return CAuthDeviceSetting.AuthDataTypeEnum.UserName
+            If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.None Then
+                Return CAuthDeviceSetting.AuthDataTypeEnum.None
             End If
 
             Select Case oUserDeviceType
-                Case CUserAuthData.AuthDataTypeEnum.UserName
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.UserName
-                Case CUserAuthData.AuthDataTypeEnum.UserPassword
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.UserPassword
-                Case CUserAuthData.AuthDataTypeEnum.CardIDv
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
                     ' CardIDv on the user side maps to CardID on the device side.
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.CardID
-                Case CUserAuthData.AuthDataTypeEnum.CardPassword
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.CardPassword
-                Case CUserAuthData.AuthDataTypeEnum.Department
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.Department
-                Case CUserAuthData.AuthDataTypeEnum.DepartmentPassword
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.DepartmentPassword
-                Case CUserAuthData.AuthDataTypeEnum.UserAccount
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.UserAccount
-                Case CUserAuthData.AuthDataTypeEnum.UserAccountPassword
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.UserAccountPassword
-                Case CUserAuthData.AuthDataTypeEnum.PrivilegedUser
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.PrivilegedUser
-                Case CUserAuthData.AuthDataTypeEnum.ExternalServerAuth
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.ExternalServerAuth
-                Case CUserAuthData.AuthDataTypeEnum.AliasName
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.AliasName
-                Case CUserAuthData.AuthDataTypeEnum.ServerAuthentication_ConcordCloud
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
                     ' This user type maps to ExternalCloudServerAuth, not ExternalServerAuth.
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.ExternalCloudServerAuth
-                Case CUserAuthData.AuthDataTypeEnum.CustomName
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.CustomName
-                Case CUserAuthData.AuthDataTypeEnum.ServerAuthentication
-                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.ServerAuthentication
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
                 Case Else
                     enuOut = CAuthDeviceSetting.AuthDataTypeEnum.None
             End Select

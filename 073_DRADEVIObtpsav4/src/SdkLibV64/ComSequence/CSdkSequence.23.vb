@@ -63,7 +63,7 @@ Namespace SdkLibV64.ComSequence
                     ' GetAuthDataType.
                     _authDataType = ConvertAuthDataType(_authDataType, _UserInfo.UserAuthData.AuthDataType)
                     Select Case _authDataType
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             _DeviceAuthMethod = "BiometricAuth"
                             cardType = ""
                             bioAuthType = GetBioAuthType(c)
@@ -83,7 +83,7 @@ Namespace SdkLibV64.ComSequence
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "FcfGeneral"
                             c = 272
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCmps
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "FcfCampus"
                             c = 272
@@ -91,11 +91,11 @@ Namespace SdkLibV64.ComSequence
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "Ssfc"
                             c = 272
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Legic
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "LegicPid"
                             c = 16
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare_Pidm
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "MifarePid"
                             c = 16
@@ -107,7 +107,7 @@ Namespace SdkLibV64.ComSequence
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "FelicaPrivate"
                             c = 16
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FeliCaMifare
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "Multiple"
                             If _UserInfo.UserAuthData.AuthData Is Nothing Then
@@ -122,7 +122,7 @@ Namespace SdkLibV64.ComSequence
                             _DeviceAuthMethod = "CardAuth"
                             cardType = "Android"
                             c = 16
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Any
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             _DeviceAuthMethod = "CardAuth"
                             cardType = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
                             If _UserInfo.UserAuthData.AuthData Is Nothing Then
@@ -182,7 +182,7 @@ Namespace SdkLibV64.ComSequence
 
                     strResXml = String.Format(_strAppReqSetUserAuthData, m_AuthKey, m_LockKey,
                                               _UserInfo.AuthUserSetting.AuthNo, _DeviceAuthMethod, cardType, bioAuthType, _UserInfo.UserAuthData.AuthDataArea, c)
-                    If _authDataType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+                    If _authDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                         ' Biometric users have an empty card type, so the empty CardType element
                         ' is removed from the request instead of being sent.
                         strResXml = strResXml.Replace("<CardType></CardType>", "")

@@ -356,9 +356,9 @@ Partial Public MustInherit Class CSdkSequence
                 Select Case AuthDataType
                     ' Biometric devices get a BiometricAuthData package. Any type other than
                     ' Biometrics or NFC falls through to CardAuthData.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometrics
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         appReq.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.NFC
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         ' For NFC nothing is sent and True is returned. This happens before the
                         ' FileID is incremented, so no ID is used.
                         Return True

@@ -621,7 +621,7 @@ Namespace SdkLibV64.ComSequence
 
                 'Phase13.0 -  AuthDataType = MyNumberCard
 
-                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MyNumberCard Then
+                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV64.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType Then
                     ' A MyNumberCard setting is never sent. True is returned with no request and
                     ' no log entry.
                     Return True ' Can't not apply setting with AuthDataType is MyNumberCard

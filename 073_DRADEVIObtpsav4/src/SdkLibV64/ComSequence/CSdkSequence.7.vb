@@ -556,7 +556,7 @@ Namespace SdkLibV64.ComSequence
         '--------------------------------------------------------------------------------
         Protected Function isSupportUserAuthAndTrack() As Boolean
             ' True only for BnUserAndTrackAuthentication; every other simple mode gives False.
-            If Not m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.BnUserAndTrackAuthentication Then
+            If Not m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return False
             Else
                 Return True
@@ -568,15 +568,15 @@ Namespace SdkLibV64.ComSequence
             ' A mode not listed below falls out of the Select Case, and the function returns the
             ' Boolean default, False.
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.Track
-                    Return False
-                Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.BnUserAuthentication
+                Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
                 Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.BnLoginAuthentication
+                Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
+                    Return False
+                Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.BnUserAndTrackAuthentication
+                Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
             End Select
         End Function
@@ -593,9 +593,9 @@ Namespace SdkLibV64.ComSequence
             Try
                 '機能概要：PublicUserのサポートは、SimpleAunthentionModeと関連して判定する。
                 Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.Track
+                    Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
-                    Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.BnUserAuthentication
+                    Case DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                         Return False
                     Case Else
                 End Select
@@ -761,7 +761,7 @@ Namespace SdkLibV64.ComSequence
 
             ' BnUserAuthentication also rules out tracking, just as it gives False in
             ' isSupportUser and isSupportPublicUser.
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.BnUserAuthentication Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                 Return False
             End If
 

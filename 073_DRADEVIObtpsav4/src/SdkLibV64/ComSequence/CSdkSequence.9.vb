@@ -42,8 +42,8 @@ Namespace SdkLibV64.ComSequence
                     Dim _UserInfo As DataObjectV64.Device.UserAuth.CUserInfo = _UserInfoCollection.Item(i)
                     ' Entries with any other EditFlag are passed over without a request or a log
                     ' line. If no entry qualifies, the method returns True.
-                    If _UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Allocated OrElse _
-                        _UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.No Then
+                    If _UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                        _UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                         Dim _xmlMessage As String = Utility.CMessageUtility.GetAuthUserSettingMessage(_UserInfo.AuthUserSetting, m_MessageNamespace, isSupportUserAuthAndTrack, IsDeletePassword(_AuthMode))
                         ' AuthKey, LockKey and the generated fragment are inserted into the XML as
                         ' they stand, so they must already be valid element content.

@@ -67,8 +67,6 @@ Partial Public MustInherit Class CSdkSequence
 
     Protected m_RegisteredMfpName As String
 
-    <CLSCompliant(False)> _
-    Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
     ''' <summary>
     ''' m_Port and m_Ssl are used only when InitAppReq builds the request, so derived classes must
     ''' set them before that call.

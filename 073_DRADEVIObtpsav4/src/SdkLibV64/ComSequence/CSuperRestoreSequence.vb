@@ -722,8 +722,8 @@ Public Class CSuperRestoreSequence
         myDialogResult = frmCommunicationSetting.ShowDialog(m_Parent)
 
     End Sub
-    Public Event NextDevice(ByVal ModelName As String, ByVal SerialNo As String) Implements IComExecutable.NextDevice
-    Public WriteOnly Property BoxDeleteOption As CSdkSequence.EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
+    Public WriteOnly Property BoxDeleteOption As CSdkSequence.EUserBoxDeleteOption
         Set(value As CSdkSequence.EUserBoxDeleteOption)
             myBoxDeleteOption = value
         End Set

@@ -26,18 +26,18 @@ Namespace SdkLibV64.Converter
                 ' Subject and content entries go by IsEntry: True marks the entry for re-entry,
                 ' False marks it for deletion.
                 If dest.SubjectSettingList(i).IsEntry = True Then
-                    dest.SubjectSettingList(i).EditFlag = EEditFlag.eReEntry
+                    dest.SubjectSettingList(i).EditFlag = EEditFlag.Registered
                 Else
-                    dest.SubjectSettingList(i).EditFlag = EEditFlag.eDeleted
+                    dest.SubjectSettingList(i).EditFlag = EEditFlag.NotRegistered
                 End If
             Next
 
             '本文追加
             For j = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList(j).IsEntry = True Then
-                    dest.ContentSettingList(j).EditFlag = EEditFlag.eReEntry
+                    dest.ContentSettingList(j).EditFlag = EEditFlag.Registered
                 Else
-                    dest.ContentSettingList(j).EditFlag = EEditFlag.eDeleted
+                    dest.ContentSettingList(j).EditFlag = EEditFlag.NotRegistered
                 End If
             Next
 
@@ -45,17 +45,17 @@ Namespace SdkLibV64.Converter
                 ' Prefix and suffix entries are judged by their text. Nothing or an empty string
                 ' marks the entry for deletion, and any other text marks it for re-entry.
                 If dest.PrefixSettingList(k).Prefix Is Nothing OrElse "".Equals(dest.PrefixSettingList(k).Prefix) Then
-                    dest.PrefixSettingList(k).EditFlag = EEditFlag.eDeleted
+                    dest.PrefixSettingList(k).EditFlag = EEditFlag.NotRegistered
                 Else
-                    dest.PrefixSettingList(k).EditFlag = EEditFlag.eReEntry
+                    dest.PrefixSettingList(k).EditFlag = EEditFlag.Registered
                 End If
             Next
 
             For l = 0 To dest.SuffixSettingList.Count - 1
                 If dest.SuffixSettingList(l).Suffix Is Nothing OrElse "".Equals(dest.SuffixSettingList(l).Suffix) Then
-                    dest.SuffixSettingList(l).EditFlag = EEditFlag.eDeleted
+                    dest.SuffixSettingList(l).EditFlag = EEditFlag.NotRegistered
                 Else
-                    dest.SuffixSettingList(l).EditFlag = EEditFlag.eReEntry
+                    dest.SuffixSettingList(l).EditFlag = EEditFlag.Registered
                 End If
             Next
         End Sub

@@ -37,15 +37,15 @@ Namespace SdkLibV64.Converter
                 ' added, but with DeviceDataB02 eRegisted it is not. eOrigin, eDeleted and any
                 ' other flag add nothing.
                 Select Case newAbbr.EditFlag
-                    Case Symbol.eOrigin
-                    Case Symbol.eRegisted
+                    Case Symbol.NotRegistered
+                    Case Symbol.Appended, Symbol.Modified
                         '有効
                         retAbbrCollection.Add(newAbbr.Copy)
-                    Case Symbol.eEdited
-                        If newAbbrPtr.EditFlag = Symbol.eDeleted Then
+                    Case Symbol.Registered
+                        If newAbbrPtr.EditFlag = Symbol.NotRegistered Then
                             retAbbrCollection.Add(newAbbr.Copy)
                         End If
-                    Case Symbol.eDeleted
+                    Case Symbol.Deleted
                         Continue For
                     Case Else
                         Continue For
@@ -76,8 +76,8 @@ Namespace SdkLibV64.Converter
                 ' Only eRegisted and eEdited entries can plan a new box. The empty Case lines let
                 ' those two go on to the checks below.
                 Select Case current.EditFlag
-                    Case Symbol.eRegisted
-                    Case Symbol.eEdited
+                    Case Symbol.Appended
+                    Case Symbol.Modified
                     Case Else
                         Continue For
                 End Select
@@ -121,8 +121,8 @@ Namespace SdkLibV64.Converter
                 ' Same rule as the abbr version: only eRegisted and eEdited entries go on to the
                 ' box checks.
                 Select Case current.EditFlag
-                    Case Symbol.eRegisted
-                    Case Symbol.eEdited
+                    Case Symbol.Appended
+                    Case Symbol.Modified
                     Case Else
                         Continue For
                 End Select
@@ -164,14 +164,14 @@ Namespace SdkLibV64.Converter
                 ' DeviceDataB02 holds, and eReEntry is added only when the DeviceDataB02 entry is
                 ' eDeleted.
                 Select Case newGroupAbbr.EditFlag
-                    Case Symbol.eRegisted, Symbol.eEdited
+                    Case Symbol.Appended, Symbol.Modified
                         '有効
                         retGroupAbbrCollection.Add(newGroupAbbr.Copy)
-                    Case Symbol.eReEntry
-                        If newGroupAbbrPtr.EditFlag = Symbol.eDeleted Then
+                    Case Symbol.Registered
+                        If newGroupAbbrPtr.EditFlag = Symbol.NotRegistered Then
                             retGroupAbbrCollection.Add(newGroupAbbr.Copy)
                         End If
-                    Case Symbol.eDeleted
+                    Case Symbol.Deleted
                         Continue For
                     Case Else
                         Continue For
@@ -202,15 +202,15 @@ Namespace SdkLibV64.Converter
                 ' Same rule as abbr entries: eRegisted is always added, and eEdited only when the
                 ' DeviceDataB02 entry is eDeleted.
                 Select Case newProgramKey.EditFlag
-                    Case Symbol.eOrigin
-                    Case Symbol.eRegisted
+                    Case Symbol.NotRegistered
+                    Case Symbol.Appended, Symbol.Modified
                         '有効
                         retProgramKeyCollection.Add(newProgramKey.Copy)
-                    Case Symbol.eEdited
-                        If newProgramKeyPtr.EditFlag = Symbol.eDeleted Then
+                    Case Symbol.Registered
+                        If newProgramKeyPtr.EditFlag = Symbol.NotRegistered Then
                             retProgramKeyCollection.Add(newProgramKey.Copy)
                         End If
-                    Case Symbol.eDeleted
+                    Case Symbol.Deleted
                         Continue For
                     Case Else
                         Continue For
@@ -246,12 +246,12 @@ Namespace SdkLibV64.Converter
                 ' Delete candidates are DeviceData entries flagged eDeleted or eEdited whose
                 ' DeviceDataB02 counterpart is eDeleted. All other entries are skipped.
                 Select Case delAbbr.EditFlag
-                    Case Symbol.eDeleted
-                    Case Symbol.eEdited
+                    Case Symbol.Deleted
+                    Case Symbol.NotRegistered
                     Case Else
                         Continue For
                 End Select
-                If newAbbrPtr.EditFlag = Symbol.eDeleted Then
+                If newAbbrPtr.EditFlag = Symbol.Registered Then
                     retAbbrCollection.Add(delAbbr.Copy)
                 End If
             Next
@@ -282,12 +282,12 @@ Namespace SdkLibV64.Converter
                 ' Group entries use a different pair: DeviceData eOrigin or eDeleted, with the
                 ' DeviceDataB02 counterpart flagged eReEntry.
                 Select Case delGroupAbbr.EditFlag
-                    Case Symbol.eOrigin
-                    Case Symbol.eDeleted
+                    Case Symbol.Deleted
+                    Case Symbol.NotRegistered
                     Case Else
                         Continue For
                 End Select
-                If newGroupAbbrPtr.EditFlag = Symbol.eReEntry Then
+                If newGroupAbbrPtr.EditFlag = Symbol.Registered Then
                     retGroupAbbrCollection.Add(delGroupAbbr.Copy)
                 End If
             Next
@@ -319,12 +319,12 @@ Namespace SdkLibV64.Converter
                 ' Same pair as abbr entries: DeviceData eDeleted or eEdited, with the
                 ' DeviceDataB02 counterpart flagged eDeleted.
                 Select Case delProgramKey.EditFlag
-                    Case Symbol.eDeleted
-                    Case Symbol.eEdited
+                    Case Symbol.Deleted
+                    Case Symbol.NotRegistered
                     Case Else
                         Continue For
                 End Select
-                If newProgramKeyPtr.EditFlag = Symbol.eDeleted Then
+                If newProgramKeyPtr.EditFlag = Symbol.Registered Then
                     retProgramKeyCollection.Add(delProgramKey.Copy)
                 End If
             Next
@@ -344,7 +344,7 @@ Namespace SdkLibV64.Converter
             ' be Nothing, because Count is read without a check. An empty input gives an empty
             ' result.
             For index As Integer = 0 To _AbbrCollection.Count - 1
-                If (_AbbrCollection.Item(index).EditFlag = Common.CEnumDefine.EEditFlag.eDeleted) Then
+                If (_AbbrCollection.Item(index).EditFlag = Common.CEnumDefine.EEditFlag.Registered) Then
                     newAbbrCollection.Add(_AbbrCollection.Item(index).Copy())
                 End If
             Next
@@ -361,7 +361,7 @@ Namespace SdkLibV64.Converter
             ' Same filter as the abbr version: only eDeleted entries are kept, and the input must
             ' not be Nothing.
             For index As Integer = 0 To _GroupAbbrCollection.Count - 1
-                If (_GroupAbbrCollection.Item(index).EditFlag = Common.CEnumDefine.EEditFlag.eDeleted) Then
+                If (_GroupAbbrCollection.Item(index).EditFlag = Common.CEnumDefine.EEditFlag.Registered) Then
                     newAbbrCollection.Add(_GroupAbbrCollection.Item(index).Copy())
                 End If
             Next
@@ -378,7 +378,7 @@ Namespace SdkLibV64.Converter
             ' Same filter as the abbr version: only eDeleted entries are kept, and the input must
             ' not be Nothing.
             For index As Integer = 0 To _ProgramKeyCollection.Count - 1
-                If (_ProgramKeyCollection.Item(index).EditFlag = Common.CEnumDefine.EEditFlag.eDeleted) Then
+                If (_ProgramKeyCollection.Item(index).EditFlag = Common.CEnumDefine.EEditFlag.Registered) Then
                     newProgramKeyCollection.Add(_ProgramKeyCollection.Item(index).Copy())
                 End If
             Next

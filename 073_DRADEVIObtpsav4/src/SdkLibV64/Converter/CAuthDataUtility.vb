@@ -35,7 +35,7 @@ Namespace SdkLibV64.Converter
 
                 userInfo = srcUserList.Item(index)
 
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     End If
@@ -76,13 +76,13 @@ Namespace SdkLibV64.Converter
                 Dim result As Boolean = True
                 userInfo = srcUserList.Item(index)
 
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' An Add, or a user with no number, is always included with AuthNo "0". Only
                     ' Edits with a real number go through the comparison below.
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse
                        userInfo.AuthUserSetting.AuthNo.Equals("") OrElse
                        userInfo.AuthUserSetting.AuthNo = "0" OrElse
-                       userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                       userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     Else
                         _afterUserInfo = userInfo.Copy()
@@ -134,9 +134,9 @@ Namespace SdkLibV64.Converter
                         userData.UserAuthData.CardType = "ExtraCardType_143"
                     End If
 
-                    If userData.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If userData.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         registerUserList.Add(userData.Copy())
-                    ElseIf userData.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    ElseIf userData.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         sourceUserData = sourceUserList.ItemByAuthNo(Convert.ToInt32(userData.AuthUserSetting.AuthNo))
                         ' An Edit is registered only when its AuthData differs from the source
                         ' user with the same AuthNo.
@@ -159,7 +159,7 @@ Namespace SdkLibV64.Converter
             Dim userData As CUserInfo
 
             For Each userData In userList
-                If userData.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso userData.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If userData.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso userData.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     ' A card counts as removed when this user's AuthData is empty but the source
                     ' user's is not. A source AuthData of Nothing also passes, since
                     ' "".Equals(Nothing) is False.
@@ -196,12 +196,12 @@ Namespace SdkLibV64.Converter
                         ' second area be checked for this user.
                         GoTo EndProcess
                     End If
-                    If userData.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If userData.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' AuthDataArea is set just before each Copy. One user can yield two
                         ' entries, one per area, and each copy keeps its own area value.
                         userData.UserAuthData.AuthDataArea = "FirstArea"
                         registerUserList.Add(userData.Copy())
-                    ElseIf userData.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    ElseIf userData.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         sourceUserData = sourceUserList.ItemByAuthNo(Convert.ToInt32(userData.AuthUserSetting.AuthNo))
                         If userData.UserAuthData.AuthData.Equals(sourceUserData.UserAuthData.AuthData) = False Then
                             userData.UserAuthData.AuthDataArea = "FirstArea"
@@ -216,10 +216,10 @@ EndProcess:
                         ' The second area is the last step, so Continue For is enough to skip it.
                         Continue For
                     End If
-                    If userData.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If userData.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         userData.UserAuthData.AuthDataArea = "SecondArea"
                         registerUserList.Add(userData.Copy())
-                    ElseIf userData.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    ElseIf userData.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         sourceUserData = sourceUserList.ItemByAuthNo(Convert.ToInt32(userData.AuthUserSetting.AuthNo))
                         If userData.UserAuthData.AuthData2.Equals(sourceUserData.UserAuthData.AuthData2) = False Then
                             userData.UserAuthData.AuthDataArea = "SecondArea"
@@ -240,7 +240,7 @@ EndProcess:
             For Each userData In userList
                 ' Each area is checked on its own, so one user can produce a FirstArea delete, a
                 ' SecondArea delete, or both.
-                If userData.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso userData.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If userData.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso userData.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If userData.UserAuthData.AuthData Is Nothing OrElse "".Equals(userData.UserAuthData.AuthData) Then
                         sourceUserData = sourceUserList.ItemByAuthNo(Convert.ToInt32(userData.AuthUserSetting.AuthNo))
                         If sourceUserData IsNot Nothing AndAlso sourceUserData.UserAuthData IsNot Nothing AndAlso "".Equals(sourceUserData.UserAuthData.AuthData) = False Then
@@ -250,7 +250,7 @@ EndProcess:
                     End If
                 End If
 
-                If userData.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso userData.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If userData.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso userData.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If userData.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userData.UserAuthData.AuthData2) Then
                         sourceUserData = sourceUserList.ItemByAuthNo(Convert.ToInt32(userData.AuthUserSetting.AuthNo))
                         If sourceUserData IsNot Nothing AndAlso sourceUserData.UserAuthData IsNot Nothing AndAlso "".Equals(sourceUserData.UserAuthData.AuthData2) = False Then
@@ -281,7 +281,7 @@ EndProcess:
 
                 ' Only Add users are listed here. Edits are not, and a missing AuthNo becomes the
                 ' "0" placeholder.
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     End If
@@ -411,7 +411,7 @@ EndProcess:
 
             For index As Integer = 0 To srcTrackList.Count - 1
                 trackInfo = srcTrackList.Item(index)
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Edit Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If trackInfo.TrackSetting.TrackID Is Nothing OrElse trackInfo.TrackSetting.TrackID.Equals("") Then
                         trackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -445,7 +445,7 @@ EndProcess:
             For index As Integer = 0 To srcTrackList.Count - 1
                 trackInfo = srcTrackList.Item(index)
                 ' Only Add tracks are listed here. A missing TrackID becomes the "0" placeholder.
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If trackInfo.TrackSetting.TrackID Is Nothing OrElse trackInfo.TrackSetting.TrackID.Equals("") Then
                         trackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -473,7 +473,7 @@ EndProcess:
                 userInfo = srcUserList.Item(index)
 
                 ' Deletes with a Nothing, "" or "0" AuthNo are dropped.
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If userInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso _
                         userInfo.AuthUserSetting.AuthNo.Equals("") = False AndAlso _
                             userInfo.AuthUserSetting.AuthNo.Equals("0") = False Then
@@ -500,7 +500,7 @@ EndProcess:
 
                 userInfo = srcUserList.Item(index)
 
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If userInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso _
                         userInfo.AuthUserSetting.AuthNo.Equals("") = False AndAlso _
                             userInfo.AuthUserSetting.AuthNo.Equals("0") = False Then
@@ -535,7 +535,7 @@ EndProcess:
 
                 userInfo = srcUserList.Item(index)
 
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If userInfo.TrackSetting.TrackID IsNot Nothing AndAlso _
                         userInfo.TrackSetting.TrackID.Equals("") = False AndAlso _
                             userInfo.TrackSetting.TrackID.Equals("0") = False Then
@@ -569,7 +569,7 @@ EndProcess:
 
                 trackInfo = srcTrackList.Item(index)
                 ' Deletes with a Nothing, "" or "0" TrackID are dropped.
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If trackInfo.TrackSetting.TrackID IsNot Nothing AndAlso _
                         trackInfo.TrackSetting.TrackID.Equals("") = False AndAlso _
                             trackInfo.TrackSetting.TrackID.Equals("0") = False Then
@@ -644,7 +644,7 @@ EndProcess:
                 Dim appendUserData As DataObjectNameSpace.CUserInfo
 
                 appendUserData = appendUserList.Item(index)
-                If appendUserData.EditFlag = CEnumDefine.EEditFlag.Add OrElse appendUserData.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If appendUserData.EditFlag = CEnumDefine.EEditFlag.Appended OrElse appendUserData.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' A box is built only when the box limit is off, or on with a LimitValue above
                     ' 0. A limit of 0 means no box for that user.
                     If appendUserData.AuthUserSetting.BoxNumberLimit.IsLimitOn = False OrElse
@@ -700,10 +700,10 @@ EndProcess:
                     ' so these four flags go on to the Remove below. Any other flag, such as Add
                     ' or Delete, skips it, and its TrackID goes back to the free pool.
                     Select Case trackInfo.EditFlag
-                        Case CEnumDefine.EEditFlag.None                  '変更なし(ID番号割り当て済み)
-                        Case CEnumDefine.EEditFlag.UIDChanged            'もともと認証情報のないユーザーが認証情報登録後に変更された。(ID番号割り当て済み)
-                        Case CEnumDefine.EEditFlag.NoBackupAccessibility '復元先にアクセス権無し(ID番号割り当て済み)
-                        Case CEnumDefine.EEditFlag.Edit                  '編集
+                        Case CEnumDefine.EEditFlag.Registered                  '変更なし(ID番号割り当て済み)
+                        Case CEnumDefine.EEditFlag.Modified            'もともと認証情報のないユーザーが認証情報登録後に変更された。(ID番号割り当て済み)
+                        Case CEnumDefine.EEditFlag.Registered '復元先にアクセス権無し(ID番号割り当て済み)
+                        Case CEnumDefine.EEditFlag.Modified                  '編集
                         Case Else
                             Continue For
                     End Select
@@ -714,7 +714,7 @@ EndProcess:
             Next
             For index As Integer = 0 To srcTrackList.Count - 1
                 Dim trackInfo As CTrackInfo = srcTrackList.Item(index)
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Edit Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' Unlike users, an Add track with a nonzero TrackID keeps that ID. Only "0"
                     ' IDs draw from the pool, in ascending order.
                     If trackInfo.TrackSetting.TrackID = "0" AndAlso assignedTrackIDList.Count > 0 Then
@@ -752,7 +752,7 @@ EndProcess:
 
                 userInfo = srcUserList.Item(index)
 
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' パスワードを削除対象から外す
                     '送信先に同一のUserNameとAuthNoのパスワードが設定されている場合はゴミが残るのでNothingをセットする。UserNameが一致しUserIDが違う場合は何が起きてるか分からないので今回はスルー
                     _beforeUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
@@ -810,10 +810,10 @@ EndProcess:
                     ' pool. A Delete user's number stays free and can be given to a new user in
                     ' the second pass.
                     Select Case userInfo.EditFlag
-                        Case CEnumDefine.EEditFlag.None                  '変更なし(ID番号割り当て済み)
-                        Case CEnumDefine.EEditFlag.UIDChanged            'もともと認証情報のないユーザーが認証情報登録後に変更された。(ID番号割り当て済み)
-                        Case CEnumDefine.EEditFlag.NoBackupAccessibility '復元先にアクセス権無し(ID番号割り当て済み)
-                        Case CEnumDefine.EEditFlag.Edit                  '編集
+                        Case CEnumDefine.EEditFlag.Registered                  '変更なし(ID番号割り当て済み)
+                        Case CEnumDefine.EEditFlag.Modified            'もともと認証情報のないユーザーが認証情報登録後に変更された。(ID番号割り当て済み)
+                        Case CEnumDefine.EEditFlag.Registered '復元先にアクセス権無し(ID番号割り当て済み)
+                        Case CEnumDefine.EEditFlag.Modified                  '編集
                         Case Else
                             Continue For
                     End Select
@@ -827,11 +827,11 @@ EndProcess:
                 classAnalysisResult = True
                 userInfo = srcUserList.Item(index)
 
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse
                        userInfo.AuthUserSetting.AuthNo.Equals("") OrElse
                        userInfo.AuthUserSetting.AuthNo = "0" OrElse
-                       userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                       userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' An Add always takes the next free number, even if it already has one.
                         ' When the pool is empty it keeps its current AuthNo, which is "0" if it
                         ' had none.
@@ -894,9 +894,9 @@ EndProcess:
                                                  ByVal BeforeAuthSetting As DataObjectV64.Device.UserAuth.CAuthSetting, _
                                                  ByVal AfterAuthSetting As DataObjectV64.Device.UserAuth.CAuthSetting)
             '対象外は変更せず
-            If BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthDefault AndAlso _
-                BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthLogin AndAlso _
-                BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.ImportConverter Then
+            If BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.None AndAlso _
+                BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
+                BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer Then
                 ' FromAddressLock2 is changed only when the before mode is SimpleAuthDefault,
                 ' SimpleAuthLogin or ImportConverter.
                 Exit Sub
@@ -904,9 +904,9 @@ EndProcess:
 
             '対象外は変更せず(Show validに戻す様必要あり?)
             '管理者とユーザー　もしくは　管理者のみ　の場合は　Show validに戻す？
-            If AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthLogin AndAlso _
-             AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.AdminAuthLogin AndAlso _
-             AfterAuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthNone Then
+            If AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
+             AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack AndAlso _
+             AfterAuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
             End If
 
             ' Any mode that gets past the first check ends up with "PriorityUserAddr".

@@ -1,0 +1,54 @@
+Imports System.Threading
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+
+''' <summary>
+''' The stand-in OpenAPI device (stubs/OpenApiDevice) started on a free port with one of this folder's data
+''' files, and the device as the device list holds it; the SdkLibs' controllers run on a UI thread, as under a plug-in.
+''' </summary>
+Public Class StandInDevice
+    Implements IDisposable
+
+    Private ReadOnly m_Device As OpenApiDevice.DeviceServer
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "SdkLibV6xTests" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New(ByVal dataFile As String)
+        m_Device = New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, dataFile))
+        m_Device.Start(0)
+        Directory.CreateDirectory(Folder)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Device.Stop()
+        Directory.Delete(Folder, True)
+    End Sub
+
+    Public Function DeviceInfo(ByVal password As String) As CDeviceManagementInfo
+        Dim info As New CDeviceManagementInfo
+        info.HostAddress = "127.0.0.1:" & m_Device.Port
+        info.ModelName = "Stand-in"
+        info.AdminInfo.Password = password
+        info.AdminInfo.SavePassword = True
+        For Each func As CEnumDefine.EFunction In {CEnumDefine.EFunction.Address, CEnumDefine.EFunction.AuthorityGroup, CEnumDefine.EFunction.UserAuth, CEnumDefine.EFunction.USERLIST}
+            info.LoadConfigList.Add(New CLoadConfig(func) With {.DoLoad = True, .DoWrite = True, .LoadOption = CEnumDefine.ELoadOption.FromDevice})
+        Next
+        info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.AdminSetting) With {.DoLoad = False})
+        Return info
+    End Function
+
+    Public Shared Sub OnUiThread(ByVal action As Action)
+        Dim failure As Exception = Nothing
+        Dim ui As New Thread(Sub()
+                                 Try
+                                     action()
+                                 Catch ex As Exception
+                                     failure = ex
+                                 End Try
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.Start()
+        ui.Join()
+        If failure IsNot Nothing Then Throw New Exception("UI thread failed", failure)
+    End Sub
+
+End Class
