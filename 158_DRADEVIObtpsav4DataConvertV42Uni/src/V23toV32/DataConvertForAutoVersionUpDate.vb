@@ -79,20 +79,20 @@ Namespace V23toV32.Common
                 ' Each case maps a member to the V3.2 member of the same name. The match is by
                 ' name, not by numeric value, so the two enums may number their members
                 ' differently.
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Equals
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Equals
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Disable
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Disable
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Invisibility
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Invisibility
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Lock
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Lock
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MinEdit
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.MinEdit
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ReadOnly
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -20,20 +20,20 @@ Public Class CCommon
         ' Members are matched by name, so the two enums may number their members differently
         ' without affecting the result.
         Select Case objEditFlag
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NOTCOMPLETED
-                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NOTCOMPLETED
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.COMPLETED
-                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.COMPLETED
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.WRITTEN
-                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.WRITTEN
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.SENT
-                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.SENT
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CHANGED
-                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.CHANGED
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETED
-                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETED
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NOTUSED
-                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NOTUSED
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                tmpEditFlag = V4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return tmpEditFlag

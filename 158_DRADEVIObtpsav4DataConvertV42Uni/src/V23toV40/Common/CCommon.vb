@@ -8,20 +8,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag
         Dim result As v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update
-                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Copy
-                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Move
-                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Move
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Error
-                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Error
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                result = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return result
     End Function

@@ -300,8 +300,8 @@ Namespace V30toV42.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
             Select Case enmEditFlag
-                Case EEditFlag.Add
-                    enmEditFlag = EEditFlag.Edit
+                Case EEditFlag.Appended
+                    enmEditFlag = EEditFlag.Modified
                 Case Else
             End Select
         End Sub

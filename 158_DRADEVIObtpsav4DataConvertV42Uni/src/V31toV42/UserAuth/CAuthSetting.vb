@@ -240,8 +240,8 @@ Namespace V31toV42.UserAuth
 		''' </summary>
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4doV42.Device.Common.CEnumDefine.EEditFlag)
 			Select Case (enmEditFlag)
-				Case v4doV42.Device.Common.CEnumDefine.EEditFlag.Add		' 追加
-					enmEditFlag = v4doV42.Device.Common.CEnumDefine.EEditFlag.Non
+				Case v4doV42.Device.Common.CEnumDefine.EEditFlag.Appended		' 追加
+					enmEditFlag = v4doV42.Device.Common.CEnumDefine.EEditFlag.Registered
 			End Select
 		End Sub
 

@@ -13,27 +13,20 @@ Public Class CCommon
         Dim editFlag As CEnumDefine.EEditFlag = 0
 
         Select Case objEditFlag
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added
-                editFlag = CEnumDefine.EEditFlag.Added
-
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                editFlag = CEnumDefine.EEditFlag.None
-
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                editFlag = CEnumDefine.EEditFlag.Modified
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                editFlag = CEnumDefine.EEditFlag.Appended
             Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                 editFlag = CEnumDefine.EEditFlag.Deleted
-
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Updated
-                editFlag = CEnumDefine.EEditFlag.Updated
-
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeletedCascade
-                editFlag = CEnumDefine.EEditFlag.DeletedCascade
-
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddedCascade
-                editFlag = CEnumDefine.EEditFlag.AddedCascade
-
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UpdatedListOnly
-                editFlag = CEnumDefine.EEditFlag.UpdatedListOnly
-
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                editFlag = CEnumDefine.EEditFlag.Registered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                editFlag = CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                editFlag = CEnumDefine.EEditFlag.OnError
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                editFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return editFlag
     End Function

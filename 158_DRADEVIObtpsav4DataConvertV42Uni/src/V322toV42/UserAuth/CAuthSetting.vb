@@ -309,8 +309,8 @@ Namespace V322toV42.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag)
             ' Only DeletedCascade is changed, to Added. Every other flag is left as it was.
             Select Case enmEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DeletedCascade
-                    enmEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

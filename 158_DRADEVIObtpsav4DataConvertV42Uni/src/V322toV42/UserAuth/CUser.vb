@@ -70,8 +70,8 @@ Namespace V322toV42.UserAuth
                     For i = intStartIndex To .Count - 1
                         '新規/変更の場合は対応関係を調べます
                         Select Case .Item(i).EditFlag
-                            Case V42.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                V42.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case V42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                V42.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ReDim Preserve grows the array by one slot and keeps the
                                 ' positions already stored.
                                 ReDim Preserve intCorrespondIndex(intCorrespondCount)
@@ -92,9 +92,9 @@ Namespace V322toV42.UserAuth
                         For Each userInfo In sourceList
                             '変更,追加,座標変更のみを対象とする
                             Select Case userInfo.EditFlag
-                                Case V322.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    V322.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                    V322.Device.Common.CEnumDefine.EEditFlag.Move
+                                Case V322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    V322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    V322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '変換したデータをコレクションに戻します
                                     ConvertItem(userInfo, .Item(intCorrespondIndex(intConvCount)))
 

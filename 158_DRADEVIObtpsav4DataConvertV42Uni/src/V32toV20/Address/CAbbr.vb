@@ -1,4 +1,4 @@
-Imports V2 = DRADEVIO.bt.psa.v2.DataObject
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject
 Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23
 Imports V32 = DRADEVIO.bt.psa.v3.DataObjectV32
 Imports ConvertV23 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity
@@ -23,9 +23,9 @@ Namespace V32toV20.Address
         '=========================================================
         Public Shared Function CreateCollection( _
             ByVal sourceList As V32.Device.Address.CAbbrCollection) _
-            As V2.Device.Address.CAbbrCollection
+            As V20.Device.Address.CAbbrCollection
 
-            Dim destList As V2.Device.Address.CAbbrCollection
+            Dim destList As V20.Device.Address.CAbbrCollection
             Dim destListV23 As V23.Device.Address.CAbbrCollection
 
             ' The intermediate V30 and V23 lists are built fresh at each step. Only the final step
@@ -53,7 +53,7 @@ Namespace V32toV20.Address
         '=========================================================
         Public Shared Function MoveCollection( _
             ByVal sourceList As V32.Device.Address.CAbbrCollection, _
-            ByRef destList As V2.Device.Address.CAbbrCollection, _
+            ByRef destList As V20.Device.Address.CAbbrCollection, _
             ByVal intStartIndex As Integer) _
             As Integer
 
@@ -78,8 +78,8 @@ Namespace V32toV20.Address
         '=========================================================
         Public Shared Function ConvertItem( _
             ByVal source As V32.Device.Address.CAbbr, _
-            ByRef dest As V2.Device.Address.CAbbr) _
-            As V2.Device.Address.CAbbr
+            ByRef dest As V20.Device.Address.CAbbr) _
+            As V20.Device.Address.CAbbr
 
             ' The intermediate steps get Nothing as dest, so they build new objects. Only the last
             ' step receives the caller's dest.

@@ -280,8 +280,8 @@ Namespace V32toV42.UserAuth
 
             ' Only Add is changed. Every other flag value is left as it is.
             Select Case enmEditFlag
-                Case v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
+                Case v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

@@ -251,8 +251,8 @@ Namespace V34toV42.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.READ
-                    enmEditFlag = CEnumDefine.EEditFlag.UPDATE
+                Case CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 #End Region

@@ -30,20 +30,20 @@ Namespace V40toV42.Common
             ' Members are mapped by name, so the conversion still holds if the two versions number
             ' their members differently.
             Select Case objEditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD
-                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NOTHING
-                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOTHING
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.TEMP_ADD
-                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.TEMP_ADD
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.TEMP_UPDATE
-                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.TEMP_UPDATE
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.TEMP_DELETE
-                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.TEMP_DELETE
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    retef = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return retef

@@ -316,8 +316,8 @@ Namespace V40toV42.UserAuth
             ' したがって他の編集状態に必要ない
             Select Case enmEditFlag
                 ' Only new_ is changed. Every other edit state is left as it is.
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.new_
-                    enmEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.mod_
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

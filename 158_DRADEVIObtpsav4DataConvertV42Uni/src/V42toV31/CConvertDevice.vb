@@ -1,0 +1,18 @@
+Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42
+
+Namespace V42toV31
+    ''' <summary>
+    ''' V4.2 data to V3.1 through V4.0: V42toV40, then the V4.0 converter's V40toV31.
+    ''' </summary>
+    Public Class CConvertDevice
+
+        Public Shared Function DeviceToV31(ByVal _Device As V42.CDevice) As Global.DRADEVIO.bt.psa.v3.DataObjectV31.CDevice
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V40toV31.CConvertDevice.DeviceToV31(V42toV40.CConvertDevice.DeviceToV40(_Device))
+        End Function
+
+        Public Shared Function DataDataToV31(ByVal source As V42.Device.CDeviceData) As Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.CDeviceData
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V40toV31.CConvertDevice.DataDataToV31(V42toV40.CConvertDevice.DataDataToV40(source))
+        End Function
+
+    End Class
+End Namespace

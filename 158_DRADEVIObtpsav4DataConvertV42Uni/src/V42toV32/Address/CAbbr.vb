@@ -1,0 +1,14 @@
+Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42
+
+Namespace V42toV32.Address
+    ''' <summary>
+    ''' Address list of V4.2 to V32, the same way as CConvertDevice.
+    ''' </summary>
+    Public Class CAbbr
+
+        Public Shared Function Convert(ByVal sourceList As V42.Device.Address.CAbbrCollection) As Global.DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbrCollection
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V40toV32.Address.CAbbr.Convert(V42toV40.Address.CAbbr.Convert(sourceList))
+        End Function
+
+    End Class
+End Namespace
