@@ -204,6 +204,8 @@ Namespace Address.Parameter
         Private myFileFormat As String = ScanFaxType_Pdf
         Private myEncipherPdfSetting As New CEncipherPdfSetting
         Private myPdfMergeType As String = PdfMergeType_Image
+        Private myOutputPageMode As String = OutputPageMode_AllPage
+        Private myPageUnit As String = "1"
         Private myZoom As New CZoom
         Private myOriginalErase As New COriginalErase
         Private myBind As New CBind
@@ -450,6 +452,24 @@ Namespace Address.Parameter
             End Set
         End Property
 
+        Public Property OutputPageMode() As String
+            Get
+                Return myOutputPageMode
+            End Get
+            Set(ByVal value As String)
+                myOutputPageMode = value
+            End Set
+        End Property
+
+        Public Property PageUnit() As String
+            Get
+                Return myPageUnit
+            End Get
+            Set(ByVal value As String)
+                myPageUnit = value
+            End Set
+        End Property
+
         ''' <summary>
         ''' ã‚ºãƒ¼ãƒ æ¯”çŽ‡
         ''' </summary>
@@ -655,6 +675,8 @@ Namespace Address.Parameter
                 .FileFormat = Me.FileFormat
                 .EncipherPdfSetting = Me.EncipherPdfSetting.Copy
                 .PdfMergeType = Me.PdfMergeType
+                .OutputPageMode = Me.OutputPageMode
+                .PageUnit = Me.PageUnit
                 .Zoom = Me.Zoom.Copy
                 .OriginalErase = Me.OriginalErase.Copy
                 .Bind = Me.Bind.Copy
