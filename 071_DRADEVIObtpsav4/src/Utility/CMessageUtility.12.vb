@@ -166,11 +166,11 @@ Namespace Utility
                         ' Nds and NdsBind share NdsInfo, and Ntlm and NTLMwD share NtlmInfo. Any
                         ' other type keeps no info block.
                         Case DataObjectV422.Device.Common.CEnumDefine.AuthServerType.Nds, _
-                             DataObjectV422.Device.Common.CEnumDefine.AuthServerType.NdsBind
+                             DataObjectV422.Device.Common.CEnumDefine.AuthServerType.Nds
                             authInfo.NdsInfo = oldAuthInfo.NdsInfo
                         Case DataObjectV422.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             authInfo.NtlmInfo = oldAuthInfo.NtlmInfo
-                        Case DataObjectV422.Device.Common.CEnumDefine.AuthServerType.NTLMwD
+                        Case DataObjectV422.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             authInfo.NtlmInfo = oldAuthInfo.NtlmInfo
                     End Select
                     Call serverSetting.AuthenticationServerInfoList.Add(authInfo)
@@ -186,7 +186,7 @@ Namespace Utility
                     authInfo.NtlmInfo = Nothing
                     authInfo.ServerName = Nothing
                     authInfo.ServerType = Nothing
-                    authInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+                    authInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                     Call serverSetting.AuthenticationServerInfoList.Add(authInfo)
                     If oldAuthInfo.Index = serverSetting.DefaultServer Then
                         serverSetting.DefaultServer = Nothing

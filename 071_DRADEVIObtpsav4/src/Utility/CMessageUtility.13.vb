@@ -277,26 +277,26 @@ Namespace Utility
                 Select Case TmpAuthDeviceSetting.AuthDataType
                     Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         TmpAuthDeviceSetting.CardAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric1
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric2
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric3
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricCard
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardIDm
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
                         TmpAuthDeviceSetting.CardAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UserNameCard
-                        TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SsfcCard1
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
                     Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UserCode
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
-                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UserName
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                        TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
+                    Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         TmpAuthDeviceSetting.BiometricAuthSetting = Nothing
                 End Select
 

@@ -541,7 +541,7 @@ Namespace Utility
                     ' Only stamps that are switched on are checked, and only against IDs listed in
                     ' source.
                     If pgKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
-                        For Each pgHead As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                        For Each pgHead As DataObjectV422.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                             ' Enable is compared case-sensitively with "Off", and the first
                             ' matching ID decides.
                             If pgKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(pgHead.HeaderFooterID) AndAlso pgHead.Enable.Equals("Off") Then

@@ -620,7 +620,7 @@ Namespace Utility
                 sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV422.Device.Address.CAbbr.GetPackageHeader)
 
                 For Each item As Device.Address.CAbbr In oAbbrCollection
-                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.DeleteAllLocal Then
+                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         sw.WriteLine(normalizedForPackageData(item.GetPackageDataRecord))
                         ' idx counts only the written records, so table keys match record
                         ' positions in the file and not positions in the collection.
@@ -666,7 +666,7 @@ Namespace Utility
                 sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV422.Device.Address.CGroupAbbr.GetPackageHeader)
 
                 For Each item As Device.Address.CGroupAbbr In oGroupAbbrCollection
-                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.DeleteAllLocal Then
+                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         sw.WriteLine(normalizedForPackageData(item.GetPackageDataRecord))
                         idx += 1
                         ' Keys count only the written records, so key 1 is the first group record
@@ -708,7 +708,7 @@ Namespace Utility
                 sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV422.Device.Address.CProgramKey.GetPackageHeader)
 
                 For Each item As Device.Address.CProgramKey In oProgramKeyCollection
-                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.DeleteAllLocal Then
+                    If item.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         sw.WriteLine(normalizedForPackageData(item.GetPackageDataRecord))
                         idx += 1
                         ' Keys follow record order in the file, not the position of the key in the

@@ -292,7 +292,7 @@ Namespace Utility
                 sw.WriteLine(DevUserAuth.CTrackInfo.GetPackageHeader())
 
                 For Each trackInfo As DevUserAuth.CTrackInfo In oTrackInfoCollection
-                    If trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         ' Write Data
                         sw.WriteLine(normalizedForPackageData(trackInfo.GetPackageDataRecord(False)))
                         ' データIDの記録
@@ -355,7 +355,7 @@ Namespace Utility
                 For Each user As DevUserAuth.CUserInfo In oUserInfoCollection
                     ' Only users flagged Delete are written, so htIDTable keys follow the written
                     ' lines, not positions in the collection.
-                    If user.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If user.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         ' Write Data
                         sw.WriteLine(normalizedForPackageData(user.GetPackageDataRecord(False))) 'TASK_009
                         ' データIDの記録

@@ -122,7 +122,7 @@ Namespace Utility
             If Not Obj Is Nothing Then
                 Abbr = CType(Obj, CAbbr)
                 ' The flags are combined with Or, so the object carries both Updated and Added.
-                Abbr.EditFlag = CEnumDefine.EEditFlag.Updated Or CEnumDefine.EEditFlag.Added
+                Abbr.EditFlag = CEnumDefine.EEditFlag.Modified Or CEnumDefine.EEditFlag.Appended
 
                 Return True
             End If
@@ -140,7 +140,7 @@ Namespace Utility
 
             If Not obj Is Nothing Then
                 GroupAbbr = CType(obj, CGroupAbbr)
-                GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Updated Or CEnumDefine.EEditFlag.Added
+                GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified Or CEnumDefine.EEditFlag.Appended
                 Return True
             End If
             Return False
@@ -176,7 +176,7 @@ Namespace Utility
                         End If
                     End With
                 End If
-                ProgramKey.EditFlag = CEnumDefine.EEditFlag.Updated Or CEnumDefine.EEditFlag.Added
+                ProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified Or CEnumDefine.EEditFlag.Appended
                 Return True
 
             End If
@@ -203,13 +203,13 @@ Namespace Utility
 
             If Not obj Is Nothing Then
                 AuthSetting = CType(obj, CAuthSetting)
-                AuthSetting.EditFlag = CEnumDefine.EEditFlag.Updated Or CEnumDefine.EEditFlag.Added
+                AuthSetting.EditFlag = CEnumDefine.EEditFlag.Modified Or CEnumDefine.EEditFlag.Appended
 
                 ' Only servers flagged with IsEntryInfo are marked as edited. The others keep the
                 ' flag the serializer left.
                 For i As Integer = 0 To AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Count - 1
                     If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).IsEntryInfo Then
-                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).EditFlag = CEnumDefine.EEditFlag.Updated Or CEnumDefine.EEditFlag.Added
+                        AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList(i).EditFlag = CEnumDefine.EEditFlag.Modified Or CEnumDefine.EEditFlag.Appended
                     End If
                 Next
 

@@ -572,7 +572,7 @@ Namespace Utility
             ' have empty Case bodies, so they keep authDataSize 0. In SetUserPackageAuthDataList
             ' those types use 16 instead.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case CUserAuthData.AuthDataTypeEnum.Bio
+                Case CUserAuthData.AuthDataTypeEnum.Biometric
                     authDataSize = 376       'set to BiometricAuth ==>376
                     Exit Select
                 Case CUserAuthData.AuthDataTypeEnum.Felica
@@ -581,7 +581,7 @@ Namespace Utility
                 Case CUserAuthData.AuthDataTypeEnum.Mifare
                     authDataSize = 4   'set to CardCheckAuth ==>4 
                     Exit Select
-                Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     authDataSize = 272   'set to CardCheckAuth ==>272 
                     Exit Select
                 Case CUserAuthData.AuthDataTypeEnum.FcfCampus
@@ -622,7 +622,7 @@ Namespace Utility
                 ' The same data is also copied into the field for its type. Hid, HidIClass and
                 ' other types get no type-specific copy.
                 Select Case userInfo.UserAuthData.AuthDataType
-                    Case CUserAuthData.AuthDataTypeEnum.Bio
+                    Case CUserAuthData.AuthDataTypeEnum.Biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
                         Exit Select
                     Case CUserAuthData.AuthDataTypeEnum.Felica
@@ -631,7 +631,7 @@ Namespace Utility
                     Case CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
                         Exit Select
-                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                         Exit Select
                     Case CUserAuthData.AuthDataTypeEnum.FcfCampus

@@ -129,7 +129,7 @@ Namespace Utility
                 ' The size is the byte count actually read, for example 5000 for a 5000-byte file,
                 ' and at most 8192.
                 abbr.SendConfiguration.AddressInfo.PhotoSize = count.ToString
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = Device.Common.CEnumDefine.EEditFlag.UPDATE
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
 
             Catch ex As Exception
             Finally
@@ -232,10 +232,10 @@ Namespace Utility
                     If ppnDoc.SelectSingleNode("//Name/text()") IsNot Nothing Then
                         ppn.Name = ppnDoc.SelectSingleNode("//Name/text()").Value
                         ppn.IsEntry = True
-                        ppn.EditFlag = Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        ppn.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified
                     Else
                         ppn.Name = ""
-                        ppn.EditFlag = Device.Common.CEnumDefine.EEditFlag.DELETE
+                        ppn.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     End If
                     ProgramPageNameInf.ProgramPageNameList.Add(ppn)
                     i += 1
@@ -329,7 +329,7 @@ Namespace Utility
                 For Each ti As CTrackInfo In oTrackInfoCollection
                     ' Inserted tracks are written with True and unchanged ones with False; tracks
                     ' with any other flag are left out.
-                    If ti.EditFlag = Device.Common.CEnumDefine.EEditFlag.INSERT Then
+                    If ti.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                         record = ti.GetPackageDataRecord(True)
                         ' 値の正規化
                         record = normalizedForPackageData(record)
@@ -338,7 +338,7 @@ Namespace Utility
                         ' The key is the record's position in the file; the third record written
                         ' maps 3 to its track name.
                         htIDTable(itemCount) = ti.TrackSetting.TrackName
-                    ElseIf ti.EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE Then
+                    ElseIf ti.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                         record = ti.GetPackageDataRecord(False)
                         ' 値の正規化
                         record = normalizedForPackageData(record)
@@ -385,7 +385,7 @@ Namespace Utility
                 fs.WriteLine(dataHeader.GetLine())
                 fs.WriteLine(CUserInfo.GetPackageHeader())
                 For Each ui As CUserInfo In oUserInfoCollection
-                    If ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE Then
+                    If ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                         ' itemCount is also the TryParse target here, so a non-numeric AuthNo
                         ' leaves it 0 and that user is not registered. This pass registers every
                         ' unchanged user's number before any insert, so a new user never takes a
@@ -396,7 +396,7 @@ Namespace Utility
                     End If
                 Next
                 For Each ui As CUserInfo In oUserInfoCollection
-                    If ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.INSERT Then
+                    If ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                         ' Keys in htIDTable stay Integer; a boxed Long or String of the same
                         ' number is a different key, and ContainsKey would miss it.
                         Dim newauthno As Integer = -1
@@ -438,7 +438,7 @@ Namespace Utility
                         End If
                         ' Registers the chosen number so that later inserted users skip it.
                         htIDTable(itemCount) = ui.AuthUserSetting.UserName
-                    ElseIf ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE Then
+                    ElseIf ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                         ' 値の正規化
                         record = normalizedForPackageData(ui.GetPackageDataRecord(False))
                         ' Unchanged users are written in this second pass, so records follow the
@@ -482,7 +482,7 @@ Namespace Utility
                 fs.WriteLine(dataHeader.GetLine)
                 fs.WriteLine(CUserInfo.GetAuthDataPackageHeader())
                 For Each ui As CUserInfo In oUserInfoCollection
-                    If ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.INSERT OrElse ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.NONE Then
+                    If ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse ui.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                         ' A user who matches the main type is written once, and the second card
                         ' type is not checked.
                         If ui.HasAuthData(deviceAuthType, sBioType) Then
@@ -496,7 +496,7 @@ Namespace Utility
                             ' The second card type is not tried for IDMFelica or IDMTypeB; users
                             ' without data for the main type are then left out.
                             Select Case deviceCardType2
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.IDMFelica, CAuthDeviceSetting.AuthDataTypeEnum.IDMTypeB
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica, CAuthDeviceSetting.AuthDataTypeEnum.None
                                     Continue For
                             End Select
                             If ui.HasAuthData(deviceCardType2, "") Then

@@ -120,8 +120,8 @@ Namespace Utility
                 swWriter.WriteLine(CAbbr.GetPackageHeader)
 
                 For Each Abbr As CAbbr In oAbbrCollection
-                    If Abbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edited OrElse _
-                        Abbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Unchanged Then
+                    If Abbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                        Abbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         '--- Photo の場合は切り捨てて Picture とする
                         If Abbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then
@@ -181,8 +181,8 @@ Namespace Utility
 
                 ' Entries are filtered on the same Edited/Unchanged rule as the speed-dial export.
                 For Each groupAbbr As CGroupAbbr In oGroupAbbrCollection
-                    If groupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edited OrElse _
-                        groupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Unchanged Then
+                    If groupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                        groupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         swWriter.WriteLine(normalizedForPackageData(groupAbbr.GetPackageDataRecord()))
 
@@ -234,8 +234,8 @@ Namespace Utility
                 swWriter.WriteLine(CProgramKey.GetPackageHeader)
 
                 For Each program As CProgramKey In oProgramKeyCollection
-                    If CType(program, CProgramKey).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edited OrElse _
-                        CType(program, CProgramKey).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Unchanged Then
+                    If CType(program, CProgramKey).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                        CType(program, CProgramKey).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                         ' SendGroup is set to "Send" on every exported key before its record is
                         ' built.

@@ -10,7 +10,6 @@ Namespace Utility
         Private Const NM_SOAP_ENV As String = "http://schemas.xmlsoap.org/soap/envelope/"
 
         ' initial systemAdmin password
-        Private Const INITIAL_COUNTER_PASSWORD As String = "<INITIAL_COUNTER_PASSWORD>"
 
         Public Shared Function ExtractAuthKey( _
             ByVal xmlMessage As String, _

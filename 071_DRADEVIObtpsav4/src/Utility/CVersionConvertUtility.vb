@@ -590,7 +590,7 @@ Public Class CVersionConvertUtility
         ' The public-user flag is cleared only when simple print-job-password authentication is
         ' set, with no server authentication and no tracking. Any other combination is left as it
         ' is.
-        If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.PrintJobPassword _
+        If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None _
             AndAlso targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() = False _
             AndAlso targetAuth.AuthSetting.IsTrackWithAuthentication = False _
             AndAlso targetAuth.AuthSetting.AuthMode.IsPublicUser Then
@@ -645,8 +645,8 @@ Public Class CVersionConvertUtility
                             'mifare setting is not available
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                        ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic _
-                            OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                        ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                            OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                             'can not shift from mifare to IC
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
@@ -656,13 +656,13 @@ Public Class CVersionConvertUtility
                             'felica setting is not available
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                        ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic _
-                            OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                        ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                            OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                             'can not shift from felica to IC
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                         End If
-                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic Then
+                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                         ' IC is refused only at 3.2 and 3.25; other versions fall through to the
                         ' hardware check.
                         If (oapVersion.Major = 3 AndAlso oapVersion.Minor = 2) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
@@ -674,13 +674,13 @@ Public Class CVersionConvertUtility
                                 'IC setting is not available
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                            ElseIf targetAuth.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic AndAlso targetAuth.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                            ElseIf targetAuth.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None AndAlso targetAuth.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                                 'can not shift from IC to other card type
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             End If
                         End If
-                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.fcf_campus Then
+                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus Then
                         ' AndAlso binds tighter than OrElse, so this reads as (major 3 and minor
                         ' below 4) or exactly 3.25. For example, 3.2 and 3.25 drop the card, while
                         ' 3.4 and any 4.x go on to the hardware check. The same test guards the
@@ -694,14 +694,14 @@ Public Class CVersionConvertUtility
                                 'FcfCampus setting is not available
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic _
-                               OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                               OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                                 'can not shift from FcfCampus to IC
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             End If
                         End If
-                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.fcf_general Then
+                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral Then
                         If oapVersion.Major = 3 AndAlso oapVersion.Minor < 4 OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                             'FcfGeneral is not available
                             sourceAuth.DeviceAuthMethod = "None"
@@ -711,8 +711,8 @@ Public Class CVersionConvertUtility
                                 'FcfGeneral setting is not available
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic _
-                                OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                                OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                                 'can not shift from FcfGeneral to IC
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
@@ -728,14 +728,14 @@ Public Class CVersionConvertUtility
                                 'Ssfc setting is not available
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic _
-                                OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                                OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                                 'can not shift from Ssfc to IC
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             End If
                         End If
-                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.mifare_pid Then
+                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid Then
                         If oapVersion.Major = 3 AndAlso oapVersion.Minor < 4 OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                             'mifare pid is not available
                             sourceAuth.DeviceAuthMethod = "None"
@@ -745,14 +745,14 @@ Public Class CVersionConvertUtility
                                 'mifare pid setting is not available
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic _
-                                OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                                OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                                 'can not shift from mifare_pid to IC
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             End If
                         End If
-                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.legic_pid Then
+                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid Then
                         If oapVersion.Major = 3 AndAlso oapVersion.Minor < 4 OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                             'Legic pid is not available
                             sourceAuth.DeviceAuthMethod = "None"
@@ -762,14 +762,14 @@ Public Class CVersionConvertUtility
                                 'Legic pid setting is not available
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic _
-                                OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                            ElseIf targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                                OrElse targetAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                                 'can not shift from Legic_pid to IC
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
                             End If
                         End If
-                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                    ElseIf sourceAuth.AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                         ' hid_class needs major version 4 or later.
                         If oapVersion.Major < 4 Then
                             'hid_class is not available
@@ -780,8 +780,8 @@ Public Class CVersionConvertUtility
                                 'hid class is not availabe
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting
-                            ElseIf targetAuth.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ic _
-                                AndAlso targetAuth.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hid_class Then
+                            ElseIf targetAuth.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None _
+                                AndAlso targetAuth.AuthDataType <> DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass Then
                                 'can not shift from hid class to other card type
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New DataObjectV422.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting

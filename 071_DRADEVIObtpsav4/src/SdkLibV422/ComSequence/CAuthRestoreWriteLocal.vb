@@ -33,7 +33,7 @@ Namespace SdkLibV422.ComSequence
             Me.m_CanRestoreAuthDevice = _CanRestoreAuthDevice
             Me.m_CanRestoreUserAuthData = _CanRestoreUserAuthData
         End Sub
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return Me.m_ResultDevice
             End Get
@@ -92,12 +92,12 @@ Namespace SdkLibV422.ComSequence
         ''' <summary>
         ''' Return Execute Result 
         ''' </summary>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return Me.m_ExecuteResult
             End Get
         End Property
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -105,7 +105,7 @@ Namespace SdkLibV422.ComSequence
                 Me.m_LastError = Value
             End Set
         End Property
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 Return m_Fault.faultcode
             End Get
@@ -136,7 +136,7 @@ Namespace SdkLibV422.ComSequence
                 Me.m_Parent = Value
             End Set
         End Property
-        Public Event PauseProgress() Implements IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
         Public Function WriteDeviceInfo() As Boolean
             ' Progress jumps to 100 before any data is written.
@@ -186,18 +186,18 @@ Namespace SdkLibV422.ComSequence
             ' The mode comes from the authentication just copied into B02. Users are cleared in
             ' user modes and tracks in CARD mode. OFF keeps both lists.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.OFF
+                Case DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     'NOP
-                Case DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_NUMBERING, DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_NAME
+                Case DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.CARD
+                Case DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
 
             End Select
             'finish
             Return True
         End Function
-        Public Event NextDevice(ByVal TargetDevice As DataObjectV422.CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     End Class
 End Namespace

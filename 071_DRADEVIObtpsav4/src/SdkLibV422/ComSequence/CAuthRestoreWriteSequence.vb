@@ -714,7 +714,7 @@ Public Class CAuthRestoreWriteSequence
 
     End Function
 
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As CUserInfo, _
            ByVal _CurrentDevice As CDeviceData) As Boolean
@@ -818,48 +818,48 @@ Public Class CAuthRestoreWriteSequence
     Private Function UserEditForCardType(ByRef _User As CUserInfo, _
                         ByVal deviceAuthType As CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
         Select Case deviceAuthType
-            Case CAuthDeviceSetting.AuthDataTypeEnum.NoAuth
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.NoAuth Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.None
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.None Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaIDmAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FelicaIDmAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Felica Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.MifareNumAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.MifareNumIDAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Mifare Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.HidCardNumAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.HID_CardNumAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Hid Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneralCardNumAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfGeneralCardNumAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusCardNumAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfCampusCardNumAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.SsfcCardNumAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.SsfcCardNumAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Ssfc Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPidCardNumAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.LegicPidCardNumAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.LegicPid Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePidCardNumAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.MifarePidCardNumAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.MifarePid Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClassCardNumAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.HidIClassCardNumAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.HidIClass Then
                     Return True
                 End If
-            Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivateSystemCodeAuthData
-                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FelicaPrivateSystemCodeAuthData Then
+            Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                     Return True
                 End If
         End Select
@@ -887,13 +887,13 @@ Public Class CAuthRestoreWriteSequence
 
                     deviceAuthType = GetAuthDataType()
                     userAuthType = GetAuthDataType2()
-                    availableAuthtype = CAuthDeviceSetting.AuthDataTypeEnum.NotSupport
+                    availableAuthtype = CAuthDeviceSetting.AuthDataTypeEnum.None
 
                     Select Case deviceAuthType
 
                         ' With no card type on the device, data is cleared only when the biometric
                         ' device type differs between the restore image and DeviceDataB02.
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.NoAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.None
                             ' bio auth data type chaged, clear the user auth data
                             If Not _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType = _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
@@ -903,14 +903,14 @@ Public Class CAuthRestoreWriteSequence
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
 
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.NotSupport
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.None
 
                         Case Else
 
                             If (UserEditForCardType(oUserInfo, deviceAuthType)) Then
                                 availableAuthtype = deviceAuthType
-                            ElseIf (userAuthType = CAuthDeviceSetting.AuthDataTypeEnum.NoAuth OrElse _
-                                userAuthType = CAuthDeviceSetting.AuthDataTypeEnum.NotSupport) Then
+                            ElseIf (userAuthType = CAuthDeviceSetting.AuthDataTypeEnum.None OrElse _
+                                userAuthType = CAuthDeviceSetting.AuthDataTypeEnum.None) Then
 
                                 ' The user's own type is tried only when it is NoAuth or
                                 ' NotSupport. UserEditForCardType returns False for NotSupport, so
@@ -926,66 +926,66 @@ Public Class CAuthRestoreWriteSequence
                     ' biometric and auth data are cleared. NoAuth and NotSupport leave the user as
                     ' it is.
                     Select Case availableAuthtype
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.NoAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.None
                             Continue For
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.NotSupport
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.None
                             Continue For
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaIDmAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             If Not oUserInfo.UserAuthData.CardType = "Felica" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.MifareNumAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             If Not oUserInfo.UserAuthData.CardType = "Mifare" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.HidCardNumAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             If Not oUserInfo.UserAuthData.CardType = "Hid" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneralCardNumAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             If Not oUserInfo.UserAuthData.CardType = "FcfGeneral" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusCardNumAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             If Not oUserInfo.UserAuthData.CardType = "FcfCampus" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.SsfcCardNumAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                             If Not oUserInfo.UserAuthData.CardType = "Ssfc" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPidCardNumAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             If Not oUserInfo.UserAuthData.CardType = "LegicPid" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePidCardNumAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             If Not oUserInfo.UserAuthData.CardType = "MifarePid" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
 
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivateSystemCodeAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             If Not oUserInfo.UserAuthData.CardType = "FelicaPrivate" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                 oUserInfo.UserAuthData.AuthData = ""
                             End If
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClassCardNumAuthData
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             If Not oUserInfo.UserAuthData.CardType = "HidIClass" Then
                                 oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                 oUserInfo.AuthUserSetting.BiometricAuthData = Nothing

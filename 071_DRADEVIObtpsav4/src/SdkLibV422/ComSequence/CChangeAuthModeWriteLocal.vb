@@ -27,9 +27,9 @@ Public Class CChangeAuthModeWriteLocal
 
         ' Tracks are converted only when the mode switches between IDPW and NAMEINFO. If the mode
         ' is unchanged, or either value is something else, they are left as they are.
-        If Data_beforetrackMode = CAuthSetting.ETrackModeSimple.IDPW AndAlso Data_aftertrackMode = CAuthSetting.ETrackModeSimple.NAMEINFO Then
+        If Data_beforetrackMode = CAuthSetting.ETrackModeSimple.Account AndAlso Data_aftertrackMode = CAuthSetting.ETrackModeSimple.Account Then
             trackMode = True
-        ElseIf Data_beforetrackMode = CAuthSetting.ETrackModeSimple.NAMEINFO AndAlso Data_aftertrackMode = CAuthSetting.ETrackModeSimple.IDPW Then
+        ElseIf Data_beforetrackMode = CAuthSetting.ETrackModeSimple.Account AndAlso Data_aftertrackMode = CAuthSetting.ETrackModeSimple.Account Then
             trackMode = True
         Else
             trackMode = False
@@ -43,7 +43,7 @@ Public Class CChangeAuthModeWriteLocal
 
             For index As Integer = 0 To trackInfoCollectionIn.Count - 1
                 'Name->Pass Info->Pass
-                If Data_aftertrackMode = CAuthSetting.ETrackModeSimple.IDPW Then
+                If Data_aftertrackMode = CAuthSetting.ETrackModeSimple.Account Then
                     ' For example, password "1234" becomes name "1234" and info "".
                     trackInfoCollectionIn(index).TrackSetting.TrackName = trackInfoCollectionIn(index).TrackSetting.TrackPassword
                     trackInfoCollectionIn(index).TrackSetting.TrackInfo = ""
@@ -129,10 +129,10 @@ Public Class CChangeAuthModeWriteLocal
             ' Basic and Windows auth drop the user list, and external auth drops the tracks.
             ' No-auth keeps both collections.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.NoAuth
-                Case CAuthSetting.EAuthModeSimple.BasicAuth, CAuthSetting.EAuthModeSimple.WindowsAuth
+                Case CAuthSetting.EAuthModeSimple.None
+                Case CAuthSetting.EAuthModeSimple.UserAuth, CAuthSetting.EAuthModeSimple.MiddleServer
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case CAuthSetting.EAuthModeSimple.ExternalAuth
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
             Return True
@@ -269,6 +269,6 @@ Public Class CChangeAuthModeWriteLocal
         End Get
     End Property
 
-    Public Event NextDevice(ByVal Index As Integer) Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 End Class
 End Namespace

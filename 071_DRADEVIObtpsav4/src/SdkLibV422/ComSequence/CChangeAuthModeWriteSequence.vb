@@ -501,7 +501,7 @@ Namespace SdkLibV422.ComSequence
                 ' Group boxes get their track owner back only when the simple track mode in
                 ' DeviceData is not なし. The box list still holds the attributes read before the
                 ' change, because the box calls above do not modify it.
-                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.なし Then
+                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                     bResult = Me.ChangeBoxTypeToGroup(Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                     If Not bResult Then
                         Me.LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -628,9 +628,9 @@ Namespace SdkLibV422.ComSequence
             Dim oldAuthDataState As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
             '入れ替える対象のデータかを判断する
-            If newAuthDataState = CAuthSetting.ETrackModeSimple.機器 AndAlso oldAuthDataState = CAuthSetting.ETrackModeSimple.トラック Then
+            If newAuthDataState = CAuthSetting.ETrackModeSimple.Account AndAlso oldAuthDataState = CAuthSetting.ETrackModeSimple.Account Then
                 bConvertFlag = True
-            ElseIf newAuthDataState = CAuthSetting.ETrackModeSimple.トラック AndAlso oldAuthDataState = CAuthSetting.ETrackModeSimple.機器 Then
+            ElseIf newAuthDataState = CAuthSetting.ETrackModeSimple.Account AndAlso oldAuthDataState = CAuthSetting.ETrackModeSimple.Account Then
                 bConvertFlag = True
             End If
 
@@ -643,7 +643,7 @@ Namespace SdkLibV422.ComSequence
             Dim trackInfoCollection As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
 
             For ii As Integer = 0 To trackInfoCollection.Count - 1
-                If oldAuthDataState = CAuthSetting.ETrackModeSimple.トラック Then
+                If oldAuthDataState = CAuthSetting.ETrackModeSimple.Account Then
                     ' Leaving トラック mode: the name takes the old password and the info is cleared.
                     ' Entering トラック mode: the password and info both take the name, e.g. name
                     ' "Sales" gives password "Sales" and info "Sales".
@@ -919,7 +919,7 @@ Namespace SdkLibV422.ComSequence
                 oTrackInfoCollection.Item(ii).TrackCounter.TrackID = strBuild
 
                 ' Each track is marked changed so that it is written back.
-                oTrackInfoCollection.Item(ii).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.変更あり
+                oTrackInfoCollection.Item(ii).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 oTrackIDLinkTable(oldTrackID) = strBuild
 
@@ -977,7 +977,7 @@ Namespace SdkLibV422.ComSequence
                 strBuild = (ii + 1).ToString()
                 oUserInfoCollection.Item(ii).AuthUserSetting.AuthNo = strBuild
                 oUserInfoCollection.Item(ii).AuthCounter.AuthNo = strBuild
-                oUserInfoCollection.Item(ii).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.変更あり
+                oUserInfoCollection.Item(ii).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 

@@ -794,7 +794,7 @@ Namespace SdkLibV422.ComSequence
                 trackID = Convert.ToString(row + 1)
                 oTrackInfoCollection(row).TrackSetting.TrackID = trackID
                 oTrackInfoCollection(row).TrackCounter.TrackID = trackID
-                oTrackInfoCollection(row).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Write
+                oTrackInfoCollection(row).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                 oTrackIDLinkTable(oldTrackID) = trackID
             Next
         End Sub
@@ -830,12 +830,12 @@ Namespace SdkLibV422.ComSequence
                 authNo = Convert.ToString(row + 1)
                 oUserInfoCollection(row).AuthUserSetting.AuthNo = authNo
                 oUserInfoCollection(row).AuthCounter.AuthNo = authNo
-                oUserInfoCollection(row).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Write
+                oUserInfoCollection(row).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
 
             Next
         End Sub
         '-----------------------------------------------------------------------
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -844,13 +844,13 @@ Namespace SdkLibV422.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Property Parent() As System.Windows.Forms.Form
+        Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -889,7 +889,7 @@ Namespace SdkLibV422.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 ' Returns "" when no fault has been recorded.
                 If m_Fault Is Nothing Then
@@ -943,7 +943,7 @@ Namespace SdkLibV422.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     Return ""
@@ -958,6 +958,6 @@ Namespace SdkLibV422.ComSequence
             m_Parent.Enabled = IsEnable
         End Sub
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
     End Class
 End Namespace

@@ -165,7 +165,7 @@ Namespace SdkLibV422.ComSequence
 
     Public Event NextProgress(ByVal percentage As Double) Implements IComExecutable.NextProgress
 
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 #End Region
 

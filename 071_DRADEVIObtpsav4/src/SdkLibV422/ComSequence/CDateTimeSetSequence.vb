@@ -184,7 +184,7 @@ Namespace SdkLibV422.ComSequence
       End Get
     End Property
 
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
   End Class
 

@@ -487,7 +487,7 @@ Namespace SdkLibV422.ComSequence
             Return False
         End Function
 
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -496,7 +496,7 @@ Namespace SdkLibV422.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -506,7 +506,7 @@ Namespace SdkLibV422.ComSequence
         ''' Returns -1 when there is no fault. A non-numeric fault code makes CInt throw. The setter
         ''' needs an existing fault.
         ''' </summary>
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 If m_Fault Is Nothing Then
                     Return -1
@@ -519,7 +519,7 @@ Namespace SdkLibV422.ComSequence
             End Set
         End Property
 
-        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.m_LastError
             End Get
@@ -528,7 +528,7 @@ Namespace SdkLibV422.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 If m_Fault Is Nothing Then
                     Return ""
@@ -597,7 +597,7 @@ Namespace SdkLibV422.ComSequence
         End Sub
 
 
-        Public ReadOnly Property LogFileName As String
+        Public ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
             Get
                 If Me.myLogger Is Nothing Then
                     Return ""

@@ -333,7 +333,7 @@ Namespace SdkLibV422.ComSequence
         ''' differences pass when the operation level was changed.
         ''' </summary>
         Private IsModedOperation As Boolean = False
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -349,7 +349,7 @@ Namespace SdkLibV422.ComSequence
         ''' </summary>
         Private Const CALLBACK_TIMEOUT As Integer = 600 '秒
         Private m_ExecuteResult As Boolean
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -357,7 +357,7 @@ Namespace SdkLibV422.ComSequence
         ''' <summary>
         ''' -1 means no fault has been recorded.
         ''' </summary>
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 If Not (m_Fault Is Nothing) Then
                     Return CInt(m_Fault.faultcode)
@@ -368,7 +368,7 @@ Namespace SdkLibV422.ComSequence
                 m_Fault.faultcode = value
             End Set
         End Property
-        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -379,7 +379,7 @@ Namespace SdkLibV422.ComSequence
         ''' <summary>
         ''' Returns a single space, not an empty string, when no fault was recorded.
         ''' </summary>
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 If m_Fault Is Nothing Then
                     Return " "
@@ -391,7 +391,7 @@ Namespace SdkLibV422.ComSequence
             End Set
         End Property
         Private m_Parent As Form
-        Public Property Parent() As Form
+        Public Property Parent() As Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -428,8 +428,8 @@ Namespace SdkLibV422.ComSequence
         ''' </summary>
         Public Event PauseProgress(ByVal c As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
-        Private m_DeviceManagementInfo As CDeviceManagementInfo
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        ' Stores into CSdkSequence's m_DeviceManagementInfo, which Connect and the requests read.
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -477,7 +477,7 @@ Namespace SdkLibV422.ComSequence
         ''' <summary>
         ''' Returns an empty string when no logger exists.
         ''' </summary>
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     Return ""
@@ -517,7 +517,7 @@ Namespace SdkLibV422.ComSequence
                 Return False
             End If
             ' 認証および印刷モードは同じか？
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Self _
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuth _
                     OrElse m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                 ' Checked only when the device is not in Self authentication, or has a track mode
                 ' other than None.
@@ -598,7 +598,7 @@ Namespace SdkLibV422.ComSequence
                 localRegistUserList = CAuthDataUtility.CreateRegistUserListOmitIcCard(m_targetDevice)
 
                 ' デバイス認証情報設定
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.NotModified AndAlso WriteDevicePermanentSetting_Authentication() = False Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered AndAlso WriteDevicePermanentSetting_Authentication() = False Then
                     LastError = CSdkSequence.ESDKLIBERROR.SET_AUTHSETTING
                     Return False
                 End If
@@ -1687,7 +1687,7 @@ SetProgramPageName:
                 Return False
             End If
             ' 認証および印刷モードは同じか？
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Self _
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.UserAuth _
                     OrElse m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
                 If m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) = False Then
                     LastError = CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
@@ -1779,7 +1779,7 @@ SetProgramPageName:
                 localDeleteTrackList = CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 
                 ' デバイス認証情報設定
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.NotModified AndAlso WriteDevicePermanentSetting_Authentication() = False Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered AndAlso WriteDevicePermanentSetting_Authentication() = False Then
                     LastError = CSdkSequence.ESDKLIBERROR.SET_AUTHSETTING
                     Return False
                 End If

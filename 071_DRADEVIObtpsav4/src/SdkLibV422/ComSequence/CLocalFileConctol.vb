@@ -149,7 +149,7 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = 1 To 2000
 					oAbbr = New DataObjectV422.Device.Address.CAbbr()
 					oAbbr.AbbrNo = i.ToString("D3")
-					oAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+					oAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 					' Every slot starts with EditFlag None, so an empty slot differs from a saved
 					' NoChange entry.
 					.AbbrCollection.Add(oAbbr.Copy())
@@ -158,14 +158,14 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = 1 To 100
 					oGroupAbbr = New DataObjectV422.Device.Address.CGroupAbbr()
 					oGroupAbbr.GroupAbbrNo = i.ToString("D3")
-					oGroupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+					oGroupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 					.GroupAbbrCollection.Add(oGroupAbbr.Copy())
 				Next
 				Dim oProgramKey As DataObjectV422.Device.Address.CProgramKey
 				For i As Integer = 1 To 400
 					oProgramKey = New DataObjectV422.Device.Address.CProgramKey()
 					oProgramKey.KeyNo = i.ToString("D3")
-					oProgramKey.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+					oProgramKey.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 					.ProgramKeyCollection.Add(oProgramKey.Copy())
 				Next
 			End With
@@ -219,14 +219,14 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = 0 To _Device.DeviceData.Address.AbbrCollection.Count - 1
 					oAbbr = _Device.DeviceData.Address.AbbrCollection.Item(i)
 					Select Case oAbbr.EditFlag
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
-							oAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+							oAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 						' A deleted address entry is replaced by an empty one with the same
 						' number, so these collections keep their size and slot numbering.
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
 							Dim oEmptyAbbr As DataObjectV422.Device.Address.CAbbr = New DataObjectV422.Device.Address.CAbbr()
 							oEmptyAbbr.AbbrNo = oAbbr.AbbrNo
-							oEmptyAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+							oEmptyAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 							oAbbr = oEmptyAbbr
 					End Select
 					_Device.DeviceData.Address.AbbrCollection.Item(i) = oAbbr
@@ -235,12 +235,12 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
 					oGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
 					Select Case oGroupAbbr.EditFlag
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
-							oGroupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+							oGroupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
 							Dim oEmptyGroupAbbr As DataObjectV422.Device.Address.CGroupAbbr = New DataObjectV422.Device.Address.CGroupAbbr()
 							oEmptyGroupAbbr.GroupAbbrNo = oGroupAbbr.GroupAbbrNo
-							oEmptyGroupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+							oEmptyGroupAbbr.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 							oGroupAbbr = oEmptyGroupAbbr
 					End Select
 					_Device.DeviceData.Address.GroupAbbrCollection(i) = oGroupAbbr
@@ -249,12 +249,12 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
 					oProgramKey = _Device.DeviceData.Address.ProgramKeyCollection.Item(i)
 					Select Case oProgramKey.EditFlag
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
-							oProgramKey.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+							oProgramKey.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
 							Dim oEmptyProgramKey As DataObjectV422.Device.Address.CProgramKey = New DataObjectV422.Device.Address.CProgramKey()
 							oEmptyProgramKey.KeyNo = oProgramKey.KeyNo
-							oEmptyProgramKey.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+							oEmptyProgramKey.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 							oProgramKey = oEmptyProgramKey
 					End Select
 					_Device.DeviceData.Address.ProgramKeyCollection.Item(i) = oProgramKey
@@ -265,8 +265,8 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
 					oUser = _Device.DeviceData.Authentication.UserCollection.Item(i)
 					Select Case oUser.EditFlag
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange
-							oUser.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+							oUser.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 					End Select
 					_Device.DeviceData.Authentication.UserCollection.Item(i) = oUser
 				Next
@@ -275,7 +275,7 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
 					oUser = _Device.DeviceData.Authentication.UserCollection.Item(i)
 					Select Case oUser.EditFlag
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
 							_Device.DeviceData.Authentication.UserCollection.RemoveAt(i)
 					End Select
 				Next
@@ -289,8 +289,8 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
 					oTrack = _Device.DeviceData.Authentication.TrackCollection.Item(i)
 					Select Case oTrack.EditFlag
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange
-							oTrack.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+							oTrack.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 					End Select
 					_Device.DeviceData.Authentication.TrackCollection.Item(i) = oTrack
 				Next
@@ -299,7 +299,7 @@ Namespace SdkLibV422.ComSequence
 				For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
 					oTrack = _Device.DeviceData.Authentication.TrackCollection.Item(i)
 					Select Case oTrack.EditFlag
-						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
 							_Device.DeviceData.Authentication.TrackCollection.RemoveAt(i)
 					End Select
 				Next

@@ -58,8 +58,8 @@ Namespace SdkLibV422.ComSequence
 					smimeInfo = m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(item)
 					' Only added or updated entries are sent. Unchanged entries and entries with
 					' no certificate data are skipped and not counted.
-					If smimeInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ADD OrElse _
-					   smimeInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UPDATE Then
+					If smimeInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+					   smimeInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
 						'電子署名用証明書の設定＆適用
 						certContent = smimeInfo.SendConfiguration.AddressInfo.CertificationData
@@ -160,7 +160,7 @@ Namespace SdkLibV422.ComSequence
 			Dim Message As String = CResourceUtility.GetResourceMessage("DeleteUserAuthDataMsg")
 			Dim CurrentPos As String = "/" & CType(_UserInfoCollection.Count, String)
 			paramAuthDataType = GetAuthDataType()
-			SetAuthDataType = DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.NoExist
+			SetAuthDataType = DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
 
 			autinfoNo = 0
 			Dim user As DataObjectV422.Device.UserAuth.CUserInfo
@@ -186,25 +186,25 @@ Namespace SdkLibV422.ComSequence
 						' map to card. Any other type leaves authMethod empty and the user is
 						' skipped.
 						Select Case paramAuthDataType
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIO
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
 								authMethod = "BiometricAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ASCARD1
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ASCARD2
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CPCARD
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CRCARD
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LDAPCARD
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ARCARD
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.EXTID1
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.EXTID2
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
-							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MCCARD
+							Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 								authMethod = "CardAuth"
 						End Select
 						If Not authMethod.Equals("") Then
@@ -320,9 +320,9 @@ Namespace SdkLibV422.ComSequence
 				request.LockKey = m_LockKey
 
 				Select Case paramAuthDataType
-					Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIO
+					Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
 						request.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-					Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ARCARD
+					Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 						' ARCARD data is not packaged, and the step succeeds without contacting
 						' the device.
 						Return True

@@ -147,7 +147,7 @@ Partial Public MustInherit Class CSdkSequence
             For i = 0 To _TrackInfoCollection.Count - 1
                 _trackinfo = _TrackInfoCollection.Item(i)
 
-                If _trackinfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If _trackinfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     RaiseEvent NowExcutingStatus(_msgProgramName + CStr(i + 1) + TrackinfoCount)
                     Dim TrackSettingXml As String = CMessageUtility.GetTrackSettingMessage(_trackinfo.TrackSetting, m_MessageNamespace)
 
@@ -305,7 +305,7 @@ Partial Public MustInherit Class CSdkSequence
 
             For i As Integer = 0 To _TrackInfoCollection.Count - 1
                 _trackinfo = _TrackInfoCollection.Item(i)
-                If _trackinfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _trackinfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     RaiseEvent NowExcutingStatus(_msgProgramName + CStr(i + 1) + TrackinfoCount)
                     _trackinfo.TrackSetting.TrackID = "0"
                     Dim TrackSettingXml As String = CMessageUtility.GetTrackSettingMessage(_trackinfo.TrackSetting, m_MessageNamespace)
@@ -543,10 +543,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #End Region
 
-    ''' <summary>
-    ''' Sequence
-    ''' </summary>
-    Public ReadOnly Property Result As Boolean
 
 
 End Class

@@ -49,7 +49,7 @@ Namespace SdkLibV422.ComSequence
             Dim bIsOverWrite As Boolean = True
             Dim iExecutingIndex As Integer = 0
 
-            Dim strDisp As String = "SetAbbrMsg".GetResourceMessage()
+            Dim strDisp As String = CResourceUtility.GetResourceMessage("SetAbbrMsg")
             ' This runs outside the Try, so a Nothing list throws to the caller instead of
             ' returning False.
             Dim strExecutingIndex As String = "/" & CStr(abbrList.Count)
@@ -136,7 +136,7 @@ Namespace SdkLibV422.ComSequence
                 Dim i As Integer
                 For i = 0 To abbrList.Count - 1
                     Dim abbr As CAbbr = abbrList.Item(i)
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' Entries whose send mode the device does not support are not sent. They
                         ' are still logged as succeeded at 186.
                         If Me.isSupportedSendMode(abbr) = True Then
@@ -318,7 +318,7 @@ Namespace SdkLibV422.ComSequence
             Dim bIsOverWrite As Boolean = True
             Dim abbr As CAbbr
 
-            Dim strDisp As String = "DeleteAbbrMsg".GetResourceMessage()
+            Dim strDisp As String = CResourceUtility.GetResourceMessage("DeleteAbbrMsg")
             ' Evaluated outside the Try, so a Nothing list throws to the caller.
             Dim strExecutingIndex As String = "/" & CType(abbrList.Count, String)
 
@@ -373,7 +373,7 @@ Namespace SdkLibV422.ComSequence
             Dim bIsOverWrite As Boolean = True
             Dim grpAbbr As CGroupAbbr
 
-            Dim strDisp As String = "DeleteGroupAbbrMsg".GetResourceMessage()
+            Dim strDisp As String = CResourceUtility.GetResourceMessage("DeleteGroupAbbrMsg")
             ' Evaluated outside the Try, so a Nothing list throws to the caller.
             Dim strExecutingIndex As String = "/" & CType(grpList.Count, String)
 
@@ -430,7 +430,7 @@ Namespace SdkLibV422.ComSequence
             Dim bIsOverWrite As Boolean = True
             Dim pgKey As CProgramKey
 
-            Dim strDisp As String = "DeleteProgramKeyMsg".GetResourceMessage()
+            Dim strDisp As String = CResourceUtility.GetResourceMessage("DeleteProgramKeyMsg")
             ' Evaluated outside the Try, so a Nothing list throws to the caller.
             Dim strExecutingIndex As String = "/" & CType(pgList.Count, String)
 
@@ -492,7 +492,7 @@ Namespace SdkLibV422.ComSequence
             Dim bIsOverWrite As Boolean = True
             Dim sModeDi As CSMimeSetting
 
-            Dim strDisp As String = "DeleteSMimeMsg".GetResourceMessage()
+            Dim strDisp As String = CResourceUtility.GetResourceMessage("DeleteSMimeMsg")
             Dim strExecutingIndex As String = "/" & CType(smimeDataList.Count, String)
 
             Try

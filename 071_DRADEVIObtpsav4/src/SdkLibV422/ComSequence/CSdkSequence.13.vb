@@ -58,7 +58,7 @@ Namespace SdkLibV422.ComSequence
                     grp = grpList(index)
                     ' Only entries marked Add are sent; every other EditFlag is skipped without a
                     ' log entry.
-                    If grp.EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add Then
+                    If grp.EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         Continue For
                     End If
                     'increment target counter
@@ -523,7 +523,7 @@ Namespace SdkLibV422.ComSequence
                     pg = pgList(index)
 
                     'Skip delete data.
-                    If pg.EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add Then
+                    If pg.EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         Continue For
                     End If
 

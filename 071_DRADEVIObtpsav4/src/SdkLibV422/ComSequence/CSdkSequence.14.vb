@@ -78,7 +78,7 @@ Namespace SdkLibV422.ComSequence
 
                         ' Only entries newly added in this session that send to a box get a box,
                         ' so existing or deleted entries never create one.
-                        If abbr.EditFlag = CEnumDefine.EEditFlag.Add AndAlso abbr.IsSendModeTypeBox() Then
+                        If abbr.EditFlag = CEnumDefine.EEditFlag.Appended AndAlso abbr.IsSendModeTypeBox() Then
 
                             ' Progress advances before the request, so an entry whose box creation
                             ' fails still moves the progress value.
@@ -188,7 +188,7 @@ Namespace SdkLibV422.ComSequence
 
                 For Each abbr As CAbbr In Me.m_targetDevice.DeviceDataB02.Address.AbbrCollection
 
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then
 
                         If tsi.IsLinkedToAbbr(abbr.AbbrNo) Then
                             ' The link flags are only ever set to True here, never cleared, so a
@@ -226,7 +226,7 @@ Namespace SdkLibV422.ComSequence
             ' A conflict needs all four conditions: simple mode is Track, Track runs without user
             ' authentication, the auth device is supported, and printer job store mode is on. Each
             ' failed check returns False early.
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Track Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return False
             End If
 

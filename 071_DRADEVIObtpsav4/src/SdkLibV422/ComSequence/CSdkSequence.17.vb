@@ -19,39 +19,6 @@ Namespace SdkLibV422.ComSequence
 
 
 #Region "メンバ変数"
-        ''' <summary>
-        ''' Model object that every successful fetch in this file writes into. Each method fills
-        ''' only its own branch of it and leaves the rest as it was.
-        ''' </summary>
-        Protected m_targetDevice As CDevice            ' 接続予定デバイス
-        <CLSCompliant(False)>
-        Protected m_Req As AppRequest                  ' 通信用クラス
-        ''' <summary>
-        ''' Raw text of the most recent response. Every request overwrites it before the ack check,
-        ''' so after a failed call it holds the fault response rather than the last good one.
-        ''' </summary>
-        Protected m_Response As String                 ' レスポンス
-        ''' <summary>
-        ''' Inserted as it is into every request body by String.Format, so it must already be text
-        ''' that is valid inside an XML element.
-        ''' </summary>
-        Protected m_AuthKey As String                  ' 認証キー
-        ''' <summary>
-        ''' Passed to both the ack check and the parser of every response. A value that does not
-        ''' match the device's messages sends every call down the fault path or makes parsing fail.
-        ''' </summary>
-        Protected m_MessageNamespace As String
-        ''' <summary>
-        ''' Assigned only on the fault path and never cleared on success, so it can still hold an
-        ''' earlier call's fault.
-        ''' </summary>
-        Protected m_Fault As CFault
-        Protected myLogger As ILogger
-        ''' <summary>
-        ''' Consulted only by GetEnableFunctionInfo, and there outside its Try. It must be set
-        ''' before that call, or the exception reaches the caller.
-        ''' </summary>
-        Protected m_SupportApiList As System.Collections.Specialized.StringCollection
 
 #End Region
 

@@ -352,9 +352,9 @@ Namespace SdkLibV422.ComSequence
         ''' Only LOCAL_AUTH_USER and NET_AUTH count as user authentication.
         ''' </summary>
         Protected Function isUserAuthOn(ByVal target As CAuthSetting) As Boolean
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.LOCAL_AUTH_USER Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.NET_AUTH Then
+            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer Then
                 Return True
             Else
                 Return False
@@ -365,11 +365,11 @@ Namespace SdkLibV422.ComSequence
         ''' DEPARTMENT_CODE_AUTH, C3_AUTH and NET_AUTH count as track management.
         ''' </summary>
         Protected Function isTrackManagementOn(ByVal target As CAuthSetting) As Boolean
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.DEPARTMENT_CODE_AUTH Then
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.C3_AUTH Then
+            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return True
-            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.NET_AUTH Then
+            ElseIf target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer Then
                 Return True
             Else
                 Return False

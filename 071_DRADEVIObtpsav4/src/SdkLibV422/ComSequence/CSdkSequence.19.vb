@@ -88,7 +88,7 @@ Namespace SdkLibV422.ComSequence
                             authDataType = "CardAuth"
                             CardType = "Hid"
                             cardDataSize = 16
-                        Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF
+                        Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             authDataType = "CardAuth"
                             CardType = "FcfGeneral"
                             ' These card types carry 16 * 17 = 272 bytes, so their data is padded
@@ -102,15 +102,15 @@ Namespace SdkLibV422.ComSequence
                             authDataType = "CardAuth"
                             CardType = "Ssfc"
                             cardDataSize = 16 * 17
-                        Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Legic
+                        Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             authDataType = "CardAuth"
                             CardType = "LegicPid"
                             cardDataSize = 16
-                        Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare_PID
+                        Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             authDataType = "CardAuth"
                             CardType = "MifarePid"
                             cardDataSize = 16
-                        Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_IClass
+                        Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             authDataType = "CardAuth"
                             CardType = "HidIClass"
                             cardDataSize = 16
@@ -210,7 +210,7 @@ Namespace SdkLibV422.ComSequence
         ''' does not affect the result, and any type not listed gives Not_Entry.
         ''' </summary>
         Private Function ConvertAuthDataType(oDeviceType As DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum, oUserDeviceType As DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum) As DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum
-            Dim AuthDataType As DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Not_Entry
+            Dim AuthDataType As DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
             Select Case oUserDeviceType
                 Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                     AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
@@ -220,18 +220,18 @@ Namespace SdkLibV422.ComSequence
                     AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                 Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid
                     AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
-                Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCF
-                    AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCF
+                Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
+                    AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                 Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FCFCampus
                     AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FCFCampus
                 Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.SSFC
                     AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC
-                Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Legic
-                    AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Legic
-                Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare_PID
-                    AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare_PID
-                Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HID_IClass
-                    AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_IClass
+                Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
+                    AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
+                    AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass
+                    AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                 Case DataObjectV422.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate
                     AuthDataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
             End Select

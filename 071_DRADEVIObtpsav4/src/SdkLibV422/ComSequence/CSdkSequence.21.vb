@@ -38,34 +38,6 @@ Namespace SdkLibV422.ComSequence
         '-----------------2013/04/23 Refactoring Start--------------------
         '-----------------2013/04/23 Refactoring End  --------------------
 
-        ''' <summary>
-        ''' AppRequest Interface
-        ''' </summary>
-        ''' <remarks></remarks>
-#Disable Warning BC40008 ' クラスメンバーまたは構造体メンバーは、クラスまたは構造体が CLS に準拠している場合、CLS に準拠している必要があります。
-        ''' <summary>
-        ''' The field is excluded from CLS compliance, together with the warning suppression around
-        ''' it. Code in languages that require CLS-compliant members may not be able to use it.
-        ''' </summary>
-        <System.CLSCompliant(False)>
-        Protected m_Req As AppRequest
-#Enable Warning BC40008 ' クラスメンバーまたは構造体メンバーは、クラスまたは構造体が CLS に準拠している場合、CLS に準拠している必要があります。
-
-        ''' <summary>
-        ''' OAP Version
-        ''' </summary>
-        ''' <remarks></remarks>
-        '#7949 2014/05/05 Change
-        ' Change Step 1 Start
-#Disable Warning BC40008 ' クラスメンバーまたは構造体メンバーは、クラスまたは構造体が CLS に準拠している場合、CLS に準拠している必要があります。
-        ''' <summary>
-        ''' The field is excluded from CLS compliance for the same reason as m_Req.
-        ''' </summary>
-        <System.CLSCompliant(False)>
-        Protected m_OapVersion As ExVersion
-#Enable Warning BC40008 ' クラスメンバーまたは構造体メンバーは、クラスまたは構造体が CLS に準拠している場合、CLS に準拠している必要があります。
-        ' Change Step 1 End
-
         '#7673 2014/02/24 Change
         ' Change Step 01 Start
 

@@ -363,9 +363,9 @@ Namespace SdkLibV422.ComSequence
                 ' Pin has nothing to delete, so it returns True with no request. Any other type is
                 ' sent as card data.
                 Select Case authDataType
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.id
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         appReqObj.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.pin
+                    Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         ' Returning inside the Try still runs Finally; the attachment has not been
                         ' written yet, which is why Finally checks Exists.
                         Return True

@@ -314,7 +314,7 @@ Partial Public MustInherit Class CSdkSequence
 
     Protected Function isSupportUserAuthAndTrack() As Boolean
         ' True only for UserAndTrack. User-only or track-only modes return False.
-        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack Then
+        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
             Return False
         End If
 
@@ -339,9 +339,9 @@ Partial Public MustInherit Class CSdkSequence
         ' including UserAndTrack, counts as supporting public users.
         Try
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.Device
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return False
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.Track
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
                 Case Else
                     Return True

@@ -653,7 +653,7 @@ Namespace SdkLibV422.ComSequence
             Try
                 For i As Integer = 0 To _UserInfoCollection.Count - 1
                     _userInfo = _UserInfoCollection.Item(i)
-                    If _userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If _userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                         requestUserAuthSettingMsg = Utility.CMessageUtility.GetAuthUserSettingMessage(_userInfo.AuthUserSetting, Me.m_MessageNamespace, Me.isSupportUserAuthAndTrack, Me.IsDeletePassword(_AuthMode))
                         ' Boolean.ToString gives "True" or "False". It is lowercased here to the

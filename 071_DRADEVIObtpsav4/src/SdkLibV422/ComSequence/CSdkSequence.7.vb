@@ -11,8 +11,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #Region "変数の定義"
 
-	<System.CLSCompliant(False)>
-	Protected m_Req As AppRequest.AppRequest
 
 #End Region
 

@@ -815,7 +815,7 @@ Namespace SdkLibV422.ComSequence
                     Dim userInfo As CUserInfo = _UserInfoCollection.Item(i)
 
                     '追加対象のユーザー情報以外は処理をSKIP
-                    If userInfo.EditFlag <> CEnumDefine.EEditFlag.Add Then
+                    If userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended Then
                         ' Entries flagged for anything other than Add are left untouched,
                         ' including their AuthNo.
                         Continue For

@@ -86,7 +86,7 @@ Namespace SdkLibV422.ComSequence
                 Me.myLogger.XmlLog("WriteUserByPackage_Out", retXml)
                 Me.m_Response = retXml
 
-                Me.myLogger.log(packageUserFile, "WriteUserByPackage_AttachmentFile")
+                Me.myLogger.log(packageUserFile, "WriteUserByPackage_AttachmentFile", "")
 
                 hashTmp.Add("RegistUserAuthSettingMsg", hashFiles)
                 ' This is stored before the response is checked, so the file ID is recorded even
@@ -308,15 +308,15 @@ Namespace SdkLibV422.ComSequence
                     ' unedited but its auth data differs from the entry at the same index in
                     ' DeviceDataB02. Any other edit flag, or Nothing auth data, skips the user.
                     ' VB's And evaluates both sides, and = treats Nothing as an empty string.
-                    If (objNewModeUser.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edit And Not objNewModeUser.UserAuthData.AuthData Is Nothing) OrElse _
-                       (objNewModeUser.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoEdit And Not objNewModeUser.UserAuthData.AuthData Is Nothing And Not objNewModeUser.UserAuthData.AuthData = objOldModeUser.UserAuthData.AuthData) Then
+                    If (objNewModeUser.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified And Not objNewModeUser.UserAuthData.AuthData Is Nothing) OrElse _
+                       (objNewModeUser.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered And Not objNewModeUser.UserAuthData.AuthData Is Nothing And Not objNewModeUser.UserAuthData.AuthData = objOldModeUser.UserAuthData.AuthData) Then
                         ' strProgressMsg is also sent as DeviceAuthMethod in the request, so
                         ' "BiometricAuth" and "CardAuth" are request values and not only display
                         ' text. It is reset here so that an unmatched data type leaves it empty,
                         ' and the user is then skipped.
                         strProgressMsg = ""
                         Select Case aduth_DataType
-                            Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
+                            Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 'パターン認証では「サイズ」にパターンサイズを入れ、NewModeProperty内のF2はパターンデータの0詰めの配列を送る必要がある
                                 strProgressMsg = "BiometricAuth"
                                 strCardType = ""
@@ -349,7 +349,7 @@ Namespace SdkLibV422.ComSequence
                                 strProgressMsg = "CardAuth"
                                 strCardType = "Ssfc"
                                 lSize = 272
-                            Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Legic
+                            Case DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                                 strProgressMsg = "CardAuth"
                                 strCardType = "LegicPid"
                                 lSize = 16
@@ -391,7 +391,7 @@ Namespace SdkLibV422.ComSequence
                                                            lSize)
 
                                     '2012/10/30 AuthDataType FCF/SSFC BasicRC No Response Issue 
-                                    If aduth_DataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth Then
+                                    If aduth_DataType = DataObjectV422.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                                         ' In biometric mode strCardType is empty and would leave
                                         ' an empty CardType element. The element is removed, so
                                         ' the request carries no CardType at all.
@@ -406,7 +406,7 @@ Namespace SdkLibV422.ComSequence
                                     Me.myLogger.XmlLog("WriteUserAuthData_Out", strRes)
                                     Me.m_Response = strRes
 
-                                    Me.myLogger.log(strFileName, "WriteUserAuthData_AttachmentFile")
+                                    Me.myLogger.log(strFileName, "WriteUserAuthData_AttachmentFile", "")
                                     'temp処理を削除する↓
                                     Try
                                         ' The temporary file is removed before the response is
@@ -520,7 +520,7 @@ Namespace SdkLibV422.ComSequence
                     strRes = Me.m_Req.Request("AppReqSetSMime", exceuteIndex, exceuteInterval, strReq, strFileFolder, bRet)
                     Me.myLogger.XmlLog("WriteAbbrSmime_Out", strRes)
                     Me.m_Response = strRes
-                    Me.myLogger.log(strFileFolder, "WriteAbbrSmime_AttachmentFile")
+                    Me.myLogger.log(strFileFolder, "WriteAbbrSmime_AttachmentFile", "")
                     'temp処理を削除する↓
                     Try
                         If IO.File.Exists(strFileFolder) Then
@@ -598,7 +598,7 @@ Namespace SdkLibV422.ComSequence
                     ' Only NoEdit and Edit entries are sent, and an unedited photo is sent again
                     ' without any comparison. Other edit flags skip the entry.
                     Select Case sAddress.SendConfiguration.AddressInfo.PhotoEditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             photoData = sAddress.SendConfiguration.AddressInfo.PhotoData
                             If Not photoData Is Nothing Then
                                 If photoData.Length > 0 Then
@@ -621,7 +621,7 @@ Namespace SdkLibV422.ComSequence
                                     strRes = Me.m_Req.Request("AppReqSetPhotoData", exceuteIndex, exceuteInterval, strReq, strFileFolder, bRet)
                                     Me.myLogger.XmlLog("WriteAbbrPhotoData_Out", strRes)
                                     Me.m_Response = strRes
-                                    Me.myLogger.log(strFileFolder, "WriteAbbrPhotoData_AttachmentFile")
+                                    Me.myLogger.log(strFileFolder, "WriteAbbrPhotoData_AttachmentFile", "")
                                     'temp処理を削除する↓
                                     Try
                                         If IO.File.Exists(strFileFolder) Then

@@ -12,7 +12,6 @@ Imports DRADEVIO.bt.psa.v4.SdkLibV422.ComConst
 Namespace SdkLibV422.ComSequence
 
     Partial Public MustInherit Class CSdkSequence
-        Inherits CSequence
 
 
 #Region " Declarations "

@@ -236,7 +236,7 @@ Namespace SdkLibV422.ComSequence
         End Function
 #End Region
 
-        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV422.CDevice
+        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV422.CDevice Implements IComExecutable.Device
             Get
                 Return m_targetDevice.Copy
             End Get
@@ -245,7 +245,7 @@ Namespace SdkLibV422.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo.Copy
             End Get
@@ -495,7 +495,7 @@ Namespace SdkLibV422.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_result
             End Get
@@ -504,7 +504,7 @@ Namespace SdkLibV422.ComSequence
         ''' <summary>
         ''' This reflects m_Fault, which holds the most recent refused response or failed connect.
         ''' </summary>
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 Return m_Fault.faultcode
             End Get
@@ -512,7 +512,7 @@ Namespace SdkLibV422.ComSequence
                 m_Fault.faultcode = value
             End Set
         End Property
-        Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
 
             Get
                 Return m_LastError
@@ -522,7 +522,7 @@ Namespace SdkLibV422.ComSequence
             End Set
         End Property
 
-        Property LastOpenAPIErrorDetail() As String
+        Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return m_Fault.faultstring
             End Get
@@ -534,7 +534,7 @@ Namespace SdkLibV422.ComSequence
         ''' <summary>
         ''' Returns "" when no logger exists.
         ''' </summary>
-        ReadOnly Property LogFileName() As String
+        ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     Return ""
@@ -578,7 +578,7 @@ Namespace SdkLibV422.ComSequence
             myDialogResult = frmCommunicationSetting.ShowDialog(Me.m_Parent)
         End Sub
 
-        Public Event NextDevice(ByVal percentage As Double) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     End Class
 

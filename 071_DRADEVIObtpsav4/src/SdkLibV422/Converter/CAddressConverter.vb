@@ -20,16 +20,16 @@ Public Class CAddressConverter
         ' Subject and body entries count as edited when IsEntry is set.
         For i As Integer = 0 To dest.SubjectSettingList.Count - 1
             If dest.SubjectSettingList(i).IsEntry Then
-                dest.SubjectSettingList(i).EditFlag = EEditFlag.EDITED
+                dest.SubjectSettingList(i).EditFlag = EEditFlag.Modified
             Else
-                dest.SubjectSettingList(i).EditFlag = EEditFlag.NOEDIT
+                dest.SubjectSettingList(i).EditFlag = EEditFlag.Registered
             End If
         Next
         For i As Integer = 0 To dest.ContentSettingList.Count - 1
             If dest.ContentSettingList(i).IsEntry Then
-                dest.ContentSettingList(i).EditFlag = EEditFlag.EDITED
+                dest.ContentSettingList(i).EditFlag = EEditFlag.Modified
             Else
-                dest.ContentSettingList(i).EditFlag = EEditFlag.NOEDIT
+                dest.ContentSettingList(i).EditFlag = EEditFlag.Registered
             End If
         Next
 
@@ -37,16 +37,16 @@ Public Class CAddressConverter
         ' both mean NOEDIT.
         For i As Integer = 0 To dest.PrefixSettingList.Count - 1
             If dest.PrefixSettingList(i).Prefix Is Nothing OrElse "".Equals(dest.PrefixSettingList(i).Prefix) Then
-                dest.PrefixSettingList(i).EditFlag = EEditFlag.NOEDIT
+                dest.PrefixSettingList(i).EditFlag = EEditFlag.Registered
             Else
-                dest.PrefixSettingList(i).EditFlag = EEditFlag.EDITED
+                dest.PrefixSettingList(i).EditFlag = EEditFlag.Modified
             End If
         Next
         For i As Integer = 0 To dest.SuffixSettingList.Count - 1
             If dest.SuffixSettingList(i).Suffix Is Nothing OrElse "".Equals(dest.SuffixSettingList(i).Suffix) Then
-                dest.SuffixSettingList(i).EditFlag = EEditFlag.NOEDIT
+                dest.SuffixSettingList(i).EditFlag = EEditFlag.Registered
             Else
-                dest.SuffixSettingList(i).EditFlag = EEditFlag.EDITED
+                dest.SuffixSettingList(i).EditFlag = EEditFlag.Modified
             End If
         Next
 

@@ -51,14 +51,14 @@ Namespace SdkLibV422.Converter
                 oAbbrFromDevice = oAbbrListFromDevice.Item(k)
                 'Check MAJOR 3 
                 Select Case oAbbrFromDevice.EditFlag
-                    Case EEditFlag.OBSOLETE
+                    Case EEditFlag.Deleted
                         Continue For
-                    Case EEditFlag.ADD, EEditFlag.EDIT
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         oAbbrCollection.Add(oAbbrFromDevice.Copy)
                     ' A DELETED entry is registered only when its DeviceDataB02 counterpart is
                     ' OBSOLETE; any other DELETED entry is left out.
                     Case EEditFlag.DELETED
-                        If oAbbr.EditFlag = EEditFlag.OBSOLETE Then
+                        If oAbbr.EditFlag = EEditFlag.Deleted Then
                             oAbbrCollection.Add(oAbbrFromDevice.Copy)
                         End If
                 End Select
@@ -85,7 +85,7 @@ Namespace SdkLibV422.Converter
 
                 ' Only ADD and EDIT entries can need a new box; every other flag is skipped.
                 Select Case list.Item(_idx_List_).EditFlag
-                    Case EEditFlag.ADD, EEditFlag.EDIT
+                    Case EEditFlag.Appended, EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -126,7 +126,7 @@ Namespace SdkLibV422.Converter
 
 
                 Select Case list.Item(_idx_List_).EditFlag
-                    Case EEditFlag.ADD, EEditFlag.EDIT
+                    Case EEditFlag.Appended, EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -175,12 +175,12 @@ Namespace SdkLibV422.Converter
                 oGroupAbbrFromDevice = oGroupAbbrListFromDevice.Item(k)
                 'Check MAJOR 3 
                 Select Case oGroupAbbrFromDevice.EditFlag
-                    Case EEditFlag.OBSOLETE
+                    Case EEditFlag.Deleted
                         Continue For
-                    Case EEditFlag.ADD, EEditFlag.EDIT
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         oGourpAbbrCollection.Add(oGroupAbbrFromDevice.Copy)
                     Case EEditFlag.DELETED
-                        If oGroupAbbr.EditFlag = EEditFlag.OBSOLETE Then
+                        If oGroupAbbr.EditFlag = EEditFlag.Deleted Then
                             oGourpAbbrCollection.Add(oGroupAbbrFromDevice.Copy)
                         End If
                 End Select
@@ -218,12 +218,12 @@ Namespace SdkLibV422.Converter
                 oProgramKeyFromDevice = oProgramKeyListFromDevice.Item(k)
                 'Check MAJOR 3 
                 Select Case oProgramKeyFromDevice.EditFlag
-                    Case EEditFlag.OBSOLETE
+                    Case EEditFlag.Deleted
                         Continue For
-                    Case EEditFlag.ADD, EEditFlag.EDIT
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         oProgramKeyCollection.Add(oProgramKeyFromDevice.Copy)
                     Case EEditFlag.DELETED
-                        If oProgramKey.EditFlag = EEditFlag.OBSOLETE Then
+                        If oProgramKey.EditFlag = EEditFlag.Deleted Then
                             oProgramKeyCollection.Add(oProgramKeyFromDevice.Copy)
                         End If
                 End Select
@@ -267,7 +267,7 @@ Namespace SdkLibV422.Converter
                 Select Case oAbbr.EditFlag
                     ' Both conditions must hold; for example, a DELETE entry whose DeviceDataB02
                     ' counterpart is still EDIT is not added.
-                    Case EEditFlag.DELETE, EEditFlag.OBSOLETE
+                    Case EEditFlag.Deleted, EEditFlag.Deleted
                         If oAbbrFromDeviceB02.EditFlag = EEditFlag.DELETED Then
                             oAbbrCollection.Add(oAbbr.Copy)
                         End If
@@ -309,7 +309,7 @@ Namespace SdkLibV422.Converter
                 oGroupAbbr = oGroupAbbrListFromDevice.Item(k)
                 'Check MAJOR 3 
                 Select Case oGroupAbbr.EditFlag
-                    Case EEditFlag.DELETE, EEditFlag.OBSOLETE
+                    Case EEditFlag.Deleted, EEditFlag.Deleted
                         If oGroupAbbrFromDeviceB02.EditFlag = EEditFlag.DELETED Then
                             oGroupAbbrCollection.Add(oGroupAbbr.Copy)
                         End If
@@ -351,7 +351,7 @@ Namespace SdkLibV422.Converter
                 oProgramKey = oProgramKeyListFromDevice.Item(k)
                 'Check MAJOR 3 
                 Select Case oProgramKey.EditFlag
-                    Case EEditFlag.DELETE, EEditFlag.OBSOLETE
+                    Case EEditFlag.Deleted, EEditFlag.Deleted
                         If oProgramKeyFromDeviceB02.EditFlag = EEditFlag.DELETED Then
                             oProgramKeyCollection.Add(oProgramKey.Copy)
                         End If

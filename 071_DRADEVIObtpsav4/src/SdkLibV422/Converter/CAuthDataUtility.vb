@@ -31,7 +31,7 @@ Namespace SdkLibV422.Converter
 
                 Dim userInfo As DataObjectV422.Device.UserAuth.CUserInfo = userList.Item(index)
 
-                If userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist OrElse userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change Then
+                If userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals(String.Empty) Then
                         ' An empty AuthNo becomes "0" so that CInt below gets a number. This
@@ -81,12 +81,12 @@ Namespace SdkLibV422.Converter
                 userInfoCheck = True
                 Dim userInfoA As DataObjectV422.Device.UserAuth.CUserInfo = userList.Item(index)
 
-                If userInfoA.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist OrElse userInfoA.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change Then
+                If userInfoA.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended OrElse userInfoA.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                     If userInfoA.AuthUserSetting.AuthNo IsNot Nothing AndAlso _
                         Not userInfoA.AuthUserSetting.AuthNo.Equals(String.Empty) AndAlso _
                         Not userInfoA.AuthUserSetting.AuthNo = "0" AndAlso _
-                        userInfoA.EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist Then
+                        userInfoA.EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                         ' 対象
 
@@ -152,9 +152,9 @@ Namespace SdkLibV422.Converter
                 ' picked up by CreateBiometricDeleteUserList instead.
                 If Not userInfoB.UserAuthData.AuthData Is Nothing AndAlso Not "".Equals(userInfoB.UserAuthData.AuthData) Then
 
-                    If userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist Then
+                    If userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         Call registUserList.Add(userInfoB.Copy)
-                    ElseIf userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change Then
+                    ElseIf userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' For Change, a source entry with the same AuthNo must exist, or the
                         ' comparison throws NullReferenceException. Convert.ToInt32 of Nothing
                         ' gives 0.
@@ -192,9 +192,9 @@ Namespace SdkLibV422.Converter
                 ' picked up by CreateIcCardDeleteUserList instead.
                 If Not userInfoB.UserAuthData.AuthData Is Nothing AndAlso Not "".Equals(userInfoB.UserAuthData.AuthData) Then
 
-                    If userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist Then
+                    If userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         Call registUserList.Add(userInfoB.Copy)
-                    ElseIf userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change Then
+                    ElseIf userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' For Change, a source entry with the same AuthNo must exist, or the
                         ' comparison throws NullReferenceException. Convert.ToInt32 of Nothing
                         ' gives 0.
@@ -230,7 +230,7 @@ Namespace SdkLibV422.Converter
                 ' Every flag except Regist and Delete qualifies. A user whose AuthData is now
                 ' empty, but whose source entry had AuthData, is listed so that the data can be
                 ' removed.
-                If Not userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist AndAlso Not userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If Not userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended AndAlso Not userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                     If userInfoB.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfoB.UserAuthData.AuthData) Then
                         Dim userInfoA As DataObjectV422.Device.UserAuth.CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfoB.AuthUserSetting.AuthNo))
@@ -267,7 +267,7 @@ Namespace SdkLibV422.Converter
                 ' Every flag except Regist and Delete qualifies. A user whose AuthData is now
                 ' empty, but whose source entry had AuthData, is listed so that the data can be
                 ' removed.
-                If Not userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist AndAlso Not userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If Not userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended AndAlso Not userInfoB.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                     If userInfoB.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfoB.UserAuthData.AuthData) Then
                         Dim userInfoA As DataObjectV422.Device.UserAuth.CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfoB.AuthUserSetting.AuthNo))
@@ -301,7 +301,7 @@ Namespace SdkLibV422.Converter
 
             For index As Integer = 0 To userList.Count - 1
                 Dim userInfo As DataObjectV422.Device.UserAuth.CUserInfo = userList.Item(index)
-                If userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist Then
+                If userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                     ' An empty AuthNo becomes "0" on the DeviceData entry before Copy is taken.
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals(String.Empty) Then
@@ -415,8 +415,8 @@ Namespace SdkLibV422.Converter
                 Dim trackInfoB02 As DataObjectV422.Device.UserAuth.CTrackInfo
 
                 ' Both operands are plain comparisons, so Or gives the same result as OrElse here.
-                If trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change Or _
-                    trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist Then
+                If trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Or _
+                    trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                     ' An empty TrackID becomes "0" so that CInt below gets a number. This writes
                     ' into the DeviceData entry itself.
@@ -460,7 +460,7 @@ Namespace SdkLibV422.Converter
 
             For index As Integer = 0 To trackList.Count - 1
                 Dim trackInfo As DataObjectV422.Device.UserAuth.CTrackInfo = trackList.Item(index)
-                If trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist Then
+                If trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                     ' An empty TrackID becomes "0" on the DeviceData entry before Copy is taken.
                     If trackInfo.TrackSetting.TrackID Is Nothing OrElse trackInfo.TrackSetting.TrackID.Equals(String.Empty) Then
@@ -491,7 +491,7 @@ Namespace SdkLibV422.Converter
             For index As Integer = 0 To userList.Count - 1
                 Dim userInfo As DataObjectV422.Device.UserAuth.CUserInfo = userList.Item(index)
 
-                If userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                     ' A Delete entry with no AuthNo, or with "0", was never on the device, so
                     ' nothing is sent to delete it.
@@ -524,7 +524,7 @@ Namespace SdkLibV422.Converter
             Dim boxCollection As CUserBoxList = New CUserBoxList()
             For lIndex As Integer = 0 To userInfoCollection.Count - 1
                 Dim userInfo As CUserInfo = userInfoCollection.Item(lIndex)
-                If (Not userInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Then
+                If (Not userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Then
                     Continue For
                 End If
                 Dim userID As String = userInfo.AuthUserSetting.AuthNo
@@ -555,7 +555,7 @@ Namespace SdkLibV422.Converter
             Dim boxCollection As CUserBoxList = New CUserBoxList()
             For lIndex As Integer = 0 To trackCollection.Count - 1
                 Dim trackInfo As DataObjectV422.Device.UserAuth.CTrackInfo = trackCollection.Item(lIndex)
-                If (Not trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Then
+                If (Not trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Then
                     Continue For
                 End If
                 Dim trackID As String = trackInfo.TrackSetting.TrackID
@@ -590,7 +590,7 @@ Namespace SdkLibV422.Converter
             For index As Integer = 0 To trackList.Count - 1
                 Dim trackInfo As DataObjectV422.Device.UserAuth.CTrackInfo = trackList.Item(index)
 
-                If trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                     ' A Delete entry with no TrackID, or with "0", was never on the device, so
                     ' nothing is sent to delete it.
@@ -664,7 +664,7 @@ Namespace SdkLibV422.Converter
             For index As Integer = 0 To appendUserList.Count - 1
 
                 Dim userInfo As CUserInfo = appendUserList.Item(index)
-                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Regist OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Change) Then
+                If (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified) Then
                     ' And binds tighter than OrElse, so this reads as "limit off, or limit on with
                     ' LimitValue above 0". A user with the limit on and LimitValue 0 gets no box.
                     If userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn = False OrElse _
@@ -727,17 +727,17 @@ Namespace SdkLibV422.Converter
             ' Only this Return leaves early. The ElseIf and Else branches below hold no
             ' statements, so whenever the before mode is one of these three, the assignment at the
             ' end runs for any after mode.
-            If Not (BeforeAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.NoAuthInfo _
-               OrElse BeforeAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.PriorityAddressBook _
-               OrElse BeforeAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.PriorityLocalAddressBook) Then
+            If Not (BeforeAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.None _
+               OrElse BeforeAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth _
+               OrElse BeforeAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth) Then
                 ' 変更前が「認証情報を用いず制限する」「本人アドレスのみ」「制限しない」でない場合は通常は選択できない
                 Return
-            ElseIf AfterAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.Own _
-                OrElse AfterAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.NoSetting Then
+            ElseIf AfterAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth _
+                OrElse AfterAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                 ' 変更後が「本人アドレスのみ」「制限しない」の場合は「本人アドレスのみ」のみ選択可能
                 ' 「本人アドレスのみ」のみ選択可能な場合は「アドレス帳アドレス優先+個人アドレス利用」が選択された場合のみ
                 ' 処理を行う。
-            ElseIf AfterAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.AddressBook Then
+            ElseIf AfterAuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
                 ' 変更後が「共通アドレス帳のみ」の場合は選択不可であるため処理を行わない
             Else
                 ' 変更後が「アドレス帳アドレス優先+個人アドレス利用」「ローカルアドレス帳優先+個人アドレス利用」の場合「共通アドレス帳優先」が選択されたない場合は
@@ -800,9 +800,9 @@ Namespace SdkLibV422.Converter
                     ' Regist and Delete entries go to Continue For and leave their ID in the free
                     ' list.
                     Select Case trackInfo.EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change, _
-                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Exist, _
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
@@ -820,8 +820,8 @@ Namespace SdkLibV422.Converter
             For index As Integer = 0 To trackList.Count - 1
                 Dim trackInfo As DataObjectV422.Device.UserAuth.CTrackInfo = trackList.Item(index)
 
-                If trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change Or _
-                    trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist Then
+                If trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Or _
+                    trackInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                     ' Free IDs are handed out lowest first. Example: with MaxEntry 5 and tracks 1
                     ' and 3 in use, new tracks get 2, 4 and 5, and a sixth keeps "0". This test
@@ -874,7 +874,7 @@ Namespace SdkLibV422.Converter
 
                 Dim userInfo As DataObjectV422.Device.UserAuth.CUserInfo = userList.Item(index)
 
-                If userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist OrElse userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change Then
+                If userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                     ' AuthNo is not defaulted here as it is in CreateRegistUserList, so it must
                     ' already hold a number. CInt of an empty string throws InvalidCastException.
@@ -941,9 +941,9 @@ Namespace SdkLibV422.Converter
                 ' Only Change, NoChange, Exist and Registered keep their AuthNo reserved. Regist
                 ' and Delete entries leave their number in the free list.
                 Select Case userInfo.EditFlag
-                    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change, _
-                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Exist, _
+                    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
                          DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                     Case Else
                         Continue For
@@ -959,12 +959,12 @@ Namespace SdkLibV422.Converter
                 userInfoCheck = True
                 Dim userInfoA As DataObjectV422.Device.UserAuth.CUserInfo = userList.Item(index)
 
-                If userInfoA.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist OrElse userInfoA.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change Then
+                If userInfoA.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended OrElse userInfoA.EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                     If userInfoA.AuthUserSetting.AuthNo IsNot Nothing AndAlso _
                         Not userInfoA.AuthUserSetting.AuthNo.Equals(String.Empty) AndAlso _
                         Not userInfoA.AuthUserSetting.AuthNo = "0" AndAlso _
-                        userInfoA.EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist Then
+                        userInfoA.EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                         ' 対象
 
