@@ -77,26 +77,26 @@ Namespace V511stoV63
             Public Shared Function GetEditFlag(objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV63.Device.Common.CEnumDefine.EEditFlag
                 Select Case objEditFlag
 
-                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NONE
-                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NONE
+                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.MODIFY
 
-                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADD
-                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ADD
 
-                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DELETE
-                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DELETE
 
-                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.INHERIT
-                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.INHERIT
 
-                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DISABLE
-                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DISABLE
 
-                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UNKNOWN
-                        Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.UNKNOWN
                 End Select
 
             End Function

@@ -24,7 +24,7 @@ Namespace V20toV53.UserAuth
             ' never see it, so any colour-dependent setting is decided there. dest likewise goes
             ' only to that last step.
             Return DataConvertV63.UnityToUnity.V30toV53.UserAuth.CAuthSetting.ConvertItem(DataConvertV30.UnityToUnity.V23toV30.UserAuth.CAuthSetting.ConvertItem( _
-                   DataConvertV23.UnityToUnity.V20toV23.UserAuth.CAuthSetting.ConvertItem(source)), dest, IsMonochrome)
+                   DataConvertV23.UnityToUnity.V20toV23.UserAuth.CAuthSetting.ConvertItem(source, Nothing), Nothing), dest, IsMonochrome)
 
         End Function
 
@@ -45,7 +45,7 @@ Namespace V20toV53.UserAuth
             ' This uses the same V2 to V2.3 to V3.0 to V5.3 order as ConvertItem, applied to the
             ' domain info. Only the final step receives dest.
             Return DataConvertV63.UnityToUnity.V30toV53.UserAuth.CAuthSetting.ConvertList(DataConvertV30.UnityToUnity.V23toV30.UserAuth.CAuthSetting.ConvertList( _
-                                       DataConvertV23.UnityToUnity.V20toV23.UserAuth.CAuthSetting.ConvertList(source)), dest)
+                                       DataConvertV23.UnityToUnity.V20toV23.UserAuth.CAuthSetting.ConvertList(source, Nothing), Nothing), dest)
 
         End Function
 

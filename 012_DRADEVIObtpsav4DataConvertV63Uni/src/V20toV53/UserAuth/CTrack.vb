@@ -76,7 +76,7 @@ Namespace V20toV53.UserAuth
             ' Unlike CUser.ConvertItem, nothing is overwritten after the chain, so the result is
             ' exactly what the last step returns. Only that step receives dest.
             Return DataConvertV63.UnityToUnity.V30toV53.UserAuth.CTrack.ConvertItem(DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertItem( _
-                   DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertItem(source)), dest)
+                   DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertItem(source, Nothing), Nothing), dest)
 
         End Function
 
@@ -101,7 +101,7 @@ Namespace V20toV53.UserAuth
             ' the V3.0 to V5.3 step.
             Return DataConvertV63.UnityToUnity.V30toV53.UserAuth.CTrack.ConvertTrackSetting( _
                     DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertTrackSetting( _
-                    DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertTrackSetting(source)), dest)
+                    DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertTrackSetting(source, Nothing), Nothing), dest)
 
         End Function
 
@@ -126,7 +126,7 @@ Namespace V20toV53.UserAuth
             ' step here calls the CTrack converter. Keep it that way when editing.
             Return DataConvertV63.UnityToUnity.V30toV53.UserAuth.CTrack.ConvertTypeCounter( _
                     DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertTypeCounter( _
-                    DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertTypeCounter(source)), dest)
+                    DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertTypeCounter(source, Nothing), Nothing), dest)
 
         End Function
         '*************************************************************************************************
@@ -149,7 +149,7 @@ Namespace V20toV53.UserAuth
             ' only the last step receives dest.
             Return DataConvertV63.UnityToUnity.V30toV53.UserAuth.CTrack.ConvertSizeCounter( _
                     DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertSizeCounter( _
-                    DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertSizeCounter(source)), dest)
+                    DataConvertV23.UnityToUnity.V20toV23.UserAuth.CTrack.ConvertSizeCounter(source, Nothing), Nothing), dest)
 
         End Function
 

@@ -76,7 +76,7 @@ Namespace V20toV53.UserAuth
             ' dest is ByVal in this method. The result is therefore read from the returned dest2,
             ' not from the caller's variable.
             Dim dest2 As DataObjectV53.Device.UserAuth.CUserInfo = DataConvertV63.UnityToUnity.V30toV53.UserAuth.CUser.ConvertItem(DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertItem( _
-                                              DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertItem(source)), dest, oAppOption)
+                                              DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertItem(source, Nothing), Nothing), dest, oAppOption)
 
             ' This must run after the chain so these values replace whatever the chain set. The
             ' six functions have no separate V2 flag, so all of them take IsEnableOther. For
@@ -124,7 +124,7 @@ Namespace V20toV53.UserAuth
             ' This is the same chain as ConvertItem, applied to the setting object alone. The V2
             ' source is still read afterwards for the overrides below.
             Dim dest2 As DataObjectV53.Device.UserAuth.Parameter.CAuthUserSetting = DataConvertV63.UnityToUnity.V30toV53.UserAuth.CUser.ConvertAuthUserSetting(DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertAuthUserSetting( _
-                                                    DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertAuthUserSetting(source)), dest, oAppOption)
+                                                    DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertAuthUserSetting(source, Nothing), Nothing), dest, oAppOption)
             ' These are the same six IsEnableOther copies as in ConvertItem. Keep the two lists
             ' matched, or the result will differ depending on whether a whole user or only its
             ' setting is converted.
@@ -167,7 +167,7 @@ Namespace V20toV53.UserAuth
 
             ' Only the last step receives dest. No values are changed after the chain.
             Return DataConvertV63.UnityToUnity.V30toV53.UserAuth.CUser.ConvertTypeCounter(DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertTypeCounter( _
-                   DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertTypeCounter(source)), dest)
+                   DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertTypeCounter(source, Nothing), Nothing), dest)
 
         End Function
 
@@ -189,7 +189,7 @@ Namespace V20toV53.UserAuth
             ' This follows the same pattern as ConvertTypeCounter. The V2 size counter is passed
             ' through all three steps, and only the last one receives dest.
             Return DataConvertV63.UnityToUnity.V30toV53.UserAuth.CUser.ConvertSizeCounter(DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertSizeCounter( _
-                   DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertSizeCounter(source)), dest)
+                   DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertSizeCounter(source, Nothing), Nothing), dest)
 
         End Function
 

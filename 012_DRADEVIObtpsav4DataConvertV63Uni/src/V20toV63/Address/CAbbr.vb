@@ -87,7 +87,7 @@ Namespace V20toV63.Address
             ' V3.0 to V6.3 step.
             Return DataConvertV63.UnityToUnity.V30toV63.Address.CAbbr.ConvertItem(DataConvertV30.UnityToUnity.V23toV30.Address.CAbbr.ConvertItem( _
                                                                            DataConvertV23.UnityToUnity.V20toV23.Address.CAbbr.ConvertItem( _
-                                                                           sourceOrg)), dest)
+                                                                           sourceOrg), Nothing), dest)
 
         End Function
 

@@ -22,7 +22,7 @@ Namespace V20toV63.Admin
             ' last step.
             Return DataConvertV63.UnityToUnity.V30toV63.Admin.CIPFiltering.ConvertItem( _
                 DataConvertV30.UnityToUnity.V23toV30.Admin.CIPFiltering.ConvertItem( _
-                   DataConvertV23.UnityToUnity.V20toV23.Admin.CIPFiltering.ConvertItem(source)), dest)
+                   DataConvertV23.UnityToUnity.V20toV23.Admin.CIPFiltering.ConvertItem(source), Nothing), dest)
 
         End Function
 

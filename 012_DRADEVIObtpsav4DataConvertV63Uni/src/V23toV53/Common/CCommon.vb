@@ -14,20 +14,20 @@ Namespace V23toV53.Common
             ' Maps each V23 edit flag to the V53 member of the same name. A value not listed falls
             ' out of the Select, and the function then returns the enum's zero value.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.ADDED
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADDED
-                Case CEnumDefine.EEditFlag.DELETED
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETED
-                Case CEnumDefine.EEditFlag.DERIVED
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DERIVED
-                Case CEnumDefine.EEditFlag.DERIVED_AND_PROCESSED
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DERIVED_AND_PROCESSED
-                Case CEnumDefine.EEditFlag.PROCESSED
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PROCESSED
-                Case CEnumDefine.EEditFlag.SELECTED
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SELECTED
-                Case CEnumDefine.EEditFlag.UPDATED
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -19,26 +19,26 @@ Namespace V23toV63.Common
             ' Members are matched by name, so the two enums may use different numeric values for
             ' the same flag.
             Select Case objEditFlag
-                Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW
-                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NEW
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DEFAULT
-                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DEFAULT
 
-                Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.UPDATE
 
-                Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DELETE
 
-                Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.TRANSPORT
-                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.TRANSPORT
 
-                Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.INHERIT
-                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.INHERIT
 
-                Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.PRE_DELETE
-                    Return V4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.PRE_DELETE
             End Select
             ' Any value not listed above yields Nothing, which for an enum is the value 0, not an
             ' error.

@@ -356,8 +356,8 @@ Namespace V30toV50.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As obj50.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case obj50.Device.Common.CEnumDefine.EEditFlag.eSeparated
-                    enmEditFlag = obj50.Device.Common.CEnumDefine.EEditFlag.eEdit
+                Case obj50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = obj50.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
     End Class

@@ -19,20 +19,20 @@ Namespace V30toV53.Common
             Select Case objEditFlag
                 ' Each member is mapped by name, so it does not matter if the numbers differ
                 ' between the two enums.
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.New
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.New
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DevHost
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DevHost
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DevDeleted
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DevDeleted
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotUpdate
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotUpdate
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.InnerDeleted
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.InnerDeleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return enmEditFlag
             End Select

@@ -11,20 +11,20 @@ Namespace V30toV63.Common
             ' value is returned.
             Dim retEditFlag As bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.[New]
-                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.[New]
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Override
-                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Override
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Conflict
-                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Conflict
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Same
-                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Same
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unity
-                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Unity
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Unknown
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retEditFlag = bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
             Return retEditFlag

@@ -422,8 +422,8 @@ Namespace V30toV63.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Override
-                    enmEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.[New]
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
                     'NoOp
             End Select

@@ -415,8 +415,8 @@ Namespace V31toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case Else
 
             End Select

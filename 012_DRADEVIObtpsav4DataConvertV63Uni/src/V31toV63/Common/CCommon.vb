@@ -22,25 +22,25 @@ Namespace V31toV63.Common
 			' Maps each V31 edit flag to the V63 member of the same name. A value not listed
 			' returns the V63 enum's default, since the function ends without a Return.
 			Select Case objEditFlag
-				Case V31.Device.Common.CEnumDefine.EEditFlag.[New]
+				Case V31.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return V63.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case V31.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return V63.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case V31.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return V63.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case V31.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return V63.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case V31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return V63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case V31.Device.Common.CEnumDefine.EEditFlag.OnError
+					Return V63.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case V31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return V63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 					' 新規作成
-					Return V63.Device.Common.CEnumDefine.EEditFlag.[New]
-				Case V31.Device.Common.CEnumDefine.EEditFlag.NotChange
 					' 変更なし
-					Return V63.Device.Common.CEnumDefine.EEditFlag.NotChange
-				Case V31.Device.Common.CEnumDefine.EEditFlag.Change
 					' 変更あり
-					Return V63.Device.Common.CEnumDefine.EEditFlag.Change
-				Case V31.Device.Common.CEnumDefine.EEditFlag.Delete
 					' 削除
-					Return V63.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case V31.Device.Common.CEnumDefine.EEditFlag.None
 					' なし
-					Return V63.Device.Common.CEnumDefine.EEditFlag.None
-				Case V31.Device.Common.CEnumDefine.EEditFlag.Empty
-					Return V63.Device.Common.CEnumDefine.EEditFlag.Empty
-				Case V31.Device.Common.CEnumDefine.EEditFlag.Initial
-					Return V63.Device.Common.CEnumDefine.EEditFlag.Initial
 				Case Else
 
 			End Select

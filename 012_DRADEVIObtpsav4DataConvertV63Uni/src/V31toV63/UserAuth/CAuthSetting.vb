@@ -397,8 +397,8 @@ Namespace V31toV63.UserAuth
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As V63.Device.Common.CEnumDefine.EEditFlag)
 			' Only None is replaced by New; every other flag is kept.
 			Select Case enmEditFlag
-				Case V63.Device.Common.CEnumDefine.EEditFlag.None
-					enmEditFlag = V63.Device.Common.CEnumDefine.EEditFlag.[New]
+				Case V63.Device.Common.CEnumDefine.EEditFlag.Registered
+					enmEditFlag = V63.Device.Common.CEnumDefine.EEditFlag.Appended
 			End Select
 		End Sub
 

@@ -39,7 +39,7 @@ Namespace V31toV63.UserAuth
 				If intStartIndex < (.Count - 1) Then
 					For j = intStartIndex To .Count - 1
 						Select Case .Item(j).EditFlag
-							Case V63EditFlag.MODIFY, V63EditFlag.ADD
+							Case V63EditFlag.Modified, V63EditFlag.Appended
 								' The array grows by one element for each eligible slot.
 								ReDim Preserve intUpdate(intUpdateNum)
 								intUpdate(intUpdateNum) = j
@@ -51,7 +51,7 @@ Namespace V31toV63.UserAuth
 						'更新
 						For Each item As V31.DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
 							Select Case item.EditFlag
-								Case V31EditFlag.NONE, V31EditFlag.MODIFY, V31EditFlag.ADD
+								Case V31EditFlag.Registered, V31EditFlag.Modified, V31EditFlag.Appended
 									ConvertItem(item, .Item(intUpdate(intSetNum)))
 									intSetNum += 1
 							End Select

@@ -39,8 +39,8 @@ Namespace V31toV63.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case EEditFlag.EditFlag_Update, _
-								  EEditFlag.EditFlag_Delete
+							Case EEditFlag.Modified, _
+								  EEditFlag.Modified
 								' Only destination records at or after intStartIndex that are
 								' flagged Update or Delete become overwrite targets.
 								ReDim Preserve intIndexList(intRecordCount)
@@ -52,9 +52,9 @@ Namespace V31toV63.UserAuth
 					If intRecordCount > 0 Then
 						For Each source In sourceList
 							Select Case source.EditFlag
-								Case V31EnumDefine.EEditFlag.EditFlag_None, _
-									  V31EnumDefine.EEditFlag.EditFlag_Add, _
-									  V31EnumDefine.EEditFlag.EditFlag_Maintenance
+								Case V31EnumDefine.EEditFlag.Modified, _
+									  V31EnumDefine.EEditFlag.Modified, _
+									  V31EnumDefine.EEditFlag.Modified
 									' Each source user with flag None, Add or Maintenance
 									' overwrites the next collected destination slot in ascending
 									' index order, writing into the existing object. Sources with

@@ -10,20 +10,20 @@ Namespace V322toV53.Common
             ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Temporary
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Temporary
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoModify
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoModify
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.TempModify
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.TempModify
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case Else
                     Dim enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
                     Return enmEditFlag

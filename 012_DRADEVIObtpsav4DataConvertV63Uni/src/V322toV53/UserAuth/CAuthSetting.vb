@@ -394,8 +394,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Temporary
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 

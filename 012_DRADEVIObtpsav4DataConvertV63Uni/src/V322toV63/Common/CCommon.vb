@@ -14,25 +14,25 @@ Public Class CCommon
         ' Each V322 flag maps to the V63 flag of the same name; a value not listed leaves the
         ' Select and the function returns the enum's default (zero) value.
         Select Case objEditFlag
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddUpdate
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddUpdate
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddDelete
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddUpdateDelete
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddUpdateDelete
         End Select
     End Function
 

@@ -372,8 +372,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV63.Device.Common.CEnumDefine.EEditFlag)
         ' Only Add is promoted to AddUpdate; every other flag is left unchanged.
         Select Case enmEditFlag
-            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
-                enmEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddUpdate
+            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
     'V1.50 ADD END --------------------------------------------------------------------------------------------

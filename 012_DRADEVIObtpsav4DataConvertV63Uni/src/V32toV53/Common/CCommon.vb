@@ -16,20 +16,20 @@ Namespace V32toV53.Common
             ' Select without a Return, so the function yields the V53 enum's zero value.
             Select Case objEditFlag
 
-                Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotSet
-                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotSet
-                Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OverWrite
-                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OverWrite
-                Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -365,8 +365,8 @@ Namespace V32toV53.UserAuth
 
             Select Case enmEditFlag
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotSet
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

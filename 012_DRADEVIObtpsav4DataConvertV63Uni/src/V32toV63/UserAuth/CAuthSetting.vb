@@ -456,9 +456,9 @@ Namespace V32toV63.UserAuth
             ' Only Remove is changed, to PlaceHolder, so a new entry is never marked for removal.
             ' Every other flag is left as it was.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.E03_Remove
+                Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' If EditFlag is "Remove" then, set EditFlag to "PlaceHolder"
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.E01_PlaceHolder
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

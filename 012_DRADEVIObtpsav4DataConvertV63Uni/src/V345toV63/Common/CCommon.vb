@@ -9,20 +9,20 @@ Namespace V345toV63.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CDV334.Device.Common.CEnumDefine.EEditFlag) As CDV63.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CDV334.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CDV334.Device.Common.CEnumDefine.EEditFlag.None
-                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.None
-                Case CDV334.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case CDV334.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case CDV334.Device.Common.CEnumDefine.EEditFlag.AddEditFlag
-                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.AddEditFlag
-                Case CDV334.Device.Common.CEnumDefine.EEditFlag.EditEditFlag
-                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.EditEditFlag
-                Case CDV334.Device.Common.CEnumDefine.EEditFlag.DeleteEditFlag
-                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.DeleteEditFlag
+                Case CDV334.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CDV334.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CDV334.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CDV334.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CDV334.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CDV334.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CDV334.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CDV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

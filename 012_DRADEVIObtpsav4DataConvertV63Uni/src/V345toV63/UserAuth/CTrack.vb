@@ -43,8 +43,8 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Updated _
-                            , DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Added
+                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified _
+                            , DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Collects, in list order, the positions from intStartIndex onward
                             ' whose flag is Updated or Added. These are the slots to be filled.
                             ReDim Preserve updateIndex(updateCount)
@@ -59,9 +59,9 @@ Public Class CTrack
                 If updateCount > 0 Then
                     For Each item As DataObjectV345.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Added _
-                                , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Updated _
-                                , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Ignored
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The n-th Added, Updated or Ignored source item goes into the
                                 ' n-th collected slot, so both lists must mark matching entries in

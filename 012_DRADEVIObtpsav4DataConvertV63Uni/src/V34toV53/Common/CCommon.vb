@@ -9,20 +9,20 @@ Namespace V34toV53.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NONE
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.USER
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.USER
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.SYSTEM
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SYSTEM
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.FACTORY
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.FACTORY
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.INITIALIZE
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INITIALIZE
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.No_Position
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.No_Position
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DDM
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DDM
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

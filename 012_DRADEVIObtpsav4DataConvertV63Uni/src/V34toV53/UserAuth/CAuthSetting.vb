@@ -363,8 +363,8 @@ Namespace V34toV53.UserAuth
 		''' </summary>
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
 			Select Case enmEditFlag
-				Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INITIALIZE
-					enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
+				Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+					enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 			End Select
 		End Sub
 	End Class

@@ -6,20 +6,20 @@ Namespace V34toV63.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV63.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Original
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Original
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Error
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Error
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Check
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Check
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -353,8 +353,8 @@ Namespace V34toV63.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV63.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Error
-                    enmEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -63,7 +63,7 @@ Namespace V34toV63.UserAuth
                     ' Only ADD and UPD target entries from intStartIndex onward become write
                     ' slots, in ascending index order.
                     Select Case destList(i).EditFlag
-                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.UPD
+                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             'DEL,MINTACHの場合は飛ばす
                             Continue For
@@ -81,7 +81,7 @@ Namespace V34toV63.UserAuth
                         ' Source items without one of the three UPD flags use no slot, so the n-th
                         ' matching source item fills the n-th collected target entry.
                         Select Case item.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPD_CNT_INIT, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPD_ALL_DATA, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPD_ADD_DATA
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'クローン
                                 ConvertItem(item, destList(indexList(intDestIdx)), oAppOption)
                                 intDestIdx += 1

@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ADD
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CLEAR
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.CLEAR
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DEL
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DEL
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EDIT
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.LATEST
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.LATEST
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.LIST
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.LIST
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NORMAL
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NORMAL
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -28,7 +28,7 @@ Namespace V401toV63.UserAuth
                     ' Only slots flagged as added count as targets. Their indexes are kept in
                     ' ascending order in arrInt, which grows by one per slot.
                     Select Case dest(i).EditFlag
-                        Case ObjV63.Device.Common.CEnumDefine.EEditFlag.ADD_DETAIL, ObjV63.Device.Common.CEnumDefine.EEditFlag.ADD_SUMMARY
+                        Case ObjV63.Device.Common.CEnumDefine.EEditFlag.Appended, ObjV63.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -46,7 +46,7 @@ Namespace V401toV63.UserAuth
                             ' Example: slots 3 and 5 with source flags None, another flag,
                             ' UPDATE_DETAIL put the first item in slot 3 and the third in slot 5,
                             ' returning 2.
-                            Case ObjV401.Device.Common.CEnumDefine.EEditFlag.None, ObjV401.Device.Common.CEnumDefine.EEditFlag.UPDATE_DETAIL, ObjV401.Device.Common.CEnumDefine.EEditFlag.Update_Overall
+                            Case ObjV401.Device.Common.CEnumDefine.EEditFlag.Registered, ObjV401.Device.Common.CEnumDefine.EEditFlag.Modified, ObjV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot object is overwritten in place, so the change shows in
                                 ' destList without reassigning it.
                                 CTrack.ConvertItem(moveItem, dest(arrInt(count)))

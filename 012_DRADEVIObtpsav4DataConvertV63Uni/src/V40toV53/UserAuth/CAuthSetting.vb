@@ -354,8 +354,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
 
         Select Case (enmEditFlag)
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_RESET_DELETE
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_DELETE
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
             Case Else
                 'no-operation
         End Select

@@ -15,20 +15,20 @@ Namespace V40toV63.Common
             ' Maps each V40 flag to the V63 member with the same name rather than casting, so the
             ' two enums need not share numeric values.
             Select Case objEditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eNone
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eNone
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eAdd
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eAdd
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eChange
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eChange
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eDelete
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eDirectory
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eDirectory
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eGroup
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eGroup
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eTitle
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eTitle
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 ' Any other value falls off the end of the function, which then returns the
                 ' default value of the V63 enum type.
                 Case Else

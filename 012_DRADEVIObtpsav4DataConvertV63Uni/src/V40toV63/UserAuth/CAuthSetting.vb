@@ -414,8 +414,8 @@ Namespace V40toV63.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV63.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eChange
-                    enmEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eAdd
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                     Exit Select
             End Select
 

@@ -20,20 +20,20 @@ Namespace V41toV63.Common
             ' Select, and the function returns the enum's default value (zero) without raising an
             ' error.
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditFlag_InLine
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_InLine
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditFlag_New
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_New
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditFlag_Modify
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_Modify
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditFlag_Copy
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_Copy
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditFlag_List
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_List
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditFlag_Delete
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_Delete
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditFlag_Disable
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_Disable
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -14,20 +14,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV63.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Change
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Change
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnOff_On
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnOff_On
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnOff_Off
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnOff_Off
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Reset
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Reset
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
         End Select
     End Function

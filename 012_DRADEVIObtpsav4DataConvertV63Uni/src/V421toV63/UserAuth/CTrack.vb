@@ -63,7 +63,7 @@ Namespace V421toV63.UserAuth
                         ' Only destination items at or after intStartIndex that are flagged Add or
                         ' Edit can be overwritten, and their indexes are kept in list order.
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intEditItemList(intEditItemCount)
                                 intEditItemList(intEditItemCount) = index
                                 intEditItemCount += 1
@@ -79,9 +79,9 @@ Namespace V421toV63.UserAuth
                         ' than were collected.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 対象のアイテムをコピーする
                                     ConvertItem(sourceItem, destList(intEditItemList(intCurrentIndex)), IsMonochrome)
                                     intCurrentIndex += 1

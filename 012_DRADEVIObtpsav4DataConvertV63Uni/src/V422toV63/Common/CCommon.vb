@@ -17,20 +17,20 @@ Namespace V422toV63.Common
 
       ' Each old flag maps to the new flag of the same name.
       Select Case objEditFlag
-        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
-        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeleteAllFromExternalMedia
-          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DeleteAllFromExternalMedia
-        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoEdit
-          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NoEdit
-        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Replace
-          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Replace
-        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Undefined
-          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Undefined
+        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+          Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         Case Else
           ' For an enum, Return Nothing gives its zero value rather than a null. An unlisted flag
           ' therefore comes back as whichever member has value 0.

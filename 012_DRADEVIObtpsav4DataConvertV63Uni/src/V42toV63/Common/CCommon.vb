@@ -12,20 +12,20 @@ Public Class CCommon
         ' A value matching no case reaches the end without a Return, so the result is the V63
         ' enum's default value.
         Select Case objEditFlag
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                Return CEnumDefine.EEditFlag.Add
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.No_Edit
-                Return CEnumDefine.EEditFlag.No_Edit
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-                Return CEnumDefine.EEditFlag.Update
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return CEnumDefine.EEditFlag.Delete
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update_Vaild
-                Return CEnumDefine.EEditFlag.Update_Vaild
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnlySend
-                Return CEnumDefine.EEditFlag.OnlySend
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnlyDelete
-                Return CEnumDefine.EEditFlag.OnlyDelete
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -53,8 +53,8 @@ Namespace V42toV63.UserAuth
                     '追加もしくは更新が必要なデータのリストを作成
                     For intListIndex = intStartIndex To .Count - 1
                         Select Case .Item(intListIndex).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ADD _
-                                , DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per match. It stays Nothing when no
                                 ' entry matches, which is why intCount is checked before it is
                                 ' read.
@@ -73,9 +73,9 @@ Namespace V42toV63.UserAuth
                                 ' Delete-flagged source entries also take a destination slot. The
                                 ' flagged source entries must not outnumber the collected indices,
                                 ' or intIndex is read past its end.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '値をコピー
                                     CUser.ConvertItem(oUserInfo, destList.Item(intIndex(intUpdateCount)), oAppOption)
                                     intUpdateCount = intUpdateCount + 1

@@ -15,20 +15,20 @@ Namespace V50toV63.Common
             ' out of the Select, and the function returns the default of the V63 enum, which is
             ' its zero value. A new V50 member is carried over only once a Case is added here.
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eAdd
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eAdd
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eDel
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eDel
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eMod
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eMod
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eRep
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eRep
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eStd
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eStd
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eUD1DelUD2Del
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eUD1DelUD2Del
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eUD1DelUD2Upd
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eUD1DelUD2Upd
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -8,20 +8,20 @@ Namespace V512stoV63.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV512s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV63.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Register
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Register
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.InValid
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.InValid
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NoneExcludingRegister
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NoneExcludingRegister
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -9,26 +9,26 @@ Public Class CCommon
         ' Values are mapped by member name, not by numeric value, so the two enums may number
         ' their members differently.
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.Add
-                Return DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
+            Case CEnumDefine.EEditFlag.Modified
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CEnumDefine.EEditFlag.Appended
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Registered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case CEnumDefine.EEditFlag.OnError
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-            Case CEnumDefine.EEditFlag.None
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None
 
-            Case CEnumDefine.EEditFlag.Delete
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
 
-            Case CEnumDefine.EEditFlag.Update
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update
 
-            Case CEnumDefine.EEditFlag.NoneAndDelete
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NoneAndDelete
 
-            Case CEnumDefine.EEditFlag.DeleteAndUpdate
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DeleteAndUpdate
 
-            Case CEnumDefine.EEditFlag.NeedPasswordUpdate
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NeedPasswordUpdate
 
         End Select
 

@@ -18,33 +18,33 @@ Namespace V51toV63.Common
             Select Case objEditFlag
 
 
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
 
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Default
 
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Default
 
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
 
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
 
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DeviceDefault
 
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DeviceDefault
 
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.License
 
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.License
 
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.MultiSet
 
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.MultiSet
 
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update
 
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update
 
                 Case Else
 

@@ -13,20 +13,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag) As DataObjectV63.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ChangeModel
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ChangeModel
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Copy
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Move
-                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Move
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

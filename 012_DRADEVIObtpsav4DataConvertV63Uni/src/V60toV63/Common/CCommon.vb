@@ -11,20 +11,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As V60Define.EEditFlag) As V63Define.EEditFlag
         Dim newENum As New V63Define.EEditFlag
         Select Case objEditFlag
-            Case V60Define.EEditFlag.EditFlag_Add
-                Return V63Define.EEditFlag.EditFlag_Add
-            Case V60Define.EEditFlag.EditFlag_Continue
-                Return V63Define.EEditFlag.EditFlag_Continue
-            Case V60Define.EEditFlag.EditFlag_Data
-                Return V63Define.EEditFlag.EditFlag_Data
-            Case V60Define.EEditFlag.EditFlag_Delete
-                Return V63Define.EEditFlag.EditFlag_Delete
-            Case V60Define.EEditFlag.EditFlag_EditeEnd
-                Return V63Define.EEditFlag.EditFlag_EditeEnd
-            Case V60Define.EEditFlag.EditFlag_NoData
-                Return V63Define.EEditFlag.EditFlag_NoData
-            Case V60Define.EEditFlag.EditFlag_Update
-                Return V63Define.EEditFlag.EditFlag_Update
+            Case V60Define.EEditFlag.Modified
+                Return V63Define.EEditFlag.Modified
+            Case V60Define.EEditFlag.Appended
+                Return V63Define.EEditFlag.Appended
+            Case V60Define.EEditFlag.Deleted
+                Return V63Define.EEditFlag.Deleted
+            Case V60Define.EEditFlag.Registered
+                Return V63Define.EEditFlag.Registered
+            Case V60Define.EEditFlag.NotRegistered
+                Return V63Define.EEditFlag.NotRegistered
+            Case V60Define.EEditFlag.OnError
+                Return V63Define.EEditFlag.OnError
+            Case V60Define.EEditFlag.OnErrorDuplicate
+                Return V63Define.EEditFlag.OnErrorDuplicate
         End Select
 
         Return newENum

@@ -72,8 +72,6 @@ Public Class CAuthSetting
                         '-----Add 2012.8.23 ---------------------------------------------------------
                         .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
                         .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
-                        .IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload
-                        .IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload
                         '-------------------------------------------------------------------------------------------
                         With source.AuthMode.ServerSetting.FunctionLimit
                             If .EnablePrint2 = "Off" Then
@@ -175,8 +173,6 @@ Public Class CAuthSetting
                     '-----Add 2012.8.23 ---------------------------------------------------------
                     .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
                     .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
-                    .IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload
-                    .IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload
                     '-------------------------------------------------------------------------------------------
                 End With
 

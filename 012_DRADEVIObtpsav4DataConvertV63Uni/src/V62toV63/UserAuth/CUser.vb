@@ -68,7 +68,7 @@ Namespace V62toV63.UserAuth
                     ' collects their indices in ascending order.
                     Select Case Dest.Item(i).EditFlag
                         '存在する場合は何もしない
-                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DeleteThenUpdate
+                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -85,7 +85,7 @@ Namespace V62toV63.UserAuth
                     ' Destpos(intAddCount) throws IndexOutOfRangeException.
                     For Each srcUser In sourceList
                         Select Case srcUser.EditFlag
-                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.DeleteThenUpdate
+                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is ignored because ConvertItem fills the
                                 ' existing slot object in place.
                                 ConvertItem(srcUser, Dest.Item(Destpos(intAddCount)), oAppOption, IsMonochrome)

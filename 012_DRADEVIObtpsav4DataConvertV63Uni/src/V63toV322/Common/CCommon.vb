@@ -20,27 +20,27 @@ Namespace V63toV322.Common
 
                 ' Unqualified CEnumDefine is the V63 enum, through the Imports at the top. V322
                 ' names are always written in full.
-                Case CEnumDefine.EEditFlag.all
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.all
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                Case CEnumDefine.EEditFlag.none
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.none
-
-                Case CEnumDefine.EEditFlag.partial
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.partial
-
-                Case CEnumDefine.EEditFlag.not_set
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.not_set
 
 
-                Case CEnumDefine.EEditFlag.not_support
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.not_support
 
-                Case CEnumDefine.EEditFlag.not_available
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.not_available
 
-                Case CEnumDefine.EEditFlag.unknown
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.unknown
+
+
 
             End Select
 

@@ -14,20 +14,20 @@ Namespace V63toV401.Common
 			' no matching Case falls out of the Select and returns the default (zero) value of the
 			' V401 EEditFlag.
 			Select Case objEditFlag
-				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Enable
-					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Enable
-				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Disable_Edit
-					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Disable_Edit
-				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Enable_Edit
-					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Enable_Edit
-				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Disable_Send
-					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Disable_Send
-				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Enable_Send
-					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Enable_Send
-				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Disable
-					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Disable
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 			End Select
 
 		End Function

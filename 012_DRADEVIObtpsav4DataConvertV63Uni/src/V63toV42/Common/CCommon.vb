@@ -22,20 +22,20 @@ Namespace V63toV42.Common
             ' falls through and the function returns the enum's zero value, so a newly added flag
             ' needs a case here.
             Select Case objEditFlag
-                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eAdd
-                    Return CEnumDefine.EEditFlag.eAdd
-                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    Return CEnumDefine.EEditFlag.eDelete
-                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eDisplay
-                    Return CEnumDefine.EEditFlag.eDisplay
-                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eEditing
-                    Return CEnumDefine.EEditFlag.eEditing
-                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eEditLock
-                    Return CEnumDefine.EEditFlag.eEditLock
-                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eEditUnlock
-                    Return CEnumDefine.EEditFlag.eEditUnlock
-                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eNone
-                    Return CEnumDefine.EEditFlag.eNone
+                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

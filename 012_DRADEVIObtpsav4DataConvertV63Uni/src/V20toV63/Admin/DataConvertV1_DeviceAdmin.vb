@@ -1,0 +1,2 @@
+Namespace V20toV63.Admin
+End Namespace

@@ -1,0 +1,42 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
+
+Namespace V63toV40.Common
+    ''' <summary>
+    ''' Maps edit flags between the two formats.
+    ''' </summary>
+    Public Class CCommon
+        ''' <summary>
+        ''' Each V63 flag maps to the V40 flag of the same name. A value not listed leaves
+        ''' outputEditFlag at the enum's zero value, because the variable has no initializer.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV63.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
+            Dim outputEditFlag As CEnumDefine.EEditFlag
+
+            Select Case objEditFlag
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
+                    outputEditFlag = CEnumDefine.EEditFlag.Appended
+                    outputEditFlag = CEnumDefine.EEditFlag.Registered
+                    outputEditFlag = CEnumDefine.EEditFlag.Modified
+                    outputEditFlag = CEnumDefine.EEditFlag.Deleted
+                    outputEditFlag = CEnumDefine.EEditFlag.Registered
+                    outputEditFlag = CEnumDefine.EEditFlag.Registered
+                    outputEditFlag = CEnumDefine.EEditFlag.Registered
+            End Select
+
+            Return outputEditFlag
+        End Function
+    End Class
+End Namespace
