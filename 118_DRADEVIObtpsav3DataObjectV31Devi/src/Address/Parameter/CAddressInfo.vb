@@ -83,7 +83,10 @@ Namespace Address.Parameter
 
         Private myIPAddressFaxMode As New CIPAddressFaxMode
 
+        Public Const SmimeData_Exist As String = "Exist"
+        Public Const SmimeData_NoExist As String = "NoExist"
         Private mySmimeSetting As New CSMimeSetting
+        Private mySmimeData As String = SmimeData_NoExist
 
         ''' <summary>
         ''' Number kept as text. Equals reads it only through DispAbbrNo, its zero-padded display
@@ -182,6 +185,14 @@ Namespace Address.Parameter
                 mySmimeSetting = Value
             End Set
         End Property
+        Public Property SmimeData() As String
+            Get
+                Return mySmimeData
+            End Get
+            Set(ByVal Value As String)
+                mySmimeData = Value
+            End Set
+        End Property
 
         Public Property AbbrNo() As String                      '2009.10.18 #05
             Get
@@ -222,6 +233,7 @@ Namespace Address.Parameter
                 .SipFaxMode = Me.SipFaxMode.Copy
                 .IPAddressFaxMode = Me.IPAddressFaxMode.Copy
                 .SmimeSetting = Me.SmimeSetting.Copy
+                .SmimeData = Me.SmimeData
                 .AbbrNo = Me.AbbrNo                                 '2009.10.18 #05
                 .GroupAbbrNo = Me.GroupAbbrNo                                 '2009.11.04 #03
             End With
@@ -245,6 +257,7 @@ Namespace Address.Parameter
                 If Me.SipFaxMode.Equals(.SipFaxMode) = False Then Return False
                 If Me.IPAddressFaxMode.Equals(.IPAddressFaxMode) = False Then Return False
                 If Me.SmimeSetting.Equals(.SmimeSetting) = False Then Return False
+                If Me.SmimeData.Equals(.SmimeData) = False Then Return False
                 If Me.DispAbbrNo.Equals(.DispAbbrNo) = False Then Return False                                 '2009.10.18 #05
                 If Me.DispGroupAbbrNo.Equals(.DispGroupAbbrNo) = False Then Return False                                 '2009.11.04 #03
             End With
@@ -266,6 +279,7 @@ Namespace Address.Parameter
             Me.mySipFaxMode.SetDefault()
             Me.myIPAddressFaxMode.SetDefault()
             Me.mySmimeSetting = New CSMimeSetting
+            Me.mySmimeData = SmimeData_NoExist
             myAbbrNo = "0"                                  '2009.10.18 #05
             myGroupAbbrNo = "0"                                  '2009.11.04 #03
         End Sub

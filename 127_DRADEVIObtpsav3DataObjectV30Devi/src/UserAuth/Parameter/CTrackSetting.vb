@@ -30,6 +30,7 @@ Namespace UserAuth.Parameter
         Private myColorPrint As CColorPrint = New CColorPrint
         ''' <summary>トラックパスワード(カラー送信)</summary>
         Private myColorSend As CTrackColorSend = New CTrackColorSend
+        Private myBoxNumberLimit As CTrackBoxLimit = New CTrackBoxLimit
         ''' <summary>トラックID:最大桁数</summary>
         Public Const LENGTH_NUMBER As Integer = 4
 
@@ -122,6 +123,14 @@ Namespace UserAuth.Parameter
                 Me.myColorSend = value
             End Set
         End Property
+        Public Property BoxNumberLimit() As CTrackBoxLimit
+            Get
+                Return Me.myBoxNumberLimit
+            End Get
+            Set(ByVal value As CTrackBoxLimit)
+                Me.myBoxNumberLimit = value
+            End Set
+        End Property
 
         '----------------------------------------------------------------------
         ' Method
@@ -148,6 +157,7 @@ Namespace UserAuth.Parameter
                 .BwPrint = Me.BwPrint.Copy()
                 .ColorPrint = Me.ColorPrint.Copy()
                 .ColorSend = Me.ColorSend.Copy()
+                .BoxNumberLimit = Me.BoxNumberLimit.Copy()
             End With
             Return ret
         End Function
@@ -166,6 +176,7 @@ Namespace UserAuth.Parameter
                 If Not Me.BwPrint.Equals(.BwPrint) Then Return False
                 If Not Me.ColorPrint.Equals(.ColorPrint) Then Return False
                 If Not Me.ColorSend.Equals(.ColorSend) Then Return False
+                If Not Me.BoxNumberLimit.Equals(.BoxNumberLimit) Then Return False
             End With
             Return True
         End Function
@@ -185,6 +196,7 @@ Namespace UserAuth.Parameter
             Me.myBwPrint.SetDefault()               'トラックパスワード(印刷枚数)
             Me.myColorPrint.SetDefault()            'トラックパスワード(印刷枚数)
             Me.myColorSend.SetDefault()             'トラックパスワード(カラー送信)
+            Me.myBoxNumberLimit.SetDefault()
         End Sub
 
         '----------------------------------------------------------------------

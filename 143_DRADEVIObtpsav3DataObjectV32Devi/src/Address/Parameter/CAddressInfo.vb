@@ -83,7 +83,11 @@ Namespace Address.Parameter
 
         Private myIPAddressFaxMode As New CIPAddressFaxMode
 
+        Public Const SmimeData_Exist As String = "Exist"
+        Public Const SmimeData_NoExist As String = "NoExist"
         Private mySmimeSetting As New CSMimeSetting
+        Private mySmimeData As String = SmimeData_NoExist
+        Private myWebDavMode As New CWebDavMode
 
         ''' <summary>
         ''' Number kept as text. Equals reads it only through DispAbbrNo, its zero-padded display
@@ -182,6 +186,22 @@ Namespace Address.Parameter
                 mySmimeSetting = Value
             End Set
         End Property
+        Public Property SmimeData() As String
+            Get
+                Return mySmimeData
+            End Get
+            Set(ByVal Value As String)
+                mySmimeData = Value
+            End Set
+        End Property
+        Public Property WebDavMode() As CWebDavMode
+            Get
+                Return myWebDavMode
+            End Get
+            Set(ByVal Value As CWebDavMode)
+                myWebDavMode = Value
+            End Set
+        End Property
 
         Public Property AbbrNo() As String                      '2009.10.18 #05
             Get
@@ -222,6 +242,8 @@ Namespace Address.Parameter
                 .SipFaxMode = Me.SipFaxMode.Copy
                 .IPAddressFaxMode = Me.IPAddressFaxMode.Copy
                 .SmimeSetting = Me.SmimeSetting.Copy
+                .SmimeData = Me.SmimeData
+                .WebDavMode = Me.WebDavMode.Copy
                 .AbbrNo = Me.AbbrNo                                 '2009.10.18 #05
                 .GroupAbbrNo = Me.GroupAbbrNo                                 '2009.11.04 #03
             End With
@@ -245,6 +267,8 @@ Namespace Address.Parameter
                 If Me.SipFaxMode.Equals(.SipFaxMode) = False Then Return False
                 If Me.IPAddressFaxMode.Equals(.IPAddressFaxMode) = False Then Return False
                 If Me.SmimeSetting.Equals(.SmimeSetting) = False Then Return False
+                If Me.SmimeData.Equals(.SmimeData) = False Then Return False
+                If Me.WebDavMode.Equals(.WebDavMode) = False Then Return False
                 If Me.DispAbbrNo.Equals(.DispAbbrNo) = False Then Return False                                 '2009.10.18 #05
                 If Me.DispGroupAbbrNo.Equals(.DispGroupAbbrNo) = False Then Return False                                 '2009.11.04 #03
             End With
@@ -266,6 +290,8 @@ Namespace Address.Parameter
             Me.mySipFaxMode.SetDefault()
             Me.myIPAddressFaxMode.SetDefault()
             Me.mySmimeSetting = New CSMimeSetting
+            Me.mySmimeData = SmimeData_NoExist
+            Me.myWebDavMode = New CWebDavMode
             myAbbrNo = "0"                                  '2009.10.18 #05
             myGroupAbbrNo = "0"                                  '2009.11.04 #03
         End Sub
