@@ -98,20 +98,20 @@ Namespace V30toV55.Common
             ' Any value not listed here falls out of the Select with no Return, so the result is
             ' the target enum's zero value.
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Added
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Default
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Default
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edited
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unchanged
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Unchanged
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Grouped
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Grouped
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

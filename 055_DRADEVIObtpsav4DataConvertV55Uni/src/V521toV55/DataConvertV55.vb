@@ -45,8 +45,8 @@ Namespace V521toV55
 							' Only slots flagged eNew or eNochg are reused as targets; slots with
 							' any other flag keep their contents.
 							Select Case .Item(index).EditFlag
-								Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNew, _
-										DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNochg
+								Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+										DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
 								Case Else
 									Continue For
 							End Select
@@ -67,9 +67,9 @@ Namespace V521toV55
 								' eOthermodefy and its send mode is convertible; other items use
 								' up no target slot.
 								Select Case sourceItem.EditFlag
-									Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eNochg, _
-											DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eDel, _
-											DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eOthermodefy
+									Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+											DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+											DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 
 										If IsEnableSendMode(sourceItem) Then
 											' Targets are filled in list order. Example: slots 5
@@ -99,7 +99,7 @@ Namespace V521toV55
 				Select Case source.WhatIsMySendMode
 					Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.Box
 						Return False
-					Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.Server_UserAuth
+					Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
 						Return False
 					Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.None
 						Return False

@@ -84,27 +84,20 @@ Namespace V55toV322.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV55.Device.Common.CEnumDefine.EEditFlag) As DataObjectV322.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag._None
-					Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag._None
-
-				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag._Add
-					Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag._Add
-
-				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag._Modify
-					Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag._Modify
-
-				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag._Delete
-					Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag._Delete
-
-				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag._TotalUpdate
-					Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag._TotalUpdate
-
-				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag._SingleDeletion
-					Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag._SingleDeletion
-
-				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag._ContinuedDeletion
-					Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag._ContinuedDeletion
-
+				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

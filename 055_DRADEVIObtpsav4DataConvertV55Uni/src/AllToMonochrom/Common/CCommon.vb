@@ -27,20 +27,20 @@ Namespace AllToMonochrom.Common
             ' Each listed member maps to itself, so for these seven values the result equals the
             ' input.
             Select Case objEditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Original
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Original
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Created
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Created
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Updated
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Updated
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AdminUpdated
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AdminUpdated
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AdminDeleted
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AdminDeleted
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.BussinessUpdated
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.BussinessUpdated
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' Values outside the list end here. Nothing for an enum return gives its zero value,

@@ -12,20 +12,20 @@ Namespace V23toV55.Common
             ' Each v2.3 flag maps to the v5.5 flag of the same name. Matching is by member, not by
             ' number, so the underlying values need not agree between versions.
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoneEdit
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NoneEdit
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Init
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Init
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registed
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registed
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Reference
-                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Reference
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
         End Function

@@ -12,20 +12,20 @@ Namespace V30toV23.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DataObjectV23.Device.Common.CEnumDefine.EEditFlag
             Dim defaultEditFlag As DataObjectV23.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Disable
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Disable
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Enable
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Enable
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Unknown
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             ' Any value not matched above falls through to this uninitialized local, which is the
             ' zero value of the V23 enum.

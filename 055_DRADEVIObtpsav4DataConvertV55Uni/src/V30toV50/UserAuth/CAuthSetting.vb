@@ -354,8 +354,8 @@ Namespace V30toV50.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
             '_diffにてlist追加した分をNewで、originalの物は一律「Edit」扱いとする
             Select Case enmEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.[New]
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
 
             End Select

@@ -70,8 +70,8 @@ Namespace V30toV53.Address
                         ' other flag are kept as they are. Example: 10 slots, start 3, slots 5 and
                         ' 7 edited gives free slots 3, 4, 6, 8, 9 and intCount 5.
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[New]
-                            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unedit
+                            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 GoTo _CONT
                         End Select
@@ -94,9 +94,9 @@ _CONT:
                             ' other flag skips the entry without using up a free slot.
                             Select Case sourceData.EditFlag
                                 ' オリジナル or 変更 → 置き換え
-                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unedit, _
-                                     v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                     v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.[New]
+                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ' 変換対象
 
@@ -141,8 +141,8 @@ _CONT:
                 ' listed here, counts as convertible.
                 Select Case .WhatIsMySendMode
                     Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.SipFax, _
-                         v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.SipAddressFaxDirect, _
-                         v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.SipAddressIfax
+                         v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                         v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                         ' 変換対象外の送信形態
                         retFlag = False

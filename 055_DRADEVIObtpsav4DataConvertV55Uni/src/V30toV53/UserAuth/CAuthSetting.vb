@@ -413,8 +413,8 @@ Namespace V30toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             ' Delete is turned into NoEdit; every other flag is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

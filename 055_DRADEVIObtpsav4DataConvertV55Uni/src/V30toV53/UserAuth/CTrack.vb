@@ -41,8 +41,8 @@ Namespace V30toV53.UserAuth
                         ' Only items flagged OriginalNotInMachine or OriginalChanged are collected
                         ' as slots to overwrite. All others are skipped.
                         Select Case .Item(j).EditFlag
-                            Case DstCommon.CEnumDefine.EEditFlag.OriginalNotInMachine     '元より存在せず（実機側初期値のみ）
-                            Case DstCommon.CEnumDefine.EEditFlag.OriginalChanged          '元より存在（値に変更あり）
+                            Case DstCommon.CEnumDefine.EEditFlag.NotRegistered     '元より存在せず（実機側初期値のみ）
+                            Case DstCommon.CEnumDefine.EEditFlag.Modified          '元より存在（値に変更あり）
                             Case Else
                                 Continue For
                         End Select
@@ -60,9 +60,9 @@ Namespace V30toV53.UserAuth
                         ' intIndexList(i) goes out of range.
                         For Each SubAuthItem As SrcAuth.CTrackInfo In sourceList
                             Select Case SubAuthItem.EditFlag
-                                Case SrcCommon.CEnumDefine.EEditFlag.Original,
-                                     SrcCommon.CEnumDefine.EEditFlag.OriginalNotInMachine,
-                                     SrcCommon.CEnumDefine.EEditFlag.OriginalChanged
+                                Case SrcCommon.CEnumDefine.EEditFlag.Registered,
+                                     SrcCommon.CEnumDefine.EEditFlag.NotRegistered,
+                                     SrcCommon.CEnumDefine.EEditFlag.Modified
                                     ' The destination item is updated in place, so the return
                                     ' value is not needed here.
                                     CTrack.ConvertItem(SubAuthItem, .Item(intIndexList(i)))

@@ -92,8 +92,8 @@ Namespace V30toV55.Address
                         ' just leave the Select and reach the recording code below, while every
                         ' other flag skips the entry.
                         Select Case CType(.Item(intLoopCount).EditFlag, Dst.Device.Common.CEnumDefine.EEditFlag)
-                            Case Dst.Device.Common.CEnumDefine.EEditFlag.DoEdit
-                            Case Dst.Device.Common.CEnumDefine.EEditFlag.DoAdd
+                            Case Dst.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case Dst.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -121,7 +121,7 @@ Namespace V30toV55.Address
                             ' mode, are skipped without taking a slot. These two filters alone
                             ' decide which source entry lands on which destination entry.
                             Select Case sourceItem.EditFlag
-                                Case Src.Device.Common.CEnumDefine.EEditFlag.NoError, Src.Device.Common.CEnumDefine.EEditFlag.DoEdit, Src.Device.Common.CEnumDefine.EEditFlag.DoAdd
+                                Case Src.Device.Common.CEnumDefine.EEditFlag.Registered, Src.Device.Common.CEnumDefine.EEditFlag.Modified, Src.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(sourceItem) Then
                                         ' Slots are used strictly in order, so the source must not
                                         ' hold more qualifying entries than slots were recorded,
@@ -164,9 +164,9 @@ Namespace V30toV55.Address
                 '----------------------------
                 'Can't conversion objects. 
                 '----------------------------
-                Case Src.Device.Common.CEnumDefine.SendModeType.GroupAddress
-                Case Src.Device.Common.CEnumDefine.SendModeType.GroupHost
-                Case Src.Device.Common.CEnumDefine.SendModeType.GroupOwner
+                Case Src.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                Case Src.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                Case Src.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

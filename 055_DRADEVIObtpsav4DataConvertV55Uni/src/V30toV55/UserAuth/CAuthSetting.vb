@@ -451,8 +451,8 @@ Namespace V30toV55.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV55.Device.Common.CEnumDefine.EEditFlag)
             ' Only Replace is changed, to Edited; every other flag is left as it was.
             Select Case (enmEditFlag)
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Replace
-                    enmEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edited
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

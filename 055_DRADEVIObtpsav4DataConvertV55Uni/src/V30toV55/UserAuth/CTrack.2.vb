@@ -55,8 +55,8 @@ Namespace V30toV55.UserAuth
                     ' Only Update and Delete entries in destList can receive converted data. For
                     ' example, flags Add, Update, Delete from index 2 stack the indices 3 and 4.
                     Select Case destList.Item(i).EditFlag
-                        Case V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -78,9 +78,9 @@ Namespace V30toV55.UserAuth
                         ' first stacked index, and so on. Items with any other flag are skipped
                         ' and use up no slot.
                         Select Case tmpObj.EditFlag
-                            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Initial, _
-                                 V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing destination object is overwritten in place, so
                                 ' destList keeps its order and count. The return value of
                                 ' ConvertItem is not needed here.

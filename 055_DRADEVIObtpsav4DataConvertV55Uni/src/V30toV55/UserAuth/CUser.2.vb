@@ -45,7 +45,7 @@ Namespace V30toV55.UserAuth
 				'処理対象の参照インデックスを作成
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
-						Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPDATE, v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETE
+						Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 						Case Else
 							Continue For
 					End Select
@@ -58,9 +58,9 @@ Namespace V30toV55.UserAuth
 					'クラスコレクションに設定
 					For Each objSourceItem As v3.DataObjectV30.Device.UserAuth.CUserInfo In sourceList
 						Select Case objSourceItem.EditFlag
-							Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.InValid, _
-							 v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Define, _
-							 v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CHECK
+							Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+							 v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+							 v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
 								ConvertItem(objSourceItem, destList(indexes(index)), oAppOption)
 								index += 1
 						End Select

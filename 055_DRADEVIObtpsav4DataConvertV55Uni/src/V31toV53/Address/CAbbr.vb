@@ -58,7 +58,7 @@ Namespace V31toV53.Address
                     ' index 3 collect indices 3 and 5.
                     Select Case destList(intCnt).EditFlag
                         '変更(2)・新規追加(4)の場合
-                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -78,7 +78,7 @@ Namespace V31toV53.Address
                     For Each paramSource As v3.DataObjectV31.Device.Address.CAbbr In sourceList
                         '編集フラグをチェック
                         Select Case paramSource.EditFlag
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Change, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '送信可能なもの
                                 If IsEnableSendMode(paramSource) Then
                                     ' The count doubles as the next slot position. The number of
@@ -111,7 +111,7 @@ Namespace V31toV53.Address
             ' Only BOX, GROUP_EUDORA and GROUP destinations are excluded. Any other send mode,
             ' including one added later to the enum, is treated as sendable.
             Select Case source.WhatIsMySendMode()
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.BOX, v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.GROUP_EUDORA, v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.GROUP
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.BOX, v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

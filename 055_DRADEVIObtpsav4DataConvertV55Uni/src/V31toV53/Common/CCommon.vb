@@ -11,20 +11,20 @@ Namespace V31toV53.Common
             ' Each V31 flag maps to the V53 flag of the same name. Any other value falls through
             ' and returns the enum's default value.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.ReMove
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ReMove
-                Case CEnumDefine.EEditFlag.Update
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case CEnumDefine.EEditFlag.Merge
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Merge
-                Case CEnumDefine.EEditFlag.AddAbbr
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddAbbr
-                Case CEnumDefine.EEditFlag.AddGroup
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddGroup
+                Case CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

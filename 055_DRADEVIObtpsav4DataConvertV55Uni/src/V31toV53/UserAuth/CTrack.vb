@@ -42,10 +42,10 @@ Partial Public Class CTrack
 			If intStartIndex < .Count - 1 Then
 				For i = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
-						Case CEnumDefine.EEditFlag.None
-						Case CEnumDefine.EEditFlag.Add
-						Case CEnumDefine.EEditFlag.Modify
-						Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Unused
+						Case CEnumDefine.EEditFlag.Registered
+						Case CEnumDefine.EEditFlag.Appended
+						Case CEnumDefine.EEditFlag.Modified
+						Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
 							ReDim Preserve indexTmp(intCntTmpArray)
 							indexTmp(intCntTmpArray) = i
 							intCntTmpArray += 1
@@ -55,12 +55,12 @@ Partial Public Class CTrack
 				If intCntTmpArray > 0 Then
 					For Each Info As V31UserAuth.CTrackInfo In sourceList
 						Select Case Info.EditFlag
-							Case V31Common.CEnumDefine.EEditFlag.None, V31Common.CEnumDefine.EEditFlag.Add, V31Common.CEnumDefine.EEditFlag.Modify
+							Case V31Common.CEnumDefine.EEditFlag.Registered, V31Common.CEnumDefine.EEditFlag.Appended, V31Common.CEnumDefine.EEditFlag.Modified
 								' Overwrites the free slot in place, so the destination count does
 								' not grow.
 								ConvertItem(Info, .Item(indexTmp(intTrackDestIndex)))
 								intTrackDestIndex = intTrackDestIndex + 1
-							Case V31Common.CEnumDefine.EEditFlag.Delete
+							Case V31Common.CEnumDefine.EEditFlag.Deleted
 						End Select
 					Next
 				End If

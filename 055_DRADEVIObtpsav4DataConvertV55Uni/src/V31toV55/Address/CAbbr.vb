@@ -58,7 +58,7 @@ Public Class CAbbr
         If intStartIndex < destList.Count - 1 Then
             For intIndex = intStartIndex To destList.Count - 1
                 emArray = destList(intIndex).EditFlag
-                If emArray = CEnumDefine.EEditFlag.Add OrElse emArray = CEnumDefine.EEditFlag.Modify Then
+                If emArray = CEnumDefine.EEditFlag.Appended OrElse emArray = CEnumDefine.EEditFlag.Modified Then
                     ' The slot array grows by one per match. Example: intStartIndex 2 with entries
                     ' 3 and 5 flagged Add or Modify gives dest = {3, 5}.
                     ReDim Preserve dest(intchangedIndexToAdd)
@@ -75,9 +75,9 @@ Public Class CAbbr
                         ' Entries with any other flag are skipped and use up no slot. Kept entries
                         ' must not outnumber the collected slots, or dest(countAbbr) indexes past
                         ' the array and throws.
-                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                            DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(item) Then
                                 ' The slot already holds an entry, so ConvertItem overwrites its
                                 ' fields instead of creating a new one.
@@ -102,9 +102,9 @@ Public Class CAbbr
         ' Entries in the IfaxMem, SipFaxMem or IPAddressFaxMem send modes are left out of the
         ' result altogether rather than converted with a changed mode.
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV31.Device.Common.CEnumDefine.SendModeType.IfaxMem, _
-                DataObjectV31.Device.Common.CEnumDefine.SendModeType.SipFaxMem, _
-                DataObjectV31.Device.Common.CEnumDefine.SendModeType.IPAddressFaxMem
+            Case DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 '' whether deleting abbreviation number when converting CAbbr
                 Return False
             Case Else

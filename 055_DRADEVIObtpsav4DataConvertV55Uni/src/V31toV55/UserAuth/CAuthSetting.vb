@@ -557,8 +557,8 @@ Namespace V31toV55.UserAuth
             ' EditFlagを変換する(ITEM_DELETE_ONLY(4)は処理を行わない)
             Select Case enmEditFlag
                 ' Only this flag is rewritten, to SAVE. Every other flag passes through unchanged.
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ITEM_DELETE_ONLY
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.SAVE
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

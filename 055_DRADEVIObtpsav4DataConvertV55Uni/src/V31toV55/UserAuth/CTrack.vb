@@ -32,7 +32,7 @@ Namespace V31toV55.UserAuth
 				' slots that receive converted source entries, in index order.
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList(i).EditFlag
-						Case KM.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.[New], KM.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case KM.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, KM.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 							ReDim Preserve intSameNo(intCount)
 							intSameNo(intCount) = i
 							intCount += 1
@@ -43,9 +43,9 @@ Namespace V31toV55.UserAuth
 				If intCount > 0 Then
 					For Each oSource As KM.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
 						Select Case oSource.EditFlag
-							Case KM.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.New, _
-								KM.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify, _
-								KM.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case KM.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								KM.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								KM.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' The n-th source entry flagged New, Modify or Delete overwrites
 								' the n-th collected slot. So flagged source entries must not
 								' outnumber the collected slots.

@@ -34,7 +34,7 @@ Namespace V31toV55.UserAuth
                 ' Only destination entries at or after intStartIndex that are already flagged
                 ' Modify or Add can receive data. Their indexes are collected in list order.
                 For i = intStartIndex To (destList.Count - 1)
-                    If destList(i).EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify OrElse destList(i).EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add Then
+                    If destList(i).EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified OrElse destList(i).EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         ReDim Preserve arrIndex(intCnt)
                         arrIndex(intCnt) = i
                         intCnt += 1
@@ -46,9 +46,9 @@ Namespace V31toV55.UserAuth
                     For Each oUser As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
 
                         Select Case oUser.EditFlag
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None, _
-                                           v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                           v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                           v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                           v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The n-th source entry flagged None, Add or Modify overwrites the
                                 ' n-th collected destination slot, so both lists are paired purely
                                 ' by order. Entries with other flags are skipped and use no slot.

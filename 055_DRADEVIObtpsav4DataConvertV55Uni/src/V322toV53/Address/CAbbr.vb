@@ -1,5 +1,5 @@
 Imports System
-Imports DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V322toV53.Common
+Imports DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V322toV53.Common.CCommon
 
 Namespace V322toV53.Address
 	Public Class CAbbr
@@ -38,7 +38,7 @@ Namespace V322toV53.Address
 				If intStartIndex < .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The array grows one slot at a time and keeps ascending index
 								' order, which fixes the dest entry each source entry lands in.
 								' Example: flags NoEdit, Update, Insert at indexes 0 to 2 with
@@ -56,7 +56,7 @@ Namespace V322toV53.Address
 						For Each source As DataObjectV322.Device.Address.CAbbr In sourceList
 							Select Case source.EditFlag
 								' Entries with any other EditFlag are skipped and take no slot.
-								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
+								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 									' 送信モードが利用可能かチェックを行う。
 									' Check whether usable transmission mode.
 									If IsEnableSendMode(source) = True Then
@@ -84,9 +84,9 @@ Namespace V322toV53.Address
 		''' </summary>
 		Private Shared Function IsEnableSendMode(ByVal source As DataObjectV322.Device.Address.CAbbr) As Boolean
 			Select Case source.WhatIsMySendMode()
-				Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.Account, _
-					DataObjectV322.Device.Common.CEnumDefine.SendModeType.Group, _
-					DataObjectV322.Device.Common.CEnumDefine.SendModeType.ProgramMemory
+				Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 
 				Case Else

@@ -7,27 +7,20 @@ Namespace V322toV53.Common
             Dim v5 As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             ' Maps by member name, so the two enums' numeric values need not match.
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edited
-                    '編集された
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                    '編集されていない
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                    '新規追加された
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Move
-                    '移動された
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Move
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    '削除する？
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EditedKeepPassword
-                    'パスワードを保持して編集された
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditedKeepPassword
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EditedOverwritePassword
-                    'パスワードを上書きして編集された
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditedOverwritePassword
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return v5
             End Select

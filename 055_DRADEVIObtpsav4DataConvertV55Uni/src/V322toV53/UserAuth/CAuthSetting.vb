@@ -413,8 +413,8 @@ Namespace V322toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Dim tmp As DataObjectV53.Device.Common.CEnumDefine.EEditFlag = enmEditFlag
 
-            If (tmp = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete) Then
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edited
+            If (tmp = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
             End If
         End Sub
         ' 2010.02.25 #1241[Defect][1136]Modification member information After Change IP address, can't save to the data file. add E

@@ -44,7 +44,7 @@ Public Class CTrack
         ' start of 2 give targets 3 and 4.
         If intStartIndex < destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
-                If destList(i).EditFlag = V53Enum.EEditFlag.Add OrElse destList(i).EditFlag = V53Enum.EEditFlag.Update Then
+                If destList(i).EditFlag = V53Enum.EEditFlag.Appended OrElse destList(i).EditFlag = V53Enum.EEditFlag.Modified Then
                     ReDim Preserve arrHit(cntHit)
                     arrHit(cntHit) = i
                     cntHit += +1
@@ -56,7 +56,7 @@ Public Class CTrack
                     Select Case sourceItem.EditFlag
                         ' Qualifying source items are paired with the targets strictly in order.
                         ' Source items with any other edit flag are skipped and use up no target.
-                        Case V322Enum.EEditFlag.Add, V322Enum.EEditFlag.Normal, V322Enum.EEditFlag.Update
+                        Case V322Enum.EEditFlag.Appended, V322Enum.EEditFlag.Registered, V322Enum.EEditFlag.Modified
                             cntDest = arrHit(cntAdd)
                             ConvertItem(sourceItem, destList(cntDest), IsMonochrome)
                             cntAdd += 1

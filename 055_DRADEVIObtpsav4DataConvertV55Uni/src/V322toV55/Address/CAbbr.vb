@@ -43,7 +43,7 @@ Namespace V322toV55.Address
                     ' Modified or Delete. Entries flagged Add or None are never overwrite targets.
                     Select Case destList(intWork).EditFlag
                         Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                                V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                                V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Grows the array by one and keeps the indexes already stored.
                             ReDim Preserve intPatternIndex(intPatternCount)
                             intPatternIndex(intPatternCount) = intWork
@@ -60,7 +60,7 @@ Namespace V322toV55.Address
                     For Each source As V322.DataObjectV322.Device.Address.CAbbr In sourceList
                         '2013/03/05 添付登録条件が任意方式の場合は更新有無に係らず載せかえ
                         Select Case source.EditFlag
-                            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete, _
+                            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                        V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 追加DEL含まれている場合対象の更新内容を移し変え
                                 If IsEnableSendMode(source) Then
@@ -88,9 +88,9 @@ Namespace V322toV55.Address
             Select Case source.WhatIsMySendMode
                 ' ESMBefor, Undefined and Err are rejected. Every other send mode counts as
                 ' enabled, including values added to the enum later.
-                Case V322.DataObjectV322.Device.Common.CEnumDefine.SendModeType.ESMBefor, _
-                     V322.DataObjectV322.Device.Common.CEnumDefine.SendModeType.Undefined, _
-                     V322.DataObjectV322.Device.Common.CEnumDefine.SendModeType.Err
+                Case V322.DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V322.DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V322.DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -11,7 +11,7 @@ Imports V322 = DRADEVIO.bt.psa.v4
 Imports V55 = DRADEVIO.bt.psa.v4
 
 Namespace V322toV55.Common
-Public Class CCommon
+Partial Public Class CCommon
     ''' <summary>
     ''' ブーリアン値を反転するもの
     ''' </summary>
@@ -31,14 +31,20 @@ Public Class CCommon
         ' returns the default of the 5.5 enum, as any Visual Basic function does when it reaches
         ' the end without a Return.
         Select Case EditFlag
-            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
             Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                 Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
-            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
+            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V322.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -94,7 +94,7 @@ Namespace V322toV55.UserAuth
                         .NdsContext = source.AuthMode.ServerSetting.NdsContext
                         .AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword
                         .DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain
-                        .ActiveDirectoryDomainInfoList = New Parameter.CActiveDirectoryDomainInfoList
+                        .ActiveDirectoryDomainInfoList = New DataObjectV55.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList
                         ' Every domain is copied in source order with its own Index. The
                         ' two-argument ConvertList overload is chosen here, and the 20-entry cap
                         ' below does not apply to this list.
@@ -107,7 +107,7 @@ Namespace V322toV55.UserAuth
                         Next
 
                         iServerCount = 1
-                        .AuthenticationServerInfoList = New Parameter.CAuthenticationServerInfoList
+                        .AuthenticationServerInfoList = New DataObjectV55.Device.UserAuth.Parameter.CAuthenticationServerInfoList
                         ' アクティブディレクトリ
                         If BeforeAuthType = "Server" Then
                             ' Any other ServerType adds nothing, and iServerCount stays 1.
@@ -159,15 +159,15 @@ Namespace V322toV55.UserAuth
                             ' Directory with 3 domains reaches iServerCount 5 and pads 5 to 20.
                             For i As Integer = iServerCount To 20
                                 .AuthenticationServerInfoList.Add( _
-                                    New Parameter.CAuthenticationServerInfo With {.Index = i.ToString})
+                                    New DataObjectV55.Device.UserAuth.Parameter.CAuthenticationServerInfo With {.Index = i.ToString})
                             Next
                         End If
 
                     End With
-                    With .TrackMode
-                        ' Only TrackType is carried over in TrackMode.
-                        .TrackType = source.TrackMode.TrackType
-                    End With
+                End With
+                With .TrackMode
+                    ' Only TrackType is carried over in TrackMode.
+                    .TrackType = source.TrackMode.TrackType
                 End With
 
                 With .PublicUserSetting
@@ -360,8 +360,8 @@ Namespace V322toV55.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag)
             ' Only ADD is changed, to NOEDIT; every other flag is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD
-                    enmEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NOEDIT
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                 Case Else
                     '変更なし
             End Select

@@ -49,10 +49,10 @@ Public Class CTrack
 			For i = intStartIndex To objDest.Count - 1
 				'編集フラグによって処理を振り分け
 				Select Case objDest(i).EditFlag
-					Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
+					Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
 						''//編集フラグが追加だった場合
 
-					Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.RefreshAdd
+					Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
 						''//編集フラグが追加だった場合
 
 					Case Else
@@ -72,7 +72,7 @@ Public Class CTrack
 					Select Case objSource.EditFlag
 						' Only source entries flagged Nothing, Create or Delete take a slot. Any
 						' other source entry is skipped and does not advance retIndex.
-						Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Nothing, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Create, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 							'内部オブジェクトのコンバート処理
 							Call ConvertItem(objSource, objDest(tmpIndex(retIndex)), IsMonochrome)
 							retIndex += 1

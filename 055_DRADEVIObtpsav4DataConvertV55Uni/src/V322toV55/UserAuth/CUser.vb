@@ -62,8 +62,8 @@ Namespace V322toV55.UserAuth
                         Select Case .Item(index).EditFlag
                             ' ADD and UPD have empty branches so they fall through to recording
                             ' the index. Every other flag skips the entry.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD
-                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPD
+                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -77,9 +77,9 @@ Namespace V322toV55.UserAuth
                         '一覧を変換
                         For Each oItem In sourceList
                             Select Case oItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NON, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.REF, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DEL
+                                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Pairing is by position. The nth source entry flagged NON,
                                     ' REF or DEL updates the nth destination entry flagged ADD or
                                     ' UPD. Other source entries are skipped without using a slot.

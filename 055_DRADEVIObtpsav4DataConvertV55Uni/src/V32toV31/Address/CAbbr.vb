@@ -45,7 +45,7 @@ Namespace V32toV31.Address
             If intStartIndex < destList.Count - 1 Then
                 For intCntIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intCntIndex).EditFlag
-                        Case V31Common.CEnumDefine.EEditFlag.Change, V31Common.CEnumDefine.EEditFlag.DelAdd
+                        Case V31Common.CEnumDefine.EEditFlag.Modified, V31Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one per target, and its indices follow the
                             ' ascending slot order.
                             ReDim Preserve aryTargetInfo(intTargetCnt)
@@ -64,7 +64,7 @@ Namespace V32toV31.Address
                         Select Case .EditFlag
                             ' Sources with any other edit flag are passed over and take no target
                             ' slot.
-                            Case V32Common.CEnumDefine.EEditFlag.AddNew, V32Common.CEnumDefine.EEditFlag.Change, V32Common.CEnumDefine.EEditFlag.NoChange
+                            Case V32Common.CEnumDefine.EEditFlag.Appended, V32Common.CEnumDefine.EEditFlag.Modified, V32Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) Then
                                     ' The slot's EditFlag was already read, so it is not Nothing,
                                     ' and ConvertItem writes into that object. The number of
@@ -88,7 +88,7 @@ Namespace V32toV31.Address
         Private Shared Function IsEnableSendMode(ByVal source As V32Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
                 Case _
-                    V32Common.CEnumDefine.SendModeType.Box_1, V32Common.CEnumDefine.SendModeType.Box_AppSetting, V32Common.CEnumDefine.SendModeType.Box_BinderSetting
+                    V32Common.CEnumDefine.SendModeType.NotRegistered, V32Common.CEnumDefine.SendModeType.NotRegistered, V32Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case V32Common.CEnumDefine.SendModeType.SipFax
                     Return False

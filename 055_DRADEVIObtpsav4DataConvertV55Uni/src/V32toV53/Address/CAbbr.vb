@@ -54,7 +54,7 @@ Namespace V32toV53.Address
                 For intTargetIndex As Integer = intStartIndex To destList.Count - 1
 
                     Select Case destList(intTargetIndex).EditFlag
-                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edited, _
+                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' The array grows by one per hit, so intTargetItems holds the
@@ -72,8 +72,8 @@ Namespace V32toV53.Address
                     ' entries with any other flag are skipped and use up no slot.
                     For Each source As bt.psa.v3.DataObjectV32.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                 v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edited, _
+                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The number of source entries passing both the flag filter and
                                 ' the send mode filter must not exceed the number of recorded
@@ -105,9 +105,9 @@ Namespace V32toV53.Address
             ' CreateCollection and MoveCollection share this rule. These three send modes are
             ' never converted, and every other value is.
             Select Case source.WhatIsMySendMode
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.MEMSEND, _
-                     v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.UNKNOWN, _
-                     v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.EFAXSEND
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
                 Case Else

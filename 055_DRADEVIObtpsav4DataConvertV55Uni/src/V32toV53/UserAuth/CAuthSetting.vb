@@ -371,8 +371,8 @@ Namespace V32toV53.UserAuth
 
             ' Only AlwaysCopy is changed, to Add. Every other value stays as it is.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AlwaysCopy
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

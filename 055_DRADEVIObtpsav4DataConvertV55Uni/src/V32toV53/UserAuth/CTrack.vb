@@ -27,7 +27,7 @@ Public Class CTrack
         If (intStartIndex < destList.Count - 1) Then
             For index = intStartIndex To destList.Count - 1
                 Select Case destList.Item(index).EditFlag
-                    Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
+                    Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' Grows the array by one slot for each edited destination record, so
                         ' editObjIndex holds exactly editObjCount positions.
                         ReDim Preserve editObjIndex(editObjCount)
@@ -39,7 +39,7 @@ Public Class CTrack
                 'Edited object exist
                 For Each sourceItem As v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
-                        Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Added, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' There must be at least as many edited destination records as edited
                             ' source records. Otherwise editObjIndex(currentIndex) runs past the
                             ' end of the array.

@@ -53,9 +53,9 @@ Namespace V32toV55.Address
 					Select Case dest.Item(i).EditFlag
 						Case  _
 						DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine. _
-						EEditFlag.Modify, _
+						EEditFlag.Modified, _
 						DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine. _
-						EEditFlag.DeviceDelete
+						EEditFlag.Deleted
 							' The array grows by one per match. For example, three matches give
 							' intUpdateList with indexes 0 to 2.
 							ReDim Preserve intUpdateList(intUpdateListCount)
@@ -72,11 +72,11 @@ Namespace V32toV55.Address
 						Select Case source.EditFlag
 							Case  _
 							DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine. _
-							EEditFlag.[Nothing], _
+							EEditFlag.Registered, _
 							DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine. _
-							EEditFlag.[New], _
+							EEditFlag.Appended, _
 							DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine. _
-							EEditFlag.DeviceModify
+							EEditFlag.Modified
 								' The send-mode filter here matches CreateCollection, so skipped
 								' entries never use up a slot.
 								If True = IsEnableSendMode(source) Then
@@ -106,11 +106,11 @@ Namespace V32toV55.Address
 			Select Case source.WhatIsMySendMode()
 				Case  _
 				DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine. _
-				SendModeType.IPFax323, _
+				SendModeType.NotRegistered, _
 				DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine. _
-				SendModeType.IPFaxSIP, _
+				SendModeType.NotRegistered, _
 				DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine. _
-				SendModeType.Unknown
+				SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

@@ -371,9 +371,9 @@ Namespace V32toV55.UserAuth
             ' required so that the change reaches the caller's value.
             Select Case enmEditFlag
                 ' if EditFlag Is Replace
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' Update new EditFlag to enmEditFlag
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 #End Region

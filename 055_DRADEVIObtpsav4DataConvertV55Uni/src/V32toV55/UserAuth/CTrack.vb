@@ -47,14 +47,14 @@ Namespace V32toV55.UserAuth
                         ' Collects in order the destination positions marked Add or Edit. None and
                         ' Delete entries are never overwritten.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'Add Case
                                 ReDim Preserve arrDestEditPos(intDestEditPos)
                                 arrDestEditPos(intDestEditPos) = i
                                 intDestEditPos += 1
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Edit Case
                                 ReDim Preserve arrDestEditPos(intDestEditPos)
                                 arrDestEditPos(intDestEditPos) = i
@@ -70,9 +70,9 @@ Namespace V32toV55.UserAuth
                         ' its end.
                         For Each itemSource As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case itemSource.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(itemSource, .Item(arrDestEditPos(intDestCount)))
                                     intDestCount += 1
                             End Select

@@ -70,8 +70,8 @@ Namespace V32toV55.UserAuth
                         ' Only destination entries flagged Add or None can receive data. Every
                         ' other flag skips the slot, so those entries keep their current content.
                         Select Case .Item(i).EditFlag
-                            Case v52.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case v52.Device.Common.CEnumDefine.EEditFlag.None
+                            Case v52.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case v52.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -88,9 +88,9 @@ Namespace V32toV55.UserAuth
                     If intDestCnt > 0 Then
                         For Each oSourceItem As v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case oSourceItem.EditFlag
-                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add _
-                                    , v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit _
-                                    , v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
+                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ConvertItem(oSourceItem, .Item(intDestListIndex(intDestReadCnt)), oAppOption)
                                     intDestReadCnt += 1

@@ -46,7 +46,7 @@ Namespace V345toV53.Address
 						' so for an empty list or a start at the last item nothing is written and
 						' 0 is returned.
 						Select Case .Item(index).EditFlag
-							Case DestEnumDefine.EEditFlag.Add, DestEnumDefine.EEditFlag.Overwrite
+							Case DestEnumDefine.EEditFlag.Appended, DestEnumDefine.EEditFlag.Modified
 								' ReDim Preserve keeps the positions already found. For example,
 								' matches at 3 and 7 give sourceIndex = {3, 7} and tmp = 2.
 								ReDim Preserve sourceIndex(tmp)
@@ -68,7 +68,7 @@ Namespace V345toV53.Address
 								' Delete entries are also written into slots, and their flag is
 								' mapped through GetEditFlag. Entries with any other flag are
 								' skipped and use up no slot.
-								Case SourceEnumDefine.EEditFlag.Add, SourceEnumDefine.EEditFlag.Delete, SourceEnumDefine.EEditFlag.Overwrite
+								Case SourceEnumDefine.EEditFlag.Appended, SourceEnumDefine.EEditFlag.Deleted, SourceEnumDefine.EEditFlag.Modified
 									If IsEnableSendMode(List) Then
 										' The slot already holds an object, so ConvertItem fills
 										' it in place. Fields ConvertItem does not set keep their
@@ -96,7 +96,7 @@ Namespace V345toV53.Address
 			' CarrierInformation, FolderApplication and OneTouchCarrierInformation entries are not
 			' carried over. Every other send mode is kept.
 			Select Case source.WhatIsMySendMode
-				Case SourceEnumDefine.SendModeType.CarrierInformation, SourceEnumDefine.SendModeType.FolderApplication, SourceEnumDefine.SendModeType.OneTouchCarrierInformation
+				Case SourceEnumDefine.SendModeType.NotRegistered, SourceEnumDefine.SendModeType.NotRegistered, SourceEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

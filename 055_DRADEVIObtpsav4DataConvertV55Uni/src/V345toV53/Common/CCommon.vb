@@ -8,20 +8,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Append
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Append
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Reload
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Reload
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.BackupWithoutPassword
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.BackupWithoutPassword
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UpdateWithoutPassword
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateWithoutPassword
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.MoveUp
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MoveUp
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
 
         End Select

@@ -43,7 +43,7 @@ Namespace V345toV53.UserAuth
 					' Only rows marked updated or new, from intStartIndex onward, become target
 					' slots, kept in list order.
 					Select Case .Item(i).EditFlag
-						Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.edtUpd, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.edtNew
+						Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve UpdateIndex(intCnt)
 							UpdateIndex(intCnt) = i
 							intCnt = intCnt + 1
@@ -60,7 +60,7 @@ Namespace V345toV53.UserAuth
 					' Only NOP, deleted or updated source items take a slot; any other flag is
 					' skipped and does not use one.
 					Select Case sourceItem.EditFlag
-						Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.edtNOP, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.edtDel, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.edtUpd
+						Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The n-th qualifying source item overwrites the n-th collected slot,
 							' so qualifying source items must not outnumber the slots.
 							ConvertItem(sourceItem, .Item(UpdateIndex(intCntSource)), IsMonochrome)

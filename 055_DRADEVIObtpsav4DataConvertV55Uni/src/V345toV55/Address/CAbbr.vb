@@ -60,7 +60,7 @@ Namespace V345toV55.Address
 				If intStartIndex < (.Count - 1) Then
 					For intSearchFlag = intStartIndex To (.Count - 1)
 						Select Case .Item(intSearchFlag).EditFlag
-							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 								'変更のみ適用する
 
 								ReDim Preserve intSourceArray(intResultValue)
@@ -74,7 +74,7 @@ Namespace V345toV55.Address
 					If intResultValue > 0 Then
 						For Each sourceChild In sourceList
 							Select Case sourceChild.EditFlag
-								Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Both, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' This is the same send-mode filter as CreateCollection, so
 									' source entries are counted the same way in both paths.
 									If Address.CAbbr.IsEnableSendMode(sourceChild) = True Then
@@ -102,7 +102,7 @@ Namespace V345toV55.Address
 			' Fax, Ifax and FoleredPcLan entries are excluded. Any other send mode, including
 			' values not listed here, counts as usable.
 			Select Case source.WhatIsMySendMode()
-				Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.FoleredPcLan, DataObjectV345.Device.Common.CEnumDefine.SendModeType.Ifax, DataObjectV345.Device.Common.CEnumDefine.SendModeType.Fax
+				Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV345.Device.Common.CEnumDefine.SendModeType.Ifax, DataObjectV345.Device.Common.CEnumDefine.SendModeType.Fax
 					Return False
 				Case Else
 					Return True

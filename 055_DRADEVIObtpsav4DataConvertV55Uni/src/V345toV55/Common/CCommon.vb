@@ -20,20 +20,20 @@ Namespace V345toV55.Common
             ' Each V345 member maps to the V55 member of the same name. A member added to either
             ' enum needs its own case here.
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Connects
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Connects
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ClearAll
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ClearAll
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
 

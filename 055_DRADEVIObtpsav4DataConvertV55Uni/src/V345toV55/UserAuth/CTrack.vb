@@ -72,7 +72,7 @@ Public Class CTrack
                 For i = intStartIndex To .Count - 1
                     ' 移し変え先が追加or修正の場合
                     Select Case .Item(i).EditFlag
-                        Case V55.Device.Common.CEnumDefine.EEditFlag.Add, V55.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case V55.Device.Common.CEnumDefine.EEditFlag.Appended, V55.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' 追加or修正する項目のインデックス一覧に追加する
                             ReDim Preserve intDestIdxList(intIdx)
                             intDestIdxList(intIdx) = i
@@ -86,9 +86,9 @@ Public Class CTrack
                     For Each Work In sourceList
                         Select Case Work.EditFlag
                             ' 有効なデータの場合
-                            Case V345.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                    V345.Device.Common.CEnumDefine.EEditFlag.NoTarget, _
-                                    V345.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case V345.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    V345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    V345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 追加or修正する
                                 ConvertItem(Work, .Item(intDestIdxList(intCnt)), IsMonochrome)
                                 intCnt += 1

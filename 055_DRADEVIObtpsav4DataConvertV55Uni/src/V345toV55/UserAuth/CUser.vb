@@ -36,8 +36,8 @@ Namespace V345toV55.UserAuth
                 ' other flag is skipped.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Create
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -57,7 +57,7 @@ Namespace V345toV55.UserAuth
                     ' items.
                     For Each sourceItem As v345.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Create, DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceItem, destList.Item(destIndexList(destIndex)), oAppOption)
                                 destIndex += 1
 

@@ -57,7 +57,7 @@ Public Class CAbbr
                 If intStartIndex < .Count - 1 Then
                     For count = intStartIndex To destList.Count - 1
                         Select Case destList(count).EditFlag
-                            Case v53.Device.Common.CEnumDefine.EEditFlag.Changed, v53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case v53.Device.Common.CEnumDefine.EEditFlag.Modified, v53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one per match, so after the loop it holds
                                 ' intChgNum indexes in ascending order. For example, flags at
                                 ' positions 2 and 5 give blnFind = {2, 5}.
@@ -75,8 +75,8 @@ Public Class CAbbr
             If intChgNum > 0 Then
                 For Each abbr In sourceList
                     Select Case abbr.EditFlag
-                        Case v34.Device.Common.CEnumDefine.EEditFlag.Add _
-                            , v34.Device.Common.CEnumDefine.EEditFlag.Changed _
+                        Case v34.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , v34.Device.Common.CEnumDefine.EEditFlag.Modified _
                             , v34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Each qualifying source entry takes the next recorded slot, so the
                             ' source must not hold more of them than intChgNum. Source entries
@@ -106,9 +106,9 @@ Public Class CAbbr
             ' Any send mode other than these three, including any other enum value, counts as
             ' sendable.
             Select Case source.WhatIsMySendMode
-                Case v34.Device.Common.CEnumDefine.SendModeType.RemoteFax _
+                Case v34.Device.Common.CEnumDefine.SendModeType.NotRegistered _
                  , v34.Device.Common.CEnumDefine.SendModeType.Box _
-                 , v34.Device.Common.CEnumDefine.SendModeType.Job
+                 , v34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

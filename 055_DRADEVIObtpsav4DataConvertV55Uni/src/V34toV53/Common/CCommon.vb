@@ -15,27 +15,20 @@ Namespace V34toV53.Common
             ' Values are matched by name, not by number, so the two versions may use different
             ' numeric codes.
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IsAdded
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsAdded
-
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IsUpdated
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsUpdated
-
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IsDeleted
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsDeleted
-
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IsRead
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsRead
-
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IsTempAdded
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsTempAdded
-
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IsTempUpdated
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsTempUpdated
-
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IsTempDeleted
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsTempDeleted
-
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return EditFlag
 

@@ -384,8 +384,8 @@ Namespace V34toV53.UserAuth
             '前段階にEnum無し（4,8）のチェックが必要
 
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsTempAdded
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IsAdded
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

@@ -35,7 +35,7 @@ Namespace V34toV53.UserAuth
                 For i = intStartIndex To destList.Count - 1
                     'EDITFLAG="ADD,EDIT"の場合
                     Select Case destList.Item(i).EditFlag
-                        Case V53.Device.Common.CEnumDefine.EEditFlag.Add, V53.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case V53.Device.Common.CEnumDefine.EEditFlag.Appended, V53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one slot for each match, keeping the earlier
                             ' indexes.
                             ReDim Preserve intEditDestIndex(intEditDestIndexCount)
@@ -52,7 +52,7 @@ Namespace V34toV53.UserAuth
                     ' indexes, intEditDestIndex is indexed past its end and throws.
                     For Each sourceItem As CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Edit
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                 'EDITFLAG = "NONE", "Add", "Edit"の場合
                                 '情報を更新
                                 ConvertItem(sourceItem, destList.Item(intEditDestIndex(intCount)))

@@ -55,7 +55,7 @@ Namespace V34toV55.Address
 				If (intStartIndex < (.Count - 1)) Then
 					For i = intStartIndex To (.Count - 1)
 						Select Case .Item(i).EditFlag
-							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' The array grows by one element for each Add or Delete entry.
 								' pendingIndex ends up holding the destList positions in ascending
 								' order, for example {3, 5, 8}.
@@ -77,9 +77,9 @@ Namespace V34toV55.Address
 							' entries as there are collected slots, or pendingIndex(iCount) goes
 							' past the end of the array and throws.
 							Select Case sourceItem.EditFlag
-								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
 									'追加、削除のレコードは対象外とする
-								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeleteAdd, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unknown
+								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
 									If IsEnableSendMode(sourceItem) = True Then
 										' The existing slot is passed in, so ConvertItem
 										' overwrites it in place. Its Add or Delete flag is
@@ -106,7 +106,7 @@ Namespace V34toV55.Address
 		Private Shared Function IsEnableSendMode(ByVal source As DataObjectV34.Device.Address.CAbbr) As Boolean
 			'※原本I-8.4-5 短縮宛先（一般宛先）の種別下記の場合、情報蔵へあげない
 			Select Case source.WhatIsMySendMode()
-				Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.INIT, DataObjectV34.Device.Common.CEnumDefine.SendModeType.USER_BOX, DataObjectV34.Device.Common.CEnumDefine.SendModeType.MEDIA_LOCAL
+				Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 			End Select
 

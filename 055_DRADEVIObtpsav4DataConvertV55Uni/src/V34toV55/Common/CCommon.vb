@@ -20,20 +20,20 @@ Namespace V34toV55.Common
 			' Each V34 flag maps to the V55 flag of the same name. A value outside these cases
 			' returns the V55 enum's default value.
 			Select Case objEditFlag
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Changed
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Changed
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Omitted
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Omitted
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Initialize
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Initialize
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotSupported
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotSupported
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

@@ -412,8 +412,8 @@ Namespace V34toV55.UserAuth
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV55.Device.Common.CEnumDefine.EEditFlag)
 			' Only Delete changes, becoming Changed. Every other flag is left as it is.
 			Select Case enmEditFlag
-				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-					enmEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Changed
+				Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+					enmEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 			End Select
 		End Sub
 

@@ -55,9 +55,9 @@ Namespace V34toV55.UserAuth
                     ' collected in ascending order, and entries with any other flag are left
                     ' untouched.
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotUse
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Remove
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                         Case Else
                             Continue For
@@ -79,9 +79,9 @@ Namespace V34toV55.UserAuth
                     ' lowest free index.
                     For Each obj In sourceList
                         Select Case obj.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotSet, _
-                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotUse, _
-                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Remove
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
+                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' This relies on there being at least as many free slots as
                                 ' copyable source entries, because intCount indexes the collected
                                 ' slot list directly.

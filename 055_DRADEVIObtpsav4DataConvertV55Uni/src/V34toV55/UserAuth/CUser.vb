@@ -43,8 +43,8 @@ Namespace V34toV55.UserAuth
                 ' Count 5 and start 4 the method returns 0 and writes nothing.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                        Case DRADEVIO.bt.psa.V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NoChange
+                        Case DRADEVIO.bt.psa.V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DRADEVIO.bt.psa.V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -59,9 +59,9 @@ Namespace V34toV55.UserAuth
                     For Each oSource In sourceList
                         ' Source entries with any other edit flag are skipped and use no slot.
                         Select Case oSource.EditFlag
-                            Case DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                 DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change, _
-                                 DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(oSource, destList.Item(iPickup(iCount2)), oAppOption)
                                 iCount2 += 1
                         End Select

@@ -49,8 +49,8 @@ Public Class CAbbr
                     ' eDEL Or eMOD value. Any other flag, including eDEL alone, leaves the slot as
                     ' it is.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eADD, _
-                             CType(DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDEL Or DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eMOD, DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             CType(DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted Or DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
                         Case Else
                             Continue For
                     End Select
@@ -68,9 +68,9 @@ Public Class CAbbr
                         ' Only sources flagged eNON, eADD or eMOD are carried over. Other flags
                         ' are skipped and take no slot.
                         Select Case source.EditFlag
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNON, _
-                                 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eADD, _
-                                 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eMOD
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
                                     ' The slot item is passed as dest, so ConvertItem overwrites
                                     ' its fields, including EditFlag, instead of creating a new
@@ -95,9 +95,9 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV401.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.smIFAX, _
-                 DataObjectV401.Device.Common.CEnumDefine.SendModeType.smEXTENSION_FAX, _
-                 DataObjectV401.Device.Common.CEnumDefine.SendModeType.smEXTENSION_IPFAX
+            Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

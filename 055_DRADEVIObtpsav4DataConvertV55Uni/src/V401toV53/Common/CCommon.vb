@@ -16,29 +16,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As V401Device.Common.CEnumDefine.EEditFlag) As V53Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
 
-            Case V401Device.Common.CEnumDefine.EEditFlag.Delete
-                Return V53Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case V401Device.Common.CEnumDefine.EEditFlag.None
-                Return V53Device.Common.CEnumDefine.EEditFlag.None
-
-            Case V401Device.Common.CEnumDefine.EEditFlag.NoRegist
-
-                Return V53Device.Common.CEnumDefine.EEditFlag.NoRegist
-
+            Case V401Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V53Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V401Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V53Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V401Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V53Device.Common.CEnumDefine.EEditFlag.Deleted
             Case V401Device.Common.CEnumDefine.EEditFlag.Registered
-
                 Return V53Device.Common.CEnumDefine.EEditFlag.Registered
-
-            Case V401Device.Common.CEnumDefine.EEditFlag.Updated
-                Return V53Device.Common.CEnumDefine.EEditFlag.Updated
-
-            Case V401Device.Common.CEnumDefine.EEditFlag.Used
-                Return V53Device.Common.CEnumDefine.EEditFlag.Used
-
-            Case V401Device.Common.CEnumDefine.EEditFlag.Work
-                Return V53Device.Common.CEnumDefine.EEditFlag.Work
-
+            Case V401Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V53Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V401Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V53Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V401Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V53Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

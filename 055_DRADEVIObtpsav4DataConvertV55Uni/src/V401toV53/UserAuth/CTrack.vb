@@ -41,7 +41,7 @@ Namespace V401toV53.UserAuth
 						' Only items flagged Modify or Add become target slots, kept in list
 						' order.
 						Select Case .Item(i).EditFlag
-							Case DstCommon.CEnumDefine.EEditFlag.Modify, DstCommon.CEnumDefine.EEditFlag.Add
+							Case DstCommon.CEnumDefine.EEditFlag.Modified, DstCommon.CEnumDefine.EEditFlag.Appended
 								ReDim Preserve sourceItemIndex(sourceItemIndexCnt)
 								sourceItemIndex(sourceItemIndexCnt) = i
 								sourceItemIndexCnt += 1
@@ -54,7 +54,7 @@ Namespace V401toV53.UserAuth
 						' slot.
 						For Each sourceItem As SrcUserAuth.CTrackInfo In sourceList
 							Select Case sourceItem.EditFlag
-								Case SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.Modify, SrcCommon.CEnumDefine.EEditFlag.Unchange
+								Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
 									ConvertItem(sourceItem, .Item(sourceItemIndex(sourceItemNo)))
 									sourceItemNo += 1
 							End Select

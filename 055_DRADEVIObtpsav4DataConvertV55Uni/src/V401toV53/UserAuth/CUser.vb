@@ -66,8 +66,8 @@ Public Class CUser
                     Select Case .Item(iLoop).EditFlag
 
                         '更新、削除の場合
-                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -91,9 +91,9 @@ Public Class CUser
                         Select Case source.EditFlag
 
                             '無変換、登録、削除の場合
-                            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The record is converted into the existing slot object, so the
                                 ' slot keeps any field that ConvertItem does not set.
                                 ConvertItem(source, .Item(intDestArr(intLoopCount)), oAppOption)

@@ -68,7 +68,7 @@ Namespace V401toV55.Address
                     For i = intStartIndex To .Count - 1
                         'Check EditFlag
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Added, _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'For insert or delete item
 
@@ -84,8 +84,8 @@ Namespace V401toV55.Address
                         'For delete
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.CAbbr In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoAssign, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoChange, _
+                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(sourceItem) Then
                                         ' Each qualifying source entry takes the next recorded

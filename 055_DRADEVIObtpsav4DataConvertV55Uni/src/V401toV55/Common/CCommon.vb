@@ -15,13 +15,20 @@ Namespace V401toV55.Common
             ' out of the Select, and the function then returns the enum's default, zero, instead
             ' of throwing.
             Select Case objEditFlag
-                Case V401.Device.Common.CEnumDefine.EEditFlag.NON : Return V55.Device.Common.CEnumDefine.EEditFlag.NON
-                Case V401.Device.Common.CEnumDefine.EEditFlag.ADD : Return V55.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case V401.Device.Common.CEnumDefine.EEditFlag.UPDATE : Return V55.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case V401.Device.Common.CEnumDefine.EEditFlag.DELETE : Return V55.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case V401.Device.Common.CEnumDefine.EEditFlag.OVERWRITE : Return V55.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-                Case V401.Device.Common.CEnumDefine.EEditFlag.SHIFTMINUS : Return V55.Device.Common.CEnumDefine.EEditFlag.SHIFTMINUS
-                Case V401.Device.Common.CEnumDefine.EEditFlag.SHIFTPLUS : Return V55.Device.Common.CEnumDefine.EEditFlag.SHIFTPLUS
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -54,8 +54,8 @@ Namespace V401toV55.UserAuth
                         ' data. For example, flags Update, None, Insert, Update at indexes 2 to 5
                         ' give the targets 2, 4 and 5.
                         Select Case .Item(intEditIndex).EditFlag
-                            Case EEditFlag.Update
-                            Case EEditFlag.Insert
+                            Case EEditFlag.Modified
+                            Case EEditFlag.Appended
 
                             Case Else
                                 Continue For
@@ -81,11 +81,11 @@ Namespace V401toV55.UserAuth
                             ' target, and so on. Entries with any other flag are skipped and use
                             ' up no target.
                             Select Case dataSource.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Insert
+                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 Case Else
                                     Continue For

@@ -30,7 +30,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve array(index)
                             array(index) = i
                             index += 1
@@ -40,8 +40,8 @@ Public Class CUser
                 If index > 0 Then
                     For Each source As DataObjectV401.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Custom _
-                            , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered _
+                            , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 Call ConvertItem(source, .Item(array(intCount)), oAppOption)
                                 intCount += 1

@@ -26,9 +26,9 @@ Public Class CAbbr
         Dim returnValue As Boolean = True
 
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.ScanToBoxTransferDocument _
-            , DataObjectV40.Device.Common.CEnumDefine.SendModeType.ConfidentialBoxTransferDocument _
-            , DataObjectV40.Device.Common.CEnumDefine.SendModeType.BroadCastMailAddress
+            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+            , DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+            , DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 returnValue = False
             Case Else
         End Select

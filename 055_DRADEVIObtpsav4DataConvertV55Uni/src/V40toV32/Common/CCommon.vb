@@ -23,20 +23,20 @@ Namespace V40toV32.Common
 			' leaves the Select, and the function returns the V3.2 enum's default, zero.
 			Select Case objEditFlag
 
-				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.notEdit
-					Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.notEdit
-				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.deleted
-					Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.deleted
-				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.insert
-					Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.insert
-				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.update
-					Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.update
-				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.nodelete
-					Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.nodelete
-				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.delete
-					Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.delete
-				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.update_name
-					Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.update_name
+				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return v3DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 		End Function

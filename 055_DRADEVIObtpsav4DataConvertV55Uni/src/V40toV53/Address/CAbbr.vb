@@ -58,9 +58,9 @@ Namespace V40toV53.Address
             ' every other mode is converted. CreateCollection and MoveCollection both use this
             ' filter, so they skip the same entries.
             Select Case source.WhatIsMySendMode()
-                Case v4DataObjectV40.Device.Common.CEnumDefine.SendModeType.FTP_Server, _
-                     v4DataObjectV40.Device.Common.CEnumDefine.SendModeType.Disable_ERMode_FaxSend, _
-                     v4DataObjectV40.Device.Common.CEnumDefine.SendModeType.Disable_ERMode_IFaxSend
+                Case v4DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v4DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v4DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True
@@ -106,7 +106,7 @@ Namespace V40toV53.Address
 						' Only slots flagged update or delete are reused. Insert, notEdit and all
 						' other flags are left untouched.
 						Select Case .Item(i).EditFlag
-							Case v4DataObjectV53.Device.Common.CEnumDefine.EEditFlag.update, v4DataObjectV53.Device.Common.CEnumDefine.EEditFlag.delete
+							Case v4DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, v4DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 							Case Else
 								Continue For
 						End Select
@@ -126,9 +126,9 @@ Namespace V40toV53.Address
 							' written. Insert, update and delete entries are not placed into slots
 							' here.
 							Select Case sourceAbbr.EditFlag
-								Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.notEdit, _
+								Case v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
 									 v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.deleted, _
-									 v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.update_name
+									 v4DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' 送信形式のチェック(TMEXテスト ** でFTPの場合データが引き継がれない)
                                     ' FTP以外の送信形式の場合 変換を行います。

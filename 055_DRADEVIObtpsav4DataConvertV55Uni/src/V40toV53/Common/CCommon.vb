@@ -27,20 +27,20 @@ Namespace V40toV53.Common
             ' their members differently. A value not listed here falls through and returns the V53
             ' enum's zero value.
             Select Case objEditFlag
-                Case DO_V40_Device.CEnumDefine.EEditFlag.Add
-                    Return DO_V53_Device.CEnumDefine.EEditFlag.Add
-                Case DO_V40_Device.CEnumDefine.EEditFlag.None
-                    Return DO_V53_Device.CEnumDefine.EEditFlag.None
-                Case DO_V40_Device.CEnumDefine.EEditFlag.ModifyDelete
-                    Return DO_V53_Device.CEnumDefine.EEditFlag.ModifyDelete
-                Case DO_V40_Device.CEnumDefine.EEditFlag.ModifySet
-                    Return DO_V53_Device.CEnumDefine.EEditFlag.ModifySet
-                Case DO_V40_Device.CEnumDefine.EEditFlag.Sync
-                    Return DO_V53_Device.CEnumDefine.EEditFlag.Sync
-                Case DO_V40_Device.CEnumDefine.EEditFlag.Import
-                    Return DO_V53_Device.CEnumDefine.EEditFlag.Import
-                Case DO_V40_Device.CEnumDefine.EEditFlag.Delete
-                    Return DO_V53_Device.CEnumDefine.EEditFlag.Delete
+                Case DO_V40_Device.CEnumDefine.EEditFlag.Modified
+                    Return DO_V53_Device.CEnumDefine.EEditFlag.Modified
+                Case DO_V40_Device.CEnumDefine.EEditFlag.Appended
+                    Return DO_V53_Device.CEnumDefine.EEditFlag.Appended
+                Case DO_V40_Device.CEnumDefine.EEditFlag.Deleted
+                    Return DO_V53_Device.CEnumDefine.EEditFlag.Deleted
+                Case DO_V40_Device.CEnumDefine.EEditFlag.Registered
+                    Return DO_V53_Device.CEnumDefine.EEditFlag.Registered
+                Case DO_V40_Device.CEnumDefine.EEditFlag.NotRegistered
+                    Return DO_V53_Device.CEnumDefine.EEditFlag.NotRegistered
+                Case DO_V40_Device.CEnumDefine.EEditFlag.OnError
+                    Return DO_V53_Device.CEnumDefine.EEditFlag.OnError
+                Case DO_V40_Device.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DO_V53_Device.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -324,8 +324,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DoProgramming
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PrgmDefault
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 End Class

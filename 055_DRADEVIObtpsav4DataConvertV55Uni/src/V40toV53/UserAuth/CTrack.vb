@@ -60,7 +60,7 @@ Namespace V40toV53.UserAuth
 					For intIdx As Integer = intStartIndex To .Count - 1
 						Select Case .Item(intIdx).EditFlag
 
-							Case EEditFlag.Add_to_N, EEditFlag.Update_to_O
+							Case EEditFlag.Appended, EEditFlag.Modified
 
 								ReDim Preserve intGetIndex(intCnt)
 								intGetIndex(intCnt) = intIdx
@@ -81,9 +81,9 @@ Namespace V40toV53.UserAuth
 
 						Select Case sourceItem.EditFlag
 
-							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.non, _
-								DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add_to_D, _
-								DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update_to_D
+							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
 								' The existing dest item is converted in place, so the return
 								' value is not needed.

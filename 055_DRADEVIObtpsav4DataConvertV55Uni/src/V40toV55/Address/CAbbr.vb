@@ -131,8 +131,8 @@ Public Class CAbbr
             'resetフラグが設定されている値を取得
             For i = intStartIndex To destList.Count - 1
                 '全て選択かresetされているもので、該当するものを取得
-                If (destList(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Blank) _
-                Or (destList(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Reset) _
+                If (destList(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered) _
+                Or (destList(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered) _
                 Then
                     ' ReDim Preserve keeps the indices already gathered. reset ends with exactly
                     ' Cont elements, in ascending slot order.
@@ -151,9 +151,9 @@ Public Class CAbbr
                     Select Case bbr.EditFlag
                         ' Only Original, FalseOriginal and Edit source entries are moved. Any
                         ' other flag is skipped and does not use up a slot.
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Original, _
-                        DataObjectV40.Device.Common.CEnumDefine.EEditFlag.FalseOriginal, _
-                        DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                             '送信モードがFaxタイマー送信、Fax Pass ID送信、SMTPサーバー(未対応)のものは
                             '選択させない
                             If (IsEnableSendMode(bbr) = True) Then
@@ -180,9 +180,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV40.Device.Address.CAbbr) As Boolean
         Dim stSendMode As DataObjectV40.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
         Select Case stSendMode
-            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.FaxTimer, _
-            DataObjectV40.Device.Common.CEnumDefine.SendModeType.Hi_FaxTransmission, _
-            DataObjectV40.Device.Common.CEnumDefine.SendModeType.FaxPassID
+            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -39,7 +39,7 @@ Public Class CTrack
                     ' indexes are gathered in order, so the n-th qualifying source fills the n-th
                     ' such row.
                     Select Case .Item(t_iRow).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve t_aryNeedConverIndex(t_iCount)
                             t_aryNeedConverIndex(t_iCount) = t_iRow
                             t_iCount = t_iCount + 1
@@ -53,7 +53,7 @@ Public Class CTrack
                     ' of qualifying source items must not exceed the slots collected above.
                     For Each t_sourceItem As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                         Select Case t_sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(t_sourceItem, destList.Item(t_aryNeedConverIndex(t_iResultCount)))
                                 t_iResultCount = t_iResultCount + 1
                             Case Else

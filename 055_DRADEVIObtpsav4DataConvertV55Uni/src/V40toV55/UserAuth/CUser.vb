@@ -62,7 +62,7 @@ Namespace V40toV55.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ReDim Preserve grows the array by one slot for each match and
                                 ' keeps the indexes already stored.
                                 ReDim Preserve intDestIndex(intMaxDestIndex)
@@ -79,9 +79,9 @@ Namespace V40toV55.UserAuth
                     ' Source entries with any other flag are skipped and use up no target.
                     For Each objItem As DataObjectV40.Device.UserAuth.CUserInfo In sourceList
                         Select Case objItem.EditFlag
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' its return value is not needed here.
                                 ConvertItem(objItem, .Item(intDestIndex(intIndex)), oAppOption)

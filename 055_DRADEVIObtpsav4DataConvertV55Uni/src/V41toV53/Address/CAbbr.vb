@@ -80,9 +80,9 @@ Namespace V41toV53.Address
                         ' up no position.
                         For Each analysis In sourceList
                             Select Case analysis.EditFlag
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Read, _
-                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(analysis) Then
                                         ' Fields that ConvertItem does not assign keep the values
                                         ' this existing entry already had.
@@ -118,16 +118,16 @@ Namespace V41toV53.Address
             Select Case source.WhatIsMySendMode()
                 ' Only these three modes are excluded. Every other mode, including modes not
                 ' listed here, is kept through Case Else.
-                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.EmailMode,
-                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.SmimeSetting,
-                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.InternetFax
+                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
-                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.FtpServerMode,
-                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.SmbMode,
-                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.BoxMode,
-                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.FaxMode,
-                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.WebDavMode
+                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return True
                 Case Else
                     Return True

@@ -39,7 +39,7 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Clear
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one per match, so it holds exactly intTargetCount
                             ' indexes.
                             ReDim Preserve intTargetIndexes(intTargetCount)
@@ -54,7 +54,7 @@ Public Class CTrack
                     Select Case sourceItem.EditFlag
                         ' Only None, Add and Update items are written. Each takes the next free
                         ' slot in order, so the k-th qualifying item lands in intTargetIndexes(k).
-                        Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                             ConvertItem(sourceItem, .Item(intTargetIndexes(intSourceIndex)))
                             intSourceIndex += 1
                         Case Else

@@ -55,8 +55,8 @@ Public Class CAbbr
                 ' is marked Removed or Changed; these are the slots that get overwritten in place.
                 For ii = intStartIndex To .Count - 1
                     Select Case .Item(ii).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Removed, _
-                             DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Changed
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arryIndex(intCount)
                             arryIndex(intCount) = ii
                             intCount += 1
@@ -69,9 +69,9 @@ Public Class CAbbr
                 If intCount > 0 Then
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV41.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Append, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Changed
+                            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Sources marked Removed never take a slot.
                                 If IsEnableSendMode(source) = True Then
                                     'ExMode制約：送信タイプがSMBの短縮は取り込まない
@@ -99,7 +99,7 @@ Public Class CAbbr
         '2016.02.23 enable transmision data for unity in vista hwttg v2.0 add D Form code begin
         Select Case source.WhatIsMySendMode()
             ' Only these three modes are rejected, and every other send mode is accepted.
-            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NOT_DEFINE, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.UnknownFax, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.UnknownServer
+            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

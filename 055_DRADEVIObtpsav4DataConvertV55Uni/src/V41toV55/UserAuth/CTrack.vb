@@ -55,8 +55,8 @@ Public Class CTrack
                     ' Only destination entries flagged Update or Add are collected as slots; every
                     ' other flag is passed over.
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -75,9 +75,9 @@ Public Class CTrack
                         ' slots in order: the n-th such source entry fills the slot at
                         ' intMoveCount(n).
                         Select Case sourceTrackInfo.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NonActive, _
-                                DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 Call CTrack.ConvertItem(sourceTrackInfo, destList.Item(intMoveCount(intSourceIndex)))
                                 intSourceIndex = intSourceIndex + 1

@@ -55,8 +55,8 @@ Public Class CUser
 					' is Update or Delete. These are the only destination slots that get
 					' overwritten.
 					Select Case .Item(i).EditFlag
-						Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update,
-							 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified,
+							 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 							ReDim Preserve index(j)
 							index(j) = i
 							j += 1
@@ -67,9 +67,9 @@ Public Class CUser
 					' collected slot. The order of both lists must therefore match one to one.
 					For Each obj In sourceList
 						Select Case obj.EditFlag
-							Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None,
-								 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update,
-								 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered,
+								 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified,
+								 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' Converts into the existing destination item, so that item keeps
 								' its place in destList. The return value counts these in-place
 								' conversions.

@@ -59,7 +59,7 @@ Public Class CAbbr
 			If intStartIndex < .Count - 1 Then
 				For i = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
-						Case EEditFlag.eInsert, EEditFlag.eModify
+						Case EEditFlag.Appended, EEditFlag.Modified
 							' The index array grows by one per matching slot and stays Nothing
 							' when none match, which the n > 0 check relies on.
 							ReDim Preserve intIndex(n)
@@ -73,7 +73,7 @@ Public Class CAbbr
 					'コレクションにデータセット
 					For Each itemSource As SrcAddress.CAbbr In sourceList
 						Select Case itemSource.EditFlag
-							Case SrcEnum.EEditFlag.eDefault, SrcEnum.EEditFlag.eNormal, SrcEnum.EEditFlag.eDelete
+							Case SrcEnum.EEditFlag.Registered, SrcEnum.EEditFlag.Registered, SrcEnum.EEditFlag.Deleted
                                 If IsEnableSendMode(itemSource) = True Then
                                     ' Each copied source entry takes the next recorded slot.
                                     ' ConvertItem fills the existing object, so the entry keeps
@@ -103,8 +103,8 @@ Public Class CAbbr
 	Private Shared Function IsEnableSendMode(ByVal source As SrcAddress.CAbbr) As Boolean
         ' Any send mode not listed here counts as sendable.
         Select Case source.WhatIsMySendMode()
-            Case SrcEnum.SendModeType.eNoduty, SrcEnum.SendModeType.eNotUse, SrcEnum.SendModeType.eOther, _
-                 SrcEnum.SendModeType.eUnknownApp, SrcEnum.SendModeType.eUnknownFax
+            Case SrcEnum.SendModeType.NotRegistered, SrcEnum.SendModeType.NotRegistered, SrcEnum.SendModeType.NotRegistered, _
+                 SrcEnum.SendModeType.NotRegistered, SrcEnum.SendModeType.NotRegistered
                 '送信不可なメールなのでスルーする
                 Return False
             Case Else

@@ -38,7 +38,7 @@ Namespace V421toV53.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intIndexList(iListFlagCount)
                                 intIndexList(iListFlagCount) = intIndex
                                 iListFlagCount += 1
@@ -50,7 +50,7 @@ Namespace V421toV53.UserAuth
                         ' with any other flag are skipped without using a slot.
                         For Each item As DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Auto, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed here, because ConvertItem
                                     ' fills the passed entry itself.
                                     ConvertItem(item, .Item(intIndexList(intModifyIndex)), IsMonochrome)

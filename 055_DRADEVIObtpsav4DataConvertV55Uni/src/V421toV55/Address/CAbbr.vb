@@ -84,7 +84,7 @@ Public Class CAbbr
 				' Target positions are gathered in ascending order, and intTargetIndex grows by
 				' one per hit. For example, New at 2 and Update at 5 give {2, 5}.
 				Select Case .Item(i).EditFlag
-					Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.New, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+					Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 						ReDim Preserve intTargetIndex(intTargetCount)
 						intTargetIndex(intTargetCount) = i
 						intTargetCount += 1
@@ -101,7 +101,7 @@ Public Class CAbbr
 					' IsEnableSendMode goes to the k-th target position. Other source entries use
 					' no position, and destList entries with other flags are never touched.
 					Select Case source.EditFlag
-						Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NONE_, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.New, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+						Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
 							' Qualifying source entries must not outnumber target positions, or
 							' intTargetIndex(intExecuteIndex) throws IndexOutOfRangeException.
@@ -131,11 +131,11 @@ Public Class CAbbr
 		Dim SendMode As DataObjectV421.Device.Common.CEnumDefine.SendModeType
 		SendMode = source.WhatIsMySendMode()
 		Select Case SendMode
-			Case  DataObjectV421.Device.Common.CEnumDefine.SendModeType.Ldap, _
-				DataObjectV421.Device.Common.CEnumDefine.SendModeType.Skip_LdapServer, _
-				DataObjectV421.Device.Common.CEnumDefine.SendModeType.Skip_PcServer, _
-				DataObjectV421.Device.Common.CEnumDefine.SendModeType.Skip_WebDavServer, _
-				DataObjectV421.Device.Common.CEnumDefine.SendModeType.Skip_Other
+			Case  DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
 				Return False
 		End Select

@@ -7,20 +7,20 @@ Namespace V421toV55.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.EditNewRegistration
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.EditNewRegistration
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.EditReplace
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.EditReplace
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.New
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.New
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -81,7 +81,7 @@ Namespace V421toV55.UserAuth
                         Select Case .Item(i).EditFlag
 
                             'EditFlag状態：新規追加登録、変更登録の場合
-                            Case DestEditFlag.NewAdd, DestEditFlag.NewChange
+                            Case DestEditFlag.Appended, DestEditFlag.Appended
 
                                 '一時変数に好きな配列数の器を用意する
                                 ReDim Preserve intIndexList(intIndex)
@@ -119,7 +119,7 @@ Namespace V421toV55.UserAuth
                             ' Each source item with flag Stay, NewRemove or Del takes the next
                             ' collected slot, in source enumeration order. Items with other flags
                             ' are skipped and take no slot.
-                            Case SrcEditFlag.Stay, SrcEditFlag.NewRemove, SrcEditFlag.Del
+                            Case SrcEditFlag.Registered, SrcEditFlag.Appended, SrcEditFlag.Deleted
                                 'Stay = 差分無し　未処理
                                 'NewRemove = 新規登録後削除状態（未送信)
                                 'Del = 削除

@@ -33,8 +33,8 @@ Public Class CUser
                     ' Only destination records flagged AddNew or Unchanged can receive source
                     ' data. Other flags are skipped and take no slot.
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddNew
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -51,9 +51,9 @@ Public Class CUser
                         ' Deleted source records are converted too, so their Delete state is
                         ' carried into the destination through GetEditFlag.
                         Select Case primaryItem.EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.AddNew
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select

@@ -78,9 +78,9 @@ Public Class CAbbr
             If intEdit > 0 Then
                 For Each item As DRADEVIO.bt.psa.v4.DataObjectV422.Device.Address.CAbbr In sourceList
                     Select Case item.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                        DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                        DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                        DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                        DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Skipped send modes do not use up a slot, so delSet counts only
                             ' converted items.
                             If IsEnableSendMode(item) = True Then
@@ -107,7 +107,7 @@ Public Class CAbbr
         ' Returns False only for intSendMode4, intSendMode11 and intSendMode12. Every other mode
         ' is kept.
         Select Case source.WhatIsMySendMode
-            Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.intSendMode4, DataObjectV422.Device.Common.CEnumDefine.SendModeType.intSendMode11, DataObjectV422.Device.Common.CEnumDefine.SendModeType.intSendMode12
+            Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

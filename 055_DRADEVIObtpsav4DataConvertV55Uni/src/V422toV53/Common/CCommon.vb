@@ -9,20 +9,20 @@ Namespace V422toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
 
-                Case CEnumDefine.EEditFlag.All
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.All
-                Case CEnumDefine.EEditFlag.Erase
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Erase
-                Case CEnumDefine.EEditFlag.Create
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create
-                Case CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case CEnumDefine.EEditFlag.SequenceNoUpdate
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SequenceNoUpdate
-                Case CEnumDefine.EEditFlag.StatusUpdate
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.StatusUpdate
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

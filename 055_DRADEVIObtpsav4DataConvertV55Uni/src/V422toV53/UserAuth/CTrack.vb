@@ -69,8 +69,8 @@ Public Class CTrack
                     ' ADD, in ascending order. Only these slots receive sources. Example: with
                     ' intStartIndex 2 and ADD items at 3 and 5, intArr becomes {3, 5}.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CHANGE, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one per match, so idx ends equal to the number of
                             ' usable slots.
                             ReDim Preserve intArr(idx)
@@ -89,9 +89,9 @@ Public Class CTrack
                         ' any other source uses no slot. Each moved source takes the next slot in
                         ' order, so the nth qualifying source is written into intArr(n - 1).
                         Select Case source.EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UNDEFINE, _
-                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ALLREADY_UNITY, _
-                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 'トラック情報変換実行
                                 ConvertItem(source, .Item(intArr(MoveCollection)), IsMonochrome)

@@ -55,14 +55,14 @@ Public Class CAbbr
             For i = intStartIndex To (.Count - 1)
                 Select Case .Item(i).EditFlag
                     'Delete
-                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' The index array grows by one element per reusable slot and keeps the
                         ' scan order, which decides which slot each source entry lands in.
                         ReDim Preserve intDestIndexs(intDestIndexCnt)
                         intDestIndexs(intDestIndexCnt) = i
                         intDestIndexCnt += 1
                     'IsolationDelete
-                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.IsolationDelete
+                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ReDim Preserve intDestIndexs(intDestIndexCnt)
                         intDestIndexs(intDestIndexCnt) = i
                         intDestIndexCnt += 1
@@ -80,9 +80,9 @@ Public Class CAbbr
                 ' or a send mode rejected by IsEnableSendMode, skips the entry without using up a
                 ' slot.
                 Select Case source.EditFlag
-                    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.New, _
-                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.IsolationSoftDelete
+                    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                         If IsEnableSendMode(source) = True Then
                             ' The slot object is overwritten in place. ConvertItem sets only the
                             ' fields it lists, so any other values of the reused slot stay as they
@@ -108,9 +108,9 @@ Public Class CAbbr
         '自身のSendMode取得
         Select Case source.WhatIsMySendMode()
             'SendMode不明の場合、false
-            Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.SMT_Unknown, _
-                 DataObjectV422.Device.Common.CEnumDefine.SendModeType.SMT_RF, _
-                 DataObjectV422.Device.Common.CEnumDefine.SendModeType.SMT_All
+            Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 ' Unknown, RF and All are treated as having no usable send mode; every other value
                 ' is accepted.
                 Return False

@@ -18,20 +18,20 @@ Namespace V422toV55.Common
             ' A value not listed here falls through and returns the V55 enum's zero value,
             ' whichever member that is.
             Select Case objEditFlag
-                Case DO422.Common.CEnumDefine.EEditFlag.Create
-                    Return DO55.Common.CEnumDefine.EEditFlag.Create
-                Case DO422.Common.CEnumDefine.EEditFlag.Default
-                    Return DO55.Common.CEnumDefine.EEditFlag.Default
-                Case DO422.Common.CEnumDefine.EEditFlag.Delete
-                    Return DO55.Common.CEnumDefine.EEditFlag.Delete
-                Case DO422.Common.CEnumDefine.EEditFlag.Edit
-                    Return DO55.Common.CEnumDefine.EEditFlag.Edit
-                Case DO422.Common.CEnumDefine.EEditFlag.UnReadWrite
-                    Return DO55.Common.CEnumDefine.EEditFlag.UnReadWrite
-                Case DO422.Common.CEnumDefine.EEditFlag.UnRead
-                    Return DO55.Common.CEnumDefine.EEditFlag.UnRead
-                Case DO422.Common.CEnumDefine.EEditFlag.UnWrite
-                    Return DO55.Common.CEnumDefine.EEditFlag.UnWrite
+                Case DO422.Common.CEnumDefine.EEditFlag.Modified
+                    Return DO55.Common.CEnumDefine.EEditFlag.Modified
+                Case DO422.Common.CEnumDefine.EEditFlag.Appended
+                    Return DO55.Common.CEnumDefine.EEditFlag.Appended
+                Case DO422.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DO55.Common.CEnumDefine.EEditFlag.Deleted
+                Case DO422.Common.CEnumDefine.EEditFlag.Registered
+                    Return DO55.Common.CEnumDefine.EEditFlag.Registered
+                Case DO422.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DO55.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DO422.Common.CEnumDefine.EEditFlag.OnError
+                    Return DO55.Common.CEnumDefine.EEditFlag.OnError
+                Case DO422.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DO55.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -40,7 +40,7 @@ Namespace V422toV55.UserAuth
                 ' flagged ADD or UPDATE. These are the slots that source entries are written into.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intEditList(intCount)
                             intEditList(intCount) = i
                             intCount += 1
@@ -57,7 +57,7 @@ Namespace V422toV55.UserAuth
                 ' source entries than collected slots, or intEditList is indexed past its end.
                 For Each trackInfoV3_2_2 As DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
                     Select Case trackInfoV3_2_2.EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.REMOVE, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.FORCE_REMOVE
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'None:消気用 Remove:PS用
                             ConvertItem(trackInfoV3_2_2, .Item(intEditList(intDestCount)), IsMonochrome)
                             intDestCount += 1

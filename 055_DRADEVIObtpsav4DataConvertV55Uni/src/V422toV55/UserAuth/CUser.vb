@@ -37,8 +37,8 @@ Namespace V422toV55.UserAuth
                 ' or Add. Only these records can receive converted data.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else : Continue For
                     End Select
                     ReDim Preserve v(vCnt)
@@ -51,7 +51,7 @@ Namespace V422toV55.UserAuth
                     ' in place.
                     For Each oConvertItem In sourceList
                         Select Case oConvertItem.EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Invalid, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(oConvertItem, destList.Item(v(intRtn)), oAppOption)
                                 intRtn += 1
                         End Select

@@ -54,8 +54,8 @@ Public Class CAbbr
                 Select Case destList.Item(sIndex).EditFlag
                     ' These two empty cases leave the Select and reach the recording below, while
                     ' every other flag skips the entry.
-                    Case V53.Device.Common.CEnumDefine.EEditFlag.Change_Detail
-                    Case V53.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case V53.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Case Else
                         Continue For
                 End Select
@@ -72,9 +72,9 @@ Public Class CAbbr
                 ' order, so such items must not outnumber the slots.
                 For Each sourceItem As V42.Device.Address.CAbbr In sourceList
                     Select Case sourceItem.EditFlag
-                        Case V42.Device.Common.CEnumDefine.EEditFlag.Select_No_Operation, _
-                             V42.Device.Common.CEnumDefine.EEditFlag.Select_Change_Detail,
-                             V42.Device.Common.CEnumDefine.EEditFlag.Select_Add_Entry
+                        Case V42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             V42.Device.Common.CEnumDefine.EEditFlag.Modified,
+                             V42.Device.Common.CEnumDefine.EEditFlag.Appended
                             If (IsEnableSendMode(sourceItem)) Then
                                 ' The existing entry is overwritten in place, its EditFlag
                                 ' included; members ConvertItem does not assign keep their old
@@ -100,7 +100,7 @@ Public Class CAbbr
         ' CIFS, ExtFtp and BoxPassword destinations are reported as not sendable; every other mode
         ' passes.
         Select Case source.WhatIsMySendMode
-            Case V42.Device.Common.CEnumDefine.SendModeType.CIFS, V42.Device.Common.CEnumDefine.SendModeType.ExtFtp, V42.Device.Common.CEnumDefine.SendModeType.BoxPassword
+            Case V42.Device.Common.CEnumDefine.SendModeType.NotRegistered, V42.Device.Common.CEnumDefine.SendModeType.NotRegistered, V42.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 Return False
 

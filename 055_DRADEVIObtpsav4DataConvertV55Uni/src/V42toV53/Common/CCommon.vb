@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.FactoryRestore
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.FactoryRestore
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ExportSettingDelete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ExportSettingDelete
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Enable
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Enable
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -42,7 +42,7 @@ Namespace V42toV53.UserAuth
                 ' Update, the target indexes are 1 and 3.
                 For inti = intStartIndex To .Count - 1
                     Select Case .Item(inti).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per match, so it holds no unused slots.
                             ReDim Preserve intTargetIndexes(intCount)
                             intTargetIndexes(intCount) = inti
@@ -58,9 +58,9 @@ Namespace V42toV53.UserAuth
                 Dim o As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CTrackInfo
                 For Each o In sourceList
                     Select Case o.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.[Nothing], _
-                        DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                        DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Source items are paired with targets by their position in each list,
                             ' not by TrackID.
                             ConvertItem(o, .Item(intTargetIndexes(intTargetCount)), IsMonochrome)

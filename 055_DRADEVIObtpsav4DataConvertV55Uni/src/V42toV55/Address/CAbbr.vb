@@ -49,8 +49,8 @@ Public Class CAbbr
         If intStartIndex < destList.Count - 1 Then
             For intSearchCnt = intStartIndex To destList.Count - 1
                 Select Case destList(intSearchCnt).EditFlag
-                    Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                         v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' The slot array grows by one per match, so intArrayCnt ends as the number
                         ' of reusable slots.
                         ReDim Preserve intReplaceId(intArrayCnt)
@@ -67,9 +67,9 @@ Public Class CAbbr
                 For Each sourceItem As v4.DataObjectV42.Device.Address.CAbbr In sourceList
 
                     Select Case sourceItem.EditFlag
-                        Case v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                             v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotSetting
+                        Case v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                             '送信モードで変換対象かを判定
                             If IsEnableSendMode(sourceItem) = True Then
                                 ' The existing destination object is updated in place, so fields
@@ -97,9 +97,9 @@ Public Class CAbbr
         ' FileServer, IFaxDirect and Hsp3G324m entries are not converted. Every other send mode
         ' is, including values not listed here.
         Select Case source.WhatIsMySendMode
-            Case v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.FileServer, _
-                 v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.IFaxDirect, _
-                 v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.Hsp3G324m
+            Case v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 Return False
             Case Else

@@ -8,20 +8,20 @@ Namespace V42toV55.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag) As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CreateRestrictNumber
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CreateRestrictNumber
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CreateTargetNumber
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CreateTargetNumber
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CreateUnrestrictNumber
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CreateUnrestrictNumber
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

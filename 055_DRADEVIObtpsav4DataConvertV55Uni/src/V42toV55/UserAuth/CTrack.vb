@@ -52,8 +52,8 @@ Public Class CTrack
                     ' The empty Edit and Add cases fall through to the index recording below.
                     ' Every other flag skips the item.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -69,9 +69,9 @@ Public Class CTrack
                         ' Only source items flagged None, Add or Edit use up a slot. Items with
                         ' any other flag are skipped without advancing intDestArray.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 CTrack.ConvertItem(sourceItem, .Item(intArray(intDestArray)), IsMonochrome)
                                 intDestArray = intDestArray + 1

@@ -59,8 +59,8 @@ Public Class CUser
                     ' Collects, in order, the indexes of destination items flagged Add_ or
                     ' Update_; these are the slots the matching source items are written into.
                     Select Case .Item(intCount).EditFlag
-                        Case V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add_, _
-                        V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update_
+                        Case V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                        V4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             '//Check Add-on Item
                             ReDim Preserve intAppendIndexList(intDestCount)
                             intAppendIndexList(intDestCount) = intCount
@@ -76,9 +76,9 @@ Public Class CUser
                     ' source items than slots. Other source items are skipped and use no slot.
                     For Each item As V4.DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
-                            Case V4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.InitValue_, _
-                                V4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Default_, _
-                                V4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Through_
+                            Case V4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                V4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                V4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Passing the existing item as dest updates it in place, so
                                 ' destList itself is never reassigned.
                                 ConvertItem(item, .Item(intAppendIndexList(intMoveCount)), oAppOption)

@@ -9,20 +9,20 @@ Namespace V50toV30.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As V50Obj.Device.Common.CEnumDefine.EEditFlag) As V30Obj.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Current
-                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Current
-                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Initialize
-                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Initialize
-                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.InitCopy
-                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.InitCopy
-                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Specified
-                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Specified
-                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Download
-                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Download
-                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Upload
-                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Upload
+                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V50Obj.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V30Obj.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

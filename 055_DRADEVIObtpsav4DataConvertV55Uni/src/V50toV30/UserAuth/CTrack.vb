@@ -41,7 +41,7 @@ Public Class CTrack
             If (intStartIndex < .Count - 1) Then
                 For idx = intStartIndex To .Count - 1
                     Select Case .Item(idx).EditFlag
-                        Case V30Common.CEnumDefine.EEditFlag.Update, V30Common.CEnumDefine.EEditFlag.Create
+                        Case V30Common.CEnumDefine.EEditFlag.Modified, V30Common.CEnumDefine.EEditFlag.Appended
                             'ok
                         Case Else
                             Continue For
@@ -60,7 +60,7 @@ Public Class CTrack
                     ' no more such source items than kept indices.
                     For Each item As V50UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case V50Common.CEnumDefine.EEditFlag.None, V50Common.CEnumDefine.EEditFlag.Read, V50Common.CEnumDefine.EEditFlag.Delete
+                            Case V50Common.CEnumDefine.EEditFlag.Registered, V50Common.CEnumDefine.EEditFlag.Registered, V50Common.CEnumDefine.EEditFlag.Deleted
                                 'ok
                             Case Else
                                 Continue For

@@ -62,8 +62,8 @@ Namespace V50toV53.Address
                     ' 10, intStartIndex 3 and free slots at 5 and 8 give intTargetIndex = {5, 8}.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotSet
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one per free slot and keeps the indexes found
                                 ' earlier.
                                 ReDim Preserve intTargetIndex(intCount)
@@ -78,9 +78,9 @@ Namespace V50toV53.Address
                             ' Only NoEdit, Add and Update entries are moved; entries with any
                             ' other edit flag are skipped and use no slot.
                             Select Case _aCAbbr.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Entries with an unsupported send mode are skipped without
                                     ' using a slot, so slots fill in source order. With {5, 8},
                                     ' the first two eligible entries go to 5 and then 8.
@@ -110,8 +110,8 @@ Namespace V50toV53.Address
             ' accepted.
             Select Case source.WhatIsMySendMode
 
-                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.BLANK, _
-                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.SMBFOLDER, _
+                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DataObjectV50.Device.Common.CEnumDefine.SendModeType.SIPFAX
 
                     Return False

@@ -14,20 +14,20 @@ Public Class CCommon
     ' Maps each flag by member name rather than by number, so the result does not rely on the two
     ' enums sharing numeric values.
     Select Case objEditFlag
-      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
-        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AddConfirm
-        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddConfirm
-      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UpdateConfirm
-        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateConfirm
-      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DeleteConfirm
-        Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteConfirm
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+      Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       Case Else
         ' Nothing returned as an enum is its zero value, not a null reference, so an unlisted flag
         ' becomes whichever V5.3 member is zero.

@@ -44,7 +44,7 @@ Namespace V50toV53.UserAuth
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
                             '// 変更と新規
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per match, keeping earlier indices.
                                 ' For example, matches at positions 2 and 5 give {2, 5}.
                                 ReDim Preserve intEditIndex(intEditIndexCount)
@@ -57,7 +57,7 @@ Namespace V50toV53.UserAuth
                         For Each data In sourceList
                             Select Case data.EditFlag
                                 '// 変更と新規のみを処理
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Blank, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The pairing is positional: the nth qualifying source entry
                                     ' overwrites the nth collected Add or Modify destination
                                     ' entry. The source must hold no more Blank, Add or Modify

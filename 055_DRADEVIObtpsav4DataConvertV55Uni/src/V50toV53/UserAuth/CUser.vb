@@ -67,7 +67,7 @@ Public Class CUser
         ' these slots may be overwritten.
         For index = intStartIndex To destList.Count - 1
             Select Case destList(index).EditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Erase
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' Grows the index array by one per hit, so targetListCount always equals its
                     ' length.
                     ReDim Preserve targetListIndex(targetListCount)
@@ -87,9 +87,9 @@ Public Class CUser
             Select Case sourceItem.EditFlag
                 ' Only sources flagged No, New or Exclusive move; any other flag is skipped and
                 ' does not use up a target slot.
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.No, _
-                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.[New], _
-                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Exclusive
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
 
                     ' The converted values are written into the existing destination object, so
                     ' the return value is not needed here.

@@ -77,8 +77,8 @@ Namespace V50toV55.Address
 					' untouched.
 					For _intIndex = intStartIndex To .Count - 1
 						Select Case .Item(_intIndex).EditFlag
-							Case V55.Device.Common.CEnumDefine.EEditFlag.Modify,
-								 V55.Device.Common.CEnumDefine.EEditFlag.NE
+							Case V55.Device.Common.CEnumDefine.EEditFlag.Modified,
+								 V55.Device.Common.CEnumDefine.EEditFlag.Registered
 								ReDim Preserve _intIndexList(_intCnt) ' カウントを一つ増やす
 								_intIndexList(_intCnt) = _intIndex
 								_intCnt += 1
@@ -97,9 +97,9 @@ Namespace V50toV55.Address
 							' Only Unknown, Add and Modify sources are written, and scan-only
 							' entries are skipped as in CreateCollection.
 							Select Case _sourceCAbbr.EditFlag
-								Case CEnumDefine.EEditFlag.Unknown,
-									 CEnumDefine.EEditFlag.Add,
-									 CEnumDefine.EEditFlag.Modify
+								Case CEnumDefine.EEditFlag.Registered,
+									 CEnumDefine.EEditFlag.Appended,
+									 CEnumDefine.EEditFlag.Modified
 									If IsEnableSendMode(_sourceCAbbr) Then
 										' The slot entry is not Nothing here because its EditFlag
 										' was read above, so ConvertItem overwrites its fields in
@@ -134,9 +134,9 @@ Namespace V50toV55.Address
 			Select Case source.WhatIsMySendMode()
 				' Scan-only send modes are not copied as v5.5 address book entries. Any other send
 				' mode value returns True.
-				Case CEnumDefine.SendModeType.ScanColor,
-					 CEnumDefine.SendModeType.ScanMono,
-					 CEnumDefine.SendModeType.ScanGray
+				Case CEnumDefine.SendModeType.NotRegistered,
+					 CEnumDefine.SendModeType.NotRegistered,
+					 CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

@@ -11,27 +11,20 @@ Namespace V50toV55.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Fixed
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Fixed
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.GRnoPersonal
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.GRnoPersonal
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.GULonly
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.GULonly
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Personal
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Personal
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

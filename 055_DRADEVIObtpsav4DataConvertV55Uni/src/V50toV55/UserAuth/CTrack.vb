@@ -35,7 +35,7 @@ Namespace V50toV55.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Records the positions of Added or Modified items, growing the
                                 ' array by one for each match. For example, if items 3 and 5 are
                                 ' flagged, sourceArray becomes {3, 5}.
@@ -52,7 +52,7 @@ Namespace V50toV55.UserAuth
                                 ' Matching source items are paired in order with the recorded
                                 ' positions, so the Nth matching source item fills the Nth flagged
                                 ' item. Modified source items are skipped and use up no position.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Removed
+                                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Because dest is passed in, the existing object is filled in
                                     ' place and the return value is not needed.
                                     ConvertItem(item1, .Item(sourceArray(converted)), IsMonochrome)

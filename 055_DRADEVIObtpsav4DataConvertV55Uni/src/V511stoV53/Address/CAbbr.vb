@@ -64,8 +64,8 @@ Public Class CAbbr
                 ' Del and None fall through to the recording step below. Add, Edit and any other
                 ' flag mark a slot as taken, so it is skipped.
                 Select Case myNextList(i).EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Del
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                     Case Else
                         Continue For
                 End Select
@@ -89,7 +89,7 @@ Public Class CAbbr
                     ' Source entries flagged Del, or with any flag not listed, are not moved and
                     ' use up no slot.
                     Select Case Source.EditFlag
-                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(Source) = True Then
                                 ' The existing destination object is filled in place. Members that
                                 ' ConvertItem does not assign keep whatever the reused entry held
@@ -123,13 +123,13 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode
             ' Only these three modes exclude an entry. Every other value returns True, including
             ' modes not listed here.
-            Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Prohibited, _
+            Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.SipFax, _
                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                 Return False
             ' Listing these modes does not change the result. They reach the same Return True as
             ' the Case Else branch.
-            Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotifyEmail, _
+            Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Fax, _
                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.IFax, _
                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Email, _

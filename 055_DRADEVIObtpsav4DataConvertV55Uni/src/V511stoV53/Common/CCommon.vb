@@ -8,20 +8,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NoRegistered
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoRegistered
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Setting
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Setting
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Printed
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Printed
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
             Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                 Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NonContinue
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NonContinue
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 #End Region

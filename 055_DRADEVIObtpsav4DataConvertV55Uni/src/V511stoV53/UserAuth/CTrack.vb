@@ -57,8 +57,8 @@ Namespace V511stoV53.UserAuth
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
 
-							Case KM_V53Common.CEnumDefine.EEditFlag.ADD_, _
-								KM_V53Common.CEnumDefine.EEditFlag.MODIFIED_
+							Case KM_V53Common.CEnumDefine.EEditFlag.Appended, _
+								KM_V53Common.CEnumDefine.EEditFlag.Modified
 
 								' The array grows by one per match and keeps earlier indexes, so
 								' SourceIndex ends as the number of slots found.
@@ -72,9 +72,9 @@ Namespace V511stoV53.UserAuth
 					If SourceIndex > 0 Then
 						For Each SourceItem In sourceList
 							Select Case SourceItem.EditFlag
-								Case KM_V511sCommon.CEnumDefine.EEditFlag.ADD_, _
-									KM_V511sCommon.CEnumDefine.EEditFlag.MODIFIED_, _
-									KM_V511sCommon.CEnumDefine.EEditFlag.DELETE_
+								Case KM_V511sCommon.CEnumDefine.EEditFlag.Appended, _
+									KM_V511sCommon.CEnumDefine.EEditFlag.Modified, _
+									KM_V511sCommon.CEnumDefine.EEditFlag.Deleted
 
 									' Each source item flagged ADD_, MODIFIED_ or DELETE_
 									' overwrites the next collected slot in turn; e.g. slots 2 and

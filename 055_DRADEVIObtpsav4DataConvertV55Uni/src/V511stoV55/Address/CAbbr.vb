@@ -59,7 +59,7 @@ Namespace V511stoV55.Address
                     ' Find list need edit
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the array by one slot per match, so iIndex always holds
                                 ' exactly j entries.
                                 ReDim Preserve iIndex(j)
@@ -79,7 +79,7 @@ Namespace V511stoV55.Address
                                 ' Source entries flagged Deleted, UnUpdated or Updated are
                                 ' consumed. Any other flag is skipped and takes no destination
                                 ' slot.
-                                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UnUpdated, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Updated
+                                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(sourceItem) Then
                                         ' The destination entry is edited in place, because
                                         ' ConvertItem only creates a new object when dest is
@@ -108,9 +108,9 @@ Namespace V511stoV55.Address
             ' OtherMode, BackupMode and RDMOdeForSetupCDServer are rejected. Every other send
             ' mode, including any value not listed here, is accepted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.OtherMode, _
-                     DataObjectV511s.Device.Common.CEnumDefine.SendModeType.BackupMode, _
-                     DataObjectV511s.Device.Common.CEnumDefine.SendModeType.RDMOdeForSetupCDServer
+                Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

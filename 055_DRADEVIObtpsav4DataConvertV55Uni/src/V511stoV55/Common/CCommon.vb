@@ -9,20 +9,20 @@ Public Class CCommon
   ''' </summary>
   Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
     Select Case objEditFlag
-      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
-        Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete
-        Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Direct
-        Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Direct
-      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
-        Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
-      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Last
-        Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Last
-      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None
-        Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Swap
-        Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Swap
+      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+          Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+      Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+          Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
     End Select
 
   End Function

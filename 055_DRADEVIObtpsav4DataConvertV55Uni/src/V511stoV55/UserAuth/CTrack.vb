@@ -48,8 +48,8 @@ Namespace V511stoV55.UserAuth
             If (intStartIndex < _destList.Count - 1) Then
                 For listIndex = intStartIndex To _destList.Count - 1
                     Select Case _destList(listIndex).EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else : Continue For
                     End Select
 
@@ -67,9 +67,9 @@ Namespace V511stoV55.UserAuth
                     ' up a slot.
                     For Each item_s In sourceList
                         Select Case item_s.EditFlag
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else : Continue For
                         End Select
 

@@ -44,8 +44,8 @@ Namespace V511stoV55.UserAuth
                         ' skipped. For example, flags NORMAL, NEW, DELETE, NORMAL at indexes 2 to
                         ' 5 with start 2 give slots {2, 4, 5}.
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.NORMAL
-                            Case CEnumDefine.EEditFlag.DELETE
+                            Case CEnumDefine.EEditFlag.Registered
+                            Case CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -61,7 +61,7 @@ Namespace V511stoV55.UserAuth
                             Select Case oSourceInfo.EditFlag
                                 ' Source records of these three kinds fill the slots in order.
                                 ' Records with other flags take no slot.
-                                Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NEW_REC, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UNCHANGE, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(oSourceInfo, .Item(aIndexList(index)), oAppOption)
                                     index += 1
                             End Select

@@ -60,7 +60,7 @@ Namespace V512stoV53.Address
 				If intStartIndex < .Count - 1 Then
 					For intIdx = intStartIndex To .Count - 1
 						Select Case .Item(intIdx).EditFlag
-							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 								'削除データの場合
 								ReDim Preserve intList(intListCnt)
 								intList(intListCnt) = intIdx
@@ -74,7 +74,7 @@ Namespace V512stoV53.Address
 					If intListCnt > 0 Then
 						For Each oldItem As DataObjectV512s.Device.Address.CAbbr In sourceList
 							Select Case oldItem.EditFlag
-								Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.AddChange, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' An entry rejected by IsEnableSendMode does not take a slot,
 									' so later entries move up.
 									If IsEnableSendMode(oldItem) Then
@@ -104,7 +104,7 @@ Namespace V512stoV53.Address
 			' Returns False only for NoSendMode, DelAddress and DelAllAddress. Any other send mode
 			' counts as enabled.
 			Select Case source.WhatIsMySendMode()
-				Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NoSendMode, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.DelAddress, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.DelAllAddress
+				Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

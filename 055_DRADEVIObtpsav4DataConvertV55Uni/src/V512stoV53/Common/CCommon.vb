@@ -13,20 +13,20 @@ Namespace V512stoV53.Common
             ' Values are matched by name, not cast, so the mapping still holds if the two enums
             ' number their members differently.
             Select Case objEditFlag
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Save
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Save
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.UserAuthData_Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UserAuthData_Delete
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             ' Any value not listed above returns Nothing, which for an enum is its zero value.
             Return Nothing

@@ -37,9 +37,9 @@ Namespace V512stoV53.UserAuth
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INSERT
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'Nothing
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Nothing
                             Case Else
                                 Continue For
@@ -55,7 +55,7 @@ Namespace V512stoV53.UserAuth
                     If intEditFlagListIndex > 0 Then
                         For Each item In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.INSERT, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Source items flagged NONE, INSERT or UPDATE overwrite, in
                                     ' source order, the destination items collected above. The
                                     ' n-th such source item lands on the n-th INSERT or UPDATE

@@ -48,7 +48,7 @@ Namespace V512stoV55.Address
                     ' Only slots whose edit flag is Modify or Add are collected as targets; every
                     ' other slot is left unchanged.
                     Select Case destWork.Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The index array grows by one per matching slot; after three matches
                             ' it holds three slot numbers, in ascending order.
                             ReDim Preserve aryIndex(intTransCount)
@@ -65,7 +65,7 @@ Namespace V512stoV55.Address
                         Select Case obj.EditFlag
                             ' Source entries with any other edit flag are not written and use up
                             ' no slot.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 利用不可の場合は条件コードが存在しないため continue
                                 If IsEnableSendMode(obj) Then
                                     ' Qualifying source entries fill the collected slots in order,

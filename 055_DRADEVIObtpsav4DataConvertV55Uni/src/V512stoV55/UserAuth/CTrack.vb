@@ -65,7 +65,7 @@ Public Class CTrack
                     ' Only entries flagged Add or Modify receive converted data. Default and
                     ' Delete entries keep their current content.
                     Select Case .Item(i).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.Add, DestCommon.CEnumDefine.EEditFlag.Modify
+                        Case DestCommon.CEnumDefine.EEditFlag.Appended, DestCommon.CEnumDefine.EEditFlag.Modified
 
                             'vf
                             ReDim Preserve intIndexes(intCount)
@@ -76,7 +76,7 @@ Public Class CTrack
                             'JEgA
                             intCount += 1
 
-                        Case DestCommon.CEnumDefine.EEditFlag.Default, DestCommon.CEnumDefine.EEditFlag.Delete
+                        Case DestCommon.CEnumDefine.EEditFlag.Registered, DestCommon.CEnumDefine.EEditFlag.Deleted
                             '֒sv
 
                         Case Else
@@ -96,7 +96,7 @@ Public Class CTrack
                         Select Case sourceElement.EditFlag
                             ' Obsolete source entries are carried over like edits. Default and
                             ' Delete entries are skipped without using up a target slot.
-                            Case SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.Modify, SrcCommon.CEnumDefine.EEditFlag.Obsolete
+                            Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
                                 ' The nth Add, Modify or Obsolete source entry overwrites the nth
                                 ' Add or Modify target found from intStartIndex. Both lists must
                                 ' therefore hold their edited entries in the same order, and the
@@ -105,9 +105,9 @@ Public Class CTrack
                                 ' needed.
                                 ConvertItem(sourceElement, destList(intIndexes(intDestIndex)), IsMonochrome)
                                 intDestIndex += 1
-                            Case SrcCommon.CEnumDefine.EEditFlag.Default
+                            Case SrcCommon.CEnumDefine.EEditFlag.Registered
                                 '֒sv
-                            Case SrcCommon.CEnumDefine.EEditFlag.Delete
+                            Case SrcCommon.CEnumDefine.EEditFlag.Deleted
                                 '֒sv
                             Case Else
                                 '֒sv

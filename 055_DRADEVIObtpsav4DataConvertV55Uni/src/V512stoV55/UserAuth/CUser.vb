@@ -45,8 +45,8 @@ Public Class CUser
             ' indices 3 and 4, but start 4 scans none and 0 is returned.
             If intStartIndex < (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
-                    If .Item(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eModify OrElse _
-                            .Item(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete Then
+                    If .Item(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                            .Item(i).EditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         ' The index array grows by one for each matching dest entry.
                         ReDim Preserve DstIndexArray(LastIndex)
                         DstIndexArray(LastIndex) = i
@@ -57,9 +57,9 @@ Public Class CUser
                 If LastIndex > 0 Then
                     For Each Source As DataObjectV512s.Device.UserAuth.CUserInfo In sourceList
                         Select Case Source.EditFlag
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eModify, _
-                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Pairing is by position. The nth edited source (add, modify or
                                 ' delete) is written into the nth dest entry flagged modify or
                                 ' delete, so both lists must list their edited users in the same

@@ -45,8 +45,8 @@ Namespace V51toV53.Address
                     'これからコピーするアイテムへのエディットフラグ編集可能数を設定
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Addition
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -66,9 +66,9 @@ Namespace V51toV53.Address
                                 Exit For
                             End If
                             Select Case item.EditFlag
-                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Nothing _
-                                , DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Addition _
-                                , DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Entries without a send destination are skipped without using
                                     ' a slot, so source entries and slots need not line up one to
                                     ' one.
@@ -95,7 +95,7 @@ Namespace V51toV53.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV51.Device.Address.CAbbr) As Boolean
             ' Any send mode other than these three counts as enabled.
             Select Case source.WhatIsMySendMode
-                Case CEnumDefine.SendModeType.Nothing, CEnumDefine.SendModeType.OtherSetting, CEnumDefine.SendModeType.FaxOnUI
+                Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

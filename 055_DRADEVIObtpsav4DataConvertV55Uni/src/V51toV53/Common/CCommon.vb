@@ -12,20 +12,20 @@ Namespace V51toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DEFAULT_EMPTY
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.DEFAULT_EMPTY
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDITABLE
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.EDITABLE
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDITABLE_REGISTERED
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.EDITABLE_REGISTERED
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDITABLE_REQUIRED
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.EDITABLE_REQUIRED
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_EMPTY
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_EMPTY
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_NOT_REGISTERED
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_NOT_REGISTERED
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_NOT_REQUIRED
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.UNEDITABLE_NOT_REQUIRED
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

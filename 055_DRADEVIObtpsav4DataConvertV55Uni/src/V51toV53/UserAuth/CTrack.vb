@@ -68,8 +68,8 @@ Public Class CTrack
                     ' Only existing Add or Update items from intStartIndex onward can receive
                     ' data. Other items keep their contents and are never overwritten.
                     Select Case .Item(i).EditFlag
-                        Case MC.Device.Common.CEnumDefine.EEditFlag.Add _
-                             , MC.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case MC.Device.Common.CEnumDefine.EEditFlag.Appended _
+                             , MC.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve aryDestIndex(intDestCnt)
                             aryDestIndex(intDestCnt) = i
                             intDestCnt += 1
@@ -85,9 +85,9 @@ Public Class CTrack
                         Select Case objTrack.EditFlag
                             ' Source items with any other edit flag are skipped and use up no
                             ' destination slot.
-                            Case MD.Device.Common.CEnumDefine.EEditFlag.All _
-                                , MD.Device.Common.CEnumDefine.EEditFlag.Add _
-                                , MD.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case MD.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , MD.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , MD.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The n-th source item with flag All, Add or Update is written
                                 ' into the n-th Add/Update slot of destList, in order. If the
                                 ' source has more such items than there are slots,

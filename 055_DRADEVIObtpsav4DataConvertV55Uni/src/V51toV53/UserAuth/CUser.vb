@@ -65,8 +65,8 @@ Namespace V51toV53.UserAuth
             ' None. For example, flags [None, Modify, Add] from index 3 give the slots {3, 5}.
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                         ' Add index to list
                         ReDim Preserve updateFrom(updateCount)
 
@@ -87,9 +87,9 @@ Namespace V51toV53.UserAuth
             ' updateCount, because each one indexes updateFrom.
             For Each sourceItem As DataObjectV51.Device.UserAuth.CUserInfo In sourceList
                 Select Case sourceItem.EditFlag
-                    Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None, _
-                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Converts in place into the existing destination item rather than adding
                         ' a new one.
                         ConvertItem(sourceItem, destList(updateFrom(sourceItemIndex)), oAppOption, IsMonochrome)

@@ -1,7 +1,7 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address
 Imports V55 = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Address
 Imports Conv = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V51toV55.Common
-Imports Transfer = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V51toV55.Common.CTransferByReflection
+Imports Transfer = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.CTransferByReflection
 
 Namespace V51toV55.Address
     ''' <summary>
@@ -58,8 +58,8 @@ Namespace V51toV55.Address
                     For intLoop = intStartIndex To .Count - 1
                         ' Only slots already marked Edit or Add receive data; None and Delete
                         ' slots are left untouched.
-                        If (.Item(intLoop).EditFlag) = V55.Common.CEnumDefine.EEditFlag.Edit Or _
-                           (.Item(intLoop).EditFlag) = V55.Common.CEnumDefine.EEditFlag.Add Then
+                        If (.Item(intLoop).EditFlag) = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified Or _
+                           (.Item(intLoop).EditFlag) = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended Then
                             'NEWの追加/更新データ発見
                             'インデックスのiからnへの直接的な充当ちょっとどうなんだろう
                             ReDim Preserve target(lngCount)
@@ -76,9 +76,9 @@ Namespace V51toV55.Address
                             ' Deleted source items fall through the Select. They neither use up a
                             ' slot nor count toward j.
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If CAbbr.IsEnableSendMode(sourceItem) Then
                                         ' Source items are paired with flagged slots purely by
                                         ' order: the j-th qualifying source item overwrites the
@@ -105,8 +105,8 @@ Namespace V51toV55.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.SendModeType.AbbreviatedGroup,
-                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.SendModeType.OnNetFaxMemoryBox,
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered,
                      DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.SendModeType.None
                     Return False
                 Case Else

@@ -1,7 +1,7 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address
 Imports V55 = DRADEVIO.bt.psa.v4.DataObjectV55.Device.Address
 Imports Conv = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V51toV55.Common
-Imports Transfer = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V51toV55.Common.CTransferByReflection
+Imports Transfer = DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.CTransferByReflection
 
 Namespace V51toV55.Address
     ''' <summary>

@@ -17,20 +17,20 @@ Namespace V51toV55.Common
             ' EEditFlag.
             Dim objReturn As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return CEnumDefine.EEditFlag.ADD
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.HOLD
-                    Return CEnumDefine.EEditFlag.HOLD
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DEFAULTDATA
-                    Return CEnumDefine.EEditFlag.DEFAULTDATA
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.COPY
-                    Return CEnumDefine.EEditFlag.COPY
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UnCopy
-                    Return CEnumDefine.EEditFlag.UnCopy
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return objReturn
 

@@ -50,7 +50,7 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case VDO55.Device.Common.CEnumDefine.EEditFlag.Update, VDO55.Device.Common.CEnumDefine.EEditFlag.UpdateOrderChanged
+                        Case VDO55.Device.Common.CEnumDefine.EEditFlag.Modified, VDO55.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per flagged slot, so it holds exactly
                             ' iUpdateCnt indexes.
                             ReDim Preserve destListWork(iUpdateCnt)
@@ -63,9 +63,9 @@ Public Class CTrack
                 If iUpdateCnt > 0 Then
                     For Each item As VDO51.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case VDO51.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 VDO51.Device.Common.CEnumDefine.EEditFlag.Reference, _
-                                 VDO51.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case VDO51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 VDO51.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 VDO51.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' its return value is not needed here.
                                 ConvertItem(item, .Item(destListWork(iUpdateArray)), IsMonochrome)

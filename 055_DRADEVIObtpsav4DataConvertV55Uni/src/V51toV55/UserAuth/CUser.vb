@@ -35,9 +35,9 @@ Namespace V51toV55.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.New_Deleted
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'Noting
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.New_Updated
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'Noting
                             Case Else
                                 Continue For
@@ -53,7 +53,7 @@ Namespace V51toV55.UserAuth
                     If ixNewDeleted > 0 Then
                         For Each item In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.New_Added, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Regist
+                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' cntUpdated is both the number of items written and the
                                     ' position in the slot list. Continuing the example, the first
                                     ' three matching source items land in slots 2, 4 and 5, and 3

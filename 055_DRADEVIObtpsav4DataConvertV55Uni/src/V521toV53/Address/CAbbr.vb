@@ -59,8 +59,8 @@ Public Class CAbbr
                     ' Only destination slots already marked Update or Delete are collected as
                     ' targets. All other slots are kept as they are.
                     Select Case .Item(n).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -84,9 +84,9 @@ Public Class CAbbr
                         Select Case SourceItem.EditFlag
                             ' Only source items marked NoChange, Insert or LocalDL are moved.
                             ' Items with any other flag are skipped and use up no target slot.
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.LocalDL
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' A source item with an unsupported send mode is skipped and does
                                 ' not use a slot. The next movable item takes that slot instead.
                                 If CAbbr.IsEnableSendMode(SourceItem) = True Then
@@ -113,11 +113,11 @@ Public Class CAbbr
         ' These three V521 send modes have no place in the V53 model. Every other mode, including
         ' ones not listed, is accepted.
         Select Case source.WhatIsMySendMode
-            Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.BusinessFormFileRegister
+            Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
-            Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.BusinessFormPrint
+            Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
-            Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.IpFaxSxp
+            Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
         Return True

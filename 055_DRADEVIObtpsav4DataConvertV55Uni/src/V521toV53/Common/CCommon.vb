@@ -25,22 +25,20 @@ Namespace V521toV53.Common
 			' leaves the Select without a Return, so the function returns the default value of the
 			' enum.
 			Select Case objEditFlag
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Remove
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Remove
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NoEdit
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Change
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.InitializeOnly
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.InitializeOnly
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DefaultAdd
-                    '追加2010/03/02
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DefaultAdd
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DefaultNoEdit
-                    '追加2010/03/11
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DefaultNoEdit
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

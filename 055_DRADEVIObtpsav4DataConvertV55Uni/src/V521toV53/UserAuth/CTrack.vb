@@ -61,8 +61,8 @@ Namespace V521toV53.UserAuth
                     ' The empty UPDATABLE and DELETABLE cases fall through to record the slot;
                     ' every other flag skips it.
                     Select Case destList(index).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATABLE
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETABLE
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -80,9 +80,9 @@ Namespace V521toV53.UserAuth
                         ' Only THROUGH, ADDABLE and UPDATABLE source entries are moved; others
                         ' neither take a slot nor count toward the result.
                         Select Case item.EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.THROUGH
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ADDABLE
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UPDATABLE
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select

@@ -50,7 +50,7 @@ Namespace V521toV53.UserAuth
                     Select Case destList.Item(i).EditFlag
                         ' Only slots still in BEFORE_EDIT_STATE or REGISTERED are reused. Slots
                         ' with any other flag keep their contents.
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.BEFORE_EDIT_STATE
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intTgtAry(intTgtCount)
                             intTgtAry(intTgtCount) = i
                             intTgtCount += 1
@@ -72,9 +72,9 @@ Namespace V521toV53.UserAuth
                         Select Case userInfo.EditFlag
                             ' REGISTERED_NEWTRACK is accepted on the source side only, so it is
                             ' not a reason to reuse a dest slot.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.BEFORE_EDIT_STATE, _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
                             DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.REGISTERED, _
-                            DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.REGISTERED_NEWTRACK
+                            DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The return value is ignored because ConvertItem updates the
                                 ' given dest object in place. There must be no more qualifying
                                 ' sources than intTgtCount, or intTgtAry(intActCount) throws

@@ -7,20 +7,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag) As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
 
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Updated
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Updated
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AddBack
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddBack
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DeleteBack
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DeleteBack
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateBack
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UpdateBack
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

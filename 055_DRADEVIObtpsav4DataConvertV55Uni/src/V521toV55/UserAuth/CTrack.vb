@@ -41,8 +41,8 @@ Public Class CTrack
                 ' slots that edited source items are written into, in order.
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve addRecordList(addCount)
                             addRecordList(addCount) = index
                             addCount = addCount + 1
@@ -58,15 +58,15 @@ Public Class CTrack
                         ' edited source items than slots, addRecordList(count) is out of range and
                         ' throws.
                         Select Case sourceItem.EditFlag
-                            Case bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The return value is ignored because the destination item is
                                 ' changed in place.
                                 CTrack.ConvertItem(sourceItem, .Item(addRecordList(count)), IsMonochrome)
                                 count = count + 1
-                            Case bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Default
+                            Case bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
 
                         End Select
                     Next

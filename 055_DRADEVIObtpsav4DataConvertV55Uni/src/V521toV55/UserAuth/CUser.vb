@@ -56,7 +56,7 @@ Namespace V521toV55.UserAuth
                     ' positions are recorded in order, so the nth converted source item lands in
                     ' the nth such slot.
                     Select Case destList.Item(i).EditFlag
-                        Case 2, 4
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             ' The index array grows by one per editable slot. For example,
                             ' destination flags 2, 0, 4 starting at index 0 give editdest = {0,
                             ' 2}.
@@ -71,7 +71,7 @@ Namespace V521toV55.UserAuth
                         ' Only source items with EditFlag 0, 1 or 3 are carried over. Any other
                         ' flag is skipped and does not use up a destination slot.
                         Select Case oDOSource.EditFlag
-                            Case 0, 1, 3
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem writes into the existing destination object, so the
                                 ' return value is not needed here. cnt counts both the next slot
                                 ' to fill and the items moved.

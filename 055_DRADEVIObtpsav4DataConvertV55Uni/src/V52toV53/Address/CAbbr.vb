@@ -60,7 +60,7 @@ Public Class CAbbr
                     ' Example: Count 5, intStartIndex 2, and items 2 to 4 flagged ADD, NONE and
                     ' EDIT give aryEditIndex = {2, 4} and intArraySize = 2.
                     Select Case .Item(intI).EditFlag
-                        Case CEnumDefine.EEditFlag.ADD, CEnumDefine.EEditFlag.EDIT
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             ' The array grows by one slot per match. It stays Nothing when no item
                             ' matches, which is why it is only read after the intArraySize check.
                             ReDim Preserve aryEditIndex(intArraySize)
@@ -79,7 +79,7 @@ Public Class CAbbr
                         ' taking their own flag through GetEditFlag.
                         Select Case source.EditFlag
                             ' 変換対象
-                            Case EEditFlag.ADD, EEditFlag.EDIT, EEditFlag.DEL
+                            Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                                 ' 送信モードが有効かチェック
                                 If IsEnableSendMode(source) = True Then
                                     ' A non-Nothing dest makes ConvertItem fill the existing
@@ -89,7 +89,7 @@ Public Class CAbbr
                                 End If
 
                             ' 変換対象外
-                            Case EEditFlag.NONE
+                            Case EEditFlag.Registered
                         End Select
                     Next
                 End If
@@ -110,7 +110,7 @@ Public Class CAbbr
 
         ' 送信モードがIFAXとSIP-FAX以外なら有効データとみなす。
         Select Case source.WhatIsMySendMode
-            Case SendModeType.IFAXMODE, SendModeType.SIPFAXMODE, SendModeType.IPADDRESSFAXMODE
+            Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

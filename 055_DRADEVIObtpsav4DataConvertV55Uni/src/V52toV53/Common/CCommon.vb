@@ -13,26 +13,20 @@ Namespace V52toV53.Common
 
             Select Case objEditFlag
 
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.CLEAR
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CLEAR
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Confirm
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Confirm
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.High
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.High
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Low
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Low
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

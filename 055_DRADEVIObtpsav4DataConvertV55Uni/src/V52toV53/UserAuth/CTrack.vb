@@ -42,7 +42,7 @@ Namespace V52toV53.UserAuth
                         ' Only slots flagged Add or Update, from intStartIndex onward, may receive
                         ' source data. They are collected in list order.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one element for each matching slot.
                                 ReDim Preserve indexList(index)
                                 indexList(index) = i
@@ -53,7 +53,7 @@ Namespace V52toV53.UserAuth
                     If index > 0 Then
                         For Each sourceItem As DataObjectV52.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Execute, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each source entry flagged None, Execute or Delete overwrites
                                     ' the next collected slot, in order. Source entries flagged
                                     ' Add or Update are skipped and use no slot. If more source

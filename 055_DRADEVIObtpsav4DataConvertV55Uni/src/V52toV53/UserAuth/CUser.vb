@@ -64,7 +64,7 @@ Namespace V52toV53.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.delete_insert, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.insert
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -83,7 +83,7 @@ Namespace V52toV53.UserAuth
                                 ' The n-th source item flagged all, delete or modify is written
                                 ' into the n-th collected row. Items with any other flag are
                                 ' skipped and use up no row.
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.all, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.delete, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.modify
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The row is changed in place through the object reference, so
                                     ' the returned value is not needed.
                                     ConvertItem(SourceItem, .Item(intAddRowList(inxSource)), oAppOption, IsMonochrome)

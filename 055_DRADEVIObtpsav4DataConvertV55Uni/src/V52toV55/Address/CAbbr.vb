@@ -44,7 +44,7 @@ Namespace V52toV55.Address
 
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
-              Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPDATE
+              Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                 '編集しているデータ(変換先)の場所を退避
                 ReDim Preserve intIndexList(iCnt)
                 intIndexList(iCnt) = i
@@ -61,7 +61,7 @@ Namespace V52toV55.Address
               Select Case dataV52.EditFlag
 
                 '何も操作されていないものはコンバートしない
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OBTAIN, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                   ' The n-th eligible source entry fills the n-th recorded slot. For example, with
                   ' slots at 2 and 4, the first eligible entry goes to 2 and the second to 4. Each
                   ' eligible entry uses one slot, so the recorded slots must cover every eligible
@@ -95,8 +95,8 @@ Namespace V52toV55.Address
           'NG
           Return False
 
-        Case DataObjectV52.Device.Common.CEnumDefine.SendModeType.IFAX_DIRECT_CONFIG _
-          , DataObjectV52.Device.Common.CEnumDefine.SendModeType.FAX_NETWORK_DIRECT_CONFIG
+        Case DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+          , DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered
           'NG
           Return False
 

@@ -12,20 +12,20 @@ Namespace V52toV55.Common
 			' through, and the function then returns the enum's zero value. A flag added to V52
 			' therefore needs its own Case here.
 			Select Case objEditFlag
-				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Changed
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Changed
-				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Created
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Created
-				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Removed
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Removed
-				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ChangedOfCreated
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ChangedOfCreated
-				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.CreatedOfRemoved
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CreatedOfRemoved
-				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ChangedOfCreatedOfRemoved
-					Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ChangedOfCreatedOfRemoved
+				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 	End Class

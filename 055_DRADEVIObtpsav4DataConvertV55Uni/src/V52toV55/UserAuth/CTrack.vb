@@ -45,7 +45,7 @@ Public Class CTrack
                     ' Only entries marked DEL or UPD become slots for reuse. Every other entry in
                     ' destList is left untouched.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DEL, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPD
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per slot found. It stays Nothing when no slot
                             ' is found, and is only read once a slot exists.
                             ReDim Preserve EditFlagIndex(intEditFlagIndexCnt)
@@ -60,9 +60,9 @@ Public Class CTrack
                         ' Only NEW_, DEL and UPD source items are written. Items with any other
                         ' flag use up no slot.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NEW_, _
-                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.DEL, _
-                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UPD
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Source items and slots are paired in list order. For example,
                                 ' with slots at 3 and 7, the first flagged source item fills entry

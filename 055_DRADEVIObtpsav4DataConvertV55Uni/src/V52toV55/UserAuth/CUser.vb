@@ -48,7 +48,7 @@ Namespace V52toV55.UserAuth
         If intStartIndex < .Count - 1 Then
           For i = intStartIndex To destList.Count - 1
             Select Case .Item(i).EditFlag
-              Case V55Common.CEnumDefine.EEditFlag.Update, V55Common.CEnumDefine.EEditFlag.Delete '更新or削除
+              Case V55Common.CEnumDefine.EEditFlag.Modified, V55Common.CEnumDefine.EEditFlag.Deleted '更新or削除
 
                 ReDim Preserve intKeyIndexs(intConvertCount)
                 intKeyIndexs(intConvertCount) = i
@@ -66,7 +66,7 @@ Namespace V52toV55.UserAuth
             For Each userInfo In sourceList
               Select Case userInfo.EditFlag
 
-                Case V52Common.CEnumDefine.EEditFlag.Maintenance, V52Common.CEnumDefine.EEditFlag.Delete, V52Common.CEnumDefine.EEditFlag.Add
+                Case V52Common.CEnumDefine.EEditFlag.Registered, V52Common.CEnumDefine.EEditFlag.Deleted, V52Common.CEnumDefine.EEditFlag.Appended
                   ' An existing dest is passed, so ConvertItem fills it in place and its return
                   ' value is not needed.
                   ConvertItem(userInfo, .Item(intKeyIndexs(intIndex)), oAppOption, IsMonochrome)

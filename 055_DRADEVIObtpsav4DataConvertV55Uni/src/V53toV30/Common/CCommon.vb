@@ -13,20 +13,20 @@ Namespace V53toV30.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DataObjectV30.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.CONFLICT
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CONFLICT
-                Case CEnumDefine.EEditFlag.EDITED
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EDITED
-                Case CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case CEnumDefine.EEditFlag.REGISTED
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.REGISTED
-                Case CEnumDefine.EEditFlag.REGISTING
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.REGISTING
-                Case CEnumDefine.EEditFlag.UNREGISTED
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UNREGISTED
-                Case CEnumDefine.EEditFlag.UNREGISTING
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UNREGISTING
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     ' Any other value returns the older enum's default, its underlying zero,
                     ' instead of throwing.

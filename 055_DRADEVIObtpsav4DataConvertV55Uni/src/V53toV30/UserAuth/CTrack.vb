@@ -42,7 +42,7 @@ Namespace V53toV30.UserAuth
                         ' Collect, in list order, the positions of destination entries marked
                         ' INSERT or UPDATE. Only these slots receive converted data.
                         Select Case .Item(i).EditFlag
-                            Case ObjV3.Device.Common.CEnumDefine.EEditFlag.INSERT, ObjV3.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case ObjV3.Device.Common.CEnumDefine.EEditFlag.Appended, ObjV3.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '更新対象の項目
                                 ReDim Preserve arrTarget(intNo)
                                 arrTarget(intNo) = i
@@ -62,7 +62,7 @@ Namespace V53toV30.UserAuth
                             ' entries with other flags are skipped. There must be no more such
                             ' source entries than slots, or arrTarget is indexed past its end.
                             Select Case objItem.EditFlag
-                                Case ObjV5.Device.Common.CEnumDefine.EEditFlag.INSERT, ObjV5.Device.Common.CEnumDefine.EEditFlag.UPDATE, ObjV5.Device.Common.CEnumDefine.EEditFlag.NOP
+                                Case ObjV5.Device.Common.CEnumDefine.EEditFlag.Appended, ObjV5.Device.Common.CEnumDefine.EEditFlag.Modified, ObjV5.Device.Common.CEnumDefine.EEditFlag.Registered
                                     CTrack.ConvertItem(objItem, .Item(arrTarget(intIndex)))
                                     intIndex = intIndex + 1
                             End Select

@@ -52,7 +52,7 @@ Public Class CAbbr
                     ' Only Delete and Reset slots count as free. Any other flag means the slot
                     ' holds data that must stay.
                     Select Case .Item(intLoopIndex).EditFlag
-                        Case V31.Device.Common.CEnumDefine.EEditFlag.Delete, V31.Device.Common.CEnumDefine.EEditFlag.Reset
+                        Case V31.Device.Common.CEnumDefine.EEditFlag.Deleted, V31.Device.Common.CEnumDefine.EEditFlag.Registered
                             'DO NOTHING
                         Case Else
                             'SKIP
@@ -75,7 +75,7 @@ Public Class CAbbr
                         ' There is no Case Else, so source entries with any flag other than None,
                         ' Add or Update fill no slot.
                         Select Case sourceItem.EditFlag
-                            Case V53.Device.Common.CEnumDefine.EEditFlag.None, V53.Device.Common.CEnumDefine.EEditFlag.Add, V53.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V53.Device.Common.CEnumDefine.EEditFlag.Registered, V53.Device.Common.CEnumDefine.EEditFlag.Appended, V53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 If IsEnableSendMode(sourceItem) Then
                                     ' The slot is not Nothing, so ConvertItem fills that existing
@@ -103,9 +103,9 @@ Public Class CAbbr
         Dim enableSendMode As Boolean = True
         Select Case source.WhatIsMySendMode()
 
-            Case V53.Device.Common.CEnumDefine.SendModeType.WebDav, V53.Device.Common.CEnumDefine.SendModeType.Ctx2, V53.Device.Common.CEnumDefine.SendModeType.Mobile
+            Case V53.Device.Common.CEnumDefine.SendModeType.WebDav, V53.Device.Common.CEnumDefine.SendModeType.NotRegistered, V53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 enableSendMode = False
-            Case V53.Device.Common.CEnumDefine.SendModeType.Tel
+            Case V53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 enableSendMode = False
             Case V53.Device.Common.CEnumDefine.SendModeType.Email, V53.Device.Common.CEnumDefine.SendModeType.Ftp, V53.Device.Common.CEnumDefine.SendModeType.Smb, V53.Device.Common.CEnumDefine.SendModeType.Box, V53.Device.Common.CEnumDefine.SendModeType.Fax, V53.Device.Common.CEnumDefine.SendModeType.Ifax, V53.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                 enableSendMode = True

@@ -9,20 +9,20 @@ Namespace V53toV31.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Active
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Active
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.New_Data
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.New_Data
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ProcessFail
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ProcessFail
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Timeout
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Timeout
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Updated
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Updated
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -40,8 +40,8 @@ Namespace V53toV31.UserAuth
                     For index = intStartIndex To .Count - 1
 
                         Select Case .Item(index).EditFlag()
-                            Case V31Common.CEnumDefine.EEditFlag.Delete
-                            Case V31Common.CEnumDefine.EEditFlag.Update
+                            Case V31Common.CEnumDefine.EEditFlag.Deleted
+                            Case V31Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -55,9 +55,9 @@ Namespace V53toV31.UserAuth
                         For Each item As V53.CTrackInfo In sourceList
 
                             Select Case item.EditFlag()
-                                Case V53Common.CEnumDefine.EEditFlag.New_, _
-                                        V53Common.CEnumDefine.EEditFlag.Delete, _
-                                        V53Common.CEnumDefine.EEditFlag.Update
+                                Case V53Common.CEnumDefine.EEditFlag.Appended, _
+                                        V53Common.CEnumDefine.EEditFlag.Deleted, _
+                                        V53Common.CEnumDefine.EEditFlag.Modified
 
                                     ConvertItem(item, .Item(intIndex(intVariableCount)))
                                     intVariableCount = intVariableCount + 1

@@ -79,7 +79,7 @@ Public Class CAbbr
                         ' the first goes to index 1 and the second to index 3. Each one consumes a
                         ' slot, so qualifying sources must not outnumber intCount.
                         Select Case source.EditFlag
-                            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '废除宛先不登録
                                 If IsEnableSendMode(source) Then
                                     ' The existing V32 entry is overwritten in place, including
@@ -108,10 +108,10 @@ Public Class CAbbr
         ' Only BLUETOOTH, INTERNET_FAX and HOME give False. Every other value, listed or not,
         ' leaves ret at True.
         Select Case source.WhatIsMySendMode
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.BLUETOOTH, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.INTERNET_FAX, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.HOME
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             ' This case has no body, so these modes return True just as Case Else does.
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NONE, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.BOX, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.IP_ADDRESS_FAX, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.IPFAX_WITH_SUBADDRESS, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.IPFAX_WITH_FAX_NO, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.SMB, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.FTP, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.WEBDAV
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NONE, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.BOX, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.SMB, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.FTP, v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.WEBDAV
             Case Else
         End Select
         Return ret

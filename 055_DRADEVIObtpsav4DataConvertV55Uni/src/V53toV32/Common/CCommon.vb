@@ -12,20 +12,20 @@ Public Class CCommon
         ' the function then returns the enum's zero value. Any member added to the newer enum
         ' needs its own case here.
         Select Case objEditFlag
-            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Del
-                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Del
-            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ed_None
-                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ed_None
-            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Unknown
-            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.New_Key
-                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.New_Key
-            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Done
-                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Done
+            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

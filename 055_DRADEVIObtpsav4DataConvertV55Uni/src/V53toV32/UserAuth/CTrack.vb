@@ -1,7 +1,7 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth
 Imports V32UserAuth = DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth
-Imports V3 = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common
-Imports V4 = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common
+Imports V32Common = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common
+Imports V53Common = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common
 Imports V32Def = DRADEVIO.bt.psa.v3.DataObjectV32.Definition
 Imports DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity.V53toV32.Common
 
@@ -44,8 +44,8 @@ Namespace V53toV32.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V3.CEnumDefine.EEditFlag.MODIFY _
-                                , V3.CEnumDefine.EEditFlag.DELETE
+                            Case V32Common.CEnumDefine.EEditFlag.Modified _
+                                , V32Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -61,7 +61,7 @@ Namespace V53toV32.UserAuth
                     If intDestEditCount > 0 Then
                         For Each Item As CTrackInfo In sourceList
                             Select Case Item.EditFlag
-                                Case V4.CEnumDefine.EEditFlag.ADD, V4.CEnumDefine.EEditFlag.MODIFY, V4.CEnumDefine.EEditFlag.DELETE
+                                Case V53Common.CEnumDefine.EEditFlag.Appended, V53Common.CEnumDefine.EEditFlag.Modified, V53Common.CEnumDefine.EEditFlag.Deleted
                                     ' Converts into the existing destination object, so that
                                     ' slot's entry is updated in place rather than replaced.
                                     ConvertItem(Item, .Item(intDestEditIndex(intSourceModIndex)))

@@ -64,8 +64,8 @@ Public Class CAbbr
             '追加、変更された場合
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
-                    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' ReDim Preserve grows the array by one and keeps the earlier indexes.
                         ' arrDiff stays Nothing when no slot qualifies, which is why cntDiff is
                         ' checked before it is read.
@@ -83,9 +83,9 @@ Public Class CAbbr
                 ' then B, A goes to 3 and B to 7. DELETE_UPDATE entries also take a slot.
                 For Each obj As DataObjectV53.Device.Address.CAbbr In sourceList
                     Select Case obj.EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                        DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                        DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE_UPDATE
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                        DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                        DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             '設定の編集があれば
                             If IsEnableSendMode(obj) = True Then
@@ -115,9 +115,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV53.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode
-            Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NON_SETTING, _
-            DataObjectV53.Device.Common.CEnumDefine.SendModeType.LDAP_G3, _
-            DataObjectV53.Device.Common.CEnumDefine.SendModeType.LDAP_NETWORKFAX
+            Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -41,7 +41,7 @@ Namespace V53toV322.UserAuth
                     ' These positions become the slots that are overwritten in place.
                     For idx = intStartIndex To .Count - 1
                         Select Case .Item(idx).EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eInsert, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot for each match, and its order
                                 ' follows the destination order.
                                 ReDim Preserve intAddNumbers(intAddCount)
@@ -56,7 +56,7 @@ Namespace V53toV322.UserAuth
                         For Each source As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                             'Insert, Update, Equalを、Destの追加開始INDEXに
                             Select Case source.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eInsert, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUpdate, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eEqual
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The converted values go into the existing destination
                                     ' object. The collection itself is never added to here.
                                     ConvertItem(source, .Item(intAddNumbers(0 + destIdx)))

@@ -52,7 +52,7 @@ Namespace V53toV34.Address
                     ' 編集フラグの確認
                     Select Case destList(i).EditFlag
                         ' 追加と編集があった場合のみ
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' 変換対象要素のインデックスを追加
                             ReDim Preserve i_(count)
                             ' i_ holds the qualifying destination positions in ascending order.
@@ -74,9 +74,9 @@ Namespace V53toV34.Address
                             ' Source entries with any other edit flag are skipped and use up no
                             ' destination slot. Entries rejected by IsEnableSendMode also use up
                             ' no slot.
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 3.4 に存在する送信方式の場合のみ行う
                                 If (IsEnableSendMode(newItem53)) Then
                                     ' 変換前のパラメータと変換後の値を格納したパラメータを指定し変換する

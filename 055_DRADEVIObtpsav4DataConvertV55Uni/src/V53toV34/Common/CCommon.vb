@@ -13,21 +13,20 @@ Namespace V53toV34.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return EEditFlag.Add
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                    Return EEditFlag.None
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return EEditFlag.Edit
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Image_GroupAbbr
-                    Return EEditFlag.Image_GroupAbbr
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Image_ProgramKey
-                    Return EEditFlag.Image_ProgramKey
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Check
-                    Return EEditFlag.Check
-
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
 
             ' Any unlisted value falls through to here. For an enum, Nothing is the zero value, so

@@ -52,8 +52,8 @@ Namespace V53toV34.UserAuth
                         ' Only slots marked add or modify are collected as targets. Their
                         ' positions are kept in list order.
                         Select Case .Item(dest).EditFlag
-                            Case V34Common.CEnumDefine.EEditFlag.EDITFLAG_ADD, _
-                                    V34Common.CEnumDefine.EEditFlag.EDITFLAG_MODIFY
+                            Case V34Common.CEnumDefine.EEditFlag.Modified, _
+                                    V34Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -66,9 +66,9 @@ Namespace V53toV34.UserAuth
                     If intCopyCnt > 0 Then
                         For Each item In sourceList
                             Select Case item.EditFlag
-                                Case V53Common.CEnumDefine.EEditFlag.EDITFLAG_NONE, _
-                                        V53Common.CEnumDefine.EEditFlag.EDITFLAG_ADD, _
-                                        V53Common.CEnumDefine.EEditFlag.EDITFLAG_MODIFY
+                                Case V53Common.CEnumDefine.EEditFlag.Modified, _
+                                        V53Common.CEnumDefine.EEditFlag.Modified, _
+                                        V53Common.CEnumDefine.EEditFlag.Modified
                                     ' Each source item flagged none, add or modify takes the next
                                     ' marked slot, in order. Other source flags are skipped and
                                     ' use no slot. The source must not hold more such items than

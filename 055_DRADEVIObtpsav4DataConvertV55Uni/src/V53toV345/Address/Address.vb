@@ -43,8 +43,8 @@ Namespace V53toV345.Address
             If intStartIndex < (destList.Count - 1) Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Post
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -59,9 +59,9 @@ Namespace V53toV345.Address
                     'source listから設定可能対象行の転送
                     For Each targetObj As DataObjectV53.Device.Address.CAbbr In sourceList
                         Select Case targetObj.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None,
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update,
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 If IsEnableSendMode(targetObj) Then
                                     ' The existing row object is filled field by field, and its
@@ -84,7 +84,7 @@ Namespace V53toV345.Address
 
 
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.SMB, DataObjectV53.Device.Common.CEnumDefine.SendModeType.WebDav, DataObjectV53.Device.Common.CEnumDefine.SendModeType.PCFax
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.SMB, DataObjectV53.Device.Common.CEnumDefine.SendModeType.WebDav, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -15,22 +15,20 @@ Namespace V53toV345.Common
             ' value. A value with no Case here falls out of the Select. The function then returns
             ' Nothing, which for an enum is its zero value.
             Select Case objEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                Case Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Changed
-                Case Device.Common.CEnumDefine.EEditFlag.Reloaded
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Reloaded
-                Case Device.Common.CEnumDefine.EEditFlag.DiffrentChanged
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DiffrentChanged
-                Case Device.Common.CEnumDefine.EEditFlag.IndirectReferenceCheckBox
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.IndirectReferenceCheckBox
-                Case Device.Common.CEnumDefine.EEditFlag.IndirectReferenceText
-                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.IndirectReferenceText
-
+                Case Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -63,7 +63,7 @@ Public Class CTrack
                     ' Changed and Deleted have empty bodies, so they fall out of the Select and
                     ' reach the ReDim below, while any other flag skips the entry.
                     Select Case destList(i).EditFlag
-                        Case EEditFlagV345.Changed
+                        Case EEditFlagV345.Modified
                         Case EEditFlagV345.Deleted
                         Case Else
                             Continue For
@@ -86,8 +86,8 @@ Public Class CTrack
                             ' Changed or Deleted overwrites the n-th collected dest entry. A
                             ' qualifying item beyond the collected count would index past the
                             ' array.
-                            Case EEditFlagV53.None, _
-                                 EEditFlagV53.Changed, _
+                            Case EEditFlagV53.Registered, _
+                                 EEditFlagV53.Modified, _
                                  EEditFlagV53.Deleted
 
                                 CTrack.ConvertItem(sourceTemp, destList(intIndexArray(intDestIdx)))

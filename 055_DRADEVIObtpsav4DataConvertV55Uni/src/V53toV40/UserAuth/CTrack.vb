@@ -55,8 +55,8 @@ Public Class CTrack
 
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Insert
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                             'Edit time / Insert time
                             ReDim Preserve arrEFagIndex(j)
                             arrEFagIndex(j) = i
@@ -70,9 +70,9 @@ Public Class CTrack
                     ' the size of arrEFagIndex.
                     For Each objAdminItem As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                         Select Case objAdminItem.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(objAdminItem, .Item(arrEFagIndex(k)))
                                 k = k + 1
                             Case Else

@@ -6,20 +6,20 @@ Namespace V53toV401.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CreateDelete
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CreateDelete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CreateUpdate
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CreateUpdate
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CreateNone
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CreateNone
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Create
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -71,7 +71,7 @@ Namespace V53toV401.UserAuth
 						Select Case .Item(idx).EditFlag
 							' This empty case keeps the entry as a candidate. Every other flag
 							' skips it.
-							Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 							Case Else
 								Continue For
 						End Select
@@ -96,7 +96,7 @@ Namespace V53toV401.UserAuth
 								' its end. Example: flags from index 2 are Add, View, Update, Add,
 								' giving candidates {2,4,5}. Source flags View, Add, Delete then
 								' write into 2 and 4, and the function returns 2.
-								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[Nothing], DataObjectV53.Device.Common.CEnumDefine.EEditFlag.View, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Convert item into the existing V4.01 object
 									ConvertItem(sourceItem, .Item(intDestIdx(intReplyIdx)))
 									' Increase count

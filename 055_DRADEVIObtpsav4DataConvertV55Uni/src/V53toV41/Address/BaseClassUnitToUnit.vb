@@ -71,8 +71,8 @@ Namespace V53toV41.Address
                         ' Only Edit and Delete entries become slots. Every other flag, Add
                         ' included, reaches Continue For and is skipped.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edit
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -91,9 +91,9 @@ Namespace V53toV41.Address
                         ' flagged Delete are skipped and use no slot.
                         For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Eligible sources must not outnumber the slots found, because
                                     ' one more than indexcount makes indexList(intMoveCount) throw
@@ -131,7 +131,7 @@ Namespace V53toV41.Address
             Select Case source.WhatIsMySendMode
 
                 Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.None,
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.Recycle,
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered,
                      DataObjectV53.Device.Common.CEnumDefine.SendModeType.Webdav
 
                     Return False

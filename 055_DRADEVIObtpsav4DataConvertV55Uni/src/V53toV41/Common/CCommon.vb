@@ -20,20 +20,20 @@ Namespace V53toV41.Common
 			' Each V53 edit flag maps to the V41 flag of the same name. Any other value falls
 			' through, and the function then returns the V41 enum value 0.
 			Select Case objEditFlag
-				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NeedUpload
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NeedUpload
-				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NoEdit
-				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NeedDelete
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NeedDelete
-				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NeedAdd
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NeedAdd
-				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Uploaded
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Uploaded
-				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteApplied
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteApplied
-				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddCancel
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddCancel
+				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 		End Function

@@ -59,7 +59,7 @@ Public Class CTrack
                 ' This collects, in order, the dest positions from intStartIndex onward whose flag
                 ' is Add or Update. Here the V41 EEditFlag is used, and below the V53 one.
                 Select Case destList.Item(i).EditFlag
-                    Case EEditFlag.Add, EEditFlag.Update    'destListのイベントフラグが更新を表すなら
+                    Case EEditFlag.Appended, EEditFlag.Modified    'destListのイベントフラグが更新を表すなら
                         ReDim Preserve aryIndex(intItemCount)   '対象件数だけ確保する
                         aryIndex(intItemCount) = i              '配列にdestListのindexを代入する
                         intItemCount += 1                       '処理件数保持変数をインクリメント
@@ -71,9 +71,9 @@ Public Class CTrack
                 For Each sourceItem As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                     '変更なし、追加か更新のデータのみコピー（データ同期させるため）
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NORMAL, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add  'データに変更なしor更新or追加のもの
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended  'データに変更なしor更新or追加のもの
                             ' The k-th qualifying source item overwrites the k-th collected slot.
                             ' For example, with dest flags [Add, Delete, Update] from the start,
                             ' aryIndex is {start, start+2} and the first two NORMAL/Update/Add

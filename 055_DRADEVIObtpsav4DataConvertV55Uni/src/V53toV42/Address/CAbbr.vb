@@ -57,7 +57,7 @@ Public Class CAbbr
             If (intStartIndex < .Count - 1) Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case ADDRESS_V42.Device.Common.CEnumDefine.EEditFlag.Add, ADDRESS_V42.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case ADDRESS_V42.Device.Common.CEnumDefine.EEditFlag.Appended, ADDRESS_V42.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -73,7 +73,7 @@ Public Class CAbbr
                             ' Source entries flagged Delete also take a slot, and ConvertItem
                             ' carries the Delete flag into it. Entries with any other flag take no
                             ' slot.
-                            Case ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Add, ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Update, ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Appended, ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Modified, ADDRESS_V53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If (IsEnableSendMode(item) = True) Then
                                     ' The existing slot object is filled in place, so it keeps its
                                     ' position in destList.
@@ -105,7 +105,7 @@ Public Class CAbbr
         ' These are the modes V42 cannot hold. The reflection-based Convert does not call this
         ' check.
         Select Case source.WhatIsMySendMode()
-            Case ADDRESS_V53.Device.Common.CEnumDefine.SendModeType.EntireBox, ADDRESS_V53.Device.Common.CEnumDefine.SendModeType.PrivateGroupBox, ADDRESS_V53.Device.Common.CEnumDefine.SendModeType.MacAddressFax
+            Case ADDRESS_V53.Device.Common.CEnumDefine.SendModeType.NotRegistered, ADDRESS_V53.Device.Common.CEnumDefine.SendModeType.NotRegistered, ADDRESS_V53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

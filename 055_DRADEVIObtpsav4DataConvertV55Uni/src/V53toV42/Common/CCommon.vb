@@ -7,20 +7,20 @@ Namespace V53toV42.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV42.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Append
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Append
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Changed
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Merge
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Merge
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PartialExecute
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.PartialExecute
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -46,7 +46,7 @@ Namespace V53toV42.UserAuth
                     ' Only destination items flagged add or update take a converted item; the rest
                     ' are left as they are.
                     Select Case (.Item(i).EditFlag)
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eAdd, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arr_index(arr_cnt)
                             arr_index(arr_cnt) = i
                             arr_cnt = arr_cnt + 1
@@ -66,7 +66,7 @@ Namespace V53toV42.UserAuth
                     ' relative order. Source items with any other flag use no slot.
                     For Each sourceTrack In sourceList
                         Select Case (sourceTrack.EditFlag)
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDefault, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUnchange, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceTrack, .Item(arr_index(move_cnt)))
                                 move_cnt = move_cnt + 1
                             Case Else

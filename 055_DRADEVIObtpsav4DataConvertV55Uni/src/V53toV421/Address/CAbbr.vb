@@ -46,7 +46,7 @@ Namespace V53toV421.Address
                 ' Update at indexes 2, 3, 4 with a start of 2 give slots 3 and 4.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrAddress(k)
                             arrAddress(k) = i
                             k = k + 1
@@ -63,7 +63,7 @@ Namespace V53toV421.Address
                         ' or skipped send modes take none. If there are more such entries than
                         ' slots, arrAddress(j) throws IndexOutOfRangeException.
                         Select Case objAbbr.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(objAbbr) Then
                                     ' The existing destination entry is passed in, so ConvertItem
                                     ' fills it in place and its return value is not needed.
@@ -83,7 +83,7 @@ Namespace V53toV421.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV53.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.LocalBox,
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered,
                      DataObjectV53.Device.Common.CEnumDefine.SendModeType.SipFax,
                      DataObjectV53.Device.Common.CEnumDefine.SendModeType.WebDAV
                     Return False

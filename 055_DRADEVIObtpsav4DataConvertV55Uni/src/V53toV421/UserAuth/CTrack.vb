@@ -39,8 +39,8 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case (.Item(i).EditFlag)
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Put
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -54,7 +54,7 @@ Public Class CTrack
                     Dim sourceItem As DataObjectV53.Device.UserAuth.CTrackInfo
                     For Each sourceItem In sourceList
                         Select Case (sourceItem.EditFlag)
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Put
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The n-th source item with flag Update, None or Put overwrites
                                 ' the n-th collected dest index. Source items with any other flag
                                 ' are skipped and use up no index. Such source items must not

@@ -70,7 +70,7 @@ Public Class CAbbr
 						' Collects, in ascending order, the indexes of destination entries flagged
 						' Modify or Append from intStartIndex onward.
 						Select Case .Item(i).EditFlag
-							Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Append
+							Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
 								' The index array grows by one slot per match; it stays Nothing
 								' while no entry matches.
 								ReDim Preserve intEditIndex(intEditCount)
@@ -89,7 +89,7 @@ Public Class CAbbr
 							' 2}; the first qualifying source lands on item 0, the second on item
 							' 2, and 2 is returned.
 							Select Case item.EditFlag
-								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Append, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Delete is taken along with Modify and Append here, but an
 									' entry still counts only if its send mode is accepted.
 									If IsEnableSendMode(item) Then
@@ -125,21 +125,21 @@ Public Class CAbbr
 
 				Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NONE	'' #8043 ;修正
 					Return False	'' #7666 ;修正
-				Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.MEDIA _
-					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.HDD _
-					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NOT_SELECT _
-					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.INTERNET_FAX _
-					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.SMB_PC _
-					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.FTP_SERVER _
+				Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
 					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.BOX _
-					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.BOX_NO_PASSWORD _
-					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.IP_ADDRESS_FAX _
-					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.E_MAIL _
+					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
 					, DataObjectV53.Device.Common.CEnumDefine.SendModeType.WEBDAV
 				Return True
                 ''#### 2012/2/28 再ダウンロード不具合 ここから
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.SUB_BOX _
-                  , DataObjectV53.Device.Common.CEnumDefine.SendModeType.ADVANCED_BOX
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                  , DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ' Entries with these box modes are kept off the older device and are neither
                     ' created nor moved.
                     Return False

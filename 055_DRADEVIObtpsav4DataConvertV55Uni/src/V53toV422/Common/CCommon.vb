@@ -27,34 +27,20 @@ Namespace V53toV422.Common
             Select Case objEditFlag
                 ' A member added to the newer enum needs its own case here, or it will come out as
                 ' that default value without any warning.
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AdvancedAdd
-
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.AdvancedAdd
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AdvancedUpdate
-
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.AdvancedUpdate
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AdvancedDelete
-
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.AdvancedDelete
-
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
         End Function

@@ -50,7 +50,7 @@ Namespace V53toV422.UserAuth
                     ' appended.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ADD_DATA, DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.USABLE_DATA
+                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve arrNewCreateItemIndex(intNewCreateItemCounter)
                                 arrNewCreateItemIndex(intNewCreateItemCounter) = i
                                 intNewCreateItemCounter += 1
@@ -63,9 +63,9 @@ Namespace V53toV422.UserAuth
                             Select Case sourceElem.EditFlag
                                 ' Source items flagged ADD_DATA, DEL_DATA or USABLE_DATA take a
                                 ' slot. All other source items are skipped and use no slot.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD_DATA, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL_DATA, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.USABLE_DATA
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Each qualifying source item fills the next collected slot in
                                     ' order. For example, with slots at indexes 3 and 5, the first
                                     ' qualifying source item goes to item 3 and the second to item

@@ -54,7 +54,7 @@ Public Class CAbbr
             For i = intStartIndex To .Count - 1
                 ' Only Update and Stock entries become slots; every other flag is passed over.
                 Select Case .Item(i).EditFlag
-                    Case BaseV50.Device.Common.CEnumDefine.EEditFlag.Update, BaseV50.Device.Common.CEnumDefine.EEditFlag.Stock
+                    Case BaseV50.Device.Common.CEnumDefine.EEditFlag.Modified, BaseV50.Device.Common.CEnumDefine.EEditFlag.Registered
                     Case Else
                         Continue For
                 End Select
@@ -72,9 +72,9 @@ Public Class CAbbr
             For Each c As BaseV55.Device.Address.CAbbr In sourceList
                 ' Source entries with any other edit flag are passed over and take no slot.
                 Select Case c.EditFlag
-                    Case BaseV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         BaseV55.Device.Common.CEnumDefine.EEditFlag.Update, _
-                         BaseV55.Device.Common.CEnumDefine.EEditFlag.Stock
+                    Case BaseV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         BaseV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         BaseV55.Device.Common.CEnumDefine.EEditFlag.Registered
 
                         ' j advances only for entries actually written, so it is both the next
                         ' slot and the returned count.
@@ -98,9 +98,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As BaseV55.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode
-            Case BaseV55.Device.Common.CEnumDefine.SendModeType.Smb_Domain, _
-                 BaseV55.Device.Common.CEnumDefine.SendModeType.HDD, _
-                 BaseV55.Device.Common.CEnumDefine.SendModeType.FtpP_Domain
+            Case BaseV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 BaseV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 BaseV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
 

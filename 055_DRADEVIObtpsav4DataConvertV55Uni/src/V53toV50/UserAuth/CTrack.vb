@@ -58,8 +58,8 @@ Namespace V53toV50.UserAuth
                 ' Only elements from intStartIndex onward are considered. Their indexes are
                 ' recorded in list order so they can be filled in that same order.
                 Select Case destList(idxDest).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                         DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one for each ADD or UPDATE element. It stays Nothing
                         ' when none is found, which the zero-count branch below handles.
                         ReDim Preserve m_arrDollarID(lngItemCount)
@@ -89,9 +89,9 @@ Namespace V53toV50.UserAuth
                         Select Case srcItem.EditFlag
 
 
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The destination element is overwritten in place and keeps its
                                 ' position. Its TrackSetting is replaced with a new object, not
                                 ' merged.

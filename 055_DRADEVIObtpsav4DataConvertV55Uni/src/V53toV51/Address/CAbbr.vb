@@ -65,8 +65,8 @@ Namespace V53toV51.Address
                         ' Only destination items marked Create or Update are collected as slots to
                         ' overwrite, and their indices are kept in list order.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Create     '新規登録データ 
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended     '新規登録データ 
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -88,9 +88,9 @@ Namespace V53toV51.Address
                             Select Case sourceItem.EditFlag
                                 ' Source entries flagged Update are skipped here, even though
                                 ' destination slots flagged Update are accepted above.
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create     '新規登録データ 
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete     '削除データ     
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Normal     '不変データ     
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended     '新規登録データ 
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted     '削除データ     
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered     '不変データ     
                                 Case Else
                                     Continue For
                             End Select
@@ -124,8 +124,8 @@ Namespace V53toV51.Address
             ' all other modes pass.
             Select Case source.WhatIsMySendMode
 
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Moori, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.Undefined, _
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DataObjectV53.Device.Common.CEnumDefine.SendModeType.GroupAbbr
 
                     '対象外なモードは処理をスキップ

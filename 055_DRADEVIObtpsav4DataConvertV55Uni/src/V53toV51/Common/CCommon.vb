@@ -10,26 +10,20 @@ Namespace V53toV51.Common
             Dim dest As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAddNum
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eAddNum
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eNoData
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eNoData
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUpdateNum
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eUpdateNum
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUpdateIndex
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eUpdateIndex
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDelNum
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eDelNum
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eNewNum
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eNewNum
-
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDelIdx
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eDelIdx
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return dest

@@ -45,7 +45,7 @@ Public Class CTrack
                 ' slots receive converted data.
                 For Index = intStartIndex To .Count - 1
                     Select Case .Item(Index).EditFlag
-                        Case V51EnumDefine.EEditFlag.Add, V51EnumDefine.EEditFlag.Modify
+                        Case V51EnumDefine.EEditFlag.Appended, V51EnumDefine.EEditFlag.Modified
                             ReDim Preserve intTargetIndex(i)
                             intTargetIndex(i) = Index
                             i = i + 1
@@ -58,7 +58,7 @@ Public Class CTrack
                     ' more such items than slots, or intTargetIndex is read past its end.
                     For Each oItem In sourceList
                         Select Case oItem.EditFlag
-                            Case V53EnumDefine.EEditFlag.None, V53EnumDefine.EEditFlag.Add, V53EnumDefine.EEditFlag.Modify
+                            Case V53EnumDefine.EEditFlag.Registered, V53EnumDefine.EEditFlag.Appended, V53EnumDefine.EEditFlag.Modified
                                 ' The return value is not needed because the destination item is
                                 ' updated in place.
                                 CTrack.ConvertItem(oItem, .Item(intTargetIndex(intWorkCount)), oAppOption, IsMonochrome)

@@ -47,8 +47,8 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EditFlag_Add _
-                             , DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EditFlag_AddNotConvert
+                        Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified _
+                             , DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The index array grows by one entry for each free slot found, so
                             ' idx(0..cnt-1) lists the free slot positions in ascending order.
                             ReDim Preserve idx(cnt)
@@ -62,9 +62,9 @@ Public Class CUser
                     ' in list order; the first such user goes into idx(0).
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditFlag_None _
-                                 , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditFlag_View _
-                                 , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditFlag_Edit
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                 , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                 , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The user is written into the existing slot object, so the slot
                                 ' keeps its place in destList and only its content changes.
                                 ConvertItem(sourceItem, .Item(idx(idx2)), oAppOption)

@@ -60,8 +60,8 @@ Public Class CAbbr
         For intLoop = intStartIndex To (destList.Count - 1)
 
             Select Case destList(intLoop).EditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add, _
-                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
                     ' The array grows by one slot per match. movePoint stays Nothing when nothing
                     ' matches, and the check below catches that case.
@@ -83,9 +83,9 @@ Public Class CAbbr
         ' movePoint(intDestlIndex) goes out of range.
         For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
             Select Case source.EditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' SMTP以外は変換対象としない
                     If Not (IsEnableSendMode(source)) Then
                         Continue For
@@ -114,9 +114,9 @@ Public Class CAbbr
 
         ' Only these three values make an entry unusable. Every other send mode returns True.
         Select Case source.WhatIsMySendMode
-            Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NOT_SET, _
-                 DataObjectV53.Device.Common.CEnumDefine.SendModeType.INVALID, _
-                 DataObjectV53.Device.Common.CEnumDefine.SendModeType.LOCAL
+            Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -15,20 +15,20 @@ Namespace V53toV52.Common
             ' members differently. A value matching no case reaches End Select, and the function
             ' returns the V52 enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Append
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Append
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NonAppend
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NonAppend
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Unknown
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
         ''' <summary>

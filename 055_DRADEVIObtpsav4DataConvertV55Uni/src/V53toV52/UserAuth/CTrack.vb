@@ -39,8 +39,8 @@ Namespace V53toV52.UserAuth
                     ' Only deleted or update-only destination items are collected as slots. Every
                     ' other flag skips the item.
                     Select Case destList(i).EditFlag
-                        Case CEnumDefine.EEditFlag.editDELETE
-                        Case CEnumDefine.EEditFlag.editOnlyUpdate
+                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -58,9 +58,9 @@ Namespace V53toV52.UserAuth
                     ' source 0 goes to slot 1, source 2 goes to slot 2, and 2 is returned.
                     For Each srcItm In sourceList
                         Select Case srcItm.EditFlag
-                            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.editAdd, _
-                                    v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.editUpdate, _
-                                    v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.editOnlyUpdate
+                            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' There must be no more matching source items than collected
                                 ' slots, or intIndex is read past its end. The slot's edit flag is
                                 ' replaced by the source's, so a deleted slot takes the source

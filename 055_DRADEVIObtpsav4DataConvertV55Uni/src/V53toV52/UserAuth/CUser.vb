@@ -53,7 +53,7 @@ Namespace V53toV52.UserAuth
                             ' Only entries flagged Add or Update count as target slots. The empty
                             ' Case lets them fall through to be recorded, and every other flag
                             ' skips the entry.
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -73,7 +73,7 @@ Namespace V53toV52.UserAuth
                                 ' order, so the nth such entry overwrites destList(objPos(n - 1)).
                                 ' There must be at least as many slots as matching source entries,
                                 ' or objPos is indexed past its end.
-                                Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Update, Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(source, destList(objPos(intCopyCnt)), oAppOption)
                                     intCopyCnt += 1
                             End Select

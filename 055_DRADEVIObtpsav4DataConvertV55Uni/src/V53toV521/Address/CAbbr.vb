@@ -88,9 +88,9 @@ Namespace V53toV521.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV53.Device.Address.CAbbr) As Boolean
             Select Case (source.WhatIsMySendMode())
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.GROUP, _
-                DataObjectV53.Device.Common.CEnumDefine.SendModeType.PROGRAM, _
-                DataObjectV53.Device.Common.CEnumDefine.SendModeType.MOBILE
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return (False)
                 Case Else

@@ -9,20 +9,20 @@ Namespace V53toV521.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
             Select Case (objEditFlag)
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Init
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Init
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Lock
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Lock
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.FreeSetting
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FreeSetting
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ReadOnly
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 #End Region

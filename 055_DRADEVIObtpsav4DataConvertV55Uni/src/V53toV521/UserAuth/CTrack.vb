@@ -36,8 +36,8 @@ Namespace V53toV521.UserAuth
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
 
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Create
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '更新されていたら
                                 ReDim Preserve intListNumber(intDestIndex)
                                 ' Positions are collected in ascending order, so the nth eligible
@@ -60,9 +60,9 @@ Namespace V53toV521.UserAuth
                                 ' skipped and do not move intSourceIndex. If there are more
                                 ' eligible source items than collected positions, intListNumber is
                                 ' indexed past its end and throws.
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ConvertItem(oSourceItem, .Item(intListNumber(intSourceIndex)), oAppOption, IsMonochrome)
 

@@ -37,7 +37,7 @@ Public Class CUser
             ''変更・追加分を取得
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AddItem, DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditItem
+                    Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' ArrayIndex grows by one slot per match, so it holds the destList
                         ' positions of added or edited records in list order.
                         ReDim Preserve ArrayIndex(intAdded)
@@ -55,7 +55,7 @@ Public Class CUser
 
                 For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo In sourceList
                     Select Case sourceItem.EditFlag  'EAdding, ENoEdit, EEditItem
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddItem, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditItem
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Pairing is by position: the k-th source record with NoEdit, AddItem
                             ' or EditItem is written into the k-th added or edited destination
                             ' record.

@@ -50,8 +50,8 @@ Namespace V53toV55.Address
                         ' Only eEdit and eDelete items fall through to be recorded as slots. Every
                         ' other flag skips the item.
                         Select Case .Item(i).EditFlag
-                            Case DO_V55_Common.CEnumDefine.EEditFlag.eEdit
-                            Case DO_V55_Common.CEnumDefine.EEditFlag.eDelete
+                            Case DO_V55_Common.CEnumDefine.EEditFlag.Modified
+                            Case DO_V55_Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -67,7 +67,7 @@ Namespace V53toV55.Address
                         For Each Address As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr In sourceList
                             Select Case Address.EditFlag
                                 ' Source entries flagged eEdit are never moved.
-                                Case DO_V53_Common.CEnumDefine.EEditFlag.eAdd, DO_V53_Common.CEnumDefine.EEditFlag.eDelete, DO_V53_Common.CEnumDefine.EEditFlag.eNone
+                                Case DO_V53_Common.CEnumDefine.EEditFlag.Appended, DO_V53_Common.CEnumDefine.EEditFlag.Deleted, DO_V53_Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(Address) Then
                                         ' The slot is overwritten in place, including its
                                         ' EditFlag, so the slot's former flag does not survive.
@@ -90,7 +90,7 @@ Namespace V53toV55.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DO_V53_Common.CEnumDefine.SendModeType.Att, DO_V53_Common.CEnumDefine.SendModeType.Mail, DO_V53_Common.CEnumDefine.SendModeType.SmbInvalid
+                Case DO_V53_Common.CEnumDefine.SendModeType.NotRegistered, DO_V53_Common.CEnumDefine.SendModeType.NotRegistered, DO_V53_Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True
@@ -304,7 +304,7 @@ Namespace V53toV55.Address
             Dim dest As New DataObjectV55.Device.Address.CAbbr
             dest.SetDefault(True)
             Dim itemDest As Object = dest
-            Transfer.CTransferByReflection.Transfer(source, itemDest)
+            CTransferByReflection.Transfer(source, itemDest)
             dest.EditFlag = DataConvertV55.UnityToUnity.V53toV55.Common.CCommon.GetEditFlag(source.EditFlag)
             Return dest
         End Function

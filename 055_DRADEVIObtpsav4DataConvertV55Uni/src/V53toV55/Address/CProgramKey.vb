@@ -15,7 +15,7 @@ Namespace V53toV55.Address
             Dim dest As New DataObjectV55.Device.Address.CProgramKey
             dest.SetDefault(True)
             Dim itemDest As Object = dest
-            Transfer.CTransferByReflection.Transfer(source, itemDest)
+            CTransferByReflection.Transfer(source, itemDest)
             dest.EditFlag = DataConvertV55.UnityToUnity.V53toV55.Common.CCommon.GetEditFlag(source.EditFlag)
             Return dest
         End Function

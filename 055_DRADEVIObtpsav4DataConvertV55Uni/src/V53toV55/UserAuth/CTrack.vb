@@ -27,7 +27,7 @@ Public Class CTrack
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, _
-                             DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotUse
+                             DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             ' Device側は32分のため、最大32件の登録数を超えない
                             ReDim Preserve buf(cnt)
                             ' buf keeps the indices of free slots in ascending order. For example,
@@ -46,9 +46,9 @@ Public Class CTrack
                     ' slot.
                     For Each source As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotSet, _
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' buf is indexed directly, so there must be no more qualifying
                                 ' sources than free slots. The converted data is written into the
                                 ' existing slot object rather than a new one.

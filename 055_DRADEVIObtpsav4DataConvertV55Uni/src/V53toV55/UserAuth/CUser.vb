@@ -58,9 +58,9 @@ Namespace V53toV55.UserAuth
                     ' Only slots flagged Add or Edit, from intStartIndex onward, become targets.
                     ' All other slots are left untouched.
                     Select Case oDest(intIndex).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         Case Else
                             Continue For
@@ -79,9 +79,9 @@ Namespace V53toV55.UserAuth
                         ' Sources flagged None, Mix or Edit are converted. Any other flag is
                         ' skipped and uses no slot.
                         Select Case oSource.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None _
-                                , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Mix _
-                                , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Sources are paired with target slots in order, so the Nth
                                 ' qualifying source fills the Nth Add or Edit slot. There must be
                                 ' at least as many slots as qualifying sources, or the index goes

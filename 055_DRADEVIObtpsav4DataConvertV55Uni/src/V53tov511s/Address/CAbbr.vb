@@ -91,7 +91,7 @@ Namespace V53tov511s.Address
                     For intCount = intStartIndex To .Count - 1
                         ' A slot is a destination entry marked EFTransfer or EFTransferAll. Every
                         ' other destination entry is left untouched.
-                        If .Item(intCount).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EFTransfer Or .Item(intCount).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EFTransferAll Then
+                        If .Item(intCount).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered Or .Item(intCount).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered Then
                             ReDim Preserve cayEditFlagList(intAbbrCount)
                             cayEditFlagList(intAbbrCount) = intCount
                             intAbbrCount += 1
@@ -105,7 +105,7 @@ Namespace V53tov511s.Address
                             Select Case source.EditFlag
                                 ' Only new, changed or transferred source entries are written.
                                 ' Entries in any other edit state are passed over and use no slot.
-                                Case CEnumDefine.EEditFlag.EFNew, CEnumDefine.EEditFlag.EFChange, CEnumDefine.EEditFlag.EFTransfer
+                                Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                     ' This is the same send-mode filter as CreateCollection, so
                                     ' entries it rejects also use no slot.
                                     If IsEnableSendMode(source) = True Then
@@ -143,9 +143,9 @@ Namespace V53tov511s.Address
             ' external server link return False and are left out of the conversion. Every mode not
             ' listed here returns True.
             Select Case source.WhatIsMySendMode()
-                Case CEnumDefine.SendModeType.ELocalCalling, CEnumDefine.SendModeType.ELocalCallingOne_touchScan, _
-                        CEnumDefine.SendModeType.ESharingDirectory, CEnumDefine.SendModeType.EWebLink, _
-                        CEnumDefine.SendModeType.EExternalServerLink
+                Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, _
+                        CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, _
+                        CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

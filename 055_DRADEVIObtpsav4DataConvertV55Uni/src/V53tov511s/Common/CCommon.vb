@@ -22,20 +22,20 @@ Namespace V53tov511s.Common
             ' default, the member whose value is 0. A member added to either enum needs its own
             ' Case here to be mapped.
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DEL
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MOD
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.MOD
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NON
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NON
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD_DEL
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADD_DEL
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD_MOD
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADD_MOD
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL_MOD
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DEL_MOD
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

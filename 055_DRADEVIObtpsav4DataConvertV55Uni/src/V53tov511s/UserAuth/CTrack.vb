@@ -40,8 +40,8 @@ Namespace V53tov511s.UserAuth
                     '移し先の編集フラグを判断し、変換すべき要素を配列化する。
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eDelete, _
-                            DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eModified
+                            Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                            DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve copiedIndex(arraySize)
                                 copiedIndex(arraySize) = index
                                 arraySize = arraySize + 1
@@ -62,9 +62,9 @@ Namespace V53tov511s.UserAuth
                             ' are more such records than slots, copiedIndex is indexed past its
                             ' end and an exception is raised.
                             Select Case Track.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                                DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDelete, _
-                                DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eModified
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is updated in place, so its
                                     ' reference in destList stays the same.
                                     ConvertItem(Track, .Item(copiedIndex(ii)))

@@ -9,20 +9,20 @@ Namespace V53tov512s.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) _
                         As DataObjectV512s.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IGNORE
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.IGNORE
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.REPLACE
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

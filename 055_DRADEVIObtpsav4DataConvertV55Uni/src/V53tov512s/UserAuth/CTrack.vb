@@ -88,8 +88,8 @@ Public Class CTrack
                     ' become targets. Their physical indexes are kept in ascending order in
                     ' intIndex.
                     Select Case .Item(idx).EditFlag
-                        Case V512sCommon.CEnumDefine.EEditFlag.Modify
-                        Case V512sCommon.CEnumDefine.EEditFlag.Create
+                        Case V512sCommon.CEnumDefine.EEditFlag.Modified
+                        Case V512sCommon.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -129,7 +129,7 @@ Public Class CTrack
                             ' position with the collected slots, so the k-th such source item
                             ' overwrites the k-th slot. intIndex has intAllCount entries, so no
                             ' more than that many source items may carry these flags.
-                            Case V53Common.CEnumDefine.EEditFlag.Create, V53Common.CEnumDefine.EEditFlag.Modify, V53Common.CEnumDefine.EEditFlag.Unchange
+                            Case V53Common.CEnumDefine.EEditFlag.Appended, V53Common.CEnumDefine.EEditFlag.Modified, V53Common.CEnumDefine.EEditFlag.Registered
                                 '型変換
                                 ConvertItem( _
                                             sourceItem _

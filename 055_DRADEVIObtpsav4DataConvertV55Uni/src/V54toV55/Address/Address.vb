@@ -62,9 +62,9 @@ Namespace V54toV55.Address
 
                         Select Case .Item(i).EditFlag
 
-                            Case V55Common.CEnumDefine.EEditFlag.CreateNew
+                            Case V55Common.CEnumDefine.EEditFlag.Appended
 
-                            Case V55Common.CEnumDefine.EEditFlag.DeleteOnDevice
+                            Case V55Common.CEnumDefine.EEditFlag.Deleted
 
                             Case Else
                                 Continue For
@@ -86,7 +86,7 @@ Namespace V54toV55.Address
                             ' Only these source flags take a slot. Entries with any other flag,
                             ' and entries with an unsupported send mode, are passed over without
                             ' using a slot.
-                            Case V54Common.CEnumDefine.EEditFlag.Save, V54Common.CEnumDefine.EEditFlag.CreateCopy, V54Common.CEnumDefine.EEditFlag.InitializeOnDevice
+                            Case V54Common.CEnumDefine.EEditFlag.Registered, V54Common.CEnumDefine.EEditFlag.Appended, V54Common.CEnumDefine.EEditFlag.Registered
 
                                 Dim isEnable As Boolean
                                 isEnable = IsEnableSendMode(src)
@@ -127,9 +127,9 @@ Namespace V54toV55.Address
             Select Case source.WhatIsMySendMode
 
                 'Not supported
-                Case V54Common.CEnumDefine.SendModeType.IP_ADDRESS_FAX _
-                   , V54Common.CEnumDefine.SendModeType.FAX_DRIVER _
-                   , V54Common.CEnumDefine.SendModeType.SIP_FAX
+                Case V54Common.CEnumDefine.SendModeType.NotRegistered _
+                   , V54Common.CEnumDefine.SendModeType.NotRegistered _
+                   , V54Common.CEnumDefine.SendModeType.NotRegistered
                     isBooll = False
                 Case Else
                     isBooll = True

@@ -17,20 +17,20 @@ Namespace V54toV55.Common
             ' out of the Select, and the function returns the enum's zero value instead of
             ' throwing, so a new V54 member needs its own Case.
             Select Case objEditFlag
-                Case v54.Device.Common.CEnumDefine.EEditFlag.Save
-                    Return V55.Device.Common.CEnumDefine.EEditFlag.Save
-                Case v54.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return V55.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case v54.Device.Common.CEnumDefine.EEditFlag.Link
-                    Return V55.Device.Common.CEnumDefine.EEditFlag.Link
-                Case v54.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return V55.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case v54.Device.Common.CEnumDefine.EEditFlag.Keep
-                    Return V55.Device.Common.CEnumDefine.EEditFlag.Keep
-                Case v54.Device.Common.CEnumDefine.EEditFlag.Shortcut
-                    Return V55.Device.Common.CEnumDefine.EEditFlag.Shortcut
-                Case v54.Device.Common.CEnumDefine.EEditFlag.NotSet
-                    Return V55.Device.Common.CEnumDefine.EEditFlag.NotSet
+                Case v54.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v54.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v54.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -49,7 +49,7 @@ Namespace V54toV55.UserAuth
                     ' Create, None, Edit from index 0, the list becomes {0, 2}.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case (.Item(intIndex).EditFlag)
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Create, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -65,8 +65,8 @@ Namespace V54toV55.UserAuth
                         ' do not use up a slot.
                         For Each destItem In sourceList
                             Select Case destItem.EditFlag
-                                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Create, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The existing destination item is overwritten in place, so
                                     ' its return value is not needed.

@@ -81,7 +81,7 @@ Namespace V54toV55.UserAuth
                     ' and the first two changed source users are converted into those.
                     For Each objSrc As v4.DataObjectV54.Device.UserAuth.CUserInfo In sourceList
                         Select Case objSrc.EditFlag
-                            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Added _
+                            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended _
                                 , v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted _
                                 , v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
 

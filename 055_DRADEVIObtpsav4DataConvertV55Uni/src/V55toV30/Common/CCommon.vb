@@ -9,20 +9,20 @@ Namespace V55toV30.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Extend
-					Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Extend
-				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Inherit
-					Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Inherit
-				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-					Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Change
-					Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
-				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ChangePolicy
-					Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ChangePolicy
-				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.InheritPolicy
-					Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.InheritPolicy
+				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 	End Class

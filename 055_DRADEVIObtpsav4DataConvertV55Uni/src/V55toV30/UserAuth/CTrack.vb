@@ -71,7 +71,7 @@ Public Class CTrack
                 ' at 3 and 7, the first changed source goes to 3 and the second to 7.
                 For Each item As CTrackInfo In sourceList
                     Select Case item.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Added _
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended _
                         , DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified _
                         , DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '-- 既存項目を上書き

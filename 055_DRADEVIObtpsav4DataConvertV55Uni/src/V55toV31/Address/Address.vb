@@ -61,9 +61,9 @@ Namespace V55toV31.Address
                     ' recording the index below; every other flag skips the entry.
                     Select Case destList(i).EditFlag
                         '' 変更
-                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.CHANGE
+                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                         '' 初期化、初期値
-                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             '' 無視
                             Continue For
@@ -83,9 +83,9 @@ Namespace V55toV31.Address
                         Select Case source.EditFlag
 
                             '' 変更、初期化、初期値
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CHANGE, _
-                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NOCHNAGE
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Each eligible source takes the next recorded slot, so the number
                                 ' of eligible sources with these flags must not exceed intCount,
                                 ' or intIndex(intCounter) is out of range. Sources with other
@@ -116,14 +116,14 @@ Namespace V55toV31.Address
             ' older format; every other mode, including unknown ones, is kept.
             Select Case source.WhatIsMySendMode()
 
-                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.SMB_SENDMODE_USB, _
-                DataObjectV55.Device.Common.CEnumDefine.SendModeType.SMB_SENDMODE_BT, _
-                DataObjectV55.Device.Common.CEnumDefine.SendModeType.SMB_SENDMODE_NC
+                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '' V4.2までのアドレス帳の場合「USB, BT, NCメモリーカード」のアドレス帳はfalseを返す
                     '' ここでは、登録したいものではないため「false」を返却する
                     Return False
 
-                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.SMB_SENDMODE_GWIP
+                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '' NextDocument用アドレス帳
                     Return False
 

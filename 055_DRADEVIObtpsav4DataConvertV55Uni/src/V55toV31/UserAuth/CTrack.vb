@@ -47,8 +47,8 @@ Public Class CTrack
             ' the last entry returns 0.
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
-                    If destList(i).EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                            destList(i).EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update Then
+                    If destList(i).EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                            destList(i).EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' arr grows by one per match and collects, in order, the indexes of
                         ' destination slots marked Add or Update. For example, with a start of 2
                         ' and only entries 3 and 5 so marked, arr becomes {3, 5}.
@@ -62,9 +62,9 @@ Public Class CTrack
                         ' Source entries marked Init, Add or Update are paired in order with the
                         ' collected slots. In the example above, the first two such entries
                         ' overwrite slots 3 and 5.
-                        If wObj.EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Init OrElse _
-                            wObj.EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                                wObj.EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update Then
+                        If wObj.EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                            wObj.EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                                wObj.EditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                             ConvertItem(wObj, destList(arr(intCounter)))
                             intCounter += 1

@@ -72,7 +72,7 @@ Namespace V55toV32.Address
                         ' Select and their index is recorded. Every other flag skips the slot.
                         Select Case .Item(intLoop).EditFlag
                             Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
-                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 ' Nothing to do
                                 Continue For
@@ -93,7 +93,7 @@ Namespace V55toV32.Address
                             Select Case SourceItem.EditFlag
 
                                 ' Record will be convert
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Added, _
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Fax-type entries do not use up a slot, so intCountMove
@@ -121,8 +121,8 @@ Namespace V55toV32.Address
             ' Do not convert.
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.Fax, _
-                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.IP_Address_Fax, _
-                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.CalllingOut
+                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

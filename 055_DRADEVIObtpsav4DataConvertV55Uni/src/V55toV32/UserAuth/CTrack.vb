@@ -56,7 +56,7 @@ Public Class CTrack
                         '------------------------
                         '目的の編集状態チェック
                         '------------------------
-                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Created
+                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                             'Nop
                         Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                             'Nop
@@ -81,10 +81,10 @@ Public Class CTrack
                             '-------------------------
                             '送信側の変更状態チェック
                             '-------------------------
-                            Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Clean
+                            Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(sourceItem, .Item(intChangeItemIndexList(intChangeItemCounter)))
                                 intChangeItemCounter += 1
-                            Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Created
+                            Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(sourceItem, .Item(intChangeItemIndexList(intChangeItemCounter)))
                                 intChangeItemCounter += 1
                             Case V55.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified

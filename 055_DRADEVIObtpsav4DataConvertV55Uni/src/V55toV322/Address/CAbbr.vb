@@ -55,8 +55,8 @@ Namespace V55toV322.Address
                         Dim editflag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag = .Item(i).EditFlag
 
                         Select Case editflag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.New_Renamed, _
-                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one element per qualifying slot, so
                                 ' intEffectCount always equals its length.
                                 ReDim Preserve intDestIndex(intEffectCount)
@@ -71,9 +71,9 @@ Namespace V55toV322.Address
                             ' Source entries with any other flag are not converted and do not use
                             ' up a slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None_Renamed, _
-                                    DataObjectV55.Device.Common.CEnumDefine.EEditFlag.New_Renamed, _
-                                    DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Updated
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Send PC
                                     If True = IsEnableSendMode(sourceItem) Then
@@ -103,8 +103,8 @@ Namespace V55toV322.Address
             ' Entries in these three send modes are left out of both CreateCollection and
             ' MoveCollection. Every other mode passes.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.SendModeEcoWaste, DataObjectV55.Device.Common.CEnumDefine.SendModeType.SendModeFab, _
-                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.SendModeFolder01Inout
+                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

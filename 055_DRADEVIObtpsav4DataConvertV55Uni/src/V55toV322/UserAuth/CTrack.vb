@@ -48,7 +48,7 @@ Namespace V55toV322.UserAuth
                         Select Case .Item(i).EditFlag
                             ' Slot positions are kept in ascending list order, so the n-th
                             ' qualifying source record goes into the n-th qualifying slot.
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteAndAdd
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve recNo(intCnt)
                                 recNo(intCnt) = i
                                 intCnt += 1
@@ -62,7 +62,7 @@ Namespace V55toV322.UserAuth
                             Select Case item.EditFlag
                                 ' Only these flags take a slot. Source records with other flags
                                 ' are skipped and do not advance intID.
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.No, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DeleteOnly
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' ConvertItem fills the existing slot object in place, so its
                                     ' return value is not needed here.
                                     ConvertItem(item, .Item(recNo(intID)))

@@ -66,8 +66,8 @@ Public Class CAbbr
                     ' are gathered in ascending order, and source entries are written into them in
                     ' that order.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.WriteEnable, _
-                            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UpdateFlag
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             'editflag == 1||4の項目を順に取得し、対象の言語を配列で取得する
                             ReDim Preserve langArray(arrayCount)
                             langArray(arrayCount) = i
@@ -81,9 +81,9 @@ Public Class CAbbr
                         ' Source entries flagged WriteEnable, UpdateFlag or DeleteFlag are carried
                         ' over. Any other flag is skipped and does not use up a slot.
                         Select Case src.EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.WriteEnable, _
-                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UpdateFlag, _
-                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DeleteFlag
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' An entry filtered out by send mode uses no slot either, so the
                                 ' next qualifying entry takes that slot.
                                 If IsEnableSendMode(src) Then
@@ -119,16 +119,16 @@ Public Class CAbbr
         ' Group, Broadcast and Program give False and everything else gives True. Callers
         ' therefore drop only those three modes.
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.Group, _
-                DataObjectV55.Device.Common.CEnumDefine.SendModeType.Broadcast, _
-                DataObjectV55.Device.Common.CEnumDefine.SendModeType.Program
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 '適合するSendModeを持っていない
                 Return False
 
             Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.None, _
-                DataObjectV55.Device.Common.CEnumDefine.SendModeType.MailBox, _
-                DataObjectV55.Device.Common.CEnumDefine.SendModeType.Device, _
-                DataObjectV55.Device.Common.CEnumDefine.SendModeType.FaxServer, _
+                DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                 DataObjectV55.Device.Common.CEnumDefine.SendModeType.SipFax, _
                 DataObjectV55.Device.Common.CEnumDefine.SendModeType.IPAddressFax, _
                 DataObjectV55.Device.Common.CEnumDefine.SendModeType.Ifax

@@ -10,20 +10,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV55.Device.Common.CEnumDefine.EEditFlag) As DataObjectV34.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.LOCKED
-                Return CEnumDefine.EEditFlag.LOCKED
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NONEED
-                Return CEnumDefine.EEditFlag.NONEED
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NOSET
-                Return CEnumDefine.EEditFlag.NOSET
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NOTEXIST
-                Return CEnumDefine.EEditFlag.NOTEXIST
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NULL
-                Return CEnumDefine.EEditFlag.NULL
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.PREVIEW
-                Return CEnumDefine.EEditFlag.PREVIEW
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.SET
-                Return CEnumDefine.EEditFlag.SET
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

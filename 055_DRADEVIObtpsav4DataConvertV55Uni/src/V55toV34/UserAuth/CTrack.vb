@@ -36,7 +36,7 @@ Namespace V55toV34.UserAuth
                 ' arrWaitIndex = {2, 4}.
                 For intCount As Integer = intStartIndex To destTrackListInfo.Count - 1
                     Select Case destTrackListInfo.Item(intCount).EditFlag
-                        Case V34.Device.Common.CEnumDefine.EEditFlag.ModifyWithReference, V34.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                        Case V34.Device.Common.CEnumDefine.EEditFlag.Modified, V34.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -52,8 +52,8 @@ Namespace V55toV34.UserAuth
                     For Each srcTrackInfo In sourceList
                         '------ 転換処理 ------
                         Select Case srcTrackInfo.EditFlag
-                            Case V55.Device.Common.CEnumDefine.EEditFlag.Add, V55.Device.Common.CEnumDefine.EEditFlag.Modify _
-                                 , V55.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V55.Device.Common.CEnumDefine.EEditFlag.Appended, V55.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                 , V55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The slot object is filled in place, so the change shows in the
                                 ' caller's list without reassigning destList.
                                 ConvertItem(srcTrackInfo, destTrackListInfo.Item(arrWaitIndex(intLength)))

@@ -63,8 +63,8 @@ Public Class CUser
                 For i = intStartIndex To .Count - 1
                     '//未作成・未更新でない装置であれば、次の装置へ
                     Select Case .Item(i).EditFlag
-                        Case DV34Common.CEnumDefine.EEditFlag.Add_2, _
-                              DV34Common.CEnumDefine.EEditFlag.Modify_4
+                        Case DV34Common.CEnumDefine.EEditFlag.Appended, _
+                              DV34Common.CEnumDefine.EEditFlag.Modified
                             '//以後チェック処理を続行する
                         Case Else
                             Continue For
@@ -88,9 +88,9 @@ Public Class CUser
                         ' Items with any other flag are skipped and use no slot.
                         Select Case oItem.EditFlag
                             '//追加・更新・削除(未作成)でなければ、次の装置へ
-                            Case DV55Common.CEnumDefine.EEditFlag.Add_2, _
-                                DV55Common.CEnumDefine.EEditFlag.None_0, _
-                                DV55Common.CEnumDefine.EEditFlag.Modify_4
+                            Case DV55Common.CEnumDefine.EEditFlag.Appended, _
+                                DV55Common.CEnumDefine.EEditFlag.Registered, _
+                                DV55Common.CEnumDefine.EEditFlag.Modified
 
                                 '//要素更新
                                 ConvertItem(oItem, .Item(ar(cnt)), oAppOption)

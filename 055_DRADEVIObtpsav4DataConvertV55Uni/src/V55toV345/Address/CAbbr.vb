@@ -55,8 +55,8 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one for each match and stays Nothing when no slot
                             ' matches, which the intTargetIndex check below relies on. Example:
                             ' start 2 and flags [None, None, Add, Update, Delete] give aryIndex =
@@ -77,8 +77,8 @@ Public Class CAbbr
                     ' never collected.
                     For Each Source As DataObjectV55.Device.Address.CAbbr In sourceList
                         Select Case Source.EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If (IsEnableSendMode(Source)) Then
                                     ' The slot's item is not Nothing here, so ConvertItem updates
                                     ' it in place and does not create a new one.
@@ -107,11 +107,11 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode
             Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.Fax
 
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NwKeyboard
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NwScan
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NwProgram
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
 

@@ -39,7 +39,7 @@ Namespace V55toV345.UserAuth
                     For intDestIndex = intStartIndex To .Count - 1
 
                         Select Case .Item(intDestIndex).EditFlag
-                            Case EEditFlag.UPDATE, EEditFlag.CREATE
+                            Case EEditFlag.Modified, EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -56,7 +56,7 @@ Namespace V55toV345.UserAuth
 
                         For Each sourceInfo As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceInfo.EditFlag
-                                Case EEditFlag.NONE, EEditFlag.DELETE, EEditFlag.LOCAL_DELETE
+                                Case EEditFlag.Registered, EEditFlag.Deleted, EEditFlag.Deleted
                                     ConvertItem(sourceInfo, .Item(arr(j)))
                                     j += 1
                             End Select

@@ -55,7 +55,7 @@ Namespace V55toV345.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Overwrite, CEnumDefine.EEditFlag.None
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                 ' Only Overwrite or None entries are reusable slots. The index
                                 ' array grows by one for each slot found.
                                 ReDim Preserve matchIndex(matchCount)
@@ -66,7 +66,7 @@ Namespace V55toV345.UserAuth
                     If matchCount > 0 Then
                         For Each sourceItem As SrcUserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case SrcCommon.CEnumDefine.EEditFlag.Create, SrcCommon.CEnumDefine.EEditFlag.Overwrite, SrcCommon.CEnumDefine.EEditFlag.None
+                                Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
                                     ' The n-th qualifying source item is written over the n-th
                                     ' collected slot, in list order. The source must not hold more
                                     ' qualifying items than there are slots, because matchIndex

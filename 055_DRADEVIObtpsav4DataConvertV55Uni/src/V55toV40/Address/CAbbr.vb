@@ -68,8 +68,8 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update, _
-                              DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                              DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one for each slot found and keeps the earlier
                             ' indexes. It stays Nothing when no slot is found, which is why key is
                             ' checked before the array is read.
@@ -82,9 +82,9 @@ Public Class CAbbr
                     Dim source As DataObjectV55.Device.Address.CAbbr
                     For Each source In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddIgnore, _
-                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DeleteIgnore
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) Then
                                     ' The slot is not Nothing, so ConvertItem updates that
                                     ' existing entry in place instead of creating one. Each
@@ -112,11 +112,11 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV55.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.Dc_Client_Folder
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.Privilege_Folder
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.UserAuthentication_Folder
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

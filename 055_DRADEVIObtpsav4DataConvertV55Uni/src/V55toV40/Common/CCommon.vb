@@ -9,20 +9,20 @@ Namespace V55toV40.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As ConvertFrom.CEnumDefine.EEditFlag) As ConvertTo.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case ConvertFrom.CEnumDefine.EEditFlag.AddEdited
-                    Return ConvertTo.CEnumDefine.EEditFlag.AddEdited
-                Case ConvertFrom.CEnumDefine.EEditFlag.Unknown
-                    Return ConvertTo.CEnumDefine.EEditFlag.Unknown
-                Case ConvertFrom.CEnumDefine.EEditFlag.Edited
-                    Return ConvertTo.CEnumDefine.EEditFlag.Edited
+                Case ConvertFrom.CEnumDefine.EEditFlag.Modified
+                    Return ConvertTo.CEnumDefine.EEditFlag.Modified
+                Case ConvertFrom.CEnumDefine.EEditFlag.Appended
+                    Return ConvertTo.CEnumDefine.EEditFlag.Appended
                 Case ConvertFrom.CEnumDefine.EEditFlag.Deleted
                     Return ConvertTo.CEnumDefine.EEditFlag.Deleted
-                Case ConvertFrom.CEnumDefine.EEditFlag.Added
-                    Return ConvertTo.CEnumDefine.EEditFlag.Added
-                Case ConvertFrom.CEnumDefine.EEditFlag.Moved
-                    Return ConvertTo.CEnumDefine.EEditFlag.Moved
-                Case ConvertFrom.CEnumDefine.EEditFlag.EditedAuthentication
-                    Return ConvertTo.CEnumDefine.EEditFlag.EditedAuthentication
+                Case ConvertFrom.CEnumDefine.EEditFlag.Registered
+                    Return ConvertTo.CEnumDefine.EEditFlag.Registered
+                Case ConvertFrom.CEnumDefine.EEditFlag.NotRegistered
+                    Return ConvertTo.CEnumDefine.EEditFlag.NotRegistered
+                Case ConvertFrom.CEnumDefine.EEditFlag.OnError
+                    Return ConvertTo.CEnumDefine.EEditFlag.OnError
+                Case ConvertFrom.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return ConvertTo.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -48,7 +48,7 @@ Namespace V55toV40.UserAuth
                     ' Records, in order, the positions of destination items flagged Add or Update.
                     ' These are the only slots source items are written into.
                     Select Case .Item(intIdx).EditFlag
-                        Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intIndex(intAddIdx)
                             intIndex(intAddIdx) = intIdx
                             intAddIdx += 1
@@ -63,7 +63,7 @@ Namespace V55toV40.UserAuth
                     ' so there must be at least as many recorded slots as such source items.
                     For Each sourceItem As SrcAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.Update
+                            Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                                 ' The converted item is written into the existing destination
                                 ' object, so the collection keeps its references.
                                 ConvertItem(sourceItem, .Item(intIndex(intCount)))

@@ -72,7 +72,7 @@ Namespace V55toV401.Address
                         ' 追加、変更があったとき
                         ' 削除は+1される
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ReDim Preserve grows the array by one per match and keeps the
                                 ' earlier indices. rowMap stays Nothing when nothing matched,
                                 ' which is why the copy below is guarded by count.
@@ -86,9 +86,9 @@ Namespace V55toV401.Address
                         ' コレクションの変更分のみをコピー
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If (IsEnableSendMode(sourceItem)) Then
                                         ' The existing row is updated in place. Its EditFlag is
                                         ' replaced by the one mapped from the source entry.
@@ -119,9 +119,9 @@ Namespace V55toV401.Address
             ' Delegation, Application and Usb entries are left out of the CreateCollection and
             ' MoveCollection output. Every other send mode value passes.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.Delegation, _
-                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.Application, _
-                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.Usb
+                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     enableFlag = False
             End Select
 

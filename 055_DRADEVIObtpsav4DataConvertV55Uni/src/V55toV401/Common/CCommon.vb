@@ -11,23 +11,20 @@ Public Class CCommon
                As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CREATE_UPDATE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CREATE_UPDATE
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPDATE
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UDEFINE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UDEFINE
-            'v3.x Backward Start
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CREATE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CREATE
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CREATE_DELETE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CREATE_DELETE
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPDATE_DELETE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPDATE_DELETE
-            ' Returning Nothing from an enum function gives the enum's zero value, not a null
-            ' reference.
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
                 Return Nothing
         End Select

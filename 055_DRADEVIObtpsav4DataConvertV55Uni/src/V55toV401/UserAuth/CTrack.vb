@@ -66,8 +66,8 @@ Public Class CTrack
 				' Only entries from intStartIndex onward that are flagged Modify or Reference
 				' become overwrite slots; every other entry is left untouched.
 				Select Case destList(sourceIndex).EditFlag
-					Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modify
-					Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Reference
+					Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+					Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 					Case Else
 						Continue For
 				End Select
@@ -84,9 +84,9 @@ Public Class CTrack
 					' into the first slot, the second into the second, and so on. Other source
 					' items use no slot.
 					Select Case sourceItem.EditFlag
-						Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DataNotFound,
-								DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add,
-								DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered,
+								DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended,
+								DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 							'変換・更新
 							ConvertItem(sourceItem, destList(updateIndexArray(nextIndex)))
 							'データ型情報へのポインタ差し戻し

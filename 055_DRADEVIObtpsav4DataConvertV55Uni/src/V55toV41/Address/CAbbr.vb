@@ -66,8 +66,8 @@ Namespace V55toV41.Address
                 ' the append below, and every other flag is skipped.
                 For intDestIndex = intStartIndex To .Count - 1
                     Select Case .Item(intDestIndex).EditFlag
-                        Case v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-                        Case v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -85,9 +85,9 @@ Namespace V55toV41.Address
                     ' changes which item receives which entry.
                     For Each SrcCAbbr In sourceList
                         Select Case SrcCAbbr.EditFlag
-                            Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.New, _
-                                 v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -120,9 +120,9 @@ Namespace V55toV41.Address
             ' the enum defines them. Any other value, including one not listed, is treated as
             ' usable.
             Select Case (source.WhatIsMySendMode)
-                Case v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.EnableGlobal, _
-                     v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.EnableLocal, _
-                     v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.EndableDriveMapping
+                Case v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

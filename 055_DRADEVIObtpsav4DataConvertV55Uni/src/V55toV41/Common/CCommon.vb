@@ -9,20 +9,20 @@ Public Class CCommon
         Dim objRes As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.EDITED
-                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EDITED
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT
-                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ERROR
-                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ERROR
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.WARNING
-                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.WARNING
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UNMATCH
-                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UNMATCH
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CONDITIONAL
-                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CONDITIONAL
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NONSUPPORT
-                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NONSUPPORT
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                objRes = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
 
         ' A value not listed above leaves objRes at the enum's zero value instead of raising an

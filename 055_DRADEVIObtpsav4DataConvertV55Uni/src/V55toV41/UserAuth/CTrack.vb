@@ -47,7 +47,7 @@ Namespace V55toV41.UserAuth
                 If (intStartIndex < (.Count - 1)) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case T1.Device.Common.CEnumDefine.EEditFlag.Add, T1.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case T1.Device.Common.CEnumDefine.EEditFlag.Appended, T1.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot for each match, so it always holds
                                 ' exactly destCount indexes.
                                 ReDim Preserve destIndexes(destCount)
@@ -65,7 +65,7 @@ Namespace V55toV41.UserAuth
                                 ' destination slots are chosen only by Add and Update. The source
                                 ' must not hold more such items than destCount, or
                                 ' destIndexes(key) runs past the end of the array.
-                                Case T2.Device.Common.CEnumDefine.EEditFlag.Add, T2.Device.Common.CEnumDefine.EEditFlag.Update, T2.Device.Common.CEnumDefine.EEditFlag.UpdateAll
+                                Case T2.Device.Common.CEnumDefine.EEditFlag.Appended, T2.Device.Common.CEnumDefine.EEditFlag.Modified, T2.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, .Item(destIndexes(key)))
                                     key += 1
                                 Case Else

@@ -50,8 +50,8 @@ Namespace V55toV42.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag()
-                            Case V42_Common.Device.Common.CEnumDefine.EEditFlag.Cancel_Add, _
-                                 V42_Common.Device.Common.CEnumDefine.EEditFlag.Cancel_Update
+                            Case V42_Common.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V42_Common.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one for each freed slot, so intElm holds the
                                 ' free indices in ascending order.
                                 ReDim Preserve intElm(intNewElm)
@@ -68,9 +68,9 @@ Namespace V55toV42.Address
                             Select Case src.EditFlag()
                                 ' Only entries flagged Original, Add or Update are written. Other
                                 ' source flags are passed over and use no slot.
-                                Case V55_Common.Device.Common.CEnumDefine.EEditFlag.Original, _
-                                     V55_Common.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     V55_Common.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case V55_Common.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V55_Common.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V55_Common.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(src) Then
                                         ' Each eligible source takes the next freed slot in order.
                                         ' The slot is not Nothing, so ConvertItem overwrites its
@@ -100,13 +100,13 @@ Namespace V55toV42.Address
             '           --> return false
             '--------------------------
             Select Case source.WhatIsMySendMode()
-                Case V55_Common.Device.Common.CEnumDefine.SendModeType.TwinFax1
+                Case V55_Common.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 ' Group references and program entries are also skipped, together with the mode
                 ' above.
                 Case V55_Common.Device.Common.CEnumDefine.SendModeType.GroupAbbr
                     Return False
-                Case V55_Common.Device.Common.CEnumDefine.SendModeType.Program
+                Case V55_Common.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -14,20 +14,20 @@ Namespace V55toV42.Common
             ' the Select leaves objResult at the zero value of the V42 enum.
             Dim objResult As v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NOOP
-                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOOP
-                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Read
-                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Read
-                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
-                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Copy
-                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Copy
+                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objResult = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
 
             End Select
             Return objResult

@@ -39,7 +39,7 @@ Namespace V55toV42.UserAuth
 				If intStartIndex < (.Count - 1) Then
 					For intLoop = intStartIndex To .Count - 1
 						Select Case .Item(intLoop).EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.AddChange, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Change
+							Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve intArr(i)
 								intArr(i) = intLoop
 								i = i + 1
@@ -56,7 +56,7 @@ Namespace V55toV42.UserAuth
 					' such items than were collected, intArr(intIndex) throws.
 					For Each vSourceItem In sourceList
 						Select Case vSourceItem.EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Change, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddChange
+							Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
 								CTrack.ConvertItem(vSourceItem, .Item(intArr(intIndex)))
 								intIndex = intIndex + 1
 							Case Else

@@ -48,7 +48,7 @@ Public Class CAbbr
                 For intWork = intStartIndex To (.Count - 1)
                     Select Case .Item(intWork).EditFlag
 
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.CHANGE
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Positions are stored in ascending order, so the n-th qualifying
                             ' source entry is written to the n-th target position.
                             ReDim Preserve intTargetIndex(intIndex)
@@ -65,7 +65,7 @@ Public Class CAbbr
             If intIndex > 0 Then
                 For Each itemWhole In sourceList
                     Select Case itemWhole.EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NOCHANGE, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CHANGE, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OTHER_CHANGE
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             'auroraとしての用紙が送信するか判定----------------V4.4.2.0 新機能 Start----------------'
                             If IsEnableSendMode(itemWhole) Then
                                 ' ConvertItem fills the existing entry in place instead of
@@ -96,7 +96,7 @@ Public Class CAbbr
         ' Entries using SMB_WINS, IPFAX_DIRECT or IPADDRESS_FAX are dropped. Every other send
         ' mode, including ones added later, is kept.
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.SMB_WINS, DataObjectV55.Device.Common.CEnumDefine.SendModeType.IPFAX_DIRECT, DataObjectV55.Device.Common.CEnumDefine.SendModeType.IPADDRESS_FAX
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 '送信不可 
                 Return False
             Case Else

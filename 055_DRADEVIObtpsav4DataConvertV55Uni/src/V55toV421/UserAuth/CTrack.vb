@@ -57,8 +57,8 @@ Namespace V55toV421.UserAuth
 				If intStartIndex < (.Count - 1) Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.AddData, _
-								 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ChangeEditFlag
+							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 								' Collects, in order, the slots from intStartIndex on whose edit
 								' flag is AddData or ChangeEditFlag. Only these slots get
 								' overwritten.
@@ -75,9 +75,9 @@ Namespace V55toV421.UserAuth
 						' or rint(index) is out of range.
 						For Each item In sourceList
 							Select Case item.EditFlag
-								Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-									 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ChangeName, _
-									 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ChgCounterValueRltdToCntSto
+								Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+									 DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
 									ConvertItem(item, .Item(rint(index)))
 									index += 1

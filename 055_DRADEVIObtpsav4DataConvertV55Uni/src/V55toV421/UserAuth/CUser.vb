@@ -52,8 +52,8 @@ Public Class CUser
 				' Only rows flagged Modify or None can be overwritten. Their indexes are collected
 				' in ascending order.
 				Select Case destList(intPosition).EditFlag
-					Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify, _
-						 DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
+					Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, _
+						 DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
 						' 移動対象行の場合
 						' 移動元行リストを現在の行数＋１作成
 						ReDim Preserve intTargetRow(intTargetCount)
@@ -72,9 +72,9 @@ Public Class CUser
 					Select Case sourceListItem.EditFlag
 						' Only New, Modify and Duplicate source items are written. Every other
 						' item is skipped and does not use up a target row.
-						Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.New, _
-							 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify, _
-							 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Duplicate
+						Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+							 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 							' Each written source item fills the next collected row in order. For
 							' example, with targets {3, 5, 6}, the first written item goes to row
 							' 3 and the second to row 5.

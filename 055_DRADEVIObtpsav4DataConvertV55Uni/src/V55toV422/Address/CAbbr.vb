@@ -57,8 +57,8 @@ Namespace V55toV422.Address
                     ' are never updated here.
                     For intCnt = intStartIndex To .Count - 1
                         Select Case CType(.Item(intCnt).EditFlag, DataObjectV422.Device.Common.CEnumDefine.EEditFlag)
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ReDim Preserve intDestIndex(i)
 
@@ -86,9 +86,9 @@ Namespace V55toV422.Address
                             Select Case CType(item.EditFlag, DataObjectV55.Device.Common.CEnumDefine.EEditFlag)
                                 ' Source items flagged Add are skipped, while None, Delete and
                                 ' Modify items are taken.
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                                         DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                         DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                         DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                         DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' A source item with an unusable send mode is skipped without
                                     ' using up a destination slot, so later items shift onto
@@ -123,9 +123,9 @@ Namespace V55toV422.Address
             Dim ret As Boolean = False
 
             Select Case source.WhatIsMySendMode
-                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.SendMode_EMail,
-                    DataObjectV55.Device.Common.CEnumDefine.SendModeType.SendMode_NetWork_Fax,
-                    DataObjectV55.Device.Common.CEnumDefine.SendModeType.SendMode_SIP_Fax
+                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                    DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                    DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ret = False
                 Case Else
                     ret = True

@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV55.Device.Common.CEnumDefine.EEditFlag) As DataObjectV422.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Project
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Project
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Personal
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Personal
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Ppi_ServerUser
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Ppi_ServerUser
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Ppi_DeviceUser
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Ppi_DeviceUser
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Project_AddShare
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Project_AddShare
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Personal_AddShare
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Personal_AddShare
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Public_AddShare
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Public_AddShare
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -55,8 +55,8 @@ Namespace V55toV422.UserAuth
                     '----------------------------------------------------------------------
                     For iDstIdx = intStartIndex To destList.Count - 1
                         Select Case destList(iDstIdx).EditFlag
-                            Case DO422.Device.Common.CEnumDefine.EEditFlag.Update
-                            Case DO422.Device.Common.CEnumDefine.EEditFlag.Append
+                            Case DO422.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DO422.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -72,9 +72,9 @@ Namespace V55toV422.UserAuth
                         Dim source As DO55.Device.UserAuth.CTrackInfo
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DO55.Device.Common.CEnumDefine.EEditFlag.Append, _
-                                     DO55.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DO55.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DO55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DO55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DO55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Edited source items fill the collected slots strictly in
                                     ' order, whatever their position in either list. A source
                                     ' Delete also uses up a slot, while a destination Delete is

@@ -53,8 +53,8 @@ Namespace V55toV422.UserAuth
                         ' Resend and Add have empty branches that fall through, so their indexes
                         ' are recorded as writable slots. Every other flag skips the entry.
                         Select Case .Item(lngLoop1).EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Resend
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add 'Add
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended 'Add
                             Case Else
                                 GoTo Skip1
                         End Select
@@ -71,7 +71,7 @@ Skip1:
                             ' the next recorded slot in order. Other entries do not consume a
                             ' slot.
                             Select Case tempUserInfo.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NoneEdit, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(tempUserInfo, .Item(arIndexList(inti)), oAppOption)
                                     inti = inti + 1
                             End Select

@@ -44,7 +44,7 @@ Public Class CAbbr
             ' intStartIndex 2 give slots {3, 5}.
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE
+                    Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                         '更新、削除の場合
                         ReDim Preserve intRelationList(intParent)
                         intRelationList(intParent) = i
@@ -58,8 +58,8 @@ Public Class CAbbr
                 ' source goes to the first slot, and so on.
                 For Each source As DataObjectV55.Device.Address.CAbbr In sourceList
                     Select Case source.EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                            DataObjectV55.Device.Common.CEnumDefine.EEditFlag.MOVE
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                             '送信モードが対象の時
                             If IsEnableSendMode(source) = True Then
                                 ' The existing object in that slot is overwritten in place.
@@ -89,7 +89,7 @@ Public Class CAbbr
         ' Only the three fax modes are rejected. Every other value of WhatIsMySendMode counts as
         ' sendable.
         Select Case source.WhatIsMySendMode
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.BoxFax, DataObjectV55.Device.Common.CEnumDefine.SendModeType.NetworkFax, _
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                 DataObjectV55.Device.Common.CEnumDefine.SendModeType.SipFax
                 '送信モードがFAX系の時
                 blnRet = False

@@ -36,7 +36,7 @@ Namespace V55toV50.UserAuth
                         Select Case .Item(i).EditFlag
                             ' Only entries marked Delete or Empty count as free slots, collected
                             ' in ascending index order.
-                            Case e1.EEditFlag.Delete, e1.EEditFlag.Empty
+                            Case e1.EEditFlag.Deleted, e1.EEditFlag.NotRegistered
                                 ReDim Preserve slotIndexes(slotCount)
                                 slotIndexes(slotCount) = i
                                 slotCount += 1
@@ -47,7 +47,7 @@ Namespace V55toV50.UserAuth
                             Select Case item.EditFlag
                                 ' Source items flagged Delete or Empty are skipped, so they take
                                 ' no slot and are not counted in the return value.
-                                Case e0.EEditFlag.NoChange, e0.EEditFlag.Add, e0.EEditFlag.Update
+                                Case e0.EEditFlag.Registered, e0.EEditFlag.Appended, e0.EEditFlag.Modified
                                     ' Each kept item is written into the existing destination
                                     ' object at the next free slot, so the list itself keeps its
                                     ' size and order.

@@ -61,8 +61,8 @@ Public Class CUser
                 ' with other flags keep their content. For example, with start index 2 and flags
                 ' None, Add, Modify, None at positions 2 to 5, the slots are 3 and 4.
                 Select Case .Item(i).EditFlag
-                    Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                         '編集可のデータが出てきたらインデックスを保持
                         ReDim Preserve arrDestIndex(intCount)
                         arrDestIndex(intCount) = i
@@ -75,9 +75,9 @@ Public Class CUser
             '編集可が見つかったら内容を更新していく
             For Each sourceItem As DataObjectV55.Device.UserAuth.CUserInfo In sourceList
                 Select Case sourceItem.EditFlag
-                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' Each source entry with edit flag None, Add or Modify takes the next
                         ' editable slot in order. Source entries with any other flag are skipped

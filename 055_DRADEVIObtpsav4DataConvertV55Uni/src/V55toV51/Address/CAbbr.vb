@@ -53,8 +53,8 @@ Namespace V55toV51.Address
                         ' Only slots flagged Delete or Blank are reused. Slots holding live
                         ' entries are never overwritten.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Blank
+                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 ' The array grows by one element for each free slot found, which
                                 ' keeps the indexes in ascending order.
                                 ReDim Preserve intIndexList(intCount)
@@ -69,9 +69,9 @@ Namespace V55toV51.Address
                             ' Source entries flagged Delete or Blank are not moved. Only Normal,
                             ' Add and Change entries are.
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Change
+                                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Entries the older format can't hold are skipped without
                                     ' using up a slot, so the n-th moved entry lands in the n-th
                                     ' free slot. For example, with free slots 3, 7 and 9 and
@@ -104,9 +104,9 @@ Namespace V55toV51.Address
             ' Only FAXCOV, FAXMAIL2FAX and FAXMAIL2MAIL are rejected. Every other value, including
             ' one not named here, gives True.
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.FAXCOV, _
-                DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.FAXMAIL2FAX, _
-                DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.FAXMAIL2MAIL
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 ' The listed modes and Case Else both return True, so a new mode is accepted
                 ' unless it is added to the False case above.

@@ -11,20 +11,20 @@ Namespace V55toV51.Common
             ' Any value outside these seven cases falls through and returns the zero value of the
             ' V51 enum.
             Select Case objEditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return CEnumDefine.EEditFlag.Delete
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-                    Return CEnumDefine.EEditFlag.None
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return CEnumDefine.EEditFlag.Update
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Cancel
-                    Return CEnumDefine.EEditFlag.Cancel
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Ignore
-                    Return CEnumDefine.EEditFlag.Ignore
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Register
-                    Return CEnumDefine.EEditFlag.Register
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

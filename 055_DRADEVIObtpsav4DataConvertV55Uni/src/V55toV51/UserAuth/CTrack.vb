@@ -67,7 +67,7 @@ Public Class CTrack
                 'Get all item which EditFlag equal EEditFlag.Edit or EEditFlag.Delete.
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.Edit, DestCommon.CEnumDefine.EEditFlag.Delete
+                        Case DestCommon.CEnumDefine.EEditFlag.Modified, DestCommon.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one element per match, so intArray stays Nothing
                             ' when nothing matches.
                             ReDim Preserve intArray(intCount)
@@ -89,7 +89,7 @@ Public Class CTrack
                     ' collected indices, or intArray is indexed past its end.
                     For Each sourceObj As SrcUA.CTrackInfo In sourceList
                         Select Case sourceObj.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.ChangePriority, SrcCommon.CEnumDefine.EEditFlag.Update
+                            Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceObj, destList.Item(intArray(intDestTmp)), oAppOption, IsMonochrome)
                                 intDestTmp = intDestTmp + 1
                             Case Else

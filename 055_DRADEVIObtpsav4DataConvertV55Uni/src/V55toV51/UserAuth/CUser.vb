@@ -46,8 +46,8 @@ Public Class CUser
 
       For i1 = intStartIndex To destList.Count - 1
         Select Case destList.Item(i1).EditFlag
-          Case V51Common.CEnumDefine.EEditFlag.eUpdate
-          Case V51Common.CEnumDefine.EEditFlag.eAdd
+          Case V51Common.CEnumDefine.EEditFlag.Modified
+          Case V51Common.CEnumDefine.EEditFlag.Appended
           Case Else
             Continue For
         End Select
@@ -61,7 +61,7 @@ Public Class CUser
       If iEditCount > 0 Then
         For Each oItem2 As V55.CUserInfo In sourceList
           Select Case oItem2.EditFlag
-            Case V55Common.CEnumDefine.EEditFlag.eNothing, V55Common.CEnumDefine.EEditFlag.eUpdate, V55Common.CEnumDefine.EEditFlag.eDelete
+            Case V55Common.CEnumDefine.EEditFlag.Registered, V55Common.CEnumDefine.EEditFlag.Modified, V55Common.CEnumDefine.EEditFlag.Deleted
               ' The n-th source item flagged eNothing, eUpdate or eDelete is written into the n-th
               ' collected destination slot, in list order; source items with any other flag take
               ' no slot.

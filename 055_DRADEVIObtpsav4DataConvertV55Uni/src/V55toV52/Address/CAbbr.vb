@@ -56,8 +56,8 @@ Namespace V55toV52.Address
                     ' from intStartIndex 2, with flags other, dataUpdate, forcedUpdate, other at 2
                     ' to 5, changeIndex becomes {3, 4}.
                     Select Case .Item(index).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.dataUpdate
-                        Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.forcedUpdate
+                        Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                         Case Else
                             Continue For
                     End Select
@@ -78,9 +78,9 @@ Namespace V55toV52.Address
                     ' Only dataNoUpdate, dataUpdate and delete entries are taken. Any other flag
                     ' is skipped without using a slot.
                     Select Case target.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.dataNoUpdate
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.dataUpdate
-                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -106,9 +106,9 @@ Namespace V55toV52.Address
 
             ' The empty Case branches fall through to the Return False below.
             Select Case source.WhatIsMySendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.Jet_SendMode_Undefined
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.Jet_SendMode_NetWorkFullInternet_Send
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.EXCLUSIVE_SENDMODE_DISABLE
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Case Else
                     Return True
             End Select

@@ -16,20 +16,20 @@ Namespace V55toV52.Common
             ' value not listed falls out of the Select and returns the default, zero-valued
             ' EEditFlag.
             Select Case CType(objEditFlag, Integer)
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddNew
-                    Return EEditFlag.AddNew
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return EEditFlag.Modify
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return EEditFlag.Delete
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddIfNotExist
-                    Return EEditFlag.AddIfNotExist
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddModify
-                    Return EEditFlag.AddModify
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Swap
-                    Return EEditFlag.Swap
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddIfNotExist2
-                    Return EEditFlag.AddIfNotExist2
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -40,8 +40,8 @@ Namespace V55toV52.UserAuth
 				' update count calculate
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
-						Case DestCommon.CEnumDefine.EEditFlag.ADD
-						Case DestCommon.CEnumDefine.EEditFlag.DEL
+						Case DestCommon.CEnumDefine.EEditFlag.Appended
+						Case DestCommon.CEnumDefine.EEditFlag.Deleted
 						Case Else
 							Continue For
 					End Select
@@ -55,7 +55,7 @@ Namespace V55toV52.UserAuth
 							' Each source record flagged NOCHANGED, OVERWRITED or UPDATE fills the
 							' next collected slot in turn. Source records with other flags take no
 							' slot.
-							Case SrcCommon.CEnumDefine.EEditFlag.NOCHANGED, SrcCommon.CEnumDefine.EEditFlag.OVERWRITED, SrcCommon.CEnumDefine.EEditFlag.UPDATE
+							Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Modified
 								CTrack.ConvertItem(sourceItem, destList(CInt(arrInd(j))), oAppOption, IsMonochrome)
 								j = j + 1
 						End Select

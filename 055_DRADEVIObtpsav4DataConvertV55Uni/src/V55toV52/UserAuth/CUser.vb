@@ -53,7 +53,7 @@ Public Class CUser
                     ' Collects, in ascending order, the indexes of destination entries flagged
                     ' None or Modify; these are the only entries later overwritten.
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array starts as Nothing and grows by one per match, so its
                             ' length always equals intEditFlagIndexCount.
                             ReDim Preserve EditFlagIndexList(intEditFlagIndexCount)
@@ -68,7 +68,7 @@ Public Class CUser
                         ' within the collected slots, or reading the index array past its end
                         ' throws IndexOutOfRangeException.
                         Select Case Item.EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.Delete
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                                 ' The n-th source entry flagged Add, Modify or Delete overwrites
                                 ' the destination entry at the n-th collected index in place, so
                                 ' the returned object is not needed. Example: destination flags

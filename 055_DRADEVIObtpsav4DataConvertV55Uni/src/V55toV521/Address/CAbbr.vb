@@ -57,7 +57,7 @@ Namespace V55toV521.Address
 				For iCnt = intStartIndex To destList.Count - 1
 					' 編集フラグの確認
 					Select Case destList.Item(iCnt).EditFlag
-						Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Enable, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Disable
+						Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
 						Case Else
 							Continue For
 					End Select
@@ -73,7 +73,7 @@ Namespace V55toV521.Address
 				If iMod > 0 Then
 					For Each source As DataObjectV55.Device.Address.CAbbr In sourceList
 						Select Case source.EditFlag
-							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Move
+							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
 								If ( IsEnableSendMode(source) ) Then
 									' Slots are filled in source order: with the example, two
 									' qualifying sources land in 3 and 5 and 2 is returned. The
@@ -102,9 +102,9 @@ Namespace V55toV521.Address
 			' Returns False only for TWAIN, remote desktop and remote scan; every other mode,
 			' including any not listed here, is converted.
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.eTwain,  _
-					 DataObjectV55.Device.Common.CEnumDefine.SendModeType.eRemoteDesktop, _
-					 DataObjectV55.Device.Common.CEnumDefine.SendModeType.eRemoteScan
+				Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered,  _
+					 DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					 DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

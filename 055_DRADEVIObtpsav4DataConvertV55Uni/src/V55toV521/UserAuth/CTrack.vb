@@ -61,8 +61,8 @@ Namespace V55toV521.UserAuth
                     For intIndex = intStartIndex To .Count - 1
 
                         Select Case .Item(intIndex).EditFlag
-                            Case v521.Device.Common.CEnumDefine.EEditFlag.Update
-                            Case v521.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v521.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case v521.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -82,9 +82,9 @@ Namespace V55toV521.UserAuth
                             ' Only source records flagged None, Add or Update are written. Others,
                             ' such as Delete, are skipped and use up no destination slot.
                             Select Case source.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 Case Else
                                     Continue For
                             End Select

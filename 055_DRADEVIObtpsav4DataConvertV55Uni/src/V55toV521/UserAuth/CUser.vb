@@ -62,8 +62,8 @@ Namespace V55toV521.UserAuth
 
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -77,9 +77,9 @@ Namespace V55toV521.UserAuth
                     If intCount > 0 Then
                         For Each item As DataObjectV55.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Overwrite
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(item, .Item(arrEditIndex(intArrEditIndex)), oAppOption)
                                     intArrEditIndex += 1
                             End Select

@@ -71,8 +71,8 @@ Namespace V55toV53.Address
                         ' Only destination items at or after intStartIndex with these two flags
                         ' become write targets. Items with any other flag keep their content.
                         Select Case .Item(i).EditFlag
-                            Case V53.Device.Common.CEnumDefine.EEditFlag.DeviceDataAdd, _
-                                 V53.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case V53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per match and stays Nothing until
                                 ' the first match. The count > 0 check below keeps it from being
                                 ' read while empty.
@@ -89,9 +89,9 @@ Namespace V55toV53.Address
                         ' IsEnableSendMode rejects, use up no target.
                         For Each sourceItem As V55.Device.Address.CAbbr In sourceList
                             Select Case sourceItem.EditFlag
-                                Case V55.Device.Common.CEnumDefine.EEditFlag.DeviceDataAdd, _
-                                     V55.Device.Common.CEnumDefine.EEditFlag.Updated, _
-                                     V55.Device.Common.CEnumDefine.EEditFlag.DeviceDataDelete
+                                Case V55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     V55.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     '送信モードに対応する相手先のみコレクションに追加します。
                                     If (IsEnableSendMode(sourceItem)) Then
@@ -120,11 +120,11 @@ Namespace V55toV53.Address
             ' destinations.
             Select Case source.WhatIsMySendMode
 
-                Case V55.Device.Common.CEnumDefine.SendModeType.IP_Address_Fax
+                Case V55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
-                Case V55.Device.Common.CEnumDefine.SendModeType.Msolutions, _
-                     V55.Device.Common.CEnumDefine.SendModeType.Dpws
+                Case V55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case V55.Device.Common.CEnumDefine.SendModeType.Fax, _

@@ -17,20 +17,20 @@ Namespace V55toV53.Common
             ' numeric values. A value not listed here falls out of the Select and returns the V53
             ' enum's zero value.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Original
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Original
-                Case CEnumDefine.EEditFlag.AnyObject
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AnyObject
-                Case CEnumDefine.EEditFlag.AnyProperty
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AnyProperty
-                Case CEnumDefine.EEditFlag.AddAndAnyProperty
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddAndAnyProperty
-                Case CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

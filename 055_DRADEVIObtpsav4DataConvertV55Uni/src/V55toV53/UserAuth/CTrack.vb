@@ -40,7 +40,7 @@ Namespace V55toV53.UserAuth
                         Select Case .Item(i).EditFlag
                             Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' -- ADD 2012/11/30 -------------------------------------------------------------------------------
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ModifiedAndBeteranCounterClear
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' -- ADD 2012/11/30 -------------------------------------------------------------------------------
                             Case Else
                                 Continue For
@@ -59,9 +59,9 @@ Namespace V55toV53.UserAuth
                         ' items 2 and 4, and the method returns 2.
                         For Each objSource As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                             Select Case objSource.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Unchanged _
-                                    , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add _
-                                    , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     CTrack.ConvertItem(objSource, .Item(intIndexList(intIndex)), oAppOption, IsMonochrome)
                                     intIndex = intIndex + 1
                             End Select

@@ -54,8 +54,8 @@ Namespace V55toV53.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update _
-                                    , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '配列の要素数を加算
                                 ReDim Preserve indexList(j)
                                 '配列にデータ追加
@@ -74,9 +74,9 @@ Namespace V55toV53.UserAuth
                         For Each Item As DataObjectV55.Device.UserAuth.CUserInfo In sourceList
 
                             Select Case Item.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NoEdit _
-                                        , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Create _
-                                        , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Updated
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                        , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                        , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     'データがあった
                                     CUser.ConvertItem(Item, destList.Item(indexList(counter)), oAppOption)

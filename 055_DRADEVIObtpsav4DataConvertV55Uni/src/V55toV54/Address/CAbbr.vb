@@ -54,7 +54,7 @@ Namespace V55toV54.Address
                 If intStartIndex < .Count - 1 Then
                     For intCnt = intStartIndex To .Count - 1
                         Select Case .Item(intCnt).EditFlag
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' ReDim Preserve grows the array by one slot per match and keeps
                                 ' the earlier indices, so matches at 3 and 7 give {3, 7}.
                                 ReDim Preserve intEditTargetList(intMoveCnt)
@@ -73,7 +73,7 @@ Namespace V55toV54.Address
                         ' qualifying sources must not exceed the number of collected slots.
                         For Each source As DataObjectV55.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case CEnumDefine.EEditFlag.NoEdit, CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Delete
+                                Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                                     'SendModeがSDのみ：送信不能 対象外
                                     If Not IsEnableSendMode(source) Then Continue For
                                     'ベース項目 複数
@@ -100,7 +100,7 @@ Namespace V55toV54.Address
             ' All three SD variants count as unsendable. Every other mode falls to Case Else and
             ' is treated as sendable, including values added to the enum later.
             Select Case source.WhatIsMySendMode
-                Case CEnumDefine.SendModeType.SD_Only, CEnumDefine.SendModeType.SD_APDC, CEnumDefine.SendModeType.SD_APDC_PC
+                Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

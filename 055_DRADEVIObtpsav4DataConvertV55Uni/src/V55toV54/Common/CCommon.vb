@@ -17,22 +17,20 @@ Public Class CCommon
         ' Each V55 flag maps to the V54 flag of the same name. A value matched by no case ends the
         ' function without a Return, which yields the enum's default value.
         Select Case objEditFlag
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ON
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ON
-
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OFF
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OFF
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Color_Shared
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Color_Shared
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Mono_Shared
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Mono_Shared
-
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotSend
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotSend
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.SelectByUser
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.SelectByUser
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Not_Shared
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Not_Shared
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

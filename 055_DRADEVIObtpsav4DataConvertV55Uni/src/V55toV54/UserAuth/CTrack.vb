@@ -58,8 +58,8 @@ Namespace V55toV54.UserAuth
                     ' NoChanged may be overwritten. Other slots keep their values and positions.
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.AddOrChanged, _
-                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NoChanged
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -78,9 +78,9 @@ Namespace V55toV54.UserAuth
                         ' slot.
                         For Each clsPropaties As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                             Select Case clsPropaties.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Changed
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' intReturnValue is both the count of moved entries and the
                                     ' position in the collected slot indexes.
                                     ConvertItem(clsPropaties, .Item(intEditedArray(intReturnValue)), oAppOption, IsMonochrome)

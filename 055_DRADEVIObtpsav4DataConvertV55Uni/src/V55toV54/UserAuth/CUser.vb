@@ -63,8 +63,8 @@ Public Class CUser
 				' Only destination items flagged Insert or Update receive data; their indexes are
 				' collected in list order.
 				Select Case .Item(Index).EditFlag
-					Case KOMDefine.EEditFlag.Insert _
-					, KOMDefine.EEditFlag.Update
+					Case KOMDefine.EEditFlag.Appended _
+					, KOMDefine.EEditFlag.Modified
 						ReDim Preserve arrIndex(intCount)
 						arrIndex(intCount) = Index
 						intCount += 1
@@ -84,9 +84,9 @@ Public Class CUser
 				' collected slots. For example, with flagged indexes 3 and 5, the first such
 				' source item goes into item 3 and the second into item 5.
 				Select Case oObj.EditFlag
-					Case KOMSIDefine.EEditFlag.Init _
-					, KOMSIDefine.EEditFlag.Insert _
-					, KOMSIDefine.EEditFlag.Update
+					Case KOMSIDefine.EEditFlag.Registered _
+					, KOMSIDefine.EEditFlag.Appended _
+					, KOMSIDefine.EEditFlag.Modified
 						ConvertItem(oObj, .Item(arrIndex(intMoveCount)), oAppOption)
 						intMoveCount += 1
 				End Select

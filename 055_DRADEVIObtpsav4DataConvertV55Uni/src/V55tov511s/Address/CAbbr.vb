@@ -48,7 +48,7 @@ Namespace V55tov511s.Address
                 'EDIT情報から取り込む開始位置のインデクスリストを作成
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Grows the array by one per match, so the slot indices stay in
                             ' ascending order.
                             ReDim Preserve arrindexUpdate(cntUpdate)
@@ -66,9 +66,9 @@ Namespace V55tov511s.Address
                     For Each itemSource In sourceList
                         ' Source entries with any other edit flag are skipped and take no slot.
                         Select Case itemSource.EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ModifyUpdate, _
-                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DescriptionUpdate
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(itemSource) = True Then
                                     ' Each qualifying source takes the next slot in order. There
                                     ' must be at least as many slots as qualifying sources for
@@ -89,7 +89,7 @@ Namespace V55tov511s.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV55.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case CEnumDefine.SendModeType.TO, CEnumDefine.SendModeType.NOTHING, CEnumDefine.SendModeType.FAX, CEnumDefine.SendModeType.NETWORKFAX_B, CEnumDefine.SendModeType.NETWORKFAXINTERNET
+                Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.FAX, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

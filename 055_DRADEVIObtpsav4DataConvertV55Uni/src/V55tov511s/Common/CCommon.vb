@@ -15,22 +15,22 @@ Namespace V55tov511s.Common
 			' types. Any v5.5 value without a case here falls to eNothing, so a value added to
 			' both enums needs its own case or it is silently cleared.
 			Select Case objEditFlag
-				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eDelete
-					Return kmds.Device.Common.CEnumDefine.EEditFlag.eDelete
-				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eNothing
-					Return kmds.Device.Common.CEnumDefine.EEditFlag.eNothing
-				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eRegister
-					Return kmds.Device.Common.CEnumDefine.EEditFlag.eRegister
-				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eChangeLoadStatus
-					Return kmds.Device.Common.CEnumDefine.EEditFlag.eChangeLoadStatus
-				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eModifyOKAddressFavorite
-					Return kmds.Device.Common.CEnumDefine.EEditFlag.eModifyOKAddressFavorite
-				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eModifyOKFolderUser
-					Return kmds.Device.Common.CEnumDefine.EEditFlag.eModifyOKFolderUser
-				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.eModifyNGFolderPublic
-					Return kmds.Device.Common.CEnumDefine.EEditFlag.eModifyNGFolderPublic
+				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return kmds.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return kmds.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return kmds.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return kmds.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return kmds.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return kmds.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return kmds.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 				Case Else
-					Return kmds.Device.Common.CEnumDefine.EEditFlag.eNothing
+					Return kmds.Device.Common.CEnumDefine.EEditFlag.Registered
 			End Select
 		End Function
 	End Class

@@ -44,8 +44,8 @@ Public Class CTrack
       ' or DEL, because only these slots are overwritten below.
       For i = intStartIndex To .Count - 1
         Select Case .Item(i).EditFlag
-          Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADD_NEW, _
-               DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DEL
+          Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+               DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
           Case Else
             Continue For
         End Select
@@ -65,9 +65,9 @@ Public Class CTrack
       ' source flags KEEP, ADD_NEW, EDIT, the first goes to 3, the third to 7, and 2 is returned.
       For Each info As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
         Select Case info.EditFlag
-          Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.KEEP, _
-               DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-               DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UNLOAD_PASSWORD
+          Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+               DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+               DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
             ConvertItem(info, .Item(arrayIndex(intCount)))
             intCount += 1
             Continue For

@@ -37,7 +37,7 @@ Namespace V55tov511s.UserAuth
 
 				For intCnt = intStartIndex To destList.Count - 1
 					Select Case destList.Item(intCnt).EditFlag
-						Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.AddUpdate
+						Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
 							' Each Add or AddUpdate position from intStartIndex onward is recorded
 							' in order. For example, flags Add, None, AddUpdate starting at 4 give
 							' ArrayList = {4, 6}.
@@ -57,7 +57,7 @@ Namespace V55tov511s.UserAuth
 					' recorded slot.
 					For Each sourceItem In sourceList
 						Select Case sourceItem.EditFlag
-							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AddUpdate, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
 								ConvertItem(sourceItem, destList.Item(ArrayList(intIndex)), oAppOption)
 

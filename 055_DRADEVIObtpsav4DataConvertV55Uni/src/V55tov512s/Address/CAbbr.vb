@@ -62,8 +62,8 @@ Public Class CAbbr
                     ' Only Create and Change slots from intStartIndex onward can be rewritten.
                     ' Their indexes are kept in ascending order.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Create, _
-                            DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                             '追加、変更のDataObjectVxx（変換先）IsEnableSendModeで個数を制限しない
                             ReDim Preserve arrChangeIndex(intCount)
                             arrChangeIndex(intCount) = i
@@ -80,9 +80,9 @@ Public Class CAbbr
                         Select Case DataObjAbbrNV512s.EditFlag
                             ' Only source entries flagged None, Permanent or Enable fill slots.
                             ' Other flags, and disabled send modes, consume no slot.
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Permanent, _
-                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Enable
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(DataObjAbbrNV512s) Then
                                     ' The existing destination object is passed in, so ConvertItem
                                     ' updates it in place rather than allocating. More qualifying

@@ -18,20 +18,20 @@ Namespace V55tov512s.Common
             ' Members are matched by name rather than cast, so the mapping holds even if the two
             ' enums number their members differently.
             Select Case objEditFlag
-                Case V55.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return V512s.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V55.Device.Common.CEnumDefine.EEditFlag.None
-                    Return V512s.Device.Common.CEnumDefine.EEditFlag.None
-                Case V55.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return V512s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V55.Device.Common.CEnumDefine.EEditFlag.InvalidDelete
-                    Return V512s.Device.Common.CEnumDefine.EEditFlag.InvalidDelete
-                Case V55.Device.Common.CEnumDefine.EEditFlag.UnUpdate
-                    Return V512s.Device.Common.CEnumDefine.EEditFlag.UnUpdate
-                Case V55.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return V512s.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V55.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return V512s.Device.Common.CEnumDefine.EEditFlag.Create
+                Case V55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V55.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return outEditFlag

@@ -60,13 +60,13 @@ Public Class CTrack
 
                     ' 編集対象レコードのインデックスのみ格納する
                     Select Case .Item(intIndex).EditFlag
-                        Case DstCommon.CEnumDefine.EEditFlag.UPDATE
+                        Case DstCommon.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one slot per edited record, so intCount is always
                             ' its length.
                             ReDim Preserve indexesToMove(intCount)
                             indexesToMove(intCount) = intIndex
                             intCount = intCount + 1
-                        Case DstCommon.CEnumDefine.EEditFlag.DELETE
+                        Case DstCommon.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve indexesToMove(intCount)
                             indexesToMove(intCount) = intIndex
                             intCount = intCount + 1
@@ -84,9 +84,9 @@ Public Class CTrack
                     ' advance counter.
                     For Each sourceItem As SrcAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.INSERT, _
-                                 SrcCommon.CEnumDefine.EEditFlag.UPDATE, _
-                                 SrcCommon.CEnumDefine.EEditFlag.DELETE
+                            Case SrcCommon.CEnumDefine.EEditFlag.Appended, _
+                                 SrcCommon.CEnumDefine.EEditFlag.Modified, _
+                                 SrcCommon.CEnumDefine.EEditFlag.Deleted
                                 Call ConvertItem(sourceItem, .Item(indexesToMove(counter)))
                                 counter = counter + 1
                             Case Else

@@ -39,8 +39,8 @@ Public Class CUser
                 ' Only destination slots flagged NEW_ADD or DELETE, from intStartIndex onward, are
                 ' collected as targets. Their indexes are kept in order in intArray.
                 Select Case destList(i).EditFlag
-                    Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NEW_ADD
-                    Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DELETE
+                    Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Case Else
                         Continue For
                 End Select
@@ -56,9 +56,9 @@ Public Class CUser
                         ' OVERWRITE or DELETE is converted into the nth collected destination
                         ' slot. For example, with slots 4 and 7 collected, the first such source
                         ' item fills slot 4 and the second fills slot 7.
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.FACTORY_DEFAULT, _
-                             DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OVERWRITE, _
-                             DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ConvertItem(item, destList(intArray(resultCounter)), oAppOption)
                             resultCounter += 1
                         Case Else

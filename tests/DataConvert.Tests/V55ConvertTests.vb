@@ -1,0 +1,54 @@
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V50 = DRADEVIO.bt.psa.v4.DataObjectV50.Device
+Imports V55 = DRADEVIO.bt.psa.v4.DataObjectV55.Device
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v4.DataConvertV55.UnityToUnity
+
+''' <summary>Part 055: V2.0 data up to V5.5, and SdkLibV55's bulk-copy conversions down from it.</summary>
+Public Class V55ConvertTests
+
+    Private Shared Function NewV55Data() As V55.CDeviceData
+        Return V20toV55.CConvertDevice.DataDatatoV55(V23ConvertTests.NewV20Data(), New CAppOption, False)
+    End Function
+
+    <Fact>
+    Public Sub DeviceDataGoesUpToV55AndDownTheBulkCopyVersions()
+        Dim v55Data As V55.CDeviceData = NewV55Data()
+        Assert.Equal("Sales", v55Data.Address.AbbrCollection(0).Name)
+        Assert.Equal("bob-pw", v55Data.Authentication.UserCollection(1).AuthUserSetting.Password)
+        Assert.Equal("Accounting", v55Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Dim opt As New CAppOption
+        Dim v20Data As V20.CDeviceData = V55toV20.CConvertDevice.DataDataToV20(v55Data, opt)
+        Assert.Equal("0123456789", v20Data.Address.AbbrCollection(1).SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+        Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Dim v31Data As V31.CDeviceData = V55toV31.CConvertDevice.DataDataToV31(v55Data, opt)
+        Assert.Equal("alice", v31Data.Authentication.UserCollection(0).AuthUserSetting.UserName)
+
+        Dim v50Data As V50.CDeviceData = V55toV50.CConvertDevice.DataDataToV50(v55Data, opt, False)
+        Assert.Equal("sales@example.com", v50Data.Address.AbbrCollection(0).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Equal("alice-pw", v50Data.Authentication.UserCollection(0).AuthUserSetting.Password)
+        Assert.Equal("Accounting", v50Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub ColourLimitsFollowTheMonochromeOptions()
+        Dim v55Data As V55.CDeviceData = NewV55Data()
+        v55Data.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.EnableCopy2 = "All"
+        Dim opt As New CAppOption
+        Dim mono As V50.CDeviceData = V55toV50.CConvertDevice.DataDataToV50(v55Data, opt, True)
+        Assert.Equal("BlackOnly", mono.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.EnableCopy2)
+        opt.BulkFunctionConvertTrueIsColor = True
+        Dim colour As V50.CDeviceData = V55toV50.CConvertDevice.DataDataToV50(v55Data, opt, True)
+        Assert.Equal("All", colour.Authentication.TrackCollection(0).TrackSetting.FunctionLimit.EnableCopy2)
+
+        Dim user As V55.UserAuth.CUserInfo = v55Data.Authentication.UserCollection(0)
+        user.AuthUserSetting.FunctionLimit.EnablePrint2 = "BlackOnly"
+        AllToMonochrom.UserAuth.CUser.UpdateCollection(v55Data.Authentication.UserCollection, New CAppOption)
+        Assert.Equal("Off", user.AuthUserSetting.FunctionLimit.EnablePrint2)
+    End Sub
+
+End Class
