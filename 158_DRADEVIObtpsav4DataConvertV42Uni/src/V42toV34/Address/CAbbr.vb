@@ -1,13 +1,32 @@
-Imports V42 = DRADEVIO.bt.psa.v4.DataObjectV42
+Imports SrcDevice = DRADEVIO.bt.psa.v4.DataObjectV42.Device
+Imports DstDevice = DRADEVIO.bt.psa.v4.DataObjectV34.Device
+Imports FirstStep = DRADEVIO.bt.psa.v4.DataConvertV42.UnityToUnity.V42toV40.Address.CAbbr
+Imports SecondStep = DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.Address.CAbbr
 
 Namespace V42toV34.Address
     ''' <summary>
-    ''' Address list of V4.2 to V34, the same way as CConvertDevice.
+    ''' V4.2 to V3.4 through V4.0: V42toV40, then DataConvertV34's V40toV34.
     ''' </summary>
     Public Class CAbbr
 
-        Public Shared Function Convert(ByVal sourceList As V42.Device.Address.CAbbrCollection) As Global.DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.CAbbrCollection
-            Return Global.DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V40toV34.Address.CAbbr.Convert(V42toV40.Address.CAbbr.Convert(sourceList))
+        Public Shared Function CreateCollection(ByVal sourceList As SrcDevice.Address.CAbbrCollection) As DstDevice.Address.CAbbrCollection
+            Return SecondStep.CreateCollection(FirstStep.CreateCollection(sourceList))
+        End Function
+
+        Public Shared Function MoveCollection(ByVal sourceList As SrcDevice.Address.CAbbrCollection, ByRef destList As DstDevice.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
+            Return SecondStep.MoveCollection(FirstStep.CreateCollection(sourceList), destList, intStartIndex)
+        End Function
+
+        Public Shared Function ConvertItem(ByVal source As SrcDevice.Address.CAbbr, ByRef dest As DstDevice.Address.CAbbr) As DstDevice.Address.CAbbr
+            Return SecondStep.ConvertItem(FirstStep.ConvertItem(source, Nothing), dest)
+        End Function
+
+        Public Shared Function Convert(ByVal sourceList As SrcDevice.Address.CAbbrCollection) As DstDevice.Address.CAbbrCollection
+            Return SecondStep.Convert(FirstStep.Convert(sourceList))
+        End Function
+
+        Public Shared Function Convert(ByVal source As SrcDevice.Address.CAbbr) As DstDevice.Address.CAbbr
+            Return SecondStep.Convert(FirstStep.Convert(source))
         End Function
 
     End Class

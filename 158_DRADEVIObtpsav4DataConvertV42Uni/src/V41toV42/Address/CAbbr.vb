@@ -1,0 +1,33 @@
+Imports SrcDevice = DRADEVIO.bt.psa.v4.DataObjectV41.Device
+Imports DstDevice = DRADEVIO.bt.psa.v4.DataObjectV42.Device
+Imports FirstStep = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V41toV53.Address.CAbbr
+Imports SecondStep = DRADEVIO.bt.psa.v4.DataConvertV42.UnityToUnity.V53toV42.Address.CAbbr
+
+Namespace V41toV42.Address
+    ''' <summary>
+    ''' V4.1 to V4.2 through the V5.3 hub: DataConvertV41's V41toV53, then V53toV42 (a default CAppOption).
+    ''' </summary>
+    Public Class CAbbr
+
+        Public Shared Function CreateCollection(ByVal sourceList As SrcDevice.Address.CAbbrCollection) As DstDevice.Address.CAbbrCollection
+            Return SecondStep.CreateCollection(FirstStep.CreateCollection(sourceList))
+        End Function
+
+        Public Shared Function MoveCollection(ByVal sourceList As SrcDevice.Address.CAbbrCollection, ByRef destList As DstDevice.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
+            Return SecondStep.MoveCollection(FirstStep.CreateCollection(sourceList), destList, intStartIndex)
+        End Function
+
+        Public Shared Function ConvertItem(ByVal source As SrcDevice.Address.CAbbr, ByRef dest As DstDevice.Address.CAbbr) As DstDevice.Address.CAbbr
+            Return SecondStep.ConvertItem(FirstStep.ConvertItem(source, Nothing), dest)
+        End Function
+
+        Public Shared Function Convert(ByVal sourceList As SrcDevice.Address.CAbbrCollection) As DstDevice.Address.CAbbrCollection
+            Return SecondStep.Convert(FirstStep.Convert(sourceList))
+        End Function
+
+        Public Shared Function Convert(ByVal source As SrcDevice.Address.CAbbr) As DstDevice.Address.CAbbr
+            Return SecondStep.Convert(FirstStep.Convert(source))
+        End Function
+
+    End Class
+End Namespace
