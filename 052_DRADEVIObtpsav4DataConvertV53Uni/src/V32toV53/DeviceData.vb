@@ -85,20 +85,20 @@ Namespace V32toV53.Common
             Dim _enmEditFlag As ObjV53CEnum.EEditFlag
 
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    _enmEditFlag = ObjV53CEnum.EEditFlag.NoChange
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Create
-                    _enmEditFlag = ObjV53CEnum.EEditFlag.Create
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                    _enmEditFlag = ObjV53CEnum.EEditFlag.Update
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    _enmEditFlag = ObjV53CEnum.EEditFlag.Delete
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Complete
-                    _enmEditFlag = ObjV53CEnum.EEditFlag.Complete
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Duplicate
-                    _enmEditFlag = ObjV53CEnum.EEditFlag.Duplicate
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Conflict
-                    _enmEditFlag = ObjV53CEnum.EEditFlag.Conflict
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return ObjV53CEnum.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return ObjV53CEnum.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return ObjV53CEnum.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return ObjV53CEnum.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return ObjV53CEnum.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return ObjV53CEnum.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return ObjV53CEnum.EEditFlag.OnErrorDuplicate
             End Select
 
             Return _enmEditFlag
@@ -593,8 +593,8 @@ Namespace V32toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As ObjV53CEnum.EEditFlag)
             Select Case enmEditFlag
-                Case ObjV53CEnum.EEditFlag.Complete
-                    enmEditFlag = ObjV53CEnum.EEditFlag.NoChange
+                Case ObjV53CEnum.EEditFlag.Registered
+                    enmEditFlag = ObjV53CEnum.EEditFlag.Registered
             End Select
         End Sub
 #End Region

@@ -20,20 +20,20 @@ Namespace V23toV53.Common
             ' keep its meaning.
             Dim Result As V53Object.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V23Object.CEnumDefine.EEditFlag.Edit
-                    Result = V53Object.CEnumDefine.EEditFlag.Edit
-                Case V23Object.CEnumDefine.EEditFlag.None
-                    Result = V53Object.CEnumDefine.EEditFlag.None
-                Case V23Object.CEnumDefine.EEditFlag.Add
-                    Result = V53Object.CEnumDefine.EEditFlag.Add
-                Case V23Object.CEnumDefine.EEditFlag.Delete
-                    Result = V53Object.CEnumDefine.EEditFlag.Delete
-                Case V23Object.CEnumDefine.EEditFlag.Copy
-                    Result = V53Object.CEnumDefine.EEditFlag.Copy
-                Case V23Object.CEnumDefine.EEditFlag.Move
-                    Result = V53Object.CEnumDefine.EEditFlag.Move
-                Case V23Object.CEnumDefine.EEditFlag.Reset
-                    Result = V53Object.CEnumDefine.EEditFlag.Reset
+                Case V23Object.CEnumDefine.EEditFlag.Modified
+                    Return V53Object.CEnumDefine.EEditFlag.Modified
+                Case V23Object.CEnumDefine.EEditFlag.Appended
+                    Return V53Object.CEnumDefine.EEditFlag.Appended
+                Case V23Object.CEnumDefine.EEditFlag.Deleted
+                    Return V53Object.CEnumDefine.EEditFlag.Deleted
+                Case V23Object.CEnumDefine.EEditFlag.Registered
+                    Return V53Object.CEnumDefine.EEditFlag.Registered
+                Case V23Object.CEnumDefine.EEditFlag.NotRegistered
+                    Return V53Object.CEnumDefine.EEditFlag.NotRegistered
+                Case V23Object.CEnumDefine.EEditFlag.OnError
+                    Return V53Object.CEnumDefine.EEditFlag.OnError
+                Case V23Object.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V53Object.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return Result

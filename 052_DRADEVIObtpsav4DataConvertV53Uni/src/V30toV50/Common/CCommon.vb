@@ -19,20 +19,20 @@ Namespace V30toV50.Common
         Public Shared Function GetEditFlag(objEditFlag As V30EnumDefine.EEditFlag) As V50EnumDefine.EEditFlag
             Dim enmResultEF As V50EnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V30EnumDefine.EEditFlag.Add
-                    enmResultEF = V50EnumDefine.EEditFlag.Add
-                Case CType(0, V30EnumDefine.EEditFlag)
-                    enmResultEF = CType(0, V50EnumDefine.EEditFlag)
-                Case CType(2, V30EnumDefine.EEditFlag)
-                    enmResultEF = CType(2, V50EnumDefine.EEditFlag)
-                Case CType(3, V30EnumDefine.EEditFlag)
-                    enmResultEF = CType(3, V50EnumDefine.EEditFlag)
-                Case CType(4, V30EnumDefine.EEditFlag)
-                    enmResultEF = CType(4, V50EnumDefine.EEditFlag)
-                Case CType(5, V30EnumDefine.EEditFlag)
-                    enmResultEF = CType(5, V50EnumDefine.EEditFlag)
-                Case CType(6, V30EnumDefine.EEditFlag)
-                    enmResultEF = CType(6, V50EnumDefine.EEditFlag)
+                Case V30EnumDefine.EEditFlag.Modified
+                    Return V50EnumDefine.EEditFlag.Modified
+                Case V30EnumDefine.EEditFlag.Appended
+                    Return V50EnumDefine.EEditFlag.Appended
+                Case V30EnumDefine.EEditFlag.Deleted
+                    Return V50EnumDefine.EEditFlag.Deleted
+                Case V30EnumDefine.EEditFlag.Registered
+                    Return V50EnumDefine.EEditFlag.Registered
+                Case V30EnumDefine.EEditFlag.NotRegistered
+                    Return V50EnumDefine.EEditFlag.NotRegistered
+                Case V30EnumDefine.EEditFlag.OnError
+                    Return V50EnumDefine.EEditFlag.OnError
+                Case V30EnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V50EnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return enmResultEF
         End Function

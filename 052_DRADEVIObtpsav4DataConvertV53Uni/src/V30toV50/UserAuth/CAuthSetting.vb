@@ -386,11 +386,11 @@ Namespace V30toV50.UserAuth
                 ' Only NoEdit is changed, to Add; every other flag is kept as it is. Callers pass
                 ' the EditFlag member ByRef, and VB writes the new value back even when that
                 ' member is a property.
-                Case CEnumDefine.EEditFlag.NoEdit
+                Case CEnumDefine.EEditFlag.Registered
                     ' "NoEdit(4)"の状態から取得したServerTypeを対象にEditFlagに対する"NoEdit"を設定した場合
                     ' とあるiniファイルにNoEditはないため
                     ' "ADD(1)"を設定
-                    enmEditFlag = CEnumDefine.EEditFlag.Add
+                    enmEditFlag = CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -10,20 +10,20 @@ Namespace V30toV53.Common
             ' its member with value 0.
             GetEditFlag = Nothing
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Reader
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Reader
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ReadError
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ReadError
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.WriteError
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.WriteError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -358,8 +358,8 @@ Namespace V31toV53.UserAuth
         ''' </summary>
         Private Overloads Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eEdit
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
     End Class

@@ -41,7 +41,7 @@ Namespace V322toV53.Address
                 dest.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
                 ' Index is copied unchanged, so converted entries keep the same numbering as the
                 ' v3.2.2 data.
-                dest.Index = source.Index
+                dest.AbbrNo = source.AbbrNo
                 ' v3.2.2にAbbr.Nameは存在しない
 
             Catch ex As Exception

@@ -16,20 +16,20 @@ Namespace V322toV53.Common
             ' name, not by numeric value, so a member added to either enum needs its own Case
             ' here.
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.SENDKEY
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SENDKEY
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.MOD
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MOD
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DEL
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.GROUP
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GROUP
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OTHER
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OTHER
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' Any flag not listed above falls through to Nothing, which for an enum is its zero

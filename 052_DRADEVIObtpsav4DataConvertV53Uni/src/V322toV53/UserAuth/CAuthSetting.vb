@@ -397,8 +397,8 @@ Namespace V322toV53.UserAuth
             ' v5.3のv3.2.2レコードタイプを修正時は、編集フラグを無しに変更する
             '   他レコードタイプ且つ「なし」の場合 、「なし」にする。
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

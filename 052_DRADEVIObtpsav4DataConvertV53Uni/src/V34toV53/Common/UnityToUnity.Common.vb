@@ -9,20 +9,20 @@ Namespace V34toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Dim rEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.D_Insertedition
-                    rEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.D_Insertedition
-                Case Device.Common.CEnumDefine.EEditFlag.H_Unchangededition
-                    rEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.H_Unchangededition
-                Case Device.Common.CEnumDefine.EEditFlag.J_InsertReferenceedition
-                    rEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.J_InsertReferenceedition
-                Case Device.Common.CEnumDefine.EEditFlag.K_UpdateReferenceedition
-                    rEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.K_UpdateReferenceedition
-                Case Device.Common.CEnumDefine.EEditFlag.U_Updateedition
-                    rEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.U_Updateedition
-                Case Device.Common.CEnumDefine.EEditFlag.O_existedState
-                    rEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.O_existedState
-                Case Device.Common.CEnumDefine.EEditFlag.undefined
-                    rEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.undefined
+                Case Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return rEditFlag

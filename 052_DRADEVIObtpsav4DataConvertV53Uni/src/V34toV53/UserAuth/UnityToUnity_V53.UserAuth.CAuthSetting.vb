@@ -340,8 +340,8 @@ Namespace V34toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.U_Updateedition
-                    enmEditFlag = CEnumDefine.EEditFlag.D_Insertedition
+                Case CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -15,27 +15,20 @@ Namespace V40toV53.Common
             ' Each V4.0 flag maps to the V5.3 member of the same name. A value outside these cases
             ' matches no branch, and the function then returns the enum's zero value.
             Select Case objEditFlag
-                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddDelete
-
-                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
-
-                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ChangeAdd
-                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ChangeAdd
-
-                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ChangeDelete
-                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ChangeDelete
-
-                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ChangeAddDelete
-                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ChangeAddDelete
-
+                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -358,8 +358,8 @@ Namespace V40toV53.UserAuth
             ' Only ChangeAdd is rewritten, to Add; every other flag, including AddDelete and
             ' ChangeAddDelete, is left as it is.
             Select Case enmEditFlag
-                Case V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ChangeAdd
-                    enmEditFlag = V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -10,20 +10,20 @@ Public Class CCommon
 
         Dim Ret As v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.New_Add
-                Ret = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.New_Add
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Non
-                Ret = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Non
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Ret = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Replace
-                Ret = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Replace
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unreceived
-                Ret = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unreceived
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.unchanged
-                Ret = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.unchanged
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
-                Ret = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return Ret
     End Function
