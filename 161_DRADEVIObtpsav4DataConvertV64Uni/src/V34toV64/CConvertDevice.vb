@@ -70,20 +70,20 @@ Namespace V34toV64.Common
             ' Maps each V3.4 member to the V6.4 member of the same name. A value not listed falls
             ' out of the Select, and the function then returns the enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eAdd
-                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eAdd
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eNone
-                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eNone
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eEdit
-                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eEdit
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eDel
-                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eDel
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eOverWrite
-                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eOverWrite
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eReplace
-                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eReplace
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eView
-                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eView
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

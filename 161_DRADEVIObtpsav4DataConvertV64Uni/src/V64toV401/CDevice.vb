@@ -104,26 +104,26 @@ Namespace V64toV401.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V64.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                Case V64.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.DELETE
 
-                Case V64.Device.Common.CEnumDefine.EEditFlag.DEVICE_SETTING_UNKNOWN
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.DEVICE_SETTING_UNKNOWN
 
-                Case V64.Device.Common.CEnumDefine.EEditFlag.INVALID
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.INVALID
 
-                Case V64.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.REPLACE
 
-                Case V64.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.UPDATE
 
-                Case V64.Device.Common.CEnumDefine.EEditFlag.UPDATE_MPT_PAPER
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.UPDATE_MPT_PAPER
 
             End Select
         End Function

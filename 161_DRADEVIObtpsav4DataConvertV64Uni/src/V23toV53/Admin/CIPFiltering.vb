@@ -11,7 +11,7 @@ Namespace V23toV53.Admin
         ''' </summary>
         ''' <param name="source">Source data (version 2.1)</param>
         ''' <param name="dest">Destination data </param>
-        Public Shared Function ConvertItem(ByVal source As DataObjectV23.Device.AdminSetting.Network.CIPFiltering, ByRef dest As v4.DataObjectV53.Device.AdminSetting.Network.CIPFiltering) As v4.DataObjectV53.Device.AdminSetting.Network.CIPFiltering
+        Public Shared Function ConvertItem(ByVal source As v2.DataObjectV23.Device.AdminSetting.Network.CIPFiltering, ByRef dest As v4.DataObjectV53.Device.AdminSetting.Network.CIPFiltering) As v4.DataObjectV53.Device.AdminSetting.Network.CIPFiltering
 
             ' The 2.1 -> 3.0 step gets Nothing as its destination. Only the caller's dest reaches
             ' the 3.0 -> 5.3 converter.
@@ -26,7 +26,7 @@ Namespace V23toV53.Admin
         ''' <summary>
         ''' ConvertList
         ''' </summary>
-        Public Shared Function ConvertList(ByVal source As DataObjectV23.Device.AdminSetting.Network.Parameter.CFilteringAddressRange) As v4.DataObjectV53.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
+        Public Shared Function ConvertList(ByVal source As v2.DataObjectV23.Device.AdminSetting.Network.Parameter.CFilteringAddressRange) As v4.DataObjectV53.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
             ' The address range goes through the same two steps, with no destination object in
             ' either step.
             Dim midobjV30 As v3.DataObjectV30.Device.AdminSetting.Network.Parameter.CFilteringAddressRange

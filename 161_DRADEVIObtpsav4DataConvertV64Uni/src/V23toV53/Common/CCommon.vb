@@ -11,20 +11,20 @@ Namespace V23toV53.Common
             ' Maps each 2.1 edit flag to the 5.3 flag of the same name. If a value matches none of
             ' the seven cases, the function returns the enum's zero value.
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Double
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Double
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Error
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Error
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Save
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Save
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -16,20 +16,20 @@ Namespace V23toV64.Common
             ' The unqualified v2 resolves through the enclosing DRADEVIO.bt.psa namespace. The
             ' bare CEnumDefine is the V64 one brought in by the Imports.
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return CEnumDefine.EEditFlag.Del
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Mod
-                    Return CEnumDefine.EEditFlag.Mod
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Non
-                    Return CEnumDefine.EEditFlag.Non
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IgnoreUnsettable
-                    Return CEnumDefine.EEditFlag.IgnoreUnsettable
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IgnoreUndefined
-                    Return CEnumDefine.EEditFlag.IgnoreUndefined
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IgnoreUnknown
-                    Return CEnumDefine.EEditFlag.IgnoreUnknown
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -327,8 +327,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
         ' Only Is_External is changed, becoming Is_New. Every other flag is left as it is.
         Select Case enmEditFlag
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Is_External
-                enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Is_New
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 

@@ -15,20 +15,20 @@ Namespace V30toV53.Common
             Dim ret As V53.Device.Common.CEnumDefine.EEditFlag
             ' Maps member by member by name, so the two enums need not share underlying numbers.
             Select Case objEditFlag
-                Case V30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V30.Device.Common.CEnumDefine.EEditFlag.None
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.None
-                Case V30.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case V30.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case V30.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V30.Device.Common.CEnumDefine.EEditFlag.ReplaceFile
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.ReplaceFile
-                Case V30.Device.Common.CEnumDefine.EEditFlag.RemoveFile
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.RemoveFile
+                Case V30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return ret
             End Select

@@ -430,8 +430,8 @@ Namespace V30toV53.UserAuth
 
             ' Only Update becomes Add; any other value, including a new entry's default, is kept.
             Select Case enmEditFlag
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
             End Select
 

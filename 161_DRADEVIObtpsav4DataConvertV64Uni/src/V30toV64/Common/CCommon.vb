@@ -16,26 +16,26 @@ Namespace V30toV64.Common
             As V4DataObject.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Add
+                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Hide
-                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Hide
+                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.No
-                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.No
+                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Show
-                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Show
+                Case V3DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V4DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 Case Else
                     Return Nothing

@@ -414,8 +414,8 @@ Namespace V30toV64.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As V4DataObject.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case V4DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = V4DataObject.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case V4DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = V4DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

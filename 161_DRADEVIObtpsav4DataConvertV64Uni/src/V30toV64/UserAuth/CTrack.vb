@@ -45,7 +45,7 @@ Namespace V30toV64.UserAuth
                 ' untouched.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.AddOnly, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.AddUpdate
+                        Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Grows the index array by one for each marked slot. For example, with
                             ' start 2 and flags AddOnly, other, AddUpdate, AddOnly at indices
                             ' 2..5, this gives tmp = {2, 4, 5}.
@@ -59,7 +59,7 @@ Namespace V30toV64.UserAuth
                     ' consume a slot nor advance j.
                     For Each source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Nothing, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddOnly, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddUpdate
+                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The j-th qualifying source entry overwrites the j-th marked
                                 ' destination slot, pairing them purely by order. With marked
                                 ' slots tmp = {2, 4, 5}, the first three qualifying sources go to
@@ -191,12 +191,6 @@ Namespace V30toV64.UserAuth
                     .IsSend = source.ColorSend.IsSend
                 End With
 
-                With .BoxNumberLimit
-                    .IsLimitOn = source.BoxNumberLimit.IsLimitOn
-                    .Limit = source.BoxNumberLimit.Limit
-                    .LimitOn = source.BoxNumberLimit.LimitOn
-                    .LimitValue = source.BoxNumberLimit.LimitValue
-                End With
 
                 ' If colour printing was allowed, copy and print become "All" even when
                 ' black-and-white printing was off. Black-and-white printing alone gives

@@ -426,8 +426,8 @@ Namespace V31toV53.UserAuth
 
 
       Select Case enmEditFlag
-        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change_TypeB
-          enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change ''V51以降Change_Bは存在しない
+        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+          enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified ''V51以降Change_Bは存在しない
       End Select
 
     End Sub

@@ -23,20 +23,20 @@ Public Class CCommon
         ' Maps each flag by member name, not by numeric value. A value not listed here falls out
         ' of the Select, and the function then returns the v6.4 enum's default (zero) value.
         Select Case objEditFlag
-            Case V31.Device.Common.CEnumDefine.EEditFlag.CREATE
-                Return CEnumDefine.EEditFlag.CREATE
-            Case V31.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return CEnumDefine.EEditFlag.DELETE
-            Case V31.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Return CEnumDefine.EEditFlag.UPDATE
-            Case V31.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE
-                Return CEnumDefine.EEditFlag.NO_CHANGE
-            Case V31.Device.Common.CEnumDefine.EEditFlag.TOTAL_UPDAT
-                Return CEnumDefine.EEditFlag.TOTAL_UPDAT
-            Case V31.Device.Common.CEnumDefine.EEditFlag.COPY
-                Return CEnumDefine.EEditFlag.COPY
-            Case V31.Device.Common.CEnumDefine.EEditFlag.MOVE
-                Return CEnumDefine.EEditFlag.MOVE
+            Case V31.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case V31.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
+            Case V31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CEnumDefine.EEditFlag.Deleted
+            Case V31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case V31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case V31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case V31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -380,8 +380,8 @@ Public Class CAuthSetting
   ''' </summary>
   Private Shared Sub SetEditFlag(ByRef enmEditFlag As V64.Device.Common.CEnumDefine.EEditFlag)
     Select Case enmEditFlag
-      Case Is = V64.Device.Common.CEnumDefine.EEditFlag.TOTAL_UPDAT
-        enmEditFlag = V64.Device.Common.CEnumDefine.EEditFlag.UPDATE
+      Case Is = V64.Device.Common.CEnumDefine.EEditFlag.Registered
+        enmEditFlag = V64.Device.Common.CEnumDefine.EEditFlag.Modified
     End Select
   End Sub
 

@@ -24,20 +24,20 @@ Namespace V322toV53.Common
             Dim enmEditFlag As V53.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case (V322.Device.Common.CEnumDefine.EEditFlag.APPLYDATA)
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.APPLYDATA
-                Case (V322.Device.Common.CEnumDefine.EEditFlag.NOTEDIT)
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.NOTEDIT
-                Case (V322.Device.Common.CEnumDefine.EEditFlag.USERVALUE1)
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.UserValue1
-                Case (V322.Device.Common.CEnumDefine.EEditFlag.UserValue2)
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.UserValue2
-                Case (V322.Device.Common.CEnumDefine.EEditFlag.UserValue3)
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.UserValue3
-                Case (V322.Device.Common.CEnumDefine.EEditFlag.UserValue4)
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.UserValue4
-                Case (V322.Device.Common.CEnumDefine.EEditFlag.UserValue5)
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.UserValue5
+                Case (V322.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case (V322.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case (V322.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case (V322.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case (V322.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case (V322.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case (V322.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
             Return enmEditFlag

@@ -353,8 +353,8 @@ Namespace V322toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             ' Only UserValue3 is rewritten to APPLYDATA; every other flag value is left unchanged.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UserValue3 'Add 2015/12/15 for Notice when default AutherServerSetting been reset
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.APPLYDATA
+                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered 'Add 2015/12/15 for Notice when default AutherServerSetting been reset
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
         '◆ Added 2015/12/09 for Notice when default AutherServerSetting been reset End ◆↑

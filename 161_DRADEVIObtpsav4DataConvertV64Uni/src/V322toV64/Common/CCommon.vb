@@ -19,20 +19,20 @@ Namespace V322toV64.Common
             Dim enmEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
-                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Change
-                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
-                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Find
-                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Find
-                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' Any value not listed yields the enum's default (zero) value instead of raising
                 ' an exception.
                 Case Else

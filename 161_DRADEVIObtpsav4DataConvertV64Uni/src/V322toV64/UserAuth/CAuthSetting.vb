@@ -368,8 +368,8 @@ Namespace V322toV64.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
+                Case psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
 
             End Select
 

@@ -16,20 +16,20 @@ Namespace V32toV53.Common
             ' Each old flag maps to the new flag of the same name. Any other value returns
             ' Nothing, which is the enum's zero value.
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Default
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[Default]
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotAdd
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotAdd
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotModify
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotModify
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotDelete
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotDelete
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return Nothing
             End Select

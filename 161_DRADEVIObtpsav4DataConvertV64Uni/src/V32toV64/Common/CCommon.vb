@@ -17,20 +17,20 @@ Namespace V32toV64.Common
             ' Each V32 flag maps to the V64 member of the same name. Any other value reaches Case
             ' Else and returns the enum's zero value, since objNewEditFlag holds Nothing.
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UnKnown
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UnKnown
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.No_Entry
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.No_Entry
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.IsPrinted
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.IsPrinted
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UpToDate
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UpToDate
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
                 Case Else
                     Return objNewEditFlag
             End Select

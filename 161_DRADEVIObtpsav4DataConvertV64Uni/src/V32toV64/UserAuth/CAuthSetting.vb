@@ -369,8 +369,8 @@ Namespace V32toV64.UserAuth
             ' Only Modify changes, to Add. Every other flag, including the new object's default,
             ' is kept.
             Select Case enmEditFlag
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modify
-                    enmEditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

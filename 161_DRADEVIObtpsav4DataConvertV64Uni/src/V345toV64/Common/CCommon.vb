@@ -19,20 +19,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As _V345_Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case _V345_Common.CEnumDefine.EEditFlag.NotCheck
-                Return CEnumDefine.EEditFlag.NotCheck
-            Case _V345_Common.CEnumDefine.EEditFlag.Add
-                Return CEnumDefine.EEditFlag.Add
-            Case _V345_Common.CEnumDefine.EEditFlag.Edit
-                Return CEnumDefine.EEditFlag.Edit
-            Case _V345_Common.CEnumDefine.EEditFlag.Delete
-                Return CEnumDefine.EEditFlag.Delete
-            Case _V345_Common.CEnumDefine.EEditFlag.AddEdit
-                Return CEnumDefine.EEditFlag.AddEdit
-            Case _V345_Common.CEnumDefine.EEditFlag.AddDelete
-                Return CEnumDefine.EEditFlag.AddDelete
-            Case _V345_Common.CEnumDefine.EEditFlag.EditDelete
-                Return CEnumDefine.EEditFlag.EditDelete
+            Case _V345_Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case _V345_Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
+            Case _V345_Common.CEnumDefine.EEditFlag.Deleted
+                Return CEnumDefine.EEditFlag.Deleted
+            Case _V345_Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case _V345_Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case _V345_Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case _V345_Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
                 Return Nothing
         End Select

@@ -20,18 +20,18 @@ Namespace V34toV53.Common
                                           As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 
       Select Case objEditFlag
-        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
-        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unchanged
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unchanged
+        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
         Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
           Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
           Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ConfirmDelete
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ConfirmDelete
-        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Hidden
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Hidden
+        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
         Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
           Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
       End Select

@@ -422,8 +422,8 @@ Namespace V34toV53.UserAuth
 
       ' Only ConfirmDelete changes, to Added. Every other flag is left as it is.
       Select Case enmEditFlag
-        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ConfirmDelete
-          enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
+        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+          enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
       End Select
 
     End Sub

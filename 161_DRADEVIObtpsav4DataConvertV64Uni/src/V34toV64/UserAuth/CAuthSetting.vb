@@ -153,7 +153,7 @@ Namespace V34toV64.UserAuth
 
                     End With
                     'トラックデータタイプ関連
-                    With .TrackMode
+                    With dest.TrackMode
                         .TrackType = source.TrackMode.TrackType
                     End With
                 End With
@@ -361,8 +361,8 @@ Namespace V34toV64.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
                 'EditFlagが上書き保存だったら追加に補正
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eOverWrite
-                    enmEditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.eAdd
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -39,7 +39,7 @@ Public Class CTrack
                     ' entries are marked UPDATE or DELETE. These are the slots that source items
                     ' are written into.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve arriIndex(cnt)
                             arriIndex(cnt) = i
                             cnt = cnt + 1
@@ -54,7 +54,7 @@ Public Class CTrack
                             ' Each source item marked NORMAL, INSERT or UPDATE fills the next
                             ' recorded slot in turn. There must be no more such items than
                             ' recorded slots, or arriIndex(intIndex) is read past its end.
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NORMAL, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.INSERT, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Converts in place over the existing entry, so that entry's
                                 ' object is kept and its fields are overwritten.
                                 ConvertItem(item, .Item(arriIndex(intIndex)))

@@ -349,8 +349,8 @@ Namespace V40toV53.UserAuth
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As DeviceCommon.CEnumDefine.EEditFlag)
 			' Only EditDelete is changed, to NoEdit. Every other flag passes through unchanged.
 			Select Case enmEditFlag
-				Case DeviceCommon.CEnumDefine.EEditFlag.EditDelete
-					enmEditFlag = DeviceCommon.CEnumDefine.EEditFlag.NoEdit
+				Case DeviceCommon.CEnumDefine.EEditFlag.Modified
+					enmEditFlag = DeviceCommon.CEnumDefine.EEditFlag.Registered
 			End Select
 		End Sub
 	End Class

@@ -13,26 +13,26 @@ Namespace V40toV64.Common
             ' cases falls out of the Select, and the function then returns the V64 enum's default
             ' value.
             Select Case objEditFlag
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
 
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit
 
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EnFixed
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.EnFixed
 
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DisFixed
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DisFixed
 
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
 
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Del
 
             End Select
         End Function

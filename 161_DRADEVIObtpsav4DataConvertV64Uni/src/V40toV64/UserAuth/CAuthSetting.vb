@@ -402,8 +402,8 @@ Namespace V40toV64.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v64.EEditFlag)
 
             Select Case enmEditFlag
-                Case v64.EEditFlag.DisFixed
-                    enmEditFlag = v64.EEditFlag.Add
+                Case v64.EEditFlag.Registered
+                    enmEditFlag = v64.EEditFlag.Appended
 
             End Select
         End Sub

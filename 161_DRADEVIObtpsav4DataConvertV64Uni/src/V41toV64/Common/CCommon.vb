@@ -12,13 +12,13 @@ Public Class CCommon
 	Public Shared Function GetEditFlag(ByVal objEditFlag As V41.Device.Common.CEnumDefine.EEditFlag) As V64.Device.Common.CEnumDefine.EEditFlag
 
 		Select Case objEditFlag
-			Case V41.Device.Common.CEnumDefine.EEditFlag.Add : Return V64.Device.Common.CEnumDefine.EEditFlag.Add
-			Case V41.Device.Common.CEnumDefine.EEditFlag.Assigned : Return V64.Device.Common.CEnumDefine.EEditFlag.Assigned
-			Case V41.Device.Common.CEnumDefine.EEditFlag.Clear : Return V64.Device.Common.CEnumDefine.EEditFlag.Clear
-			Case V41.Device.Common.CEnumDefine.EEditFlag.Modify : Return V64.Device.Common.CEnumDefine.EEditFlag.Modify
-			Case V41.Device.Common.CEnumDefine.EEditFlag.Remove : Return V64.Device.Common.CEnumDefine.EEditFlag.Remove
-			Case V41.Device.Common.CEnumDefine.EEditFlag.Rename : Return V64.Device.Common.CEnumDefine.EEditFlag.Rename
-			Case V41.Device.Common.CEnumDefine.EEditFlag.Replace : Return V64.Device.Common.CEnumDefine.EEditFlag.Replace
+			Case V41.Device.Common.CEnumDefine.EEditFlag.Appended : Return V64.Device.Common.CEnumDefine.EEditFlag.Appended
+			Case V41.Device.Common.CEnumDefine.EEditFlag.Registered : Return V64.Device.Common.CEnumDefine.EEditFlag.Registered
+			Case V41.Device.Common.CEnumDefine.EEditFlag.Deleted : Return V64.Device.Common.CEnumDefine.EEditFlag.Deleted
+			Case V41.Device.Common.CEnumDefine.EEditFlag.Modified : Return V64.Device.Common.CEnumDefine.EEditFlag.Modified
+			Case V41.Device.Common.CEnumDefine.EEditFlag.Deleted : Return V64.Device.Common.CEnumDefine.EEditFlag.Deleted
+			Case V41.Device.Common.CEnumDefine.EEditFlag.Modified : Return V64.Device.Common.CEnumDefine.EEditFlag.Modified
+			Case V41.Device.Common.CEnumDefine.EEditFlag.Modified : Return V64.Device.Common.CEnumDefine.EEditFlag.Modified
 		End Select
 
 	End Function

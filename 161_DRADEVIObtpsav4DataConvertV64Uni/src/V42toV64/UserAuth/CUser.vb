@@ -50,8 +50,8 @@ Public Class CUser
                     ' the entry.
                     Select Case .Item(loopCount).EditFlag
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.ADDED         ' 会社情報マスタに追加されたユーザー情報
-                        Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UPDATED       ' 会社情報マスタに上書きされたユーザー情報
+                        Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended         ' 会社情報マスタに追加されたユーザー情報
+                        Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified       ' 会社情報マスタに上書きされたユーザー情報
 
                         Case Else
 
@@ -73,7 +73,7 @@ Public Class CUser
                     For Each tmpuserinfo In sourceList
 
                         Select Case tmpuserinfo.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOCHANGED, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.READ, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UPDATED           'HDD保護（Password範囲不正に対する対策）
+                            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified           'HDD保護（Password範囲不正に対する対策）
                                 ' The existing destination object is filled in place, so the entry
                                 ' keeps its position and identity in destList.
                                 ConvertItem(tmpuserinfo, .Item(destList_AddupdateIndexList(destCount)), oAppOption)

@@ -11,20 +11,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag) As DataObjectV64.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.delete
-                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.delete
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.InitializeWithNoPassword
-                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.InitializeWithNoPassword
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.InitializeWithPassword
-                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.InitializeWithPassword
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Select_
-                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Select_
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

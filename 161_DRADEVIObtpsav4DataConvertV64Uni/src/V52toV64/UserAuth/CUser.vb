@@ -65,8 +65,8 @@ Public Class CUser
             ' is Add or Update. These are the only slots that get overwritten.
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add,
-                         DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended,
+                         DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -87,9 +87,9 @@ Public Class CUser
                 ' collected, the index runs past the array and an exception is thrown.
                 For Each sourceSetting As DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CUserInfo In sourceList
                     Select Case sourceSetting.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add,
-                             DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Disable,
-                             DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered,
+                             DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ConvertItem(sourceSetting, destList(editflagAddList(destindex)), oAppOption, IsMonochrome)
                             destindex += 1

@@ -32,8 +32,8 @@ Public Class CUser
                     ' The empty Delete and Empty branches leave the Select and reach the ReDim
                     ' below. Every other flag skips the slot.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Empty
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -46,7 +46,7 @@ Public Class CUser
                 If indexCount > 0 Then
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Each movable source item takes the next free slot, so there must
                                 ' be at least as many free slots as movable items. Otherwise
                                 ' indexList is read past its end. The slot object is overwritten

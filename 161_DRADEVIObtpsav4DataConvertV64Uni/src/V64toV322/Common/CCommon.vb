@@ -6,26 +6,26 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag) As DataObjectV322.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotEdited
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotEdited
-
-            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edited
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edited
-
-            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Added
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added
-
+            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
             Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Factory
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Factory
 
-            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Error
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Error
 
-            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.ChangedID
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ChangedID
+
+
+
 
             ' Any other value reaches the end with no Return, so the caller receives the enum's
             ' default value, zero.

@@ -14,26 +14,26 @@ Namespace V64toV40.Common
 
                 ' These case labels are V64 members, brought in by the Imports at the top of the
                 ' file.
-                Case ADD
-                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
+                Case Appended
+                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
 
-                Case DELETE
-                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
+                Case Deleted
+                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
 
-                Case UPDATE
-                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
+                Case Modified
+                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
 
-                Case ADD_UPDATE
-                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD_UPDATE, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
+                Case Appended
+                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
 
-                Case DELETE_ADD
-                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE_ADD, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
+                Case Deleted
+                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
 
-                Case DELETE_ADD_UPDATE
-                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE_ADD_UPDATE, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
+                Case Deleted
+                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
 
-                Case NONE
-                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
+                Case Registered
+                    Return CType(DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
 
                 ' A value with no named V64 member returns retEditFlag, which was never assigned
                 ' and so holds the V40 enum's zero value.

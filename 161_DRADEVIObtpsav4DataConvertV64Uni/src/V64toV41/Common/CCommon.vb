@@ -10,20 +10,20 @@ Namespace V64toV41.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag) As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Saved
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Saved
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.MinusSaved
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.MinusSaved
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edited
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Dirty
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Dirty
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Refreshed
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Refreshed
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

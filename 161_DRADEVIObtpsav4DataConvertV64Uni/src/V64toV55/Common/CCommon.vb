@@ -11,20 +11,20 @@ Namespace V64toV55.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag) As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DeleteNoGetConvert
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DeleteNoGetConvert
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DeleteNoSendConvert
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DeleteNoSendConvert
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UpdateNoAddConvert
-                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UpdateNoAddConvert
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else : Return Nothing
             End Select
         End Function

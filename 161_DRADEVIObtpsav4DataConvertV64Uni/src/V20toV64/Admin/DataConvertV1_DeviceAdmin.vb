@@ -1,0 +1,2 @@
+Namespace V20toV64.Admin
+End Namespace

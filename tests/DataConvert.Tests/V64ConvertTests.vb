@@ -1,0 +1,39 @@
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
+Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V64 = DRADEVIO.bt.psa.v4.DataObjectV64.Device
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v4.DataConvertV64.UnityToUnity
+
+''' <summary>Part 161: V2.0 data up to V6.4, and V6.4 data down the formats that SdkLibV64's bulk copy writes.</summary>
+Public Class V64ConvertTests
+
+    <Fact>
+    Public Sub DeviceDataGoesUpToV64AndDownTheBulkCopyFormats()
+        Dim opt As New CAppOption
+        Dim v64Data As V64.CDeviceData = V20toV64.CConvertDevice.DataDatatoV64(V23ConvertTests.NewV20Data(), opt, False)
+
+        Assert.Equal("Sales", v64Data.Address.AbbrCollection(0).Name)
+        Assert.Equal("bob-pw", v64Data.Authentication.UserCollection(1).AuthUserSetting.Password)
+        Assert.Equal("Accounting", v64Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        ' SdkLibV64's bulk-copy source: V6.3 and V5.5 with the monochrome flag and the address list,
+        ' then V3.1, V3.0 and V2.3, and the V2.0 data.
+        Assert.Equal("alice", V64toV63.CConvertDevice.DataDatatoV63(v64Data, opt, False).Authentication.UserCollection(0).AuthUserSetting.UserName)
+        Assert.Equal("Sales", V64toV63.Address.CAbbr.Convert(v64Data.Address.AbbrCollection)(0).Name)
+        Assert.Equal("Accounting", V64toV55.CConvertDevice.DataDataToV55(v64Data, opt, False).Authentication.TrackCollection(0).TrackSetting.TrackName)
+        Assert.Equal("Sales", V64toV55.Address.CAbbr.Convert(v64Data.Address.AbbrCollection)(0).Name)
+        Dim v31Data As V31.CDeviceData = V64toV31.CConvertDevice.DataDataToV31(v64Data, opt)
+        v31Data.Address.AbbrCollection = V64toV31.Address.CAbbr.Convert(v64Data.Address.AbbrCollection)
+        Dim v30Data As V30.CDeviceData = V31toV30.CConvertDevice.DataDataToV30(v31Data)
+        Dim v23Data As V23.CDeviceData = V30toV23.CConvertDevice.DataDataToV23(v30Data)
+        Assert.Equal("sales@example.com", v23Data.Address.AbbrCollection(0).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Equal("alice-pw", v23Data.Authentication.UserCollection(0).AuthUserSetting.Password)
+
+        Dim v20Data As V20.CDeviceData = V64toV20.CConvertDevice.DataDataToV20(v64Data, opt)
+        Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+    End Sub
+
+End Class
