@@ -35,6 +35,7 @@ Namespace UserAuth.Parameter
         Private myActiveDirectoryTicket As CActiveDirectoryTicket
         Private mySearchAttributeAuthPermission As String
         Private myDefaultServerModifyFlag As Boolean
+        Private myAuthenticationServerInfoList As CAuthenticationServerInfoList
 
         Public Property ServerType() As String
             Get
@@ -117,6 +118,15 @@ Namespace UserAuth.Parameter
             End Set
         End Property
 
+        Public Property AuthenticationServerInfoList() As CAuthenticationServerInfoList
+            Get
+                Return myAuthenticationServerInfoList
+            End Get
+            Set(ByVal value As CAuthenticationServerInfoList)
+                myAuthenticationServerInfoList = value
+            End Set
+        End Property
+
         Public Property DefaultServer() As String
             Get
                 Return myDefaultServer
@@ -170,6 +180,7 @@ Namespace UserAuth.Parameter
             myDefaultServer = "1"
             myActiveDirectoryTicket = New CActiveDirectoryTicket
             mySearchAttributeAuthPermission = COMMON_OFF
+            myAuthenticationServerInfoList = New CAuthenticationServerInfoList
         End Sub
 
 
@@ -192,6 +203,7 @@ Namespace UserAuth.Parameter
                 .DefaultServer = Me.DefaultServer
                 .ActiveDirectoryTicket = Me.ActiveDirectoryTicket.Copy
                 .SearchAttributeAuthPermission = Me.SearchAttributeAuthPermission
+                .AuthenticationServerInfoList = Me.AuthenticationServerInfoList.Copy()
             End With
             Return myClone
         End Function
