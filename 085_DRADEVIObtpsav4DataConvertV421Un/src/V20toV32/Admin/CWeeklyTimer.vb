@@ -15,8 +15,8 @@ Namespace V20toV32.Admin
 
             ' Here the first two steps take only the source and build their own results. The
             ' caller's dest reaches only the V30 to V32 step.
-            convertSource = v2.DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertItem(source)
-            tmpConverted = v4.DataConvertV421.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertItem(convertSource)
+            convertSource = v2.DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertItem(source, Nothing)
+            tmpConverted = v4.DataConvertV421.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertItem(convertSource, Nothing)
             converted = v4.DataConvertV421.UnityToUnity.V30toV32.Admin.CWeeklyTimer.ConvertItem(tmpConverted, dest)
             'Return
             Return converted

@@ -86,7 +86,7 @@ Namespace V20toV322.UserAuth
             ' Here the V20 to V23 step takes only the source and builds its own result, unlike the
             ' other V20 to V23 calls in this class.
             tmpConverted = v4.DataConvertV421.UnityToUnity.V23toV40.UserAuth.CUser.ConvertTypeCounter( _
-                V2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertTypeCounter(source))
+                V2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertTypeCounter(source, Nothing), Nothing)
             converted = v4.DataConvertV421.UnityToUnity.V40toV322.UserAuth.CUser.ConvertTypeCounter(tmpConverted, dest)
 
             'Return
@@ -100,7 +100,7 @@ Namespace V20toV322.UserAuth
 
             ' As with the type counter, the V20 to V23 step takes no destination argument.
             tmpConverted = v4.DataConvertV421.UnityToUnity.V23toV40.UserAuth.CUser.ConvertSizeCounter( _
-                V2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertSizeCounter(source))
+                V2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertSizeCounter(source, Nothing), Nothing)
             converted = v4.DataConvertV421.UnityToUnity.V40toV322.UserAuth.CUser.ConvertSizeCounter(tmpConverted, dest)
 
             'Return

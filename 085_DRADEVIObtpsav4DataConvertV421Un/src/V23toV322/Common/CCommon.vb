@@ -12,21 +12,20 @@ Public Class CCommon
         ' Values are matched by enum member name, so renumbering either enum does not break the
         ' mapping. A value with no Case here leaves enumEditFlag at its default of zero.
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NONE
-                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ADD
-                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE
-                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EXPORT
-                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EXPORT
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IMPORT
-                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.IMPORT
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE_IMPORT
-                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE_IMPORT
-
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                enumEditFlag = v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return enumEditFlag

@@ -15,20 +15,20 @@ Namespace V23toV34.Common
       ' Each V23 edit flag maps to the V34 value of the same name. A value not listed here falls
       ' out of the Select, and the function then returns the V34 enum's zero value.
       Select Case objEditFlag
-        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Copy
-          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Copy
-        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Default
-          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Default
-        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Changing
-          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Changing
+        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+          Return V4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
 
     End Function

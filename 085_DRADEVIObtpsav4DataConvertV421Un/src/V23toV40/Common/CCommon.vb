@@ -20,26 +20,20 @@ Namespace V23toV40.Common
             ' There is no Case Else, so the function value keeps its default and an unlisted V23
             ' flag returns the zero value of the V40 enum.
             Select Case objEditFlag
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.All
-                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.All
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update
-                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Move
-                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Move
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.AddFromAllData
-                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AddFromAllData
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    GetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 		End Function
 

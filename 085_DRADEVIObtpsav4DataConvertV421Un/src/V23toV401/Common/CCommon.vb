@@ -24,27 +24,20 @@ Namespace V23toV401.Common
             ' Each member maps to the same-named member. A member added to either enum needs its
             ' own Case here.
             Select Case objEditFlag
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.All
-                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.All
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update
-                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Move
-                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Move
-
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.AddFromAllData
-                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddFromAllData
-
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    ConvertWork = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return ConvertWork

@@ -13,20 +13,20 @@ Namespace V23toV41.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As EEditFlag) As V41.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case EEditFlag.eCreate
-                    Return V41.Device.Common.CEnumDefine.EEditFlag.eCreate
-                Case EEditFlag.eDelete
-                    Return V41.Device.Common.CEnumDefine.EEditFlag.eDelete
-                Case EEditFlag.eEdit
-                    Return V41.Device.Common.CEnumDefine.EEditFlag.eEdit
-                Case EEditFlag.eCopy
-                    Return V41.Device.Common.CEnumDefine.EEditFlag.eCopy
-                Case EEditFlag.eMove
-                    Return V41.Device.Common.CEnumDefine.EEditFlag.eMove
-                Case EEditFlag.eAbbrMove
-                    Return V41.Device.Common.CEnumDefine.EEditFlag.eAbbrMove
-                Case EEditFlag.eNotOverwrite
-                    Return V41.Device.Common.CEnumDefine.EEditFlag.eNotOverwrite
+                Case EEditFlag.Modified
+                    Return V41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case EEditFlag.Appended
+                    Return V41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case EEditFlag.Deleted
+                    Return V41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case EEditFlag.Registered
+                    Return V41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case EEditFlag.NotRegistered
+                    Return V41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case EEditFlag.OnError
+                    Return V41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case EEditFlag.OnErrorDuplicate
+                    Return V41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

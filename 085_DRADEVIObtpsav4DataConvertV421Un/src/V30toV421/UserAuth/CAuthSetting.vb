@@ -299,8 +299,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NoChange
-                enmEditFlag = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
+            Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
                 Exit Select
         End Select
     End Sub

@@ -298,8 +298,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag._4_None
-                enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag._1_Update
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 

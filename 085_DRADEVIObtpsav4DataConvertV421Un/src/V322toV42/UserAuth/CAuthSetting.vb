@@ -62,9 +62,9 @@ Namespace V322toV42.UserAuth
             ' Only STS_GET is rewritten, to STS_NOT_SET_UP. Every other flag keeps its value.
             ' Because the parameter is ByRef, the caller's variable is changed in place.
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.STS_GET
+                Case CEnumDefine.EEditFlag.Registered
                     '設定変更フラグがGETの場合
-                    enmEditFlag = CEnumDefine.EEditFlag.STS_NOT_SET_UP
+                    enmEditFlag = CEnumDefine.EEditFlag.NotRegistered
                 Case Else
                     '処理なし
             End Select

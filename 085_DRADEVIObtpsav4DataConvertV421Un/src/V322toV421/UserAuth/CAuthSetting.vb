@@ -311,7 +311,7 @@ Namespace V322toV421.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
             ' Only Changed is turned into Modified; any other value is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Changed
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                     enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub

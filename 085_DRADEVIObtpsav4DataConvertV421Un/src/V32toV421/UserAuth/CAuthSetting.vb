@@ -330,7 +330,7 @@ Public Class CAuthSetting
     ' ------------------------------------------------------------------------
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete : enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted : enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 #End Region

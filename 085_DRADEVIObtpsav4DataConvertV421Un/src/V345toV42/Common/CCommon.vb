@@ -18,26 +18,20 @@ Namespace V345toV42.Common
 			' matching none of the seven cases reaches End Function with no Return, so the enum's
 			' zero value is returned.
 			Select Case objEditFlag
-				Case V345Common.CEnumDefine.EEditFlag.None                       '無効の場合
-					Return V42Common.CEnumDefine.EEditFlag.None
-
-				Case V345Common.CEnumDefine.EEditFlag.UnEdited                       '編集無の場合
-					Return V42Common.CEnumDefine.EEditFlag.UnEdited
-
-				Case V345Common.CEnumDefine.EEditFlag.Added                       '追加の場合
-					Return V42Common.CEnumDefine.EEditFlag.Added
-
-				Case V345Common.CEnumDefine.EEditFlag.Edited                       '編集有の場合
-					Return V42Common.CEnumDefine.EEditFlag.Edited
-
-				Case V345Common.CEnumDefine.EEditFlag.Deleted                       '削除の場合
+				Case V345Common.CEnumDefine.EEditFlag.Modified
+					Return V42Common.CEnumDefine.EEditFlag.Modified
+				Case V345Common.CEnumDefine.EEditFlag.Appended
+					Return V42Common.CEnumDefine.EEditFlag.Appended
+				Case V345Common.CEnumDefine.EEditFlag.Deleted
 					Return V42Common.CEnumDefine.EEditFlag.Deleted
-
-				Case V345Common.CEnumDefine.EEditFlag.Special1                       '固有値1の場合
-					Return V42Common.CEnumDefine.EEditFlag.Special1
-
-				Case V345Common.CEnumDefine.EEditFlag.Special2                       '固有値2の場合
-					Return V42Common.CEnumDefine.EEditFlag.Special2
+				Case V345Common.CEnumDefine.EEditFlag.Registered
+					Return V42Common.CEnumDefine.EEditFlag.Registered
+				Case V345Common.CEnumDefine.EEditFlag.NotRegistered
+					Return V42Common.CEnumDefine.EEditFlag.NotRegistered
+				Case V345Common.CEnumDefine.EEditFlag.OnError
+					Return V42Common.CEnumDefine.EEditFlag.OnError
+				Case V345Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return V42Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 		End Function

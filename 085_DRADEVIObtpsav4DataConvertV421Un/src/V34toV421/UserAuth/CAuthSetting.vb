@@ -260,7 +260,7 @@ Namespace V34toV421.UserAuth
             ByRef enmEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Temporary
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
                     enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub

@@ -273,8 +273,8 @@ Namespace V40toV421.UserAuth
 		''' </summary>
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
 			Select Case enmEditFlag
-				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-					enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Create
+				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+					enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
 				Case Else
 			End Select
 		End Sub

@@ -12,27 +12,20 @@ Namespace V41toV42.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NONE
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.SYSTEM
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.SYSTEM
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EDIT
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CATALOG
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CATALOG
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.USER
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.USER
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.LAN_FOLDER
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.LAN_FOLDER
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Web_FOLDER
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Web_FOLDER
-
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class
