@@ -1,10 +1,10 @@
 Imports DRADEVIO.bt.psa.v2.DataObject
-Imports V2 = DRADEVIO.bt.psa.v2.DataObject
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject
 Imports V421 = DRADEVIO.bt.psa.v4.DataObjectV421
 
 Namespace V20toV421.Common
     ''' <summary>
-    ''' Shared helpers for the V2.0-to-V4.2.1 path. They keep no state between calls.
+    ''' Shared helpers for the V20.0-to-V4.2.1 path. They keep no state between calls.
     ''' </summary>
     Public Class CCommon
 
@@ -12,7 +12,7 @@ Namespace V20toV421.Common
         ''' 更新フラグ編集
         ''' </summary>
         ''' <param name="objEditFlag">更新フラグ</param>
-        Public Shared Function GetEditFlag(ByVal objEditFlag As V2.Device.Common.CEnumDefine.EEditFlag _
+        Public Shared Function GetEditFlag(ByVal objEditFlag As V20.Device.Common.CEnumDefine.EEditFlag _
                                         ) As V421.Device.Common.CEnumDefine.EEditFlag
 
             Dim objEFlag As V421.Device.Common.CEnumDefine.EEditFlag

@@ -21,20 +21,20 @@ Namespace V23toV32.Common
             ' value. A value matching none of these cases reaches End Function without a Return,
             ' so the result is the default value (0) of the V3.2 enum type.
             Select Case objEditFlag
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Import
-                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Import
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Register
-                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Register
-                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Export
-                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Export
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -19,28 +19,20 @@ Namespace V23toV322.Common
 			' Maps by member name. Each V23 flag gets the V322 flag of the same name, whatever the
 			' numeric values are. A flag added to V23 needs its own case here.
 			Select Case objEditFlag
-
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEdAdd
-					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eEdAdd
-
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEdClr
-                    objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eEdClr
-
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEdDel
-					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eEdDel
-
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEdEdit
-                    objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eEdEdit
-
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEdMove
-					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eEdMove
-
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEdNone
-					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eEdNone
-
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEdRec
-					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eEdRec
-
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					objEditSubject = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objEditSubject

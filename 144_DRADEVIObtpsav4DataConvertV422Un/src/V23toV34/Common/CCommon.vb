@@ -17,20 +17,20 @@ Public Class CCommon
         Dim MyRtv As CEnumDefine34.EEditFlag
 
         Select Case objEditFlag
-            Case CEnumDefine23.EEditFlag.CREATE
-                MyRtv = CEnumDefine34.EEditFlag.Create
-            Case CEnumDefine23.EEditFlag.NONE
-                MyRtv = CEnumDefine34.EEditFlag.None
-            Case CEnumDefine23.EEditFlag.UPDATE
-                MyRtv = CEnumDefine34.EEditFlag.Update
-            Case CEnumDefine23.EEditFlag.DELETE
-                MyRtv = CEnumDefine34.EEditFlag.Delete
-            Case CEnumDefine23.EEditFlag.CREATE_AND_DELETE
-                MyRtv = CEnumDefine34.EEditFlag.CreateAndDelete
-            Case CEnumDefine23.EEditFlag.UPDATE_AND_DELETE
-                MyRtv = CEnumDefine34.EEditFlag.UpdateAndDelete
-            Case CEnumDefine23.EEditFlag.UPDATE_AND_CREATE_AND_DELETE
-                MyRtv = CEnumDefine34.EEditFlag.UpdateAndCreateAndDelete
+            Case CEnumDefine23.EEditFlag.Modified
+                MyRtv = CEnumDefine34.EEditFlag.Modified
+            Case CEnumDefine23.EEditFlag.Appended
+                MyRtv = CEnumDefine34.EEditFlag.Appended
+            Case CEnumDefine23.EEditFlag.Deleted
+                MyRtv = CEnumDefine34.EEditFlag.Deleted
+            Case CEnumDefine23.EEditFlag.Registered
+                MyRtv = CEnumDefine34.EEditFlag.Registered
+            Case CEnumDefine23.EEditFlag.NotRegistered
+                MyRtv = CEnumDefine34.EEditFlag.NotRegistered
+            Case CEnumDefine23.EEditFlag.OnError
+                MyRtv = CEnumDefine34.EEditFlag.OnError
+            Case CEnumDefine23.EEditFlag.OnErrorDuplicate
+                MyRtv = CEnumDefine34.EEditFlag.OnErrorDuplicate
         End Select
 
         Return MyRtv

@@ -11,28 +11,20 @@ Namespace V23toV401.Common
             Dim usEditFlag As v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OTHERS
-                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OTHERS
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NONE
-                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NONE
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ALL
-                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ALL
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OWNERONLY
-                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OWNERONLY
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UNSPECIFYING
-                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UNSPECIFYING
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.GroupRead
-                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.GroupRead
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.GroupAll
-                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.GroupAll
-
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    usEditFlag = v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return usEditFlag

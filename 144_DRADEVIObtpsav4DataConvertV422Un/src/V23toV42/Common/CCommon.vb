@@ -15,20 +15,20 @@ Public Class CCommon
         ' Any value not listed leaves enumEdit at Nothing, which for an enum is the member whose
         ' value is 0.
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify
-                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Append
-                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Append
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Default
-                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Default
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.AppWaite
-                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.AppWaite
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DelWaite
-                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DelWaite
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                enumEdit = v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return enumEdit
     End Function

@@ -11,20 +11,20 @@ Namespace V23toV421.Common
 			' Each 2.3 flag maps to the 4.2.1 member of the same name. A value outside these seven
 			' leaves tmpEditFlag at the enum's zero value.
 			Select Case objEditFlag
-				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
-					tmpEditFlag = CEnumDefine.EEditFlag.NOCHANGE
-				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CHANGE
-					tmpEditFlag = CEnumDefine.EEditFlag.CHANGE
-				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW_REGIST
-					tmpEditFlag = CEnumDefine.EEditFlag.NEW_REGIST
-				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW_BLANK
-					tmpEditFlag = CEnumDefine.EEditFlag.NEW_BLANK
-				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW_REV
-					tmpEditFlag = CEnumDefine.EEditFlag.NEW_REV
-				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MOVE_CHANGE
-					tmpEditFlag = CEnumDefine.EEditFlag.MOVE_CHANGE
-				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW_DEFAULT
-					tmpEditFlag = CEnumDefine.EEditFlag.NEW_DEFAULT
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+					tmpEditFlag = CEnumDefine.EEditFlag.Modified
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+					tmpEditFlag = CEnumDefine.EEditFlag.Appended
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+					tmpEditFlag = CEnumDefine.EEditFlag.Deleted
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+					tmpEditFlag = CEnumDefine.EEditFlag.Registered
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					tmpEditFlag = CEnumDefine.EEditFlag.NotRegistered
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+					tmpEditFlag = CEnumDefine.EEditFlag.OnError
+				Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					tmpEditFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 			Return tmpEditFlag
 		End Function

@@ -18,20 +18,20 @@ Public Class CCommon
         ' Each V2.3 flag is mapped by name, not by number, so the two enums may differ in
         ' underlying values.
         Select Case objEditFlag
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Change
-                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Search
-                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Search
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Result
-                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Result
-            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Copy
-                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Copy
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                objAns = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return objAns

@@ -12,34 +12,20 @@ Namespace V30toV34.Common
             ' leaves the Select without a Return, so the function returns the default EEditFlag
             ' value, 0.
             Select Case objEditFlag
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-
-                    Return CEnumDefine.EEditFlag.None
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotApplicable
-
-                    Return CEnumDefine.EEditFlag.NotApplicable
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddDelEdited
-
-                    Return CEnumDefine.EEditFlag.AddDelEdited
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddDelEditingError
-
-                    Return CEnumDefine.EEditFlag.AddDelEditingError
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddEditedNotApplicable
-
-                    Return CEnumDefine.EEditFlag.AddEditedNotApplicable
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddEditingError
-
-                    Return CEnumDefine.EEditFlag.AddEditingError
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DelEdited
-
-                    Return CEnumDefine.EEditFlag.DelEdited
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

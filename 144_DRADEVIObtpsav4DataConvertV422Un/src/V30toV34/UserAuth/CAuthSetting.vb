@@ -389,8 +389,8 @@ Namespace V30toV34.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
             ' Only AddEditedNotApplicable is changed, to None. Every other flag is left as it was.
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.AddEditedNotApplicable
-                    enmEditFlag = CEnumDefine.EEditFlag.None
+                Case CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = CEnumDefine.EEditFlag.Registered
 
             End Select
         End Sub

@@ -271,8 +271,8 @@ Namespace V30toV40.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case Is = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.HOLD
+                Case Is = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

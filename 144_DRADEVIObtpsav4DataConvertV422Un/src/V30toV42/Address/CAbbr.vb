@@ -26,11 +26,11 @@ Namespace V30toV42.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr) As Boolean
             Select Case (source.WhatIsMySendMode())
-                Case CEnumDefine.SendModeType.Erase_
+                Case CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case CEnumDefine.SendModeType.Empty
+                Case CEnumDefine.SendModeType.None
                     Return False
-                Case CEnumDefine.SendModeType.OnlyGroupEntity_
+                Case CEnumDefine.SendModeType.GroupAbbr
                     Return False
                 Case Else
             End Select

@@ -20,22 +20,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As V30.Device.Common.CEnumDefine.EEditFlag) As V421.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case V30.Device.Common.CEnumDefine.EEditFlag.ADD
-                Return V421.Device.Common.CEnumDefine.EEditFlag.ADD
-            Case V30.Device.Common.CEnumDefine.EEditFlag.NONE
-                Return V421.Device.Common.CEnumDefine.EEditFlag.NONE
-
-            Case V30.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Return V421.Device.Common.CEnumDefine.EEditFlag.EDIT
-
-            Case V30.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return V421.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case V30.Device.Common.CEnumDefine.EEditFlag.COPY
-                Return V421.Device.Common.CEnumDefine.EEditFlag.COPY
-            Case V30.Device.Common.CEnumDefine.EEditFlag.EDITPASSWORD
-                Return V421.Device.Common.CEnumDefine.EEditFlag.EDITPASSWORD
-            Case V30.Device.Common.CEnumDefine.EEditFlag.EACH_DELETE
-                Return V421.Device.Common.CEnumDefine.EEditFlag.EACH_DELETE
+            Case V30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V421.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V421.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V421.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V421.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V421.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

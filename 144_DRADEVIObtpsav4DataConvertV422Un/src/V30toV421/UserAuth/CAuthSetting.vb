@@ -333,8 +333,8 @@ Namespace V30toV421.UserAuth
             ' property such as .EditFlag is passed ByRef, VB copies the new value back into the
             ' property after the call.
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.[Single]
-                    enmEditFlag = CEnumDefine.EEditFlag.InUse
+                Case CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

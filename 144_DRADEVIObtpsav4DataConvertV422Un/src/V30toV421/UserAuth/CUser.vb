@@ -59,7 +59,7 @@ Public Class CUser
 					' Only dest entries already marked Add or Update can receive converted data.
 					' Other flags are skipped but keep their place in the list.
 					Select Case .Item(i).EditFlag
-						Case V421Common.CEnumDefine.EEditFlag.Add, V421Common.CEnumDefine.EEditFlag.Update
+						Case V421Common.CEnumDefine.EEditFlag.Appended, V421Common.CEnumDefine.EEditFlag.Modified
 						Case Else
 							Continue For
 					End Select
@@ -77,7 +77,7 @@ Public Class CUser
 
 					For Each sourceItem As V30UserAuth.CUserInfo In sourceList
 						Select Case sourceItem.EditFlag
-							Case V30Common.CEnumDefine.EEditFlag.Add, V30Common.CEnumDefine.EEditFlag.Delete, V30Common.CEnumDefine.EEditFlag.Update
+							Case V30Common.CEnumDefine.EEditFlag.Appended, V30Common.CEnumDefine.EEditFlag.Deleted, V30Common.CEnumDefine.EEditFlag.Modified
 								' Source entries flagged Add, Delete or Update are paired in order
 								' with the collected dest indexes, so the n-th such source entry
 								' overwrites the n-th Add/Update dest entry. More such source

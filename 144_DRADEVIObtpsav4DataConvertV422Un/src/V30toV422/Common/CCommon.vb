@@ -13,20 +13,20 @@ Namespace V30toV422.Common
 			' A source value not listed below leaves this at the V422 enum's zero value.
 			Dim enmEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ADD
-					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ADD
-				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.INITIAL
-					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.INITIAL
-				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UPDATE
-					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UPDATE
-				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
-					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DELETE
-				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.POSTDELETE
-					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.POSTDELETE
-				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CONVERT
-					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CONVERT
-				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.WENT
-					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.WENT
+				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 			Return enmEditFlag
 		End Function

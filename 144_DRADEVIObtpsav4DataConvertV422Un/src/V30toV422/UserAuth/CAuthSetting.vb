@@ -275,8 +275,8 @@ Namespace V30toV422.UserAuth
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag)
 			' Only ADD_STATIC_ENTER changes, to ADD; every other flag stays as it is.
 			Select Case enmEditFlag
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ADD_STATIC_ENTER
-					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ADD
+				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+					enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
 			End Select
 		End Sub
 

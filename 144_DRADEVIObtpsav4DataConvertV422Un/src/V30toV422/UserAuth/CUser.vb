@@ -41,8 +41,8 @@ Namespace V30toV422.UserAuth
                         ' Only slots flagged NoProcessError or Delete can be overwritten. Slots
                         ' with any other flag are left as they are.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoProcessError
-                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -63,7 +63,7 @@ Namespace V30toV422.UserAuth
                                 ' Only entries flagged NoProcess, Add or Update are moved. The
                                 ' n-th moved entry overwrites the n-th free slot, and skipped
                                 ' entries use up no slot.
-                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoProcess, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '移行処理を行う
                                     ConvertItem(objSourceObj, .Item(intEditableIndex(intProcessCount)))
                                     intProcessCount += 1

@@ -11,20 +11,20 @@ Namespace V31toV34.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v31_COMMON.EEditFlag) As v34_COMMON.EEditFlag
 
             Select Case objEditFlag
-                Case v31_COMMON.EEditFlag.NEW_WRITE
-                    Return v34_COMMON.EEditFlag.NEW_WRITE
-                Case v31_COMMON.EEditFlag.READ_ONLY
-                    Return v34_COMMON.EEditFlag.READ_ONLY
-                Case v31_COMMON.EEditFlag.WRITE_ONLY
-                    Return v34_COMMON.EEditFlag.WRITE_ONLY
-                Case v31_COMMON.EEditFlag.ALL
-                    Return v34_COMMON.EEditFlag.ALL
-                Case v31_COMMON.EEditFlag.NEW_WRITE_NOREFLECTION
-                    Return v34_COMMON.EEditFlag.NEW_WRITE_NOREFLECTION
-                Case v31_COMMON.EEditFlag.DEL
-                    Return v34_COMMON.EEditFlag.DEL
-                Case v31_COMMON.EEditFlag.IGNORE
-                    Return v34_COMMON.EEditFlag.IGNORE
+                Case v31_COMMON.EEditFlag.Modified
+                    Return v34_COMMON.EEditFlag.Modified
+                Case v31_COMMON.EEditFlag.Appended
+                    Return v34_COMMON.EEditFlag.Appended
+                Case v31_COMMON.EEditFlag.Deleted
+                    Return v34_COMMON.EEditFlag.Deleted
+                Case v31_COMMON.EEditFlag.Registered
+                    Return v34_COMMON.EEditFlag.Registered
+                Case v31_COMMON.EEditFlag.NotRegistered
+                    Return v34_COMMON.EEditFlag.NotRegistered
+                Case v31_COMMON.EEditFlag.OnError
+                    Return v34_COMMON.EEditFlag.OnError
+                Case v31_COMMON.EEditFlag.OnErrorDuplicate
+                    Return v34_COMMON.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

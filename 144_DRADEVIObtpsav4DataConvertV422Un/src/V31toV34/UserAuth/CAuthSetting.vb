@@ -1,7 +1,7 @@
 Imports v31_COMMON = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine
 Imports v31 = DRADEVIO.bt.psa.v3
 Imports v34 = DRADEVIO.bt.psa.v4
-Imports v41_CCOMMON = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V31toV34.Common.CCommon
+Imports v41_CCOMMON = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V31toV34.Common.CCommon
 
 Namespace V31toV34.UserAuth
 
@@ -316,8 +316,8 @@ Namespace V31toV34.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v34.DataObjectV34.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v34.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW_WRITE_NOREFLECTION
-                    enmEditFlag = v34.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW_WRITE
+                Case v34.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v34.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -1,5 +1,5 @@
 Imports DRADEVIO.bt.psa.v3
-Imports Common = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V31toV40.Common
+Imports Common = DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V31toV40.Common
 Namespace V31toV40.UserAuth
     ''' <summary>
     ''' Converts the V3.1 user-authentication setting into the V4.0 form, including the
@@ -275,8 +275,8 @@ Namespace V31toV40.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Wait
-                    enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

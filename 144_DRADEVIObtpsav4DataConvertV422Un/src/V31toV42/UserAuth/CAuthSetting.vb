@@ -40,7 +40,7 @@ Namespace V31toV42.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As PS42.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
                 '削除→変更
-                Case PS42.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case PS42.Device.Common.CEnumDefine.EEditFlag.Deleted
                     enmEditFlag = PS42.Device.Common.CEnumDefine.EEditFlag.MODIFIED
             End Select
 

@@ -15,20 +15,20 @@ Namespace V31toV421.Common
             ' A value matching no Case leaves this at the enum's zero value.
             Dim rtn As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.added
-                    rtn = CEnumDefine.EEditFlag.added
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.deleted
-                    rtn = CEnumDefine.EEditFlag.deleted
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.modified
-                    rtn = CEnumDefine.EEditFlag.modified
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.moved
-                    rtn = CEnumDefine.EEditFlag.moved
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.none
-                    rtn = CEnumDefine.EEditFlag.none
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.replaced
-                    rtn = CEnumDefine.EEditFlag.replaced
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.tmpsaved
-                    rtn = CEnumDefine.EEditFlag.tmpsaved
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    rtn = CEnumDefine.EEditFlag.Modified
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    rtn = CEnumDefine.EEditFlag.Appended
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    rtn = CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = CEnumDefine.EEditFlag.Registered
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    rtn = CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                    rtn = CEnumDefine.EEditFlag.OnError
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    rtn = CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             GetEditFlag = rtn
         End Function

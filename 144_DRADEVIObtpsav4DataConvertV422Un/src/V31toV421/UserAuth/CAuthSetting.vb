@@ -312,9 +312,9 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag( _
     ByRef enmEditFlag As v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NONE_MODIFIED
+            Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                enmEditFlag = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DATA_MODIFIED
+                enmEditFlag = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
         End Select
     End Sub

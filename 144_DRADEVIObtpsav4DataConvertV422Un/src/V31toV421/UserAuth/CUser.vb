@@ -50,7 +50,7 @@ Public Class CUser
                     ' Only slots marked as added or updated are collected as targets. Other slots
                     ' from the start index on are left untouched.
                     Select Case .Item(intLoop).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.dltAdd, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.dltUpdate
+                        Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The index array grows by one per match, so arrIndex stays Nothing
                             ' when no slot qualifies.
                             ReDim Preserve arrIndex(intLength)
@@ -61,7 +61,7 @@ Public Class CUser
                 If intLength > 0 Then
                     For Each oSourceUInfo As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
                         Select Case oSourceUInfo.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.dltNone, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.dltAdd, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.dltUpdate
+                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by order: the n-th source item in state None, Add or
                                 ' Update fills the n-th marked destination slot. There must be no
                                 ' more such source items than marked slots, or arrIndex is read

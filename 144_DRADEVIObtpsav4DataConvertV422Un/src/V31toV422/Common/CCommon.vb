@@ -27,34 +27,21 @@ Namespace V31toV422.Common
             ' Cases use v4 constants, so each v3 value maps to the v4 member with the same
             ' underlying number. A flag added to the v3 enum falls through to the default unless a
             ' case is added here.
-            Select Case objEditFlag
-
-                'データフラグ（1:登録）
-                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Registration
-                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Registration
-
-                    'データフラグ（0:未設定）
-                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.NonSetting
-                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.NonSetting
-
-                    'データフラグ（2:削除）
-                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Deletion
-                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Deletion
-
-                    'データフラグ（3:署名無し）
-                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.NonSignature
-                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.NonSignature
-
-                    'データフラグ（4:参照）
-                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Refference
-                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Refference
-
-                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Addition
-                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Addition
-
-                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-
+            Select Case CType(objEditFlag, v442PACKAGE.Device.Common.CEnumDefine.EEditFlag)
+                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Modified
+                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Appended
+                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Registered
+                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.OnError
+                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    ResultEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return ResultEditFlag

@@ -342,8 +342,8 @@ Namespace V31toV422.UserAuth
             ' Because the parameter is ByRef, passing a property such as .EditFlag copies the
             ' changed value back into that property after the call.
             Select Case enmEditFlag
-                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Refference
-                    enmEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Registration
+                Case v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v442PACKAGE.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

@@ -54,7 +54,7 @@ Namespace V31toV422.UserAuth
                 ' indices = {3, 5} and targetCount = 2.
                 For editTargetIndex = intStartIndex To destList.Count - 1
                     Select Case destList.Item(editTargetIndex).EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EDITED, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NEW
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' ReDim Preserve grows the array by one per hit and keeps the
                             ' positions already stored.
                             ReDim Preserve indices(targetCount)
@@ -73,7 +73,7 @@ Namespace V31toV422.UserAuth
                     ' past the end and throws IndexOutOfRangeException.
                     For Each user As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
                         Select Case user.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDITED, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NEW, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETED
+                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETED
                                 ' ConvertItem fills the existing dest object in place, so the
                                 ' return value is not needed here.
                                 ConvertItem(user, destList(indices(i)))

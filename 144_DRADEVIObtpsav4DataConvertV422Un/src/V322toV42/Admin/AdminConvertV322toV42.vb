@@ -91,10 +91,10 @@ Namespace V322toV42.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As TSAddress.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case TSEnum.SendModeType.Control, TSEnum.SendModeType.PostBox, TSEnum.SendModeType.URLPostBox
+                Case TSEnum.SendModeType.NotRegistered, TSEnum.SendModeType.Box, TSEnum.SendModeType.Box
                     Return False
-                Case TSEnum.SendModeType.SmallFax, TSEnum.SendModeType.LargeFax, TSEnum.SendModeType.InternetFax, _
-                     TSEnum.SendModeType.IFaxDirect, TSEnum.SendModeType.NetworkFolder
+                Case TSEnum.SendModeType.Fax, TSEnum.SendModeType.Fax, TSEnum.SendModeType.Ifax, _
+                     TSEnum.SendModeType.Ifax, TSEnum.SendModeType.NotRegistered
                     Return True
                 ' Any send mode not named above also counts as enabled.
                 Case Else

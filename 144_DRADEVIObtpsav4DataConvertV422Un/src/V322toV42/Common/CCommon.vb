@@ -10,20 +10,20 @@ Namespace V322toV42.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As TSEnum.EEditFlag) As DOEnum.EEditFlag
             Dim objResult As DOEnum.EEditFlag
             Select Case objEditFlag
-                Case TSEnum.EEditFlag.ADD
-                    objResult = DOEnum.EEditFlag.ADD
-                Case TSEnum.EEditFlag.NoAction
-                    objResult = DOEnum.EEditFlag.NoAction
-                Case TSEnum.EEditFlag.Delete
-                    objResult = DOEnum.EEditFlag.Delete
-                Case TSEnum.EEditFlag.Update
-                    objResult = DOEnum.EEditFlag.Update
-                Case TSEnum.EEditFlag.Overwrite
-                    objResult = DOEnum.EEditFlag.Overwrite
-                Case TSEnum.EEditFlag.Skip
-                    objResult = DOEnum.EEditFlag.Skip
-                Case TSEnum.EEditFlag.ErrorData
-                    objResult = DOEnum.EEditFlag.ErrorData
+                Case TSEnum.EEditFlag.Modified
+                    objResult = DOEnum.EEditFlag.Modified
+                Case TSEnum.EEditFlag.Appended
+                    objResult = DOEnum.EEditFlag.Appended
+                Case TSEnum.EEditFlag.Deleted
+                    objResult = DOEnum.EEditFlag.Deleted
+                Case TSEnum.EEditFlag.Registered
+                    objResult = DOEnum.EEditFlag.Registered
+                Case TSEnum.EEditFlag.NotRegistered
+                    objResult = DOEnum.EEditFlag.NotRegistered
+                Case TSEnum.EEditFlag.OnError
+                    objResult = DOEnum.EEditFlag.OnError
+                Case TSEnum.EEditFlag.OnErrorDuplicate
+                    objResult = DOEnum.EEditFlag.OnErrorDuplicate
             End Select
             Return objResult
         End Function

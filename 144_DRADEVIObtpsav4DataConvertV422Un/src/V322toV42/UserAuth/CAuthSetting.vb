@@ -50,8 +50,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag)
 
         Select Case enmEditFlag
-            Case bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-                enmEditFlag = bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
+            Case bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 
     End Sub

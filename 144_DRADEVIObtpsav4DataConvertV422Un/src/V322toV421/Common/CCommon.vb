@@ -9,20 +9,20 @@ Namespace V322toV421.Common
             ' Maps by member name, not numeric value. Any value not listed falls out of the Select
             ' and returns the V421 enum's default, zero.
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NOCHANGE_PASSWORD
-                    Return CEnumDefine.EEditFlag.NOCHANGE_PASSWORD
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return CEnumDefine.EEditFlag.NONE
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE_PASSWORD
-                    Return CEnumDefine.EEditFlag.UPDATE_PASSWORD
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.RETAIN
-                    Return CEnumDefine.EEditFlag.RETAIN
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.MAX
-                    Return CEnumDefine.EEditFlag.MAX
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

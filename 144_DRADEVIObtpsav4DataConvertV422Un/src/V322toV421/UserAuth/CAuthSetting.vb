@@ -297,8 +297,8 @@ Namespace V322toV421.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
             ' Only Synchronize is rewritten. Every other flag value passes through unchanged.
             Select Case enmEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Synchronize
-                    enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 #End Region

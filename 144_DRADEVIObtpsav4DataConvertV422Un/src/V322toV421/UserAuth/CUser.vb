@@ -58,8 +58,8 @@ Namespace V322toV421.UserAuth
                     '追加・更新場所を配列に保持
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve lngWorkIndex(lngWorkCnt)
                                 lngWorkIndex(lngWorkCnt) = i
                                 lngWorkCnt += 1
@@ -74,9 +74,9 @@ Namespace V322toV421.UserAuth
                         ' so the first three qualifying sources fill them and 3 is returned.
                         For Each source As DataObjectV322.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The converted values are written into the existing slot
                                     ' object, so the return value is not needed here.
                                     Call CUser.ConvertItem(source, .Item(lngWorkIndex(lngMoveCnt)))

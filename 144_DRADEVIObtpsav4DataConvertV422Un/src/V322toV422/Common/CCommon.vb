@@ -13,27 +13,20 @@ Namespace V322toV422.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As DataObjectV422.Device.Common.CEnumDefine.EEditFlag
             Dim enmEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Non
-                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Non
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.StorageBackup
-                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.StorageBackup
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.StorageBackupSupport
-                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.StorageBackupSupport
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.GroupPolicy
-                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.GroupPolicy
-
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return enmEditFlag
         End Function

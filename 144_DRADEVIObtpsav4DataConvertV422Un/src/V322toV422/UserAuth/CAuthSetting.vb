@@ -285,8 +285,8 @@ Namespace V322toV422.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.StorageBackup
-                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
             End Select
         End Sub

@@ -48,7 +48,7 @@ Namespace V322toV422.UserAuth
                     'Create EditList
                     For intCount = intStartIndex To .Count - 1
                         Select Case .Item(intCount).EditFlag
-                            Case DOEnum.EEditFlag.ADD, DOEnum.EEditFlag.Update
+                            Case DOEnum.EEditFlag.Appended, DOEnum.EEditFlag.Modified
                                 ReDim Preserve arEditList(intCountEdit)
                                 arEditList(intCountEdit) = intCount
                                 intCountEdit = intCountEdit + 1
@@ -58,7 +58,7 @@ Namespace V322toV422.UserAuth
                     If intCountEdit > 0 Then
                         For Each Item In sourceList
                             Select Case Item.EditFlag
-                                Case TSEnum.EEditFlag.NoAction, TSEnum.EEditFlag.ADD, TSEnum.EEditFlag.Update
+                                Case TSEnum.EEditFlag.Registered, TSEnum.EEditFlag.Appended, TSEnum.EEditFlag.Modified
                                     ' The n-th qualifying source user fills the n-th collected
                                     ' slot. The source must not hold more NoAction, ADD or Update
                                     ' users than there are slots, or arEditList(edit) is out of

@@ -1,4 +1,4 @@
-Imports DataObjectV322=DRADEVIO.bt.psa.v3.DataObjectV32
+Imports DataObjectV32=DRADEVIO.bt.psa.v3.DataObjectV32
 Imports DataObjectV30=DRADEVIO.bt.psa.v3.DataObjectV30
 Imports DataObjectV23=DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DataObjectV20=DRADEVIO.bt.psa.v2.DataObject
@@ -18,7 +18,7 @@ Public Class CTrack
     ''' Despite its name, the local v30list already holds the V23 collection, the result of the
     ''' first two hops. The V20 collection is built only in the last step.
     ''' </summary>
-    Public Shared Function CreateCollection(ByVal sourceList As DataObjectV322.Device.UserAuth.CTrackInfoCollection) As DataObjectV20.Device.UserAuth.CTrackInfoCollection
+    Public Shared Function CreateCollection(ByVal sourceList As DataObjectV32.Device.UserAuth.CTrackInfoCollection) As DataObjectV20.Device.UserAuth.CTrackInfoCollection
         '１．V30の構造に変換する
         Dim v30list As DataObjectV23.Device.UserAuth.CTrackInfoCollection = _
                         DataConvertV422.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection( _
@@ -31,7 +31,7 @@ Public Class CTrack
     ''' The intermediate hops always build new collections. Only the final V23-to-V20 step receives
     ''' destList and intStartIndex, and its integer result is returned unchanged.
     ''' </summary>
-    Public Shared Function MoveCollection(ByVal sourceList As DataObjectV322.Device.UserAuth.CTrackInfoCollection, _
+    Public Shared Function MoveCollection(ByVal sourceList As DataObjectV32.Device.UserAuth.CTrackInfoCollection, _
                                     ByRef destList As DataObjectV20.Device.UserAuth.CTrackInfoCollection, _
                                     ByVal intStartIndex As Integer) As Integer
 
@@ -50,7 +50,7 @@ Public Class CTrack
     ''' the final step writes into dest. Because dest is passed ByVal here, a replacement object
     ''' created by the last step reaches the caller only through the return value.
     ''' </summary>
-    Public Shared Function ConvertItem(ByVal source As DataObjectV322.Device.UserAuth.CTrackInfo, _
+    Public Shared Function ConvertItem(ByVal source As DataObjectV32.Device.UserAuth.CTrackInfo, _
                                      ByVal dest As DataObjectV20.Device.UserAuth.CTrackInfo) As DataObjectV20.Device.UserAuth.CTrackInfo
 
         '１．V30の構造に変換する
@@ -71,7 +71,7 @@ Public Class CTrack
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Shared Function ConvertTrackSetting( _
-            ByVal source As DataObjectV322.Device.UserAuth.Parameter.CTrackSetting, _
+            ByVal source As DataObjectV32.Device.UserAuth.Parameter.CTrackSetting, _
             ByRef dest As DataObjectV20.Device.UserAuth.Parameter.CTrackSetting) _
             As DataObjectV20.Device.UserAuth.Parameter.CTrackSetting
 
@@ -92,7 +92,7 @@ Public Class CTrack
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Shared Function ConvertTypeCounter( _
-            ByVal source As DataObjectV322.Device.UserAuth.Parameter.CTypeCounter, _
+            ByVal source As DataObjectV32.Device.UserAuth.Parameter.CTypeCounter, _
             ByRef dest As DataObjectV20.Device.UserAuth.Parameter.CTypeCounter) _
             As DataObjectV20.Device.UserAuth.Parameter.CTypeCounter
 
@@ -113,7 +113,7 @@ Public Class CTrack
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Shared Function ConvertSizeCounter( _
-            ByVal source As DataObjectV322.Device.UserAuth.Parameter.CSizeCounter, _
+            ByVal source As DataObjectV32.Device.UserAuth.Parameter.CSizeCounter, _
             ByRef dest As DataObjectV20.Device.UserAuth.Parameter.CSizeCounter) _
             As DataObjectV20.Device.UserAuth.Parameter.CSizeCounter
 

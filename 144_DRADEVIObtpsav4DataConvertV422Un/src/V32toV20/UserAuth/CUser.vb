@@ -1,4 +1,4 @@
-Imports DataObjectV322=DRADEVIO.bt.psa.v3.DataObjectV32
+Imports DataObjectV32=DRADEVIO.bt.psa.v3.DataObjectV32
 Imports DataObjectV30=DRADEVIO.bt.psa.v3.DataObjectV30
 Imports DataObjectV23=DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DataObjectV20=DRADEVIO.bt.psa.v2.DataObject
@@ -16,7 +16,7 @@ Public Class CUser
     ''' the same order as the other UserAuth converters. Skipping a hop would hand a converter a
     ''' type it does not accept. Despite its name, v30list holds the V23 collection.
     ''' </summary>
-    Public Shared Function CreateCollection(ByVal sourceList As DataObjectV322.Device.UserAuth.CUserInfoCollection) As DataObjectV20.Device.UserAuth.CUserInfoCollection
+    Public Shared Function CreateCollection(ByVal sourceList As DataObjectV32.Device.UserAuth.CUserInfoCollection) As DataObjectV20.Device.UserAuth.CUserInfoCollection
         '１．V30の構造に変換する
         Dim v30list As DataObjectV23.Device.UserAuth.CUserInfoCollection = _
                         DataConvertV422.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection( _
@@ -30,7 +30,7 @@ Public Class CUser
     ''' temporary and are built afresh on every call. The integer returned is whatever the
     ''' V23-to-V20 MoveCollection reports, passed through unchanged.
     ''' </summary>
-    Public Shared Function MoveCollection(ByVal sourceList As DataObjectV322.Device.UserAuth.CUserInfoCollection, _
+    Public Shared Function MoveCollection(ByVal sourceList As DataObjectV32.Device.UserAuth.CUserInfoCollection, _
                                     ByRef destList As DataObjectV20.Device.UserAuth.CUserInfoCollection, _
                                     ByVal intStartIndex As Integer) As Integer
 
@@ -50,7 +50,7 @@ Public Class CUser
     ''' Nothing and never touch dest. The setting and counter converters below follow the same chain
     ''' but take dest ByRef.
     ''' </summary>
-    Public Shared Function ConvertItem(ByVal source As DataObjectV322.Device.UserAuth.CUserInfo, _
+    Public Shared Function ConvertItem(ByVal source As DataObjectV32.Device.UserAuth.CUserInfo, _
                                      ByVal dest As DataObjectV20.Device.UserAuth.CUserInfo) As DataObjectV20.Device.UserAuth.CUserInfo
 
         '１．V30の構造に変換する
@@ -70,7 +70,7 @@ Public Class CUser
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Shared Function ConvertAuthUserSetting( _
-            ByVal source As DataObjectV322.Device.UserAuth.Parameter.CAuthUserSetting, _
+            ByVal source As DataObjectV32.Device.UserAuth.Parameter.CAuthUserSetting, _
             ByRef dest As DataObjectV20.Device.UserAuth.Parameter.CAuthUserSetting) _
             As DataObjectV20.Device.UserAuth.Parameter.CAuthUserSetting
 
@@ -91,7 +91,7 @@ Public Class CUser
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Shared Function ConvertTypeCounter( _
-            ByVal source As DataObjectV322.Device.UserAuth.Parameter.CTypeCounter, _
+            ByVal source As DataObjectV32.Device.UserAuth.Parameter.CTypeCounter, _
             ByRef dest As DataObjectV20.Device.UserAuth.Parameter.CTypeCounter) _
             As DataObjectV20.Device.UserAuth.Parameter.CTypeCounter
 
@@ -112,7 +112,7 @@ Public Class CUser
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Overloads Shared Function ConvertSizeCounter( _
-            ByVal source As DataObjectV322.Device.UserAuth.Parameter.CSizeCounter, _
+            ByVal source As DataObjectV32.Device.UserAuth.Parameter.CSizeCounter, _
             ByRef dest As DataObjectV20.Device.UserAuth.Parameter.CSizeCounter) _
             As DataObjectV20.Device.UserAuth.Parameter.CSizeCounter
 

@@ -1,4 +1,4 @@
-Imports DataObjectV322=DRADEVIO.bt.psa.v3.DataObjectV32
+Imports DataObjectV32=DRADEVIO.bt.psa.v3.DataObjectV32
 Imports DataObjectV30=DRADEVIO.bt.psa.v3.DataObjectV30
 Imports DataObjectV23=DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DataObjectV20=DRADEVIO.bt.psa.v2.DataObject
@@ -16,7 +16,7 @@ Public Class CAbbr
     ''' Abbreviated address entries go from V32 to V30 to V23. Unlike the UserAuth converters, this
     ''' class ends at V23.
     ''' </summary>
-    Public Shared Function CreateCollection(ByVal sourceList As DataObjectV322.Device.Address.CAbbrCollection) As DataObjectV23.Device.Address.CAbbrCollection
+    Public Shared Function CreateCollection(ByVal sourceList As DataObjectV32.Device.Address.CAbbrCollection) As DataObjectV23.Device.Address.CAbbrCollection
         '１．V30の構造に変換する
         Dim v30list As DataObjectV30.Device.Address.CAbbrCollection = _
                         DataConvertV422.UnityToUnity.V32toV30.Address.CAbbr.CreateCollection(sourceList)
@@ -28,7 +28,7 @@ Public Class CAbbr
     ''' destList and intStartIndex are passed only to the V30-to-V23 step, and its integer result is
     ''' returned as is.
     ''' </summary>
-    Public Shared Function MoveCollection(ByVal sourceList As DataObjectV322.Device.Address.CAbbrCollection, _
+    Public Shared Function MoveCollection(ByVal sourceList As DataObjectV32.Device.Address.CAbbrCollection, _
                                     ByRef destList As DataObjectV23.Device.Address.CAbbrCollection, _
                                     ByVal intStartIndex As Integer) As Integer
 
@@ -38,7 +38,7 @@ Public Class CAbbr
         Return DataConvertV422.UnityToUnity.V30toV23.Address.CAbbr.MoveCollection(v30list, destList, intStartIndex)
     End Function
 
-    Public Shared Function ConvertItem(ByVal source As DataObjectV322.Device.Address.CAbbr, _
+    Public Shared Function ConvertItem(ByVal source As DataObjectV32.Device.Address.CAbbr, _
                                      ByRef dest As DataObjectV23.Device.Address.CAbbr) As DataObjectV23.Device.Address.CAbbr
 
         ' Nothing is passed here, so the V30 item is always new; the caller's dest is touched only

@@ -1,4 +1,4 @@
-Imports DataObjectV322=DRADEVIO.bt.psa.v3.DataObjectV32
+Imports DataObjectV32=DRADEVIO.bt.psa.v3.DataObjectV32
 Imports DataObjectV30=DRADEVIO.bt.psa.v3.DataObjectV30
 Imports DataObjectV23=DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DataObjectV20=DRADEVIO.bt.psa.v2.DataObject
@@ -20,7 +20,7 @@ Public Class CIPFiltering
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function ConvertItem( _
-            ByVal source As DataObjectV322.Device.AdminSetting.Network.CIPFiltering, _
+            ByVal source As DataObjectV32.Device.AdminSetting.Network.CIPFiltering, _
             ByRef dest As DataObjectV23.Device.AdminSetting.Network.CIPFiltering) _
             As DataObjectV23.Device.AdminSetting.Network.CIPFiltering
 
@@ -38,7 +38,7 @@ Public Class CIPFiltering
     ''' new result and takes no destination.
     ''' </summary>
     Public Shared Function ConvertList( _
-           ByVal sourceList As DataObjectV322.Device.AdminSetting.Network.Parameter.CFilteringAddressRange) _
+           ByVal sourceList As DataObjectV32.Device.AdminSetting.Network.Parameter.CFilteringAddressRange) _
            As DataObjectV23.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
 
         'V30の構造に変換する

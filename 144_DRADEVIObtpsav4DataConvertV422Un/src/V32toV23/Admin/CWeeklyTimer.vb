@@ -1,4 +1,4 @@
-Imports DataObjectV322=DRADEVIO.bt.psa.v3.DataObjectV32
+Imports DataObjectV32=DRADEVIO.bt.psa.v3.DataObjectV32
 Imports DataObjectV30=DRADEVIO.bt.psa.v3.DataObjectV30
 Imports DataObjectV23=DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DataObjectV20=DRADEVIO.bt.psa.v2.DataObject
@@ -10,7 +10,7 @@ Namespace V32toV23.Admin
 ''' of V30.
 ''' </summary>
 Public Class CWeeklyTimer
-    Public Overloads Shared Function ConvertItem(ByVal source As DataObjectV322.Device.AdminSetting.Permanent.CWeeklyTimer, _
+    Public Overloads Shared Function ConvertItem(ByVal source As DataObjectV32.Device.AdminSetting.Permanent.CWeeklyTimer, _
                                              ByRef dest As DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer _
                                              ) As DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer
 
@@ -29,14 +29,14 @@ Public Class CWeeklyTimer
     ''' The timer setting list is converted without a destination; the V30 collection exists only
     ''' for the length of this call.
     ''' </summary>
-    Public Shared Function ConvertList(ByVal sourceList As DataObjectV322.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection) _
+    Public Shared Function ConvertList(ByVal sourceList As DataObjectV32.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection) _
                                      As DataObjectV23.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
         Dim v30WeeklyTimerSetting As DataObjectV30.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection = _
              v4.DataConvertV422.UnityToUnity.V32toV30.Admin.CWeeklyTimer.ConvertList(sourceList)
         Return v4.DataConvertV422.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(v30WeeklyTimerSetting)
     End Function
 
-    Public Overloads Shared Function ConvertLunchTime(ByVal source As DataObjectV322.Device.AdminSetting.Permanent.Parameter.CLunchTime, _
+    Public Overloads Shared Function ConvertLunchTime(ByVal source As DataObjectV32.Device.AdminSetting.Permanent.Parameter.CLunchTime, _
                                              ByRef dest As DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime _
                                              ) As DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime
 
@@ -49,7 +49,7 @@ Public Class CWeeklyTimer
         Return v4.DataConvertV422.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(v30LunchTime, dest)
     End Function
 
-    Public Overloads Shared Function ConvertOverTime(ByVal source As DataObjectV322.Device.AdminSetting.Permanent.Parameter.COverTime, _
+    Public Overloads Shared Function ConvertOverTime(ByVal source As DataObjectV32.Device.AdminSetting.Permanent.Parameter.COverTime, _
                                              ByRef dest As DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime _
                                              ) As DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime
 

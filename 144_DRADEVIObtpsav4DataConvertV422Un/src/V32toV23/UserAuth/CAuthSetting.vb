@@ -1,4 +1,4 @@
-Imports DataObjectV322=DRADEVIO.bt.psa.v3.DataObjectV32
+Imports DataObjectV32=DRADEVIO.bt.psa.v3.DataObjectV32
 Imports DataObjectV30=DRADEVIO.bt.psa.v3.DataObjectV30
 Imports DataObjectV23=DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DataObjectV20=DRADEVIO.bt.psa.v2.DataObject
@@ -19,7 +19,7 @@ Public Class CAuthSetting
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Shared Function ConvertItem( _
-        ByVal source As DataObjectV322.Device.UserAuth.CAuthSetting, _
+        ByVal source As DataObjectV32.Device.UserAuth.CAuthSetting, _
         ByRef dest As DataObjectV23.Device.UserAuth.CAuthSetting) _
         As DataObjectV23.Device.UserAuth.CAuthSetting
 
@@ -37,7 +37,7 @@ Public Class CAuthSetting
     ''' V30-to-V23 ConvertList.
     ''' </summary>
     Public Shared Function ConvertList( _
-            ByVal source As DataObjectV322.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) _
+            ByVal source As DataObjectV32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) _
             As DataObjectV23.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
 
         '１．V30の構造に変換する

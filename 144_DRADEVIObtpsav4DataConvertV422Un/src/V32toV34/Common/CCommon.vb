@@ -23,20 +23,20 @@ Namespace V32toV34.Common
             ' Each v3.2 flag maps to the v3.4 member of the same name. A value outside these seven
             ' falls through, and the function then returns the enum's default (0).
             Select Case objEditFlag
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.LogicalAdd
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.LogicalAdd
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.LogicalDel
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.LogicalDel
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.LogicalEdit
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.LogicalEdit
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Non
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Non
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -2,7 +2,7 @@ Option Strict On
 
 Imports V32 = DRADEVIO.bt.psa.v3.DataObjectV32
 Imports V34 = DRADEVIO.bt.psa.v4.DataObjectV34
-Imports CUtility = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V32toV34.Common.CCommon
+Imports CUtility = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V32toV34.Common.CCommon
 
 Namespace V32toV34.UserAuth
     ''' <summary>
@@ -447,8 +447,8 @@ Namespace V32toV34.UserAuth
             ' such as .EditFlag ByRef works because VB writes the changed value back after the
             ' call.
             Select Case enmEditFlag
-                Case V34.Device.Common.CEnumDefine.EEditFlag.Set
-                    enmEditFlag = V34.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case V34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = V34.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case Else
                     '処理なし
             End Select

@@ -21,13 +21,13 @@ Namespace V32toV40.UserAuth
             If (dest Is Nothing) Then dest = New v4.DataObjectV40.Device.UserAuth.CAuthSetting()
 
             'EditFlag
-            dest.EditFlag = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.GetEditFlag(source.EditFlag)
+            dest.EditFlag = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.GetEditFlag(source.EditFlag)
 
             'CommonMode
             With dest.CommonMode
                 .LimitAction = source.CommonMode.LimitAction
-                .IsNoAuthPrintOn = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.CommonMode.NoAuthPrintOn)
-                .IsNoAuthPullScanOn = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.CommonMode.NoAuthPullScanOn)
+                .IsNoAuthPrintOn = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.CommonMode.NoAuthPrintOn)
+                .IsNoAuthPullScanOn = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.CommonMode.NoAuthPullScanOn)
             End With
 
             'AuthMode
@@ -37,20 +37,20 @@ Namespace V32toV40.UserAuth
                 ' the nested With blocks.
                 _strAuthType = source.AuthMode.AuthType
                 .AuthType = source.AuthMode.AuthType
-                .IsListOn = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ListOn)
+                .IsListOn = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ListOn)
                 .AssignedAuthUser = source.AuthMode.AssignedAuthUser
-                .IsPublicUser = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.PublicUser)
-                .IsBoxAdmin = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.BoxAdmin)
+                .IsPublicUser = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.PublicUser)
+                .IsBoxAdmin = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.BoxAdmin)
 
                 Dim _DesServer As v4.DataObjectV40.Device.UserAuth.Parameter.CServerSetting = .ServerSetting
 
                 With _DesServer.FunctionLimit
-                    .IsEnablePrint = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnablePrint)
-                    .IsEnableScan = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnableScan)
-                    .IsEnableFaxSend = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend)
-                    .IsEnableCopy = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnableCopy)
-                    .IsEnablePrintSend = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend)
-                    .IsEnableBox = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnableBox)
+                    .IsEnablePrint = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnablePrint)
+                    .IsEnableScan = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnableScan)
+                    .IsEnableFaxSend = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend)
+                    .IsEnableCopy = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnableCopy)
+                    .IsEnablePrintSend = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend)
+                    .IsEnableBox = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.AuthMode.ServerSetting.FunctionLimit.EnableBox)
                     ' Copied as is, unlike the other flags, which go through ChengeBoolean.
                     .IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb
                 End With
@@ -149,35 +149,35 @@ Namespace V32toV40.UserAuth
                 .TrackName = source.PublicUserSetting.TrackName
 
                 With .FunctionLimit
-                    .IsEnablePrint = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnablePrint)
-                    .IsEnableScan = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnableScan)
-                    .IsEnablePrintSend = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnablePrintSend)
-                    .IsEnableCopy = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnableCopy)
-                    .IsEnableFaxSend = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnableFaxSend)
-                    .IsEnableBox = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnableBox)
+                    .IsEnablePrint = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnablePrint)
+                    .IsEnableScan = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnableScan)
+                    .IsEnablePrintSend = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnablePrintSend)
+                    .IsEnableCopy = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnableCopy)
+                    .IsEnableFaxSend = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnableFaxSend)
+                    .IsEnableBox = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.FunctionLimit.EnableBox)
                     ' Copied as is, like the server-side scan-to-USB flag.
                     .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
                 End With
 
                 With .TotalPrint
                     .Limit = source.PublicUserSetting.TotalPrint.Limit
-                    .IsLimitOn = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.TotalPrint.LimitOn)
+                    .IsLimitOn = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.TotalPrint.LimitOn)
                 End With
 
                 With .BwPrint
-                    .IsLimitOn = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.BwPrint.LimitOn)
-                    .IsPrint = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.BwPrint.Print)
+                    .IsLimitOn = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.BwPrint.LimitOn)
+                    .IsPrint = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.BwPrint.Print)
                     .Limit = source.PublicUserSetting.BwPrint.Limit
                 End With
 
                 With .ColorPrint
-                    .IsLimitOn = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.ColorPrint.LimitOn)
-                    .IsPrint = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.ColorPrint.Print)
+                    .IsLimitOn = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.ColorPrint.LimitOn)
+                    .IsPrint = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.ColorPrint.Print)
                     .Limit = source.PublicUserSetting.ColorPrint.Limit
                 End With
 
                 With .ColorSend
-                    .IsSend = v4.DataConvertV41.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.ColorSend.Send)
+                    .IsSend = v4.DataConvertV40.UnityToUnity.V32toV40.Common.CCommon.ChengeBoolean(source.PublicUserSetting.ColorSend.Send)
                 End With
             End With
 
@@ -262,8 +262,8 @@ Namespace V32toV40.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

@@ -28,9 +28,9 @@ Namespace V32toV42.Address
 
             Select Case source.WhatIsMySendMode()
 
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.GroupAddress, _
-                    v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Ldap, _
-                    v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Profile
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.GroupAbbr, _
+                    v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

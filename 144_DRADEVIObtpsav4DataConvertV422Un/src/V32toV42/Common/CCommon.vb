@@ -12,20 +12,20 @@ Namespace V32toV42.Common
             Dim editFlag As DestFlag
 
             Select Case objEditFlag
-                Case SourceFlag.Update
-                    editFlag = DestFlag.Update
-                Case SourceFlag.None
-                    editFlag = DestFlag.None
-                Case SourceFlag.New_Renamed
-                    editFlag = DestFlag.New_Renamed
-                Case SourceFlag.Delete
-                    editFlag = DestFlag.Delete
-                Case SourceFlag.Modify
-                    editFlag = DestFlag.Modify
-                Case SourceFlag.Move
-                    editFlag = DestFlag.Move
-                Case SourceFlag.Copy
-                    editFlag = DestFlag.Copy
+                Case SourceFlag.Modified
+                    editFlag = DestFlag.Modified
+                Case SourceFlag.Appended
+                    editFlag = DestFlag.Appended
+                Case SourceFlag.Deleted
+                    editFlag = DestFlag.Deleted
+                Case SourceFlag.Registered
+                    editFlag = DestFlag.Registered
+                Case SourceFlag.NotRegistered
+                    editFlag = DestFlag.NotRegistered
+                Case SourceFlag.OnError
+                    editFlag = DestFlag.OnError
+                Case SourceFlag.OnErrorDuplicate
+                    editFlag = DestFlag.OnErrorDuplicate
             End Select
 
             ' An unlisted source value returns the destination enum's zero value instead of

@@ -74,8 +74,8 @@ Namespace V32toV42.UserAuth
             ' for example, eNew stays eNew. The change is made through ByRef, so the caller's
             ' variable holds the result.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eCommon
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Sub

@@ -15,20 +15,20 @@ Namespace V32toV421.Common
             ' Changed becomes Modified, and the other names map one to one. Any value not listed
             ' falls through and returns the enum's default value.
             Select Case objEditFlag
-                Case ov32.CEnumDefine.EEditFlag.Add
-                    Return Device.Common.CEnumDefine.EEditFlag.Add
-                Case ov32.CEnumDefine.EEditFlag.None
-                    Return Device.Common.CEnumDefine.EEditFlag.None
-                Case ov32.CEnumDefine.EEditFlag.Changed
+                Case ov32.CEnumDefine.EEditFlag.Modified
                     Return Device.Common.CEnumDefine.EEditFlag.Modified
-                Case ov32.CEnumDefine.EEditFlag.Delete
-                    Return Device.Common.CEnumDefine.EEditFlag.Delete
-                Case ov32.CEnumDefine.EEditFlag.BulkNext
-                    Return Device.Common.CEnumDefine.EEditFlag.BulkNext
-                Case ov32.CEnumDefine.EEditFlag.BulkEnd
-                    Return Device.Common.CEnumDefine.EEditFlag.BulkEnd
-                Case ov32.CEnumDefine.EEditFlag.ModifiedSort
-                    Return Device.Common.CEnumDefine.EEditFlag.ModifiedSort
+                Case ov32.CEnumDefine.EEditFlag.Appended
+                    Return Device.Common.CEnumDefine.EEditFlag.Appended
+                Case ov32.CEnumDefine.EEditFlag.Deleted
+                    Return Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case ov32.CEnumDefine.EEditFlag.Registered
+                    Return Device.Common.CEnumDefine.EEditFlag.Registered
+                Case ov32.CEnumDefine.EEditFlag.NotRegistered
+                    Return Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case ov32.CEnumDefine.EEditFlag.OnError
+                    Return Device.Common.CEnumDefine.EEditFlag.OnError
+                Case ov32.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

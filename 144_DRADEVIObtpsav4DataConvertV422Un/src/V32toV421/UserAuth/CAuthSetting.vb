@@ -276,8 +276,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
         ' Only EDIT_DELETE is changed, to NO_EDIT. Every other flag is left as it is.
         Select Case enmEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.EDIT_DELETE
-                enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NO_EDIT
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 

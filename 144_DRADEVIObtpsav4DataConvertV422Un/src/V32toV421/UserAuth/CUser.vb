@@ -56,8 +56,8 @@ Namespace V32toV421.UserAuth
                 ' arrChange {2, 4}.
                 For intCount = intStartIndex To destList.Count - 1
                     Select Case destList(intCount).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one slot per match and stays Nothing until the
                             ' first match. The empty check below must therefore come before any
                             ' use of it.
@@ -80,9 +80,9 @@ Namespace V32toV421.UserAuth
                 Dim sourceObj As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo
                 For Each sourceObj In sourceList
                     Select Case sourceObj.EditFlag
-                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                             DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                             Call ConvertItem(sourceObj, destList(arrChange(intIdx)))
                             intIdx += 1
                     End Select

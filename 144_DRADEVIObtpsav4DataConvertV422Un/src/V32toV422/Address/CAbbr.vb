@@ -60,7 +60,7 @@ Namespace V32toV422.Address
                         '変更・・・・条件に一致するデータを取得 存在・・・SearchKeyで比較
                         '何もしない（変更フラグ0,1,3）
                         Select Case .Item(i).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Change
+                            Case Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Records the positions of Change and Add rows in order, and ReDim
                                 ' Preserve grows the array by one each time. Example: with
                                 ' intStartIndex 2 and rows 2 to 5 flagged None, Change, Add, None,
@@ -68,7 +68,7 @@ Namespace V32toV422.Address
                                 ReDim Preserve index(indexCount)
                                 index(indexCount) = i
                                 indexCount += 1
-                            Case Device.Common.CEnumDefine.EEditFlag.Add
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve index(indexCount)
                                 index(indexCount) = i
                                 indexCount += 1
@@ -85,9 +85,9 @@ Namespace V32toV422.Address
                         ' 2.
                         For Each item As DataObjectV32.Device.Address.CAbbr In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(item) = True Then
                                         ' If an eligible item remains after every recorded row is
                                         ' used, index(SortTypeCount) throws
@@ -117,9 +117,9 @@ Namespace V32toV422.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV32.Device.Address.CAbbr) As Boolean
             ' Any send mode other than these three counts as supported.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV32.Device.Common.CEnumDefine.SendModeType.NC, _
-                     DataObjectV32.Device.Common.CEnumDefine.SendModeType.SPOOL, _
-                     DataObjectV32.Device.Common.CEnumDefine.SendModeType.FAXSHREAD
+                Case DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV32.Device.Common.CEnumDefine.SendModeType.Fax
                     Return False
                 Case Else
                     Return True

@@ -10,27 +10,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DeviceLocalData
-                Return CEnumDefine.EEditFlag.DeviceLocalData
-
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Nothing
-                Return CEnumDefine.EEditFlag.Nothing
-
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoOpration
-                Return CEnumDefine.EEditFlag.NoOpration
-
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NewAdd
-                Return CEnumDefine.EEditFlag.NewAdd
-
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                Return CEnumDefine.EEditFlag.Update
-
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return CEnumDefine.EEditFlag.Delete
-
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Del_Add
-                Return CEnumDefine.EEditFlag.Del_Add
-
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CEnumDefine.EEditFlag.Deleted
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

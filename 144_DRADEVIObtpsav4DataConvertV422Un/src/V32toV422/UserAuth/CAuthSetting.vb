@@ -262,8 +262,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag)
         ' Only Update is changed, to DeviceLocalData. Every other value is left as it is.
         Select Case enmEditFlag
-            Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
-                enmEditFlag = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeviceLocalData
+            Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
             Case Else
         End Select
     End Sub

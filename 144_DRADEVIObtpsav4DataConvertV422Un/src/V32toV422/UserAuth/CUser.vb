@@ -48,7 +48,7 @@ Namespace V32toV422.UserAuth
                     ' with Count 5, start 1 and flags on items 2 and 4, the result is {2, 4}.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.New_Renamed, EEditFlag.Modify
+                            Case EEditFlag.Appended, EEditFlag.Modified
                                 ReDim Preserve upDateFlag(upDateindex)
                                 upDateFlag(upDateindex) = i
                                 upDateindex = upDateindex + 1
@@ -65,7 +65,7 @@ Namespace V32toV422.UserAuth
                         ' do not use up an index.
                         For Each source As v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case EEditFlag.None, EEditFlag.Update, EEditFlag.Delete
+                                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Deleted
                                     ConvertItem(source, destList.Item(upDateFlag(num)))
 
                                     num = num + 1

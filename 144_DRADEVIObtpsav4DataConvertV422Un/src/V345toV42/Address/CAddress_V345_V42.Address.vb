@@ -32,8 +32,8 @@ Namespace V345toV42.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.IFaxMode, _
-                     DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.WebBoxMode, DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.OfficeDocumentMode
+                Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.Ifax, _
+                     DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.Box, DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

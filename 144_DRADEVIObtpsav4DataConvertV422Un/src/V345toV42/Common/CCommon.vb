@@ -42,26 +42,26 @@ Namespace V345toV42.Common
             ' members differently. A value outside these seven cases matches no branch and returns
             ' the V4.2 enum's default value.
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_EDITABLE
-                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_EDITABLE)
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified)
 
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NOT_VISIBLE
-                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOT_VISIBLE)
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered)
 
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_NOT_EDITABLE_GRAY
-                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_NOT_EDITABLE_GRAY)
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified)
 
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_NOT_EDITABLE_BLACK
-                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_NOT_EDITABLE_BLACK)
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified)
 
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_NOT_EDITABLE_BLUE
-                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_NOT_EDITABLE_BLUE)
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified)
 
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_EDITABLE_ACTIVITI
-                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_EDITABLE_ACTIVITI)
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified)
 
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_NOT_EDITABLE_ACTIVITI
-                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.VISIBLE_AND_NOT_EDITABLE_ACTIVITI)
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return (DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified)
 
             End Select
 

@@ -8,21 +8,20 @@ Namespace V345toV421.Common
 
             ' A value not listed here returns the default (zero) value of the V421 enum.
             Select Case objEditFlag
-                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modify
-                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.FactoryDefault
-                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.FactoryDefault
-                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ModifyColorReset
-                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ModifyColorReset
-                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DeleteColorReset
-                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DeleteColorReset
-
+                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    _result = v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return _result

@@ -18,20 +18,20 @@ Namespace V345toV422.Common
             ' Flags are matched by name, not by numeric value, so the two enums may number their
             ' members differently.
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
-                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UpdateAdd
-                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UpdateAdd
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
-                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objResultEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' A value not listed above leaves objResultEditFlag at its default of zero, which is

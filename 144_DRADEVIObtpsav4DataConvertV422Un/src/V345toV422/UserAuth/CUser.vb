@@ -33,8 +33,8 @@ Namespace V345toV422.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.New_Data, _
-                                  DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ChangeAddrStore
+                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                  DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one slot per match, so its length always
                                 ' equals intModifiedItemCount.
                                 ReDim Preserve intModifiedItemIndex(intModifiedItemCount)
@@ -50,9 +50,9 @@ Namespace V345toV422.UserAuth
                         ' items than recorded slots, or the index lookup throws.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Replace
+                                Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(sourceItem, .Item(intModifiedItemIndex(intCount)))
                                     intCount += 1
                             End Select

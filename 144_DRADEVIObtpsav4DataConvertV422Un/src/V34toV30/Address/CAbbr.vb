@@ -3,8 +3,8 @@ Imports DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V34toV30.Common
 Imports V34DO = DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address
 Imports V31DO = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address
 Imports V30DO = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address
-Imports V34toV31 = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V34toV31.Address.CAbbr
-Imports V31toV30 = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V31toV30.Address.CAbbr
+Imports StepV34toV31 = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V34toV31.Address.CAbbr
+Imports StepV31toV30 = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V31toV30.Address.CAbbr
 
 Namespace V34toV30.Address
     ''' <summary>
@@ -17,20 +17,20 @@ Namespace V34toV30.Address
         ''' data the older format lacks.
         ''' </summary>
         Shared Function CreateCollection(ByVal sourceList As V34DO.CAbbrCollection) As V30DO.CAbbrCollection
-            Dim v30Collection As V31DO.CAbbrCollection = V34toV31.CreateCollection(sourceList)
-            Return V31toV30.CreateCollection(v30Collection)
+            Dim v30Collection As V31DO.CAbbrCollection = StepV34toV31.CreateCollection(sourceList)
+            Return StepV31toV30.CreateCollection(v30Collection)
         End Function
 
         Shared Function MoveCollection(ByVal sourceList As V34DO.CAbbrCollection, ByRef destList As CAbbrCollection, ByVal intStartIndex As Integer) As Integer
             ' The V31 list is built new, and then only the V31-to-V30 step writes into destList
             ' from intStartIndex.
-            Dim v31Collection As V31DO.CAbbrCollection = V34toV31.CreateCollection(sourceList)
-            Return V31toV30.MoveCollection(v31Collection, destList, intStartIndex)
+            Dim v31Collection As V31DO.CAbbrCollection = StepV34toV31.CreateCollection(sourceList)
+            Return StepV31toV30.MoveCollection(v31Collection, destList, intStartIndex)
         End Function
 
         Shared Function ConvertItem(ByVal source As V34DO.CAbbr, ByRef dest As V30DO.CAbbr) As V30DO.CAbbr
-            Dim V31Item As V31DO.CAbbr = V34toV31.ConvertItem(source, Nothing)
-            Return V31toV30.ConvertItem(V31Item, dest)
+            Dim V31Item As V31DO.CAbbr = StepV34toV31.ConvertItem(source, Nothing)
+            Return StepV31toV30.ConvertItem(V31Item, dest)
         End Function
 
         ''' <summary>

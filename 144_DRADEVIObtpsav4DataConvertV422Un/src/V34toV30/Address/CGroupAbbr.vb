@@ -2,8 +2,8 @@ Imports DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address
 Imports V34DO = DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address
 Imports V31DO = DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address
 Imports V30DO = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address
-Imports V34toV31 = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V34toV31.Address.CGroupAbbr
-Imports V31toV30 = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V31toV30.Address.CGroupAbbr
+Imports StepV34toV31 = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V34toV31.Address.CGroupAbbr
+Imports StepV31toV30 = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V31toV30.Address.CGroupAbbr
 
 Namespace V34toV30.Address
     ''' <summary>
@@ -17,16 +17,16 @@ Namespace V34toV30.Address
         Public Shared Function Convert(ByVal sourceList As V34DO.CGroupAbbrCollection) As V30DO.CGroupAbbrCollection
 
             Dim V31Result As New V31DO.CGroupAbbrCollection()
-            V31Result = V34toV31.Convert(sourceList)
-            Return V31toV30.Convert(V31Result)
+            V31Result = StepV34toV31.Convert(sourceList)
+            Return StepV31toV30.Convert(V31Result)
 
         End Function
 
         Public Shared Function Convert(ByVal source As V34DO.CGroupAbbr) As V30DO.CGroupAbbr
 
             ' A single group takes the same two steps as the list.
-            Dim V31Result As V31DO.CGroupAbbr = V34toV31.Convert(source)
-            Return V31toV30.Convert(V31Result)
+            Dim V31Result As V31DO.CGroupAbbr = StepV34toV31.Convert(source)
+            Return StepV31toV30.Convert(V31Result)
 
         End Function
 

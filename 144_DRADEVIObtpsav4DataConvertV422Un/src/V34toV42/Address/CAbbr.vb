@@ -33,9 +33,9 @@ Namespace V34toV42.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV34.Device.Address.CAbbr) As Boolean
             IsEnableSendMode = True
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.PHONEBOOK, _
-                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.UCS_STORE, _
-                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.HD_STORE
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
         End Function

@@ -10,20 +10,20 @@ Namespace V34toV42.Common
         ''' </summary>
         Public Overloads Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV42.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD
-                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE
-                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.REMOVE
-                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.REMOVE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.TEMP_ADD
-                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.TEMP_ADD
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.TEMP_REMOVE
-                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.TEMP_REMOVE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.TEMP_UPDATE
-                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.TEMP_UPDATE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    GetEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -77,8 +77,8 @@ Namespace V34toV42.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit_WithoutPassword
-                    enmEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Sub

@@ -13,19 +13,19 @@ Namespace V34toV421.Common
             ' so the function returns the enum's default value.
             Select Case objEditFlag
                 Case 1
-                    Return CEnumDefine.EEditFlag.ChangeItem
+                    Return CEnumDefine.EEditFlag.Registered
                 Case 0
-                    Return CEnumDefine.EEditFlag.NoEdit
+                    Return CEnumDefine.EEditFlag.Modified
                 Case 2
-                    Return CEnumDefine.EEditFlag.AddNew
+                    Return CEnumDefine.EEditFlag.Appended
                 Case 3
-                    Return CEnumDefine.EEditFlag.ModifyAndDELETE
+                    Return CEnumDefine.EEditFlag.Deleted
                 Case 4
-                    Return CEnumDefine.EEditFlag.AddNewAndDELETE
+                    Return CEnumDefine.EEditFlag.Deleted
                 Case 5
-                    Return CEnumDefine.EEditFlag.DELETE
+                    Return CEnumDefine.EEditFlag.Deleted
                 Case 6
-                    Return CEnumDefine.EEditFlag.Modify
+                    Return CEnumDefine.EEditFlag.Modified
             End Select
 
         End Function

@@ -262,8 +262,8 @@ Namespace V34toV421.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As V421.Device.Common.CEnumDefine.EEditFlag)
             Dim source As V421.Device.Common.CEnumDefine.EEditFlag = enmEditFlag
-            If source = V421.Device.Common.CEnumDefine.EEditFlag.Delete Then
-                enmEditFlag = V421.Device.Common.CEnumDefine.EEditFlag.Add
+            If source = V421.Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                enmEditFlag = V421.Device.Common.CEnumDefine.EEditFlag.Appended
             End If
         End Sub
 

@@ -10,20 +10,20 @@ Public Class CCommon
         Dim retEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoAction
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoAction
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Reserved1
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Reserved1
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Reserved2
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Reserved2
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Reserved3
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Reserved3
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return retEditFlag

@@ -234,8 +234,8 @@ Public Class CAuthSetting
 	''' </summary>
 	Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Reserved1
-                enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 	End Sub
 #End Region

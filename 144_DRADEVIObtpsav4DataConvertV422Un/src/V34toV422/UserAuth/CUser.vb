@@ -46,8 +46,8 @@ Namespace V34toV422.UserAuth
                     For i = intStartIndex To .Count - 1
                         ' Collects, in list order, the indices of destination items flagged ADD or
                         ' UPDATE. Those are the only slots that get filled.
-                        If (.Item(i).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ADD Or _
-                           .Item(i).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UPDATE) Then
+                        If (.Item(i).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended Or _
+                           .Item(i).EditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                             ' Grows the index array by one slot per hit, keeping earlier entries.
                             ReDim Preserve intaDestIndex(intDestCount)
                             intaDestIndex(intDestCount) = i
@@ -62,7 +62,7 @@ Namespace V34toV422.UserAuth
                             ' or UPDATE destination item. REMOVE and TEMP_ source items are
                             ' skipped and use no slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, .Item(intaDestIndex(intc)))
                                     intc += 1
                             End Select

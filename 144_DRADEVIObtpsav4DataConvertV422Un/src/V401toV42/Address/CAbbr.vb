@@ -60,9 +60,9 @@ Namespace V401toV42.Address
             ' IP fax, IP SMTP and undefined send modes give False. Any other mode gives True,
             ' including ones added to the enum later. A Nothing source throws.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.IPFax _
-                   , DataObjectV401.Device.Common.CEnumDefine.SendModeType.IPSmtp _
-                   , DataObjectV401.Device.Common.CEnumDefine.SendModeType.SendModeNotDefined
+                Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.Fax _
+                   , DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                   , DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -18,30 +18,20 @@ Namespace V401toV42.Common
 
             '編集フラグの変換処理
             Select Case objEditFlag
-                ' Members are matched by name, not by their underlying numbers, so the two enums
-                ' may number them differently. A member added to the V401 enum needs its own Case
-                ' here, or it silently maps to the zero value.
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-                    '追加
-                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Del
-                    '削除
-                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Del
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Rep
-                    '変更
-                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Rep
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.FSnd
-                    '初期化
-                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.FSnd
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.MDel
-                    '複数削除
-                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MDel
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.MRep
-                    '複数変更
-                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MRep
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ArRep
-                    '配列要素入れ替え
-                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ArRep
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objReturn = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objReturn

@@ -17,20 +17,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(objEditFlag As DataObjectV401.Device.Common.CEnumDefine.EEditFlag) As DataObjectV421.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NEW
-                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NEW
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UPDATE
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CHANGE_STATE
-                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.CHANGE_STATE
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.PARTIAL_DELTED
-                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.PARTIAL_DELTED
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.PARTIAL_UPDATE
-                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.PARTIAL_UPDATE
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.LOAD_BUT_NOTHING
-                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.LOAD_BUT_NOTHING
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -60,7 +60,7 @@ Namespace V401toV422.UserAuth
                     For intI = intStartIndex To .Count - 1
                         Select Case .Item(intI).EditFlag
                             Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted _
-                                , DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Unfound
+                                , DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' intArray collects the free slot indexes in ascending order and
                                 ' grows by one per hit. For example, free slots at 3 and 7 give
                                 ' {3, 7}.
@@ -80,9 +80,9 @@ Namespace V401toV422.UserAuth
                         ' intArray(intEdit) throws IndexOutOfRangeException.
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Unchanged _
-                                   , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Updated _
-                                   , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Added
+                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                   , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                   , DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing dest item is passed in, so it is updated in
                                     ' place and keeps its position in destList.
                                     ConvertItem(source, .Item(intArray(intEdit)))

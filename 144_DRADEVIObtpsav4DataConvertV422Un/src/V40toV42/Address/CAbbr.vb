@@ -23,9 +23,9 @@ Namespace V40toV42.Address
         Private Shared Function IsEnableSendMode(ByVal source As V40.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
 
-                Case V40.Device.Common.CEnumDefine.SendModeType.Bonjour_Print, _
-                     V40.Device.Common.CEnumDefine.SendModeType.OpenAPI, _
-                     V40.Device.Common.CEnumDefine.SendModeType.ScanToUSB
+                Case V40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V40.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

@@ -9,20 +9,20 @@ Namespace V40toV42.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As V40.Device.Common.CEnumDefine.EEditFlag) As V42.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return V42.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return V42.Device.Common.CEnumDefine.EEditFlag.Added
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return V42.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V42.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case V40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return V42.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Enable
-                    Return V42.Device.Common.CEnumDefine.EEditFlag.Enable
-                Case V40.Device.Common.CEnumDefine.EEditFlag.NoData
-                    Return V42.Device.Common.CEnumDefine.EEditFlag.NoData
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return V42.Device.Common.CEnumDefine.EEditFlag.Update
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -79,8 +79,8 @@ Namespace V40toV42.UserAuth
 
       Select Case enmEditFlag
           'デフォルト
-        Case Is = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Default
-          enmEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
+        Case Is = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+          enmEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
       End Select
 
     End Sub

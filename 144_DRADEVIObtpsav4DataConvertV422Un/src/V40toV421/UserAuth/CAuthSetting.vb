@@ -271,8 +271,8 @@ Namespace V40toV421.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As V421.Device.Common.CEnumDefine.EEditFlag)
             ' Only Delete is changed, to Update. Every other flag value is left as it is.
             Select Case enmEditFlag
-                Case V421.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = V421.Device.Common.CEnumDefine.EEditFlag.Update
+                Case V421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = V421.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

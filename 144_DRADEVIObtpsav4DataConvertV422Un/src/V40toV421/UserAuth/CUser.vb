@@ -58,8 +58,8 @@ Public Class CUser
                 For i = intStartIndex To .Count - 1
                     Select Case CType(.Item(i), V421UserAuth.CUserInfo).EditFlag
 
-                        Case V421Enum.EEditFlag.Delete, _
-                             V421Enum.EEditFlag.Update
+                        Case V421Enum.EEditFlag.Deleted, _
+                             V421Enum.EEditFlag.Modified
                             ' The index array grows by one slot per match, so intArrayIndex holds
                             ' exactly intCount entries.
                             ReDim Preserve intArrayIndex(intCount)
@@ -77,7 +77,7 @@ Public Class CUser
                             ' Source users flagged Delete are skipped and use up no target slot.
                             ' The number of remaining users must not exceed intCount, because each
                             ' one takes the next collected index.
-                            Case V40Enum.EEditFlag.None, V40Enum.EEditFlag.Add, V40Enum.EEditFlag.Update
+                            Case V40Enum.EEditFlag.Registered, V40Enum.EEditFlag.Appended, V40Enum.EEditFlag.Modified
                                 ' The return value is discarded, so the target entry changes only
                                 ' through the object passed in.
                                 ConvertItem(userData, .Item(intArrayIndex(intSourceCounter)))

@@ -24,22 +24,20 @@ Namespace V40toV422.Common
 
             ' Maps member to member by name, so the two enums need not share numeric values.
             Select Case objEditFlag
-
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Entry
-                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Entry
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Invalidate
-                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Invalidate
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.CancelEdit
-                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CancelEdit
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ReBuild
-                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ReBuild
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Indexing
-                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Indexing
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ForcedReBuild
-                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ForcedReBuild
-
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -309,8 +309,8 @@ Namespace V40toV422.UserAuth
         Private Shared Sub SetEditFlag( ByRef enmEditFlag As v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag )
             ' Only ReBuild is rewritten, to Entry. Every other flag is left as it is.
             Select Case ( enmEditFlag )
-                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ReBuild
-                    enmEditFlag = v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Entry
+                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

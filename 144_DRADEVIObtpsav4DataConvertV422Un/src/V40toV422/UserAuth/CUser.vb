@@ -42,8 +42,8 @@ Namespace V40toV422.UserAuth
                     ' indexes {2, 4, 5}.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case V422.Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case V422.Device.Common.CEnumDefine.EEditFlag.Enable
+                            Case V422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case V422.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -58,7 +58,7 @@ Namespace V40toV422.UserAuth
                         ' users.
                         For Each sourceUserInfo As V40.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceUserInfo.EditFlag
-                                Case V40.Device.Common.CEnumDefine.EEditFlag.Added, V40.Device.Common.CEnumDefine.EEditFlag.Add, V40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                Case V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The slot object is updated in place, so its reference in
                                     ' destList is kept.
                                     ConvertItem(sourceUserInfo, .Item(indexes(index)))

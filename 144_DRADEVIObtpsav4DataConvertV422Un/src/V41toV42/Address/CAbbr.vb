@@ -48,7 +48,7 @@ Namespace V41toV42.Address
             ' Group address, family code and group code destinations count as unusable. Every
             ' other send mode counts as usable.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.GroupAddress, DataObjectV41.Device.Common.CEnumDefine.SendModeType.FamilyCode, DataObjectV41.Device.Common.CEnumDefine.SendModeType.GroupCode
+                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.GroupAbbr, DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV41.Device.Common.CEnumDefine.SendModeType.GroupAbbr
                     Return False
 
                 Case Else

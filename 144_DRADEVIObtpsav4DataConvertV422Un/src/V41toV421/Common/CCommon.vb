@@ -20,20 +20,20 @@ Namespace V41toV421.Common
             ' the default of the 421 enum, the value zero, so any new member added to the 41 enum
             ' needs a matching Case.
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.COM_EDITFLAG_EDITABLE
-                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.READ_WRITE
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.COM_EDITFLAG_NOTCARE
-                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NOT_CARE
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.COM_EDITFLAG_NOTDISPLAY
-                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NOT_DISPLAY
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.COM_EDITFLAG_NOTDISPLAY_CANNOTEDIT
-                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NOT_DISPLAY_CANNOT_EDIT
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.COM_EDITFLAG_READONLY
-                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.READ_ONLY
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.COM_EDITFLAG_READONLY_FILLED_BY_ASTERISK
-                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.READ_ONLY_FILLED_BY_ASTERISK
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.COM_EDITFLAG_READONLY_NOTDISPLAY_IN_ADDRESSLIST
-                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.READ_ONLY_NOT_DISPLAY_IN_ADDRESS_LIST
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    eConvEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return eConvEditFlag
         End Function

@@ -17,27 +17,20 @@ Namespace V41toV422.Common
             ' whose underlying value is 0. When either enum gains a member, add a Case here too,
             ' or the new flag is turned into that default.
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Moved
-                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Moved
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Added
-                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Added
-
                 Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                     GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Replaced
-                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Replaced
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Sorted
-                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Sorted
-
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                     GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteAdded
-                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeleteAdded
-
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    GetEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

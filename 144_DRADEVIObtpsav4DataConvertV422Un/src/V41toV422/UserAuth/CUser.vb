@@ -69,7 +69,7 @@ Namespace V41toV422.UserAuth
                         ' Only slots marked Add or Modify receive data, and their indexes are
                         ' collected in ascending order. For example, flags None, Add, None, Modify
                         ' at indexes 0 to 3 give slots 1 and 3.
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EEditFlagAdd, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EEditFlagModify
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve aryDestIndex(intIndex)
                             aryDestIndex(intIndex) = intTmpIndex
                             intIndex = intIndex + 1
@@ -86,9 +86,9 @@ Namespace V41toV422.UserAuth
                         ' use up no slot. The value ConvertItem returns is not needed, because it
                         ' writes into the slot object passed to it.
                         Select Case source.EditFlag
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EEditFlagNone, _
-                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EEditFlagAdd, _
-                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EEditFlagModify
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '移動処理実行
                                 ConvertItem(source, .Item(aryDestIndex(intMovedCount)))
                                 ' intMovedCount is also the position in aryDestIndex, so there

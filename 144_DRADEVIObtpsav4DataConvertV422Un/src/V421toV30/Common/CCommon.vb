@@ -10,20 +10,20 @@ Namespace V421toV30.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV30.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.IGNORE
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.IGNORE
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NOTEDIT
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NOTEDIT
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.CREATE
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CREATE
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.REFER
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.REFER
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.SUSPEND
-                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SUSPEND
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -11,20 +11,20 @@ Public Class CCommon
 			' A value not listed here leaves ret at the V3.1 enum's zero value and raises no
 			' error.
 			Select Case objEditFlag
-				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.eCreate
-					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eCreate
-				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.eDelete
-					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eDelete
-				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.eEdit
-					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eEdit
-				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.eGet
-					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eGet
-				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.eSet
-					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eSet
-				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ePing
-					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ePing
-				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.eBackup
-					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eBackup
+				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					ret = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 			Return ret
 		End Function

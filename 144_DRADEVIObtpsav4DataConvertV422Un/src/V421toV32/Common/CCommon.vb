@@ -16,20 +16,20 @@ Namespace V421toV32.Common
             ' Values are mapped by member name, so the numbers behind the two enums need not
             ' match.
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.e_Enable_Disable
-                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.e_Enable_Disable
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.e_No_Edit
-                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.e_No_Edit
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.e_Add
-                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.e_Add
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.e_Delete
-                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.e_Delete
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.e_Regist
-                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.e_Regist
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.e_Update
-                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.e_Update
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.e_Update_Disable_Member
-                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.e_Update_Disable_Member
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    EditFlgV32 = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return EditFlgV32
 

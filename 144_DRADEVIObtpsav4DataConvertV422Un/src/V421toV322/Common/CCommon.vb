@@ -17,28 +17,20 @@ Namespace V421toV322.Common
 			' Members are paired by name, not by numeric value, so the two enums may number their
 			' members differently.
 			Select Case objEditFlag
-
-				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.New
-					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.New
-
-				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-
-				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Changed
-					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Changed
-
+				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
 				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
 					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
-
-				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NewAndDeleted
-					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NewAndDeleted
-
-				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ChangedAndDeleted
-					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ChangedAndDeleted
-
-				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ChangedAndToPrivate
-					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ChangedAndToPrivate
-
+				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					EditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 			Return EditFlag

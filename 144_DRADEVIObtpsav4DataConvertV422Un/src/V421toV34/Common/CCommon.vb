@@ -7,28 +7,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV34.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.BackupSystemSetting
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.BackupSystemSetting
-
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Default
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Default
-
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.GetDeviceSettingEvent
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.GetDeviceSettingEvent
-
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.RestoreSystemSetting
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.RestoreSystemSetting
-
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.RestoreUserSetting
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.RestoreUserSetting
-
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UpdateDeviceSettingEvent
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UpdateDeviceSettingEvent
-
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UpdateDeviceSettingPollig
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UpdateDeviceSettingPollig
-
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -43,7 +43,7 @@ Namespace V421toV40.Address
                     'Find Edit Part
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AddTo
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve destIdxList(0 To destIdxCnt)
                                 destIdxList(destIdxCnt) = i
                                 destIdxCnt += 1
@@ -61,9 +61,9 @@ Namespace V421toV40.Address
                             ' Only source rows flagged NONE, Original or Delete are moved. Rows
                             ' with any other flag are skipped without using a slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Original, _
-                                     DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(sourceItem) = True Then
                                         ' The dest row is overwritten in place, EditFlag included,
                                         ' so its Modify or AddTo marker is replaced by the
@@ -95,9 +95,9 @@ Namespace V421toV40.Address
             ' MobilePhone, DvNetMode and DvUsbMode have no counterpart in the V40 format. Any
             ' other value counts as usable.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.MobilePhone, _
-                DataObjectV421.Device.Common.CEnumDefine.SendModeType.DvNetMode, _
-                DataObjectV421.Device.Common.CEnumDefine.SendModeType.DvUsbMode
+                Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

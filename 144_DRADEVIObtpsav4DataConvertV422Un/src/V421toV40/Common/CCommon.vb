@@ -15,20 +15,20 @@ Namespace V421toV40.Common
             ' unmatched flag.
             Dim ReVal As DataObjectV40.Device.Common.CEnumDefine.EEditFlag = Nothing
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Normal
-                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Normal
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
-                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None_Data
-                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None_Data
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Manual
-                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Manual
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.No_Select
-                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.No_Select
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Program
-                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Program
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DataInvalid
-                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DataInvalid
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    ReVal = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return ReVal
 

@@ -17,20 +17,20 @@ Public Class CCommon
     ' Each V421 member maps to the V401 member of the same name, so the two enums need not share
     ' numeric values.
     Select Case objEditFlag
-      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NoEdit
-        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdit
-      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify
-        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modify
-      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Append
-        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Append
-      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NoEditWithDelFlag
-        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEditWithDelFlag
-      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ModifyWithDelFlag
-        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ModifyWithDelFlag
-      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.AppendWithDelFlag
-        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AppendWithDelFlag
+      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+      Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+        objTmp = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
     End Select
     ' A value with no matching Case leaves objTmp at its default, so the V401 zero value is
     ' returned rather than an error.

@@ -49,8 +49,8 @@ Public Class CAbbr
             If (intStartIndex < (.Count - 1)) Then
                 For targetIndex = intStartIndex To .Count - 1
                     Select Case .Item(targetIndex).EditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddApp _
-                            , DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModifyApp
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' The array grows by one per hit and keeps the earlier indexes. It
                             ' stays unallocated when nothing matches, which is why the second pass
@@ -69,9 +69,9 @@ Public Class CAbbr
                         Select Case .EditFlag
                             ' Only entries flagged None, Add or Modify take a slot. Any other flag
                             ' is passed over without advancing i.
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None _
-                                , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add _
-                                , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Fax-type entries are skipped here as in CreateCollection and do
                                 ' not use up a slot.
                                 If (IsEnableSendMode(tempEditApp) = False) Then
@@ -103,8 +103,8 @@ Public Class CAbbr
         ' send mode is kept.
         Select Case source.WhatIsMySendMode()
             Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.Fax, _
-                DataObjectV421.Device.Common.CEnumDefine.SendModeType.NetworkFax, _
-                DataObjectV421.Device.Common.CEnumDefine.SendModeType.Unknown
+                DataObjectV421.Device.Common.CEnumDefine.SendModeType.Fax, _
+                DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

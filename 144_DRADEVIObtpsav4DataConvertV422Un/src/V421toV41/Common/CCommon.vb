@@ -19,20 +19,20 @@ Public Class CCommon
         ' Maps each edit flag by name, one to one. A value not listed here falls out of the
         ' Select. The function then returns the default of the V41 enum, numeric zero.
         Select Case objEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ModelChange
-                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModelChange
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Unknown
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.MoveDown
-                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.MoveDown
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.MoveUp
-                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.MoveUp
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -13,26 +13,26 @@ Namespace V421toV42.Common
 
             Select Case (objEditFlag)
 
-                Case CEnumDefine.EEditFlag.Add
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case CEnumDefine.EEditFlag.EditAuth
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditAuth
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case CEnumDefine.EEditFlag.EditDevice
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditDevice
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case CEnumDefine.EEditFlag.EditIccard
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditIccard
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case CEnumDefine.EEditFlag.EditScan
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditScan
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case CEnumDefine.EEditFlag.None
-                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
 
             End Select
 

@@ -53,8 +53,8 @@ Public Class CUser
                     ' Only destination slots flagged Edit or New, from intStartIndex onward, are
                     ' collected as write targets. All other slots are left untouched.
                     Select Case .Item(intLoop).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditFlag_Edit
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditFlag_New
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -71,9 +71,9 @@ Public Class CUser
                         Select Case item.EditFlag
                             ' Source items flagged Delete, None or Edit fill the target slots in
                             ' order. Source items flagged New are skipped and use no slot.
-                            Case CEnumDefine.EEditFlag.EditFlag_Delete, _
-                                 CEnumDefine.EEditFlag.EditFlag_None, _
-                                 CEnumDefine.EEditFlag.EditFlag_Edit
+                            Case CEnumDefine.EEditFlag.Deleted, _
+                                 CEnumDefine.EEditFlag.Modified, _
+                                 CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is overwritten in place, so the
                                 ' collection keeps its references to it.
                                 ConvertItem(item, .Item(intItemIndex(intResultItemCount)))

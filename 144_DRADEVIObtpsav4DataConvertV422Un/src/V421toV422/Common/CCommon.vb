@@ -18,20 +18,20 @@ Public Class CCommon
         Dim retEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Created
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Created
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
             Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                 retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Updated
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Updated
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Default
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Default
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Conflict
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Conflict
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Replaced
-                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Replaced
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                retEditFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return retEditFlag

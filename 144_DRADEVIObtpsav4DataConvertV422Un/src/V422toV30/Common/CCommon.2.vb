@@ -12,27 +12,20 @@ Namespace V422toV30.Common
             ' A value with no matching Case returns the default value of the older enum, because
             ' _EditFlag is never assigned in that case.
             Select Case objEditFlag
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Append
-                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Append
-
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoEdit
-
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
-                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.AppendEx
-                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AppendEx
-
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SIDAppend
-                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SIDAppend
-
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SIDReplace
-                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SIDReplace
-
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    _EditFlag = DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return _EditFlag
         End Function

@@ -18,23 +18,20 @@ Namespace V422toV32.Common
             '[Chg] 2010/02/25 ⑦該当機能以外は、元ロジックその他の処理(既存コードの処理)は変更しない
             '4-------------------------------------;
             Select Case objEditFlag
-                ' Flags are mapped by member name, not by numeric value, so the two enums may
-                ' number their members differently. A value not listed here falls out of the
-                ' Select, and the function then returns the default (zero) value of the V32 enum.
-                Case CEnumDefine.EEditFlag.None
-                    Return V32.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case CEnumDefine.EEditFlag.Add
-                    Return V32.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case CEnumDefine.EEditFlag.Edit
-                    Return V32.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case CEnumDefine.EEditFlag.Program
-                    Return V32.Device.Common.CEnumDefine.EEditFlag.PROGRAM
-                Case CEnumDefine.EEditFlag.Group
-                    Return V32.Device.Common.CEnumDefine.EEditFlag.GROUP
-                Case CEnumDefine.EEditFlag.UserComment
-                    Return V32.Device.Common.CEnumDefine.EEditFlag.USERCOMMENT
-                Case CEnumDefine.EEditFlag.ExternalTransmission
-                    Return V32.Device.Common.CEnumDefine.EEditFlag.EXTERNALTRANSMISSION
+                Case CEnumDefine.EEditFlag.Modified
+                    Return V32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return V32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return V32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return V32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return V32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return V32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             '[Chg] 2010/02/25 ⑦該当機能以外は、元ロジックその他の処理(既存コードの処理)は変更しない
 

@@ -72,10 +72,8 @@ Namespace V422toV322.Admin
 
 				With objWeeklyTimerSetting
 					.IsEnable = sourceList(i).IsEnable
-					' CType maps by numeric value, not by name, so both EnumWeek types must keep
-					' matching values. A value with no match passes through as an undefined
-					' member.
-					.Week = CType(sourceList(i).Week, DataObjectV322.Device.AdminSetting.Permanent.Parameter.EnumWeek)
+					' Week is the same text in both formats.
+					.Week = sourceList(i).Week
 
 					With .OnTime
 						.Enable = sourceList(i).OnTime.Enable

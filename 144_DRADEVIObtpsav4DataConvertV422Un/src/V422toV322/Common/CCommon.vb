@@ -11,20 +11,20 @@ Namespace V422toV322.Common
 			Dim objReturn As CEnumDefine.EEditFlag
 
 			Select Case objEditFlag
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.FROM_AM
-					objReturn = CEnumDefine.EEditFlag.FROM_AM
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NEW_PJ
-					objReturn = CEnumDefine.EEditFlag.NEW_PJ
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NOTHING
-					objReturn = CEnumDefine.EEditFlag.NOTHING
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OPEN_PJ
-					objReturn = CEnumDefine.EEditFlag.OPEN_PJ
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SET_DEVICE
-					objReturn = CEnumDefine.EEditFlag.SET_DEVICE
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SET_DEVICE_TO_OPEN
-					objReturn = CEnumDefine.EEditFlag.SET_DEVICE_TO_OPEN
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.TEMPLETED_PJ
-					objReturn = CEnumDefine.EEditFlag.TEMPLETED_PJ
+				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+					objReturn = CEnumDefine.EEditFlag.Modified
+				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+					objReturn = CEnumDefine.EEditFlag.Appended
+				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+					objReturn = CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+					objReturn = CEnumDefine.EEditFlag.Registered
+				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					objReturn = CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+					objReturn = CEnumDefine.EEditFlag.OnError
+				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					objReturn = CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 			' A value with no Case leaves objReturn at zero, the enum default. A member added to

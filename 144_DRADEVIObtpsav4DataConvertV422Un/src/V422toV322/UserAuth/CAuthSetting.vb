@@ -65,15 +65,14 @@ Namespace V422toV322.UserAuth
 
 				With .PublicUserSetting
 					.AuthNo = source.PublicUserSetting.AuthNo
-					' CType keeps the numeric value, so EnumUserType must number its members the
-					' same in both formats. The same holds for EnumTrackType below.
-					.UserType = CType(source.PublicUserSetting.UserType, DataObjectV322.Device.UserAuth.Parameter.EnumUserType)
+					' UserType and TargetTrackType below are the same text in both formats.
+					.UserType = source.PublicUserSetting.UserType
 					.Address = source.PublicUserSetting.Address
 					.UserName = source.PublicUserSetting.UserName
 					.OverWritePassword = source.PublicUserSetting.OverWritePassword
 					' The password is copied unchanged, and OverWritePassword travels with it.
 					.Password = source.PublicUserSetting.Password
-					.TargetTrackType = CType(source.PublicUserSetting.TargetTrackType, DataObjectV322.Device.UserAuth.Parameter.EnumTrackType)
+					.TargetTrackType = source.PublicUserSetting.TargetTrackType
 					.TrackID = source.PublicUserSetting.TrackID
 					.TrackName = source.PublicUserSetting.TrackName
 					With .FunctionLimit

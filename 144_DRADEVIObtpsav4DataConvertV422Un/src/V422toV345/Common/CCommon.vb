@@ -9,20 +9,20 @@ Namespace V422toV345.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As V422.Common.CEnumDefine.EEditFlag) As V345.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V422.Common.CEnumDefine.EEditFlag.Nothing
-                    Return V345.Common.CEnumDefine.EEditFlag.Nothing
-                Case V422.Common.CEnumDefine.EEditFlag.Add
-                    Return V345.Common.CEnumDefine.EEditFlag.Add
-                Case V422.Common.CEnumDefine.EEditFlag.Delete
-                    Return V345.Common.CEnumDefine.EEditFlag.Delete
-                Case V422.Common.CEnumDefine.EEditFlag.Replace
-                    Return V345.Common.CEnumDefine.EEditFlag.Replace
-                Case V422.Common.CEnumDefine.EEditFlag.Assignment
-                    Return V345.Common.CEnumDefine.EEditFlag.Assignment
-                Case V422.Common.CEnumDefine.EEditFlag.Append
-                    Return V345.Common.CEnumDefine.EEditFlag.Append
-                Case V422.Common.CEnumDefine.EEditFlag.Insert
-                    Return V345.Common.CEnumDefine.EEditFlag.Insert
+                Case V422.Common.CEnumDefine.EEditFlag.Modified
+                    Return V345.Common.CEnumDefine.EEditFlag.Modified
+                Case V422.Common.CEnumDefine.EEditFlag.Appended
+                    Return V345.Common.CEnumDefine.EEditFlag.Appended
+                Case V422.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V345.Common.CEnumDefine.EEditFlag.Deleted
+                Case V422.Common.CEnumDefine.EEditFlag.Registered
+                    Return V345.Common.CEnumDefine.EEditFlag.Registered
+                Case V422.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V345.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V422.Common.CEnumDefine.EEditFlag.OnError
+                    Return V345.Common.CEnumDefine.EEditFlag.OnError
+                Case V422.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V345.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

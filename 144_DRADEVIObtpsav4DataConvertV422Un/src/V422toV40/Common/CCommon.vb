@@ -17,20 +17,20 @@ Namespace V422toV40.Common
             ' their members differently. A value not listed here ends the function with no Return,
             ' which yields the V40 enum's zero value.
             Select Case objEditFlag
-                Case CommonDefineV422.EEditFlag.Add
-                    Return commonDefineV40.EEditFlag.Add
-                Case CommonDefineV422.EEditFlag.Non
-                    Return commonDefineV40.EEditFlag.Non
-                Case CommonDefineV422.EEditFlag.Edit
-                    Return commonDefineV40.EEditFlag.Edit
-                Case CommonDefineV422.EEditFlag.Delete
-                    Return commonDefineV40.EEditFlag.Delete
-                Case CommonDefineV422.EEditFlag.Label
-                    Return commonDefineV40.EEditFlag.Label
-                Case CommonDefineV422.EEditFlag.ListStart
-                    Return commonDefineV40.EEditFlag.ListStart
-                Case CommonDefineV422.EEditFlag.ListEnd
-                    Return commonDefineV40.EEditFlag.ListEnd
+                Case CommonDefineV422.EEditFlag.Modified
+                    Return commonDefineV40.EEditFlag.Modified
+                Case CommonDefineV422.EEditFlag.Appended
+                    Return commonDefineV40.EEditFlag.Appended
+                Case CommonDefineV422.EEditFlag.Deleted
+                    Return commonDefineV40.EEditFlag.Deleted
+                Case CommonDefineV422.EEditFlag.Registered
+                    Return commonDefineV40.EEditFlag.Registered
+                Case CommonDefineV422.EEditFlag.NotRegistered
+                    Return commonDefineV40.EEditFlag.NotRegistered
+                Case CommonDefineV422.EEditFlag.OnError
+                    Return commonDefineV40.EEditFlag.OnError
+                Case CommonDefineV422.EEditFlag.OnErrorDuplicate
+                    Return commonDefineV40.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -10,20 +10,20 @@ Namespace V422toV42.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV422D.Device.Common.CEnumDefine.EEditFlag) As DataObjectV42D.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.None
-					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.None
-				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Edited
-					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Edited
-				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Unchanged
-					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Unchanged
-				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Change
-					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Change
-				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.All
-					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.All
+				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.OnError
+					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV422D.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return DataObjectV42D.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 	End Class

@@ -20,28 +20,20 @@ Namespace V422toV421.Common
             ' becomes UNSET, and REGIST_USERAUTH_SETTING becomes SET_USERAUTH_SETTING. A value not
             ' listed reaches End Function and returns the older enum's zero value.
             Select Case objEditFlag
-                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SAVE_TO_DEVICE
-                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.[SET]
-
-                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SAVE_CANCEL
-                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UNSET
-
-                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EDIT_ITEM
-                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DELETE
-
-
-                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.REGIST_USERAUTH_SETTING
-                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.SET_USERAUTH_SETTING
-
-                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DELETE_ADDRESS
-                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DELETE_ADDRESS
-
-                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DELETE_INFO_FROM_DEVICE
-                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DELETE_INFO_FROM_DEVICE
-
-                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NOT_SET
-                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NOT_SET
-
+                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case KMv4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return KMv4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -59,10 +59,10 @@ Namespace V42toV31.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV42.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.eMail, _
-                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.eFax, _
-                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.eI_Fax
+                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.Fax, _
+                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.Ifax
                     Return False
-                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.eQBox_Expand
+                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.Box
                     Return False
                 Case Else
                     Return True

@@ -52,9 +52,9 @@ Namespace V42toV32.Address
             ' Returns False for the file host, document box and NCP send modes and True for every
             ' other mode, including any mode later added to the V42 enum.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.FileHost, _
-                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.DocumentBox, _
-                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.NCP
+                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.Box, _
+                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '上記は3.2環境にアドレスとして登録してはいけない(3.2の逆変換でNGになる)
                     blnResult = False
                 Case Else

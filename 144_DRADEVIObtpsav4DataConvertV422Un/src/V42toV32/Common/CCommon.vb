@@ -23,21 +23,20 @@ Namespace V42toV32.Common
             'データの変換
             '--------------------------------------------------
             Select Case objEditFlag
-
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.edt_nouse
-                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.edt_nouse
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.edt_no
-                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.edt_no
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.edt_normal
-                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.edt_normal
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.edt_low
-                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.edt_low
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.edt_high
-                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.edt_high
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.edt_alert
-                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.edt_alert
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.edt_alert2
-                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.edt_alert2
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objResult = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             '-------------------------------------------------------------------

@@ -30,7 +30,7 @@ Namespace V42toV322.Address
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.Box, _
                      DataObjectV42.Device.Common.CEnumDefine.SendModeType.IpAddressFax, _
-                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.InternetFax
+                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.Ifax
                     blnRet = False
                 Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.Fax, _
                      DataObjectV42.Device.Common.CEnumDefine.SendModeType.Email, _

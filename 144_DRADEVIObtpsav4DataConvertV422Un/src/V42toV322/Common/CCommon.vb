@@ -20,22 +20,20 @@ Namespace V42toV322.Common
             ' A member added to the V42 enum needs its own Case here, or it falls to that zero
             ' value.
             Select Case objEditFlag
-
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Defult
-                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Defult
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.SetInheretence
-                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.SetInheretence
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UpdateOld
-                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UpdateOld
-
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return retEditFlag

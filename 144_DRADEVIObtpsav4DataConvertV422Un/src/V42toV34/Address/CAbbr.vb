@@ -58,9 +58,9 @@ Public Class CAbbr
 		Select Case source.WhatIsMySendMode
 
 			' Only these three reserved send modes turn sending off.
-			Case KMAddrCvt.CEnumDefine.SendModeType.Reserve1 _
-			, KMAddrCvt.CEnumDefine.SendModeType.Reserve4 _
-			, KMAddrCvt.CEnumDefine.SendModeType.Reserve5
+			Case KMAddrCvt.CEnumDefine.SendModeType.NotRegistered _
+			, KMAddrCvt.CEnumDefine.SendModeType.NotRegistered _
+			, KMAddrCvt.CEnumDefine.SendModeType.NotRegistered
 				bln = False
 
 			Case Else

@@ -15,20 +15,20 @@ Namespace V42toV34.Common
 			' Flags are matched by member name, so differing numeric values between versions do
 			' not matter. A flag matching no case returns the default V34.EEditFlag value.
 			Select Case objEditFlag
-				Case V42.EEditFlag.NOT_EDIT
-					Return V34.EEditFlag.NOT_EDIT
-				Case V42.EEditFlag.ADD
-					Return V34.EEditFlag.ADD
-				Case V42.EEditFlag.DELETE
-					Return V34.EEditFlag.DELETE
-				Case V42.EEditFlag.EDIT
-					Return V34.EEditFlag.EDIT
-				Case V42.EEditFlag.TO_BE_EDITTED
-					Return V34.EEditFlag.TO_BE_EDITTED
-				Case V42.EEditFlag.VERIFY
-					Return V34.EEditFlag.VERIFY
-				Case V42.EEditFlag.VERIFY_FAILED
-					Return V34.EEditFlag.VERIFY_FAILED
+				Case V42.EEditFlag.Modified
+					Return V34.EEditFlag.Modified
+				Case V42.EEditFlag.Appended
+					Return V34.EEditFlag.Appended
+				Case V42.EEditFlag.Deleted
+					Return V34.EEditFlag.Deleted
+				Case V42.EEditFlag.Registered
+					Return V34.EEditFlag.Registered
+				Case V42.EEditFlag.NotRegistered
+					Return V34.EEditFlag.NotRegistered
+				Case V42.EEditFlag.OnError
+					Return V34.EEditFlag.OnError
+				Case V42.EEditFlag.OnErrorDuplicate
+					Return V34.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

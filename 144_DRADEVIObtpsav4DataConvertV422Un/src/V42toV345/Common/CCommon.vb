@@ -11,20 +11,20 @@ Namespace V42toV345.Common
 		''' </summary>
 		Shared Function GetEditFlag(ByVal objEditFlag As Connect.EEditFlag) As Mk.EEditFlag
 			Select Case objEditFlag
-				Case Connect.EEditFlag.Add
-					Return Mk.EEditFlag.Add
-				Case Connect.EEditFlag.None
-					Return Mk.EEditFlag.None
-				Case Connect.EEditFlag.Modify
-					Return Mk.EEditFlag.Modify
-				Case Connect.EEditFlag.Delete
-					Return Mk.EEditFlag.Delete
-				Case Connect.EEditFlag.Cancel_Add
-					Return Mk.EEditFlag.Cancel_Add
-				Case Connect.EEditFlag.Cancel_Modify
-					Return Mk.EEditFlag.Cancel_Modify
-				Case Connect.EEditFlag.Cancel_Delete
-					Return Mk.EEditFlag.Cancel_Delete
+				Case Connect.EEditFlag.Modified
+					Return Mk.EEditFlag.Modified
+				Case Connect.EEditFlag.Appended
+					Return Mk.EEditFlag.Appended
+				Case Connect.EEditFlag.Deleted
+					Return Mk.EEditFlag.Deleted
+				Case Connect.EEditFlag.Registered
+					Return Mk.EEditFlag.Registered
+				Case Connect.EEditFlag.NotRegistered
+					Return Mk.EEditFlag.NotRegistered
+				Case Connect.EEditFlag.OnError
+					Return Mk.EEditFlag.OnError
+				Case Connect.EEditFlag.OnErrorDuplicate
+					Return Mk.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

@@ -39,9 +39,9 @@ Namespace V42toV40.Address
             ' Only FAXOUT, SEND_FTPS and FAXDIRECTOUT are rejected. Any other mode counts as
             ' usable, including one added to the V42 enum later.
             Select Case db
-                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.FAXOUT, _
-                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.SEND_FTPS, _
-                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.FAXDIRECTOUT
+                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.Fax, _
+                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.Ftp, _
+                     DataObjectV42.Device.Common.CEnumDefine.SendModeType.Fax
                     Return False
                 Case Else
                     Return True

@@ -14,20 +14,20 @@ Namespace V42toV40.Common
             ' A value matching no Case falls out of the Select, and the function then returns the
             ' V40 enum's default, zero.
             Select Case objEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NOADD
-                    Return CEnumDefine.EEditFlag.NOADD
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DONTCARE
-                    Return CEnumDefine.EEditFlag.DONTCARE
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.FIXED
-                    Return CEnumDefine.EEditFlag.FIXED
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DISABLE
-                    Return CEnumDefine.EEditFlag.DISABLE
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.SELECT_ON
-                    Return CEnumDefine.EEditFlag.SELECT_ON
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.SELECT_OFF
-                    Return CEnumDefine.EEditFlag.SELECT_OFF
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.SELECT_MU
-                    Return CEnumDefine.EEditFlag.SELECT_MU
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

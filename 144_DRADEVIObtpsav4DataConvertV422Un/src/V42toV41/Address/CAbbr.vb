@@ -36,11 +36,11 @@ Public Class CAbbr
         result = source.WhatIsMySendMode
 
         Select Case result
-            Case SendModeType.PcOne
+            Case SendModeType.NotRegistered
                 bolResult = False
-            Case SendModeType.ScanTo
+            Case SendModeType.NotRegistered
                 bolResult = False
-            Case SendModeType.Group
+            Case SendModeType.GroupAbbr
                 bolResult = False
         End Select
 

@@ -14,20 +14,20 @@ Public Class CCommon
         ' enum's zero value. A new V42 flag therefore needs its own Case, or it is silently
         ' mapped.
         Select Case objEditFlag
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                Return Vb.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-                Return Vb.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return Vb.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return Vb.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Read
-                Return Vb.Device.Common.CEnumDefine.EEditFlag.Read
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Initialize
-                Return Vb.Device.Common.CEnumDefine.EEditFlag.Initialize
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edited
-                Return Vb.Device.Common.CEnumDefine.EEditFlag.Edited
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return Vb.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return Vb.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return Vb.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return Vb.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return Vb.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return Vb.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return Vb.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 #End Region

@@ -97,7 +97,7 @@ Namespace V42toV421.Address
 
                             ' Only these two flags mark a slot that may be overwritten. Both fall
                             ' through to the index bookkeeping below.
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DeleteData, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.SettingChanged
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             Case Else
                                 ' Entries with any other flag are never collected, so they are
@@ -123,7 +123,7 @@ Namespace V42toV421.Address
                             Select Case wItem.EditFlag
                                 ' These are the V42 flags. A source entry with any other flag
                                 ' neither writes anything nor uses up a slot.
-                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.AddData, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DeleteData, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.SettingChanged
+                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' SendModeが有効の場合は、データ変更する。
                                     If IsEnableSendMode(wItem) = True Then
@@ -166,7 +166,7 @@ Namespace V42toV421.Address
             Select Case source.WhatIsMySendMode()
 
                 ' SendModeが有効な場合のみデータを作成する
-                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.UnspecifiedSendMode, DataObjectV42.Device.Common.CEnumDefine.SendModeType.SmartAddress, DataObjectV42.Device.Common.CEnumDefine.SendModeType.SmartGroup
+                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV42.Device.Common.CEnumDefine.SendModeType.GroupAbbr
                     ' Set return
                     Result = False
 

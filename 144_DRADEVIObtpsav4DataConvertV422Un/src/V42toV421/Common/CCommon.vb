@@ -13,20 +13,20 @@ Namespace V42toV421.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag) As DataObjectV421.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Non
-                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Non
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Init
-                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Init
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NonSend
-                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NonSend
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.AllMerge
-                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.AllMerge
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -12,20 +12,20 @@ Public Class CCommon
         ' Values are matched by member name, not by number, so the mapping holds even if the two
         ' enums number their members differently.
         Select Case objEditFlag
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Admin
-                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Admin
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Device
-                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Device
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Net
-                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Net
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Power
-                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Power
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UserAuth
-                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UserAuth
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MAX
-                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.MAX
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Address
-                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Address
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Flag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return Flag
     End Function

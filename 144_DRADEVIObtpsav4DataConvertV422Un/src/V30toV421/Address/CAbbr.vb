@@ -1,0 +1,24 @@
+Imports SrcDevice = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports DstDevice = DRADEVIO.bt.psa.v4.DataObjectV421.Device
+Imports TargetStep = DRADEVIO.bt.psa.v4.DataConvertV421.UnityToUnity.V30toV421.Address.CAbbr
+
+Namespace V30toV421.Address
+    ''' <summary>
+    ''' Forwards to DataConvertV421's class of the same name.
+    ''' </summary>
+    Public Class CAbbr
+
+        Public Shared Function CreateCollection(ByVal sourceList As SrcDevice.Address.CAbbrCollection) As DstDevice.Address.CAbbrCollection
+            Return TargetStep.CreateCollection(sourceList)
+        End Function
+
+        Public Shared Function MoveCollection(ByVal sourceList As SrcDevice.Address.CAbbrCollection, ByRef destList As DstDevice.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
+            Return TargetStep.MoveCollection(sourceList, destList, intStartIndex)
+        End Function
+
+        Public Shared Function ConvertItem(ByVal source As SrcDevice.Address.CAbbr, ByRef dest As DstDevice.Address.CAbbr) As DstDevice.Address.CAbbr
+            Return TargetStep.ConvertItem(source, dest)
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,17 @@
+
+Namespace V32toV31.Admin
+    ''' <summary>
+    ''' Forwards to the v3 DataConvertV32 class of the same name.
+    ''' </summary>
+    Public Class CIPFiltering
+
+        Public Shared Function ConvertItem(ByVal source As Global.DRADEVIO.bt.psa.v3.DataObjectV32.Device.AdminSetting.Network.CIPFiltering, ByRef dest As Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.AdminSetting.Network.CIPFiltering) As Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.AdminSetting.Network.CIPFiltering
+            Return Global.DRADEVIO.bt.psa.v3.DataConvertV32.UnityToUnity.V32toV31.Admin.CIPFiltering.ConvertItem(source, dest)
+        End Function
+
+        Public Shared Function ConvertList(ByVal sourceList As Global.DRADEVIO.bt.psa.v3.DataObjectV32.Device.AdminSetting.Network.Parameter.CFilteringAddressRange) As Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
+            Return Global.DRADEVIO.bt.psa.v3.DataConvertV32.UnityToUnity.V32toV31.Admin.CIPFiltering.ConvertList(sourceList)
+        End Function
+
+    End Class
+End Namespace

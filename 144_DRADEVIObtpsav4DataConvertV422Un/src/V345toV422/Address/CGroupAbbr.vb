@@ -1,0 +1,21 @@
+Imports SrcDevice = DRADEVIO.bt.psa.v4.DataObjectV345.Device
+Imports DstDevice = DRADEVIO.bt.psa.v4.DataObjectV422.Device
+Imports FirstStep = DRADEVIO.bt.psa.v4.DataConvertV345.UnityToUnity.V345toV53.Address.CGroupAbbr
+Imports SecondStep = DRADEVIO.bt.psa.v4.DataConvertV422.UnityToUnity.V53toV422.Address.CGroupAbbr
+
+Namespace V345toV422.Address
+    ''' <summary>
+    ''' V345 to V422 through V53: DataConvertV345's V345toV53, then V53toV422 (a default CAppOption, colour and tracks kept).
+    ''' </summary>
+    Public Class CGroupAbbr
+
+        Public Shared Function Convert(ByVal sourceList As SrcDevice.Address.CGroupAbbrCollection) As DstDevice.Address.CGroupAbbrCollection
+            Return SecondStep.Convert(FirstStep.Convert(sourceList))
+        End Function
+
+        Public Shared Function Convert(ByVal source As SrcDevice.Address.CGroupAbbr) As DstDevice.Address.CGroupAbbr
+            Return SecondStep.Convert(FirstStep.Convert(source))
+        End Function
+
+    End Class
+End Namespace

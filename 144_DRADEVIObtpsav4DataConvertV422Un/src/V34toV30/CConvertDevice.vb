@@ -1,0 +1,17 @@
+
+Namespace V34toV30
+    ''' <summary>
+    ''' Forwards to the v4 DataConvertV34 class of the same name.
+    ''' </summary>
+    Public Class CConvertDevice
+
+        Public Shared Function DeviceToV30(ByVal _Device As Global.DRADEVIO.bt.psa.v4.DataObjectV34.CDevice) As Global.DRADEVIO.bt.psa.v3.DataObjectV30.CDevice
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V34toV30.CConvertDevice.DeviceToV30(_Device)
+        End Function
+
+        Public Shared Function DataDataToV30(ByVal source As Global.DRADEVIO.bt.psa.v4.DataObjectV34.Device.CDeviceData) As Global.DRADEVIO.bt.psa.v3.DataObjectV30.Device.CDeviceData
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV34.UnityToUnity.V34toV30.CConvertDevice.DataDataToV30(source)
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,17 @@
+
+Namespace V40toV322.Address
+    ''' <summary>
+    ''' Forwards to the v4 DataConvertV322 class of the same name.
+    ''' </summary>
+    Public Class CGroupAbbr
+
+        Public Overloads Shared Function Convert(ByVal sourceList As Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbrCollection) As Global.DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CGroupAbbrCollection
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.Address.CGroupAbbr.Convert(sourceList)
+        End Function
+
+        Public Overloads Shared Function Convert(ByVal source As Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CGroupAbbr) As Global.DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CGroupAbbr
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.Address.CGroupAbbr.Convert(source)
+        End Function
+
+    End Class
+End Namespace

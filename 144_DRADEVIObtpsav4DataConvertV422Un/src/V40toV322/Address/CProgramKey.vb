@@ -1,0 +1,17 @@
+
+Namespace V40toV322.Address
+    ''' <summary>
+    ''' Forwards to the v4 DataConvertV322 class of the same name.
+    ''' </summary>
+    Public Class CProgramKey
+
+        Public Overloads Shared Function Convert(ByVal sourceList As Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKeyCollection) As Global.DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CProgramKeyCollection
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.Address.CProgramKey.Convert(sourceList)
+        End Function
+
+        Public Overloads Shared Function Convert(ByVal source As Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CProgramKey) As Global.DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CProgramKey
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV322.UnityToUnity.V40toV322.Address.CProgramKey.Convert(source)
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,25 @@
+Imports SrcDevice = DRADEVIO.bt.psa.v4.DataObjectV421.Device
+Imports DstDevice = DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports FirstStep = DRADEVIO.bt.psa.v4.DataConvertV421.UnityToUnity.V421toV53.Address.CAbbr
+Imports SecondStep = DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V53toV401.Address.CAbbr
+
+Namespace V421toV401.Address
+    ''' <summary>
+    ''' V4.2.1 to V4.0.1 through the V5.3 hub: DataConvertV421's V421toV53, then DataConvertV401's V53toV401 (a default CAppOption, colour and tracks kept).
+    ''' </summary>
+    Public Class CAbbr
+
+        Public Shared Function CreateCollection(ByVal sourceList As SrcDevice.Address.CAbbrCollection) As DstDevice.Address.CAbbrCollection
+            Return SecondStep.CreateCollection(FirstStep.CreateCollection(sourceList))
+        End Function
+
+        Public Shared Function MoveCollection(ByVal sourceList As SrcDevice.Address.CAbbrCollection, ByRef destList As DstDevice.Address.CAbbrCollection, ByVal intStartIndex As Integer) As Integer
+            Return SecondStep.MoveCollection(FirstStep.CreateCollection(sourceList), destList, intStartIndex)
+        End Function
+
+        Public Shared Function ConvertItem(ByVal source As SrcDevice.Address.CAbbr, ByRef dest As DstDevice.Address.CAbbr) As DstDevice.Address.CAbbr
+            Return SecondStep.ConvertItem(FirstStep.ConvertItem(source, Nothing), dest)
+        End Function
+
+    End Class
+End Namespace

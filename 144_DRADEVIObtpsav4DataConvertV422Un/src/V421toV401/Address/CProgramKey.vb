@@ -1,0 +1,21 @@
+Imports SrcDevice = DRADEVIO.bt.psa.v4.DataObjectV421.Device
+Imports DstDevice = DRADEVIO.bt.psa.v4.DataObjectV401.Device
+Imports FirstStep = DRADEVIO.bt.psa.v4.DataConvertV421.UnityToUnity.V421toV53.Address.CProgramKey
+Imports SecondStep = DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V53toV401.Address.CProgramKey
+
+Namespace V421toV401.Address
+    ''' <summary>
+    ''' V4.2.1 to V4.0.1 through the V5.3 hub: DataConvertV421's V421toV53, then DataConvertV401's V53toV401 (a default CAppOption, colour and tracks kept).
+    ''' </summary>
+    Public Class CProgramKey
+
+        Public Shared Function Convert(ByVal sourceList As SrcDevice.Address.CProgramKeyCollection) As DstDevice.Address.CProgramKeyCollection
+            Return SecondStep.Convert(FirstStep.Convert(sourceList))
+        End Function
+
+        Public Shared Function Convert(ByVal source As SrcDevice.Address.CProgramKey) As DstDevice.Address.CProgramKey
+            Return SecondStep.Convert(FirstStep.Convert(source))
+        End Function
+
+    End Class
+End Namespace
