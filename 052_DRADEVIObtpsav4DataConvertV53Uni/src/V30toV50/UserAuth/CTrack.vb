@@ -144,6 +144,12 @@ Namespace V30toV50.UserAuth
 					.IsSend = source.ColorSend.IsSend
 				End With
 
+				With .BoxNumberLimit
+					.IsLimitOn = source.BoxNumberLimit.IsLimitOn
+					.Limit = source.BoxNumberLimit.Limit
+					.LimitOn = source.BoxNumberLimit.LimitOn
+					.LimitValue = source.BoxNumberLimit.LimitValue
+				End With
 
 				With .FunctionLimit
 					' Colour right alone decides "All", whatever the black-and-white right is;

@@ -209,6 +209,12 @@ Public Class CTrack
                 .IsSend = source.ColorSend.IsSend
             End With ' Same as destPtr.ColorSend
 
+            With .BoxNumberLimit
+                .IsLimitOn = source.BoxNumberLimit.IsLimitOn
+                .Limit = source.BoxNumberLimit.Limit
+                .LimitOn = source.BoxNumberLimit.LimitOn
+                .LimitValue = source.BoxNumberLimit.LimitValue
+            End With ' Same as destPtr.BoxNumberLimit
 
             '新しい項目のみ、settingのカラーの情報により設定する。
             With .FunctionLimit

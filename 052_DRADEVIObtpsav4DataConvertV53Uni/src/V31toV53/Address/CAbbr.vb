@@ -242,6 +242,7 @@ Namespace V31toV53.Address
                         .SmimeSetting.AddressType = source.SendConfiguration.AddressInfo.SmimeSetting.AddressType
                         .SmimeSetting.CertSize = source.SendConfiguration.AddressInfo.SmimeSetting.CertSize
                         .SmimeSetting.CertData = source.SendConfiguration.AddressInfo.SmimeSetting.CertData
+                        .SmimeData = source.SendConfiguration.AddressInfo.SmimeData
 
 
                     End With

@@ -195,12 +195,22 @@ Namespace V32toV53.Address
 							.Host = source.SendConfiguration.AddressInfo.IPAddressFaxMode.Host
 							.PortNo = source.SendConfiguration.AddressInfo.IPAddressFaxMode.PortNo
 						End With
+						With .WebDavMode
+							.Address = source.SendConfiguration.AddressInfo.WebDavMode.Address
+							.Folder = source.SendConfiguration.AddressInfo.WebDavMode.Folder
+							.IsProxy = source.SendConfiguration.AddressInfo.WebDavMode.IsProxy
+							.IsSsl = source.SendConfiguration.AddressInfo.WebDavMode.IsSsl
+							.Password = source.SendConfiguration.AddressInfo.WebDavMode.Password
+							.PortNo = source.SendConfiguration.AddressInfo.WebDavMode.PortNo
+							.User = source.SendConfiguration.AddressInfo.WebDavMode.User
+						End With
 						.AbbrNo = source.SendConfiguration.AddressInfo.AbbrNo
 						.GroupAbbrNo = source.SendConfiguration.AddressInfo.GroupAbbrNo
 						.SmimeSetting.AddressNo = source.SendConfiguration.AddressInfo.SmimeSetting.AddressNo
 						.SmimeSetting.AddressType = source.SendConfiguration.AddressInfo.SmimeSetting.AddressType
 						.SmimeSetting.CertSize = source.SendConfiguration.AddressInfo.SmimeSetting.CertSize
 						.SmimeSetting.CertData = source.SendConfiguration.AddressInfo.SmimeSetting.CertData
+						.SmimeData = source.SendConfiguration.AddressInfo.SmimeData
 					End With
 				End With
 				With .FaxConfiguration

@@ -212,6 +212,13 @@ ExitFunction:
                 .IsSend = source.ColorSend.IsSend
             End With
 
+            'BoxNumberLimit
+            With .BoxNumberLimit
+                .IsLimitOn = source.BoxNumberLimit.IsLimitOn
+                .Limit = source.BoxNumberLimit.Limit
+                .LimitOn = source.BoxNumberLimit.LimitOn
+                .LimitValue = source.BoxNumberLimit.LimitValue
+            End With
 
             ' These assignments run after the BwPrint and ColorPrint copies above, so the function
             ' limits decide IsPrint and the copied IsPrint values are always overwritten. The

@@ -204,6 +204,12 @@ Namespace V53toV30.UserAuth
                     .IsSend = source.ColorSend.IsSend
                 End With
 
+                With .BoxNumberLimit
+                    .IsLimitOn = source.BoxNumberLimit.IsLimitOn
+                    .Limit = source.BoxNumberLimit.Limit
+                    .LimitOn = source.BoxNumberLimit.LimitOn
+                    .LimitValue = source.BoxNumberLimit.LimitValue
+                End With
 
                 '本体機能制限設定
                 With source.FunctionLimit

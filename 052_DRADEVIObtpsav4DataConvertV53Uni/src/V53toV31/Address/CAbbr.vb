@@ -259,6 +259,7 @@ Namespace V53toV31.Address
                         .SmimeSetting.AddressType = source.SendConfiguration.AddressInfo.SmimeSetting.AddressType
                         .SmimeSetting.CertSize = source.SendConfiguration.AddressInfo.SmimeSetting.CertSize
                         .SmimeSetting.CertData = source.SendConfiguration.AddressInfo.SmimeSetting.CertData
+                        .SmimeData = source.SendConfiguration.AddressInfo.SmimeData
 
                     End With
 
