@@ -48,7 +48,7 @@ Namespace V512stoV50
                 .Address = New DRADEVIO.bt.psa.v4.DataObjectV50.Device.CAddress
                 If Not _DeviceData.Address Is Nothing Then
                     If Not _DeviceData.Address.AbbrCollection Is Nothing Then
-                        .Address.AbbrCollection = CAbbr.CreateCollection(sourceCollection:=_DeviceData.Address.AbbrCollection)
+                        .Address.AbbrCollection = CAbbr.CreateCollection(sourceList:=_DeviceData.Address.AbbrCollection)
                     End If
 
                     If Not _DeviceData.Address.GroupAbbrCollection Is Nothing Then
@@ -72,11 +72,11 @@ Namespace V512stoV50
                     .Authentication.AuthSetting = CAuthSetting.ConvertItem(_DeviceData.Authentication.AuthSetting, Nothing)
                     '2007.10.29 ユーザー認証、Windows認証の処理追加
                     If Not _DeviceData.Authentication.UserCollection Is Nothing Then
-                        .Authentication.UserCollection = CUser.CreateCollection(sourceCollection:=_DeviceData.Authentication.UserCollection)
+                        .Authentication.UserCollection = CUser.CreateCollection(sourceList:=_DeviceData.Authentication.UserCollection)
                     End If
 
                     If Not _DeviceData.Authentication.TrackCollection Is Nothing Then
-                        .Authentication.TrackCollection = CTrack.CreateCollection(sourceCollection:=_DeviceData.Authentication.TrackCollection)
+                        .Authentication.TrackCollection = CTrack.CreateCollection(sourceList:=_DeviceData.Authentication.TrackCollection)
                     End If
 
                 End If

@@ -13,26 +13,20 @@ Public Class CCommon
         Dim objEdit As v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eComplete
-                objEdit = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eComplete
-
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eDelete
-                objEdit = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eDelete
-
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.edisEdit
-                objEdit = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.edisEdit
-
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditing
-                objEdit = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eEditing
-
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEditError
-                objEdit = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eEditError
-
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eNewEditing
-                objEdit = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eNewEditing
-
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eNoUpdate
-                objEdit = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eNoUpdate
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return objEdit

@@ -49,8 +49,8 @@ Namespace V30toV50.Address
                     ' These flags are from the V50 enum. The unqualified CEnumDefine used for the
                     ' source flags below resolves to the V30 enum through the Imports.
                     Select Case destList(idx).EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.insert, _
-                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.update
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intIndexList(intIndexCount)
                             intIndexList(intIndexCount) = idx
                             intIndexCount += 1
@@ -64,13 +64,13 @@ Namespace V30toV50.Address
                     ' intIndexList(intCount) runs past the end and throws.
                     For Each source As v3.DataObjectV30.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Insert, CEnumDefine.EEditFlag.Delete
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) Then
                                     '挿入・削除のデータで有効なデータを転送する
                                     ConvertItem(source, destList(intIndexList(intCount)))
                                     intCount += 1
                                 End If
-                            Case CEnumDefine.EEditFlag.Update
+                            Case CEnumDefine.EEditFlag.Modified
                                 '修正は何もしない
                                 Exit Select
                         End Select
@@ -88,9 +88,9 @@ Namespace V30toV50.Address
             Dim retSendMode As Boolean
 
             Select Case source.WhatIsMySendMode()
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.FaxInboard, _
-                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotificationFromDevice, _
-                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotificationToDevice
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.None, _
+                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.None, _
+                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.None
                     retSendMode = False
                 Case Else
                     retSendMode = True

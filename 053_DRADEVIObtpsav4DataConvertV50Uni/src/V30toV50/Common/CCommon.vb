@@ -14,22 +14,20 @@ Public Class CCommon
         ' A value not listed below leaves objReturn at the zero value of the 5.0 enum rather than
         ' raising an error.
         Select Case objEditFlag
-
-            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                objReturn = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                objReturn = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                objReturn = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
-            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                objReturn = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CheckOk
-                objReturn = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.CheckOk
-            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CheckError
-                objReturn = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.CheckError
-            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CascadeUpdate
-                objReturn = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.CascadeUpdate
-
+            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return objReturn

@@ -354,8 +354,8 @@ Namespace V30toV50.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.Lock
-                    enmEditFlag = CEnumDefine.EEditFlag.No_Change
+                Case CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine.EEditFlag.Registered
 
             End Select
 

@@ -59,8 +59,8 @@ Public Class CTrack
                     ' Only Add and Update records from intStartIndex onward can receive source
                     ' data. Their indexes are kept in list order.
                     Select Case .Item(ii).EditFlag
-                        Case v5_0_0_0.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             v5_0_0_0.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case v5_0_0_0.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             v5_0_0_0.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element per hit. intListCnt is always its
                             ' length.
                             ReDim Preserve intPosList(intListCnt)
@@ -75,9 +75,9 @@ Public Class CTrack
                         ' Items with any other edit flag are skipped and do not use up a
                         ' destination slot.
                         Select Case elem.EditFlag
-                            Case v3_0_0_0.Device.Common.CEnumDefine.EEditFlag.None _
-                                 , v3_0_0_0.Device.Common.CEnumDefine.EEditFlag.Add _
-                                 , v3_0_0_0.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v3_0_0_0.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                 , v3_0_0_0.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                 , v3_0_0_0.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Qualifying source items fill the recorded destination slots in
                                 ' order, so the first one goes to the first Add/Update position.

@@ -62,7 +62,7 @@ Namespace V30toV50.UserAuth
                         ' order. For example, start 0 with flags NoEdit, Add, Update at 0, 1, 2
                         ' gives {1, 2}.
                         Select Case .Item(intInc).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intMapIndex(intEditCount)
                                 intMapIndex(intEditCount) = intInc
                                 intEditCount += 1
@@ -79,7 +79,7 @@ Namespace V30toV50.UserAuth
                             ' use no slot. There must be no more such source entries than
                             ' intEditCount.
                             Select Case oSource.EditFlag
-                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoEdit, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update       'v1.20.2232 2019/09/19.   add EEditFlag.update.
+                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified       'v1.20.2232 2019/09/19.   add EEditFlag.Modified.
                                     '追加・更新・NoEdit分のみ
                                     CUser.ConvertItem(oSource, .Item(intMapIndex(intDestCount)), oAppOption)
                                     intDestCount += 1

@@ -61,7 +61,7 @@ Namespace V31toV50.Address
                 If (intStartIndex < (.Count - 1)) Then
                     For intLoop = intStartIndex To (.Count - 1)
                         Select Case .Item(intLoop).EditFlag
-                            Case v4O50Dev.Common.CEnumDefine.EEditFlag.CREATE, v4O50Dev.Common.CEnumDefine.EEditFlag.MODIFY
+                            Case v4O50Dev.Common.CEnumDefine.EEditFlag.Appended, v4O50Dev.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve targetIndex(targetCount)
                                 targetIndex(targetCount) = intLoop
                                 targetCount = targetCount + 1
@@ -76,9 +76,9 @@ Namespace V31toV50.Address
                             ' Source entries with any other edit flag are skipped and use up no
                             ' target slot.
                             Select Case temp.EditFlag
-                                Case v3O31Dev.Common.CEnumDefine.EEditFlag.CREATE, _
-                                    v3O31Dev.Common.CEnumDefine.EEditFlag.MODIFY, _
-                                    v3O31Dev.Common.CEnumDefine.EEditFlag.NONE
+                                Case v3O31Dev.Common.CEnumDefine.EEditFlag.Appended, _
+                                    v3O31Dev.Common.CEnumDefine.EEditFlag.Modified, _
+                                    v3O31Dev.Common.CEnumDefine.EEditFlag.Registered
                                     ' Same send-mode filter as CreateCollection, so skipped fax
                                     ' modes never take a target slot.
                                     If IsEnableSendMode(temp) Then
@@ -111,9 +111,9 @@ Namespace V31toV50.Address
             Dim ret As Boolean
 
             Select Case source.WhatIsMySendMode
-                Case v3O31Dev.Common.CEnumDefine.SendModeType.Ifax_SendMode, _
-                     v3O31Dev.Common.CEnumDefine.SendModeType.IPFax_SendMode, _
-                     v3O31Dev.Common.CEnumDefine.SendModeType.SIPFax_SendMode
+                Case v3O31Dev.Common.CEnumDefine.SendModeType.None, _
+                     v3O31Dev.Common.CEnumDefine.SendModeType.None, _
+                     v3O31Dev.Common.CEnumDefine.SendModeType.None
                     ' OK 送信モードチェック追加
                     ret = False
                 Case Else

@@ -18,22 +18,20 @@ Public Class CCommon
         Dim objRtnEditFlag As v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ADD
-                objRtnEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE
-                objRtnEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE
-                objRtnEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.SELECT
-                ' HDD画像変換機能追加
-                objRtnEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Select
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                objRtnEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATEOVERWRITE
-                objRtnEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UpdateOverwrite
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATEFIELD
-                objRtnEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UpdateField
-
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return objRtnEditFlag

@@ -381,8 +381,8 @@ Namespace V31toV50.UserAuth
 
             ' Only Delete is changed; every other edit flag passes through unchanged.
             Select Case enmEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UnSpecified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             End Select
 
         End Sub

@@ -60,7 +60,7 @@ Namespace V31toV50.UserAuth
 					' items with any other flag are skipped and left as they are.
 					For i As Integer = intStartIndex To .Count - 1
 						Select Case (.Item(i).EditFlag)
-							Case V50.Device.Common.CEnumDefine.EEditFlag.add, V50.Device.Common.CEnumDefine.EEditFlag.update
+							Case V50.Device.Common.CEnumDefine.EEditFlag.Appended, V50.Device.Common.CEnumDefine.EEditFlag.Modified
 							Case Else
 								Continue For
 						End Select
@@ -80,9 +80,9 @@ Namespace V31toV50.UserAuth
 							'                        更新処理の場合もとの要素があればそこにデータはコピーされます。
 							'
 							Select Case (sourceData.EditFlag)
-								Case V31.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-									 V31.Device.Common.CEnumDefine.EEditFlag.add, _
-									 V31.Device.Common.CEnumDefine.EEditFlag.update
+								Case V31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									 V31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									 V31.Device.Common.CEnumDefine.EEditFlag.Modified
 									' Sources are matched to the collected destination slots by
 									' position, not by TrackID. Each source flagged NoEdit, add or
 									' update takes the next slot, so there must be no more such

@@ -56,8 +56,8 @@ Namespace V31toV50.UserAuth
                         ' Every other flag is skipped and keeps its current data.
                         Select Case .Item(i).EditFlag
                             ' Õ°═Ù
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ÃØÄÂ
                             Case Else
                                 Continue For
@@ -78,9 +78,9 @@ Namespace V31toV50.UserAuth
                     For Each item3 As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
                         Select Case item3.EditFlag
                             ' ╦óÑ╣®¸ Ê«╬¬Ã»®¹
-                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Rapid, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(item3, .Item(listRePrintindex(i2)), oAppOption)
                                 i2 += 1
                             Case Else

@@ -67,8 +67,8 @@ Namespace V322toV50.Address
                 'データ追加部分に対応するソースデータがあるかチェックする（編集状態で判断）
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.InstallData, _
-                                DataObjectV50.Device.Common.CEnumDefine.EEditFlag.TXTDeleteAndSetData
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' ReDim Preserve grows the array by one per slot and keeps earlier
                             ' indices. After the loop it holds exactly w_cnt elements.
                             ReDim Preserve changeIndex(w_cnt)
@@ -88,9 +88,9 @@ Namespace V322toV50.Address
                         ' Only source entries flagged Nothing, ChangeData or SetData are moved.
                         ' Entries with any other flag, or with a rejected send mode, use no slot.
                         Select Case w_source.EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-                                DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ChangeData, _
-                                DataObjectV322.Device.Common.CEnumDefine.EEditFlag.SetData
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 '送信方式が選択不可のものをインストール対象外とする（テキスト出力許可、ASF専用許可の場合のみ対象外なりうる）
                                 If IsEnableSendMode(w_source) Then
@@ -120,9 +120,9 @@ Namespace V322toV50.Address
             ' TextOut, FaxAccept and IFaxAccept return False, and both collection methods drop
             ' those entries instead of installing them. Every other send mode passes.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.TextOut, _
-                        DataObjectV322.Device.Common.CEnumDefine.SendModeType.FaxAccept, _
-                        DataObjectV322.Device.Common.CEnumDefine.SendModeType.IFaxAccept
+                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.None, _
+                        DataObjectV322.Device.Common.CEnumDefine.SendModeType.None, _
+                        DataObjectV322.Device.Common.CEnumDefine.SendModeType.None
                     '送信方式が選択不可
                     Return False
                 Case Else

@@ -15,27 +15,20 @@ Namespace V322toV50.Common
             Dim oEditFlag As bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD
-                    oEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD
-
-                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE
-                    oEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NONE
-
-                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    oEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE
-
-                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    oEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE
-
-                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NORMAL_NEW
-                    oEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NORMAL_NEW
-
-                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.TO_GROUP
-                    oEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.TO_GROUP
-
-                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.GROUP_NEW
-                    oEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.GROUP_NEW
-
+                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return oEditFlag

@@ -379,8 +379,8 @@ Namespace V322toV50.UserAuth
         'V3.0 → V5.0 のとき　バックアップデータ用　4を0ではなくて1に変換  
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NORMAL_NEW
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

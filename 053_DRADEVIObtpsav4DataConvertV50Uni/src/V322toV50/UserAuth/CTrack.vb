@@ -36,7 +36,7 @@ Public Class CTrack
           ' Only entries flagged Change or Add from intStartIndex on are target slots. Their
           ' indexes are kept in list order, so the Nth slot is the Nth edited entry.
           Select Case .Item(i).EditFlag
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
               ' The array grows by one per match. With no match it stays Nothing, and the intIndex
               ' check below guards its use.
               ReDim Preserve objList(intIndex)
@@ -50,7 +50,7 @@ Public Class CTrack
             ' Source items with any other edit flag are skipped and take no slot, so the pairing
             ' is by position among qualifying items only.
             Select Case fromItem.EditFlag
-              Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoChange
+              Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                 ' The qualifying source items must be no more than the collected slots, since
                 ' objList is indexed by intCount.
                 Call ConvertItem(fromItem, .Item(objList(intCount)))

@@ -54,7 +54,7 @@ Namespace V322toV50.UserAuth
                     'Count the element no need to be stored
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETED_ELEMENT_EDIT_FLAG, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OPTIONREMOVED_ELEMENT_EDIT_FLAG
+                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one element for each free slot, so objDestNo
                                 ' always holds exactly intDestNoCount indexes.
                                 ReDim Preserve objDestNo(intDestNoCount)
@@ -73,9 +73,9 @@ Namespace V322toV50.UserAuth
                         For Each sourceFF As v4.DataObjectV322.Device.UserAuth.CUserInfo In sourceList
                             'if the status is Edited（ELEMENT_EDIT_FLAG_REGISTERED）or need not edit（ELEMENT_EDIT_FLAG_NOT_UPDATE） then update
                             Select Case sourceFF.EditFlag
-                                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE_ELEMENT_EDIT_FLAG, _
-                                    v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NEW_ELEMENT_EDIT_FLAG, _
-                                    v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.REGISTERED_ELEMENT_EDIT_FLAG
+                                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ' ConvertItem writes into the existing slot object, so any
                                     ' field it does not set keeps the slot's old value.

@@ -11,20 +11,20 @@ Namespace V32toV50.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3Enum.EEditFlag) As v4Enum.EEditFlag
             Dim enmReturn As v4Enum.EEditFlag
             Select Case objEditFlag
-                Case v3Enum.EEditFlag.Add
-                    enmReturn = v4Enum.EEditFlag.Add
-                Case v3Enum.EEditFlag.NotEdit
-                    enmReturn = v4Enum.EEditFlag.NotEdit
-                Case v3Enum.EEditFlag.Edit
-                    enmReturn = v4Enum.EEditFlag.Edit
-                Case v3Enum.EEditFlag.Delete
-                    enmReturn = v4Enum.EEditFlag.Delete
-                Case v3Enum.EEditFlag.Unchanged
-                    enmReturn = v4Enum.EEditFlag.Unchanged
-                Case v3Enum.EEditFlag.Overwrite
-                    enmReturn = v4Enum.EEditFlag.Overwrite
-                Case v3Enum.EEditFlag.Skip
-                    enmReturn = v4Enum.EEditFlag.Skip
+                Case v3Enum.EEditFlag.Modified
+                    Return v4Enum.EEditFlag.Modified
+                Case v3Enum.EEditFlag.Appended
+                    Return v4Enum.EEditFlag.Appended
+                Case v3Enum.EEditFlag.Deleted
+                    Return v4Enum.EEditFlag.Deleted
+                Case v3Enum.EEditFlag.Registered
+                    Return v4Enum.EEditFlag.Registered
+                Case v3Enum.EEditFlag.NotRegistered
+                    Return v4Enum.EEditFlag.NotRegistered
+                Case v3Enum.EEditFlag.OnError
+                    Return v4Enum.EEditFlag.OnError
+                Case v3Enum.EEditFlag.OnErrorDuplicate
+                    Return v4Enum.EEditFlag.OnErrorDuplicate
             End Select
             Return enmReturn
         End Function

@@ -27,9 +27,9 @@ Namespace V32toV50.UserAuth
                     For i = intStartIndex To .Count - 1
                         'コントロール削除時にDestが初期化されているため
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Sourceから移行した項目はタグが付与されています
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'Sourceから移行した項目はタグが付与されています
                             Case Else
                                 '必要なデータでなければ次
@@ -49,11 +49,11 @@ Namespace V32toV50.UserAuth
                         ' slots.
                         For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                                     'Sourceが存在のため
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                     'Sourceが追加のため
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'Sourceが更新のため
                                 Case Else
                                     Continue For

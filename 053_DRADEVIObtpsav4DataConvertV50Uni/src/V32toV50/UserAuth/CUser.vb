@@ -55,8 +55,8 @@ Namespace V32toV50.UserAuth
                         ' Only Delete and Updata slots may be overwritten. Their indexes are
                         ' collected in list order, so the slots are filled front to back.
                         Select Case .Item(intCnt).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Updata
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -73,7 +73,7 @@ Namespace V32toV50.UserAuth
                         ' slot.
                         For Each source As DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ChangeOrder, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Updata
+                                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '変換開始
                                     ConvertItem(source, destList(intChangeMasterIndexList(intDestIndex)), oAppOption)
                                     intDestIndex += 1

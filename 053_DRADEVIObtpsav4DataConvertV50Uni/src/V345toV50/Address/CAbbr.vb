@@ -48,7 +48,7 @@ Namespace V345toV50.Address
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
 						Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
-							DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
+							DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve intEditFilgArray(intEditFilgCnt)
 							intEditFilgArray(intEditFilgCnt) = i
 							intEditFilgCnt += 1
@@ -61,9 +61,9 @@ Namespace V345toV50.Address
 					For Each source As DataObjectV345.Device.Address.CAbbr In sourceList
 						Select Case source.EditFlag
 							' A source with any other flag is skipped and uses no slot.
-							Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None, _
+							Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
-							 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
+							 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
 								If Not IsEnableSendMode(source) Then
 									Continue For
 								End If
@@ -93,9 +93,9 @@ Namespace V345toV50.Address
 			' out. Every other value returns True.
 			Select Case source.WhatIsMySendMode()
 
-				Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.SCAN_USER, _
-				 DataObjectV345.Device.Common.CEnumDefine.SendModeType.DSP_USER, _
-				 DataObjectV345.Device.Common.CEnumDefine.SendModeType.DOWNLOAD_USER
+				Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.None, _
+				 DataObjectV345.Device.Common.CEnumDefine.SendModeType.None, _
+				 DataObjectV345.Device.Common.CEnumDefine.SendModeType.None
 					Return False
 
 				Case Else

@@ -14,20 +14,20 @@ Namespace V345toV50.Common
             ' between the two enums. A value not listed falls out of the Select, and the function
             ' returns the V50 enum's default value (zero).
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.CREATE
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.CREATE
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DUMMY
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DUMMY
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DUPLICATE
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DUPLICATE
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.MOVE
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.MOVE
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ZERLO
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ZERLO
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

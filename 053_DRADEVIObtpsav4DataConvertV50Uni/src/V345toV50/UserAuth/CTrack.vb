@@ -34,7 +34,7 @@ Namespace V345toV50.UserAuth
                 If (intStartIndex < (.Count - 1)) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' idxList holds the destList positions of Add or Modify entries,
                                 ' in list order; it grows by one slot for each match.
                                 ReDim Preserve idxList(intChangeCount)
@@ -52,9 +52,9 @@ Namespace V345toV50.UserAuth
                         ' Records with any other flag are skipped and use up no slot.
                         For Each TargetItem In sourceList
                             Select Case TargetItem.EditFlag
-                                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                     CTrack.ConvertItem(TargetItem, .Item(idxList(j)))
                                     j = j + 1
                             End Select

@@ -70,7 +70,7 @@ Namespace V345toV50.UserAuth
                     ' last item returns 0.
                     For intIndex = intStartIndex To destList.Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.Added
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one element per match and stays Nothing until
                                 ' the first match, which is why intUpdateCount is checked before
                                 ' the array is read.
@@ -86,8 +86,8 @@ Namespace V345toV50.UserAuth
                         ' source item is touched and 0 is returned.
                         For Each objSource In sourceList
                             Select Case objSource.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edited, _
+                                Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The n-th source item flagged Unchanged, Edited or Deleted is
                                     ' converted into the n-th collected slot, so that destination

@@ -84,8 +84,8 @@ Namespace V34toV50.Address
                     For pntCnt = intStartIndex To .Count - 1
 
                         Select Case .Item(pntCnt).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one per match, so it always holds exactly
                                 ' insertCount indexes, in ascending order.
                                 ReDim Preserve insertIndexs(insertCount)
@@ -103,9 +103,9 @@ Namespace V34toV50.Address
                             ' Only NoChange, Add and Change source entries are moved. Any other
                             ' flag is passed over and takes no slot.
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change
+                                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '送信モードが有効なものかどうか確認
                                     If (IsEnableSendMode(item)) Then
                                         ' Rule: eligible source entries must not outnumber the
@@ -144,11 +144,11 @@ Namespace V34toV50.Address
             Select Case (source.WhatIsMySendMode)
                 ' A False result drops the entry in both CreateCollection and MoveCollection, so
                 ' these modes never reach the V50 data.
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.BACKUPDATA
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.None
                     '定型データ
                     Return False
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.BOXCAPTURE_PC_MODE, _
-                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.BOXCAPTURE_FAX_MODE
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.None, _
+                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.None
                     'BOXキャプチャモード（PC)、BOXキャプチャモード（FAX)
                     Return False
                 ' Every send mode not listed above is converted.

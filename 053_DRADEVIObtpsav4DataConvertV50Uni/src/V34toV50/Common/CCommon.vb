@@ -9,20 +9,20 @@ Namespace V34toV50.Common
   Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
 
    Select Case objEditFlag
-    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditUpdate
-     Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditUpdate
-    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditNew
-     Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditNew
-    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditDelete
-     Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditDelete
-    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-     Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
-    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditReplace
-     Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditReplace
-    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ExportReplace
-     Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ExportReplace
-    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ImportNew
-     Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ImportNew
+       Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+           Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+       Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+           Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+       Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+           Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+       Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+           Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+       Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+           Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+       Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+           Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+       Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+           Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
    End Select
 
   End Function

@@ -352,8 +352,8 @@ Namespace V34toV50.UserAuth
 
    Select Case enmEditFlag
 
-    Case CEnumDefine.EEditFlag.EditReplace
-     enmEditFlag = CEnumDefine.EEditFlag.EditUpdate
+    Case CEnumDefine.EEditFlag.Modified
+     enmEditFlag = CEnumDefine.EEditFlag.Modified
 
    End Select
 

@@ -43,8 +43,8 @@ Namespace V34toV50.UserAuth
                     ' Only entries flagged Add or Update get filled. All other entries are skipped
                     ' and left unchanged.
                     Select Case .Item(i).EditFlag
-                        Case V50Common.CEnumDefine.EEditFlag.Add
-                        Case V50Common.CEnumDefine.EEditFlag.Update
+                        Case V50Common.CEnumDefine.EEditFlag.Appended
+                        Case V50Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -59,7 +59,7 @@ Namespace V34toV50.UserAuth
                 If intCounter > 0 Then
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case V34Common.CEnumDefine.EEditFlag.None, V34Common.CEnumDefine.EEditFlag.ReadOnly, V34Common.CEnumDefine.EEditFlag.Reference
+                            Case V34Common.CEnumDefine.EEditFlag.Registered, V34Common.CEnumDefine.EEditFlag.Registered, V34Common.CEnumDefine.EEditFlag.Registered
                                 ' Source items are paired by order. The n-th source item flagged
                                 ' None, ReadOnly or Reference fills the n-th Add or Update entry
                                 ' collected above, so the order of both lists matters.

@@ -41,8 +41,8 @@ Public Class CUser
                 For intCnt = intStartIndex To .Count - 1
 
                     Select Case .Item(intCnt).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                             DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' This collects, in order, the positions of destination items flagged
                             ' Insert or Update. These are the only slots that source items are
                             ' written into.
@@ -65,7 +65,7 @@ Public Class CUser
                     For Each objDeskInfo As DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CUserInfo In sourceList
 
                         Select Case objDeskInfo.EditFlag
-                            Case EEditFlag.None, EEditFlag.Insert, EEditFlag.Update
+                            Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
 
                                 ConvertItem(objDeskInfo, .Item(intIndexList(intSourceCnt)), oAppOption)
                                 intSourceCnt += 1

@@ -54,8 +54,8 @@ Namespace V401toV50.Address
                         ' Only entries flagged Add or Update receive converted data, and their
                         ' positions are collected in order. For example, with a start of 2, a
                         ' Count of 6 and flags at 3 and 5, arrIndex is {3, 5} and j is 2.
-                        If .Item(i).EditFlag = DataV50Common.CEnumDefine.EEditFlag.Add Or _
-                            .Item(i).EditFlag = DataV50Common.CEnumDefine.EEditFlag.Update Then
+                        If .Item(i).EditFlag = DataV50Common.CEnumDefine.EEditFlag.Appended Or _
+                            .Item(i).EditFlag = DataV50Common.CEnumDefine.EEditFlag.Modified Then
                             ' ReDim Preserve grows the array by one slot per match and keeps the
                             ' indexes already stored.
                             ReDim Preserve arrIndex(j)
@@ -76,9 +76,9 @@ Namespace V401toV50.Address
                             Select Case item.EditFlag
                                 ' Source entries with any other edit flag are skipped and do not
                                 ' use up a destination slot.
-                                Case DataV401Common.CEnumDefine.EEditFlag.None, _
-                                    DataV401Common.CEnumDefine.EEditFlag.Add, _
-                                    DataV401Common.CEnumDefine.EEditFlag.Update
+                                Case DataV401Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataV401Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataV401Common.CEnumDefine.EEditFlag.Modified
                                     ' Fax-type entries are skipped here as in CreateCollection, so
                                     ' they use up no slot either.
                                     If IsEnableSendMode(item) Then

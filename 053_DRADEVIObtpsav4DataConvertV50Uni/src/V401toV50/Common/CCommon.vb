@@ -14,20 +14,20 @@ Namespace V401toV50.Common
             ' case here.
             Dim eEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-                    eEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Nochange
-                    eEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Nochange
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit_Nochange
-                    eEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit_Nochange
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                    eEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Clear
-                    eEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Clear
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EditDelete
-                    eEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditDelete
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DeleteClear
-                    eEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DeleteClear
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return eEditFlag

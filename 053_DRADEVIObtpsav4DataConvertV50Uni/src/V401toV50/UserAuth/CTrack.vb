@@ -68,8 +68,8 @@ Namespace V401toV50.UserAuth
                         ' Collects the indexes of entries flagged Edit or Move, in ascending
                         ' order. These are the only slots that can be overwritten.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit,
-                                DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Move
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '編集対象の場合のみ
                                 ReDim Preserve intDestIndexList(intDestIndexCnt)
                                 intDestIndexList(intDestIndexCnt) = i
@@ -85,9 +85,9 @@ Namespace V401toV50.UserAuth
                             ' Only Add, Edit and Move sources are written. A source with any other
                             ' flag is skipped and uses no slot.
                             Select Case source.EditFlag
-                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                    DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Move
+                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Each written source takes the next collected slot in order
                                     ' and is converted into that existing object, so qualifying
                                     ' sources must not outnumber the slots. Example: start 2,

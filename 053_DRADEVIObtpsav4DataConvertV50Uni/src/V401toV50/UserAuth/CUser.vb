@@ -42,8 +42,8 @@ Public Class CUser
                 ' Only destination entries flagged Add or Update become slots. Their indices are
                 ' kept in ascending order in objList.
                 Select Case destList.Item(intIndex).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve objList(intListCount)
                         objList(intListCount) = intIndex
                         intListCount = intListCount + 1
@@ -59,9 +59,9 @@ Public Class CUser
                 ' intListCount indices.
                 For Each source In sourceList
                     Select Case source.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' intCount starts at zero by default. It is both the next slot
                             ' position and the value returned.
                             ConvertItem(source, destList.Item(objList(intCount)), oAppOption)

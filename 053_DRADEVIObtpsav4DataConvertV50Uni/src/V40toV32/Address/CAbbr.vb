@@ -34,9 +34,9 @@ Public Class CAbbr
         ' Returns False for SMB send, USB memory and undefined send modes, and True for every
         ' other mode.
         Select Case source.WhatIsMySendMode()
-            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.SmbSend, _
-                DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.UsbMemory, _
-                DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.Undefined
+            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.None, _
+                DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.None, _
+                DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 'SMBëóêM 4 Ç©Ç¬ âBÇµÉpÉXìoò^ 11 Ç©Ç¬ USBÉÅÉÇÉäè„èëÇ´ 12
                 IsEnableSendMode = False
             Case Else

@@ -11,20 +11,20 @@ Namespace V40toV32.Common
             ' numbered differently. A flag with no case returns the V32 enum's default (zero)
             ' value.
             Select Case objEditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.PrivateDeviceUnReGist
-                    Return CV30.Device.Common.CEnumDefine.EEditFlag.PrivateDeviceUnReGist
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.PrivateUpdate
-                    Return CV30.Device.Common.CEnumDefine.EEditFlag.PrivateUpdate
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ReGist
-                    Return CV30.Device.Common.CEnumDefine.EEditFlag.ReGist
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.SharedDeviceUnReGist
-                    Return CV30.Device.Common.CEnumDefine.EEditFlag.SharedDeviceUnReGist
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.SharedUpdate
-                    Return CV30.Device.Common.CEnumDefine.EEditFlag.SharedUpdate
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UnRegist
-                    Return CV30.Device.Common.CEnumDefine.EEditFlag.UnRegist
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return CV30.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -32,7 +32,7 @@ Namespace V40toV32.UserAuth
 			For i = intStartIndex To sourceList.Count() - 1
 				' Each entry is converted into a fresh CTrackInfo, so no two entries share one
 				' object.
-				destList.Add(ConvertItem(sourceList.Values(i), New CV30.Device.UserAuth.CTrackInfo()))
+				destList.Add(ConvertItem(sourceList(i), New CV30.Device.UserAuth.CTrackInfo()))
 			Next
 			Return True
 		End Function

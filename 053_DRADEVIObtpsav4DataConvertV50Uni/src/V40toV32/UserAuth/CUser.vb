@@ -32,7 +32,7 @@ Namespace V40toV32.UserAuth
 			' items 1, 2 and 3.
 			For i = intStartIndex To sourceList.Count() - 1
 				' A new CUserInfo for each entry keeps converted users from sharing one object.
-				destList.Add(ConvertItem(sourceList.Values(i), New CV30.Device.UserAuth.CUserInfo()))
+				destList.Add(ConvertItem(sourceList(i), New CV30.Device.UserAuth.CUserInfo()))
 			Next
 			Return True
 		End Function

@@ -48,7 +48,7 @@ Namespace V40toV50.Address
 				If intStartIndex < .Count - 1 Then
 					For intIndex = intStartIndex To .Count - 1
 						Select Case .Item(intIndex).EditFlag
-							Case V50.Device.Common.CEnumDefine.EEditFlag.Add, V50.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case V50.Device.Common.CEnumDefine.EEditFlag.Appended, V50.Device.Common.CEnumDefine.EEditFlag.Modified
 							Case Else
 								Continue For
 						End Select
@@ -65,7 +65,7 @@ Namespace V40toV50.Address
 						' values are.
 						For Each sourceItem As V40.Device.Address.CAbbr In sourceList
 							Select Case sourceItem.EditFlag
-								Case V40.Device.Common.CEnumDefine.EEditFlag.Add, V40.Device.Common.CEnumDefine.EEditFlag.Modify, V40.Device.Common.CEnumDefine.EEditFlag.Move
+								Case V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Modified, V40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' A skipped send mode uses up no slot, so the next convertible
                                     ' entry takes that slot instead.
                                     If IsEnableSendMode(sourceItem) Then
@@ -92,7 +92,7 @@ Namespace V40toV50.Address
 			' Only Group, Program and Dpws are refused. Every other mode converts, whether it is
 			' listed in the next case or not.
 			Select Case source.WhatIsMySendMode()
-				Case V40.Device.Common.CEnumDefine.SendModeType.Group, V40.Device.Common.CEnumDefine.SendModeType.Program, V40.Device.Common.CEnumDefine.SendModeType.Dpws
+				Case V40.Device.Common.CEnumDefine.SendModeType.None, V40.Device.Common.CEnumDefine.SendModeType.None, V40.Device.Common.CEnumDefine.SendModeType.None
 					blnResult = False
 				Case V40.Device.Common.CEnumDefine.SendModeType.Fax, V40.Device.Common.CEnumDefine.SendModeType.Ifax, V40.Device.Common.CEnumDefine.SendModeType.IPAddressFax, V40.Device.Common.CEnumDefine.SendModeType.SipFax, V40.Device.Common.CEnumDefine.SendModeType.WebDav
 					blnResult = True

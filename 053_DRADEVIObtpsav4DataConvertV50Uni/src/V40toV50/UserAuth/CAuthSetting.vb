@@ -371,8 +371,8 @@ Namespace V40toV50.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
 
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Sub

@@ -51,8 +51,8 @@ Namespace V40toV50.UserAuth
                         ' entries at 3, 4, 5 and 6 are None, Add, Modify and None, the slots are 4
                         ' and 5.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot array grows by one for each match, so its length always
                                 ' equals intCount.
                                 ReDim Preserve intSourceIndex(intCount)
@@ -75,9 +75,9 @@ Namespace V40toV50.UserAuth
                             '順番に追加・変更項目にセット
                             '順番にセットすることによりユーザータイム順を保持
                             Select Case source.EditFlag
-                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None, _
-                                        DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                        DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '引継ぐ情報の集計はGetHoldTrackCollerction関数で実施済
 
                                     'コピー先の変換

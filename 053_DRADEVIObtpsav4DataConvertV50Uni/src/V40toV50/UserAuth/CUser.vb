@@ -47,11 +47,11 @@ Public Class CUser
                 ' These are the only slots that receive converted data.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case V50.Device.Common.CEnumDefine.EEditFlag.ADD_ITEM
+                        Case V50.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intWk(intCurrentIndex)
                             intWk(intCurrentIndex) = i
                             intCurrentIndex = intCurrentIndex + 1
-                        Case V50.Device.Common.CEnumDefine.EEditFlag.UPDATE_ITEM
+                        Case V50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intWk(intCurrentIndex)
                             intWk(intCurrentIndex) = i
                             intCurrentIndex = intCurrentIndex + 1
@@ -62,13 +62,13 @@ Public Class CUser
 
                     For Each originalUserInfo As V40.Device.UserAuth.CUserInfo In sourceList
                         Select Case originalUserInfo.EditFlag
-                            Case V40.Device.Common.CEnumDefine.EEditFlag.ADD_ITEM, V40.Device.Common.CEnumDefine.EEditFlag.NEW_ADD_ITEM, V40.Device.Common.CEnumDefine.EEditFlag.UPDATE_ITEM
+                            Case V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Appended, V40.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 追加・更新
                                 ConvertItem(originalUserInfo, .Item(intWk(intCount)), oAppOption)
                                 intCount = intCount + 1
-                            Case V40.Device.Common.CEnumDefine.EEditFlag.DELETE_ITEM
+                            Case V40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 削除では何も無し
-                            Case V40.Device.Common.CEnumDefine.EEditFlag.NOT_CHANGE_ITEM
+                            Case V40.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' 未更新時は何もしない
                         End Select
                     Next

@@ -63,7 +63,7 @@ Public Class CAbbr
                 For i = intStartIndex To (.Count - 1)
                     ' Slots with any other edit flag are skipped and keep their current contents.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -110,7 +110,7 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode()  ' 送信モードをチェックする
 
             ' These three send modes are not carried over. Every other value passes.
-            Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.LocalDelivery, DataObjectV41.Device.Common.CEnumDefine.SendModeType.LocalDeliveryOption, DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotDefined
+            Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.None, DataObjectV41.Device.Common.CEnumDefine.SendModeType.None, DataObjectV41.Device.Common.CEnumDefine.SendModeType.None
                 funcRetValue = False
 
             Case Else

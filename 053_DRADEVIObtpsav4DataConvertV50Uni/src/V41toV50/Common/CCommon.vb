@@ -8,20 +8,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag) As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
         Dim Value As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Added
-                Value = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Added
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Copied
-                Value = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Copied
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Value = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
             Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
-                Value = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModifiedChild
-                Value = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ModifiedChild
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotChanged
-                Value = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotChanged
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-                Value = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return Value

@@ -55,13 +55,13 @@ Namespace V41toV50.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For iIndex = intStartIndex To .Count - 1
                         Select Case destList(iIndex).EditFlag
-                            Case V50Common.CEnumDefine.EEditFlag.Add
+                            Case V50Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one per match, so after the scan it holds
                                 ' exactly iAddCount destination indexes in ascending order.
                                 ReDim Preserve iIndexArray(iAddCount)
                                 iIndexArray(iAddCount) = iIndex
                                 iAddCount += 1
-                            Case V50Common.CEnumDefine.EEditFlag.Update
+                            Case V50Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve iIndexArray(iAddCount)
                                 iIndexArray(iAddCount) = iIndex
                                 iAddCount += 1
@@ -77,9 +77,9 @@ Namespace V41toV50.UserAuth
                                 ' A DELETE source entry also uses up a destination slot, although
                                 ' only Add and Update entries were collected on the destination
                                 ' side.
-                                Case V41Common.CEnumDefine.EEditFlag.ADD_ _
-                                , V41Common.CEnumDefine.EEditFlag.UPDATE _
-                                , V41Common.CEnumDefine.EEditFlag.DELETE
+                                Case V41Common.CEnumDefine.EEditFlag.Appended _
+                                , V41Common.CEnumDefine.EEditFlag.Modified _
+                                , V41Common.CEnumDefine.EEditFlag.Deleted
                                     '変換
                                     ConvertItem(sourceItem, destList(iIndexArray(iIndexAdd)))
                                     iIndexAdd += 1

@@ -36,7 +36,7 @@ Namespace V41toV50.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For idx As Integer = intStartIndex To (.Count - 1)
                         Select Case .Item(idx).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Replace
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve addAndReplaceIndexList(addAndReplaceCount)
                                 addAndReplaceIndexList(addAndReplaceCount) = idx
                                 addAndReplaceCount += 1
@@ -50,9 +50,9 @@ Namespace V41toV50.UserAuth
                         ' in turn. Other flags are skipped and use up no target.
                         For Each source As DataObjectV41.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Current, _
-                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Replace
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' ConvertItem fills the existing object, so the entry in
                                     ' destList changes in place. Its UserAuthData is kept unless

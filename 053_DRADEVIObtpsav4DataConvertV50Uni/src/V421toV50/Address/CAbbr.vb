@@ -45,8 +45,8 @@ Namespace V421toV50.Address
 				' is Add or Modify. Only these slots may be overwritten.
 				For intSearchCounter = intStartIndex To destList.Count - 1
 					Select Case destList(intSearchCounter).EditFlag
-						Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-							 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
+						Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The array grows by one element for each match. For example, matches
 							' at 3 and 7 give {3, 7}.
 							ReDim Preserve intTargetIndexes(intCounter)
@@ -62,8 +62,8 @@ Namespace V421toV50.Address
 						Select Case item.EditFlag
 							' Source entries flagged Add are skipped here, as are entries whose
 							' send mode is not usable.
-							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-								 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
 								If IsEnableSendMode(item) Then
 
@@ -92,11 +92,11 @@ Namespace V421toV50.Address
 			' Not-selected, fax/fax-direct, IP address fax, send group and telephone modes are not
 			' usable. Every other value, including any mode not listed, counts as usable.
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.MnotSelected, _
-					 DataObjectV421.Device.Common.CEnumDefine.SendModeType.MFaxOrFaxDirect, _
-					 DataObjectV421.Device.Common.CEnumDefine.SendModeType.MIPAddressFax, _
-					 DataObjectV421.Device.Common.CEnumDefine.SendModeType.MSendGroup, _
-					 DataObjectV421.Device.Common.CEnumDefine.SendModeType.MTelephone
+				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.None, _
+					 DataObjectV421.Device.Common.CEnumDefine.SendModeType.None, _
+					 DataObjectV421.Device.Common.CEnumDefine.SendModeType.None, _
+					 DataObjectV421.Device.Common.CEnumDefine.SendModeType.None, _
+					 DataObjectV421.Device.Common.CEnumDefine.SendModeType.None
 
 					Return False
 

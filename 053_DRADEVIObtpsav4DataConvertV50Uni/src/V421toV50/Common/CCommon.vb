@@ -21,21 +21,20 @@ Public Class CCommon
         ' Matching is done member by member by name, so the numeric values of the two enums do not
         ' have to agree.
         Select Case objEditFlag
-            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Add
-                objEdit50 = Obj50.Device.Common.CEnumDefine.EEditFlag.Add
-            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Change
-                objEdit50 = Obj50.Device.Common.CEnumDefine.EEditFlag.Change
-
-            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Delete
-                objEdit50 = Obj50.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return Obj50.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return Obj50.Device.Common.CEnumDefine.EEditFlag.Appended
             Case Obj421.Device.Common.CEnumDefine.EEditFlag.Deleted
-                objEdit50 = Obj50.Device.Common.CEnumDefine.EEditFlag.Deleted
-            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Init
-                objEdit50 = Obj50.Device.Common.CEnumDefine.EEditFlag.Init
-            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Noting
-                objEdit50 = Obj50.Device.Common.CEnumDefine.EEditFlag.Noting
-            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Read
-                objEdit50 = Obj50.Device.Common.CEnumDefine.EEditFlag.Read
+                Return Obj50.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case Obj421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return Obj50.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case Obj421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return Obj50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case Obj421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return Obj50.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case Obj421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return Obj50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return objEdit50

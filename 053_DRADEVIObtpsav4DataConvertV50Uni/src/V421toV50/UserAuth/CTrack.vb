@@ -30,8 +30,8 @@ Public Class CTrack
                     ' Only slots marked READ or SUCCESS may be overwritten. Slots with any other
                     ' flag are skipped, so their pending edits survive.
                     Select Case .Item(index).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.READ, _
-                         DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SUCCESS
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                             'Do Nothing
                         Case Else
                             Continue For
@@ -50,9 +50,9 @@ Public Class CTrack
                     ' not counted.
                     For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NORMAL, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.CHANGE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceItem, destList(intTargetIndex(intCount)))
                                 ' intCount is both the next slot position and the result. For
                                 ' example, slots 2 and 5 with two qualifying items give a result

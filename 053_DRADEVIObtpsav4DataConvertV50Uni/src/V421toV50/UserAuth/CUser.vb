@@ -38,7 +38,7 @@ Namespace V421toV50.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Ins, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Upd
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot for each matching item, and it stays
                                 ' Nothing when no item matches.
                                 ReDim Preserve ary(aryCount)
@@ -52,7 +52,7 @@ Namespace V421toV50.UserAuth
 
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Upd, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Wait, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Ins
+                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' Each qualifying source consumes one collected position, so
                                     ' the number of qualifying sources has to stay within
                                     ' aryCount.

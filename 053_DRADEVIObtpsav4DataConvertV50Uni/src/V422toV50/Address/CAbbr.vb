@@ -46,11 +46,11 @@ Public Class CAbbr
                 ' Only Add and Replace rows take data. Rows with any other flag keep their
                 ' contents and are not part of the positional mapping.
                 Select Case destList(ii).EditFlag
-                    Case V50.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case V50.Device.Common.CEnumDefine.EEditFlag.Appended
                         ReDim Preserve addList(addCnt)
                         addList(addCnt) = ii
                         addCnt += 1
-                    Case V50.Device.Common.CEnumDefine.EEditFlag.Replace
+                    Case V50.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve addList(addCnt)
                         addList(addCnt) = ii
                         addCnt += 1
@@ -64,21 +64,21 @@ Public Class CAbbr
                 ' collected rows, addList(destIndex) throws IndexOutOfRangeException.
                 For Each source As V422.Device.Address.CAbbr In sourceList
                     Select Case source.EditFlag
-                        Case V422.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case V422.Device.Common.CEnumDefine.EEditFlag.Appended
                             If IsEnableSendMode(source) = True Then
                                 ' The row is not Nothing here, so ConvertItem updates the existing
                                 ' row object instead of creating one.
                                 ConvertItem(source, destList(addList(destIndex)))
                                 destIndex += 1
                             End If
-                        Case V422.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V422.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'イベントが削除の時はデータ追加の必要なし
-                        Case V422.Device.Common.CEnumDefine.EEditFlag.None
+                        Case V422.Device.Common.CEnumDefine.EEditFlag.Registered
                             If IsEnableSendMode(source) = True Then
                                 ConvertItem(source, destList(addList(destIndex)))
                                 destIndex += 1
                             End If
-                        Case V422.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case V422.Device.Common.CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(source) = True Then
                                 ConvertItem(source, destList(addList(destIndex)))
                                 destIndex += 1
@@ -98,12 +98,12 @@ Public Class CAbbr
         'ワンタッチ送信先：SendMode＝Disable以外
         Dim resultFlag As Boolean
         Select Case source.WhatIsMySendMode()
-            Case V422.Device.Common.CEnumDefine.SendModeType.Disable
+            Case V422.Device.Common.CEnumDefine.SendModeType.None
                 'Disabieの場合、宛先種類属性なしのデータなので変換対象外とする
                 resultFlag = False
-            Case V422.Device.Common.CEnumDefine.SendModeType.Group
+            Case V422.Device.Common.CEnumDefine.SendModeType.None
                 resultFlag = False
-            Case V422.Device.Common.CEnumDefine.SendModeType.TotalGroup
+            Case V422.Device.Common.CEnumDefine.SendModeType.None
                 resultFlag = False
             Case Else
                 'それ以外：宛先情報なので変換対象

@@ -19,20 +19,20 @@ Namespace V422toV50.Common
             ' these seven cases falls through the Select. The function then returns the default
             ' (zero) value of the V50 enum.
             Select Case objEditFlag
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eAdd
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eAdd
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eConverted
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eConverted
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eEdited
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eEdited
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eNone
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eNone
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eNoneData
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eNoneData
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eNoneTarget
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eNoneTarget
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eSupport
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eSupport
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

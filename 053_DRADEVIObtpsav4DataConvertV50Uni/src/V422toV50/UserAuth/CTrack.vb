@@ -30,11 +30,11 @@ Public Class CTrack
                 ' Delete at or after intStartIndex. These are the slots that get overwritten.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eEditAdd
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intMoveIndex(intIndexCount)
                             intMoveIndex(intIndexCount) = i
                             intIndexCount += 1
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eEditDelete
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intMoveIndex(intIndexCount)
                             intMoveIndex(intIndexCount) = i
                             intIndexCount += 1
@@ -46,9 +46,9 @@ Public Class CTrack
                 If intIndexCount > 0 Then
                     For Each sourceItem As DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eEditNothing, _
-                                DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eEditChange, _
-                                DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eEditRole
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' This overwrites the existing destination object in place,
                                 ' including its EditFlag, which is taken from the source.
                                 ConvertItem(sourceItem, .Item(intMoveIndex(intIndexAllCount)))

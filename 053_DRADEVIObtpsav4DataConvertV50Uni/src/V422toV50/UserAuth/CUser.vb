@@ -58,8 +58,8 @@ Public Class CUser
 			If intStartIndex < .Count - 1 Then
 				For intLoop = intStartIndex To .Count - 1
 					Select Case .Item(intLoop).EditFlag
-						Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Remove
-						Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Blank
+						Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+						Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 						Case Else
 							Continue For
 					End Select
@@ -77,9 +77,9 @@ Public Class CUser
 					' C into slot 5, and a return value of 2.
 					For Each sourceItem As CUserInfoV422 In sourceList
 						Select Case sourceItem.EditFlag
-							Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Blank
-							Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edited
-							Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+							Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+							Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
 							Case Else
 								Continue For
 						End Select

@@ -62,8 +62,8 @@ Namespace V42toV50.Address
                     ' Only entries flagged Changed or notSupportSize become targets. Every other
                     ' entry after intStartIndex is left untouched.
                     Select Case destList(i).EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Changed, _
-                            DataObjectV50.Device.Common.CEnumDefine.EEditFlag.notSupportSize
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one per match, so after the scan it holds exactly
                             ' intConvertCount indices in ascending order. For example, a start of
                             ' 2 with flags other, Changed, notSupportSize, Changed at indices 2 to
@@ -80,9 +80,9 @@ Namespace V42toV50.Address
                     ' the source side even though it is not a target flag on the destination side.
                     For Each source As DataObjectV42.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Changed, _
-                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.notSupportSize
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 '変換対象のジョブタイプチェック
                                 If IsEnableSendMode(source) = True Then
@@ -120,7 +120,7 @@ Namespace V42toV50.Address
 
             ' These three send modes are never converted by CreateCollection or MoveCollection.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.Postal, DataObjectV42.Device.Common.CEnumDefine.SendModeType.messageBox, DataObjectV42.Device.Common.CEnumDefine.SendModeType.Undefined
+                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.None, DataObjectV42.Device.Common.CEnumDefine.SendModeType.None, DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     'このデータは処理の対象外
                     Return False
                 Case Else

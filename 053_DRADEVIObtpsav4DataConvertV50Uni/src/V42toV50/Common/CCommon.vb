@@ -9,20 +9,20 @@ Namespace V42toV50.Common
             ' than numeric value. A value not listed reaches no Return, so the function yields the
             ' enum's default value.
             Select Case objEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Enable
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Enable
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Disable
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Disable
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Dependent
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Dependent
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Permission
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Permission
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.[Error]
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.[Error]
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Auto
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Auto
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Move
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Move
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -48,8 +48,8 @@ Public Class CTrack
       If intStartIndex < .Count - 1 Then
         For i = intStartIndex To .Count - 1
           Select Case .Item(i).EditFlag
-            Case DstCommon.CEnumDefine.EEditFlag.Update, _
-                  DstCommon.CEnumDefine.EEditFlag.Delete
+            Case DstCommon.CEnumDefine.EEditFlag.Modified, _
+                  DstCommon.CEnumDefine.EEditFlag.Deleted
               ' Codes holds, in order, the destination indexes flagged Update or Delete at or
               ' after intStartIndex. For example, flags Update, None, Delete, Update at 2..5 with
               ' a start of 2 give Codes = {2, 4, 5}.
@@ -62,9 +62,9 @@ Public Class CTrack
         If intCount > 0 Then
           For Each _item As SrcAuth.CTrackInfo In sourceList
             Select Case _item.EditFlag
-              Case SrcCommon.CEnumDefine.EEditFlag.Create, _
-                    SrcCommon.CEnumDefine.EEditFlag.Update, _
-                    SrcCommon.CEnumDefine.EEditFlag.Delete
+              Case SrcCommon.CEnumDefine.EEditFlag.Appended, _
+                    SrcCommon.CEnumDefine.EEditFlag.Modified, _
+                    SrcCommon.CEnumDefine.EEditFlag.Deleted
                 ' Each changed source entry, taken in order, overwrites the next collected slot in
                 ' place. Source entries with any other flag are skipped and use no slot.
                 ConvertItem(_item, .Item(Codes(intUpdateCount)))

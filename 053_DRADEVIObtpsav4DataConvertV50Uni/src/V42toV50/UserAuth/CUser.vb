@@ -71,8 +71,8 @@ Public Class CUser
                     ' Only slots carrying one of these two edit flags become targets. The empty
                     ' Case branches fall through to record the index.
                     Select Case .Item(intCount).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SamePrivilegesOrSameGroupMemberAllowed
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AllowedOnlyAdminAndSupervisorChange
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         Case Else
                             Continue For
@@ -92,12 +92,12 @@ Public Class CUser
                     ' selected slots, because the index array has no spare elements.
                     For Each oList In sourceList
                         Select Case oList.EditFlag
-                            Case CEnumDefine.EEditFlag.All
+                            Case CEnumDefine.EEditFlag.Registered
                                 ' The target object is filled in place, so the return value is not
                                 ' needed.
                                 ConvertItem(oList, .Item(intSelectionIndices(intSrcCount)), oAppOption)
                                 intSrcCount += 1
-                            Case CEnumDefine.EEditFlag.Limited, CEnumDefine.EEditFlag.OnlyPassword
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered
                                 ConvertItem(oList, .Item(intSelectionIndices(intSrcCount)), oAppOption)
                                 intSrcCount += 1
                         End Select

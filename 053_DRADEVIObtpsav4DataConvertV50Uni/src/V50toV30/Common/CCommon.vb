@@ -13,20 +13,20 @@ Public Class CCommon
            ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As  _
            DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NONE
-                GetEditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NONE
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.INSERT
-                GetEditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.INSERT
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE
-                GetEditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SINGLE_UPDATE
-                GetEditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SINGLE_UPDATE
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.FAX_BOX_ALL_UPDATE
-                GetEditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.FAX_BOX_ALL_UPDATE
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ACCESSNUMBER
-                GetEditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ACCESSNUMBER
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SINGLE_UPDATE_INITIALIZE
-                GetEditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SINGLE_UPDATE_INITIALIZE
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -37,7 +37,7 @@ Namespace V50toV30.UserAuth
                     ' match.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ADDED, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.MODIFIED
+                            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve aryListIndexNotNewFlag(intAddCount)
                                 aryListIndexNotNewFlag(intAddCount) = i
                                 intAddCount += 1
@@ -50,8 +50,8 @@ Namespace V50toV30.UserAuth
                         ' use up no index.
                         For Each sourceItem As v4.DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NewDeleted, _
-                                    v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Added
+                                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing destination entry is refilled rather than
                                     ' replaced.
                                     ConvertItem(sourceItem, .Item(aryListIndexNotNewFlag(intNo)))

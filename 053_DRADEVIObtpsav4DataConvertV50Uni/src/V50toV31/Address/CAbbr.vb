@@ -57,7 +57,7 @@ Namespace V50toV31.Address
 
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eCommOnly, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ReDim Preserve grows the array by one for each match and keeps
                                 ' the slot indexes already stored.
                                 ReDim Preserve arrIndex(count)
@@ -72,7 +72,7 @@ Namespace V50toV31.Address
                             Select Case source.EditFlag
                                 ' eCreate entries qualify as well, so new v5.0 entries take an
                                 ' existing slot instead of being added.
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eCreate, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eCommOnly, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then  'v5.0 Send mode check.
                                         ' Qualifying sources must not outnumber the slots, or
                                         ' arrIndex(MoveCount) throws IndexOutOfRangeException.
@@ -97,9 +97,9 @@ Namespace V50toV31.Address
             ' returns True through Case Else, including values the cases do not list.
             Dim ret As Boolean = False
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.eFtpServer, DataObjectV50.Device.Common.CEnumDefine.SendModeType.eSmb, DataObjectV50.Device.Common.CEnumDefine.SendModeType.eFax
+                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                     ret = False
-                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.eInternetFax
+                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                     ret = False  'CR-0253
                 Case Else
                     ret = True

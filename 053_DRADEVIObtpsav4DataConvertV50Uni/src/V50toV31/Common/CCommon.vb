@@ -10,20 +10,20 @@ Namespace V50toV31.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
             Dim objResult As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                    objResult = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-                    objResult = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objResult = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
-                    objResult = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AddOrEdit
-                    objResult = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddOrEdit
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SaveForEdit
-                    objResult = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.SaveForEdit
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SaveForDelete
-                    objResult = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.SaveForDelete
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objResult
         End Function

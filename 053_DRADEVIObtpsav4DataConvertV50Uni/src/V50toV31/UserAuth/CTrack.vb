@@ -42,8 +42,8 @@ Public Class CTrack
                 ' These are the slots that get overwritten.
                 For intFor = intStartIndex To (.Count - 1)
                     Select Case .Item(intFor).EditFlag
-                        Case EnumV31.CEnumDefine.EEditFlag.Update, _
-                            EnumV31.CEnumDefine.EEditFlag.Insert
+                        Case EnumV31.CEnumDefine.EEditFlag.Modified, _
+                            EnumV31.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intDestIndexs(intCount)
                             intDestIndexs(intCount) = intFor
                             intCount = intCount + 1
@@ -54,9 +54,9 @@ Public Class CTrack
                     ' by one in source order. Other source flags are skipped and take no slot.
                     For Each objSource In sourceList
                         Select Case objSource.EditFlag
-                            Case EnumV50.CEnumDefine.EEditFlag.None,
-                                 EnumV50.CEnumDefine.EEditFlag.Update,
-                                 EnumV50.CEnumDefine.EEditFlag.Delete
+                            Case EnumV50.CEnumDefine.EEditFlag.Registered,
+                                 EnumV50.CEnumDefine.EEditFlag.Modified,
+                                 EnumV50.CEnumDefine.EEditFlag.Deleted
                                 ' Converts in place into the existing destination object, so that
                                 ' entry keeps its position in destList.
                                 CTrack.ConvertItem(objSource, .Item(intDestIndexs(intPos)))

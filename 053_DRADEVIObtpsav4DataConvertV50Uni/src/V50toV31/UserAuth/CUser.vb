@@ -60,8 +60,8 @@ Namespace V50toV31.UserAuth
                             ' Only Add or Replace target slots can receive data. For example,
                             ' target flags [Add, NoOperation, Replace] from index 0 give slots [0,
                             ' 2].
-                            Case V31Common.CEnumDefine.EEditFlag.Add, _
-                                 V31Common.CEnumDefine.EEditFlag.Replace
+                            Case V31Common.CEnumDefine.EEditFlag.Appended, _
+                                 V31Common.CEnumDefine.EEditFlag.Modified
 
                             Case Else
                                 Continue For
@@ -80,9 +80,9 @@ Namespace V50toV31.UserAuth
                         ' other flag are skipped without using one.
                         For Each item As V50UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case V50Common.CEnumDefine.EEditFlag.NO_OPERATION, _
-                                     V50Common.CEnumDefine.EEditFlag.ADD, _
-                                     V50Common.CEnumDefine.EEditFlag.REPLACE
+                                Case V50Common.CEnumDefine.EEditFlag.Registered, _
+                                     V50Common.CEnumDefine.EEditFlag.Appended, _
+                                     V50Common.CEnumDefine.EEditFlag.Modified
 
                                     ConvertItem(item, .Item(arrayDestListIndex(intConvertedCount)), oAppOption)
                                     intConvertedCount += 1

@@ -51,8 +51,8 @@ Namespace V50toV32.Address
                 If intStartIndex < .Count - 1 Then
                     For intCounter = intStartIndex To .Count - 1
                         Select Case CType(.Item(intCounter), DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbr).EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Addition, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edited
+                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one for each flagged slot. Example:
                                 ' intStartIndex 0 with flags Edited, another flag, Addition gives
                                 ' arrRevIdx = {0, 2}.
@@ -72,9 +72,9 @@ Namespace V50toV32.Address
                             Select Case source.EditFlag
                                 ' Source entries flagged Empty also take a slot, while on the
                                 ' destination side only Addition and Edited are counted.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Empty _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Addition _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edited
+                                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '送信形態を確認し、変換対象外の場合は変換を行わない
                                     If (IsEnableSendMode(source)) Then
                                         ' The slot is not Nothing, so ConvertItem fills that
@@ -109,7 +109,7 @@ Namespace V50toV32.Address
             ' not listed here, falls through to True.
             Select Case source.WhatIsMySendMode()
                 Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Ifax _
-                   , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.NetworkFax _
+                   , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None _
                    , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.IpAddressFax
                     '海外向けの機能であるIFAX、FAX、IPAddressFaxは枝番変換を行わない
                     Return False

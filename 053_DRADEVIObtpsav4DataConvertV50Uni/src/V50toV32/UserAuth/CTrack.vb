@@ -59,7 +59,7 @@ Namespace V50toV32.UserAuth
                     ' index order.
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -78,7 +78,7 @@ Namespace V50toV32.UserAuth
                         ' returns 2.
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case EEditFlag.None, EEditFlag.Create, EEditFlag.Update
+                                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ' Passing an existing object makes ConvertItem overwrite its
                                     ' fields in place, so the return value is not needed here.
                                     CTrack.ConvertItem(source, .Item(intChangeArr(j)))

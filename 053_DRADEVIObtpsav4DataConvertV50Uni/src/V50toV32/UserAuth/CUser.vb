@@ -65,8 +65,8 @@ Namespace V50toV32.UserAuth
                     ' and 4 flagged A or D, intMagArray becomes {2, 4}.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.A, _
-                                 DataObjectV32.Device.Common.CEnumDefine.EEditFlag.D
+                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             Case Else
                                 Continue For
@@ -85,9 +85,9 @@ Namespace V50toV32.UserAuth
                         ' intMagArray is indexed by intWork without a bounds check.
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.A, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.C, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.D
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 
                                     ' The free entry is converted in place, so the return value is

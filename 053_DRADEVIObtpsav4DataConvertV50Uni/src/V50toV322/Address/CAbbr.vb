@@ -61,8 +61,8 @@ Namespace V50toV322.Address
                     ' 5 give intIndexArray {2, 4, 5} and intSetCount 3.
                     For intCount = intStartIndex To .Count - 1
                         Select Case .Item(intCount).EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add    ' 追加
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update ' 更新
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended    ' 追加
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified ' 更新
                                 ' 更新元は更新対象とする
                             Case Else
                                 ' 追加・更新以外は変換を行わない
@@ -86,7 +86,7 @@ Namespace V50toV322.Address
                             Select Case SourceAbbr.EditFlag
                                 ' Source entries with any other flag are not converted and do not
                                 ' use up a slot.
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'IFAXの着信機能は対象外
                                     If IsEnableSendMode(SourceAbbr) Then
                                         'V50→V322
@@ -121,9 +121,9 @@ Namespace V50toV322.Address
             ' Every other send mode, including any value not listed here, is accepted.
             IsEnableSendMode = False
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.cstrIFAX, _
-                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.cstrCONG, _
-                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.cstrSIPFAX
+                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
+                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
+                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                 Case Else
                     IsEnableSendMode = True
             End Select

@@ -12,20 +12,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV50Common.CEnumDefine.EEditFlag) As ConvertedObjectV322.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV50Common.CEnumDefine.EEditFlag.Add
-                Return ConvertedObjectV322.CEnumDefine.EEditFlag.Add
-            Case DataObjectV50Common.CEnumDefine.EEditFlag.Delete
-                Return ConvertedObjectV322.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV50Common.CEnumDefine.EEditFlag.Modify
-                Return ConvertedObjectV322.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV50Common.CEnumDefine.EEditFlag.None
-                Return ConvertedObjectV322.CEnumDefine.EEditFlag.None
-            Case DataObjectV50Common.CEnumDefine.EEditFlag.HideToIpad
-                Return ConvertedObjectV322.CEnumDefine.EEditFlag.HideToIpad
-            Case DataObjectV50Common.CEnumDefine.EEditFlag.ShowToIpad
-                Return ConvertedObjectV322.CEnumDefine.EEditFlag.ShowToIpad
-            Case DataObjectV50Common.CEnumDefine.EEditFlag.NumberToIpad
-                Return ConvertedObjectV322.CEnumDefine.EEditFlag.NumberToIpad
+            Case DataObjectV50Common.CEnumDefine.EEditFlag.Modified
+                Return ConvertedObjectV322.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV50Common.CEnumDefine.EEditFlag.Appended
+                Return ConvertedObjectV322.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV50Common.CEnumDefine.EEditFlag.Deleted
+                Return ConvertedObjectV322.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV50Common.CEnumDefine.EEditFlag.Registered
+                Return ConvertedObjectV322.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV50Common.CEnumDefine.EEditFlag.NotRegistered
+                Return ConvertedObjectV322.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV50Common.CEnumDefine.EEditFlag.OnError
+                Return ConvertedObjectV322.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV50Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return ConvertedObjectV322.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -39,9 +39,9 @@ Namespace V50toV322.UserAuth
                     'コピー先の作成
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'Add
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Update
                             Case Else
                                 Continue For
@@ -60,9 +60,9 @@ Namespace V50toV322.UserAuth
                         ' source 2.
                         For Each item As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.MoveAndUpdate
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(item, .Item(intDestIndex(CntlDx)))
                                     CntlDx = CntlDx + 1
                                 Case Else

@@ -73,8 +73,8 @@ Namespace V50toV322.UserAuth
                         ' Only rows at or after intStartIndex flagged modified or new become
                         ' target slots. The other rows are left untouched.
                         Select Case .Item(i).EditFlag
-                            Case dsUserV322.Device.Common.CEnumDefine.EEditFlag.eModified, _
-                                 dsUserV322.Device.Common.CEnumDefine.EEditFlag.eNew
+                            Case dsUserV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 dsUserV322.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Grows the array by one for each match. iArray stays Nothing when
                                 ' nothing matches, which is why the count is checked before use.
                                 ReDim Preserve iArray(iChangedRecordCount)
@@ -86,9 +86,9 @@ Namespace V50toV322.UserAuth
                         ' Source items with any other flag are skipped and use up no slot.
                         For Each oTmp In sourceList
                             Select Case oTmp.EditFlag
-                                Case dsUserV50.Device.Common.CEnumDefine.EEditFlag.eModified, _
-                                     dsUserV50.Device.Common.CEnumDefine.EEditFlag.eNew, _
-                                     dsUserV50.Device.Common.CEnumDefine.EEditFlag.ePrimary
+                                Case dsUserV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     dsUserV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     dsUserV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Pairing is by position: the nth flagged source item is
                                     ' written into the nth flagged destination slot. The source
                                     ' must not hold more flagged items than slots collected in

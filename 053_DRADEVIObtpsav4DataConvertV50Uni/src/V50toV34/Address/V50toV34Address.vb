@@ -42,7 +42,7 @@ Namespace V50toV34.Address
           For i = intStartIndex To .Count - 1
             ' Index(i)の項目が追加(Add)または変更(Change)の場合
             Select Case .Item(i).EditFlag
-              Case AddressDev.Common.CEnumDefine.EEditFlag.Add, AddressDev.Common.CEnumDefine.EEditFlag.Change
+              Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' ReDim Preserve grows the array by one per match and keeps the indexes already
                 ' stored.
                 ReDim Preserve intTargetIdx(intTargetCnt)
@@ -56,9 +56,9 @@ Namespace V50toV34.Address
           If intTargetCnt > 0 Then
             For Each source As EnracDevice.Address.CAbbr In sourceList
               Select Case source.EditFlag
-                Case EnracDevice.Common.CEnumDefine.EEditFlag.Add, _
-                   EnracDevice.Common.CEnumDefine.EEditFlag.Change, _
-                   EnracDevice.Common.CEnumDefine.EEditFlag.Invisible
+                Case EnracDevice.Common.CEnumDefine.EEditFlag.Appended, _
+                   EnracDevice.Common.CEnumDefine.EEditFlag.Modified, _
+                   EnracDevice.Common.CEnumDefine.EEditFlag.Registered
                   ' This is the same send-mode filter as CreateCollection, so a skipped source
                   ' does not use up a slot.
                   If IsEnableSendMode(source) = True Then
@@ -82,9 +82,9 @@ Namespace V50toV34.Address
     Private Shared Function IsEnableSendMode(ByVal source As EnracDevice.Address.CAbbr) As Boolean
       ' Returns False only for the three listed send modes and True for every other value.
       Select Case source.WhatIsMySendMode
-        Case EnracDevice.Common.CEnumDefine.SendModeType.Distribution, _
-             EnracDevice.Common.CEnumDefine.SendModeType.Custom, _
-             EnracDevice.Common.CEnumDefine.SendModeType.OneTouchEmail
+        Case EnracDevice.Common.CEnumDefine.SendModeType.None, _
+             EnracDevice.Common.CEnumDefine.SendModeType.None, _
+             EnracDevice.Common.CEnumDefine.SendModeType.None
           Return False
         Case Else
           Return True

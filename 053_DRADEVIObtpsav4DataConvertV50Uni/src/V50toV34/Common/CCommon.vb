@@ -17,20 +17,20 @@ Public Class CCommon
         Dim strEditFlag As DV34.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DV50.Device.Common.CEnumDefine.EEditFlag.All
-                strEditFlag = DV34.Device.Common.CEnumDefine.EEditFlag.All
-            Case DV50.Device.Common.CEnumDefine.EEditFlag.BlackOnly
-                strEditFlag = DV34.Device.Common.CEnumDefine.EEditFlag.BlackOnly
-            Case DV50.Device.Common.CEnumDefine.EEditFlag.None
-                strEditFlag = DV34.Device.Common.CEnumDefine.EEditFlag.None
-            Case DV50.Device.Common.CEnumDefine.EEditFlag.Off
-                strEditFlag = DV34.Device.Common.CEnumDefine.EEditFlag.Off
-            Case DV50.Device.Common.CEnumDefine.EEditFlag.On
-                strEditFlag = DV34.Device.Common.CEnumDefine.EEditFlag.On
-            Case DV50.Device.Common.CEnumDefine.EEditFlag.OnRegistrationAndStartSetting
-                strEditFlag = DV34.Device.Common.CEnumDefine.EEditFlag.OnRegistrationAndStartSetting
-            Case DV50.Device.Common.CEnumDefine.EEditFlag.OnRegistrationSetting
-                strEditFlag = DV34.Device.Common.CEnumDefine.EEditFlag.OnRegistrationSetting
+            Case DV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DV34.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DV34.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DV34.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DV34.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return strEditFlag

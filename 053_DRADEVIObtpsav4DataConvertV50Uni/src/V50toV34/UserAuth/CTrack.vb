@@ -59,8 +59,8 @@ Public Class CTrack
             If intStartIndex < (.Count - 1) Then
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case V34DA.Device.Common.CEnumDefine.EEditFlag.EF_Delete	' 削除
-                        Case V34DA.Device.Common.CEnumDefine.EEditFlag.EF_Update	' 変更
+                        Case V34DA.Device.Common.CEnumDefine.EEditFlag.Deleted	' 削除
+                        Case V34DA.Device.Common.CEnumDefine.EEditFlag.Modified	' 変更
                         Case Else : Continue For
                     End Select
                     ' removeIndex grows by one entry for each Delete or Update slot, in ascending
@@ -75,9 +75,9 @@ Public Class CTrack
                     ' order. Items with other flags take no slot.
                     For Each objInfo As V50DA.Device.UserAuth.CTrackInfo In sourceList
                         Select Case objInfo.EditFlag
-                            Case V50DA.Device.Common.CEnumDefine.EEditFlag.EF_None, _
-                                V50DA.Device.Common.CEnumDefine.EEditFlag.EF_New, _
-                                V50DA.Device.Common.CEnumDefine.EEditFlag.EF_Update
+                            Case V50DA.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                V50DA.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                V50DA.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' There must be no more such source items than iCheckbox, or
                                 ' removeIndex(i) raises IndexOutOfRangeException. The slot is

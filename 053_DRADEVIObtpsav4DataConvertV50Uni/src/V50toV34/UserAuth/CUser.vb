@@ -45,8 +45,8 @@ Public Class CUser
 				' 移動先で、更新/新規追加の項目を検索
 				For intDestIndex As Integer = intStartIndex To .Count - 1
 					Select Case .Item(intDestIndex).EditFlag
-						Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-							 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW
+						Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+							 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
 							' 後で転送先のObjectを参照するために、転送元のIndexを格納する
 							ReDim Preserve intDestIndexList(intIndex)
 							intDestIndexList(intIndex) = intDestIndex
@@ -62,9 +62,9 @@ Public Class CUser
 						' overwrites item 2 and the second overwrites item 5. The number of
 						' matching source entries must not exceed the number of slots.
 						Select Case sourceItem.EditFlag
-							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UNCHANGE, _
-								 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-								 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DEL
+							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' 転送
 								ConvertItem(sourceItem, .Item(intDestIndexList(intMoveCount)), oAppOption)
 								intMoveCount += 1

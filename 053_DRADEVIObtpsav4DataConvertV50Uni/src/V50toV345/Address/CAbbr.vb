@@ -43,9 +43,9 @@ Namespace V50toV345.Address
                         ' Only slots flagged as new or replaced are reused, and every other slot
                         ' is left untouched.
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EDIT_NEW
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '新規データ
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EDIT_REPLACE
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'データ置き換え
                             Case Else
                                 Continue For
@@ -65,9 +65,9 @@ Namespace V50toV345.Address
                             ' Entries with any other edit flag, and entries rejected by
                             ' IsEnableSendMode, consume no slot.
                             Select Case abbrV50.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDIT_FROMPANEL, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDIT_FROMDESKTOP, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDIT_NEW
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                                     'パネルからの更新(V50 EDIT_FROMPANEL)
                                     'デスクトップからの更新(V50 EDIT_FROMDESKTOP)
                                     '新規データ(V50 EDIT_NEW)
@@ -100,9 +100,9 @@ Namespace V50toV345.Address
             ' WebDAV, SIP fax and IP fax destinations are rejected, and every other send mode is
             ' converted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.eWebDav, _
-                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.eSipFax, _
-                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.eIPFax
+                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
+                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
+                     DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                     Return False
                 Case Else
                     '他の場合は変換する

@@ -16,21 +16,20 @@ Namespace V50toV345.Common
             ' A value not listed here leaves _EditFlag unassigned, so the older enum's zero value
             ' is returned.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    _EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.None
-                    _EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Edit
-                    _EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case CEnumDefine.EEditFlag.Delete
-                    _EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.Person
-                    _EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Person
-                Case CEnumDefine.EEditFlag.Company
-                    _EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Company
-                Case CEnumDefine.EEditFlag.SpecificRecipient
-                    _EditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.SpecificRecipient
-
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return _EditFlag
         End Function

@@ -55,7 +55,7 @@ Namespace V50toV345.UserAuth
                         ' Records, in order, the positions of dest items flagged Modify or Add.
                         ' Items with other flags are never overwritten.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve intPos(intCount)
                                 intPos(intCount) = i
                                 intCount = intCount + 1
@@ -71,7 +71,7 @@ Namespace V50toV345.UserAuth
                         For Each tmpItem As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                             With tmpItem
                                 Select Case .EditFlag
-                                    Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.Add
+                                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
                                         'call ConvertItem
                                         ConvertItem(tmpItem, destList.Item(intPos(intPosCount)), oAppOption)
                                         intPosCount = intPosCount + 1

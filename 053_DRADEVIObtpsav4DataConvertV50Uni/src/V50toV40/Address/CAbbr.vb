@@ -55,8 +55,8 @@ Namespace V50toV40.Address
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.CREATED_AND_DELETED, _
-                             DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETED
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '削除されている場合はコピー対象のインデックスとして記憶する
                             ReDim Preserve intMustBeCopyIndex(intCalIndex)
                             ' The array grows by one per deleted row and keeps the row indexes in
@@ -78,9 +78,9 @@ Namespace V50toV40.Address
                     ' Source rows marked as deleted are not carried over. Only live rows fill the
                     ' slots.
                     Select Case tempAddress.EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.CREATED, _
-                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATED, _
-                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NON_UPDATED
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                             If IsEnableSendMode(tempAddress) Then
                                 ' The existing row object in destList is overwritten in place,
                                 ' slot by slot. With deleted rows at 2 and 5, the first eligible
@@ -112,8 +112,8 @@ Namespace V50toV40.Address
             ' passes, including values not listed here.
             Select Case source.WhatIsMySendMode
 
-                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.STING_IDEAL_SIGN, _
-                DataObjectV50.Device.Common.CEnumDefine.SendModeType.STING_WEB_DAV, DataObjectV50.Device.Common.CEnumDefine.SendModeType.SIP_FAX
+                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
+                DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
 
                     Return False
 

@@ -43,7 +43,7 @@ Namespace V50toV40.UserAuth
 						'編集されていないか／異なる場合は処理を行わない
 						Select Case .Item(idx).EditFlag
 							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted    'Delete
-							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Updated    'Update
+							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified    'Update
 							Case Else
 								Continue For
 						End Select
@@ -63,7 +63,7 @@ Namespace V50toV40.UserAuth
 							Select Case sourceElement.EditFlag
 								' Source items with any other flag are skipped and use up no slot,
 								' so they never reach the destination.
-								Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Updated, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+								Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
 									CTrack.ConvertItem(sourceElement, .Item(editList(moveCount)))
 									moveCount += 1
 							End Select

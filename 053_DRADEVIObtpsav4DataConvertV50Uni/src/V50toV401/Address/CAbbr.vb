@@ -70,8 +70,8 @@ Namespace V50toV401.Address
                         ' untouched. Example: intStartIndex 1 with flags None, eAdd, eEdited,
                         ' eDelete at indexes 1 to 4 gives intDestIndex = {2, 4}.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                                 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'UserDataに対して（削除対象のデータ）のインデックスを保存
                                 ReDim Preserve intDestIndex(iDestIndex)
                                 intDestIndex(iDestIndex) = i
@@ -86,9 +86,9 @@ Namespace V50toV401.Address
 
                                 ' Only source entries flagged None, eEdited or ePasswordChanged
                                 ' are written. Other flags are skipped and do not use up a slot.
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eEdited, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ePasswordChanged
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Qualifying entries fill the collected slots in source order:
                                     ' the first goes to intDestIndex(0), the second to
@@ -132,7 +132,7 @@ Namespace V50toV401.Address
             ' Only these three fax send modes are excluded. Every other value returns True,
             ' including values not listed here.
             Select Case source.WhatIsMySendMode
-                Case Is = DataObjectV50.Device.Common.CEnumDefine.SendModeType.eFAX_DIRECT, DataObjectV50.Device.Common.CEnumDefine.SendModeType.eFAX_MSG, DataObjectV50.Device.Common.CEnumDefine.SendModeType.eFAX_OFF
+                Case Is = DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                     ''スゴ録に設定された宛先はコンバートしない
                     bolResult = False
                 Case Else

@@ -13,20 +13,20 @@ Namespace V50toV401.Common
             ' Case.
             Dim nReturn As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                    nReturn = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                    nReturn = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
-                    nReturn = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                    nReturn = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.User_Init
-                    nReturn = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.User_Init
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Admin_Init
-                    nReturn = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Admin_Init
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Machine_Init
-                    nReturn = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Machine_Init
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return nReturn
         End Function

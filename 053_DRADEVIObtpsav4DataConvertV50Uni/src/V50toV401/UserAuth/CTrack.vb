@@ -41,8 +41,8 @@ Namespace V50toV401.UserAuth
                     ' Updated; these are the only slots that may be overwritten.
                     For count = intStartIndex To .Count - 1 Step +1
                         Select Case .Item(count).EditFlag
-                            Case V401DataObj.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                 V401DataObj.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case V401DataObj.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V401DataObj.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve destIndexList(index)
                                 destIndexList(index) = count
                                 index += 1
@@ -55,9 +55,9 @@ Namespace V50toV401.UserAuth
                         ' slots.
                         For Each sourceData As V50DataObj.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceData.EditFlag
-                                Case V50DataObj.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     V50DataObj.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                     V50DataObj.Device.Common.CEnumDefine.EEditFlag.Updated
+                                Case V50DataObj.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V50DataObj.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V50DataObj.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceData, .Item(destIndexList(index2)))
                                     index2 += 1
                             End Select

@@ -56,7 +56,7 @@ Namespace V50toV401.UserAuth
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
                             Case BizDeviceV401.Common.CEnumDefine.EEditFlag.Deleted, _
-                                 BizDeviceV401.Common.CEnumDefine.EEditFlag.Invalid
+                                 BizDeviceV401.Common.CEnumDefine.EEditFlag.NotRegistered
 
                             Case Else
                                 Continue For
@@ -70,9 +70,9 @@ Namespace V50toV401.UserAuth
                         ' order. Each one is written into the next free slot.
                         For Each orgItem As BizDeviceV50.UserAuth.CUserInfo In sourceList
                             Select Case orgItem.EditFlag
-                                Case BizDeviceV50.Common.CEnumDefine.EEditFlag.Add, _
-                                    BizDeviceV50.Common.CEnumDefine.EEditFlag.None, _
-                                BizDeviceV50.Common.CEnumDefine.EEditFlag.Update
+                                Case BizDeviceV50.Common.CEnumDefine.EEditFlag.Appended, _
+                                    BizDeviceV50.Common.CEnumDefine.EEditFlag.Registered, _
+                                BizDeviceV50.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(orgItem, destList.Item(delIndex(counter)), oAppOption)
                                     counter += 1
                             End Select

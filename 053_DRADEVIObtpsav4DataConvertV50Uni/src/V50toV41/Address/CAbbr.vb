@@ -42,7 +42,7 @@ Namespace V50toV41.Address
 				' 4}.
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList(i).EditFlag
-						Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 							' ReDim Preserve grows the array by one per match and keeps the
 							' indexes already collected.
 							ReDim Preserve aryIndex(intCount)
@@ -60,9 +60,9 @@ Namespace V50toV41.Address
 						 ' Only entries flagged None, Add or Undelete are written back. Sources
 						 ' with other flags, or with a send mode V41 cannot hold, use up no slot.
 						 Select Case sourceObject.EditFlag
-							 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, _
-									DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-									DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Undelete
+							 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
 								 If IsEnableSendMode(sourceObject) Then
 									 ' The existing V41 entry is passed in, so its fields are
 									 ' overwritten and nothing is appended. Fields ConvertItem
@@ -88,7 +88,7 @@ Namespace V50toV41.Address
             ' Email, IfaxMode and WebdavMode entries are excluded. Every other send mode,
             ' including any not listed here, counts as convertible.
             Select Case source.WhatIsMySendMode()
-                Case (CEnumDefine.SendModeType.Email), (CEnumDefine.SendModeType.IfaxMode), (CEnumDefine.SendModeType.WebdavMode)
+                Case (CEnumDefine.SendModeType.Email), (CEnumDefine.SendModeType.None), (CEnumDefine.SendModeType.None)
                     Return False
 
                 Case Else

@@ -11,20 +11,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
         Dim outEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case EEditFlag.All
-                outEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.All
-            Case EEditFlag.None
-                outEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-            Case EEditFlag.Edit
-                outEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case EEditFlag.Delete
-                outEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case EEditFlag.EditDelete
-                outEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditDelete
-            Case EEditFlag.Add
-                outEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-            Case EEditFlag.AddDelete
-                outEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddDelete
+            Case EEditFlag.Modified
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case EEditFlag.Appended
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case EEditFlag.Deleted
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case EEditFlag.Registered
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case EEditFlag.NotRegistered
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case EEditFlag.OnError
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case EEditFlag.OnErrorDuplicate
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return outEditFlag
     End Function

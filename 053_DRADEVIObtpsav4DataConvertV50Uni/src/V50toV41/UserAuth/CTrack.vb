@@ -50,8 +50,8 @@ Namespace V50toV41.UserAuth
                     '追加項目のIndexを取得
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V41.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 V41.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V41.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Holds the destination positions to overwrite, in list order,
                                 ' e.g. flags Add, None, Update from index 3 give positions 3 and
                                 ' 5.
@@ -68,9 +68,9 @@ Namespace V50toV41.UserAuth
                         ' overwrites the nth collected destination entry.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case V50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                V50.Device.Common.CEnumDefine.EEditFlag.Save, _
-                                V50.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case V50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                V50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                V50.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' ConvertItem writes into the existing destination object, so
                                     ' the collection keeps its elements and only their contents

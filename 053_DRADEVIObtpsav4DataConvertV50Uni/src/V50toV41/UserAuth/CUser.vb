@@ -45,7 +45,7 @@ Namespace V50toV41.UserAuth
 			If (intStartIndex < destList.Count - 1) Then
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList(i).EditFlag
-						Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NewVersionEdited, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.BothEdited
+						Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 						Case Else
 							Continue For
 					End Select
@@ -61,7 +61,7 @@ Namespace V50toV41.UserAuth
 					' collected positions, or intIndex(changedCount) is out of range.
 					For Each sourceData As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
 						Select Case sourceData.EditFlag
-							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoEdited, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NewEdited, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OldEdited
+							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 								ConvertItem(sourceData, destList(intIndex(changedCount)), oAppOption)
 								changedCount += 1
 						End Select

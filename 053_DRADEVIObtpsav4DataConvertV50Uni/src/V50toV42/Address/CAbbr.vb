@@ -53,13 +53,13 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eCancel
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one per matching entry, so intEditIndex holds
                             ' slot positions in ascending order.
                             ReDim Preserve intEditIndex(intEditCount)
                             intEditIndex(intEditCount) = i
                             intEditCount += 1
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eDelete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intEditIndex(intEditCount)
                             intEditIndex(intEditCount) = i
                             intEditCount += 1
@@ -75,9 +75,9 @@ Public Class CAbbr
                 For Each source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr In sourceList
                     Select Case source.EditFlag
                         'Add、Modify、Despatchについては変更処理を行う
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                              DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eModify, _
-                              DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eDespatch
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                              DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                              DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             If IsEnableSendMode(source) Then
                                 ' The slot passed here is an existing entry, so ConvertItem writes
@@ -111,8 +111,8 @@ Public Class CAbbr
 
             '共有設定を含まない
         Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
-             DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.ddd_UserBox, _
-             DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.fff_DevBox
+             DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
+             DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
 
             Return False
 

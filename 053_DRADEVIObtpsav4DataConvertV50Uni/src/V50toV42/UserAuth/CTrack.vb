@@ -50,8 +50,8 @@ Public Class CTrack
                     ' Only the dest entries at or after intStartIndex that are marked Inserted or
                     ' Updated are collected as target slots, in list order.
                     Select Case CType(.Item(i), DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CTrackInfo).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Inserted, _
-                             DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Updated
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve iaryIndex(arrIndex)
                             iaryIndex(arrIndex) = i
                             arrIndex = arrIndex + 1
@@ -64,9 +64,9 @@ Public Class CTrack
                     ' not exceed the number of slots, or iaryIndex is read past its end.
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                         Select Case CType(source, DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Inserted, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing dest object is filled in place, so the entry keeps
                                 ' its position in destList.
                                 ConvertItem(source, .Item(iaryIndex(sourcecount)))

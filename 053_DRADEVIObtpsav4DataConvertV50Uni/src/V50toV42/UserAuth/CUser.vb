@@ -43,11 +43,11 @@ Public Class CUser
                 ' bundled. These are the only entries that receive converted data.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NEW_FROM_DEVICE
+                        Case v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intTargetIndex(intConvertCount)
                             intTargetIndex(intConvertCount) = i
                             intConvertCount = intConvertCount + 1
-                        Case v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.BUNDLE_FROM_DEVICE
+                        Case v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve intTargetIndex(intConvertCount)
                             intTargetIndex(intConvertCount) = i
                             intConvertCount = intConvertCount + 1
@@ -65,9 +65,9 @@ Public Class CUser
                     ' sources fill entries 3 and 5.
                     For Each objSource As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                         Select Case objSource.EditFlag
-                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NO_EDITED, _
-                                 v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NEW_EDITED, _
-                                 v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.BUNDLE_EDITED
+                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(objSource, .Item(intTargetIndex(k)), oAppOption)
                                 k = k + 1
                         End Select

@@ -39,11 +39,11 @@ Namespace V50toV421.Address
 					'非公開データ以外ならリストにいれる
 					With destList.Item(editIndex)
 						Select Case .EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
 								ReDim Preserve editFlagList(editFlagCount)
 								editFlagList(editFlagCount) = editIndex
 								editFlagCount = editFlagCount + 1
-							Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
+							Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve editFlagList(editFlagCount)
 								editFlagList(editFlagCount) = editIndex
 								editFlagCount = editFlagCount + 1
@@ -55,7 +55,7 @@ Namespace V50toV421.Address
 					Dim sourceData As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr
 					For Each sourceData In sourceList
 						Select Case sourceData.EditFlag
-							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.All
+							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
 								' Entries whose send mode is filtered out use no slot, so the next
 								' qualifying entry takes that slot.
 								If (IsEnableSendMode(sourceData) = True) Then
@@ -75,9 +75,9 @@ Namespace V50toV421.Address
 		''' </summary>
 		Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr) As Boolean
 			Select Case source.WhatIsMySendMode
-				Case bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.NoSendmode, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Maildrop, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.SCERA
+				Case bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
 					Return False
-				Case bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Ftp, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.IPAddressFax, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Email, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Box, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Fax, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Ifax, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Sip
+				Case bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Ftp, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.IPAddressFax, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Email, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Box, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Fax, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Ifax, bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
 					Return True
 				Case Else
 					Return True

@@ -21,26 +21,20 @@ Namespace V50toV421.Common
             ' value is returned. A member added to the V50 enum needs a matching Case here, or it
             ' silently converts to that zero value.
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Disable
-                    eFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Disable
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-                    eFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Max
-                    eFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Max
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Min
-                    eFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Min
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.FixedMin
-                    eFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.FixedMin
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.FixedMiddle
-                    eFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.FixedMiddle
-
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.FixedMax
-                    eFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.FixedMax
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return eFlag

@@ -63,7 +63,7 @@ Public Class CTrack
                 ' APPEND, so that intIndex always holds exactly intItemCount entries.
                 For Ind = intStartIndex To (.Count - 1)
                     Select Case .Item(Ind).EditFlag
-                        Case v421d.Common.CEnumDefine.EEditFlag.EDIT, v421d.Common.CEnumDefine.EEditFlag.APPEND
+                        Case v421d.Common.CEnumDefine.EEditFlag.Modified, v421d.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intIndex(intItemCount)
                             intIndex(intItemCount) = Ind
                             intItemCount += 1
@@ -74,7 +74,7 @@ Public Class CTrack
                 If intItemCount > 0 Then
                     For Each sourItem In sourceList
                         Select Case sourItem.EditFlag
-                            Case v50d.Common.CEnumDefine.EEditFlag.EDIT, v50d.Common.CEnumDefine.EEditFlag.APPEND, v50d.Common.CEnumDefine.EEditFlag.No
+                            Case v50d.Common.CEnumDefine.EEditFlag.Modified, v50d.Common.CEnumDefine.EEditFlag.Appended, v50d.Common.CEnumDefine.EEditFlag.Registered
                                 ' The nth source item flagged EDIT, APPEND or No is written into
                                 ' the nth collected destination slot. If more source items match
                                 ' than slots were collected, intIndex is indexed past its end and

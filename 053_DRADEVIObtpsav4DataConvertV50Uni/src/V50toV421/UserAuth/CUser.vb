@@ -54,8 +54,8 @@ Namespace V50toV421.UserAuth
                     ' arrayIndex = {1, 2}.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 ' 配列領域保持
                                 ReDim Preserve arrayIndex(intCount)
@@ -80,9 +80,9 @@ Namespace V50toV421.UserAuth
                         For Each sourceItem As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                             'ソースデータが下記以外のデータの場合は処理をスキップ
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem writes into the existing dest item, so its
                                     ' EditFlag is replaced by the mapped source flag.
                                     ConvertItem(sourceItem, .Item(arrayIndex(intIndex)), oAppOption)

@@ -55,8 +55,8 @@ Namespace V50toV422.Address
                 If intStartIndex < .Count - 1 Then
                     For intLoop = intStartIndex To .Count - 1
                         ' Modify(2) , Delete(4)‰ª•Â§ñ„ÅØ„Éû„Éº„Ç∏ÂØæË±°Â§ñ
-                        If .Item(intLoop).EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify _
-                         AndAlso .Item(intLoop).EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                        If .Item(intLoop).EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified _
+                         AndAlso .Item(intLoop).EditFlag <> DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             Continue For
                         End If
                         ' The index array grows by one per match. ReDim Preserve keeps the earlier
@@ -71,7 +71,7 @@ Namespace V50toV422.Address
                         For Each TempList As DataObjectV50.Device.Address.CAbbr In sourceList
                             ' Add(0), Modify(1), Delete(3)‰ª•Â§ñ„ÅØÂØæË±°Â§ñ„Å®„Åô„Çã 
                             Select Case TempList.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Skipped entries do not use up a target slot, so movedNo only
                                     ' advances on an actual overwrite.
                                     If IsEnableSendMode(TempList) = True Then
@@ -99,8 +99,8 @@ Namespace V50toV422.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV50.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.FTP _
-                , DataObjectV50.Device.Common.CEnumDefine.SendModeType.FAX_Superg3 _
-                , DataObjectV50.Device.Common.CEnumDefine.SendModeType.FAX_G4
+                , DataObjectV50.Device.Common.CEnumDefine.SendModeType.None _
+                , DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                     Return False
                 Case Else
                     Return True

@@ -20,20 +20,20 @@ Namespace V50toV422.Common
             ' A value not listed reaches End Function without a Return and yields the enum's
             ' default, numeric 0.
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Cut
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Cut
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Normal
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Normal
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Original
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Original
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Paste
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Paste
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UpDown
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UpDown
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.RackMoveEdit
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.RackMoveEdit
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Copy
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Function

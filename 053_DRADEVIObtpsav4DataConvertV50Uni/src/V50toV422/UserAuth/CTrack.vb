@@ -47,7 +47,7 @@ Namespace V50toV422.UserAuth
                         Select Case .Item(i).EditFlag
                             ' Only inserted or updated destination records count as slots to fill.
                             ' Other records are skipped.
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.insert, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.update
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -65,7 +65,7 @@ Namespace V50toV422.UserAuth
                 For Each task As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                     Select Case task.EditFlag
                         'レコード編集フラグが「無変更」「挿入」「更新」以外の時は、処理を飛ばす
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.nochange, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.insert, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.update
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The existing destination object is overwritten in place, including
                             ' its EditFlag.
                             ConvertItem(task, destList(intIndex(index)))

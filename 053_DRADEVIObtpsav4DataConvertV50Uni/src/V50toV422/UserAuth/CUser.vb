@@ -49,8 +49,8 @@ Namespace V50toV422.UserAuth
                         ' A destination entry counts as a free slot only if its EditFlag is
                         ' UNKNOWN or DELETE. Entries with any other flag are kept untouched.
                         Select Case destList(idxDest).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UNKNOWN
-                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -68,8 +68,8 @@ Namespace V50toV422.UserAuth
                             ' Only source items flagged UNKNOWN, UPDATE or ADD take a slot. Items
                             ' with any other flag are skipped and use no slot.
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UNKNOWN, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD
+                                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing destination object is overwritten in place, so
                                     ' the returned reference is not needed here.
                                     ConvertItem(item, destList(arySkippedIndex(cntTarget)), oAppOption)

@@ -96,11 +96,11 @@ Namespace V50toV511s.Address
             Dim result As Boolean
 
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.ScanAndStore, _
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
                      DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.Ftp, _
-                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.EmailAndFtp, _
-                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.NwFaxAndFtp, _
-                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.EmailAndSmb
+                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
+                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None, _
+                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                     result = False
                 Case Else
                     result = True

@@ -20,20 +20,20 @@ Namespace V50toV511s.Common
             ' numeric values. A value not listed falls out of the Select, and the function then
             ' returns the enum's default, its zero value.
             Select Case objEditFlag
-                Case V50.CEnumDefine.EEditFlag.Ignore
-                    Return V511s.CEnumDefine.EEditFlag.Ignore
-                Case V50.CEnumDefine.EEditFlag.Add
-                    Return V511s.CEnumDefine.EEditFlag.Add
-                Case V50.CEnumDefine.EEditFlag.None
-                    Return V511s.CEnumDefine.EEditFlag.None
-                Case V50.CEnumDefine.EEditFlag.Update
-                    Return V511s.CEnumDefine.EEditFlag.Update
-                Case V50.CEnumDefine.EEditFlag.Delete
-                    Return V511s.CEnumDefine.EEditFlag.Delete
-                Case V50.CEnumDefine.EEditFlag.ForceDelete
-                    Return V511s.CEnumDefine.EEditFlag.ForceDelete
-                Case V50.CEnumDefine.EEditFlag.Replace
-                    Return V511s.CEnumDefine.EEditFlag.Replace
+                Case V50.CEnumDefine.EEditFlag.Modified
+                    Return V511s.CEnumDefine.EEditFlag.Modified
+                Case V50.CEnumDefine.EEditFlag.Appended
+                    Return V511s.CEnumDefine.EEditFlag.Appended
+                Case V50.CEnumDefine.EEditFlag.Deleted
+                    Return V511s.CEnumDefine.EEditFlag.Deleted
+                Case V50.CEnumDefine.EEditFlag.Registered
+                    Return V511s.CEnumDefine.EEditFlag.Registered
+                Case V50.CEnumDefine.EEditFlag.NotRegistered
+                    Return V511s.CEnumDefine.EEditFlag.NotRegistered
+                Case V50.CEnumDefine.EEditFlag.OnError
+                    Return V511s.CEnumDefine.EEditFlag.OnError
+                Case V50.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V511s.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -56,8 +56,8 @@ Namespace V50toV511s.UserAuth
                     For i = intStartIndex To .Count - 1
                         ' Only destination entries flagged NothingStatus or Add count as reusable
                         ' slots. Entries with any other flag are never overwritten.
-                        If .Item(i).EditFlag = EEditFlag.NothingStatus OrElse _
-                           .Item(i).EditFlag = EEditFlag.Add Then
+                        If .Item(i).EditFlag = EEditFlag.Registered OrElse _
+                           .Item(i).EditFlag = EEditFlag.Appended Then
                             ReDim Preserve intList(intCnt)
                             intList(intCnt) = i
                             intCnt += 1
@@ -71,9 +71,9 @@ Namespace V50toV511s.UserAuth
                         For Each data As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case data.EditFlag
                                 'Nothingと追加は移行対象
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NothingStatus, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '移行データコレクションから移行先データコレクションにコピーを移行前のIDに書き込みます
                                     Call ConvertItem(data, .Item(intList(intResult)))
                                     ' Counts the entries written. This is the return value, and it

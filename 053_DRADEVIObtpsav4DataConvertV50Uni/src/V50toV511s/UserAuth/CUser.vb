@@ -43,7 +43,7 @@ Namespace V50toV511s.UserAuth
                     ' in ascending index order; other rows are never overwritten.
                     For index = intStartIndex To (.Count - 1)
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot array grows by one for each match, so editCount always
                                 ' equals its length.
                                 ReDim Preserve editFlagIndex(editCount)
@@ -57,7 +57,7 @@ Namespace V50toV511s.UserAuth
                             ' Source items marked Normal, New or Delete each take one slot; source
                             ' items with any other flag are skipped and use no slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Normal, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.New, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each qualifying source item consumes the next collected slot
                                     ' in order, so callers must supply no more such items than
                                     ' there are slots. Example: slots at 3 and 7 with two

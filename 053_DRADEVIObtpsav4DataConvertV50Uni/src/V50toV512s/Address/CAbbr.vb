@@ -53,8 +53,8 @@ Public Class CAbbr
         If intStartIndex < (destList.Count - 1) Then
             '登録・変更されているデータのリストを生成する
             For intIndex = intStartIndex To (destList.Count - 1)
-                If (destList(intIndex).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.New_) _
-                OrElse (destList(intIndex).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify_) Then
+                If (destList(intIndex).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended) _
+                OrElse (destList(intIndex).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     ' Grows the array by one per flagged slot, so its length always equals
                     ' intArrayCtr.
                     ReDim Preserve intArray(intArrayCtr)
@@ -67,9 +67,9 @@ Public Class CAbbr
             If intArrayCtr > 0 Then
                 '前回送信データ以降のデータを変換
                 For Each sourceItem As DataObjectV50.Device.Address.CAbbr In sourceList
-                    If (sourceItem.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.New_) _
-                    OrElse (sourceItem.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify_) _
-                    OrElse (sourceItem.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete_) Then
+                    If (sourceItem.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended) _
+                    OrElse (sourceItem.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified) _
+                    OrElse (sourceItem.EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         ' A source item rejected here takes no slot, so the next accepted item
                         ' gets the same slot index. If more source items qualify than slots were
                         ' collected, intArray(i) raises IndexOutOfRangeException.
@@ -95,10 +95,10 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV50.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.SmbConnection
+            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                 Return False
 
-            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.IFaxConnection
+            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.None
                 Return False
 
             Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.SipFax

@@ -22,20 +22,20 @@ Namespace V50toV512s.Common
             ' A value with no matching case leaves retFlag at the enum's zero value. A V50 member
             ' carries over only if it has a case here.
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                    retFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                    retFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-                    retFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Sort
-                    retFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Sort
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
-                    retFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AddWithDateTime
-                    retFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.AddWithDateTime
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UpdateWithDateTime
-                    retFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.UpdateWithDateTime
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return retFlag
         End Function

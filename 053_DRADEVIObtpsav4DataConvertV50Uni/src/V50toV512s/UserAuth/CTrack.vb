@@ -50,8 +50,8 @@ Namespace V50toV512s.UserAuth
                     ' intStartIndex onward; only these positions receive converted data.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag()
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ReDim Preserve intConvertIndex(intFindCount)
                                 intConvertIndex(intFindCount) = intIndex
@@ -72,9 +72,9 @@ Namespace V50toV512s.UserAuth
                             ' order, so there must not be more such sources than collected
                             ' positions, or the index into intConvertIndex runs past its end.
                             Select Case source.EditFlag()
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     Call ConvertItem(source, .Item(intConvertIndex(intConvertCount)))
                                     intConvertCount = intConvertCount + 1

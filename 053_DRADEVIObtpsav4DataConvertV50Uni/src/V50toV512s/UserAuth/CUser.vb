@@ -122,10 +122,10 @@ Namespace V50toV512s.UserAuth
 						Select Case .Item(idx).EditFlag()
 
 							' Add.
-							Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
 
 							' Change.
-							Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Change
+							Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
 
 							' Delete or Other.
 							Case Else
@@ -147,9 +147,9 @@ Namespace V50toV512s.UserAuth
 							' Each one fills the next collected destination slot, so the nth
 							' matching source item goes to the nth Add or Change entry.
 							Select Case item.EditFlag
-								Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Sent, _
-									 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Receive, _
-									 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									 DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' ConvertItem writes into the existing destination instance in
 									' place, so its return value is not needed here. Its
 									' AuthUserSetting is still replaced by a new object rather

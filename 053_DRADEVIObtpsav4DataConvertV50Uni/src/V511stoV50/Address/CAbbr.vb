@@ -45,7 +45,7 @@ Public Class CAbbr
             ' are flagged Update, None and Add, indexArray becomes {2, 4}.
             For i = intStartIndex To .Count - 1
                 Select Case .Item(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -66,9 +66,9 @@ Public Class CAbbr
             ' over and use no slot.
             For Each source As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Address.CAbbr In sourceList
                 Select Case source.EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         If IsEnableSendMode(source) Then
                             ' The existing item's fields are overwritten in place. Its EditFlag is
@@ -93,7 +93,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode
-            Case SendModeType.NoSpecialType, SendModeType.FaxReception, SendModeType.GroupList
+            Case SendModeType.None, SendModeType.None, SendModeType.None
                 Return False
             Case Else
                 Return True

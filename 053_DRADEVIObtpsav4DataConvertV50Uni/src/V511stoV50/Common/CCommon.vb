@@ -10,20 +10,20 @@ Public Class CCommon
         ' error.
         Dim _result As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.AdminData
-                _result = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AdminData
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotEdit
-                _result = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotEdit
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.WithAuthAll
-                _result = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.WithAuthAll
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.WithAuthUser
-                _result = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.WithAuthUser
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.WithAuthGuest
-                _result = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.WithAuthGuest
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.WithAuthCustomGroup
-                _result = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.WithAuthCustomGroup
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.WithAuthManagerGroup
-                _result = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.WithAuthManagerGroup
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return _result
     End Function

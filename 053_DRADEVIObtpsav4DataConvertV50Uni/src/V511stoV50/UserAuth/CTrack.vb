@@ -67,8 +67,8 @@ Namespace V511stoV50.UserAuth
                         ' Only destination slots flagged Editted or NewCreated can be overwritten.
                         ' Any other flag leaves the slot untouched.
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Editted
-                            Case EEditFlag.NewCreated
+                            Case EEditFlag.Modified
+                            Case EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -86,8 +86,8 @@ Namespace V511stoV50.UserAuth
                         ' slot.
                         For Each SrcTemplate As DataObjectV511s.Device.UserAuth.CTrackInfo In sourceList
                             Select Case SrcTemplate.EditFlag
-                                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Editted, _
-                                     DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NewCreated, _
+                                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'convert current item to dest
                                     ConvertItem(SrcTemplate, .Item(arrListNo(intCount)))

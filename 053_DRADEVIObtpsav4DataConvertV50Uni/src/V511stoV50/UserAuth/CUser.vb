@@ -64,12 +64,12 @@ Namespace V511stoV50.UserAuth
                         Select Case .Item(iIndex).EditFlag
                             ' A Delete slot has no Continue For, so it falls through and is
                             ' collected just like an Update slot. Every other flag skips the slot.
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '-------------------------------------------------------------------------------
                                 ' 削除の場合は処理なし
                                 '-------------------------------------------------------------------------------
 
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '-------------------------------------------------------------------------------
                                 ' 更新の場合は処理を続行（インデックスを処理対象とする）
                                 '-------------------------------------------------------------------------------
@@ -94,9 +94,9 @@ Namespace V511stoV50.UserAuth
                         Select Case item.EditFlag
                             ' Only None, Add and Update items are moved. Any other flag neither
                             ' consumes a slot nor advances iArrayIndex.
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '-------------------------------------------------------------------------------
                                 ' 追加、更新情報を移送する
                                 '-------------------------------------------------------------------------------

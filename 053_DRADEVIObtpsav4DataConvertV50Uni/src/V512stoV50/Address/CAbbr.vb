@@ -70,7 +70,7 @@ Public Class CAbbr
             '変更されるべき位置を取得
             For i = intStartIndex To .Count - 1
                 Select Case .Item(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.MovedFrom, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotEdit
+                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                         'カテゴリ間移動(from)と未編集は対象
                     Case Else
                         Continue For
@@ -92,7 +92,7 @@ Public Class CAbbr
                 For Each source In sourceList
                     Select Case source.EditFlag
                          'カテゴリ間移動と未編集は除外
-                        Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.MovedTo, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.MovedFrom, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotEdit
+                        Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                             Continue For
                     End Select
 
@@ -130,7 +130,7 @@ PROC_EXIT:
 
         With source
             Select Case .WhatIsMySendMode()
-                Case CEnumDefine.SendModeType.Other, CEnumDefine.SendModeType.DestinationFolder, CEnumDefine.SendModeType.SecureIFax
+                Case CEnumDefine.SendModeType.None, CEnumDefine.SendModeType.None, CEnumDefine.SendModeType.None
                     IsEnableSendMode = False
                 Case Else
                     'その他は対象

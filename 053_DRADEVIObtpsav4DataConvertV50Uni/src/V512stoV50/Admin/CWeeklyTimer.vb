@@ -94,7 +94,7 @@ Namespace V512stoV50.Admin
                         .Minute = sourceList.Item(count).OffTime.Minute
                     End With
                 End With
-                destList.Add(item:=sourceItem)
+                destList.Add(value:=sourceItem)
             Next
             Return destList
         End Function

@@ -67,8 +67,8 @@ Public Class CTrack
                 For iCnt = intStartIndex To .Count - 1
                     ' Only entries flagged Add or Reserve1 are slots that may be overwritten.
                     ' Their indices are gathered in ascending order.
-                    If .Item(iCnt).EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                        .Item(iCnt).EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Reserve1 Then
+                    If .Item(iCnt).EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                        .Item(iCnt).EditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         ReDim Preserve aryIndex(iCount)
                         aryIndex(iCount) = iCnt
                         iCount = iCount + 1
@@ -84,9 +84,9 @@ Public Class CTrack
                         ' Example: with slots at 5 and 7 and sources Update, Add, Nochg, the first
                         ' goes into 5 and the third into 7.
                         Select Case sourceItem.EditFlag
-                            Case EEditFlag.Nochg _
-                                , EEditFlag.Update _
-                                , EEditFlag.Delete
+                            Case EEditFlag.Registered _
+                                , EEditFlag.Modified _
+                                , EEditFlag.Deleted
 
                                 ' The dest entry is written in place, so the returned reference is
                                 ' not needed. The source must not hold more qualifying entries

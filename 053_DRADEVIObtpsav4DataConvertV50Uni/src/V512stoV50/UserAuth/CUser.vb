@@ -45,8 +45,8 @@ Namespace V512stoV50.UserAuth
 						' place, so the list keeps its length and order.
 						Select Case .Item(intIndex).EditFlag
 							Case _
-								DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EEditFlagDelete, _
-								DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EEditFlagEmpty
+								DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+								DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 								' The array grows by one for each free slot, so indexList ends up
 								' holding the free slot indexes in ascending order.
 								ReDim Preserve indexList(intc0)
@@ -62,9 +62,9 @@ Namespace V512stoV50.UserAuth
 							' are free slots.
 							Select Case source.EditFlag
 								Case _
-									DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.EEditFlagNormal, _
-									DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.EEditFlagAdd, _
-									DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.EEditFlagModify
+									DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+									DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
 									' The existing slot object is passed as dest, so its values
 									' are overwritten rather than replaced.
 									CUser.ConvertItem(source, .Item(indexList(intc1)))

@@ -1,0 +1,52 @@
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
+Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V31 = DRADEVIO.bt.psa.v3.DataObjectV31.Device
+Imports V50 = DRADEVIO.bt.psa.v4.DataObjectV50.Device
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity
+
+''' <summary>Part 053: V2.0 data up to V5.0, and V5.0 data down the formats that SdkLibV50's bulk copy writes.</summary>
+Public Class V50ConvertTests
+
+    <Fact>
+    Public Sub DeviceDataGoesUpToV50AndDownTheBulkCopyFormats()
+        Dim opt As New CAppOption
+        Dim v50Data As V50.CDeviceData = V20toV50.CConvertDevice.DataDataToV50(V23ConvertTests.NewV20Data(), opt)
+
+        Assert.Equal("Sales", v50Data.Address.AbbrCollection(0).Name)
+        Assert.Equal("bob-pw", v50Data.Authentication.UserCollection(1).AuthUserSetting.Password)
+        Assert.Equal("Accounting", v50Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        ' SdkLibV50's bulk-copy source: the V4.x formats and V3.2 straight from V5.0 (device data and
+        ' address list), then V3.1 on down through V3.0 and V2.3, and the V2.0 data.
+        Assert.Equal("alice", V50toV422.CConvertDevice.DataDataToV422(v50Data, opt).Authentication.UserCollection(0).AuthUserSetting.UserName)
+        Assert.Equal("Office fax", V50toV40.Address.CAbbr.Convert(v50Data.Address.AbbrCollection)(1).Name)
+        Dim v32Data = V50toV32.CConvertDevice.DataDataToV32(v50Data, opt)
+        Assert.Equal("bob", v32Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", v32Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+        Assert.Equal("Sales", V50toV32.Address.CAbbr.Convert(v50Data.Address.AbbrCollection)(0).Name)
+        Dim v31Data As V31.CDeviceData = V50toV31.CConvertDevice.DataDataToV31(v50Data, opt)
+        v31Data.Address.AbbrCollection = V50toV31.Address.CAbbr.Convert(v50Data.Address.AbbrCollection)
+        Dim v30Data As V30.CDeviceData = V31toV30.CConvertDevice.DataDataToV30(v31Data)
+        Dim v23Data As V23.CDeviceData = V30toV23.CConvertDevice.DataDataToV23(v30Data)
+        Assert.Equal("sales@example.com", v23Data.Address.AbbrCollection(0).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Equal("alice-pw", v23Data.Authentication.UserCollection(0).AuthUserSetting.Password)
+
+        Dim v20Data As V20.CDeviceData = V50toV20.CConvertDevice.DataDataToV20(v50Data, opt)
+        Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+    End Sub
+
+    <Fact>
+    Public Sub BlackOnlyPrintOfAUserFollowsTheBulkOption()
+        Dim v50Data As V50.CDeviceData = V20toV50.CConvertDevice.DataDataToV50(V23ConvertTests.NewV20Data(), New CAppOption)
+        v50Data.Authentication.UserCollection(0).AuthUserSetting.FunctionLimit.EnablePrint2 = "BlackOnly"
+
+        Dim denied = V50toV31.CConvertDevice.DataDataToV31(v50Data, New CAppOption).Authentication.UserCollection(0).AuthUserSetting.FunctionLimit
+        Assert.False(denied.IsEnablePrint)
+        Dim allowed = V50toV31.CConvertDevice.DataDataToV31(v50Data, New CAppOption With {.BulkFunctionConvertBluckOnlyIsTrue = True}).Authentication.UserCollection(0).AuthUserSetting.FunctionLimit
+        Assert.True(allowed.IsEnablePrint)
+    End Sub
+
+End Class
