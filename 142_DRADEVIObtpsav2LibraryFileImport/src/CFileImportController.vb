@@ -453,9 +453,9 @@ Public Class CFileImportController
                                 ' An entry counts only if all of these hold:
                                 For iCnt As Integer = 0 To add.AbbrCollection.Count - 1
                                     Select Case add.AbbrCollection.Item(iCnt).EditFlag
-                                        Case Common.CEnumDefine.EEditFlag.Add, _
-                                             Common.CEnumDefine.EEditFlag.Update, _
-                                             Common.CEnumDefine.EEditFlag.Completion
+                                        Case Common.CEnumDefine.EEditFlag.Appended, _
+                                             Common.CEnumDefine.EEditFlag.Modified, _
+                                             Common.CEnumDefine.EEditFlag.Registered
                                             Select Case add.AbbrCollection.Item(iCnt).SendConfiguration.AddressInfo.SendMode
                                                 Case "Email"
                                                     If myFileImportData.Request.AbbrRequestItems.SendModeOptions.Email = True AndAlso _
@@ -536,9 +536,9 @@ Public Class CFileImportController
 
                                 For iTrack = 0 To auth.TrackCollection.Count() - 1
                                     Select Case auth.TrackCollection.Item(iTrack).EditFlag
-                                        Case Common.CEnumDefine.EEditFlag.Add, _
-                                            Common.CEnumDefine.EEditFlag.Update, _
-                                            Common.CEnumDefine.EEditFlag.Completion
+                                        Case Common.CEnumDefine.EEditFlag.Appended, _
+                                            Common.CEnumDefine.EEditFlag.Modified, _
+                                            Common.CEnumDefine.EEditFlag.Registered
 
                                             ' In Password mode a record needs both TrackPassword
                                             ' and TrackInfo to be non-empty. In other modes a
@@ -592,9 +592,9 @@ Public Class CFileImportController
                                 '#3636 Bug Fix
                                 For iUser = 0 To auth.UserCollection.Count - 1
                                     Select Case auth.UserCollection.Item(iUser).EditFlag
-                                        Case Common.CEnumDefine.EEditFlag.Add, _
-                                            Common.CEnumDefine.EEditFlag.Update, _
-                                            Common.CEnumDefine.EEditFlag.Completion
+                                        Case Common.CEnumDefine.EEditFlag.Appended, _
+                                            Common.CEnumDefine.EEditFlag.Modified, _
+                                            Common.CEnumDefine.EEditFlag.Registered
 
                                             ' At least one Add, Update or Completion user with a
                                             ' non-empty UserName is required.

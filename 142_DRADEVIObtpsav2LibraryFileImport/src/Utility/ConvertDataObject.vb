@@ -76,9 +76,9 @@ Friend Class ConvertDataObject
                         ' Else skips the entry. Letting another flag value through means adding a
                         ' Case here.
                         Select Case .AbbrCollection(i).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.None
-                            Case Device.Common.CEnumDefine.EEditFlag.Added
-                            Case Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -93,9 +93,9 @@ Friend Class ConvertDataObject
                         ' Same filter as the abbreviation loop, applied to track entries. Keep the
                         ' flag lists of the three loops in step.
                         Select Case .TrackCollection(j).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.None
-                            Case Device.Common.CEnumDefine.EEditFlag.Added
-                            Case Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -109,9 +109,9 @@ Friend Class ConvertDataObject
                     For k = 0 To .UserCollection.Count - 1
                         ' Same filter again, for user entries.
                         Select Case .UserCollection(k).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.None
-                            Case Device.Common.CEnumDefine.EEditFlag.Added
-                            Case Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select

@@ -9,6 +9,12 @@ Namespace GUI.Common
     Friend Class FFileImportFileSelecter
         Inherits DRADEVIO.bt.psa.v2.Library.FileImportLib.GUI.Base.FDialog
 
+        ' 画面のリソース番号
+        Private Enum FFileImportResource
+            DT00001 = 1
+            DT00005 = 5
+        End Enum
+
         Private myFileImportData As CFileImportData
         Private myStatus As Fixed.EStatus
 

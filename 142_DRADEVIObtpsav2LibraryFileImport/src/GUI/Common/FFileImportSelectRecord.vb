@@ -768,7 +768,7 @@ Friend Class FFileImportSelectRecord
                                 If blnNameSet = False Then
                                     objAbbr.SearchKey = CommonUtl.GetSearchKey(Me.Handle, "", .Request.CommonSetting.IsJapan)
                                 End If
-                                objAbbr.EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.ADD
+                                objAbbr.EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                                 .Result.DataObject.DeviceData.Address.AbbrCollection.Add(objAbbr)
                             End If
                         Next
@@ -787,7 +787,7 @@ Friend Class FFileImportSelectRecord
                                             objTrack.TrackSetting.TrackInfo = lstData.Items.Item(w).SubItems(n + 1).Text
                                     End Select
                                 Next
-                                objTrack.EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.ADD
+                                objTrack.EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                                 .Result.DataObject.DeviceData.Authentication.TrackCollection.Add(objTrack)
                             End If
                         Next
@@ -808,7 +808,7 @@ Friend Class FFileImportSelectRecord
                                             objUser.AuthUserSetting.TrackName = lstData.Items.Item(w).SubItems(p + 1).Text
                                     End Select
                                 Next
-                                objUser.EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.ADD
+                                objUser.EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                                 .Result.DataObject.DeviceData.Authentication.UserCollection.Add(objUser)
                             End If
                         Next

@@ -9,6 +9,14 @@ Namespace GUI.Ldf
     ''' </summary>
     Friend Class FCodePageManualSetting
         Inherits DRADEVIO.bt.psa.v2.Library.FileImportLib.GUI.Base.FDialog
+        ' 警告メッセージのリソース番号
+        Private Enum RWarning
+            NECESSARY = 2
+            MAX_LENGTH = 3
+            NUMERIC = 4
+            Warning2 = 5
+            Warning3 = 6
+        End Enum
         'メンバー変数
         Private myFileImportData As CFileImportData
 
