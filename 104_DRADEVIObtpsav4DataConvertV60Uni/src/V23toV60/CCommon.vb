@@ -12,20 +12,20 @@ Namespace V23toV60
             ''' </summary>
             Public Shared Function GetEditFlag(ByVal objEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
                 Select Case objEditFlag
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.STYPE_ADD
-                        Return CEnumDefine.EEditFlag.STYPE_ADD
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.STYPE_DELETE
-                        Return CEnumDefine.EEditFlag.STYPE_DELETE
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.STYPE_MOD
-                        Return CEnumDefine.EEditFlag.STYPE_MOD
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MTYPE_ADD
-                        Return CEnumDefine.EEditFlag.MTYPE_ADD
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MTYPE_DELETE
-                        Return CEnumDefine.EEditFlag.MTYPE_DELETE
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MTYPE_MOD
-                        Return CEnumDefine.EEditFlag.MTYPE_MOD
-                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.PTYPE_ADD
-                        Return CEnumDefine.EEditFlag.PTYPE_ADD
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Return CEnumDefine.EEditFlag.Modified
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Return CEnumDefine.EEditFlag.Appended
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Return CEnumDefine.EEditFlag.Deleted
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Return CEnumDefine.EEditFlag.Registered
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        Return CEnumDefine.EEditFlag.NotRegistered
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                        Return CEnumDefine.EEditFlag.OnError
+                    Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        Return CEnumDefine.EEditFlag.OnErrorDuplicate
                     Case Else
                         Dim Flag As CEnumDefine.EEditFlag
                         Return Flag

@@ -91,26 +91,26 @@ Namespace V322toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Dim enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.InitValue
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.InitValue
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
                     '-- 2013/07/08 Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Remove
                     '-- 2013/07/08 Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Link
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Link
                     '-- 2013/07/08 Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UnLink
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UnLink
                     '-- 2013/07/08 Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UnChange
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UnChange
 
             End Select
             ' Reached only for a flag with no case above. It returns the enum's zero value,
@@ -521,8 +521,8 @@ Namespace V322toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             '-- 2013/07/08 Add
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Link
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

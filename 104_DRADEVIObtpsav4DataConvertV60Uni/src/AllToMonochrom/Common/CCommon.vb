@@ -25,26 +25,26 @@ Namespace AllToMonochrom.Common
             ' Each listed flag comes back as the same member of the same enum, so the edit state
             ' is carried over unchanged.
             Select Case (objEditFlag)
-                Case Device.Common.CEnumDefine.EEditFlag.Add
-                    Return Device.Common.CEnumDefine.EEditFlag.Add
+                Case Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case Device.Common.CEnumDefine.EEditFlag.None
-                    Return Device.Common.CEnumDefine.EEditFlag.None
+                Case Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case Device.Common.CEnumDefine.EEditFlag.MinusEdited
-                    Return Device.Common.CEnumDefine.EEditFlag.MinusEdited
+                Case Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case Device.Common.CEnumDefine.EEditFlag.Duplication
-                    Return Device.Common.CEnumDefine.EEditFlag.Duplication
+                Case Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case Device.Common.CEnumDefine.EEditFlag.Unification
-                    Return Device.Common.CEnumDefine.EEditFlag.Unification
+                Case Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return Device.Common.CEnumDefine.EEditFlag.Edit
+                Case Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return Device.Common.CEnumDefine.EEditFlag.Deleted
 
                 Case Else
 

@@ -148,7 +148,7 @@ Namespace V20toV53.UserAuth
             ' Here the V2.0-to-V2.3 counter converter takes only the source, with no working
             ' destination argument.
             v3_data = BT.PSA.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertTypeCounter( _
-                        BT.PSA.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertTypeCounter(source))
+                        BT.PSA.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertTypeCounter(source, Nothing), Nothing)
             Return DataConvertV60.UnityToUnity.V30toV53.UserAuth.CUser.ConvertTypeCounter(v3_data, dest)
 
         End Function
@@ -168,7 +168,7 @@ Namespace V20toV53.UserAuth
             ' Size counters use the same chain as type counters, and only the final step receives
             ' the caller's dest.
             v3_data = BT.PSA.v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertSizeCounter( _
-                        BT.PSA.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertSizeCounter(source))
+                        BT.PSA.v2.DataConvertV23.UnityToUnity.V20toV23.UserAuth.CUser.ConvertSizeCounter(source, Nothing), Nothing)
             Return DataConvertV60.UnityToUnity.V30toV53.UserAuth.CUser.ConvertSizeCounter(v3_data, dest)
 
         End Function

@@ -21,20 +21,20 @@ Public Class CCommon
             ' This maps V23 straight to V53 without passing through V30. It maps by member name,
             ' not by numeric value. A value not listed leaves the Select, which has no Case Else,
             ' and the function returns the V53 enum's default value, zero.
-            Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ADD
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-            Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MODIFY
-            Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UNCHANGE
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UNCHANGE
-            Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CREDENTIAL_NETWORK_ACCESS_CHANGE
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CREDENTIAL_NETWORK_ACCESS_CHANGE
-            Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CREDENTIAL_NETWORK_ACCESS_DELETE
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CREDENTIAL_NETWORK_ACCESS_DELETE
-            Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CREDENTIAL_NETWORK_ACCESS_MODIFY
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CREDENTIAL_NETWORK_ACCESS_MODIFY
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
         End Select
     End Function

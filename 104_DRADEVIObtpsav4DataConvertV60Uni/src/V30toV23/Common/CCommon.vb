@@ -17,20 +17,20 @@ Namespace V30toV23.Common
 			' casting the number. The two enums therefore need not share underlying values. A new
 			' V30 member needs its own Case here.
 			Select Case objEditFlag
-				Case DataObjectV30.Common.CEnumDefine.EEditFlag.Added
-					Return DataObjectV23.Common.CEnumDefine.EEditFlag.Added
-				Case DataObjectV30.Common.CEnumDefine.EEditFlag.None
-					Return DataObjectV23.Common.CEnumDefine.EEditFlag.None
-				Case DataObjectV30.Common.CEnumDefine.EEditFlag.Removed
-					Return DataObjectV23.Common.CEnumDefine.EEditFlag.Removed
 				Case DataObjectV30.Common.CEnumDefine.EEditFlag.Modified
 					Return DataObjectV23.Common.CEnumDefine.EEditFlag.Modified
-				Case DataObjectV30.Common.CEnumDefine.EEditFlag.ModifiedAdded
-					Return DataObjectV23.Common.CEnumDefine.EEditFlag.ModifiedAdded
-				Case DataObjectV30.Common.CEnumDefine.EEditFlag.AddRemoved
-					Return DataObjectV23.Common.CEnumDefine.EEditFlag.AddRemoved
-				Case DataObjectV30.Common.CEnumDefine.EEditFlag.ModifiedRemoved
-					Return DataObjectV23.Common.CEnumDefine.EEditFlag.ModifiedRemoved
+				Case DataObjectV30.Common.CEnumDefine.EEditFlag.Appended
+					Return DataObjectV23.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV30.Common.CEnumDefine.EEditFlag.Deleted
+					Return DataObjectV23.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV30.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV23.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV30.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return DataObjectV23.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV30.Common.CEnumDefine.EEditFlag.OnError
+					Return DataObjectV23.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV30.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return DataObjectV23.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

@@ -439,8 +439,8 @@ Public Class CAuthSetting
         ' A delete flag is turned into an update, so converted server entries are never carried
         ' over as deletions. Every other flag value is left as it is.
         Select Case enmEditFlag
-            Case CEnumDefine.EEditFlag.eDelete_
-                enmEditFlag = CEnumDefine.EEditFlag.eUpdate_
+            Case CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = CEnumDefine.EEditFlag.Modified
         End Select
 
     End Sub

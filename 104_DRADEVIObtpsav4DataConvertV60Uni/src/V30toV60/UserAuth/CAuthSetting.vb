@@ -337,9 +337,9 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
         Select Case enmEditFlag
-            Case EEditFlag.disable ' ◇化
+            Case EEditFlag.Registered ' ◇化
                 ' V60には、disableの項目は無い
-                enmEditFlag = EEditFlag.add
+                enmEditFlag = EEditFlag.Appended
         End Select
     End Sub
 

@@ -59,11 +59,11 @@ Namespace V30toV60.UserAuth
                     ' from intStartIndex onward; other slots are never overwritten.
                     For x = intStartIndex To .Count - 1
                         Select Case .Item(x).EditFlag
-                            Case CEnumDefine.EEditFlag.Insert
+                            Case CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve arrIndex(intCount)
                                 arrIndex(intCount) = x
                                 intCount += 1
-                            Case CEnumDefine.EEditFlag.Update
+                            Case CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrIndex(intCount)
                                 arrIndex(intCount) = x
                                 intCount += 1
@@ -80,15 +80,15 @@ Namespace V30toV60.UserAuth
                         ' returned.
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case V30Common.CEnumDefine.EEditFlag.Original
+                                Case V30Common.CEnumDefine.EEditFlag.Registered
                                     Call ConvertItem(source, _
                                                      .Item(arrIndex(intMoveCount)))
                                     intMoveCount += 1
-                                Case V30Common.CEnumDefine.EEditFlag.Update
+                                Case V30Common.CEnumDefine.EEditFlag.Modified
                                     Call ConvertItem(source, _
                                                      .Item(arrIndex(intMoveCount)))
                                     intMoveCount += 1
-                                Case V30Common.CEnumDefine.EEditFlag.Move
+                                Case V30Common.CEnumDefine.EEditFlag.Modified
                                     Call ConvertItem(source, _
                                                      .Item(arrIndex(intMoveCount)))
                                     intMoveCount += 1

@@ -411,8 +411,8 @@ Public Class CAuthSetting
         ' Only UNCHANGED becomes ADD, so freshly built server entries are flagged as added. Any
         ' other flag is left as it is.
         Select Case enmEditFlag
-            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UNCHANGED
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
+            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
     '****************************************************************************************

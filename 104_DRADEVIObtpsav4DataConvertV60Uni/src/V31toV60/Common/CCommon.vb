@@ -17,20 +17,20 @@ Namespace V31toV60.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag _
             ) As v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag
             Select Case (objEditFlag)
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Changed
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Added
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Removed
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Removed
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Locked
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Locked
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Unlocked
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Unlocked
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Restored
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Restored
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Function
 

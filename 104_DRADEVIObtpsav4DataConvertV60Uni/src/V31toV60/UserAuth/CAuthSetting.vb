@@ -359,8 +359,8 @@ Namespace V31toV60.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Locked
-                    enmEditFlag = v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Changed
+                Case v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -47,7 +47,7 @@ Namespace V31toV60.UserAuth
                     ' or Update.
                     For intLoop = intStartIndex To .Count - 1
                         Select Case CType(.Item(intLoop), DRADEVIO.bt.psa.v4.DataObjectV60.Device.UserAuth.CTrackInfo).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intDestIndex(intCopyCount)
                                 intDestIndex(intCopyCount) = intLoop
                                 intCopyCount += 1
@@ -61,7 +61,7 @@ Namespace V31toV60.UserAuth
                         ' slot.
                         For Each v3item As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
                             Select Case v3item.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination object is filled in place, so the
                                     ' return value is not needed here.
                                     ConvertItem(v3item, .Item(intDestIndex(intCountOfMove)))

@@ -68,8 +68,8 @@ Public Class CUser
         For i As Integer = intStartIndex To destList.Count - 1
 
             Select Case destList(i).EditFlag
-                Case v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None _
-                   , v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
+                Case v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered _
+                   , v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
 
                     ' The array grows by one slot per match, so indexListCount always equals its
                     ' length.
@@ -94,9 +94,9 @@ Public Class CUser
 
             ' Entries whose flag is not Add, Delete or Update are skipped and use no slot.
             Select Case oSource.EditFlag
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add _
-                   , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete _
-                   , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended _
+                   , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                   , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                     '̊֌WvfϊړJEg^
                     ConvertItem(oSource, destList(indexArray(movedCnt)), oAppOption)
 

@@ -13,20 +13,20 @@ Namespace V322toV60.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As DataObjectV60.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Disable
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Disable
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.New
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.New
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Enable
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Enable
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

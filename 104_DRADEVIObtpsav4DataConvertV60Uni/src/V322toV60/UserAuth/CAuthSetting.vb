@@ -410,8 +410,8 @@ Namespace V322toV60.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
             Select Case enmEditFlag
-                Case EEditFlag.Enable
-                    enmEditFlag = EEditFlag.Disable
+                Case EEditFlag.Registered
+                    enmEditFlag = EEditFlag.Registered
             End Select
         End Sub
 

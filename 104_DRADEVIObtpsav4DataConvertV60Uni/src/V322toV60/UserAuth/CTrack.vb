@@ -48,8 +48,8 @@ Namespace V322toV60.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For i = intStartIndex To (.Count - 1)
 						Select Case .Item(i).EditFlag
-							Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modify _
-							, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified _
+							, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
 
 								' index() collects, in order, the destination positions flagged
 								' Add or Modify. The array grows by one per hit.
@@ -67,9 +67,9 @@ Namespace V322toV60.UserAuth
 						' index(convCount) goes out of range.
 						For Each source_item As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
 							Select Case source_item.EditFlag
-								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add _
-								, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify _
-								, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended _
+								, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified _
+								, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 									'***** コピー先へとコピー  *****
 									ConvertItem(source_item, .Item(index(convCount)), IsMonochrome)

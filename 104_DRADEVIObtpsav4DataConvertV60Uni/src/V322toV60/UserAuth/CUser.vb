@@ -61,7 +61,7 @@ Namespace V322toV60.UserAuth
                         ' Insert or Update become overwrite targets. Their indexes are kept in
                         ' ascending order.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '対象
                             Case Else
                                 '除外
@@ -85,7 +85,7 @@ Namespace V322toV60.UserAuth
                             ' overwrites the nth Insert or Update destination entry, and source
                             ' entries with any other flag use up no slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '復元処理
                                     ConvertItem(sourceItem, .Item(intModifyItems(intMoveCnt)), oAppOption)
 

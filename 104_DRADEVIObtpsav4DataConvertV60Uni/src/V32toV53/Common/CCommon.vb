@@ -22,20 +22,20 @@ Namespace V32toV53.Common
             ' members differently. A value not listed falls out of the Select, and the function
             ' then returns the V53 member whose underlying value is 0.
             Select Case objEditFlag
-                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.CLEAR
-                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.CLEAR
-                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Created
-                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Created
-                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.CreateAdd
-                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.CreateAdd
-                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Nothing
-                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Nothing
-                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Undefined
-                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Undefined
+                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3_DataObject.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4_DataObject.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -468,8 +468,8 @@ Namespace V32toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4_DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case v4_DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CLEAR
-                    enmEditFlag = v4_DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v4_DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = v4_DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

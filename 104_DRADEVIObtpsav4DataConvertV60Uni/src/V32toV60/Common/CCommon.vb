@@ -16,20 +16,20 @@ Namespace V32toV60.Common
             ' values. A value not listed falls past End Select, and the function returns the V60
             ' enum's default (zero) value.
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Ignore
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Ignore
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Set
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Set
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.SetAll
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.SetAll
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.RemoveAll
-                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.RemoveAll
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
 
         End Function

@@ -357,8 +357,8 @@ Namespace V32toV60.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Remove
-                    enmEditFlag = DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -60,8 +60,8 @@ Namespace V32toV60.UserAuth
 					For intIndex = intStartIndex To .Count - 1
 
 						Select Case .Item(intIndex).EditFlag
-                            Case V60.Device.Common.CEnumDefine.EEditFlag.Upd _
-                                , V60.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case V60.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                , V60.Device.Common.CEnumDefine.EEditFlag.Appended
 								'情報有（通常の取得データ）
 							Case Else
 								Continue For
@@ -78,9 +78,9 @@ Namespace V32toV60.UserAuth
 						For Each Item As V32.Device.UserAuth.CTrackInfo In sourceList
 
 							Select Case Item.EditFlag
-                                Case V32.Device.Common.CEnumDefine.EEditFlag.Not _
-                                    , V32.Device.Common.CEnumDefine.EEditFlag.Upd _
-                                    , V32.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case V32.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , V32.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , V32.Device.Common.CEnumDefine.EEditFlag.Appended
 									'変換
 									Call ConvertItem(Item, .Item(aryIndex(intAddCount)))
 									intAddCount += 1

@@ -9,20 +9,20 @@ Namespace V345toV60.Common
             As DataObjectV60.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit_Delete
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit_Delete
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit_DeleteAdd
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit_DeleteAdd
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit_DeleteAddEdit
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit_DeleteAddEdit
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit_DeleteEdit
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit_DeleteEdit
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit_DeleteEditAdd
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit_DeleteEditAdd
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit_Edit
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit_Edit
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit_EditAdd
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit_EditAdd
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Function

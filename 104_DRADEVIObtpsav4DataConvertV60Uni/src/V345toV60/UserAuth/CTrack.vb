@@ -64,8 +64,8 @@ Namespace V345toV60.UserAuth
                 For edit_Index = intStartIndex To trackCollection.Count - 1
                     Select Case trackCollection(edit_Index).EditFlag
                         Case _
-                            DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NEW, _
-                            DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.EDIT
+                            DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve EdtFlgArray(EditArrayIndex)
                             EdtFlgArray(EditArrayIndex) = edit_Index
                             EditArrayIndex += 1
@@ -81,9 +81,9 @@ Namespace V345toV60.UserAuth
                         Select Case trackItem.EditFlag
 
                             Case _
-                                DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                                DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NEW
+                                DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 ' The number of flagged source items must not exceed the recorded
                                 ' indices, or EdtFlgArray(cnt) goes past the end of the array. The

@@ -9,21 +9,21 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.Add
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-            Case CEnumDefine.EEditFlag.Changed
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
+            Case CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-            Case CEnumDefine.EEditFlag.Delete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case CEnumDefine.EEditFlag.Disable
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Disable
-            Case CEnumDefine.EEditFlag.Enable
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Enable
-            Case CEnumDefine.EEditFlag.NonChange
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NonChange
-            Case CEnumDefine.EEditFlag.Reference
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Reference
         End Select
     End Function
 

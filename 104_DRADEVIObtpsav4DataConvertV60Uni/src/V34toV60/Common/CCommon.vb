@@ -10,20 +10,20 @@ Namespace V34toV60.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As CEnumDefineV60.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    Return CEnumDefineV60.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.NotUse
-                    Return CEnumDefineV60.EEditFlag.NotUse
-                Case CEnumDefine.EEditFlag.Delete
-                    Return CEnumDefineV60.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.Update
-                    Return CEnumDefineV60.EEditFlag.Update
-                Case CEnumDefine.EEditFlag.ReplaceAdd
-                    Return CEnumDefineV60.EEditFlag.ReplaceAdd
-                Case CEnumDefine.EEditFlag.Sort
-                    Return CEnumDefineV60.EEditFlag.Sort
-                Case CEnumDefine.EEditFlag.Init
-                    Return CEnumDefineV60.EEditFlag.Init
+                Case CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefineV60.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefineV60.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefineV60.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefineV60.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefineV60.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefineV60.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefineV60.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return Nothing
             End Select

@@ -400,8 +400,8 @@ Namespace V34toV60.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefineV60.EEditFlag)
             ' Only ReplaceAdd is changed, to Add; every other value stays as it is.
             Select Case enmEditFlag
-                Case CEnumDefineV60.EEditFlag.ReplaceAdd
-                    enmEditFlag = CEnumDefineV60.EEditFlag.Add
+                Case CEnumDefineV60.EEditFlag.Modified
+                    enmEditFlag = CEnumDefineV60.EEditFlag.Appended
                 Case Else
                     'NOP
             End Select

@@ -53,7 +53,7 @@ Public Class CTrack
                     ' Only CREATE or UPDATE entries are targets. Their positions are recorded in
                     ' list order so that source items can be paired with them by position.
                     Select Case .Item(ii).EditFlag
-                        Case V60.Common.CEnumDefine.EEditFlag.CREATE, V60.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case V60.Common.CEnumDefine.EEditFlag.Appended, V60.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one for each match. For example, matches at 2 and
                             ' 5 give intIndexWk = {2, 5}.
                             ReDim Preserve intIndexWk(intCount)
@@ -68,7 +68,7 @@ Public Class CTrack
                     ' use up no slot.
                     For Each hSourceItem In sourceList
                         Select Case hSourceItem.EditFlag
-                            Case V34.Common.CEnumDefine.EEditFlag.NoChange, V34.Common.CEnumDefine.EEditFlag.CREATE, V34.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case V34.Common.CEnumDefine.EEditFlag.Registered, V34.Common.CEnumDefine.EEditFlag.Appended, V34.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(hSourceItem, .Item(intIndexWk(intCountSource)))
                                 intCountSource += 1
                         End Select

@@ -51,8 +51,8 @@ Namespace V34toV60.UserAuth
                     '変換対象レコードのリストを作成
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Modified, _
-                                 CEnumDefine.EEditFlag.NewMake
+                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -73,9 +73,9 @@ Namespace V34toV60.UserAuth
                         ' throws.
                         For Each oItem As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                             Select Case oItem.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Detail, _
-                                     DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Invalid, _
-                                     DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Normal
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError, _
+                                     DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' 変換
                                     ConvertItem(oItem, .Item(arrIndex(intMoveCount)), oAppOption)
                                     intMoveCount = intMoveCount + 1

@@ -16,20 +16,20 @@ Namespace V401toV60.Common
             Dim objReturn As EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return EEditFlag.Add
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Unedited
-                    Return EEditFlag.Unedited
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return EEditFlag.Update
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return EEditFlag.Delete
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Swap
-                    Return EEditFlag.Swap
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Override
-                    Return EEditFlag.Override
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Rename
-                    Return EEditFlag.Rename
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
             End Select
 
             ' A value matching no case falls through to objReturn, which is never assigned. That

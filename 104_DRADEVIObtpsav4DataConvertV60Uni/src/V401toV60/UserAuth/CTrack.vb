@@ -64,8 +64,8 @@ Public Class CTrack
                     Select Case .Item(intIdx).EditFlag()
                         ' Only entries marked eUpdate or eDelete are reused as targets; their
                         ' indices are kept in list order.
-                        Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.eUpdate, _
-                             DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.eDelete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '̂݊i[Έ׸ނɓohCfbNX擾
                             ReDim Preserve intAddIndex(intArraySize)
                             intAddIndex(intArraySize) = intIdx
@@ -78,9 +78,9 @@ Public Class CTrack
                     For Each item In sourceList
                         '׸ނ^CmahLΌ
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNone, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNew, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Each qualifying source item overwrites the next collected slot
                                 ' in order. The count of source items flagged eNone, eNew or
                                 ' eUpdate must not exceed the number of collected slots, or

@@ -365,8 +365,8 @@ Namespace V40toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As V53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Modify          '変更
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Modified          '変更
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

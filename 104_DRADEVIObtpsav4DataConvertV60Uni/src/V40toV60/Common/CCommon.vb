@@ -19,20 +19,20 @@ Namespace V40toV60.Common
             ' Maps each V40 flag to the V60 flag of the same name. Any other value matches no
             ' case, and the function then returns the V60 enum's zero value.
             Select Case objEditFlag
-                Case EEditFlagV40.AppendOnly
-                    Return EEditFlagV60.AppendOnly
-                Case EEditFlagV40.DeleteOnly
-                    Return EEditFlagV60.DeleteOnly
-                Case EEditFlagV40.Modify
-                    Return EEditFlagV60.Modify
-                Case EEditFlagV40.NoTarget
-                    Return EEditFlagV60.NoTarget
-                Case EEditFlagV40.Create
-                    Return EEditFlagV60.Create
-                Case EEditFlagV40.Update
-                    Return EEditFlagV60.Update
-                Case EEditFlagV40.ReadOnly
-                    Return EEditFlagV60.ReadOnly
+                Case EEditFlagV40.Appended
+                    Return EEditFlagV60.Appended
+                Case EEditFlagV40.Deleted
+                    Return EEditFlagV60.Deleted
+                Case EEditFlagV40.Modified
+                    Return EEditFlagV60.Modified
+                Case EEditFlagV40.Registered
+                    Return EEditFlagV60.Registered
+                Case EEditFlagV40.Appended
+                    Return EEditFlagV60.Appended
+                Case EEditFlagV40.Modified
+                    Return EEditFlagV60.Modified
+                Case EEditFlagV40.Modified
+                    Return EEditFlagV60.Modified
             End Select
         End Function
 

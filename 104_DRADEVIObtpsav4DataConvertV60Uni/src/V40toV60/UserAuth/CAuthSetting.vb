@@ -413,8 +413,8 @@ Namespace V40toV60.UserAuth
             ' Only Create is rewritten, to AppendOnly. Any other flag on the new entry stays as it
             ' is.
             Select Case enmEditFlag
-                Case EEditFlagV60.Create
-                    enmEditFlag = EEditFlagV60.AppendOnly
+                Case EEditFlagV60.Appended
+                    enmEditFlag = EEditFlagV60.Appended
             End Select
         End Sub
 #End Region

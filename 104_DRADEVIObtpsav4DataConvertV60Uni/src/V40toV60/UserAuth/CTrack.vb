@@ -60,10 +60,10 @@ Namespace V40toV60.UserAuth
                     Select Case dest(ii).EditFlag
 
                         'Dataview existing update
-                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.DataViewExsting
+                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             'Dataview input update
-                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.DataViewInput
+                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
 
                         Case Else
                             Continue For
@@ -86,9 +86,9 @@ Namespace V40toV60.UserAuth
                     For Each source In sourceList
                         Select Case source.EditFlag
                             'Existing, Dataview existing update, Dataview input update
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Exsting, _
-                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DataViewExsting, _
-                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DataViewInput
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ConvertItem(source, dest(arrIndex(intSourceCount)))
                                 intSourceCount = intSourceCount + 1

@@ -10,13 +10,13 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag) As KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Added : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Added
-            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edited : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edited
-            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotChange : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotChange
-            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddAndDelete : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
-            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddAndEdit : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.AddAndEdit
-            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.EditAndDelete : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.EditAndDelete
+            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case KMDataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified : Return KMDataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
 
     End Function

@@ -15,7 +15,7 @@ Namespace V41toV60.UserAuth
                     ' These are the only slots that receive converted data.
                     For intFromID = intStartIndex To .Count - 1
                         Select Case .Item(intFromID).EditFlag
-                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrDestIDList(intDestIDCount)
                                 arrDestIDList(intDestIDCount) = intFromID
                                 intDestIDCount += 1
@@ -26,7 +26,7 @@ Namespace V41toV60.UserAuth
                     If intDestIDCount > 0 Then
                         For Each item As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Source entries flagged Add, Modify or Delete are paired by
                                     ' order with the collected destination slots, so there must be
                                     ' no more of them than intDestIDCount. The existing

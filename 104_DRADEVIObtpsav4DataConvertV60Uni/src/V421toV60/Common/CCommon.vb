@@ -12,29 +12,28 @@ Namespace V421toV60.Common
         ''' <param name="objEditFlag">V421.Device.Common.CEnumDefine.EEditFlag</param>
         ''' <returns>V60.Device.Common.CEnumDefine.EEditFlag</returns>
         ''' <remarks>なければ、デフォルト値Noneを返す</remarks>
-        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV60.Device.Common.CEnumDefine.EEditFlag
             ' Maps by enum member name, not by numeric value, so the two versions may number their
             ' members differently.
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                    Return CEnumDefine.EEditFlag.None
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return CEnumDefine.EEditFlag.Delete
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Confirmed
-                    Return CEnumDefine.EEditFlag.Confirmed
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Regist
-                    Return CEnumDefine.EEditFlag.Regist
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    Return CEnumDefine.EEditFlag.Overwrite
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Default
-                    Return CEnumDefine.EEditFlag.Default
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
                 ' Any value outside the listed members, such as an undefined integer cast to the
                 ' enum, falls back to None instead of raising an error.
                 Case Else
-                    Return CEnumDefine.EEditFlag.None
             End Select
 
         End Function

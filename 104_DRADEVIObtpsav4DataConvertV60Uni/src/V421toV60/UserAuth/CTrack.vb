@@ -52,11 +52,11 @@ Namespace V421toV60.UserAuth
                         Select Case CInt(.Item(i).EditFlag)
                             ' Only entries flagged Add or Update count as targets. Entries flagged
                             ' Delete are passed over and keep their content.
-                            Case CInt(DV30.Device.Common.CEnumDefine.EEditFlag.Add), CInt(DV30.Device.Common.CEnumDefine.EEditFlag.Update)
+                            Case CInt(DV30.Device.Common.CEnumDefine.EEditFlag.Appended), CInt(DV30.Device.Common.CEnumDefine.EEditFlag.Modified)
                                 ReDim Preserve intPos(intCount)
                                 intPos(intCount) = i
                                 intCount += 1
-                            Case CInt(DV30.Device.Common.CEnumDefine.EEditFlag.Delete)
+                            Case CInt(DV30.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         End Select
                     Next
 
@@ -66,7 +66,7 @@ Namespace V421toV60.UserAuth
                                 ' The n-th source item flagged None, Add or Update overwrites the
                                 ' n-th recorded position. Source and destination must list the
                                 ' matching entries in the same order.
-                                Case CInt(DV421.Device.Common.CEnumDefine.EEditFlag.None), CInt(DV421.Device.Common.CEnumDefine.EEditFlag.Add), CInt(DV421.Device.Common.CEnumDefine.EEditFlag.Update)
+                                Case CInt(DV421.Device.Common.CEnumDefine.EEditFlag.Registered), CInt(DV421.Device.Common.CEnumDefine.EEditFlag.Appended), CInt(DV421.Device.Common.CEnumDefine.EEditFlag.Modified)
                                     ConvertItem(oSourceData, .Item(intPos(intJ)), IsMonochrome)
                                     intJ += 1
                             End Select

@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag) As DataObjectV60.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.[New]
-                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.[New]
-            Case CEnumDefine.EEditFlag.Original
-                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Original
-            Case CEnumDefine.EEditFlag.MultiInsert
-                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.MultiInsert
-            Case CEnumDefine.EEditFlag.Update
-                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
-            Case CEnumDefine.EEditFlag.Delete
-                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case CEnumDefine.EEditFlag.UpdateOverWrite
-                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.UpdateOverWrite
-            Case CEnumDefine.EEditFlag.MultiInsertOverWrite
-                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.MultiInsertOverWrite
+            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

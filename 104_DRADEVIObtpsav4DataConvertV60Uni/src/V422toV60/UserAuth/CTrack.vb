@@ -31,7 +31,7 @@ Namespace V422toV60.UserAuth
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         '*Add
-                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Only Add or Edit entries become target slots, collected in list
                             ' order. For example, with flags None, Add, Edit at indexes 2, 3 and 4
                             ' and intStartIndex 2, work holds {3, 4}.
@@ -39,7 +39,7 @@ Namespace V422toV60.UserAuth
                             work(c) = i
                             c += 1
                             '*Edit
-                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve work(c)
                             work(c) = i
                             c += 1
@@ -54,9 +54,9 @@ Namespace V422toV60.UserAuth
                             '*Add
                             '*Edit
                             '無し
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' Each source entry flagged Add, Edit or None is written into the
                                 ' next collected slot in order, so such entries must not outnumber

@@ -66,8 +66,8 @@ Namespace V42toV60.UserAuth
                     ' ascending order, e.g. slots at rows 3 and 7 give intAddCheck = {3, 7}.
                     Select Case destList(i).EditFlag
 
-                        Case V60.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             V60.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             V60.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                         Case Else
                             Continue For
@@ -90,9 +90,9 @@ Namespace V42toV60.UserAuth
                         ' with any other flag are skipped and use no slot.
                         Select Case tmpDeviceUser.EditFlag
 
-                            Case V42.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 V42.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 V42.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V42.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 V42.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The existing row is passed as dest, so it is overwritten in
                                 ' place and the returned reference is not needed. Its edit flag is

@@ -8,20 +8,20 @@ Namespace V50toV60.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As DataObjectV60.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Move
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Move
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
             End Select
 

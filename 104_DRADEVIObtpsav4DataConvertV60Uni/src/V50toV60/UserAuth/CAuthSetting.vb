@@ -76,8 +76,6 @@ Namespace V50toV60.UserAuth
                             .EnablePrintSend2 = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2
                             .EnableFaxSend2 = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend2
                             .EnablePrint2 = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint2
-                            .EnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.EnableFileUpload
-                            .EnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.EnableFileDownload
                         End With
 
                     End With
@@ -140,8 +138,6 @@ Namespace V50toV60.UserAuth
                         .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
                         .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
                         .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
-                        .IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload
-                        .IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload
 
                         ' Print, print-send and copy share one rule: "Off" when the function is
                         ' disabled, otherwise colour print wins over black-and-white. Example:

@@ -59,8 +59,8 @@ Public Class CTrack
                     ' Only destination slots flagged SAME or NEW are collected as targets. Slots
                     ' with any other flag are skipped and never overwritten.
                     Select Case .Item(i).EditFlag()
-                        Case DataObjNext.Device.Common.CEnumDefine.EEditFlag.EDIT_SAME
-                        Case DataObjNext.Device.Common.CEnumDefine.EEditFlag.EDIT_NEW
+                        Case DataObjNext.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjNext.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -76,7 +76,7 @@ Public Class CTrack
                     ' 管理情報の変換
                     For Each srcItem In sourceList
                         Select Case srcItem.EditFlag
-                            Case DataObjOld.Device.Common.CEnumDefine.EEditFlag.EDIT_SAME, DataObjOld.Device.Common.CEnumDefine.EEditFlag.EDIT_NEW, DataObjOld.Device.Common.CEnumDefine.EEditFlag.EDIT_MODIFY
+                            Case DataObjOld.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjOld.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjOld.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Pairing is by position. The nth source item with flag SAME, NEW
                                 ' or MODIFY is written into the nth destination slot collected
                                 ' above, so both lists must be in the same order.

@@ -14,20 +14,20 @@ Namespace V512stoV60.Common
                                                  DataObjectV512s.Device.Common.CEnumDefine.EEditFlag) _
                                                  As DataObjectV60.Device.Common.CEnumDefine.EEditFlag
       Select Case objEditFlag
-        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
-        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Edited
-          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edited
-        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.FromUnity
-          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.FromUnity
-        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Running
-          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Running
-        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DelAfterWrite
-          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.DelAfterWrite
-        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.AddAfterDel
-          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.AddAfterDel
+        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
       End Select
     End Function ' GetEditFlag(ByVal)
   End Class ' Common of Public Class

@@ -68,7 +68,7 @@ Public Class CTrack
                     ' number of flagged source entries must not exceed intj, or intdiff(index) is
                     ' out of range.
                     Select Case objSource.EditFlag
-                        Case V512s.Device.Common.CEnumDefine.EEditFlag.Added, _
+                        Case V512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              V512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
                              V512s.Device.Common.CEnumDefine.EEditFlag.Deleted
 

@@ -42,8 +42,8 @@ Public Class CTrack
                 For intIdx = intStartIndex To .Count - 1
                     ' Only Read or Edit records count as existing entries that may be overwritten.
                     ' Their indexes are kept in ascending order.
-                    If .Item(intIdx).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Read _
-                    OrElse .Item(intIdx).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit Then
+                    If .Item(intIdx).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified _
+                    OrElse .Item(intIdx).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' The array grows by one slot per match, so idxArraySize always equals the
                         ' number of slots collected.
                         ReDim Preserve idxArray(idxArraySize)
@@ -61,9 +61,9 @@ Public Class CTrack
                         ' slots are 2 and 4, so the first taken record fills item 2, the second
                         ' fills item 4, and the method returns 2.
                         Select Case track.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The slot's record is filled in place, so the returned object is
                                 ' not needed.
                                 ConvertItem(track, .Item(idxArray(idxArrayIdx)), IsMonochrome)

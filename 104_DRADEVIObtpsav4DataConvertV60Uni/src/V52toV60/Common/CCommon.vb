@@ -9,20 +9,20 @@ Namespace V52toV60.Common
             ' The mapping is by name only. A value outside these cases matches nothing, and the
             ' function returns the default value of the V60 enum.
             Select Case objEditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Assignable
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Assignable
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Changed
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Fixed
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Fixed
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Forbidden
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Forbidden
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoChecked
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NoChecked
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ValidChecked
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.ValidChecked
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Warning
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Warning
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
             End Select
         End Function

@@ -42,7 +42,7 @@ ByVal intStartIndex As Integer, ByVal oAppOption As v2.Plugin.InterfaceDefine.Ap
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The index array starts as Nothing and grows by one element per free
                             ' slot found.
                             ReDim Preserve intAddList(intCount)
@@ -57,7 +57,7 @@ ByVal intStartIndex As Integer, ByVal oAppOption As v2.Plugin.InterfaceDefine.Ap
                     For Each dataSrc In sourceList
                         ' Entries with any other flag are skipped and use up no slot.
                         Select Case dataSrc.EditFlag
-                            Case V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.add, V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.delete, V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.sended
+                            Case V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, V4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem writes into the existing destination object, so the
                                 ' slot's object in destList is kept and only its fields change.
                                 ConvertItem(dataSrc, destList.Item(intAddList(intSourceIndex)), oAppOption, IsMonochrome)

@@ -9,20 +9,20 @@ Namespace V53toV60.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) _
             As DataObjectV60.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Removed
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Removed
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Replaced
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Replaced
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Function

@@ -45,7 +45,7 @@ Namespace V55toV60.UserAuth
                     ' written into.
                     For intCount = intStartIndex To (.Count - 1)
                         Select Case .Item(intCount).EditFlag
-                            Case CEnumDefine.EEditFlag.Creative, CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrIndex(intIndex)
                                 arrIndex(intIndex) = intCount
                                 intIndex += 1
@@ -59,7 +59,7 @@ Namespace V55toV60.UserAuth
                         ' more qualifying sources than slots, or arrIndex goes out of range.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.All, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(sourceItem, .Item(arrIndex(intRemoveCount)), oAppOption, IsMonochrome)
                                     intRemoveCount += 1
                             End Select

@@ -61,8 +61,8 @@ Public Class CTrack
 					' or Delete from intStartIndex onward. These are the slots that edited source
 					' items overwrite.
 					Select Case .Item(intDestCount).EditFlag
-						Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update, _
-							DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
+							DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
 							' 編集フラグ＝新規作成、更新、または削除の場合、作成する対象
 							ReDim Preserve intDestIndex(intCount)
 							intDestIndex(intCount) = intDestCount
@@ -77,9 +77,9 @@ Public Class CTrack
 						' with the nth flagged destination item, and items with other flags use no
 						' slot.
 						Select Case info60.EditFlag
-							Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, _
-								DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update, _
-								DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' 編集フラグが新規作成、更新、削除のものだけコンバート
 								CTrack.ConvertItem(info60, .Item(intDestIndex(intSourceCnt)))
 								' The return value is the number of source items written into the

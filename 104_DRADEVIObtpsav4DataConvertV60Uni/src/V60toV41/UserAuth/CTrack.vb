@@ -53,8 +53,8 @@ Namespace V60toV41.UserAuth
                         ' Only slots flagged eHold or eDelete are collected as writable; every
                         ' other slot is left untouched.
                         Select Case .Item(intLoop).EditFlag
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eHold
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -72,9 +72,9 @@ Namespace V60toV41.UserAuth
                             ' is skipped and uses no slot, so the return value counts written
                             ' items, not source items.
                             Select Case sourceInfo.EditFlag
-                                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.eThrough, _
-                                DataObjectV60.Device.Common.CEnumDefine.EEditFlag.eNew, _
-                                DataObjectV60.Device.Common.CEnumDefine.EEditFlag.eEdit
+                                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing slot object in place, so the
                                     ' slot keeps its position in destList while its content and
                                     ' EditFlag are replaced.

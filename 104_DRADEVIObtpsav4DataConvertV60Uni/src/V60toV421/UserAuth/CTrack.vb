@@ -51,8 +51,8 @@ Namespace V60toV421.UserAuth
                     ' give slots 1 and 3.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V421Common.CEnumDefine.EEditFlag.A_C
-                            Case V421Common.CEnumDefine.EEditFlag.D_Delete
+                            Case V421Common.CEnumDefine.EEditFlag.Registered
+                            Case V421Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -68,8 +68,8 @@ Namespace V60toV421.UserAuth
                         ' in order. There must be no more of them than slots collected.
                         For Each sItem In sourceList
                             Select Case sItem.EditFlag
-                                Case V60Common.CEnumDefine.EEditFlag.N_NoChange, _
-                                    V60Common.CEnumDefine.EEditFlag.A_C, V60Common.CEnumDefine.EEditFlag.C_Change
+                                Case V60Common.CEnumDefine.EEditFlag.Registered, _
+                                    V60Common.CEnumDefine.EEditFlag.Registered, V60Common.CEnumDefine.EEditFlag.Registered
                                     ' Overwrites the existing dest entry in place; the entry's own
                                     ' flag is replaced by the converted source flag.
                                     ConvertItem(sItem, .Item(intChangeIndexArray(intCountForObject)))

@@ -12,20 +12,20 @@ Namespace V60toV52.Common
         Public Shared Function GetEditFlag(objEditFlag As V60Common.CEnumDefine.EEditFlag) As V52Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case V60Common.CEnumDefine.EEditFlag.Add
-                    Return V52Common.CEnumDefine.EEditFlag.Add
-                Case V60Common.CEnumDefine.EEditFlag.NoEdit
-                    Return V52Common.CEnumDefine.EEditFlag.NoEdit
-                Case V60Common.CEnumDefine.EEditFlag.Update
-                    Return V52Common.CEnumDefine.EEditFlag.Update
-                Case V60Common.CEnumDefine.EEditFlag.Delete
-                    Return V52Common.CEnumDefine.EEditFlag.Delete
-                Case V60Common.CEnumDefine.EEditFlag.SimpleDelete
-                    Return V52Common.CEnumDefine.EEditFlag.SimpleDelete
-                Case V60Common.CEnumDefine.EEditFlag.SimpleUpdate
-                    Return V52Common.CEnumDefine.EEditFlag.SimpleUpdate
-                Case V60Common.CEnumDefine.EEditFlag.SimpleAdd
-                    Return V52Common.CEnumDefine.EEditFlag.SimpleAdd
+                Case V60Common.CEnumDefine.EEditFlag.Modified
+                    Return V52Common.CEnumDefine.EEditFlag.Modified
+                Case V60Common.CEnumDefine.EEditFlag.Appended
+                    Return V52Common.CEnumDefine.EEditFlag.Appended
+                Case V60Common.CEnumDefine.EEditFlag.Deleted
+                    Return V52Common.CEnumDefine.EEditFlag.Deleted
+                Case V60Common.CEnumDefine.EEditFlag.Registered
+                    Return V52Common.CEnumDefine.EEditFlag.Registered
+                Case V60Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V52Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V60Common.CEnumDefine.EEditFlag.OnError
+                    Return V52Common.CEnumDefine.EEditFlag.OnError
+                Case V60Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V52Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -1,0 +1,2 @@
+Namespace V20toV60.Admin
+End Namespace
