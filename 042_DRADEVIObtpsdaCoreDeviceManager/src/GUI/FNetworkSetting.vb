@@ -68,7 +68,18 @@ Namespace GUI
             m_GatewayText.Enabled = Not m_DhcpCheck.Checked
         End Sub
 
+        ''' <summary>
+        ''' 137's classes parse the host address before their own error handling, so a host name
+        ''' (not an IPv4 address) is refused here instead of ending the dialog with an exception.
+        ''' </summary>
+        Private Function hostIsAddress() As Boolean
+            If Net.IPAddress.TryParse(m_Host, Nothing) Then Return True
+            MessageBox.Show(String.Format("{0} is not an IP address; SNMP needs the device's address.", m_Host), Text)
+            Return False
+        End Function
+
         Private Sub m_ReadButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles m_ReadButton.Click
+            If Not hostIsAddress() Then Return
             Dim getter As New CSysNameGet(m_Host, m_ReadCommunityText.Text, m_SysOID)
             getter.Port = CInt(m_PortNumeric.Value)
             Cursor = Cursors.WaitCursor
@@ -86,6 +97,7 @@ Namespace GUI
         End Sub
 
         Private Sub m_OkButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles m_OkButton.Click
+            If Not hostIsAddress() Then Return
             Dim report As New List(Of String)
             Cursor = Cursors.WaitCursor
             Dim nameSet As New CSysNameSet(m_Host, m_WriteCommunityText.Text, m_NameText.Text, m_LocationText.Text)
@@ -98,13 +110,7 @@ Namespace GUI
             ipSetting.NewIP = m_IpText.Text
             ipSetting.NewSubnet = m_SubnetText.Text
             ipSetting.NewGateway = m_GatewayText.Text
-            Dim ipOk As Boolean
-            Try
-                ipOk = ipSetting.Execute()
-            Catch ex As FormatException
-                ' An address that does not parse ends the run before anything is sent.
-                ipOk = False
-            End Try
+            Dim ipOk As Boolean = ipSetting.Execute()
             Cursor = Cursors.Default
             report.Add(If(ipOk, "IP settings: set.", "IP settings: failed" & If(String.IsNullOrEmpty(ipSetting.LastSettingItem), "", " at " & ipSetting.LastSettingItem) & "."))
             MessageBox.Show(String.Join(Environment.NewLine, report), Text)
