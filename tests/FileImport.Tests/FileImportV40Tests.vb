@@ -30,6 +30,8 @@ Public Class FileImportV40Tests
             Dim path As String = IO.Path.Combine(IO.Path.GetTempPath(), "fileimport-users.csv")
             IO.File.WriteAllText(path, text)
             result = Run(path, V2.Constant.Fixed.EImportItem.USER, Nothing, text)
+            ' Each wizard page takes its title from the library's strings.
+            Assert.DoesNotContain(driver.Titles, Function(t) String.IsNullOrEmpty(t))
         End Using
         Assert.Equal(EStatus.OK, result.Status)
         Assert.Equal(2, result.DeviceData.UserCollection.Count)

@@ -14,6 +14,7 @@ Friend Class WizardDriver
 
     Public ReadOnly Messages As New List(Of String)
     Public ReadOnly Dialogs As New List(Of String)
+    Public ReadOnly Titles As New List(Of String)
 
     Public Sub New(ByVal headerRow As Boolean)
         m_HeaderRow = headerRow
@@ -36,6 +37,7 @@ Friend Class WizardDriver
         m_Handled.Add(dialog, 0)
 
         If Not Dialogs.Contains(dialog.GetType().Name) Then Dialogs.Add(dialog.GetType().Name)
+        Titles.Add(dialog.Text)
         Select Case dialog.GetType().Name
             Case "MessageBoxForm"
                 Messages.Add(CStr(dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)))
