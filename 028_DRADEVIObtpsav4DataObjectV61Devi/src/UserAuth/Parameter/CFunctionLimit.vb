@@ -33,6 +33,8 @@ Namespace UserAuth.Parameter
         Private myEnableScan2 As String = "Off"
         Private myEnableCopy2 As String = "Off"
         Private myEnableFaxSend2 As String = "Off"
+        Private myEnableFileUpload As String = "Off"
+        Private myEnableFileDownload As String = "Off"
 
         Public Const FUNC_EnableScanToUsb_ON As String = "On"
         Public Const FUNC_EnableScanToUsb_OFF As String = "Off"
@@ -218,6 +220,30 @@ Namespace UserAuth.Parameter
         End Property
 
         '''<summary>
+        ''' Specify whether the EnableFileUpload should be  enable/disable.
+        '''</summary>
+        Public Property EnableFileUpload() As String
+            Get
+                Return myEnableFileUpload
+            End Get
+            Set(ByVal value As String)
+                myEnableFileUpload = value
+            End Set
+        End Property
+
+        '''<summary>
+        ''' Specify whether the EnableFileDownload should be  enable/disable.
+        '''</summary>
+        Public Property EnableFileDownload() As String
+            Get
+                Return myEnableFileDownload
+            End Get
+            Set(ByVal value As String)
+                myEnableFileDownload = value
+            End Set
+        End Property
+
+        '''<summary>
         ''' Specify whether the EnablePrint of Favor2 should be  enable/disable.
         '''</summary>
         Public Property EnablePrint2() As String
@@ -300,6 +326,8 @@ Namespace UserAuth.Parameter
                 .EnableScan2 = EnableScan2
                 .EnableCopy2 = EnableCopy2
                 .EnableFaxSend2 = EnableFaxSend2
+                .EnableFileUpload = EnableFileUpload
+                .EnableFileDownload = EnableFileDownload
             End With
             Return objCopy
         End Function
@@ -337,6 +365,8 @@ Namespace UserAuth.Parameter
                 If Not EnableScan2.ToLower().Equals(.EnableScan2.ToLower()) Then Return False
                 If Not EnableCopy2.ToLower().Equals(.EnableCopy2.ToLower()) Then Return False
                 If Not EnableFaxSend2.ToLower().Equals(.EnableFaxSend2.ToLower()) Then Return False
+                If Not EnableFileUpload.ToLower().Equals(.EnableFileUpload.ToLower()) Then Return False
+                If Not EnableFileDownload.ToLower().Equals(.EnableFileDownload.ToLower()) Then Return False
             End With
             Return True
         End Function
@@ -368,6 +398,8 @@ Namespace UserAuth.Parameter
             myEnableScan2 = FUNC_COMMON_OFF
             myEnableCopy2 = FUNC_COMMON_OFF
             myEnableFaxSend2 = FUNC_COMMON_OFF
+            myEnableFileUpload = FUNC_COMMON_OFF
+            myEnableFileDownload = FUNC_COMMON_OFF
         End Sub
 
         ''' <summary>
@@ -646,6 +678,44 @@ Namespace UserAuth.Parameter
                     myEnableUsbRead = FUNC_COMMON_ON
                 Else
                     myEnableUsbRead = FUNC_COMMON_OFF
+                End If
+            End Set
+        End Property
+
+        <XmlIgnore()> Public Property IsEnableFileUpload() As Boolean
+            Get
+                If String.IsNullOrEmpty(myEnableFileUpload) Then
+                    myEnableFileUpload = FUNC_COMMON_OFF
+                End If
+                If (myEnableFileUpload = FUNC_COMMON_ON) Then
+                    Return True
+                End If
+                Return False
+            End Get
+            Set(ByVal value As Boolean)
+                If (value) Then
+                    myEnableFileUpload = FUNC_COMMON_ON
+                Else
+                    myEnableFileUpload = FUNC_COMMON_OFF
+                End If
+            End Set
+        End Property
+
+        <XmlIgnore()> Public Property IsEnableFileDownload() As Boolean
+            Get
+                If String.IsNullOrEmpty(myEnableFileDownload) Then
+                    myEnableFileDownload = FUNC_COMMON_OFF
+                End If
+                If (myEnableFileDownload = FUNC_COMMON_ON) Then
+                    Return True
+                End If
+                Return False
+            End Get
+            Set(ByVal value As Boolean)
+                If (value) Then
+                    myEnableFileDownload = FUNC_COMMON_ON
+                Else
+                    myEnableFileDownload = FUNC_COMMON_OFF
                 End If
             End Set
         End Property

@@ -375,8 +375,8 @@ Namespace V30toV50.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case EEditFlag.Delete
-                    enmEditFlag = EEditFlag.Add
+                Case EEditFlag.Deleted
+                    enmEditFlag = EEditFlag.Appended
                 Case Else
             End Select
         End Sub

@@ -13,23 +13,23 @@ Public Class CCommon
         ' Each edit flag maps to the member of the same name. There is no Case Else, so any other
         ' value returns the enum's default value.
         Select Case objEditFlag
-            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange
+            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Blank
-                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Blank
-            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete_v
-                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete_v
-            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update_v
-                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update_v
+            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
         End Select
 

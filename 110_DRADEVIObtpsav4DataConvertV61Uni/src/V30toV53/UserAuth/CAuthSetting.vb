@@ -449,8 +449,8 @@ Namespace V30toV53.UserAuth
             ' Only Blank is changed, to NoChange. Add, Update, Delete and the _v flags are left as
             ' they are.
             Select Case enmEditFlag
-                Case V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Blank
-                    enmEditFlag = V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange
+                Case V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

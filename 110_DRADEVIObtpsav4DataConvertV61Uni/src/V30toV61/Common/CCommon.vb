@@ -14,20 +14,20 @@ Namespace V30toV61.Common
             ' which is then returned.
             Dim enmEditFlag As v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NonOrder
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NonOrder
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.TargetOn
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.TargetOn
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.TargetOff
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.TargetOff
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
             Return enmEditFlag

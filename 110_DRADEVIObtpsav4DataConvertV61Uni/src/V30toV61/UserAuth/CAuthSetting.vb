@@ -455,8 +455,8 @@ Namespace V30toV61.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV61.Device.Common.CEnumDefine.EEditFlag)
             '更新→追加
             Select Case enmEditFlag
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 #End Region

@@ -385,8 +385,8 @@ Namespace V31toV53.UserAuth
             ' Only eDelete is changed, to eModify; every other value is kept, so a converted
             ' server entry never leaves marked for deletion.
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eModify
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case Else
             End Select
         End Sub

@@ -14,20 +14,20 @@ Namespace V31toV61.Common
             ' Maps each older edit flag to the same-named newer one. A value with no Case here
             ' falls out of the Select, so the function returns the enum's default value.
             Select Case objEditFlag
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Create
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NoneCheck
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NoneCheck
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Search
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Search
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
         ''' <summary>

@@ -312,8 +312,8 @@ Namespace V31toV61.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag)
             ' Only NoneCheck is changed, to Add; every other flag is left as it is.
             Select Case enmEditFlag
-                Case v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NoneCheck
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
             End Select
         End Sub

@@ -9,20 +9,20 @@ Namespace V322toV53.Common
 			' Members map one to one by name. A value outside these seven returns Nothing, which
 			' for an enum is its zero value.
 			Select Case objEditFlag
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Complete
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Complete
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoneChenge
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoneChenge
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Filled
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Filled
+				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 				Case Else
 					Return Nothing
 			End Select

@@ -376,7 +376,7 @@ Namespace V322toV53.UserAuth
 
                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted  '変換前：削除
 
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Complete '変換後：完了
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered '変換後：完了
 
             End Select
         End Sub

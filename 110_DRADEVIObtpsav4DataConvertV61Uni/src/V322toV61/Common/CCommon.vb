@@ -13,26 +13,26 @@ Public Class CCommon
         ' Each V322 flag maps to the V61 flag of the same name. Any other value falls through with
         ' no Return, so the function yields the V61 enum's zero value.
         Select Case objEditFlag
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Changed_Local
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Changed_Local
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddFromMfp
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.AddFromMfp
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteFromMfp
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DeleteFromMfp
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ModifiedFromMfp
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ModifiedFromMfp
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added_Local
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Added_Local
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted_Local
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted_Local
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
 
             Case Else
 

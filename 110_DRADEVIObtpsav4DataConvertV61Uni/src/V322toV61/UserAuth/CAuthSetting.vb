@@ -455,8 +455,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV61.Device.Common.CEnumDefine.EEditFlag)
 
         Select Case enmEditFlag
-            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ModifiedFromMfp
-                enmEditFlag = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Changed_Local
+            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
 
     End Sub

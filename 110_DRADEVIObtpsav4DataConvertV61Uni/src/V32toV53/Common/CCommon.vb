@@ -30,20 +30,20 @@ Namespace V32toV53.Common
 
             ' Each V32 edit flag maps to the V53 member of the same name.
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return EEditFlag.ADD
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return EEditFlag.DELETE
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    Return EEditFlag.EDIT
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EDITABLE
-                    Return EEditFlag.EDITABLE
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EDITABLE_TRACK
-                    Return EEditFlag.EDITABLE_TRACK
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ENABLE
-                    Return EEditFlag.ENABLE
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AV_ADD
-                    Return EEditFlag.AV_ADD
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
                 Case Else
                     ' A V32 value with no listed case becomes the V53 enum's zero value rather
                     ' than raising an error.

@@ -385,8 +385,8 @@ Namespace V32toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As V53Device.Common.CEnumDefine.EEditFlag)
 
             Select Case (enmEditFlag)
-                Case (V53Device.Common.CEnumDefine.EEditFlag.EDITABLE_TRACK)
-                    enmEditFlag = V53Device.Common.CEnumDefine.EEditFlag.EDIT
+                Case (V53Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = V53Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

@@ -11,20 +11,20 @@ Namespace V32toV61.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Reference
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Reference
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.RealData
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.RealData
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.TempEditRecord
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.TempEditRecord
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.TempEdit
-                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.TempEdit
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Function
 

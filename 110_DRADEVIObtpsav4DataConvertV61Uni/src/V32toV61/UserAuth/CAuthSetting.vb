@@ -344,8 +344,8 @@ Namespace V32toV61.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.TempEditRecord
-                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

@@ -6,20 +6,20 @@ Namespace V34toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Chenge
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Chenge
-                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Master
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Master
-                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ForceAdd
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ForceAdd
-                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ForceDelete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ForceDelete
+                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case Is = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
 

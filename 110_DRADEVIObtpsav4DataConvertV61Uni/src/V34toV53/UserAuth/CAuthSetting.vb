@@ -404,8 +404,8 @@ Namespace V34toV53.UserAuth
         ''' <remarks>EditFlagが4(Master)の時に1(Chenge)に変更</remarks>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Master
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Chenge
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

@@ -9,20 +9,20 @@ Namespace V34toV61.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV61.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Changed
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ChangedOnlyData
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ChangedOnlyData
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NeedChecking
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NeedChecking
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Checked
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Checked
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeletePreviously
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DeletePreviously
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case Else
 
             End Select

@@ -392,8 +392,8 @@ Namespace V34toV61.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV61.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DeletePreviously
-                    enmEditFlag = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

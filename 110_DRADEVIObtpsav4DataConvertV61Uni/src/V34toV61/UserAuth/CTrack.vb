@@ -62,7 +62,7 @@ ByVal intStartIndex As Integer) As Integer
             ' by TrackID.
             For idx As Integer = i To objDest.Count - 1
                 Select Case objDest.Item(idx).EditFlag
-                    Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DELETE
+                    Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ReDim Preserve ia_SourceIndexList(j)
                         ia_SourceIndexList(j) = idx
                         j += 1
@@ -72,9 +72,9 @@ ByVal intStartIndex As Integer) As Integer
             If j > 0 Then
                 For Each objSource In sourceList
                     Select Case objSource.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NON, _
-                            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Each source entry flagged NON, ADD or UPDATE overwrites the next
                             ' collected UPDATE or DELETE slot, in order. Other source entries use
                             ' no slot. For example, dest flags [NON, UPDATE, DELETE] from the

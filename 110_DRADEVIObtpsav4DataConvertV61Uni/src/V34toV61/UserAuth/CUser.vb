@@ -42,7 +42,7 @@ Namespace V34toV61.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.Added, DestCommon.CEnumDefine.EEditFlag.Edited
+                        Case DestCommon.CEnumDefine.EEditFlag.Appended, DestCommon.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -61,9 +61,9 @@ Namespace V34toV61.UserAuth
                     ' no slot.
                     For Each objDevice As SrcAuth.CUserInfo In sourceList
                         Select Case objDevice.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.Added, _
-                                SrcCommon.CEnumDefine.EEditFlag.Edited, _
-                                SrcCommon.CEnumDefine.EEditFlag.None
+                            Case SrcCommon.CEnumDefine.EEditFlag.Appended, _
+                                SrcCommon.CEnumDefine.EEditFlag.Modified, _
+                                SrcCommon.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(objDevice, destList(intListIndex(intIndex)), oAppOption)
                                 intIndex += 1
                         End Select

@@ -8,20 +8,20 @@ Namespace V401toV61.Common
             ' Each old edit flag maps to the new flag of the same name. A value outside these
             ' seven cases reaches End Function and returns the default value of the V61 enum.
             Select Case objEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Exist
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Exist
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.New_
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.New_
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Error
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Error
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Warning
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Warning
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Success
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Success
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
         '2010/03/16 EditFlag 追加 end

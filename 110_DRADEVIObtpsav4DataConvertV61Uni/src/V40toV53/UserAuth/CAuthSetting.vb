@@ -341,8 +341,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ServerEdit
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 

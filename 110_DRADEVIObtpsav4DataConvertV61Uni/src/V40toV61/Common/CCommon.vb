@@ -13,13 +13,13 @@ Namespace V40toV61.Common
             ' Convert
             Select Case objEditFlag
                 ' Each v4.0 flag maps to the v6.1 flag of the same name.
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Add : Return V61.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V40.Device.Common.CEnumDefine.EEditFlag.None : Return V61.Device.Common.CEnumDefine.EEditFlag.None
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Delete : Return V61.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Modify : Return V61.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case V40.Device.Common.CEnumDefine.EEditFlag.Copy : Return V61.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case V40.Device.Common.CEnumDefine.EEditFlag.MoveUp : Return V61.Device.Common.CEnumDefine.EEditFlag.MoveUp
-                Case V40.Device.Common.CEnumDefine.EEditFlag.MoveDown : Return V61.Device.Common.CEnumDefine.EEditFlag.MoveDown
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Appended : Return V61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Registered : Return V61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Deleted : Return V61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Modified : Return V61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Appended : Return V61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Modified : Return V61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V40.Device.Common.CEnumDefine.EEditFlag.Modified : Return V61.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
             ' A value not listed returns EditFlag unassigned, which is the enum's zero value.

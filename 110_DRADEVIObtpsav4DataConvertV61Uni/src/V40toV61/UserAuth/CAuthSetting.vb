@@ -350,8 +350,8 @@ Namespace V40toV61.UserAuth
             ' set editFlag value to item
             Select Case enmEditFlag
                 ' Only Copy is changed, to Add. Every other flag stays as it is.
-                Case V61.Device.Common.CEnumDefine.EEditFlag.Copy
-                    enmEditFlag = V61.Device.Common.CEnumDefine.EEditFlag.Add
+                Case V61.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = V61.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

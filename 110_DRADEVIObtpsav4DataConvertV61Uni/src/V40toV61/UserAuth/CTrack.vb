@@ -50,8 +50,8 @@ Namespace V40toV61.UserAuth
                         ' and Update arms fall through to be recorded, while every other flag
                         ' skips the entry.
                         Select Case .Item(intIndex).EditFlag
-                            Case V61Common.CEnumDefine.EEditFlag.Add
-                            Case V61Common.CEnumDefine.EEditFlag.Update
+                            Case V61Common.CEnumDefine.EEditFlag.Appended
+                            Case V61Common.CEnumDefine.EEditFlag.Modified
 
                             Case Else
                                 Continue For
@@ -69,7 +69,7 @@ Namespace V40toV61.UserAuth
                         ' skipped and do not use up a slot.
                         For Each sourceItem As V40UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case V40Common.CEnumDefine.EEditFlag.None, V40Common.CEnumDefine.EEditFlag.Add, V40Common.CEnumDefine.EEditFlag.Update
+                                Case V40Common.CEnumDefine.EEditFlag.Registered, V40Common.CEnumDefine.EEditFlag.Appended, V40Common.CEnumDefine.EEditFlag.Modified
                                     ' The entry is converted in place. Because destList is ByRef,
                                     ' the caller's collection sees the change.
                                     ConvertItem(sourceItem, .Item(intIndexArray(intSourceIndex)))

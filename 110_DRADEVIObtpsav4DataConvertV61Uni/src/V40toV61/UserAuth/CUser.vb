@@ -53,8 +53,8 @@ Public Class CUser
                     'データの編集フラグから取得するデータを設定
                     'ただし、挿入データは除く
                     Select Case .Item(intCnt).EditFlag
-                        Case V61Device.Common.CEnumDefine.EEditFlag.Add
-                        Case V61Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V61Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case V61Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -73,14 +73,14 @@ Public Class CUser
                     For Each oData As V40Device.UserAuth.CUserInfo In sourceList
                         '変換元の編集フラグを参照して変換を行う
                         Select Case oData.EditFlag
-                            Case V40Device.Common.CEnumDefine.EEditFlag.None, _
-                                 V40Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 V40Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V40Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V40Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V40Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing entry is passed as dest, so it is changed in place
                                 ' and keeps its position in the list.
                                 ConvertItem(oData, .Item(ArrageIndex(sourceCnt)), oAppOption)
                                 sourceCnt = sourceCnt + 1
-                            Case V40Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V40Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     Next
                 End If

@@ -42,7 +42,7 @@ Namespace V41toV61.UserAuth
                 ' 新規データが1件も追加されなかった場合は行追加不可と判断する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.eDelete
+                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intSame(num)
                             intSame(num) = i
                             num += 1
@@ -54,13 +54,13 @@ Namespace V41toV61.UserAuth
                     ' 移行処理開始
                     For Each info In sourceList
                         Select Case info.EditFlag
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eUpdate, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 追加, 更新, 削除の場合はコピー
                                 ConvertItem(info, .Item(intSame(ret)))
                                 ret = ret + 1
 
                             ' Unchanged entries use up no slot.
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eNon
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' なにもしないで次へ
 
                         End Select

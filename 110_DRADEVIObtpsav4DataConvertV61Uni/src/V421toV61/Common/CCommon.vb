@@ -16,20 +16,20 @@ Namespace V421toV61.Common
       ' their members differently. Any value not listed falls out of the Select, and the function
       ' returns the V61 enum's zero value.
       Select Case objEditFlag
-        Case EEditFlag.EditFlag_Add
-          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditFlag_Add
-        Case EEditFlag.EditFlag_None
-          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditFlag_None
-        Case EEditFlag.EditFlag_Update
-          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditFlag_Update
-        Case EEditFlag.EditFlag_Delete
-          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditFlag_Delete
-        Case EEditFlag.EditFlag_MinToAd
-          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditFlag_MinToAd
-        Case EEditFlag.EditFlag_AllDelete
-          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditFlag_AllDelete
-        Case EEditFlag.EditFlag_UpdateToAdd
-          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditFlag_UpdateToAdd
+        Case EEditFlag.Appended
+          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case EEditFlag.Registered
+          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case EEditFlag.Modified
+          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case EEditFlag.Deleted
+          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case EEditFlag.Registered
+          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case EEditFlag.Registered
+          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case EEditFlag.Modified
+          Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
       End Select
     End Function
 #End Region

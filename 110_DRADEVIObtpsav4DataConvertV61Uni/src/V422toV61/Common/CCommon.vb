@@ -11,33 +11,33 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As v4V422Obj.Device.Common.CEnumDefine.EEditFlag) As v4V61Obj.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.NULL
+            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.NULL
+                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.NONE
+            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.NONE
+                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.UPDATE
+            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.DELETE
+            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.MOVE
+            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.MOVE
+                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.INSERT
+            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.INSERT
+                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.RENAME
+            Case v4V422Obj.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.RENAME
+                Return v4V61Obj.Device.Common.CEnumDefine.EEditFlag.Modified
 
         End Select
 

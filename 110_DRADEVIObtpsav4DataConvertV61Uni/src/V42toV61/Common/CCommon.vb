@@ -10,20 +10,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag) _
     As DataObjectV61.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Remove
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Remove
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.IsKey
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.IsKey
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Discard
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Discard
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.IsKeyUpdate
-                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.IsKeyUpdate
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Function
 

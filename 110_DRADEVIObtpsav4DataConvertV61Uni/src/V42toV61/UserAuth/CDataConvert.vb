@@ -47,8 +47,8 @@ Namespace V42toV61.UserAuth
                     ' item is flagged _Add or _Update.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag._Add, _
-                                    DataObjectV61.Device.Common.CEnumDefine.EEditFlag._Update
+                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot for each flagged item, so iErrCount
                                 ' ends up equal to the number of positions recorded.
                                 ReDim Preserve intIndexList(iErrCount)
@@ -69,9 +69,9 @@ Namespace V42toV61.UserAuth
                             ' Nth recorded destination item. Items with other flags use up no
                             ' position.
                             Select Case sourceWork.EditFlag
-                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag._Add,
-                                    DataObjectV42.Device.Common.CEnumDefine.EEditFlag._Update,
-                                    DataObjectV42.Device.Common.CEnumDefine.EEditFlag._Delete
+                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                    DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                    DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'エラーインデックス指定の場合のみ変換実行
                                     ConvertItem(sourceWork, .Item(intIndexList(intParseIndex)), oAppOption)
                                     ' intParseIndex counts the conversions done and is the value

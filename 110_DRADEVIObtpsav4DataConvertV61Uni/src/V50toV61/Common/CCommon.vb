@@ -10,20 +10,20 @@ Namespace V50toV61.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DevObjCommonV6.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Added
-                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Added
-                Case CEnumDefine.EEditFlag.Same
-                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Same
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Registered
                 Case CEnumDefine.EEditFlag.Deleted
                     Return DevObjCommonV6.CEnumDefine.EEditFlag.Deleted
-                Case CEnumDefine.EEditFlag.Updated
-                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Updated
-                Case CEnumDefine.EEditFlag.AddUpdateReplace
-                    Return DevObjCommonV6.CEnumDefine.EEditFlag.AddUpdateReplace
-                Case CEnumDefine.EEditFlag.Refresh
-                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Refresh
-                Case CEnumDefine.EEditFlag.AddUpdate
-                    Return DevObjCommonV6.CEnumDefine.EEditFlag.AddUpdate
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DevObjCommonV6.CEnumDefine.EEditFlag.Appended
             End Select
         End Function
 

@@ -36,28 +36,28 @@ Namespace V51toV61.Common
         ''' <param name="objEditFlag">V51の「CEditFlag」型</param>
         ''' <returns>V61の「EEditFlag」型</returns>
         ''' <remarks></remarks>
-        Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
+        Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
 
             ' V51 ADD and REMOVE are renamed Insert and Delete in V61. The other members keep the
             ' same meaning under new casing.
             Select Case objEditFlag
-                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return EEditFlag.Insert
-                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return EEditFlag.None
-                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.REMOVE
-                    Return EEditFlag.Delete
-                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return EEditFlag.Update
-                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UPSERT
-                    Return EEditFlag.Upsert
-                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.VIRTUAL
-                    Return EEditFlag.Virtual
-                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.REMOVE_WITHOUT_RULE
-                    Return EEditFlag.DeleteWithoutRule
+                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
                 Case Else
                     ' ※ここは来ない、想定外のため、Noneの変換結果を返却する。
-                    Return EEditFlag.None
+                    Return CEnumDefine.EEditFlag.Registered
             End Select
 
         End Function

@@ -24,26 +24,26 @@ Namespace V54toV61.Common
 
             Select Case objEditFlag
 
-                Case V54.Device.Common.CEnumDefine.EEditFlag.INSERT
-                    Return V61.Device.Common.CEnumDefine.EEditFlag.INSERT
+                Case V54.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V61.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case V54.Device.Common.CEnumDefine.EEditFlag.NOTUSING
-                    Return V61.Device.Common.CEnumDefine.EEditFlag.NOTUSING
+                Case V54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V61.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case V54.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return V61.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                Case V54.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V61.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case V54.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return V61.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case V54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V61.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case V54.Device.Common.CEnumDefine.EEditFlag.MULTI_INSERT_1
-                    Return V61.Device.Common.CEnumDefine.EEditFlag.MULTI_INSERT_1
+                Case V54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V61.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case V54.Device.Common.CEnumDefine.EEditFlag.MULTI_INSERT_2
-                    Return V61.Device.Common.CEnumDefine.EEditFlag.MULTI_INSERT_2
+                Case V54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V61.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case V54.Device.Common.CEnumDefine.EEditFlag.MULTI_INSERT_3
-                    Return V61.Device.Common.CEnumDefine.EEditFlag.MULTI_INSERT_3
+                Case V54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V61.Device.Common.CEnumDefine.EEditFlag.Registered
 
             End Select
 

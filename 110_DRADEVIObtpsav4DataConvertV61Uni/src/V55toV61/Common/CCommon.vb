@@ -11,26 +11,26 @@ Public Class CCommon
         ' through and returns the V61 enum's default (zero) value without raising an error.
         Select Case objEditFlag
 
-            Case v27.Device.Common.CEnumDefine.EEditFlag.Create
-                Return v31.Device.Common.CEnumDefine.EEditFlag.Create
+            Case v27.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v31.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case v27.Device.Common.CEnumDefine.EEditFlag.None
-                Return v31.Device.Common.CEnumDefine.EEditFlag.None
+            Case v27.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v31.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case v27.Device.Common.CEnumDefine.EEditFlag.UserModified
-                Return v31.Device.Common.CEnumDefine.EEditFlag.UserModified
+            Case v27.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v31.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case v27.Device.Common.CEnumDefine.EEditFlag.Ignore
-                Return v31.Device.Common.CEnumDefine.EEditFlag.Ignore
+            Case v27.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v31.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case v27.Device.Common.CEnumDefine.EEditFlag.DataModified
-                Return v31.Device.Common.CEnumDefine.EEditFlag.DataModified
+            Case v27.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v31.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case v27.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v31.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case v27.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v31.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-            Case v27.Device.Common.CEnumDefine.EEditFlag.AbbrSetting
-                Return v31.Device.Common.CEnumDefine.EEditFlag.AbbrSetting
+            Case v27.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v31.Device.Common.CEnumDefine.EEditFlag.Registered
 
         End Select
     End Function

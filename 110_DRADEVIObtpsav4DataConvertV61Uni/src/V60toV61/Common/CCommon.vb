@@ -16,20 +16,20 @@ Namespace V60toV61.Common
             ' A value with no Case below falls out of the Select. The function then returns the
             ' V61 enum's zero value, whichever member that is.
             Select Case objEditFlag
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.UnUse
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.UnUse
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.FixList
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.FixList
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.ReplaceList
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ReplaceList
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Function
     End Class

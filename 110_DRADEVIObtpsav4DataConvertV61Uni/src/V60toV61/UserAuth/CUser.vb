@@ -60,9 +60,9 @@ Namespace V60toV61.UserAuth
                     ' other flag leaves that entry untouched.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Do Nothing
-                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Replace
+                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Do Nothing
                             Case Else
                                 Continue For
@@ -83,7 +83,7 @@ Namespace V60toV61.UserAuth
                         ' slot.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
-                                Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Delete
+                                Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
                                     ' The return value is ignored because the destination entry is
                                     ' filled in place.
                                     ConvertItem(sourceItem, .Item(intIndex(intCount1)), oAppOption, IsMonochrome)

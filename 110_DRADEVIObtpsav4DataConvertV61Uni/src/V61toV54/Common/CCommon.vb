@@ -13,20 +13,20 @@ Namespace V61toV54.Common
 
             '暫定対応(V5.4の該当Enum_EditFlag値が、V5.4に準拠しない)
             Select Case objEditFlag
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Cancel
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Cancel
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.CancelAll
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.CancelAll
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Cancelled
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Cancelled
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.CancelledAll
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.CancelledAll
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Timeout
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Timeout
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
 

@@ -1,0 +1,2 @@
+Namespace V20toV61.Admin
+End Namespace
