@@ -103,28 +103,20 @@ Namespace V34toV612.Common
             ' Each 3.4 flag maps to the 6.12 flag of the same name. A value not listed here falls
             ' out of the Select, and the function returns the enum's default (zero).
             Select Case objEditFlag
-
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.[New]
-                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.[New]
-
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Clear
-                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Clear
-
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Modify
-
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Insert
-
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UnCheck
-                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.UnCheck
-
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function
@@ -667,9 +659,9 @@ Namespace V34toV612.UserAuth
             ' it is.
             Select Case enmEditFlag
 
-                Case DataObjectV612Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV612Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    enmEditFlag = DataObjectV612Device.Common.CEnumDefine.EEditFlag.[New]
+                    enmEditFlag = DataObjectV612Device.Common.CEnumDefine.EEditFlag.Appended
 
 
             End Select

@@ -42,22 +42,20 @@ Namespace AllToMonochrom.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV612.Device.Common.CEnumDefine.EEditFlag) As DataObjectV612.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Unchange
-                    Return CEnumDefine.EEditFlag.Unchange
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return CEnumDefine.EEditFlag.Update
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return CEnumDefine.EEditFlag.Delete
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Discard
-                    Return CEnumDefine.EEditFlag.Discard
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NoBackup
-                    Return CEnumDefine.EEditFlag.NoBackup
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return CEnumDefine.EEditFlag.Replace
-                Case Else
-
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -12,28 +12,20 @@ Namespace V23toV53.Common
             Dim EditFlag As New KMDataEnum.EEditFlag
 
             Select Case objEditFlag
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return KMDataEnum.EEditFlag.Add
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return KMDataEnum.EEditFlag.Delete
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    Return KMDataEnum.EEditFlag.Invalid
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Keep
-                    Return KMDataEnum.EEditFlag.Keep
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Missing
-                    Return KMDataEnum.EEditFlag.Missing
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return KMDataEnum.EEditFlag.Update
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.InValidate
-                    Return KMDataEnum.EEditFlag.InValidate
-
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return KMDataEnum.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return KMDataEnum.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return KMDataEnum.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return KMDataEnum.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return KMDataEnum.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return KMDataEnum.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return KMDataEnum.EEditFlag.OnErrorDuplicate
             End Select
 
             ' Any value not matched above, such as an undefined integer cast to the V23 enum,

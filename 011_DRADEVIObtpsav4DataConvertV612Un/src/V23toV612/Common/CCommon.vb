@@ -9,31 +9,20 @@ Namespace V23toV612.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) _
                                             As v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoAction
-                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NoAction
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Reference
-                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Reference
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateMaster
-                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UpdateMaster
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CreateMaster
-                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CreateMaster
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteMaster
-                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DeleteMaster
-
-                ' Any other value returns Nothing, which for an enum result is its zero value
-                ' rather than a null.
-                Case Else
-                    Return Nothing
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

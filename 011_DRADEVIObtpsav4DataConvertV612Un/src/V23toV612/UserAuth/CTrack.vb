@@ -64,7 +64,7 @@ Public Class CTrack
     Public Shared Function ConvertItem(ByVal source As DataObjectV23.Device.UserAuth.CTrackInfo, ByVal dest As DataObjectV612.Device.UserAuth.CTrackInfo) As DataObjectV612.Device.UserAuth.CTrackInfo
         ' Unlike the other methods here, dest is taken ByVal, so this method never replaces the
         ' caller's variable. Use the returned item.
-        Dim middleItem As v3.DataObjectV30.Device.UserAuth.CTrackInfo = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertItem(source)
+        Dim middleItem As v3.DataObjectV30.Device.UserAuth.CTrackInfo = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertItem(source, Nothing)
 
         Return v4.DataConvertV612.UnityToUnity.V30toV612.UserAuth.CTrack.ConvertItem(middleItem, dest)
     End Function
@@ -82,7 +82,7 @@ Public Class CTrack
     Public Shared Function ConvertTrackSetting(ByVal source As DataObjectV23.Device.UserAuth.Parameter.CTrackSetting, ByRef dest As DataObjectV612.Device.UserAuth.Parameter.CTrackSetting) As DataObjectV612.Device.UserAuth.Parameter.CTrackSetting
         ' Only the second step receives dest. The first step builds its own V30 setting from
         ' source alone.
-        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CTrackSetting = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertTrackSetting(source)
+        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CTrackSetting = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertTrackSetting(source, Nothing)
         Return v4.DataConvertV612.UnityToUnity.V30toV612.UserAuth.CTrack.ConvertTrackSetting(middle, dest)
     End Function
 
@@ -99,7 +99,7 @@ Public Class CTrack
     Public Shared Function ConvertTypeCounter(ByVal source As DataObjectV23.Device.UserAuth.Parameter.CTypeCounter, ByRef dest As DataObjectV612.Device.UserAuth.Parameter.CTypeCounter) As DataObjectV612.Device.UserAuth.Parameter.CTypeCounter
         ' This follows the same two-step pattern as ConvertTrackSetting. An exception from either
         ' step is not caught here.
-        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertTypeCounter(source)
+        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertTypeCounter(source, Nothing)
         Return v4.DataConvertV612.UnityToUnity.V30toV612.UserAuth.CTrack.ConvertTypeCounter(middle, dest)
     End Function
 
@@ -116,7 +116,7 @@ Public Class CTrack
     Public Shared Function ConvertSizeCounter(ByVal source As DataObjectV23.Device.UserAuth.Parameter.CSizeCounter, ByRef dest As DataObjectV612.Device.UserAuth.Parameter.CSizeCounter) As DataObjectV612.Device.UserAuth.Parameter.CSizeCounter
         ' This follows the same two-step pattern. The V30 counter is a temporary that lives only
         ' between the two calls.
-        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertSizeCounter(source)
+        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CTrack.ConvertSizeCounter(source, Nothing)
         Return v4.DataConvertV612.UnityToUnity.V30toV612.UserAuth.CTrack.ConvertSizeCounter(middle, dest)
     End Function
 

@@ -67,7 +67,7 @@ Public Class CUser
     Public Shared Function ConvertItem(ByVal source As DataObjectV23.Device.UserAuth.CUserInfo, ByVal dest As DataObjectV612.Device.UserAuth.CUserInfo, Optional ByVal oAppOption As CAppOption = Nothing) As DataObjectV612.Device.UserAuth.CUserInfo
         ' dest is ByVal, so the caller keeps its own reference. Rely on the return value for the
         ' converted item.
-        Dim middleItem As v3.DataObjectV30.Device.UserAuth.CUserInfo = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertItem(source)
+        Dim middleItem As v3.DataObjectV30.Device.UserAuth.CUserInfo = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertItem(source, Nothing)
 
         Return v4.DataConvertV612.UnityToUnity.V30toV612.UserAuth.CUser.ConvertItem(middleItem, dest, oAppOption)
     End Function
@@ -85,7 +85,7 @@ Public Class CUser
     Public Shared Function ConvertAuthUserSetting(ByVal source As DataObjectV23.Device.UserAuth.Parameter.CAuthUserSetting, ByRef dest As DataObjectV612.Device.UserAuth.Parameter.CAuthUserSetting, Optional ByVal oAppOption As CAppOption = Nothing) As DataObjectV612.Device.UserAuth.Parameter.CAuthUserSetting
         ' dest is ByRef and handed to the second step, so a replacement made there reaches the
         ' caller.
-        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertAuthUserSetting(source)
+        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertAuthUserSetting(source, Nothing)
         Return v4.DataConvertV612.UnityToUnity.V30toV612.UserAuth.CUser.ConvertAuthUserSetting(middle, dest, oAppOption)
     End Function
 
@@ -101,7 +101,7 @@ Public Class CUser
     ''' </remarks>
     Public Shared Function ConvertTypeCounter(ByVal source As DataObjectV23.Device.UserAuth.Parameter.CTypeCounter, ByRef dest As DataObjectV612.Device.UserAuth.Parameter.CTypeCounter) As DataObjectV612.Device.UserAuth.Parameter.CTypeCounter
         ' Neither step of the counter conversions takes a CAppOption.
-        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertTypeCounter(source)
+        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertTypeCounter(source, Nothing)
         Return v4.DataConvertV612.UnityToUnity.V30toV612.UserAuth.CUser.ConvertTypeCounter(middle, dest)
     End Function
 
@@ -116,7 +116,7 @@ Public Class CUser
     ''' APIの場合は形式が合わない場合、その項目に対して API 側で定義されているデフォルトのデータを設定する<br/>
     ''' </remarks>
     Public Shared Function ConvertSizeCounter(ByVal source As DataObjectV23.Device.UserAuth.Parameter.CSizeCounter, ByRef dest As DataObjectV612.Device.UserAuth.Parameter.CSizeCounter) As DataObjectV612.Device.UserAuth.Parameter.CSizeCounter
-        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertSizeCounter(source)
+        Dim middle As v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter = v3.DataConvertV30.UnityToUnity.V23toV30.UserAuth.CUser.ConvertSizeCounter(source, Nothing)
         Return v4.DataConvertV612.UnityToUnity.V30toV612.UserAuth.CUser.ConvertSizeCounter(middle, dest)
     End Function
 

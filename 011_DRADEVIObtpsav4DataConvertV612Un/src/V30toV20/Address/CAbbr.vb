@@ -59,7 +59,7 @@ Public Class CAbbr
     ''' APIの場合は形式が合わない場合、その項目に対して API 側で定義されているデフォルトのデータを設定する<br/>
     ''' </remarks>
     Public Shared Function ConvertItem(ByVal source As DataObjectV30.Device.Address.CAbbr, ByRef dest As DataObject.Device.Address.CAbbr) As DataObject.Device.Address.CAbbr
-        Dim middleItem As v2.DataObjectV23.Device.Address.CAbbr = v4.DataConvertV612.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source)
+        Dim middleItem As v2.DataObjectV23.Device.Address.CAbbr = v4.DataConvertV612.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, Nothing)
         Return v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(middleItem, dest)
     End Function
 

@@ -24,7 +24,7 @@ Public Class CIPFiltering
     Public Shared Function ConvertItem(ByVal source As DataObjectV30.Device.AdminSetting.Network.CIPFiltering, ByRef dest As DataObject.Device.AdminSetting.Network.CIPFiltering) As DataObject.Device.AdminSetting.Network.CIPFiltering
         ' V30 to V20 goes through V23. This library's V30-to-V23 converter builds a new V23 item
         ' from source, and then the v2 converter writes it into dest.
-        Dim middleItem As v2.DataObjectV23.Device.AdminSetting.Network.CIPFiltering = v4.DataConvertV612.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source)
+        Dim middleItem As v2.DataObjectV23.Device.AdminSetting.Network.CIPFiltering = v4.DataConvertV612.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, Nothing)
 
         Return v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(middleItem, dest)
     End Function

@@ -33,7 +33,7 @@ Public Class CWeeklyTimer
     Public Shared Function ConvertItem(ByVal source As DataObjectV30.CWeeklyTimer, ByRef dest As DataObjectV20.CWeeklyTimer) As DataObjectV20.CWeeklyTimer
         ' The V23 intermediate is made before dest is checked. If the first step throws, the
         ' caller's dest is left untouched, including when it was Nothing.
-        Dim middleItem As v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer = v4.DataConvertV612.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source)
+        Dim middleItem As v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer = v4.DataConvertV612.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source, Nothing)
         ' A Nothing dest is replaced by a new V20 object before the second step, so that step
         ' always gets an instance to fill. Because dest is ByRef, the caller's variable ends up
         ' holding it.
@@ -71,7 +71,7 @@ Public Class CWeeklyTimer
     ''' APIの場合は形式が合わない場合、その項目に対して API 側で定義されているデフォルトのデータを設定する<br/>
     ''' </remarks>
     Public Shared Function ConvertLunchTime(ByVal source As CLunchTimeV30, ByRef dest As CLunchTimeV20) As CLunchTimeV20
-        Dim middleItem As v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime = v4.DataConvertV612.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source)
+        Dim middleItem As v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime = v4.DataConvertV612.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source, Nothing)
         ' The rule is the same as in ConvertItem: a Nothing dest gets a new CLunchTimeV20, and the
         ' caller sees it through ByRef.
         If dest Is Nothing Then
@@ -91,7 +91,7 @@ Public Class CWeeklyTimer
     ''' APIの場合は形式が合わない場合、その項目に対して API 側で定義されているデフォルトのデータを設定する<br/>
     ''' </remarks>
     Public Shared Function ConvertOverTime(ByVal source As COverTimeV30, ByRef dest As COverTimeV20) As COverTimeV20
-        Dim middleItem As v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime = v4.DataConvertV612.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source)
+        Dim middleItem As v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime = v4.DataConvertV612.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, Nothing)
         ' The same rule applies here. A Nothing dest becomes a new COverTimeV20 only after the
         ' first step succeeds.
         If dest Is Nothing Then

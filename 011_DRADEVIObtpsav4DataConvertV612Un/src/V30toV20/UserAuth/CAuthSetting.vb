@@ -24,7 +24,7 @@ Public Class CAuthSetting
         ' The conversion goes V30 to V23 with this library's converter, then V23 to V20 with the
         ' v2 converter. The V23 item is a temporary, and dest is ByRef and passed to the second
         ' step.
-        Dim middleItem As v2.DataObjectV23.Device.UserAuth.CAuthSetting = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(source)
+        Dim middleItem As v2.DataObjectV23.Device.UserAuth.CAuthSetting = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(source, Nothing)
 
         Return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertItem(middleItem, dest)
     End Function

@@ -65,7 +65,7 @@ Public Class CTrack
     Public Shared Function ConvertItem(ByVal source As DataObjectV30.Device.UserAuth.CTrackInfo, ByVal dest As DataObject.Device.UserAuth.CTrackInfo) As DataObject.Device.UserAuth.CTrackInfo
         ' dest is ByVal here, so this method does not replace the caller's variable. Use the
         ' returned item.
-        Dim middleItem As v2.DataObjectV23.Device.UserAuth.CTrackInfo = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source)
+        Dim middleItem As v2.DataObjectV23.Device.UserAuth.CTrackInfo = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, Nothing)
 
         Return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(middleItem, dest)
     End Function
@@ -83,7 +83,7 @@ Public Class CTrack
     Public Shared Function ConvertTrackSetting(ByVal source As DataObjectV30.Device.UserAuth.Parameter.CTrackSetting, ByRef dest As DataObject.Device.UserAuth.Parameter.CTrackSetting) As DataObject.Device.UserAuth.Parameter.CTrackSetting
         ' Only the second step sees dest. Because dest is ByRef, a replacement made there reaches
         ' the caller.
-        Dim middle As v2.DataObjectV23.Device.UserAuth.Parameter.CTrackSetting = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source)
+        Dim middle As v2.DataObjectV23.Device.UserAuth.Parameter.CTrackSetting = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, Nothing)
         Return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(middle, dest)
     End Function
 
@@ -100,7 +100,7 @@ Public Class CTrack
     Public Shared Function ConvertTypeCounter(ByVal source As DataObjectV30.Device.UserAuth.Parameter.CTypeCounter, ByRef dest As DataObject.Device.UserAuth.Parameter.CTypeCounter) As DataObject.Device.UserAuth.Parameter.CTypeCounter
         ' The counter methods follow the same two-step pattern. An exception from either step is
         ' not caught here.
-        Dim middle As v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source)
+        Dim middle As v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, Nothing)
         Return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(middle, dest)
     End Function
 
@@ -117,7 +117,7 @@ Public Class CTrack
     ''' </remarks>
     Public Shared Function ConvertSizeCounter(ByVal source As DataObjectV30.Device.UserAuth.Parameter.CSizeCounter, ByRef dest As DataObject.Device.UserAuth.Parameter.CSizeCounter) As DataObject.Device.UserAuth.Parameter.CSizeCounter
         ' The V23 counter is a temporary that is built from source alone before dest is used.
-        Dim middle As v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source)
+        Dim middle As v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter = v4.DataConvertV612.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, Nothing)
         Return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(middle, dest)
     End Function
 

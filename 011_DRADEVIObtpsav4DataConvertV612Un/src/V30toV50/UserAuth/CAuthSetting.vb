@@ -406,8 +406,8 @@ Namespace V30toV50.UserAuth
             ' Only New is changed, to Edit. Every other flag passes through untouched. The flag is
             ' ByRef so the change lands on the caller's field.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.[New]
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case Else
             End Select
 

@@ -14,20 +14,20 @@ Namespace V30toV53.Common
             ' Maps each V30 flag to the V53 flag of the same name. A value outside these seven
             ' falls through, and the function returns the V53 enum's zero value.
             Select Case objEditFlag
-                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Omitted
-                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Omitted
-                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Cancel
-                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Cancel
-                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Field
-                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Field
+                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -50,7 +50,7 @@ Namespace V30toV612.Address
                         ' AddItem or DeleteItem from intStartIndex onward. These slots are the
                         ' ones that receive source entries.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.AddItem, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DeleteItem
+                            Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one element per matching slot. It stays
                                 ' Nothing when no slot matches, and the intCount check below skips
                                 ' the fill in that case.
@@ -69,7 +69,7 @@ Namespace V30toV612.Address
                                 ' Only entries flagged None, UpdateItem or AllDelete are moved.
                                 ' Entries carrying other flags, and broadcast fax entries, consume
                                 ' no slot.
-                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UpdateItem, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AllDelete
+                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(sourceItem) Then
                                         ' The existing destination object is updated in place, so
                                         ' its EditFlag is also replaced by the flag mapped from
@@ -97,8 +97,8 @@ Namespace V30toV612.Address
             ' not converted. Every other send mode is converted, including any not listed here.
             Dim sendMode As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
             Select Case sendMode
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.IFaxBroadcast, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.SingleBroadcastSettingsFax, _
-                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.GroupBroadcastSettingsFax
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

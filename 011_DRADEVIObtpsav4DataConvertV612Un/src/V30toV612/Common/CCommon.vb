@@ -14,31 +14,20 @@ Namespace V30toV612.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag
 			' Each v3.0 flag maps to the v6.1.2 flag of the same name.
 			Select Case objEditFlag
-
-				Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-					Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-
-				Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-					Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
-
-				Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-
-				Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit
-					Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edit
-
-				Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SecondEdit
-					Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.SecondEdit
-
-				Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Overwrite
-					Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Overwrite
-
-				Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Restore
-					Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Restore
-
-				Case Else
-					' Nothing converted to the enum return type gives the enum's value 0.
-					Return Nothing
+			    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 		End Function

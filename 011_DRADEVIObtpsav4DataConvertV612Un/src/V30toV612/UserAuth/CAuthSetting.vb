@@ -417,8 +417,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.SecondEdit
-                enmEditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 

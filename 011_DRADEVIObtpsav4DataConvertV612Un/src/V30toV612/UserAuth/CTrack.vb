@@ -37,7 +37,7 @@ Namespace V30toV612.UserAuth
                     ' these are the only slots that receive converted data.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrIndex(intNumber)
                                 arrIndex(intNumber) = i
                                 intNumber += 1
@@ -49,7 +49,7 @@ Namespace V30toV612.UserAuth
                         ' nth collected slot; other source items are skipped and use no slot.
                         For Each sourceItem As DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Untouched, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Passing the existing item makes ConvertItem update it in
                                     ' place rather than create a new object.
                                     ConvertItem(sourceItem, destList(arrIndex(j)))

@@ -63,8 +63,8 @@ Namespace V30toV612.UserAuth
                     Select Case destList(i).EditFlag
                         ' The empty Add and Update cases fall out of the Select and record the
                         ' index. Any other flag skips the row.
-                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -82,9 +82,9 @@ Namespace V30toV612.UserAuth
                         ' Precondition: qualifying source rows must not outnumber the recorded
                         ' indexes, or intIndex is read past its end.
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None,
-                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add,
-                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is not needed, because ConvertItem fills the
                                 ' given destination row in place.
                                 ConvertItem(source, destList(intIndex(intUpdateCount)), oAppOption)

@@ -338,8 +338,8 @@ Namespace V31toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.Move ' 移動
-                    enmEditFlag = CEnumDefine.EEditFlag.None
+                Case CEnumDefine.EEditFlag.Registered ' 移動
+                    enmEditFlag = CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

@@ -37,8 +37,8 @@ Namespace V31toV612.Address
                         ' The ADD and INIT cases are empty so that they fall through to recording
                         ' the item. Every other flag skips it.
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD
-                            Case v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.INIT
+                            Case v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -54,7 +54,7 @@ Namespace V31toV612.Address
                             ' other flags are ignored. A skipped fax send mode does not use up a
                             ' destination item.
                             Select Case item.EditFlag
-                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ADD, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
+                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(item) Then
                                         ' Items are filled in order. The first moved entry goes to
                                         ' the lowest matching item, the next to the following one,
@@ -76,7 +76,7 @@ Namespace V31toV612.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As v3.DataObjectV31.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.ProxyFax _
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered _
                    , v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.IpAddressFax _
                    , v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.SipFax
                     Return False

@@ -375,8 +375,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
         Select Case enmEditFlag
-            Case EEditFlag.DeviceError
-                enmEditFlag = EEditFlag.Added
+            Case EEditFlag.OnError
+                enmEditFlag = EEditFlag.Appended
         End Select
     End Sub
 

@@ -47,12 +47,12 @@ Namespace V31toV612.UserAuth
 					'編集フラグ条件に当てはまるインデックスを控える
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case EEditFlag.Insert
+							Case EEditFlag.Appended
 								'カウントした数のインデックスを移送元に渡す(配列数調整)
 								ReDim Preserve destIndexs(editIndex)
 								destIndexs(editIndex) = i
 								editIndex += 1
-							Case EEditFlag.Unknown
+							Case EEditFlag.Registered
 								'カウントした数のインデックスを移送元に渡す(配列数調整)
 								ReDim Preserve destIndexs(editIndex)
 								destIndexs(editIndex) = i
@@ -66,9 +66,9 @@ Namespace V31toV612.UserAuth
 						' is out of range.
 						For Each sourceItem In sourceList
 							Select Case sourceItem.EditFlag
-								Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None, _
-								 bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update, _
-								 bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								 bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								 bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 									' The existing destination object is overwritten in place, so
 									' the collection itself never grows here.

@@ -47,8 +47,8 @@ Namespace V31toV612.UserAuth
                         ' example, with flags Normal, Add, Update, Normal at indexes 2 to 5 and
                         ' intStartIndex 2, intArray becomes {3, 4}.
                         Select Case .Item(i).EditFlag
-                            Case DestDevice.Common.CEnumDefine.EEditFlag.StateAdd
-                            Case DestDevice.Common.CEnumDefine.EEditFlag.StateUpdate
+                            Case DestDevice.Common.CEnumDefine.EEditFlag.Appended
+                            Case DestDevice.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -65,9 +65,9 @@ Namespace V31toV612.UserAuth
                         ' slots in order. Entries with any other flag are skipped and use no slot.
                         For Each source As SrcDevice.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case SrcDevice.Common.CEnumDefine.EEditFlag.StateDelete, _
-                                     SrcDevice.Common.CEnumDefine.EEditFlag.StateNormal, _
-                                     SrcDevice.Common.CEnumDefine.EEditFlag.StateReadOnly
+                                Case SrcDevice.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     SrcDevice.Common.CEnumDefine.EEditFlag.Registered, _
+                                     SrcDevice.Common.CEnumDefine.EEditFlag.Registered
                                     ' The existing destination object is written in place, so the
                                     ' list keeps the same instances at the same positions.
                                     ConvertItem(source, destList.Item(intArray(Index)), oAppOption)

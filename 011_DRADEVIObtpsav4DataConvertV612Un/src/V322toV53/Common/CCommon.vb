@@ -14,27 +14,20 @@ Namespace V322toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As Device.Common.CEnumDefine.EEditFlag) As DeviceV53.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case Device.Common.CEnumDefine.EEditFlag.[False]
-                    Return DeviceV53.Common.CEnumDefine.EEditFlag.[False]
-
-                Case Device.Common.CEnumDefine.EEditFlag.None
-                    Return DeviceV53.Common.CEnumDefine.EEditFlag.None
-
-                Case Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DeviceV53.Common.CEnumDefine.EEditFlag.Add
-
-                Case Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DeviceV53.Common.CEnumDefine.EEditFlag.Update
-
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DeviceV53.Common.CEnumDefine.EEditFlag.Delete
-
-                Case Device.Common.CEnumDefine.EEditFlag.ForceDelete
-                    Return DeviceV53.Common.CEnumDefine.EEditFlag.ForceDelete
-
-                Case Device.Common.CEnumDefine.EEditFlag.DefaultSet
-                    Return DeviceV53.Common.CEnumDefine.EEditFlag.DefaultSet
-
+                Case Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DeviceV53.Common.CEnumDefine.EEditFlag.Modified
+                Case Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DeviceV53.Common.CEnumDefine.EEditFlag.Appended
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DeviceV53.Common.CEnumDefine.EEditFlag.Deleted
+                Case Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DeviceV53.Common.CEnumDefine.EEditFlag.Registered
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DeviceV53.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DeviceV53.Common.CEnumDefine.EEditFlag.OnError
+                Case Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DeviceV53.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

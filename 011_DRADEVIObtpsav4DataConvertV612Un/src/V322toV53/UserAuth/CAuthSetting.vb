@@ -371,8 +371,8 @@ Namespace V322toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DeviceV53.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DeviceV53.Common.CEnumDefine.EEditFlag.ForceDelete
-                    enmEditFlag = DeviceV53.Common.CEnumDefine.EEditFlag.Add
+                Case DeviceV53.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DeviceV53.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -51,7 +51,7 @@ Namespace V322toV612.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V612.Device.Common.CEnumDefine.EEditFlag.modify, V612.Device.Common.CEnumDefine.EEditFlag.add
+                            Case V612.Device.Common.CEnumDefine.EEditFlag.Modified, V612.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one slot per match, so destIndex holds
                                 ' exactly count indices in ascending order.
                                 ReDim Preserve destIndex(count)
@@ -70,7 +70,7 @@ Namespace V322toV612.Address
                             Select Case Abbr.EditFlag
                                 ' Entries with any other edit flag are skipped and do not use up a
                                 ' target slot.
-                                Case V322.Device.Common.CEnumDefine.EEditFlag.none, V322.Device.Common.CEnumDefine.EEditFlag.add, V322.Device.Common.CEnumDefine.EEditFlag.modify
+                                Case V322.Device.Common.CEnumDefine.EEditFlag.Registered, V322.Device.Common.CEnumDefine.EEditFlag.Appended, V322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' アドレス帳の送信機能"ADBOX"はIIBへは送信しない。送信機能="ADBOX"のまま書き戻されると壊れた状態になる
                                     If IsEnableSendMode(Abbr) Then
                                         ' The target is not Nothing here, so ConvertItem updates
@@ -99,7 +99,7 @@ Namespace V322toV612.Address
             ' True means the entry is converted. CreateCollection and MoveCollection both use this
             ' check, so they drop the same entries.
             Select Case source.WhatIsMySendMode()
-                Case V322.Device.Common.CEnumDefine.SendModeType.ADDBOX, V322.Device.Common.CEnumDefine.SendModeType.PlanStop, V322.Device.Common.CEnumDefine.SendModeType.CalendarSource
+                Case V322.Device.Common.CEnumDefine.SendModeType.NotRegistered, V322.Device.Common.CEnumDefine.SendModeType.NotRegistered, V322.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -8,21 +8,20 @@ Namespace V322toV612.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As DataObjectV612.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.e_Add
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.e_None
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_None
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.e_Delete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.e_Get
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_Get
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.e_DefaultSet
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_DefaultSet
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.e_Insert
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_Insert
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.e_Set
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_Set
-
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -363,8 +363,8 @@ Namespace V322toV612.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV612.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_DefaultSet
-                    enmEditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.e_Add
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -42,7 +42,7 @@ Namespace V322toV612.UserAuth
                     ' these are the only slots that may be overwritten.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
 
                                 ReDim Preserve aryConvert(cnt)
                                 aryConvert(cnt) = i
@@ -58,7 +58,7 @@ Namespace V322toV612.UserAuth
                         ' line up in order.
                         For Each sourceItem As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.WarningModified
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, .Item(aryConvert(j)), IsMonochrome)
 
                                     j += 1

@@ -39,8 +39,8 @@ Namespace V322toV612.UserAuth
                         ' Only target records flagged Inserted or Updated are collected as slots,
                         ' in list order. All other records are skipped and left unchanged.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Inserted, _
-                                DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             Case Else
                                 Continue For
@@ -57,9 +57,9 @@ Namespace V322toV612.UserAuth
                         ' slot.
                         For Each iSource In sourceList
                             Select Case iSource.EditFlag
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Unmentioned, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Updated, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Created
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ConvertItem(iSource, .Item(iDestindex(intProcessCount)), oAppOption)
                                     intProcessCount += 1
                             End Select

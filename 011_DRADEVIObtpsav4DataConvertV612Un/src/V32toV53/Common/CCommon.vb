@@ -13,20 +13,20 @@ Namespace V32toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return EEditFlag.Added
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Unchanged
-                    Return EEditFlag.Unchanged
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    Return EEditFlag.Deleted
                 Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return EEditFlag.Modified
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.MakeDefault
-                    Return EEditFlag.MakeDefault
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.SetCurrent
-                    Return EEditFlag.SetCurrent
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UnsetCurrent    'add2010/11/07
-                    Return EEditFlag.UnsetCurrent                                         'add2010/11/07
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
             Return Nothing
         End Function

@@ -369,9 +369,9 @@ Namespace V32toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
 
             Select Case enmEditFlag
-                Case EEditFlag.MakeDefault
+                Case EEditFlag.Registered
                     'MakeDefaultが設定された場合Addedに変換する
-                    enmEditFlag = EEditFlag.Added
+                    enmEditFlag = EEditFlag.Appended
                 Case Else
                     'なにもしない
             End Select

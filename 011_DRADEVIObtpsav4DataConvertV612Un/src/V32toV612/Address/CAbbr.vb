@@ -58,7 +58,7 @@ Namespace V32toV612.Address
             If intStartIndex < destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case (destList.Item(intIndex)).EditFlag
-                        Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             '登録対象の場合退避
                             ReDim Preserve intArr(intCnt)
                             intArr(intCnt) = intIndex
@@ -73,7 +73,7 @@ Namespace V32toV612.Address
                         Select Case objSource.EditFlag
                             ' Only None, Add and Modify source items take a slot. A source item
                             ' with any other flag is passed over and uses none.
-                            Case V32Common.CEnumDefine.EEditFlag.None, V32Common.CEnumDefine.EEditFlag.Add, V32Common.CEnumDefine.EEditFlag.Modify
+                            Case V32Common.CEnumDefine.EEditFlag.Registered, V32Common.CEnumDefine.EEditFlag.Appended, V32Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(objSource) Then
                                     ' Eligible source items must not outnumber the collected
                                     ' slots. One more would index past the end of intArr and
@@ -103,7 +103,7 @@ Namespace V32toV612.Address
             ' any not listed in this Select, is converted.
             Dim mode As V32Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
             Select Case mode
-                Case V32Common.CEnumDefine.SendModeType.Fax, V32Common.CEnumDefine.SendModeType.NetworkFax, V32Common.CEnumDefine.SendModeType.IP_AddressFax
+                Case V32Common.CEnumDefine.SendModeType.Fax, V32Common.CEnumDefine.SendModeType.NotRegistered, V32Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

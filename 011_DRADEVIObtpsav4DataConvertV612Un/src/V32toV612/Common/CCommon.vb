@@ -13,20 +13,20 @@ Namespace V32toV612.Common
 
             ' Maps each V32 edit flag to the V612 member of the same name.
             Select Case objEditFlag
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ChangeEntry
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ChangeEntry
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ChangePublic
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ChangePublic
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.GetStart
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.GetStart
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CopyEntry
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CopyEntry
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CopyPublic
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CopyPublic
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' Reached only for a V32 value with no case above; EditFlag was never assigned, so the

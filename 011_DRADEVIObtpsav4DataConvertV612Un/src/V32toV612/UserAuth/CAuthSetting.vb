@@ -413,8 +413,8 @@ Namespace V32toV612.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.GetStart
-                    enmEditFlag = CEnumDefine.EEditFlag.Add
+                Case CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -36,7 +36,7 @@ Public Class CTrack
                 For index = intStartIndex To .Count - 1
                     With .Item(index)
                         Select Case .EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Replace
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -52,9 +52,9 @@ Public Class CTrack
                 If counter > 0 Then
                     For Each sourceItem As DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Nothing _
-                            , DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add _
-                            , DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Replace
+                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered _
+                            , DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Qualifying source records fill the collected target slots
                                 ' strictly in order, so the n-th qualifying source record

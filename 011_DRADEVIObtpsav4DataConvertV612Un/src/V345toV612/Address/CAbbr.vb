@@ -62,8 +62,8 @@ Namespace V345toV612.Address
 					' Only slots flagged Edit or Add are collected as targets. Slots with any
 					' other flag, such as deleted ones, are left untouched.
 					Select Case destList(i).EditFlag
-						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edit, _
-						DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
+						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, _
+						DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve aryIndex(intAlive)
 							aryIndex(intAlive) = i
 							intAlive += 1
@@ -80,9 +80,9 @@ Namespace V345toV612.Address
 						' order and written into the collected slots one by one, so the k-th
 						' accepted entry lands in the k-th collected slot.
 						Select Case item.EditFlag
-							Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-							DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit, _
-							DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+							DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
+							DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
 								' Entries rejected by IsEnableSendMode take no slot and are not
 								' counted in j.
 								If IsEnableSendMode(item) Then
@@ -114,9 +114,9 @@ Namespace V345toV612.Address
 			' CreateCollection and MoveCollection skip every entry for which this returns False.
 			' Convert does not call it.
 			Select Case source.WhatIsMySendMode()
-				Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.GROUPSFC, _
-				DataObjectV345.Device.Common.CEnumDefine.SendModeType.OVERALL, _
-				DataObjectV345.Device.Common.CEnumDefine.SendModeType.ALLSFC
+				Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
 					' When it is group , overall or all scan fax
 					Return False

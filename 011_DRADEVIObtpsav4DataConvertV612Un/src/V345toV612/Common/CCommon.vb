@@ -11,20 +11,20 @@ Public Class CCommon
         ' A value with no Case here returns the default value of the V612 enum, so a member added
         ' to either enum needs a matching Case.
         Select Case objEditFlag
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DeletePermanently
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DeletePermanently
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Get
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Get
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Verify
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Verify
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -34,7 +34,7 @@ Namespace V345toV612.UserAuth
 						' Only destination entries flagged Add or Change from intStartIndex on
 						' become targets; all other entries are left as they are.
 						Select Case .Item(l_intTargetidx).EditFlag
-							Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Change
+							Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve l_intChange(l_intChangeCnt)
 								l_intChange(l_intChangeCnt) = l_intTargetidx
 								l_intChangeCnt += 1
@@ -46,7 +46,7 @@ Namespace V345toV612.UserAuth
 							Select Case l_objSource.EditFlag
 								' OptionalRestriction counts as a changed source entry, but only
 								' Add and Change count on the destination side.
-								Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OptionalRestriction
+								Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
 									' Pairing is by order. With l_intChange = {3, 5}, the first
 									' changed source entry is written over item 3 and the second
 									' over item 5.

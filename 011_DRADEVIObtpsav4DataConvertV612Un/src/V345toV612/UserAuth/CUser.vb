@@ -50,8 +50,8 @@ Namespace V345toV612.UserAuth
                 ' entries are never overwritten by this call.
                 For i = intStartIndex To destList.Count - 1
                     Select Case DirectCast(destList(i), CUserInfo).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
-                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Transfer
+                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -69,9 +69,9 @@ Namespace V345toV612.UserAuth
                 Dim oItem As DataObjectV345.Device.UserAuth.CUserInfo
                 For Each oItem In sourceList
                     Select Case oItem.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' Sources and destinations are paired by position only: the n-th
                             ' source with flag None, Add or Update is written into the n-th

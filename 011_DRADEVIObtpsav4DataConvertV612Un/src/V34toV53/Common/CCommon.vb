@@ -19,27 +19,20 @@ Namespace V34toV53.Common
             ' Maps each V34 flag to the V53 flag of the same name. A value not listed falls out of
             ' the Select, and the function then returns the V53 enum's zero value.
             Select Case objEditFlag
-                '追加の時
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
-                    '変更なしの時
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                    '変更ありの時
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
-                    '存在する時
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Exist
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Exist
-                    '削除
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    '削除時に格納されていた領域
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeleteExist
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteExist
-                    '元に戻す時に格納されていた領域
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ReturnExist
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ReturnExist
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -347,7 +347,7 @@ Namespace V34toV53.UserAuth
             Select Case enmEditFlag
                 '削除の時
                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

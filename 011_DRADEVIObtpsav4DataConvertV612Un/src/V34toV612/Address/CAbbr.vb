@@ -54,7 +54,7 @@ Namespace V34toV612.Address
                 If intStartIndex < .Count - 1 Then
                     For intLoopIndex = intStartIndex To .Count - 1
                         Select Case destList(intLoopIndex).EditFlag
-                            Case V612Define.EEditFlag.Add, V612Define.EEditFlag.Update
+                            Case V612Define.EEditFlag.Appended, V612Define.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -77,7 +77,7 @@ Namespace V34toV612.Address
                             ' entries take a slot too, and ConvertItem replaces that slot's
                             ' EditFlag with the mapped source flag.
                             Select Case item.EditFlag
-                                Case V34Define.EEditFlag.Add, V34Define.EEditFlag.Update, V34Define.EEditFlag.Delete
+                                Case V34Define.EEditFlag.Appended, V34Define.EEditFlag.Modified, V34Define.EEditFlag.Deleted
                                     If IsEnableSendMode(item) Then
                                         Call ConvertItem(item, destList(aryAddIndex(i)))
                                         i += 1

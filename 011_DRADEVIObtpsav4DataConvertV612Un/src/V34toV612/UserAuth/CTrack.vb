@@ -37,7 +37,7 @@ Namespace V34toV612.UserAuth
                     ' get overwritten.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case NewDest.Device.Common.CEnumDefine.EEditFlag.Modify, NewDest.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case NewDest.Device.Common.CEnumDefine.EEditFlag.Modified, NewDest.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve lngNo(lngCount)
                                 lngNo(lngCount) = i
                                 lngCount += 1
@@ -50,7 +50,7 @@ Namespace V34toV612.UserAuth
                         ' slot.
                         For Each source As TheBase.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
-                                Case TheBase.Device.Common.CEnumDefine.EEditFlag.Sent, TheBase.Device.Common.CEnumDefine.EEditFlag.Add, TheBase.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case TheBase.Device.Common.CEnumDefine.EEditFlag.Registered, TheBase.Device.Common.CEnumDefine.EEditFlag.Appended, TheBase.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Needs no more qualifying source items than collected slots,
                                     ' or lngNo is indexed past its end. ConvertItem writes into
                                     ' the existing destination object, so the list entry itself

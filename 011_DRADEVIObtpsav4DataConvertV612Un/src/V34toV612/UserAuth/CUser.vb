@@ -47,7 +47,7 @@ Public Class CUser
                 '追加部分のEditFlagが、Add, Changeのインデックスを調べる
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         Case Else
                             Continue For
@@ -69,7 +69,7 @@ Public Class CUser
                         ' other flags are skipped and use no slot, and the qualifying source items
                         ' must not outnumber intCount.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Normal
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             Case Else
                                 Continue For

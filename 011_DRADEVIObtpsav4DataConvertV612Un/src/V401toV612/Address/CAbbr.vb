@@ -69,7 +69,7 @@ Public Class CAbbr
                     ' other EditFlag value, or with a send mode that IsEnableSendMode rejects, use
                     ' no slot.
                     Select Case item.EditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoChange, _
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                             If (CAbbr.IsEnableSendMode(item)) Then
@@ -96,9 +96,9 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV401.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.NetworkFaxMode, _
-                DataObjectV401.Device.Common.CEnumDefine.SendModeType.GroupMode, _
-                DataObjectV401.Device.Common.CEnumDefine.SendModeType.GroupFaxMode
+            Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
 

@@ -24,20 +24,20 @@ Namespace V401toV612.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.COMPLETED
-                    Return CEnumDefine.EEditFlag.COMPLETED
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EDITED
-                    Return CEnumDefine.EEditFlag.EDITED
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ERROR
-                    Return CEnumDefine.EEditFlag.ERROR
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.IDLE
-                    Return CEnumDefine.EEditFlag.IDLE
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.IN_PROGRESS
-                    Return CEnumDefine.EEditFlag.IN_PROGRESS
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

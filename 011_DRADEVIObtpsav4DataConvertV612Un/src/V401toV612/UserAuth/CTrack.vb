@@ -43,7 +43,7 @@ Namespace V401toV612.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case Dst.Common.CEnumDefine.EEditFlag.Delete, Dst.Common.CEnumDefine.EEditFlag.Empty
+                            Case Dst.Common.CEnumDefine.EEditFlag.Deleted, Dst.Common.CEnumDefine.EEditFlag.NotRegistered
                                 ReDim Preserve emptyIndexes(emptyCount)
                                 emptyIndexes(emptyCount) = i
                                 emptyCount += 1
@@ -54,7 +54,7 @@ Namespace V401toV612.UserAuth
                         For Each sourceItem In sourceList
                             ' Source items flagged Delete or Empty are skipped and use no slot.
                             Select Case sourceItem.EditFlag
-                                Case Src.Common.CEnumDefine.EEditFlag.None, Src.Common.CEnumDefine.EEditFlag.Add, Src.Common.CEnumDefine.EEditFlag.Edit
+                                Case Src.Common.CEnumDefine.EEditFlag.Registered, Src.Common.CEnumDefine.EEditFlag.Appended, Src.Common.CEnumDefine.EEditFlag.Modified
                                     ' Live source items fill the free slots in scan order, the
                                     ' first item taking the lowest index. There must be at least
                                     ' as many free slots as live items, because movedCount indexes

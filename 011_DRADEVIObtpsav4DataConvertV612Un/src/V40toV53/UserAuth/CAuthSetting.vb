@@ -389,7 +389,7 @@ Namespace V40toV53.UserAuth
 		''' server entries are never marked Deleted.
 		''' </summary>
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
-			If (enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted) Then enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit
+			If (enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted) Then enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 		End Sub
 
 	End Class

@@ -59,7 +59,7 @@ Namespace V40toV612.Address
                     ' 3.
                     Select Case destList(i).EditFlag
                         Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                              DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
+                              DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' The array grows by one per reusable slot, so index(k) holds the k-th
                             ' reusable position in list order.
@@ -77,9 +77,9 @@ Namespace V40toV612.Address
                         ' skipped and use up no slot.
                         Select Case tmp.EditFlag
 
-                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None, _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                   DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                                  DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Created
+                                  DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 If IsEnableSendMode(tmp) Then
 
@@ -110,9 +110,9 @@ Namespace V40toV612.Address
             ' These three send modes mean the entry is not converted. Every other value counts as
             ' sendable.
             Select Case eSendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.UnRegist, _
-                   DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.MySendMode, _
-                   DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.MyGroupMode
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                   DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                   DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
                 Case Else

@@ -17,20 +17,20 @@ Public Class CCommon
         ' cases falls out of the Select, and the function returns the V612 enum's default (zero)
         ' value.
         Select Case objEditFlag
-            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.MODIFY
-            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.NOT_USED
-                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.NOT_USED
-            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.NEW_REG
-                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.NEW_REG
-            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.STATUS_ERROR
-                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.STATUS_ERROR
-            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.UNUSED_NEW_REG
-                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.UNUSED_NEW_REG
-            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.UNUSED_MODIFY
-                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.UNUSED_MODIFY
+            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case OUTV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return OUTV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
 

@@ -503,8 +503,8 @@ Public Class CAuthSetting
         ' argument is ByRef, so the new value is stored back into the caller's EditFlag, including
         ' when it is a property.
         Select Case enmEditFlag
-            Case OUTV612.Device.Common.CEnumDefine.EEditFlag.STATUS_ERROR
-                enmEditFlag = OUTV612.Device.Common.CEnumDefine.EEditFlag.MODIFY
+            Case OUTV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                enmEditFlag = OUTV612.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
 
 

@@ -70,7 +70,7 @@ Namespace V40toV612.UserAuth
 			If intStartIndex < (collectionDst.Count - 1) Then
 				For intLoop = intStartIndex To collectionDst.Count - 1
 					Select Case collectionDst.Item(intLoop).EditFlag
-						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UPDATE
+						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The array grows by one slot for each ADD or UPDATE item found, so it
 							' holds those positions in list order.
 							ReDim Preserve intEditFlagIndexs(intEditFlagCount)
@@ -90,7 +90,7 @@ Namespace V40toV612.UserAuth
 				For Each item In sourceList
 					'すべて移行対象データ
 					Select Case item.EditFlag
-						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE
+						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The source must not hold more ADD, NONE or UPDATE items than
 							' positions collected, or this lookup runs past the array. The
 							' existing destination object is filled in place, so the return value

@@ -45,8 +45,8 @@ Namespace V40toV612.UserAuth
 			If intStartIndex < destList.Count - 1 Then
 				For intLoopCnt = intStartIndex To destList.Count - 1
 					Select Case destList(intLoopCnt).EditFlag
-						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, _
-									DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
+						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The array grows by one slot for each edited entry. It stays Nothing
 							' when none are found, which the count check below relies on.
 							ReDim Preserve intObjIdx(intEditCnt)
@@ -63,9 +63,9 @@ Namespace V40toV612.UserAuth
 					' and use no slot.
 					For Each objSource As DataObjectV40.Device.UserAuth.CUserInfo In sourceList
 						Select Case objSource.EditFlag
-							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.none, _
-										DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-										DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+										DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+										DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The return value is ignored because ConvertItem fills the
 								' existing destination object.
 								Call ConvertItem(objSource, destList(intObjIdx(intRetCnt)), oAppOption)

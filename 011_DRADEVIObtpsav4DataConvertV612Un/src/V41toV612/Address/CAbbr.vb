@@ -50,8 +50,8 @@ Namespace V41toV612.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.AddData _
-                               , DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ModData
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended _
+                               , DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The array grows by one element per matching slot, so intCount is
                                 ' always its length.
@@ -66,9 +66,9 @@ Namespace V41toV612.Address
                     If intCount > 0 Then
                         For Each item As DataObjectV41.Device.Address.CAbbr In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NonEditer _
-                                   , DataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddData _
-                                   , DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModData
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                   , DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                   , DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     'モードタイプ判定処理を入れた場合の処理順は動かさないこと(インデックスの狂いが発生するため)
                                     '領域制限 SendModeType.FileUpload以降は代入可能か確認する
@@ -102,9 +102,9 @@ Namespace V41toV612.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV41.Device.Address.CAbbr) As Boolean
 
             Select Case source.WhatIsMySendMode
-                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.WSDScan _
-                    , DataObjectV41.Device.Common.CEnumDefine.SendModeType.WSDScan1 _
-                    , DataObjectV41.Device.Common.CEnumDefine.SendModeType.FileUpload
+                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

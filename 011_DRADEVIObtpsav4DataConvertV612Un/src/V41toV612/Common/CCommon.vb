@@ -9,20 +9,20 @@ Namespace V41toV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(objEditFlag As BCS.EEditFlag) As ACS.EEditFlag
             Select Case objEditFlag
-                Case BCS.EEditFlag.Add
-                    Return ACS.EEditFlag.Add
-                Case BCS.EEditFlag.Original
-                    Return ACS.EEditFlag.Original
-                Case BCS.EEditFlag.Delete_Add
-                    Return ACS.EEditFlag.Delete_Add
-                Case BCS.EEditFlag.Edit
-                    Return ACS.EEditFlag.Edit
-                Case BCS.EEditFlag.Delete_Original
-                    Return ACS.EEditFlag.Delete_Original
-                Case BCS.EEditFlag.Delete_Edit
-                    Return ACS.EEditFlag.Delete_Edit
-                Case BCS.EEditFlag.Unknown
-                    Return ACS.EEditFlag.Unknown
+                Case BCS.EEditFlag.Modified
+                    Return ACS.EEditFlag.Modified
+                Case BCS.EEditFlag.Appended
+                    Return ACS.EEditFlag.Appended
+                Case BCS.EEditFlag.Deleted
+                    Return ACS.EEditFlag.Deleted
+                Case BCS.EEditFlag.Registered
+                    Return ACS.EEditFlag.Registered
+                Case BCS.EEditFlag.NotRegistered
+                    Return ACS.EEditFlag.NotRegistered
+                Case BCS.EEditFlag.OnError
+                    Return ACS.EEditFlag.OnError
+                Case BCS.EEditFlag.OnErrorDuplicate
+                    Return ACS.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -38,8 +38,8 @@ Namespace V41toV612.UserAuth
       ' these entries receive converted data.
       For index As Integer = intStartIndex To destList.Count - 1
         Select Case destList(index).EditFlag
-          Case V612.Device.Common.CEnumDefine.EEditFlag.New_Add, _
-               V612.Device.Common.CEnumDefine.EEditFlag.Update
+          Case V612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+               V612.Device.Common.CEnumDefine.EEditFlag.Modified
             'リストの追加
             ReDim Preserve intArray(lngCount)
             intArray(lngCount) = index
@@ -52,9 +52,9 @@ Namespace V41toV612.UserAuth
         ' intArray throws.
         For Each Source As V41.Device.UserAuth.CTrackInfo In sourceList
           Select Case Source.EditFlag
-            Case V41.Device.Common.CEnumDefine.EEditFlag.Current, _
-                 V41.Device.Common.CEnumDefine.EEditFlag.New_Add, _
-                 V41.Device.Common.CEnumDefine.EEditFlag.Update
+            Case V41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                 V41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                 V41.Device.Common.CEnumDefine.EEditFlag.Modified
               'データコピー
               CTrack.ConvertItem(Source, destList(intArray(indexDest)))
               indexDest += 1

@@ -52,7 +52,7 @@ Namespace V41toV612.UserAuth
                 If intStartIndex <= (.Count - 1) Then
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DestEnum.EEditFlag.Add, DestEnum.EEditFlag.Edit
+                            Case DestEnum.EEditFlag.Appended, DestEnum.EEditFlag.Modified
                                 ' The map grows by one slot per match. For example, flags Add,
                                 ' NoChange, Edit from index 0 give the map {0, 2}.
                                 ReDim Preserve intDestIndexMap(intDesMapLength)
@@ -69,9 +69,9 @@ Namespace V41toV612.UserAuth
                                 ' Del and Edited sources are skipped and use up no destination
                                 ' slot, so the next eligible source still goes to the next mapped
                                 ' entry.
-                                Case SrcEnum.EEditFlag.Del, SrcEnum.EEditFlag.Edited
+                                Case SrcEnum.EEditFlag.Deleted, SrcEnum.EEditFlag.Modified
                                     'Do nothing
-                                Case SrcEnum.EEditFlag.NoChange, SrcEnum.EEditFlag.Add, SrcEnum.EEditFlag.Edit
+                                Case SrcEnum.EEditFlag.Registered, SrcEnum.EEditFlag.Appended, SrcEnum.EEditFlag.Modified
                                     ' Eligible sources fill the mapped entries in order. Source
                                     ' item k of this kind goes to the k-th Add or Edit entry.
                                     ConvertItem(oSource, .Item(intDestIndexMap(intDesStartIndex)), oAppOption)

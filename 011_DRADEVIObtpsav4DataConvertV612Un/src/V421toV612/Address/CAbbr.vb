@@ -16,7 +16,7 @@ Namespace V421toV612.Address
 				' Only entries whose send mode passes IsEnableSendMode go into the new collection.
 				' The others are dropped, so the result can be shorter than sourceList.
 				If IsEnableSendMode(Source) Then
-					Dest = DestList.Add(ConvertItem(Source, Nothing))
+					DestList.Add(ConvertItem(Source, Nothing))
 				End If
 			Next
 
@@ -44,7 +44,7 @@ Namespace V421toV612.Address
 					' 8} and intUpdateCount is 2.
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Write
+							Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
 								'変換対象
 
 								ReDim Preserve intUpdateListIndex(intUpdateCount)
@@ -65,7 +65,7 @@ Namespace V421toV612.Address
 
 						Select Case Source.EditFlag
 							' Sources with any other EditFlag are skipped and use up no slot.
-							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Read, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Write
+							Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
 
 								'Enable Sendモードチェック
 								If IsEnableSendMode(Source) Then
@@ -94,11 +94,11 @@ Namespace V421toV612.Address
 			' NA, Print, SaveToUSB, Wsd and Wsd2 have empty cases that fall through to Return
 			' False. Every other send mode counts as enabled.
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NA
-				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.Print
-				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.SaveToUSB
-				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.Wsd
-				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.Wsd2
+				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
+				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
+				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
+				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
+				Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
 				Case Else
 					'Enable Sendモードチェック　→　可
 
@@ -384,7 +384,7 @@ Namespace V421toV612.Address
 			Dim DestList As New DataObjectV612.Device.Address.CAbbrCollection
 			Dim Dest As DataObjectV612.Device.Address.CAbbr
 			For Each Source As DataObjectV421.Device.Address.CAbbr In sourceList
-				Dest = DestList.Add(Convert(Source))
+				DestList.Add(Convert(Source))
 			Next
 
 			'Return

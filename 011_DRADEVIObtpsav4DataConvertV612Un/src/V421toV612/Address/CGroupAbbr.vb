@@ -14,7 +14,7 @@ Namespace V421toV612.Address
 			Dim DestList As New DataObjectV612.Device.Address.CGroupAbbrCollection
 			Dim Dest As DataObjectV612.Device.Address.CGroupAbbr
 			For Each Source As DataObjectV421.Device.Address.CGroupAbbr In sourceList
-				Dest = DestList.Add(Convert(Source))
+				DestList.Add(Convert(Source))
 			Next
 
 			'Return

@@ -13,7 +13,7 @@ Namespace V421toV612.Address
 			Dim DestList As New DataObjectV612.Device.Address.CProgramKeyCollection
 			Dim Dest As DataObjectV612.Device.Address.CProgramKey
 			For Each Source As DataObjectV421.Device.Address.CProgramKey In sourceList
-				Dest = DestList.Add(Convert(Source))
+				DestList.Add(Convert(Source))
 			Next
 
 			'Return

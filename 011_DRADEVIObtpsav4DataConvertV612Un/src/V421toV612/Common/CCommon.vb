@@ -15,21 +15,20 @@ Namespace V421toV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As U.Common.CEnumDefine.EEditFlag) As V.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case UCE.EEditFlag.RegisterOn
-                    Return VCE.EEditFlag.RegisterOn
-                Case UCE.EEditFlag.None
-                    Return VCE.EEditFlag.None
-                Case UCE.EEditFlag.RegisterOnChangeOff
-                    Return VCE.EEditFlag.RegisterOnChangeOff
-                Case UCE.EEditFlag.ChangeOn
-                    Return VCE.EEditFlag.ChangeOn
-                Case UCE.EEditFlag.ChangeOnRegisterOff
-                    Return VCE.EEditFlag.ChangeOnRegisterOff
-                Case UCE.EEditFlag.DefaultRegOn
-                    Return VCE.EEditFlag.DefaultRegOn
-                Case UCE.EEditFlag.DefaultRegOff
-                    Return VCE.EEditFlag.DefaultRegOff
-
+                Case UCE.EEditFlag.Modified
+                    Return VCE.EEditFlag.Modified
+                Case UCE.EEditFlag.Appended
+                    Return VCE.EEditFlag.Appended
+                Case UCE.EEditFlag.Deleted
+                    Return VCE.EEditFlag.Deleted
+                Case UCE.EEditFlag.Registered
+                    Return VCE.EEditFlag.Registered
+                Case UCE.EEditFlag.NotRegistered
+                    Return VCE.EEditFlag.NotRegistered
+                Case UCE.EEditFlag.OnError
+                    Return VCE.EEditFlag.OnError
+                Case UCE.EEditFlag.OnErrorDuplicate
+                    Return VCE.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -24,8 +24,8 @@ Namespace V421toV612.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataConvertV612.UnityToUnity.V421toV612.Common.CCommon.ECustomDataEditFlag.Add, _
-                                DataConvertV612.UnityToUnity.V421toV612.Common.CCommon.ECustomDataEditFlag.Update
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Collects, in order, the destination indices flagged Add or
                                     ' Update. Only these slots are ever overwritten.
                                     ReDim Preserve intEditNumberList(n)
@@ -38,9 +38,9 @@ Namespace V421toV612.UserAuth
                     If n > 0 Then
                         For Each Item As DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                             Select Case Item.EditFlag
-                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The nth source entry flagged None, Add or Update overwrites
                                     ' the destination entry at the nth collected index. Source
                                     ' entries with any other flag use no slot. If there are more

@@ -52,8 +52,8 @@ Public Class CUser
             Select Case pDestList(i).EditFlag
                 ' Only entries already in the database and marked for delete or update are reused
                 ' as targets. All other entries are left untouched.
-                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DBExist_Delete, _
-                     DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DBExist_Update
+                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                     DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 Case Else
                     Continue For
@@ -72,9 +72,9 @@ Public Class CUser
             For Each oSource In sourceList
                 Select Case oSource.EditFlag
                     ' Sources in any other edit state are skipped and take no slot.
-                    Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DBExist_NoChange, _
-                         DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Create
+                    Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' Eligible sources fill the collected slots in source order. If there are
                         ' more eligible sources than slots, intCopyIdx is indexed past its end and
                         ' an IndexOutOfRangeException is raised.

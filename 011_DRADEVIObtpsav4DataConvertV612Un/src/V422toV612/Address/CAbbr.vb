@@ -65,8 +65,8 @@ Namespace V422toV612.Address
                 If intStartIndex < .Count - 1 Then
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' intArray grows by one for each match and holds the matching
                                 ' indexes in ascending order.
@@ -85,9 +85,9 @@ Namespace V422toV612.Address
                             Select Case item.EditFlag
                                 ' Source entries flagged Delete take no slot, and neither do those
                                 ' with a Server, Box or WebDav send mode.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Value, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(item) Then
                                         ' The slot is overwritten field by field, and its edit
                                         ' flag is replaced by the mapped source flag, so a slot
@@ -117,7 +117,7 @@ Namespace V422toV612.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataOV422.Device.Address.CAbbr) As Boolean
             ' Only these three send modes are refused; every other value is accepted.
             Select Case source.WhatIsMySendMode()
-                Case DataOV422.Device.Common.CEnumDefine.SendModeType.Server _
+                Case DataOV422.Device.Common.CEnumDefine.SendModeType.NotRegistered _
                     , DataOV422.Device.Common.CEnumDefine.SendModeType.Box _
                     , DataOV422.Device.Common.CEnumDefine.SendModeType.WebDav
                     Return False

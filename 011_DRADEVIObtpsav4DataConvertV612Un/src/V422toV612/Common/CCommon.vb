@@ -9,20 +9,20 @@ Namespace V422toV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(objEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag) As DataObjectV612.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.E_Register
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.E_Register
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.E_Delete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.E_Delete
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.E_Update
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.E_Update
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.E_RegUpdate
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.E_RegUpdate
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.E_RegDelete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.E_RegDelete
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.E_UpdDelete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.E_UpdDelete
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

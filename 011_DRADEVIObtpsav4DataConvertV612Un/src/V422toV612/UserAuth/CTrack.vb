@@ -48,8 +48,8 @@ Public Class CTrack
                     ' Only slots flagged None or Update, from intStartIndex onward, are collected
                     ' as targets. Earlier slots and slots with other flags are left untouched.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None, _
-                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intTmp(intCount)         'データ取得済み分のサイズ作成
                             intTmp(intCount) = i                    '取得済み情報のインデックスを記憶
                             intCount += 1                           '取得済みの個数
@@ -59,9 +59,9 @@ Public Class CTrack
                 If intCount > 0 Then
                     For Each infoItem As DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
                         Select Case infoItem.EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None, _
-                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Register, _
-                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Source and destination are paired by position. The nth
                                 ' qualifying source item overwrites the nth collected destination
                                 ' slot in place, so both lists must be in the same order. Source

@@ -53,8 +53,8 @@ Public Class CUser
                     ' Only slots flagged Delete or Empty count as free. Any other flag skips the
                     ' slot.
                     Select Case .Item(i).EditFlag
-                        Case V612.Device.Common.CEnumDefine.EEditFlag.Delete
-                        Case V612.Device.Common.CEnumDefine.EEditFlag.Empty
+                        Case V612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case V612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         Case Else
                             Continue For
                     End Select
@@ -71,9 +71,9 @@ Public Class CUser
                         ' Only None, Insert and Update items are moved. Items with any other flag
                         ' take no slot.
                         Select Case item.EditFlag
-                            Case V422.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 V422.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                 V422.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing slot object is overwritten in place, so destList
                                 ' keeps its item references. The n-th moved item goes to the n-th
                                 ' free index, so with {3, 4} above two eligible items land in

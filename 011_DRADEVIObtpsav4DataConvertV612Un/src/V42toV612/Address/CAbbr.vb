@@ -40,8 +40,8 @@ Public Class CAbbr
             For i = intStartIndex To destList.Count - 1
 
                 Select Case destList(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eAdd
-                    Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                    Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -60,7 +60,7 @@ Public Class CAbbr
                 For Each item1 As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CAbbr In sourceList
                     Select Case item1.EditFlag
                         ' A source entry with any other flag is skipped and uses no slot.
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eNone, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eAdd, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' Each accepted source entry takes the next slot. There must not be
                             ' more accepted entries than slots collected in tmp.
@@ -89,7 +89,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.sendGroupAbbr, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.sendFolder, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.sendExtFolder
+            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

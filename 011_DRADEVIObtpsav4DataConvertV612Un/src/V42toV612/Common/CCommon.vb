@@ -18,20 +18,20 @@ Public Class CCommon
         ' through the Select, and the function then returns the default (zero) value of the V612
         ' enum.
         Select Case objEditFlag
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Remove
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Remove
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Change
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Change
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditModeOn
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EditModeOn
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EditModeOff
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EditModeOff
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.All
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.All
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

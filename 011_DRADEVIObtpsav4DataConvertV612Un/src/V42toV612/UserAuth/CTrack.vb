@@ -40,7 +40,7 @@ Public Class CTrack
                 ' Modify. These are the only entries that converted source items may overwrite.
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             ' The array grows by one slot per match, so intChangeArray(0 To
                             ' intChangeCount - 1) always holds the matches found so far.
                             ReDim Preserve intChangeArray(intChangeCount)
@@ -55,7 +55,7 @@ Public Class CTrack
                     ' other flag are skipped and use no slot.
                     For Each sourceItem As DataObjectV42.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.WithDraw
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Registered
                                 ' Converting into an existing entry keeps that object in destList
                                 ' but replaces its TrackSetting and, when the source has one, its
                                 ' TrackCounter.

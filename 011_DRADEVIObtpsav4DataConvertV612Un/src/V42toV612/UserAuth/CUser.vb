@@ -53,8 +53,8 @@ Namespace V42toV612.UserAuth
                 ' and updateCount 2.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Move
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -71,9 +71,9 @@ Namespace V42toV612.UserAuth
             ' throws IndexOutOfRangeException.
             For Each item As DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                 Select Case item.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select

@@ -34,7 +34,7 @@ Namespace V50toV20.UserAuth
                     ),
                     dest:=Nothing
                 ),
-                dest:=dest
+                objV20AuthSetting:=dest
             )
         End Function
 

@@ -66,7 +66,7 @@ Namespace V50toV612.Address
                 If intStartIndex < .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DestEnumType.EEditFlag.Add, DestEnumType.EEditFlag.Change
+                            Case DestEnumType.EEditFlag.Appended, DestEnumType.EEditFlag.Modified
                                 ' The array grows by one per match and stays Nothing when nothing
                                 ' matches, which is why the fill below is guarded by checkCount.
                                 ReDim Preserve mydestIndex(checkCount)
@@ -81,7 +81,7 @@ Namespace V50toV612.Address
                         ' Source entries with another flag or a skipped send mode use no slot.
                         For Each souceData As SourceAbbr In sourceList
                             Select Case souceData.EditFlag
-                                Case SourceEnumType.EEditFlag.NoEdit, SourceEnumType.EEditFlag.Add, SourceEnumType.EEditFlag.Change
+                                Case SourceEnumType.EEditFlag.Registered, SourceEnumType.EEditFlag.Appended, SourceEnumType.EEditFlag.Modified
                                     If IsEnableSendMode(souceData) Then
                                         ' The existing destination object is written field by
                                         ' field, so any field ConvertItem does not set keeps its
@@ -105,9 +105,9 @@ Namespace V50toV612.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As SourceAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case SourceEnumType.SendModeType.IIRevceDirectMode, _
+                Case SourceEnumType.SendModeType.NotRegistered, _
                      SourceEnumType.SendModeType.SIPFax, _
-                     SourceEnumType.SendModeType.IPFax
+                     SourceEnumType.SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -12,21 +12,20 @@ Namespace V50toV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As DataObjectV612.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Created
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Created
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NeedModifiedMnoPermanentSetting
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NeedModifiedMnoPermanentSetting
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NeedModifiedMnoTemporarySetting
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NeedModifiedMnoTemporarySetting
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NeedSetMnoSetting
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NeedSetMnoSetting
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NeedSetNormal
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NeedSetNormal
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NeedSetPermanentMnoSetting
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NeedSetPermanentMnoSetting
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Normal
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Normal
-                Case Else
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

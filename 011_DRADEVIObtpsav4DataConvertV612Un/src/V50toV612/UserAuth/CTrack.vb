@@ -37,8 +37,8 @@ Public Class CTrack
                 ' or ADDED. These are the only slots that get overwritten.
                 For intIndex = intStartIndex To (.Count - 1)
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EDITED _
-                        , DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADDED
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified _
+                        , DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Grows the array by one element per match, so it holds exactly
                             ' intChangeCount positions.
                             ReDim Preserve intChanged(intChangeCount)
@@ -53,9 +53,9 @@ Public Class CTrack
                     ' collected slots as matching source items.
                     For Each sourceItem As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDITED _
-                            , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UNCHANGED _
-                            , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADDED
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified _
+                            , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered _
+                            , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(sourceItem, .Item(intChanged(intConvertCount)), IsMonochrome)
                                 intConvertCount = intConvertCount + 1
                         End Select

@@ -66,7 +66,7 @@ Public Class CUser
                     ' Collects the indices of Delete or Modified rows from intStartIndex on. These
                     ' are the only rows that get overwritten, in ascending order.
                     Select Case .Item(intIndex).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.Delete, DestCommon.CEnumDefine.EEditFlag.Modified
+                        Case DestCommon.CEnumDefine.EEditFlag.Deleted, DestCommon.CEnumDefine.EEditFlag.Modified
                             ' Grows the buffer by one per match, so intDestFlag stays Nothing when
                             ' no row matches.
                             ReDim Preserve intDestFlag(intUpdateCount)
@@ -83,7 +83,7 @@ Public Class CUser
                     ' entries than rows collected.
                     For Each item As SrcUserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.Added, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.None
+                            Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
                                 ' The row object is updated in place, so the returned reference is
                                 ' not needed.
                                 ConvertItem(item, .Item(intDestFlag(intDestIndex)), oAppOption, IsMonochrome)

@@ -59,7 +59,7 @@ Namespace V511stoV612.Address
 					' Only slots flagged Delete or Overwrite can be reused. Their indexes are
 					' collected in ascending order and filled in that order.
 					Select Case destList(intCnt).EditFlag
-						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Overwrite
+						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 							'Target for transfer
 						Case Else
 							Continue For
@@ -76,7 +76,7 @@ Namespace V511stoV612.Address
 						Select Case sorceItem.EditFlag
 							' Only Delete, Update and Write source entries are moved. Other edit
 							' flags are ignored and do not use a slot.
-							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Write
+							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
 								If IsEnableSendMode(sorceItem) = True Then
 									' The existing slot object is passed in, so it is overwritten
 									' in place rather than replaced.
@@ -102,7 +102,7 @@ Namespace V511stoV612.Address
 			' The three listed modes are refused; every other send mode, including any added later
 			' to the enum, is kept.
 			Select Case source.WhatIsMySendMode()
-				Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.UserAuth, DataObjectV511s.Device.Common.CEnumDefine.SendModeType.AccessoryUserAuth, DataObjectV511s.Device.Common.CEnumDefine.SendModeType.OpenAPI
+				Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					'No inheritance to the destination(V612)
 					Return False
 				Case Else

@@ -9,20 +9,20 @@ Namespace V511stoV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As ConvertEditFlag.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Add
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Move
-                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Move
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Grupe
-                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Grupe
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Entry
-                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Entry
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EntryGrupe
-                    Return ConvertEditFlag.CEnumDefine.EEditFlag.EntryGrupe
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return ConvertEditFlag.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return ConvertEditFlag.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return ConvertEditFlag.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return ConvertEditFlag.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -52,7 +52,7 @@ Namespace V511stoV612.UserAuth
                     '‘¥êæ‚Ì“o˜^APŽÒ‚Ì‡‚É‚Ý‚Ä‚¢‚­
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one per match and keeps earlier entries. This
                                 ' leaves the indices of the Added or Modified destination entries
                                 ' in ascending order.
@@ -71,8 +71,8 @@ Namespace V511stoV612.UserAuth
                         ' entries.
                         For Each item In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
+                                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The return value is ignored. ConvertItem updates the passed

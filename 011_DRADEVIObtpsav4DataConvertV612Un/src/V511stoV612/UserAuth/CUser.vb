@@ -57,8 +57,8 @@ Public Class CUser
 				For i = intStartIndex To .Count - 1
 
 					Select Case .Item(i).EditFlag
-						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify, _
-						 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
+						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, _
+						 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
 						'処理対象
 
 					Case Else
@@ -81,9 +81,9 @@ Public Class CUser
 						Select Case source.EditFlag
 							' Entries with any other flag are skipped and do not use up a
 							' destination slot.
-							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None, _
-								DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modify, _
-								DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
 
 								ConvertItem(source, .Item(iArray(iCount)), oAppOption)
 								'iArrayの配列分だけ设(iCount)をインクリメント

@@ -62,7 +62,7 @@ Namespace V512stoV612.Address
                 ' Add, None, Update at indexes 3 to 6 give slots 4 and 6.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one per match, so arrNewAbbrNo holds exactly
                             ' intAddCount indexes.
                             ReDim Preserve arrNewAbbrNo(intAddCount)
@@ -79,7 +79,7 @@ Namespace V512stoV612.Address
                     ' slot.
                     For Each srcItem In sourceList
                         Select Case srcItem.EditFlag
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Unknown, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Use
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(srcItem) Then
                                     intCnt += 1
                                     ' The number of such source entries must not exceed
@@ -110,12 +110,12 @@ Namespace V512stoV612.Address
             '変換ができないsendmodeの場合Falseを返却する
             Select Case source.WhatIsMySendMode()
                 ' These give the same result as Case Else.
-                Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.ScanSend, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.Fax, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.IpFax_primary, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.IpFax_secondary, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.Ifax
+                Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.Fax, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.Ifax
 
                     Return True
 
                 ' Only these three SipFax modes stop an entry from being converted.
-                Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.SipFax_primary, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.SipFax_secondary, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.SipFax_lan
+                Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

@@ -7,20 +7,20 @@ Namespace V512stoV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As EEditFlag) As DataObjectV612.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case EEditFlag.Read
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Read
-                Case EEditFlag.None
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
-                Case EEditFlag.Add
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                Case EEditFlag.Modify
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case EEditFlag.Delete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case EEditFlag.Discarded
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Discarded
-                Case EEditFlag.Recorded
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Recorded
+                Case EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

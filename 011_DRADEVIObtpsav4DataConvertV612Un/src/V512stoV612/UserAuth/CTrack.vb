@@ -50,8 +50,8 @@ Public Class CTrack
                     ' The empty Add and Update cases fall through to record the index; every other
                     ' flag skips the entry.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -69,7 +69,7 @@ Public Class CTrack
                         Select Case item.EditFlag
                             ' Source items with any other edit flag are skipped and use up no
                             ' target slot.
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Source items are paired with target slots in order: the nth
                                 ' source item with NoEdit, Update or Add overwrites the nth Add or
                                 ' Update entry found from intStartIndex onward.

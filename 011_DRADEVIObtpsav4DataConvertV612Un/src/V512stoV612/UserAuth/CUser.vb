@@ -51,7 +51,7 @@ Public Class CUser
             For intIdx = intStartIndex To destList.Count - 1
                 'The processing object decision list
                 Select Case destList(intIdx).EditFlag
-                    Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                     Case Else
                         GoTo NextCount
                 End Select
@@ -71,9 +71,9 @@ NextCount:
                 For Each Source As DRADEVIO.bt.psa.v4.DataObjectV512s.Device.UserAuth.CUserInfo In sourceList
 
                     Select Case Source.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add,
-                             DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update,
-                             DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified,
+                             DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The number of flagged source items must not exceed the number of
                             ' collected rows, or arrIdx is indexed past its end.
                             ConvertItem(Source, destList(arrIdx(intARow)), oAppOption)

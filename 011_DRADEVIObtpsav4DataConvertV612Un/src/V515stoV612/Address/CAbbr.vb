@@ -50,9 +50,9 @@ Namespace V515stoV612.Address
                     '以降の作っても追加されたのなら
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V612.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case V612.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'nop
-                            Case V612.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case V612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'nop
                             Case Else
                                 Continue For
@@ -73,9 +73,9 @@ Namespace V515stoV612.Address
                             ' They fill the collected slots in source order: the first such entry
                             ' goes to dest(0), the next to dest(1).
                             Select Case source.EditFlag
-                                Case V515s.Device.Common.CEnumDefine.EEditFlag.DefaultSetting, _
-                                     V515s.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     V515s.Device.Common.CEnumDefine.EEditFlag.Hide
+                                Case V515s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V515s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V515s.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(source) Then
                                         ' dest is not Nothing here, so ConvertItem writes into the
                                         ' existing slot object rather than creating one. Fields
@@ -103,9 +103,9 @@ Namespace V515stoV612.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As V515s.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case V515s.Device.Common.CEnumDefine.SendModeType.FileStorage, _
-                     V515s.Device.Common.CEnumDefine.SendModeType.Undefined, _
-                     V515s.Device.Common.CEnumDefine.SendModeType.InvalidEmail
+                Case V515s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V515s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V515s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

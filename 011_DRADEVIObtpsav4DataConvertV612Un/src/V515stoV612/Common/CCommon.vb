@@ -8,20 +8,20 @@ Namespace V515stoV612.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag) _
                                                                                 as DataObjectv612.Device.common.Cenumdefine.EEditFlag
             Select Case objEditFlag
-                Case objEditFlag.[ADD]
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.[ADD]
-                Case objEditFlag.Unknown
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case objEditFlag.Stay
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Stay
-                Case objEditFlag.Change
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Change
-                Case objEditFlag.Delete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case objEditFlag.Reserve_Add
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Reserve_Add
-                Case objEditFlag.Reserve_Change
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Reserve_Change
+                Case objEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case objEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case objEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case objEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case objEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case objEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case objEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
             End Select
 

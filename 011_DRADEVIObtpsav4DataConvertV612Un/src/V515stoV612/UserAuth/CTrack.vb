@@ -46,8 +46,8 @@ Namespace V515stoV612.UserAuth
                         ' whose items are Added or AddedChecked. These are the slots that source
                         ' items may overwrite.
                         Select Case .Item(intIndex).EditFlag
-                            Case v612.CEnumDefine.EEditFlag.Added, _
-                                v612.CEnumDefine.EEditFlag.AddedChecked
+                            Case v612.CEnumDefine.EEditFlag.Appended, _
+                                v612.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve intArr(intCount)
                                 intArr(intCount) = intIndex
                                 intCount += 1
@@ -61,8 +61,8 @@ Namespace V515stoV612.UserAuth
                         For Each source As p515sAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
                                 Case p515s.CEnumDefine.EEditFlag.Deleted, _
-                                        p515s.CEnumDefine.EEditFlag.DeletedChecked, _
-                                        p515s.CEnumDefine.EEditFlag.None
+                                        p515s.CEnumDefine.EEditFlag.Deleted, _
+                                        p515s.CEnumDefine.EEditFlag.Registered
 
                                     ConvertItem(source, .Item(intArr(intEditCount)), IsMonochrome)
                                     intEditCount += 1

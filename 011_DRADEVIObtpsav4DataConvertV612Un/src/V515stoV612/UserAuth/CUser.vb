@@ -42,8 +42,8 @@ Namespace V515stoV612.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For index = intStartIndex To .Count - 1
                         Select Case CType(.Item(index).EditFlag, DataObjectV612.Device.Common.CEnumDefine.EEditFlag)
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 ' Items with any other edit flag get no source record.
                                 GoTo SKIPNODE
@@ -60,7 +60,7 @@ SKIPNODE:
                         Dim sItem As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.UserAuth.CUserInfo
                         For Each sItem In sourceList
                             Select Case sItem.EditFlag
-                                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Del
+                                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Source items flagged Add, Update or Del are paired in order
                                     ' with the collected destination slots. The first such source
                                     ' item fills the first Add or Update slot at or after

@@ -65,7 +65,7 @@ Namespace V51toV612.Address
                     ' intStartIndex must be 0 to 3, or intCnt stays 0 and nothing is moved.
                     Select Case DirectCast(destList(objIndex), DataObjectV612.Device.Address.CAbbr).EditFlag
                         Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NW_Reflected
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -90,7 +90,7 @@ Namespace V51toV612.Address
                     ' with target slots by position. Example: with targets at indexes 2 and 5,
                     ' slot 2 receives the first qualifying entry and slot 5 the second.
                     Select Case data.EditFlag
-                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Device_Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NW_Reflected
+                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                             If (IsEnableSendMode(data)) Then
                                 ' The existing destination object is overwritten in place and
                                 ' keeps any member ConvertItem does not set. There must be no more
@@ -114,7 +114,7 @@ Namespace V51toV612.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV51.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.IFAX_ADDRESS, DataObjectV51.Device.Common.CEnumDefine.SendModeType.LOCALHOST_ADDRESS, DataObjectV51.Device.Common.CEnumDefine.SendModeType.LOCAL_ADDRESS
+                Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

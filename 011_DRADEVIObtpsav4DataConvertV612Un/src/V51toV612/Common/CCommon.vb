@@ -15,26 +15,20 @@ Namespace V51toV612.Common
             ' Each V51 flag maps to the V612 flag of the same name. A value outside these seven
             ' matches no case, and the function then returns the enum's zero value.
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EditOn
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.EditOn
-
-                Case V51.Device.Common.CEnumDefine.EEditFlag.Off
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.Off
-
-                Case V51.Device.Common.CEnumDefine.EEditFlag.LimitOn
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.LimitOn
-
-                Case V51.Device.Common.CEnumDefine.EEditFlag.ReadoutOn
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.ReadoutOn
-
-                Case V51.Device.Common.CEnumDefine.EEditFlag.ReferenceOn
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.ReferenceOn
-
-                Case V51.Device.Common.CEnumDefine.EEditFlag.SelectOn
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.SelectOn
-
-                Case V51.Device.Common.CEnumDefine.EEditFlag.UseOn
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.UseOn
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

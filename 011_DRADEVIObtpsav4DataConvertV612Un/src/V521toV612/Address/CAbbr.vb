@@ -42,8 +42,8 @@ Namespace V521toV612.Address
             ' is touched and 0 is returned.
             If intStartIndex < destList.Count - 1 Then
                 For ind = intStartIndex To destList.Count - 1
-                    If destList.Item(ind).EditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.INSERT OrElse _
-                       destList.Item(ind).EditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UPDATE Then
+                    If destList.Item(ind).EditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       destList.Item(ind).EditFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' token grows by one slot per match, so token(0 To count - 1) holds the
                         ' matching indexes in ascending order. Example: with Count 5, start 1 and
                         ' flags INSERT, NOT_MODIFY, UPDATE, INSERT at indexes 1 to 4, token
@@ -58,9 +58,9 @@ Namespace V521toV612.Address
                 If count > 0 Then
                     For Each abbr As DataObjectV521.Device.Address.CAbbr In sourceList
                         ' Source entries flagged INSERT or UPDATE are never placed by this method.
-                        If abbr.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DEFAULT OrElse _
-                            abbr.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NOT_MODIFY OrElse _
-                            abbr.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                        If abbr.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                            abbr.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                            abbr.EditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             ' An entry rejected by the send mode check does not use up a slot,
                             ' because iIndex only advances after a write.
                             If IsEnableSendMode(abbr) Then
@@ -89,9 +89,9 @@ Namespace V521toV612.Address
             Select Case source.WhatIsMySendMode
                 ' Only these three values are rejected. Any other value falls to Case Else and
                 ' passes, so a send mode not listed here is accepted.
-                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.Clipboard, _
-                    DataObjectV521.Device.Common.CEnumDefine.SendModeType.Folder, _
-                    DataObjectV521.Device.Common.CEnumDefine.SendModeType.NFolder
+                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

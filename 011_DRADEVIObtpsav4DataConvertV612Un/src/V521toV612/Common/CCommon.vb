@@ -16,26 +16,20 @@ Namespace V521toV612.Common
             ' Maps by name rather than by casting, so the result does not depend on the two enums
             ' sharing numeric values.
             Select Case objEditFlag
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditFlagAdd
-                    Return CEnumDefine.EEditFlag.EditFlagAdd
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditFlagNone
-                    Return CEnumDefine.EEditFlag.EditFlagNone
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditFlagDel
-                    Return CEnumDefine.EEditFlag.EditFlagDel
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditFlagEdit
-                    Return CEnumDefine.EEditFlag.EditFlagEdit
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditFlagMASKOFF
-                    Return CEnumDefine.EEditFlag.EditFlagMASKOFF
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditFlagMASKON
-                    Return CEnumDefine.EEditFlag.EditFlagMASKON
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditFlagGroupDel
-                    Return CEnumDefine.EEditFlag.EditFlagGroupDel
-                    'コンパイラ対策
-                Case Else
-                    ' Any value outside the seven listed cases returns the zero value of the newer
-                    ' enum instead of raising an error.
-                    Dim ret1 As New CEnumDefine.EEditFlag
-                    Return ret1
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -52,8 +52,8 @@ Namespace V521toV612.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Slot indices are collected in ascending order, so qualifying
                                 ' source items fill the eAdd/eUpdate slots in the order both lists
                                 ' are walked.
@@ -71,9 +71,9 @@ Namespace V521toV612.UserAuth
                             ' Example: slots collected at 2 and 4, and source flags eNone, another
                             ' flag, eAdd, fill slots 2 and 4 and return 2.
                             Select Case objItem.EditFlag
-                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eNone, _
-                                     DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                                     DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' More qualifying source items than collected slots makes
                                     ' intDestIndex(intCount) throw IndexOutOfRangeException. The
                                     ' return value is dropped because the slot's object is changed

@@ -62,7 +62,7 @@ Namespace V52toV612.Address
                             ' Sources flagged Deleted are never moved; only Added, Modified and
                             ' None entries are.
                             Select Case source.EditFlag
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(source) Then
                                         '2.1.5．取得した1つをコンバート先の編集フラグが削除(2)または修正(4)の1つ目にコンバートする
                                         ConvertItem(source, .Item(intCountCopyTarget(intIndex)))

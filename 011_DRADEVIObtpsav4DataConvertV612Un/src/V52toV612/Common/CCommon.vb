@@ -7,20 +7,20 @@ Namespace V52toV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag) As DataObjectV612.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EDelete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EDelete
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ENoChange
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ENoChange
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ENew
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ENew
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EAdd
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EAdd
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ERemove
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ERemove
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EChange
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EChange
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EModify
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EModify
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -41,8 +41,8 @@ Namespace V52toV612.UserAuth
                     ' Only destination entries flagged Edit or Add, from intStartIndex onward, are
                     ' collected as target slots, in ascending index order.
                     Select Case destList.Item(intIndex).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edit,
-                            DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified,
+                            DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intErrIndexList(intErrorCount)
                             intErrIndexList(intErrorCount) = intIndex
                             intErrorCount = intErrorCount + 1
@@ -56,9 +56,9 @@ Namespace V52toV612.UserAuth
                         ' Source users flagged NoEdit, Add or Delete fill the collected slots one
                         ' after another. Users with any other flag are skipped and take no slot.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoEdit,
-                            DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add,
-                            DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered,
+                            DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended,
+                            DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing destination object is filled in place, so the entry
                                 ' keeps its position in destList.
                                 ConvertItem(sourceItem, destList.Item(intErrIndexList(intCount)), oAppOption, IsMonochrome)

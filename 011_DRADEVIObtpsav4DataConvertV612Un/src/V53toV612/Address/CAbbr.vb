@@ -49,8 +49,8 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case CType(.Item(i), V612.Device.Address.CAbbr).EditFlag
-                        Case V612.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_ADD, _
-                                V612.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_EDIT_COMMENT
+                        Case V612.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                V612.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intAbbrIndex(intIndex)
                             intAbbrIndex(intIndex) = i
                             intIndex = intIndex + 1
@@ -62,9 +62,9 @@ Public Class CAbbr
                     Dim cabbr As V612.Device.Address.CAbbr
                     For Each abbr In sourceList
                         Select Case abbr.EditFlag
-                            Case V53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_ADD, _
-                                    V53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_DEFAULT, _
-                                    V53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_EDIT
+                            Case V53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    V53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    V53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' A source entry must pass both the flag filter and the send-mode
                                 ' filter before it takes a slot. The Nth qualifying entry goes
@@ -98,9 +98,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As V53.Device.Address.CAbbr) As Boolean
         Dim ret As Boolean = True
         Select Case source.WhatIsMySendMode
-            Case V53.Device.Common.CEnumDefine.SendModeType.SENDMODE_ERROR, _
-                V53.Device.Common.CEnumDefine.SendModeType.SENDMODE_PC_SCAN, _
-                V53.Device.Common.CEnumDefine.SendModeType.SENDMODE_MFP_BACKUP
+            Case V53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 ret = False
             Case Else
 

@@ -13,22 +13,20 @@ Namespace V53toV612.Common
             ' Each flag is matched by member name rather than by numeric value, so the mapping
             ' holds even if the two enums number their members differently.
             Select Case objEditFlag
-                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDeleted
-                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eDeleted
-                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eNoEdit
-                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eNoEdit
-                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eModified
-                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eModified
-                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAdded
-                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eAdded
-                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ePublicUser
-                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ePublicUser
-                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eTargeted
-                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eTargeted
-                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eCopied
-                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eCopied
-                Case Else
-
+                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -45,7 +45,7 @@ Namespace V54toV612.Address
                     ' flags Add, None, Modify, Add at indexes 1 to 4, aryPos becomes {1, 3, 4}.
                     For iIndex = intStartIndex To .Count - 1
                         Select Case .Item(iIndex).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve aryPos(iEditFlagCount)
                                 aryPos(iEditFlagCount) = iIndex
                                 iEditFlagCount = iEditFlagCount + 1
@@ -59,7 +59,7 @@ Namespace V54toV612.Address
                             Select Case sourceItem.EditFlag
                                 ' Source entries with any other edit flag, or with a rejected send
                                 ' mode, are skipped and use up no position.
-                                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(sourceItem) Then
                                         ' dest is not Nothing here, so ConvertItem fills the
                                         ' existing entry and creates no new one. Its return value
@@ -85,7 +85,7 @@ Namespace V54toV612.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV54.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV54.Device.Common.CEnumDefine.SendModeType.Tone, DataObjectV54.Device.Common.CEnumDefine.SendModeType.TwoOneOnOffPulse, DataObjectV54.Device.Common.CEnumDefine.SendModeType.TenOneOnOffPulse
+                Case DataObjectV54.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV54.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV54.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     System.Diagnostics.Debug.Print("NG")
                     Return False
                 Case Else

@@ -7,20 +7,20 @@ Namespace V54toV612.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag) As bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag
 			Select Case (objEditFlag)
-				Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.eDeleteWrite
-					Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eDeleteWrite
-				Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.eNothing
-					Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eNothing
-				Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.eAdd
-					Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eAdd
-				Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.eChange
-					Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eChange
-				Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.eGarbage
-					Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eGarbage
-				Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.eDelete
-					Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eDelete
-				Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.eWrite
-					Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.eWrite
+			    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

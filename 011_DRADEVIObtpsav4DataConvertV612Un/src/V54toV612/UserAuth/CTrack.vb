@@ -37,7 +37,7 @@ Namespace V54toV612.UserAuth
 					' Records, in order, the destination positions marked Update or Add. These are
 					' the only slots the source items may overwrite.
 					Select Case CType(destList(i), DataObjectV612.Device.UserAuth.CTrackInfo).EditFlag
-						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
+						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve destIndex(j)
 							destIndex(j) = i
 							j += 1
@@ -52,7 +52,7 @@ Namespace V54toV612.UserAuth
 					' no slot.
 					For Each sourceItem As DataObjectV54.Device.UserAuth.CTrackInfo In sourceList
 						Select Case sourceItem.EditFlag
-							Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
 								' ConvertItem fills the existing destination object in place, so
 								' the return value is not needed here.
 								ConvertItem(sourceItem, destList(destIndex(intCount)), IsMonochrome)

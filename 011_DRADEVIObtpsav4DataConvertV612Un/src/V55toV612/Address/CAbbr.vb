@@ -73,7 +73,7 @@ Namespace V55toV612.Address
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Add edit target's index
                                 ReDim Preserve idxList(cntAdd)
                                 idxList(cntAdd) = i
@@ -86,9 +86,9 @@ Namespace V55toV612.Address
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
                                 ' Entries with any other flag are skipped without using up a slot.
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The same send mode filter as CreateCollection applies, so
                                     ' rejected entries use no slot either. The qualifying source
                                     ' entries must not outnumber the collected slots, or
@@ -120,9 +120,9 @@ Namespace V55toV612.Address
             Dim eRet As Boolean = True
 
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NoSet, _
+                Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DataObjectV55.Device.Common.CEnumDefine.SendModeType.Fax, _
-                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.PrintAndStoreBox
+                     DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     eRet = False
             End Select
 

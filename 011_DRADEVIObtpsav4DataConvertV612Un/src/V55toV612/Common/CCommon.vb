@@ -18,22 +18,20 @@ Namespace V55toV612.Common
             ' Members are mapped by name, not by numeric value, so the result stays correct if the
             ' two enums number their members differently.
             Select Case objEditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NoOperation
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NoOperation
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NoOperationWithChildren
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NoOperationWithChildren
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Resume
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Resume
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.TemporalAdd
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.TemporalAdd
-                Case Else
-                    Return str
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -29,7 +29,7 @@ Namespace V55toV612.UserAuth
                 ' data. Their indices are gathered in order.
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -47,7 +47,7 @@ Namespace V55toV612.UserAuth
                 'Check Item Value
                 For Each sourceItem As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Ignore, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             Call ConvertItem(sourceItem, .Item(intDestTabIndexList(intEditedCounter)), IsMonochrome)
                             intEditedCounter += 1
                         Case Else
@@ -85,24 +85,24 @@ Namespace V55toV612.UserAuth
                         ' converted source entries.
                         .TotalCounterList = New DataObjectV612.Device.UserAuth.Parameter.CTypeCounterCollection
                         For i = 0 To source.TrackCounter.TotalCounterList.Count - 1
-                            .TotalCounterList.Add(item:=ConvertTypeCounter(source:=source.TrackCounter.TotalCounterList(i), dest:=Nothing))
+                            .TotalCounterList.Add(value:=ConvertTypeCounter(source:=source.TrackCounter.TotalCounterList(i), dest:=Nothing))
                         Next
                         .CopyCounterList = New DataObjectV612.Device.UserAuth.Parameter.CTypeCounterCollection
                         For i = 0 To source.TrackCounter.CopyCounterList.Count - 1
-                            .CopyCounterList.Add(item:=ConvertTypeCounter(source:=source.TrackCounter.CopyCounterList(i), dest:=Nothing))
+                            .CopyCounterList.Add(value:=ConvertTypeCounter(source:=source.TrackCounter.CopyCounterList(i), dest:=Nothing))
                         Next
                         .PrintCounterList = New DataObjectV612.Device.UserAuth.Parameter.CTypeCounterCollection
                         For i = 0 To source.TrackCounter.PrintCounterList.Count - 1
-                            .PrintCounterList.Add(item:=ConvertTypeCounter(source:=source.TrackCounter.PrintCounterList(i), dest:=Nothing))
+                            .PrintCounterList.Add(value:=ConvertTypeCounter(source:=source.TrackCounter.PrintCounterList(i), dest:=Nothing))
                         Next
                         .ScanFaxCounterList = New DataObjectV612.Device.UserAuth.Parameter.CTypeCounterCollection
                         For i = 0 To source.TrackCounter.ScanFaxCounterList.Count - 1
-                            .ScanFaxCounterList.Add(item:=ConvertTypeCounter(source:=source.TrackCounter.ScanFaxCounterList(i), dest:=Nothing))
+                            .ScanFaxCounterList.Add(value:=ConvertTypeCounter(source:=source.TrackCounter.ScanFaxCounterList(i), dest:=Nothing))
                         Next
 
                         .TotalSizeCounterList = New DataObjectV612.Device.UserAuth.Parameter.CSizeCounterCollection
                         For i = 0 To source.TrackCounter.TotalSizeCounterList.Count - 1
-                            .TotalSizeCounterList.Add(item:=ConvertSizeCounter(source:=source.TrackCounter.TotalSizeCounterList(i), dest:=Nothing))
+                            .TotalSizeCounterList.Add(value:=ConvertSizeCounter(source:=source.TrackCounter.TotalSizeCounterList(i), dest:=Nothing))
                         Next
 
                     End With

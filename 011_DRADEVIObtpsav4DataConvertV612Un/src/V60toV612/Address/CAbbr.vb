@@ -68,8 +68,8 @@ Namespace V60toV612.Address
                         ' Modify and Delete have empty branches so that they fall through and
                         ' record the index. Every other flag skips the entry.
                         Select Case .Item(intIndex).EditFlag
-                            Case bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
-                            Case bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -91,9 +91,9 @@ Namespace V60toV612.Address
                             ' Only source entries flagged None, Add or Modify are moved. Delete
                             ' and any other flag use no slot.
                             Select Case item.EditFlag
-                                Case bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None,
-                                     bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add,
-                                     bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                     bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     If (IsEnableSendMode(item)) Then
                                         ' The existing destination entry is overwritten in place,
@@ -127,9 +127,9 @@ Namespace V60toV612.Address
 
             ' CreateCollection and MoveCollection use this filter; Convert does not.
             Select Case source.WhatIsMySendMode()
-                Case bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.Group,
-                     bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.NotRegister,
-                     bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.Reference
+                Case bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

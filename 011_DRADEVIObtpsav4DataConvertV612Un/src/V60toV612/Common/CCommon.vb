@@ -17,20 +17,20 @@ Namespace V60toV612.Common
             ' not listed falls out of the Select, and the function then returns the default (zero)
             ' value of the v612 enum.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.Always
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Always
-                Case CEnumDefine.EEditFlag.Back
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Back
-                Case CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case CEnumDefine.EEditFlag.Follow
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Follow
-                Case CEnumDefine.EEditFlag.Front
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Front
-                Case CEnumDefine.EEditFlag.None
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

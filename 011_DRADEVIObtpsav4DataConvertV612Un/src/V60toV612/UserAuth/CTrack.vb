@@ -34,7 +34,7 @@ Namespace V60toV612.UserAuth
 
             Select Case .Item(i).EditFlag
 
-              Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
+              Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
 
                 ' Grows maps by one for each free slot. It stays Nothing when no slot is found, so
                 ' the count > 0 check must come first.
@@ -58,7 +58,7 @@ Namespace V60toV612.UserAuth
               ' slot.
               Select Case tempItem.EditFlag
 
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.New, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                   ' Passing an existing destination object makes ConvertItem overwrite it in place
                   ' rather than create a new one.

@@ -46,8 +46,8 @@ Namespace V611toV612.Address
                 '直近にDBサーバから読み込んだ最新のデータ数だけ検索する
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.nandac, _
-                                DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.nandec
+                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' intTable grows by one per free slot and holds destList indexes in
                             ' ascending order, so slots are filled front to back.
@@ -65,9 +65,9 @@ Namespace V611toV612.Address
                         ' Only su, sd and nu entries that also pass IsEnableSendMode are moved.
                         ' Any other entry leaves the slots untouched.
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.su _
-                                 , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.sd _
-                                , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.nu
+                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                 , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '0.何もなし S
                                 '1.上書き更新(未送信) u
                                 '2.新規追加(未送信) W
@@ -100,9 +100,9 @@ Namespace V611toV612.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.BoxMode _
-                     , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.DBSendMode _
-                     , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.IconOptionMode
+                Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -11,20 +11,20 @@ Namespace V611toV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DataObjectV612.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.OutputSuccess
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OutputSuccess
-                Case CEnumDefine.EEditFlag.None
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Add
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.Replace
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case CEnumDefine.EEditFlag.Update
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
-                Case CEnumDefine.EEditFlag.IndexChange
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.IndexChange
-                Case CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

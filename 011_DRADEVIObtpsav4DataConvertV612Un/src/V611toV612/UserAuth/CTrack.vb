@@ -30,8 +30,8 @@ Namespace V611toV612.UserAuth
 					' Only CREATE and UPDATE entries are collected as targets. All other
 					' destination entries are left untouched.
 					Select Case s(i).EditFlag
-						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CREATE, _
-							DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UPDATE
+						Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 						Case Else
 							Continue For
 					End Select
@@ -45,9 +45,9 @@ Namespace V611toV612.UserAuth
 				If (after_idx > 0) Then
 					For Each sourceUnit In sourceList
 						Select Case sourceUnit.EditFlag
-							Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NOACTION, _
-								DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-								DataObjectV611.Device.Common.CEnumDefine.EEditFlag.READONLY
+							Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+								DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
 								' Each matching source entry overwrites the next collected
 								' destination entry in place, pairing them in list order. The
 								' number of NOACTION, DELETE or READONLY source entries must not

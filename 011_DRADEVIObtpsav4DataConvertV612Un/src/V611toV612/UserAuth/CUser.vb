@@ -62,7 +62,7 @@ Public Class CUser
             If intStartIndex < destList.Count - 1 Then
                 For intIndex2 As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex2).EditFlag
-                        Case V612EditFlag.Delete, V612EditFlag.Empty
+                        Case V612EditFlag.Deleted, V612EditFlag.NotRegistered
                             ' ReDim Preserve keeps earlier entries and grows the array by one, so
                             ' after the third free slot it has three elements.
                             ReDim Preserve intIndex(intCounter)
@@ -76,7 +76,7 @@ Public Class CUser
             If intCounter > 0 Then
                 For Each Item As V611UserInfo In sourceList
                     Select Case Item.EditFlag
-                        Case V611EditFlag.Add, V611EditFlag.None, V611EditFlag.Modify
+                        Case V611EditFlag.Appended, V611EditFlag.Registered, V611EditFlag.Modified
                             ' Converts into the object already in the slot, so the return value is
                             ' not needed. Fields that ConvertItem leaves untouched keep the slot's
                             ' old values.

@@ -57,7 +57,7 @@ Namespace V612toV31.Address
                     For i = intStartIndex To .Count - 1
                         With .Item(i)
                             Select Case .EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.New_, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '---------------------------------
                                     '対象データが発見された
                                     '---------------------------------
@@ -77,7 +77,7 @@ Namespace V612toV31.Address
                         For Each src As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address.CAbbr In sourceList
                             '移送対象リストを探す
                             Select Case src.EditFlag
-                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.New_, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '-----------------------------------
                                     '移送対象データが発見された
                                     '-----------------------------------
@@ -113,7 +113,7 @@ Namespace V612toV31.Address
             ' format lacks these modes. Every other send mode passes, including any mode added to
             ' the enum later.
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.SCAN_TO_SERVER_SMB, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.SCAN_TO_URL, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.SCAN_TO_WEBDAV, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.PC_FAX
+                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

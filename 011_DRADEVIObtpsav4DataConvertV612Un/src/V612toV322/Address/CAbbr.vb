@@ -57,8 +57,8 @@ Public Class CAbbr
                 'コピー予定の数を数える
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case destEnum.EEditFlag.Update
-                        Case destEnum.EEditFlag.Delete
+                        Case destEnum.EEditFlag.Modified
+                        Case destEnum.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -76,7 +76,7 @@ Public Class CAbbr
                             ' Only source items flagged None, Add or Invalid are written. Update,
                             ' Delete and any other flag fall to the empty Case Else and use no
                             ' slot.
-                            Case srcEnum.EEditFlag.None, srcEnum.EEditFlag.Add, srcEnum.EEditFlag.Invalid
+                            Case srcEnum.EEditFlag.Registered, srcEnum.EEditFlag.Appended, srcEnum.EEditFlag.Registered
                                 If CAbbr.IsEnableSendMode(abbr) Then
                                     ' Each written item takes the next collected slot, one slot
                                     ' per item. Its EditFlag is replaced by the mapped source
@@ -105,11 +105,11 @@ Public Class CAbbr
         ' SIP fax, S/MIME and LDAP mail address entries have no counterpart in the older format,
         ' so they are skipped. Every other mode passes.
         Select Case source.WhatIsMySendMode()
-            Case srcEnum.SendModeType.SipFaxMode
+            Case srcEnum.SendModeType.NotRegistered
                 Return False
-            Case srcEnum.SendModeType.SmimeMode
+            Case srcEnum.SendModeType.NotRegistered
                 Return False
-            Case srcEnum.SendModeType.MailAddressLdapMode
+            Case srcEnum.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -12,20 +12,20 @@ Namespace V612toV322.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
             Select Case objEditFlag
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Search
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Search
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Analyze
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Analyze
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DeleteByName
-                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteByName
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -50,8 +50,8 @@ Namespace V612toV34.Address
                 ' untouched.
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                             DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NONE
+                        Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve arrList(intPoint)
                             arrList(intPoint) = index
                             intPoint = intPoint + 1
@@ -69,7 +69,7 @@ Namespace V612toV34.Address
                         Select Case source.EditFlag
                             ' Sources with any other edit flag are passed over without taking a
                             ' slot.
-                            Case EEditFlag.ADD, EEditFlag.DELETE, EEditFlag.NONE
+                            Case EEditFlag.Appended, EEditFlag.Deleted, EEditFlag.Registered
                                 If IsEnableSendMode(source) = True Then
                                     ' Slots are filled in source order. An existing slot object is
                                     ' filled in place, so fields ConvertItem does not assign keep
@@ -96,7 +96,7 @@ Namespace V612toV34.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case SendModeType.SCAN_GROUPABBR, SendModeType.RELAY_BROADCAST, SendModeType.RELAY_TRANS_REPORT
+                Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

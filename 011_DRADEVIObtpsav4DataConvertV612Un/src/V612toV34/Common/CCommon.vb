@@ -14,20 +14,20 @@ Public Class CCommon
 
         ' Values are matched by name, so the two enums may number their members differently.
         Select Case objEditFlag
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Created
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Created
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
             Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Destroy
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Destroy
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Load
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Load
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.System
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.System
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

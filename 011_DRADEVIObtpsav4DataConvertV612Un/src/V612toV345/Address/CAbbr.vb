@@ -68,8 +68,8 @@ Namespace V612toV345.Address
                         ' empty, so control falls through to record the index, while every other
                         ' flag skips the slot.
                         Select Case .Item(i).EditFlag
-                            Case V345.Device.Common.CEnumDefine.EEditFlag.Normal
-                            Case V345.Device.Common.CEnumDefine.EEditFlag.Empty
+                            Case V345.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case V345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
                                 Continue For
                         End Select
@@ -88,9 +88,9 @@ Namespace V612toV345.Address
                             ' Only Additional, Deleted and Over_Write source entries take a slot;
                             ' Normal and other source entries are ignored.
                             Select Case childSource.EditFlag
-                                Case V612.Device.Common.CEnumDefine.EEditFlag.Additional, _
+                                Case V612.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     V612.Device.Common.CEnumDefine.EEditFlag.Deleted, _
-                                    V612.Device.Common.CEnumDefine.EEditFlag.Over_Write
+                                    V612.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     If IsEnableSendMode(childSource) Then
                                         ' The k-th qualifying source entry fills the k-th free
@@ -123,9 +123,9 @@ Namespace V612toV345.Address
             ' These three destination types have no V345 equivalent, so entries using them are
             ' dropped by CreateCollection and MoveCollection.
             Select Case source.WhatIsMySendMode
-                Case V612.Device.Common.CEnumDefine.SendModeType.SERVERFAX_IP, _
-                     V612.Device.Common.CEnumDefine.SendModeType.PC_IFAX, _
-                     V612.Device.Common.CEnumDefine.SendModeType.WEB_DAV
+                Case V612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V612.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
                 Case Else

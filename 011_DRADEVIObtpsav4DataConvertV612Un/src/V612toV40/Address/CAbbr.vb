@@ -51,8 +51,8 @@ Namespace V612toV40.Address
             ' only EditFlow is [Add] or [Update]
             For idxWork As Integer = intStartIndex To destList.Count - 1
                 Select Case destList.Item(idxWork).EditFlag
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -74,7 +74,7 @@ Namespace V612toV40.Address
             ' kinds that CreateCollection also skips. Entries with any other flag are ignored.
             For Each itemWork As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address.CAbbr In sourceList
                 Select Case itemWork.EditFlag
-                    Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None
+                    Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                         If Not IsEnableSendMode(itemWork) Then
                             Continue For
                         End If
@@ -103,7 +103,7 @@ Namespace V612toV40.Address
             ' later, counts as sendable.
             Dim strSendMode As DataObjectV612.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode
             Select Case strSendMode
-                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.LanFax, DataObjectV612.Device.Common.CEnumDefine.SendModeType.NetworkFax, DataObjectV612.Device.Common.CEnumDefine.SendModeType.SipFax
+                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.SendModeType.SipFax
                     Return False
                 Case Else
                     Return True

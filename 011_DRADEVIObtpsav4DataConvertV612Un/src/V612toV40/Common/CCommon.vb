@@ -9,19 +9,19 @@ Namespace V612toV40.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
                 Case 0
-                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
+                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                 Case 1
-                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case 2
-                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case 3
-                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case 4
-                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AddByUser
+                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case 5
-                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UserOnlyClear
+                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case 6
-                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DeviceClear
+                    Return v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case Else
 
             End Select

@@ -17,20 +17,20 @@ Public Class CCommon
         ' Maps members by matching name. A value not listed here falls through without a Return
         ' and yields the V401 enum's zero value. Any flag added to V612 needs its own Case.
         Select Case objEditFlag
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NORMAL
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NORMAL
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CHANGE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CHANGE
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD_CANCEL
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD_CANCEL
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CHANGE_CANCEL
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CHANGE_CANCEL
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DELETE_CANCEL
-                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE_CANCEL
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

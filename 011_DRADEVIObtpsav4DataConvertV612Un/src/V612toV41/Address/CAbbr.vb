@@ -65,8 +65,8 @@ Namespace V612toV41.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V41Common.CEnumDefine.EEditFlag.Update, _
-                                 V41Common.CEnumDefine.EEditFlag.Delete
+                            Case V41Common.CEnumDefine.EEditFlag.Modified, _
+                                 V41Common.CEnumDefine.EEditFlag.Deleted
                                 ' ReDim Preserve keeps the indexes already stored while the array
                                 ' grows.
                                 ReDim Preserve intList(listIndex)
@@ -86,9 +86,9 @@ Namespace V612toV41.Address
                         ' Delete-flagged source items fall to Case Else. They are skipped and use
                         ' up no index.
                         Select Case itemV6.EditFlag
-                            Case V6Common.CEnumDefine.EEditFlag.None, _
-                                 V6Common.CEnumDefine.EEditFlag.Add, _
-                                 V6Common.CEnumDefine.EEditFlag.Update
+                            Case V6Common.CEnumDefine.EEditFlag.Registered, _
+                                 V6Common.CEnumDefine.EEditFlag.Appended, _
+                                 V6Common.CEnumDefine.EEditFlag.Modified
                                 ' This is the same filter CreateCollection uses, so both paths
                                 ' skip the same destinations.
                                 If IsEnableSendMode(itemV6) Then
@@ -123,9 +123,9 @@ Namespace V612toV41.Address
             ' Scan, Pc and Flashpass destinations are not carried over. Every other send mode is
             ' converted.
             Select Case source.WhatIsMySendMode
-                Case V6Common.CEnumDefine.SendModeType.Scan, _
-                     V6Common.CEnumDefine.SendModeType.Pc, _
-                     V6Common.CEnumDefine.SendModeType.Flashpass
+                Case V6Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V6Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V6Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

@@ -52,7 +52,7 @@ Public Class CAbbr
                 For intLoop As Integer = intStartIndex To (.Count - 1)
                     Select Case .Item(intLoop).EditFlag
 
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Move
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve intIndex(intCount)
                             intIndex(intCount) = intLoop
                             intCount = intCount + 1
@@ -68,7 +68,7 @@ Public Class CAbbr
                         Select Case source.EditFlag
                             ' Only entries flagged All, Add or Modify are moved. Other flags are
                             ' skipped and take no slot.
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.All, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If True = IsEnableSendMode(source) Then
                                     ' The existing slot object is passed in, so ConvertItem
                                     ' overwrites its fields rather than replacing it. Slots are
@@ -96,9 +96,9 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode
             ' Group, mail-document and fax-document destinations are kept out of the V42 list by
             ' both CreateCollection and MoveCollection.
-            Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.CIS_GROUP_DEST, _
-                DataObjectV612.Device.Common.CEnumDefine.SendModeType.CIS_MAILDOC_DEST, _
-                DataObjectV612.Device.Common.CEnumDefine.SendModeType.CIS_FAXDOC_DEST
+            Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
     End Function

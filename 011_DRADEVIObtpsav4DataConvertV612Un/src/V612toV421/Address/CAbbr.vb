@@ -48,7 +48,7 @@ Namespace V612toV421.Address
                     ' Only items from intStartIndex onward flagged DELETE or MODIFIED are reusable
                     ' slots; their indexes are kept in list order.
                     Select Case destList(indx).EditFlag
-                        Case KM.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case KM.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case KM.Device.Common.CEnumDefine.EEditFlag.MODIFIED
                         Case Else
                             Continue For
@@ -65,7 +65,7 @@ Namespace V612toV421.Address
                             ' modes are skipped as well. Each written source takes the next slot
                             ' in order, so there must be at least as many slots as such sources or
                             ' arrayIndex(i) runs past its end.
-                            Case SV.Device.Common.CEnumDefine.EEditFlag.ADD, SV.Device.Common.CEnumDefine.EEditFlag.DELETE, SV.Device.Common.CEnumDefine.EEditFlag.NONE
+                            Case SV.Device.Common.CEnumDefine.EEditFlag.Appended, SV.Device.Common.CEnumDefine.EEditFlag.Deleted, SV.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) = True Then
                                     ConvertItem(source, destList(arrayIndex(i)))
                                     i = i + 1

@@ -44,7 +44,7 @@ Public Class CAbbr
                 ' Every other flag skips the slot.
                 Select Case destList.Item(intLoop).EditFlag
                     Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DELETED
-                    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -62,7 +62,7 @@ Public Class CAbbr
                     ' Only source entries flagged NONE, ADDED or UPDATED with a usable send mode
                     ' consume a slot. Entries with other flags are skipped.
                     Select Case data.EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADDED, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(data) Then
                                 ConvertItem(data, destList.Item(intIdx(intPutCount)))
                                 intPutCount += 1
@@ -82,7 +82,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV612.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.LDAP, DataObjectV612.Device.Common.CEnumDefine.SendModeType.USBMEMORY, DataObjectV612.Device.Common.CEnumDefine.SendModeType.USERSMB
+            Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

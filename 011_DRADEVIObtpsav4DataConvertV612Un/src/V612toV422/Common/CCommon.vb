@@ -13,20 +13,20 @@ Namespace V612toV422.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV612.Device.Common.CEnumDefine.EEditFlag) As DataObjectV422.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OPEN_RETURN
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OPEN_RETURN
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CANCEL_APPLY
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CANCEL_APPLY
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.FAILED
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.FAILED
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CHECK_UNLOCK
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CHECK_UNLOCK
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CHECK_LOCK
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CHECK_LOCK
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.CHECK_OPEN
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CHECK_OPEN
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.SAVE_APPLY
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SAVE_APPLY
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -41,8 +41,8 @@ Namespace V612toV50.Address
             If intStartIndex < destList.Count - 1 Then
                 For index = intStartIndex To destList.Count - 1
                     Select Case destList(index).EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.APPEND
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intArrEditFlagChangeNo(intArrEditFlagChangeIndex)
                             intArrEditFlagChangeNo(intArrEditFlagChangeIndex) = index
                             intArrEditFlagChangeIndex += 1
@@ -53,9 +53,9 @@ Namespace V612toV50.Address
                 If intArrEditFlagChangeIndex > 0 Then
                     For Each source As DataObjectV612.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.APPEND, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Entries filtered out here use no slot, matching
                                 ' CreateCollection. Qualifying source entries must not outnumber
                                 ' the slots, because each one takes the next index from the slot
@@ -79,7 +79,7 @@ Namespace V612toV50.Address
         ' ----------------------------------------------------------------------
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV612.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.Restricted, DataObjectV612.Device.Common.CEnumDefine.SendModeType.Unknown01, DataObjectV612.Device.Common.CEnumDefine.SendModeType.Unknown02
+                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 ' Every send mode other than the three above counts as usable.
                 Case Else

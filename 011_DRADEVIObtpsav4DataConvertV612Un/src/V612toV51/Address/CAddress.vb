@@ -67,7 +67,7 @@ Namespace V612toV51.Address
                             ' Only Added, Modified or Deleted source entries are moved. Unchanged
                             ' entries and those IsEnableSendMode rejects use up no slot.
                             Select Case targetImage.EditFlag
-                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     If Not IsEnableSendMode(targetImage) Then
                                         Continue For
@@ -98,7 +98,7 @@ Namespace V612toV51.Address
             Dim rtnValue As Boolean = True
 
             Select Case source.WhatIsMySendMode()
-                Case SendModeType.FAX_HTTP, SendModeType.IFAX, SendModeType.WebDAV
+                Case SendModeType.NotRegistered, SendModeType.IFAX, SendModeType.WebDAV
                     rtnValue = False
             End Select
 

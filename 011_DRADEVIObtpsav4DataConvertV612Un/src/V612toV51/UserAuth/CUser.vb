@@ -36,8 +36,8 @@ Namespace V612toV51.UserAuth
                         Select Case .Item(i).EditFlag
                             ' Only slots flagged Add or Move can take source data. Their indices
                             ' are kept in list order.
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Move
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '対象加工
                             Case Else
                                 '他は次へ
@@ -60,9 +60,9 @@ Namespace V612toV51.UserAuth
                                 ' Each source item flagged Unknown, None or Delete overwrites the
                                 ' next collected slot, in order. There must be no more of these
                                 ' items than there are collected slots.
-                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Unknown, _
-                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '対象加工
                                 Case Else
                                     'その他は次へ

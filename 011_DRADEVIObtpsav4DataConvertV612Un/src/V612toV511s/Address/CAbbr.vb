@@ -51,7 +51,7 @@ Namespace V612toV511s.Address
 					'Get UPDATE and ADD index
 					For intUpdateIndex = intStartIndex To .Count - 1
 						Select Case .Item(intUpdateIndex).EditFlag
-							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UPDATED, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADDED 'Update, add
+							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended 'Update, add
 								' ReDim Preserve grows the array by one slot for each hit and
 								' keeps the positions already collected.
 								ReDim Preserve aryIndexUpdate(intConvertCnt)
@@ -69,7 +69,7 @@ Namespace V612toV511s.Address
 							Select Case itemSource.EditFlag
 								' Only source entries flagged BLANK, INHERITED or ADMIN_UPDATE are
 								' written, and only if they also pass the send mode check.
-								Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.BLANK, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.INHERITED, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADMIN_UPDATE
+								Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 									'Condition to dest
 									If IsEnableSendMode(itemSource) Then
 										' Source and destination entries are paired by order of
@@ -96,11 +96,11 @@ Namespace V612toV511s.Address
 			' Entries with these send modes, or with no send mode (BLANK), are not carried into
 			' the older format. Every other mode passes.
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.DOCUMENTSERVER, _
-					 DataObjectV612.Device.Common.CEnumDefine.SendModeType.MY_PANEL, _
-					 DataObjectV612.Device.Common.CEnumDefine.SendModeType.USER_BOX, _
-					 DataObjectV612.Device.Common.CEnumDefine.SendModeType.APPLICATION, _
-					 DataObjectV612.Device.Common.CEnumDefine.SendModeType.BLANK
+				Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					 DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					 DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					 DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					 DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

@@ -58,8 +58,8 @@ Namespace V612toV512s.Address
                     ' 4, 5}.
                     Select Case destList.Item(i).EditFlag
                         ''---- 新規、変更
-                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.New_Entry, _
-                             DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Changed_Changing
+                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve padding(lngCount)
                         padding(lngCount) = i
                         lngCount += 1
@@ -78,9 +78,9 @@ Namespace V612toV512s.Address
                         Select Case source.EditFlag
                             ' Only sources in one of these three edit states are written. Others
                             ' are skipped and use no slot.
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Unchange, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Use, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Changed_Original
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' A source must also pass IsEnableSendMode to take a slot.
                                 ' ConvertItem then overwrites the existing object in that slot
                                 ' field by field instead of creating a new one.
@@ -109,10 +109,10 @@ Namespace V612toV512s.Address
             ' These five send modes make an entry ineligible for both CreateCollection and
             ' MoveCollection. Every other SendModeType value is accepted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.SharpOSC, _
-                DataObjectV612.Device.Common.CEnumDefine.SendModeType.UCS, _
-                DataObjectV612.Device.Common.CEnumDefine.SendModeType.Error_Value, _
-                DataObjectV612.Device.Common.CEnumDefine.SendModeType.Unknown, _
+                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                 DataObjectV612.Device.Common.CEnumDefine.SendModeType.None
                     Return False
                 Case Else

@@ -56,8 +56,8 @@ Namespace V612toV515s.Address
                 If intStartIndex < .Count - 1 Then
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
-                            Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '削除・更新の場合、対象インデックスを保持する
                                 ReDim Preserve intSaveIndex(intCount)
                                 ' The array grows by one per match, so its length always equals
@@ -71,9 +71,9 @@ Namespace V612toV515s.Address
                         For Each cI As DataObjectV612.Device.Address.CAbbr In sourceList
                             Select Case cI.EditFlag
                                 ' Source entries with any other flag take no slot.
-                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Search
+                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '保持したインデックスに上書きする
                                     If IsEnableSendMode(cI) Then
                                         ' dest is not Nothing here, so ConvertItem writes into the
@@ -101,11 +101,11 @@ Namespace V612toV515s.Address
             Select Case source.WhatIsMySendMode
                 ' The listed modes, None included, return False. Any value not listed returns
                 ' True.
-                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.WhatIsMySendModeTypeNone, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.WhatIsMySendModeType1var, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.WhatIsMySendModeType2var, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.WhatIsMySendModeType3var, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.WhatIsMySendModeVariable
+                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     result = False
                 Case Else
                     result = True

@@ -95,8 +95,8 @@ Namespace V612toV53.Address
             Dim strSendMode As CEnumDefine.SendModeType = source.WhatIsMySendMode
             ' Application registration, confidential box and IP address fax are the only modes
             ' refused. Any other value of the enum returns True.
-            If strSendMode = CEnumDefine.SendModeType.Application _
-                Or strSendMode = CEnumDefine.SendModeType.FolderBox _
+            If strSendMode = CEnumDefine.SendModeType.NotRegistered _
+                Or strSendMode = CEnumDefine.SendModeType.NotRegistered _
                 Or strSendMode = CEnumDefine.SendModeType.IPAddressFax Then
                 '送付モードがアプリケーション登録、機密ボックス、IPアドレスファクスの場合、移行対象外の設定
                 Return False

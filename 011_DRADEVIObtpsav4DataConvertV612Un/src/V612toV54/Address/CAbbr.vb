@@ -71,7 +71,7 @@ Namespace V612toV54.Address
                         ' Only destination items flagged Add or Edit become slots, collected in
                         ' list order.
                         Select Case .Item(_cnt).EditFlag
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve _listConvertIndex(_convertCnt)
                                 _listConvertIndex(_convertCnt) = _cnt
                                 _convertCnt = _convertCnt + 1
@@ -85,9 +85,9 @@ Namespace V612toV54.Address
                             ' Delete, and only if their send mode passes the same filter as
                             ' CreateCollection.
                             Select Case _source.EditFlag
-                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DefaultValue, _
-                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(_source) Then
                                         ' Each accepted source overwrites the next collected slot
                                         ' in order; with slots at 3 and 5, the first accepted
@@ -123,8 +123,8 @@ Namespace V612toV54.Address
             ' MoveCollection never migrate them. Every other send mode passes.
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.IpAddressFax, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.OpenApiScan, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.OpenApiFax
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

@@ -40,8 +40,8 @@ Namespace V612toV55.Address
                 If intStartIndex < .Count - 1 Then
                     For intStart = intStartIndex To .Count - 1
                         Select Case .Item(intStart).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.iD_Insert
-                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.iD_Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -59,7 +59,7 @@ Namespace V612toV55.Address
                         ' 2.
                         For Each sourceParam As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address.CAbbr In sourceList
                             Select Case sourceParam.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.iD_Insert
+                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(sourceParam) Then
                                         ' dest is not Nothing here, so ConvertItem fills the
                                         ' existing item. Fields ConvertItem does not assign keep
@@ -67,12 +67,12 @@ Namespace V612toV55.Address
                                         ConvertItem(sourceParam, .Item(intUpdateIndex(intCount)))
                                         intCount = intCount + 1
                                     End If
-                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.iD_Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(sourceParam) Then
                                         ConvertItem(sourceParam, .Item(intUpdateIndex(intCount)))
                                         intCount = intCount + 1
                                     End If
-                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.iD_NoSend
+                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(sourceParam) Then
                                         ConvertItem(sourceParam, .Item(intUpdateIndex(intCount)))
                                         intCount = intCount + 1
@@ -90,9 +90,9 @@ Namespace V612toV55.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(source As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.IfaxMode, _
-                    DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.SmimeMode, _
-                    DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.SipFaxMode
+                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

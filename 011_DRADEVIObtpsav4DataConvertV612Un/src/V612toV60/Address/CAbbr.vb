@@ -62,8 +62,8 @@ Public Class CAbbr
             '新規追加されたアイテムのインデックス を格納しておく。
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
-                    If .Item(i).EditFlag = DefCmnDataObj60.CEnumDefine.EEditFlag.CommandAdd Or _
-                        .Item(i).EditFlag = DefCmnDataObj60.CEnumDefine.EEditFlag.CommandReplace Then
+                    If .Item(i).EditFlag = DefCmnDataObj60.CEnumDefine.EEditFlag.Appended Or _
+                        .Item(i).EditFlag = DefCmnDataObj60.CEnumDefine.EEditFlag.Modified Then
                         ' The array grows by one per match and stays Nothing when nothing matches.
                         ' The count check below keeps it from being read in that case.
                         ReDim Preserve intDestIndexList(intDestIndexListCount)
@@ -85,11 +85,11 @@ Public Class CAbbr
                     Select Case item.EditFlag
                         ' Undefined, Auto and Delete items, and items with a send mode V60 lacks,
                         ' consume no slot. Later items therefore shift to earlier slots.
-                        Case DefCmnDataObj.CEnumDefine.EEditFlag.Undefined
+                        Case DefCmnDataObj.CEnumDefine.EEditFlag.Registered
                             'NOP・・・未定義のため無視
-                        Case DefCmnDataObj.CEnumDefine.EEditFlag.Auto
+                        Case DefCmnDataObj.CEnumDefine.EEditFlag.Registered
                             'NOP・・・永続データに書かないため無視
-                        Case DefCmnDataObj.CEnumDefine.EEditFlag.CommandAdd
+                        Case DefCmnDataObj.CEnumDefine.EEditFlag.Appended
                             '追加
                             If IsEnableSendMode(item) Then
                                 ' The slot already holds an object, so ConvertItem fills it in
@@ -100,9 +100,9 @@ Public Class CAbbr
                             End If
 
 
-                        Case DefCmnDataObj.CEnumDefine.EEditFlag.CommandDelete
+                        Case DefCmnDataObj.CEnumDefine.EEditFlag.Deleted
                             '削除・・・SendModeを持たず削除コマンドを受けても何も行わない。
-                        Case DefCmnDataObj.CEnumDefine.EEditFlag.CommandUpdate
+                        Case DefCmnDataObj.CEnumDefine.EEditFlag.OnErrorDuplicate
                             '更新
                             If IsEnableSendMode(item) Then
                                 ConvertItem(item, .Item(intDestIndexList(intSourceIndexListCount)))
@@ -111,7 +111,7 @@ Public Class CAbbr
                             End If
 
 
-                        Case DefCmnDataObj.CEnumDefine.EEditFlag.CommandReplace
+                        Case DefCmnDataObj.CEnumDefine.EEditFlag.Modified
                             '置き換え
                             If IsEnableSendMode(item) Then
                                 ConvertItem(item, .Item(intDestIndexList(intSourceIndexListCount)))
@@ -142,9 +142,9 @@ Public Class CAbbr
         ' Only these three modes are rejected. Every other value, including any mode added later
         ' to V612, is treated as supported.
         Select Case (source.WhatIsMySendMode())
-            Case DefCmnDataObj.CEnumDefine.SendModeType.IP_ADDRESS_FAX_MODE, _
-                 DefCmnDataObj.CEnumDefine.SendModeType.SIP_FAX_MODE, _
-                 DefCmnDataObj.CEnumDefine.SendModeType.WEBDAV_MODE
+            Case DefCmnDataObj.CEnumDefine.SendModeType.NotRegistered, _
+                 DefCmnDataObj.CEnumDefine.SendModeType.NotRegistered, _
+                 DefCmnDataObj.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

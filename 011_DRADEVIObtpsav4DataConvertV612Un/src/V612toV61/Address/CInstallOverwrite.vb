@@ -58,7 +58,7 @@ Namespace V612toV61.Address
             ' Only slots flagged DELETE or MODIFY may be overwritten. Their indexes are gathered
             ' in ascending order, one array element per slot.
             Select Case .Item(iIndex).EditFlag
-              Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DELETE, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.MODIFY
+              Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' ReDim Preserve grows the array by one element and keeps the indexes already
                 ' stored.
                 ReDim Preserve aryIndex(iCounter)
@@ -75,7 +75,7 @@ Namespace V612toV61.Address
             For Each baseItem As DataObjectV612.Device.Address.CAbbr In sourceList
               Select Case baseItem.EditFlag
                 ' Source entries with any flag other than ADD, READ or DELETE use no slot.
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.READ, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                   ' 機能制限モード
                   If True = DataConvertV612.UnityToUnity.V612toV61.Address.CAbbr.IsEnableSendMode(baseItem) Then
                     ' The existing entry is passed, so ConvertItem fills it instead of creating a
@@ -103,9 +103,9 @@ Namespace V612toV61.Address
       Dim mode As DataObjectV612.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode
 
       ' 短縮モードがV61以降で新規追加されたモードであれば引き継がない
-      If mode = DataObjectV612.Device.Common.CEnumDefine.SendModeType.InterGroup OrElse _
-        mode = DataObjectV612.Device.Common.CEnumDefine.SendModeType.WSScan OrElse _
-        mode = DataObjectV612.Device.Common.CEnumDefine.SendModeType.NetworkFax Then
+      If mode = DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered OrElse _
+        mode = DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered OrElse _
+        mode = DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered Then
         Return False
       End If
 

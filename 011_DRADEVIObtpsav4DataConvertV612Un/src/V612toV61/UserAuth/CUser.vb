@@ -48,7 +48,7 @@ Namespace V612toV61.UserAuth
                     ' as free slots. Their positions are gathered in list order.
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Add, EEditFlag.Update
+                            Case EEditFlag.Appended, EEditFlag.Modified
                                 ReDim Preserve aryIndex(intCount)
                                 aryIndex(intCount) = i
                                 intCount = intCount + 1
@@ -66,7 +66,7 @@ Namespace V612toV61.UserAuth
                         ' sources are written into items 1 and 3, and 2 is returned.
                         For Each source As V12.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case EEditFlag.None, EEditFlag.Add, EEditFlag.Update
+                                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ConvertItem(source, .Item(aryIndex(intCount2)), oAppOption)
                                     intCount2 = intCount2 + 1
                                 Case Else

@@ -58,8 +58,8 @@ Public Class CAbbr
                 ' Update and Insert have empty Case bodies, so they fall through to the recording
                 ' step below. Every other flag skips the slot.
                 Select Case destList(j).EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Update
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Insert
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case Else
                         Continue For
                 End Select
@@ -74,9 +74,9 @@ Public Class CAbbr
 
                     ' Sources with any other edit flag are skipped and do not use up a slot.
                     Select Case source.EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None, _
-                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The i-th qualifying source overwrites the i-th recorded slot in
                             ' place. The number of qualifying sources must not exceed the recorded
                             ' slots, because i indexes intList without a bound check.
@@ -106,9 +106,9 @@ Public Class CAbbr
         ' False means the entry is not carried over. Only these three send modes are rejected; all
         ' others pass.
         Select Case source.WhatIsMySendMode
-            Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.FaxServer, _
+            Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                  DataObjectV612.Device.Common.CEnumDefine.SendModeType.WebDav, _
-                 DataObjectV612.Device.Common.CEnumDefine.SendModeType.Remote
+                 DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

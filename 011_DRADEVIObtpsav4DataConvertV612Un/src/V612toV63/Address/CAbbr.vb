@@ -58,8 +58,8 @@ Namespace V612toV63.Address
                         ' any other flag skips it.
                         Select Case .Item(i).EditFlag
                             '追加、更新の場合のみ変換する
-                            Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Added
-                            Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -78,9 +78,9 @@ Namespace V612toV63.Address
                                 ' The old model names its flags Add, Modify and MultiEdit, while
                                 ' the new one uses Added and Updated, so the two filters test
                                 ' different enums.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.MultiEdit
+                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Unsupported send modes are skipped before a target slot is
                                     ' taken. The target passed below is not Nothing, so
@@ -120,8 +120,8 @@ Namespace V612toV63.Address
                 ' This is the whole exclusion list. Any other send mode value returns True and is
                 ' converted.
                 Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.IPAddressFax _
-                        , DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.LanShareForNetFace _
-                        , DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.HardDiskFax
+                        , DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                        , DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -56,7 +56,7 @@ Namespace V612toV64.Address
 					' Only slots flagged Copy or Read are reused. Slots with any other flag keep
 					' their current content.
 					Select Case destList(i).EditFlag
-						Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Copy, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Read
+						Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
 							' The index array grows by one per reusable slot, so intArrIndex holds
 							' intIndex entries in ascending slot order.
 							ReDim Preserve intArrIndex(intIndex)
@@ -72,7 +72,7 @@ Namespace V612toV64.Address
 						' Only source entries flagged Holding, Modify or Delete are moved. Each
 						' one takes the next free reusable slot.
 						Select Case source.EditFlag
-							Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Holding, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 								If IsEnableSendMode(source) Then
 									' The slot object is passed in, so ConvertItem overwrites it
@@ -105,7 +105,7 @@ Namespace V612toV64.Address
 			Select Case source.WhatIsMySendMode()
 				' These three send modes rule an entry out of group sending. Every other mode is
 				' accepted.
-				Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotDefined, DataObjectV612.Device.Common.CEnumDefine.SendModeType.QuickFax_ETC_, DataObjectV612.Device.Common.CEnumDefine.SendModeType.Abbr_UseForFax_QuickFax_
+				Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 
 			End Select

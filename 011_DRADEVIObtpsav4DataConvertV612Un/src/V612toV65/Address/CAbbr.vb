@@ -50,7 +50,7 @@ Namespace V612toV65.Address
                     ' written goes to the n-th flagged slot.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v7.Device.Common.CEnumDefine.EEditFlag.update, v7.Device.Common.CEnumDefine.EEditFlag.delete
+                            Case v7.Device.Common.CEnumDefine.EEditFlag.Modified, v7.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intIndices(intTargetNumber)
                                 intIndices(intTargetNumber) = i
                                 intTargetNumber += 1
@@ -73,7 +73,7 @@ Namespace V612toV65.Address
                     Select Case address.EditFlag
                         ' Entries whose flag is not ADD, update or delete are unchanged and are
                         ' not written.
-                        Case v6.Device.Common.CEnumDefine.EEditFlag.ADD, v6.Device.Common.CEnumDefine.EEditFlag.update, v6.Device.Common.CEnumDefine.EEditFlag.delete
+                        Case v6.Device.Common.CEnumDefine.EEditFlag.Appended, v6.Device.Common.CEnumDefine.EEditFlag.Modified, v6.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' Excluded send modes are skipped without using up a slot, so flagged
                             ' slots are consumed only by entries that are actually written.
@@ -104,9 +104,9 @@ Namespace V612toV65.Address
 
             Select Case source.WhatIsMySendMode
 
-                Case v6.Device.Common.CEnumDefine.SendModeType.HDD_PC_FOLDER, _
-                     v6.Device.Common.CEnumDefine.SendModeType.DOCUMENT_SERVER_PRIVATE, _
-                     v6.Device.Common.CEnumDefine.SendModeType.DOCUMENT_SERVER_PUBLIC
+                Case v6.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v6.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v6.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

@@ -49,8 +49,8 @@ Namespace V612toV66.Address
                 For intBeginIndex = intStartIndex To destList.Count - 1
 
                     Select Case destList.Item(intBeginIndex).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add 'Level 등을 가져와야 할 경우
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended 'Level 등을 가져와야 할 경우
                         Case Else
                             Continue For
                     End Select
@@ -67,9 +67,9 @@ Namespace V612toV66.Address
                         ' Source entries with any other edit flag are skipped and do not use up a
                         ' slot.
                         Select Case target.EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update 'Update
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified 'Update
 
                                 ' Each qualifying source entry takes the next marked slot in
                                 ' order. The number of source entries with an allowed flag and a
@@ -94,9 +94,9 @@ Namespace V612toV66.Address
             ' Returns False for send modes that V66 cannot take, and callers drop those entries.
             Dim sendMode As DataObjectV612.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode
             Select Case sendMode
-                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotSpecify, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.ValueNothing, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.IPv6
+                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

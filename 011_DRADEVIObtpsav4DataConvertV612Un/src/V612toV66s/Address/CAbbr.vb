@@ -51,8 +51,8 @@ Namespace V612toV66s.Address
 
                     Select Case destList(index).EditFlag
 
-                        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                             DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' The array grows by one slot for each marked entry. For example,
                             ' marked entries at 3 and 5 give {3, 5}.
@@ -72,9 +72,9 @@ Namespace V612toV66s.Address
                     For Each sourceItem As DataObjectV612.Device.Address.CAbbr In sourceList
 
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Group entries are skipped here as in CreateCollection, so they
                                 ' use up no target slot. The qualifying source items must not
@@ -110,9 +110,9 @@ Namespace V612toV66s.Address
 
             Select Case source.WhatIsMySendMode
 
-                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.Group, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.VfaxGroup, _
-                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.IPFaxGroup
+                Case DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV612.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

@@ -39,7 +39,7 @@ Namespace V61toV612.Address
                         Select Case .Item(i).EditFlag
                             ' Only destination entries marked ADD or UPDATE become slots. Their
                             ' indices are stored in ascending order.
-                            Case V612Common.CEnumDefine.EEditFlag.ADD, V612Common.CEnumDefine.EEditFlag.UPDATE
+                            Case V612Common.CEnumDefine.EEditFlag.Appended, V612Common.CEnumDefine.EEditFlag.Modified
                                 'Update Collection
                                 ReDim Preserve arrayUpdate(lengthUpdate)
 
@@ -55,8 +55,8 @@ Namespace V61toV612.Address
                             Select Case abbr.EditFlag
                                 ' Source entries marked DELETE also take a slot, and their flag is
                                 ' mapped onto that slot by ConvertItem.
-                                Case V61Common.CEnumDefine.EEditFlag.ADD, V61Common.CEnumDefine.EEditFlag.UPDATE _
-                                    , V61Common.CEnumDefine.EEditFlag.DELETE
+                                Case V61Common.CEnumDefine.EEditFlag.Appended, V61Common.CEnumDefine.EEditFlag.Modified _
+                                    , V61Common.CEnumDefine.EEditFlag.Deleted
                                     'ket hop xoa va update
                                     If IsEnableSendMode(abbr) Then
                                         ' Kept source entries fill the slots one by one in
@@ -79,8 +79,8 @@ Namespace V61toV612.Address
             ' Any send mode other than these three, including one not named here, counts as
             ' sendable.
             Select Case source.WhatIsMySendMode
-                Case V61Common.CEnumDefine.SendModeType.FtpServerMode, V61Common.CEnumDefine.SendModeType.SmbMode, _
-                         V61Common.CEnumDefine.SendModeType.WebDAVMode
+                Case V61Common.CEnumDefine.SendModeType.NotRegistered, V61Common.CEnumDefine.SendModeType.NotRegistered, _
+                         V61Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

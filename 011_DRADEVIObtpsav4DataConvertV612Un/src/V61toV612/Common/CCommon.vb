@@ -9,20 +9,20 @@ Namespace V61toV612.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag 'ToDestEnumObj
-                Case V61.Device.Common.CEnumDefine.EEditFlag.Created
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.Created
-                Case V61.Device.Common.CEnumDefine.EEditFlag.Unedited
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.Unedited
-                Case V61.Device.Common.CEnumDefine.EEditFlag.Edited
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.Edited
+                Case V61.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V61.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case V61.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return V612.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case V61.Device.Common.CEnumDefine.EEditFlag.Moved
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.Moved
-                Case V61.Device.Common.CEnumDefine.EEditFlag.NotFound
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.NotFound
-                Case V61.Device.Common.CEnumDefine.EEditFlag.Restore
-                    Return V612.Device.Common.CEnumDefine.EEditFlag.Restore
+                Case V61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V61.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

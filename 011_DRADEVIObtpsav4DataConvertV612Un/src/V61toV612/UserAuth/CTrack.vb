@@ -42,7 +42,7 @@ Namespace V61toV612.UserAuth
                 ' the start index onward. Only these slots are written to afterwards.
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case DataObjV612DevPub.CEnumDefine.EEditFlag._New, DataObjV612DevPub.CEnumDefine.EEditFlag._Modify
+                        Case DataObjV612DevPub.CEnumDefine.EEditFlag.Appended, DataObjV612DevPub.CEnumDefine.EEditFlag.Modified
                             ' Grows the index array by one element per match. For example, after
                             ' three matches it holds indices 0 to 2.
                             ReDim Preserve intEditFlagIndex(intEditFlagIndexCount)
@@ -59,9 +59,9 @@ Namespace V61toV612.UserAuth
                     Select Case itemSourceList.EditFlag
                         ' Source items flagged None are converted as well. Any other flag skips
                         ' the item without using a destination slot.
-                        Case DataObjV61DevPub.CEnumDefine.EEditFlag.None, _
-                             DataObjV61DevPub.CEnumDefine.EEditFlag._New, _
-                             DataObjV61DevPub.CEnumDefine.EEditFlag._Modify
+                        Case DataObjV61DevPub.CEnumDefine.EEditFlag.Registered, _
+                             DataObjV61DevPub.CEnumDefine.EEditFlag.Appended, _
+                             DataObjV61DevPub.CEnumDefine.EEditFlag.Modified
 
                             ' Source items are paired with the collected destination slots by
                             ' position. The first convertible source item updates the first New or

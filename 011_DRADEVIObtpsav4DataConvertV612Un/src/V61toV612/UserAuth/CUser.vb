@@ -46,8 +46,8 @@ Namespace V61toV612.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For destinationIndex = intStartIndex To .Count - 1
                         Select Case .Item(destinationIndex).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.iADDED_STATUS, _
-                                    DataObjectV612.Device.Common.CEnumDefine.EEditFlag.iUPDATED_STATUS
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Grows the array by one slot per hit, so upDateIndex always holds
                                 ' exactly updateCount destination positions in ascending order.
@@ -62,9 +62,9 @@ Namespace V61toV612.UserAuth
                     If 0 < updateCount Then
                         For Each userInfo In sourceList
                             Select Case userInfo.EditFlag
-                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.iNON_EDIT_STATUS, _
-                                        DataObjectV61.Device.Common.CEnumDefine.EEditFlag.iDELETED_STATUS, _
-                                        DataObjectV61.Device.Common.CEnumDefine.EEditFlag.iOVER_WRITE_NON_EDIT_STATUS
+                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                        DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The nth source item with one of these three flags overwrites
                                     ' the nth added or updated destination found above, in order.

@@ -71,8 +71,8 @@ Public Class CAbbr
                 For i = intStartIndex To (.Count - 1)
 
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ERED
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EDEL
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
 
@@ -90,9 +90,9 @@ Public Class CAbbr
                     ' there are free slots, because aryIndex has only j entries.
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataConvertV62.Device.Common.CEnumDefine.EEditFlag.EADD, _
-                                DataConvertV62.Device.Common.CEnumDefine.EEditFlag.ENON, _
-                                DataConvertV62.Device.Common.CEnumDefine.EEditFlag.EFIL
+                            Case DataConvertV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataConvertV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataConvertV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' 表示対象内のアドレスのみ変換する
                                 If IsEnableSendMode(sourceItem) Then
@@ -129,9 +129,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataConvertV62.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode()
-            Case DataConvertV62.Device.Common.CEnumDefine.SendModeType.RESERVED, _
-                 DataConvertV62.Device.Common.CEnumDefine.SendModeType.PC_IP_FAX, _
-                 DataConvertV62.Device.Common.CEnumDefine.SendModeType.SIP_FAX
+            Case DataConvertV62.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataConvertV62.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataConvertV62.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

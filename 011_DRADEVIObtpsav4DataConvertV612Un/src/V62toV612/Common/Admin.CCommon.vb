@@ -14,20 +14,20 @@ Public Class CCommon
     ' Each V62 flag maps to the V612 flag of the same name. A value not listed falls out of the
     ' Select, and the function then returns the enum's default value of zero.
     Select Case objEditFlag
-      Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Inserted
-        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Inserted
-      Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.DeleteInsertedRow
-        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DeleteInsertedRow
-      Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edited
-        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edited
-      Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
-        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
-      Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Copied
-        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Copied
-      Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Imported
-        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Imported
-      Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ImportNotSaved
-        Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ImportNotSaved
+        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+            Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+            Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+            Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
+            Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
     End Select
   End Function
 

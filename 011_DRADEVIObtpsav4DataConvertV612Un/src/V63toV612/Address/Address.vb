@@ -74,7 +74,7 @@ Namespace V63toV612.Address
                         ' Only Edited and Deleted slots are collected. NoEdit and New entries in
                         ' the range stay untouched.
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edited, _
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, _
                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one per match and stays Nothing until the
                                 ' first match. That is why it is only read after checking
@@ -97,9 +97,9 @@ Namespace V63toV612.Address
                             ' Deleted source entries are skipped and take no slot, so they do not
                             ' shift the pairing.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                    DataObjectV63.Device.Common.CEnumDefine.EEditFlag.New, _
-                                    DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Edited
+                                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' This is the same filter CreateCollection applies. A source
                                     ' entry that CreateCollection would drop consumes no slot here
@@ -140,11 +140,11 @@ Namespace V63toV612.Address
             ' Any send mode other than the three listed, including values not named here, counts
             ' as enabled.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.LDAP
+                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.GroupAddress
+                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.BoxTX
+                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -16,22 +16,22 @@ Public Class CCommon
         ' Each value is mapped by name, not by number, so the two enums may use different
         ' underlying values.
         Select Case objEditFlag
-            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NONE
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NONE
-            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Hold
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Hold
-            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.UnHold
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UnHold
-            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Grant
+            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
                 ' A value not listed here reaches End Function without a Return and yields the
                 ' default (zero) value of the V612 enum.
-                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Grant
+                Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
 
     End Function

@@ -58,8 +58,8 @@ Namespace V63toV612.UserAuth
                     ' Entries with any other flag are never overwritten.
                     For i = intStartIndex To destList.Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edit
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Link
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 'Do not insert in List
                                 Continue For
@@ -80,7 +80,7 @@ Namespace V63toV612.UserAuth
                         ' with other flags use up no slot.
                         For Each sourceItem As DataObjectV63.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.PreAdd
+                                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                                     'Convert item data
                                     ConvertItem(sourceItem, .Item(intUpdateList(intCount)), IsMonochrome)
 

@@ -63,8 +63,8 @@ Namespace V64toV612.Address
 					' indexes are kept in ascending order.
 					For i = intStartIndex To .Count - 1
 						Select Case (.Item(i).EditFlag)
-							Case V612.Device.Common.CEnumDefine.EEditFlag.Add _
-									, V612.Device.Common.CEnumDefine.EEditFlag.Update
+							Case V612.Device.Common.CEnumDefine.EEditFlag.Appended _
+									, V612.Device.Common.CEnumDefine.EEditFlag.Modified
 								' Grows the index array by one slot per match and keeps the
 								' earlier entries. Example: start 2, flags at 2..5 of Add, None,
 								' Update, Add gives {2, 4, 5}.
@@ -80,9 +80,9 @@ Namespace V64toV612.Address
 							' Source items with any other edit flag are passed over and use up no
 							' slot.
 							Select Case (sourceData.EditFlag)
-								Case V64.Device.Common.CEnumDefine.EEditFlag.None _
-									, V64.Device.Common.CEnumDefine.EEditFlag.Add _
-									, V64.Device.Common.CEnumDefine.EEditFlag.Update
+								Case V64.Device.Common.CEnumDefine.EEditFlag.Registered _
+									, V64.Device.Common.CEnumDefine.EEditFlag.Appended _
+									, V64.Device.Common.CEnumDefine.EEditFlag.Modified
 									'宛先設定のみコンバートを各行うから除く
 									If CAbbr.IsEnableSendMode(sourceData) Then
 										' The next source item goes into the next collected slot
@@ -110,9 +110,9 @@ Namespace V64toV612.Address
 		Private Shared Function IsEnableSendMode(ByVal source As V64.Device.Address.CAbbr) As Boolean
 
 			Select Case source.WhatIsMySendMode()
-				Case V64.Device.Common.CEnumDefine.SendModeType.AUTO, _
-						V64.Device.Common.CEnumDefine.SendModeType.NOT_SPECIFIED, _
-						V64.Device.Common.CEnumDefine.SendModeType.SMTP_FAX
+				Case V64.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+						V64.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+						V64.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

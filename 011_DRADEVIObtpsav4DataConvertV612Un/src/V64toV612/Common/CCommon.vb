@@ -24,28 +24,20 @@ Namespace V64toV612.Common
             ' value not listed here falls out of the Select, and the function then returns the
             ' V612 enum's zero value.
             Select Case objEditFlag
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Default
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Default
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DeviceEnable
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DeviceEnable
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.IdNotFound
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.IdNotFound
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotEffective
-                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotEffective
-
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -36,7 +36,7 @@ Namespace V64toV612.UserAuth
                         ' Only entries flagged Modified or Added from intStartIndex on become
                         ' update targets, kept in list order.
                         Select Case .Item(i0).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '更新するインデクス
                                 ReDim Preserve iIndex(iCount)
                                 iIndex(iCount) = i0
@@ -50,7 +50,7 @@ Namespace V64toV612.UserAuth
                         ' so on. Source items with any other flag are skipped and use no slot.
                         For Each object1 In sourceList
                             Select Case object1.EditFlag
-                                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Non, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' More qualifying source items than collected indexes would
                                     ' read past the end of iIndex.
                                     ConvertItem(object1, .Item(iIndex(sourceCount)), IsMonochrome)

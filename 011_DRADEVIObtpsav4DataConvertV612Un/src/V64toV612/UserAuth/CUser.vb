@@ -33,9 +33,9 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADDED
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' 追加:Index格納
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' 更新:Index格納
                         Case Else
                             ' 上記以外:Index格納なし
@@ -56,9 +56,9 @@ Public Class CUser
                     ' indexes were collected.
                     For Each source As DataObjectV64.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE, _
-                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.ADDED, _
-                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The dest item is updated in place, so the return value of
                                 ' ConvertItem is not needed here.
                                 ConvertItem(source, .Item(aryEditIndex(convertCount)), oAppOption, IsMonochrome)

@@ -44,7 +44,7 @@ Public Class CAbbr
                     ' Only not-edited or hidden entries count as free slots. Entries in any other
                     ' edit state are never overwritten.
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ENotEdit, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EHide
+                        Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one per slot, so it holds destination indices in
                             ' ascending order.
                             ReDim Preserve intDataArray(intDataArrayCount)
@@ -58,7 +58,7 @@ Public Class CAbbr
                         Select Case source.EditFlag
                             ' Only new, old and deleted-new sources are written. Other sources are
                             ' skipped and use up no slot.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ENew, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EOld, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EDelNew
+                            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If CAbbr.IsEnableSendMode(source) Then
                                     ' The j-th qualifying source goes into the j-th collected
                                     ' slot. For example, with free slots at 2, 5 and 7, the first
@@ -85,7 +85,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.CAbbr) As Boolean
         Select Case (source.WhatIsMySendMode)
-            Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.EFileService, DataObjectV65.Device.Common.CEnumDefine.SendModeType.EMailBox, DataObjectV65.Device.Common.CEnumDefine.SendModeType.EExternalMemory
+            Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return (False)
             Case Else
                 Return (True)

@@ -19,20 +19,20 @@ Namespace V65toV612.Common
             Dim rEditFlag As v612CEnum.EEditFlag
 
             Select Case objEditFlag
-                Case v65CEnum.EEditFlag.Add
-                    rEditFlag = v612CEnum.EEditFlag.Add
-                Case v65CEnum.EEditFlag.Empty
-                    rEditFlag = v612CEnum.EEditFlag.Empty
-                Case v65CEnum.EEditFlag.Error
-                    rEditFlag = v612CEnum.EEditFlag.Error
-                Case v65CEnum.EEditFlag.NoChange
-                    rEditFlag = v612CEnum.EEditFlag.NoChange
-                Case v65CEnum.EEditFlag.Update
-                    rEditFlag = v612CEnum.EEditFlag.Update
-                Case v65CEnum.EEditFlag.RetrieveError
-                    rEditFlag = v612CEnum.EEditFlag.RetrieveError
-                Case v65CEnum.EEditFlag.Delete
-                    rEditFlag = v612CEnum.EEditFlag.Delete
+                Case v65CEnum.EEditFlag.Modified
+                    Return v612CEnum.EEditFlag.Modified
+                Case v65CEnum.EEditFlag.Appended
+                    Return v612CEnum.EEditFlag.Appended
+                Case v65CEnum.EEditFlag.Deleted
+                    Return v612CEnum.EEditFlag.Deleted
+                Case v65CEnum.EEditFlag.Registered
+                    Return v612CEnum.EEditFlag.Registered
+                Case v65CEnum.EEditFlag.NotRegistered
+                    Return v612CEnum.EEditFlag.NotRegistered
+                Case v65CEnum.EEditFlag.OnError
+                    Return v612CEnum.EEditFlag.OnError
+                Case v65CEnum.EEditFlag.OnErrorDuplicate
+                    Return v612CEnum.EEditFlag.OnErrorDuplicate
             End Select
 
             Return rEditFlag

@@ -53,7 +53,7 @@ Namespace V66stoV612.Address
 					For intIndex = intStartIndex To .Count - 1
 						'addition and delete
 						Select Case .Item(intIndex).EditFlag
-							Case CEnumDefine.EEditFlag.Added, CEnumDefine.EEditFlag.Deleted
+							Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
 								'add
 								ReDim Preserve intChangedIndex(intChangedCount)
 								intChangedIndex(intChangedCount) = intIndex
@@ -68,7 +68,7 @@ Namespace V66stoV612.Address
 						' slot, so both lists must be in the same order.
 						For Each givObj In sourceList
 							Select Case givObj.EditFlag
-								Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+								Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
 									If IsEnableSendMode(givObj) = True Then
 										' An existing item is passed, so ConvertItem fills it in
 										' place and does not create a new one.
@@ -93,7 +93,7 @@ Namespace V66stoV612.Address
 			' Only the three listed modes are rejected. Any other value, including one added to
 			' the enum later, is accepted.
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV66s.Device.Common.CEnumDefine.SendModeType.BoxMode, DataObjectV66s.Device.Common.CEnumDefine.SendModeType.FaxMode, DataObjectV66s.Device.Common.CEnumDefine.SendModeType.IPAddressFaxMode
+				Case DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

@@ -19,20 +19,20 @@ Namespace V66stoV612.Common
       ' order. A value not listed reaches End Function, and the result is the enum's default,
       ' zero.
       Select Case objEditFlag
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Add
-          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Keep
-          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Keep
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Edit
-          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Edit
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Delete
-          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Lazy
-          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Lazy
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OwnerEdit
-          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OwnerEdit
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Synch
-          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Synch
+        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
       End Select
 
     End Function

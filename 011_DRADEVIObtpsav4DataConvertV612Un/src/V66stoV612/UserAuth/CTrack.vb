@@ -1,6 +1,6 @@
 Imports DRADEVIO.bt.psa.v4.DataConvertV612.UnityToUnity.V66stoV612.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV612
-Imports DRADEVIO.bt.psa.v4.DataObjectV66s
+Imports DataObjectV66s = DRADEVIO.bt.psa.v4.DataObjectV66s
 
 Namespace V66stoV612.UserAuth
     ''' <summary>
@@ -53,7 +53,7 @@ Namespace V66stoV612.UserAuth
                         ' Only destination entries flagged Modified or None can take data; every
                         ' other flag leaves the slot untouched.
                         Select Case .Item(i).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.None
+                            Case Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -74,7 +74,7 @@ Namespace V66stoV612.UserAuth
 
                                 ' Source entries flagged Added, Modified or None are copied; every
                                 ' other source flag is skipped and takes no slot.
-                                Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' The n-th copied source entry fills the n-th usable slot, so
                                     ' qualifying source entries must not outnumber usable slots.

@@ -70,7 +70,7 @@ Public Class CAbbr
         For i = intStartIndex To .Count - 1
 
           Select Case .Item(i).EditFlag
-            Case KON_V612.Device.Common.CEnumDefine.EEditFlag.Modified, KON_V612.Device.Common.CEnumDefine.EEditFlag.Added
+            Case KON_V612.Device.Common.CEnumDefine.EEditFlag.Modified, KON_V612.Device.Common.CEnumDefine.EEditFlag.Appended
               ReDim Preserve intDestIndex(intCount)
               intDestIndex(intCount) = i
               intCount += 1
@@ -89,9 +89,9 @@ Public Class CAbbr
 
               ' Only None, Modified and ModifiedAdded source items fill slots. Items with other
               ' flags are passed over without using one.
-              Case KON_V66.Device.Common.CEnumDefine.EEditFlag.None, _
+              Case KON_V66.Device.Common.CEnumDefine.EEditFlag.Registered, _
                    KON_V66.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                   KON_V66.Device.Common.CEnumDefine.EEditFlag.ModifiedAdded
+                   KON_V66.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 If IsEnableSendMode(SourceItem) Then
                   ' The slot's existing object is overwritten in place, including its EditFlag,
@@ -124,20 +124,20 @@ Public Class CAbbr
 
     Select Case source.WhatIsMySendMode
 
-      Case KON_V66.Device.Common.CEnumDefine.SendModeType.Interface, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.WSD, _
+      Case KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
         KON_V66.Device.Common.CEnumDefine.SendModeType.WebDav
         Return False
 
-      Case KON_V66.Device.Common.CEnumDefine.SendModeType.Unknown, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.EmailMode, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.FtpServerMode, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.SmbMode, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.FaxMode, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.BoxMode, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.SipFaxMode, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.IPAddressFaxMode, _
-        KON_V66.Device.Common.CEnumDefine.SendModeType.IfaxMode
+      Case KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+        KON_V66.Device.Common.CEnumDefine.SendModeType.NotRegistered
         Return True
 
       Case Else

@@ -13,33 +13,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As v66.Device.Common.CEnumDefine.EEditFlag) As v612.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-
-            Case v66.Device.Common.CEnumDefine.EEditFlag.Null
-                Return v612.Device.Common.CEnumDefine.EEditFlag.Null
-
-            Case v66.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v612.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case v66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v612.Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case v66.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return v612.Device.Common.CEnumDefine.EEditFlag.Modify
-
-            Case v66.Device.Common.CEnumDefine.EEditFlag.NonEdit
-                Return v612.Device.Common.CEnumDefine.EEditFlag.NonEdit
-
-            Case v66.Device.Common.CEnumDefine.EEditFlag.Suspend
-                Return v612.Device.Common.CEnumDefine.EEditFlag.Suspend
-
-            Case v66.Device.Common.CEnumDefine.EEditFlag.Move
-                Return v612.Device.Common.CEnumDefine.EEditFlag.Move
-
-            Case Else
-                ' For an enum return type, Nothing becomes the enum's zero value. An unknown flag
-                ' is therefore silently mapped, and no exception is raised.
-                Return Nothing
-
+            Case v66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v612.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v612.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v612.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v612.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v612.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

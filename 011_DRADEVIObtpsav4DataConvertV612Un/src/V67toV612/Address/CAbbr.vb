@@ -40,7 +40,7 @@ Namespace V67toV612.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Insert
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The index array grows by one slot per match and keeps its
                                 ' earlier values. It is read only when at least one index was
                                 ' stored.
@@ -54,7 +54,7 @@ Namespace V67toV612.Address
                         Dim csource As DataObjectV67.Device.Address.CAbbr
                         For Each csource In sourceList
                             Select Case csource.EditFlag
-                                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Create, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Erase
+                                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The send mode check matches the one in CreateCollection, so
                                     ' entries left out there are not counted here either.
                                     If IsEnableSendMode(csource) Then
@@ -82,9 +82,9 @@ Namespace V67toV612.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV67.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV67.Device.Common.CEnumDefine.SendModeType.ProgramKey, _
-                     DataObjectV67.Device.Common.CEnumDefine.SendModeType.RemoteAddress, _
-                     DataObjectV67.Device.Common.CEnumDefine.SendModeType.GroupAddress
+                Case DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -35,7 +35,7 @@ Namespace V67toV612.UserAuth
                     ' mod_add. For flags add, none, mod_add at indexes 2, 3, 4, this gives {2, 4}.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DstCommon.CEnumDefine.EEditFlag.add, DstCommon.CEnumDefine.EEditFlag.mod_add
+                            Case DstCommon.CEnumDefine.EEditFlag.Appended, DstCommon.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -48,7 +48,7 @@ Namespace V67toV612.UserAuth
                         ' order. Source items with any other flag are skipped and use up no slot.
                         For Each source As SrcAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
-                                Case SrcCommon.CEnumDefine.EEditFlag.none, SrcCommon.CEnumDefine.EEditFlag.mod, SrcCommon.CEnumDefine.EEditFlag.del
+                                Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination item is overwritten in place, so
                                     ' the return value is not needed.
                                     ConvertItem(source, .Item(intIndexes(intCount)), IsMonochrome)

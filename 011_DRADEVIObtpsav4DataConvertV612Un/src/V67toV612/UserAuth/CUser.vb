@@ -51,8 +51,8 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.EDIT
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -66,9 +66,9 @@ Public Class CUser
                 If count > 0 Then
                     For Each sourceItem As DataObjectV67.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                                 DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NON_EDIT
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The n-th matching source row overwrites the n-th collected row.
                                 ' For example, with rows 3 and 7 collected, the first matching

@@ -1,0 +1,32 @@
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
+Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V612 = DRADEVIO.bt.psa.v4.DataObjectV612.Device
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v4.DataConvertV612.UnityToUnity
+
+''' <summary>Part 011: V2.0 data up to V6.1.2, and V6.1.2 data down the part's own older formats.</summary>
+Public Class V612ConvertTests
+
+    <Fact>
+    Public Sub DeviceDataGoesUpToV612AndDownTheOlderFormats()
+        Dim opt As New CAppOption
+        Dim v612Data As V612.CDeviceData = V20toV612.CConvertDevice.DataDatatoV612(V23ConvertTests.NewV20Data(), opt, False)
+
+        Assert.Equal("Sales", v612Data.Address.AbbrCollection(0).Name)
+        Assert.Equal("bob-pw", v612Data.Authentication.UserCollection(1).AuthUserSetting.Password)
+        Assert.Equal("Accounting", v612Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Assert.Equal("alice", V612toV422.CConvertDevice.DataDataToV422(v612Data, opt).Authentication.UserCollection(0).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", V612toV34.CConvertDevice.DataDataToV34(v612Data, opt).Authentication.TrackCollection(0).TrackSetting.TrackName)
+        Dim v30Data As V30.CDeviceData = V612toV30.CConvertDevice.DataDataToV30(v612Data, opt)
+        Dim v23Data As V23.CDeviceData = V30toV23.CConvertDevice.DataDataToV23(v30Data)
+        Assert.Equal("alice-pw", v23Data.Authentication.UserCollection(0).AuthUserSetting.Password)
+
+        Dim v20Data As V20.CDeviceData = V612toV20.CConvertDevice.DataDataToV20(v612Data, opt)
+        Assert.Equal("sales@example.com", v20Data.Address.AbbrCollection(0).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", v20Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+    End Sub
+
+End Class
