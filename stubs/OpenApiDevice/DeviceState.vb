@@ -9,6 +9,7 @@
 '     a Set adds or replaces entries by key, a Get returns them filtered by its *ListCondition and
 '     paged by OffsetRange Start (1-based) and Length, a Delete removes one by key or all (AllItem);
 '     with a Wrap attribute a Get returns them inside that element (OpenAPI 1.0's AbbrList).
+'     a Set of <F>List (AppReqSetAbbrList) adds the entries of its list element to family <F>;
 ' A Set that carries a file stores the file with its payload; a Get of the same family whose
 ' fields all match those of a stored file returns the payload and the file.
 ' Login and ConfirmConnect check the administrator password of the data file, and so does
@@ -230,6 +231,14 @@ Public Class DeviceState
         End If
 
         Dim group As XmlElement = m_Items.Item(family)
+        If group Is Nothing AndAlso family.EndsWith("List") Then
+            group = m_Items.Item(family.Substring(0, family.Length - 4))
+            For Each list As XmlElement In payload.ToArray()
+                For Each child As XmlNode In list.ChildNodes
+                    If child.NodeType = XmlNodeType.Element Then payload.Add(CType(child, XmlElement))
+                Next
+            Next
+        End If
         If group Is Nothing Then
             Return Fault(NotSupported, family & " is not kept by this device.")
         End If

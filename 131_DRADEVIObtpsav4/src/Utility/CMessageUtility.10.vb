@@ -213,7 +213,7 @@ Partial Public Class CMessageUtility
                 dataSize = 8
             Case CUserAuthData.AuthDataTypeEnum.Mifare
                 dataSize = 4
-            Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+            Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                 dataSize = 272
             Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                 dataSize = 272
@@ -223,9 +223,9 @@ Partial Public Class CMessageUtility
                 dataSize = 16
             Case CUserAuthData.AuthDataTypeEnum.MifarePid
                 dataSize = 16
-            Case CUserAuthData.AuthDataTypeEnum.MultiCardType
+            Case CUserAuthData.AuthDataTypeEnum.Multiple
                 dataSize = Integer.MaxValue
-            Case CUserAuthData.AuthDataTypeEnum.AndroidId
+            Case CUserAuthData.AuthDataTypeEnum.Android
                 dataSize = 16
             ' Types not listed here, including FelicaPrivate, leave dataSize at 0. That makes an
             ' empty array, so nothing is read and AuthData becomes an empty string.
@@ -259,7 +259,7 @@ Partial Public Class CMessageUtility
                     userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                 Case CUserAuthData.AuthDataTypeEnum.Mifare
                     userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                 Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                     userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
@@ -269,7 +269,7 @@ Partial Public Class CMessageUtility
                     userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
                 Case CUserAuthData.AuthDataTypeEnum.MifarePid
                     userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
-                Case CUserAuthData.AuthDataTypeEnum.AndroidId
+                Case CUserAuthData.AuthDataTypeEnum.Android
                     userInfo.UserAuthData.AuthDataAndroid = userInfo.UserAuthData.AuthData
                 Case CUserAuthData.AuthDataTypeEnum.FelicaPrivate
                     '処理ない
@@ -425,7 +425,7 @@ Partial Public Class CMessageUtility
             ' "5000", and a 20000-byte file gives "8192".
             abbr.SendConfiguration.AddressInfo.PhotoSize = size.ToString
             ' Write marks the photo to be applied when the data object is sent.
-            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.Write
+            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = EEditFlag.Registered
         Catch ex As Exception
 
         Finally
@@ -535,12 +535,12 @@ Partial Public Class CMessageUtility
                 If xmlDoc2.SelectSingleNode("//Name/text()") IsNot Nothing Then
                     PageName.Name = xmlDoc2.SelectSingleNode("//Name/text()").Value
                     PageName.IsEntry = True
-                    PageName.EditFlag = EEditFlag.Write
+                    PageName.EditFlag = EEditFlag.Registered
                 Else
                     ' An entry without a Name is still added, but NoApply keeps it from being
                     ' applied. IsEntry keeps the value SetDefault gave it.
                     PageName.Name = ""
-                    PageName.EditFlag = EEditFlag.NoApply
+                    PageName.EditFlag = EEditFlag.NotRegistered
                 End If
                 ProgramPageNameInf.ProgramPageNameList.Add(PageName)
 

@@ -57,8 +57,8 @@ Partial Public Class CMessageUtility
             sw.WriteLine(dh.GetLine())
             sw.WriteLine(CAbbr.GetPackageHeader)
             For Each o As CAbbr In oAbbrCollection
-                If o.EditFlag = CEnumDefine.EEditFlag.Edited OrElse
-                                    o.EditFlag = CEnumDefine.EEditFlag.New Then
+                If o.EditFlag = CEnumDefine.EEditFlag.Modified OrElse
+                                    o.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' This changes the object held in the collection, so the cleared image type
                     ' remains after the file is written.
                     If o.SendConfiguration.AddressInfo.ImageType = "Photo" Then
@@ -116,8 +116,8 @@ Partial Public Class CMessageUtility
             sw.WriteLine(dh.GetLine())
             sw.WriteLine(CProgramKey.GetPackageHeader)
             For Each o As CProgramKey In oProgramKeyCollection
-                If o.EditFlag = CEnumDefine.EEditFlag.Edited OrElse
-                                       o.EditFlag = CEnumDefine.EEditFlag.New Then
+                If o.EditFlag = CEnumDefine.EEditFlag.Modified OrElse
+                                       o.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     'プログラムキーは常にOK送信グループに
                     o.SendConfiguration.SendGroup = "Send"
                     ' The send group was set on the collection's own object, so it stays "Send"
@@ -173,8 +173,8 @@ Partial Public Class CMessageUtility
             sw.WriteLine(dh.GetLine())
             sw.WriteLine(CGroupAbbr.GetPackageHeader)
             For Each o As CGroupAbbr In oGroupAbbrCollection
-                If o.EditFlag = CEnumDefine.EEditFlag.Edited OrElse
-                                    o.EditFlag = CEnumDefine.EEditFlag.New Then
+                If o.EditFlag = CEnumDefine.EEditFlag.Modified OrElse
+                                    o.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     sw.WriteLine(normalizedForPackageData(o.GetPackageDataRecord()))
                     nCount += 1
                     htIDTable(nCount) = o.GroupAbbrNo
@@ -225,7 +225,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(dh.GetLine())
             sw.WriteLine(CTrackInfo.GetPackageHeader)
             For Each o As CTrackInfo In oTrackInfoCollection
-                If o.EditFlag = CEnumDefine.EEditFlag.Edited Then
+                If o.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' Edited tracks pass True and new ones pass False. The table maps line
                     ' position to track name, so two tracks with the same name each get their own
                     ' key.
@@ -233,7 +233,7 @@ Partial Public Class CMessageUtility
                     nCount += 1
                     htIDTable(nCount) = o.TrackSetting.TrackName
 
-                ElseIf o.EditFlag = CEnumDefine.EEditFlag.New Then
+                ElseIf o.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     sw.WriteLine(normalizedForPackageData(o.GetPackageDataRecord(False)))
                     nCount += 1
                     htIDTable(nCount) = o.TrackSetting.TrackName
@@ -375,7 +375,7 @@ Partial Public Class CMessageUtility
 
         ' Any device type other than BiometricAuth is written as "CardAuth".
         sDataType = "CardAuth"
-        If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+        If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
             sDataType = "BiometricAuth"
         End If
 
@@ -393,8 +393,8 @@ Partial Public Class CMessageUtility
             sw.WriteLine(CUserInfo.GetAuthDataPackageHeader)
 
             For Each o As CUserInfo In oUserInfoCollection
-                If o.EditFlag = CEnumDefine.EEditFlag.Edited OrElse
-                   o.EditFlag = CEnumDefine.EEditFlag.New Then
+                If o.EditFlag = CEnumDefine.EEditFlag.Modified OrElse
+                   o.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                     ' The device's main auth type is tried first. If that fails, card type 2 is
                     ' the fallback, but only when it is neither biometric nor user name and
@@ -407,9 +407,9 @@ Partial Public Class CMessageUtility
                     Else
                         'Card項目にはCardタイプ2のみ許可
                         Select Case deviceCardType2
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 Continue For
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.UserNamePassword
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.None
                                 Continue For
                             Case Else
                         End Select

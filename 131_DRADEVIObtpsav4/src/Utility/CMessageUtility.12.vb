@@ -31,7 +31,7 @@ Partial Public Class CMessageUtility
             ' The caller's UserInfo must already exist, and its AuthUserSetting is replaced
             ' wholesale.
             UserInfo.AuthUserSetting = CType(ResultObj, CAuthUserSetting)
-            UserInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Append
+            UserInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
 
             If Not (UserInfo.AuthUserSetting.UserName Is Nothing) Then
                 If UserInfo.AuthUserSetting.UserName.Trim.Equals("") Then
@@ -65,7 +65,7 @@ Partial Public Class CMessageUtility
             ' The deserialized setting replaces the whole TrackSetting, including its
             ' FunctionLimit.
             TrackInfo.TrackSetting = CType(ResultObj, CTrackSetting)
-            TrackInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Append
+            TrackInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
 
             With TrackInfo.TrackSetting
                 ' This must run after the replacement so that it normalises the limits that were

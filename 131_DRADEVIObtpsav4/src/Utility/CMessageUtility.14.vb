@@ -440,7 +440,7 @@ Namespace Utility
         ''' An empty ServerType becomes Nothing. The list is then rebuilt in place, and its order is
         ''' kept.
         ''' </summary>
-        Private Shared Sub normalizeEmptyAuthServer(ByVal serverSetting As DataObjectV611.Device.UserAuth.Parameter.CServerSetting)
+        Private Overloads Shared Sub normalizeEmptyAuthServer(ByVal serverSetting As DataObjectV611.Device.UserAuth.Parameter.CServerSetting)
 
             If serverSetting Is Nothing Then
                 Exit Sub
@@ -492,9 +492,9 @@ Namespace Utility
                                     .PortNo = Nothing
                                 End If
                             End With
-                        Case DataObjectV611.Device.Common.CEnumDefine.AuthServerType.LanManager140
+                        Case DataObjectV611.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             info.NtlmInfo = auth.NtlmInfo
-                        Case DataObjectV611.Device.Common.CEnumDefine.AuthServerType.LanManager20
+                        Case DataObjectV611.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             info.NtlmInfo = auth.NtlmInfo
                     End Select
                     serverSetting.AuthenticationServerInfoList.Add(info)

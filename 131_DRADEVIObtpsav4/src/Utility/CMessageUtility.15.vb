@@ -73,7 +73,7 @@ Namespace Utility
                                 End If
                             End With
                         ' Nt and Ntlm both keep NtlmInfo.
-                        Case DataObjectV611.Device.Common.CEnumDefine.AuthServerType.Nt
+                        Case DataObjectV611.Device.Common.CEnumDefine.AuthServerType.Ntlmv2
                             workAuthServerInfo.NtlmInfo = backAuthServerInfo.NtlmInfo
                         Case DataObjectV611.Device.Common.CEnumDefine.AuthServerType.Ntlm
                             workAuthServerInfo.NtlmInfo = backAuthServerInfo.NtlmInfo
@@ -95,7 +95,7 @@ Namespace Utility
             ' Groups being modified or deleted lose their first server selection and are no longer
             ' marked for entry.
             For Each workServerGroupInfo As DataObjectV611.Device.UserAuth.Parameter.CServerGroupInfo In serverGroupSetting.ServerGroupInfoList
-                If workServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify Or workServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If workServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Or workServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     workServerGroupInfo.ServerSelect1 = Nothing
                     workServerGroupInfo.IsEntryInfo = False
                 End If
@@ -104,13 +104,13 @@ Namespace Utility
             ' This runs over the rebuilt list: an entered server with Modify or Delete keeps its
             ' detail block but ends up with IsEntryInfo False.
             For Each workAuthServer As DataObjectV611.Device.UserAuth.Parameter.CAuthenticationServerInfo In serverGroupSetting.AuthenticationServerInfoList
-                If workAuthServer.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify Or workAuthServer.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If workAuthServer.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Or workAuthServer.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     workAuthServer.IsEntryInfo = False
                 End If
             Next
 
             For Each workIccServerGroupInfo As DataObjectV611.Device.UserAuth.Parameter.CIccServerGroupInfo In serverGroupSetting.IccServerGroupInfoList
-                If workIccServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify Or workIccServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If workIccServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Or workIccServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     workIccServerGroupInfo.ServerSelect1 = Nothing
                     workIccServerGroupInfo.IsEntryInfo = False
                 End If
@@ -124,20 +124,20 @@ Namespace Utility
             Next
 
             For Each workIccServerGroupServerInfo As DataObjectV611.Device.UserAuth.Parameter.CIccServerGroupServerInfo In serverGroupSetting.IccServerGroupServerInfoList
-                If workIccServerGroupServerInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify Or workIccServerGroupServerInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If workIccServerGroupServerInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Or workIccServerGroupServerInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     workIccServerGroupServerInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each simpleServerGroupInfo As DataObjectV611.Device.UserAuth.Parameter.CSimpleServerGroupInfo In serverGroupSetting.SimpleServerGroupInfoList
-                If simpleServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify Or simpleServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If simpleServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Or simpleServerGroupInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     simpleServerGroupInfo.ServerSelect1 = Nothing
                     simpleServerGroupInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each simpleServerGroupServer As DataObjectV611.Device.UserAuth.Parameter.CSimpleServerGroupServerInfo In serverGroupSetting.SimpleServerGroupServerInfoList
-                If simpleServerGroupServer.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify Or simpleServerGroupServer.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If simpleServerGroupServer.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Or simpleServerGroupServer.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     simpleServerGroupServer.IsEntryInfo = False
                 End If
             Next

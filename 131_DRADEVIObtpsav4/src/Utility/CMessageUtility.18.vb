@@ -35,22 +35,22 @@ Namespace Utility
         ' Each mode keeps only the sections it uses. Of the attribute sections named here, e05
         ' keeps MifarePid, e06 keeps LegicPid, e07 keeps Ssfc and e10 keeps HidIClass.
         Select Case work.AuthDataType
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e00_None
+          Case CAuthDeviceSetting.AuthDataTypeEnum.None
             work.CardAuthSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e01_SecurityCode
+          Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e02_Password
+          Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e04_UserNamePassword
+          Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e10_AllUserInformation
+          Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
@@ -60,15 +60,15 @@ Namespace Utility
             work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e03_BiometricAuthentication
+          Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e13_LdapServerName, CAuthDeviceSetting.AuthDataTypeEnum.e14_IccAuthentication
+          Case CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv, CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e05_card
+          Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
@@ -78,7 +78,7 @@ Namespace Utility
             work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e06_CardAndPassword
+          Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
@@ -88,7 +88,7 @@ Namespace Utility
             work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e07_CardAndUserID
+          Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
@@ -98,19 +98,19 @@ Namespace Utility
             work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e08_CardOrPassword
+          Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e09_CardOrUserID
+          Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e12_WindowsAuthentication
+          Case CAuthDeviceSetting.AuthDataTypeEnum.Android
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e11_CardAndBiometric
+          Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
@@ -121,7 +121,7 @@ Namespace Utility
             work.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
-          Case CAuthDeviceSetting.AuthDataTypeEnum.e15_CardAndBiometricOrBiometric
+          Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
             work.BiometricAuthSetting = Nothing
             work.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
@@ -180,7 +180,7 @@ Namespace Utility
         End Select
 
         ' Only e00_None skips this block; its CardAuthSetting was cleared above.
-        If work.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.e00_None Then
+        If work.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.None Then
           ' An empty CardType2 is treated the same as an unset one.
           If work.CardAuthSetting.CardType2 Is Nothing OrElse work.CardAuthSetting.CardType2.Length = 0 Then
             work.CardAuthSetting.CardType2 = Nothing
@@ -277,7 +277,7 @@ Namespace Utility
         ' and the CDiscriminationCodeinf wrapper tags are removed so the items sit directly in the
         ' list. With 3 codes the start becomes "<DiscriminationCodeList><ArraySize>3</ArraySize>".
         ' If Ssfc or its list is Nothing, the count is 0.
-        If work.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.e07_CardAndUserID Then
+        If work.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Ssfc Then
           Dim arraySize As Integer = 0
           If work.CardAuthSetting.CardAuthAttributeSetting IsNot Nothing _
              AndAlso work.CardAuthSetting.CardAuthAttributeSetting.Ssfc IsNot Nothing _

@@ -376,7 +376,7 @@ Namespace Utility
                         ' empty, so every entry keeps the same shape. An AddressType other than
                         ' IPv4, IPv6 or Mac writes no address element.
                         Select Case CType(addressRange.EditFlag, CEnumDefine.EEditFlag)
-                            Case CEnumDefine.EEditFlag.eUnspecified, CEnumDefine.EEditFlag.eEdit, CEnumDefine.EEditFlag.eDivert
+                            Case CEnumDefine.EEditFlag.NotEdited, CEnumDefine.EEditFlag.Changed, CEnumDefine.EEditFlag.Creation
                                 If addressRange.AddressType = "IPv4" Then
                                     sb.Append("<IPv4Address>")
                                     sb.Append(String.Format("<StartAddress>{0}</StartAddress>", addressRange.IPv4Address.StartAddress))
@@ -387,7 +387,7 @@ Namespace Utility
                                 ElseIf addressRange.AddressType = "Mac" Then
                                     sb.Append(String.Format("<MacAddress>{0}</MacAddress>", addressRange.MacAddress))
                                 End If
-                            Case CEnumDefine.EEditFlag.eAddition, CEnumDefine.EEditFlag.eNothing, CEnumDefine.EEditFlag.eUnsupported
+                            Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.EmptyPacketFilterData, CEnumDefine.EEditFlag.NotRegistered
                                 If addressRange.AddressType = "IPv4" Then
                                     sb.Append("<IPv4Address>")
                                     sb.Append(String.Format("<StartAddress>{0}</StartAddress>", String.Empty))
@@ -452,7 +452,7 @@ Namespace Utility
                         sb.Append(String.Format("<AddressType>{0}</AddressType>", addressRange.AddressType))
 
                         Select Case CType(addressRange.EditFlag, CEnumDefine.EEditFlag)
-                            Case CEnumDefine.EEditFlag.eUnspecified, CEnumDefine.EEditFlag.eEdit, CEnumDefine.EEditFlag.eDivert
+                            Case CEnumDefine.EEditFlag.NotEdited, CEnumDefine.EEditFlag.Changed, CEnumDefine.EEditFlag.Creation
                                 If addressRange.AddressType = "IPv4" Then
                                     sb.Append("<IPv4Address>")
                                     sb.Append(String.Format("<StartAddress>{0}</StartAddress>", addressRange.IPv4Address.StartAddress))
@@ -463,7 +463,7 @@ Namespace Utility
                                 ElseIf addressRange.AddressType = "Mac" Then
                                     sb.Append(String.Format("<MacAddress>{0}</MacAddress>", addressRange.MacAddress))
                                 End If
-                            Case CEnumDefine.EEditFlag.eAddition, CEnumDefine.EEditFlag.eNothing, CEnumDefine.EEditFlag.eUnsupported
+                            Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.EmptyPacketFilterData, CEnumDefine.EEditFlag.NotRegistered
                                 If addressRange.AddressType = "IPv4" Then
                                     sb.Append("<IPv4Address>")
                                     sb.Append(String.Format("<StartAddress>{0}</StartAddress>", String.Empty))

@@ -157,7 +157,7 @@ Namespace Utility
                     ' exactly "Off" (case-sensitive) disables the stamp and clears its ID,
                     ' changing the caller's collection in place.
                     If programKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
-                        For Each headerfooter As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                        For Each headerfooter As DataObjectV611.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                             If programKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(headerfooter.HeaderFooterID) _
                                    AndAlso headerfooter.Enable.Equals("Off") Then
                                 programKey.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable = False

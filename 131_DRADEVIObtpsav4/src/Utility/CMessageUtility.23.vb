@@ -313,7 +313,7 @@ Namespace Utility
                 For Each oAbbr As DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address.CAbbr In oAbbrCollection
 
                     '数量削除のデータのみ出力する
-                    If oAbbr.EditFlag = digunit.EEditFlag.DELETE Then
+                    If oAbbr.EditFlag = digunit.EEditFlag.Deleted Then
                         sw.WriteLine(normalizedForPackageData(oAbbr.GetPackageDataRecord()))
 
                         wk_count = wk_count + 1
@@ -389,7 +389,7 @@ Namespace Utility
                 For Each oGroupAbbr As DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address.CGroupAbbr In oGroupAbbrCollection
 
                     '数量削除のデータのみ出力する
-                    If oGroupAbbr.EditFlag = digunit.EEditFlag.DELETE Then
+                    If oGroupAbbr.EditFlag = digunit.EEditFlag.Deleted Then
                         sw.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord()))
 
                         wk_count = wk_count + 1
@@ -458,7 +458,7 @@ Namespace Utility
 
 
                     '数量削除のデータのみ出力する
-                    If oProgramKey.EditFlag = digunit.EEditFlag.DELETE Then
+                    If oProgramKey.EditFlag = digunit.EEditFlag.Deleted Then
                         sw.WriteLine(normalizedForPackageData(oProgramKey.GetPackageDataRecord()))
 
                         wk_count = wk_count + 1
@@ -554,7 +554,7 @@ Namespace Utility
                         ' raise wk_count. At most ALL_NO records are written, and the record that
                         ' reaches the limit is kept. The loop then stops without reading the rest
                         ' of SMimeList.
-                        If wk_count >= Device.Common.CDefinitionList.ALL_NO Then
+                        If wk_count >= DataObjectV611.Device.Common.CDefinitionList.ALL_NO Then
                             Exit For
                         End If
 
@@ -636,7 +636,7 @@ Namespace Utility
                             ' Here the limit check runs only after a record is written, which
                             ' gives the same ceiling of ALL_NO records as the address book
                             ' version. The remaining list items are not read.
-                            If wk_count >= Device.Common.CDefinitionList.ALL_NO Then
+                            If wk_count >= DataObjectV611.Device.Common.CDefinitionList.ALL_NO Then
                                 Exit For
                             End If
 
@@ -703,8 +703,8 @@ Namespace Utility
                 For Each oAbbr As DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address.CAbbr In oAbbrCollection
 
                     ' 2011.7.27 ADD start --------------------------------------------------------------
-                    If (oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = digunit.EEditFlag.CERTIFY_DELETE _
-                           OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = digunit.EEditFlag.CERTIFY_UPDATE) Then
+                    If (oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = digunit.EEditFlag.Appended _
+                           OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = digunit.EEditFlag.Modified) Then
 
                         value = oAbbr.SendConfiguration.AddressInfo.PhotoData
 
@@ -775,7 +775,7 @@ Namespace Utility
                 For Each oTrackInfo As DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CTrackInfo In oTrackInfoCollection
 
                     '数量削除のデータのみ出力する
-                    If oTrackInfo.EditFlag = digunit.EEditFlag.DELETE Then
+                    If oTrackInfo.EditFlag = digunit.EEditFlag.Deleted Then
                         sw.WriteLine(normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
 
                         wk_count = wk_count + 1

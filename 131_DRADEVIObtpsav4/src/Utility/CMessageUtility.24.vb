@@ -50,7 +50,7 @@ Namespace Utility
 
                 'Pack the list of users to delete
                 For Each oUserInfo As Device.UserAuth.CUserInfo In oUserInfoCollection
-                    If oUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If oUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         writer.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
                         IDCount = IDCount + 1
                         ' Keys are the 1-based position of the record in the file, boxed as
@@ -101,7 +101,7 @@ Namespace Utility
             strType = "CardAuth"
             ' Only FingerAuthInfo selects "BiometricAuth". Every other type is written as
             ' "CardAuth".
-            If deviceAuthType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FingerAuthInfo Then
+            If deviceAuthType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                 strType = "BiometricAuth"
             End If
             Try

@@ -191,25 +191,25 @@ Partial Public Class CMessageUtility
                         ' AddressType other than these three leaves EditFlag as it was.
                         If .AddressRangeList(Index).IPv4Address.StartAddress.Equals(String.Empty) = True _
                         Or .AddressRangeList(Index).IPv4Address.StartAddress.Equals("") = True Then
-                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
-                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Change
+                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Changed
                         End If
                     ElseIf .AddressRangeList(Index).AddressType = "IPv6" Then
                         .AddressRangeList(Index).IPv6Address = DeviceNetworkSettingDocument.SelectSingleNode("//IPv6Address").InnerText
                         If .AddressRangeList(Index).IPv6Address.Equals(String.Empty) = True _
                         Or .AddressRangeList(Index).IPv6Address.Equals("") = True Then
-                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
-                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Change
+                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Changed
                         End If
                     ElseIf .AddressRangeList(Index).AddressType = "Mac" Then
                         .AddressRangeList(Index).MacAddress = DeviceNetworkSettingDocument.SelectSingleNode("//MacAddress").InnerText
                         If .AddressRangeList(Index).MacAddress.Equals(String.Empty) = True _
                         Or .AddressRangeList(Index).MacAddress.Equals("") = True Then
-                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Delete
+                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                         Else
-                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Change
+                            .AddressRangeList(Index).EditFlag = Device.Common.CEnumDefine.EEditFlag.Changed
                         End If
                     End If
 

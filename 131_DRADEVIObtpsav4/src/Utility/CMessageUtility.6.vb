@@ -447,7 +447,7 @@ Namespace Utility
         ''' <remarks></remarks>
         Public Shared Function SetStorageInf( _
                 ByVal xmlMessage As String, ByVal MessageNamespace As String, _
-                ByRef StorageInf As CStorageInf) As Boolean
+                ByRef StorageInf As DataObjectV611.Device.AdminInfo.CStorageInf) As Boolean
 
             Dim xmlDocument As New Xml.XmlDocument
             Dim HardDisk As CHardDisk

@@ -157,7 +157,7 @@ Partial Public Class CMessageUtility
             ' The caller's reference is replaced. Any object passed in is not filled, and the
             ' EditFlag from the XML is overridden by Modify.
             Abbr = CType(tempabbr, DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address.CAbbr)
-            Abbr.EditFlag = CEnumDefine.EEditFlag.Modify
+            Abbr.EditFlag = CEnumDefine.EEditFlag.Registered
 
             Return True
         End If
@@ -202,7 +202,7 @@ Partial Public Class CMessageUtility
         obj = serializer.Deserialize(New StringReader(xmlMessage))
         If Not obj Is Nothing Then
             GroupAbbr = CType(obj, DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address.CGroupAbbr)
-            GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modify
+            GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered
             Return True
         End If
         Return False
@@ -254,7 +254,7 @@ Partial Public Class CMessageUtility
                 End With
             End If
             ' The EditFlag set by deserialization is overwritten with Modify every time.
-            ProgramKey.EditFlag = CEnumDefine.EEditFlag.Modify
+            ProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
 
             Return True
         End If
@@ -275,13 +275,13 @@ Partial Public Class CMessageUtility
         Dim obj As Object = serializer.Deserialize(New StringReader(node.OuterXml))
         If Not obj Is Nothing Then
             AuthSetting = CType(obj, DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CAuthSetting)
-            AuthSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-            AuthSetting.ServerEditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-            AuthSetting.ExtensionServerEditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-            AuthSetting.JobExecutionEditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-            AuthSetting.AuthDataSearch.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-            AuthSetting.StrengthenAuthSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-            AuthSetting.ServerGroupSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+            AuthSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.ServerEditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.ExtensionServerEditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.JobExecutionEditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.AuthDataSearch.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.StrengthenAuthSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            AuthSetting.ServerGroupSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
             Dim childNodes As XmlNodeList = doc.SelectNodes("//AuthSetting/CommonMode/IPAddressRangeSettings/IPAddressRangeList/AddressRange")
             ' The deserialized range list is discarded and rebuilt from the XML. Each range field
             ' is set only when its element has text, and otherwise keeps the CAddressRange
@@ -314,37 +314,37 @@ Partial Public Class CMessageUtility
             ' were deserialized with.
             For index As Integer = 0 To AuthSetting.ServerGroupSetting.AuthenticationServerInfoList.Count - 1
                 If AuthSetting.ServerGroupSetting.AuthenticationServerInfoList.Item(index).IsEntryInfo Then
-                    AuthSetting.ServerGroupSetting.AuthenticationServerInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.AuthenticationServerInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For index As Integer = 0 To AuthSetting.ServerGroupSetting.ServerGroupInfoList.Count - 1
                 If AuthSetting.ServerGroupSetting.ServerGroupInfoList.Item(index).IsEntryInfo Then
-                    AuthSetting.ServerGroupSetting.ServerGroupInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.ServerGroupInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For index As Integer = 0 To AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Count - 1
                 If AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Item(index).IsEntryInfo Then
-                    AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For index As Integer = 0 To AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Count - 1
                 If AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Item(index).IsEntryInfo Then
-                    AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For index As Integer = 0 To AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Count - 1
                 If AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Item(index).IsEntryInfo Then
-                    AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             For index As Integer = 0 To AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Count - 1
                 If AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Item(index).IsEntryInfo Then
-                    AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             With AuthSetting.AuthMode.ServerSetting.FunctionLimit

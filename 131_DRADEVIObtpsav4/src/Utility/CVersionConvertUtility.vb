@@ -580,7 +580,7 @@ Namespace Utility
             ' Public-user access is switched off only when all three hold: simple authentication
             ' is off, the auth type is not server-based, and tracking is not tied to
             ' authentication.
-            If targetAuth.AuthSetting.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.OFF Then
+            If targetAuth.AuthSetting.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.None Then
                 If targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() = False Then
                     If targetAuth.AuthSetting.IsTrackWithAuthentication = False Then
                         If targetAuth.AuthSetting.AuthMode.IsPublicUser = True Then
@@ -645,7 +645,7 @@ Namespace Utility
                 ' target device reports that card as usable through oCanCard, and whether the
                 ' target's own data type fits.
                 Select Case sourceAuth.AuthDataType
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare_EasySetup
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         If oCanCard.EnableMifare = False Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -654,20 +654,20 @@ Namespace Utility
 
                         ' These card types cannot move onto a target set up for
                         ' HIDSmartMifare_Setup or IClass_Setup.
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
 
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica_GenericAPI_IDm
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         If oCanCard.EnableFelica = False Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
 
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
@@ -688,12 +688,12 @@ Namespace Utility
                         End If
                         ' The opposite rule applies here: HID is kept only if the target uses
                         ' HIDSmartMifare_Setup or IClass_Setup.
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) = False AndAlso targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) = False Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) = False AndAlso targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) = False Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusCard_ClassID
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         ' Rejects API 3.0 to 3.3 and also 3.25. As a whole number, minor 25 fails
                         ' the "< 4" test, so 3.25 is listed separately. The same rule repeats for
                         ' the next four card types.
@@ -708,13 +708,13 @@ Namespace Utility
                             Return
                         End If
 
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
 
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral_ClassID
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         If oapVersion.Major = 3 AndAlso oapVersion.Minor < 4 OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -726,12 +726,12 @@ Namespace Utility
                             Return
                         End If
 
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC_Setup
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         If oapVersion.Major = 3 AndAlso oapVersion.Minor < 4 OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -743,7 +743,7 @@ Namespace Utility
                             Return
                         End If
 
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
@@ -760,7 +760,7 @@ Namespace Utility
                             Return
                         End If
 
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
@@ -777,7 +777,7 @@ Namespace Utility
                             Return
                         End If
 
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
@@ -795,12 +795,12 @@ Namespace Utility
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HIDSmartMifare_Setup) = False AndAlso targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IClass_Setup) = False Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid) = False AndAlso targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) = False Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultipleCard
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         If oapVersion.Major < 4 Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -811,14 +811,14 @@ Namespace Utility
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
-                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultipleCard) = False AndAlso targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultipleCard) = False Then
+                        If targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) = False AndAlso targetAuth.AuthDataType.Equals(DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) = False Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
                             Return
                         End If
                     ' AndroidID needs API major 6 or above, and the target's data type is not
                     ' checked.
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AndroidID
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
                         If oapVersion.Major < 6 Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -831,9 +831,9 @@ Namespace Utility
                         End If
                     ' These types are kept with no version or device check. Any type not listed
                     ' also passes through unchanged.
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fixed01
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare_Setup
-                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica_Setup
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                    Case DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                 End Select
             End If
         End Sub

@@ -12,6 +12,8 @@ Namespace Address.Parameter
         Private myName As String
         Private myBoxID As String
         Private myGenFormatAutoCnv As String
+        Private myPassword As String
+        Private mySmbEncryption As String
 
         Public Const COMMON_ON As String = "On"
         Public Const COMMON_OFF As String = "Off"
@@ -45,10 +47,43 @@ Namespace Address.Parameter
         End Property
         'V70L5000-0006 End
 
+        Public Property Password() As String
+            Get
+                Return myPassword
+            End Get
+            Set(ByVal value As String)
+                myPassword = value
+            End Set
+        End Property
+
+        Public Property SmbEncryption() As String
+            Get
+                Return mySmbEncryption
+            End Get
+            Set(ByVal value As String)
+                mySmbEncryption = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' SmbEncryption as a flag: only the exact text "On" reads as True.
+        ''' </summary>
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsSmbEncryption() As Boolean
+            Get
+                Return COMMON_ON.Equals(mySmbEncryption)
+            End Get
+            Set(ByVal value As Boolean)
+                mySmbEncryption = If(value, COMMON_ON, COMMON_OFF)
+            End Set
+        End Property
+
         Public Sub New()
             myName = ""
             ' BoxID is kept as text, and its default is "0".
             myBoxID = "0"
+            myPassword = ""
+            mySmbEncryption = COMMON_OFF
             myGenFormatAutoCnv = COMMON_OFF
         End Sub
 
@@ -59,6 +94,8 @@ Namespace Address.Parameter
                 .BoxID = Me.BoxID
                 'V70L5000-0006 Start
                 .GenFormatAutoCnv = Me.GenFormatAutoCnv
+                .Password = Me.Password
+                .SmbEncryption = Me.SmbEncryption
                 'V70L5000-0006 End
             End With
             Return objInfo
@@ -80,6 +117,12 @@ Namespace Address.Parameter
 
                 'V70L5000-0006 Start
                 If Not Me.GenFormatAutoCnv.Equals(.GenFormatAutoCnv) Then
+                    Return False
+                End If
+                If Not String.Equals(Me.Password, .Password) Then
+                    Return False
+                End If
+                If Not String.Equals(Me.SmbEncryption, .SmbEncryption) Then
                     Return False
                 End If
                 'V70L5000-0006 End

@@ -95,6 +95,19 @@ Public Class CAuthDeviceSetting
     End Set
   End Property
 
+  Private myIccAuthenticatonSetting As New Parameter.CIccAuthenticationSetting
+  ''' <summary>
+  ''' Iccカード設定情報
+  ''' </summary>
+  Public Property IccAuthenticatonSetting() As Parameter.CIccAuthenticationSetting
+    Get
+      Return Me.myIccAuthenticatonSetting
+    End Get
+    Set(ByVal Value As Parameter.CIccAuthenticationSetting)
+      Me.myIccAuthenticatonSetting = Value
+    End Set
+  End Property
+
   Public Function Copy() As CAuthDeviceSetting
     Dim copyobj As New CAuthDeviceSetting
 
@@ -106,6 +119,7 @@ Public Class CAuthDeviceSetting
 
       .PrinterJobStoreMode = Me.PrinterJobStoreMode
       .LoadAuthDeviceName = Me.LoadAuthDeviceName
+      .IccAuthenticatonSetting = Me.IccAuthenticatonSetting.Copy()
     End With
 
     Return copyobj

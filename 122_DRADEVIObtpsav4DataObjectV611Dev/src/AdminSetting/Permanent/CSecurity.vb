@@ -37,6 +37,7 @@ Namespace AdminSetting.Permanent
 		Private myPkiMode As String
 		Private myImageLogSendMode As String
 		Private myDeleteGenFormatInterval As String
+		Private mySimpleSecurityEnable As String
 
 		''' <summary>
 		''' Values of SecurityLevel. IsSerurityLevelHigh treats every value other than None as high.
@@ -390,6 +391,15 @@ Namespace AdminSetting.Permanent
 			End Set
 		End Property
 
+		Public Property SimpleSecurityEnable() As String
+			Get
+				Return mySimpleSecurityEnable
+			End Get
+			Set(ByVal Value As String)
+				mySimpleSecurityEnable = Value
+			End Set
+		End Property
+
 		Public Property DeleteGenFormatInterval() As String
 			Get
 				Return myDeleteGenFormatInterval
@@ -442,6 +452,7 @@ Namespace AdminSetting.Permanent
 			Me.myPkiMode = "Off"
 			Me.myImageLogSendMode = "Off"
 			Me.myDeleteGenFormatInterval = "Off"
+			Me.mySimpleSecurityEnable = COMMON_OFF
 		End Sub
 
 		''' <summary>
@@ -482,6 +493,7 @@ Namespace AdminSetting.Permanent
 				.PkiMode = Me.PkiMode
 				.ImageLogSendMode = Me.ImageLogSendMode
 				.DeleteGenFormatInterval = Me.DeleteGenFormatInterval
+				.SimpleSecurityEnable = Me.SimpleSecurityEnable
 
 			End With
 			Return obj
@@ -524,6 +536,7 @@ Namespace AdminSetting.Permanent
 				If Not Me.PkiMode.Equals(.PkiMode) Then Return False
 				If Not Me.ImageLogSendMode.Equals(.ImageLogSendMode) Then Return False
 				If Not Me.DeleteGenFormatInterval.Equals(.DeleteGenFormatInterval) Then Return False
+				If Not Me.SimpleSecurityEnable.Equals(.SimpleSecurityEnable) Then Return False
 			End With
 
 			Return True

@@ -122,6 +122,7 @@ Namespace UserAuth.Parameter
         ''' 送信先制約設定.
         ''' </summary>
         ''' <remarks></remarks>
+        Private myEnableURLDestination As String
         Private mySendAddressLimit As String
 
         ''' <summary>
@@ -470,6 +471,18 @@ Namespace UserAuth.Parameter
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
+        ''' <summary>
+        ''' URL送信先制約設定.
+        ''' </summary>
+        Public Property EnableURLDestination() As String
+            Get
+                Return Me.myEnableURLDestination
+            End Get
+            Set(ByVal value As String)
+                Me.myEnableURLDestination = value
+            End Set
+        End Property
+
         Public Property SendAddressLimit() As String
             Get
                 Return Me.mySendAddressLimit
@@ -611,6 +624,7 @@ Namespace UserAuth.Parameter
             ' SendAddressLimit starts empty rather than "Off". IsSendAddressLimit reads that as
             ' False, and the text stays empty until the setter runs.
             mySendAddressLimit = ""
+            myEnableURLDestination = COMMON_OFF
             myMiddleServerUse = COMMON_OFF
             myAuthCardIDAddition = COMMON_OFF
             myCountRemoteManagement = COMMON_OFF
@@ -656,6 +670,7 @@ Namespace UserAuth.Parameter
                 .ServerSetting = Me.ServerSetting.Copy
                 .EnableHomeAddress = Me.EnableHomeAddress
                 .SendAddressLimit = Me.SendAddressLimit
+                .EnableURLDestination = Me.EnableURLDestination
                 .AuthCasheFunction = Me.AuthCasheFunction
                 .CounterManagement = Me.CounterManagement
                 .CounterLimit = Me.CounterLimit
@@ -746,6 +761,10 @@ Namespace UserAuth.Parameter
                 End If
 
                 If Not Me.SendAddressLimit.Equals(.SendAddressLimit) Then
+                    Return False
+                End If
+
+                If Not Me.EnableURLDestination.Equals(.EnableURLDestination) Then
                     Return False
                 End If
 

@@ -24,9 +24,9 @@ Namespace SdkLibV611.ComSequence
         Private m_CanRestoreUserAuthData As Boolean = False
 
         Public Event NextProgress(ByVal Value As Double) Implements IComExecutable.NextProgress
-        Public Event PauseProgress() Implements IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
 
         ''' <summary>
@@ -43,7 +43,7 @@ Namespace SdkLibV611.ComSequence
             m_CanRestoreUserAuthData = _CanRestoreUserAuthData
         End Sub
 
-      Public Property Device() As DataObjectV611.CDevice
+      Public Property Device() As DataObjectV611.CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -52,7 +52,7 @@ Namespace SdkLibV611.ComSequence
             End Set
         End Property
         '2016.0829 start   XCD0083-001
-        Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return MyBase.m_DeviceManagementInfo
             End Get
@@ -111,7 +111,7 @@ Namespace SdkLibV611.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -233,13 +233,13 @@ Namespace SdkLibV611.ComSequence
                 ' start. Code and number password modes drop the user list, track mode drops the
                 ' track list, and E_NONE keeps both lists.
                 Select Case .DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_NONE
+                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                         ' None
-                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_CODE_PASSWORD,
-                        DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_NUMBER_PASSWORD
+                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount,
+                        DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         'ÇÒÉâÅ[Éhñ≥ÇµÇ»ÇÁÉäÉXÉgÇ™Ç»Ç¢ÅB
                         .DeviceDataB02.Authentication.UserCollection.Clear()
-                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.E_TRACK
+                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                         .DeviceDataB02.Authentication.TrackCollection.Clear()
                 End Select
             End With

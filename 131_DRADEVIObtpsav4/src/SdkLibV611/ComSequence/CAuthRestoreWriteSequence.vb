@@ -19,7 +19,7 @@ Namespace SdkLibV611.ComSequence
     ''' public user and the operation level, and the re-read result ends up in Device.
     ''' </summary>
     Public Class CAuthRestoreWriteSequence
-        Inherits DRADEVIO.bt.psa.v4.SdkLibV611.CSdkSequence
+        Inherits DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.CSdkSequence
         Implements DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.IComExecutable
         Private m_ResultDevice As CDevice
         Private m_NoAuthDevice As CDevice
@@ -52,7 +52,7 @@ Namespace SdkLibV611.ComSequence
         ''' <summary>
         ''' Holds nothing useful until Execute has run. Afterwards it holds the result device.
         ''' </summary>
-        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV611.CDevice
+        Public Property Device() As DRADEVIO.bt.psa.v4.DataObjectV611.CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -61,7 +61,7 @@ Namespace SdkLibV611.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.ISubSequence.DeviceManagementInfo
+        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -187,17 +187,17 @@ Namespace SdkLibV611.ComSequence
 
         End Sub
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Overloads Property LastErrorInfo() As ESDKLIBERROR Implements DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.IComExecutable.LastErrorInfo
+        Public Overloads Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
-            Set(ByVal Value As ESDKLIBERROR)
+            Set(ByVal Value As CSdkSequence.ESDKLIBERROR)
                 m_LastError = Value
             End Set
         End Property
@@ -845,7 +845,7 @@ Namespace SdkLibV611.ComSequence
 
         '2009/06/23 for Mantis2043
         '機器選択画面等で使用する再取得データ読込が終了した時発生するイベント
-        Public Event NextDevice() Implements DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.IComExecutable.NextDevice
 
 
         Private Function IsConflictCardAuth4NotRestoreDevice(ByVal _UseInfo As CUserInfo, ByVal _CurrentDevice As CDeviceData) As Boolean
@@ -965,32 +965,32 @@ Namespace SdkLibV611.ComSequence
         Private Function UserEditForCardType(ByRef _User As CUserInfo, ByVal deviceAuthType As DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
 
             Select Case deviceAuthType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeBioAuth
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeBioAuth Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeFelica
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeFelica Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeMifare
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeMifare Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeHid
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeHid Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeFcfGeneral
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeFcfGeneral Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeFcfCampus
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeFcfCampus Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeSsfc
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeSsfc Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeLegicpid
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeLegicpid Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeMifarepid
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeMifarepid Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeHidIClass
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeHidIClass Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeFelicaPrivate
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeFelicaPrivate Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeMULTIPLE
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeMULTIPLE Then Return True
-                Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeAndroid
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.AuthDataTypeAndroid Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Biometric Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Felica Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Mifare Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Hid Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfGeneral Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfCampus Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Ssfc Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.LegicPid Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.MifarePid Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.HidIClass Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Multiple Then Return True
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Android
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Android Then Return True
             End Select
 
             Return False
@@ -1019,10 +1019,10 @@ Namespace SdkLibV611.ComSequence
 
                         Dim DeviceAuthType As CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType()
                         Dim DeviceAuthType2 As CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType2()
-                        Dim PrivilegedAuthType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeNone
+                        Dim PrivilegedAuthType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None
                         Select Case DeviceAuthType
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeBioAuth
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 '2017.07.05 FT-8982 バイオデバイスタイプが異なり復元又はコピーを行った場合、復元前の情報を消去する。
                                 If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType <> _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
@@ -1031,7 +1031,7 @@ Namespace SdkLibV611.ComSequence
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
                             ' No card or biometric type: the user data is left unchanged.
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeNone
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.None
                                 'ユーザー名 + パスワード のみをサポート
                             Case Else
                                 ' The primary device type is tried first. The second type is tried
@@ -1039,7 +1039,7 @@ Namespace SdkLibV611.ComSequence
                                 ' user.
                                 If UserEditForCardType(oUserInfo, DeviceAuthType) Then
                                     PrivilegedAuthType = DeviceAuthType
-                                ElseIf DeviceAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeBioAuth OrElse DeviceAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeNone Then
+                                ElseIf DeviceAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.Biometric OrElse DeviceAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.None Then
                                     If UserEditForCardType(oUserInfo, DeviceAuthType2) Then
                                         PrivilegedAuthType = DeviceAuthType2
                                     End If
@@ -1050,74 +1050,74 @@ Namespace SdkLibV611.ComSequence
                         ' cleared when the user's CardType string differs from it.
                         Select Case PrivilegedAuthType
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeFelica
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                 If Not (oUserInfo.UserAuthData.CardType = "Felica") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeMifare
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                 If Not (oUserInfo.UserAuthData.CardType = "Mifare") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeHid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                                 If Not (oUserInfo.UserAuthData.CardType = "Hid") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeFcfGeneral
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                 If Not (oUserInfo.UserAuthData.CardType = "FcfGeneral") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeFcfCampus
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                 If Not (oUserInfo.UserAuthData.CardType = "FcfCampus") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeSsfc
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                                 If Not (oUserInfo.UserAuthData.CardType = "Ssfc") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeLegicpid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                                 If Not (oUserInfo.UserAuthData.CardType = "LegicPid") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeMifarepid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                                 If Not (oUserInfo.UserAuthData.CardType = "MifarePid") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeFelicaPrivate
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                                 If Not (oUserInfo.UserAuthData.CardType = "FelicaPrivate") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeHidIClass
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                 If Not (oUserInfo.UserAuthData.CardType = "HidIClass") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeMULTIPLE
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                 If Not (oUserInfo.UserAuthData.CardType = "Multiple") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     oUserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.AuthDataTypeAndroid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                                 If Not (oUserInfo.UserAuthData.CardType = "Android") Then
                                     oUserInfo.AuthUserSetting.CardAuthData = Nothing
                                     oUserInfo.AuthUserSetting.BiometricAuthData = Nothing
@@ -1144,7 +1144,7 @@ Namespace SdkLibV611.ComSequence
         End Function
 
 
-        Public Overloads WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption Implements DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.IComExecutable.BoxDeleteOption
+        Public Overloads WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption
             Set(ByVal value As CSdkSequence.EUserBoxDeleteOption)
                 myBoxDeleteOption = value
             End Set

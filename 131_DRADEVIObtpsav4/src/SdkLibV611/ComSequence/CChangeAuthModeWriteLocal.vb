@@ -25,9 +25,9 @@ Namespace SdkLibV611.ComSequence
             Dim EstietAuthMode As DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple = targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim NewAuthMode As DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple = targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-            If (EstietAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackID) AndAlso (NewAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackNameAndPassword) Then
+            If (EstietAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password) AndAlso (NewAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account) Then
                 isSimpleAuth = True
-            ElseIf (EstietAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackNameAndPassword) AndAlso (NewAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackID) Then
+            ElseIf (EstietAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account) AndAlso (NewAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password) Then
                 isSimpleAuth = True
             Else
                 isSimpleAuth = False
@@ -41,7 +41,7 @@ Namespace SdkLibV611.ComSequence
             Dim Count As Integer = 0
             ' An empty track collection makes this loop run zero times.
             For Count = 0 To trackCollection.Count - 1
-                If NewAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackID Then
+                If NewAuthMode = DataObjectV611.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
                     ' To TrackID: a password "1234" becomes the track name "1234", and the track
                     ' info is set to "".
                     trackCollection.Item(Count).TrackSetting.TrackName = trackCollection.Item(Count).TrackSetting.TrackPassword
@@ -118,10 +118,10 @@ Namespace SdkLibV611.ComSequence
                 m_targetDevice.DeviceDataB02.Authentication = m_targetDevice.DeviceData.Authentication.Copy
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                     ' With authentication OFF no boxes or lists change.
-                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.OFF
+                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     ' In admin modes, private boxes of type "User" are deleted or made public with
                     ' their user name cleared, and the user list is emptied.
-                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.ADMIN, DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.ADMINANDBOXPIN
+                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         ' Walks the list from the end because RemoveAt shifts later items down.
                         ' Counting upward would skip the box that follows each removed one.
                         For j = Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
@@ -138,7 +138,7 @@ Namespace SdkLibV611.ComSequence
                         Me.m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
                     ' In USER mode, private boxes of type "Group" are deleted or made public with
                     ' their TrackID cleared, and the track list is emptied.
-                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER
+                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                         For j = Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             If Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(j).ComInf.BoxAttribute.Attribute = "Private" _
                             AndAlso Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(j).ComInf.BoxAttribute.BoxType = "Group" Then
@@ -294,7 +294,7 @@ Namespace SdkLibV611.ComSequence
                 Return Me.myLogger.FileName
             End Get
         End Property
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
         Private m_ResultDevice As DRADEVIO.bt.psa.v4.DataObjectV611.CDevice
         Private m_ExecuteResult As Boolean
         Private m_Parent As System.Windows.Forms.Form
@@ -305,7 +305,7 @@ Namespace SdkLibV611.ComSequence
         ''' BoxDeleteOption to E_Delete.
         ''' </summary>
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
-        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+        Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption
             Set(ByVal value As EUserBoxDeleteOption)
 
                 Me.myBoxDeleteOption = value

@@ -371,7 +371,7 @@ Public Class CChangeAuthModeWriteSequence
             End If
 
             '後：簡易追跡モード＝グループ
-            If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.E_NONE Then
+            If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None Then
 
                 ' Group boxes are handed to tracks whenever DeviceData's simple track mode is not
                 ' E_NONE, even when user authentication is off.
@@ -513,9 +513,9 @@ Public Class CChangeAuthModeWriteSequence
         Dim trackVisiblityB02 As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
         Dim trackVisiblityB01 As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-        If trackVisiblityB02 = CAuthSetting.ETrackModeSimple.E_Name AndAlso trackVisiblityB01 = CAuthSetting.ETrackModeSimple.E_Password Then
+        If trackVisiblityB02 = CAuthSetting.ETrackModeSimple.Password AndAlso trackVisiblityB01 = CAuthSetting.ETrackModeSimple.Account Then
             onoffFlag = True
-        ElseIf trackVisiblityB02 = CAuthSetting.ETrackModeSimple.E_Password AndAlso trackVisiblityB01 = CAuthSetting.ETrackModeSimple.E_Name Then
+        ElseIf trackVisiblityB02 = CAuthSetting.ETrackModeSimple.Account AndAlso trackVisiblityB01 = CAuthSetting.ETrackModeSimple.Password Then
             onoffFlag = True
         End If
 
@@ -525,7 +525,7 @@ Public Class CChangeAuthModeWriteSequence
 
         Dim trackInfoColl As CTrackInfoCollection = device.DeviceData.Authentication.TrackCollection
         For i As Integer = 0 To trackInfoColl.Count - 1
-            If trackVisiblityB01 = CAuthSetting.ETrackModeSimple.E_Name Then
+            If trackVisiblityB01 = CAuthSetting.ETrackModeSimple.Password Then
                 trackInfoColl.Item(i).TrackSetting.TrackName = trackInfoColl.Item(i).TrackSetting.TrackPassword
                 trackInfoColl.Item(i).TrackSetting.TrackInfo = ""
             Else
@@ -769,7 +769,7 @@ Public Class CChangeAuthModeWriteSequence
             sID = (i + 1).ToString()
             oTrackInfoCollection(i).TrackSetting.TrackID = sID
             oTrackInfoCollection(i).TrackCounter.TrackID = sID
-            oTrackInfoCollection(i).EditFlag = CommonEnumDefine.EEditFlag.UPDATE
+            oTrackInfoCollection(i).EditFlag = CommonEnumDefine.EEditFlag.Modified
 
             oTrackIDLinkTable(sOriginalID) = sID
 
@@ -814,7 +814,7 @@ Public Class CChangeAuthModeWriteSequence
             oUserInfoCollection(i).AuthUserSetting.AuthNo = sID
             oUserInfoCollection(i).AuthCounter.AuthNo = sID
 
-            oUserInfoCollection(i).EditFlag = CommonEnumDefine.EEditFlag.UPDATE
+            oUserInfoCollection(i).EditFlag = CommonEnumDefine.EEditFlag.Modified
 
         Next
     End Sub
@@ -850,7 +850,7 @@ Public Class CChangeAuthModeWriteSequence
         Return False
     End Function
 
-    Public Property Device() As CDevice
+    Public Property Device() As CDevice Implements IComExecutable.Device
         Get
             Return m_ResultDevice
         End Get
@@ -859,13 +859,13 @@ Public Class CChangeAuthModeWriteSequence
         End Set
     End Property
 
-    Public ReadOnly Property ExecuteResult As Boolean
+    Public ReadOnly Property ExecuteResult As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_ExecuteResult
         End Get
     End Property
 
-    Public Property Parent As Form
+    Public Property Parent As Form Implements IComExecutable.Parent
 
         Set(value As Form)
             Me.m_Parent = value
@@ -953,7 +953,7 @@ Public Class CChangeAuthModeWriteSequence
         m_Parent.Enabled = IsEnable
     End Sub
 
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' Only E_Delete changes what the deletion calls in WriteDeviceInfo pass. Every other value,

@@ -665,7 +665,7 @@ Namespace SdkLibV611.ComSequence
                 Dim changed As String = (iCount + 1).ToString
                 oTrackInfoCollection.Item(iCount).TrackSetting.TrackID = changed
                 oTrackInfoCollection.Item(iCount).TrackCounter.TrackID = changed
-                oTrackInfoCollection.Item(iCount).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edited
+                oTrackInfoCollection.Item(iCount).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' If two tracks share an old ID, the later one wins in the link table.
                 oTrackIDLinkTable(key) = changed
             Next
@@ -704,7 +704,7 @@ Namespace SdkLibV611.ComSequence
                 Dim changed As String = (iCount + 1).ToString
                 oUserInfoCollection.Item(iCount).AuthUserSetting.AuthNo = changed
                 oUserInfoCollection.Item(iCount).AuthCounter.AuthNo = changed
-                oUserInfoCollection.Item(iCount).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edited
+                oUserInfoCollection.Item(iCount).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
             Next
         End Sub
 
@@ -802,7 +802,7 @@ Namespace SdkLibV611.ComSequence
             m_Parent.Enabled = IsEnable
         End Sub
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         Private Function isLoadFromDevice(ByVal _DeviceManagementInfo As CDeviceManagementInfo) As Boolean
             ' True if any one of Common, Authentication or Address is loaded from the device.

@@ -380,13 +380,13 @@ Public Class CDetailInfoWriteSequence
                     ' Resetting EditFlag to NoEdit makes WriteAuthData and WriteAuthDataByPackage
                     ' write the authentication device setting. They call
                     ' WriteDevicePermanentSetting_Authentication only when EditFlag is NoEdit.
-                    If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NoEdit Then
-                        m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                    If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Then
+                        m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                     End If
                 End If
                 If modifiedStatus = False Then
                     For index As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                        If m_targetDevice.DeviceData.Authentication.UserCollection(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                        If m_targetDevice.DeviceData.Authentication.UserCollection(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             modifiedStatus = True
                             Exit For
                         End If
@@ -394,7 +394,7 @@ Public Class CDetailInfoWriteSequence
                 End If
                 If modifiedStatus = False Then
                     For index As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                        If m_targetDevice.DeviceData.Authentication.TrackCollection(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                        If m_targetDevice.DeviceData.Authentication.TrackCollection(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             modifiedStatus = True
                             Exit For
                         End If
@@ -547,7 +547,7 @@ Public Class CDetailInfoWriteSequence
                 End If
                 If Not authModified Then
                     For index As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                        If Me.m_targetDevice.DeviceData.Authentication.UserCollection(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                        If Me.m_targetDevice.DeviceData.Authentication.UserCollection(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             authModified = True
                             Exit For
                         End If
@@ -555,7 +555,7 @@ Public Class CDetailInfoWriteSequence
                 End If
                 If Not authModified Then
                     For index As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                        If Me.m_targetDevice.DeviceData.Authentication.TrackCollection(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                        If Me.m_targetDevice.DeviceData.Authentication.TrackCollection(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             authModified = True
                             Exit For
                         End If
@@ -607,7 +607,7 @@ Public Class CDetailInfoWriteSequence
 
         End If
     End Sub
-    Public Function ConfirmAdmin(m_DeviceManagementInfo As DeviceManagement.CDeviceManagementInfo) As Boolean Implements IComExecutable.ConfirmAdmin
+    Public Function ConfirmAdmin(m_DeviceManagementInfo As DeviceManagement.CDeviceManagementInfo) As Boolean
 
     End Function
 
@@ -726,7 +726,7 @@ Public Class CDetailInfoWriteSequence
         RaiseEvent PauseProgress(True)
     End Sub
 
-    Public ReadOnly Property LogFileName As String
+    Public ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
         Get
             If Me.myLogger Is Nothing Then
                 Return ""
@@ -774,8 +774,8 @@ Public Class CDetailInfoWriteSequence
         End If
 
         '簡単設定がセットされていれば認証モードのチェックを行う
-        If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.unknown OrElse
-            Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.unknown Then
+        If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse
+            Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
             ' When a simple mode is set in DeviceDataB02, the edited mode must pass
             ' IsSameAuthModeForDetailWrite; otherwise CONFLICT_AUTHMODE_CHANGE is set.
             If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting) = False Then
@@ -858,7 +858,7 @@ Public Class CDetailInfoWriteSequence
             registUserList = CAuthDataUtility.CreateRegistUserListOmitIcCard(Me.m_targetDevice)
 
             '認証デバイス設定の書込：EditFlagを見る
-            If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NoEdit Then
+            If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Then
                 ' Written only when EditFlag is NoEdit; WriteDeviceInfo sets NoEdit when the
                 ' authentication data changed.
                 If Me.WriteDevicePermanentSetting_Authentication = False Then
@@ -1033,7 +1033,7 @@ Public Class CDetailInfoWriteSequence
                     Me.isGoodId(_UserInfo.AuthUserSetting.TrackID) Then
                     _TrackInfo = trackList.ItemByTrackID(CInt(_UserInfo.AuthUserSetting.TrackID))
                 End If
-                If _TrackInfo Is Nothing OrElse _TrackInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If _TrackInfo Is Nothing OrElse _TrackInfo.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     _UserInfo.AuthUserSetting.TrackName = ""
                     _UserInfo.AuthUserSetting.TrackID = ""
                 End If
@@ -2245,8 +2245,8 @@ Public Class CDetailInfoWriteSequence
         End If
 
         '簡単設定がセットされていれば認証モードのチェックを行う
-        If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.unknown OrElse
-            Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.unknown Then
+        If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None OrElse
+            Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
             If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting) = False Then
                 LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
                 Return False
@@ -2343,7 +2343,7 @@ Public Class CDetailInfoWriteSequence
             deleteTrackList = CAuthDataUtility.CreateDeleteTrackList(Me.m_targetDevice)
             '20161020_FT No.203 MOD_END 
             '認証デバイス設定の書込：EditFlagを見る
-            If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NoEdit Then
+            If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Then
                 If Me.WriteDevicePermanentSetting_Authentication = False Then
                     LastError = ESDKLIBERROR.SET_AUTHSETTING
                     Return False
@@ -2527,7 +2527,7 @@ Public Class CDetailInfoWriteSequence
 
 #Region "IComExecutable メンバー"
 
-    Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public WriteOnly Property BoxDeleteOption As EUserBoxDeleteOption
         Set(value As EUserBoxDeleteOption)
             myBoxDeleteOption = value
         End Set

@@ -33,7 +33,7 @@ Namespace SdkLibV611.ComSequence
             Me.m_targetDevice = _TargetDevice.Copy
         End Sub
 
-        Public Property Device() As DataObjectV611.CDevice
+        Public Property Device() As DataObjectV611.CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -42,7 +42,7 @@ Namespace SdkLibV611.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements bt.psa.v4.SdkLibV611.IComExecutable.DeviceManagementInfo
+        Public Property DeviceManagementInfo() As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -51,7 +51,7 @@ Namespace SdkLibV611.ComSequence
             End Set
         End Property
 
-        Public Sub Execute() Implements SdkLibV611.IComExecutable.Execute
+        Public Sub Execute() Implements IComExecutable.Execute
 
             Try
                 ' Lets the form process pending messages before the blocking sequence starts.
@@ -77,13 +77,13 @@ Namespace SdkLibV611.ComSequence
         End Sub
 
         Private m_ExecuteResult As Boolean
-        Public ReadOnly Property ExecuteResult() As Boolean Implements SdkLibV611.IComExecutable.ExecuteResult
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR Implements bt.psa.v4.SdkLibV611.IComExecutable.LastErrorInfo
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return Me.LastError
             End Get
@@ -92,7 +92,7 @@ Namespace SdkLibV611.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String Implements bt.psa.v4.SdkLibV611.IComExecutable.LastOpenAPIErrorDetail
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 ' Returns a single space, not an empty string, when no fault was recorded.
                 If m_Fault Is Nothing Then Return " "
@@ -103,7 +103,7 @@ Namespace SdkLibV611.ComSequence
             End Set
         End Property
 
-        Public Property LastSdkErrorInfo() As Integer Implements bt.psa.v4.SdkLibV611.IComExecutable.LastSdkErrorInfo
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 If m_Fault IsNot Nothing Then
                     Return m_Fault.faultcode
@@ -119,17 +119,17 @@ Namespace SdkLibV611.ComSequence
         ''' <summary>
         ''' ログファイルのファイル名
         ''' </summary>
-        Public ReadOnly Property LogFileName() As String Implements SdkLibV611.IComExecutable.LogFileName
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then Return ""
                 Return Me.myLogger.FileName
             End Get
         End Property
 
-        Public Event NextProgress(ByVal milestone As Double) Implements SdkLibV611.IComExecutable.NextProgress
+        Public Event NextProgress(ByVal milestone As Double) Implements IComExecutable.NextProgress
 
         Private m_Parent As Windows.Forms.Form
-        Public Property Parent() As Windows.Forms.Form Implements SdkLibV611.IComExecutable.Parent
+        Public Property Parent() As Windows.Forms.Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -138,9 +138,9 @@ Namespace SdkLibV611.ComSequence
             End Set
         End Property
 
-        Public Event PauseProgress(ByVal flag As Boolean) Implements SdkLibV611.IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal flag As Boolean) Implements IComExecutable.PauseProgress
 
-        Private Event TaskEnd() Implements SdkLibV611.IComExecutable.TakEnd
+        Private Event TaskEnd() Implements IComExecutable.TakEnd
 
         ''' <summary>
         ''' 機器再起動シーケンス
@@ -284,7 +284,7 @@ Namespace SdkLibV611.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public Event NextDevice(ByVal sStatus As String) Implements SdkLibV611.IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' Must stay Public, because GetMethod without binding flags finds only public methods.

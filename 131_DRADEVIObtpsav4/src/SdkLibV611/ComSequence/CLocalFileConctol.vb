@@ -178,7 +178,7 @@ Namespace SdkLibV611.ComSequence
 
                     Dim abbr As New DataObjectV611.Device.Address.CAbbr
                     abbr.AbbrNo = i.ToString("D3")
-                    abbr.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
+                    abbr.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .AbbrCollection.Add(abbr.Copy)
 
                 Next
@@ -188,7 +188,7 @@ Namespace SdkLibV611.ComSequence
 
                     Dim groupAbbr As New DataObjectV611.Device.Address.CGroupAbbr
                     groupAbbr.GroupAbbrNo = i.ToString("D3")
-                    groupAbbr.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
+                    groupAbbr.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .GroupAbbrCollection.Add(groupAbbr.Copy)
 
                 Next
@@ -198,7 +198,7 @@ Namespace SdkLibV611.ComSequence
 
                     Dim programKey As New DataObjectV611.Device.Address.CProgramKey
                     programKey.KeyNo = i.ToString("D3")
-                    programKey.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
+                    programKey.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .ProgramKeyCollection.Add(programKey.Copy)
 
                 Next
@@ -271,16 +271,16 @@ Namespace SdkLibV611.ComSequence
                     Dim _Abbr As DataObjectV611.Device.Address.CAbbr = _Device.DeviceData.Address.AbbrCollection(i)
 
                     Select Case _Abbr.EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add,
-                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Untouched
-                            _Abbr.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                            _Abbr.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' A deleted slot is replaced by an empty entry that keeps its number with
                         ' flag None, so the slot reads as unused.
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' 初期状態に戻す
                             Dim _AbbrNew As New DataObjectV611.Device.Address.CAbbr With {.AbbrNo = _Abbr.AbbrNo _
-                                                                                          , .EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None}
+                                                                                          , .EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                             _Abbr = _AbbrNew
 
                     End Select
@@ -297,14 +297,14 @@ Namespace SdkLibV611.ComSequence
                     Dim _GroupAbbr As DataObjectV611.Device.Address.CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(i)
 
                     Select Case _GroupAbbr.EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add,
-                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Untouched
-                            _GroupAbbr.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                            _GroupAbbr.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' 初期状態に戻す
                             Dim _GroupAbbrNew As New DataObjectV611.Device.Address.CGroupAbbr With {.GroupAbbrNo = _GroupAbbr.GroupAbbrNo _
-                                                                                                    , .EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None}
+                                                                                                    , .EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                             _GroupAbbr = _GroupAbbrNew
 
                     End Select
@@ -320,14 +320,14 @@ Namespace SdkLibV611.ComSequence
                     Dim _ProgramKey As DataObjectV611.Device.Address.CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(i)
 
                     Select Case _ProgramKey.EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add,
-                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Untouched
-                            _ProgramKey.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                            _ProgramKey.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' 初期状態に戻す
                             Dim _ProgramKeyNew As New DataObjectV611.Device.Address.CProgramKey With {.KeyNo = _ProgramKey.KeyNo _
-                                                                                                     , .EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None}
+                                                                                                     , .EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                             _ProgramKey = _ProgramKeyNew
 
                     End Select
@@ -349,10 +349,10 @@ Namespace SdkLibV611.ComSequence
                     ' Users flagged Add, Untouched or Modify are all marked Modify. Any other
                     ' flag, including Delete, is left for the removal pass below.
                     Select Case _User.EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Untouched, _
-                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-                            _User.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                            _User.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         Case Else
                             Continue For
@@ -368,7 +368,7 @@ Namespace SdkLibV611.ComSequence
                     Dim _User As DataObjectV611.Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection(i)
 
                     Select Case _User.EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .DeviceData.Authentication.UserCollection.RemoveAt(i)
                     End Select
 
@@ -391,10 +391,10 @@ Namespace SdkLibV611.ComSequence
                     ' Tracks follow the same rules as users: Add, Untouched and Modify become
                     ' Modify, and other flags are left for removal.
                     Select Case _Track.EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Untouched, _
-                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-                            _Track.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                            _Track.EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         Case Else
                             Continue For
@@ -407,7 +407,7 @@ Namespace SdkLibV611.ComSequence
 
                     Dim _Track As DataObjectV611.Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection(i)
                     Select Case _Track.EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .DeviceData.Authentication.TrackCollection.RemoveAt(i)
                     End Select
                 Next

@@ -67,43 +67,43 @@ Namespace SdkLibV611.ComSequence
                         Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             strDeviceAuthMethod = "BiometricAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_HID
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_HID_Conv
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_Iclass
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_JR_EAST
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_Legic
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_NFC_Sony
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_MifareDesfireEV3
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_MifareDesfireEV3_Conv
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_MifareDesfireEV2_LEGIC
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_MifareDesfireEV2
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_FCF
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Card_Pasmo_Suica
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             strDeviceAuthMethod = "CardAuth"
                             Exit Select
                         Case Else
@@ -221,7 +221,7 @@ Namespace SdkLibV611.ComSequence
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         package.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                         Exit Select
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Simple
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.None
                         ' Any type other than Biometric or Simple is uploaded as card data.
                         Return True
                     Case Else

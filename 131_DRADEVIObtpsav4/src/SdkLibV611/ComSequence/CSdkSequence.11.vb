@@ -169,7 +169,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only entries whose EditFlag is None are sent. Other flags are skipped but still
                 ' advance the progress position.
-                If targetTrack.EditFlag = CEnumDefine.EEditFlag.None Then  'Track設定を送信する
+                If targetTrack.EditFlag = CEnumDefine.EEditFlag.Modified Then  'Track設定を送信する
 
                     RaiseEvent NowExcutingStatus(sProgressMsg + CStr(ii + 1) + sPostMsg)
 
@@ -437,7 +437,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only entries flagged Add are sent. All others are skipped but still count in the
                 ' progress numbers.
-                If targetTrack.EditFlag = CEnumDefine.EEditFlag.Add Then  'Track設定を送信する
+                If targetTrack.EditFlag = CEnumDefine.EEditFlag.Appended Then  'Track設定を送信する
 
                     RaiseEvent NowExcutingStatus(sProgressMsg + CStr(ii + 1) + sPostMsg)
                     ' TrackID is set to "0" whatever the entry held, before its message is built.

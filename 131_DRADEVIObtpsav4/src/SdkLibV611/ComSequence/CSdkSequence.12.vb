@@ -27,12 +27,6 @@ Namespace SdkLibV611.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
 
-        <System.CLSCompliant(False)>
-        Protected m_Req As AppRequest
-
-        <System.CLSCompliant(False)>
-        Protected m_OapVersion As ExVersion
-
         ' イベント通知用のデリゲート
 #Region "アドレス帳メイン処理"
         ''' <summary>
@@ -191,7 +185,7 @@ Namespace SdkLibV611.ComSequence
                     Dim abbr As CAbbr = abbrList.Item(currentObjCount)
                     ' Only entries flagged Edited are sent. All other entries are passed over
                     ' without a log line.
-                    If (abbr.EditFlag = CEnumDefine.EEditFlag.Edited) Then
+                    If (abbr.EditFlag = CEnumDefine.EEditFlag.Appended) Then
 
 
                         ' 挿入の場合

@@ -252,7 +252,7 @@ Partial Public MustInherit Class CSdkSequence
                 grpAbbr = grpList(idx)
                 ' Only entries flagged Update are sent. Other entries are skipped without a log
                 ' line and do not count as targets.
-                If grpAbbr.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If grpAbbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     targetCount += 1
                     groupMsg = groupMsg.Replace("<SendGroup />", "")
                     groupMsg = CMessageUtility.GetGroupAbbrMessage(grpAbbr, m_MessageNamespace)

@@ -58,7 +58,7 @@ Namespace SdkLibV611.ComSequence
                 ' are skipped.
                 For i As Integer = 0 To pgList.Count - 1
                     Dim msgconent As Device.Address.CProgramKey = pgList(i)
-                    If Not msgconent.EditFlag = Device.Common.CEnumDefine.EEditFlag.Non Then
+                    If Not msgconent.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                         failforRegistProgramKey = failforRegistProgramKey + 1
                         Dim RegistMsg As String = CMessageUtility.GetProgramKeyMessage(msgconent, m_MessageNamespace, IsMac)
                         Const reqbaseData As String = "<AppReqSetProgramKey><RequestItem>ProgramKey</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><CreateCondition><Auto>{1}</Auto><OverWrite>{2}</OverWrite></CreateCondition>{3}</AppReqSetProgramKey>"
@@ -309,7 +309,7 @@ Namespace SdkLibV611.ComSequence
                 For i As Integer = 0 To Me.m_targetDevice.DeviceData.Address.AbbrCollection.Count - 1
                     Dim entry As Device.Address.CAbbr = Me.m_targetDevice.DeviceData.Address.AbbrCollection(i)
                     ' Only edited entries whose send mode is a box get a public box.
-                    If entry.EditFlag <> Device.Common.CEnumDefine.EEditFlag.Non AndAlso entry.IsSendModeTypeBox Then
+                    If entry.EditFlag <> Device.Common.CEnumDefine.EEditFlag.Registered AndAlso entry.IsSendModeTypeBox Then
 
                         ' Progress is advanced before the request, so it counts attempts. With the
                         ' default step of 0, the event is still raised but the value does not
@@ -388,7 +388,7 @@ Namespace SdkLibV611.ComSequence
                 For Each ab As Device.Address.CAbbr In Me.m_targetDevice.DeviceDataB02.Address.AbbrCollection
                     ' Only entries marked Update are checked. The link flags are only ever set to
                     ' True here, never cleared.
-                    If ab.EditFlag = Device.Common.CEnumDefine.EEditFlag.Update Then
+                    If ab.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                         If tsiParam.IsLinkedToAbbr(ab.AbbrNo) Then
                             ab.IsLinkedToTsi = True
                         End If
@@ -409,7 +409,7 @@ Namespace SdkLibV611.ComSequence
             ' This returns True only when the simple auth mode is PrinterJob, the track mode is
             ' not combined with user authentication, an auth device is supported and printer job
             ' store mode is on.
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.PrinterJob Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return False
             End If
 

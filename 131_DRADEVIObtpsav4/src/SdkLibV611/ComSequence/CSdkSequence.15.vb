@@ -29,7 +29,7 @@ Namespace SdkLibV611.ComSequence
             ' NetworkSetting, which means a failed run leaves it partly refreshed.
             If GetNetworkSetting_Bonjour() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 ' Every failure path logs under the same name, so the log does not show which
                 ' section failed. The per-section XML logs and m_Fault (set only when the device
                 ' sends a NACK) are what identify it.
@@ -37,130 +37,130 @@ Namespace SdkLibV611.ComSequence
             End If
             If GetNetworkSetting_Filtering() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_FtpClient() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Ftpd() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Ipp() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Http() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Ldap() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Lpr() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_MailReceive() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_MailReceiveSmtp() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_MailSend() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_NetworkFax() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Ntp() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_OpenApi() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_RawPort() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Slp() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Smime() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_Snmp() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_TcpipGeneral() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_TcpSocket() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_WebService() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetNetworkSetting_WindowsNetwork() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetDeviceInfoDetail_WebDav() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
             If GetDeviceInfoDetail_FaxSetting() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
 
             ' This call returns a Boolean like the others and is handled the same way.
             If Me.GetNetworkSetting_SingleSignOnService() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
 
             If Me.GetNetworkSetting_AndroidPanel() = False Then
                 ' エラー発生時はログを出力
-                log("GetNetworkSetting")
+                log("GetNetworkSetting", False)
                 Return False
             End If
 

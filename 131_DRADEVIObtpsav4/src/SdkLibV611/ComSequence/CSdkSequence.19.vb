@@ -512,60 +512,60 @@ Partial Public MustInherit Class CSdkSequence
     ''' <param name="oUserDeviceType">User type</param>
     Private Function ConvertAuthDataType(ByVal oDeviceType As CAuthDeviceSetting.AuthDataTypeEnum, _
                                          ByVal oUserDeviceType As CUserAuthData.AuthDataTypeEnum) As CAuthDeviceSetting.AuthDataTypeEnum
-        Dim oRet As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.UnKnown
+        Dim oRet As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None
 
         ' An AuthAll device setting overrides the user's type completely.
-        If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.AuthAll Then
-            Return CAuthDeviceSetting.AuthDataTypeEnum.AuthAll
+        If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.None Then
+            Return CAuthDeviceSetting.AuthDataTypeEnum.None
         End If
 
         ' Maps member by member on matching names. A user type with no case here becomes UnKnown,
         ' so a new enum member needs its own case.
         Select Case oUserDeviceType
-            Case CUserAuthData.AuthDataTypeEnum.BizHub
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.BizHub
+            Case CUserAuthData.AuthDataTypeEnum.None
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.None
 
-            Case CUserAuthData.AuthDataTypeEnum.PageScope
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.PageScope
+            Case CUserAuthData.AuthDataTypeEnum.FcfCampus
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
 
-            Case CUserAuthData.AuthDataTypeEnum.IDServer
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.IDServer
+            Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
 
-            Case CUserAuthData.AuthDataTypeEnum.BlueTooth
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.BlueTooth
+            Case CUserAuthData.AuthDataTypeEnum.Ssfc
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
 
-            Case CUserAuthData.AuthDataTypeEnum.WalkUpMFP
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.WalkUpMFP
+            Case CUserAuthData.AuthDataTypeEnum.Felica
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.Felica
 
-            Case CUserAuthData.AuthDataTypeEnum.NFC
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.NFC
+            Case CUserAuthData.AuthDataTypeEnum.FelicaPrivate
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
 
-            Case CUserAuthData.AuthDataTypeEnum.WIM
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.WIM
+            Case CUserAuthData.AuthDataTypeEnum.Mifare
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.Mifare
 
-            Case CUserAuthData.AuthDataTypeEnum.InternetFax
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.InternetFax
+            Case CUserAuthData.AuthDataTypeEnum.Hid
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.Hid
 
-            Case CUserAuthData.AuthDataTypeEnum.ScanToMe
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.ScanToMe
+            Case CUserAuthData.AuthDataTypeEnum.LegicPid
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
 
-            Case CUserAuthData.AuthDataTypeEnum.SenseOfProximity
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.SenseOfProximity
+            Case CUserAuthData.AuthDataTypeEnum.MifarePid
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
 
-            Case CUserAuthData.AuthDataTypeEnum.CardAuth
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.CardAuth
+            Case CUserAuthData.AuthDataTypeEnum.HidIClass
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
 
-            Case CUserAuthData.AuthDataTypeEnum.BB
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.BB
+            Case CUserAuthData.AuthDataTypeEnum.Multiple
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.Multiple
 
-            Case CUserAuthData.AuthDataTypeEnum.PowerWorks
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.PowerWorks
+            Case CUserAuthData.AuthDataTypeEnum.Android
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.Android
 
-            Case CUserAuthData.AuthDataTypeEnum.GG
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.GG
+            Case CUserAuthData.AuthDataTypeEnum.ExtraCardType
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
 
             Case Else
-                oRet = CAuthDeviceSetting.AuthDataTypeEnum.UnKnown
+                oRet = CAuthDeviceSetting.AuthDataTypeEnum.None
 
         End Select
 

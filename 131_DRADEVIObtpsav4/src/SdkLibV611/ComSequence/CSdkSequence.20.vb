@@ -30,10 +30,6 @@ Namespace SdkLibV611.ComSequence
         '
 
         '
-        'リクエストオブジェクト
-        '
-        <System.CLSCompliantAttribute(False)>
-        Protected m_Req As AppRequest.AppRequest
 
         '
         'レスポンスオブジェクト
@@ -132,7 +128,7 @@ Namespace SdkLibV611.ComSequence
                     AuthDataType = ConvertAuthDataType(AuthDataType, targetUserInfo.UserAuthData.AuthDataType)
 
                     Select Case AuthDataType
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometry
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             uric = "BiometricAuth"
                             cardType = ""
                             ProductType = GetBioAuthType(CardSize)
@@ -157,7 +153,7 @@ Namespace SdkLibV611.ComSequence
                             cardType = "FcfGeneral"
                             CardSize = 272
 
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampas
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             uric = "CardAuth"
                             cardType = "FcfCampus"
                             CardSize = 272
@@ -167,16 +163,16 @@ Namespace SdkLibV611.ComSequence
                             cardType = "Ssfc"
                             CardSize = 272
 
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.LEGIC
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             uric = "CardAuth"
                             cardType = "LegicPid"
                             CardSize = 16
 
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.MIFARE_PID
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                             uric = "CardAuth"
                             cardType = "MifarePid"
                             CardSize = 16
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.HID_ICLASS
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             uric = "CardAuth"
                             cardType = "HidIClass"
                             CardSize = 16
@@ -200,7 +196,7 @@ Namespace SdkLibV611.ComSequence
                             uric = "CardAuth"
                             cardType = "Android"
                             CardSize = 16
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             uric = "CardAuth"
                             cardType = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
 
@@ -295,7 +291,7 @@ Namespace SdkLibV611.ComSequence
                     ' build the file.
                     sigCommString = String.Format("<AppReqSetUserAuthData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AuthNo>{2}</AuthNo><DeviceAuthMethod>{3}</DeviceAuthMethod><CardType>{4}</CardType><BiometricAuthDeviceType>{5}</BiometricAuthDeviceType><AuthDataArea>{6}</AuthDataArea><AuthDataSize>{7}</AuthDataSize></AppReqSetUserAuthData>", m_AuthKey, m_LockKey, targetUserInfo.AuthUserSetting.AuthNo, uric, cardType, ProductType, targetUserInfo.UserAuthData.AuthDataArea, CardSize)
 
-                    If AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometry Then
+                    If AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                         ' Biometric requests carry an empty CardType, so the element is removed
                         ' rather than sent blank.
                         sigCommString = sigCommString.Replace("<CardType></CardType>", "")

@@ -33,9 +33,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #Region "Local Var"
 
-    '// Connect Information
-    <System.CLSCompliant(False)> _
-    Protected m_Req As AppRequest.AppRequest
     '// Response 전문 통과 영역
 
     '//---------------------------------------------------------------------------

@@ -36,7 +36,7 @@ Namespace SdkLibV611.ComSequence
             Try
                 ' When the auth data type is Readonly, nothing is sent and the method reports
                 ' success. m_Response and m_Fault keep their values from the previous request.
-                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DRADEVIO.bt.psa.v4.DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Readonly Then
+                If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DRADEVIO.bt.psa.v4.DataObjectV611.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                     Return True
                 End If
                 ' The write takes its values from DeviceData, while the getters in this class fill
@@ -447,7 +447,7 @@ Namespace SdkLibV611.ComSequence
         Protected Function isSupportUserAuthAndTrack() As Boolean
             ' True only for the combined user-auth and account-track mode. UserAuth alone returns
             ' False.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndAccountTrack Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return False
             End If
             Return True
@@ -458,15 +458,15 @@ Namespace SdkLibV611.ComSequence
             ' A mode not listed here falls out of the Select without a Return, so the function
             ' returns False.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.AccountTrackWithoutPassword
+                Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
-                Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.AccountTrack
+                Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
-                Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.Off
+                Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return False
                 Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndAccountTrack
+                Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
             End Select
         End Function
@@ -479,9 +479,9 @@ Namespace SdkLibV611.ComSequence
         Protected Function isSupportPublicUser() As Boolean
             Try
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.AccountTrackWithoutPassword
+                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
-                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.AccountTrack
+                    Case DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         Return False
                     Case Else
                         Return True

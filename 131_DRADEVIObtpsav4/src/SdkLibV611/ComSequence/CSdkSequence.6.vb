@@ -49,7 +49,7 @@ Namespace SdkLibV611.ComSequence
             End If
             ' A device in UserAuthOnly simple mode counts as not supporting tracks whatever its
             ' track type, so SetTrackCounter and GetTrackCounter return True without a request.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthOnly Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return False
             End If
             Return True

@@ -210,7 +210,7 @@ Partial Public MustInherit Class CSdkSequence
             Dim index As Integer
             For index = 0 To _UserInfoCollection.Count - 1
                 '■リクエスト実行
-                If _UserInfoCollection.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Write Then
+                If _UserInfoCollection.Item(index).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     Dim userSetting As String = CMessageUtility.GetAuthUserSettingMessage(_UserInfoCollection.Item(index).AuthUserSetting, m_MessageNamespace, IsSupportUserAuthAndTrack(), IsDeletePassword(_AuthMode))
 
                     '入力データXML文字列の作成

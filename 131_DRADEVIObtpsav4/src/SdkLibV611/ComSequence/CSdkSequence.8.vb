@@ -40,7 +40,7 @@ Namespace SdkLibV611.ComSequence
                 ' FtpClient 設定メッセージ取得
                 Dim FtpClientXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_FtpClient( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' The auth key, lock key and fragment are inserted verbatim, with no XML escaping,
@@ -119,7 +119,7 @@ Namespace SdkLibV611.ComSequence
                 ' FTPサーバー設定メッセージ取得
                 Dim FtpdXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_Ftpd( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Fragment inserted bare, as for FtpClient.
@@ -174,7 +174,7 @@ Namespace SdkLibV611.ComSequence
                 ' IPP設定メッセージ取得
                 Dim IppXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_Ipp( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Unlike FtpClient, the fragment is wrapped in an Ipp element here, so the builder
@@ -230,7 +230,7 @@ Namespace SdkLibV611.ComSequence
                 ' HTTP設定メッセージ取得
                 Dim HttpXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_Http( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Wrapped in an Http element here; the builder output must be the inner content
@@ -286,7 +286,7 @@ Namespace SdkLibV611.ComSequence
                 ' LDAP認証の設定メッセージ取得
                 Dim LdapXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_Ldap( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Wrapped in an Ldap element here; the builder output must be the inner content
@@ -344,7 +344,7 @@ Namespace SdkLibV611.ComSequence
                 ' LPR設定の設定メッセージ取得
                 Dim LprXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_Lpr( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Fragment inserted bare, with no Lpr wrapper added here.
@@ -400,7 +400,7 @@ Namespace SdkLibV611.ComSequence
                 ' メール受信（POP3)設定の設定メッセージ取得
                 Dim MailReceiveXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_MailReceive( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Wrapped in a MailReceive element here; the builder output must be the inner
@@ -457,7 +457,7 @@ Namespace SdkLibV611.ComSequence
                 ' メール受信（Internet Fax）設定の設定メッセージ取得
                 Dim MailReceiveXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_MailReceiveSmtp( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Fragment inserted bare, with no wrapper added, unlike the POP3 receive write
@@ -514,7 +514,7 @@ Namespace SdkLibV611.ComSequence
                 ' メール送信（SMTP)設定の設定メッセージ取得
                 Dim MailSendXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_MailSend( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Fragment inserted bare, with no MailSend wrapper added here.
@@ -569,7 +569,7 @@ Namespace SdkLibV611.ComSequence
 
                 Dim NetworkFaxXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_NetworkFax( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Fragment inserted bare, with no NetworkFax wrapper added here.
@@ -625,7 +625,7 @@ Namespace SdkLibV611.ComSequence
                 ' SNTPの設定メッセージ取得
                 Dim NtpXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_Ntp( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Fragment inserted bare, with no Ntp wrapper added here.
@@ -681,7 +681,7 @@ Namespace SdkLibV611.ComSequence
                 ' OpenApiの設定メッセージ取得
                 Dim OpenApiXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_OpenApi( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Fragment inserted bare, with no OpenApi wrapper added here.
@@ -737,7 +737,7 @@ Namespace SdkLibV611.ComSequence
                 ' RawPortの設定メッセージ取得
                 Dim RawPortXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_RawPort( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' The fragment is placed inside both RawPort and PortInfoList, so the builder
@@ -795,7 +795,7 @@ Namespace SdkLibV611.ComSequence
                 ' SLP設定メッセージ取得
                 Dim SlpXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_Slp( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace)
 
                 ' Fragment inserted bare, with no Slp wrapper added here.
@@ -854,7 +854,7 @@ Namespace SdkLibV611.ComSequence
                 ' Smimeの設定メッセージ取得
                 Dim SmimeXml As String = _
                     DRADEVIO.bt.psa.v4.Utility.CMessageUtility.GetDeviceNetworkSetting_Smime( _
-                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, CNetworkSetting), _
+                    DirectCast(m_targetDevice.DeviceData.DeviceAdminSetting.NetworkSetting, DataObjectV611.Device.AdminSetting.CDeviceNetworkSetting), _
                     m_MessageNamespace, m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Security.IsPkiMode)
 
                 ' Fragment inserted bare, with no Smime wrapper added here.

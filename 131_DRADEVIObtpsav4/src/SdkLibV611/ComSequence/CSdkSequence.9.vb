@@ -454,7 +454,7 @@ Partial Public MustInherit Class CSdkSequence
                 Dim userInfo As CUserInfo = _UserInfoCollection.Item(ix)
 
                 'このユーザーが追加対象なら
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                     ' AuthNo is reset to "0" in the caller's object before the message is built.
                     ' This happens even if the request later fails, so the caller's object is

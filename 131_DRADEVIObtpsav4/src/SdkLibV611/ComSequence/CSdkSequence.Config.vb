@@ -660,10 +660,10 @@ Namespace SdkLibV611.ComSequence
         Protected Function isUserAuthOn(ByVal target As DataObjectV611.Device.UserAuth.CAuthSetting) As Boolean
             '	1：部門管理のみ
             '	2：ユーザー、部門管理統合モード
-            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.DeptOnly Then
+            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
                 Return True
             End If
-            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserSynchronized Then
+            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
 
@@ -674,14 +674,14 @@ Namespace SdkLibV611.ComSequence
         Protected Function isTrackManagementOn(ByVal target As DataObjectV611.Device.UserAuth.CAuthSetting) As Boolean
             '	3：OCS部門管理のみ
             '	4：OCSユーザー管理部門管理統合モード
-            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.OCSDeptOnly Then
+            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return True
             End If
-            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.OCSUserSynchronized Then
+            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                 Return True
             End If
             '2:ユーザー、部門管理統合モード
-            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserSynchronized Then
+            If target.SimpleAuthenticateMode = DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack Then
                 Return True
             End If
             Return False

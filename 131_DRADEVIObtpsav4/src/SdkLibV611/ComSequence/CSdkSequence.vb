@@ -116,7 +116,7 @@ Namespace SdkLibV611.ComSequence
         End Property
         '2013/05/30 add end
 
-        Public Event OnProgressEvent(ByVal Address As String, ByVal progressValue As Double)
+        Public Event OnProgressEvent As OnProgressEventEventHandler
 
         ''' <summary>
         ''' Progress starts at 0 and is reported through RaiseProgressEvent, which caps values at

@@ -661,7 +661,7 @@ Namespace SdkLibV611.ComSequence
             ' In password-only mode no card is used, so the device is not asked and the method
             ' succeeds at once. This relies on AuthSetting having been read first by
             ' GetDevicePermanentSetting_Authentication.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Password Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer Then
                 ' not use card, do not set card type
                 Return True
             End If

@@ -123,48 +123,48 @@ Partial Public MustInherit Class CSdkSequence
 
                 temp = ""
                 Select Case authDataType
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeBiometricAuth
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         temp = "BiometricAuth"
                         cardType = ""
                         authDataSize = Me.GetBioAuthDataSizeMax()
                         biometricauthDeviceType = Me.GetBioAuthType(authDataSize)
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeFelica
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         temp = "CardAuth"
                         cardType = "Felica"
                         authDataSize = Me.GetAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeMifare
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         temp = "CardAuth"
                         cardType = "Mifare"
                         authDataSize = Me.GetAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeHid
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         temp = "CardAuth"
                         cardType = "Hid"
                         authDataSize = Me.GetAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeFcfGeneral
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         temp = "CardAuth"
                         cardType = "FcfGeneral"
                         authDataSize = Me.GetFcfAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeFcfCampus
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         temp = "CardAuth"
                         cardType = "FcfCampus"
                         authDataSize = Me.GetFcfAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeSsfc
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         temp = "CardAuth"
                         cardType = "Ssfc"
                         authDataSize = Me.GetFcfAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeLegicPid
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         temp = "CardAuth"
                         cardType = "LegicPid"
                         authDataSize = Me.GetAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeMifarePid
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                         temp = "CardAuth"
                         cardType = "MifarePid"
                         authDataSize = Me.GetAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeHidIclass
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         temp = "CardAuth"
                         cardType = "HidIClass"
                         authDataSize = Me.GetAuthDataSizeMax()
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.TypeAndroid
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                         temp = "CardAuth"
                         cardType = "Android"
                         authDataSize = Me.GetAuthDataSizeMax()
@@ -199,7 +199,7 @@ Partial Public MustInherit Class CSdkSequence
                                                   "<AuthDataSize>{6}</AuthDataSize>" + _
                                                   "</AppReqSetUserAuthData>", m_AuthKey, m_LockKey, userinfo.AuthUserSetting.AuthNo, temp, cardType, biometricauthDeviceType, authDataSize)
                     '生体認証の場合は、CardタイプはAppReqSetUserAuthDataから削除する
-                    If authDataType = CAuthDeviceSetting.AuthDataTypeEnum.TypeBiometricAuth Then
+                    If authDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                         ' In the biometric case cardType is "", so the formatted element is
                         ' exactly "<CardType></CardType>" and this removes it whole. Card types
                         ' keep the element with their value.
@@ -407,7 +407,7 @@ Partial Public MustInherit Class CSdkSequence
                 ' Only entries whose photo was added or modified are sent; all other edit flags
                 ' are skipped without a request.
                 Select Case abbrtmp.SendConfiguration.AddressInfo.PhotoEditFlag
-                    Case CEnumDefine.EEditFlag.eAdd, CEnumDefine.EEditFlag.eModify
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         temp_photo = abbrtmp.SendConfiguration.AddressInfo.PhotoData
                         bPhotoCheck = (temp_photo IsNot Nothing AndAlso temp_photo.Length > 0)
 
@@ -501,7 +501,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Only added or modified keys that carry certificate data are sent; all others are
                 ' skipped without a request or progress event.
-                If programkeytemp.EditFlag = CEnumDefine.EEditFlag.eModify OrElse programkeytemp.EditFlag = CEnumDefine.EEditFlag.eAdd Then
+                If programkeytemp.EditFlag = CEnumDefine.EEditFlag.Modified OrElse programkeytemp.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If programkeytemp.SendConfiguration.AddressInfo.CertificationData IsNot Nothing AndAlso programkeytemp.SendConfiguration.AddressInfo.CertificationData.Length > 0 Then
                         ' Key number plus a random number keeps names apart when the same key is
                         ' written again in a later run.

@@ -645,7 +645,7 @@ Namespace SdkLibV611.ComSequence
         '２００５－０８－１５
         ' 設定-> 各シーケンス待ち合わせ
         ' 各シーケンスと連絡を取り合うためのもの
-        Public Event NextDevice(ByVal _device As CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ' private member
         ''' <summary>

@@ -37,10 +37,6 @@ Namespace SdkLibV611.ComSequence
 #Region "Core Variables"
         '動作対象機器コレクション
 
-        <System.CLSCompliant(False)> _
-        Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
-        <System.CLSCompliant(False)> _
-        Protected m_OapVersion As DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion
 
 #End Region 'Core Variables
 

@@ -19,20 +19,20 @@ Namespace SdkLibV611.Converter
         ' ByRef.
         If dest.SubjectSettingList(i).IsEntry = True Then
           ' EditFlag=NoUpdate
-          dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.NoUpdate
+          dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
         Else
           ' EditFlag=Empty
-          dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Empty
+          dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
         End If
       Next
       ' ContentInfo
       For i As Integer = 0 To dest.ContentSettingList.Count - 1
         If dest.ContentSettingList(i).IsEntry = True Then
           ' EditFlag=NoUpdate
-          dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.NoUpdate
+          dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
         Else
           ' EditFlag=Empty
-          dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Empty
+          dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
         End If
       Next
       ' PrefixInfo
@@ -41,20 +41,20 @@ Namespace SdkLibV611.Converter
         ' both count as unused and give Empty.
         If dest.PrefixSettingList(i).Prefix Is Nothing OrElse dest.PrefixSettingList(i).Prefix.Equals("") Then
           ' EditFlag=Empty
-          dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Empty
+          dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
         Else
           ' EditFlag=NoUpdate
-          dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NoUpdate
+          dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
         End If
       Next
       ' SuffixInfo
       For i As Integer = 0 To dest.SuffixSettingList.Count - 1
         If dest.SuffixSettingList(i).Suffix Is Nothing OrElse dest.SuffixSettingList(i).Suffix.Equals("") Then
           ' EditFlag=Empty
-          dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Empty
+          dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NotRegistered
         Else
           ' EditFlag=NoUpdate
-          dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.NoUpdate
+          dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
         End If
       Next
     End Sub

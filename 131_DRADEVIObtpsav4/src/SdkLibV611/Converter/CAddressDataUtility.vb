@@ -39,16 +39,16 @@ Namespace SdkLibV611.Converter
         ' Empty in the snapshot, e.g. before Empty, now NoUpdate gives one entry; before NoUpdate,
         ' now NoUpdate gives none. Delete is not matched and is skipped.
         Select Case curAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Empty
+          Case CEnumDefine.EEditFlag.NotRegistered
             Continue For
 
-          Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+          Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
             ' 追加はそのまま追加する
             retColl.Add(curAbbr.Copy)
 
-          Case CEnumDefine.EEditFlag.NoUpdate
+          Case CEnumDefine.EEditFlag.Registered
             ' 新規追加の場合は追加する
-            If beforeAbbr.EditFlag = CEnumDefine.EEditFlag.Empty Then
+            If beforeAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
               retColl.Add(curAbbr.Copy)
             End If
         End Select
@@ -72,7 +72,7 @@ Namespace SdkLibV611.Converter
       For i As Integer = 0 To list.Count - 1
         curAbbr = list.Item(i)
         Select Case curAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+          Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
             ' SendMode, AddressInfo and BoxMode are read without null checks, so they must be set
             ' on every Add or Modify item. "Box" is compared case-sensitively.
             If curAbbr.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
@@ -101,7 +101,7 @@ Namespace SdkLibV611.Converter
       For i As Integer = 0 To list.Count - 1
         curKey = list.Item(i)
         Select Case curKey.EditFlag
-          Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+          Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
             ' Same rule as the CAbbrCollection overload, applied to program keys.
             If curKey.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
               If (curKey.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
@@ -134,7 +134,7 @@ Namespace SdkLibV611.Converter
       For i As Integer = 0 To list.Count - 1
         curAbbr = list.Item(i)
         Select Case curAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+          Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
             If curAbbr.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
               If _
                 (curAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
@@ -177,7 +177,7 @@ Namespace SdkLibV611.Converter
       For i As Integer = 0 To list.Count - 1
         curKey = list.Item(i)
         Select Case curKey.EditFlag
-          Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+          Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
             If curKey.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
               If (curKey.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                   curKey.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("")) Then
@@ -220,16 +220,16 @@ Namespace SdkLibV611.Converter
 
         ' Same rule as CreateRegistAbbrList, applied to groups.
         Select Case curGroupAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Empty
+          Case CEnumDefine.EEditFlag.NotRegistered
             Continue For
 
-          Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+          Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
             ' 追加はそのまま追加する
             retColl.Add(curGroupAbbr.Copy)
 
-          Case CEnumDefine.EEditFlag.NoUpdate
+          Case CEnumDefine.EEditFlag.Registered
             ' Groupの新規追加の場合は追加する
-            If beforeGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Empty Then
+            If beforeGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
               retColl.Add(curGroupAbbr.Copy)
             End If
         End Select
@@ -259,16 +259,16 @@ Namespace SdkLibV611.Converter
         curProgramKey = newProgramKeyColl.Item(idx)
 
         Select Case curProgramKey.EditFlag
-          Case CEnumDefine.EEditFlag.Empty
+          Case CEnumDefine.EEditFlag.NotRegistered
             Continue For
 
-          Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+          Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
             ' 追加はそのまま追加する
             retColl.Add(curProgramKey.Copy)
 
-          Case CEnumDefine.EEditFlag.NoUpdate
+          Case CEnumDefine.EEditFlag.Registered
             ' 新規追加の場合は追加する
-            If beforeProgramKey.EditFlag = CEnumDefine.EEditFlag.Empty Then
+            If beforeProgramKey.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
               retColl.Add(curProgramKey.Copy)
             End If
         End Select
@@ -303,9 +303,9 @@ Namespace SdkLibV611.Converter
         ' gives none, as it never existed. The copy comes from the current collection, not the
         ' snapshot, so it carries the current slot's contents.
         Select Case curAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Empty
+          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
             ' 削除の場合は既存データある？
-            If beforeAbbr.EditFlag = CEnumDefine.EEditFlag.NoUpdate Then
+            If beforeAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
               ' 既存データあり
               retColl.Add(curAbbr.Copy)
             End If
@@ -340,9 +340,9 @@ Namespace SdkLibV611.Converter
 
         ' Same rule as CreateDeleteAbbrList.
         Select Case curGroupAbbr.EditFlag
-          Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Empty
+          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
             ' 削除の場合は既存データある？
-            If beforeGroupAbbr.EditFlag = CEnumDefine.EEditFlag.NoUpdate Then
+            If beforeGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
               ' 既存データあり
               retColl.Add(curGroupAbbr.Copy)
             End If
@@ -376,9 +376,9 @@ Namespace SdkLibV611.Converter
 
         ' Same rule as CreateDeleteAbbrList.
         Select Case curProgramKey.EditFlag
-          Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Empty
+          Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
             ' 削除の場合は既存データある？
-            If beforeProgramKey.EditFlag = CEnumDefine.EEditFlag.NoUpdate Then
+            If beforeProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered Then
               ' 既存データあり
               retColl.Add(curProgramKey.Copy)
             End If
@@ -405,7 +405,7 @@ Namespace SdkLibV611.Converter
       For i As Integer = 0 To _AbbrCollection.Count - 1
         ' Keeps only NoUpdate items; Add, Modify, Delete and Empty are all dropped. Nothing in
         ' gives Nothing out, and an empty collection gives an empty one.
-        If _AbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.NoUpdate Then
+        If _AbbrCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
           abbrCollection.Add(_AbbrCollection.Item(i).Copy)
         End If
       Next
@@ -426,7 +426,7 @@ Namespace SdkLibV611.Converter
       Dim groupAbbrCollection As New CGroupAbbrCollection
 
       For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-        If _GroupAbbrCollection(i).EditFlag = CEnumDefine.EEditFlag.NoUpdate Then
+        If _GroupAbbrCollection(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
           groupAbbrCollection.Add(_GroupAbbrCollection(i).Copy)
         End If
       Next
@@ -446,7 +446,7 @@ Namespace SdkLibV611.Converter
       Dim obProgramKeyCollection As New CProgramKeyCollection
 
       For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-        If _ProgramKeyCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.NoUpdate Then
+        If _ProgramKeyCollection.Item(i).EditFlag = CEnumDefine.EEditFlag.Registered Then
           obProgramKeyCollection.Add(_ProgramKeyCollection.Item(i).Copy)
         End If
       Next

@@ -29,8 +29,8 @@ Namespace SdkLibV611.Converter
             For i = 0 To SourceUserList.Count - 1
                 SourceUserInfo = SourceUserList.Item(i)
 
-                If SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Or _
-                    SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or _
+                    SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                     If SourceUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _
                         SourceUserInfo.AuthUserSetting.AuthNo.Equals("") Then
@@ -76,15 +76,15 @@ Namespace SdkLibV611.Converter
                 isRegist = True
                 SourceUserInfo = SourceUserList.Item(i)
 
-                If SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Or _
-                   SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or _
+                   SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                     ' An Append always goes out with "0", discarding any number it carried, as
                     ' does any entry without a real number.
                     If SourceUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _
                        SourceUserInfo.AuthUserSetting.AuthNo.Equals("") OrElse _
                        SourceUserInfo.AuthUserSetting.AuthNo = "0" OrElse _
-                       SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                       SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                         Rem 0以外の認証番号はクリア
                         SourceUserInfo.AuthUserSetting.AuthNo = "0"
@@ -149,10 +149,10 @@ Namespace SdkLibV611.Converter
 
                 ' Append is always sent. Unchanged, Move and other flags are never sent by this
                 ' method.
-                If user.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If user.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     '新規の場合
                     userListEntity.Add(user.Copy())
-                ElseIf user.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                ElseIf user.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     '更新の場合、元の値と異なっている対象についてのみ登録する
                     sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
                     ' An Edit is sent only when its card data differs from the data in
@@ -180,7 +180,7 @@ Namespace SdkLibV611.Converter
             For Each user As CUserInfo In userList
                 ' Picks Edit-type entries whose card data was emptied while the device entry still
                 ' has some; these are the card removals.
-                If user.EditFlag <> CEnumDefine.EEditFlag.Append AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If user.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If (user.UserAuthData.AuthData Is Nothing OrElse "".Equals(user.UserAuthData.AuthData)) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
                         ' Only an empty string counts as no data here; a source AuthData of
@@ -223,11 +223,11 @@ Namespace SdkLibV611.Converter
                     ' A user can appear twice, once per area. AuthDataArea is set on the user
                     ' itself right before each Copy, so each copy carries its own area. After the
                     ' call, the user is left holding the last area set.
-                    If user.EditFlag = CEnumDefine.EEditFlag.Append Then
+                    If user.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         '新規の場合
                         user.UserAuthData.AuthDataArea = "FirstArea"
                         userListEntity.Add(user.Copy())
-                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         '更新の場合、元の値と異なっている対象についてのみ登録する
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
                         If Not user.UserAuthData.AuthData.Equals(sourceUser.UserAuthData.AuthData) Then
@@ -245,11 +245,11 @@ Namespace SdkLibV611.Converter
                         Continue For
                     End If
 
-                    If user.EditFlag = CEnumDefine.EEditFlag.Append Then
+                    If user.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         '新規の場合
                         user.UserAuthData.AuthDataArea = "SecondArea"
                         userListEntity.Add(user.Copy())
-                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    ElseIf user.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         '更新の場合、元の値と異なっている対象についてのみ登録する
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
                         If Not user.UserAuthData.AuthData2.Equals(sourceUser.UserAuthData.AuthData2) Then
@@ -277,7 +277,7 @@ Namespace SdkLibV611.Converter
             For Each user As CUserInfo In userList
                 ' Each area is checked on its own, so a user whose two areas were both cleared
                 ' yields two entries, one for "FirstArea" and one for "SecondArea".
-                If user.EditFlag <> CEnumDefine.EEditFlag.Append AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If user.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If user.UserAuthData.AuthData Is Nothing OrElse "".Equals(user.UserAuthData.AuthData) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
                         If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData) Then
@@ -287,7 +287,7 @@ Namespace SdkLibV611.Converter
                         End If
                     End If
                 End If
-                If user.EditFlag <> CEnumDefine.EEditFlag.Append AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If user.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso user.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If user.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(user.UserAuthData.AuthData2) Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(user.AuthUserSetting.AuthNo))
                         If Not sourceUser Is Nothing AndAlso Not sourceUser.UserAuthData Is Nothing AndAlso Not "".Equals(sourceUser.UserAuthData.AuthData2) Then
@@ -318,7 +318,7 @@ Namespace SdkLibV611.Converter
             Dim TargetUserInfo As CUserInfo
             For i = 0 To SourceUserList.Count - 1
                 SourceUserInfo = SourceUserList.Item(i)
-                If SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' Only Append entries are taken. An empty AuthNo becomes "0" in DeviceData
                     ' itself as well as in the copy.
                     If SourceUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _
@@ -494,8 +494,8 @@ Namespace SdkLibV611.Converter
             For i = 0 To SourceTrackList.Count - 1
                 SourceTrackInfo = SourceTrackList.Item(i)
 
-                If SourceTrackInfo.EditFlag = CEnumDefine.EEditFlag.Append Or _
-                    SourceTrackInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If SourceTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or _
+                    SourceTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                     ' An empty TrackID becomes "0" in DeviceData itself before the lookup and the
                     ' copy.
@@ -540,7 +540,7 @@ Namespace SdkLibV611.Converter
             Dim i As Integer
             For i = 0 To SourceTrackList.Count - 1
                 TargetTrackInfo = SourceTrackList.Item(i)
-                If TargetTrackInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If TargetTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' The "0" is written into DeviceData as well as into the copy that is
                     ' returned.
                     If TargetTrackInfo.TrackSetting.TrackID Is Nothing OrElse _
@@ -571,7 +571,7 @@ Namespace SdkLibV611.Converter
             Dim TargetUserInfo As UserAuth.CUserInfo
             For i = 0 To SourceUserList.Count - 1
                 TargetUserInfo = SourceUserList.Item(i)
-                If TargetUserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If TargetUserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     ' Only entries with a real number are deleted; a Delete without a number is
                     ' dropped from the list.
                     If Not TargetUserInfo.AuthUserSetting.AuthNo Is Nothing AndAlso _
@@ -604,7 +604,7 @@ Namespace SdkLibV611.Converter
 
             For i = 0 To SourceUserList.Count - 1
                 TargetUserInfo = SourceUserList.Item(i)
-                If TargetUserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If TargetUserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     ' Boxes of a deleted user are found in DeviceDataB02 by the user's name, not
                     ' by the number checked here.
                     If Not TargetUserInfo.AuthUserSetting.AuthNo Is Nothing AndAlso _
@@ -649,7 +649,7 @@ Namespace SdkLibV611.Converter
 
                 '論理削除情報からユーザーID、パスワードのない認証番号を取得する
                 '該当ユーザーの所有ユーザーボックスリストの取得
-                If TargetTrackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If TargetTrackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     ' Boxes of a deleted track are found in DeviceDataB02 by its TrackID. Tracks
                     ' without a real ID contribute no boxes.
                     If TargetTrackInfo.TrackSetting.TrackID IsNot Nothing AndAlso _
@@ -688,7 +688,7 @@ Namespace SdkLibV611.Converter
             Dim i As Integer
             For i = 0 To SourceTrackList.Count - 1
                 TargetTrackInfo = SourceTrackList.Item(i)
-                If TargetTrackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If TargetTrackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     ' Only tracks with a real ID are deleted; those with Nothing, "" or "0" are
                     ' left out.
                     If Not TargetTrackInfo.TrackSetting.TrackID Is Nothing AndAlso _
@@ -763,7 +763,7 @@ Namespace SdkLibV611.Converter
             For i As Integer = 0 To appendUserList.Count - 1
                 Dim userInfo As UserAuth.CUserInfo = appendUserList.Item(i)
                 '新規登録か無変更のもの
-                If (userInfo.EditFlag = Common.CEnumDefine.EEditFlag.Append OrElse userInfo.EditFlag = Common.CEnumDefine.EEditFlag.Unchanged) Then
+                If (userInfo.EditFlag = Common.CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = Common.CEnumDefine.EEditFlag.Registered) Then
                     'ボックス登録数が無制限か、リミットの範囲内なら追加
                     If Not (userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn) OrElse _
                         (userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn And userInfo.AuthUserSetting.BoxNumberLimit.LimitValue > 0) Then
@@ -821,17 +821,17 @@ Namespace SdkLibV611.Converter
                                                      ByVal AfterAuthSetting As UserAuth.CAuthSetting)
             ' Leaves OperationLevel untouched unless the previous mode was BuiltinAuth, UserList
             ' or NumberEntry.
-            If BeforeAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.BuiltinAuth AndAlso _
-               BeforeAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.UserList AndAlso _
-               BeforeAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.NumberEntry Then
+            If BeforeAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.None AndAlso _
+               BeforeAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
+               BeforeAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer Then
                 'シンプル認証以外ならスルー
                 Exit Sub
             End If
 
 
-            If AfterAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.SimplePassword AndAlso _
-               AfterAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.IcCard AndAlso _
-               AfterAuthSetting.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.PsAuth Then
+            If AfterAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
+               AfterAuthSetting.SimpleAuthenticateMode <> UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack AndAlso _
+               AfterAuthSetting.SimpleAuthenticateMode = UserAuth.CAuthSetting.EAuthModeSimple.None Then
                 'ICカード＆ユーザー情報を除く認証 の場合に実行 
             End If
 
@@ -874,7 +874,7 @@ Namespace SdkLibV611.Converter
                     Select Case SourceTrackInfo.EditFlag
                         ' Only these flags reserve their IDs. Append and Delete IDs stay free to
                         ' hand out, and non-numeric IDs are skipped by TryParse.
-                        Case CEnumDefine.EEditFlag.Unchanged, CEnumDefine.EEditFlag.Edit, CEnumDefine.EEditFlag.Move, CEnumDefine.EEditFlag.CopyFrom
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                             If Integer.TryParse(SourceTrackInfo.TrackSetting.TrackID, counter) Then
                                 trackIdCounterList.Remove(counter)
                             End If
@@ -886,8 +886,8 @@ Namespace SdkLibV611.Converter
 
             For i As Integer = 0 To SourceTrackList.Count - 1
                 SourceTrackInfo = SourceTrackList.Item(i)
-                If SourceTrackInfo.EditFlag = CEnumDefine.EEditFlag.Append Or _
-                    SourceTrackInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If SourceTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or _
+                    SourceTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                     ' Only a TrackID of "0" draws from the pool; an Append that already has an ID
                     ' keeps it. With MaxEntry 5 and kept IDs 2 and 4, the first new track gets
@@ -929,8 +929,8 @@ Namespace SdkLibV611.Converter
             Dim TargetUserInfoB02 As CUserInfo
             For i As Integer = 0 To SourceUserList.Count - 1
                 Dim SourceUserInfo As CUserInfo = SourceUserList.Item(i)
-                If SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Or _
-                    SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Or _
+                    SourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                     ' AuthNo is used as it stands here: empty values are not turned into "0" and
                     ' no numbers are assigned.
@@ -986,7 +986,7 @@ Namespace SdkLibV611.Converter
                 ' held by Delete or Append entries go back to the pool. For example, a pool of
                 ' [1..5] with kept users 2 and 4 leaves [1,3,5].
                 Select Case sourceUserInfo.EditFlag
-                    Case CEnumDefine.EEditFlag.Unchanged, CEnumDefine.EEditFlag.Edit, CEnumDefine.EEditFlag.Move, CEnumDefine.EEditFlag.CopyFrom
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                         If Integer.TryParse(sourceUserInfo.AuthUserSetting.AuthNo, counter) Then
                             ' List.Remove drops only the first match and does nothing for a value
                             ' outside the pool, so out-of-range or repeated numbers are harmless
@@ -1001,8 +1001,8 @@ Namespace SdkLibV611.Converter
             For i As Integer = 0 To userInfoCollection.Count - 1
                 Dim isRegist As Boolean = True
                 Dim sourceUserInfo As CUserInfo = userInfoCollection.Item(i)
-                If sourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Append OrElse _
-                    sourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If sourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+                    sourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                     ' An Append always takes a fresh number, even if it already carries one,
                     ' because Append numbers were not reserved above and could collide with a kept
@@ -1011,7 +1011,7 @@ Namespace SdkLibV611.Converter
                     If sourceUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _
                        sourceUserInfo.AuthUserSetting.AuthNo.Equals("") OrElse _
                        sourceUserInfo.AuthUserSetting.AuthNo = "0" OrElse _
-                       sourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                       sourceUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                         If authNoCounterList.Count > 0 Then
                             sourceUserInfo.AuthUserSetting.AuthNo = authNoCounterList(0).ToString()

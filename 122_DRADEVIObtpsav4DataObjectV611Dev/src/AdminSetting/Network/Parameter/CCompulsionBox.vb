@@ -16,6 +16,8 @@ Namespace AdminSetting.Network.Parameter
         Private myBoxDesignationNumber As String
         Private myBoxDesignationName As String
         Private myGenFormatAutoCnv As String
+        Private myPassword As String
+        Private mySmbEncryption As String
 
         ''' <summary>
         ''' Enable and GenFormatAutoCnv hold one of these two strings. The Is* properties convert
@@ -59,6 +61,37 @@ Namespace AdminSetting.Network.Parameter
             End Set
         End Property
 
+        Public Property Password() As String
+            Get
+                Return myPassword
+            End Get
+            Set(ByVal value As String)
+                myPassword = value
+            End Set
+        End Property
+
+        Public Property SmbEncryption() As String
+            Get
+                Return mySmbEncryption
+            End Get
+            Set(ByVal value As String)
+                mySmbEncryption = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' SmbEncryption as a flag: only the exact text "On" reads as True.
+        ''' </summary>
+        <System.Xml.Serialization.XmlIgnore()> _
+        Public Property IsSmbEncryption() As Boolean
+            Get
+                Return Enable_On.Equals(mySmbEncryption)
+            End Get
+            Set(ByVal value As Boolean)
+                mySmbEncryption = If(value, Enable_On, Enable_Off)
+            End Set
+        End Property
+
         ''' <summary>
         ''' Defaults: enabled, box number "0", no name, automatic conversion off.
         ''' </summary>
@@ -66,6 +99,8 @@ Namespace AdminSetting.Network.Parameter
             myEnable = Enable_On
             myBoxDesignationNumber = "0"
             myBoxDesignationName = ""
+            myPassword = ""
+            mySmbEncryption = Enable_Off
             myGenFormatAutoCnv = Enable_Off
         End Sub
 
@@ -79,6 +114,8 @@ Namespace AdminSetting.Network.Parameter
                 .BoxDesignationNumber = BoxDesignationNumber
                 .BoxDesignationName = BoxDesignationName
                 .GenFormatAutoCnv = GenFormatAutoCnv
+                .Password = Password
+                .SmbEncryption = SmbEncryption
             End With
             Return objInfo
         End Function
@@ -101,6 +138,12 @@ Namespace AdminSetting.Network.Parameter
                     Return False
                 End If
                 If Not (GenFormatAutoCnv = .GenFormatAutoCnv) Then
+                    Return False
+                End If
+                If Not (Password = .Password) Then
+                    Return False
+                End If
+                If Not (SmbEncryption = .SmbEncryption) Then
                     Return False
                 End If
             End With

@@ -34,11 +34,26 @@ Namespace AdminSetting.Network.Parameter
             End Set
         End Property
 
+        Public Const SmbMsgSigningSetting_Enable As String = "Enable"
+        Public Const SmbMsgSigningSetting_Disable As String = "Disable"
+        Public Const SmbMsgSigningSetting_Required As String = "Required"
+        Private mySmbMsgSigningSetting As String = SmbMsgSigningSetting_Disable
+
+        Public Property SmbMsgSigningSetting() As String
+            Get
+                Return mySmbMsgSigningSetting
+            End Get
+            Set(ByVal Value As String)
+                mySmbMsgSigningSetting = Value
+            End Set
+        End Property
+
         Public Function Copy() As CSmbServerCommon
             Dim objInfo As New CSmbServerCommon()
             With objInfo
                 .SmbServer = SmbServer
                 .SmbProtocol = SmbProtocol
+                .SmbMsgSigningSetting = SmbMsgSigningSetting
             End With
             Return objInfo
         End Function
@@ -50,6 +65,7 @@ Namespace AdminSetting.Network.Parameter
             With objInfo
                 If Not SmbServer.Equals(.SmbServer) Then Return False
                 If Not SmbProtocol.Equals(.SmbProtocol) Then Return False
+                If Not SmbMsgSigningSetting.Equals(.SmbMsgSigningSetting) Then Return False
             End With
             Return True
         End Function

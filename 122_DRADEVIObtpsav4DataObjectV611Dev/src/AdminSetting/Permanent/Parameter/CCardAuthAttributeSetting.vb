@@ -58,6 +58,37 @@ Namespace AdminSetting.Permanent.Parameter
             End Set
         End Property
 
+        Private myMiFareE As New CMiFareE
+        Private myHidIClassE As New CHidIClassE
+        Private myHidIClassSeos As New CHidiClassSeos
+
+        Public Property MiFareE() As CMiFareE
+            Get
+                Return Me.myMiFareE
+            End Get
+            Set(ByVal value As CMiFareE)
+                Me.myMiFareE = value
+            End Set
+        End Property
+
+        Public Property HidIClassE() As CHidIClassE
+            Get
+                Return Me.myHidIClassE
+            End Get
+            Set(ByVal value As CHidIClassE)
+                Me.myHidIClassE = value
+            End Set
+        End Property
+
+        Public Property HidiClassSeos() As CHidiClassSeos
+            Get
+                Return Me.myHidIClassSeos
+            End Get
+            Set(ByVal value As CHidiClassSeos)
+                Me.myHidIClassSeos = value
+            End Set
+        End Property
+
         Public Sub New()
 
         End Sub
@@ -73,6 +104,9 @@ Namespace AdminSetting.Permanent.Parameter
                 .MifarePid = Me.MifarePid.Copy()
                 .HidIClass = Me.HidIClass.Copy()
                 .FelicaPrivate = Me.FelicaPrivate.Copy()
+                .MiFareE = Me.MiFareE.Copy()
+                .HidIClassE = Me.HidIClassE.Copy()
+                .HidiClassSeos = Me.HidiClassSeos.Copy()
             End With
 
             Return objNewInstance
@@ -95,6 +129,15 @@ Namespace AdminSetting.Permanent.Parameter
                     Return False
                 End If
                 If Not Me.FelicaPrivate.Equals(.FelicaPrivate) Then
+                    Return False
+                End If
+                If Not Me.MiFareE.Equals(.MiFareE) Then
+                    Return False
+                End If
+                If Not Me.HidIClassE.Equals(.HidIClassE) Then
+                    Return False
+                End If
+                If Not Me.HidiClassSeos.Equals(.HidiClassSeos) Then
                     Return False
                 End If
             End With

@@ -48,6 +48,7 @@ Namespace AdminSetting.Permanent.Parameter
         Private myCardAuthAttributeSetting As CCardAuthAttributeSetting
         Private myEnableCardTypeList As CEnableCardTypeList
         Private myUsbDeviceIdentification As CUsbDeviceIdentification
+        Private myMultiCardTypeSelectEnable As String
 
 #End Region
 
@@ -107,6 +108,28 @@ Namespace AdminSetting.Permanent.Parameter
             End Set
         End Property
 
+        Public Property MultiCardTypeSelectEnable() As String
+            Get
+                Return myMultiCardTypeSelectEnable
+            End Get
+            Set(ByVal Value As String)
+                myMultiCardTypeSelectEnable = Value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' MultiCardTypeSelectEnable as a flag: only the exact text "On" reads as True.
+        ''' </summary>
+        <XmlIgnore()> _
+        Public Property IsMultiCardTypeSelectEnable() As Boolean
+            Get
+                Return "On".Equals(myMultiCardTypeSelectEnable)
+            End Get
+            Set(ByVal Value As Boolean)
+                myMultiCardTypeSelectEnable = If(Value, "On", "Off")
+            End Set
+        End Property
+
 #End Region
 
 #Region "Constructor..."
@@ -122,6 +145,7 @@ Namespace AdminSetting.Permanent.Parameter
             Me.myCardAuthAttributeSetting = New CCardAuthAttributeSetting
             Me.myEnableCardTypeList = New CEnableCardTypeList
             Me.myUsbDeviceIdentification = New CUsbDeviceIdentification
+            Me.myMultiCardTypeSelectEnable = "Off"
         End Sub
 
 #End Region
@@ -142,6 +166,7 @@ Namespace AdminSetting.Permanent.Parameter
                 .CardAuthAttributeSetting = Me.CardAuthAttributeSetting.Copy
                 .EnableCardTypeList = Me.EnableCardTypeList.Copy
                 .UsbDeviceIdentification = Me.UsbDeviceIdentification.Copy
+                .MultiCardTypeSelectEnable = Me.MultiCardTypeSelectEnable
             End With
             Return objInfo
         End Function
@@ -169,6 +194,7 @@ Namespace AdminSetting.Permanent.Parameter
                 If Not (Me.CardAuthAttributeSetting.Equals(.CardAuthAttributeSetting)) Then Return False
                 If Not (Me.EnableCardTypeList.Equals(.EnableCardTypeList)) Then Return False
                 If Not (Me.UsbDeviceIdentification.Equals(.UsbDeviceIdentification)) Then Return False
+                If Not String.Equals(Me.MultiCardTypeSelectEnable, .MultiCardTypeSelectEnable) Then Return False
             End With
 
             Return True
