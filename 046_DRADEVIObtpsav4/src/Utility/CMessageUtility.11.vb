@@ -228,25 +228,25 @@ Partial Public Class CMessageUtility
         ' The read size depends on AuthDataType, not on DeviceAuthMethod. Biometric data is always
         ' 376 bytes here. For Else, nAuthSize stays 0.
         Select Case userInfo.UserAuthData.AuthDataType
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeBio
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                 nAuthSize = 376
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeFelica
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                 nAuthSize = 8
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeMifare
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                 nAuthSize = 4
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeFcfGeneric
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                 nAuthSize = 272
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeFcfCampus
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                 nAuthSize = 272
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeSsfc
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
                 nAuthSize = 272
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeLegicPid
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
                 nAuthSize = 16
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeMifarePid
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
                 nAuthSize = 16
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeMultiple
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Multiple
                 nAuthSize = Integer.MaxValue
-            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeAndroid
+            Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android
                 nAuthSize = 16
             Case Else
 
@@ -275,23 +275,23 @@ Partial Public Class CMessageUtility
             ' The same text is copied into the field for the current type. Multiple and unlisted
             ' types have only AuthData.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeBio
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                     userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeFelica
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                     userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeMifare
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                     userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeFcfGeneric
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeFcfCampus
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                     userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeSsfc
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
                     userInfo.UserAuthData.AuthDataSsfc = userInfo.UserAuthData.AuthData
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeLegicPid
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
                     userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeMifarePid
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
                     userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
-                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AuthDataTypeAndroid
+                Case DataObjectV69.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android
                     userInfo.UserAuthData.AuthDataAndroid = userInfo.UserAuthData.AuthData
                 Case Else
             End Select
@@ -473,7 +473,7 @@ Partial Public Class CMessageUtility
             abbr.SendConfiguration.AddressInfo.PhotoSize = readFileSize.ToString
             ' The edit flag is set only when the whole read succeeded. On failure it keeps its
             ' earlier value.
-            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Set_
+            abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 
         Catch ex As Exception
 
@@ -604,10 +604,10 @@ Partial Public Class CMessageUtility
                 If ProgramPageNameXml.SelectSingleNode("//Name/text()") IsNot Nothing Then
                     ProgramPageName.Name = ProgramPageNameXml.SelectSingleNode("//Name/text()").Value
                     ProgramPageName.IsEntry = True
-                    ProgramPageName.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Set_
+                    ProgramPageName.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
                     ProgramPageName.Name = ""
-                    ProgramPageName.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Cancel
+                    ProgramPageName.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End If
 
                 ProgramPageNameInf.ProgramPageNameList.Add(ProgramPageName)

@@ -33,11 +33,11 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.CTrackInfo.GetPackageHeader())
 
             For Each oTrack As DataObjectV69.Device.UserAuth.CTrackInfo In oTrackInfoCollection
-                If oTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add Then
+                If oTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                     writer.WriteLine(normalizedForPackageData(oTrack.GetPackageDataRecord(True)))
                     DataCount = DataCount + 1
                     htIDTable(DataCount) = oTrack.TrackSetting.TrackName
-                ElseIf oTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                ElseIf oTrack.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                     writer.WriteLine(normalizedForPackageData(oTrack.GetPackageDataRecord(False)))
                     DataCount = DataCount + 1
                     htIDTable(DataCount) = oTrack.TrackSetting.TrackName
@@ -87,7 +87,7 @@ Partial Public Class CMessageUtility
             ' entered at that number, so no Add user below can take it. A non-numeric AuthNo
             ' reserves nothing.
             For Each oUser As DataObjectV69.Device.UserAuth.CUserInfo In oUserInfoCollection
-                If oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                     If Integer.TryParse(oUser.AuthUserSetting.AuthNo, DataCount) Then
                         htIDTable(DataCount) = oUser.AuthUserSetting.UserName
                     End If
@@ -98,7 +98,7 @@ Partial Public Class CMessageUtility
             ' too, so their lines are mixed in with the Add users and not grouped after the first
             ' pass.
             For Each oUser As DataObjectV69.Device.UserAuth.CUserInfo In oUserInfoCollection
-                If oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add Then
+                If oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Dim userNo As Integer = -1
                     ' An Add user with a numeric AuthNo of 1 or more keeps that number unless a
                     ' NoChange user or an earlier Add user already holds it. Zero, negative or
@@ -137,7 +137,7 @@ Partial Public Class CMessageUtility
                     ' This claims the chosen slot, so later Add users in the same pass skip it.
                     htIDTable(DataCount) = oUser.AuthUserSetting.UserName
 
-                ElseIf oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                ElseIf oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                     writer.WriteLine(normalizedForPackageData(oUser.GetPackageDataRecord(False)))
                 End If
             Next
@@ -188,8 +188,8 @@ Partial Public Class CMessageUtility
 
 
             For Each oUser As DataObjectV69.Device.UserAuth.CUserInfo In oUserInfoCollection
-                If (oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add) OrElse _
-                 (oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange) Then
+                If (oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended) OrElse _
+                 (oUser.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     If oUser.HasAuthData(deviceAuthType, sBioType) Then
                         writer.WriteLine(normalizedForPackageData(oUser.GetAuthDataPackageDataRecord(field)))
                         DataCount = DataCount + 1
@@ -201,7 +201,7 @@ Partial Public Class CMessageUtility
                         Select Case deviceCardType2
                             Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 Continue For
-                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Both
+                            Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                 Continue For
                         End Select
                         If oUser.HasAuthData(deviceCardType2, "") Then
@@ -372,8 +372,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV69.Device.Address.CAbbr.GetPackageHeader())
 
             For Each oAbbr As DataObjectV69.Device.Address.CAbbr In oAbbrCollection
-                If oAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                    oAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If oAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    oAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                     ' "Photo" is never written. The caller's entry is changed as well, so the
                     ' blank ImageType remains after this returns.
@@ -422,8 +422,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV69.Device.Address.CGroupAbbr.GetPackageHeader())
 
             For Each oGroupAbbr As DataObjectV69.Device.Address.CGroupAbbr In oGroupAbbrCollection
-                If oGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                    oGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If oGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    oGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                     writer.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord()))
                     DataCount = DataCount + 1
                     htIDTable(DataCount) = oGroupAbbr.GroupAbbrNo
@@ -466,8 +466,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV69.Device.Address.CProgramKey.GetPackageHeader())
 
             For Each oProgramKey As DataObjectV69.Device.Address.CProgramKey In oProgramKeyCollection
-                If oProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                    oProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If oProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                    oProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' 2015/5/20 追加
                     oProgramKey.SendConfiguration.SendGroup = "Send"
                     ' SendGroup was set to "Send" on the caller's object just above, so it stays

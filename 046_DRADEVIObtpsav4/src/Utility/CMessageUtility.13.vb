@@ -25,7 +25,7 @@ Partial Public Class CMessageUtility
         
         If Not oParaUserSetting Is Nothing Then
             UserInfo.AuthUserSetting = CType(oParaUserSetting, DataObjectV69.Device.UserAuth.Parameter.CAuthUserSetting)
-            UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.UpdateBoth
+            UserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             If Not UserInfo.AuthUserSetting.UserName Is Nothing Then
                 If UserInfo.AuthUserSetting.UserName.Trim.Equals("") Then
                 End If
@@ -60,7 +60,7 @@ Partial Public Class CMessageUtility
         
         If Not oParaTrackSetting Is Nothing Then
             TrackInfo.TrackSetting = CType(oParaTrackSetting, DataObjectV69.Device.UserAuth.Parameter.CTrackSetting)
-            TrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.UpdateBoth
+            TrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             ' Must run after the assignment above so that it converts the newly deserialized
             ' FunctionLimit.
             ConvertTrackFunction(TrackInfo.TrackSetting.FunctionLimit)

@@ -493,7 +493,7 @@ Namespace Utility
                             End With
                         Case CEnumDefine.AuthServerType.NTLM
                             one.NtlmInfo = backup.NtlmInfo
-                        Case CEnumDefine.AuthServerType.NDS
+                        Case CEnumDefine.AuthServerType.Ntlmv2
                             one.NtlmInfo = backup.NtlmInfo
                     End Select
                     serverSetting.AuthenticationServerInfoList.Add(one)
@@ -505,7 +505,7 @@ Namespace Utility
                     one.NtlmInfo = Nothing
                     one.ServerName = Nothing
                     one.ServerType = Nothing
-                    one.EditFlag = CEnumDefine.EEditFlag.None
+                    one.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     serverSetting.AuthenticationServerInfoList.Add(one)
                 End If
 

@@ -89,7 +89,7 @@ Namespace Utility
                                     authServerInfo.ActiveDirectoryInfo.ActiveDirectorySiteName = Nothing
                                 End If
                             End If
-                        Case CEnumDefine.AuthServerType.InetSimpleAuth
+                        Case CEnumDefine.AuthServerType.Ldap
                             authServerInfo.LdapServerInfo = authenticationServerInfo.LdapServerInfo
                             ' For InetSimpleAuth, LdapServerInfo and its TimeOut, SslPortNo and
                             ' PortNo must not be Nothing, or Trim throws. Blank or whitespace-only
@@ -105,7 +105,7 @@ Namespace Utility
                                     .PortNo = Nothing
                                 End If
                             End With
-                        Case CEnumDefine.AuthServerType.NTLMv1
+                        Case CEnumDefine.AuthServerType.Ntlm
                             authServerInfo.NtlmInfo = authenticationServerInfo.NtlmInfo
                         Case CEnumDefine.AuthServerType.NTLMv2
                             authServerInfo.NtlmInfo = authenticationServerInfo.NtlmInfo
@@ -123,7 +123,7 @@ Namespace Utility
                     authServerInfo.NtlmInfo = Nothing
                     authServerInfo.ServerName = Nothing
                     authServerInfo.ServerType = Nothing
-                    authServerInfo.EditFlag = CEnumDefine.EEditFlag._1_Set
+                    authServerInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                     serverGroupSetting.AuthenticationServerInfoList.Add(authServerInfo)
                 End If
             Next
@@ -131,7 +131,7 @@ Namespace Utility
             ' Groups flagged _2_NoSet or _4_Delete lose their server selection and entry state.
             ' ServerGroupInfoList and the lists below must not be Nothing.
             For Each serverGroupInfo As CServerGroupInfo In serverGroupSetting.ServerGroupInfoList
-                If serverGroupInfo.EditFlag = CEnumDefine.EEditFlag._2_NoSet Or serverGroupInfo.EditFlag = CEnumDefine.EEditFlag._4_Delete Then
+                If serverGroupInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or serverGroupInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     serverGroupInfo.ServerSelect1 = Nothing
                     serverGroupInfo.IsEntryInfo = False
                 End If
@@ -140,13 +140,13 @@ Namespace Utility
             ' This runs after the rebuild. Re-added entries flagged _2_NoSet or _4_Delete lose
             ' IsEntryInfo, while non-entry records were set to _1_Set above and are not touched.
             For Each entryAuthServerInfo As CAuthenticationServerInfo In serverGroupSetting.AuthenticationServerInfoList
-                If entryAuthServerInfo.EditFlag = CEnumDefine.EEditFlag._2_NoSet Or entryAuthServerInfo.EditFlag = CEnumDefine.EEditFlag._4_Delete Then
+                If entryAuthServerInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or entryAuthServerInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     entryAuthServerInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each iccServerGroupInfo As CIccServerGroupInfo In serverGroupSetting.IccServerGroupInfoList
-                If iccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag._2_NoSet Or iccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag._4_Delete Then
+                If iccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or iccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     iccServerGroupInfo.ServerSelect1 = Nothing
                     iccServerGroupInfo.IsEntryInfo = False
                 End If
@@ -160,20 +160,20 @@ Namespace Utility
             Next
 
             For Each iccServerGroupServerInfo As CIccServerGroupServerInfo In serverGroupSetting.IccServerGroupServerInfoList
-                If iccServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag._2_NoSet Or iccServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag._4_Delete Then
+                If iccServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or iccServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     iccServerGroupServerInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each simpleServerGroupInfo As CSimpleServerGroupInfo In serverGroupSetting.SimpleServerGroupInfoList
-                If simpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag._2_NoSet Or simpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag._4_Delete Then
+                If simpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or simpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     simpleServerGroupInfo.ServerSelect1 = Nothing
                     simpleServerGroupInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each simpleServerGroupServerInfo As CSimpleServerGroupServerInfo In serverGroupSetting.SimpleServerGroupServerInfoList
-                If simpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag._2_NoSet Or simpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag._4_Delete Then
+                If simpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or simpleServerGroupServerInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     simpleServerGroupServerInfo.IsEntryInfo = False
                 End If
             Next

@@ -275,54 +275,54 @@ Namespace Utility
                     ' Each auth data type keeps only the card or biometric settings it uses.
                     ' NotSetting clears the card settings, and Biometric clears the biometric
                     ' settings, as the code stands.
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NotSetting 'NotSetting
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None 'NotSetting
                         oAuthDeviceSetting.CardAuthSetting = Nothing
 
                     Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric 'Biometric
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IcCard 'ICCard
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica 'ICCard
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricOrCard 'Biometric or card
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple 'Biometric or card
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.DcLogin 'Dc login
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare 'Dc login
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LocalAuth 'Local Auth
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None 'Local Auth
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
                         oAuthDeviceSetting.CardAuthSetting = Nothing
 
                     ' These DC login types keep the card settings but not the card attribute
                     ' settings.
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.DcLoginWithPin, DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.DcLoginWithPinCard 'Dc login with PIN, Dc login with PIN card
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac, DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv 'Dc login with PIN, Dc login with PIN card
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
                         oAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ProximityAuth 'Proximity Auth
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid 'Proximity Auth
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MdsAuth 'MDS Auth
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass 'MDS Auth
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
                     Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC 'SSFC
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Bluetooth 'Bluetooth Auth
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android 'Bluetooth Auth
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NFC 'NFC Auth
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate 'NFC Auth
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.DcLoginWithCard
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
                         oAuthDeviceSetting.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExternalAuth
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
 
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtendedCardAuth
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         oAuthDeviceSetting.BiometricAuthSetting = Nothing
                     Case Else
 
@@ -378,7 +378,7 @@ Namespace Utility
 
 
                 'Remove default value elements
-                If oAuthDeviceSetting.AuthDataType <> DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NotSetting Then
+                If oAuthDeviceSetting.AuthDataType <> DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                     If oAuthDeviceSetting.CardAuthSetting.CardType2 Is Nothing OrElse oAuthDeviceSetting.CardAuthSetting.CardType2.Length = 0 Then
                         oAuthDeviceSetting.CardAuthSetting.CardType2 = Nothing
                     End If

@@ -309,7 +309,7 @@ Namespace Utility
                         ' Index, type and policy but send empty address values. Any other flag
                         ' writes no address element at all.
                         Select Case addressRange.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag._NOT_EDIT, DataObjectV69.Device.Common.CEnumDefine.EEditFlag._ADD, DataObjectV69.Device.Common.CEnumDefine.EEditFlag._REPLACE
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotEdited, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Creation, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Changed
                                 ' AddressType is compared case-sensitively with "IPv4", "IPv6" and
                                 ' "Mac". Any other value produces an entry with no address
                                 ' element.
@@ -323,7 +323,7 @@ Namespace Utility
                                 ElseIf addressRange.AddressType = "Mac" Then
                                     filteringData.Append(String.Format("<MacAddress>{0}</MacAddress>", addressRange.MacAddress))
                                 End If
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag._DELETE, DataObjectV69.Device.Common.CEnumDefine.EEditFlag._IPV4_DELETE, DataObjectV69.Device.Common.CEnumDefine.EEditFlag._IPV6_DELETE
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData
                                 If addressRange.AddressType = "IPv4" Then
                                     filteringData.Append("<IPv4Address>")
                                     filteringData.Append(String.Format("<StartAddress>{0}</StartAddress>", String.Empty))
@@ -374,7 +374,7 @@ Namespace Utility
                         filteringData.Append(String.Format("<AddressInOut>{0}</AddressInOut>", addressRange.AddressInOut))
                         filteringData.Append(String.Format("<AddressType>{0}</AddressType>", addressRange.AddressType))
                         Select Case addressRange.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag._NOT_EDIT, DataObjectV69.Device.Common.CEnumDefine.EEditFlag._ADD, DataObjectV69.Device.Common.CEnumDefine.EEditFlag._REPLACE
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotEdited, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Creation, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Changed
                                 If addressRange.AddressType = "IPv4" Then
                                     filteringData.Append("<IPv4Address>")
                                     filteringData.Append(String.Format("<StartAddress>{0}</StartAddress>", addressRange.IPv4Address.StartAddress))
@@ -385,7 +385,7 @@ Namespace Utility
                                 ElseIf addressRange.AddressType = "Mac" Then
                                     filteringData.Append(String.Format("<MacAddress>{0}</MacAddress>", addressRange.MacAddress))
                                 End If
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag._DELETE, DataObjectV69.Device.Common.CEnumDefine.EEditFlag._IPV4_DELETE, DataObjectV69.Device.Common.CEnumDefine.EEditFlag._IPV6_DELETE
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData
                                 If addressRange.AddressType = "IPv4" Then
                                     filteringData.Append("<IPv4Address>")
                                     filteringData.Append(String.Format("<StartAddress>{0}</StartAddress>", String.Empty))

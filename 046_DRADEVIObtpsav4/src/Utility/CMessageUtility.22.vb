@@ -149,7 +149,7 @@ Partial Public Class CMessageUtility
 
             For Each keyTerget As DataObjectV69.Device.Address.CProgramKey In Terget
                 If keyTerget.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
-                    For Each keySource As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                    For Each keySource As DataObjectV69.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                         If keyTerget.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(keySource.HeaderFooterID) Then
                             If keySource.Enable.Equals("Off") Then
                                 keyTerget.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable = False

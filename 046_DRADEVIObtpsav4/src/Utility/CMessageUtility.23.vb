@@ -275,7 +275,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(dataheader.GetLine())
             sw.WriteLine(Address.CAbbr.GetPackageHeader())
             For Each objOneData As Address.CAbbr In oAbbrCollection
-                If objOneData.EditFlag = Common.CEnumDefine.EEditFlag.Delete Then
+                If objOneData.EditFlag = Common.CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(objOneData.GetPackageDataRecord()))
                     recordCount = recordCount + 1
                     ' The key is the 1-based position of the record in the file, stored as a boxed
@@ -344,7 +344,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(dataheader.GetLine())
             sw.WriteLine(Address.CGroupAbbr.GetPackageHeader())
             For Each objOneData As Address.CGroupAbbr In oGroupAbbrCollection
-                If objOneData.EditFlag = Common.CEnumDefine.EEditFlag.Delete Then
+                If objOneData.EditFlag = Common.CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(objOneData.GetPackageDataRecord()))
                     recordCount = recordCount + 1
                     ' Layout, key numbering and failure behaviour match
@@ -407,7 +407,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(dataheader.GetLine())
             sw.WriteLine(Address.CProgramKey.GetPackageHeader())
             For Each objOneData As Address.CProgramKey In oProgramKeyCollection
-                If objOneData.EditFlag = Common.CEnumDefine.EEditFlag.Delete Then
+                If objOneData.EditFlag = Common.CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(objOneData.GetPackageDataRecord()))
                     recordCount = recordCount + 1
                     ' Layout, key numbering and failure behaviour match
@@ -627,9 +627,9 @@ Partial Public Class CMessageUtility
                 ' Entries qualify when the photo flag is New or Update. The entry's own EditFlag
                 ' is not consulted here.
                 If objOneData.SendConfiguration.AddressInfo.PhotoEditFlag _
-                    = Common.CEnumDefine.EEditFlag.Update _
+                    = Common.CEnumDefine.EEditFlag.Modified _
                     OrElse objOneData.SendConfiguration.AddressInfo.PhotoEditFlag _
-                    = Common.CEnumDefine.EEditFlag.New Then '暫定
+                    = Common.CEnumDefine.EEditFlag.Appended Then '暫定
 
                     '本当はこの方法だとアドレス帳表示されたときのみしか使えない。
                     imageData = objOneData.SendConfiguration.AddressInfo.PhotoData
@@ -699,7 +699,7 @@ Partial Public Class CMessageUtility
             sw.WriteLine(dataheader.GetLine())
             sw.WriteLine(DataObjectV69.Device.UserAuth.CTrackInfo.GetPackageHeader())
             For Each objOneData As DataObjectV69.Device.UserAuth.CTrackInfo In oTrackInfoCollection
-                If objOneData.EditFlag = Common.CEnumDefine.EEditFlag.Delete Then
+                If objOneData.EditFlag = Common.CEnumDefine.EEditFlag.Deleted Then
                     sw.WriteLine(normalizedForPackageData(objOneData.GetPackageDataRecord(False)))
                     recordCount = recordCount + 1
                     ' Unlike the address-book methods, the table value here is the track name

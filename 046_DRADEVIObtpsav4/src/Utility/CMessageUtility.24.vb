@@ -52,7 +52,7 @@ Namespace Utility
                 sw.WriteLine(CUserInfo.GetPackageHeader)
 
                 For Each u As CUserInfo In oUserInfoCollection
-                    If u.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If u.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         ' Users not marked for deletion are skipped and take no number, so record
                         ' numbers stay packed.
                         sw.WriteLine(normalizedForPackageData(u.GetPackageDataRecord(False)))
@@ -101,7 +101,7 @@ Namespace Utility
 
             ' Any value of deviceAuthType other than BiometricAuth falls back to "CardAuth".
             Dim authDataType As String = "CardAuth"
-            If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+            If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                 authDataType = "BiometricAuth"
             End If
 

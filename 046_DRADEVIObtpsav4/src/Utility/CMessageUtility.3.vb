@@ -215,9 +215,9 @@ Namespace Utility
                         ' An empty start address marks the entry eAllClear, and any other text
                         ' marks it eChange. EndAddress plays no part in the choice.
                         If .AddressRangeList(_index).IPv4Address.StartAddress.Equals(String.Empty) Or .AddressRangeList(_index).IPv4Address.StartAddress.Equals("") Then
-                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eAllClear
+                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData
                         Else
-                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eChange
+                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Changed
                         End If
 
                     ElseIf .AddressRangeList(_index).AddressType = "IPv6" Then
@@ -225,9 +225,9 @@ Namespace Utility
                         .AddressRangeList(_index).IPv6Address = xmlDocAddressList.SelectSingleNode("//IPv6Address").InnerText
                         ' Same rule for IPv6: empty text gives eAllClear, otherwise eChange.
                         If .AddressRangeList(_index).IPv6Address.Equals(String.Empty) Or .AddressRangeList(_index).IPv6Address.Equals("") Then
-                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eAllClear
+                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData
                         Else
-                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eChange
+                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Changed
                         End If
 
                     ElseIf .AddressRangeList(_index).AddressType = "Mac" Then
@@ -235,9 +235,9 @@ Namespace Utility
                         .AddressRangeList(_index).MacAddress = xmlDocAddressList.SelectSingleNode("//MacAddress").InnerText
                         ' Same rule for Mac: empty text gives eAllClear, otherwise eChange.
                         If .AddressRangeList(_index).MacAddress.Equals(String.Empty) Or .AddressRangeList(_index).MacAddress.Equals("") Then
-                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eAllClear
+                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EmptyPacketFilterData
                         Else
-                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eChange
+                            .AddressRangeList(_index).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Changed
                         End If
 
                     End If

@@ -191,8 +191,8 @@ Partial Public Class CMessageUtility
         If wkObj Is Nothing = False Then
             Abbr = CType(wkObj, CAbbr)
             ' The deserialized EditFlag is replaced, so every address read this way counts as
-            ' added or modified.
-            Abbr.EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+            ' registered.
+            Abbr.EditFlag = CEnumDefine.EEditFlag.Registered
             Return True
         End If
 
@@ -259,7 +259,7 @@ Partial Public Class CMessageUtility
         If wkObj Is Nothing = False Then
             GroupAbbr = CType(wkObj, CGroupAbbr)
             ' Any EditFlag in the message is overwritten by this assignment.
-            GroupAbbr.EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+            GroupAbbr.EditFlag = CEnumDefine.EEditFlag.Registered
             Return True
         End If
 
@@ -319,7 +319,7 @@ Partial Public Class CMessageUtility
             End If
             ' The flag is set after deserialization, so any EditFlag in the message is
             ' overwritten.
-            ProgramKey.EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+            ProgramKey.EditFlag = CEnumDefine.EEditFlag.Registered
             Return True
         End If
 
@@ -359,13 +359,13 @@ Partial Public Class CMessageUtility
             AuthSetting = CType(wkObj, CAuthSetting)
             ' All of these nested setting objects must be non-Nothing after deserialization, or
             ' the assignment throws to the caller.
-            AuthSetting.EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
-            AuthSetting.ServerEditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
-            AuthSetting.ExtensionServerEditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
-            AuthSetting.JobExecutionEditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
-            AuthSetting.AuthDataSearch.EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
-            AuthSetting.StrengthenAuthSetting.EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
-            AuthSetting.ServerGroupSetting.EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+            AuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered
+            AuthSetting.ServerEditFlag = CEnumDefine.EEditFlag.Registered
+            AuthSetting.ExtensionServerEditFlag = CEnumDefine.EEditFlag.Registered
+            AuthSetting.JobExecutionEditFlag = CEnumDefine.EEditFlag.Registered
+            AuthSetting.AuthDataSearch.EditFlag = CEnumDefine.EEditFlag.Registered
+            AuthSetting.StrengthenAuthSetting.EditFlag = CEnumDefine.EEditFlag.Registered
+            AuthSetting.ServerGroupSetting.EditFlag = CEnumDefine.EEditFlag.Registered
 
             Dim AddressRangeList As XmlNodeList = doc.SelectNodes("//AuthSetting/CommonMode/IPAddressRangeSettings/IPAddressRangeList/AddressRange")
             Dim AddressRange As XmlNode
@@ -409,32 +409,32 @@ Partial Public Class CMessageUtility
             ' deserialized EditFlag.
             For iIdx = 0 To AuthSetting.ServerGroupSetting.AuthenticationServerInfoList.Count - 1 Step 1
                 If AuthSetting.ServerGroupSetting.AuthenticationServerInfoList.Item(iIdx).IsEntryInfo = True Then
-                    AuthSetting.ServerGroupSetting.AuthenticationServerInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+                    AuthSetting.ServerGroupSetting.AuthenticationServerInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For iIdx = 0 To AuthSetting.ServerGroupSetting.ServerGroupInfoList.Count - 1 Step 1
                 If AuthSetting.ServerGroupSetting.ServerGroupInfoList.Item(iIdx).IsEntryInfo = True Then
-                    AuthSetting.ServerGroupSetting.ServerGroupInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+                    AuthSetting.ServerGroupSetting.ServerGroupInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For iIdx = 0 To AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Count - 1 Step 1
                 If AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Item(iIdx).IsEntryInfo = True Then
-                    AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+                    AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For iIdx = 0 To AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Count - 1 Step 1
                 If AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Item(iIdx).IsEntryInfo = True Then
-                    AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+                    AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For iIdx = 0 To AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Count - 1 Step 1
                 If AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Item(iIdx).IsEntryInfo = True Then
-                    AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+                    AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For iIdx = 0 To AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Count - 1 Step 1
                 If AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Item(iIdx).IsEntryInfo = True Then
-                    AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.ADD_AND_MOD
+                    AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Item(iIdx).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             Next
             With AuthSetting.AuthMode.ServerSetting.FunctionLimit

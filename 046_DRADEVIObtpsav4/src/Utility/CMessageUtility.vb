@@ -28,7 +28,6 @@ Namespace Utility
         ''' This is the SOAP 1.1 envelope namespace, used to find env:Fault.
         ''' </summary>
         Private Const NM_SOAP_ENV As String = "http://schemas.xmlsoap.org/soap/envelope/"
-        Private Const INITIAL_COUNTER_PASSWORD As String = "<initial-counter-password>"
 #End Region 'メンバー定数宣言
 
         Public Shared Function ExtractAuthKey(ByVal xmlMessage As String, ByVal MessageNamespace As String) As String

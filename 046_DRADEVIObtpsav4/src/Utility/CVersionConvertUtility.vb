@@ -518,7 +518,7 @@ Public Class CVersionConvertUtility
         End If
         ' On those versions, when all four conditions hold, the public user flag is cleared. The
         ' other settings are left as they are.
-        If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.AuthCodeOnly AndAlso targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() = False _
+        If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth AndAlso targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() = False _
         AndAlso targetAuth.AuthSetting.IsTrackWithAuthentication = False AndAlso targetAuth.AuthSetting.AuthMode.IsPublicUser = True Then
             targetAuth.AuthSetting.AuthMode.IsPublicUser = False
         End If
@@ -530,7 +530,7 @@ Public Class CVersionConvertUtility
     ''' throws, because this method has no catch.
     ''' </summary>
     <CLSCompliant(False)>
-    Public Shared Sub UpdateAuthDeviceSetting(ByVal oCanCard As CEnableCardType, ByVal targetAuth As CAuthDeviceSetting, ByVal sourceAuth As CAuthDeviceSetting, oapVersion As OpenAPISDK.BaseLayer.DataModels.ExVersion)
+    Public Shared Sub UpdateAuthDeviceSetting(ByVal oCanCard As DataObjectV69.Device.AdminSetting.DetailInfo.Parameter.CEnableCardType, ByVal targetAuth As CAuthDeviceSetting, ByVal sourceAuth As CAuthDeviceSetting, oapVersion As OpenAPISDK.BaseLayer.DataModels.ExVersion)
         ' When the target uses no device authentication, both setting objects are emptied, but
         ' sourceAuth.DeviceAuthMethod keeps its value.
         If targetAuth.DeviceAuthMethod.Equals("None") Then
@@ -567,7 +567,7 @@ Public Class CVersionConvertUtility
                 Exit Sub
             End If
             Select Case sourceAuth.AuthDataType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.MifareId
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                     If Not oCanCard.EnableMifare Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New CCardAuthSetting
@@ -579,7 +579,7 @@ Public Class CVersionConvertUtility
                             Exit Sub
                         End If
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaId
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                     If Not oCanCard.EnableFelica Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New CCardAuthSetting
@@ -612,7 +612,7 @@ Public Class CVersionConvertUtility
                             Exit Sub
                         End If
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusId
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                     ' Minor 25 is tested on its own because a version with Minor 25 passes the "<
                     ' 4" test. So 3.0 to 3.3 and 3.25 lose these card types, while 3.4 keeps them.
                     If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
@@ -635,7 +635,7 @@ Public Class CVersionConvertUtility
                             Exit Sub
                         End If
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneralId
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                     If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New CCardAuthSetting
@@ -654,7 +654,7 @@ Public Class CVersionConvertUtility
                             Exit Sub
                         End If
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.SsfcId
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                     If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New CCardAuthSetting

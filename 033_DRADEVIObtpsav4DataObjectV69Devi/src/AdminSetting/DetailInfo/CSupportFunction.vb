@@ -180,6 +180,9 @@ Public Class CSupportFunction
 
 #Region "Properties"
 
+    ''' <summary>The panel's size in inches, which the panel setting request carries.</summary>
+    Public Property PanelSizeInDouble As Double
+
     ''' <summary>
     ''' Copy
     ''' </summary>

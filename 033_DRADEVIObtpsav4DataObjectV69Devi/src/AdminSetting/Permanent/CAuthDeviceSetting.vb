@@ -113,6 +113,19 @@ Namespace AdminSetting.Permanent
                 myLoadAuthDeviceName = Value
             End Set
         End Property
+
+        Private myIccAuthenticatonSetting As New Parameter.CIccAuthenticationSetting
+        ''' <summary>
+        ''' Iccカード設定情報
+        ''' </summary>
+        Public Property IccAuthenticatonSetting() As Parameter.CIccAuthenticationSetting
+            Get
+                Return Me.myIccAuthenticatonSetting
+            End Get
+            Set(ByVal Value As Parameter.CIccAuthenticationSetting)
+                Me.myIccAuthenticatonSetting = Value
+            End Set
+        End Property
 #End Region
 
 #Region "Constructor"
@@ -142,6 +155,7 @@ Namespace AdminSetting.Permanent
 
                 .PrinterJobStoreMode = Me.PrinterJobStoreMode
                 .LoadAuthDeviceName = Me.LoadAuthDeviceName
+                .IccAuthenticatonSetting = Me.IccAuthenticatonSetting.Copy()
             End With
 
             Return ret

@@ -52,6 +52,8 @@ Namespace UserAuth.Parameter
         ''' </summary>
         ''' <remarks></remarks>
         Private myAlternateUserName As String
+        Private myUserNameSelect As String
+        Private myRegistIccInfoServer As String
 
         ''' <summary>
         ''' Enable
@@ -117,6 +119,24 @@ Namespace UserAuth.Parameter
         ''' 行の状態
         ''' </summary>
         ''' <remarks></remarks>
+        Public Property UserNameSelect() As String
+            Get
+                Return myUserNameSelect
+            End Get
+            Set(ByVal value As String)
+                myUserNameSelect = value
+            End Set
+        End Property
+
+        Public Property RegistIccInfoServer() As String
+            Get
+                Return myRegistIccInfoServer
+            End Get
+            Set(ByVal value As String)
+                myRegistIccInfoServer = value
+            End Set
+        End Property
+
         Private myEditFlag As Common.CEnumDefine.EEditFlag
 
 
@@ -133,6 +153,8 @@ Namespace UserAuth.Parameter
             '2017.11.17詳細Ver追加
             myPriorityUserName = "" '優先表示名称
             myAlternateUserName = "" '本人名表示名称
+            myUserNameSelect = ""
+            myRegistIccInfoServer = ""
             myEditFlag = Common.CEnumDefine.EEditFlag.NotRegistered
         End Sub
 
@@ -154,6 +176,8 @@ Namespace UserAuth.Parameter
 
                 .PriorityUserName = PriorityUserName
                 .AlternateUserName = AlternateUserName
+                .UserNameSelect = UserNameSelect
+                .RegistIccInfoServer = RegistIccInfoServer
                 ' EditFlag is carried over by Copy but left out of Equals. Objects that differ
                 ' only in edit state therefore compare equal.
                 .EditFlag = EditFlag
@@ -187,6 +211,12 @@ Namespace UserAuth.Parameter
                     Return False
                 End If
                 If AlternateUserName.Equals(.AlternateUserName) = False Then
+                    Return False
+                End If
+                If String.Equals(UserNameSelect, .UserNameSelect) = False Then
+                    Return False
+                End If
+                If String.Equals(RegistIccInfoServer, .RegistIccInfoServer) = False Then
                     Return False
                 End If
 

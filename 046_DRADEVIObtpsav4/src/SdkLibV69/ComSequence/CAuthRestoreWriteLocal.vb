@@ -43,7 +43,7 @@ Namespace SdkLibV69.ComSequence
             m_CanRestoreUserAuthData = _CanRestoreUserAuthData
 
         End Sub
-        Public Property Device As CDevice
+        Public Property Device As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -51,7 +51,7 @@ Namespace SdkLibV69.ComSequence
                 m_ResultDevice = value
             End Set
         End Property
-        Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+        Public Property DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -119,7 +119,7 @@ Namespace SdkLibV69.ComSequence
                 m_LastError = Value
             End Set
         End Property
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' The fault code is stored as text, so this getter needs numeric text to convert.
                 Return CInt(m_Fault.faultcode)
@@ -129,7 +129,7 @@ Namespace SdkLibV69.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return m_LastErrorApi
             End Get
@@ -160,7 +160,7 @@ Namespace SdkLibV69.ComSequence
             End Set
         End Property
 
-        Public Event PauseProgress(ByVal Progress As Double, ByVal msg As String) Implements IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
         '''--------------------------------------------------------------------------------
         ''' <summary>
@@ -224,9 +224,9 @@ Namespace SdkLibV69.ComSequence
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                 Case SDK.UserAuth.CAuthSetting.EAuthModeSimple.NONE
 
-                Case SDK.UserAuth.CAuthSetting.EAuthModeSimple.STRING, SDK.UserAuth.CAuthSetting.EAuthModeSimple.CARD_ONLY
+                Case SDK.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, SDK.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case SDK.UserAuth.CAuthSetting.EAuthModeSimple.CARD
+                Case SDK.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
             ' This always returns True, so ExecuteResult is False only if this call is never

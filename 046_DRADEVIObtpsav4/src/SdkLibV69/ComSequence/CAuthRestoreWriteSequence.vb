@@ -76,7 +76,7 @@ Namespace SdkLibV69.ComSequence
         ''' <summary>
         ''' Read Devise infomation.
         ''' </summary>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 ' Returns the result device built by Execute, not the device passed to the
                 ' constructor.
@@ -87,7 +87,7 @@ Namespace SdkLibV69.ComSequence
             End Set
         End Property
 
-        Public Property DeviceManagementInfo() As DeviceManagement.CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -859,7 +859,7 @@ Namespace SdkLibV69.ComSequence
 #End Region
 #Region "User counter status check function"
 
-        Public Event NextDevice(ByVal _Device As CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 #End Region
 
@@ -1019,42 +1019,42 @@ Namespace SdkLibV69.ComSequence
                         Return True
                     End If
 
-                Case AuthDataTypeEnum.FCF_GENERAL
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FCF_GENERAL Then
+                Case AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
 
-                Case AuthDataTypeEnum.FCF_CAMPUS
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FCF_CAMPUS Then
+                Case AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
-                Case AuthDataTypeEnum.SECURE_SMART_FC
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.SECURE_SMART_FC Then
+                Case AuthDataTypeEnum.Ssfc
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Ssfc Then
                         Return True
                     End If
-                Case AuthDataTypeEnum.LEGIC_PID
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.LEGIC_PID Then
+                Case AuthDataTypeEnum.LegicPid
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.LegicPid Then
                         Return True
                     End If
-                Case AuthDataTypeEnum.MIFARE_PID
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.MIFARE_PID Then
+                Case AuthDataTypeEnum.MifarePid
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.MifarePid Then
                         Return True
                     End If
 
-                Case AuthDataTypeEnum.FELICA_PRIVATE
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FELICA_PRIVATE Then
+                Case AuthDataTypeEnum.FelicaPrivate
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
-                Case AuthDataTypeEnum.HID_ICLASS_PRIVATE
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.HID_ICLASS_PRIVATE Then
+                Case AuthDataTypeEnum.HidIClass
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.HidIClass Then
                         Return True
                     End If
-                Case AuthDataTypeEnum.MULTIPLE_PRIVATE
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.MULTIPLE_PRIVATE Then
+                Case AuthDataTypeEnum.Multiple
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Multiple Then
                         Return True
                     End If
-                Case AuthDataTypeEnum.ANDROID_PRIVATE
-                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.ANDROID_PRIVATE Then
+                Case AuthDataTypeEnum.Android
+                    If _User.UserAuthData.AuthDataType = CUserAuthData.AuthDataTypeEnum.Android Then
                         Return True
                     End If
             End Select
@@ -1079,7 +1079,7 @@ Namespace SdkLibV69.ComSequence
 
                         Dim restoreType As AuthDataTypeEnum = GetAuthDataType()
                         Dim backupType As AuthDataTypeEnum = GetAuthDataType2()
-                        Dim setType As AuthDataTypeEnum = AuthDataTypeEnum.UNDEFINED
+                        Dim setType As AuthDataTypeEnum = AuthDataTypeEnum.None
 
                         ' バイオメトリックの時CardTypeを参照していれば削除
                         Select Case restoreType
@@ -1092,7 +1092,7 @@ Namespace SdkLibV69.ComSequence
                                 End If
                                 Continue For
 
-                            Case AuthDataTypeEnum.UNDEFINED
+                            Case AuthDataTypeEnum.None
                                 Continue For
 
                             Case Else
@@ -1101,7 +1101,7 @@ Namespace SdkLibV69.ComSequence
                         '  復元先機器のタイプと異なっていれば消す
                         If UserEditForCardType(_User, restoreType) Then
                             setType = restoreType
-                        ElseIf backupType = AuthDataTypeEnum.BIOMETRIC OrElse backupType = AuthDataTypeEnum.UNDEFINED Then
+                        ElseIf backupType = AuthDataTypeEnum.BIOMETRIC OrElse backupType = AuthDataTypeEnum.None Then
                             If UserEditForCardType(_User, backupType) Then
                                 setType = backupType
                             End If
@@ -1114,7 +1114,7 @@ Namespace SdkLibV69.ComSequence
                         Select Case setType
                             Case AuthDataTypeEnum.BIOMETRIC
                                 Continue For
-                            Case AuthDataTypeEnum.UNDEFINED
+                            Case AuthDataTypeEnum.None
                                 Continue For
 
                             Case AuthDataTypeEnum.FELICA
@@ -1138,63 +1138,63 @@ Namespace SdkLibV69.ComSequence
                                     _User.UserAuthData.AuthData = ""
                                 End If
 
-                            Case AuthDataTypeEnum.FCF_GENERAL
+                            Case AuthDataTypeEnum.FcfGeneral
                                 If Not _User.UserAuthData.CardType = "FcfGeneral" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
 
-                            Case AuthDataTypeEnum.FCF_CAMPUS
+                            Case AuthDataTypeEnum.FcfCampus
                                 If Not _User.UserAuthData.CardType = "FcfCampus" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case AuthDataTypeEnum.SECURE_SMART_FC
+                            Case AuthDataTypeEnum.Ssfc
                                 If Not _User.UserAuthData.CardType = "Ssfc" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case AuthDataTypeEnum.LEGIC_PID
+                            Case AuthDataTypeEnum.LegicPid
                                 If Not _User.UserAuthData.CardType = "LegicPid" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case AuthDataTypeEnum.MIFARE_PID
+                            Case AuthDataTypeEnum.MifarePid
                                 If Not _User.UserAuthData.CardType = "MifarePid" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case AuthDataTypeEnum.FELICA_PRIVATE
+                            Case AuthDataTypeEnum.FelicaPrivate
                                 If Not _User.UserAuthData.CardType = "FelicaPrivate" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case AuthDataTypeEnum.HID_ICLASS_PRIVATE
+                            Case AuthDataTypeEnum.HidIClass
                                 If Not _User.UserAuthData.CardType = "HidIClass" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case AuthDataTypeEnum.MULTIPLE_PRIVATE
+                            Case AuthDataTypeEnum.Multiple
                                 If Not _User.UserAuthData.CardType = "Multiple" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
 
-                            Case AuthDataTypeEnum.ANDROID_PRIVATE
+                            Case AuthDataTypeEnum.Android
                                 If Not _User.UserAuthData.CardType = "Android" Then
                                     _User.AuthUserSetting.CardAuthData = Nothing
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case AuthDataTypeEnum.HID_ICLASS
+                            Case AuthDataTypeEnum.HidIClass
                                 '   Null
                             Case AuthDataTypeEnum.MULTIPLE
                                 '   Null

@@ -33,7 +33,7 @@ Namespace SdkLibV69.ComSequence
         Public Event PauseProgress(ByVal State As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
         Public Event NextProgress(ByVal Value As Double) Implements IComExecutable.NextProgress
-        Public Event NextDevice(ByVal device As DataObjectV69.CDevice) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         'Implement revert change (work around)
         Private Sub convertTrackData(ByVal device As DataObjectV69.CDevice)
@@ -45,9 +45,9 @@ Namespace SdkLibV69.ComSequence
             changeMode_B01 = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
             ' Only a switch between password and name track modes, either way, counts as a
             ' conversion. Any other pair of modes leaves the tracks unchanged.
-            If changeMode_B02 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackDataPassword AndAlso changeMode_B01 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackDataName Then
+            If changeMode_B02 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password AndAlso changeMode_B01 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
                 isFromSimpleLogin = True
-            ElseIf changeMode_B02 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackDataName AndAlso changeMode_B01 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackDataPassword Then
+            ElseIf changeMode_B02 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account AndAlso changeMode_B01 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
                 isFromSimpleLogin = True
             End If
 
@@ -57,7 +57,7 @@ Namespace SdkLibV69.ComSequence
             ' The tracks converted are those in DeviceData, which WriteDeviceInfo then copies into
             ' DeviceDataB02.
             For ii As Integer = 0 To trackInfoList.Count - 1
-                If changeMode_B01 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.TrackDataPassword Then
+                If changeMode_B01 = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
                     ' Moving to password mode turns the old password into the name and clears the
                     ' info. For example, password "1234" becomes name "1234" with info "".
                     trackInfoList(ii).TrackSetting.TrackName = trackInfoList(ii).TrackSetting.TrackPassword
@@ -104,7 +104,7 @@ Namespace SdkLibV69.ComSequence
             m_ResultDevice = m_targetDevice.Copy
 
             '20190220 (Salesforce #144959 the change in local is not reflected in the settings in the device) 
-            m_BeforeDeviceData = DirectCast(MyBase.m_targetDevice.DeviceDataB02.Copy, DataObjectV69.CDeviceDataV69)
+            m_BeforeDeviceData = DirectCast(MyBase.m_targetDevice.DeviceDataB02.Copy, DataObjectV69.Device.CDeviceData)
 
             ' WriteDeviceInfo changes DeviceDataB02 in m_targetDevice itself. The snapshot taken
             ' on the line above is the only copy of the data as it was before the change.
@@ -170,9 +170,9 @@ Namespace SdkLibV69.ComSequence
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
 
                     ' Off changes no boxes and clears neither the user list nor the track list.
-                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.Off
-                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.BasicExternal1, _
-                         DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.BasicExternal2
+                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
+                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, _
+                         DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         ' If Authentication mode in B02 is not "Group authentication".
                         For nCount As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(nCount).ComInf.BoxAttribute.Attribute = "Private" AndAlso _
@@ -189,7 +189,7 @@ Namespace SdkLibV69.ComSequence
                         Next
                         ' The user list is cleared whichever box option is set.
                         m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.Group
+                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                         ' If Authentication mode in B02 is "Group authentication".
                         For nCount As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                             If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(nCount).ComInf.BoxAttribute.Attribute = "Private" AndAlso _
@@ -323,7 +323,7 @@ Namespace SdkLibV69.ComSequence
         '''     Get SDK Lib Error Code defined in V2.2</summary>
         ''' <remarks></remarks>
         '''-----------------------------------------------------------------------
-        Public Property LastOpenAPIErrorDetail As String
+        Public Property LastOpenAPIErrorDetail As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return m_Fault.faultstring
             End Get
@@ -404,7 +404,7 @@ Namespace SdkLibV69.ComSequence
         ''' <summary>
         ''' log file name
         ''' </summary>
-        Public ReadOnly Property LogFileName As String
+        Public ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then
                     ' With no logger the name is empty, not Nothing.

@@ -554,11 +554,11 @@ Namespace SdkLibV69.ComSequence
             Dim BeforeSimpleModeType As DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim AfterSimpleModeType As DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-            If BeforeSimpleModeType = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.NAME AndAlso _
+            If BeforeSimpleModeType = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account AndAlso _
                 AfterSimpleModeType = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.PASSWORD Then
                 ChangeTrackNameFlg = True
             ElseIf BeforeSimpleModeType = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.PASSWORD AndAlso _
-                AfterSimpleModeType = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.NAME Then
+                AfterSimpleModeType = DataObjectV69.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
                 ChangeTrackNameFlg = True
             End If
 
@@ -819,7 +819,7 @@ Namespace SdkLibV69.ComSequence
 
                 oTrackInfoCollection.Item(i).TrackSetting.TrackID = newTrackID
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = newTrackID
-                oTrackInfoCollection.Item(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                oTrackInfoCollection.Item(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 oTrackIDLinkTable(OldTrackID) = newTrackID '紐付トラックID群
 
@@ -861,7 +861,7 @@ Namespace SdkLibV69.ComSequence
                 Dim newAuthID As String = (i + 1).ToString
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = newAuthID '順番通し番号
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = newAuthID '順番通し番号
-                oUserInfoCollection.Item(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                oUserInfoCollection.Item(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
             Next
         End Sub

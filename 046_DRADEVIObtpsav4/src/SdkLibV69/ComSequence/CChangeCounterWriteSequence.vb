@@ -362,7 +362,7 @@ Public Class CChangeCounterWriteSequence
                 Return False
             End If
             ''一旦Publicにした箱をもとに戻す(簡易トラックモード)
-            If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.Off Then
+            If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None Then
                 ' Group boxes are restored only when simple track mode in the edited settings is
                 ' not Off. Otherwise they stay Public.
                 myResult = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
@@ -650,7 +650,7 @@ Public Class CChangeCounterWriteSequence
             Dim NewID As String = (index + 1).ToString
             oTrackInfoCollection(index).TrackSetting.TrackID = NewID
             oTrackInfoCollection(index).TrackCounter.TrackID = NewID
-            oTrackInfoCollection(index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Revise
+            oTrackInfoCollection(index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
             oTrackIDLinkTable(OldID) = NewID
         Next
     End Sub
@@ -682,7 +682,7 @@ Public Class CChangeCounterWriteSequence
             Dim NewID As String = (index + 1).ToString
             oUserInfoCollection(index).AuthUserSetting.AuthNo = NewID
             oUserInfoCollection(index).AuthCounter.AuthNo = NewID
-            oUserInfoCollection(index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Revise
+            oUserInfoCollection(index).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
         Next
     End Sub
 
@@ -750,7 +750,7 @@ Public Class CChangeCounterWriteSequence
         End Set
     End Property
 
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>DeviceManagementInfoのLoad対象情報を使用し機能とLoad元がデバイスであるか否かを返す--------------------------------------------
     ''' </summary>

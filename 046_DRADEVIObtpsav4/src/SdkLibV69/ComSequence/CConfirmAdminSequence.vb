@@ -149,8 +149,8 @@ Public Class CConfirmAdminSequence
             Return myLogger.FileName
         End Get
     End Property
-    Public Event NextDevice() Implements IComExecutable.NextDevice
-    Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption Implements IComExecutable.BoxDeleteOption
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
+    Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption
         Set(ByVal value As CSdkSequence.EUserBoxDeleteOption)
             myBoxDeleteOption = value
         End Set

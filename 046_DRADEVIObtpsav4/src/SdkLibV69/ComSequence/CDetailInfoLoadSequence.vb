@@ -524,7 +524,7 @@ Namespace SdkLibV69.ComSequence
         ''' <summary>
         ''' After Execute this holds the cached data merged with what was read from the device.
         ''' </summary>
-        Public Property Device() As DataObjectV69.CDevice
+        Public Property Device() As DataObjectV69.CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -533,13 +533,13 @@ Namespace SdkLibV69.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' Returns -1 when no fault has been recorded.
                 If m_Fault Is Nothing Then Return -1
@@ -550,7 +550,7 @@ Namespace SdkLibV69.ComSequence
             End Set
         End Property
 
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -559,7 +559,7 @@ Namespace SdkLibV69.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 ' Returns an empty string when no fault has been recorded.
                 If m_Fault Is Nothing Then Return ""
@@ -638,7 +638,7 @@ Namespace SdkLibV69.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then Return ""
                 Return myLogger.FileName

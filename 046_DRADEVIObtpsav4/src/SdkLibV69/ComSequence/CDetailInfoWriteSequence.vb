@@ -294,7 +294,7 @@ Public Class CDetailInfoWriteSequence
                 If Not blUpdateUser Then
                     'Ver.4.2.4 ADDRBK-L03-116
                     For idx As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1 Step 1
-                        If m_targetDevice.DeviceData.Authentication.UserCollection.Item(idx).EditFlag = CEnumDefine.EEditFlag.Edited Then
+                        If m_targetDevice.DeviceData.Authentication.UserCollection.Item(idx).EditFlag = CEnumDefine.EEditFlag.Modified Then
                             blUpdateUser = True
                             Exit For
                         End If
@@ -304,7 +304,7 @@ Public Class CDetailInfoWriteSequence
                 'Ver.4.2.4 ADDRBK-L03-116
                 If Not blUpdateUser Then
                     For index As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1 Step 1
-                        If m_targetDevice.DeviceData.Authentication.TrackCollection.Item(index).EditFlag = CEnumDefine.EEditFlag.Edited Then
+                        If m_targetDevice.DeviceData.Authentication.TrackCollection.Item(index).EditFlag = CEnumDefine.EEditFlag.Modified Then
                             blUpdateUser = True
                             Exit For
                         End If
@@ -485,7 +485,7 @@ Public Class CDetailInfoWriteSequence
     ''' Nothing until Execute has run. Afterwards it holds the pre-write copy, with the written
     ''' parts replaced on success.
     ''' </summary>
-    Public Property Device() As CDevice
+    Public Property Device() As CDevice Implements IComExecutable.Device
         Get
             Return m_ResultDevice
         End Get
@@ -494,7 +494,7 @@ Public Class CDetailInfoWriteSequence
         End Set
     End Property
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_ExecuteResult
         End Get
@@ -503,7 +503,7 @@ Public Class CDetailInfoWriteSequence
     ''' <summary>
     ''' Returns -1 when no fault was recorded.
     ''' </summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             If Not m_Fault Is Nothing Then
                 Return m_Fault.faultcode
@@ -516,7 +516,7 @@ Public Class CDetailInfoWriteSequence
         End Set
     End Property
 
-    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+    Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return Me.m_LastError       '保持している最後のエラー
         End Get
@@ -528,7 +528,7 @@ Public Class CDetailInfoWriteSequence
     ''' <summary>
     ''' Returns a single space, not an empty string, when no fault was recorded.
     ''' </summary>
-    Public Property LastOpenAPIErrorDetail() As String
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             If m_Fault Is Nothing Then
                 Return " "
@@ -545,7 +545,7 @@ Public Class CDetailInfoWriteSequence
     ''' Must be set before Execute whenever the audit log may be near full or full. The dialogs use
     ''' it as owner, and the progress helpers enable and disable it.
     ''' </summary>
-    Public Property Parent() As Form
+    Public Property Parent() As Form Implements IComExecutable.Parent
         Get
             Return m_Parent
         End Get
@@ -622,7 +622,7 @@ Public Class CDetailInfoWriteSequence
 #End Region
 
 #Region "LogFileName"
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             ' Returns an empty string when no logger exists.
             If myLogger Is Nothing Then
@@ -667,8 +667,8 @@ Public Class CDetailInfoWriteSequence
         ' While simple auth or simple track mode is active on the device, the edited auth mode
         ' must pass IsSameAuthModeForDetailWrite; otherwise the write stops with
         ' CONFLICT_AUTHMODE_CHANGE.
-        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Invalid _
-            OrElse m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.Invalid _
+        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None _
+            OrElse m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None _
             Then
             If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                 LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
@@ -929,7 +929,7 @@ Public Class CDetailInfoWriteSequence
                 ElseIf isGoodKey(userInfo.AuthUserSetting.TrackID) AndAlso isGoodId(userInfo.AuthUserSetting.TrackID) Then
                     trackInfo = trackList.ItemByTrackID(Convert.ToInt32(userInfo.AuthUserSetting.TrackID))
                 End If
-                If trackInfo Is Nothing OrElse trackInfo.EditFlag = CEnumDefine.EEditFlag.Edited Then
+                If trackInfo Is Nothing OrElse trackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     userInfo.AuthUserSetting.TrackName = ""
                     userInfo.AuthUserSetting.TrackID = ""
                 End If
@@ -2270,8 +2270,8 @@ Public Class CDetailInfoWriteSequence
             LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
             Return False
         End If
-        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.Invalid _
-            OrElse m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.Invalid _
+        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None _
+            OrElse m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None _
             Then
             If Not m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(m_targetDevice.DeviceDataB02.Authentication.AuthSetting) Then
                 LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE

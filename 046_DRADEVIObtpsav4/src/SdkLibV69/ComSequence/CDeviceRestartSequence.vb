@@ -33,7 +33,7 @@ Namespace SdkLibV69.ComSequence
             End Set
         End Property
 
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -53,7 +53,7 @@ Namespace SdkLibV69.ComSequence
         '
         '	備考:
         '************************************************************************************************
-        Public Property DeviceManagementInfo() As CDeviceManagementInfo
+        Public Property DeviceManagementInfo() As CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
             Get
                 Return m_DeviceManagementInfo
             End Get
@@ -115,7 +115,7 @@ Namespace SdkLibV69.ComSequence
                 m_Fault.faultstring = value
             End Set
         End Property
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 If Not m_Fault Is Nothing Then
                     ' CInt throws if faultcode is not numeric. When there is no fault, -1 is

@@ -160,7 +160,7 @@ Public Class CLocalFileConctol
             Dim abbr As CAbbr = New CAbbr
             ' "D3" pads to at least three digits: 7 becomes "007", 1000 stays "1000".
             abbr.AbbrNo = i.ToString("D3")
-            abbr.EditFlag = CEnumDefine.EEditFlag.DELETEED
+            abbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered
             ' The Copy is added, not the object built in this pass.
             addr.AbbrCollection.Add(abbr.Copy)
         Next
@@ -168,14 +168,14 @@ Public Class CLocalFileConctol
         For i As Integer = 1 To 100
             Dim gabbr As CGroupAbbr = New CGroupAbbr
             gabbr.GroupAbbrNo = i.ToString("D3")
-            gabbr.EditFlag = CEnumDefine.EEditFlag.DELETEED
+            gabbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered
             addr.GroupAbbrCollection.Add(gabbr.Copy)
         Next
 
         For i As Integer = 1 To 400
             Dim pkey As CProgramKey = New CProgramKey
             pkey.KeyNo = i.ToString("D3")
-            pkey.EditFlag = CEnumDefine.EEditFlag.DELETEED
+            pkey.EditFlag = CEnumDefine.EEditFlag.NotRegistered
             addr.ProgramKeyCollection.Add(pkey.Copy)
         Next
 
@@ -248,12 +248,12 @@ Public Class CLocalFileConctol
             For i As Integer = 0 To .DeviceData.Address.AbbrCollection.Count - 1
                 Dim abbr = .DeviceData.Address.AbbrCollection(i)
                 Select Case abbr.EditFlag
-                    Case CEnumDefine.EEditFlag.NOCHANGE, CEnumDefine.EEditFlag.ADDED
-                        abbr.EditFlag = CEnumDefine.EEditFlag.UNKNOWN
-                    Case CEnumDefine.EEditFlag.DELETEED
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended
+                        abbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                    Case CEnumDefine.EEditFlag.Deleted
                         Dim addAbbr As New CAbbr
                         addAbbr.AbbrNo = abbr.AbbrNo
-                        addAbbr.EditFlag = CEnumDefine.EEditFlag.DELETEED
+                        addAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         abbr = addAbbr
                 End Select
                 ' The entry is written back because a DELETEED slot now holds a new object.
@@ -263,12 +263,12 @@ Public Class CLocalFileConctol
             For i As Integer = 0 To .DeviceData.Address.GroupAbbrCollection.Count - 1
                 Dim groupAbbr = .DeviceData.Address.GroupAbbrCollection.Item(i)
                 Select Case groupAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.NOCHANGE, CEnumDefine.EEditFlag.ADDED
-                        groupAbbr.EditFlag = CEnumDefine.EEditFlag.UNKNOWN
-                    Case CEnumDefine.EEditFlag.DELETEED
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended
+                        groupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified
+                    Case CEnumDefine.EEditFlag.Deleted
                         Dim addAbbr As New CGroupAbbr
                         addAbbr.GroupAbbrNo = groupAbbr.GroupAbbrNo
-                        addAbbr.EditFlag = CEnumDefine.EEditFlag.DELETEED
+                        addAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         groupAbbr = addAbbr
                 End Select
                 .DeviceData.Address.GroupAbbrCollection.Item(i) = groupAbbr
@@ -277,12 +277,12 @@ Public Class CLocalFileConctol
             For i As Integer = 0 To .DeviceData.Address.ProgramKeyCollection.Count - 1
                 Dim key As CProgramKey = .DeviceData.Address.ProgramKeyCollection.Item(i)
                 Select Case key.EditFlag
-                    Case CEnumDefine.EEditFlag.NOCHANGE, CEnumDefine.EEditFlag.ADDED
-                        key.EditFlag = CEnumDefine.EEditFlag.UNKNOWN
-                    Case CEnumDefine.EEditFlag.DELETEED
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended
+                        key.EditFlag = CEnumDefine.EEditFlag.Modified
+                    Case CEnumDefine.EEditFlag.Deleted
                         Dim addkey As New CProgramKey
                         addkey.KeyNo = key.KeyNo
-                        addkey.EditFlag = CEnumDefine.EEditFlag.DELETEED
+                        addkey.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                         key = addkey
                 End Select
                 .DeviceData.Address.ProgramKeyCollection.Item(i) = key
@@ -300,8 +300,8 @@ Public Class CLocalFileConctol
             For i As Integer = .DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 _userDb = .DeviceData.Authentication.UserCollection.Item(i)
                 Select Case _userDb.EditFlag
-                    Case CEnumDefine.EEditFlag.NOCHANGE, CEnumDefine.EEditFlag.ADDED, CEnumDefine.EEditFlag.UNKNOWN
-                        _userDb.EditFlag = CEnumDefine.EEditFlag.UNKNOWN
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
+                        _userDb.EditFlag = CEnumDefine.EEditFlag.Modified
                 End Select
                 .DeviceData.Authentication.UserCollection.Item(i) = _userDb
             Next
@@ -313,7 +313,7 @@ Public Class CLocalFileConctol
                 _userDb = .DeviceData.Authentication.UserCollection(i)
                 Select Case _userDb.EditFlag
                     '20110601 削除されてた場合
-                    Case CEnumDefine.EEditFlag.DELETEED
+                    Case CEnumDefine.EEditFlag.Deleted
                         .DeviceData.Authentication.UserCollection.RemoveAt(i)
                 End Select
             Next
@@ -327,8 +327,8 @@ Public Class CLocalFileConctol
             For i As Integer = .DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 track = .DeviceData.Authentication.TrackCollection.Item(i)
                 Select Case track.EditFlag
-                    Case CEnumDefine.EEditFlag.NOCHANGE, CEnumDefine.EEditFlag.ADDED, CEnumDefine.EEditFlag.UNKNOWN
-                        track.EditFlag = CEnumDefine.EEditFlag.UNKNOWN
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
+                        track.EditFlag = CEnumDefine.EEditFlag.Modified
                 End Select
                 .DeviceData.Authentication.TrackCollection.Item(i) = track
             Next
@@ -337,7 +337,7 @@ Public Class CLocalFileConctol
             For i As Integer = .DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 track = .DeviceData.Authentication.TrackCollection.Item(i)
                 Select Case track.EditFlag
-                    Case CEnumDefine.EEditFlag.DELETEED
+                    Case CEnumDefine.EEditFlag.Deleted
                         .DeviceData.Authentication.TrackCollection.RemoveAt(i)
                 End Select
             Next

@@ -4,10 +4,6 @@ Imports System.IO
 Namespace SdkLibV69.ComSequence
   Partial Public MustInherit Class CSdkSequence
 
-    <System.CLSCompliant(False)> _
-    Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
-    <System.CLSCompliant(False)> _
-    Protected m_OapVersion As DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion
 
 #Region "Network Setting"
 #Region "Ageble"
@@ -353,7 +349,7 @@ Namespace SdkLibV69.ComSequence
         For idx As Integer = 0 To _UserInfoCollection.Count - 1
           Dim userInfo As DataObjectV69.Device.UserAuth.CUserInfo = _UserInfoCollection.Item(idx)
           ' Only entries flagged Add are sent; every other entry is skipped without a log line.
-          If userInfo.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add Then
+          If userInfo.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
             ' AuthNo is reset to "0" before the message is built. On Ack it is replaced with the
             ' number from the reply. On failure it stays "0".

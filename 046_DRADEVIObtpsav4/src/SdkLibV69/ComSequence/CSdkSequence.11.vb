@@ -10,9 +10,6 @@ Imports DRADEVIO.bt.psa.v4.SdkLibV69.Logger
 Namespace SdkLibV69.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
-        ''' <summary>デバイスへの通信を担う実体</summary>
-        <System.CLSCompliant(False)>
-        Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
         ''' <summary>
         ''' ログ出力用に AuthKey と LockKey を伏せる
@@ -183,13 +180,13 @@ Namespace SdkLibV69.ComSequence
                     ' A user is sent when marked ADDorUPDATE with auth data. A user marked NON is
                     ' sent only when its auth data differs from the B02 copy. Users with other
                     ' flags, or with no data, are skipped.
-                    If (userInfo.EditFlag = CEnumDefine.EEditFlag.ADDorUPDATE And Not (userInfo.UserAuthData.AuthData Is Nothing)) _
-                    OrElse (userInfo.EditFlag = CEnumDefine.EEditFlag.NON And Not (userInfo.UserAuthData.AuthData Is Nothing) And Not (userInfo.UserAuthData.AuthData = userInfoB02.UserAuthData.AuthData)) Then
+                    If (userInfo.EditFlag = CEnumDefine.EEditFlag.Appended And Not (userInfo.UserAuthData.AuthData Is Nothing)) _
+                    OrElse (userInfo.EditFlag = CEnumDefine.EEditFlag.Modified And Not (userInfo.UserAuthData.AuthData Is Nothing) And Not (userInfo.UserAuthData.AuthData = userInfoB02.UserAuthData.AuthData)) Then
                         Dim DeviceAuthMethod As String = ""
 
                         Dim maxSize As Integer
                         Select Case authDataType
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 DeviceAuthMethod = "BiometricAuth"
                                 cardTypeString = ""
                                 maxSize = 376
@@ -197,47 +194,47 @@ Namespace SdkLibV69.ComSequence
                                 ' maxSize is set before GetBioAuthType receives it. AuthDataSize
                                 ' sends whatever maxSize holds after the call.
                                 bioAuthType = GetBioAuthType(maxSize)
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardFelica
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "Felica"
                                 maxSize = 1 * 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardMifare
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "Mifare"
                                 maxSize = 1 * 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardHidProx
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "Hid"
                                 maxSize = 1 * 16
                                 'Ver.6.3 System Setting Start
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardFcfGeneral
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "FcfGeneral"
                                 ' 17 blocks of 16 bytes is 272 bytes, which becomes 544 characters
                                 ' after padding.
                                 maxSize = 17 * 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardFcfCampus
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "FcfCampus"
                                 maxSize = 17 * 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardSsfc
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "Ssfc"
                                 maxSize = 17 * 16
                                 'Ver.6.3 System Setting End
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardLegicPid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "LegicPid"
                                 maxSize = 1 * 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardMifarePid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "MifarePid"
                                 maxSize = 1 * 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardHidIClass
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "HidIClass"
                                 maxSize = 1 * 16
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.CardAndroid
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                                 DeviceAuthMethod = "CardAuth"
                                 cardTypeString = "Android"
                                 maxSize = 1 * 16
@@ -280,7 +277,7 @@ Namespace SdkLibV69.ComSequence
                                   "<AuthDataSize>" & maxSize & "</AuthDataSize>" & _
                                   "</AppReqSetUserAuthData>"
                                 '生体認証の場合は CardType を送らない
-                                If (authDataType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth) Then
+                                If (authDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric) Then
                                     ' The match depends on cardTypeString being set to "" in the
                                     ' biometric case. Card requests still carry
                                     ' BiometricAuthDeviceType, with the default "Au101".
@@ -514,7 +511,7 @@ Namespace SdkLibV69.ComSequence
                     ' Only entries whose photo flag is ADDorUPDATE or NON are uploaded. Any other
                     ' flag skips the entry without a request.
                     Select Case abbr.SendConfiguration.AddressInfo.PhotoEditFlag
-                        Case CEnumDefine.EEditFlag.ADDorUPDATE, CEnumDefine.EEditFlag.NON
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
 
                             photoData = abbr.SendConfiguration.AddressInfo.PhotoData
                             ' An entry with no photo data is skipped and raises no progress event.
@@ -616,8 +613,8 @@ Namespace SdkLibV69.ComSequence
                 For AbbrLp As Integer = 0 To Me.m_targetDevice.DeviceData.Address.ProgramKeyCollection.Count - 1
                     abbr = Me.m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(AbbrLp)
                     ' Only entries marked ADDorUPDATE or NON that have certificate data are sent.
-                    If ((abbr.EditFlag = CEnumDefine.EEditFlag.ADDorUPDATE) _
-                        OrElse (abbr.EditFlag = CEnumDefine.EEditFlag.NON)) Then
+                    If ((abbr.EditFlag = CEnumDefine.EEditFlag.Appended) _
+                        OrElse (abbr.EditFlag = CEnumDefine.EEditFlag.Modified)) Then
                         certData = abbr.SendConfiguration.AddressInfo.CertificationData
                         If Not (certData Is Nothing) AndAlso (certData.Length > 0) Then
                             certDataFile = String.Format(Me.m_DataFolder + "\progrcerttemp_{0}{1}.bin", abbr.KeyNo, Me.m_rnd.Next)

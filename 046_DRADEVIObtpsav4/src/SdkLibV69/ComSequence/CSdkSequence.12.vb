@@ -63,7 +63,7 @@ Namespace SdkLibV69.ComSequence
             ' The total part of the progress text; for ten users it is "/10".
             tmpStr = "/" & _UserInfoCollection.Count
             'デバイスの認証方法
-            delAuthDataType = CUserAuthData.AuthDataTypeEnum.CardNum_Pass
+            delAuthDataType = CUserAuthData.AuthDataTypeEnum.None
             Dim i = 0
             Try
                 For hoge As Integer = 0 To _UserInfoCollection.Count - 1
@@ -86,19 +86,19 @@ Namespace SdkLibV69.ComSequence
                         Select Case AuthDataType
                             Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 tmpAuthType = "BiometricAuth"
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.Card_CardPass,
-                                CAuthDeviceSetting.AuthDataTypeEnum.Card_CardPass_IDPass,
-                                CAuthDeviceSetting.AuthDataTypeEnum.Card_IDPass,
-                                CAuthDeviceSetting.AuthDataTypeEnum.CardNum_CardName_IDPass,
-                                CAuthDeviceSetting.AuthDataTypeEnum.CardNumber,
-                                CAuthDeviceSetting.AuthDataTypeEnum.LongCardNumber,
-                                CAuthDeviceSetting.AuthDataTypeEnum.FreeInput_CardPassInput,
-                                CAuthDeviceSetting.AuthDataTypeEnum.Card_CardPass_Pincode,
-                                CAuthDeviceSetting.AuthDataTypeEnum.IDTable_CardPass_Pincode,
-                                CAuthDeviceSetting.AuthDataTypeEnum.Card_IDTable_CardPass_Pincode,
-                                CAuthDeviceSetting.AuthDataTypeEnum.Card_Pincode,
-                                CAuthDeviceSetting.AuthDataTypeEnum.IDTable_Pincode,
-                                CAuthDeviceSetting.AuthDataTypeEnum.Card_IDTable_Pincode
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Felica,
+                                CAuthDeviceSetting.AuthDataTypeEnum.Mifare,
+                                CAuthDeviceSetting.AuthDataTypeEnum.Hid,
+                                CAuthDeviceSetting.AuthDataTypeEnum.MifarePid,
+                                CAuthDeviceSetting.AuthDataTypeEnum.LegicPid,
+                                CAuthDeviceSetting.AuthDataTypeEnum.Ssfc,
+                                CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral,
+                                CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus,
+                                CAuthDeviceSetting.AuthDataTypeEnum.HidIClass,
+                                CAuthDeviceSetting.AuthDataTypeEnum.Multiple,
+                                CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate,
+                                CAuthDeviceSetting.AuthDataTypeEnum.Android,
+                                CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                 tmpAuthType = "CardAuth"
                         End Select
 
@@ -234,7 +234,7 @@ Namespace SdkLibV69.ComSequence
                         opReq.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                     ' NoSetting counts as nothing to upload and returns success before any request
                     ' is sent.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.NoSetting
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.None
                         '設定無しの場合は送信せず
                         Return True
 

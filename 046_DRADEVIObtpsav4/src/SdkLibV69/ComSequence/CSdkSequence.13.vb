@@ -134,7 +134,7 @@ Namespace SdkLibV69.ComSequence
 
             Dim intExecutedCount As Integer = 0 'デバイス側で実際に書き込んだ件数
             Dim _trackinfo As DataObjectV69.Device.UserAuth.CTrackInfo
-            Dim trackSetting As DataObjectV69.Device.UserAuth.CTrackSetting
+            Dim trackSetting As DataObjectV69.Device.UserAuth.Parameter.CTrackSetting
 
             Dim timeOutCount As Integer = CSdkInstance.Fixed_TimeOut_Count
 
@@ -151,7 +151,7 @@ Namespace SdkLibV69.ComSequence
 
                     _trackinfo = _TrackInfoCollection.Item(iCounter)
 
-                    If (_trackinfo.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update) Then
+                    If (_trackinfo.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                         'Update
                         RaiseEvent NowExcutingStatus(strMessage + CStr(iCounter + 1) + strCount)
                         strMsg = CMessageUtility.GetTrackSettingMessage(_trackinfo.TrackSetting, m_MessageNamespace)
@@ -362,7 +362,7 @@ Namespace SdkLibV69.ComSequence
 
             Dim intExecutedCount As Integer = 0 'デバイス側で実際に書き込んだ件数
             Dim _trackinfo As DataObjectV69.Device.UserAuth.CTrackInfo
-            Dim trackSetting As DataObjectV69.Device.UserAuth.CTrackSetting
+            Dim trackSetting As DataObjectV69.Device.UserAuth.Parameter.CTrackSetting
 
             Dim timeOutCount As Integer = CSdkInstance.Fixed_TimeOut_Count
 

@@ -226,7 +226,7 @@ Namespace SdkLibV69.ComSequence
                     abbr = abbrList(commandCount)
 
                     '編集されていた場合、書込対象
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    If abbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                         '書込可能な宛先なら、アプリケーション送信を行う
                         If isSupportedSendMode(abbr) Then

@@ -254,7 +254,7 @@ Namespace SdkLibV69.ComSequence
                     grp = grpList.Item(i)
                     ' Only entries marked eEdited are sent. Unchanged entries are skipped and are
                     ' not counted in Amount.
-                    If grp.EditFlag = CEnumDefine.EEditFlag.eEdited Then
+                    If grp.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         Amount += 1
                         grpStr = grpStr.Replace("<SendGroup />", "")
                         grpStr = CMessageUtility.GetGroupAbbrMessage(grp, m_MessageNamespace)

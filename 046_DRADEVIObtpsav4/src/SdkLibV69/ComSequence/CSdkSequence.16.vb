@@ -412,7 +412,7 @@ Namespace SdkLibV69.ComSequence
                 For Each I2 As DataObjectV69.Device.Address.CAbbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
                     ' Only entries marked Update are checked. The link flags are only ever set to
                     ' True here, never cleared.
-                    If I2.EditFlag = Common.CEnumDefine.EEditFlag.Update Then
+                    If I2.EditFlag = Common.CEnumDefine.EEditFlag.Modified Then
                         If tsi.IsLinkedToAbbr(I2.AbbrNo) Then
                             I2.IsLinkedToTsi = True
                         End If
@@ -436,7 +436,7 @@ Namespace SdkLibV69.ComSequence
         ''' on.
         ''' </summary>
         Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.Track Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then
                 Return False
             End If
             If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication Then

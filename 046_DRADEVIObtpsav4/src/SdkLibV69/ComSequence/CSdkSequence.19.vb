@@ -36,35 +36,6 @@ Namespace SdkLibV69.ComSequence
 #Region "#Constants And Variables"
 
 #Region "Variables"
-        ''' <summary>
-        ''' Both GetAdminDataCommon overloads set this to True, and nothing shown here resets it.
-        ''' </summary>
-        Private m_IsReadedAdminSet As Boolean
-        Protected m_targetDevice As DRADEVIO.bt.psa.v4.DataObjectV69.CDevice
-        Protected m_DeviceManagementInfo As DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
-        <CLSCompliant(False)>
-        Protected m_Req As DRADEVIO.OpenAPISDK.BaseLayer.AppRequest.AppRequest
-        Protected m_Response As String
-        Protected m_AuthKey As String
-        <CLSCompliant(False)>
-        Protected m_OapVersion As DRADEVIO.OpenAPISDK.BaseLayer.DataModels.ExVersion
-        Protected m_MessageNamespace As String
-        Protected m_Fault As DRADEVIO.bt.psa.v4.Data.CFault
-        ''' <summary>
-        ''' The random suffixes for the temporary icon files come from this.
-        ''' </summary>
-        Protected m_rnd As Random
-        ''' <summary>
-        ''' GetWsdlInf matches the trimmed SysObjectId against these tables to choose a bundled WSDL
-        ''' zip when the device cannot supply one.
-        ''' </summary>
-        Private Shared MinervaDRAVATRO1stSysOIDTable As String()
-        Private Shared ZeusSZX01stSysOIDTable As String()
-        Private ZeusDRAVATRO1stSysOIDTable As String()
-        Private Shared LorrelorRENNEVO1stSysOIDTable As String()
-        Private Shared HeliosL1stSysOIDTable As String()
-        Private Shared ZuesS1stSysOIDTable As String()
-        Private Shared Welsadex2ndSysOIDTable As String()
 #End Region '#Variables
 
 #End Region
@@ -75,11 +46,8 @@ Namespace SdkLibV69.ComSequence
 #Region "#Protected Properties"
 
 #Region "@FolderPath"
-        Protected m_LogFolder As String
-        Protected m_DataFolder As String
 #End Region
 
-        Protected myLogger As ILogger
 
 #End Region '#Protected Properties
 

@@ -62,9 +62,9 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetDevicePartsStatus_OutputTray(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.OutputTrayStatusList) = False Then
+                    If Utility.CMessageUtility.SetDevicePartsStatus_OutputTray(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.OutputTrayStatusList) = False Then
                         ' A parse failure returns False without calling log or setting LastError.
                         ' LastError then keeps whatever value it had before.
                         Return False
@@ -72,7 +72,7 @@ Namespace SdkLibV69.ComSequence
                 Else
                     ' m_Fault is assigned first, so it holds this reply's fault when
                     ' GetOpenApiError and log run.
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetDevicePartsStatus", False)
@@ -132,13 +132,13 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetDevicePartsStatus_Toner(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.TonerStatusList) = False Then
+                    If Utility.CMessageUtility.SetDevicePartsStatus_Toner(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.TonerStatusList) = False Then
                         Return False
                     End If
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetDevicePartsStatus", False)
@@ -193,13 +193,13 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetDevicePartsStatus_Adf(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.Adf) = False Then
+                    If Utility.CMessageUtility.SetDevicePartsStatus_Adf(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.Adf) = False Then
                         Return False
                     End If
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetDevicePartsStatus", False)
@@ -254,13 +254,13 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetDevicePartsStatus_Platen(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.Platen) = False Then
+                    If Utility.CMessageUtility.SetDevicePartsStatus_Platen(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.Platen) = False Then
                         Return False
                     End If
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetDevicePartsStatus", False)
@@ -315,13 +315,13 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetDevicePartsStatus_Hdd(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.Hdd) = False Then
+                    If Utility.CMessageUtility.SetDevicePartsStatus_Hdd(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.Hdd) = False Then
                         Return False
                     End If
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetDevicePartsStatus", False)
@@ -376,13 +376,13 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetDevicePartsStatus_KeyDevice(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.KeyDevice) = False Then
+                    If Utility.CMessageUtility.SetDevicePartsStatus_KeyDevice(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.KeyDevice) = False Then
                         Return False
                     End If
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetDevicePartsStatus", False)
@@ -437,13 +437,13 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetDevicePartsStatus_Rds(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.Rds) = False Then
+                    If Utility.CMessageUtility.SetDevicePartsStatus_Rds(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.DevicePartStatus.Rds) = False Then
                         Return False
                     End If
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetDevicePartsStatus", False)
@@ -506,9 +506,9 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetConsumableList(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.ConsumableList) = False Then
+                    If Utility.CMessageUtility.SetConsumableList(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.ConsumableList) = False Then
                         ' On success the parsed items go into AdminDeviceInfo.ConsumableList. A
                         ' parse failure returns False without logging.
                         Return False
@@ -516,7 +516,7 @@ Namespace SdkLibV69.ComSequence
                     '' ログ
                     log("GetStorageSetting", True)
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
 
                     '' ログ
                     GetOpenApiError()
@@ -576,15 +576,15 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetBoxConfiguration(myResponseData, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceBox.BoxConfigurationInfo) = False Then
+                    If Utility.CMessageUtility.SetBoxConfiguration(myResponseData, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceBox.BoxConfigurationInfo) = False Then
                         Return False
                     End If
                     '' ログ
                     log("GetBoxConfiguration", True)
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
 
                     '' ログ
                     GetOpenApiError()
@@ -667,15 +667,15 @@ Namespace SdkLibV69.ComSequence
 
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetCounter_Total(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.CounterInfo) = False Then
+                    If Utility.CMessageUtility.SetCounter_Total(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.CounterInfo) = False Then
                         Return False
                     End If
                     '' ログ
                     log("GetCounterTotal", True)
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
 
                     '' ログ
                     GetOpenApiError()
@@ -728,15 +728,15 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetCounter_BySize(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.CounterInfo) = False Then
+                    If Utility.CMessageUtility.SetCounter_BySize(myResponseData, m_MessageNamespace, m_targetDevice.AdminDeviceInfo.CounterInfo) = False Then
                         Return False
                     End If
                     '' ログ
                     log("GetCounterSize", True)
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetCounterSize", False)
@@ -817,10 +817,10 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     ' Here the parser returns the status text instead of filling the device model.
                     ' An empty string is its failure signal.
-                    strStatus = BT.Utility.CMessageUtility.SetAuditLogStatus(myResponseData, m_MessageNamespace)
+                    strStatus = Utility.CMessageUtility.SetAuditLogStatus(myResponseData, m_MessageNamespace)
                     ' An empty status is treated as a failure. It is logged, but LastError and
                     ' m_Fault are not changed.
                     If strStatus = "" Then
@@ -849,7 +849,7 @@ Namespace SdkLibV69.ComSequence
                     ' the status string matches none of the four values.
                     Return True
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetAuditLogStatus", False)
@@ -900,15 +900,15 @@ Namespace SdkLibV69.ComSequence
                 m_Response = myResponseData
 
                 '返信データが正常かチェックする
-                If BT.Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
+                If Utility.CMessageUtility.IsAck(myResponseData, m_MessageNamespace) Then
                     '' 内部オブジェクトを更新する
-                    If BT.Utility.CMessageUtility.SetProgramPageNameInf(myResponseData, m_MessageNamespace, m_targetDevice.DeviceDataB02.Address.ProgramPageNameInf) = False Then
+                    If Utility.CMessageUtility.SetProgramPageNameInf(myResponseData, m_MessageNamespace, m_targetDevice.DeviceDataB02.Address.ProgramPageNameInf) = False Then
                         Return False
                     End If
                     '' ログ
                     log("GetProgramPageName", True)
                 Else
-                    m_Fault = BT.Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
+                    m_Fault = Utility.CMessageUtility.GetFault(myResponseData, m_MessageNamespace)
                     '' ログ
                     GetOpenApiError()
                     log("GetProgramPageName", False)

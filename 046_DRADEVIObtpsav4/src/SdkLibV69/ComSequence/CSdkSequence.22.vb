@@ -88,13 +88,13 @@ Namespace SdkLibV69.ComSequence
             ByVal oUserDeviceType As Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum) _
         As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum
 
-            Dim ret As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoAuthority
+            Dim ret As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
             ' Only this Null check uses oDeviceType. For any other device setting, the result
             ' depends on oUserDeviceType alone.
-            If (oDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Null) Then
+            If (oDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None) Then
                 'デバイス設定に不正　我々が不正な支持をしようとしてはならない（呼んではならない）のでNULLが戻ってきた場合の考慮はしない
-                Return Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Null
+                Return Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
             Else
 
@@ -103,59 +103,59 @@ Namespace SdkLibV69.ComSequence
 
                     ' A Null user type returns Null, which callers read as invalid input rather
                     ' than NoAuthority.
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Null
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Null
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LDAP_Basic
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
                         '一般
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LDAP_Basic
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ActiveDirectory
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica
                         'SBSアクティブ ディレクトリ（詳細）
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ActiveDirectory
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Kerberos
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                         'SBS Kerberos
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Kerberos
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LDAP_Simple
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid
                         'OpenLDAP（詳細）
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LDAP_Simple
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Jupiter
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
                         'Jupiter
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Jupiter
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.NTLM15
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid
                         'NTLM
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NTLM15
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Cardauth_Web
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
                         'カードWeb用
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Cardauth_Web
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Device
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         '本機
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Device
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.PWD_LOCKOUT
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                         'パスワード・ロックアウト
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PWD_LOCKOUT
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
 
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.NTLM20
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NTLM20
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         '追加(20130723)
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Web
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Web
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Internal
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Internal
-                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.External
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.External
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
+                    Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                     Case Else
                         ' A user type with no Case of its own maps to NoAuthority, the same value
                         ' that signals a conflicting setting. Add a Case here when the user enum
                         ' gains a member.
-                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoAuthority
+                        ret = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                 End Select
 
             End If

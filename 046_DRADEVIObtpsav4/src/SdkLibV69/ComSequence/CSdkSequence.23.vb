@@ -70,7 +70,7 @@ Namespace SdkLibV69.ComSequence
                     AuthDataType = ConvertAuthDataType(AuthDataType, UserInfo.UserAuthData.AuthDataType)
 
                     Select Case AuthDataType
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             tmpTaskString = "BiometricAuth"
                             CardType = ""
                             ' Only this branch assigns BioAuthType. A card entry sends whatever
@@ -132,7 +132,7 @@ Namespace SdkLibV69.ComSequence
                             tmpTaskString = "CardAuth"
                             CardType = "Android"
                             DataSize = 16
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.OpenApi
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             tmpTaskString = "CardAuth"
                             CardType = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
                             If UserInfo.UserAuthData.AuthData IsNot Nothing Then
@@ -191,7 +191,7 @@ Namespace SdkLibV69.ComSequence
                     End If
 
                     Request = String.Format("<AppReqSetUserAuthData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AuthNo>{2}</AuthNo><DeviceAuthMethod>{3}</DeviceAuthMethod><CardType>{4}</CardType><BiometricAuthDeviceType>{5}</BiometricAuthDeviceType><AuthDataArea>{6}</AuthDataArea><AuthDataSize>{7}</AuthDataSize></AppReqSetUserAuthData>", m_AuthKey, m_LockKey, UserInfo.AuthUserSetting.AuthNo, tmpTaskString, CardType, BioAuthType, UserInfo.UserAuthData.AuthDataArea, DataSize)
-                    If AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.BioAuth Then
+                    If AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                         ' For a biometric entry CardType is "", so the request holds an empty
                         ' CardType element. It is removed so the request carries no card type at
                         ' all.

@@ -20,13 +20,6 @@ Partial Public MustInherit Class CSdkSequence
 
 #End Region
 
-    ''' <summary>
-    ''' The sequence result code of SDK that was introduced newly.
-    ''' Respectively associated with the last failure and successful operation.
-    ''' </summary>
-    ''' <value>The last failure.</value>
-    ''' <returns></returns>
-    Public Property LastError As ESDKLIBERROR
 
 
 #Region "Permanent Setting"

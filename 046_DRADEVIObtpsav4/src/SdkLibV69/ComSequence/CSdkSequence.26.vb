@@ -553,7 +553,7 @@ Namespace SdkLibV69.ComSequence
                 Select Case authDatatype
                     Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric 'バイオメトリクス
                         apprep.RequestItem = Utility.Message.CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UserPreference   '実装無し
+                    Case DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None   '実装無し
                         ' UserPreference sends nothing and reports success. This exits before the
                         ' file ID is advanced or a package file is written. Finally still runs and
                         ' finds no file to delete.

@@ -547,7 +547,7 @@ Namespace SdkLibV69.ComSequence
 
 			' With simple authentication off, nothing is requested and the auth device setting is
 			' left as it was.
-			If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.Off Then
+			If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
 				Return True
 			End If
 

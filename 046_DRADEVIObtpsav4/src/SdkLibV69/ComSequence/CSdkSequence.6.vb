@@ -24,7 +24,7 @@ Namespace SdkLibV69.ComSequence
                 ' When the device has no authentication device, nothing is sent and the call
                 ' counts as success. m_Response and m_Fault keep whatever an earlier request left
                 ' there.
-                If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NotSupport Then
+                If Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV69.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                     Return True
                 End If
                 Dim body As String = Utility.CMessageUtility.GetAuthDeviceSettingMessage(Me.m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting, Me.m_MessageNamespace)
@@ -436,17 +436,17 @@ Namespace SdkLibV69.ComSequence
             ' the default False.
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
 
-                Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.AuthDevice
+                Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
-                Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.RecordCopyByDepartmentCode
+                Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
                 'ユーザ認証プリント利用不可
-                Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.Disable
+                Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return False
                 Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
                     'ユーザ認証プリント利用可能（管理なし）
-                Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.Enable
+                Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
             End Select
         End Function
@@ -457,9 +457,9 @@ Namespace SdkLibV69.ComSequence
                 ' including Disable. Any exception while reading the device data is swallowed and
                 ' gives False.
                 Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.AuthDevice
+                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
-                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.RecordCopyByDepartmentCode
+                    Case DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         Return False
                     Case Else
                         Return True

@@ -30,7 +30,7 @@ Namespace SdkLibV69.ComSequence
             End If
             ' Even with a track type set, this simple auth mode reports tracks as unsupported, so
             ' the track counter methods skip their requests and return True.
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = Device.UserAuth.CAuthSetting.EAuthModeSimple.ByUserAndTrack Then
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                 Return False
             End If
             Return True

@@ -490,15 +490,8 @@ Namespace SdkLibV69.ComSequence
             myLogger.UserLog(m_DeviceManagementInfo.HostAddress, m_DeviceManagementInfo.ModelName, logMessage, mode)
         End Sub
 
-        Public Enum ESDKLIBERROR As Integer
-            NO_ERROR = 0
-            BREAKPASSWORDRULES
-            INVERIFYPASSWORD
-            REJECTLOGOFF_LISTING
-        End Enum
         ''' <summary>
-        ''' Starts at NO_ERROR. The enum counts up from 0: BREAKPASSWORDRULES = 1, INVERIFYPASSWORD
-        ''' = 2, REJECTLOGOFF_LISTING = 3.
+        ''' Starts at NO_ERROR.
         ''' </summary>
         Protected m_LastError As ESDKLIBERROR = ESDKLIBERROR.NO_ERROR
         Public Property LastError() As ESDKLIBERROR

@@ -314,7 +314,7 @@ Namespace SdkLibV69.ComSequence
         ''' Get super restore target device information
         ''' </summary>
         ''' <value>device information data</value>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
 
             Get
                 ' Both accessors copy, so callers never share the device object that Execute
@@ -599,7 +599,7 @@ Namespace SdkLibV69.ComSequence
             RaiseEvent PauseProgress(True)
         End Sub
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_result
             End Get
@@ -608,7 +608,7 @@ Namespace SdkLibV69.ComSequence
         ''' <summary>
         ''' Reads and writes the last stored fault, so m_Fault must already be set.
         ''' </summary>
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 Return m_Fault.faultcode
             End Get
@@ -616,7 +616,7 @@ Namespace SdkLibV69.ComSequence
                 m_Fault.faultcode = value
             End Set
         End Property
-        Public Property LastErrorInfo() As ESDKLIBERROR
+        Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -679,7 +679,7 @@ Namespace SdkLibV69.ComSequence
         Private Sub showAdminPasswordInputView()
             myDialogResult = frmAdminPasswordInputView.ShowDialog(m_Parent)
         End Sub
-        Public Event NextDevice(ByVal num As Integer, ByVal res As Integer, ByVal ip As String, ByVal name As String) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
         Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption
             Set(ByVal value As CSdkSequence.EUserBoxDeleteOption)

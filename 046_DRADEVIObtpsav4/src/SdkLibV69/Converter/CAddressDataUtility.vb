@@ -34,14 +34,14 @@ Namespace SdkLibV69.Converter
                 Select Case oriAbbr.EditFlag
                     ' This empty Case does nothing. VB never falls through into the next Case, so
                     ' invalid slots are skipped.
-                    Case CEnumDefine.EEditFlag.SET_INVALID
+                    Case CEnumDefine.EEditFlag.NotRegistered
 
-                    Case CEnumDefine.EEditFlag.SET_ADD, CEnumDefine.EEditFlag.SET_CHANGE
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         NewAbbr.Add(oriAbbr.Copy())
-                    Case CEnumDefine.EEditFlag.SET_UNCHANGE
+                    Case CEnumDefine.EEditFlag.Registered
                         ' Example: slot 5 is SET_UNCHANGE in DeviceData but SET_INVALID in
                         ' DeviceDataB02, so it is registered.
-                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.SET_INVALID Then
+                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                             NewAbbr.Add(oriAbbr.Copy())
                         End If
                 End Select
@@ -69,8 +69,8 @@ Namespace SdkLibV69.Converter
                 Select Case data.EditFlag
                     ' The empty Cases let SET_ADD and SET_CHANGE continue past End Select. Every
                     ' other flag skips the entry.
-                    Case CEnumDefine.EEditFlag.SET_ADD
-                    Case CEnumDefine.EEditFlag.SET_CHANGE
+                    Case CEnumDefine.EEditFlag.Appended
+                    Case CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -111,8 +111,8 @@ Namespace SdkLibV69.Converter
             For i As Integer = 0 To list.Count - 1
                 Dim data As CAbbr = list(i)
                 Select Case data.EditFlag
-                    Case CEnumDefine.EEditFlag.SET_ADD
-                    Case CEnumDefine.EEditFlag.SET_CHANGE
+                    Case CEnumDefine.EEditFlag.Appended
+                    Case CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -143,8 +143,8 @@ Namespace SdkLibV69.Converter
             For i As Integer = 0 To list.Count - 1
                 Dim data As CProgramKey = list(i)
                 Select Case data.EditFlag
-                    Case CEnumDefine.EEditFlag.SET_ADD
-                    Case CEnumDefine.EEditFlag.SET_CHANGE
+                    Case CEnumDefine.EEditFlag.Appended
+                    Case CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -175,8 +175,8 @@ Namespace SdkLibV69.Converter
                 Dim data As Address.CProgramKey
                 data = list(i)
                 Select Case data.EditFlag
-                    Case CEnumDefine.EEditFlag.SET_ADD
-                    Case CEnumDefine.EEditFlag.SET_CHANGE
+                    Case CEnumDefine.EEditFlag.Appended
+                    Case CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -216,12 +216,12 @@ Namespace SdkLibV69.Converter
                 Dim destAbbr As CGroupAbbr = Target(i)
                 Dim oriAbbr As CGroupAbbr = Src(i)
                 Select Case oriAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.SET_INVALID
+                    Case CEnumDefine.EEditFlag.NotRegistered
 
-                    Case CEnumDefine.EEditFlag.SET_ADD, CEnumDefine.EEditFlag.SET_CHANGE
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         NewAbbr.Add(oriAbbr.Copy())
-                    Case CEnumDefine.EEditFlag.SET_UNCHANGE
-                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.SET_INVALID Then
+                    Case CEnumDefine.EEditFlag.Registered
+                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                             NewAbbr.Add(oriAbbr.Copy())
                         End If
                 End Select
@@ -244,12 +244,12 @@ Namespace SdkLibV69.Converter
                 Dim destAbbr As CProgramKey = Target(i)
                 Dim oriAbbr As CProgramKey = Src(i)
                 Select Case oriAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.SET_INVALID
+                    Case CEnumDefine.EEditFlag.NotRegistered
 
-                    Case CEnumDefine.EEditFlag.SET_ADD, CEnumDefine.EEditFlag.SET_CHANGE
+                    Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         NewProgramKey.Add(oriAbbr.Copy())
-                    Case CEnumDefine.EEditFlag.SET_UNCHANGE
-                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.SET_INVALID Then
+                    Case CEnumDefine.EEditFlag.Registered
+                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
                             NewProgramKey.Add(oriAbbr.Copy())
                         End If
                 End Select
@@ -279,8 +279,8 @@ Namespace SdkLibV69.Converter
                 Select Case oriAbbr.EditFlag
                     ' A slot that is SET_INVALID in DeviceData is also deleted while DeviceDataB02
                     ' still holds it as SET_UNCHANGE.
-                    Case CEnumDefine.EEditFlag.SET_DELETE, CEnumDefine.EEditFlag.SET_INVALID
-                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.SET_UNCHANGE Then
+                    Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
+                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                             NewAbbr.Add(oriAbbr.Copy())
                         End If
                 End Select
@@ -303,8 +303,8 @@ Namespace SdkLibV69.Converter
                 Dim destAbbr As CGroupAbbr = Target(i)
                 Dim oriAbbr As CGroupAbbr = Src(i)
                 Select Case oriAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.SET_DELETE, CEnumDefine.EEditFlag.SET_INVALID
-                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.SET_UNCHANGE Then
+                    Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
+                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                             NewAbbr.Add(oriAbbr.Copy())
                         End If
                 End Select
@@ -327,8 +327,8 @@ Namespace SdkLibV69.Converter
                 Dim destAbbr As CProgramKey = Target(i)
                 Dim oriAbbr As CProgramKey = Src(i)
                 Select Case oriAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.SET_DELETE, CEnumDefine.EEditFlag.SET_INVALID
-                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.SET_UNCHANGE Then
+                    Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
+                        If destAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                             NewAbbr.Add(oriAbbr.Copy())
                         End If
                 End Select
@@ -344,7 +344,7 @@ Namespace SdkLibV69.Converter
         Public Shared Function GetRegisteredData(ByVal _AbbrCollection As CAbbrCollection) As CAbbrCollection
             Dim Ret As CAbbrCollection = New CAbbrCollection
             For i As Integer = 0 To _AbbrCollection.Count - 1
-                If _AbbrCollection.Item(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.SET_UNCHANGE Then
+                If _AbbrCollection.Item(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     Ret.Add(_AbbrCollection.Item(i).Copy)
                 End If
             Next
@@ -356,7 +356,7 @@ Namespace SdkLibV69.Converter
         Public Shared Function GetRegisteredData(ByVal _GroupAbbrCollection As CGroupAbbrCollection) As CGroupAbbrCollection
             Dim Ret As CGroupAbbrCollection = New CGroupAbbrCollection
             For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-                If _GroupAbbrCollection(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.SET_UNCHANGE Then
+                If _GroupAbbrCollection(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     Ret.Add(_GroupAbbrCollection(i).Copy)
                 End If
             Next
@@ -368,7 +368,7 @@ Namespace SdkLibV69.Converter
         Public Shared Function GetRegisteredData(ByVal _ProgramKeyCollection As CProgramKeyCollection) As CProgramKeyCollection
             Dim Ret As CProgramKeyCollection = New CProgramKeyCollection
             For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-                If _ProgramKeyCollection.Item(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.SET_UNCHANGE Then
+                If _ProgramKeyCollection.Item(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     Ret.Add(_ProgramKeyCollection.Item(i).Copy)
                 End If
             Next

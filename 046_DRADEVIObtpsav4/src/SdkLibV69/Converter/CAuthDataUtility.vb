@@ -27,7 +27,7 @@ Namespace SdkLibV69.Converter
 
             For i As Integer = 0 To _UserInfoCollection.Count - 1
                 Dim _UserInfo As CUserInfo = _UserInfoCollection(i)
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Update OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If _UserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _UserInfo.AuthUserSetting.AuthNo.Equals("") Then
                         _UserInfo.AuthUserSetting.AuthNo = "0"
                     End If
@@ -55,11 +55,11 @@ Namespace SdkLibV69.Converter
             For i As Integer = 0 To _UserInfoCollection.Count - 1
                 Dim join As Boolean = True
                 Dim _UserInfo As CUserInfo = _UserInfoCollection(i)
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Update OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' An Add entry is always registered under "0", even if it had a number, and so
                     ' is any entry without a number. Only numbered Update entries are compared
                     ' below.
-                    If _UserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _UserInfo.AuthUserSetting.AuthNo.Equals("") OrElse _UserInfo.AuthUserSetting.AuthNo = "0" OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If _UserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _UserInfo.AuthUserSetting.AuthNo.Equals("") OrElse _UserInfo.AuthUserSetting.AuthNo = "0" OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         _UserInfo.AuthUserSetting.AuthNo = "0"
                     Else
                         Dim _UserInfo_copy As CUserInfo = _UserInfo.Copy
@@ -112,9 +112,9 @@ Namespace SdkLibV69.Converter
                             _UserInfo.UserAuthData.CardType = "ExtraCardType_143"
                         End If
                     End If
-                    If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         _registerUserList.Add(_UserInfo.Copy)
-                    ElseIf _UserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    ElseIf _UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         ' An Update user must have an entry with the same numeric AuthNo in
                         ' sourceUserList.
                         Dim sourceUserInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(_UserInfo.AuthUserSetting.AuthNo))
@@ -140,7 +140,7 @@ Namespace SdkLibV69.Converter
             Dim _deleteUserList As New CUserInfoCollection
 
             For Each _UserInfo As CUserInfo In userList
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                 ElseIf _UserInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(_UserInfo.UserAuthData.AuthData) Then
                     Dim sourceUserInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(_UserInfo.AuthUserSetting.AuthNo))
                     ' On the source side, only the empty string counts as no data. A source
@@ -176,10 +176,10 @@ Namespace SdkLibV69.Converter
                         ' still checked.
                         GoTo search_next
                     End If
-                    If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         _UserInfo.UserAuthData.AuthDataArea = "FirstArea"
                         _registerUserList.Add(_UserInfo.Copy)
-                    ElseIf _UserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    ElseIf _UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         Dim sourceUserInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(_UserInfo.AuthUserSetting.AuthNo))
                         If Not _UserInfo.UserAuthData.AuthData.Equals(sourceUserInfo.UserAuthData.AuthData) Then
                             _UserInfo.UserAuthData.AuthDataArea = "FirstArea"
@@ -193,10 +193,10 @@ search_next:
                         ' Empty second-area data ends the work for this user.
                         Continue For
                     End If
-                    If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         _UserInfo.UserAuthData.AuthDataArea = "SecondArea"
                         _registerUserList.Add(_UserInfo.Copy)
-                    ElseIf _UserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    ElseIf _UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         Dim sourceUserInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(_UserInfo.AuthUserSetting.AuthNo))
                         If Not _UserInfo.UserAuthData.AuthData2.Equals(sourceUserInfo.UserAuthData.AuthData2) Then
                             _UserInfo.UserAuthData.AuthDataArea = "SecondArea"
@@ -221,7 +221,7 @@ search_next:
             Dim _deleteUserList As New CUserInfoCollection
 
             For Each _UserInfo As CUserInfo In userList
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                 ElseIf _UserInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(_UserInfo.UserAuthData.AuthData) Then
                     Dim sourceUserInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(_UserInfo.AuthUserSetting.AuthNo))
                     If sourceUserInfo IsNot Nothing AndAlso sourceUserInfo.UserAuthData IsNot Nothing AndAlso Not "".Equals(sourceUserInfo.UserAuthData.AuthData) Then
@@ -230,7 +230,7 @@ search_next:
                     End If
                 End If
 
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                 ElseIf _UserInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(_UserInfo.UserAuthData.AuthData2) Then
                     Dim sourceUserInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(_UserInfo.AuthUserSetting.AuthNo))
                     If sourceUserInfo IsNot Nothing AndAlso sourceUserInfo.UserAuthData IsNot Nothing AndAlso Not "".Equals(sourceUserInfo.UserAuthData.AuthData2) Then
@@ -252,7 +252,7 @@ search_next:
 
             For i As Integer = 0 To _UserInfoCollection.Count - 1
                 Dim _UserInfo As CUserInfo = _UserInfoCollection(i)
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If _UserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _UserInfo.AuthUserSetting.AuthNo.Equals("") Then
                         _UserInfo.AuthUserSetting.AuthNo = "0"
                     End If
@@ -355,7 +355,7 @@ searchNext:
 
             For i As Integer = 0 To _TrackInfoCollection.Count - 1
                 Dim _TrackInfo As CTrackInfo = _TrackInfoCollection(i)
-                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Update Or _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If _TrackInfo.TrackSetting.TrackID Is Nothing OrElse _TrackInfo.TrackSetting.TrackID.Equals("") Then
                         _TrackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -376,7 +376,7 @@ searchNext:
 
             For i As Integer = 0 To _TrackInfoCollection.Count - 1
                 Dim _TrackInfo As CTrackInfo = _TrackInfoCollection(i)
-                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If _TrackInfo.TrackSetting.TrackID Is Nothing OrElse _TrackInfo.TrackSetting.TrackID.Equals("") Then
                         _TrackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -394,7 +394,7 @@ searchNext:
 
             For i As Integer = 0 To _UserInfoCollection.Count - 1
                 Dim _UserInfo As CUserInfo = _UserInfoCollection(i)
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If _UserInfo.AuthUserSetting.AuthNo Is Nothing = False AndAlso Not _UserInfo.AuthUserSetting.AuthNo.Equals("") AndAlso Not _UserInfo.AuthUserSetting.AuthNo.Equals("0") Then
                         _DeleteUserInfoCollection.Add(_UserInfo.Copy)
                     End If
@@ -412,7 +412,7 @@ searchNext:
 
             For i As Integer = 0 To _UserInfoCollection.Count - 1
                 Dim _UserInfo As CUserInfo = _UserInfoCollection(i)
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If _UserInfo.AuthUserSetting.AuthNo Is Nothing = False AndAlso Not _UserInfo.AuthUserSetting.AuthNo.Equals("") AndAlso Not _UserInfo.AuthUserSetting.AuthNo.Equals("0") Then
                         Dim Ownername As String = _UserInfo.AuthUserSetting.AuthNo
                         Dim UserBoxList As CUserBoxList = device.DeviceDataB02.DeviceBox.UserBoxList.ItemByOwner(_UserInfo.AuthUserSetting.UserName)
@@ -434,7 +434,7 @@ searchNext:
 
             For i As Integer = 0 To _TrackInfoCollection.Count - 1
                 Dim _TrackInfo As CTrackInfo = _TrackInfoCollection(i)
-                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If _TrackInfo.TrackSetting.TrackID IsNot Nothing AndAlso Not _TrackInfo.TrackSetting.TrackID.Equals("") AndAlso Not _TrackInfo.TrackSetting.TrackID.Equals("0") Then
                         Dim Ownername As String = _TrackInfo.TrackSetting.TrackID
                         Dim UserBoxList As CUserBoxList = device.DeviceDataB02.DeviceBox.UserBoxList.ItemByTrackID(Ownername)
@@ -455,7 +455,7 @@ searchNext:
 
             For i As Integer = 0 To _TrackInfoCollection.Count - 1
                 Dim _TrackInfo As CTrackInfo = _TrackInfoCollection(i)
-                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     If _TrackInfo.TrackSetting.TrackID Is Nothing = False AndAlso Not _TrackInfo.TrackSetting.TrackID.Equals("") AndAlso Not _TrackInfo.TrackSetting.TrackID.Equals("0") Then
                         _DeleteTrackInfoCollection.Add(_TrackInfo.Copy)
                     End If
@@ -501,7 +501,7 @@ searchNext:
             Dim EmptyBoxIdList As ArrayList = existBoxList.GetEmptyBoxId(appendUserList.Count, bulletinBoardBoxIDList)
             For i As Integer = 0 To appendUserList.Count - 1
                 Dim _UserInfo As CUserInfo = appendUserList(i)
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     If _UserInfo.AuthUserSetting IsNot Nothing Then
                         ' A user gets a box when there is no box limit or the limit is above 0. A
                         ' limit of 0 means no box.
@@ -542,8 +542,8 @@ searchNext:
         ''' modes the From address lock is set to "PriorityUserAddr". Otherwise it is left as it is.
         ''' </summary>
         Public Shared Sub ForceChangeForFromAddress(ByVal OperationLevel As DataObjectV69.Device.AdminSetting.Permanent.COperationLevel, ByVal BeforeAuthSetting As DataObjectV69.Device.UserAuth.CAuthSetting, ByVal AfterAuthSetting As DataObjectV69.Device.UserAuth.CAuthSetting)
-            If BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.SimplePublicUser OrElse BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.SimplePublicUserValueAdd OrElse _
-                BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.PublicUserOn Then
+            If BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth OrElse BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack OrElse _
+                BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer Then
                 '着地側の認証方式は以下のいずれかの場合 SimplePublicUser SimplePublicUserValueAdd　PublicUserOnの場合
 
                 'セキュリティーレベルが着地側のfrom差出人のデフォルト値（［プリオリティユーザー名］）を設定する。
@@ -577,7 +577,7 @@ searchNext:
                     Select Case _TrackInfo.EditFlag
                         ' Delete entries do not reserve their ID, so it can go to a new track in
                         ' the same run.
-                        Case CEnumDefine.EEditFlag.Keep, CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Copy
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified
                             If Integer.TryParse(_TrackInfo.TrackSetting.TrackID, curId) Then
                                 _registerList.Remove(curId)
                             End If
@@ -587,7 +587,7 @@ searchNext:
 
             For i As Integer = 0 To _TrackInfoCollection.Count - 1
                 Dim _TrackInfo As CTrackInfo = _TrackInfoCollection(i)
-                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Update Or _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' For example, with MaxEntry 4 and tracks 1 and 3 kept, the first two new
                     ' tracks get 2 and 4 and a third stays "0".
                     If _TrackInfo.TrackSetting.TrackID = "0" AndAlso 0 < _registerList.Count Then
@@ -621,7 +621,7 @@ searchNext:
 
             For i As Integer = 0 To _UserInfoCollection.Count - 1
                 Dim _UserInfo As CUserInfo = _UserInfoCollection(i)
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Update OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     Dim _UserInfoB02 As CUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(_UserInfo.AuthUserSetting.AuthNo))
                     If _UserInfoB02 IsNot Nothing Then
                         ' A Nothing password is left as it is. An equal one is cleared so it is
@@ -671,7 +671,7 @@ searchNext:
                     Select Case _UserInfo.EditFlag
                         ' Delete entries do not reserve their number here, so a number being
                         ' deleted stays in the pool and can go to a new user in the same run.
-                        Case CEnumDefine.EEditFlag.Keep, CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Copy
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified
                             If Integer.TryParse(_UserInfo.AuthUserSetting.AuthNo, curId) Then
                                 _registerList.Remove(curId)
                             End If
@@ -681,11 +681,11 @@ searchNext:
             For i As Integer = 0 To _UserInfoCollection.Count - 1
                 Dim join As Boolean = True
                 Dim _UserInfo As CUserInfo = _UserInfoCollection(i)
-                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Update OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' An Add entry always takes a new number from the pool, even if it already had
                     ' one. Its old number was removed from the pool above, so it is not handed
                     ' back to it.
-                    If _UserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _UserInfo.AuthUserSetting.AuthNo.Equals("") OrElse _UserInfo.AuthUserSetting.AuthNo = "0" OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If _UserInfo.AuthUserSetting.AuthNo Is Nothing OrElse _UserInfo.AuthUserSetting.AuthNo.Equals("") OrElse _UserInfo.AuthUserSetting.AuthNo = "0" OrElse _UserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' Numbers are given in collection order, lowest free first. Once the pool
                         ' is empty, the entry keeps the AuthNo it had, which is "0" for a user
                         ' without a number.

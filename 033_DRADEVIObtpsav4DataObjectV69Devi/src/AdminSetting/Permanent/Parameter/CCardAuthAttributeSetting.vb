@@ -89,6 +89,37 @@ Namespace AdminSetting.Permanent.Parameter
             End Set
         End Property
 
+        Private myMiFareE As New CMiFareE
+        Private myHidIClassE As New CHidIClassE
+        Private myHidIClassSeos As New CHidiClassSeos
+
+        Public Property MiFareE() As CMiFareE
+            Get
+                Return Me.myMiFareE
+            End Get
+            Set(ByVal value As CMiFareE)
+                Me.myMiFareE = value
+            End Set
+        End Property
+
+        Public Property HidIClassE() As CHidIClassE
+            Get
+                Return Me.myHidIClassE
+            End Get
+            Set(ByVal value As CHidIClassE)
+                Me.myHidIClassE = value
+            End Set
+        End Property
+
+        Public Property HidiClassSeos() As CHidiClassSeos
+            Get
+                Return Me.myHidIClassSeos
+            End Get
+            Set(ByVal value As CHidiClassSeos)
+                Me.myHidIClassSeos = value
+            End Set
+        End Property
+
         '''<summary>
         ''' CardAuthAttributeSettingのコピー機能
         '''</summary>
@@ -102,6 +133,9 @@ Namespace AdminSetting.Permanent.Parameter
                 .MifarePid = MifarePid.Copy
                 .HidIClass = HidIClass.Copy
                 .FelicaPrivate = FelicaPrivate.Copy
+                .MiFareE = MiFareE.Copy
+                .HidIClassE = HidIClassE.Copy
+                .HidiClassSeos = HidiClassSeos.Copy
             End With
             Return objCardAuthAttributeSetting
         End Function
@@ -126,6 +160,15 @@ Namespace AdminSetting.Permanent.Parameter
                     Return False
                 End If
                 If Me.FelicaPrivate.Equals(.FelicaPrivate) = False Then
+                    Return False
+                End If
+                If Me.MiFareE.Equals(.MiFareE) = False Then
+                    Return False
+                End If
+                If Me.HidIClassE.Equals(.HidIClassE) = False Then
+                    Return False
+                End If
+                If Me.HidiClassSeos.Equals(.HidiClassSeos) = False Then
                     Return False
                 End If
             End With

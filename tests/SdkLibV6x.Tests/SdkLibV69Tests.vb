@@ -1,0 +1,68 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV69
+Imports EditFlag = DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag
+Imports DRADEVIO.bt.psa.v4.SdkLibV69.PublicInterface
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement
+
+''' <summary>SdkLibV69 (046): its load through CLoadController against the stand-in device.</summary>
+Public Class SdkLibV69Tests
+    Implements IDisposable
+
+    Private ReadOnly m_Device As New StandInDevice("device6x.xml")
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Device.Dispose()
+    End Sub
+
+    ''' <summary>The device list's entry; the V6.9 load also asks it for its device-setting entry (not loaded here).</summary>
+    Private Function DeviceInfo() As CDeviceManagementInfo
+        Dim info As CDeviceManagementInfo = m_Device.DeviceInfo("12345678")
+        info.LoadConfigList.Add(New CLoadConfig(CEnumDefine.EFunction.DEVICE_SETTING) With {.DoLoad = False})
+        Return info
+    End Function
+
+    Private Function Load(ByVal info As CDeviceManagementInfo) As CLoadController
+        Dim controller As CLoadController = Nothing
+        StandInDevice.OnUiThread(Sub()
+                                     controller = New CLoadController(m_Device.Folder, m_Device.Folder, "key", info, Nothing, False, False, True)
+                                     controller.Execute()
+                                 End Sub)
+        Return controller
+    End Function
+
+    Private Shared Function Names(ByVal data As Device.CDeviceData) As String()
+        Return data.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().Select(Function(a) a.Name).Where(Function(n) Not String.IsNullOrEmpty(n)).ToArray()
+    End Function
+
+    <Fact>
+    Public Sub LoadFillsTheDeviceWithTheAddressBookAndTheUsers()
+        Dim controller As CLoadController = Load(DeviceInfo())
+
+        Assert.True(controller.LoadResult, controller.LastError.ToString())
+        Dim data As Device.CDeviceData = controller.Device.DeviceDataB02
+        Assert.Equal({"Sales", "Support", "Accounts"}, Names(data))
+        Assert.Equal({"alice", "bob"}, data.Authentication.UserCollection.Cast(Of Device.UserAuth.CUserInfo)().Select(Function(u) u.AuthUserSetting.UserName).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub WriteLeavesTheChangedEntryOnTheDevice()
+        Dim info As CDeviceManagementInfo = DeviceInfo()
+        Dim device As CDevice = Load(info).Device
+        ' As a device plug-in prepares a loaded device for editing: the edit and the state before it start from the device's data.
+        device.DeviceData = device.DeviceDataB02.Copy()
+        device.DeviceDataB01 = device.DeviceDataB02.Copy()
+        Dim entry As Device.Address.CAbbr = device.DeviceData.Address.AbbrCollection.Cast(Of Device.Address.CAbbr)().First(Function(a) a.Name = "Support")
+        entry.Name = "Helpdesk"
+        entry.EditFlag = EditFlag.Modified
+
+        Dim writer As CWriteController = Nothing
+        StandInDevice.OnUiThread(Sub()
+                                     writer = New CWriteController(m_Device.Folder, m_Device.Folder, "key", device, info, False, False, Nothing)
+                                     writer.Execute()
+                                 End Sub)
+
+        Assert.True(writer.LoadResult, writer.LastError.ToString())
+        Assert.Equal({"Sales", "Helpdesk", "Accounts"}, Names(Load(DeviceInfo()).Device.DeviceDataB02))
+    End Sub
+
+End Class
