@@ -56,7 +56,7 @@ Namespace Utility
                     dataLength = 4 * 2
                 Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                     dataLength = 2 * 2
-                Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneric, _
+                Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral, _
                      DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus, _
                      DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc
                     ' FcfGeneric, FcfCampus and Ssfc share one 136-byte layout.
@@ -66,7 +66,7 @@ Namespace Utility
                     dataLength = 8 * 2
                 Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android
                     dataLength = Integer.MaxValue
-                Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Fidesmo
+                Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType
                     dataLength = 16 * 2     ' 16ビット * 16
             End Select
 
@@ -103,7 +103,7 @@ Namespace Utility
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
                     Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                    Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneric
+                    Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
                     Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
@@ -113,7 +113,7 @@ Namespace Utility
                         userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
                     Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid
                         userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
-                    Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Fidesmo
+                    Case DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType
                         userInfo.UserAuthData.AuthDataAndroid = userInfo.UserAuthData.AuthData
                 End Select
 
@@ -308,7 +308,7 @@ Namespace Utility
                 abbr.SendConfiguration.AddressInfo.PhotoSize = tmp.ToString
                 ' The edit flag is set only after the photo data is stored. On any failure the
                 ' flag keeps its previous value.
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
 
             Catch ex As Exception
 
@@ -444,10 +444,10 @@ Namespace Utility
                     If docxmlPage.SelectSingleNode("//Name/text()") IsNot Nothing Then
                         ProgramPageName.Name = docxmlPage.SelectSingleNode("//Name/text()").Value
                         ProgramPageName.IsEntry = True
-                        ProgramPageName.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update
+                        ProgramPageName.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                     Else
                         ProgramPageName.Name = ""
-                        ProgramPageName.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
+                        ProgramPageName.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                     End If
                     ProgramPageNameInf.ProgramPageNameList.Add(ProgramPageName)
                     i = i + 1
@@ -659,12 +659,12 @@ Namespace Utility
                 sw.WriteLine(DataObjectV71.Device.UserAuth.CTrackInfo.GetPackageHeader)
 
                 For Each caCollectionInfo As DataObjectV71.Device.UserAuth.CTrackInfo In oTrackInfoCollection
-                    If caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Normalized Then
+                    If caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         sw.WriteLine(normalizedForPackageData(caCollectionInfo.GetPackageDataRecord(True)))
                         igCounter = igCounter + 1
                         htIDTable(igCounter) = caCollectionInfo.TrackSetting.TrackName
 
-                    ElseIf caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Reference Then
+                    ElseIf caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         sw.WriteLine(normalizedForPackageData(caCollectionInfo.GetPackageDataRecord(False)))
                         igCounter = igCounter + 1
                         htIDTable(igCounter) = caCollectionInfo.TrackSetting.TrackName
@@ -725,7 +725,7 @@ Namespace Utility
 
                 '既存データのIDを登録
                 For Each caCollectionInfo As DataObjectV71.Device.UserAuth.CUserInfo In oUserInfoCollection
-                    If caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Reference Then
+                    If caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' igCounter is the TryParse output. Non-numeric AuthNo values reserve
                         ' nothing.
                         If Integer.TryParse(caCollectionInfo.AuthUserSetting.AuthNo, igCounter) Then
@@ -735,7 +735,7 @@ Namespace Utility
                 Next
 
                 For Each caCollectionInfo As DataObjectV71.Device.UserAuth.CUserInfo In oUserInfoCollection
-                    If caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Normalized Then
+                    If caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         Dim svalue As Integer = -1
                         ' A Normalized user with a non-numeric AuthNo, or one below 1, gets the
                         ' lowest free ID in 1 to 1000. For example, with 1, 2 and 4 taken it gets
@@ -772,7 +772,7 @@ Namespace Utility
                         ' Each Normalized user's ID is reserved here, so later users in this loop
                         ' skip it.
                         htIDTable(igCounter) = caCollectionInfo.AuthUserSetting.UserName
-                    ElseIf caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Reference Then
+                    ElseIf caCollectionInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' Reference users are written in collection order, interleaved with
                         ' Normalized ones. Their IDs were already reserved by the first pass.
                         sw.WriteLine(normalizedForPackageData(caCollectionInfo.GetPackageDataRecord(False, False)))

@@ -43,8 +43,8 @@ Namespace Utility
                 For Each oUserInfo In oUserInfoCollection
                     ' Only entries whose flag is SaveInDB or SaveToWorkingInDB are exported. Other
                     ' entries produce no record and no ID.
-                    If oUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SaveInDB OrElse _
-                       oUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SaveToWorkingInDB Then
+                    If oUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       oUserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         'マスタレコードに登録されている場合には以下の処理を実行。
                         If (oUserInfo.HasAuthData(deviceAuthType, sBioType)) Then
                             sw.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord(sDataType, deviceAuthType, sBioType, False)))
@@ -268,8 +268,8 @@ Namespace Utility
                 sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CAbbr.GetPackageHeader(False))
                 'イメージタイプ「photo」は出力しない
                 For Each oAbbr In oAbbrCollection
-                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SaveInDB OrElse _
-                       oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SaveToWorkingInDB Then
+                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         If oAbbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then
                             ' This clears "Photo" on the caller's object, not only in the output,
                             ' so the change remains after export. The comparison is
@@ -330,8 +330,8 @@ Namespace Utility
                 sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CGroupAbbr.GetPackageHeader(False))
 
                 For Each oGroupAbbr In oGroupAbbrCollection
-                    If oGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SaveInDB OrElse _
-                       oGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SaveToWorkingInDB Then
+                    If oGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       oGroupAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                         sw.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord(False)))
                         iID += 1
@@ -387,8 +387,8 @@ Namespace Utility
                 sw.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV71.Device.Address.CProgramKey.GetPackageHeader(False))
 
                 For Each oProgramKey In oProgramKeyCollection
-                    If oProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SaveInDB OrElse _
-                       oProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SaveToWorkingInDB Then
+                    If oProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       oProgramKey.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' This overwrites SendGroup on the caller's object before the record is
                         ' built, so every exported key is written as "Send".
                         oProgramKey.SendConfiguration.SendGroup = "Send"
@@ -543,7 +543,7 @@ Namespace Utility
             Dim obj As Object = s.Deserialize(New IO.StringReader(xmlMessage))
             If Not obj Is Nothing Then
                 UserInfo.AuthUserSetting = CType(obj, DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CAuthUserSetting)
-                UserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddNew
+                UserInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 If Not UserInfo.AuthUserSetting.UserName Is Nothing Then
                     UserInfo.AuthUserSetting.UserName.Trim.Equals("")
                 End If
@@ -572,7 +572,7 @@ Namespace Utility
             Dim obj As Object = s.Deserialize(New IO.StringReader(xmlMessage))
             If Not obj Is Nothing Then
                 TrackInfo.TrackSetting = CType(obj, DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CTrackSetting)
-                TrackInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddNew
+                TrackInfo.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                 With TrackInfo.TrackSetting
                     ConvertTrackFunction(.FunctionLimit)
                 End With

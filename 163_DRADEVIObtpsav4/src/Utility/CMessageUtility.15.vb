@@ -390,7 +390,7 @@ Partial Public Class CMessageUtility
                         If temp.LdapServerInfo.PortNo.Trim.Length = 0 Then
                             temp.LdapServerInfo.PortNo = Nothing
                         End If
-                    Case CEnumDefine.AuthServerType.Ntlm, CEnumDefine.AuthServerType.NtlmAs
+                    Case CEnumDefine.AuthServerType.Ntlm, CEnumDefine.AuthServerType.Ntlmv2
                         temp.NtlmInfo = temp2.NtlmInfo
                 End Select
                 serverSetting.AuthenticationServerInfoList.Add(temp)
@@ -404,7 +404,7 @@ Partial Public Class CMessageUtility
                 temp.NtlmInfo = Nothing
                 temp.ServerName = Nothing
                 temp.ServerType = Nothing
-                temp.EditFlag = CEnumDefine.EEditFlag.None
+                temp.EditFlag = CEnumDefine.EEditFlag.NotRegistered
                 serverSetting.AuthenticationServerInfoList.Add(temp)
             End If
         Next

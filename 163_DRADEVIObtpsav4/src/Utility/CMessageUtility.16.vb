@@ -65,7 +65,7 @@ Namespace Utility
                                 serverInfo.ActiveDirectoryInfo.ActiveDirectorySiteName = Nothing
                             End If
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.AuthServerType.ExternalLdap
+                        Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.AuthServerType.Ldap
                             serverInfo.LdapServerInfo = cloneHolded.LdapServerInfo
                             With serverInfo.LdapServerInfo
 
@@ -94,7 +94,7 @@ Namespace Utility
                     serverInfo.NtlmInfo = Nothing
                     serverInfo.ServerName = Nothing
                     serverInfo.ServerType = Nothing
-                    serverInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Unknown
+                    serverInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     serverGroupSetting.AuthenticationServerInfoList.Add(serverInfo)
                 End If
             Next
@@ -102,7 +102,7 @@ Namespace Utility
             ' Groups whose EditFlag is Delete or None lose their first server selection and are
             ' marked as not entered.
             For Each serverGroupInfo As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CServerGroupInfo In serverGroupSetting.ServerGroupInfoList
-                If (serverGroupInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Or (serverGroupInfo.EditFlag = CEnumDefine.EEditFlag.None) Then
+                If (serverGroupInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Or (serverGroupInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered) Then
                     'サーバーグループ設定のEditFlag=DeleteまたはNoneの場合サーバー1の情報をクリアする
                     serverGroupInfo.ServerSelect1 = Nothing
                     serverGroupInfo.IsEntryInfo = False
@@ -112,14 +112,14 @@ Namespace Utility
             ' This runs after the rebuild, so in practice it only affects entry items whose
             ' EditFlag is Delete or None.
             For Each serverInfo As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CAuthenticationServerInfo In serverGroupSetting.AuthenticationServerInfoList
-                If (serverInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Or (serverInfo.EditFlag = CEnumDefine.EEditFlag.None) Then
+                If (serverInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Or (serverInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered) Then
                     'サーバー情報設定のEditFlag=DeleteまたはNoneの場合サーバー情報のEntry=False
                     serverInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each iccServerGroupInfo As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CIccServerGroupInfo In serverGroupSetting.IccServerGroupInfoList
-                If (iccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Or (iccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.None) Then
+                If (iccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Or (iccServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered) Then
                     'ICカードサーバーグループ情報設定のEditFlag=DeleteまたはNoneの場合
                     'サーバー1の情報をクリアしてEntry=Falseにする
                     iccServerGroupInfo.ServerSelect1 = Nothing
@@ -133,21 +133,21 @@ Namespace Utility
             Next
 
             For Each iccServerInfo As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CIccServerGroupServerInfo In serverGroupSetting.IccServerGroupServerInfoList
-                If (iccServerInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Or (iccServerInfo.EditFlag = CEnumDefine.EEditFlag.None) Then
+                If (iccServerInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Or (iccServerInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered) Then
                     'ICカードサーバー情報設定のEditFlag=DeleteまたはNoneの場合サーバー情報のEntry=False
                     iccServerInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each simpleServerGroupInfo As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CSimpleServerGroupInfo In serverGroupSetting.SimpleServerGroupInfoList
-                If (simpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Or (simpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.None) Then
+                If (simpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Or (simpleServerGroupInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered) Then
                     simpleServerGroupInfo.ServerSelect1 = Nothing
                     simpleServerGroupInfo.IsEntryInfo = False
                 End If
             Next
 
             For Each simpleServerInfo As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.Parameter.CSimpleServerGroupServerInfo In serverGroupSetting.SimpleServerGroupServerInfoList
-                If (simpleServerInfo.EditFlag = CEnumDefine.EEditFlag.Delete) Or (simpleServerInfo.EditFlag = CEnumDefine.EEditFlag.None) Then
+                If (simpleServerInfo.EditFlag = CEnumDefine.EEditFlag.Deleted) Or (simpleServerInfo.EditFlag = CEnumDefine.EEditFlag.NotRegistered) Then
                     simpleServerInfo.IsEntryInfo = False
                 End If
             Next

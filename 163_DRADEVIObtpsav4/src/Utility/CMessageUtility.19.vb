@@ -40,26 +40,26 @@ Namespace Utility
                 ' listed for that type are cleared.
                 Select Case AuthDeviceSettingBuf.AuthDataType
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType001
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         ' DataType001 keeps the biometric settings and drops all card settings.
                         ' The card post-processing block further down is skipped for this type.
                         AuthDeviceSettingBuf.CardAuthSetting = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType002
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         ' Keeps the card settings but sends no per-card attribute block.
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType022
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType004
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
                     ' Of the listed attribute blocks, only HidIClass survives for DataType010.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType010
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
@@ -69,16 +69,16 @@ Namespace Utility
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType003
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.None
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType013, CAuthDeviceSetting.AuthDataTypeEnum.DataType014
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac, CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
                     ' Of the listed attribute blocks, only MifarePid survives for DataType005.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType005
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
@@ -89,7 +89,7 @@ Namespace Utility
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
                     ' Of the listed attribute blocks, only LegicPid survives for DataType006.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType006
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
@@ -101,7 +101,7 @@ Namespace Utility
 
                     ' Of the listed attribute blocks, only Ssfc survives for DataType007. Its
                     ' DiscriminationCodeList is reshaped after serialization.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType007
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidIClass = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.LegicPid = Nothing
@@ -111,21 +111,21 @@ Namespace Utility
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType008
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType009
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType012
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
                     ' DataType011 clears HidIClass as well, so none of the listed attribute blocks
                     ' survive.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType011
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.MifarePid = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.Ssfc = Nothing
@@ -136,7 +136,7 @@ Namespace Utility
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidIClassE = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.HidiClassSeos = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.DataType015
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                         AuthDeviceSettingBuf.BiometricAuthSetting = Nothing
                         AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
@@ -193,7 +193,7 @@ Namespace Utility
 
                 ' Everything in this block dereferences CardAuthSetting. DataType001 is excluded
                 ' because its card settings were removed above.
-                If AuthDeviceSettingBuf.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.DataType001 Then
+                If AuthDeviceSettingBuf.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
 
                     ' An empty CardType2 becomes Nothing, so the element is omitted rather than
                     ' written empty.
@@ -289,7 +289,7 @@ Namespace Utility
                 ' holding the code count is inserted, and the CDiscriminationCodeinf wrapper tags
                 ' are stripped so the items sit directly under the list. For example, 3 codes give
                 ' "<DiscriminationCodeList><ArraySize>3</ArraySize>".
-                If AuthDeviceSettingBuf.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.DataType007 Then
+                If AuthDeviceSettingBuf.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Ssfc Then
                     Dim DiscriminationCodeCnt As Integer = 0
                     ' The count stays 0 when the attribute block, Ssfc or the list is absent.
                     If AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting IsNot Nothing AndAlso AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.Ssfc IsNot Nothing AndAlso AuthDeviceSettingBuf.CardAuthSetting.CardAuthAttributeSetting.Ssfc.DiscriminationCodeList IsNot Nothing Then

@@ -345,7 +345,7 @@ Partial Public Class CMessageUtility
                     ' their slot with empty address elements, and other flags write no address
                     ' element.
                     Select Case _addressrange.EditFlag
-                        Case Common.CEnumDefine.EEditFlag._Add, Common.CEnumDefine.EEditFlag._Update, Common.CEnumDefine.EEditFlag._Update_Add
+                        Case Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Registered
                             ' AddressType is compared exactly and case-sensitively. Any value
                             ' other than IPv4, IPv6 or Mac writes no address element.
                             If _addressrange.AddressType = "IPv4" Then
@@ -362,7 +362,7 @@ Partial Public Class CMessageUtility
                                     End If
                                 End If
                             End If
-                        Case Common.CEnumDefine.EEditFlag._None, Common.CEnumDefine.EEditFlag._Delete, Common.CEnumDefine.EEditFlag._Delete_Add
+                        Case Common.CEnumDefine.EEditFlag.NotRegistered, Common.CEnumDefine.EEditFlag.Deleted, Common.CEnumDefine.EEditFlag.Deleted
                             If _addressrange.AddressType = "IPv4" Then
                                 _buff.Append("<IPv4Address>")
                                 _buff.Append(String.Format("<StartAddress>{0}</StartAddress>", String.Empty))
@@ -417,7 +417,7 @@ Partial Public Class CMessageUtility
                     _buff.Append(String.Format("<AddressInOut>{0}</AddressInOut>", _addressrange.AddressInOut))
                     _buff.Append(String.Format("<AddressType>{0}</AddressType>", _addressrange.AddressType))
                     Select Case _addressrange.EditFlag
-                        Case Common.CEnumDefine.EEditFlag._Add, Common.CEnumDefine.EEditFlag._Update, Common.CEnumDefine.EEditFlag._Update_Add
+                        Case Common.CEnumDefine.EEditFlag.Appended, Common.CEnumDefine.EEditFlag.Modified, Common.CEnumDefine.EEditFlag.Registered
                             If _addressrange.AddressType = "IPv4" Then
                                 _buff.Append("<IPv4Address>")
                                 _buff.Append(String.Format("<StartAddress>{0}</StartAddress>", _addressrange.IPv4Address.StartAddress))
@@ -432,7 +432,7 @@ Partial Public Class CMessageUtility
                                     End If
                                 End If
                             End If
-                        Case Common.CEnumDefine.EEditFlag._None, Common.CEnumDefine.EEditFlag._Delete, Common.CEnumDefine.EEditFlag._Delete_Add
+                        Case Common.CEnumDefine.EEditFlag.NotRegistered, Common.CEnumDefine.EEditFlag.Deleted, Common.CEnumDefine.EEditFlag.Deleted
                             If _addressrange.AddressType = "IPv4" Then
                                 _buff.Append("<IPv4Address>")
                                 _buff.Append(String.Format("<StartAddress>{0}</StartAddress>", String.Empty))

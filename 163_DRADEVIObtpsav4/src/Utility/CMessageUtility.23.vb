@@ -254,7 +254,7 @@ Namespace Utility
                     ' Keys whose stamp is already disabled are skipped, so source is only read
                     ' when at least one key has a stamp enabled.
                     If keyTarget.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable = True Then
-                        For Each targetHeaFoot As DRADEVIO.bt.psa.v4.DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                        For Each targetHeaFoot As DRADEVIO.bt.psa.v4.DataObjectV71.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                             ' Matching is an exact, case-sensitive string comparison, so "off" or
                             ' "OFF" does not disable the key. A key with a Nothing HeaderFooterID
                             ' throws here and ends in False.

@@ -581,7 +581,7 @@ Namespace Utility
                 For Each oAbbr As CAbbr In oAbbrCollection
                     ' Only photos flagged Added or None are written. Any other flag, such as
                     ' Deleted, is left out.
-                    If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Added OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.None Then
+                    If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Added OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = CEnumDefine.EEditFlag.Modified Then
                         strPhotoData = oAbbr.SendConfiguration.AddressInfo.PhotoData
                         ' An entry with Nothing or empty PhotoData is skipped and takes no row
                         ' number, even when its flag qualifies.

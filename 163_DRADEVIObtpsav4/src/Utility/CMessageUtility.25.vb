@@ -45,7 +45,7 @@ Namespace Utility
                 For Each _UserInfo As CUserInfo In oUserInfoCollection
                     ' Users with any other edit flag are left out, and they do not advance the
                     ' record count.
-                    If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If _UserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                         fw.WriteLine(normalizedForPackageData(_UserInfo.GetPackageDataRecord(False, False)))
                         ' Keys are 1-based record numbers that count only the written records,
                         ' matching the order of data lines after the three header lines.

@@ -464,7 +464,7 @@ Partial Public Class CMessageUtility
 			' on in file order, whatever their AuthNo is.
 			For Each objUserInfo As CUserInfo In oUserInfoCollection
 				' auth data PackageData
-				If objUserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+				If objUserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted Then
 					' ƒR[ƒh’uŠ·‚µ‚Ä›u¾t‚Ë
 					sw.WriteLine(CMessageUtility.normalizedForPackageData(objUserInfo.GetPackageDataRecord(True, False)))
 					iid = iid + 1
@@ -525,7 +525,7 @@ Partial Public Class CMessageUtility
 			' The first pass reserves the AuthNo of every unchanged user, so that new users
 			' written in the second pass never take those numbers.
 			For Each objUserInfo As CUserInfo In oUserInfoCollection
-				If objUserInfo.EditFlag = CEnumDefine.EEditFlag.NonChange Then
+				If objUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 					If Integer.TryParse(objUserInfo.AuthUserSetting.AuthNo, iid) Then
 						htIDTable(iid) = objUserInfo.AuthUserSetting.UserName
 					End If
@@ -533,7 +533,7 @@ Partial Public Class CMessageUtility
 			Next
 
 			For Each objUserInfo As CUserInfo In oUserInfoCollection
-				If objUserInfo.EditFlag = CEnumDefine.EEditFlag.New_Append Then
+				If objUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 					Dim AuthNo As Integer = -1
 					' A new user whose AuthNo is not a number, or is below 1, is given the lowest
 					' free number from 1 to 1000.
@@ -575,7 +575,7 @@ Partial Public Class CMessageUtility
 					' htIDTable maps each device number to a user name. It is returned to the
 					' caller through ByRef and is replaced on every call.
 					htIDTable(iid) = objUserInfo.AuthUserSetting.UserName
-				ElseIf objUserInfo.EditFlag = CEnumDefine.EEditFlag.NonChange Then
+				ElseIf objUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 					' Unchanged users are written in collection order, mixed with new users.
 					' Records for any other edit flag are never written.
 					sw.WriteLine(CMessageUtility.normalizedForPackageData(objUserInfo.GetPackageDataRecord(False, True)))
@@ -616,7 +616,7 @@ Partial Public Class CMessageUtility
 
 		' CardAuth is used for every device auth type except BIOMETRIC_AUTH.
 		Dim sAuthDataType As String = "CardAuth"
-		If (deviceAuthType = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BIOMETRIC_AUTH) Then
+		If (deviceAuthType = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric) Then
 			sAuthDataType = "BiometricAuth"
 		End If
 

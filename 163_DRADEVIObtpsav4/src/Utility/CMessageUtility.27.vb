@@ -61,8 +61,8 @@ Partial Public Class CMessageUtility
 			' Users flagged Delete or left unchanged are never written here.
 			For Each oUserInfo As CUserInfo In oUserInfoCollection
 				' 新規、更新のデータのみparseの対象とする
-				If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse _
-				 oUserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+				If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+				 oUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 					' 本体設定の認証設定に応じてデータが存在するか確認
 					If oUserInfo.HasAuthData(deviceAuthType, sBioType) Then
 						oStream.WriteLine(normalizedForPackageData(oUserInfo.GetAuthDataPackageDataRecord(sCardType, deviceAuthType, sBioType, True)))
@@ -78,7 +78,7 @@ Partial Public Class CMessageUtility
 
 						' With a secondary type of None or IdCard, a user lacking primary data
 						' gets no line and no table entry.
-						If deviceCardType2 = AuthDataTypeEnum.IdCard Then
+						If deviceCardType2 = AuthDataTypeEnum.ExtraCardType Then
 							Continue For
 						End If
 
@@ -148,8 +148,8 @@ Partial Public Class CMessageUtility
 			oStream.WriteLine(Device.Address.CGroupAbbr.GetPackageHeader(True))
 
 			For Each oGroupAbbr As Device.Address.CGroupAbbr In oGroupAbbrCollection
-				If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Add OrElse _
-				 oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Update Then
+				If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+				 oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
 					oStream.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord(True)))
 					iLineCount += 1
 
@@ -322,7 +322,7 @@ Partial Public Class CMessageUtility
 
 
 			For Each oProgramKey As CProgramKey In oProgramKeyCollection
-				If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Delete Then
+				If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Deleted Then
 					oStream.WriteLine(normalizedForPackageData(oProgramKey.GetPackageDataRecord(True)))
 					iLineCount += 1
 
@@ -376,7 +376,7 @@ Partial Public Class CMessageUtility
 			oStream.WriteLine(CGroupAbbr.GetPackageHeader(True))
 
 			For Each oGroupAbbr As Device.Address.CGroupAbbr In oGroupAbbrCollection
-				If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
+				If oGroupAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then
 					oStream.WriteLine(normalizedForPackageData(oGroupAbbr.GetPackageDataRecord(True)))
 					iLineCount += 1
 
@@ -432,7 +432,7 @@ Partial Public Class CMessageUtility
 
 
 			For Each oAbbr As CAbbr In oAbbrCollection
-				If oAbbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
+				If oAbbr.EditFlag = CEnumDefine.EEditFlag.Deleted Then
 
 					oStream.WriteLine(normalizedForPackageData(oAbbr.GetPackageDataRecord(True)))
 					iLineCount += 1
@@ -482,8 +482,8 @@ Partial Public Class CMessageUtility
 			oStream.WriteLine(CAbbr.GetPackageHeader(True))
 
 			For Each oAbbr As CAbbr In oAbbrCollection
-				If oAbbr.EditFlag = CEnumDefine.EEditFlag.Add OrElse _
-				  oAbbr.EditFlag = CEnumDefine.EEditFlag.Update Then
+				If oAbbr.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+				  oAbbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
 					'端末設定機能ではPhoto選択不可のため「Photo」を出力しないようにする。
 					If oAbbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then
 						' This changes the caller's entry itself, so ImageType stays empty after
@@ -541,8 +541,8 @@ Partial Public Class CMessageUtility
 
 
 			For Each oProgramKey As CProgramKey In oProgramKeyCollection
-				If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Add OrElse _
-					oProgramKey.EditFlag = CEnumDefine.EEditFlag.Update Then
+				If oProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended OrElse _
+					oProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified Then
 					' Set on the caller's object before the record is built, so every written key
 					' carries "Send" and keeps it after return.
 					oProgramKey.SendConfiguration.SendGroup = "Send"

@@ -65,13 +65,13 @@ Partial Public Class CMessageUtility
             With AuthSetting
                 ' AuthDataSearch, StrengthenAuthSetting and ServerGroupSetting must be non-Nothing
                 ' after deserialization, or this block throws.
-                .EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
-                .ServerEditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
-                .ExtensionServerEditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
-                .JobExecutionEditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
-                .AuthDataSearch.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
-                .StrengthenAuthSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
-                .ServerGroupSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
+                .EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
+                .ServerEditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
+                .ExtensionServerEditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
+                .JobExecutionEditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
+                .AuthDataSearch.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
+                .StrengthenAuthSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
+                .ServerGroupSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
             End With
 
 
@@ -117,37 +117,37 @@ Partial Public Class CMessageUtility
                 ' Only entries with IsEntryInfo True are marked Modify. Other entries keep the
                 ' flag deserialization left them with.
                 If True = (AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(idx_server).IsEntryInfo) Then
-                    AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(idx_server).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.AuthenticationServerInfoList(idx_server).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             '冗長化系
             For idx_serverGaroup As Integer = 0 To AuthSetting.ServerGroupSetting.ServerGroupInfoList.Count - 1
                 If True = (AuthSetting.ServerGroupSetting.ServerGroupInfoList(idx_serverGaroup).IsEntryInfo) Then
-                    AuthSetting.ServerGroupSetting.ServerGroupInfoList(idx_serverGaroup).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.ServerGroupInfoList(idx_serverGaroup).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             'ICC認証
             For idx_iccServerGaroup As Integer = 0 To AuthSetting.ServerGroupSetting.IccServerGroupInfoList.Count - 1
                 If True = (AuthSetting.ServerGroupSetting.IccServerGroupInfoList(idx_iccServerGaroup).IsEntryInfo) Then
-                    AuthSetting.ServerGroupSetting.IccServerGroupInfoList(idx_iccServerGaroup).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.IccServerGroupInfoList(idx_iccServerGaroup).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For idx_iccServerGaroupServer As Integer = 0 To AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList.Count - 1
                 If True = (AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(idx_iccServerGaroupServer).IsEntryInfo) Then
-                    AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(idx_iccServerGaroupServer).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.IccServerGroupServerInfoList(idx_iccServerGaroupServer).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
             'ログイン認証
             For idx_iccServerGaroup As Integer = 0 To AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList.Count - 1
                 If True = (AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(idx_iccServerGaroup).IsEntryInfo) Then
-                    AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(idx_iccServerGaroup).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.SimpleServerGroupInfoList(idx_iccServerGaroup).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
             For idx_iccServerGaroupServer As Integer = 0 To AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList.Count - 1
                 If True = (AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(idx_iccServerGaroupServer).IsEntryInfo) Then
-                    AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(idx_iccServerGaroupServer).EditFlag = Device.Common.CEnumDefine.EEditFlag.Modify
+                    AuthSetting.ServerGroupSetting.SimpleServerGroupServerInfoList(idx_iccServerGaroupServer).EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered
                 End If
             Next
 

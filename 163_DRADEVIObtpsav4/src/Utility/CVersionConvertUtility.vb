@@ -548,7 +548,7 @@ Namespace Utility
             ' 2.5
             If oapVersion.Major <= 4 Then
                 If oapVersion.Major <> 4 OrElse oapVersion.Minor < 1 Then
-                    If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Change_Login Then
+                    If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then
                         If Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer AndAlso Not targetAuth.AuthSetting.IsTrackWithAuthentication AndAlso targetAuth.AuthSetting.AuthMode.IsPublicUser Then
                             targetAuth.AuthSetting.AuthMode.IsPublicUser = False
                         End If
@@ -572,7 +572,7 @@ Namespace Utility
                 ' most 6, e.g. 4.3 and 5.6. Versions 6.0, 4.7 and 3.25 pass, because the minor is
                 ' compared as a number. A target without device authentication clears both source
                 ' settings but leaves the source method as it is.
-                If targetAuth.DeviceAuthMethod.Equals(CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString) Then
+                If targetAuth.DeviceAuthMethod.Equals(CAuthDeviceSetting.DeviceAuthMethod_None) Then
                     sourceAuth.CardAuthSetting = New CCardAuthSetting()
                     sourceAuth.BiometricAuthSetting = New CBiometricAuthSetting()
                 Else
@@ -581,24 +581,24 @@ Namespace Utility
                         sourceAuth.CardAuthSetting = New CCardAuthSetting()
                         sourceAuth.BiometricAuthSetting = New CBiometricAuthSetting()
                         'check:none
-                        sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                        sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                     Else
                         'card --card
-                        If targetAuth.DeviceAuthMethod.Equals(CAuthDeviceSetting.DeviceAuthMethodEnum.BiometricAuth.ToString) Then
+                        If targetAuth.DeviceAuthMethod.Equals(CAuthDeviceSetting.DeviceAuthMethod_BiometricAuth) Then
                             'biometric--biometric
                             sourceAuth.CardAuthSetting = New CCardAuthSetting()
                             ' Au102 biometric settings are kept only for a 4.x target with minor 3
                             ' or higher that passed the outer test, e.g. 4.7. For 6.0 or 3.25 the
                             ' source falls back to None and loses its biometric settings.
-                            If targetAuth.BiometricAuthSetting.BiometricAuthDeviceType.Equals(CBiometricAuthSetting.BiometricAuthDeviceTypeEnum.Au102.ToString) AndAlso (oapVersion.Major <> 4 OrElse oapVersion.Minor < 3) Then
+                            If targetAuth.BiometricAuthSetting.BiometricAuthDeviceType.Equals("Au102") AndAlso (oapVersion.Major <> 4 OrElse oapVersion.Minor < 3) Then
                                 'Model is au-102
                                 'copy no target ==>no
                                 'check:none
-                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                 'no:none : Model is C6085(New biometric device) Then
                                 sourceAuth.BiometricAuthSetting = New CBiometricAuthSetting()
                             End If
-                        ElseIf targetAuth.DeviceAuthMethod.Equals(CAuthDeviceSetting.DeviceAuthMethodEnum.CardAuth.ToString) Then
+                        ElseIf targetAuth.DeviceAuthMethod.Equals(CAuthDeviceSetting.DeviceAuthMethod_CardAuth) Then
                             'biometric--card
                             sourceAuth.BiometricAuthSetting = New CBiometricAuthSetting()
                             ' Card authentication needs 3.1 or later. Below that, e.g. 3.0 or 2.x,
@@ -607,37 +607,37 @@ Namespace Utility
 
                                 'C70less than 3.1,Copy not support card
                                 'check no.1
-                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
 
                             Else
                                 'Copy more than 3.2,
                                 Select Case sourceAuth.AuthDataType
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.Empty
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.None
                                         'do nothing
                                         Return
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.Advanced
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                         'do nothing
                                         Return
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfAdditional
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                         'do nothing
                                         Return
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfApSelection
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                         'do nothing
                                         Return
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGcil
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                         'do nothing
                                         Return
                                     Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                         If Not oCanCard.EnableMifare Then
                                             'no:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
-                                            If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                            If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
                                                 'do nothing
@@ -649,26 +649,26 @@ Namespace Utility
                                         If Not oCanCard.EnableFelica Then
                                             'no:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
-                                            If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                            If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
                                                 'do nothing
                                                 Return
                                             End If
                                         End If
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                                         ' Only 3.2 and 3.25 fall back here. Every other version
                                         ' that reaches this point is decided by the HID flag.
                                         If (oapVersion.Major = 3 AndAlso oapVersion.Minor = 2) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                                             'less than 3.32.5
                                             'no:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
 
@@ -676,12 +676,12 @@ Namespace Utility
                                             If Not oCanCard.EnableHid Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
-                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                     'check no.1
-                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                     sourceAuth.CardAuthSetting = New CCardAuthSetting
                                                 Else
                                                     'do nothing
@@ -697,19 +697,19 @@ Namespace Utility
                                             'less than 3.4
                                             'no:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
 
                                             If Not oCanCard.EnableFcfCampus Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
-                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                     'check no.1
-                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                     sourceAuth.CardAuthSetting = New CCardAuthSetting
                                                 Else
                                                     'do nothing
@@ -722,19 +722,19 @@ Namespace Utility
                                         If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                                             'no:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
 
                                             If Not oCanCard.EnableFcfGeneral Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
-                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                     'check no.1
-                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                     sourceAuth.CardAuthSetting = New CCardAuthSetting
                                                 Else
                                                     'do nothing
@@ -742,24 +742,24 @@ Namespace Utility
                                                 End If
                                             End If
                                         End If
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.FcfSchaleneTwinApSelectionFunctionSsfc
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
 
                                         If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                                             'no:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
 
                                             If Not oCanCard.EnableSsfc Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
-                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                     'check no.1
-                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                     sourceAuth.CardAuthSetting = New CCardAuthSetting
                                                 Else
                                                     'do nothing
@@ -771,19 +771,19 @@ Namespace Utility
                                         If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                                             'no:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
 
                                             If Not oCanCard.EnableMifarePid Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
-                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                     'check no.1
-                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                     sourceAuth.CardAuthSetting = New CCardAuthSetting
                                                 Else
                                                     'do nothing
@@ -795,19 +795,19 @@ Namespace Utility
                                         If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse oapVersion.Major = 3 AndAlso oapVersion.Minor = 25 Then
                                             'no:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
 
                                             If Not oCanCard.EnableLegicPid Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
-                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                     'check no.1
-                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                     sourceAuth.CardAuthSetting = New CCardAuthSetting
                                                 Else
                                                     'do nothing
@@ -816,25 +816,25 @@ Namespace Utility
                                             End If
 
                                         End If
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.Felanches
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                         ' Felanches needs major 4 or later and the target's
                                         ' HidiClass flag.
                                         If (oapVersion.Major < 4) Then
                                             'part:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
                                             'hidi classenable
                                             If Not oCanCard.EnableHidiClass Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
-                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Feliphonic) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicInformation) Then
+                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Hid) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.HidIClass) Then
                                                     'check no.1
-                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                     sourceAuth.CardAuthSetting = New CCardAuthSetting
                                                 Else
                                                     'do nothing
@@ -845,24 +845,24 @@ Namespace Utility
                                     ' FeliphonicMultiple needs major 4 or later and
                                     ' EnableMultiple. It falls back when the target itself already
                                     ' uses FeliphonicMultiple.
-                                    Case CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicMultiple
+                                    Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                         '[Birdy20]DeviceSetting20200413
                                         If (oapVersion.Major < 4) Then
                                             'part:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
 
                                             If Not oCanCard.EnableMultiple Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             Else
-                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicMultiple) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.FeliphonicMultiple) Then
+                                                If targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Multiple) OrElse targetAuth.AuthDataType.Equals(CAuthDeviceSetting.AuthDataTypeEnum.Multiple) Then
                                                     'check no.1
-                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                    sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                     sourceAuth.CardAuthSetting = New CCardAuthSetting
                                                 Else
                                                     'do nothing
@@ -880,13 +880,13 @@ Namespace Utility
                                         If (oapVersion.Major < 6) Then
                                             'part:none
                                             'check no.1
-                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                            sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                                         Else
                                             If Not oCanCard.EnableAndroid Then
                                                 'no:none
                                                 'check no.1
-                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethodEnum.None.ToString
+                                                sourceAuth.DeviceAuthMethod = CAuthDeviceSetting.DeviceAuthMethod_None
                                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
                                             End If
                                         End If

@@ -186,6 +186,9 @@ Public Class CSupportFunction
 
 #Region "Properties"
 
+    ''' <summary>The panel's size in inches, which the panel setting request carries.</summary>
+    Public Property PanelSizeInDouble As Double
+
     ''' <summary>
     ''' Copy
     ''' </summary>

@@ -9,8 +9,8 @@ Namespace SdkLibV71.ComSequence
     ''' completion through TakEnd.
     ''' </summary>
     Public Class CAuthRestoreWriteLocal
-        Inherits DRADEVIO.bt.psa.v4.SdkLibV71.CSdkSequence
-        Implements DRADEVIO.bt.psa.v4.SdkLibV71.IComExecutable
+        Inherits DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence.CSdkSequence
+        Implements DRADEVIO.bt.psa.v4.SdkLibV71.ComSequence.IComExecutable
 
         Private m_ResultDevice As DRADEVIO.bt.psa.v4.DataObjectV71.CDevice        'Reuslt
         Private m_CryptoKey As String = ""
@@ -164,7 +164,7 @@ Namespace SdkLibV71.ComSequence
                 m_Parent = Value
             End Set
         End Property
-        Public Event PauseProgress(ByVal value As Double, ByVal message As String) Implements IComExecutable.PauseProgress
+        Public Event PauseProgress(ByVal IsResume As Boolean) Implements IComExecutable.PauseProgress
 
         Public Event TakEnd() Implements IComExecutable.TakEnd  'ComplitedAllExeProcess
 
@@ -211,11 +211,11 @@ Namespace SdkLibV71.ComSequence
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                 ' The mode is read from the data just restored. The admin modes drop the user
                 ' list, LOCAL_TRACK drops the track list, and OFF keeps both.
-                Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.LOCAL_ADMIN, DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.LOCAL_MACHINEADMIN
+                Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
-                Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.LOCAL_TRACK
+                Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
-                Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.OFF
+                Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     'Nothing
             End Select
 
@@ -244,13 +244,13 @@ Namespace SdkLibV71.ComSequence
                 Select Case m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode
                     ' Same mode-to-collection rule as the non-VLAN data above, applied to
                     ' DeviceDataB02VLAN.
-                    Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.OFF
+                    Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                         'なにもしない
                         Exit Select
-                    Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.LOCAL_ADMIN, DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.LOCAL_MACHINEADMIN
+                    Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         m_targetDevice.DeviceDataB02VLAN.Authentication.UserCollection.Clear()     'v1.99
                         Exit Select
-                    Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.LOCAL_TRACK
+                    Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                         m_targetDevice.DeviceDataB02VLAN.Authentication.TrackCollection.Clear()    'v1.99
                         Exit Select
                 End Select
@@ -263,7 +263,7 @@ Namespace SdkLibV71.ComSequence
             Return True
         End Function
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice  'GetDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice  'GetDevice
         Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption 'Ver.7.0 Add
             Set(ByVal value As CSdkSequence.EUserBoxDeleteOption)
                 myBoxDeleteOption = value

@@ -44,7 +44,7 @@ Namespace SdkLibV71.ComSequence
         ''' <value></value>
         ''' <returns>Deviceオブジェクト</returns>
         ''' <remarks></remarks>
-        Public Property Device() As CDevice
+        Public Property Device() As CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -1396,7 +1396,7 @@ Namespace SdkLibV71.ComSequence
 
         End Function
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' 他製品同一 認証Card種がBackupと異なる場合はエラーとする出来の悪い判定。作り直し。
@@ -1547,32 +1547,32 @@ Namespace SdkLibV71.ComSequence
             ' Returns True only when the user's auth data type matches the given device auth type.
             ' Types not listed return False.
             Select Case deviceAuthType
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BiometricAuth Then
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric Then
                         Return True
                     End If
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaCard
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaCard Then
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
                         Return True
                     End If
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareCard
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifareCard Then
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
                         Return True
                     End If
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCard
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidCard Then
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid Then
                         Return True
                     End If
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneralCard
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneralCard Then
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusCard
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampusCard Then
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SsfcCard
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.SsfcCard Then
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc Then
                         Return True
                     End If
                 Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Legicpid
@@ -1591,14 +1591,14 @@ Namespace SdkLibV71.ComSequence
                     If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultipleCard
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     ' A device in MultipleCard matches a user whose type is HID_Fci, not a
                     ' MultipleCard value.
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HID_Fci Then
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Multiple Then
                         Return True
                     End If
-                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AndroidApp
-                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.AndroidApp Then
+                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
+                    If _User.UserAuthData.AuthDataType = DataObjectV71.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android Then
                         Return True
                     End If
             End Select
@@ -1646,12 +1646,12 @@ Namespace SdkLibV71.ComSequence
                     'データがある = ID/PASS or Card or バイオ
                     If _User.UserAuthData.AuthData Is Nothing = False AndAlso _User.UserAuthData.AuthData.Length > 0 Then
                         ' 認証モードの一致チェック
-                        Dim _UserTargetAuthMode As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LocalAndExternalServer
+                        Dim _UserTargetAuthMode As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                         Select Case _FirstAuthMode
                             ' In biometric mode a user keeps data only when the restore data and
                             ' the device name the same biometric device type. Otherwise card,
                             ' biometric and AuthData are cleared.
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 'ここは特殊  AUTH_METHOD_BIOAUTHのときは機種が違うとFalse
                                 If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType =
                                      _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
@@ -1664,7 +1664,7 @@ Namespace SdkLibV71.ComSequence
 
                             ' ID/password mode leaves the user untouched, because the target stays
                             ' LocalAndExternalServer.
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LocalAndExternalServer
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                                 ''IDPASSで全ての認証をキャンセル：Pass NO OK
                             Case Else
                                 ' The user matches the first auth type, or else the second, but
@@ -1673,8 +1673,8 @@ Namespace SdkLibV71.ComSequence
                                 ' cleared.
                                 If UserEditForCardType(_User, _FirstAuthMode) Then
                                     _UserTargetAuthMode = _FirstAuthMode
-                                ElseIf _SecondAuthMode = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth _
-                                            OrElse _SecondAuthMode = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LocalAndExternalServer Then
+                                ElseIf _SecondAuthMode = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric _
+                                            OrElse _SecondAuthMode = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                                     If UserEditForCardType(_User, _SecondAuthMode) Then
                                         _UserTargetAuthMode = _SecondAuthMode
                                     End If
@@ -1688,10 +1688,10 @@ Namespace SdkLibV71.ComSequence
                             ' FelicaCard, CardType "Mifare" gives a cleared user, while a
                             ' MifareCard user under the same device matches nothing and keeps its
                             ' data.
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 'OK
 
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaCard   'AUTH_FELICA = "01"
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica   'AUTH_FELICA = "01"
                                 If _User.UserAuthData.CardType = "Felica" Then
                                     'OK
                                 Else
@@ -1699,7 +1699,7 @@ Namespace SdkLibV71.ComSequence
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareCard 'AUTH_MIFARE = "02"
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare 'AUTH_MIFARE = "02"
                                 If _User.UserAuthData.CardType = "Mifare" Then
                                     'OK
                                 Else
@@ -1707,7 +1707,7 @@ Namespace SdkLibV71.ComSequence
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCard 'AUTH_HID = "04"
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid 'AUTH_HID = "04"
                                 If _User.UserAuthData.CardType = "Hid" Then
                                     'OK
                                 Else
@@ -1715,7 +1715,7 @@ Namespace SdkLibV71.ComSequence
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneralCard 'AUTH_FCFGENERAL = "08"
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral 'AUTH_FCFGENERAL = "08"
                                 If _User.UserAuthData.CardType = "FcfGeneral" Then
                                     'OK
                                 Else
@@ -1723,7 +1723,7 @@ Namespace SdkLibV71.ComSequence
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusCard    'AUTH_FCFCAMPUS = "09"
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus    'AUTH_FCFCAMPUS = "09"
                                 If _User.UserAuthData.CardType = "FcfCampus" Then
                                     'OK
                                 Else
@@ -1731,7 +1731,7 @@ Namespace SdkLibV71.ComSequence
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SsfcCard 'AUTH_SSFC = "07"
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc 'AUTH_SSFC = "07"
                                 If _User.UserAuthData.CardType = "Ssfc" Then
                                     'OK
                                 Else
@@ -1771,7 +1771,7 @@ Namespace SdkLibV71.ComSequence
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultipleCard
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                 If _User.UserAuthData.CardType = "Multiple" Then
                                     'OK
                                 Else
@@ -1779,7 +1779,7 @@ Namespace SdkLibV71.ComSequence
                                     _User.AuthUserSetting.BiometricAuthData = Nothing
                                     _User.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.AndroidApp
+                            Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
                                 If _User.UserAuthData.CardType = "Android" Then
                                     'OK
                                 Else

@@ -47,7 +47,7 @@ Public Class CChangeAuthModeWriteLocal
     ''' </summary>
     ''' <param name="NextAgentID"></param>
     ''' <remarks></remarks>
-    Public Event NextDevice(ByVal BeforeAgentID As String, ByVal NextAgentID As String) Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
     ''' <summary>
     ''' Private boxes are made public unless BoxDeleteOption is set to E_Delete before Execute runs.
@@ -67,10 +67,10 @@ Public Class CChangeAuthModeWriteLocal
         Dim beforeTrackMode As CAuthSetting.ETrackModeSimple = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
         Dim afterTrackMode As CAuthSetting.ETrackModeSimple = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-        If beforeTrackMode = CAuthSetting.ETrackModeSimple.TrackPassword AndAlso afterTrackMode = CAuthSetting.ETrackModeSimple.TrackName Then
+        If beforeTrackMode = CAuthSetting.ETrackModeSimple.Password AndAlso afterTrackMode = CAuthSetting.ETrackModeSimple.Account Then
             '書き込み前シンプルパスワード　⇒　書き込み後シンプルトラック
             isChangeSimpleToDetail = True
-        ElseIf beforeTrackMode = CAuthSetting.ETrackModeSimple.TrackName AndAlso afterTrackMode = CAuthSetting.ETrackModeSimple.TrackPassword Then
+        ElseIf beforeTrackMode = CAuthSetting.ETrackModeSimple.Account AndAlso afterTrackMode = CAuthSetting.ETrackModeSimple.Password Then
             '書き込み前シンプルトラック　⇒　書き込み後シンプルパスワード
             isChangeSimpleToDetail = True
         End If
@@ -83,7 +83,7 @@ Public Class CChangeAuthModeWriteLocal
             For index As Integer = 0 To trackCol.Count - 1
                 ' When switching to password mode, the password becomes the name and TrackInfo is
                 ' cleared. In the other direction, the name fills both the password and TrackInfo.
-                If afterTrackMode = CAuthSetting.ETrackModeSimple.TrackPassword Then
+                If afterTrackMode = CAuthSetting.ETrackModeSimple.Password Then
                     strTrack = trackCol.Item(index).TrackSetting.TrackPassword
                     trackCol.Item(index).TrackSetting.TrackName = strTrack
                     trackCol.Item(index).TrackSetting.TrackInfo = ""
@@ -190,7 +190,7 @@ Public Class CChangeAuthModeWriteLocal
             m_targetDevice.DeviceDataB02VLAN.Authentication = m_targetDevice.DeviceDataVLAN.Authentication.Copy()
 
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.UserName, CAuthSetting.EAuthModeSimple.UserNameAndGroup
+                Case CAuthSetting.EAuthModeSimple.TrackAccount, CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     'すべてのユーザーボックスの属性をPUBLICにする
                     For idx As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                         ' Only private user boxes are affected in user modes. Group boxes are left
@@ -206,7 +206,7 @@ Public Class CChangeAuthModeWriteLocal
                             End If
                         End If
                     Next
-                Case CAuthSetting.EAuthModeSimple.Group
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     'すべてのグループボックスの属性をPublicにする
                     For idx As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                         If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(idx).ComInf.BoxAttribute.Attribute = "Private" _
@@ -222,7 +222,7 @@ Public Class CChangeAuthModeWriteLocal
                         End If
                     Next
                     m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
-                Case CAuthSetting.EAuthModeSimple.NoAuth
+                Case CAuthSetting.EAuthModeSimple.None
 
                     '' No Operation
                 Case Else
@@ -255,7 +255,7 @@ Public Class CChangeAuthModeWriteLocal
             ' The mode is read from the VLAN settings, but the boxes edited are those in
             ' DeviceDataB02. There is one box list for both.
             Select Case m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.UserName, CAuthSetting.EAuthModeSimple.UserNameAndGroup
+                Case CAuthSetting.EAuthModeSimple.TrackAccount, CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     'すべてのユーザーボックスの属性をPUBLICにする
                     For idx As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                         If m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(idx).ComInf.BoxAttribute.Attribute = "Private" _
@@ -268,7 +268,7 @@ Public Class CChangeAuthModeWriteLocal
                             End If
                         End If
                     Next
-                Case CAuthSetting.EAuthModeSimple.Group
+                Case CAuthSetting.EAuthModeSimple.UserAuth
 
                     'すべてのグループボックスの属性をPublicにする
                     For idx As Integer = m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
@@ -286,7 +286,7 @@ Public Class CChangeAuthModeWriteLocal
                     ' been replaced by a copy of DeviceData's list.
                     m_targetDevice.DeviceDataB02VLAN.Authentication.TrackCollection.Clear()
 
-                Case CAuthSetting.EAuthModeSimple.NoAuth
+                Case CAuthSetting.EAuthModeSimple.None
 
                     '' No Operation
                 Case Else

@@ -651,7 +651,7 @@ Namespace SdkLibV71.ComSequence
 
                     ' With any simple track mode enabled, Group boxes are handed to their track
                     ' after the tracks have been registered again.
-                    If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.Disable Then
+                    If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.None Then
                         bResult = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
                         If bResult = False Then
                             LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -777,11 +777,11 @@ Namespace SdkLibV71.ComSequence
             eAfterSimpleMode = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             Dim eBeforeSimpleMode As DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple
             eBeforeSimpleMode = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
-            If eAfterSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimplePassword _
-            AndAlso eBeforeSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimpleCardName Then
+            If eAfterSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password _
+            AndAlso eBeforeSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
                 bSimpleToEasy = True
-            ElseIf eAfterSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimpleCardName _
-            AndAlso eBeforeSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimplePassword Then
+            ElseIf eAfterSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account _
+            AndAlso eBeforeSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.Password Then
                 bSimpleToEasy = True
             End If
 
@@ -793,7 +793,7 @@ Namespace SdkLibV71.ComSequence
                 For index As Integer = 0 To oTracks.Count - 1
                     '対象先のSimpleモードと現在のSimpleモードの情報を利用して位置を変換するルールを決定するのが望ましい
                     'しかし現状は変換できる組み合わせは１つのみ
-                    If eBeforeSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.SimpleCardName Then
+                    If eBeforeSimpleMode = DataObjectV71.Device.UserAuth.CAuthSetting.ETrackModeSimple.Account Then
                         '名前を非表示にして、カード名をパスワードとして設定
                         oTracks(index).TrackSetting.TrackName = oTracks(index).TrackSetting.TrackPassword
                         ' For example, TrackName "Sales" with TrackPassword "1234" becomes
@@ -1163,7 +1163,7 @@ Namespace SdkLibV71.ComSequence
                 sToTrackID = (i + 1).ToString
                 oTrackInfoCollection(i).TrackSetting.TrackID = sToTrackID
                 oTrackInfoCollection(i).TrackCounter.TrackID = sToTrackID
-                oTrackInfoCollection(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADD
+                oTrackInfoCollection(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 ' When an old ID appears twice, the later track's new ID overwrites the earlier
                 ' mapping.
                 oTrackIDLinkTable(sFromTrackID) = sToTrackID
@@ -1201,7 +1201,7 @@ Namespace SdkLibV71.ComSequence
             Dim bIsUserSpecialCase As Boolean = False
 
             ' sAuthType must not be Nothing.
-            If sAuthType.Equals(EAuthType.DeviceAndExtServer.ToString) = True Then
+            If sAuthType.Equals("DeviceAndExtServer") = True Then
                 bIsUserSpecialCase = True
             End If
 
@@ -1216,7 +1216,7 @@ Namespace SdkLibV71.ComSequence
                     oUserInfoCollection(i).AuthUserSetting.AuthNo = sAuthNo
                 End If
                 oUserInfoCollection(i).AuthCounter.AuthNo = sAuthNo
-                oUserInfoCollection(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADD
+                oUserInfoCollection(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
             Next
         End Sub
 
@@ -1305,7 +1305,7 @@ Namespace SdkLibV71.ComSequence
             End If
         End Function
 
-        Private Function isLoadFromDevice(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _Function As InterfaceDefine.CEnumDefine.EFunction) As Boolean
+        Private Function isLoadFromDevice(ByVal _DeviceManagementInfo As CDeviceManagementInfo, ByVal _Function As v2.Plugin.InterfaceDefine.CEnumDefine.EFunction) As Boolean
             Dim oLoadConfig As CLoadConfig
             oLoadConfig = _DeviceManagementInfo.LoadConfigList.ItemByFunction(_Function)
             If oLoadConfig.DoLoad = True AndAlso oLoadConfig.LoadOption = ELoadOption.LoadFromDevice Then
@@ -1346,7 +1346,7 @@ Namespace SdkLibV71.ComSequence
         End Sub
 
 
-        Public Event NextDevice(ByVal deviceNo As Double) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' The default E_Public keeps boxes. Only E_Delete lets a mode change delete boxes together

@@ -302,7 +302,7 @@ Public Class CChangeCounterWriteSequence
             End If
 
             ' Group owners are restored only when a simple track mode is set.
-            If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.Nothing Then
+            If Not m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode = CAuthSetting.ETrackModeSimple.None Then
                 If Not ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList) Then
                     LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
                     Return False
@@ -736,7 +736,7 @@ Public Class CChangeCounterWriteSequence
             after_trackId = (i + 1).ToString()
             oTrackInfoCollection.Item(i).TrackSetting.TrackID = after_trackId
             oTrackInfoCollection.Item(i).TrackCounter.TrackID = after_trackId
-            oTrackInfoCollection.Item(i).EditFlag = EEditFlag.Add
+            oTrackInfoCollection.Item(i).EditFlag = EEditFlag.Appended
             oTrackIDLinkTable.Item(before_trackId) = after_trackId
         Next
     End Sub
@@ -774,7 +774,7 @@ Public Class CChangeCounterWriteSequence
             after_authNo = (i + 1).ToString()
             oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = after_authNo
             oUserInfoCollection.Item(i).AuthCounter.AuthNo = after_authNo
-            oUserInfoCollection.Item(i).EditFlag = EEditFlag.Add
+            oUserInfoCollection.Item(i).EditFlag = EEditFlag.Appended
         Next
     End Sub
 #End Region

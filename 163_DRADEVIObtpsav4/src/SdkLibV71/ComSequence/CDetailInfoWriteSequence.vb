@@ -358,15 +358,15 @@ Namespace SdkLibV71.ComSequence
                     If m_targetDevice.DeviceData.Authentication.Equals(m_targetDevice.DeviceDataB02.Authentication) = False Then
                         bChgAuth = True
                         'TrackID、UserIDの変更を行う場合には、AuthSettingフラグがNoneでも、バーコードを印字するためEdit扱いとする。
-                        If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.Edit Then
-                            m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Edit
+                        If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> EEditFlag.Modified Then
+                            m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Modified
                         End If
                     End If
 
                     If bChgAuth = False Then
                         'ユーザー登録設定変更(サーバー認証時のBoxアクセス権限の再作成)
                         For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                            If m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = EEditFlag.Delete Then
+                            If m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = EEditFlag.Deleted Then
                                 bChgAuth = True
                             End If
                         Next i
@@ -374,7 +374,7 @@ Namespace SdkLibV71.ComSequence
                     If bChgAuth = False Then
                         'TrackUserID登録変更
                         For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                            If m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = EEditFlag.Delete Then
+                            If m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = EEditFlag.Deleted Then
                                 bChgAuth = True
                             End If
                         Next i
@@ -400,15 +400,15 @@ Namespace SdkLibV71.ComSequence
                         If m_targetDevice.DeviceDataVLAN.Authentication.Equals(m_targetDevice.DeviceDataB02VLAN.Authentication) = False Then
                             bChgAuthVLAN = True
                             'TrackID、UserIDの変更を行う場合には、AuthSettingフラグがNoneでも、バーコードを印字するためEdit扱いとする。
-                            If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag <> EEditFlag.Edit Then
-                                m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Edit
+                            If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag <> EEditFlag.Modified Then
+                                m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Modified
                             End If
                         End If
 
                         If bChgAuthVLAN = False Then
                             'ユーザー登録設定変更(サーバー認証時のBoxアクセス権限の再作成)
                             For i As Integer = 0 To m_targetDevice.DeviceDataVLAN.Authentication.UserCollection.Count - 1
-                                If m_targetDevice.DeviceDataVLAN.Authentication.UserCollection(i).EditFlag = EEditFlag.Delete Then
+                                If m_targetDevice.DeviceDataVLAN.Authentication.UserCollection(i).EditFlag = EEditFlag.Deleted Then
                                     bChgAuthVLAN = True
                                 End If
                             Next i
@@ -538,7 +538,7 @@ Namespace SdkLibV71.ComSequence
                 'ユーザー登録設定変更(サーバー認証時のBoxアクセス権限の再作成)
                 If bChgAuth = False Then
                     For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                        If m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = EEditFlag.Delete Then
+                        If m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = EEditFlag.Deleted Then
                             bChgAuth = True
                             Exit For
                         End If
@@ -547,7 +547,7 @@ Namespace SdkLibV71.ComSequence
                 If bChgAuth = False Then
                     'TrackUserID登録変更
                     For i As Integer = 0 To m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                        If m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = EEditFlag.Delete Then
+                        If m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = EEditFlag.Deleted Then
                             bChgAuth = True
                             Exit For
                         End If
@@ -588,7 +588,7 @@ Namespace SdkLibV71.ComSequence
                     'ユーザー登録設定変更(サーバー認証時のBoxアクセス権限の再作成)
                     If bChgAuthVLAN = False Then
                         For i As Integer = 0 To m_targetDevice.DeviceDataVLAN.Authentication.UserCollection.Count - 1
-                            If m_targetDevice.DeviceDataVLAN.Authentication.UserCollection(i).EditFlag = EEditFlag.Delete Then
+                            If m_targetDevice.DeviceDataVLAN.Authentication.UserCollection(i).EditFlag = EEditFlag.Deleted Then
                                 bChgAuthVLAN = True
                                 Exit For
                             End If
@@ -597,7 +597,7 @@ Namespace SdkLibV71.ComSequence
                     If bChgAuthVLAN = False Then
                         'TrackUserID登録変更
                         For i As Integer = 0 To m_targetDevice.DeviceDataVLAN.Authentication.TrackCollection.Count - 1
-                            If m_targetDevice.DeviceDataVLAN.Authentication.TrackCollection(i).EditFlag = EEditFlag.Delete Then
+                            If m_targetDevice.DeviceDataVLAN.Authentication.TrackCollection(i).EditFlag = EEditFlag.Deleted Then
                                 bChgAuthVLAN = True
                                 Exit For
                             End If
@@ -681,7 +681,7 @@ Namespace SdkLibV71.ComSequence
                 m_ResultDevice = value
             End Set
         End Property
-        Public ReadOnly Property ExecuteResult As Boolean
+        Public ReadOnly Property ExecuteResult As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -810,7 +810,7 @@ Namespace SdkLibV71.ComSequence
         ''' <value></value>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property LogFileName As String
+        Public ReadOnly Property LogFileName As String Implements IComExecutable.LogFileName
             Get
                 ' Returns an empty string until a logger exists.
                 If myLogger Is Nothing Then
@@ -929,7 +929,7 @@ Namespace SdkLibV71.ComSequence
                 userList = CAuthDataUtility.CreateRegistUserListOmitIcCard(m_targetDevice, False)
 
                 '　認証設定
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Edit Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Modified Then
                     If WriteDevicePermanentSetting_Authentication() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False
@@ -1162,7 +1162,7 @@ Namespace SdkLibV71.ComSequence
                 userList = CAuthDataUtility.CreateRegistUserListOmitIcCard(m_targetDevice, True)
 
                 '　認証設定
-                If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Edit Then
+                If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Modified Then
                     If WriteDevicePermanentSetting_AuthenticationVLAN() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False
@@ -1272,7 +1272,7 @@ Namespace SdkLibV71.ComSequence
                 End If
                 ' A user whose looked-up track is missing or flagged Delete loses both TrackName
                 ' and TrackID.
-                If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Delete Then
+                If trackInfo Is Nothing OrElse trackInfo.EditFlag = EEditFlag.Deleted Then
                     userInfo.AuthUserSetting.TrackName = ""
                     userInfo.AuthUserSetting.TrackID = ""
                 End If
@@ -2244,7 +2244,7 @@ Namespace SdkLibV71.ComSequence
                             'FileID=999のときは、最後のデータ転送が完了したことを示す
                             m_ReceivedRptCallback = True
 
-                            If RptSetPackageDataResult.ResultInfo.Result = CDevRptSetPackageDataResult.SetResultEnum.Success Then
+                            If RptSetPackageDataResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                                 'すべて成功
                                 m_PackageWriteResult = m_PackageWriteResult And bolresult
                             Else
@@ -2252,7 +2252,7 @@ Namespace SdkLibV71.ComSequence
                                 m_PackageWriteResult = False
                             End If
                         Else
-                            If RptSetPackageDataResult.ResultInfo.Result = CDevRptSetPackageDataResult.SetResultEnum.Success Then
+                            If RptSetPackageDataResult.ResultInfo.Result = CResultInfo.ResultEnum.Success Then
                                 'DevRptSetPackageDataResultの結果 (成功)
                                 bSetPackageResult = True
                             Else
@@ -2929,7 +2929,7 @@ Namespace SdkLibV71.ComSequence
                 deleteTrackList = CAuthDataUtility.CreateDeleteTrackList(m_targetDevice)
 
                 '認証設定
-                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Edit Then
+                If m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = EEditFlag.Modified Then
                     If WriteDevicePermanentSetting_Authentication() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False
@@ -3203,7 +3203,7 @@ Namespace SdkLibV71.ComSequence
                 deleteUserList = CAuthDataUtility.CreateDeleteUserList(m_targetDevice, True)
 
                 '認証設定
-                If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Edit Then
+                If m_targetDevice.DeviceDataVLAN.Authentication.AuthSetting.EditFlag = EEditFlag.Modified Then
                     If WriteDevicePermanentSetting_AuthenticationVLAN() = False Then
                         LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False

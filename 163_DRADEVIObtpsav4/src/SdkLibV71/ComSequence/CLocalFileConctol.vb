@@ -160,7 +160,7 @@ Namespace SdkLibV71.ComSequence
                     For count As Integer = 1 To 2000
                         newAbbr = New Device.Address.CAbbr
                         newAbbr.AbbrNo = count.ToString("D3")
-                        newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty
+                        newAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                         ' Each slot is created with the Empty flag, so WriteToLocalFile leaves it
                         ' unchanged until it is edited.
@@ -170,7 +170,7 @@ Namespace SdkLibV71.ComSequence
                     For count As Integer = 1 To 100
                         newGroupAbbr = New Device.Address.CGroupAbbr
                         newGroupAbbr.GroupAbbrNo = count.ToString("D3")
-                        newGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty
+                        newGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                         .GroupAbbrCollection.Add(newGroupAbbr.Copy)
                     Next
@@ -178,7 +178,7 @@ Namespace SdkLibV71.ComSequence
                     For count As Integer = 1 To 400
                         newProgramKey = New Device.Address.CProgramKey
                         newProgramKey.KeyNo = count.ToString("D3")
-                        newProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty
+                        newProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                         .ProgramKeyCollection.Add(newProgramKey.Copy)
                     Next
@@ -250,14 +250,14 @@ Namespace SdkLibV71.ComSequence
                 For i As Integer = 0 To .AbbrCollection.Count - 1
                     Dim dat As Device.Address.CAbbr = .AbbrCollection(i)
                     Select Case dat.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                             dat.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' A deleted entry is replaced by a blank one that keeps only its slot
                             ' number and the Empty flag. The collection therefore keeps its
                             ' length, and every slot number stays in place. Flags other than Add,
                             ' Modify and Delete are left as they are.
-                            dat = New Device.Address.CAbbr With {.AbbrNo = dat.AbbrNo, .EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty}
+                            dat = New Device.Address.CAbbr With {.AbbrNo = dat.AbbrNo, .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                     End Select
                     ' The write-back is needed for the Delete case, where dat is a new object and
                     ' not the one held in the collection.
@@ -266,20 +266,20 @@ Namespace SdkLibV71.ComSequence
                 For i As Integer = 0 To .GroupAbbrCollection.Count - 1
                     Dim dat As Device.Address.CGroupAbbr = .GroupAbbrCollection(i)
                     Select Case dat.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                             dat.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
-                            dat = New Device.Address.CGroupAbbr With {.GroupAbbrNo = dat.GroupAbbrNo, .EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty}
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                            dat = New Device.Address.CGroupAbbr With {.GroupAbbrNo = dat.GroupAbbrNo, .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                     End Select
                     .GroupAbbrCollection.Item(i) = dat
                 Next
                 For i As Integer = 0 To .ProgramKeyCollection.Count - 1
                     Dim dat As Device.Address.CProgramKey = .ProgramKeyCollection(i)
                     Select Case dat.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                             dat.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
-                        Case Device.Common.CEnumDefine.EEditFlag.Delete
-                            dat = New Device.Address.CProgramKey With {.KeyNo = dat.KeyNo, .EditFlag = Device.Common.CEnumDefine.EEditFlag.Empty}
+                        Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                            dat = New Device.Address.CProgramKey With {.KeyNo = dat.KeyNo, .EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered}
                     End Select
                     .ProgramKeyCollection.Item(i) = dat
                 Next
@@ -290,7 +290,7 @@ Namespace SdkLibV71.ComSequence
             For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 Dim user As Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 Select Case user.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Modify, Device.Common.CEnumDefine.EEditFlag.NoChange
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.NoChange
                         user.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
                 End Select
 
@@ -301,7 +301,7 @@ Namespace SdkLibV71.ComSequence
             For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                 Dim user As Device.UserAuth.CUserInfo = _Device.DeviceData.Authentication.UserCollection.Item(i)
                 Select Case user.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.UserCollection.RemoveAt(i)
                     Case Else
                 End Select
@@ -317,7 +317,7 @@ Namespace SdkLibV71.ComSequence
             For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Dim track As Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(i)
                 Select Case track.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Modify, Device.Common.CEnumDefine.EEditFlag.NoChange
+                    Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.NoChange
                         track.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange
                 End Select
 
@@ -328,7 +328,7 @@ Namespace SdkLibV71.ComSequence
             For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                 Dim track As Device.UserAuth.CTrackInfo = _Device.DeviceData.Authentication.TrackCollection.Item(i)
                 Select Case track.EditFlag
-                    Case Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case Device.Common.CEnumDefine.EEditFlag.Deleted
                         _Device.DeviceData.Authentication.TrackCollection.RemoveAt(i)
                     Case Else
                 End Select

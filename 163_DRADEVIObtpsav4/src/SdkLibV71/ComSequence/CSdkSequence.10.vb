@@ -448,7 +448,7 @@ Namespace SdkLibV71.ComSequence
                     ' Only entries flagged Add are sent. Other entries are skipped without a
                     ' request and do not count as failures, so a collection with no Add entries
                     ' returns True.
-                    If ui.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If ui.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' AuthNo is reset to "0" before the message is built. This changes the
                         ' caller's own CUserInfo object.
                         ui.AuthUserSetting.AuthNo = "0"
@@ -495,7 +495,7 @@ Namespace SdkLibV71.ComSequence
                                 ' NOP
                             End Try
                             If (Not (m_Fault) Is Nothing) Then
-                                Dim errorDetailsCollection As CErrorDetailsCollection = m_Fault.detail.Result.ErrorDetails
+                                Dim errorDetailsCollection As String = m_Fault.detail.Result.ErrorDetails
                             End If
                             log("RegistUserAuthSetting", False, ui.AuthUserSetting.UserName)
                             Return False
@@ -678,7 +678,7 @@ Namespace SdkLibV71.ComSequence
                         ' NOP
                     End Try
                     If (Not (m_Fault) Is Nothing) Then
-                        Dim errorDetailsCollection As CErrorDetailsCollection = m_Fault.detail.Result.ErrorDetails
+                        Dim errorDetailsCollection As String = m_Fault.detail.Result.ErrorDetails
                     End If
                     log("RegistPublicUserSetting", False)
                     Return False
@@ -766,7 +766,7 @@ Namespace SdkLibV71.ComSequence
                         ' NOP
                     End Try
                     If (Not (m_Fault) Is Nothing) Then
-                        Dim errorDetailsCollection As CErrorDetailsCollection = m_Fault.detail.Result.ErrorDetails
+                        Dim errorDetailsCollection As String = m_Fault.detail.Result.ErrorDetails
                     End If
                     log("RegistPublicUserSetting", False)
                     Return False

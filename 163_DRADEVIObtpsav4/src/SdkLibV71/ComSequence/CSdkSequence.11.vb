@@ -78,14 +78,14 @@ Namespace SdkLibV71.ComSequence
                     ' set) OrElse (Add with AuthData set and different from the B02 user at the
                     ' same index). Modified users are always resent when they carry data, but
                     ' added users only when their data differs.
-                    If targetuser.EditFlag = CEnumDefine.EEditFlag.Mod_ And targetuser.UserAuthData.AuthData IsNot Nothing _
-                        OrElse targetuser.EditFlag = CEnumDefine.EEditFlag.Add _
+                    If targetuser.EditFlag = CEnumDefine.EEditFlag.Modified And targetuser.UserAuthData.AuthData IsNot Nothing _
+                        OrElse targetuser.EditFlag = CEnumDefine.EEditFlag.Appended _
                         And (targetuser.UserAuthData.AuthData IsNot Nothing And targetuser.UserAuthData.AuthData <> beforeUser.UserAuthData.AuthData) Then
                         executeAuthType = ""
 
                         Select Case AuthDataType
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 'バイオメトリクス認証の場合
                                 executeAuthType = "BiometricAuth"
                                 'CardTypeは省略可のため送信データに含めない。
@@ -116,12 +116,12 @@ Namespace SdkLibV71.ComSequence
                                 authDataKind = "Hid"
                                 authDataSize = 16
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.SsfcFcfgeneral
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                 executeAuthType = "CardAuth"
                                 authDataKind = "FcfGeneral"
                                 authDataSize = 272
 
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.SsfcFcfcampus
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                 executeAuthType = "CardAuth"
                                 authDataKind = "FcfCampus"
                                 authDataSize = 272
@@ -185,7 +185,7 @@ Namespace SdkLibV71.ComSequence
                                     reqStr = String.Format("<AppReqSetUserAuthData><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><LockKey>{1}</LockKey><AuthNo>{2}</AuthNo><DeviceAuthMethod>{3}</DeviceAuthMethod><CardType>{4}</CardType><BiometricAuthDeviceType>{5}</BiometricAuthDeviceType><AuthDataSize>{6}</AuthDataSize></AppReqSetUserAuthData>", _
                                                            m_AuthKey, m_LockKey, targetuser.AuthUserSetting.AuthNo, executeAuthType, authDataKind, modelData, authDataSize)
 
-                                    If AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+                                    If AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                                         ' Biometric data has no card type, so authDataKind is ""
                                         ' and the empty element is removed rather than sent blank.
                                         ' This match only works while authDataKind is exactly "".
@@ -409,7 +409,7 @@ Namespace SdkLibV71.ComSequence
                 For i As Integer = 0 To abbrList.Count - 1
                     targetAbbr = abbrList.Item(i)
                     Select Case targetAbbr.SendConfiguration.AddressInfo.PhotoEditFlag
-                        Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Mod_
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             photoData = targetAbbr.SendConfiguration.AddressInfo.PhotoData
                             If Not photoData Is Nothing Then
                                 If photoData.Length > 0 Then
@@ -513,7 +513,7 @@ Namespace SdkLibV71.ComSequence
                 For i As Integer = 0 To m_targetDevice.DeviceData.Address.ProgramKeyCollection.Count - 1
                     targetProgramKey = m_targetDevice.DeviceData.Address.ProgramKeyCollection.Item(i)
 
-                    If targetProgramKey.EditFlag = CEnumDefine.EEditFlag.Mod_ OrElse targetProgramKey.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If targetProgramKey.EditFlag = CEnumDefine.EEditFlag.Modified OrElse targetProgramKey.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' 証明書データの存在チェック
                         Dim myCertData As String
                         myCertData = targetProgramKey.SendConfiguration.AddressInfo.CertificationData
@@ -640,7 +640,7 @@ Namespace SdkLibV71.ComSequence
 
                             Select Case AuthDataType
 
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                     'バイオメトリクス認証の場合
                                     executeAuthType = "BiometricAuth"
 
@@ -655,10 +655,10 @@ Namespace SdkLibV71.ComSequence
                                 Case CAuthDeviceSetting.AuthDataTypeEnum.Hid
                                     executeAuthType = "CardAuth"
 
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.SsfcFcfcampus
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                     executeAuthType = "CardAuth"
 
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.SsfcFcfgeneral
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                     executeAuthType = "CardAuth"
 
                                 Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
@@ -675,13 +675,13 @@ Namespace SdkLibV71.ComSequence
 
                                 ' IcCardPin, AdminPIN and HidProx are deleted here even though
                                 ' WriteUserAuthData has no case for them.
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.IcCardPin
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                     executeAuthType = "CardAuth"
 
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.AdminPIN
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                     executeAuthType = "CardAuth"
 
-                                Case CAuthDeviceSetting.AuthDataTypeEnum.HidProx
+                                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                     executeAuthType = "CardAuth"
 
                                 Case CAuthDeviceSetting.AuthDataTypeEnum.Android

@@ -61,7 +61,7 @@ Namespace SdkLibV71.ComSequence
                 Select Case authDataType
                     Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         objReqSetPackageData.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Multi
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         ' Multi sends nothing and still reports success. Because this Return is
                         ' inside Try, the Finally block still runs, and no attachment has been
                         ' written at this point.
@@ -558,7 +558,7 @@ Namespace SdkLibV71.ComSequence
                     _TrackInfo = _TrackInfoCollection.Item(nIndex)
 
                     '対象は「更新」のみ
-                    If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    If _TrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         RaiseEvent NowExcutingStatus(status_str & CType(nIndex + 1, String) & status_all_str)
                         _TrackSettingXml = CMessageUtility.GetTrackSettingMessage(_TrackInfo.TrackSetting, m_MessageNamespace)
 
@@ -579,7 +579,7 @@ Namespace SdkLibV71.ComSequence
                             End If
                         Else
                             'ACK以外
-                            Dim detail As CErrorDetailCollection
+                            Dim detail As String
                             'Request失敗の場合
                             Try
                                 ' GetFault has its own Try so an unparsable response still reaches
@@ -689,7 +689,7 @@ Namespace SdkLibV71.ComSequence
                         End If
                     Else
                         'ACK以外
-                        Dim detail As CErrorDetailCollection
+                        Dim detail As String
                         'Request失敗の場合
                         Try
                             ' GetFault has its own Try so an unparsable response still reaches the

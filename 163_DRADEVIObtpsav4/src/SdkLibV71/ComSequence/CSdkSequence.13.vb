@@ -23,21 +23,6 @@ Namespace SdkLibV71.ComSequence
 #End Region
 
 		''' <summary>
-		''' ログ出力用に認証キーを伏せる
-		''' </summary>
-		Private Function MaskKeysForLog(ByVal xml As String) As String
-			' Null or empty input is returned unchanged, so the regex never runs on Nothing.
-			If String.IsNullOrEmpty(xml) Then
-				Return xml
-			End If
-			' Masks the text of AuthKey and LockKey elements, with or without a namespace prefix;
-			' \2 makes the closing tag match the opening name. Example:
-			' "<ns:AuthKey>abc</ns:AuthKey>" becomes "<ns:AuthKey>****</ns:AuthKey>". Only plain
-			' text content is masked, because [^<]* stops at the first "<".
-			Return Regex.Replace(xml, "(<(?:\w+:)?(AuthKey|LockKey)[^>]*>)[^<]*(</(?:\w+:)?\2>)", "$1****$3")
-		End Function
-
-		''' <summary>
 		''' Sends each edited track entry as its own AppReqSetTrackSetting request and stops at the
 		''' first rejected one; entries already sent before that are not undone here.
 		''' </summary>
@@ -81,7 +66,7 @@ Namespace SdkLibV71.ComSequence
 					' Only entries flagged Edit are sent. The progress text still uses the index
 					' over the whole collection, so numbers can skip, e.g. "3/10" followed by
 					' "7/10".
-					If tmpTrackInfo.EditFlag = CEnumDefine.EEditFlag.Edit Then
+					If tmpTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
 						RaiseEvent NowExcutingStatus(progPhase & (i + 1) & progPhaseNum)
 
@@ -438,7 +423,7 @@ Namespace SdkLibV71.ComSequence
 
                     ' Only Edit entries are considered. progCount counts only the entries actually
                     ' sent, so every 20th request waits 700 ms first.
-                    If tmpAbbr.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                    If tmpAbbr.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         If isSupportedSendMode(tmpAbbr) = True Then
                             progCount += 1
                             If progCount Mod 20 = 0 Then

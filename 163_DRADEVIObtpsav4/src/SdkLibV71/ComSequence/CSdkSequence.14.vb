@@ -495,7 +495,7 @@ Namespace SdkLibV71.ComSequence
 
                     ' Only entries whose EditFlag is Add are sent. Every other entry is skipped
                     ' without a request or a log line.
-                    If targetAddress.EditFlag = EEditFlag.Add Then
+                    If targetAddress.EditFlag = EEditFlag.Appended Then
                         iCnt = iCnt + 1
 
                         sGroupAbbr = sGroupAbbr.Replace("<SendGroup />", "")

@@ -109,7 +109,7 @@ Namespace SdkLibV71.ComSequence
             Try
                 For i As Integer = 0 To pgList.Count - 1
                     item = pgList.Item(i)
-                    If item.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If item.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         executedCount += 1
                         programkey = CMessageUtility.GetProgramKeyMessage(item, m_MessageNamespace, isMnv0025)
                         req = String.Format("<AppReqSetProgramKey><RequestItem>ProgramKey</RequestItem><OperatorInfo><AuthKey>{0}</AuthKey></OperatorInfo><CreateCondition><Auto>{1}</Auto><OverWrite>{2}</OverWrite></CreateCondition>{3}</AppReqSetProgramKey>", m_AuthKey, isAutoCreateProgramKey.ToString().ToLower(), IsOverwrite.ToString().ToLower(), programkey)
@@ -292,7 +292,7 @@ Namespace SdkLibV71.ComSequence
                 For i As Integer = 0 To abbrList.Count - 1
                     lstAbbr = abbrList.Item(i)
                     ' ANFFAL-234 Data upload at background
-                    If lstAbbr.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If lstAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                         If lstAbbr.IsSendModeTypeBox Then
                             executedCount += 1
@@ -345,7 +345,7 @@ Namespace SdkLibV71.ComSequence
                 Dim targetFaxForwarding As CForwarding = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax.Forwarding
 
                 For Each abbr As CAbbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
-                    If abbr.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                    If abbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         If (targetTsi.IsLinkedToAbbr(abbr.AbbrNo)) Then
                             abbr.IsLinkedToTsi = True
                         End If
@@ -364,7 +364,7 @@ Namespace SdkLibV71.ComSequence
 
         ' OFFICE10-6195 Not transfer Card Type when transfer Card Data when the device setting to "Print Job" mode.
         Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
-            If Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.ExAuto) Then
+            If Not (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount) Then
                 Return False
             End If
 

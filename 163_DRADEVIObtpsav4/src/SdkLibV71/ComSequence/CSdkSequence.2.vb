@@ -893,32 +893,6 @@ Namespace SdkLibV71.ComSequence
 
 #Region "Method - Private"
 
-        ''' <summary>
-        ''' ログ出力用にAuthKey・LockKeyを伏せ字にする
-        ''' </summary>
-        ''' <param name="xml">リクエストXML</param>
-        ''' <returns>伏せ字にしたXML</returns>
-        ''' <remarks></remarks>
-        Private Function MaskKeysForLog(ByVal xml As String) As String
-            ' The input string is left unchanged. The masked copy is returned, and Nothing comes
-            ' back as Nothing.
-            Dim result As String = xml
-            If result Is Nothing Then
-                Return result
-            End If
-            ' An empty or Nothing key skips replacement. For example, m_AuthKey "abc" turns every
-            ' <AuthKey>abc</AuthKey> into <AuthKey>****</AuthKey>.
-            If Not String.IsNullOrEmpty(m_AuthKey) Then
-                result = result.Replace("<AuthKey>" & m_AuthKey & "</AuthKey>", "<AuthKey>****</AuthKey>")
-            End If
-            If Not String.IsNullOrEmpty(m_LockKey) Then
-                ' Only the exact element text is replaced. The key appearing anywhere else in the
-                ' XML stays visible in the log.
-                result = result.Replace("<LockKey>" & m_LockKey & "</LockKey>", "<LockKey>****</LockKey>")
-            End If
-            Return result
-        End Function
-
 #End Region
 
     End Class

@@ -574,9 +574,9 @@ Namespace SdkLibV71.ComSequence
         ''' </summary>
         Protected Function isUserAuthOn(ByVal target As Device.UserAuth.CAuthSetting) As Boolean
             Select Case target.SimpleAuthenticateMode
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_MODE_SIMPLE
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.GUEST_USER_ENABLED
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
             End Select
             Return False
@@ -587,13 +587,13 @@ Namespace SdkLibV71.ComSequence
         ''' </summary>
         Protected Function isTrackManagementOn(ByVal target As Device.UserAuth.CAuthSetting) As Boolean
             Select Case target.SimpleAuthenticateMode
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TRACK_BASIC_MODE
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     ' track basic
                     Return True
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TRACK_USER_MODE
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     ' track and user
                     Return True
-                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.GUEST_USER_ENABLED
+                Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     ' guest user
                     Return True
             End Select

@@ -159,7 +159,7 @@ Partial Public MustInherit Class CSdkSequence
                     Catch ex As Exception
                     End Try
                     If Not m_Fault Is Nothing Then
-                        Dim resultDetails As CDetails = m_Fault.detail.Result.ErrorDetails
+                        Dim resultDetails As String = m_Fault.detail.Result.ErrorDetails
                     End If
 
                     log("CreatePrivateBox", False, BoxInfo.CreateInf.UserName)
@@ -286,7 +286,7 @@ Partial Public MustInherit Class CSdkSequence
                     End Try
 
                     If Not m_Fault Is Nothing Then
-                        Dim resultDetails As CDetails = m_Fault.detail.Result.ErrorDetails
+                        Dim resultDetails As String = m_Fault.detail.Result.ErrorDetails
                     End If
 
                     log("CreatePublicBox", False, BoxInfo.ComInf.BoxName)
@@ -404,7 +404,7 @@ Partial Public MustInherit Class CSdkSequence
                     End Try
 
                     If Not m_Fault Is Nothing Then
-                        Dim resultDetails As CDetails = m_Fault.detail.Result.ErrorDetails
+                        Dim resultDetails As String = m_Fault.detail.Result.ErrorDetails
                     End If
 
                     log("CreatePublicBox", False, BoxInfo.ComInf.BoxName)
@@ -471,47 +471,47 @@ Partial Public MustInherit Class CSdkSequence
     ''' <remarks></remarks>
     Private Function ConvertAuthDataType(ByVal oDeviceType As CAuthDeviceSetting.AuthDataTypeEnum, ByVal oUserDeviceType As CUserAuthData.AuthDataTypeEnum) As CAuthDeviceSetting.AuthDataTypeEnum
         ' Stays Undefine only when the device is not Basic and the user type has no match.
-        Dim result As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.Undefine
+        Dim result As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None
 
 
         ' A Basic device setting wins over any user type. Otherwise the result comes only from the
         ' user type, matched by name. A non-Basic device value is never returned as itself.
-        If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.Basic Then
-            result = CAuthDeviceSetting.AuthDataTypeEnum.Basic
+        If oDeviceType = CAuthDeviceSetting.AuthDataTypeEnum.None Then
+            result = CAuthDeviceSetting.AuthDataTypeEnum.None
         Else
             Select Case oUserDeviceType
-                Case CUserAuthData.AuthDataTypeEnum.Basic
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.Basic
-                Case CUserAuthData.AuthDataTypeEnum.FileUser
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.FileUser
-                Case CUserAuthData.AuthDataTypeEnum.WindowsAD
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.WindowsAD
-                Case CUserAuthData.AuthDataTypeEnum.LDAPV3
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.LDAPV3
-                Case CUserAuthData.AuthDataTypeEnum.Biz_Hub
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.Biz_Hub
-                Case CUserAuthData.AuthDataTypeEnum.Sharepoint
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.Sharepoint
-                Case CUserAuthData.AuthDataTypeEnum.NTLM
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.NTLM
-                Case CUserAuthData.AuthDataTypeEnum.SamplingAuth
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.SamplingAuth
-                Case CUserAuthData.AuthDataTypeEnum.ForServer
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.ForServer
-                Case CUserAuthData.AuthDataTypeEnum.SimpleAuth
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.SimpleAuth
-                Case CUserAuthData.AuthDataTypeEnum.NtlmSSP
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.NtlmSSP
-                Case CUserAuthData.AuthDataTypeEnum.IDWPasswordWord
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.IDWPasswordWord
-                Case CUserAuthData.AuthDataTypeEnum.IDWFeliCa
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.IDWFeliCa
-                Case CUserAuthData.AuthDataTypeEnum.IDWInBodyStaffID
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.IDWInBodyStaffID
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
+                Case CUserAuthData.AuthDataTypeEnum.Felica
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                Case CUserAuthData.AuthDataTypeEnum.None
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
                 ' Any user type not listed maps to Undefine, so a new enum member needs its own
                 ' case here.
                 Case Else
-                    result = CAuthDeviceSetting.AuthDataTypeEnum.Undefine
+                    result = CAuthDeviceSetting.AuthDataTypeEnum.None
             End Select
         End If
 

@@ -14,7 +14,6 @@ Namespace SdkLibV71.ComSequence
     Partial Public MustInherit Class CSdkSequence
 #Region "Members"
 
-        <System.CLSCompliant(False)> Protected m_Req As AppRequest
 
 #End Region
 
@@ -67,7 +66,7 @@ Namespace SdkLibV71.ComSequence
                     ' device's type.
                     authMethod = ConvertAuthDataType(authMethod, userInfo.UserAuthData.AuthDataType)
                     Select Case authMethod
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             authMode = "BiometricAuth"
                             cardType = ""
                             ' No other line in this case sets maxLength, so the biometric size
@@ -129,7 +128,7 @@ Namespace SdkLibV71.ComSequence
                             authMode = "CardAuth"
                             cardType = "Android"
                             maxLength = &H10
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtendMultiple
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             ' 2023.10.04 HCNS-954 拡張認証の設定データリストア後にテンキーが表示されない件対応
                             authMode = "CardAuth"
                             ' The card type for the extended type comes from the device's stored
@@ -185,7 +184,7 @@ Namespace SdkLibV71.ComSequence
 
                     ' Biometric users have an empty card type, so the empty CardType element is
                     ' removed from the request.
-                    If Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BioAuth = authMethod Then
+                    If Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric = authMethod Then
                         Req = Req.Replace("<CardType></CardType>", "")
                     End If
 

@@ -411,7 +411,7 @@ Partial Public MustInherit Class CSdkSequence
             ' Both biometric and None are handled here. Every other auth data type, including any
             ' added later, is sent as card auth data.
             Select Case _AuthDataType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                     _RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                 Case CAuthDeviceSetting.AuthDataTypeEnum.None
                     ' This returns before m_FileID is incremented, so no FileID is used up.

@@ -427,11 +427,11 @@ Partial Public MustInherit Class CSdkSequence
     Protected Function isSupportUserVLAN() As Boolean
         ' Only User mode returns True. UnKnown, Enhanced, None and any other value return False.
         Select Case Me.m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode
-            Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UnKnown _
-                , DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.Enhanced _
+            Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount _
+                , DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly _
                 , DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                 Return False
-            Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.User
+            Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 Return True
             Case Else
                 Return False

@@ -19,8 +19,6 @@ Imports DRADEVIO.bt.psa.v4.DataObjectV401
 
 Namespace SdkLibV71.ComSequence
     Partial Public MustInherit Class CSdkSequence
-        <System.CLSCompliant(False)>
-        Protected m_Req As OpenAPISDK.BaseLayer.AppRequest.AppRequest
 
 #Region "イベント"
 #End Region
@@ -65,7 +63,7 @@ Namespace SdkLibV71.ComSequence
                     ' Users with any other EditFlag are skipped without a request or a log entry.
                     Select Case WwwAuth.EditFlag
 
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                             sUserSettingXML = CMessageUtility.GetAuthUserSettingMessageVLAN(WwwAuth.AuthUserSetting, Me.m_MessageNamespace, False, Me.IsDeletePassword(_AuthMode))
 
                             ' Every request in this file carries NetworkType NW2, so it is applied
@@ -101,7 +99,7 @@ Namespace SdkLibV71.ComSequence
 
                                 If Not m_Fault Is Nothing Then
 
-                                    Dim err As CErrorDetail = m_Fault.detail.Result.ErrorDetails
+                                    Dim err As String = m_Fault.detail.Result.ErrorDetails
                                 End If
                                 'アプリケーションメッセージログ（失敗）出力
                                 log("RegistUserAuthSetting", False, New Object() {WwwAuth.AuthUserSetting.UserName})
@@ -212,7 +210,7 @@ Namespace SdkLibV71.ComSequence
 
                         If Not m_Fault Is Nothing Then
 
-                            Dim err As CErrorDetail = m_Fault.detail.Result.ErrorDetails
+                            Dim err As String = m_Fault.detail.Result.ErrorDetails
                         End If
                         'アプリケーションメッセージログ（失敗）出力
                         log("RegistUserAuthSetting", False, New Object() {WwwAuth.AuthUserSetting.UserName})
@@ -267,7 +265,7 @@ Namespace SdkLibV71.ComSequence
                     ' Only Append users are sent. They always use Auto true and OverWrite false.
                     Select Case WwwAuth.EditFlag
 
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Append
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' AuthNo is forced to "0" so the device assigns a new number, which is
                             ' copied back from the reply on success.
                             WwwAuth.AuthUserSetting.AuthNo = "0"
@@ -303,7 +301,7 @@ Namespace SdkLibV71.ComSequence
 
                                 If Not m_Fault Is Nothing Then
 
-                                    Dim err As CErrorDetail = m_Fault.detail.Result.ErrorDetails
+                                    Dim err As String = m_Fault.detail.Result.ErrorDetails
                                 End If
                                 'アプリケーションメッセージログ（失敗）出力
                                 log("RegistUserAuthSetting", False, New Object() {WwwAuth.AuthUserSetting.UserName})
@@ -580,60 +578,60 @@ Namespace SdkLibV71.ComSequence
 
                     Select Case AuthDType
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             sAuthType = "BiometricAuth"
                             BioAuthDeviceType = ""
                             ' BioAuthDeviceType is empty for biometric users, so their <CardType>
                             ' element is empty and is removed further down.
                             cardType = GetBioAuthTypeVLAN(AuthDataSize)
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaCardIdm
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "Felica"
                             AuthDataSize = 16
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareCardUid
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "Mifare"
                             AuthDataSize = 16
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIclassCard
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "Hid"
                             AuthDataSize = 16
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FitServiceScrambledCardCodeFluorite
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
 
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "FcfGeneral"
                             AuthDataSize = 272
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FitServiceScrambledCardCodeCampus
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "FcfCampus"
                             AuthDataSize = 272
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SsfCardCode
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "Ssfc"
                             AuthDataSize = 272
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPidCode
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "LegicPid"
                             AuthDataSize = 16
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePidCode
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
 
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "MifarePid"
                             AuthDataSize = 16
 
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClassSEVCode
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "HidIClass"
                             AuthDataSize = 16
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivateCardIdm
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "FelicaPrivate"
                             AuthDataSize = 16
@@ -650,7 +648,7 @@ Namespace SdkLibV71.ComSequence
                             sAuthType = "CardAuth"
                             BioAuthDeviceType = "Android"
                             AuthDataSize = 16
-                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuth
+                        Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             sAuthType = "CardAuth"
                             ' The card type comes from the device's B02 VLAN card authentication
                             ' setting, not from the user data.
@@ -721,7 +719,7 @@ Namespace SdkLibV71.ComSequence
                         "<NetworkType>{8}</NetworkType>" &
                         "</AppReqSetUserAuthData>"), Me.m_AuthKey, Me.m_LockKey, WwwAuth.AuthUserSetting.AuthNo, sAuthType, BioAuthDeviceType, cardType, WwwAuth.UserAuthData.AuthDataArea, AuthDataSize, "NW2")
 
-                        If AuthDType = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+                        If AuthDType = DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                             RequestXml = RequestXml.Replace("<CardType></CardType>", "")
                         End If
 
@@ -759,7 +757,7 @@ Namespace SdkLibV71.ComSequence
 
                             If Not m_Fault Is Nothing Then
 
-                                Dim err As CErrorDetail = m_Fault.detail.Result.ErrorDetails
+                                Dim err As String = m_Fault.detail.Result.ErrorDetails
                             End If
                             'アプリケーションメッセージログ（失敗）出力
                             log("SetUserAuthData", False, New Object() {_UserInfoCollection.Item(r).AuthUserSetting.UserName})

@@ -406,7 +406,7 @@ Partial Public MustInherit Class CSdkSequence
         'User機能サポートしていている場合はPublicはユーザ機能
         Try
             Select Case m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthAddressBook, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthDevice
+                Case DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount, DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
             End Select
             Return True
@@ -429,7 +429,7 @@ Partial Public MustInherit Class CSdkSequence
     End Function
 
     Protected Function isUserAuthOnVLAN(ByVal target As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CAuthSetting) As Boolean
-        If target.SimpleAuthenticateMode = DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleAuthUser Then
+        If target.SimpleAuthenticateMode = DataObjectV71.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
             Return True
         Else
             Return False

@@ -524,7 +524,7 @@ Namespace SdkLibV71.ComSequence
                 _req.LockKey = m_LockKey
 
                 Select Case authDataType
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.biometricAuthData
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         _req.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                     Case CAuthDeviceSetting.AuthDataTypeEnum.none
                         ' Returning here happens before m_FileID is advanced, so no ID is used up.
@@ -648,7 +648,7 @@ Namespace SdkLibV71.ComSequence
                 _req.LockKey = m_LockKey
 
                 Select Case authDataType
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.biometricAuthData
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                         _req.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                     Case CAuthDeviceSetting.AuthDataTypeEnum.none
                         ' Returning here happens before m_FileID is advanced, so no ID is used up.

@@ -216,7 +216,7 @@ Namespace SdkLibV71.ComSequence
             Dim sCardType As String = ""
 
             '認証タイプがSIMPLE_DISABLEDの場合何も取得せず終了する
-            If m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.SIMPLE_DISABLED Then
+            If m_targetDevice.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                 ' Nothing is read and the stored settings stay as they are; this still counts as
                 ' success.
                 Return True
@@ -275,7 +275,7 @@ Namespace SdkLibV71.ComSequence
             Try
                 ' The write takes its values from DeviceDataVLAN, while the read methods in this
                 ' file fill DeviceDataB02VLAN.
-                If m_targetDevice.DeviceDataVLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Unreadable Then
+                If m_targetDevice.DeviceDataVLAN.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType Then
                     '認証データタイプが読み取り不能の時は設定値が取得できない。
                     '取得できない値を書き込むとエラーになるため何もせず処理を終了する。
                     Return True
@@ -545,16 +545,16 @@ Namespace SdkLibV71.ComSequence
             ' 100, and 800 against 80.
             If m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.DeviceDetailInfo.LoadingOption.Hdd.IsInstalled Then
                 'HDDあり
-                If CAuthSetting.EAuthModeSimple.SIMPLE_DEVICE_AUTH.Equals(m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                If CAuthSetting.EAuthModeSimple.UserAuth.Equals(m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                     ' When the second network uses device auth, the first network's mode picks the
                     ' split. If the first is device auth or disabled, both get 500 max and 500
                     ' assigned.
-                    If CAuthSetting.EAuthModeSimple.SIMPLE_DEVICE_AUTH.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or CAuthSetting.EAuthModeSimple.SIMPLE_DISABLED.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    If CAuthSetting.EAuthModeSimple.UserAuth.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or CAuthSetting.EAuthModeSimple.None.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "500"
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "500"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthCapability.MaxEntry = "500"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "500"
-                    ElseIf CAuthSetting.EAuthModeSimple.SIMPLE_DEVICE_EXTERNAL_AUTH.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    ElseIf CAuthSetting.EAuthModeSimple.UserAuthAndTrack.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "500"
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "500"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthCapability.MaxEntry = "500"
@@ -565,7 +565,7 @@ Namespace SdkLibV71.ComSequence
                         If Convert.ToInt32(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser) > 499 Then
                             m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "400"
                         End If
-                    ElseIf CAuthSetting.EAuthModeSimple.SIMPLE_EXTERNAL_AUTH.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or CAuthSetting.EAuthModeSimple.SIMPLE_EXTERNAL_DEVICE_AUTH.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    ElseIf CAuthSetting.EAuthModeSimple.MiddleServer.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or CAuthSetting.EAuthModeSimple.MiddleServer.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "500"
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "500"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthCapability.MaxEntry = "500"
@@ -590,13 +590,13 @@ Namespace SdkLibV71.ComSequence
                 End If
             Else
                 'HDDなし
-                If CAuthSetting.EAuthModeSimple.SIMPLE_DEVICE_AUTH.Equals(m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode) Then
-                    If CAuthSetting.EAuthModeSimple.SIMPLE_DEVICE_AUTH.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or CAuthSetting.EAuthModeSimple.SIMPLE_DISABLED.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                If CAuthSetting.EAuthModeSimple.UserAuth.Equals(m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    If CAuthSetting.EAuthModeSimple.UserAuth.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or CAuthSetting.EAuthModeSimple.None.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "50"
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "50"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthCapability.MaxEntry = "50"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "50"
-                    ElseIf CAuthSetting.EAuthModeSimple.SIMPLE_DEVICE_EXTERNAL_AUTH.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    ElseIf CAuthSetting.EAuthModeSimple.UserAuthAndTrack.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "50"
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "50"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthCapability.MaxEntry = "50"
@@ -605,7 +605,7 @@ Namespace SdkLibV71.ComSequence
                         If Convert.ToInt32(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser) > 49 Then
                             m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "40"
                         End If
-                    ElseIf CAuthSetting.EAuthModeSimple.SIMPLE_EXTERNAL_AUTH.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or CAuthSetting.EAuthModeSimple.SIMPLE_EXTERNAL_DEVICE_AUTH.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
+                    ElseIf CAuthSetting.EAuthModeSimple.MiddleServer.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Or CAuthSetting.EAuthModeSimple.MiddleServer.Equals(m_DeviceInfo.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode) Then
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthCapability.MaxEntry = "50"
                         m_DeviceInfo.DeviceDataB02VLAN.Authentication.AuthSetting.AuthMode.AssignedAuthUser = "50"
                         m_DeviceInfo.DeviceDataB02.Authentication.AuthCapability.MaxEntry = "50"

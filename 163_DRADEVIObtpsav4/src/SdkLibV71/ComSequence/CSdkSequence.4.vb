@@ -24,7 +24,6 @@ Namespace SdkLibV71.ComSequence
     '------------------------------------------------------------------------------------------------------------
     Partial Public MustInherit Class CSdkSequence
 
-        Public Event NowExcutingStatusEvent As NowExcutingStatusEventHandler
 
         '------------------------------------------------------------------------------------------------------------
         ''' <summary>
@@ -118,7 +117,7 @@ Namespace SdkLibV71.ComSequence
                     If Not m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiList(ngIndex).Equals( _
                     m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiList(ngIndex)) Then
                         '' NowExcutingStatusEvent発生
-                        RaiseEvent NowExcutingStatusEvent(strTargetMsg & CStr(ngIndex + 1) & strTargetMsgTotal)
+                        RaiseEvent NowExcutingStatus(strTargetMsg & CStr(ngIndex + 1) & strTargetMsgTotal)
 
                         ' WriteTsi
                         Dim tsiMsg As String = CMessageUtility.GetTsiSettingMessage( _
@@ -153,7 +152,7 @@ Namespace SdkLibV71.ComSequence
                     If Not m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(ngIndex).Equals( _
                     m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Tsi.TsiConfiguration2.TsiList(ngIndex)) Then
                         '' NowExcutingStatusEvent発生
-                        RaiseEvent NowExcutingStatusEvent(strTargetMsg & CStr(ngIndex + 1) & strTargetMsgTotal)
+                        RaiseEvent NowExcutingStatus(strTargetMsg & CStr(ngIndex + 1) & strTargetMsgTotal)
 
                         ' WriteTsi
                         Dim tsi2Msg As String = CMessageUtility.GetTsi2SettingMessage( _
@@ -280,7 +279,7 @@ Namespace SdkLibV71.ComSequence
                     If Not m_targetDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(ngIndex).Equals( _
                        m_targetDevice.DeviceDataB02.Address.ProgramPageNameInf.ProgramPageNameList(ngIndex)) Then
                         '' NowExcutingStatusEvent発生
-                        RaiseEvent NowExcutingStatusEvent(strTargetMsg & CStr(ngIndex + 1) & strTargetMsgTotal)
+                        RaiseEvent NowExcutingStatus(strTargetMsg & CStr(ngIndex + 1) & strTargetMsgTotal)
 
                         ' WriteProgramPageName
                         With m_targetDevice.DeviceData.Address.ProgramPageNameInf.ProgramPageNameList(ngIndex)
@@ -534,7 +533,7 @@ Namespace SdkLibV71.ComSequence
         ''' <param name="abbr"></param>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Protected Function isSupportedSendMode(ByVal abbr As CAbbr) As Boolean
+        Protected Function isSupportedSendMode(ByVal abbr As DataObjectV71.Device.Address.CAbbr) As Boolean
 
             ' Email, Ftp and Smb are accepted on every device. Fax-type and Box modes depend on
             ' the capability flags held in DeviceDataB02. Any other mode, including Nothing, falls
@@ -697,18 +696,18 @@ Namespace SdkLibV71.ComSequence
                 ' parse or a page is refused, the method returns False and leaves this collection
                 ' empty or partly filled.
                 m_targetDevice.DeviceDataB02.Address.AbbrCollection = Nothing
-                m_targetDevice.DeviceDataB02.Address.AbbrCollection = New CAbbrCollection
+                m_targetDevice.DeviceDataB02.Address.AbbrCollection = New Device.Address.CAbbrCollection
 
                 ' 装置の"アドレス帳設定上限"を取得し、その件数の初期状態Abbrオブジェクトを登録する
                 Dim maxValue As Integer = Integer.Parse(m_targetDevice.DeviceDataB02.Address.AbbrConfiguration.MaxValue)
 
-                Dim abbr As CAbbr
+                Dim abbr As Device.Address.CAbbr
                 ' Every address slot from 1 to the device's MaxValue is pre-filled with a default
                 ' entry before any page is read, so each number has an entry even if the device
                 ' returns nothing for it. This loop counts from 1 because AbbrNo holds the
                 ' device's own numbering, not a list index.
                 For abbrIndex As Integer = 1 To maxValue  ' +1 ここだけは実Indexを使用
-                    abbr = New CAbbr
+                    abbr = New Device.Address.CAbbr
                     abbr.SetDefault(True)
                     abbr.AbbrNo = abbrIndex.ToString
                     m_targetDevice.DeviceDataB02.Address.AbbrCollection.Add(abbr.Copy())

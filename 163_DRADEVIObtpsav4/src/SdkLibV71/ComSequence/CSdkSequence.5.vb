@@ -752,7 +752,7 @@ Namespace SdkLibV71.ComSequence
                                             + "</AppReqSetDevicePermanentSetting>",
                     m_AuthKey, m_LockKey, AuthMessage)
 
-                Dim authMode As String = m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
+                Dim authMode As DataObjectV71.Device.UserAuth.Parameter.CServerSetting = m_targetDevice.DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting
                 ' When the built settings contain an empty ReusableTimeV2 element, the request is
                 ' passed through delTag with the ActiveDirectoryTicket tag before it is sent.
                 If AuthMessage.IndexOf("<ReusableTimeV2 />") > 1 Then
@@ -786,27 +786,6 @@ Namespace SdkLibV71.ComSequence
 
 
 #End Region
-
-        ''' <summary>
-        ''' Hides the session keys in a request before it is written to the log.
-        ''' </summary>
-        Private Function MaskKeysForLog(ByVal text As String) As String
-            ' Null or empty text is returned unchanged.
-            Dim masked As String = text
-            If String.IsNullOrEmpty(masked) Then
-                Return masked
-            End If
-            ' An empty key is skipped, since String.Replace throws ArgumentException on an empty
-            ' search string. Every occurrence is replaced, so the same characters appearing
-            ' elsewhere in the text are masked too.
-            If Not String.IsNullOrEmpty(m_AuthKey) Then
-                masked = masked.Replace(m_AuthKey, "********")
-            End If
-            If Not String.IsNullOrEmpty(m_LockKey) Then
-                masked = masked.Replace(m_LockKey, "********")
-            End If
-            Return masked
-        End Function
 
     End Class
 

@@ -39,7 +39,7 @@ Namespace SdkLibV71.ComSequence
 
             '認証デバイス設定有
             If (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode _
-                    = CAuthSetting.EAuthModeSimple.PublicUser) Then
+                    = CAuthSetting.EAuthModeSimple.None) Then
                 ' In PublicUser mode no request is sent and True is returned. The stored
                 ' AuthDeviceSetting, m_Response and m_Fault stay as they were.
                 Return True
@@ -103,7 +103,7 @@ Namespace SdkLibV71.ComSequence
 
                 ' The write methods take their source from DeviceData, while the Get methods in
                 ' this file store into DeviceDataB02.
-                If (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.CardType) Then
+                If (m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType) Then
                     ' Card-type settings are never sent. The call returns True with no request,
                     ' and m_Response and m_Fault keep their earlier values.
                     Return True
@@ -749,13 +749,13 @@ Namespace SdkLibV71.ComSequence
             ' fall through to False. With no Try here, a Nothing anywhere in the property chain
             ' raises to the caller.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.DisallowLogin
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
-                Case CAuthSetting.EAuthModeSimple.PublicUser
+                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return False
-                Case CAuthSetting.EAuthModeSimple.Transparent
+                Case CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.UserNameAuth_Capitalize
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
                 Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
@@ -772,9 +772,9 @@ Namespace SdkLibV71.ComSequence
             ' instead of propagating.
             Try
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case CAuthSetting.EAuthModeSimple.PublicUser
+                    Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                         Return False
-                    Case CAuthSetting.EAuthModeSimple.DisallowLogin
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
                     Case Else
                         Return True

@@ -276,7 +276,7 @@ Namespace SdkLibV71.ComSequence
                     user = _UserInfoCollection.Item(i)
 
                     ' Users with any other EditFlag are passed over without a request.
-                    If user.EditFlag = CEnumDefine.EEditFlag.None Then
+                    If user.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         settingMessage = CMessageUtility.GetAuthUserSettingMessage(user.AuthUserSetting, m_MessageNamespace, isSupportUserAuthAndTrack, IsDeletePassword(_AuthMode))
 
                         ' ToLower turns Boolean.ToString's "True"/"False" into the "true"/"false"

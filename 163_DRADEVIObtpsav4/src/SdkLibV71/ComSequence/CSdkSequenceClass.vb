@@ -331,46 +331,46 @@ Namespace SdkLibV71.ComSequence
                             ' card, password and PIN type listed here is sent as CardAuth. A type
                             ' not listed leaves UserType empty, and that user is skipped.
                             Select Case DeviceAuthDataType
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuthorize
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                     UserType = "BiometricAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAuthorize
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardPasswordAuthorize
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDPasswordCardAuthorize
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDPasswordAuthorize
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardNumberAuth
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDPasswordCardNumAuth
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PasswordCardNumAuth
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardAndPINcodeAuth
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDPasswordCardNumForExtServerAuth
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PasswordCardNumForExtServerAuth
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.IDPasswordForBioCardReader
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PasswordForBioCardReader
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac
                                     UserType = "CardAuth"
 
-                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.CardNumForBioCardReader
+                                Case DataObjectV71.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv
                                     UserType = "CardAuth"
 
                             End Select
@@ -582,7 +582,7 @@ Namespace SdkLibV71.ComSequence
                     Me.m_Response = resBody
 
                     If IsAck(resBody, Me.m_MessageNamespace) Then
-                        Result = SetUserCounter(resBody, Me.m_MessageNamespace, Me.m_targetDevice.DeviceDataB02VLAN.Authentication.UserCollection, AuthNoIndexHashTable)
+                        Result = CMessageUtility.SetUserCounter(resBody, Me.m_MessageNamespace, Me.m_targetDevice.DeviceDataB02VLAN.Authentication.UserCollection, AuthNoIndexHashTable)
                         log("GetUserCounter", True)
                         ' AllGet stays False, so paging stops once a page returns fewer than
                         ' Length entries. The Start numbers follow the same sequence as in

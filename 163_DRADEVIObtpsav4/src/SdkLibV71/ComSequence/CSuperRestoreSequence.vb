@@ -40,7 +40,7 @@ Public Class CSuperRestoreSequence
     Delegate Sub showMessageDelegate()
 
     Protected Function WriteAuthDataforSuperRestore(ByVal _Device As CDevice) As Boolean
-        Dim _AuthMethod As String
+        Dim _AuthMethod As CAuthMode
 
         ' These collections come from the B02 backup held in memory, not from the device.
         Dim userCollection As CUserInfoCollection = CAuthDataUtility.GetRegisteredData(m_targetDevice.DeviceDataB02.Authentication.UserCollection)
@@ -836,13 +836,13 @@ Public Class CSuperRestoreSequence
         RaiseEvent PauseProgress(True)
     End Sub
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_result
         End Get
     End Property
 
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             ' CInt throws when faultcode is not numeric text.
             Return CInt(m_Fault.faultcode)
@@ -852,7 +852,7 @@ Public Class CSuperRestoreSequence
         End Set
     End Property
 
-    Public Property LastErrorInfo() As ESDKLIBERROR
+    Public Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return m_LastError
         End Get
@@ -861,7 +861,7 @@ Public Class CSuperRestoreSequence
         End Set
     End Property
 
-    Public Property LastOpenAPIErrorDetail() As String
+    Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return m_Fault.faultstring
         End Get
@@ -871,7 +871,7 @@ Public Class CSuperRestoreSequence
     End Property
 
 
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             ' Before a logger exists this returns an empty string instead of throwing.
             If myLogger Is Nothing Then
@@ -910,7 +910,7 @@ Public Class CSuperRestoreSequence
 #End Region
 
 #Region "Operation Box Event "
-    Public Event NextDevice() Implements IComExecutable.NextDevice
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 #End Region
 
 #Region "UserBoxDeleteOption "

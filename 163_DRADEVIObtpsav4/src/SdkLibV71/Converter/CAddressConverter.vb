@@ -21,10 +21,10 @@ Namespace SdkLibV71.Converter
                 ' marks them eDelete. Empty lists are left untouched.
                 If dest.SubjectSettingList(i).IsEntry Then
                     '新規
-                    dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.eDefault
+                    dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
                     '削除
-                    dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.eDelete
+                    dest.SubjectSettingList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
                 End If
             Next
 
@@ -32,10 +32,10 @@ Namespace SdkLibV71.Converter
             For i = 0 To dest.ContentSettingList.Count - 1
                 If dest.ContentSettingList(i).IsEntry Then
                     '新規
-                    dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.eDefault
+                    dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
                 Else
                     '削除
-                    dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.eDelete
+                    dest.ContentSettingList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
                 End If
             Next
 
@@ -47,10 +47,10 @@ Namespace SdkLibV71.Converter
                 ' Suffixes follow the same rule.
                 If (dest.PrefixSettingList(i).Prefix = Nothing OrElse dest.PrefixSettingList(i).Prefix.Equals(String.Empty)) Then
                     '削除
-                    dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.eDelete
+                    dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
                 Else
                     '新規・更新
-                    dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.eDefault
+                    dest.PrefixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             Next
 
@@ -59,10 +59,10 @@ Namespace SdkLibV71.Converter
 
                 If (dest.SuffixSettingList(i).Suffix = Nothing OrElse dest.SuffixSettingList(i).Suffix.Equals(String.Empty)) Then
                     '削除
-                    dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.eDelete
+                    dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Deleted
                 Else
                     '新規・更新
-                    dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.eDefault
+                    dest.SuffixSettingList(i).EditFlag = CEnumDefine.EEditFlag.Registered
                 End If
             Next
 

@@ -40,19 +40,19 @@ Public Class CAddressDataUtility
             oAbbr = originalList(idx)
             uAbbr = updateList(idx)
             Select Case uAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     ' Empty slots in the updated list are skipped. DELETED has no case here and is
                     ' skipped too; CreateDeleteAbbrList picks it up.
                     Continue For
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADDED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.CHANGED
-                    ' ADDED and CHANGED entries are always registered, whatever the original slot
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                    ' Appended and Modified entries are always registered, whatever the original slot
                     ' held.
                     list.Add(uAbbr.Copy())
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                     ' The updated entry counts as a new registration only when the same slot held
                     ' no entry (NONE) in the original list. A NOMAL entry over a NOMAL original is
                     ' unchanged and is skipped.
-                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE Then
+                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                         list.Add(uAbbr.Copy())
                     End If
             End Select
@@ -79,8 +79,8 @@ Public Class CAddressDataUtility
         For i As Integer = 0 To (list.Count - 1)
             oAbbr = list.Item(i)
             Select Case oAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADDED, _
-                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.CHANGED
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' The mode test is a case-sensitive ordinal comparison with "Box". A null or
                     ' empty BoxID means the entry has no box yet, so a new public box is requested
                     ' for it.
@@ -122,8 +122,8 @@ Public Class CAddressDataUtility
         For i As Integer = 0 To (list.Count - 1)
             oAbbr = list.Item(i)
             Select Case oAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADDED, _
-                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.CHANGED
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' These conditions mirror CreateCreatePublicBoxList. If the two drift apart,
                     ' this check can return False while that method still builds boxes, or the
                     ' reverse.
@@ -155,8 +155,8 @@ Public Class CAddressDataUtility
         For i As Integer = 0 To (list.Count - 1)
             oAbbr = list.Item(i)
             Select Case oAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADDED, _
-                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.CHANGED
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     If oAbbr.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
                         If oAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                            oAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
@@ -188,8 +188,8 @@ Public Class CAddressDataUtility
         For i As Integer = 0 To (list.Count - 1)
             oAbbr = list.Item(i)
             Select Case oAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADDED, _
-                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.CHANGED
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     If oAbbr.SendConfiguration.AddressInfo.SendMode.Equals("Box") Then
                         If oAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID Is Nothing OrElse _
                            oAbbr.SendConfiguration.AddressInfo.BoxMode.BoxID.Equals("") Then
@@ -237,12 +237,12 @@ Public Class CAddressDataUtility
             oAbbr = originalList(idx)
             uAbbr = updateList(idx)
             Select Case uAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Continue For
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADDED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.CHANGED
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     list.Add(uAbbr.Copy())
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL
-                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE Then
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                         list.Add(uAbbr.Copy())
                     End If
             End Select
@@ -278,12 +278,12 @@ Public Class CAddressDataUtility
             oAbbr = originalList(idx)
             uAbbr = updateList(idx)
             Select Case uAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Continue For
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADDED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.CHANGED
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                     list.Add(uAbbr.Copy())
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL
-                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE Then
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered Then
                         list.Add(uAbbr.Copy())
                     End If
             End Select
@@ -320,11 +320,11 @@ Public Class CAddressDataUtility
             oAbbr = originalList(idx)
             uAbbr = updateList(idx)
             Select Case uAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DELETED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DELETED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     ' An entry is deleted only when the original slot held a registered (NOMAL)
                     ' entry and the updated slot is now DELETED or NONE. The copy added is of the
                     ' updated entry, not of the original one.
-                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL _
+                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered _
                     Then
                         list.Add(uAbbr.Copy())
                     End If
@@ -359,8 +359,8 @@ Public Class CAddressDataUtility
             oAbbr = originalList(idx)
             uAbbr = updateList(idx)
             Select Case uAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DELETED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE
-                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL _
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DELETED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered _
                     Then
                         list.Add(uAbbr.Copy())
                     End If
@@ -396,8 +396,8 @@ Public Class CAddressDataUtility
             oAbbr = originalList(idx)
             uAbbr = updateList(idx)
             Select Case uAbbr.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DELETED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NONE
-                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL _
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DELETED, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    If oAbbr.EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered _
                     Then
                         list.Add(uAbbr.Copy())
                     End If
@@ -417,7 +417,7 @@ Public Class CAddressDataUtility
         Dim _NeedCollection As New DataObjectV71.Device.Address.CAbbrCollection
 
         For i As Integer = 0 To _AbbrCollection.Count - 1
-            If _AbbrCollection(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL Then
+            If _AbbrCollection(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 _NeedCollection.Add(_AbbrCollection(i).Copy())
             End If
 
@@ -435,7 +435,7 @@ Public Class CAddressDataUtility
         Dim _NeedCollection As New DataObjectV71.Device.Address.CGroupAbbrCollection
 
         For i As Integer = 0 To _GroupAbbrCollection.Count - 1
-            If _GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL Then
+            If _GroupAbbrCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 _NeedCollection.Add(_GroupAbbrCollection.Item(i).Copy())
             End If
 
@@ -454,7 +454,7 @@ Public Class CAddressDataUtility
         Dim _NeedCollection As New DataObjectV71.Device.Address.CProgramKeyCollection
 
         For i As Integer = 0 To _ProgramKeyCollection.Count - 1
-            If _ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NOMAL Then
+            If _ProgramKeyCollection.Item(i).EditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered Then
                 _NeedCollection.Add(_ProgramKeyCollection.Item(i).Copy())
             End If
 

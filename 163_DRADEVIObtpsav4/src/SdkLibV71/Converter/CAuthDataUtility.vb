@@ -38,7 +38,7 @@ Namespace SdkLibV71.Converter
             Dim registUserCollection As CUserInfoCollection = New CUserInfoCollection
             For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                 Dim userInfo = tempUserInfoCollection.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' Without this, CInt below would throw on an empty AuthNo.
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") Then
                         userInfo.AuthUserSetting.AuthNo = "0"
@@ -86,13 +86,13 @@ Namespace SdkLibV71.Converter
             For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                 Dim needRegist As Boolean = True
                 Dim userInfo = tempUserInfoCollection.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' An Add entry is set to "0" even if it carries a number, so in this list a
                     ' new user never keeps a number from the edit side.
                     If userInfo.AuthUserSetting.AuthNo Is Nothing _
                             OrElse userInfo.AuthUserSetting.AuthNo.Equals("") _
                             OrElse userInfo.AuthUserSetting.AuthNo = "0" _
-                            OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                            OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     Else
                         ' The edited user is copied before blanking, so the listed entry still
@@ -149,9 +149,9 @@ Namespace SdkLibV71.Converter
                     If Not userInfo.UserAuthData Is Nothing AndAlso userInfo.UserAuthData.CardType = "Multiple" Then
                         userInfo.UserAuthData.CardType = "ExtraCardType_143"
                     End If
-                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         registerUserList.Add(userInfo.Copy)
-                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                         If Not userInfo.UserAuthData.AuthData.Equals(sourceUser.UserAuthData.AuthData) Then
                             'マルチカード対応
@@ -176,8 +176,8 @@ Namespace SdkLibV71.Converter
             Dim registerUserList As New CUserInfoCollection
             Dim sourceUser As CUserInfo
             For Each userInfo As CUserInfo In userList
-                If userInfo.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso _
-                    userInfo.EditFlag <> CEnumDefine.EEditFlag.Delete AndAlso _
+                If userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso _
+                    userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted AndAlso _
                     (userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData)) Then
                     sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                     ' A user missing from sourceUserList, or with no UserAuthData there, is not
@@ -208,10 +208,10 @@ Namespace SdkLibV71.Converter
             Dim sourceUser As CUserInfo
             For Each userInfo As CUserInfo In userList
                 If Not userInfo.UserAuthData.AuthData Is Nothing AndAlso Not "".Equals(userInfo.UserAuthData.AuthData) Then
-                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         userInfo.UserAuthData.AuthDataArea = "FirstArea"
                         registerUserList.Add(userInfo.Copy)
-                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         ' Convert.ToInt32 returns 0 for a Nothing AuthNo and throws
                         ' FormatException for text that is not an integer.
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
@@ -222,10 +222,10 @@ Namespace SdkLibV71.Converter
                     End If
                 End If
                 If Not userInfo.UserAuthData.AuthData2 Is Nothing AndAlso Not "".Equals(userInfo.UserAuthData.AuthData2) Then
-                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         userInfo.UserAuthData.AuthDataArea = "SecondArea"
                         registerUserList.Add(userInfo.Copy)
-                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    ElseIf userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                         If Not userInfo.UserAuthData.AuthData2.Equals(sourceUser.UserAuthData.AuthData2) Then
                             userInfo.UserAuthData.AuthDataArea = "SecondArea"
@@ -247,8 +247,8 @@ Namespace SdkLibV71.Converter
             Dim registerUserList As New CUserInfoCollection
             Dim sourceUser As CUserInfo
             For Each userInfo As CUserInfo In userList
-                If userInfo.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso _
-                    userInfo.EditFlag <> CEnumDefine.EEditFlag.Delete AndAlso _
+                If userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso _
+                    userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted AndAlso _
                     (userInfo.UserAuthData.AuthData Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData)) Then
                     sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                     ' "".Equals on a Nothing AuthData is False. A source user with Nothing there
@@ -260,8 +260,8 @@ Namespace SdkLibV71.Converter
                         registerUserList.Add(userInfo.Copy)
                     End If
                 End If
-                If userInfo.EditFlag <> CEnumDefine.EEditFlag.Add AndAlso _
-                    userInfo.EditFlag <> CEnumDefine.EEditFlag.Delete AndAlso _
+                If userInfo.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso _
+                    userInfo.EditFlag <> CEnumDefine.EEditFlag.Deleted AndAlso _
                     (userInfo.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(userInfo.UserAuthData.AuthData2)) Then
                     sourceUser = sourceUserList.ItemByAuthNo(Convert.ToInt32(userInfo.AuthUserSetting.AuthNo))
                     If Not sourceUser Is Nothing _
@@ -296,7 +296,7 @@ Namespace SdkLibV71.Converter
             Dim registUserCollection As CUserInfoCollection = New CUserInfoCollection
             For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                 Dim userInfo = tempUserInfoCollection.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     End If
@@ -413,7 +413,7 @@ Namespace SdkLibV71.Converter
             Dim registTrackInfoCollection As CTrackInfoCollection = New CTrackInfoCollection
             For intIndex As Integer = 0 To tempTrackInfoCollection.Count - 1
                 Dim trackInfo = tempTrackInfoCollection.Item(intIndex)
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Update Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' "0" keeps CInt below from throwing on an empty TrackID.
                     If trackInfo.TrackSetting.TrackID Is Nothing OrElse trackInfo.TrackSetting.TrackID.Equals("") Then
                         trackInfo.TrackSetting.TrackID = "0"
@@ -444,7 +444,7 @@ Namespace SdkLibV71.Converter
             Dim registTrackInfoCollection As CTrackInfoCollection = New CTrackInfoCollection
             For intIndex As Integer = 0 To tempTrackInfoCollection.Count - 1
                 Dim trackInfo = tempTrackInfoCollection.Item(intIndex)
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If trackInfo.TrackSetting.TrackID Is Nothing OrElse trackInfo.TrackSetting.TrackID.Equals("") Then
                         trackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -476,7 +476,7 @@ Namespace SdkLibV71.Converter
             Dim deleteUserCollection As CUserInfoCollection = New CUserInfoCollection
             For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                 Dim userInfo = tempUserInfoCollection.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Delete AndAlso _
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso _
                    userInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso _
                    Not userInfo.AuthUserSetting.AuthNo.Equals("") AndAlso _
                    Not userInfo.AuthUserSetting.AuthNo.Equals("0") Then
@@ -501,7 +501,7 @@ Namespace SdkLibV71.Converter
             Dim b02UserBoxList As CUserBoxList
             For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                 Dim userInfo = tempUserInfoCollection.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Delete AndAlso _
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso _
                    userInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso _
                    Not userInfo.AuthUserSetting.AuthNo.Equals("") AndAlso _
                    Not userInfo.AuthUserSetting.AuthNo.Equals("0") Then
@@ -530,7 +530,7 @@ Namespace SdkLibV71.Converter
             Dim b02UserBoxList As CUserBoxList
             For intIndex As Integer = 0 To tempTrackInfoCollection.Count - 1
                 Dim trackInfo = tempTrackInfoCollection.Item(intIndex)
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete AndAlso _
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso _
                    trackInfo.TrackSetting.TrackID IsNot Nothing AndAlso _
                    Not trackInfo.TrackSetting.TrackID.Equals("") AndAlso _
                    Not trackInfo.TrackSetting.TrackID.Equals("0") Then
@@ -558,7 +558,7 @@ Namespace SdkLibV71.Converter
             Dim registTrackInfoCollection As CTrackInfoCollection = New CTrackInfoCollection
             For intIndex As Integer = 0 To tempTrackInfoCollection.Count - 1
                 Dim trackInfo = tempTrackInfoCollection.Item(intIndex)
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Delete AndAlso _
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso _
                    trackInfo.TrackSetting.TrackID IsNot Nothing AndAlso _
                    Not trackInfo.TrackSetting.TrackID.Equals("") AndAlso _
                    Not trackInfo.TrackSetting.TrackID.Equals("0") Then
@@ -618,7 +618,7 @@ Namespace SdkLibV71.Converter
             Dim freeBoxList As ArrayList = existBoxList.GetEmptyBoxId(appendUserList.Count, bulletinBoardBoxIDList)
             For intIndex As Integer = 0 To appendUserList.Count - 1
                 Dim userInfo As CUserInfo = appendUserList.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' A box is made when there is no box limit, or when the limit is on with a
                     ' LimitValue above 0.
                     If Not userInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn _
@@ -657,11 +657,11 @@ Namespace SdkLibV71.Converter
         ''' set whatever mode AfterAuthSetting holds. AfterAuthSetting itself is not changed.
         ''' </summary>
         Public Shared Sub ForceChangeForFromAddress(ByVal OperationLevel As COperationLevel, ByVal BeforeAuthSetting As CAuthSetting, ByVal AfterAuthSetting As CAuthSetting)
-            If BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserSelect OrElse _
-                BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.LocalDeviceAuth OrElse _
-                BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.IcCardAuth Then
+            If BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth OrElse _
+                BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuthAndTrack OrElse _
+                BeforeAuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer Then
                 Select Case AfterAuthSetting.SimpleAuthenticateMode
-                    Case CAuthSetting.EAuthModeSimple.ExternalServerAuth, CAuthSetting.EAuthModeSimple.DeviceAuth
+                    Case CAuthSetting.EAuthModeSimple.MiddleServer, CAuthSetting.EAuthModeSimple.UserAuth
                         '何もしない
                 End Select
                 OperationLevel.FromAddressLock2 = "PriorityUserAddr"
@@ -699,7 +699,7 @@ Namespace SdkLibV71.Converter
                     trackInfo.TrackSetting.TrackID = "0"
                 Else
                     Select Case CType(trackInfo.EditFlag, CEnumDefine.EEditFlag)
-                        Case CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.NoChange, CEnumDefine.EEditFlag.NoneSet, CEnumDefine.EEditFlag.None
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.NoChange, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered
                             'SDK側のキー再利用は想定せず。検索できなければスルー
                         Case Else
                             Continue For
@@ -717,7 +717,7 @@ Namespace SdkLibV71.Converter
             ' keeps it.
             For intIndex As Integer = 0 To tempTrackInfoCollection.Count - 1
                 Dim trackInfo = tempTrackInfoCollection.Item(intIndex)
-                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Update Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If trackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or trackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If trackInfo.TrackSetting.TrackID = "0" AndAlso maxEntryTrack.Count > 0 Then
                         trackInfo.TrackSetting.TrackID = maxEntryTrack(0).ToString
                         maxEntryTrack.RemoveAt(0)
@@ -775,7 +775,7 @@ Namespace SdkLibV71.Converter
                     userInfo.AuthUserSetting.AuthNo = "0"
                 Else
                     Select Case CType(userInfo.EditFlag, CEnumDefine.EEditFlag)
-                        Case CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.NoChange, CEnumDefine.EEditFlag.NoneSet, CEnumDefine.EEditFlag.None
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.NoChange, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered
                             'SDK側のキー再利用は想定せず。検索できなければスルー
                         Case Else
                             Continue For
@@ -789,11 +789,11 @@ Namespace SdkLibV71.Converter
             For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                 needRegist = True
                 userInfo = tempUserInfoCollection.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' Every Add entry gets a pool number, even if it already has an AuthNo. If the
                     ' pool is empty, an Add entry keeps its own number and entries at "0" stay
                     ' "0".
-                    If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") OrElse userInfo.AuthUserSetting.AuthNo = "0" OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") OrElse userInfo.AuthUserSetting.AuthNo = "0" OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         If maxEntryUser.Count > 0 Then
                             userInfo.AuthUserSetting.AuthNo = maxEntryUser(0).ToString
                             maxEntryUser.RemoveAt(0)
@@ -849,7 +849,7 @@ Namespace SdkLibV71.Converter
                 registUserCollection = New CUserInfoCollection
                 For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                     userInfo = tempUserInfoCollection.Item(intIndex)
-                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         preUserInfo = device.DeviceDataB02VLAN.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
                         ' A Nothing password is left as it is and the user is still listed.
                         If (preUserInfo IsNot Nothing) AndAlso (userInfo.AuthUserSetting.Password IsNot Nothing) Then
@@ -865,7 +865,7 @@ Namespace SdkLibV71.Converter
                 registUserCollection = New CUserInfoCollection
                 For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                     userInfo = tempUserInfoCollection.Item(intIndex)
-                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         preUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(userInfo.AuthUserSetting.AuthNo))
                         If (preUserInfo IsNot Nothing) AndAlso (userInfo.AuthUserSetting.Password IsNot Nothing) Then
                             If userInfo.AuthUserSetting.Password.Equals(preUserInfo.AuthUserSetting.Password) Then
@@ -926,7 +926,7 @@ Namespace SdkLibV71.Converter
                     userInfo.AuthUserSetting.AuthNo = "0"
                 Else
                     Select Case CType(userInfo.EditFlag, CEnumDefine.EEditFlag)
-                        Case CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.NoChange, CEnumDefine.EEditFlag.NoneSet, CEnumDefine.EEditFlag.None
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.NoChange, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered
                             'SDK側のキー再利用は想定せず。検索できなければスルー
                         Case Else
                             Continue For
@@ -940,10 +940,10 @@ Namespace SdkLibV71.Converter
             For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                 needRegist = True
                 userInfo = tempUserInfoCollection.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' Add entries always take a new number from the pool. Users at "0" do too. If
                     ' the pool is empty they keep what they have.
-                    If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") OrElse userInfo.AuthUserSetting.AuthNo = "0" OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") OrElse userInfo.AuthUserSetting.AuthNo = "0" OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         If maxEntryUser.Count > 0 Then
                             userInfo.AuthUserSetting.AuthNo = maxEntryUser(0).ToString
                             maxEntryUser.RemoveAt(0)
@@ -996,7 +996,7 @@ Namespace SdkLibV71.Converter
             registUserCollection = New CUserInfoCollection
             For intIndex As Integer = 0 To tempUserInfoCollection.Count - 1
                 userInfo = tempUserInfoCollection.Item(intIndex)
-                If userInfo.EditFlag = CEnumDefine.EEditFlag.Add OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If userInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse userInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     If userInfo.AuthUserSetting.AuthNo Is Nothing OrElse userInfo.AuthUserSetting.AuthNo.Equals("") Then
                         userInfo.AuthUserSetting.AuthNo = "0"
                     End If

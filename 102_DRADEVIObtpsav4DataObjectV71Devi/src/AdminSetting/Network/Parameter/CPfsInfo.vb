@@ -19,6 +19,10 @@ Namespace AdminSetting.Network.Parameter
         Private myPreSharedKey As String
         Private myPreSharedKeyHex As String
         Private myKeyId As String
+        ' Whether the address's pre-shared key is in use (On/Off); the SdkLib clears the key fields
+        ' of an address whose key is off before it sends the IPsec setting. It starts On, so an
+        ' entry read without it keeps its key.
+        Private myPreSharedKeyEnable As String
         Private myCapsuleMode As String
 
 
@@ -58,6 +62,7 @@ Namespace AdminSetting.Network.Parameter
             myIpAddress = ""
             myIpAddressRange = ""
             myKeyId = ""
+            myPreSharedKeyEnable = PerfectForwardSecrecy_On
         End Sub
 
         Public Property Index() As String
@@ -168,6 +173,15 @@ Namespace AdminSetting.Network.Parameter
             End Set
         End Property
 
+        Public Property PreSharedKeyEnable() As String
+            Get
+                Return myPreSharedKeyEnable
+            End Get
+            Set(ByVal value As String)
+                myPreSharedKeyEnable = value
+            End Set
+        End Property
+
         Public Property CapsuleMode() As String
             Get
                 Return myCapsuleMode
@@ -197,6 +211,7 @@ Namespace AdminSetting.Network.Parameter
                 .IpAddress = Me.IpAddress
                 .IpAddressRange = Me.IpAddressRange
                 .KeyId = Me.KeyId
+                .PreSharedKeyEnable = Me.PreSharedKeyEnable
             End With
             Return tmp
         End Function
@@ -246,6 +261,9 @@ Namespace AdminSetting.Network.Parameter
                 If Me.KeyId.Equals(.KeyId) = False Then
                     Return False
                 End If
+                If Not String.Equals(Me.PreSharedKeyEnable, .PreSharedKeyEnable) Then
+                    Return False
+                End If
             End With
             Return True
         End Function
@@ -282,6 +300,18 @@ Namespace AdminSetting.Network.Parameter
                 Else
                     myPerfectForwardSecrecy = PerfectForwardSecrecy_Off
                 End If
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' PreSharedKeyEnable as a flag, read and written as IsPerfectForwardSecrecy.
+        ''' </summary>
+        <XmlIgnore()> Public Property IsPreSharedKeyEnable() As Boolean
+            Get
+                Return myPreSharedKeyEnable = PerfectForwardSecrecy_On
+            End Get
+            Set(ByVal Value As Boolean)
+                myPreSharedKeyEnable = If(Value, PerfectForwardSecrecy_On, PerfectForwardSecrecy_Off)
             End Set
         End Property
     End Class
