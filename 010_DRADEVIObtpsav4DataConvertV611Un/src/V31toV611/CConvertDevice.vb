@@ -84,20 +84,20 @@ Public Class CCommon
     As v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag
         ' Maps each V31 flag to the V611 flag of the same name, including the Chagnge spelling.
         Select Case objEditFlag
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Read
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Read
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NONE
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Chagnge
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Chagnge
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Copy
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Read_Add
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Read_Add
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         ' An unmatched value returns Nothing, which for this enum is its zero value.

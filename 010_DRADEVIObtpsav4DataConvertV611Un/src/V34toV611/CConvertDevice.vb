@@ -1,4 +1,4 @@
-Imports BT = DRADEVIO.bt.psa.v4
+Imports BTv4 = DRADEVIO.bt.psa.v4
 Imports I61 = DRADEVIO.bt.psa.v4.DataObjectV611.Device
 Imports B61 = DRADEVIO.bt.psa.v4.BackupV611.MfpData
 Imports IP61 = DRADEVIO.bt.psa.v4.DataObjectV611
@@ -9,7 +9,7 @@ Namespace V34toV611
 		'''<summary>
 		'''V34(DataObject) --> V611(DataObject)の変換
 		'''<summary>
-		Public Shared Function DevicetoV611(ByVal _Device As BT.DataObjectV34.CDevice) As IP61.CDevice
+		Public Shared Function DevicetoV611(ByVal _Device As BTv4.DataObjectV34.CDevice) As IP61.CDevice
 			' Only the identity fields are copied into a new object.
 			Dim retDevice As New IP61.CDevice
 			With retDevice
@@ -26,7 +26,7 @@ Namespace V34toV611
 		'''<summary>
 		'''V34(DataObject) --> V611(DataObject)の変換 (マスタをデバイスへ反映するための変換)
 		'''<summary>
-		Public Shared Function DataDatatoV611(ByVal source As BT.DataObjectV34.Device.CDeviceData, ByVal oAppOption As psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption) As IP61.Device.CDeviceData
+		Public Shared Function DataDatatoV611(ByVal source As BTv4.DataObjectV34.Device.CDeviceData, ByVal oAppOption As psa.v2.Plugin.InterfaceDefine.AppOption.CAppOption) As IP61.Device.CDeviceData
 			Dim dest As New IP61.Device.CDeviceData()
             '***** CAddress *****
             dest.Address = New IP61.Device.CAddress()
@@ -61,24 +61,24 @@ Namespace V34toV611
 			''' </summary>
 			''' <param name="enmEditFlag"></param>
 			''' <remarks></remarks>
-			Public Shared Function GetEditFlag(ByVal objEditFlag As BT.DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As BT.DataObjectV611.Device.Common.CEnumDefine.EEditFlag
+			Public Shared Function GetEditFlag(ByVal objEditFlag As BTv4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As BTv4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag
 				' A value not listed below matches no case and returns the default (zero) value of
 				' the V611 enum.
 				Select Case objEditFlag
-					Case BT.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Created
-						Return BT.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Created
-					Case BT.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-						Return BT.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
-					Case BT.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
-						Return BT.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
-					Case BT.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
-						Return BT.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
-					Case BT.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotMatch
-						Return BT.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotMatch
-					Case BT.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.CreatedError
-						Return BT.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.CreatedError
-					Case BT.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UpdatedError
-						Return BT.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.UpdatedError
+				    Case BTv4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+				        Return BTv4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Case BTv4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+				        Return BTv4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Case BTv4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+				        Return BTv4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Case BTv4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+				        Return BTv4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Case BTv4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				        Return BTv4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Case BTv4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+				        Return BTv4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Case BTv4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				        Return BTv4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 				End Select
 			End Function
 			'''<summary>
@@ -110,7 +110,7 @@ Namespace V34toV611
 			'''<summary>
 			'''V34(BackupData) --> V611(BackupData)の変換
 			'''<summary>
-			Public Shared Function ConvertItem(ByVal source As BT.BackupV34.MfpData.DeviceManagement.CBackupDeviceManagementInfo, _
+			Public Shared Function ConvertItem(ByVal source As BTv4.BackupV34.MfpData.DeviceManagement.CBackupDeviceManagementInfo, _
 												   ByRef dest As B61.DeviceManagement.CBackupDeviceManagementInfo) As B61.DeviceManagement.CBackupDeviceManagementInfo
 				' dest is created when Nothing and returned. The source is not read.
 				If (dest Is Nothing) Then
@@ -131,7 +131,7 @@ Namespace V34toV611
 			'''<summary>
 			'''V34(DataObject) --> V61(DataObject)の変換
 			'''<summary>
-			Public Shared Function ConvertItem(ByVal source As BT.DataObjectV34.Device.UserAuth.CAuthSetting, _
+			Public Shared Function ConvertItem(ByVal source As BTv4.DataObjectV34.Device.UserAuth.CAuthSetting, _
 												ByRef dest As I61.UserAuth.CAuthSetting) As I61.UserAuth.CAuthSetting
 				Dim i As Integer = 0
 
@@ -371,7 +371,7 @@ Namespace V34toV611
 				Return dest
 			End Function
 
-			Public Shared Function ConvertList(ByVal source As BT.DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo, _
+			Public Shared Function ConvertList(ByVal source As BTv4.DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo, _
 												  ByRef dest As I61.UserAuth.Parameter.CActiveDirectoryDomainInfo) As I61.UserAuth.Parameter.CActiveDirectoryDomainInfo
 				If (dest Is Nothing) Then
 					dest = New I61.UserAuth.Parameter.CActiveDirectoryDomainInfo
@@ -385,7 +385,7 @@ Namespace V34toV611
 				Return dest
 			End Function
 
-			Public Shared Function ConvertList(ByVal source As BT.DataObjectV34.Device.UserAuth.Parameter.CServerSetting) As I61.UserAuth.Parameter.CAuthenticationServerInfo
+			Public Shared Function ConvertList(ByVal source As BTv4.DataObjectV34.Device.UserAuth.Parameter.CServerSetting) As I61.UserAuth.Parameter.CAuthenticationServerInfo
 				Dim authentication As New I61.UserAuth.Parameter.CAuthenticationServerInfo
 				With authentication
 					Select Case source.ServerType
@@ -417,7 +417,7 @@ Namespace V34toV611
 
 			End Function
 
-			Public Shared Function ConvertList(ByVal source As BT.DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As I61.UserAuth.Parameter.CAuthenticationServerInfo
+			Public Shared Function ConvertList(ByVal source As BTv4.DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As I61.UserAuth.Parameter.CAuthenticationServerInfo
 
 				Dim authentication As New I61.UserAuth.Parameter.CAuthenticationServerInfo
 				With authentication
@@ -443,8 +443,8 @@ Namespace V34toV611
             Private Shared Sub SetEditFlag(ByRef enmEditFlag As I61.Common.CEnumDefine.EEditFlag)
                 ' Only NotMatch is changed, to Created. Every other flag is left as it is.
                 Select Case enmEditFlag
-                    Case I61.Common.CEnumDefine.EEditFlag.NotMatch
-                        enmEditFlag = I61.Common.CEnumDefine.EEditFlag.Created
+                    Case I61.Common.CEnumDefine.EEditFlag.Registered
+                        enmEditFlag = I61.Common.CEnumDefine.EEditFlag.Appended
                 End Select
             End Sub
 

@@ -5,20 +5,20 @@ Namespace AllToMonochrom.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag
             ' Each listed edit flag maps to the same value of the same enum.
             Select Case objEditFlag
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Original
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Original
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Password
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Password
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Reference
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Reference
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -19,26 +19,20 @@ Namespace V23toV53.Common
             ' Each member is matched by name. A value not listed here leaves the Select, and the
             ' function then returns the V53 enum's default (zero) value.
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_KEEP
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_KEEP
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_MODI
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_MODI
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEW
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEW
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_DEL
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_DEL
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_SKIP
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_SKIP
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_SKIPWithKEEP
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_SKIPWithKEEP
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_SKIPWithDEL
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_SKIPWithDEL
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -417,8 +417,8 @@ Public Class CAuthSetting
         ' result back to the argument passed.
         Select Case enmEditFlag
 
-            Case bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                enmEditFlag = bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Added
+            Case bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
 
         End Select
     End Sub

@@ -15,28 +15,20 @@ Namespace V30toV53.Common
             ' Each V30 edit flag maps to the V53 member of the same name. A value outside these
             ' cases matches nothing and the function returns the enum's zero value.
             Select Case objEditFlag
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ColorConTypeChange
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ColorConTypeChange
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Method
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Method
-
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoMethod
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoMethod
-
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

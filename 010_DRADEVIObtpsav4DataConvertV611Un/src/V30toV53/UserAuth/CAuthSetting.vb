@@ -354,8 +354,8 @@ Namespace V30toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ColorConTypeChange
-                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
     End Class

@@ -63,7 +63,7 @@ Public Class CAbbr
                 ' is Delete or Update. These are the slots that get reused.
                 For intNum = intStartIndex To destList.Count - 1
                     Select Case destList.Item(intNum).EditFlag
-                        Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete, v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element per match, so intIndex holds exactly
                             ' intCount positions.
                             ReDim Preserve intIndex(intCount)
@@ -79,7 +79,7 @@ Public Class CAbbr
                     ' modes use no slot.
                     For Each original As v3.DataObjectV30.Device.Address.CAbbr In sourceList
                         Select Case original.EditFlag
-                            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoEdit, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '   暗号化avoBoxとUSBMemory機能を除く
                                 If IsEnableSendMode(original) Then
                                     ' The slot object is overwritten in place, including its
@@ -113,9 +113,9 @@ Public Class CAbbr
 
         ' Any send mode value other than these three counts as convertible.
         Select Case source.WhatIsMySendMode()
-            Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.AvoBox, _
-                 v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.EncryptAvoBox, _
-                 v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.UsbMemory
+            Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -11,20 +11,20 @@ Namespace V30toV611.Common
             ' Maps each V30 edit flag to the V611 value of the same name. A value not listed falls
             ' through, and the function then returns the enum's default value.
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SELIALIZE
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.SELIALIZE
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.KEEP
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.KEEP
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE_SHORTCUT
-                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DELETE_SHORTCUT
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
         ''' <summary>

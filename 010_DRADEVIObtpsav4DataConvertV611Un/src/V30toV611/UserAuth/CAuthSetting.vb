@@ -367,8 +367,8 @@ Namespace V30toV611.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.SELIALIZE
-                    enmEditFlag = v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

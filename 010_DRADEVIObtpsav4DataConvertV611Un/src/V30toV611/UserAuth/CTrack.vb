@@ -62,8 +62,8 @@ Namespace V30toV611.UserAuth
 
                         Select Case .Item(intLoop).EditFlag
 
-                            Case pv611.Common.CEnumDefine.EEditFlag.Add, _
-                                 pv611.Common.CEnumDefine.EEditFlag.Update
+                            Case pv611.Common.CEnumDefine.EEditFlag.Appended, _
+                                 pv611.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' intWork grows by one per match and keeps destList positions in
                                 ' ascending order. For example, start 2 with Add at 3 and Update
@@ -82,9 +82,9 @@ Namespace V30toV611.UserAuth
 
                             Select Case source.EditFlag
 
-                                Case pv30.Common.CEnumDefine.EEditFlag.None, _
-                                     pv30.Common.CEnumDefine.EEditFlag.Add, _
-                                     pv30.Common.CEnumDefine.EEditFlag.Update
+                                Case pv30.Common.CEnumDefine.EEditFlag.Registered, _
+                                     pv30.Common.CEnumDefine.EEditFlag.Appended, _
+                                     pv30.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Pairing is by order alone: the n-th source item flagged
                                     ' None, Add or Update overwrites the n-th collected destList
@@ -127,7 +127,7 @@ Namespace V30toV611.UserAuth
                     .TrackCounter = New pv611.UserAuth.Parameter.CTrackCounter
                     With .TrackCounter
                         .TrackID = source.TrackCounter.TrackID
-                        .TrackType = CType(source.TrackCounter.TrackType, pv611.UserAuth.Parameter.CEnumDefine.ETrackCountType)
+                        .TrackType = CType(source.TrackCounter.TrackType, String)
                     Dim intTempcount As Integer=0
                     ' Each counter list starts empty, so earlier entries on dest are dropped
                     ' rather than merged. Every source list must be non-null here.
@@ -177,9 +177,7 @@ Namespace V30toV611.UserAuth
 
             With dest
                 .TrackID = source.TrackID
-                ' CType maps enum members by numeric value, so the two ETrackType enums must share
-                ' underlying values. The same applies to the other enum casts in this class.
-                .TrackType = CType(source.TrackType, pv611.UserAuth.Parameter.CEnumDefine.ETrackType)
+                .TrackType = CType(source.TrackType, String)
                 .TrackName = source.TrackName
                 .TrackInfo = source.TrackInfo
                 .EnableTrackPassword = source.EnableTrackPassword
@@ -261,8 +259,8 @@ Namespace V30toV611.UserAuth
             End If
 
             With dest
-                ' The counter type is carried over by numeric value; Count is copied unchanged.
-                .CounterType = CType(source.CounterType, pv611.UserAuth.Parameter.CEnumDefine.ECounterType)
+                ' The counter type and Count are copied unchanged.
+                .CounterType = CType(source.CounterType, String)
                 .Count = source.Count
             End With
 
@@ -276,7 +274,7 @@ Namespace V30toV611.UserAuth
             End If
 
             With dest
-                .SizeCode = CType(source.SizeCode, pv611.UserAuth.Parameter.CEnumDefine.ESizeCode)
+                .SizeCode = CType(source.SizeCode, String)
                 .Count = source.Count
             End With
             Return dest

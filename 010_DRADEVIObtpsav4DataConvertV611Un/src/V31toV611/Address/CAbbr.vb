@@ -44,7 +44,7 @@ Namespace V31toV611.Address
 				' collected and the method returns 0.
 				If intStartIndex < (.Count - 1) Then
 					For i = intStartIndex To .Count - 1
-						If .Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Added OrElse .Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Updated Then
+						If .Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended OrElse .Item(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified Then
 							' The index array grows by one element per match and stays Nothing
 							' when nothing matched. The intUpdateCount check below keeps it from
 							' being read in that case.
@@ -64,9 +64,9 @@ Namespace V31toV611.Address
 						Select Case v.EditFlag
 							' On the source side None_Updated also qualifies, while the
 							' destination scan above looks only for Added and Updated.
-							Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Added, _
-									DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Updated, _
-									DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None_Updated
+							Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
+									DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 								' Fax-only entries take no slot. This is the same filter
 								' CreateCollection uses, so both methods skip the same entries.
 								If IsEnableSendMode(v) Then
@@ -92,15 +92,15 @@ Namespace V31toV611.Address
 			' Only these three fax modes return False. Every other mode returns True, including
 			' the direct and quick fax modes and any mode not listed.
 			Select Case source.WhatIsMySendMode
-				Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.Fax_Normal, _
-					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.Fax_Paging_Input, _
-					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.Fax_Paging_Direct				        '2:Fax送信
+				Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered				        '2:Fax送信
 					Return False
-				Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.BoxID_Normal, _
-					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.Fax_Normal_Direct, _
-					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.Fax_Quick_Direct, _
-					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.Ifax_Normal, _
-					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.Ifax_Detail					        '4:BOX番号則,6.IFax送信,7.IFax詳細
+				Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered					        '4:BOX番号則,6.IFax送信,7.IFax詳細
 					Return True
 				Case Else		'SendModeType.NotSend,SendModeType.PC_Share,SendModeType.NotSet 3:なし、5:未設定、6:パソコン個別設定
 					Return True

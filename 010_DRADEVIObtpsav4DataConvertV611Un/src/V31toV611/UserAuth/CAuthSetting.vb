@@ -354,8 +354,8 @@ Public Class CAuthSetting
         ' Only Copy is changed, to Read; every other flag is left as it is. Passing the EditFlag
         ' property ByRef works because VB copies the result back through the setter.
         Select Case enmEditFlag
-            Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Copy
-                enmEditFlag = v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Read
+            Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
 
     End Sub

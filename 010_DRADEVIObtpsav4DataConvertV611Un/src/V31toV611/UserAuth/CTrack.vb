@@ -41,9 +41,9 @@ Public Class CTrack
                 '変換先内でEditかNewとなっているインデックスを調べ、リストに入れる
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case EEditFlag.eEdit
+                        Case EEditFlag.Modified
                             ' Do Nothing 
-                        Case EEditFlag.eNew
+                        Case EEditFlag.Appended
                             ' Do Nothing 
                         Case Else
                             '何もしない
@@ -60,11 +60,11 @@ Public Class CTrack
                     Dim sourceItem As v3.DataObjectV31.Device.UserAuth.CTrackInfo
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '何もしない
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eEdit,
-                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eNew,
-                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eNone
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Each non-deleted source item fills the next collected slot in
                                 ' order. The source must not hold more non-deleted items than
                                 ' there are collected slots. For example, with slots 3 and 5 and

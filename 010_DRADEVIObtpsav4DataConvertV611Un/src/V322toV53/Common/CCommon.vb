@@ -15,20 +15,20 @@ Namespace V322toV53.Common
             ' Maps each V322 flag to the V53 member of the same name; any other value returns the
             ' enum's default, its zero value.
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UpdateEntry
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateEntry
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.CreateEntry
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CreateEntry
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteEntry
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteEntry
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Dim editFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
                     Return editFlag

@@ -60,8 +60,8 @@ Public Class CAbbr
         If (intStartIndex < (destList.Count - 1)) Then
             For index = intStartIndex To (destList.Count - 1)
                 Select Case destList.Item(index).EditFlag
-                    Case V611Obj.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         V611Obj.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case V611Obj.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         V611Obj.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one for each matching slot. It stays Nothing when no
                         ' slot matches, which the existCellNum check below guards.
                         ReDim Preserve indexList(existCellNum)
@@ -77,9 +77,9 @@ Public Class CAbbr
                 ' skipped and use no slot.
                 For Each itemValue As V322Obj.Device.Address.CAbbr In sourceList
                     Select Case itemValue.EditFlag
-                        Case V322Obj.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             V322Obj.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                             V322Obj.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case V322Obj.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             V322Obj.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             V322Obj.Device.Common.CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(itemValue) Then
                                 ' The existing entry is passed as dest, so ConvertItem fills it
                                 ' instead of creating a new one. This also replaces the entry's
@@ -101,9 +101,9 @@ Public Class CAbbr
         Dim _bolRet As Boolean = True
 
         Select Case source.WhatIsMySendMode()
-            Case SendMode.FullColorFacsimileDirectTransmissionMode, _
-                 SendMode.FacsimileGatewayTransmissionMode, _
-                 SendMode.MailBoxTransmissionMode
+            Case SendMode.NotRegistered, _
+                 SendMode.NotRegistered, _
+                 SendMode.NotRegistered
                 _bolRet = False
             Case Else
                 _bolRet = True

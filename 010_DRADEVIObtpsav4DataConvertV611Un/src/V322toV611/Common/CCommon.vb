@@ -11,28 +11,20 @@ Namespace V322toV611.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
 
 			Select Case objEditFlag
-
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-					Return CEnumDefine.EEditFlag.Update
-
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-					Return CEnumDefine.EEditFlag.Add
-
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return CEnumDefine.EEditFlag.Delete
-
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.SshDelete
-					Return CEnumDefine.EEditFlag.SshDelete
-
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.SshAdd
-					Return CEnumDefine.EEditFlag.SshAdd
-
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.SshDeleteAll
-					Return CEnumDefine.EEditFlag.SshDeleteAll
-
-				Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.COACert
-					Return CEnumDefine.EEditFlag.COACert
-
+			    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return CEnumDefine.EEditFlag.OnErrorDuplicate
 				Case Else
 
 

@@ -372,8 +372,8 @@ Namespace V322toV611.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
             Select Case (enmEditFlag)
-                Case CEnumDefine.EEditFlag.SshAdd
-                    enmEditFlag = CEnumDefine.EEditFlag.Update
+                Case CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = CEnumDefine.EEditFlag.Modified
                     Exit Select
             End Select
         End Sub

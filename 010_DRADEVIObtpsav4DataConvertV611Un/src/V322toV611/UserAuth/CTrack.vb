@@ -37,9 +37,9 @@ Namespace V322toV611.UserAuth
 				If (intStartIndex < .Count - 1) Then
 					For index = intStartIndex To .Count - 1
 						Select Case (.Item(index).EditFlag)
-							Case (DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete) 'Delete
+							Case (DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted) 'Delete
 								'dc.delete" >削除</option>
-							Case (DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add) 'Add
+							Case (DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended) 'Add
 								'dc.add" >追加</option>
 							Case Else
 								Continue For
@@ -55,11 +55,11 @@ Namespace V322toV611.UserAuth
 					If (0 < targetCount) Then
 						For Each itemSource As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
 							Select Case (itemSource.EditFlag)
-								Case (DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Default) 'Default:デフォルト(未保存)
+								Case (DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered) 'Default:デフォルト(未保存)
 									'dc.undefinition" >未定義</option>
-								Case (DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit) 'EditExecute:変更あり
+								Case (DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified) 'EditExecute:変更あり
 									'dc.changes" >変更あり</option>
-								Case (DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoEdit) 'NoEdit:変更なし(未保存)
+								Case (DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered) 'NoEdit:変更なし(未保存)
 									'dc.nochanges" >変更なし</option>
 								Case Else
 									Continue For

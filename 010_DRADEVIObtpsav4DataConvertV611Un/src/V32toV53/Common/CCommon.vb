@@ -12,28 +12,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Copy
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Copy
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.self_Registration
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.self_Registration
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Trackkey_Add
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Trackkey_Add
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Trackkey_Delete
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Trackkey_Delete
-
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
                 Return Nothing
         End Select

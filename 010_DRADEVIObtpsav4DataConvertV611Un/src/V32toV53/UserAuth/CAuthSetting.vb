@@ -368,8 +368,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
 
         Select Case enmEditFlag
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.self_Registration
-                enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 
     End Sub

@@ -57,7 +57,7 @@ Namespace V32toV611.Address
             If intStartIndex < destList.Count - 1 Then
                 For intCount = intStartIndex To destList.Count - 1
                     Select Case destList.Item(intCount).EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Input
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                             '編集項目を設定
                             ReDim Preserve array(intIndex)
                             array(intIndex) = intCount
@@ -71,7 +71,7 @@ Namespace V32toV611.Address
                     ' entries, so such source entries must not outnumber the collected slots.
                     For Each p As DataObjectV32.Device.Address.CAbbr In sourceList
                         Select Case p.EditFlag
-                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'バージョンによって、選択不可なボタンはインポートデータに含めない。
                                 If IsEnableSendMode(p) Then
                                     'バージョン4には編集モードは一つしかない。バージョン3の場合、各モードを行う
@@ -92,7 +92,7 @@ Namespace V32toV611.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV32.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV32.Device.Common.CEnumDefine.SendModeType.IFax, _
-                        DataObjectV32.Device.Common.CEnumDefine.SendModeType.IPFax, _
+                        DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                         DataObjectV32.Device.Common.CEnumDefine.SendModeType.Fax
                     Return False
                 Case Else

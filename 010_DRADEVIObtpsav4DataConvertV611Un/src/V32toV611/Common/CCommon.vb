@@ -12,27 +12,20 @@ Public Class CCommon
         ' matter. A value not listed here leaves the Select without a Return, and the function
         ' then yields the enum's default, zero.
         Select Case objEditFlag
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Mod
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Mod
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.BackupNone
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.BackupNone
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Sort
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Sort
-
-            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddDel
-                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.AddDel
-
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -379,8 +379,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag)
         ' Only BackupNone is changed, to Add; every other flag is left as it is.
         Select Case enmEditFlag
-            Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.BackupNone
-                enmEditFlag = v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
+            Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 

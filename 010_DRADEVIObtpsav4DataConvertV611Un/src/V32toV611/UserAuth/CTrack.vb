@@ -43,8 +43,8 @@ Namespace V32toV611.UserAuth
                     ' Only records already flagged Add or Modify are collected as targets, in list
                     ' order.
                     Select Case destList.Item(i).EditFlag
-                        Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' Grows the array by one slot per hit, so index ends with exactly
                             ' intCount entries.
@@ -63,9 +63,9 @@ Namespace V32toV611.UserAuth
                     ' The first such source record goes to the first target slot, and so on.
                     For Each sourceItem As v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Copy, _
-                                 v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ConvertItem(sourceItem, destList.Item(index(intMoveCount)))
                                 intMoveCount = intMoveCount + 1

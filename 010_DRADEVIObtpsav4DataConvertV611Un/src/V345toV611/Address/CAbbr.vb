@@ -58,8 +58,8 @@ Public Class CAbbr
             'コピー対象データの比較インデックスの取得
             For I = intStartIndex To destList.Count - 1
                 Select Case destList(I).EditFlag
-                    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EditItem, _
-                    DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EditData
+                    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                    DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' intPoint grows by one element per hit and keeps the earlier indices.
                         ReDim Preserve intPoint(intChCount)
                         intPoint(intChCount) = I
@@ -75,9 +75,9 @@ Public Class CAbbr
                     ' Source flags FieldA, FieldB and EditItem count as edited. Entries with other
                     ' flags are not copied and do not use up a slot.
                     Select Case srcData.EditFlag
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.FieldA, _
-                        DataObjectV345.Device.Common.CEnumDefine.EEditFlag.FieldB, _
-                        DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EditItem
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                             '変更されているならば
                             If IsEnableSendMode(srcData) = True Then
                                 'コピー
@@ -109,11 +109,11 @@ Public Class CAbbr
 
         '送信モードチェック
         Select Case source.WhatIsMySendMode
-            Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Disable
+            Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 isEnable = False
             Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Fax
                 isEnable = False
-            Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Undefine
+            Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 isEnable = False
         End Select
 

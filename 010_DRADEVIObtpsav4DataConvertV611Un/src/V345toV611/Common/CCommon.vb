@@ -6,20 +6,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Both
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Both
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Compare
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Compare
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Clear
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Clear
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NonEdit
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NonEdit
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Ignore
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Ignore
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

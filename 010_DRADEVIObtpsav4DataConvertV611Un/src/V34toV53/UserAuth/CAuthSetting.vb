@@ -149,9 +149,9 @@ Namespace V34toV53.UserAuth
                             Next
                         End If
                     End With
-                    With .TrackMode
-                        .TrackType = source.TrackMode.TrackType
-                    End With
+                End With
+                With .TrackMode
+                    .TrackType = source.TrackMode.TrackType
                 End With
 
                 ' 認証モード（公共ユーザー設定）
@@ -340,8 +340,8 @@ Namespace V34toV53.UserAuth
             ' Only UnRegister is rewritten, to Delete. A property passed here ByRef is written
             ' back after the call, so the entry's own flag changes.
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UnRegister
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
         End Sub
 

@@ -62,8 +62,8 @@ Namespace V34toV611.Address
                         ' The array grows by one per match and holds dest positions in ascending
                         ' order. Example: with intStartIndex 3 and flags NORMAL, ADD, MODIFY,
                         ' NORMAL at positions 3 to 6, the array becomes {4, 5}.
-                        Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.ADD _
-                                , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                        Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' 該当する場合（初期化されていないはじめはM$P$）
                             ReDim Preserve intEditContainer(intEditCount)
@@ -89,9 +89,9 @@ Namespace V34toV611.Address
                         ' returned.
                         Select Case objSrc.EditFlag
                                 ' 追加、移動のものを複写
-                            Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NORMAL _
-                                            , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD _
-                                            , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                            , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                            , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 上の三つのパターンについては更新されない
                                 If CAbbr.IsEnableSendMode(objSrc) Then
                                     ' ConvertItem writes into the existing dest object, so the
@@ -120,9 +120,9 @@ Namespace V34toV611.Address
             ' Any send mode other than these three, including values not listed, counts as
             ' supported.
             Select Case source.WhatIsMySendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.CSVFILE _
-                        , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.SubNetFAX _
-                        , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.ECT2
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                        , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                        , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

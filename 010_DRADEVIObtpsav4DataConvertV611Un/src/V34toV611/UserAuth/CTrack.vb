@@ -42,8 +42,8 @@ Public Class CTrack
 
                     Select Case .Item(i).EditFlag
 
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 
                             ' The array grows by one per matching slot, so slots are listed in
@@ -66,9 +66,9 @@ Public Class CTrack
                         ' no slot.
                         Select Case sourceItem.EditFlag
 
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The existing destination object is filled in place, so it keeps
                                 ' its position, and its EditFlag is replaced by the one mapped

@@ -62,8 +62,8 @@ Namespace V401toV611.Address
 #Region "[LQ-239]変更有線のみコピー対策"
                         'Commonの最初で全データをコピーしているため追加、変更以外は処理をスキップ
                         Select Case .Item(intCount).EditFlag
-                            Case Unity611.Common.CEnumDefine.EEditFlag.Add
-                            Case Unity611.Common.CEnumDefine.EEditFlag.Modify
+                            Case Unity611.Common.CEnumDefine.EEditFlag.Appended
+                            Case Unity611.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -82,9 +82,9 @@ Namespace V401toV611.Address
                                 ' Delete is accepted on the source side but never selects a
                                 ' destination slot. A deleted source entry still uses up the next
                                 ' slot.
-                                Case USA610.Common.CEnumDefine.EEditFlag.Add, _
-                                     USA610.Common.CEnumDefine.EEditFlag.Delete, _
-                                     USA610.Common.CEnumDefine.EEditFlag.Modify
+                                Case USA610.Common.CEnumDefine.EEditFlag.Appended, _
+                                     USA610.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     USA610.Common.CEnumDefine.EEditFlag.Modified
 
                                     'Dam Serverを宛先履歴から取り除く。
                                     If IsEnableSendMode(objSrc) Then
@@ -119,9 +119,9 @@ Namespace V401toV611.Address
             ' Returns False only for DamServer, DataHoming and InnerServer. Entries with those
             ' send modes are left out of CreateCollection and MoveCollection.
             Select Case source.WhatIsMySendMode()
-                Case USA610.Common.CEnumDefine.SendModeType.DamServer, _
-                     USA610.Common.CEnumDefine.SendModeType.DataHoming, _
-                     USA610.Common.CEnumDefine.SendModeType.InnerServer
+                Case USA610.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     USA610.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     USA610.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 ' This branch and Case Else both return True. Listing these modes does not change
                 ' the result; it only names them.

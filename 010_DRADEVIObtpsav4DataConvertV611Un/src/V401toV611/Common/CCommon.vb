@@ -16,20 +16,20 @@ Public Class CCommon
 		' Case Else without a Return, so the function yields Nothing, which is the zero value of
 		' the new EEditFlag.
 		Select Case objEditFlag
-			Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.[Add]
-				Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.[Add]
-			Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-				Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
-			Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-				Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-			Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit
-				Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit
-			Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Copy
-				Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Copy
-			Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Move
-				Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Move
-			Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddPrivate
-				Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.AddPrivate
+		    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+		        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+		    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+		        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+		    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+		        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+		    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+		        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+		    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+		        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+		    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+		        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+		    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+		        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			Case Else
 		End Select
 	End Function

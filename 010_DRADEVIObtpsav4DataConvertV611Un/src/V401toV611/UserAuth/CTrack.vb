@@ -48,7 +48,7 @@ Public Class CTrack
                 ' other flag are skipped and keep their position.
                 Select Case .Item(ii).EditFlag
                 Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                     DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NoChange
+                     DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                         ReDim Preserve iArrayIndex(iisize)
                         iArrayIndex(iisize) = ii
                         iisize = iisize + 1
@@ -57,8 +57,8 @@ Public Class CTrack
             If iisize > 0 Then
                 For Each source As DataObjectV401.Device.UserAuth.CTrackInfo In sourceList
                     Select Case source.EditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, _
-                     DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoChange, _
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
                      DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Each qualifying source item takes the next collected slot in order. If
                         ' more source items qualify than slots were found, iArrayIndex is read

@@ -360,8 +360,8 @@ Namespace V40toV53.UserAuth
         ''' </summary>
         Private Overloads Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.InvalidDeleteSetting
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteSetting
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
         End Sub
 

@@ -53,8 +53,8 @@ Namespace V40toV611.Address
                         ' Only slots flagged delete or modify are reused. Their indexes are
                         ' collected in ascending order from intStartIndex to the end.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.delete,
-                                 DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted,
+                                 DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve indexList(intCurrentIndex)
                                 indexList(intCurrentIndex) = i
                                 intCurrentIndex += 1
@@ -68,9 +68,9 @@ Namespace V40toV611.Address
                         ' do those that IsEnableSendMode rejects.
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.none,
-                                    DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.add,
-                                    DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.error
+                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                    DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                    DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
                                     If IsEnableSendMode(item) = True Then
                                         ' The slot object is updated in place, so any field
                                         ' ConvertItem does not write keeps its old value. The

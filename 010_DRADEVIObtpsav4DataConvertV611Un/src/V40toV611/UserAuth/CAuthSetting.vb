@@ -445,8 +445,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag)
 
         Select Case enmEditFlag
-            Case CEnumDefine.EEditFlag.Modify
-                enmEditFlag = CEnumDefine.EEditFlag.Add
+            Case CEnumDefine.EEditFlag.Modified
+                enmEditFlag = CEnumDefine.EEditFlag.Appended
 
         End Select
 

@@ -48,7 +48,7 @@ Public Class CTrack
 					Select Case .Item(i).EditFlag
 						' Only slots marked Modify or Delete in destList can be reused. Their
 						' positions are kept in ascending order.
-						Case CommonDO.CEnumDefine.EEditFlag.Modify, CommonDO.CEnumDefine.EEditFlag.Delete
+						Case CommonDO.CEnumDefine.EEditFlag.Modified, CommonDO.CEnumDefine.EEditFlag.Deleted
 							'変換対象のインデックスをリストに格納する
 							ReDim Preserve index(lngProcCount)
 							index(lngProcCount) = i
@@ -65,7 +65,7 @@ Public Class CTrack
 							' Matching source items fill the collected slots in order. For
 							' example, with slots {2, 5} the first such item overwrites
 							' destList(2) and the second overwrites destList(5).
-							Case SASDO.Common.CEnumDefine.EEditFlag.Create, SASDO.Common.CEnumDefine.EEditFlag.None, SASDO.Common.CEnumDefine.EEditFlag.Deleted
+							Case SASDO.Common.CEnumDefine.EEditFlag.Appended, SASDO.Common.CEnumDefine.EEditFlag.Registered, SASDO.Common.CEnumDefine.EEditFlag.Deleted
 								ConvertItem(item, .Item(index(idx)))
 								idx = idx + 1
 						End Select

@@ -42,8 +42,8 @@ Public Class CAbbr
         'アドレス帳に追加するオブジェクトの位置を保持する
         For intIndex = intStartIndex To (destList.Count - 1) Step 1
             Select Case destList.Item(intIndex).EditFlag
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, _
-                     DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case Else
                     Continue For
             End Select
@@ -62,7 +62,7 @@ Public Class CAbbr
                 ' Only source entries flagged Add, Delete or Edit are moved. Unchanged entries are
                 ' skipped and use up no slot.
                 Select Case item.EditFlag
-                    Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                         If IsEnableSendMode(item) = True Then
                             ' The slot's EditFlag was already read above, so it is not Nothing and
                             ' ConvertItem overwrites its fields in place. Fields ConvertItem does

@@ -12,27 +12,20 @@ Namespace V41toV611.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As SrcCommon.CEnumDefine.EEditFlag) As DestCommon.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case SrcCommon.CEnumDefine.EEditFlag.Add
-                    Return DestCommon.CEnumDefine.EEditFlag.Add
-
-                Case SrcCommon.CEnumDefine.EEditFlag.Normal
-                    Return DestCommon.CEnumDefine.EEditFlag.Normal
-
-                Case SrcCommon.CEnumDefine.EEditFlag.Delete
-                    Return DestCommon.CEnumDefine.EEditFlag.Delete
-
-                Case SrcCommon.CEnumDefine.EEditFlag.ManualCharge
-                    Return DestCommon.CEnumDefine.EEditFlag.ManualCharge
-
-                Case SrcCommon.CEnumDefine.EEditFlag.TimeCharge
-                    Return DestCommon.CEnumDefine.EEditFlag.TimeCharge
-
-                Case SrcCommon.CEnumDefine.EEditFlag.NormalError
-                    Return DestCommon.CEnumDefine.EEditFlag.NormalError
-
-                Case SrcCommon.CEnumDefine.EEditFlag.Update
-                    Return DestCommon.CEnumDefine.EEditFlag.Update
-
+                Case SrcCommon.CEnumDefine.EEditFlag.Modified
+                    Return DestCommon.CEnumDefine.EEditFlag.Modified
+                Case SrcCommon.CEnumDefine.EEditFlag.Appended
+                    Return DestCommon.CEnumDefine.EEditFlag.Appended
+                Case SrcCommon.CEnumDefine.EEditFlag.Deleted
+                    Return DestCommon.CEnumDefine.EEditFlag.Deleted
+                Case SrcCommon.CEnumDefine.EEditFlag.Registered
+                    Return DestCommon.CEnumDefine.EEditFlag.Registered
+                Case SrcCommon.CEnumDefine.EEditFlag.NotRegistered
+                    Return DestCommon.CEnumDefine.EEditFlag.NotRegistered
+                Case SrcCommon.CEnumDefine.EEditFlag.OnError
+                    Return DestCommon.CEnumDefine.EEditFlag.OnError
+                Case SrcCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DestCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

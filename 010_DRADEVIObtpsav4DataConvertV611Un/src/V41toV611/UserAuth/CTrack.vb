@@ -38,9 +38,9 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         Case Else
                             '対象外
@@ -59,11 +59,11 @@ Public Class CTrack
                     For Each item As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
                         With item
                             Select Case .EditFlag
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NONE
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '(データなし)
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.INSERT
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 Case Else
                                     '対象外

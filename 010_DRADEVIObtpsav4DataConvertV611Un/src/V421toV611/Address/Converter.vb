@@ -57,8 +57,8 @@ Namespace V421toV611.Address
 
                     Select Case destList.Item(i).EditFlag
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one per match, so intReference holds exactly cnt
                             ' positions.
                             ReDim Preserve intReference(cnt)
@@ -78,9 +78,9 @@ Namespace V421toV611.Address
 
                             ' Source entries with any other edit flag are passed over and use up
                             ' no slot.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Entries with a sending mode the newer device cannot use also use
                                 ' up no slot.
@@ -113,10 +113,10 @@ Namespace V421toV611.Address
             ' The sending modes listed here are rejected. Any mode not listed is accepted.
             Select Case source.WhatIsMySendMode()
                 Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.Box, _
-                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.DeliveryServerMode, _
-                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.PublicData, _
-                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.ContentsDeliveryMode, _
-                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.AcsMode
+                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -51,21 +51,19 @@ Namespace V421toV611.Admin
                 dest = New DataObjectV611.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSetting
                 With dest
                     .IsEnable = sourceList.Item(j).IsEnable
-                    ' CType converts by underlying number, so the V421 and V611 enums must keep
-                    ' the same numeric values for the same meaning.
-                    .Week = CType(sourceList.Item(j).Week, EWeek)
+                    .Week = CType(sourceList.Item(j).Week, String)
 
                     ' OnTime and OffTime of the new setting must already exist when it is
                     ' constructed, because they are written through here.
                     With .OnTime
                         .Enable = sourceList.Item(j).OnTime.Enable
-                        .GmtDirection = CType(sourceList.Item(j).OnTime.GmtDirection, EGmtDirection)
+                        .GmtDirection = CType(sourceList.Item(j).OnTime.GmtDirection, String)
                         .Hour = sourceList.Item(j).OnTime.Hour
                         .Minute = sourceList.Item(j).OnTime.Minute
                     End With
                     With .OffTime
                         .Enable = sourceList.Item(j).OffTime.Enable
-                        .GmtDirection = CType(sourceList.Item(j).OffTime.GmtDirection, EGmtDirection)
+                        .GmtDirection = CType(sourceList.Item(j).OffTime.GmtDirection, String)
                         .Hour = sourceList.Item(j).OffTime.Hour
                         .Minute = sourceList.Item(j).OffTime.Minute
                     End With
@@ -84,13 +82,13 @@ Namespace V421toV611.Admin
                 .IsEnable = source.IsEnable
                 With .OnTime
                     .Enable = source.OnTime.Enable
-                    .GmtDirection = CType(source.OnTime.GmtDirection, EGmtDirection)
+                    .GmtDirection = CType(source.OnTime.GmtDirection, String)
                     .Hour = source.OnTime.Hour
                     .Minute = source.OnTime.Minute
                 End With
                 With .OffTime
                     .Enable = source.OffTime.Enable
-                    .GmtDirection = CType(source.OffTime.GmtDirection, EGmtDirection)
+                    .GmtDirection = CType(source.OffTime.GmtDirection, String)
                     .Hour = source.OffTime.Hour
                     .Minute = source.OffTime.Minute
                 End With

@@ -8,20 +8,20 @@ Namespace V421toV611.Common
         ''' </summary>
         Public Shared Function GetEditFlag(objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return EEditFlag.Add
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                    Return EEditFlag.None
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return EEditFlag.Update
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return EEditFlag.Delete
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Temp
-                    Return EEditFlag.Temp
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.IndexChange
-                    Return EEditFlag.IndexChange
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Ignore
-                    Return EEditFlag.Ignore
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
             Return Nothing
         End Function

@@ -19,19 +19,18 @@ Namespace V421toV611.UserAuth
             End If
             With dest
                 With .CommonMode
-                    ' These enum casts rely on both versions using the same numeric values.
-                    .LimitAction = CType(source.CommonMode.LimitAction, ELimitAction)
+                    .LimitAction = CType(source.CommonMode.LimitAction, String)
                     .IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn
                     .IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn
                 End With
                 With .AuthMode
-                    .AuthType = CType(source.AuthMode.AuthType, EAuthType)
+                    .AuthType = CType(source.AuthMode.AuthType, String)
                     .IsListOn = source.AuthMode.IsListOn
                     .AssignedAuthUser = source.AuthMode.AssignedAuthUser
                     .IsPublicUser = source.AuthMode.IsPublicUser
                     .IsBoxAdmin = source.AuthMode.IsBoxAdmin
                     With .ServerSetting
-                        .ServerType = CType(source.AuthMode.ServerSetting.ServerType, EServerType)
+                        .ServerType = CType(source.AuthMode.ServerSetting.ServerType, String)
                         .ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain
                         .NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain
                         .NdsTree = source.AuthMode.ServerSetting.NdsTree
@@ -88,20 +87,20 @@ Namespace V421toV611.UserAuth
                     End With
                 End With
                 With .TrackMode
-                    .TrackType = CType(source.TrackMode.TrackType, ETrackType)
+                    .TrackType = CType(source.TrackMode.TrackType, String)
                 End With
                 With .PublicUserSetting
                     .AuthNo = source.PublicUserSetting.AuthNo
-                    .UserType = CType(source.PublicUserSetting.UserType, ECcUserType)
+                    .UserType = CType(source.PublicUserSetting.UserType, String)
                     .Address = source.PublicUserSetting.Address
                     .UserName = source.PublicUserSetting.UserName
                     ' Password and overwrite flag are copied as is.
                     .OverWritePassword = source.PublicUserSetting.OverWritePassword
                     .Password = source.PublicUserSetting.Password
-                    .TargetTrackType = CType(source.PublicUserSetting.TargetTrackType, ETrackType)
+                    .TargetTrackType = CType(source.PublicUserSetting.TargetTrackType, String)
                     .TrackID = source.PublicUserSetting.TrackID
                     .TrackName = source.PublicUserSetting.TrackName
-                    .IconID = CType(source.PublicUserSetting.IconID, EIconId)
+                    .IconID = CType(source.PublicUserSetting.IconID, String)
                     With .TotalPrint
                         .Limit = source.PublicUserSetting.TotalPrint.Limit
                         .IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn

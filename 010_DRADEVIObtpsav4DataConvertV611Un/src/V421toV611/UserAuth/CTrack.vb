@@ -55,7 +55,7 @@ Namespace V421toV611.UserAuth
                         ' Their indexes are collected in order in intTbl.
                         Select Case CType(.Item(index).EditFlag, DataObjectV611.Device.Common.CEnumDefine.EEditFlag)
                         'EEditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, _
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' continue to process
                         Case Else
@@ -76,8 +76,8 @@ Namespace V421toV611.UserAuth
                         For Each source In sourceList
                             Select Case CType(source.EditFlag, DataObjectV421.Device.Common.CEnumDefine.EEditFlag)
                             'EEditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is ignored here. The existing destination item
                                 ' is filled in place through the reference passed in.

@@ -65,8 +65,8 @@ Namespace V422toV611.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV611.Device.Common.CEnumDefine.EEditFlag._Update
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one per match and stays Nothing when no
                                 ' position matches, which is why the second pass is guarded by j >
                                 ' 0.
@@ -80,9 +80,9 @@ Namespace V422toV611.Address
                     If j > 0 Then
                         For Each soAbbr In sourceList
                             Select Case soAbbr.EditFlag
-                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                            DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DelayNoEdit, _
-                            DataObjectV422.Device.Common.CEnumDefine.EEditFlag.vbnull
+                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                            DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '---move EditFlag=0,1,3 items to destList
                                     If IsEnableSendMode(soAbbr) Then
                                         ' Each qualifying source entry takes the next recorded
@@ -120,9 +120,9 @@ Namespace V422toV611.Address
             ' Returning False excludes the entry only from CreateCollection and MoveCollection.
             ' The Convert overloads copy every entry regardless of send mode.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.SMBSEND, _
-                DataObjectV422.Device.Common.CEnumDefine.SendModeType.WEBDAVSEND, _
-                DataObjectV422.Device.Common.CEnumDefine.SendModeType.INVALIDSENDMODE
+                Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -8,22 +8,20 @@ Namespace V422toV611.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ADD
-					Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.ADD
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NONE
-					Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NONE
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.REPLACE
-					Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.REPLACE
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.REMOVE
-					Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.REMOVE
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.REMOVE_ALL
-					Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.REMOVE_ALL
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UPDATE
-					Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.UPDATE
-				Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.GMT
-					Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.GMT
-				' For an enum, Nothing is its zero value, so an unmapped flag becomes whichever
-				' V611 member equals 0.
+			    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 				Case Else
 					Return Nothing
 			End Select

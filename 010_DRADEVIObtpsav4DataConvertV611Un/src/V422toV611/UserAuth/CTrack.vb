@@ -44,8 +44,8 @@ Public Class CTrack
                 ' Collects the indices of items flagged Modify or Add, in ascending order. Items
                 ' flagged Normal in the list are never chosen as slots.
                 For idx = intStartIndex To (.Count - 1)
-                    If .Item(idx).EditFlag = CEnumDefine.EEditFlag.Modify OrElse _
-                        .Item(idx).EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If .Item(idx).EditFlag = CEnumDefine.EEditFlag.Modified OrElse _
+                        .Item(idx).EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                         ReDim Preserve intMove(destCount)
                         intMove(destCount) = idx
@@ -62,9 +62,9 @@ Public Class CTrack
                     For Each sourceData As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
 
                         Select Case sourceData.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Normal
+                            Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 Call ConvertItem(sourceData, .Item(intMove(y)), IsMonochrome)
                                 y = y + 1

@@ -66,7 +66,7 @@ Namespace V42toV611.Address
                     ' and 5 give the map {3, 5}.
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
-                            Case V611Common.CEnumDefine.EEditFlag.DELETE, V611Common.CEnumDefine.EEditFlag.MODIFY
+                            Case V611Common.CEnumDefine.EEditFlag.Deleted, V611Common.CEnumDefine.EEditFlag.Modified
                                 ' ReDim Preserve grows the array by one per hit and keeps the
                                 ' earlier indexes. The array stays Nothing when no slot matches,
                                 ' and the intMapIndex check below keeps it from being read then.
@@ -86,9 +86,9 @@ Namespace V42toV611.Address
                         ' overwrites slot 5.
                         For Each it As V42.CAbbr In sourceList
                             Select Case it.EditFlag
-                                Case V42Common.CEnumDefine.EEditFlag.APPEND, _
-                                     V42Common.CEnumDefine.EEditFlag.DELETE, _
-                                     V42Common.CEnumDefine.EEditFlag.MODIFY
+                                Case V42Common.CEnumDefine.EEditFlag.Appended, _
+                                     V42Common.CEnumDefine.EEditFlag.Deleted, _
+                                     V42Common.CEnumDefine.EEditFlag.Modified
                                     ' The number of source entries reaching this point must not
                                     ' exceed intMapIndex, or intIndexMapList(intChangeCount)
                                     ' throws IndexOutOfRangeException. Entries with an
@@ -123,8 +123,8 @@ Namespace V42toV611.Address
             Dim blnRet As Boolean
             Select Case source.WhatIsMySendMode
                 Case V42Common.CEnumDefine.SendModeType.SMB, _
-                     V42Common.CEnumDefine.SendModeType.BOX_SIP_FAX, _
-                     V42Common.CEnumDefine.SendModeType.BOX_IFAX
+                     V42Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V42Common.CEnumDefine.SendModeType.NotRegistered
                     ' V42に存在するコンバートできない送信モード
                     blnRet = False
                 Case Else

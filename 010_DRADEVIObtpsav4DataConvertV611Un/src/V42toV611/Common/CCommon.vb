@@ -14,20 +14,20 @@ Namespace V42toV611.Common
       ' Function and returns 0, the enum default. A member added to either enum therefore needs a
       ' Case here.
       Select Case objEditFlag
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NoEdit
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NoEdit
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Refresh
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Refresh
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Scan
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Scan
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
+          Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+          Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+          Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+          Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+          Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
 
 

@@ -40,7 +40,7 @@ Public Class CAbbr
                     ' Collects the indexes of Added or Modified entries. Only these slots can
                     ' receive source entries.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Added, _
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intDestArry(intModifiedIndexNum)
                             intDestArry(intModifiedIndexNum) = i
@@ -54,7 +54,7 @@ Public Class CAbbr
                     ' IndexOutOfRangeException is thrown.
                     For Each source As DataObjectV50.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Added, _
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
@@ -83,9 +83,9 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV50.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.SMBMode, _
-                DataObjectV50.Device.Common.CEnumDefine.SendModeType.FaxModeAndIFaxMode, _
-                DataObjectV50.Device.Common.CEnumDefine.SendModeType.OnlyIPFaxMode
+            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
         End Select

@@ -11,20 +11,20 @@ Public Class CCommon
         Dim newEditFlag As V611.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case V50.Device.Common.CEnumDefine.EEditFlag.Add
-                Return V611.Device.Common.CEnumDefine.EEditFlag.Add
-            Case V50.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return V611.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case V50.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return V611.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case V50.Device.Common.CEnumDefine.EEditFlag.Copy
-                Return V611.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case V50.Device.Common.CEnumDefine.EEditFlag.Reference
-                Return V611.Device.Common.CEnumDefine.EEditFlag.Reference
-            Case V50.Device.Common.CEnumDefine.EEditFlag.DeleteExec
-                Return V611.Device.Common.CEnumDefine.EEditFlag.DeleteExec
-            Case V50.Device.Common.CEnumDefine.EEditFlag.Clear
-                Return V611.Device.Common.CEnumDefine.EEditFlag.Clear
+            Case V50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V611.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V611.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V611.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V611.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V611.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return newEditFlag
     End Function

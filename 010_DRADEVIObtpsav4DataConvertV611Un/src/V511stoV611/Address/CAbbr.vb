@@ -59,8 +59,8 @@ Namespace V511stoV611.Address
                         ' Only destination slots flagged Update or InsertUpdate are reused. Their
                         ' indexes are gathered into work in ascending order.
                         Select Case .Item(i).EditFlag
-                            Case [Object].Common.CEnumDefine.EEditFlag.Update, _
-                                 [Object].Common.CEnumDefine.EEditFlag.InsertUpdate
+                            Case [Object].Common.CEnumDefine.EEditFlag.Modified, _
+                                 [Object].Common.CEnumDefine.EEditFlag.Appended
                                 '操作なし
                             Case Else
                                 Continue For
@@ -82,12 +82,12 @@ Namespace V511stoV611.Address
                         For Each sourceItem As Device.Address.CAbbr In sourceList
 
                             Select Case sourceItem.EditFlag
-                                Case Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '操作なし
 
-                                Case Device.Common.CEnumDefine.EEditFlag.Update, _
-                                    Device.Common.CEnumDefine.EEditFlag.InsertUpdate, _
-                                    Device.Common.CEnumDefine.EEditFlag.Normal
+                                Case Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' The number of eligible source items must not exceed the
                                     ' number of gathered slots. Indexing work(k) past its last

@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
         Select Case objEditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eEdit_Add
-                Return EEditFlag.eEdit_Add
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eEdit_None
-                Return EEditFlag.eEdit_None
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eEdit_Update
-                Return EEditFlag.eEdit_Update
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eEdit_Check
-                Return EEditFlag.eEdit_Check
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eEdit_Delete
-                Return EEditFlag.eEdit_Delete
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eEdit_Release
-                Return EEditFlag.eEdit_Release
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eEdit_DeleteFromDel
-                Return EEditFlag.eEdit_DeleteFromDel
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return EEditFlag.Modified
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return EEditFlag.Appended
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return EEditFlag.Deleted
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return EEditFlag.Registered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return EEditFlag.NotRegistered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return EEditFlag.OnError
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -67,8 +67,8 @@ Namespace V512stoV611.Address
 						' Records the index of each free slot. For example, with a start of 2 and
 						' eDel flags at 3 and 5, iArray becomes {3, 5}.
 						Select Case .Item(i).EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eDel, _
-							 DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eNotSupport
+							Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+							 DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
 
 								' 状態がクリア
 								ReDim Preserve iArray(intLun)
@@ -83,9 +83,9 @@ Namespace V512stoV611.Address
 							Select Case item.EditFlag
 								' Only added, modified or unchanged source entries take a slot.
 								' Entries with any other flag are passed over and use no slot.
-								Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-								DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eMod, _
-								DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eNone
+								Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
 
 									If CAbbr.IsEnableSendMode(item) Then
 
@@ -119,9 +119,9 @@ Namespace V512stoV611.Address
 		Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Address.CAbbr) As Boolean
 
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.eFTP_PORTABLE_MEDIA, _
-				 DataObjectV512s.Device.Common.CEnumDefine.SendModeType.eNetwork_FAX, _
-				 DataObjectV512s.Device.Common.CEnumDefine.SendModeType.eSIP_FAX
+				Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				 DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				 DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 
 				Case Else

@@ -8,24 +8,20 @@ Public Class CCommon
     As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.KEEP
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.KEEP
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.BLANK
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.BLANK
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.[NEW]
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.[NEW]
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.MODIFY
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.COPY
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.COPY
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DIRTY
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DIRTY
-
-            ' Return Nothing from a function returning an enum gives the enum's zero value, not an
-            ' error, so a V512s member with no case here is mapped silently.
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
                 Return Nothing
 

@@ -48,7 +48,7 @@ Namespace V515stoV611.Address
 						' Only new or moved entries are reused as targets. Every other flag is
 						' skipped.
 						Select Case .Item(i).EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NEW_ITEM, DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.MOVED_ITEM
+							Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
 							Case Else
 								Continue For
 						End Select
@@ -68,7 +68,7 @@ Namespace V515stoV611.Address
 							' both paths drop the same entries.
 							Select Case item.EditFlag
 								'リセットフラグが立っている場合、初期化する。
-								Case DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.DEFAULT, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.MODIFIED_ITEM, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.DELETED_ITEM
+								Case DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
 									If (IsEnableSendMode(item)) Then
 										' dest is not Nothing here, so ConvertItem overwrites the
 										' existing entry in place instead of creating one.
@@ -88,7 +88,7 @@ Namespace V515stoV611.Address
 		Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Address.CAbbr) As Boolean
 			' IP_FAX is dropped as well as FAX_MODE and IFAX_MODE. Every other send mode is kept.
 			Select Case source.WhatIsMySendMode()
-				Case DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.SendModeType.FAX_MODE, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.SendModeType.IFAX_MODE, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.SendModeType.IP_FAX
+				Case DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 			End Select
 			Return True

@@ -10,20 +10,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV515s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Added
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Added
-            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Nothing
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Nothing
-            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.PropertyOnly
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.PropertyOnly
+            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
             Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
             Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
-            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.StorageAllDeleted
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.StorageAllDeleted
-            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.UnitedAllDeleted
-                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.UnitedAllDeleted
+            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case Is = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
         End Select
     End Function
 

@@ -51,8 +51,8 @@ Namespace V51toV611.Address
                     For intCurrentIndex = intStartIndex To .Count - 1
                         '追加されたアイテムか、今回の送信で出力されたアイテムが対象
                         Select Case .Item(intCurrentIndex).EditFlag
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.APPEND
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.SEND
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -70,7 +70,7 @@ Namespace V51toV611.Address
                         ' intInsertIndex.
                         For Each source As DataObjectV51.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.APPEND, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDIT, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.RESET
+                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(source) Then
                                         ConvertItem(source, .Item(intSendEditIndex(intInsertIndex)))
                                         intInsertIndex += 1
@@ -91,7 +91,7 @@ Namespace V51toV611.Address
             ' Entries with send mode NONE, SMB_PC or PC are not carried into the new format by
             ' CreateCollection or MoveCollection. Every other mode is.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.NONE, DataObjectV51.Device.Common.CEnumDefine.SendModeType.SMB_PC, DataObjectV51.Device.Common.CEnumDefine.SendModeType.PC
+                Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.NONE, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '非対象
                     Return False
                 Case Else

@@ -1,6 +1,6 @@
 Option Strict On
 
-Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V521toV611.Common
+Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V521toV611.Common.CCommon
 Imports Dev521 = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address
 Imports Dev611 = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address
 Imports DevParam611 = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address.Parameter
@@ -58,7 +58,7 @@ Namespace V521toV611.Address
                         ' Only slots flagged Modify or AddMod become targets, collected in
                         ' ascending order starting at intStartIndex.
                         Select Case .Item(intIndex).EditFlag
-                            Case com611.CEnumDefine.EEditFlag.Modify, com611.CEnumDefine.EEditFlag.AddMod
+                            Case com611.CEnumDefine.EEditFlag.Modified, com611.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve arrChangeTargetIndex(arrCount)
                                 arrChangeTargetIndex(arrCount) = intIndex
                                 arrCount += 1
@@ -74,9 +74,9 @@ Namespace V521toV611.Address
                         ' 8.
                         For Each updateItem As Dev521.CAbbr In sourceList
                             Select Case updateItem.EditFlag
-                                Case com.CEnumDefine.EEditFlag.NON, _
-                                     com.CEnumDefine.EEditFlag.Add, _
-                                     com.CEnumDefine.EEditFlag.Delete
+                                Case com.CEnumDefine.EEditFlag.Registered, _
+                                     com.CEnumDefine.EEditFlag.Appended, _
+                                     com.CEnumDefine.EEditFlag.Deleted
                                     ' This is the same send mode filter as CreateCollection, so an
                                     ' item skipped there uses no slot here either.
                                     If IsEnableSendMode(updateItem) Then
@@ -106,9 +106,9 @@ Namespace V521toV611.Address
             ' Fax, push and fax forwarding destinations are not converted. Every other send mode
             ' passes, including any value not listed here.
             Select Case source.WhatIsMySendMode()
-                Case com.CEnumDefine.SendModeType.FaxMode, _
-                     com.CEnumDefine.SendModeType.Push, _
-                     com.CEnumDefine.SendModeType.FaxForwarding
+                Case com.CEnumDefine.SendModeType.NotRegistered, _
+                     com.CEnumDefine.SendModeType.NotRegistered, _
+                     com.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -1,6 +1,6 @@
 Option Strict On
 
-Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V521toV611.Common
+Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V521toV611.Common.CCommon
 Imports Dev521 = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address
 Imports Dev611 = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Address
 Imports DevCom611 = DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common

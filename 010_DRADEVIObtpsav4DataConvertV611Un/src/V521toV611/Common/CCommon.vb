@@ -9,20 +9,20 @@ Namespace V521toV611.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NON
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NON
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Force
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Force
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Result
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Result
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Reference
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Reference
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.[Delete]
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.[Delete]
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return Nothing
             End Select

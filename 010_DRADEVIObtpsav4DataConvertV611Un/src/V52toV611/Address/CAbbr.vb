@@ -59,7 +59,7 @@ Namespace V52toV611.Address
                     ' stay as they are.
                     For ix = intStartIndex To .Count - 1
                         Select Case destList(ix).EditFlag                  '2016/06/02 AB対応
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the array one element at a time, so arIx ends up with
                                 ' exactly ix_trg entries.
                                 ReDim Preserve arIx(ix_trg)
@@ -77,9 +77,9 @@ Namespace V52toV611.Address
                             Select Case item.EditFlag
                                 ' Source entries with any other edit flag are skipped and use no
                                 ' slot.
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     If (IsEnableSendMode(item)) Then
                                         ' Writes into the existing destination object. Any field
@@ -114,7 +114,7 @@ Namespace V52toV611.Address
             ' Internet FAX, LAN FAX and Group entries return False and are dropped. Every other
             ' send mode, including values added later, returns True.
             Select Case source.WhatIsMySendMode
-                Case KP.SendModeType.Internet_FAX, KP.SendModeType.LAN_FAX, KP.SendModeType.Group
+                Case KP.SendModeType.NotRegistered, KP.SendModeType.NotRegistered, KP.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

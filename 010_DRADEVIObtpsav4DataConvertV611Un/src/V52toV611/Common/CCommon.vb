@@ -12,28 +12,20 @@ Namespace V52toV611.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Off
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Off
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.[On]
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.[On]
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnAtCustomize
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnAtCustomize
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnAtPurchase
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnAtPurchase
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnInOnlyCustomizeIsOff
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnInOnlyCustomizeIsOff
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnInOnlyPurchaseIsOff
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnInOnlyPurchaseIsOff
-
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnInOnlyThisModelSupport
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnInOnlyThisModelSupport
-
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' A value not listed above returns Nothing, which for an enum is its zero value, not

@@ -62,7 +62,7 @@ Public Class CUser
                 ' at indices 2, 3, 4 give EditTarget = {2, 4}.
                 For intLoop = intStartIndex To .Count - 1
                     Select Case destList(intLoop).EditFlag
-                        Case v611Enum.EEditFlag.Delete, v611Enum.EEditFlag.Update ' 削除、変更データ
+                        Case v611Enum.EEditFlag.Deleted, v611Enum.EEditFlag.Modified ' 削除、変更データ
                             ' The array grows by one per match, so it always holds exactly
                             ' intTarget indices.
                             ReDim Preserve EditTarget(intTarget)
@@ -79,7 +79,7 @@ Public Class CUser
                     ' no more entries.
                     For Each srcItem In sourceList
                         Select Case srcItem.EditFlag
-                            Case v52Enum.EEditFlag.Status, v52Enum.EEditFlag.Pause, v52Enum.EEditFlag.Cancel
+                            Case v52Enum.EEditFlag.Registered, v52Enum.EEditFlag.Registered, v52Enum.EEditFlag.Registered
                                 ConvertItem(srcItem, destList(EditTarget(intSuccessCount)), oAppOption, IsMonochrome)
                                 intSuccessCount += 1
                         End Select

@@ -54,8 +54,8 @@ Namespace V53toV611.Address
                         ' branches leave the Select and reach the store below, while Case Else
                         ' goes on to the next slot.
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.eAdd     'ADD
-                            Case CEnumDefine.EEditFlag.eRevised 'MOD
+                            Case CEnumDefine.EEditFlag.Appended     'ADD
+                            Case CEnumDefine.EEditFlag.Registered 'MOD
 
                             Case Else
                                 '何もしない
@@ -78,9 +78,9 @@ Namespace V53toV611.Address
                             ' Source entries flagged eDefault, eAdd or eRevised are candidates.
                             ' Any other flag is skipped without using a slot.
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDefault     '初期利用
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAdd         'ADD
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eRevised     'MOD
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered     '初期利用
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended         'ADD
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered     'MOD
 
                                 Case Else
                                     '何もしない
@@ -122,8 +122,8 @@ Namespace V53toV611.Address
             ' unlisted value all reach Return True.
             Select Case source.WhatIsMySendMode
                 Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.Fax, _
-                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.USBMemory, _
-                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.PCScan
+                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     '仕向け対応により読み飛ばし
                     Return False

@@ -12,20 +12,20 @@ Namespace V53toV611.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As Convert.Device.Common.CEnumDefine.EEditFlag) As DataObject.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Add
-                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Create
-                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.None
-                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Transfer
-                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Transfer
+                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case Is = Convert.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Function

@@ -56,7 +56,7 @@ Namespace V54toV611.Address
                     ' is original or modified. Only these slots are overwritten below.
                     For intCount = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(intCount).EditFlag
-                            Case KmV61.Device.Common.CEnumDefine.EEditFlag.C_EDITFLAG_ORIGINAL, KmV61.Device.Common.CEnumDefine.EEditFlag.C_EDITFLAG_MODIFIED
+                            Case KmV61.Device.Common.CEnumDefine.EEditFlag.Modified, KmV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '編集可能であれば
 
 
@@ -81,7 +81,7 @@ Namespace V54toV611.Address
                     ' slots 3, 5 and 6, the first three such entries land in 3, 5 and 6.
                     For Each source As KmV54.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case KmV54.Device.Common.CEnumDefine.EEditFlag.C_EDITFLAG_DELETED, KmV54.Device.Common.CEnumDefine.EEditFlag.C_EDITFLAG_MODIFIED, KmV54.Device.Common.CEnumDefine.EEditFlag.C_EDITFLAG_NEW
+                            Case KmV54.Device.Common.CEnumDefine.EEditFlag.Modified, KmV54.Device.Common.CEnumDefine.EEditFlag.Modified, KmV54.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'アイテムの状態が上記の場合処理する
 
                                 If IsEnableSendMode(source) Then
@@ -126,7 +126,7 @@ Namespace V54toV611.Address
 
             ' Every send mode other than the three listed counts as storable.
             Select Case source.WhatIsMySendMode
-                Case KmV54.Device.Common.CEnumDefine.SendModeType.IPFAX, KmV54.Device.Common.CEnumDefine.SendModeType.IPFAX_UNICODE, KmV54.Device.Common.CEnumDefine.SendModeType.INTERNET_FAX
+                Case KmV54.Device.Common.CEnumDefine.SendModeType.NotRegistered, KmV54.Device.Common.CEnumDefine.SendModeType.NotRegistered, KmV54.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
             End Select

@@ -11,20 +11,20 @@ Namespace V54toV611.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV54.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
             Select Case objEditFlag
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return EEditFlag.Add
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return EEditFlag.Delete
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return EEditFlag.Modify
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    Return EEditFlag.NoChange
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.AllAdd
-                    Return EEditFlag.AllAdd
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.AllDelete
-                    Return EEditFlag.AllDelete
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.AllModify
-                    Return EEditFlag.AllModify
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -58,10 +58,10 @@ Public Class CAbbr
                 For i = intStartIndex To (.Count - 1)
                     ' 追加分を変換
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
                             Exit Select
 
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                             Exit Select
 
                         ' None, Delete and any other flag are neither collected nor overwritten.
@@ -88,7 +88,7 @@ Public Class CAbbr
                         ' collected positions 4 and 7 and qualifying sources A then B, A goes to 4
                         ' and B goes to 7.
                         Select Case data.EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 送信モードが商創以降なのか？？
                                 If True = IsEnableSendMode(data) Then
                                     ' ConvertItem overwrites the existing entry in place,
@@ -120,7 +120,7 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV55.Device.Address.CAbbr) As Boolean
         ' Only these three modes are refused. Any other value counts as allowed.
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.Fax, DataObjectV55.Device.Common.CEnumDefine.SendModeType.IFax, DataObjectV55.Device.Common.CEnumDefine.SendModeType.IPFax
+            Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.Fax, DataObjectV55.Device.Common.CEnumDefine.SendModeType.IFax, DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
 
             Case Else

@@ -56,8 +56,8 @@ Namespace V60toV611.Address
                     ' flag are never touched.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 DataObjectV611.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one per hit, so it holds exactly
                                 ' intIndexCount indexes.
                                 ReDim Preserve intIndexList(intIndexCount)
@@ -73,9 +73,9 @@ Namespace V60toV611.Address
                             ' collected slots, because one more indexes past intIndexList and
                             ' throws.
                             Select Case source.EditFlag
-                                Case V60.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                     V60.Device.Common.CEnumDefine.EEditFlag.MODIFY, _
-                                     V60.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case V60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V60.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     V60.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' FaxServer-related entries are skipped before a slot is
                                     ' taken, so they do not shift later pairings.
                                     If IsEnableSendMode(source) = False Then Continue For
@@ -98,9 +98,9 @@ Namespace V60toV611.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As V60.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case V60.Device.Common.CEnumDefine.SendModeType.FoipFAX, _
-                     V60.Device.Common.CEnumDefine.SendModeType.FOIPFAXServer, _
-                     V60.Device.Common.CEnumDefine.SendModeType.FOIPIPADDRESSFAX
+                Case V60.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V60.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V60.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     'FaxServer系関連は除外
                     Return False
             End Select

@@ -52,7 +52,7 @@ Namespace V60toV611.UserAuth
                         ' Only entries flagged Add or Deleted can be reused as target slots. Their
                         ' indexes are collected in list order.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -69,7 +69,7 @@ Namespace V60toV611.UserAuth
                         ' tmpNo(idx) is read past its end.
                         For Each tmpSource In sourceList
                             Select Case tmpSource.EditFlag
-                                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so its return value is not needed here.
                                     ConvertItem(tmpSource, .Item(tmpNo(idx)), oAppOption, IsMonochrome)

@@ -10,20 +10,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As V611.Device.Common.CEnumDefine.EEditFlag) As V30.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case V611.Device.Common.CEnumDefine.EEditFlag.status_add
-                Return V30.Device.Common.CEnumDefine.EEditFlag.status_add
-            Case V611.Device.Common.CEnumDefine.EEditFlag.status_normal
-                Return V30.Device.Common.CEnumDefine.EEditFlag.status_normal
-            Case V611.Device.Common.CEnumDefine.EEditFlag.status_delete
-                Return V30.Device.Common.CEnumDefine.EEditFlag.status_delete
-            Case V611.Device.Common.CEnumDefine.EEditFlag.status_modify
-                Return V30.Device.Common.CEnumDefine.EEditFlag.status_modify
-            Case V611.Device.Common.CEnumDefine.EEditFlag.status_modify_add
-                Return V30.Device.Common.CEnumDefine.EEditFlag.status_modify_add
-            Case V611.Device.Common.CEnumDefine.EEditFlag.status_delete_add
-                Return V30.Device.Common.CEnumDefine.EEditFlag.status_delete_add
-            Case V611.Device.Common.CEnumDefine.EEditFlag.status_modify_delete
-                Return V30.Device.Common.CEnumDefine.EEditFlag.status_modify_delete
+            Case V611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V30.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V30.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V30.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V30.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V30.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -35,7 +35,7 @@ Namespace V611toV30.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For iIdx = intStartIndex To .Count - 1
                         Select Case .Item(iIdx).EditFlag
-                            Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CHANGE, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve EDITFLAG_MOVES(Num_MOVES)
                                 EDITFLAG_MOVES(Num_MOVES) = iIdx
                                 Num_MOVES += 1
@@ -44,7 +44,7 @@ Namespace V611toV30.UserAuth
                     If Num_MOVES > 0 Then
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case Device.Common.CEnumDefine.EEditFlag.NORMAL, Device.Common.CEnumDefine.EEditFlag.CHANGE, Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' There must be at least as many collected slots as qualifying
                                     ' sources. Otherwise EDITFLAG_MOVES(iIdxFix) goes out of
                                     ' range.

@@ -58,7 +58,7 @@ Namespace V611toV32.Address
                     '変更を取得
                     For Count = intStartIndex To .Count - 1
                         Select Case .Item(Count).EditFlag
-                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADD, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' intDel grows by one per match and holds dest positions, not
                                 ' source positions.
                                 ReDim Preserve intDel(intIndex)
@@ -78,7 +78,7 @@ Namespace V611toV32.Address
                             Select Case SourceItem.EditFlag
                                 ' Entries with any other flag neither take a slot nor advance
                                 ' intResult.
-                                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NOTHING, v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.ADD, v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If (IsEnableSendMode(SourceItem)) Then
                                         CAbbr.ConvertItem(SourceItem, destList(intDel(intResult)))
                                         intResult += 1
@@ -107,7 +107,7 @@ Namespace V611toV32.Address
             ' MailBox, IFaxDirect and SipFax entries are rejected, and every other send mode value
             ' is treated as convertible.
             Select Case source.WhatIsMySendMode
-                Case v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.MailBox, v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.IFaxDirect, v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.SipFax
+                Case v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV611.Device.Common.CEnumDefine.SendModeType.SipFax
                     '対応していない
                     Return False
                 Case Else

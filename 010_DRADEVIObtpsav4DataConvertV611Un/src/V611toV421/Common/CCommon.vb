@@ -11,21 +11,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As V422.Device.Common.CEnumDefine.EEditFlag) As V421.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-
-            Case V422.Device.Common.CEnumDefine.EEditFlag.Add
-                Return V421.Device.Common.CEnumDefine.EEditFlag.Add
-            Case V422.Device.Common.CEnumDefine.EEditFlag.Keep
-                Return V421.Device.Common.CEnumDefine.EEditFlag.Keep
-            Case V422.Device.Common.CEnumDefine.EEditFlag.Additional
-                Return V421.Device.Common.CEnumDefine.EEditFlag.Additional
-            Case V422.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return V421.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case V422.Device.Common.CEnumDefine.EEditFlag.EditKeypair
-                Return V421.Device.Common.CEnumDefine.EEditFlag.EditKeypair
-            Case V422.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return V421.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case V422.Device.Common.CEnumDefine.EEditFlag.DeleteKeypair
-                Return V421.Device.Common.CEnumDefine.EEditFlag.DeleteKeypair
+            Case V422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V421.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V421.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V421.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V421.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V421.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
                 Return Nothing
         End Select

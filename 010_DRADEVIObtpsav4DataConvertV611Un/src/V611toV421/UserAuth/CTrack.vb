@@ -48,7 +48,7 @@ Namespace V611toV421.UserAuth
                             ' Only items already marked NEW or UPDATE from intStartIndex onward
                             ' are kept as targets, so the converted data lands only on entries
                             ' that are due to be written.
-                            Case DstCommon.CEnumDefine.EEditFlag.NEW, DstCommon.CEnumDefine.EEditFlag.UPDATE
+                            Case DstCommon.CEnumDefine.EEditFlag.Appended, DstCommon.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intIndex(intIndexCount)
                                 intIndex(intIndexCount) = i
                                 intIndexCount += 1                    'index要素数のカウント
@@ -59,7 +59,7 @@ Namespace V611toV421.UserAuth
                     If intIndexCount > 0 Then
                         For Each rtn As SrcAuth.CTrackInfo In sourceList
                             Select Case rtn.EditFlag
-                                Case SrcCommon.CEnumDefine.EEditFlag.NONE, SrcCommon.CEnumDefine.EEditFlag.NEW, SrcCommon.CEnumDefine.EEditFlag.UPDATE
+                                Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                                     ' The n-th source item flagged NONE, NEW or UPDATE is written
                                     ' over the n-th destination item collected above, in list
                                     ' order. Source items with other flags take no slot.

@@ -18,20 +18,20 @@ Namespace V611toV51.Common
             ' Maps each V611 edit flag to the V51 member of the same name. A value outside these
             ' seven cases falls through, and the function returns the enum's default value (zero).
             Select Case objEditFlag
-                Case CEnumDefineV611td.EEditFlag.None
-                    Return CEnumDefine.EEditFlag.None
-                Case CEnumDefineV611td.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case CEnumDefineV611td.EEditFlag.Delete
-                    Return CEnumDefine.EEditFlag.Delete
-                Case CEnumDefineV611td.EEditFlag.Modify
-                    Return CEnumDefine.EEditFlag.Modify
-                Case CEnumDefineV611td.EEditFlag.Reset
-                    Return CEnumDefine.EEditFlag.Reset
-                Case CEnumDefineV611td.EEditFlag.Renew
-                    Return CEnumDefine.EEditFlag.Renew
-                Case CEnumDefineV611td.EEditFlag.Attachment
-                    Return CEnumDefine.EEditFlag.Attachment
+                Case CEnumDefineV611td.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case CEnumDefineV611td.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case CEnumDefineV611td.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefineV611td.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case CEnumDefineV611td.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefineV611td.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case CEnumDefineV611td.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -10,29 +10,20 @@ Namespace V611toV511s.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV611.Device.Common.CEnumDefine.EEditFlag) As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Enable
-                    Return KSS.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Enable
-
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Disable
-                    Return KSS.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Disable
-
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_AvailableOnEnable
-                    Return KSS.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_AvailableOnEnable
-
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_AvailableOnDisable
-                    Return KSS.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_AvailableOnDisable
-
-                    ' ADD 2014/08/14 データ区分コンバート機能 >>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>>
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Mask
-                    Return KSS.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Mask
-
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_ReadOnly
-                    Return KSS.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_ReadOnly
-
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Rewrite
-                    Return KSS.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Rewrite
-                    ' ADD 2014/08/14<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<<
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return KSS.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return KSS.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return KSS.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return KSS.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return KSS.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return KSS.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return KSS.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' A value matched by no Case falls through to here. Nothing converts to the enum's

@@ -11,20 +11,20 @@ Namespace V611toV512s.Common
             ' New flags added to the source enum need a case here as well; otherwise they leave
             ' the Select Case without a Return.
             Select Case objEditFlag
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Current
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Current
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Changed
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.FromRemote
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.FromRemote
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DeletedScheduled
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeletedScheduled
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

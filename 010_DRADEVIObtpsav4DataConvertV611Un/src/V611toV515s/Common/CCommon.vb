@@ -8,20 +8,20 @@ Namespace V611toV515s.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Enable
-					Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Enable
-				Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotEdit
-					Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.NotEdit
-				Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Disable
-					Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Disable
-				Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.HideDisabledConf
-					Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.HideDisabledConf
-				Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Hide
-					Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Hide
-				Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OptionNotEdit
-					Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OptionNotEdit
-				Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OptionHide
-					Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OptionHide
+			    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

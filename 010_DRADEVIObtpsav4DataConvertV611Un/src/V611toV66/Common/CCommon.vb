@@ -22,20 +22,20 @@ Namespace V611toV66.Common
             ' Each of the seven flags maps to the V66 flag of the same name. Any other value falls
             ' out of the Select, and the function returns the V66 enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NewIn
-                    Return V66.Device.Common.CEnumDefine.EEditFlag.NewIn
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Unchanged
-                    Return V66.Device.Common.CEnumDefine.EEditFlag.Unchanged
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Updated
-                    Return V66.Device.Common.CEnumDefine.EEditFlag.Updated
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V66.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return V66.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.CantEdit
-                    Return V66.Device.Common.CEnumDefine.EEditFlag.CantEdit
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Failed2Retrieve
-                    Return V66.Device.Common.CEnumDefine.EEditFlag.Failed2Retrieve
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Failed2Update
-                    Return V66.Device.Common.CEnumDefine.EEditFlag.Failed2Update
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
 

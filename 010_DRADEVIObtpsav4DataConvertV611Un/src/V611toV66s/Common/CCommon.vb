@@ -9,28 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(objEditFlag As DataObjectV611.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66s.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Update
-
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.AddUpdate
-                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.AddUpdate
-
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registe
-                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registe
-
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.ChangeID
-                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.ChangeID
-
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Verification
-                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Verification
-
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
 
         End Select

@@ -71,7 +71,7 @@ Namespace V611toV67.Address
                 ' ascending order, so they are filled front to back.
                 For intCount = intStartIndex To .Count - 1
                     Select Case .Item(intCount).EditFlag
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Move
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one per match. After matches at 2 and 4 it holds
                             ' {2, 4}.
                             ReDim Preserve intIndexList(intAddCount)
@@ -93,7 +93,7 @@ Namespace V611toV67.Address
                         ' Each source flagged ADD, Keep or Uncomfirmed with an enabled send mode
                         ' takes the next slot in turn. The first such entry goes to
                         ' intIndexList(0), the second to intIndexList(1).
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Keep, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Uncomfirmed
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                             If IsEnableSendMode(source) Then
                                 ' ConvertItem overwrites the slot's fields and its EditFlag with
                                 ' the mapped source flag, and replaces its ReferLicence object.
@@ -125,15 +125,15 @@ Namespace V611toV67.Address
             ' SMB, FAX and WebDAV cases are empty, so they and any unlisted mode fall through to
             ' True.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.IfaxMode, _
-                     DataObjectV611.Device.Common.CEnumDefine.SendModeType.IPAddressFaxMode, _
-                     DataObjectV611.Device.Common.CEnumDefine.SendModeType.SipFaxMode
+                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.EmailMode    ' メール
-                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.FTPMode      ' FTP
-                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.SMBMode      ' SMB
-                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.FAXMode      ' ファクス
-                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.WebDAVMode   ' WebDAV
+                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered    ' メール
+                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered      ' FTP
+                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered      ' SMB
+                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered      ' ファクス
+                Case DataObjectV611.Device.Common.CEnumDefine.SendModeType.NotRegistered   ' WebDAV
             End Select
             Return True
         End Function

@@ -25,20 +25,20 @@ Public Class CCommon
         'EDITFLAG_DELETEONLY = 6
 
         Select Case objEditFlag
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEW
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEW
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_UNKNOWN
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_UNKNOWN
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEEDMODIFY
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEEDMODIFY
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEEDDELETE
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEEDDELETE
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEEDDELETEONLY
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEEDDELETEONLY
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_GOK
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_GOK
-            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_DELETEONLY
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_DELETEONLY
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -47,7 +47,7 @@ Namespace V611toV67.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intIndexArray(intIndexOfdestArray)
                                 intIndexArray(intIndexOfdestArray) = i
                                 intIndexOfdestArray += 1
@@ -62,13 +62,13 @@ Namespace V611toV67.UserAuth
                         Dim source As DataObjectV611.Device.UserAuth.CTrackInfo
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Reload, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The number of None, Reload or Delete sources must not exceed
                                     ' the slots collected above; one more reads past intIndexArray
                                     ' and throws IndexOutOfRangeException.
                                     CTrack.ConvertItem(source, .Item(intIndexArray(intCopyCount)), oAppOption, IsMonochrome)
                                     intCopyCount += 1
-                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
                                     'Do nothing
                             End Select
                         Next

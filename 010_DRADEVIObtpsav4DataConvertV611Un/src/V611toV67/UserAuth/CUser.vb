@@ -41,7 +41,7 @@ Namespace V611toV67.UserAuth
                     ' Entries with any other flag keep their data.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eDelete, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNone
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -55,7 +55,7 @@ Namespace V611toV67.UserAuth
                         ' entries. Entries with other flags are skipped and use no slot.
                         For Each li As DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CUserInfo In sourceList
                             Select Case li.EditFlag
-                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eUnknown, EEditFlag.eNew, EEditFlag.eModify
+                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     '変換処理に差は無い
                                     ConvertItem(li, .Item(dblTargetIndex(ConvertCount)), oAppOption)
                                     ConvertCount = ConvertCount + 1

@@ -40,8 +40,8 @@ Namespace V61toV611.Address
                         ' The empty Add and Update cases leave the Select and record the index.
                         ' Every other flag skips that entry.
                         Select Case .Item(intWork).EditFlag
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -59,7 +59,7 @@ Namespace V61toV611.Address
                                 ' entries are filled in order. For example, with indexes 3 and 7
                                 ' recorded and two qualifying source entries, they land at 3 and 7
                                 ' and the result is 2.
-                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Non, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Certified, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '対応しないモードは変換しない
                                     If Not IsEnableSendMode(work) Then Continue For
                                     ' dest is not Nothing here, so ConvertItem overwrites the
@@ -84,11 +84,11 @@ Namespace V61toV611.Address
             '対応しないモードは変換しない
             '対象種別は[Email, IP-ADDRESSFAX, メールボックス, IFAX, 不明, その他]
             Select Case SendMode
-                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.WEBDAV, DataObjectV61.Device.Common.CEnumDefine.SendModeType.SIP_FAX, DataObjectV61.Device.Common.CEnumDefine.SendModeType.GROUP
+                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.WEBDAV, DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 ' This case and Case Else both return True; the list only names the supported
                 ' kinds.
-                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.EMAIL, DataObjectV61.Device.Common.CEnumDefine.SendModeType.IPADDRESS_FAX, DataObjectV61.Device.Common.CEnumDefine.SendModeType.MAILBOX, DataObjectV61.Device.Common.CEnumDefine.SendModeType.IFAX, DataObjectV61.Device.Common.CEnumDefine.SendModeType.UNKNOWN
+                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.EMAIL, DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV61.Device.Common.CEnumDefine.SendModeType.IFAX, DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return True
                 Case Else
                     Return True

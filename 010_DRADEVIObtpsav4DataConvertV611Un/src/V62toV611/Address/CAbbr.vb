@@ -1,4 +1,4 @@
-Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V62toV611.Common
+Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V62toV611.Common.CCommon
 
 Namespace V62toV611.Address
 
@@ -19,9 +19,9 @@ Namespace V62toV611.Address
             ' out by every caller of this check; any other mode returns True.
             Select Case (source.WhatIsMySendMode())
 
-                Case DataObjectV62.Device.Common.CEnumDefine.SendModeType.NoSetting, _
-                     DataObjectV62.Device.Common.CEnumDefine.SendModeType.Card, _
-                     DataObjectV62.Device.Common.CEnumDefine.SendModeType.Filing
+                Case DataObjectV62.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV62.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV62.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 
@@ -106,8 +106,8 @@ Namespace V62toV611.Address
                         ' targets; entries with any other flag keep their contents.
                         Select Case (.Item(intIndex).EditFlag)
 
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NoSetting, _
-                                 DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 '現在編集済みのレコードの中身とID（変換元リストと比較するインデックス番号）を取得
                                 ReDim Preserve listMatch(listIndex)
@@ -134,9 +134,9 @@ Namespace V62toV611.Address
                             ' listMatch(i) raises IndexOutOfRangeException.
                             Select Case (preItem.EditFlag)
 
-                                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.New, _
-                                     DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoSetting
+                                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     'メール宛先標準設定の場合はスルー
                                     If (IsEnableSendMode(preItem) = False) Then

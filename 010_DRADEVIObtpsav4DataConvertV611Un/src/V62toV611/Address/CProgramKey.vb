@@ -1,4 +1,4 @@
-Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V62toV611.Common
+Imports DRADEVIO.bt.psa.v4.DataConvertV611.UnityToUnity.V62toV611.Common.CCommon
 
 Namespace V62toV611.Address
 

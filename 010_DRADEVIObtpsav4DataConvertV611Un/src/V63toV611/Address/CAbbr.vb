@@ -42,8 +42,8 @@ Namespace V63toV611.Address
                         ' Add and None have empty cases, so they drop through and are recorded as
                         ' target slots; every other flag skips the entry.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else : Continue For
                         End Select
                         ' Grows the array by one per hit, so intFindIndex holds slot positions in
@@ -65,7 +65,7 @@ Namespace V63toV611.Address
                             Select Case sourceItem.EditFlag
                                 ' Source entries flagged Add are left out here, as are entries
                                 ' rejected by IsEnableSendMode, so neither uses up a slot.
-                                Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Update
+                                Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(sourceItem) Then
                                         ' dest is not Nothing here, so ConvertItem writes onto the
                                         ' existing destination object; members it does not set
@@ -88,22 +88,22 @@ Namespace V63toV611.Address
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbr) As Boolean
 
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Appletalk _
-                    , DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Netware _
-                    , DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Www
+                Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 
 
-                Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Ifax, _
-                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Email, _
-                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_FTP_Server, _
-                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Smb, _
-                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Box, _
-                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_WebDav, _
-                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Fax, _
-                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_IpAddressFax, _
-                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.SendModeEnum_Sip_Fax
+                Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return True
 

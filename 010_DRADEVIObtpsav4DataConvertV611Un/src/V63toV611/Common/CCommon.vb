@@ -10,27 +10,20 @@ Namespace V63toV611.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV63.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.C_FLAG_ADDEDIT
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.C_FLAG_ADDEDIT
-
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.C_FLAG_DELETE
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.C_FLAG_DELETE
-
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.C_FLAG_READONLY
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.C_FLAG_READONLY
-
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.C_FLAG_INVISIBLE
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.C_FLAG_INVISIBLE
-
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.C_FLAG_INVALID
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.C_FLAG_INVALID
-
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.C_FLAG_INVALID_INVISIBLE
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.C_FLAG_INVALID_INVISIBLE
-
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.C_FLAG_UPLOAD
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.C_FLAG_UPLOAD
-
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
         End Function

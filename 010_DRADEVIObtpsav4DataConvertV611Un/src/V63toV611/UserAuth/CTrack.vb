@@ -48,13 +48,13 @@ Namespace V63toV611.UserAuth
                 ' are the only slots that source items may be written into.
                 For EditIndex = intStartIndex To destList.Count - 1
                     Select Case destList(EditIndex).EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
                             '## ADD ##
                             ' 変換後アイテムが新規(Add)の場合
                             ReDim Preserve EditIndexList(EditRecCount)
                             EditIndexList(EditRecCount) = EditIndex
                             EditRecCount = EditRecCount + 1
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                             '## Replace ##
                             ' 変換後アイテムが上書(Replace)の場合
                             ReDim Preserve EditIndexList(EditRecCount)
@@ -71,7 +71,7 @@ Namespace V63toV611.UserAuth
                     ' call returns 2.
                     For Each curItem In sourceList
                         Select Case curItem.EditFlag
-                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Precondition: the number of eligible source items must not
                                 ' exceed EditRecCount, or EditIndexList(PosIndex) throws
                                 ' IndexOutOfRangeException. Items are updated in place, so

@@ -50,9 +50,9 @@ Namespace V64toV611.Address
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '何もしない
-                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '何もしない
                             Case Else
                                 ' Slots with any other flag are left untouched and are not counted
@@ -79,9 +79,9 @@ Namespace V64toV611.Address
                             ' Source entries flagged Modify, or with any flag other than None, Add
                             ' or Del, are skipped and use up no slot.
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Del
+                                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' Each qualifying non-fax source takes the next collected slot
                                     ' in order. The qualifying sources must not outnumber the
@@ -111,7 +111,7 @@ Namespace V64toV611.Address
         Private Shared Function IsEnableSendMode(ByVal source As V64_012.CAbbr) As Boolean
 
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.Fax, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.Fax3G, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.Ifax
+                Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.Fax, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.Ifax
                     ' FAXの場合、引き継がない
                     Return False
                 Case Else

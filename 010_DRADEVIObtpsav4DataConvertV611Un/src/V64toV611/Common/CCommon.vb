@@ -7,22 +7,20 @@ Namespace V64toV611.Common
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
       Select Case objEditFlag
-        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Added
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Added
-        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
-        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit1
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit1
-        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit2
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit2
-        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit3
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit3
-        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit4
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit4
-        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit5
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit5
-        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit6
-          Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit6
+          Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+          Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+          Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+          Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+          Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+              Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
     End Function
 

@@ -55,7 +55,7 @@ Namespace V65toV611.Address
                     For intDestIndex = intStartIndex To (.Count - 1)
                         ' Slots with any other edit flag are passed over and never reused.
                         Select Case .Item(intDestIndex).EditFlag
-                            Case DevCom611.CEnumDefine.EEditFlag.edit_append, DevCom611.CEnumDefine.EEditFlag.edit_update
+                            Case DevCom611.CEnumDefine.EEditFlag.Modified, DevCom611.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve aryDestIndexes(intDestCount)
                                 aryDestIndexes(intDestCount) = intDestIndex
                                 intDestCount = intDestCount + 1
@@ -68,7 +68,7 @@ Namespace V65toV611.Address
                             Select Case source.EditFlag
                                 ' Source entries with other edit flags, and those rejected by
                                 ' IsEnableSendMode, use up no slot.
-                                Case DevCom65.CEnumDefine.EEditFlag.edit_append, DevCom65.CEnumDefine.EEditFlag.edit_update, DevCom65.CEnumDefine.EEditFlag.edit_none
+                                Case DevCom65.CEnumDefine.EEditFlag.Modified, DevCom65.CEnumDefine.EEditFlag.Modified, DevCom65.CEnumDefine.EEditFlag.Modified
                                     If (IsEnableSendMode(source)) Then
                                         ' There must be at least as many slots as eligible source
                                         ' entries, or aryDestIndexes is indexed past its end and
@@ -93,7 +93,7 @@ Namespace V65toV611.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(source As DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DevCom65.CEnumDefine.SendModeType.E_KEY_NETWORK_FAX, DevCom65.CEnumDefine.SendModeType.I_FAX, DevCom65.CEnumDefine.SendModeType.IP_ADDRESS_FAX
+                Case DevCom65.CEnumDefine.SendModeType.NotRegistered, DevCom65.CEnumDefine.SendModeType.NotRegistered, DevCom65.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

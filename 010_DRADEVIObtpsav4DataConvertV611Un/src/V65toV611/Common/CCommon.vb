@@ -16,27 +16,27 @@ Namespace V65toV611.Common
             ' seven cases reaches End Function and returns the V611 enum's zero value. A member
             ' added to either enum needs its own Case here.
             Select Case objEditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DataRead
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DataRead
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Duplicate
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Duplicate
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Normal
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Normal
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
 

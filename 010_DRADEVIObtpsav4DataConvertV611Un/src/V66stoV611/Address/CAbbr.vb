@@ -45,7 +45,7 @@ Namespace V66stoV611.Address
 
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.New, DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -62,7 +62,7 @@ Namespace V66stoV611.Address
                             Select Case targetItem.EditFlag
                                 ' Only source entries flagged None, Delete or End are moved.
                                 ' Entries with any other flag are left out.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.End
+                                Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Each moved entry uses targetNo(j) with no bound check, so
                                     ' eligible source entries must not outnumber targetCount. The
                                     ' slot object is changed in place: fields ConvertItem doesn't
@@ -88,9 +88,9 @@ Namespace V66stoV611.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV66s.Device.Address.CAbbr) As Boolean
             Dim sendMode As DataObjectV66s.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
             Select Case sendMode
-                Case DataObjectV66s.Device.Common.CEnumDefine.SendModeType.AddressModeFtp, _
-                   DataObjectV66s.Device.Common.CEnumDefine.SendModeType.AddressModeSmb, _
-                   DataObjectV66s.Device.Common.CEnumDefine.SendModeType.AddressModeBox
+                Case DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                   DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                   DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

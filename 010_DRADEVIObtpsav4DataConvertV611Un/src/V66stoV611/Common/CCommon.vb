@@ -15,22 +15,20 @@ Public Class CCommon
         ' case, and the function then returns the default value of the V611 enum, so a flag added
         ' to 66s must be added here too.
         Select Case objEditFlag
-
-            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.Add
-                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.Add
-            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.EditDelete
-                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.EditDelete
-            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.none
-                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.none
-            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.Replace
-                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.Replace
-            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.ReplaceAdd
-                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.ReplaceAdd
-            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.ReplaceEditDelete
-                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.ReplaceEditDelete
-
+            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case KBase66s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return KBaseV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

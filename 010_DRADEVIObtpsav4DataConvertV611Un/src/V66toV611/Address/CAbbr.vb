@@ -41,8 +41,8 @@ Public Class CAbbr
 				'上書き先数が上書き開始位置から上書き先コレクション数;-1分の新規or更新データのインデックスを取得し上書き領域を作成する
 				For i = intStartIndex To .Count - 1
 					'データの追加を行う
-					If (.Item(i).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eNew) _
-					OrElse (.Item(i).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eUpdate) Then
+					If (.Item(i).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended) _
+					OrElse (.Item(i).EditFlag = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified) Then
 
 						'データ数に応じた領域を確保します
 						ReDim Preserve intUpdateIndex(j)
@@ -63,9 +63,9 @@ Public Class CAbbr
 					For Each item As DataObjectV66.Device.Address.CAbbr In sourceList
 						Select Case item.EditFlag
 							'新規と更新データは網羅、一部上書き処理を行う
-							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eNew _
-							   , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eUpdate _
-							   , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eDelete
+							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended _
+							   , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified _
+							   , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 								'送信モードが通常の場合のみコンバートを行う
 								If (IsEnableSendMode(item) = True) Then
 									' The slot object is filled in place. Members that ConvertItem
@@ -94,9 +94,9 @@ Public Class CAbbr
 		Select Case source.WhatIsMySendMode()
 			' Only these three job-template modes are rejected. Any other value is treated as
 			' sendable.
-			Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.jobTemplate _
-			   , DataObjectV66.Device.Common.CEnumDefine.SendModeType.jobTemplateModel _
-			   , DataObjectV66.Device.Common.CEnumDefine.SendModeType.jobTemplateSendMode
+			Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+			   , DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+			   , DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
 				Return False
 		End Select
 

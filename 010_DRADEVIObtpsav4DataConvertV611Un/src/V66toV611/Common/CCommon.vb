@@ -13,22 +13,20 @@ Namespace V66toV611.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As OldCommon.CEnumDefine.EEditFlag) As NewCommon.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case OldCommon.CEnumDefine.EEditFlag.Del
-                    Return CEnumDefine.EEditFlag.Del
-                Case OldCommon.CEnumDefine.EEditFlag.Non
-                    Return CEnumDefine.EEditFlag.Non
-                Case OldCommon.CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case OldCommon.CEnumDefine.EEditFlag.Mod
-                    Return CEnumDefine.EEditFlag.Mod
-
-                Case OldCommon.CEnumDefine.EEditFlag.AddDvcToSvr
-                    Return CEnumDefine.EEditFlag.AddDvcToSvr
-                Case OldCommon.CEnumDefine.EEditFlag.ModBySvrPkgMng
-                    Return CEnumDefine.EEditFlag.ModBySvrPkgMng
-                Case OldCommon.CEnumDefine.EEditFlag.ModWstMng
-                    Return CEnumDefine.EEditFlag.ModWstMng
-
+                Case OldCommon.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case OldCommon.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case OldCommon.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case OldCommon.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case OldCommon.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case OldCommon.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case OldCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

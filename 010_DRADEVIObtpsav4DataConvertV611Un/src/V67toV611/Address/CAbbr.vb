@@ -52,7 +52,7 @@ Namespace V67toV611.Address
                     ' gathered in ascending order, so source entries fill the lowest free slots
                     ' first.
                     Select Case destList(ii).EditFlag
-                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eDelete, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eNone
+                        Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve arrNo(jj)
                             arrNo(jj) = ii
                             jj = jj + 1
@@ -68,9 +68,9 @@ Namespace V67toV611.Address
                         ' Only live source entries (eNormal, eNew, eModify) are placed. Deleted or
                         ' untouched entries are skipped and take up no slot.
                         Select Case item.EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNormal, _
-                                 DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNew, _
-                                 DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eModify
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) Then
                                     ' 書き込む
                                     ConvertItem(item, destList(arrNo(index)))
@@ -96,9 +96,9 @@ Namespace V67toV611.Address
             ' SMB, WebDAV and Box destinations are rejected. CreateCollection and MoveCollection
             ' leave such entries out, while both Convert overloads do not check the send mode.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV67.Device.Common.CEnumDefine.SendModeType.eSMB, _
-                     DataObjectV67.Device.Common.CEnumDefine.SendModeType.eWebDav, _
-                     DataObjectV67.Device.Common.CEnumDefine.SendModeType.eBox
+                Case DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

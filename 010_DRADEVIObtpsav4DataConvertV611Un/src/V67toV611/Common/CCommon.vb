@@ -7,20 +7,20 @@ Namespace V67toV611.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV67.Device.Common.CEnumDefine.EEditFlag) As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Commited
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Commited
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Duplicated
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Duplicated
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Edited
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotCommited
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotCommited
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotEdited
-                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotEdited
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function
