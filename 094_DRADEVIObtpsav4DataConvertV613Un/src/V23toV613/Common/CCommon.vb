@@ -24,28 +24,20 @@ Namespace V23toV613.Common
             ' There is no Case Else, so a value not listed here leaves the Select and the function
             ' returns the target enum's default value, zero.
             Select Case objEditFlag
-
-                Case Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
-
-                Case Device.Common.CEnumDefine.EEditFlag.LineNumberMoved
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.LineNumberMoved
-
-                Case Device.Common.CEnumDefine.EEditFlag.LineNumberChanged
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.LineNumberChanged
-
-                Case Device.Common.CEnumDefine.EEditFlag.NoChange
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange
-
-                Case Device.Common.CEnumDefine.EEditFlag.NotDefined
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotDefined
-
+                Case Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -511,8 +511,8 @@ Namespace V30toV50.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag._05_Delete
-                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag._01_Add
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -21,20 +21,20 @@ Namespace V30toV53.Common
             Dim iEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Create
-                    iEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Read
-                    iEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Read
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                    iEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    iEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unread
-                    iEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unread
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Recovery
-                    iEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Recovery
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CreateUpdate
-                    iEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CreateUpdate
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return iEditFlag

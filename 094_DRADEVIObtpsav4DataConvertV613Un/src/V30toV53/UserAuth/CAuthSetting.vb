@@ -419,8 +419,8 @@ Namespace V30toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.Unread
-                    enmEditFlag = CEnumDefine.EEditFlag.Create
+                Case CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

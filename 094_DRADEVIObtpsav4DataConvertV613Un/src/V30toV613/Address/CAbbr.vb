@@ -77,9 +77,9 @@ Public Class CAbbr
                 ' IndexOutOfRangeException.
                 For Each oAbbr In sourceList
                     Select Case oAbbr.EditFlag
-                        Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Same, _
-                            DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                             If IsEnableSendMode(oAbbr) = True Then
                                 ' The slot is not Nothing, so ConvertItem fills that existing item
                                 ' in place. Its EditFlag is replaced by the mapped source flag.
@@ -108,9 +108,9 @@ Public Class CAbbr
         ' added later, is accepted.
         Select Case source.WhatIsMySendMode()
             Case _
-            DataObjectV30.Device.Common.CEnumDefine.SendModeType.IfaxSingle, _
-            DataObjectV30.Device.Common.CEnumDefine.SendModeType.IfaxGroup, _
-            DataObjectV30.Device.Common.CEnumDefine.SendModeType.Invalid
+            DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

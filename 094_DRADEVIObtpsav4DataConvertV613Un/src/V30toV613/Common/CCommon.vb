@@ -17,20 +17,20 @@ Public Class CCommon
         ' Each edit flag is mapped by name, not by number. A flag outside these seven cases falls
         ' through, and the function returns the zero value of the new enum.
         Select Case objEditFlag
-            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                GetEditFlag = CEnumDefine.EEditFlag.Add
-            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                GetEditFlag = CEnumDefine.EEditFlag.None
-            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                GetEditFlag = CEnumDefine.EEditFlag.Update
-            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Discard
-                GetEditFlag = CEnumDefine.EEditFlag.Discard
-            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Output
-                GetEditFlag = CEnumDefine.EEditFlag.Output
-            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                GetEditFlag = CEnumDefine.EEditFlag.Delete
-            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Synchro
-                GetEditFlag = CEnumDefine.EEditFlag.Synchro
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CEnumDefine.EEditFlag.Deleted
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

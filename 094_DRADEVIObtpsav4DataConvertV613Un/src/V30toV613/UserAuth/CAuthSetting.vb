@@ -397,7 +397,7 @@ Public Class CAuthSetting
         ' ByRef writes the result back into the caller's EditFlag. Only Output is changed to Add;
         ' every other flag stays as it is.
         Select Case enmEditFlag
-            Case bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Output
+            Case bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                 enmEditFlag = bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
         End Select
 

@@ -380,8 +380,8 @@ Namespace V31toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectCommon.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectCommon.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DataObjectCommon.CEnumDefine.EEditFlag.Update
+                Case DataObjectCommon.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectCommon.CEnumDefine.EEditFlag.Modified
 
             End Select
 

@@ -22,21 +22,20 @@ Namespace V31toV613.Common
             ' unmatched flag converts without raising an error.
             Dim enumReturn As EEditFlag
             Select Case objEditFlag
-                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.New_          'New
-                    enumReturn = EEditFlag.New_
-                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.Nochange      'Nochang
-                    enumReturn = EEditFlag.Nochange
-                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.Modify        'Modify
-                    enumReturn = EEditFlag.Modify
-                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.Delete        'Delete
-                    enumReturn = EEditFlag.Delete
-                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.UserAdd       'UserAdd
-                    enumReturn = EEditFlag.UserAdd
-                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.UserModify    'UserModify
-                    enumReturn = EEditFlag.UserModify
-                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.UserDelete    'UserDelete
-                    enumReturn = EEditFlag.UserDelete
-
+                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case V3DataObj.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
             Return enumReturn
         End Function

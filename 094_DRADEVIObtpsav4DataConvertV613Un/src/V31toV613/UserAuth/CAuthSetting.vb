@@ -372,10 +372,10 @@ Namespace V31toV613.UserAuth
 
             'ユーザー追加は新規に変換
             Select Case enmEditFlag
-                Case DataObj.Device.Common.CEnumDefine.EEditFlag.UserAdd
+                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Appended
                     ' Only UserAdd is rewritten, to New_; every other flag passes through
                     ' unchanged.
-                    enmEditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.New_
+                    enmEditFlag = DataObj.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
 

@@ -75,7 +75,7 @@ Namespace V322toV613.Address
 
                             ' Only entries marked for update or insertion receive source data;
                             ' entries with other flags keep their current values.
-                            Case EEditFlag.Update, EEditFlag.Insert
+                            Case EEditFlag.Update, EEditFlag.Appended
 
                                 ReDim Preserve intMatchIndex(intProcessCount)
 
@@ -100,9 +100,9 @@ Namespace V322toV613.Address
                                 ' A source entry takes a slot only when it is flagged Insert,
                                 ' Reuse or Copy and has a usable send method; any other entry does
                                 ' not use one up.
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Reuse, _
-                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Copy
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '不要データを除外、保存可能状態ならば処理を行う
                                     If IsEnableSendMode(source) Then
                                         ' The destination entry is overwritten in place, including
@@ -140,9 +140,9 @@ Namespace V322toV613.Address
             ' again; every other type counts as usable.
             Select Case source.WhatIsMySendMode()
 
-                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.Empty, _
-                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.InconsistentNoDevice, _
-                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.InconsistentNoSetting
+                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

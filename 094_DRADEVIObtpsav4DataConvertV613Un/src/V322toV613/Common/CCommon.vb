@@ -17,20 +17,20 @@ Namespace V322toV613.Common
             ' Maps each edit flag to the member of the same name. A value not listed reaches End
             ' Function without a Return, so the result is the target enum's default value.
             Select Case CType(objEditFlag, DataObjectV322.Device.Common.CEnumDefine.EEditFlag)
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Invalid, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Enable
-                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Enable, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.PassiveEdit
-                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.PassiveEdit, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Disable
-                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Disable, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotAvailable
-                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotAvailable, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CType(DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV613.Device.Common.CEnumDefine.EEditFlag)
             End Select
         End Function
 

@@ -424,7 +424,7 @@ Namespace V322toV613.UserAuth
 
             ' Only PassiveEdit is changed, to Edit; every other flag stays as it is.
             Select Case enmEditFlag
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.PassiveEdit
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                     enmEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
 
             End Select

@@ -7,29 +7,20 @@ Namespace V32toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
-
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Nothing
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Nothing
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Reference
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Reference
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unknown
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Updated
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Updated
-
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.RawdataEdited
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.RawdataEdited
-
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

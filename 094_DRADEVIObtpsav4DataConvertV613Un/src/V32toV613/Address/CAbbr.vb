@@ -83,9 +83,9 @@ Namespace V32toV613.Address
                                 ' Source entries flagged None are moved along with Add and Update
                                 ' ones. Entries with any other flag are passed over and use up no
                                 ' destination row.
-                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                    v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
+                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' 送信タイプ不整合データは移送対象外
                                     If IsEnableSendMode(_Source) = False Then
@@ -131,8 +131,8 @@ Namespace V32toV613.Address
 
                 ' Internet fax and IP fax direct types are treated as unusable, as None is, so
                 ' entries of these types are never moved.
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.IfaxMode, _
-                    v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.IpFaxDirMode
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

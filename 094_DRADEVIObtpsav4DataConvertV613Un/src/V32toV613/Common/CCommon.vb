@@ -16,20 +16,20 @@ Namespace V32toV613.Common
             ' retFlag at the enum's zero value, and that value is returned.
             Dim retFlag As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    retFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Non
-                    retFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Non
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    retFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Mod
-                    retFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Mod
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Exec
-                    retFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Exec
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Init
-                    retFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Init
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CheckError
-                    retFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.CheckError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return retFlag
         End Function

@@ -375,7 +375,7 @@ Namespace V32toV613.UserAuth
             ' back into the property after the call. Only Exec changes; every other flag is left
             ' as it is.
             Select Case enmEditFlag
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Exec
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                     enmEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
             End Select
         End Sub

@@ -12,26 +12,20 @@ Namespace V345toV613.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As V345.Device.Common.CEnumDefine.EEditFlag) As V613.Device.Common.CEnumDefine.EEditFlag
 			Dim EditFlag As V613.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case V345.Device.Common.CEnumDefine.EEditFlag.Reset
-					EditFlag = V613.Device.Common.CEnumDefine.EEditFlag.Reset
-
-				Case V345.Device.Common.CEnumDefine.EEditFlag.BeingEdited
-					EditFlag = V613.Device.Common.CEnumDefine.EEditFlag.BeingEdited
-
-				Case V345.Device.Common.CEnumDefine.EEditFlag.BeingAdded
-					EditFlag = V613.Device.Common.CEnumDefine.EEditFlag.BeingAdded
-
-				Case V345.Device.Common.CEnumDefine.EEditFlag.BeingRegisterd
-					EditFlag = V613.Device.Common.CEnumDefine.EEditFlag.BeingRegisterd
-
-				Case V345.Device.Common.CEnumDefine.EEditFlag.BeingCanceled
-					EditFlag = V613.Device.Common.CEnumDefine.EEditFlag.BeingCanceled
-
-				Case V345.Device.Common.CEnumDefine.EEditFlag.BeingDeleted
-					EditFlag = V613.Device.Common.CEnumDefine.EEditFlag.BeingDeleted
-
-				Case V345.Device.Common.CEnumDefine.EEditFlag.Moving
-					EditFlag = V613.Device.Common.CEnumDefine.EEditFlag.Moving
+			    Case V345.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return V613.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case V345.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return V613.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case V345.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return V613.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case V345.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return V613.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case V345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return V613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case V345.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return V613.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case V345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return V613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 			' A value with no matching case returns the V613 enum's default (zero) value.
 			Return EditFlag

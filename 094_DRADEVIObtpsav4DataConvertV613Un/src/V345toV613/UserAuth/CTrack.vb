@@ -53,8 +53,8 @@ Namespace V345toV613.UserAuth
                             ' listIndex records, in order, the positions of dest items flagged Add
                             ' or Edit. For example, flags Edit, None, Add, Add from index 0 give
                             ' {0, 2, 3}.
-                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag._Add, _
-                                 DataObjectV613.Device.Common.CEnumDefine.EEditFlag._Edit
+                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' ReDim Preserve grows the array by one slot per match and keeps
                                 ' the positions already found.
@@ -78,9 +78,9 @@ Namespace V345toV613.UserAuth
                             ' listIndex(destIndex) goes out of range.
                             Select Case aInfo.EditFlag
 
-                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag._None, _
-                                     DataObjectV345.Device.Common.CEnumDefine.EEditFlag._Add, _
-                                     DataObjectV345.Device.Common.CEnumDefine.EEditFlag._Edit
+                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The conversion is written into the existing dest item, so
                                     ' the list keeps its items and only their contents change.
                                     ConvertItem(aInfo, .Item(listIndex(destIndex)), IsMonochrome)

@@ -403,8 +403,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdatePG
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 End Class

@@ -51,7 +51,7 @@ Namespace V34toV613.Address
                         ' Every item from intStartIndex on must be a V613 CAbbr, or the cast
                         ' throws.
                         Select Case CType(.Item(i), DataObjectV613.Device.Address.CAbbr).EditFlag
-                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Append, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
                                 ' The array grows by one per match and stays Nothing until the
                                 ' first match. That is why rLen guards its use below.
                                 ReDim Preserve rIndex(rLen)
@@ -63,7 +63,7 @@ Namespace V34toV613.Address
                     If rLen > 0 Then
                         For Each childObject As DataObjectV34.Device.Address.CAbbr In sourceList
                             Select Case childObject.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Append, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(childObject) Then
                                         ' A non-Nothing dest makes ConvertItem write into the
                                         ' existing item rather than create one, so the entry keeps
@@ -92,9 +92,9 @@ Namespace V34toV613.Address
             ' Entries in the three listed modes are left out of conversion, and every other mode
             ' is converted. True means the entry may be converted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.SetAddressAndCiNo, _
-                     DataObjectV34.Device.Common.CEnumDefine.SendModeType.Sip, _
-                     DataObjectV34.Device.Common.CEnumDefine.SendModeType.GroupNumber
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

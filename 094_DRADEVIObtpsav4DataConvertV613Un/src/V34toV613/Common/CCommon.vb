@@ -18,20 +18,20 @@ Namespace V34toV613.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return CEnumDefine.EEditFlag.Delete
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Developing
-                    Return CEnumDefine.EEditFlag.Developing
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NewDevelop
-                    Return CEnumDefine.EEditFlag.NewDevelop
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    Return CEnumDefine.EEditFlag.None
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return CEnumDefine.EEditFlag.Update
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Reset
-                    Return CEnumDefine.EEditFlag.Reset
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

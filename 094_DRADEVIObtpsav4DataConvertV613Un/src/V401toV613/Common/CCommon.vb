@@ -14,20 +14,20 @@ Namespace V401toV613.Common
             ' seven falls out of the Select, and the function then returns the V613 enum's zero
             ' value.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Added
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Added
-                Case CEnumDefine.EEditFlag.DefaultValue
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DefaultValue
-                Case CEnumDefine.EEditFlag.Destroy
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Destroy
-                Case CEnumDefine.EEditFlag.Duplicate
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Duplicate
                 Case CEnumDefine.EEditFlag.Modified
                     Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case CEnumDefine.EEditFlag.None
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Reserved
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Reserved
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

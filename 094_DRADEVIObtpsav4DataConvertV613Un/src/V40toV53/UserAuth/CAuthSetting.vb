@@ -335,8 +335,8 @@ Namespace V40toV53.UserAuth
             ' The argument is ByRef, so the new value reaches the caller's EditFlag. VB copies it
             ' back even when the argument is a property.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnlyWithQueue
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Addeded
+                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

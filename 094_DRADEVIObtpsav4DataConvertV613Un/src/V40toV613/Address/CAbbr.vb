@@ -67,9 +67,9 @@ Namespace V40toV613.Address
                         ' outnumber the slots, since addressList holds only intLoop indexes.
                         For Each source As DataObjectV40.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then
                                         ConvertItem(source, .Item(addressList(intCount)))
                                         intCount += 1
@@ -92,7 +92,7 @@ Namespace V40toV613.Address
             ' Both CreateCollection and MoveCollection use this check, so changing this list
             ' changes which entries both of them carry over.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.Broadcast, DataObjectV40.Device.Common.CEnumDefine.SendModeType.IP_Fax, DataObjectV40.Device.Common.CEnumDefine.SendModeType.WebDAV
+                Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV40.Device.Common.CEnumDefine.SendModeType.WebDAV
                     '2008/07/31 WebDAVは当該機種対象外
                     Return False
                 Case Else

@@ -17,23 +17,20 @@ Public Class CCommon
         'v3.5新規作成
         '----------------------------------
         Select Case objEditFlag
-            ' Maps each old edit flag to the new enum member of the same name. A value not listed
-            ' falls out of the Select, and the function then returns the new enum's zero value.
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AddDeleteUsed
-                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.AddDeleteUsed
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Compatible
-                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Compatible
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotUsed
-                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotUsed
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ReadWrite
-                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ReadWrite
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Used
-                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Used
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Hidden
-                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Hidden
-            Case Else
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -383,8 +383,8 @@ Public Class CAuthSetting
         ' caller passes a freshly constructed entry, so the effect depends on that entry's initial
         ' EditFlag.
         Select Case enmEditFlag
-            Case v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.AddDeleteUsed '4
-                enmEditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Used
+            Case v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended '4
+                enmEditFlag = v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
             Case Else
         End Select
     End Sub

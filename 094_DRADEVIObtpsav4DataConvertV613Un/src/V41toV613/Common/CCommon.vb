@@ -14,28 +14,20 @@ Namespace V41toV613.Common
             Dim ret As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-                    ret = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-                    ret = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify
-                    ret = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modify
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-                    ret = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ModifyOld
-                    ret = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ModifyOld
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Initialized
-                    ret = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Initialized
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                    ret = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return ret

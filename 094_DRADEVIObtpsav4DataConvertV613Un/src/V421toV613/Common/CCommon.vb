@@ -11,20 +11,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
         Dim objReturn As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                objReturn = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                objReturn = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DeleteFailure
-                objReturn = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DeleteFailure
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ManualAdd
-                objReturn = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ManualAdd
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ManualDelete
-                objReturn = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ManualDelete
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Non
-                objReturn = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Non
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Setting
-                objReturn = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Setting
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
 

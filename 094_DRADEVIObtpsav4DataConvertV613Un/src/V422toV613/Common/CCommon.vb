@@ -16,20 +16,20 @@ Namespace V422toV613.Common
             ' enumEditFlag at its default, the V613 member whose value is zero, with no error.
             Dim enumEditFlag As V613.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V422.Device.Common.CEnumDefine.EEditFlag.Add
-                    enumEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V422.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enumEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V422.Device.Common.CEnumDefine.EEditFlag.Update
-                    enumEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V422.Device.Common.CEnumDefine.EEditFlag.WithoutRegisteringInDBAndDevice
-                    enumEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.WithoutRegisteringInDBAndDevice
-                Case V422.Device.Common.CEnumDefine.EEditFlag.NewRecord
-                    enumEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NewRecord
-                Case V422.Device.Common.CEnumDefine.EEditFlag.UpdateByCSV
-                    enumEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.UpdateByCSV
-                Case V422.Device.Common.CEnumDefine.EEditFlag.Reserve
-                    enumEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Reserve
+                Case V422.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V422.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V422.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enumEditFlag

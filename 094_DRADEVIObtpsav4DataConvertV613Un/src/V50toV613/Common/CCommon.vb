@@ -20,22 +20,20 @@ Namespace V50toV613.Common
             ' 変換
             '----------------------------------------------------------------------------------
             Select Case objEditFlag
-                ' Members are mapped by name, not by number, so the mapping holds even if the two
-                ' enums number their members differently.
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditCancel
-                    ret = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EditCancel
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditDelete
-                    ret = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EditDelete
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditInsertCheck
-                    ret = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EditInsertCheck
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditOffCheck
-                    ret = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EditOffCheck
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditOnCheck
-                    ret = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EditOnCheck
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditUpdateCheck
-                    ret = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EditUpdateCheck
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    ret = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return ret
         End Function

@@ -12,20 +12,20 @@ Namespace V512stoV613.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV512s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
             Dim intEditFlag As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Edit
-                    intEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    intEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                    intEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.CopyToScan
-                    intEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.CopyToScan
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ScanToCopy
-                    intEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ScanToCopy
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ScanToFax
-                    intEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ScanToFax
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ScanToLocalPrint
-                    intEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ScanToLocalPrint
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return intEditFlag
         End Function

@@ -9,20 +9,20 @@ Public Class CCommon
         Dim result As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DeleteKey
-                result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DeleteKey
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
-                result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OverWrite
-                result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OverWrite
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Private
-                result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Private
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Unknown
-                result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Unknown
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return result

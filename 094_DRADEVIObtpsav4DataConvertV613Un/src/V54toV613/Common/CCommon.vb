@@ -8,20 +8,20 @@ Namespace V54toV613.Common
             ' lists falls out of the Select, and the function then returns the default zero value
             ' of the v613 enum. Any new v54 member therefore needs its own case here.
             Select Case CType(objEditFlag, DataObjectV54.Device.Common.CEnumDefine.EEditFlag)
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NEED_GET_FROM_DEVICE
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NEED_GET_FROM_DEVICE
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NEED_GET_FROM_TEMPLATE
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NEED_GET_FROM_TEMPLATE
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NEED_GET_FROM_FILE
-                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NEED_GET_FROM_FILE
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -28,35 +28,20 @@ Namespace V612toV613.Common
             ' default, which is zero in the V613 enumeration. A member added to V612 needs its own
             ' Case here.
             Select Case objTmpEditFlag
-
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-
-                    objResultEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                    objResultEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NoChange
-
-                    objResultEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoChange
-
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Overwrite
-
-                    objResultEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Overwrite
-
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Undefine
-
-                    objResultEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Undefine
-
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
-
-                    objResultEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Rename
-
-                    objResultEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Rename
-
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objResultEditFlag

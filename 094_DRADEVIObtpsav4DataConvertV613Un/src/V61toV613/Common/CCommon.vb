@@ -11,20 +11,20 @@ Namespace V61toV613.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV61.Device.Common.CEnumDefine.EEditFlag) As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
             Dim result As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
             Select Case (objEditFlag)
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NoneValue
-                    result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoneValue
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Enable
-                    result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Enable
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Disable
-                    result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Disable
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.All
-                    result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.All
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.User
-                    result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.User
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotSpecified
-                    result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotSpecified
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
-                    result = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             ' An input that matches no case leaves result at zero, and that becomes the V613
             ' value. No exception is raised.

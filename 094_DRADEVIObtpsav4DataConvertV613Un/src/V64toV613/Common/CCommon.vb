@@ -9,20 +9,20 @@ Namespace V64toV613.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
             Dim _ret As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
-                    _ret = CEnumDefine.EEditFlag.Add
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
-                    _ret = CEnumDefine.EEditFlag.Delete
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modify
-                    _ret = CEnumDefine.EEditFlag.Modify
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Specify
-                    _ret = CEnumDefine.EEditFlag.Specify
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Sort
-                    _ret = CEnumDefine.EEditFlag.Sort
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.ChangeType
-                    _ret = CEnumDefine.EEditFlag.ChangeType
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Decrypt
-                    _ret = CEnumDefine.EEditFlag.Decrypt
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return _ret

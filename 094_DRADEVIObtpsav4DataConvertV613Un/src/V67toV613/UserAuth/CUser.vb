@@ -50,7 +50,7 @@ Namespace V67toV613.UserAuth
                 ' the usable positions in ascending order.
                 For intIndex As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
-                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' find item
                             ReDim Preserve destItemIndex(intCounter)
                             destItemIndex(intCounter) = intIndex
@@ -64,7 +64,7 @@ Namespace V67toV613.UserAuth
                     ' IndexOutOfRangeException.
                     For Each currentSource In sourceList
                         Select Case currentSource.EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' copy the item
                                 ConvertItem(currentSource, destList(destItemIndex(I)), oAppOption, IsMonochrome)
                                 I += 1

@@ -1,0 +1,52 @@
+Imports DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+
+Namespace V613toV66s.Common
+    Public Class CCommon
+
+        ''' <summary>
+        ''' Maps each edit flag to the member of the same name. A value not listed leaves objReturn
+        ''' at the enum's zero value, and that is what gets returned.
+        ''' </summary>
+        Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66s.Device.Common.CEnumDefine.EEditFlag
+            Dim objReturn As DataObjectV66s.Device.Common.CEnumDefine.EEditFlag
+            Select Case objEditFlag
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            End Select
+            Return objReturn
+        End Function
+
+        ''' <summary>
+        ''' Convert the Function limit of USB Memory Direct
+        ''' </summary>
+        Public Shared Function ConvertFunctionLimitV613toV66sforPrint(ByVal source As String, ByVal oAppOption As CAppOption) As String
+            ' The match is exact and case-sensitive, and a Nothing source does not match. Every
+            ' other value is replaced by the app option's choice. For example, "BlackOnly" with
+            ' BulkFunctionConvertTrueIsColor set returns "All".
+            If "Off".Equals(source) Then
+                Return "Off"
+            Else
+                If oAppOption.BulkFunctionConvertTrueIsColor Then
+                    Return "All"
+                Else
+                    Return "BlackOnly"
+                End If
+            End If
+        End Function
+
+    End Class
+
+End Namespace
