@@ -248,25 +248,25 @@ Namespace Utility
             ' The length comes from the AuthDataType already held by userInfo, not from the
             ' CardType just read from the message.
             Select Case userInfo.UserAuthData.AuthDataType
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_Bio
+                Case CUserAuthData.AuthDataTypeEnum.Biometric
                     intLength = 376
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_Felica
+                Case CUserAuthData.AuthDataTypeEnum.Felica
                     intLength = 8
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_MifareIdm
+                Case CUserAuthData.AuthDataTypeEnum.Mifare
                     intLength = 4
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_FcfGeneric
+                Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                     intLength = 272
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_FcfCampus
+                Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                     intLength = 272
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_Ssfc
+                Case CUserAuthData.AuthDataTypeEnum.Ssfc
                     intLength = 272
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_LegicPid
+                Case CUserAuthData.AuthDataTypeEnum.LegicPid
                     intLength = 16
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_MifarePid
+                Case CUserAuthData.AuthDataTypeEnum.MifarePid
                     intLength = 16
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_Multiple
+                Case CUserAuthData.AuthDataTypeEnum.Multiple
                     intLength = Integer.MaxValue
-                Case CUserAuthData.AuthDataTypeEnum.AuthData_Android
+                Case CUserAuthData.AuthDataTypeEnum.Android
                     intLength = 16
                 Case Else
                     ' With 0, the buffer below is New Byte(-1), an empty array. Read then gets
@@ -295,23 +295,23 @@ Namespace Utility
                 ' Types without a Case here, such as AuthData_Multiple, only get AuthData and no
                 ' type-specific field.
                 Select Case userInfo.UserAuthData.AuthDataType
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_Bio
+                    Case CUserAuthData.AuthDataTypeEnum.Biometric
                         userInfo.UserAuthData.AuthDataBio = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_Felica
+                    Case CUserAuthData.AuthDataTypeEnum.Felica
                         userInfo.UserAuthData.AuthDataFelica = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_MifareIdm
+                    Case CUserAuthData.AuthDataTypeEnum.Mifare
                         userInfo.UserAuthData.AuthDataMifare = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_FcfGeneric
+                    Case CUserAuthData.AuthDataTypeEnum.FcfGeneral
                         userInfo.UserAuthData.AuthDataFcfGeneric = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_FcfCampus
+                    Case CUserAuthData.AuthDataTypeEnum.FcfCampus
                         userInfo.UserAuthData.AuthDataFcfCampus = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_Ssfc
+                    Case CUserAuthData.AuthDataTypeEnum.Ssfc
                         userInfo.UserAuthData.AuthDataSsfc = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_LegicPid
+                    Case CUserAuthData.AuthDataTypeEnum.LegicPid
                         userInfo.UserAuthData.AuthDataLegicPid = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_MifarePid
+                    Case CUserAuthData.AuthDataTypeEnum.MifarePid
                         userInfo.UserAuthData.AuthDataMifarePid = userInfo.UserAuthData.AuthData
-                    Case CUserAuthData.AuthDataTypeEnum.AuthData_Android
+                    Case CUserAuthData.AuthDataTypeEnum.Android
                         userInfo.UserAuthData.AuthDataAndroid = userInfo.UserAuthData.AuthData
                 End Select
                 ' Both this path and the Catch return 0, so the result does not tell success from
@@ -500,7 +500,7 @@ Namespace Utility
                 abbr.SendConfiguration.AddressInfo.PhotoSize = strSizeData
                 ' The edit flag is set last, so a failed file read leaves PhotoData, PhotoSize and
                 ' the flag unchanged.
-                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_Entry
+                abbr.SendConfiguration.AddressInfo.PhotoEditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
 
             Catch ex As Exception
 
@@ -618,7 +618,7 @@ Namespace Utility
                     ProgramPageName = New DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.Parameter.CProgramPageName
                     ' SetDefault runs first so that fields not taken from the message keep default
                     ' values. Index is required, and a missing Index node throws, giving False.
-                    ProgramPageName.SetDefault()
+                    ProgramPageName.SetDefault(True)
 
                     ' 個別のノードに対してXmlDocumentを生成する
                     xmlSingleDoc.LoadXml(ProgramPageNameNode.OuterXml)
@@ -632,10 +632,10 @@ Namespace Utility
                     If xmlSingleDoc.SelectSingleNode("//Name/text()") IsNot Nothing Then
                         ProgramPageName.Name = xmlSingleDoc.SelectSingleNode("//Name/text()").Value
                         ProgramPageName.IsEntry = True
-                        ProgramPageName.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_Entry
+                        ProgramPageName.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                     Else
                         ProgramPageName.Name = ""
-                        ProgramPageName.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EditFlag_Delete
+                        ProgramPageName.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
                     End If
 
                     ProgramPageNameInf.ProgramPageNameList.Add(ProgramPageName)

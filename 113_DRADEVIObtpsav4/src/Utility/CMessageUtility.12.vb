@@ -26,11 +26,11 @@ Partial Public Class CMessageUtility
             For Each toTrackInfo As Device.UserAuth.CTrackInfo In oTrackInfoCollection
                 ' True marks an added account and False an unchanged one. Other edit flags are not
                 ' written.
-                If toTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add Then
+                If toTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended Then
                     writer.WriteLine(normalizedForPackageData(toTrackInfo.GetPackageDataRecord(True)))
                     count += 1
                     htIDTable(count) = toTrackInfo.TrackSetting.TrackName
-                ElseIf toTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                ElseIf toTrackInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                     writer.WriteLine(normalizedForPackageData(toTrackInfo.GetPackageDataRecord(False)))
                     count += 1
                     htIDTable(count) = toTrackInfo.TrackSetting.TrackName
@@ -80,7 +80,7 @@ Partial Public Class CMessageUtility
                 ' First pass: reserve the numbers of unchanged users, so an added user is never
                 ' given one of them, whatever order the two kinds have in the collection. A failed
                 ' parse sets count to 0, but nothing is stored then.
-                If toUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange AndAlso Integer.TryParse(toUserInfo.AuthUserSetting.AuthNo, count) Then
+                If toUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered AndAlso Integer.TryParse(toUserInfo.AuthUserSetting.AuthNo, count) Then
                     htIDTable(count) = toUserInfo.AuthUserSetting.UserName
                 End If
             Next
@@ -89,7 +89,7 @@ Partial Public Class CMessageUtility
             ' own number or take the lowest free one from 1 to 1000. Unlike the other package
             ' methods, htIDTable here is keyed by user number, not by record position.
             For Each toUserInfo As Device.UserAuth.CUserInfo In oUserInfoCollection
-                If toUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add Then
+                If toUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     Dim user_no As Integer = -1
                     ' An empty, non-numeric, zero or negative number counts as missing. The record
                     ' is written with True and the user takes the lowest free number, e.g. with 1,
@@ -123,7 +123,7 @@ Partial Public Class CMessageUtility
                     ' count now holds the number this user ended up with. Storing it reserves that
                     ' number against added users later in the same loop.
                     htIDTable(count) = toUserInfo.AuthUserSetting.UserName
-                ElseIf toUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                ElseIf toUserInfo.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     writer.WriteLine(normalizedForPackageData(toUserInfo.GetPackageDataRecord(False)))
                 End If
             Next
@@ -161,7 +161,7 @@ Partial Public Class CMessageUtility
         ' The record format follows the primary auth type only, so a user written through the
         ' second card type still gets this format.
         Dim format As String = "CardAuth"
-        If deviceAuthType = AuthDataTypeEnum.bio Then
+        If deviceAuthType = AuthDataTypeEnum.Biometric Then
             format = "BiometricAuth"
         End If
 
@@ -178,8 +178,8 @@ Partial Public Class CMessageUtility
 
             For Each toUserInfo As Device.UserAuth.CUserInfo In oUserInfoCollection
 
-                If toUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add _
-                    OrElse toUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If toUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse toUserInfo.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                     ' A user is written at most once: through the primary auth type, or else
                     ' through the second card type.
@@ -191,7 +191,7 @@ Partial Public Class CMessageUtility
                         ' A second type of bio or none gives no fallback, so users without primary
                         ' auth data are left out.
                         Select Case deviceCardType2
-                            Case AuthDataTypeEnum.bio, AuthDataTypeEnum.none
+                            Case AuthDataTypeEnum.Biometric, AuthDataTypeEnum.none
                                 Continue For
                         End Select
 
@@ -376,8 +376,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbr.GetPackageHeader())
 
             For Each toAbbr As Device.Address.CAbbr In oAbbrCollection
-                If toAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add _
-                    OrElse toAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If toAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse toAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                     ' Only the exact value "Photo" is cleared; other image types are written as
                     ' they are.
                     If toAbbr.SendConfiguration.AddressInfo.ImageType = "Photo" Then
@@ -428,8 +428,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CGroupAbbr.GetPackageHeader())
 
             For Each toGroupAbbr As Device.Address.CGroupAbbr In oGroupAbbrCollection
-                If toGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add _
-                    OrElse toGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If toGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse toGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                     writer.WriteLine(normalizedForPackageData(toGroupAbbr.GetPackageDataRecord()))
                     count += 1
@@ -477,8 +477,8 @@ Partial Public Class CMessageUtility
             writer.WriteLine(DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CProgramKey.GetPackageHeader())
 
             For Each toProgramKey As Device.Address.CProgramKey In oProgramKeyCollection
-                If toProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add _
-                    OrElse toProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                If toProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse toProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
 
                     ' Every written key gets the send group "Send", whatever it held before.
                     toProgramKey.SendConfiguration.SendGroup = "Send"

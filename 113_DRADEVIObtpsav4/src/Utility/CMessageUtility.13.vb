@@ -21,7 +21,7 @@ Namespace Utility
             If objAuthUserSetting IsNot Nothing Then
                 UserInfo.AuthUserSetting = CType(objAuthUserSetting, CAuthUserSetting)
                 ' The record is marked Update because its contents now come from the device reply.
-                UserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update
+                UserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                 If UserInfo.AuthUserSetting.UserName IsNot Nothing Then
                     UserInfo.AuthUserSetting.UserName.Trim().Equals("")
                 End If
@@ -45,7 +45,7 @@ Namespace Utility
 
             If objTrackSetting IsNot Nothing Then
                 TrackInfo.TrackSetting = CType(objTrackSetting, CTrackSetting)
-                TrackInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update 'MkPrnApp # 9015 対応
+                TrackInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified 'MkPrnApp # 9015 対応
 
                 'CODE REVIEW #5547 CODE REVIEW時にバグが発見された為 2014/08/22 CHANGE START
                 ConvertTrackFunction(TrackInfo.TrackSetting.FunctionLimit)

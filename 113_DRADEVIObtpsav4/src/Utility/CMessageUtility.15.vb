@@ -669,12 +669,12 @@ Namespace Utility
                                     .PortNo = Nothing
                                 End If
                             End With
-                        Case Common.CEnumDefine.AuthServerType.Nds, Common.CEnumDefine.AuthServerType.EDir
+                        Case Common.CEnumDefine.AuthServerType.Nds, Common.CEnumDefine.AuthServerType.Nds
                             serverInfo.NdsInfo = serverinfoClone.NdsInfo
                         Case Common.CEnumDefine.AuthServerType.Ntlm
                             serverInfo.NtlmInfo = serverinfoClone.NtlmInfo
                         ' A server of type None keeps its NtlmInfo block, the same as Ntlm.
-                        Case Common.CEnumDefine.AuthServerType.None
+                        Case Common.CEnumDefine.AuthServerType.ActiveDirectory
                             serverInfo.NtlmInfo = serverinfoClone.NtlmInfo
                         Case Else
                     End Select
@@ -688,7 +688,7 @@ Namespace Utility
                     serverInfo.NtlmInfo = Nothing
                     serverInfo.ServerName = Nothing
                     serverInfo.ServerType = Nothing
-                    serverInfo.EditFlag = Common.CEnumDefine.EEditFlag.None
+                    serverInfo.EditFlag = Common.CEnumDefine.EEditFlag.Registered
                     serverSetting.AuthenticationServerInfoList.Add(serverInfo)
                     ' Option Strict Off lets Index be compared with DefaultServer directly. A
                     ' default that points at a dropped entry is cleared; for example,

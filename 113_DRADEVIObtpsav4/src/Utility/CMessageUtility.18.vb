@@ -147,39 +147,39 @@ Namespace Utility
                 Select Case CInt(cDev.AuthDataType)
                     ' CardAuthSetting is cleared only here and for CardOnly. The block after this
                     ' Select reads CardAuthSetting for every type except Other.
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.Other              '0: その他
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType              '0: その他
                         '本体認証方式=その他
                         'カード認証 = 使用しない・バイオメトリクス認証・携帯電話認証
                         cDev.CardAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CardAuth           '1:カード認証
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType           '1:カード認証
                         '本体認証方式 = カード認証
                         'バイオメトリクス認証 = バイオメトリクス認証情報－「使用しない」、
                         '携帯電話認証 = 携帯電話認証情報－「使用しない」、使用することは固定
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CardAndPwd        '2:カード認証＆パスワード
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType        '2:カード認証＆パスワード
                         '本体認証方式       = カードとパスワード認証
                         'バイオメトリクス認証 = バイオメトリクス認証情報－「使用しない」、
                         '携帯電話認証        = 携帯電話認証情報－「使用しない」、使用することは固定
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth     '4:バイオメトリクス
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric     '4:バイオメトリクス
                         '本体認証方式 = バイオメトリクス認証
                         'カード認証 = カード認証方式 = 「使用しない」
                         'バイオメトリクス認証 = ユーザーID1(バイオメトリクス)
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CardAndBioAuth    '10:カード&バイオメトリクス
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple    '10:カード&バイオメトリクス
                         '本体認証方式 = カード＆バイオメトリクス認証
                         'カード認証 = カード認証方式 = 「使用しない」
                         cDev.BiometricAuthSetting = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CardOnly          '3:カードのみ
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType          '3:カードのみ
                         '本体認証方式 = カードのみ認証
                         'バイオメトリクス認証 = バイオメトリクス認証情報－「使用しない」
                         cDev.BiometricAuthSetting = Nothing
                         cDev.CardAuthSetting = Nothing
 
                         'エクストラカード８も要素[CardType2]をハードコード
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCard7, _
-                         CAuthDeviceSetting.AuthDataTypeEnum.ExtraCard8
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType, _
+                         CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         'カード認証方式 = カード種別(特殊カード)1～8
                         'カードバイオメトリクス認証 = バイオメトリクス認証情報－「使用しない」
                         cDev.BiometricAuthSetting = Nothing
@@ -187,35 +187,35 @@ Namespace Utility
                         ' Nothing for these types.
                         cDev.CardAuthSetting.CardAuthAttributeSetting = Nothing
 
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCard3         '5:認証種別_特殊カード3
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType         '5:認証種別_特殊カード3
                         'カード認証方式 = カード種別(特殊カード)1～6
                         'バイオメトリクス認証 = バイオメトリクス認証情報－「使用しない」
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCard4         '6:認証種別_特殊カード4
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType         '6:認証種別_特殊カード4
                         'カード認証方式 = カード種別(特殊カード)1～6
                         'バイオメトリクス認証 = バイオメトリクス認証情報－「使用しない」
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCard5         '7:認証種別_特殊カード5
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType         '7:認証種別_特殊カード5
                         'カード認証方式 = カード種別(特殊カード)1～6
                         'バイオメトリクス認証 = バイオメトリクス認証情報－「使用しない」
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCard6         '8:認証種別_特殊カード6
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType         '8:認証種別_特殊カード6
                         'カード認証方式 = カード種別(特殊カード)1～6
                         'バイオメトリクス認証 = バイオメトリクス認証情報－「使用しない」
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardAuto1    '9:認証種別_特殊カード自動"自動"
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType    '9:認証種別_特殊カード自動"自動"
                         'カード認証方式 = カード種別
                         'カード属性認証情報="使用する "
                         'バイオメトリクス認証=バイオメトリクス認証情報="使用しない"
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CardId         '12: ユーザーID_カード
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType         '12: ユーザーID_カード
                         cDev.BiometricAuthSetting = Nothing
                         cDev.CardAuthSetting.CardAuthAttributeSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.CardBioAndPwd     '11:カード&バイオメトリクスとパスワード
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple     '11:カード&バイオメトリクスとパスワード
                         'カード&バイオメトリクス認証 + パスワード認証
                         'カード認証方式="使用しない"
                         cDev.BiometricAuthSetting = Nothing
-                    Case CAuthDeviceSetting.AuthDataTypeEnum.First        '15: 最初に設定可能なオプション認証
+                    Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric        '15: 最初に設定可能なオプション認証
                         cDev.BiometricAuthSetting = Nothing
                     ' For types not listed above, something is cleared only when IsExtraCardType()
                     ' is true. Otherwise the setting is serialized unchanged. CardAuthSetting must
@@ -232,7 +232,7 @@ Namespace Utility
                 '本体認証方式='使用しない'場合、コマンドでは「CardAuthSetting」要素は返送されてこない
                 '使用しない以外の場合の対応が以下
                 'これは、機種依存によるもの。[bt-Ts]標準とするものではない
-                If cDev.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.Other Then
+                If cDev.AuthDataType <> CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType Then
                     'CardType2が空の場合はNULL送信を行う
                     If cDev.CardAuthSetting.CardType2 Is Nothing OrElse _
                        cDev.CardAuthSetting.CardType2.Length = 0 Then
@@ -258,7 +258,7 @@ Namespace Utility
 
                 '「DiscriminationCodeList」の要素数を取得し[ArraySize]を挿入
                 '「CDiscriminationCodeinf」タグは削除する
-                If cDev.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCard5 Then
+                If cDev.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType Then
                     ' Only for ExtraCard5. If any level of the chain is Nothing, the count stays 0
                     ' and <ArraySize>0</ArraySize> is still inserted.
                     Dim arraySize As Integer = 0

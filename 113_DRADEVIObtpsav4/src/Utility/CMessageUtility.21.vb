@@ -178,7 +178,7 @@ Namespace Utility
                 End If
                 For Each mState As Device.Address.CProgramKey In Terget
                     If mState.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.IsEnable Then
-                        For Each mHeadFoot As DataObjectV42.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
+                        For Each mHeadFoot As DataObjectV63.Device.AdminSetting.Permanent.Parameter.CHeaderFooterStamp In source.HeaderFooterStampList
                             If mState.PrintConfiguration.TextPrintInfo.HeaderFooterStamp.HeaderFooterID.Equals(mHeadFoot.HeaderFooterID) Then
                                 ' The comparison is exact and case-sensitive, so only "Off"
                                 ' disables. IsEnable and the ID are cleared together so the key no

@@ -272,7 +272,7 @@ Namespace Utility
                 For Each oAbbr As DataObjectV63.Device.Address.CAbbr In oAbbrCollection
                     ' Only entries flagged Delete are written. Add and Update entries in the same
                     ' collection are ignored by this file.
-                    If oAbbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If oAbbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         fs.WriteLine(CMessageUtility.normalizedForPackageData(oAbbr.GetPackageDataRecord))
                         cnt += 1
                         ' Keys are 1-based record positions in file order, so the table maps each
@@ -334,7 +334,7 @@ Namespace Utility
                 For Each oGroupAbbr As DataObjectV63.Device.Address.CGroupAbbr In oGroupAbbrCollection
                     ' Same rule as the address book file: only Delete entries are written, and
                     ' keys are 1-based positions mapped to GroupAbbrNo.
-                    If oGroupAbbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If oGroupAbbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         fs.WriteLine(CMessageUtility.normalizedForPackageData(oGroupAbbr.GetPackageDataRecord))
                         cnt += 1
                         htIDTable(cnt) = oGroupAbbr.GroupAbbrNo
@@ -384,7 +384,7 @@ Namespace Utility
                 fs.WriteLine(DataObjectV63.Device.Address.CProgramKey.GetPackageHeader())
                 For Each oProgramKey As DataObjectV63.Device.Address.CProgramKey In oProgramKeyCollection
                     ' Only Delete entries are written, and each key maps to the entry's KeyNo.
-                    If oProgramKey.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If oProgramKey.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         fs.WriteLine(CMessageUtility.normalizedForPackageData(oProgramKey.GetPackageDataRecord))
                         cnt += 1
                         htIDTable(cnt) = oProgramKey.KeyNo
@@ -569,8 +569,8 @@ Namespace Utility
                 For Each oAbbr As DataObjectV63.Device.Address.CAbbr In oAbbrCollection
                     ' Only photos marked Add or Update with non-empty PhotoData are written. An
                     ' entry with a flag but no photo is skipped and gets no key.
-                    If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add _
-                    OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update Then
+                    If oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse oAbbr.SendConfiguration.AddressInfo.PhotoEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ls_PhotoData = oAbbr.SendConfiguration.AddressInfo.PhotoData
                         If ls_PhotoData IsNot Nothing AndAlso ls_PhotoData.Length > 0 Then
                             fs.WriteLine(normalizedForPackageData(oAbbr.GetPhotoPackageDataRecord()))
@@ -630,7 +630,7 @@ Namespace Utility
                     ' Only Delete entries are written. Each is written with
                     ' GetPackageDataRecord(False), and the column header above must match that
                     ' output.
-                    If oTrackInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If oTrackInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         fs.WriteLine(CMessageUtility.normalizedForPackageData(oTrackInfo.GetPackageDataRecord(False)))
                         cnt += 1
                         ' Here the key maps to TrackName instead of a number. Two deleted entries

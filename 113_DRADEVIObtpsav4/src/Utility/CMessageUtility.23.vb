@@ -51,7 +51,7 @@ Namespace Utility
                 For Each oUserInfo As CUserInfo In oUserInfoCollection
                     ' Only users marked DELETE are written. Others in the collection are skipped
                     ' and get no ID table entry.
-                    If oUserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                    If oUserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         cw.WriteLine(normalizedForPackageData(oUserInfo.GetPackageDataRecord(False)))
                         iCount += 1
                         ' Keys start at 1 and rise only when a record is written, so key n names
@@ -99,7 +99,7 @@ Namespace Utility
             Dim oFileHeader As PackageData.FileHeader
             ' Any auth type other than BiometricAuth is written in CardAuth mode.
             Dim pMode As String = "CardAuth"
-            If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+            If deviceAuthType = CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                 pMode = "BiometricAuth"
             End If
             Dim cw As StreamWriter = Nothing

@@ -270,9 +270,6 @@ Namespace Utility
                             .FileSharingSetting.SmbFileSharing = node.SelectSingleNode("//WindowsNetwork/ServerSetting/FileSharingSetting/SmbFileSharing/text()", ns).Value
                         End If
 
-                        If node.SelectSingleNode("//WindowsNetwork/ServerSetting/ServerCommon/SmbMsgSigningSetting/text()", ns) IsNot Nothing Then
-                            .ServerCommon.SmbMsgSigningSetting = node.SelectSingleNode("//WindowsNetwork/ServerSetting/ServerCommon/SmbMsgSigningSetting/text()", ns).Value
-                        End If
 
                     End With
 

@@ -151,7 +151,7 @@ Partial Public Class CMessageUtility
             ' The caller's variable is replaced with the new object. The instance it pointed to
             ' before is not changed.
             Abbr = obj
-            Abbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
+            Abbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
             Return True
         Else
             Return False
@@ -168,7 +168,7 @@ Partial Public Class CMessageUtility
 
         If obj IsNot Nothing Then
             GroupAbbr = obj
-            GroupAbbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
+            GroupAbbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
             Return True
         Else
             Return False
@@ -218,7 +218,7 @@ Partial Public Class CMessageUtility
                     End If
                 End With
             End If
-            ProgramKey.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
+            ProgramKey.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
             Return True
         Else
             Return False
@@ -253,14 +253,14 @@ Partial Public Class CMessageUtility
         Dim obj As Object = serializer.Deserialize(New StringReader(headerNode.OuterXml))
         If obj IsNot Nothing Then
             AuthSetting = obj
-            AuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
-            AuthSetting.ServerEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
-            AuthSetting.ExtensionServerEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
-            AuthSetting.JobExecutionEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
+            AuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            AuthSetting.ServerEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            AuthSetting.ExtensionServerEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            AuthSetting.JobExecutionEditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
             ' AuthDataSearch and StrengthenAuthSetting must be non-Nothing after deserializing, or
             ' these lines throw.
-            AuthSetting.AuthDataSearch.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
-            AuthSetting.StrengthenAuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
+            AuthSetting.AuthDataSearch.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            AuthSetting.StrengthenAuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
 
             ipAddressRangeNodeList = xml.SelectNodes("//AuthSetting/CommonMode/IPAddressRangeSettings/IPAddressRangeList/AddressRange")
             With AuthSetting.CommonMode.IPAddressRangeSettings
@@ -297,7 +297,7 @@ Partial Public Class CMessageUtility
                 ' Only entries with IsEntryInfo True are marked. The others keep the flag they
                 ' were deserialized with.
                 If AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).IsEntryInfo = True Then
-                    AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create_and_Update
+                    AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             Next
             ' for server function limit list

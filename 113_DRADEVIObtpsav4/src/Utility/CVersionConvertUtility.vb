@@ -542,7 +542,7 @@ Namespace Utility
 
             ' Public user is turned off only when simple mode is PublicUserSelect,
             ' IsAuthTypeServer() is False and IsTrackWithAuthentication is False.
-            If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.PublicUserSelect AndAlso _
+            If targetAuth.AuthSetting.SimpleAuthenticateMode = DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso _
             Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer() AndAlso _
             Not targetAuth.AuthSetting.IsTrackWithAuthentication AndAlso _
             targetAuth.AuthSetting.AuthMode.IsPublicUser = True Then
@@ -737,7 +737,7 @@ Namespace Utility
                             End If
                         End If
                         Exit Select
-                    Case DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicCardSNPID
+                    Case DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                         If (oapVersion.Major = 3 AndAlso oapVersion.Minor < 4) OrElse (oapVersion.Major = 3 AndAlso oapVersion.Minor = 25) Then
                             '3.25-, 3.4-
                             sourceAuth.DeviceAuthMethod = "None"
@@ -779,7 +779,7 @@ Namespace Utility
                             End If
                         End If
                         Exit Select
-                    Case DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultiCard
+                    Case DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                         If oapVersion.Major < 4 Then
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New DataObjectV63.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()
@@ -787,7 +787,7 @@ Namespace Utility
                         Else
                             If oCanCard.EnableMultiple Then
                                 ' MultiCard survives only when the target also uses MultiCard.
-                                If targetAuth.AuthDataType.Equals(DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultiCard) OrElse targetAuth.AuthDataType.Equals(DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MultiCard) Then
+                                If targetAuth.AuthDataType.Equals(DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) OrElse targetAuth.AuthDataType.Equals(DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple) Then
                                 Else
                                     sourceAuth.DeviceAuthMethod = "None"
                                     sourceAuth.CardAuthSetting = New DataObjectV63.Device.AdminSetting.Permanent.Parameter.CCardAuthSetting()

@@ -5,7 +5,7 @@ Namespace AdminSetting.DetailInfo
     ''' <summary>
     ''' GeneralContact 要素を定義したクラス
     ''' </summary>
-    <XmlType(Namespace:="DataObjectV63.Device.AdminSetting.DetailInfo")> _
+    <XmlType(TypeName:="GeneralContact")> _
     Public Class CGeneralContact
 
 #Region "プロパティ"

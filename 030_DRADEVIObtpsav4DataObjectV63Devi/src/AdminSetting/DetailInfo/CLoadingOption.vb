@@ -5,7 +5,7 @@ Namespace AdminSetting.DetailInfo
     ''' <summary>
     ''' Option要素を定義したクラス
     ''' </summary>
-    <XmlType(Namespace:="DataObjectV63.Device.AdminSetting.DetailInfo")> _
+    <XmlType(TypeName:="Option")> _
     Public Class CLoadingOption
 
 #Region "定数定義"

@@ -4,7 +4,7 @@ Namespace AdminSetting.Network
     ''' A typed list of SNMP users built on CollectionBase. Items are looked up by their AccessType
     ''' text, such as "ReadWrite" and "ReadOnly".
     ''' </summary>
-    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV63.Device.AdminSetting.Network")> _
+    <System.Xml.Serialization.XmlType("UserList")> _
     Public Class CUserList : Inherits System.Collections.CollectionBase
 
 #Region "構造体"

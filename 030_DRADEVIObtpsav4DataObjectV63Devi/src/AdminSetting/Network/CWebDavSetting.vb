@@ -4,7 +4,7 @@ Namespace AdminSetting.Network
     ''' WebDAV settings. Enable and ChunkSend hold On/Off text that the Is… Boolean properties read
     ''' and write. The Boolean views are XmlIgnore, so only the text reaches XML.
     ''' </summary>
-    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV63.Device.AdminSetting.Network")> _
+    <System.Xml.Serialization.XmlType("WebDavSetting")> _
     Public Class CWebDavSetting
 
 #Region "定数の宣言"

@@ -4,7 +4,7 @@ Namespace AdminSetting.Network
     ''' Container for the five web-service groups. Copy and Equals go through the children in the
     ''' same order, so a new group has to be added to the constructor, Copy and Equals together.
     ''' </summary>
-    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV63.Device.AdminSetting.Network")> _
+    <System.Xml.Serialization.XmlType("WebServiceSetting")> _
     Public Class CWebServiceSetting
 
 #Region "構造体"

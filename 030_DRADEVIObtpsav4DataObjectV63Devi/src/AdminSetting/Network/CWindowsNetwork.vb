@@ -4,7 +4,7 @@ Namespace AdminSetting.Network
     ''' Windows networking settings. The string fields default to "" and the child objects are
     ''' created at declaration, so Copy and Equals can read every member of a fresh instance.
     ''' </summary>
-    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV63.Device.AdminSetting.Network")> _
+    <System.Xml.Serialization.XmlType("WindowsNetwork")> _
 Public Class CWindowsNetwork
 
 #Region "定数の宣言"

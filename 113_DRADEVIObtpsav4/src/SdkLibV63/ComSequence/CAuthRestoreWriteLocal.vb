@@ -60,7 +60,7 @@ Namespace SdkLibV63.ComSequence
             '----------------------------------------------------------------------------
         End Sub
 
-        Public Property Device() As DataObjectV63.CDevice
+        Public Property Device() As DataObjectV63.CDevice Implements IComExecutable.Device
             Get
                 ' This is set only once Execute has run, and only stays a full result when
                 ' WriteDeviceInfo returned True.
@@ -135,7 +135,7 @@ Namespace SdkLibV63.ComSequence
             RaiseEvent TakEnd()
         End Sub
 
-        Public Overloads ReadOnly Property ExecuteResult() As Boolean
+        Public Overloads ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
@@ -207,7 +207,7 @@ Namespace SdkLibV63.ComSequence
         ''' 処理失敗
         ''' </summary>
         ''' <remarks></remarks>
-        Public Shadows Event PauseProgress() Implements ComSequence.IComExecutable.PauseProgress
+        Public Shadows Event PauseProgress(ByVal IsResume As Boolean) Implements ComSequence.IComExecutable.PauseProgress
 
         ''' <summary>
         ''' 次の処理に進むイベント　（処理終了）
@@ -276,11 +276,11 @@ Namespace SdkLibV63.ComSequence
             ' With no authentication mode, neither list is cleared.
             Case DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.NONE
             ' USER and LOCAL modes empty the user list of B02 but keep the card list.
-            Case DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER, DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.LOCAL
+            Case DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth, DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 '全員、員リストのクリア
                 m_targetDevice.DeviceDataB02.Authentication.UserCollection.Clear()
             ' ICCARD mode empties the card list of B02 but keeps the user list.
-            Case DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.ICCARD
+            Case DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer
                 'ICカードリストのクリア
                 m_targetDevice.DeviceDataB02.Authentication.TrackCollection.Clear()
             End Select
@@ -292,10 +292,10 @@ Namespace SdkLibV63.ComSequence
         ''' 次のデバイスに処理が進むイベント処理（データ復元の時に主従順序を保証するため）
         ''' </summary>
         ''' <remarks></remarks>
-        Public Shadows Event NextDevice() Implements ComSequence.IComExecutable.NextDevice
+        Public Shadows Event NextDevice(ByVal sStatus As String) Implements ComSequence.IComExecutable.NextDevice
 
         Public WriteOnly Property BoxDeleteOption() As CSdkSequence.EUserBoxDeleteOption _
-        Implements ComSequence.IComExecutable.BoxDeleteOption
+       
 
             Set(ByVal Value As CSdkSequence.EUserBoxDeleteOption)
                 myBoxDeleteOption = Value

@@ -62,7 +62,7 @@ Namespace SdkLibV63.ComSequence
 
         Public Event PauseProgress(ByVal pauseFlg As Boolean) Implements IComExecutable.PauseProgress
         Public Event TakEnd() Implements IComExecutable.TakEnd
-        Public Event NextDevice(ByRef calcelFlg As Boolean) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 
         Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
@@ -921,56 +921,56 @@ Namespace SdkLibV63.ComSequence
         ''' </summary>
         Private Function UserEditForCardType(ByRef _User As CUserInfo, ByVal deviceAuthType As CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
             Select Case deviceAuthType
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_OsnpJobKeyServiceHolder
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_OSNPJOBKEY_SERVICEHOLDER Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_Felica
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_FELICA Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_Mifare
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_MIFARE Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_ISOIEC14443B
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_ISOIEC14443B Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_FCF_GENERAL
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_FCF_GENERAL Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_FCF_CAMPUS
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_FCF_CAMPUS Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_SSFC
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_SSFC Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_LEGIC_PID
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_PID_LEGIC Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_MIFARE_PID
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_MIFARE_PID Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_HID_ICLASS
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_HID_ICLASS Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_FelicaPrivate
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_FELICA_PRIVATE Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_Multiple
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_MULTIPLE Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Multiple Then
                         Return True
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.ID_Android
-                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ID_ANDROID Then
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Android
+                    If _User.UserAuthData.AuthDataType = UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android Then
                         Return True
                     End If
             End Select
@@ -991,22 +991,22 @@ Namespace SdkLibV63.ComSequence
                         Dim targetAuthType2 As CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType2()
                         ' realType starts as ID_EmailAddress, which clears nothing. It changes
                         ' only when a user's data matches one of the two types.
-                        Dim realType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.ID_EmailAddress
+                        Dim realType As CAuthDeviceSetting.AuthDataTypeEnum = CAuthDeviceSetting.AuthDataTypeEnum.None
                         Select Case targetAuthType
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_OsnpJobKeyServiceHolder
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                 'バイオ認証の場合
                                 If _Device.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType <> _Device.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.BiometricAuthSetting.BiometricAuthDeviceType Then
                                     tmpUser.AuthUserSetting.CardAuthData = Nothing
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_EmailAddress
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.None
                                 'メールの場合　Auth設定は切り替えなし
 
                             Case Else
                                 If UserEditForCardType(tmpUser, targetAuthType) Then
                                     realType = targetAuthType
-                                ElseIf targetAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.ID_OsnpJobKeyServiceHolder OrElse targetAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.ID_EmailAddress Then
+                                ElseIf targetAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType OrElse targetAuthType2 = CAuthDeviceSetting.AuthDataTypeEnum.None Then
                                     If UserEditForCardType(tmpUser, targetAuthType2) Then
                                         realType = targetAuthType2
                                     End If
@@ -1014,13 +1014,13 @@ Namespace SdkLibV63.ComSequence
                         End Select
 
                         Select Case realType
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_OsnpJobKeyServiceHolder
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_EmailAddress
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.None
 
                             ' For card types, a user whose CardType name differs from the type's
                             ' expected name loses card, biometric and AuthData. ID_ISOIEC14443B
                             ' expects "Hid".
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_Felica
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "Felica" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1028,7 +1028,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_Mifare
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "Mifare" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1036,7 +1036,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_ISOIEC14443B
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "Hid" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1044,7 +1044,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_FCF_GENERAL
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "FcfGeneral" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1052,7 +1052,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_FCF_CAMPUS
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "FcfCampus" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1060,7 +1060,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_SSFC
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "Ssfc" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1068,7 +1068,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_LEGIC_PID
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "LegicPid" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1076,7 +1076,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_MIFARE_PID
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.MifarePid
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "MifarePid" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1084,7 +1084,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_FelicaPrivate
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "FelicaPrivate" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1092,7 +1092,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_HID_ICLASS
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "HidIClass" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1100,7 +1100,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_Multiple
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "Multiple" Then
                                     '種別が一致しなかったらカードデータをリストアしない
@@ -1108,7 +1108,7 @@ Namespace SdkLibV63.ComSequence
                                     tmpUser.AuthUserSetting.BiometricAuthData = Nothing
                                     tmpUser.UserAuthData.AuthData = ""
                                 End If
-                            Case CAuthDeviceSetting.AuthDataTypeEnum.ID_Android
+                            Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                                 'カードユーザーの場合 カードタイプが対応しなければ削除などの対処
                                 If tmpUser.UserAuthData.CardType <> "Android" Then
                                     '種別が一致しなかったらカードデータをリストアしない

@@ -13,8 +13,8 @@ Namespace SdkLibV63.ComSequence
 ''' #5395
 ''' </summary>
 Public Class CChangeAuthModeWriteLocal
-    Inherits DRADEVIO.bt.psa.v4.SdkLibV63.CSdkSequence
-    Implements DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.Operation.IComExecutable
+    Inherits CSdkSequence
+    Implements IComExecutable
 
 
     Public Event OnProgress(ByVal percentage As Integer)
@@ -26,10 +26,10 @@ Public Class CChangeAuthModeWriteLocal
     Private myBoxDeleteOption As EUserBoxDeleteOption = EUserBoxDeleteOption.E_Public
 
 #Region " Event "
-    Public Event PauseProgress(ByVal bLock As Boolean) Implements Plugin.InterfaceDefine.Operation.IComExecutable.PauseProgress
-    Public Event TakEnd() Implements Plugin.InterfaceDefine.Operation.IComExecutable.TakEnd
-    Public Event NextProgress(ByVal TotalProgress As Double) Implements Plugin.InterfaceDefine.Operation.IComExecutable.NextProgress
-    Public Event NextDevice(ByVal targetDevice As Plugin.InterfaceDefine.Device.CDeviceBase) Implements Plugin.InterfaceDefine.Operation.IComExecutable.NextDevice
+    Public Event PauseProgress(ByVal bLock As Boolean) Implements IComExecutable.PauseProgress
+    Public Event TakEnd() Implements IComExecutable.TakEnd
+    Public Event NextProgress(ByVal TotalProgress As Double) Implements IComExecutable.NextProgress
+    Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 #End Region
 
@@ -44,9 +44,9 @@ Public Class CChangeAuthModeWriteLocal
         Dim beforeMode As CAuthSetting.ETrackModeSimple = targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
         afterMode = targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-        If beforeMode = CAuthSetting.ETrackModeSimple.PASSWORD_ONLY AndAlso afterMode = CAuthSetting.ETrackModeSimple.NAME_AND_PASSWORD Then
+        If beforeMode = CAuthSetting.ETrackModeSimple.Password AndAlso afterMode = CAuthSetting.ETrackModeSimple.Account Then
             isChanged = True
-        ElseIf beforeMode = CAuthSetting.ETrackModeSimple.NAME_AND_PASSWORD AndAlso afterMode = CAuthSetting.ETrackModeSimple.PASSWORD_ONLY Then
+        ElseIf beforeMode = CAuthSetting.ETrackModeSimple.Account AndAlso afterMode = CAuthSetting.ETrackModeSimple.Password Then
             isChanged = True
         End If
 
@@ -59,7 +59,7 @@ Public Class CChangeAuthModeWriteLocal
             ' For password only, the old password becomes the name and the info text is emptied.
             ' The other direction copies the name into both password and info, so a record named
             ' "A" gets password "A" and info "A".
-            If afterMode = CAuthSetting.ETrackModeSimple.PASSWORD_ONLY Then
+            If afterMode = CAuthSetting.ETrackModeSimple.Password Then
                 trackList(i).TrackSetting.TrackName = trackList(i).TrackSetting.TrackPassword
                 trackList(i).TrackSetting.TrackInfo = ""
             Else
@@ -75,7 +75,7 @@ Public Class CChangeAuthModeWriteLocal
         MyBase.m_targetDevice = _TargetDevice
     End Sub
 
-    Public Sub Execute() Implements Plugin.InterfaceDefine.Operation.IComExecutable.Execute
+    Public Sub Execute() Implements IComExecutable.Execute
         System.Windows.Forms.Application.DoEvents()
 
         RaiseEvent NextProgress(10)
@@ -134,13 +134,13 @@ Public Class CChangeAuthModeWriteLocal
             ' NOT_AUTHENTICATED leaves boxes, users and tracking records as they are.
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
                 '#4185 2014/11/13
-                Case CAuthSetting.EAuthModeSimple.NOT_AUTHENTICATED
+                Case CAuthSetting.EAuthModeSimple.None
 
                 ' With user login, private user boxes are either removed or made public with no
                 ' owner, and the registered users are dropped. The option defaults to E_Public, so
                 ' boxes are kept unless BoxDeleteOption was set to E_Delete.
-                Case CAuthSetting.EAuthModeSimple.BASIC, _
-                     CAuthSetting.EAuthModeSimple.USER_NAME
+                Case CAuthSetting.EAuthModeSimple.UserAuth, _
+                     CAuthSetting.EAuthModeSimple.UserAuth
                     ' The loop walks from the end so that RemoveAt(i) only shifts entries that
                     ' have already been visited.
                     For i As Integer = Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
@@ -159,7 +159,7 @@ Public Class CChangeAuthModeWriteLocal
 
                 ' Simple tracking applies the same rule to private group boxes, whose track link
                 ' is cleared, and then drops the tracking records.
-                Case CAuthSetting.EAuthModeSimple.SIMPLE
+                Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     For i As Integer = Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList.Count - 1 To 0 Step -1
                         If Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.Attribute = "Private" AndAlso _
                            Me.m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList(i).ComInf.BoxAttribute.BoxType = "Group" Then
@@ -194,7 +194,7 @@ Public Class CChangeAuthModeWriteLocal
     End Function
 
 
-    Public Overloads Property Device() As CDevice Implements Plugin.InterfaceDefine.Operation.IComExecutable.Device
+    Public Overloads Property Device() As CDevice Implements IComExecutable.Device
         Get
             Return Me.m_ResultDevice
         End Get
@@ -203,14 +203,14 @@ Public Class CChangeAuthModeWriteLocal
         End Set
     End Property
 
-    Public ReadOnly Property ExecuteResult() As Boolean Implements Plugin.InterfaceDefine.Operation.IComExecutable.ExecuteResult
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return Me.m_ExecuteResult
         End Get
     End Property
 
 
-    Public Overloads Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements Plugin.InterfaceDefine.Operation.IComExecutable.LastErrorInfo
+    Public Overloads Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return MyBase.m_LastError
         End Get
@@ -219,7 +219,7 @@ Public Class CChangeAuthModeWriteLocal
         End Set
     End Property
 
-    Public Property Parent() As System.Windows.Forms.Form Implements Plugin.InterfaceDefine.Operation.IComExecutable.Parent
+    Public Property Parent() As System.Windows.Forms.Form Implements IComExecutable.Parent
         Get
             Return Me.m_Parent
         End Get
@@ -228,7 +228,7 @@ Public Class CChangeAuthModeWriteLocal
         End Set
     End Property
 
-    Public Property DeviceManagementInfo() As Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements Plugin.InterfaceDefine.Operation.IComExecutable.DeviceManagementInfo
+    Public Property DeviceManagementInfo() As Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
         Get
             Return MyBase.m_DeviceManagementInfo
         End Get
@@ -238,7 +238,7 @@ Public Class CChangeAuthModeWriteLocal
     End Property
 
 
-    Public Overloads Property LastSdkErrorInfo() As Integer Implements Plugin.InterfaceDefine.Operation.IComExecutable.LastSdkErrorInfo
+    Public Overloads Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             ' The fault code is kept as text, so CInt throws if it is not numeric.
             Return CInt(MyBase.m_Fault.faultcode)
@@ -248,7 +248,7 @@ Public Class CChangeAuthModeWriteLocal
         End Set
     End Property
 
-    Public Overloads Property LastOpenAPIErrorDetail() As String Implements Plugin.InterfaceDefine.Operation.IComExecutable.LastOpenAPIErrorDetail
+    Public Overloads Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             Return MyBase.m_Fault.faultstring
         End Get
@@ -307,7 +307,7 @@ Public Class CChangeAuthModeWriteLocal
         RaiseEvent PauseProgress(True)
     End Sub
 
-    Public ReadOnly Property LogFileName() As String Implements Plugin.InterfaceDefine.Operation.IComExecutable.LogFileName
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             ' Returns an empty name when no logger exists.
             If myLogger Is Nothing Then Return ""

@@ -510,9 +510,9 @@ Namespace SdkLibV63.ComSequence
             oldMode = device.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode
             newMode = device.DeviceData.Authentication.AuthSetting.SimpleTrackMode
 
-            If oldMode = CAuthSetting.ETrackModeSimple.ID_ONLY AndAlso newMode = CAuthSetting.ETrackModeSimple.PASSWORD_ID Then
+            If oldMode = CAuthSetting.ETrackModeSimple.Password AndAlso newMode = CAuthSetting.ETrackModeSimple.Account Then
                 convertFx = True
-            ElseIf oldMode = CAuthSetting.ETrackModeSimple.PASSWORD_ID AndAlso newMode = CAuthSetting.ETrackModeSimple.ID_ONLY Then
+            ElseIf oldMode = CAuthSetting.ETrackModeSimple.Account AndAlso newMode = CAuthSetting.ETrackModeSimple.Password Then
                 convertFx = True
             End If
 
@@ -521,7 +521,7 @@ Namespace SdkLibV63.ComSequence
                 For i As Integer = 0 To TrackList.Count - 1
                     ' To ID_ONLY the password becomes the track name and the info is cleared. To
                     ' PASSWORD_ID the name is copied into both password and info.
-                    If newMode = CAuthSetting.ETrackModeSimple.ID_ONLY Then
+                    If newMode = CAuthSetting.ETrackModeSimple.Password Then
                         TrackList.Item(i).TrackSetting.TrackName = TrackList.Item(i).TrackSetting.TrackPassword
                         TrackList.Item(i).TrackSetting.TrackInfo = ""
                     Else
@@ -733,7 +733,7 @@ Namespace SdkLibV63.ComSequence
                 sNewTrackID = (i + 1).ToString
                 oTrackInfoCollection.Item(i).TrackSetting.TrackID = sNewTrackID
                 oTrackInfoCollection.Item(i).TrackCounter.TrackID = sNewTrackID
-                oTrackInfoCollection.Item(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Write  '必ず書き込み
+                oTrackInfoCollection.Item(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified  '必ず書き込み
                 oTrackIDLinkTable.Item(sOldTrackID) = sNewTrackID
             Next
         End Sub
@@ -784,7 +784,7 @@ Namespace SdkLibV63.ComSequence
                 sNewAuthNo = (i + 1).ToString
                 oUserInfoCollection.Item(i).AuthUserSetting.AuthNo = sNewAuthNo
                 oUserInfoCollection.Item(i).AuthCounter.AuthNo = sNewAuthNo
-                oUserInfoCollection.Item(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Write '必ず書き込み単一設定
+                oUserInfoCollection.Item(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified '必ず書き込み単一設定
             Next
         End Sub
 
@@ -807,7 +807,7 @@ Namespace SdkLibV63.ComSequence
         ''' <summary>
         ''' 親フォーム。Enable制御に利用
         ''' </summary>
-        Public Property Parent() As Form
+        Public Property Parent() As Form Implements IComExecutable.Parent
             Get
                 Return Me.m_Parent
             End Get
@@ -933,7 +933,7 @@ Namespace SdkLibV63.ComSequence
             m_Parent.Enabled = IsEnable
         End Sub
 
-        Public Event NextDevice(ByVal _TargetDevice As CDevice, ByVal _TargetDeviceManagementInfo As CDeviceManagementInfo) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
         ''' <summary>
         ''' Defaults to E_Public, so user boxes are not deleted unless the caller sets E_Delete.

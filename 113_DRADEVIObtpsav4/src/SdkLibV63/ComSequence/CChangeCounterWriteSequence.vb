@@ -334,7 +334,7 @@ Namespace SdkLibV63.ComSequence
 				End If
 
 				'Box TracMode
-				If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.MODE_NONE Then
+				If m_targetDevice.DeviceData.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None Then
 					bRet = ChangeBoxTypeToGroup(m_targetDevice.DeviceDataB02.DeviceBox.UserBoxList)
 					If Not bRet Then
 						LastError = ESDKLIBERROR.BOX_CHANGE_OWNER
@@ -703,7 +703,7 @@ Namespace SdkLibV63.ComSequence
 				newTrackID = (i + 1).ToString
 				oTrackInfoCollection(i).TrackSetting.TrackID = newTrackID
 				oTrackInfoCollection(i).TrackCounter.TrackID = newTrackID
-				oTrackInfoCollection(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EDITED
+				oTrackInfoCollection(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
 
 				oTrackIDLinkTable(oldTrackID) = newTrackID
 			Next
@@ -734,7 +734,7 @@ Namespace SdkLibV63.ComSequence
 				Dim newAuthNo As String = (i + 1).ToString
 				oUserInfoCollection(i).AuthUserSetting.AuthNo = newAuthNo
 				oUserInfoCollection(i).AuthCounter.AuthNo = newAuthNo
-				oUserInfoCollection(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EDITED
+				oUserInfoCollection(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
 
 			Next
 		End Sub
@@ -868,7 +868,7 @@ Namespace SdkLibV63.ComSequence
 			RaiseEvent PauseProgress(True)
 		End Sub
 
-		Public ReadOnly Property LogFileName() As String
+		Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
 			Get
 				If myLogger Is Nothing Then
 					Return ""
@@ -883,7 +883,7 @@ Namespace SdkLibV63.ComSequence
 
 		End Sub
 
-		Public Event NextDevice() Implements IComExecutable.NextDevice
+		Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 
 		' === 20091021 === 
 		Private myBoxDeleteOption As CSdkSequence.EUserBoxDeleteOption = CSdkSequence.EUserBoxDeleteOption.E_Public

@@ -194,7 +194,7 @@ Namespace SdkLibV63.ComSequence
             End Get
         End Property
 
-        Public Event NextDevice(ByVal Percentage As Double) Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
 #End Region
 
         Public WriteOnly Property BoxDeleteOption() As EUserBoxDeleteOption

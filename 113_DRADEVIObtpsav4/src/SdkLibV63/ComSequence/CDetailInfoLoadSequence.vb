@@ -432,36 +432,36 @@ Public Class CDetailInfoLoadSequence
             RaiseEvent NextProgress(30)
             '管理者情報、認証、アドレス帳、ボックスの設定取得ロジック。
             If Not Me.GetAdminDataCommon(_AdminChangeApi) Then
-                Me.LastError = ESDKLIBERROR.GET_ADMIN_PERMANENT_SETTING
+                Me.LastError = ESDKLIBERROR.GETCONFIG
                 Return False
             End If
 
             'COPY　以降を共通パートとする
 
             '管理者情報の取得 認証のみではない場合
-            If Not (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationOnly).DoLoad AndAlso Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationOnly).LoadOption = ELoadOption.Setting) AndAlso _
-                 Not (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationAndUserInfo).DoLoad AndAlso Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationAndUserInfo).LoadOption = ELoadOption.Setting) AndAlso _
-                Not (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AddressOnly).DoLoad AndAlso Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AddressOnly).LoadOption = ELoadOption.Setting) Then
+            If Not (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationOnly).DoLoad AndAlso Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationOnly).LoadOption = ELoadOption.FromFile) AndAlso _
+                 Not (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationAndUserInfo).DoLoad AndAlso Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationAndUserInfo).LoadOption = ELoadOption.FromFile) AndAlso _
+                Not (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AddressOnly).DoLoad AndAlso Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AddressOnly).LoadOption = ELoadOption.FromFile) Then
                 If Not Me.GetAdminData(_AdminChangeApi) Then
-                    Me.LastError = ESDKLIBERROR.GET_ADMIN_DATA
+                    Me.LastError = ESDKLIBERROR.GET_OPTION
                     Return False
                 End If
             End If
             RaiseEvent NextProgress(50)
 
             '認証の取得APIの変更 認証のみだった場合はここで処理されるが認証とユーザー認証だった場合Adminの段階で設定を取得する
-            If Not (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationAndUserInfo).DoLoad AndAlso Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationAndUserInfo).LoadOption = ELoadOption.Setting) Then
+            If Not (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationAndUserInfo).DoLoad AndAlso Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AuthenticationAndUserInfo).LoadOption = ELoadOption.FromFile) Then
                 If Not Me.GetAuthData(_AdminChangeApi) Then
-                    Me.LastError = ESDKLIBERROR.GET_AUTH_DATA
+                    Me.LastError = ESDKLIBERROR.GETAUTH
                     Return False
                 End If
             End If
 
             RaiseEvent NextProgress(80)
             '宛先取得がある場合アドレスの情報を取得し直す処理を追加 
-            If Not Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AddressOnly).LoadOption = ELoadOption.Setting Then
+            If Not Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.AddressOnly).LoadOption = ELoadOption.FromFile Then
                 If Not Me.GetAddressData(_AdminChangeApi) Then
-                    Me.LastError = ESDKLIBERROR.GET_ADDRESS_DATA
+                    Me.LastError = ESDKLIBERROR.GETABBR
                     Return False
                 End If
             End If
@@ -512,7 +512,7 @@ Public Class CDetailInfoLoadSequence
 
             '◆ボックスの取得
             If Not GetBoxData(CType(m_targetDevice.DeviceDataB02.DeviceBox.BoxConfigurationInfo.BoxConfiguration.User.MaxNumberOfBox, Integer)) Then
-                Me.LastError = ESDKLIBERROR.GET_BOX_DATA
+                Me.LastError = ESDKLIBERROR.GET_BOX
                 Return False
             End If
 
@@ -565,7 +565,7 @@ Public Class CDetailInfoLoadSequence
 
 #Region "Properties"
 
-    Public Property Device() As CDevice
+    Public Property Device() As CDevice Implements IComExecutable.Device
         Get
             Return m_ResultDevice
         End Get
@@ -574,7 +574,7 @@ Public Class CDetailInfoLoadSequence
         End Set
     End Property
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return Me.m_ExecuteResult
         End Get
@@ -585,7 +585,7 @@ Public Class CDetailInfoLoadSequence
     ''' Returns -1 when no fault was recorded. Otherwise the fault code string is converted with
     ''' CInt.
     ''' </summary>
-    Public Property LastSdkErrorInfo() As Integer
+    Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
         Get
             If m_Fault Is Nothing Then
                 Return -1
@@ -597,7 +597,7 @@ Public Class CDetailInfoLoadSequence
         End Set
     End Property
 
-    Public Overloads Property LastErrorInfo() As ESDKLIBERROR
+    Public Overloads Property LastErrorInfo() As ESDKLIBERROR Implements IComExecutable.LastErrorInfo
         Get
             Return Me.m_LastError
         End Get
@@ -609,7 +609,7 @@ Public Class CDetailInfoLoadSequence
     ''' <summary>
     ''' Returns an empty string when no fault was recorded.
     ''' </summary>
-    Public Overloads Property LastOpenAPIErrorDetail() As String
+    Public Overloads Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
         Get
             If Me.m_Fault Is Nothing Then
                 Return ""
@@ -694,7 +694,7 @@ Public Class CDetailInfoLoadSequence
 
 #Region "再認証用"
 
-    Public ReadOnly Property LogFileName() As String
+    Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
         Get
             If Me.myLogger Is Nothing Then : Return "" : End If
             Return myLogger.FileName

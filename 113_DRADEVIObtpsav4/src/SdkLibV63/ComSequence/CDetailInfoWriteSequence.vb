@@ -51,7 +51,7 @@ Namespace SdkLibV63.ComSequence
         ''' <summary>
         ''' シーケンスの実行処理
         ''' </summary>
-        Public Sub Execute()
+        Public Sub Execute() Implements IComExecutable.Execute
 
             ' TakEnd is raised from Finally, so listeners always get it, even when the write
             ' throws.
@@ -223,8 +223,8 @@ Namespace SdkLibV63.ComSequence
                         ' When the settings differ, EditFlag is reset to NONE. WriteAuthData
                         ' writes the permanent auth setting only when EditFlag is NONE, so this
                         ' makes sure the changed settings are sent.
-                        If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NONE Then
-                            Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NONE
+                        If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag <> DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered Then
+                            Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
                         End If
                     End If
                     ' Auth data is written when any of these holds: the settings differ, a user is
@@ -232,7 +232,7 @@ Namespace SdkLibV63.ComSequence
                     ' while the earlier ones found nothing.
                     If Not (bolRtn) Then
                         For i As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.UserCollection.Count - 1
-                            If Me.m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.INSERT Then
+                            If Me.m_targetDevice.DeviceData.Authentication.UserCollection(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended Then
                                 bolRtn = True
                             End If
                         Next
@@ -240,7 +240,7 @@ Namespace SdkLibV63.ComSequence
 
                     If Not (bolRtn) Then
                         For i As Integer = 0 To Me.m_targetDevice.DeviceData.Authentication.TrackCollection.Count - 1
-                            If Me.m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.INSERT Then
+                            If Me.m_targetDevice.DeviceData.Authentication.TrackCollection(i).EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended Then
                                 bolRtn = True
                             End If
                         Next
@@ -459,7 +459,7 @@ Namespace SdkLibV63.ComSequence
             Return False
         End Function
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 If myLogger Is Nothing Then Return ""
                 Return myLogger.FileName
@@ -492,8 +492,8 @@ Namespace SdkLibV63.ComSequence
             End If
 
             ' The auth mode check applies only when one of the simple modes is not IGNORE.
-            If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.IGNORE) OrElse _
-                (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.IGNORE) Then
+            If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None) OrElse _
+                (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None) Then
                 '【設定拡張処理】書込み前の端末状態に認証モードの変更があるなら、中断させる
                 If Not (Me.m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting)) Then
                     Me.LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
@@ -568,7 +568,7 @@ Namespace SdkLibV63.ComSequence
                 userList = CAuthDataUtility.CreateRegistUserListOmitIcCard(Me.m_targetDevice)
 
                 'ユーザー認証方法、セキュリティーポリシー、IDと暗証番号の入力を促すメッセージの書き込み
-                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NONE Then
+                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     ' Written only when EditFlag is NONE. WriteDeviceInfo resets it to NONE when
                     ' the auth settings differ from the device.
                     If Me.WriteDevicePermanentSetting_Authentication() = False Then
@@ -746,7 +746,7 @@ Namespace SdkLibV63.ComSequence
                 End If
 
                 '書き込み時に存在しないユーザーなら、紐づけを切る
-                If tarTrack Is Nothing OrElse tarTrack.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.INSERT Then
+                If tarTrack Is Nothing OrElse tarTrack.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended Then
                     ' The user keeps its link only to a track that exists and is not marked
                     ' INSERT.
                     tarUser.AuthUserSetting.TrackName = ""
@@ -1715,8 +1715,8 @@ Namespace SdkLibV63.ComSequence
                 Return False
             End If
 
-            If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.IGNORE) OrElse _
-                (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.IGNORE) Then
+            If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> CAuthSetting.EAuthModeSimple.None) OrElse _
+                (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleTrackMode <> CAuthSetting.ETrackModeSimple.None) Then
                 '【設定拡張処理】書込み前の端末状態に認証モードの変更があるなら、中断させる
                 If Not (Me.m_targetDevice.DeviceData.Authentication.AuthSetting.IsSameAuthModeForDetailWrite(Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting)) Then
                     Me.LastError = ESDKLIBERROR.CONFLICT_AUTHMODE_CHANGE
@@ -1801,7 +1801,7 @@ Namespace SdkLibV63.ComSequence
                 deleteTrackList = CAuthDataUtility.CreateDeleteTrackList(Me.m_targetDevice)
 
                 'ユーザー認証方法、セキュリティーポリシー、IDと暗証番号の入力を促すメッセージの書き込み
-                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NONE Then
+                If Me.m_targetDevice.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     If Me.WriteDevicePermanentSetting_Authentication() = False Then
                         Me.LastError = ESDKLIBERROR.SET_AUTHSETTING
                         Return False

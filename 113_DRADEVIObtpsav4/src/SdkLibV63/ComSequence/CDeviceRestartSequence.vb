@@ -50,7 +50,7 @@ Public Class CDeviceRestartSequence
 		End Set
 	End Property
 
-	Public Property Device() As bt.psa.v4.DataObjectV63.CDevice
+	Public Property Device() As bt.psa.v4.DataObjectV63.CDevice Implements IComExecutable.Device
 		Get
 			Return m_ResultDevice
 		End Get
@@ -62,7 +62,7 @@ Public Class CDeviceRestartSequence
 	''' <summary>
 	''' bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
 	''' </summary>
-	Public Property DeviceManagementInfo() As bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+	Public Property DeviceManagementInfo() As bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IComExecutable.DeviceManagementInfo
 		Get
 			Return m_DeviceManagementInfo
 		End Get
@@ -101,7 +101,7 @@ Public Class CDeviceRestartSequence
 		End Try
 	End Sub
 
-    Public ReadOnly Property ExecuteResult() As Boolean
+    Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
         Get
             Return m_ExecuteResult
         End Get

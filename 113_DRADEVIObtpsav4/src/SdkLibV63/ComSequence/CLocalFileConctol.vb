@@ -147,19 +147,19 @@ Namespace SdkLibV63.ComSequence
                     ' D3 sets a minimum width of three digits: 7 becomes "007" and 1500 stays
                     ' "1500".
                     tmp.AbbrNo = index.ToString("D3")
-                    tmp.EditFlag = Device.Common.CEnumDefine.EEditFlag.未登録
+                    tmp.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .AbbrCollection.Add(tmp.Copy)
                 Next
                 For index As Integer = 1 To 100
                     Dim tmp As New CGroupAbbr
                     tmp.GroupAbbrNo = index.ToString("D3")
-                    tmp.EditFlag = Device.Common.CEnumDefine.EEditFlag.未登録
+                    tmp.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .GroupAbbrCollection.Add(tmp.Copy)
                 Next
                 For index As Integer = 1 To 400
                     Dim tmp As New CProgramKey
                     tmp.KeyNo = index.ToString("D3")
-                    tmp.EditFlag = Device.Common.CEnumDefine.EEditFlag.未登録
+                    tmp.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .ProgramKeyCollection.Add(tmp.Copy)
                 Next
             End With
@@ -220,12 +220,12 @@ Namespace SdkLibV63.ComSequence
                     ' Entries flagged 参照 or 編集 become 削除. A 追加 entry is swapped for a blank 未登録
                     ' slot with the same number, so no slot is ever removed.
                     Select Case abbrItem.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.参照, Device.Common.CEnumDefine.EEditFlag.編集
-                            abbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.削除
-                        Case Device.Common.CEnumDefine.EEditFlag.追加
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            abbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
                             Dim tmpAbbr As New CAbbr
                             tmpAbbr.AbbrNo = abbrItem.AbbrNo
-                            tmpAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.未登録
+                            tmpAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             abbrItem = tmpAbbr
                     End Select
                     ' The write-back is needed for the 追加 case, because abbrItem now points to the
@@ -236,12 +236,12 @@ Namespace SdkLibV63.ComSequence
                 For groupAbbrIndex As Integer = 0 To _Device.DeviceData.Address.GroupAbbrCollection.Count - 1
                     Dim groupAbbrItem As CGroupAbbr = _Device.DeviceData.Address.GroupAbbrCollection(groupAbbrIndex)
                     Select Case groupAbbrItem.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.参照, Device.Common.CEnumDefine.EEditFlag.編集
-                            groupAbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.削除
-                        Case Device.Common.CEnumDefine.EEditFlag.追加
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            groupAbbrItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
                             Dim tmpGroupAbbr As New CGroupAbbr
                             tmpGroupAbbr.GroupAbbrNo = groupAbbrItem.GroupAbbrNo
-                            tmpGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.未登録
+                            tmpGroupAbbr.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             groupAbbrItem = tmpGroupAbbr
                     End Select
                     _Device.DeviceData.Address.GroupAbbrCollection(groupAbbrIndex) = groupAbbrItem
@@ -250,12 +250,12 @@ Namespace SdkLibV63.ComSequence
                 For programKeyIndex As Integer = 0 To _Device.DeviceData.Address.ProgramKeyCollection.Count - 1
                     Dim programKeyItem As CProgramKey = _Device.DeviceData.Address.ProgramKeyCollection(programKeyIndex)
                     Select Case programKeyItem.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.参照, Device.Common.CEnumDefine.EEditFlag.編集
-                            programKeyItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.削除
-                        Case Device.Common.CEnumDefine.EEditFlag.追加
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
+                            programKeyItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
                             Dim tmpProgramKey As New CProgramKey
                             tmpProgramKey.KeyNo = programKeyItem.KeyNo
-                            tmpProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.未登録
+                            tmpProgramKey.EditFlag = Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             programKeyItem = tmpProgramKey
                     End Select
                     _Device.DeviceData.Address.ProgramKeyCollection(programKeyIndex) = programKeyItem
@@ -267,8 +267,8 @@ Namespace SdkLibV63.ComSequence
 
                     ' 参照, 編集 and 削除 users all end up as 削除. 追加 users are handled in the next pass.
                     Select Case userItem.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.参照, Device.Common.CEnumDefine.EEditFlag.編集, Device.Common.CEnumDefine.EEditFlag.削除
-                            userItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.削除
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted
+                            userItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     End Select
                     _Device.DeviceData.Authentication.UserCollection(userIndex) = userItem
                 Next
@@ -277,7 +277,7 @@ Namespace SdkLibV63.ComSequence
                 For userIndex As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
                     Dim userItem As CUserInfo = _Device.DeviceData.Authentication.UserCollection(userIndex)
                     Select Case userItem.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.追加
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
                             ' 追加ユーザーは削除
                             .DeviceData.Authentication.UserCollection.RemoveAt(userIndex)
                     End Select
@@ -296,8 +296,8 @@ Namespace SdkLibV63.ComSequence
 
                     ' Cards follow the same rule as users: 参照, 編集 and 削除 become 削除.
                     Select Case trackItem.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.参照, Device.Common.CEnumDefine.EEditFlag.編集, Device.Common.CEnumDefine.EEditFlag.削除
-                            trackItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.削除
+                        Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Deleted
+                            trackItem.EditFlag = Device.Common.CEnumDefine.EEditFlag.Deleted
                     End Select
                     _Device.DeviceData.Authentication.TrackCollection(trackIndex) = trackItem
                 Next
@@ -305,7 +305,7 @@ Namespace SdkLibV63.ComSequence
                 For trackIndex As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                     Dim trackItem As CTrackInfo = _Device.DeviceData.Authentication.TrackCollection(trackIndex)
                     Select Case trackItem.EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.追加
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
                             ' 追加カードは削除
                             .DeviceData.Authentication.TrackCollection.RemoveAt(trackIndex)
                     End Select

@@ -277,7 +277,6 @@ Namespace SdkLibV63.ComSequence
             Dim indexWriteNumberOfUser As Integer = 0
             Dim dummy As Integer = 0
             Dim timeOut As Integer = 1000
-            Dim writingPassword As CParameter = Nothing
             Dim count As Integer = 0
             Try
 
@@ -286,7 +285,7 @@ Namespace SdkLibV63.ComSequence
                     Dim userInfo As CUserInfo = _UserInfoCollection(userIndex)
 
                     '--- 更新が必要なもの(追加時 編集時 パスワード変更時)のみ設定
-                    If userInfo.EditFlag <> CEnumDefine.EEditFlag.OnlyNumber Then
+                    If userInfo.EditFlag <> CEnumDefine.EEditFlag.Modified Then
                         ' Only users whose EditFlag is OnlyNumber are sent. Every other entry is
                         ' skipped and left unchanged.
                         Continue For

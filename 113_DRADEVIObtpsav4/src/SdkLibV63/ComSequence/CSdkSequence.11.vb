@@ -26,7 +26,7 @@ Partial Public MustInherit Class CSdkSequence
     ''' </summary>
     ''' <returns>True:Success False:Error</returns>
     ''' <remarks></remarks>
-    Public Function WriteUserAuthData(ByRef executedCount As Integer, Optional dProgressValue As Double = 0) As Boolean
+    Public Overloads Function WriteUserAuthData(ByRef executedCount As Integer, Optional dProgressValue As Double = 0) As Boolean
 
         Dim authDataLen As Integer
         ' A device that does not support this counts as success, since nothing to write is not an
@@ -83,66 +83,66 @@ Partial Public MustInherit Class CSdkSequence
                 '- Edit Flag = "0"	            - (Pre-update value) and (Current Value)	
                 '                                                                       Yes
                 'BF2808-159 V2 c8-43 Add OrElse
-                If (currentUserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EDIT_OVERWRITE And currentUserInfo.UserAuthData.AuthData IsNot Nothing) OrElse
-                        currentUserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EDIT_NOTEDIT And
+                If (currentUserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified And currentUserInfo.UserAuthData.AuthData IsNot Nothing) OrElse
+                        currentUserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered And
                         ((currentUserInfo.UserAuthData.AuthData IsNot Nothing) And (Not currentUserInfo.UserAuthData.AuthData = currentUserInfoForB02.UserAuthData.AuthData)) Then
 
                     Dim AuthMethod As String = ""
 
                     Select Case deviceType
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             AuthMethod = "BiometricAuth"
                             cardTypeStr = ""
                             authDataLen = 376
                             bioAuthType = GetBioAuthType(authDataLen)
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaCard
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             AuthMethod = "CardAuth"
                             cardTypeStr = "Felica"
                             authDataLen = 16
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifareCard
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             AuthMethod = "CardAuth"
                             cardTypeStr = "Mifare"
                             authDataLen = 16
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCard
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             AuthMethod = "CardAuth"
                             cardTypeStr = "Hid"
                             authDataLen = 16
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneralCard
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                             AuthMethod = "CardAuth"
                             cardTypeStr = "FcfGeneral"
                             authDataLen = 272
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampusCard
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                             AuthMethod = "CardAuth"
                             cardTypeStr = "FcfCampus"
                             authDataLen = 272
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SsfcCard
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc
                             AuthMethod = "CardAuth"
                             cardTypeStr = "Ssfc"
                             authDataLen = 272
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPidCard
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LegicPid
                             AuthMethod = "CardAuth"
                             cardTypeStr = "LegicPid"
                             authDataLen = 16
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MiFarecIDIOProx
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                             AuthMethod = "CardAuth"
                             cardTypeStr = "MifarePid"
                             authDataLen = 16
 
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.hidICLASSECP1K
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                             AuthMethod = "CardAuth"
                             cardTypeStr = "HidIClass"
                             authDataLen = 16
 
                             '#8288 webservice change for ExtraCardtype_117
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType_117
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             AuthMethod = "CardAuth"
                             cardTypeStr = "Android"
                             authDataLen = 16
@@ -172,7 +172,7 @@ Partial Public MustInherit Class CSdkSequence
 
                         ' Biometric requests carry no card type, so the empty CardType element is
                         ' removed instead of being sent empty.
-                        If deviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth Then
+                        If deviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric Then
                             setUserAuthDataString = setUserAuthDataString.Replace("<CardType></CardType>", "")
                         End If
 
@@ -387,7 +387,7 @@ Partial Public MustInherit Class CSdkSequence
                 ' are sent without comparing against an earlier value. Any other flag skips the
                 ' entry.
                 Select Case currentAbbr.SendConfiguration.AddressInfo.PhotoEditFlag
-                    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EDIT_OVERWRITE, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EDIT_NOTEDIT
+                    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
 
                         photoData = currentAbbr.SendConfiguration.AddressInfo.PhotoData
 
@@ -485,7 +485,7 @@ Partial Public MustInherit Class CSdkSequence
 
                 ' Any other edit flag skips the key. Or evaluates both comparisons, which is
                 ' harmless here.
-                If SMimeSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.EDIT_OVERWRITE Or SMimeSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.EDIT_NOTEDIT Then
+                If SMimeSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Modified Or SMimeSetting.EditFlag = Device.Common.CEnumDefine.EEditFlag.Registered Then
                     cardData = SMimeSetting.SendConfiguration.AddressInfo.CertificationData
                     ' A missing or empty certificate skips the key without logging it.
                     If cardData IsNot Nothing Then

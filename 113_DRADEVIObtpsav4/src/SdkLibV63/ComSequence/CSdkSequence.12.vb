@@ -14,12 +14,6 @@ Imports DRADEVIO.bt.psa.v4.SdkLibV63.Logger
 Namespace SdkLibV63.ComSequence
     Partial Public MustInherit Class CSdkSequence
 
-        <System.CLSCompliant(False)>
-        Protected m_Req As AppRequest
-
-        <System.CLSCompliant(False)>
-        Protected m_OapVersion As ExVersion
-
 #Region "Setting Eneble & Disable"
 
 #Region "3.15 認証ユーザー登録関連"
@@ -65,7 +59,7 @@ Namespace SdkLibV63.ComSequence
                 Dim errDetail As String = ""
                 Dim AuthNo As Integer = 0
 
-                authDataType2 = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BiometricAuthData
+                authDataType2 = Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric
 
                 'ユーザ数分編集してリクエスト送信後取得結果セットに設定する
                 For i As Integer = 0 To _UserInfoCollection.Count - 1
@@ -90,35 +84,35 @@ Namespace SdkLibV63.ComSequence
                     ' included, is sent as "CardAuth". Any type not listed leaves authDownMethod
                     ' empty, and that user is skipped below.
                     Select Case _AuthDataType
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             authDownMethod = "BiometricAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.CardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.FeliCaCardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IDcardboxAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IDcardboxAuthAndFeliCaCardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IDcardboxAuthAndIdmAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.VRGHoldAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.VRGHoldAuthAndIDcardboxAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IDcardboxAuthAndIcCardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.VRGHoldAuthAndIDcardboxAuthAndFeliCaCardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IcCardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IcCardAuthAndFeliCaCardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.UsbKey
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.IcCardAuthAndIdmAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             authDownMethod = "CardAuth"
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.VRGHoldAuthAndIcCardAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                             authDownMethod = "CardAuth"
                     End Select
                     If authDownMethod.Equals("") Then
@@ -244,7 +238,7 @@ Namespace SdkLibV63.ComSequence
                     ' NONE returns before m_FileID is incremented and before any package is built,
                     ' so no id is used and no entry is registered.
                     Select Case _AuthDataType
-                        Case CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                        Case CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                             setPackagData.RequestItem = CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
                         Case CAuthDeviceSetting.AuthDataTypeEnum.NONE
                             '対象の機種ではない場合はtrue

@@ -70,7 +70,7 @@ Namespace SdkLibV63.ComSequence
                     currentTrackInfo = _TrackInfoCollection.Item(index)
 
                     '編集されたもののみが対象になる
-                    If currentTrackInfo.EditFlag = CEnumDefine.EEditFlag.Edited Then
+                    If currentTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                         ' Progress counts position in the whole collection, not among edited
                         ' entries. With 5 items where only items 2 and 5 are Edited, the listener
@@ -301,7 +301,7 @@ Namespace SdkLibV63.ComSequence
                     currentTrackInfo = _TrackInfoCollection.Item(index)
 
                     ' 追加されたもののみが対象になる
-                    If currentTrackInfo.EditFlag = CEnumDefine.EEditFlag.Add Then
+                    If currentTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                         RaiseEvent NowExcutingStatus(strNowExcutingStatus + CStr(index + 1) + faStrNo)
 

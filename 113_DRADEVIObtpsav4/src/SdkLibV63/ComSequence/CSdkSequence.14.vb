@@ -94,7 +94,7 @@ Partial Public MustInherit Class CSdkSequence
                 Dim abbr As CAbbr = abbrList(i)
 
                 ' Only entries flagged Add reach the device.
-                If abbr.EditFlag = CEnumDefine.EEditFlag.Add Then
+                If abbr.EditFlag = CEnumDefine.EEditFlag.Appended Then
 
                     '送信可能なアドレスかのチェック
                     If Not Me.isSupportedSendMode(abbr) Then
@@ -963,7 +963,7 @@ Partial Public MustInherit Class CSdkSequence
                 grp = grpList(i)
 
                 ' Only groups flagged Edit are sent. All others are skipped without a log entry.
-                If grp.EditFlag = CEnumDefine.EEditFlag.Edit Then
+                If grp.EditFlag = CEnumDefine.EEditFlag.Modified Then
 
                     iCount += 1
 

@@ -366,7 +366,7 @@ Partial Public MustInherit Class CSdkSequence
             For i As Integer = 0 To pgList.Count - 1
                 pg = pgList.Item(i)
                 ' Only entries flagged Update are sent; all others are skipped and not counted.
-                If pg.EditFlag = EEditFlag.Update Then
+                If pg.EditFlag = EEditFlag.Modified Then
                     fileCount += 1
                     Dim strProgramKey As String = CMessageUtility.GetProgramKeyMessage(pg, m_MessageNamespace, isMact)
 
@@ -581,7 +581,7 @@ Partial Public MustInherit Class CSdkSequence
                 ab = m_targetDevice.DeviceData.Address.AbbrCollection.Item(cnt)
 
                 ' Only newly added entries whose send mode is Box get a box.
-                If ab.EditFlag = EEditFlag.Add AndAlso ab.IsSendModeTypeBox() = True Then
+                If ab.EditFlag = EEditFlag.Appended AndAlso ab.IsSendModeTypeBox() = True Then
                     ' Progress builds up in the shared m_ProgressValue, one dProgressValue step
                     ' per box request. The default of 0 leaves the progress value where it is.
                     m_ProgressValue += dProgressValue

@@ -50,15 +50,15 @@ Namespace SdkLibV63.ComSequence
                 ' 20131031 追加開始
                 m_Response = outMsg
                 ' 20131031 追加終了
-                If IsAck(outMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(outMsg, m_MessageNamespace) Then
                     ' A parse failure returns False without setting m_Fault or LastError, so those
                     ' still hold values from an earlier call.
-                    If Not SetDeviceNetworkSetting_SingleSignOnService(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting) Then
+                    If Not CMessageUtility.SetDeviceNetworkSetting_SingleSignOnService(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting) Then
                         Return False
                     End If
                 Else
                     ' 失敗
-                    m_Fault = GetFault(outMsg, m_MessageNamespace)
+                    m_Fault = CMessageUtility.GetFault(outMsg, m_MessageNamespace)
                     GetOpenApiError()
 
                     Return False
@@ -100,15 +100,15 @@ Namespace SdkLibV63.ComSequence
                 ' 20131031 追加開始
                 m_Response = outMsg
                 ' 20131031 追加終了
-                If IsAck(outMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(outMsg, m_MessageNamespace) Then
                     ' Same request pattern as the single sign-on read, but with the Network item;
                     ' parsing goes to the panel-specific setter.
-                    If Not SetDeviceNetworkSetting_AndroidPanel(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting) Then
+                    If Not CMessageUtility.SetDeviceNetworkSetting_AndroidPanel(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting) Then
                         Return False
                     End If
                 Else
                     ' 失敗
-                    m_Fault = GetFault(outMsg, m_MessageNamespace)
+                    m_Fault = CMessageUtility.GetFault(outMsg, m_MessageNamespace)
                     GetOpenApiError()
 
                     Return False
@@ -150,12 +150,12 @@ Namespace SdkLibV63.ComSequence
                 ' 20131031 追加開始
                 m_Response = outMsg
                 ' 20131031 追加終了
-                If IsAck(outMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(outMsg, m_MessageNamespace) Then
                     ' The setter's return value is not checked. An acknowledged reply always
                     ' yields True.
-                    SetDeviceNetworkSetting_WebService(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
+                    CMessageUtility.SetDeviceNetworkSetting_WebService(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
                 Else
-                    m_Fault = GetFault(outMsg, m_MessageNamespace)
+                    m_Fault = CMessageUtility.GetFault(outMsg, m_MessageNamespace)
                     GetOpenApiError()
 
                     Return False
@@ -195,12 +195,12 @@ Namespace SdkLibV63.ComSequence
                 ' 20131031 追加開始
                 m_Response = outMsg
                 ' 20131031 追加終了
-                If IsAck(outMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(outMsg, m_MessageNamespace) Then
                     ' As with WebService, any acknowledged reply returns True whatever the parse
                     ' result.
-                    SetDeviceNetworkSetting_WindowsNetwork(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
+                    CMessageUtility.SetDeviceNetworkSetting_WindowsNetwork(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.NetworkSetting)
                 Else
-                    m_Fault = GetFault(outMsg, m_MessageNamespace)
+                    m_Fault = CMessageUtility.GetFault(outMsg, m_MessageNamespace)
                     GetOpenApiError()
 
                     Return False
@@ -329,14 +329,14 @@ Namespace SdkLibV63.ComSequence
                 m_Response = outMsg
                 ' 20131031 追加終了
 
-                If IsAck(outMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(outMsg, m_MessageNamespace) Then
                     ' Success is logged only after the reply parses. A parse failure returns False
                     ' with no log entry and no LastError.
-                    If Not SetPowerSetting(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Power) Then : Return False : End If
+                    If Not CMessageUtility.SetPowerSetting(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Power) Then : Return False : End If
 
                     log("GetPowerSetting", True)
                 Else
-                    m_Fault = GetFault(outMsg, m_MessageNamespace)
+                    m_Fault = CMessageUtility.GetFault(outMsg, m_MessageNamespace)
                     GetOpenApiError()
 
                     log("GetPowerSetting", False)
@@ -384,14 +384,14 @@ Namespace SdkLibV63.ComSequence
                 m_Response = outMsg
                 ' 20131031 追加終了
 
-                If IsAck(outMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(outMsg, m_MessageNamespace) Then
                     ' Success is logged before parsing, so a reply that then fails to parse is
                     ' still logged as a success.
                     log("GetWeeklyTimerSetting", True)
                     ' A parse failure returns False without setting LastError.
-                    If Not SetWeeklyTimer(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.WeeklyTimer) Then : Return False : End If
+                    If Not CMessageUtility.SetWeeklyTimer(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.WeeklyTimer) Then : Return False : End If
                 Else
-                    m_Fault = GetFault(outMsg, m_MessageNamespace)
+                    m_Fault = CMessageUtility.GetFault(outMsg, m_MessageNamespace)
                     GetOpenApiError()
 
                     log("GetWeeklyTimerSetting", False)
@@ -461,12 +461,12 @@ Namespace SdkLibV63.ComSequence
                         m_Response = outMsg
                         ' 20131031 追加終了
 
-                        If IsAck(outMsg, m_MessageNamespace) Then
+                        If CMessageUtility.IsAck(outMsg, m_MessageNamespace) Then
                             ' Every month's reply is parsed into the same WorkingDaySetting
                             ' object, the one whose list was just reset.
-                            If Not SetWorkingDaySetting(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.WorkingDaySetting) Then : Return False : End If
+                            If Not CMessageUtility.SetWorkingDaySetting(outMsg, m_MessageNamespace, m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.WorkingDaySetting) Then : Return False : End If
                         Else
-                            m_Fault = GetFault(outMsg, m_MessageNamespace)
+                            m_Fault = CMessageUtility.GetFault(outMsg, m_MessageNamespace)
                             GetOpenApiError()
 
                             log("GetWorkingDaySetting", False)
@@ -688,7 +688,7 @@ Namespace SdkLibV63.ComSequence
                 m_Response = outMsg
 
                 ' 成功
-                If IsAck(outMsg, m_MessageNamespace) Then
+                If CMessageUtility.IsAck(outMsg, m_MessageNamespace) Then
                     If System.IO.File.Exists(toRecvfullfilename) Then
                         ' CSIC-891 改造
                         ' Wsdl zipファイル解凍
@@ -701,7 +701,7 @@ Namespace SdkLibV63.ComSequence
                     End If
                 Else
                     ' 失敗
-                    m_Fault = GetFault(outMsg, m_MessageNamespace)
+                    m_Fault = CMessageUtility.GetFault(outMsg, m_MessageNamespace)
 
                     GetOpenApiError()
 

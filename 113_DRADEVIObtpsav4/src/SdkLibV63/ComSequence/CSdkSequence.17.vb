@@ -246,7 +246,7 @@ Partial Public MustInherit Class CSdkSequence
         ' Slots 0 to 5 are visited, six in all, and Do...Loop While always runs the body at least
         ' once.
         Dim nIndex As Integer = 0
-        Dim openapiAppGroup As COpenapiAppGroup
+        Dim openapiAppGroup As DataObjectV63.Device.AdminSetting.Permanent.Parameter.COpenapiAppGroup
         Do
             openapiAppGroup = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Panel.OpenapiAppSetting.OpenapiAppGroupList(nIndex)
             ' Empty slots and groups without a registered icon are skipped without a request.

@@ -327,8 +327,8 @@ Namespace SdkLibV63.ComSequence
         Protected Function isUserAuthOn(ByVal target As CAuthSetting) As Boolean
             ' Only AdminAuth and UserBox count as user authentication. Every other mode returns
             ' False.
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.AdminAuth Then Return True
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserBox Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then Return True
             Return False
         End Function
 
@@ -341,9 +341,9 @@ Namespace SdkLibV63.ComSequence
         Protected Function isTrackManagementOn(ByVal target As CAuthSetting) As Boolean
             ' UserBox appears here as well as in isUserAuthOn, so that mode counts as both user
             ' authentication and track management.
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.CounterSimple Then Return True
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.CounterComplex Then Return True
-            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserBox Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount Then Return True
+            If target.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.UserAuth Then Return True
             Return False
         End Function
 

@@ -162,7 +162,7 @@ Namespace SdkLibV63.ComSequence
                 'メッセージのネームスペースを決定
                 m_MessageNamespace = String.Format("http://www.dradevio.com/service/OpenAPI-{0}-{1}", m_OapVersion.Major, m_OapVersion.Minor)
 
-                log("GetISOpenApiVersion")
+                log("GetISOpenApiVersion", True)
                 Return True
 
                 '失敗した場合
@@ -222,7 +222,7 @@ Namespace SdkLibV63.ComSequence
                     Return False
                 End If
 
-                log("Login")
+                log("Login", True)
                 Return True
             Catch ex As Exception
                 Return False
@@ -241,7 +241,7 @@ Namespace SdkLibV63.ComSequence
                 Dim res As String = m_Req.Request("AppReqLogout", maxErrorRetry, maxErrorCount, str)
                 m_Response = res
 
-                log("Logout")
+                log("Logout", True)
                 Return True
             Catch ex As Exception
                 Return False
@@ -263,7 +263,7 @@ Namespace SdkLibV63.ComSequence
 
                 If CMessageUtility.IsAck(res, m_MessageNamespace) Then
                     '正常動作
-                    log("GetSupportFunction")
+                    log("GetSupportFunction", True)
                     ' A new collection replaces the previous list, so entries never build up
                     ' across calls.
                     m_SupportApiList = New StringCollection
@@ -324,7 +324,7 @@ Namespace SdkLibV63.ComSequence
                     ElseIf "NearFull".Equals(logstatus) Then
                         Return True
                     Else
-                        log("GetLogStatus")
+                        log("GetLogStatus", True)
                         Return True
                     End If
 
@@ -386,7 +386,7 @@ Namespace SdkLibV63.ComSequence
                     Return False
                 End If
 
-                log("EnterDeviceLock")
+                log("EnterDeviceLock", True)
                 Return True
             Catch ex As Exception
                 Return False
@@ -407,7 +407,7 @@ Namespace SdkLibV63.ComSequence
 
                 If CMessageUtility.IsAck(res, m_MessageNamespace) Then
                     '正常動作
-                    log("ExitDeviceLock")
+                    log("ExitDeviceLock", True)
 
                 Else
                     '異常動作
@@ -670,7 +670,7 @@ Namespace SdkLibV63.ComSequence
 
                 If CMessageUtility.IsAck(strResponse, m_MessageNamespace) Then
                     '正常動作
-                    log("WriteAdminPermanentSetting")
+                    log("WriteAdminPermanentSetting", True)
 
                 Else
                     '異常動作

@@ -184,25 +184,25 @@ Namespace SdkLibV63.ComSequence
 
             ' UNKOWN is returned for any user type not listed below. No case in the Select of
             ' WriteUserAuthData matches it, so authDeviceMethod stays "" for that user.
-            Dim oCanDeviceType As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UNKOWN
+            Dim oCanDeviceType As Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
             'デバイスが生体認証非搭載 - 処理なし
-            If oDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoneBioAuth Then
-                Return Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoneBioAuth
+            If oDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
+                Return Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
             End If
             'ユーザー種別を閾値に丸める
             Select Case oUserDeviceType
-                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.NoneBioAuth        '生体非搭載
-                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoneBioAuth        '生体非搭載
+                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.None        '生体非搭載
+                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None        '生体非搭載
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus     'G Campus
                     oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus     'G Campus
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral    'G General
                     oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral    'G General
-                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaType1   'FeliCa Type1
-                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaType1   'FeliCa Type1
+                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica   'FeliCa Type1
+                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica   'FeliCa Type1
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate              'FeliCa Private
                     oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate              'FeliCa Private
-                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidCard       'HID
-                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCard       'HID
+                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid       'HID
+                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid       'HID
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass     'HID-iClass
                     oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass     'HID-iClass
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.LegicPid      'LEGIC-PID
@@ -213,14 +213,14 @@ Namespace SdkLibV63.ComSequence
                     oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.MifarePid     'Mifare-PID
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Ssfc          'Ssfc
                     oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Ssfc          'Ssfc
-                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Extra         '拡張
-                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Extra         '拡張
+                Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.ExtraCardType         '拡張
+                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType         '拡張
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Multiple      '複合
                     oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple      '複合
                 Case Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Android       'Android
                     oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android       'Android
                 Case Else
-                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UNKOWN
+                    oCanDeviceType = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
             End Select
             Return oCanDeviceType
@@ -271,11 +271,11 @@ Namespace SdkLibV63.ComSequence
                         ' The converted type NoneBioAuth is sent as BiometricAuth. The header name
                         ' comes from GetBioAuthType instead of the default "Au102", and the card
                         ' type is left empty.
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoneBioAuth
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                             authDeviceMethod = "BiometricAuth"
                             cardType = ""
                             headerName = GetBioAuthType(iPriBufferSize)
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaType1
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                             authDeviceMethod = "CardAuth"
                             cardType = "Felica"
                             iPriBufferSize = 8 * 2
@@ -283,7 +283,7 @@ Namespace SdkLibV63.ComSequence
                             authDeviceMethod = "CardAuth"
                             cardType = "Mifare"
                             iPriBufferSize = 8 * 2
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidCard
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                             authDeviceMethod = "CardAuth"
                             cardType = "Hid"
                             iPriBufferSize = 8 * 2
@@ -332,7 +332,7 @@ Namespace SdkLibV63.ComSequence
                             authDeviceMethod = "CardAuth"
                             cardType = "Android"
                             iPriBufferSize = 8 * 2
-                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Extra
+                        Case Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                             authDeviceMethod = "CardAuth"
                             ' For Extra, the card type is taken from the device's own card setting
                             ' rather than from the user data.
@@ -391,7 +391,7 @@ Namespace SdkLibV63.ComSequence
 
                         ' For the biometric path, cardType is "", so the empty CardType element is
                         ' removed from the request.
-                        If auth = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.NoneBioAuth Then
+                        If auth = Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                             req = req.Replace("<CardType></CardType>", "")
                         End If
 

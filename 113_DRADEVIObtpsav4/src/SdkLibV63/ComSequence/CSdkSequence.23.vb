@@ -71,10 +71,10 @@ Namespace SdkLibV63.ComSequence
 
                 Select Case _AuthDataType
 
-                    Case DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuthData
+                    Case DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
 
                         _ReqData.RequestItem = Utility.Message.CAppReqSetPackageData.RequestItemEnum.BiometricAuthData
-                    Case DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SpecifiedData
+                    Case DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.ExtraCardType
                         ' SpecifiedData returns True without building or sending a package. The
                         ' Finally block still runs.
                         Return True
@@ -125,7 +125,7 @@ Namespace SdkLibV63.ComSequence
                 ' throw.
                 Me.m_HashTableFileID.Item(Me.m_FileID) = _GetMsg
 
-                myLogger.log(_PkgFileName, "DeleteUserAuthDataByPackage_AttachmentFile")
+                myLogger.log(_PkgFileName, "DeleteUserAuthDataByPackage_AttachmentFile", "")
 
 
                 If Utility.CMessageUtility.IsAck(_Response, Me.m_MessageNamespace) Then
@@ -259,7 +259,7 @@ Namespace SdkLibV63.ComSequence
                 _GetMsg.Add("CreateUserBoxMsg", _UserBoxTable)
                 Me.m_HashTableFileID.Item(Me.m_FileID) = _GetMsg
 
-                myLogger.log(_PkgFileName, "CreateUserPrivateBoxByPackage_AttachmentFile")
+                myLogger.log(_PkgFileName, "CreateUserPrivateBoxByPackage_AttachmentFile", "")
                 If Utility.CMessageUtility.IsAck(_Response, Me.m_MessageNamespace) Then
                     Me.log("SetPackageData", True, GetMessageResource("UserBox"))
                 Else
@@ -536,7 +536,7 @@ Namespace SdkLibV63.ComSequence
 
                 Me.m_Response = _Response
                 myLogger.XmlLog("GetConfigFile_Out", _Response)
-                myLogger.log(_SaveBinFilename, "GetConfigFile_AttachmentFile")
+                myLogger.log(_SaveBinFilename, "GetConfigFile_AttachmentFile", "")
                 If Utility.CMessageUtility.IsAck(_Response, Me.m_MessageNamespace) Then
                     Me.log("GetConfigFile", True)
                     Try

@@ -699,7 +699,7 @@ Namespace SdkLibV63.ComSequence
                         Response = m_Req.Request("AppReqGetSMime", RetryCount, RetryInterval, Request, AttachmentFile, isCompleted)
                         myLogger.XmlLog("GetAbbrSmime_Out", Response)
                         m_Response = Response
-                        Me.myLogger.log(AttachmentFile, "GetAbbrSmime_AttachmentFile")
+                        Me.myLogger.log(AttachmentFile, "GetAbbrSmime_AttachmentFile", "")
 
                         ' Result Analysis
                         If CMessageUtility.IsAck(Response, m_MessageNamespace) = True Then
@@ -800,7 +800,7 @@ Namespace SdkLibV63.ComSequence
                         Response = m_Req.Request("AppReqGetPhotoData", RetryCount, RetryInterval, Request, AttachmentFile, isCompleted)
                         myLogger.XmlLog("GetAbbrPhoto_Out", Response)
                         m_Response = Response
-                        Me.myLogger.log(AttachmentFile, "GetAbbrPhoto_AttachmentFile")
+                        Me.myLogger.log(AttachmentFile, "GetAbbrPhoto_AttachmentFile", "")
                         ' Result Analysis
                         If CMessageUtility.IsAck(Response, m_MessageNamespace) = True Then
                             log("GetAbbrPhoto", True, CResourceUtility.GetResourceMessage("Photo"))
@@ -896,7 +896,7 @@ Namespace SdkLibV63.ComSequence
                         Response = m_Req.Request("AppReqGetSMime", RetryCount, RetryInterval, Request, AttachmentFile, isCompleted)
                         myLogger.XmlLog("GetProgramKeySmime_Out", Response)
                         m_Response = Response
-                        Me.myLogger.log(AttachmentFile, "GetProgramKeySmime_AttachmentFile")
+                        Me.myLogger.log(AttachmentFile, "GetProgramKeySmime_AttachmentFile", "")
 
                         ' Result Analysis
                         If CMessageUtility.IsAck(Response, m_MessageNamespace) = True Then

@@ -755,7 +755,7 @@ Partial Public MustInherit Class CSdkSequence
         ' 最大件数
         Dim max As Integer = 0
         '現在の設定がシンプルログインなら取得は行わない
-        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.SimpleLogin Then
+        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth Then
             ' Under simple login nothing is requested, the stored AuthDeviceSetting is left
             ' untouched, and the call reports success.
             Return True
@@ -819,7 +819,7 @@ Partial Public MustInherit Class CSdkSequence
             ' When the data type is LDAP authentication nothing is written and the call counts as
             ' a success. This check sits inside the Try, so a Nothing along the settings path
             ' returns False.
-            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.LdapAuth Then
+            If m_targetDevice.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.AuthDataType = DataObjectV63.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None Then
                 Return True
             End If
             ' リクエストXML生成

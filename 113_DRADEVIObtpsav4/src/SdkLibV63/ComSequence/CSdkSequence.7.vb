@@ -466,7 +466,7 @@ Namespace SdkLibV63.ComSequence
             ' Only DeviceAndServer supports user auth together with tracking. Every other mode,
             ' including UserLevel1, returns False.
             Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.DeviceAndServer
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
                 Case Else
                     Return False
@@ -484,17 +484,17 @@ Namespace SdkLibV63.ComSequence
             ' Only UserLevel1 and DeviceAndServer have a user list to read. GetUserAuthSetting
             ' skips its request for every other mode.
             Select Case Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                Case CAuthSetting.EAuthModeSimple.UserLevel2
+                Case CAuthSetting.EAuthModeSimple.TrackAccount
                     Return False
-                Case CAuthSetting.EAuthModeSimple.Card
+                Case CAuthSetting.EAuthModeSimple.MiddleServer
                     Return False
-                Case CAuthSetting.EAuthModeSimple.Off
+                Case CAuthSetting.EAuthModeSimple.None
                     Return False
-                Case CAuthSetting.EAuthModeSimple.UserLevel1
+                Case CAuthSetting.EAuthModeSimple.UserAuth
                     Return True
                 ' Any mode not listed here falls out of the Select without a Return, so the
                 ' function yields the Boolean default, False.
-                Case CAuthSetting.EAuthModeSimple.DeviceAndServer
+                Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return True
             End Select
         End Function
@@ -511,9 +511,9 @@ Namespace SdkLibV63.ComSequence
             Try
                 ' Every mode except UserLevel2 and Card returns True, including Off.
                 Select Case m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode
-                    Case CAuthSetting.EAuthModeSimple.UserLevel2
+                    Case CAuthSetting.EAuthModeSimple.TrackAccount
                         Return False
-                    Case CAuthSetting.EAuthModeSimple.Card
+                    Case CAuthSetting.EAuthModeSimple.MiddleServer
                         Return False
                     Case Else
                         Return True
@@ -702,7 +702,7 @@ Namespace SdkLibV63.ComSequence
                 Return False
             End If
 
-            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Card Then
+            If Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer Then
                 Return False
             End If
 

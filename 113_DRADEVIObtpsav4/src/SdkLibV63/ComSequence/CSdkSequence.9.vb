@@ -55,7 +55,7 @@ Namespace SdkLibV63.ComSequence
                     wUserInfo = _UserInfoCollection.Item(i)
                     ' Only entries whose EditFlag is None are sent. Entries with any other flag
                     ' are skipped and do not count as a failure.
-                    If wUserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None Then
+                    If wUserInfo.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         '----------UserInfo Setting----------
                         'get AuthMode info from parameter
 

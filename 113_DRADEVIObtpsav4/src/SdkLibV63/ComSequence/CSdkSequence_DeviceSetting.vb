@@ -20,7 +20,7 @@ Namespace SdkLibV63.ComSequence
                 Dim forwardParam As DataObjectV63.Device.AdminSetting.Permanent.Parameter.CForwarding = m_targetDevice.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Fax.Forwarding
                 Dim abbr As DataObjectV63.Device.Address.CAbbr
                 For Each abbr In m_targetDevice.DeviceDataB02.Address.AbbrCollection
-                    If abbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.CREATE_UPDATE Then
+                    If abbr.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         If tsiParam.IsLinkedToAbbr(abbr.AbbrNo) Then
                             abbr.IsLinkedToTsi = True
                         End If
@@ -41,7 +41,7 @@ Namespace SdkLibV63.ComSequence
         ''' mode is on. Any other combination is not treated as a conflict.
         ''' </summary>
         Protected Function IsConflictPrinterJobModeAndTrackMode() As Boolean
-            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.TRACK Then Return False
+            If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Then Return False
             If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.TrackMode.IsWithUserAuthentication = True Then Return False
 
             If isSupportAuthDevice() = False Then Return False

@@ -705,7 +705,7 @@ Namespace SdkLibV63.ComSequence
             myDialogResult = frmCommunicationSetting.ShowDialog(m_Parent)
         End Sub
 
-        Public Event NextDevice() Implements IComExecutable.NextDevice
+        Public Event NextDevice(ByVal sStatus As String) Implements IComExecutable.NextDevice
         '//////////////////////////<<<<
         '///////////////////////
         Private myBoxDeleteOption As CSdkSequence.EUserBoxDeleteOption = CSdkSequence.EUserBoxDeleteOption.E_Public

@@ -29,17 +29,17 @@ Namespace SdkLibV63.Converter
 			' entry is reset to E_NORMAL, so no flag from an earlier pass survives.
 			For nSubjectNo = 0 To CInt(dest.SubjectSettingList.Count - 1)
 				If dest.SubjectSettingList(nSubjectNo).IsEntry Then
-					dest.SubjectSettingList(nSubjectNo).EditFlag = EEditFlag.E_UPDATE
+					dest.SubjectSettingList(nSubjectNo).EditFlag = EEditFlag.Modified
 				Else
-					dest.SubjectSettingList(nSubjectNo).EditFlag = EEditFlag.E_NORMAL
+					dest.SubjectSettingList(nSubjectNo).EditFlag = EEditFlag.Registered
 				End If
 			Next nSubjectNo
 
 			For nContentNo = 0 To CInt(dest.ContentSettingList.Count - 1)
 				If dest.ContentSettingList(nContentNo).IsEntry Then
-					dest.ContentSettingList(nContentNo).EditFlag = EEditFlag.E_UPDATE
+					dest.ContentSettingList(nContentNo).EditFlag = EEditFlag.Modified
 				Else
-					dest.ContentSettingList(nContentNo).EditFlag = EEditFlag.E_NORMAL
+					dest.ContentSettingList(nContentNo).EditFlag = EEditFlag.Registered
 				End If
 			Next nContentNo
 
@@ -47,17 +47,17 @@ Namespace SdkLibV63.Converter
 				' A prefix that is Nothing or empty counts as unset and stays E_NORMAL. Any other
 				' text, even spaces, is marked E_UPDATE. Suffixes follow the same rule.
 				If dest.PrefixSettingList(nPrefixIdx).Prefix Is Nothing OrElse "".Equals(dest.PrefixSettingList(nPrefixIdx).Prefix) Then
-					dest.PrefixSettingList(nPrefixIdx).EditFlag = EEditFlag.E_NORMAL
+					dest.PrefixSettingList(nPrefixIdx).EditFlag = EEditFlag.Registered
 				Else
-					dest.PrefixSettingList(nPrefixIdx).EditFlag = EEditFlag.E_UPDATE
+					dest.PrefixSettingList(nPrefixIdx).EditFlag = EEditFlag.Modified
 				End If
 			Next nPrefixIdx
 
 			For nSuffixIdx = 0 To CInt(dest.SuffixSettingList.Count - 1)
 				If dest.SuffixSettingList(nSuffixIdx).Suffix Is Nothing OrElse "".Equals(dest.SuffixSettingList(nSuffixIdx).Suffix) Then
-					dest.SuffixSettingList(nSuffixIdx).EditFlag = EEditFlag.E_NORMAL
+					dest.SuffixSettingList(nSuffixIdx).EditFlag = EEditFlag.Registered
 				Else
-					dest.SuffixSettingList(nSuffixIdx).EditFlag = EEditFlag.E_UPDATE
+					dest.SuffixSettingList(nSuffixIdx).EditFlag = EEditFlag.Modified
 				End If
 			Next nSuffixIdx
 

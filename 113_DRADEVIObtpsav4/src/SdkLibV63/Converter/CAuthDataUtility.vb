@@ -22,7 +22,7 @@ Namespace SdkLibV63.Converter
             For i = 0 To sourceList.Count - 1
                 Dim oUserInfo As CUserInfo = sourceList.Item(i)
 
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Append OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' An empty or missing AuthNo becomes "0" on the source entry, and the baseline
                     ' lookup below then uses number 0.
                     If oUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse oUserInfo.AuthUserSetting.AuthNo.Equals("") Then
@@ -54,11 +54,11 @@ Namespace SdkLibV63.Converter
             For i = 0 To sourceList.Count - 1
                 Dim oUserInfo As CUserInfo = sourceList.Item(i)
                 Dim val As Boolean = True
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Append OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' Append users always go out with AuthNo "0", even if a number was filled in,
                     ' as do users without a number. The baseline comparison below applies only to
                     ' updated users that already have a number.
-                    If oUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse oUserInfo.AuthUserSetting.AuthNo.Equals("") OrElse oUserInfo.AuthUserSetting.AuthNo = "0" OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                    If oUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse oUserInfo.AuthUserSetting.AuthNo.Equals("") OrElse oUserInfo.AuthUserSetting.AuthNo = "0" OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         oUserInfo.AuthUserSetting.AuthNo = "0"
 
                     Else
@@ -107,10 +107,10 @@ Namespace SdkLibV63.Converter
                     info.UserAuthData.CardType = "ExtraCardType_143"
                 End If
 
-                If info.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If info.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ic.Add(info.Copy)
 
-                ElseIf info.EditFlag = CEnumDefine.EEditFlag.Update Then
+                ElseIf info.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     Dim sourceInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(info.AuthUserSetting.AuthNo))
                     If info.UserAuthData.AuthData.Equals(sourceInfo.UserAuthData.AuthData) = False Then
                         If info.UserAuthData IsNot Nothing AndAlso info.UserAuthData.CardType = "Multiple" Then
@@ -135,7 +135,7 @@ Namespace SdkLibV63.Converter
             For Each info As CUserInfo In userList
                 ' Append users have nothing on the device to delete, and Delete users are removed
                 ' as whole users, so both are skipped.
-                If info.EditFlag = CEnumDefine.EEditFlag.Append OrElse info.EditFlag = CEnumDefine.EEditFlag.Delete Then
+                If info.EditFlag = CEnumDefine.EEditFlag.Appended OrElse info.EditFlag = CEnumDefine.EEditFlag.Deleted Then
                     Continue For
                 End If
                 ' A card deletion is listed only when the card data is now empty and the baseline
@@ -177,14 +177,14 @@ Namespace SdkLibV63.Converter
                 If info.UserAuthData.AuthData IsNot Nothing _
                     AndAlso "".Equals(info.UserAuthData.AuthData) = False Then
 
-                    If info.EditFlag = CEnumDefine.EEditFlag.Append Then
+                    If info.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' The area is set on the source entry just before copying, and the copy
                         ' keeps it. A user can yield two entries, FirstArea then SecondArea.
                         ' Taking the copy later would give both the same area.
                         info.UserAuthData.AuthDataArea = "FirstArea"
                         ic.Add(info.Copy)
 
-                    ElseIf info.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    ElseIf info.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         Dim sourceInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(info.AuthUserSetting.AuthNo))
                         If info.UserAuthData.AuthData.Equals(sourceInfo.UserAuthData.AuthData) = False Then
                             info.UserAuthData.AuthDataArea = "FirstArea"
@@ -196,13 +196,13 @@ Namespace SdkLibV63.Converter
                 If info.UserAuthData.AuthData2 IsNot Nothing _
                     AndAlso "".Equals(info.UserAuthData.AuthData2) = False Then
 
-                    If info.EditFlag = CEnumDefine.EEditFlag.Append Then
+                    If info.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ' This overwrites the area on the source entry, but the FirstArea copy
                         ' made above is unaffected.
                         info.UserAuthData.AuthDataArea = "SecondArea"
                         ic.Add(info.Copy)
 
-                    ElseIf info.EditFlag = CEnumDefine.EEditFlag.Update Then
+                    ElseIf info.EditFlag = CEnumDefine.EEditFlag.Modified Then
                         Dim sourceInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(info.AuthUserSetting.AuthNo))
                         If info.UserAuthData.AuthData2.Equals(sourceInfo.UserAuthData.AuthData2) = False Then
                             info.UserAuthData.AuthDataArea = "SecondArea"
@@ -226,7 +226,7 @@ Namespace SdkLibV63.Converter
 
             For Each info As CUserInfo In userList
                 'First削除
-                If info.EditFlag <> CEnumDefine.EEditFlag.Append AndAlso info.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If info.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso info.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If info.UserAuthData.AuthData Is Nothing OrElse "".Equals(info.UserAuthData.AuthData) Then
                         Dim sourceInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(info.AuthUserSetting.AuthNo))
                         If sourceInfo IsNot Nothing AndAlso sourceInfo.UserAuthData IsNot Nothing AndAlso "".Equals(sourceInfo.UserAuthData.AuthData) = False Then
@@ -238,7 +238,7 @@ Namespace SdkLibV63.Converter
                     End If
                 End If
                 'Second削除
-                If info.EditFlag <> CEnumDefine.EEditFlag.Append AndAlso info.EditFlag <> CEnumDefine.EEditFlag.Delete Then
+                If info.EditFlag <> CEnumDefine.EEditFlag.Appended AndAlso info.EditFlag <> CEnumDefine.EEditFlag.Deleted Then
                     If info.UserAuthData.AuthData2 Is Nothing OrElse "".Equals(info.UserAuthData.AuthData2) Then
                         Dim sourceInfo As CUserInfo = sourceUserList.ItemByAuthNo(Convert.ToInt32(info.AuthUserSetting.AuthNo))
                         If sourceInfo IsNot Nothing AndAlso sourceInfo.UserAuthData IsNot Nothing AndAlso "".Equals(sourceInfo.UserAuthData.AuthData2) = False Then
@@ -266,7 +266,7 @@ Namespace SdkLibV63.Converter
 
                 ' Only Append users are listed. An empty AuthNo is set to "0" on the source entry
                 ' too.
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If oUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse oUserInfo.AuthUserSetting.AuthNo.Equals("") Then
                         oUserInfo.AuthUserSetting.AuthNo = "0"
                     End If
@@ -389,7 +389,7 @@ Namespace SdkLibV63.Converter
 
                 ' Update and Append groups are both sent. An empty TrackID is set to "0" on the
                 ' source entry before the baseline lookup.
-                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Update Or oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If oTrackInfo.TrackSetting.TrackID Is Nothing OrElse oTrackInfo.TrackSetting.TrackID.Equals("") Then
                         oTrackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -423,7 +423,7 @@ Namespace SdkLibV63.Converter
 
                 ' Only Append groups are listed. An empty TrackID is set to "0" on the source
                 ' entry too.
-                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     If oTrackInfo.TrackSetting.TrackID Is Nothing OrElse oTrackInfo.TrackSetting.TrackID.Equals("") Then
                         oTrackInfo.TrackSetting.TrackID = "0"
                     End If
@@ -449,7 +449,7 @@ Namespace SdkLibV63.Converter
 
                 ' Only Delete users with a real number are listed. A user that never got a number
                 ' has nothing to remove from the device.
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Delete AndAlso oUserInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso Not oUserInfo.AuthUserSetting.AuthNo.Equals("") AndAlso Not oUserInfo.AuthUserSetting.AuthNo.Equals("0") Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso oUserInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso Not oUserInfo.AuthUserSetting.AuthNo.Equals("") AndAlso Not oUserInfo.AuthUserSetting.AuthNo.Equals("0") Then
                     deleteList.Add(oUserInfo.Copy())
                 End If
             Next
@@ -468,7 +468,7 @@ Namespace SdkLibV63.Converter
                 Dim oUserInfo As CUserInfo = sourceList.Item(i)
                 ' Boxes to convert are found in the baseline by the deleted user's UserName, not
                 ' by AuthNo. Users never given a number are ignored.
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Delete AndAlso oUserInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso Not oUserInfo.AuthUserSetting.AuthNo.Equals("") AndAlso Not oUserInfo.AuthUserSetting.AuthNo.Equals("0") Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso oUserInfo.AuthUserSetting.AuthNo IsNot Nothing AndAlso Not oUserInfo.AuthUserSetting.AuthNo.Equals("") AndAlso Not oUserInfo.AuthUserSetting.AuthNo.Equals("0") Then
                     Dim authNo As String = oUserInfo.AuthUserSetting.AuthNo
                     Dim oldDeviceUserBoxList As DataObjectV63.Device.Box.CUserBoxList = device.DeviceDataB02.DeviceBox.UserBoxList.ItemByOwner(oUserInfo.AuthUserSetting.UserName)
                     For Each oldBoxItem As CBoxInfo In oldDeviceUserBoxList
@@ -492,7 +492,7 @@ Namespace SdkLibV63.Converter
                 Dim oTrackInfo As CTrackInfo = sourceList.Item(i)
                 ' Boxes to convert are found in the baseline by the deleted group's TrackID.
                 ' Groups never given an ID are ignored.
-                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Delete AndAlso oTrackInfo.TrackSetting.TrackID IsNot Nothing AndAlso Not oTrackInfo.TrackSetting.TrackID.Equals("") AndAlso Not oTrackInfo.TrackSetting.TrackID.Equals("0") Then
+                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso oTrackInfo.TrackSetting.TrackID IsNot Nothing AndAlso Not oTrackInfo.TrackSetting.TrackID.Equals("") AndAlso Not oTrackInfo.TrackSetting.TrackID.Equals("0") Then
                     Dim authNo As String = oTrackInfo.TrackSetting.TrackID
                     Dim oldDeviceUserBoxList = device.DeviceDataB02.DeviceBox.UserBoxList.ItemByTrackID(authNo)
                     For Each oldBoxItem As CBoxInfo In oldDeviceUserBoxList
@@ -516,7 +516,7 @@ Namespace SdkLibV63.Converter
                 Dim oTrackInfo As CTrackInfo = sourceList.Item(i)
 
                 ' Only Delete groups with a real TrackID are listed.
-                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Delete AndAlso oTrackInfo.TrackSetting.TrackID IsNot Nothing AndAlso Not oTrackInfo.TrackSetting.TrackID.Equals("") AndAlso Not oTrackInfo.TrackSetting.TrackID.Equals("0") Then
+                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Deleted AndAlso oTrackInfo.TrackSetting.TrackID IsNot Nothing AndAlso Not oTrackInfo.TrackSetting.TrackID.Equals("") AndAlso Not oTrackInfo.TrackSetting.TrackID.Equals("0") Then
                     deleteList.Add(oTrackInfo.Copy())
                 End If
             Next
@@ -569,7 +569,7 @@ Namespace SdkLibV63.Converter
             Dim oUserInfo As CUserInfo
             For i = 0 To appendUserList.Count - 1
                 oUserInfo = appendUserList.Item(i)
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Append OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Update Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified Then
                     ' A box is made unless the box limit is on with a value of 0 or less.
                     If Not oUserInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn OrElse (oUserInfo.AuthUserSetting.BoxNumberLimit.IsLimitOn And oUserInfo.AuthUserSetting.BoxNumberLimit.LimitValue > 0) Then
                         '作成
@@ -615,16 +615,16 @@ Namespace SdkLibV63.Converter
         ''' <remarks></remarks>
         Public Shared Sub ForceChangeForFromAddress(ByVal OperationLevel As DataObjectV63.Device.AdminSetting.Permanent.COperationLevel, ByVal BeforeAuthSetting As DataObjectV63.Device.UserAuth.CAuthSetting, ByVal AfterAuthSetting As DataObjectV63.Device.UserAuth.CAuthSetting)
             ' If the earlier simple mode is none of these three, nothing is changed.
-            If (BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.ON) AndAlso
-                (BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.TimeSyncLimit) AndAlso
-                (BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.ExternalServerNameAsFromAddress) Then
+            If (BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth) AndAlso
+                (BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.None) AndAlso
+                (BeforeAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.MiddleServer) Then
                 'U_従来の機能保護→新機能保護の設定(undo)
                 Return
             End If
 
-            If AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAddr AndAlso
-                AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.DeviceAddr AndAlso
-                AfterAuthSetting.SimpleAuthenticateMode = DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.Off Then
+            If AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso
+                AfterAuthSetting.SimpleAuthenticateMode <> DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth AndAlso
+                AfterAuthSetting.SimpleAuthenticateMode = DataObjectV63.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
             End If
             ' Reached only when the previous simple mode was ON, TimeSyncLimit or
             ' ExternalServerNameAsFromAddress. The lock is then set whatever AfterAuthSetting
@@ -660,10 +660,10 @@ Namespace SdkLibV63.Converter
                     oTrackInfo.TrackSetting.TrackID = "0"
                 Else
                     Select Case oTrackInfo.EditFlag
-                        Case CEnumDefine.EEditFlag.Update
-                        Case CEnumDefine.EEditFlag.NoChange
-                        Case CEnumDefine.EEditFlag.Unknown
-                        Case CEnumDefine.EEditFlag.Included_K2
+                        Case CEnumDefine.EEditFlag.Modified
+                        Case CEnumDefine.EEditFlag.Registered
+                        Case CEnumDefine.EEditFlag.NotRegistered
+                        Case CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -675,7 +675,7 @@ Namespace SdkLibV63.Converter
 
             For i As Integer = 0 To sourceList.Count - 1
                 Dim oTrackInfo As CTrackInfo = sourceList.Item(i)
-                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Update Or oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Modified Or oTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' Only TrackID "0" is replaced. An Append group with a number keeps it. When
                     ' the pool is exhausted the group stays at "0".
                     If oTrackInfo.TrackSetting.TrackID = "0" AndAlso availableNoList.Count > 0 Then
@@ -707,7 +707,7 @@ Namespace SdkLibV63.Converter
             Dim orgUserInfo As CUserInfo
             For i As Integer = 0 To sourceList.Count - 1
                 Dim oUserInfo As CUserInfo = sourceList.Item(i)
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Update OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     orgUserInfo = device.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(oUserInfo.AuthUserSetting.AuthNo))
                     If orgUserInfo IsNot Nothing Then
                         If oUserInfo.AuthUserSetting.Password IsNot Nothing AndAlso oUserInfo.AuthUserSetting.Password.Equals(orgUserInfo.AuthUserSetting.Password) Then
@@ -749,10 +749,10 @@ Namespace SdkLibV63.Converter
                     Continue For
                 End If
                 Select Case oUserInfo.EditFlag
-                    Case CEnumDefine.EEditFlag.Update
-                    Case CEnumDefine.EEditFlag.NoChange
-                    Case CEnumDefine.EEditFlag.Unknown
-                    Case CEnumDefine.EEditFlag.Included_K2
+                    Case CEnumDefine.EEditFlag.Modified
+                    Case CEnumDefine.EEditFlag.Registered
+                    Case CEnumDefine.EEditFlag.NotRegistered
+                    Case CEnumDefine.EEditFlag.Registered
                     Case Else
                         Continue For
                 End Select
@@ -764,11 +764,11 @@ Namespace SdkLibV63.Converter
             For i As Integer = 0 To sourceList.Count - 1
                 Dim bool As Boolean = True
                 Dim oUserInfo As CUserInfo = sourceList.Item(i)
-                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Update OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                If oUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                     ' Append entries always take a new number from the pool, even if one was set.
                     ' Entries still at "0" take one too. If the pool is empty, the entry keeps its
                     ' current AuthNo.
-                    If oUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse oUserInfo.AuthUserSetting.AuthNo.Equals("") OrElse oUserInfo.AuthUserSetting.AuthNo = "0" OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Append Then
+                    If oUserInfo.AuthUserSetting.AuthNo Is Nothing OrElse oUserInfo.AuthUserSetting.AuthNo.Equals("") OrElse oUserInfo.AuthUserSetting.AuthNo = "0" OrElse oUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended Then
                         If availableNoList.Count > 0 Then
                             oUserInfo.AuthUserSetting.AuthNo = availableNoList.Item(0).ToString()
                             availableNoList.RemoveAt(0)

@@ -187,9 +187,9 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
                 '-----------------------------------------------
                 '①
                 If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = _
-                CAuthSetting.EAuthModeSimple.管理者パスワード OrElse _
+                CAuthSetting.EAuthModeSimple.TrackAccount OrElse _
                 m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = _
-                CAuthSetting.EAuthModeSimple.なし Then
+                CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                     ' The read may already have succeeded and been written to the local file
                     ' above. This resets the result to False without undoing that write.
                     m_ExecuteResult = False
@@ -423,7 +423,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits CSdkSequence : Implements 
                 '-----------------------------------------------
                 '①
                 If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = _
-                 CAuthSetting.EAuthModeSimple.なし Then
+                 CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                     LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
                     loadResult = False
                     Exit Try

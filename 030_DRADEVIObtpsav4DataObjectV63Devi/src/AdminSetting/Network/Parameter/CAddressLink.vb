@@ -1,6 +1,6 @@
 Namespace AdminSetting.Network.Parameter
     ''' <summary>Guiソケット、アドレス帳登録用構造体</summary>
-    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV63.Device.AdminSetting.Network.Parameter")> _
+    <System.Xml.Serialization.XmlType("AddressLink")> _
     Public Class CAddressLink
 
 #Region "定数の宣言"

@@ -1,5 +1,5 @@
 Namespace AdminSetting.Network.Parameter
-    <System.Xml.Serialization.XmlType(Namespace:="DataObjectV63.Device.AdminSetting.Network.Parameter")> _
+    <System.Xml.Serialization.XmlType("Admission")> _
 Public Class CAdmission
 
         ''' <summary>
