@@ -517,7 +517,7 @@ Public Class CVersionConvertUtility
 
         ' Public user is turned off only under wizard simple authentication with neither server
         ' authentication nor tracking with authentication.
-        If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Wizard AndAlso
+        If targetAuth.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.MiddleServer AndAlso
             Not targetAuth.AuthSetting.AuthMode.IsAuthTypeServer AndAlso
             Not targetAuth.AuthSetting.IsTrackWithAuthentication AndAlso
             targetAuth.AuthSetting.AuthMode.IsPublicUser Then
@@ -526,7 +526,7 @@ Public Class CVersionConvertUtility
     End Sub
 
     <CLSCompliant(False)> _
-    Public Shared Sub UpdateAuthDeviceSetting(ByVal oCanCard As CEnableCardType, ByVal targetAuth As CAuthDeviceSetting, ByVal sourceAuth As CAuthDeviceSetting, ByVal oapVersion As ExVersion)
+    Public Shared Sub UpdateAuthDeviceSetting(ByVal oCanCard As DataObjectV64s.Device.AdminSetting.DetailInfo.Parameter.CEnableCardType, ByVal targetAuth As CAuthDeviceSetting, ByVal sourceAuth As CAuthDeviceSetting, ByVal oapVersion As ExVersion)
         '/* Modify Authentication *//
         '/*Clear all card auth data if No Auth
         If targetAuth.DeviceAuthMethod.Equals("None") Then
@@ -713,7 +713,7 @@ Public Class CVersionConvertUtility
                             End If
                         End If
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.MultipleICCard
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                     If oapVersion.Major < 4 Then
                         sourceAuth.DeviceAuthMethod = "None"
                         sourceAuth.CardAuthSetting = New CCardAuthSetting
@@ -722,7 +722,7 @@ Public Class CVersionConvertUtility
                             sourceAuth.DeviceAuthMethod = "None"
                             sourceAuth.CardAuthSetting = New CCardAuthSetting
                         Else
-                            If (targetAuth.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.MultipleICCard) Or (targetAuth.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.MultipleICCard) Then
+                            If (targetAuth.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Multiple) Or (targetAuth.AuthDataType = CAuthDeviceSetting.AuthDataTypeEnum.Multiple) Then
                             Else
                                 sourceAuth.DeviceAuthMethod = "None"
                                 sourceAuth.CardAuthSetting = New CCardAuthSetting
@@ -730,7 +730,7 @@ Public Class CVersionConvertUtility
                         End If
 
                     End If
-                Case CAuthDeviceSetting.AuthDataTypeEnum.A3ASAHootakiAndroidmortor
+                Case CAuthDeviceSetting.AuthDataTypeEnum.Android
                     ' This card type needs major version 6 or later and has no target-type check.
                     If oapVersion.Major < 6 Then
                         sourceAuth.DeviceAuthMethod = "None"

@@ -42,7 +42,7 @@ Namespace SdkLibV64s.ComSequence
         ''' Execute sets this to a copy of the target. It is overwritten with read-back data only
         ''' when the restore succeeds.
         ''' </summary>
-        Public Property Device() As DataObjectV64s.CDevice
+        Public Property Device() As DataObjectV64s.CDevice Implements IComExecutable.Device
             Get
                 Return m_ResultDevice
             End Get
@@ -76,7 +76,7 @@ Namespace SdkLibV64s.ComSequence
             Dim TrackInfo As DataObjectV64s.Device.UserAuth.CTrackInfo
             ' Progress is 10 here, 20 to 98 inside WriteDeviceInfo, and 100 after it. The values
             ' 70 and 80 are raised only when tracks or user authentication are on.
-            RaiseEvent NextProgress(CDouble(10))
+            RaiseEvent NextProgress(CDbl(10))
             If m_targetDevice Is Nothing Then
                 m_ExecuteResult = False
             End If
@@ -139,7 +139,7 @@ Namespace SdkLibV64s.ComSequence
             tempNoAuthAindSetting = Nothing
             'Restore実行（認証データ）
             m_ExecuteResult = WriteDeviceInfo()
-            RaiseEvent NextProgress(CDouble(100))
+            RaiseEvent NextProgress(CDbl(100))
             ' On success the result starts from the snapshot. It then takes authentication, boxes,
             ' address, admin settings and operation level from DeviceDataB02 as read back. The
             ' licence setting is copied only when its restore was allowed.
@@ -163,13 +163,13 @@ Namespace SdkLibV64s.ComSequence
             RaiseEvent TakEnd()
         End Sub
 
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IComExecutable.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
         End Property
 
-        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR
+        Public Property LastErrorInfo() As CSdkSequence.ESDKLIBERROR Implements IComExecutable.LastErrorInfo
             Get
                 Return m_LastError
             End Get
@@ -178,7 +178,7 @@ Namespace SdkLibV64s.ComSequence
             End Set
         End Property
 
-        Public Property LastSdkErrorInfo() As Integer
+        Public Property LastSdkErrorInfo() As Integer Implements IComExecutable.LastSdkErrorInfo
             Get
                 ' CInt throws InvalidCastException when the fault code string is not numeric.
                 Return CInt(m_Fault.faultcode)
@@ -188,7 +188,7 @@ Namespace SdkLibV64s.ComSequence
             End Set
         End Property
 
-        Public Property LastOpenAPIErrorDetail() As String
+        Public Property LastOpenAPIErrorDetail() As String Implements IComExecutable.LastOpenAPIErrorDetail
             Get
                 Return m_LastErrorApi
             End Get
@@ -197,7 +197,7 @@ Namespace SdkLibV64s.ComSequence
             End Set
         End Property
 
-        Public ReadOnly Property LogFileName() As String
+        Public ReadOnly Property LogFileName() As String Implements IComExecutable.LogFileName
             Get
                 ' Returns an empty string when no logger exists.
                 If myLogger Is Nothing Then
@@ -212,7 +212,7 @@ Namespace SdkLibV64s.ComSequence
         ''' <summary>
         ''' Owner form for the audit log message boxes shown during the restore.
         ''' </summary>
-        Public Property Parent() As Form
+        Public Property Parent() As Form Implements IComExecutable.Parent
             Get
                 Return m_Parent
             End Get
@@ -867,28 +867,28 @@ Namespace SdkLibV64s.ComSequence
         ''' </summary>
         Private Function UserEditForCardType(ByRef _User As DataObjectV64s.Device.UserAuth.CUserInfo, ByVal deviceAuthType As DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum) As Boolean
             Select Case deviceAuthType
-                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
-                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.BiometricAuth Then
+                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Biometric Then
                         Return True
                     End If
-                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Board_ICCard
-                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Board_ICCard Then
+                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
+                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Felica Then
                         Return True
                     End If
-                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Board_ID
-                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Board_ID Then
+                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
+                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Mifare Then
                         Return True
                     End If
-                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Board_PrinterServer_Auth
-                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Board_PrinterServer_Auth Then
+                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
+                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Hid Then
                         Return True
                     End If
-                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fcf_General
-                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Fcf_General Then
+                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
+                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfGeneral Then
                         Return True
                     End If
-                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fcf_Campus
-                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Fcf_Campus Then
+                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
+                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FcfCampus Then
                         Return True
                     End If
                 Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.SSFC
@@ -903,16 +903,16 @@ Namespace SdkLibV64s.ComSequence
                     If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.MifarePid Then
                         Return True
                     End If
-                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_IClass
-                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HID_IClass Then
+                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
+                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.HidIClass Then
                         Return True
                     End If
                 Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FelicaPrivate
                     If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.FelicaPrivate Then
                         Return True
                     End If
-                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multi
-                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Multi Then
+                Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
+                    If _User.UserAuthData.AuthDataType = DataObjectV64s.Device.UserAuth.Parameter.CUserAuthData.AuthDataTypeEnum.Multiple Then
                         Return True
                     End If
                 Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Android
@@ -934,10 +934,10 @@ Namespace SdkLibV64s.ComSequence
                     If UserInfo.UserAuthData.AuthData IsNot Nothing AndAlso 0 < UserInfo.UserAuthData.AuthData.Length Then
                         Dim storetype As DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType()
                         Dim storeType2 As DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = GetAuthDataType2()
-                        Dim AuthDataType As DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UserName_Password
+                        Dim AuthDataType As DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum = DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
 
                         Select Case storetype
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
                                 ' On biometric devices, the user's data is cleared when the
                                 ' biometric device type differs between DeviceData and
                                 ' DeviceDataB02.
@@ -946,7 +946,7 @@ Namespace SdkLibV64s.ComSequence
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     UserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UserName_Password
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
                             ' storeType2 is taken only if it is BiometricAuth or
                             ' UserName_Password. UserEditForCardType never matches
                             ' UserName_Password, so only BiometricAuth can be picked that way. If
@@ -955,7 +955,7 @@ Namespace SdkLibV64s.ComSequence
                             Case Else
                                 If UserEditForCardType(UserInfo, storetype) Then
                                     AuthDataType = storetype
-                                ElseIf (storeType2 = DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth OrElse storeType2 = DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UserName_Password) AndAlso UserEditForCardType(UserInfo, storeType2) Then
+                                ElseIf (storeType2 = DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric OrElse storeType2 = DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None) AndAlso UserEditForCardType(UserInfo, storeType2) Then
                                     AuthDataType = storeType2
                                 End If
                         End Select
@@ -965,33 +965,33 @@ Namespace SdkLibV64s.ComSequence
                         ' "Mifare" user. BiometricAuth, UserName_Password, Board_Authentication
                         ' and PrinterServer_ICCard clear nothing here.
                         Select Case AuthDataType
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.BiometricAuth
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.UserName_Password
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Board_ICCard
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Biometric
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.None
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Felica
                                 If Not UserInfo.UserAuthData.CardType = "Felica" Then
                                     UserInfo.AuthUserSetting.CardAuthData = Nothing
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     UserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Board_ID
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Mifare
                                 If Not UserInfo.UserAuthData.CardType = "Mifare" Then
                                     UserInfo.AuthUserSetting.CardAuthData = Nothing
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     UserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Board_PrinterServer_Auth
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Hid
                                 If Not UserInfo.UserAuthData.CardType = "Hid" Then
                                     UserInfo.AuthUserSetting.CardAuthData = Nothing
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     UserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fcf_General
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfGeneral
                                 If Not UserInfo.UserAuthData.CardType = "FcfGeneral" Then
                                     UserInfo.AuthUserSetting.CardAuthData = Nothing
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     UserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Fcf_Campus
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.FcfCampus
                                 If Not UserInfo.UserAuthData.CardType = "FcfCampus" Then
                                     UserInfo.AuthUserSetting.CardAuthData = Nothing
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
@@ -1021,13 +1021,13 @@ Namespace SdkLibV64s.ComSequence
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     UserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HID_IClass
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.HidIClass
                                 If Not UserInfo.UserAuthData.CardType = "HidIClass" Then
                                     UserInfo.AuthUserSetting.CardAuthData = Nothing
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     UserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multi
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Multiple
                                 If Not UserInfo.UserAuthData.CardType = "Multiple" Then
                                     UserInfo.AuthUserSetting.CardAuthData = Nothing
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
@@ -1039,8 +1039,8 @@ Namespace SdkLibV64s.ComSequence
                                     UserInfo.AuthUserSetting.BiometricAuthData = Nothing
                                     UserInfo.UserAuthData.AuthData = ""
                                 End If
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.Board_Authentication
-                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.PrinterServer_ICCard
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardCac
+                            Case DataObjectV64s.Device.AdminSetting.Permanent.CAuthDeviceSetting.AuthDataTypeEnum.TouchCardPiv
                         End Select
 
                     Else
