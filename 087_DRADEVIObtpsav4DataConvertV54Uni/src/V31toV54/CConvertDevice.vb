@@ -65,20 +65,20 @@ Namespace V31toV54.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As DataObjectV54.Device.Common.CEnumDefine.EEditFlag
             Dim returnEditFlag As DataObjectV54.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
-                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None
-                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
-                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
-                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Create_Delete
-                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Create_Delete
-                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete_Update
-                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete_Update
-                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update_Add
-                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update_Add
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    returnEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
             Return returnEditFlag
         End Function

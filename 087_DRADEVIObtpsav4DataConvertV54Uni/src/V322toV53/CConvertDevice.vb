@@ -74,21 +74,20 @@ Namespace V322toV53.Common
             ' default zero value.
             Dim ob As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Empty
-
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Empty
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.HasSend
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.HasSend
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.HasSendAdd
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.HasSendAdd
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return ob
         End Function

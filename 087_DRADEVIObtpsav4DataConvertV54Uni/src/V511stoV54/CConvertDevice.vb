@@ -1,5 +1,5 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV54
-Imports V2 = DRADEVIO.bt.psa.v4.DataObjectV511s
+Imports V511s = DRADEVIO.bt.psa.v4.DataObjectV511s
 
 Namespace V511stoV54
     ''' <summary>
@@ -12,7 +12,7 @@ Namespace V511stoV54
         ''' </summary>
         ''' <returns>変換後オブジェクト</returns>
         ''' <remarks></remarks>
-        Public Shared Function DevicetoV54(ByVal _Device As V2.CDevice) As DataObjectV54.CDevice
+        Public Shared Function DevicetoV54(ByVal _Device As V511s.CDevice) As DataObjectV54.CDevice
 
             ' Only identity fields are copied; every other member of the new CDevice keeps its
             ' default. FWVersion is carried over unchanged from the source.

@@ -351,8 +351,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoEdit
+            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 

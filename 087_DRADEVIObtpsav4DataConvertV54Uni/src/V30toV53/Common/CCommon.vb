@@ -19,20 +19,20 @@ Namespace V30toV53.Common
 			' A value not listed here falls out of the Select. The function then returns the enum
 			' default 0.
 			Select Case objEditFlag
-				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.FALSE
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.FALSE
-				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NO_VALUE
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NO_VALUE
-				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NEW_VALUE
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NEW_VALUE
-				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CHANGE_VALUE
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CHANGE_VALUE
-				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DEL_VALUE
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL_VALUE
-				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE_VALUE
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE_VALUE
-				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE_VALUE_PASSWORD
-					Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE_VALUE_PASSWORD
+				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

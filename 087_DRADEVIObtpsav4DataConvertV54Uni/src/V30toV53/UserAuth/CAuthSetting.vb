@@ -397,8 +397,8 @@ Namespace V30toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             '新規追加項目（デフォルト値設定）
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NO_VALUE
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NEW_VALUE
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -11,20 +11,20 @@ Namespace V30toV54.Common
             ' default, the enum's zero value.
             Dim Retdata As v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.All
-                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.All
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddModify
-                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.AddModify
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Retdata = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
             Return Retdata
         End Function

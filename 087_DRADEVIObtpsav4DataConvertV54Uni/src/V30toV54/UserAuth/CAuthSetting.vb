@@ -351,8 +351,8 @@ Namespace V30toV54.UserAuth
             Select Case enmEditFlag
                 ' Only Delete is rewritten, to All. Every other flag, None included, is left as
                 ' the new entry had it.
-                Case CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = CEnumDefine.EEditFlag.All
+                Case CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

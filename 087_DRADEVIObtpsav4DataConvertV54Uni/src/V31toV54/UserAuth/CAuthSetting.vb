@@ -343,8 +343,8 @@ Namespace V31toV54.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV54.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Create_Delete
-                    enmEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -47,7 +47,7 @@ Namespace V31toV54.UserAuth
 						' Only unedited or delete-marked destination entries are collected as
 						' slots for reuse, in index order.
 						Select Case .Item(i).EditFlag
-							Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None, v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
 								ReDim Preserve intDestIndex(intDestCount)
 								intDestIndex(intDestCount) = i
 								intDestCount = intDestCount + 1
@@ -60,7 +60,7 @@ Namespace V31toV54.UserAuth
 								' Each source item that is not marked for deletion overwrites the
 								' next collected slot in turn, so source order decides which slot
 								' each one gets.
-								Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+								Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 									ConvertItem(sourceItem, .Item(intDestIndex(intSetCount)))
 									intSetCount = intSetCount + 1
 								Case Else

@@ -42,7 +42,7 @@ Public Class CUser
                 ' Update. These are the only slots that receive converted data.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case EEditFlag.CreateFlag, EEditFlag.UpdateFlag
+                        Case EEditFlag.Appended, EEditFlag.Modified
                             ReDim Preserve intIndex(intCount)
                             intIndex(intCount) = i
                             intCount = intCount + 1
@@ -56,7 +56,7 @@ Public Class CUser
                     ' order.
                     For Each SourceItem As CUserInfo In sourceList
                         Select Case SourceItem.EditFlag
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.CreateFlag, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UpdateFlag, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.PasswordUpdateFlag
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(SourceItem, .Item(intIndex(intTargetIndex)), oAppOption)
                                 intTargetIndex = intTargetIndex + 1
                         End Select

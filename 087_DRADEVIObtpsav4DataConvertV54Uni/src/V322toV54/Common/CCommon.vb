@@ -10,27 +10,20 @@ Namespace V322toV54.Common
             ' Maps each V322 flag to the V54 flag of the same name. A value not listed falls
             ' through, and the function returns the V54 enum's default (zero) value.
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ADD
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DELETE
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ENABLE_FALSE
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ENABLE_FALSE
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ENABLE_TRUE
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ENABLE_TRUE
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.KEEP
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.KEEP
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE_FALSE
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE_FALSE
-
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

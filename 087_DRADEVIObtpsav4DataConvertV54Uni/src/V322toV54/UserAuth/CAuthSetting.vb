@@ -407,8 +407,8 @@ Namespace V322toV54.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.KEEP
-                    enmEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -9,20 +9,20 @@ Namespace V32toV53.Common
             ' Maps each V32 flag to the V53 flag of the same name. A value not listed falls out of
             ' the Select, and the function then returns the V53 enum's zero value.
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.READ
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.READ
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADDNEW
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADDNEW
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.TRANSLATE
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.TRANSLATE
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.MIGRATE
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MIGRATE
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

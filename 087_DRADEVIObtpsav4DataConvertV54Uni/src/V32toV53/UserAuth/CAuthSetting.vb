@@ -381,8 +381,8 @@ Namespace V32toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             ' Only ADDNEW changes, and every other flag is left as it is.
             Select Case enmEditFlag
-                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADDNEW
-                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

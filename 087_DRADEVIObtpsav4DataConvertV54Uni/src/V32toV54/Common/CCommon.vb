@@ -6,20 +6,20 @@ Namespace V32toV54.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Identity
-                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Identity
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.SetAdd
-                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.SetAdd
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.SetEdit
-                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.SetEdit
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

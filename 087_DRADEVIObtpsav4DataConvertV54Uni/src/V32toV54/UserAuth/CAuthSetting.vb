@@ -357,8 +357,8 @@ Namespace V32toV54.UserAuth
             ' entries passed in are new objects, so the outcome depends on the flag their
             ' constructor sets.
             Select Case enmEditFlag
-                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.SetAdd
-                    enmEditFlag = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Identity
+                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

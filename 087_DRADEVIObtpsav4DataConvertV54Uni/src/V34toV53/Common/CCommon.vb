@@ -6,20 +6,20 @@ Namespace V34toV53.Common
         '編集フラグの変換
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case (objEditFlag)
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.INSERT
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INSERT
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.REPLACEWITHDEFAULTS
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.REPLACEWITHDEFAULTS
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETEALL
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETEALL
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.REPLACEALL
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.REPLACEALL
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return Nothing
         End Function

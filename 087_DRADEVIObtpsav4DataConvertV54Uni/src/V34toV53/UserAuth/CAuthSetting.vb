@@ -419,8 +419,8 @@ Namespace V34toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             ' Any flag other than DELETEALL passes through unchanged.
             Select Case (enmEditFlag)
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETEALL
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.REPLACE
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
     End Class

@@ -24,26 +24,20 @@ Namespace V34toV54.Common
       ' Case Else and returns nothing, so the caller gets the zero value of the V54 enum.
       Select Case objEditFlag
 
-        Case SRC.Device.Common.CEnumDefine.EEditFlag.Update
-          Return DEST.Device.Common.CEnumDefine.EEditFlag.Update
-
-        Case SRC.Device.Common.CEnumDefine.EEditFlag.None
-          Return DEST.Device.Common.CEnumDefine.EEditFlag.None
-
-        Case SRC.Device.Common.CEnumDefine.EEditFlag.Delete
-          Return DEST.Device.Common.CEnumDefine.EEditFlag.Delete
-
-        Case SRC.Device.Common.CEnumDefine.EEditFlag.Add
-          Return DEST.Device.Common.CEnumDefine.EEditFlag.Add
-
-        Case SRC.Device.Common.CEnumDefine.EEditFlag.Encrypted
-          Return DEST.Device.Common.CEnumDefine.EEditFlag.Encrypted
-
-        Case SRC.Device.Common.CEnumDefine.EEditFlag.EncryptedAdd
-          Return DEST.Device.Common.CEnumDefine.EEditFlag.EncryptedAdd
-
-        Case SRC.Device.Common.CEnumDefine.EEditFlag.EncryptedUpdate
-          Return DEST.Device.Common.CEnumDefine.EEditFlag.EncryptedUpdate
+        Case SRC.Device.Common.CEnumDefine.EEditFlag.Modified
+            Return DEST.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case SRC.Device.Common.CEnumDefine.EEditFlag.Appended
+            Return DEST.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case SRC.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Return DEST.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case SRC.Device.Common.CEnumDefine.EEditFlag.Registered
+            Return DEST.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case SRC.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Return DEST.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case SRC.Device.Common.CEnumDefine.EEditFlag.OnError
+            Return DEST.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case SRC.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Return DEST.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         Case Else
 
       End Select

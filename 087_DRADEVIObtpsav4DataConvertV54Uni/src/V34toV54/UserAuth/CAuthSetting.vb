@@ -419,8 +419,8 @@ Namespace V34toV54.UserAuth
 
       ' Only Encrypted is replaced, by Update. Every other flag is left as it is.
       Select Case enmEditFlag
-        Case DEST.Device.Common.CEnumDefine.EEditFlag.Encrypted
-          enmEditFlag = DEST.Device.Common.CEnumDefine.EEditFlag.Update
+        Case DEST.Device.Common.CEnumDefine.EEditFlag.Registered
+          enmEditFlag = DEST.Device.Common.CEnumDefine.EEditFlag.Modified
       End Select
 
     End Sub

@@ -15,20 +15,20 @@ Namespace V401toV54.Common
             ' two enums number them differently. A value outside these seven cases matches no
             ' branch and the function returns the default value of the V54 enum.
             Select Case objEditFlag
-                Case V401.Device.Common.CEnumDefine.EEditFlag.All
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.All
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Normal
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Normal
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case V401.Device.Common.CEnumDefine.EEditFlag.DailyLoginLimit
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.DailyLoginLimit
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Reserve
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Reserve
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

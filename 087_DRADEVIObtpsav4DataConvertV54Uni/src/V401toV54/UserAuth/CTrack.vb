@@ -30,7 +30,7 @@ Namespace V401toV54.UserAuth
                     ' Records, in list order, the positions of entries flagged Add or Modify from
                     ' intStartIndex on. These are the only entries that get overwritten.
                     Select Case destWork.Item(n).EditFlag
-                        Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve ary(nLoop)
                             ary(nLoop) = n
                             nLoop = nLoop + 1
@@ -44,7 +44,7 @@ Namespace V401toV54.UserAuth
                             ' Source entries are paired in order with the collected destination
                             ' positions. Entries with any other flag are skipped and do not take
                             ' up a position.
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(stcSource, destWork.Item(ary(nRel)))
                                 nRel = nRel + 1
                             Case Else

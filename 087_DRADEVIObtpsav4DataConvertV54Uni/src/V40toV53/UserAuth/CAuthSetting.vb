@@ -448,8 +448,8 @@ Public Class CAuthSetting
 
         ' Only DELETE is rewritten, to EDIT; every other flag value passes through unchanged.
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
 
     End Sub

@@ -10,14 +10,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DataObjectV54.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EltNone : Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltNone
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EltDisable : Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltDisable
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EltEnable : Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltEnable
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EltCreate : Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltCreate
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EltEdit : Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltEdit
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EltRefresh : Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltRefresh
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EltDelete : Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltDelete
-
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -473,9 +473,9 @@ Public Class CAuthSetting
 
         'クローン追加した情報（Enable事象の対応）
         Select Case enmEditFlag
-            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltEdit
+            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                 '編集 → 作成
-                enmEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.EltCreate
+                enmEditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
             Case Else
 
 

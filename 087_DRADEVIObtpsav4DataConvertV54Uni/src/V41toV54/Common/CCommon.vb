@@ -8,22 +8,20 @@ Public Class CCommon
 
 
       Select Case objEditFlag
-         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ADD
-            Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ADD
-         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DELETE
-         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE_ON_AUTH
-            Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DELETE_ON_AUTH
-         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE_ON_DEVICE
-            Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DELETE_ON_DEVICE
-         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE_ON_PSA
-            Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DELETE_ON_PSA
-         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.MODIFY
-            Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.MODIFY
-         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NONE
-            Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NONE
-         ' Any value outside the seven named members returns the default of the newer enum, its
-         ' zero value, instead of raising an error.
+         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+             Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+             Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+             Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+             Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+             Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+             Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+         Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+             Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
          Case Else
             Dim result As DataObjectV54.Device.Common.CEnumDefine.EEditFlag
             Return result

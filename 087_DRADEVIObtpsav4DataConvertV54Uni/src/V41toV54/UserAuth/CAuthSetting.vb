@@ -68,32 +68,32 @@ Public Class CAuthSetting
                   ' True gives "All" and False gives "Off". For the server setting only these two
                   ' values are produced.
                   If source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy Then
-                     .EnableCopy2 = DataObjectV54.Device.Common.CEnumDefine.EEnableCopy2.All.ToString
+                     .EnableCopy2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   Else
-                     .EnableCopy2 = DataObjectV54.Device.Common.CEnumDefine.EEnableCopy2.Off.ToString
+                     .EnableCopy2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                   End If
                   If source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan Then
-                     .EnableScan2 = DataObjectV54.Device.Common.CEnumDefine.EEnableScan2.All.ToString
+                     .EnableScan2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   Else
-                     .EnableScan2 = DataObjectV54.Device.Common.CEnumDefine.EEnableScan2.Off.ToString
+                     .EnableScan2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                   End If
 
                   If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend Then
-                     .EnablePrintSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.All.ToString
+                     .EnablePrintSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   Else
-                     .EnablePrintSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.Off.ToString
+                     .EnablePrintSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                   End If
 
                   If source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend Then
-                     .EnableFaxSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.All.ToString
+                     .EnableFaxSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   Else
-                     .EnableFaxSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.Off.ToString
+                     .EnableFaxSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                   End If
 
                   If source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint Then
-                     .EnablePrint2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.All.ToString
+                     .EnablePrint2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   Else
-                     .EnablePrint2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.Off.ToString
+                     .EnablePrint2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                   End If
 
                End With
@@ -142,56 +142,56 @@ Public Class CAuthSetting
                   ' When the function is allowed but neither colour nor black-and-white printing
                   ' is on, the field is not assigned and keeps the value dest already held.
                   If source.PublicUserSetting.ColorPrint.IsPrint Then
-                     .EnablePrint2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.All.ToString
+                     .EnablePrint2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
-                     .EnablePrint2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.BlackOnly.ToString
+                     .EnablePrint2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_BLACKONLY
                   End If
                Else
-                  .EnablePrint2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.Off.ToString
+                  .EnablePrint2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                End If
 
                If source.PublicUserSetting.FunctionLimit.IsEnablePrintSend Then
                   If source.PublicUserSetting.ColorPrint.IsPrint Then
-                     .EnablePrintSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.All.ToString
+                     .EnablePrintSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
-                     .EnablePrintSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.BlackOnly.ToString
+                     .EnablePrintSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_BLACKONLY
                   End If
                Else
-                  .EnablePrintSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnablePrint2.Off.ToString
+                  .EnablePrintSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                End If
 
                ' Scan and fax send depend on ColorSend only. With colour send off they become
                ' BlackOnly, and no case leaves them unassigned.
                If source.PublicUserSetting.FunctionLimit.IsEnableScan Then
                   If source.PublicUserSetting.ColorSend.IsSend Then
-                     .EnableScan2 = DataObjectV54.Device.Common.CEnumDefine.EEnableScan2.All.ToString
+                     .EnableScan2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   Else
-                     .EnableScan2 = DataObjectV54.Device.Common.CEnumDefine.EEnableScan2.BlackOnly.ToString
+                     .EnableScan2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_BLACKONLY
                   End If
                Else
-                  .EnableScan2 = DataObjectV54.Device.Common.CEnumDefine.EEnableScan2.Off.ToString
+                  .EnableScan2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                End If
 
                ' Copy uses the print flags, not the send flags, with the same three outcomes as
                ' printing.
                If source.PublicUserSetting.FunctionLimit.IsEnableCopy Then
                   If source.PublicUserSetting.ColorPrint.IsPrint Then
-                     .EnableCopy2 = DataObjectV54.Device.Common.CEnumDefine.EEnableCopy2.All.ToString
+                     .EnableCopy2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   ElseIf source.PublicUserSetting.BwPrint.IsPrint Then
-                     .EnableCopy2 = DataObjectV54.Device.Common.CEnumDefine.EEnableCopy2.BlackOnly.ToString
+                     .EnableCopy2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_BLACKONLY
                   End If
                Else
-                  .EnableCopy2 = DataObjectV54.Device.Common.CEnumDefine.EEnableCopy2.Off.ToString
+                  .EnableCopy2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                End If
 
                If source.PublicUserSetting.FunctionLimit.IsEnableFaxSend Then
                   If source.PublicUserSetting.ColorSend.IsSend Then
-                     .EnableFaxSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnableFaxSend2.All.ToString
+                     .EnableFaxSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_ALL
                   Else
-                     .EnableFaxSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnableFaxSend2.BlackOnly.ToString
+                     .EnableFaxSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_ENABLE_BLACKONLY
                   End If
                Else
-                  .EnableFaxSend2 = DataObjectV54.Device.Common.CEnumDefine.EEnableFaxSend2.Off.ToString
+                  .EnableFaxSend2 = DataObjectV54.Device.UserAuth.Parameter.CFunctionLimit.FUNC_COMMON_OFF
                End If
 
             End With

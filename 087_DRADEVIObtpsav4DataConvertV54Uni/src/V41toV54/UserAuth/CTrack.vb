@@ -30,9 +30,9 @@ Public Class CTrack
                 ' Only slots flagged ExistEdited or ExistSystem can receive data. All other slots
                 ' are skipped.
                 Select Case dest(intIndex).EditFlag
-                    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ExistEdited
+                    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                         'none
-                    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ExistSystem
+                    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
                         'none
                     Case Else
                         Continue For
@@ -49,7 +49,7 @@ Public Class CTrack
                     Select Case workSource.EditFlag
                         ' Qualifying source records fill the collected slots in source order: the
                         ' first goes into the lowest eligible slot, and so on.
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DateReset, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ExistEdited, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ExistSystem
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' If more source records qualify than there are collected slots, this
                             ' lookup runs past the end of the map table and throws
                             ' IndexOutOfRangeException, so the caller must ensure enough eligible

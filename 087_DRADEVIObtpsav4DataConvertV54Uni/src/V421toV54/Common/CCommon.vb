@@ -13,20 +13,20 @@ Namespace V421toV54.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As _DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As _DataObjectV54.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Auth
-                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Auth
-                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NA
-                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NA
-                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DisplayAccessDenied
-                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DisplayAccessDenied
-                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Fax
-                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Fax
-                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Print
-                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Print
-                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Scan
-                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Scan
+                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case _DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return _DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

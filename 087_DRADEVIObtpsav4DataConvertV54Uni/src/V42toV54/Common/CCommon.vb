@@ -9,21 +9,20 @@ Namespace V42toV54.Common
 
             Select Case objEditFlag
 
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Non
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Non
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UserBoxCopy
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UserBoxCopy
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DtlObjtCopy
-                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DtlObjtCopy
-
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -42,7 +42,7 @@ Namespace V42toV54.UserAuth
                 ' Collects, in ascending order, the indexes of destination entries flagged UPDATE
                 ' or ADD. Entries with any other flag are left untouched.
                 Select Case destList(i).EditFlag
-                    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ADD
+                    Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' The array grows by one slot per match, so index always holds exactly
                         ' indexCount entries.
                         ReDim Preserve index(indexCount)
@@ -58,7 +58,7 @@ Namespace V42toV54.UserAuth
                 ' Only source users flagged ADD, DELETE or UPDATE take a slot. The n-th such user
                 ' is written into the n-th collected destination entry.
                 Select Case item.EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Precondition: the number of such source users must not exceed
                         ' indexCount, because destIndex indexes the index array directly.
                         ' ConvertItem also replaces the entry's EditFlag with the mapped source

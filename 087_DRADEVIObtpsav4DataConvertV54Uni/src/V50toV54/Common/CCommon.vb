@@ -18,20 +18,20 @@ Namespace V50toV54.Common
             ' falls out of the Select and returns the V54 enum's zero value, so a new V50 member
             ' needs its own case.
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NEW
-                    Return Device.Common.CEnumDefine.EEditFlag.NEW
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EMPTY
-                    Return Device.Common.CEnumDefine.EEditFlag.EMPTY
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    Return Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ERROR
-                    Return Device.Common.CEnumDefine.EEditFlag.ERROR
-                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE_ADD
-                    Return Device.Common.CEnumDefine.EEditFlag.DELETE_ADD
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

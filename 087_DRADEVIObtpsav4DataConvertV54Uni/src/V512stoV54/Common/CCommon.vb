@@ -14,20 +14,20 @@ Namespace V512stoV54.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As ACWC.Device.Common.CEnumDefine.EEditFlag) As V54.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Edited
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case ACWC.Device.Common.CEnumDefine.EEditFlag.None
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.None
-                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Add
-                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Option
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Option
-                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Regist
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Regist
-                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Cancel
-                    Return V54.Device.Common.CEnumDefine.EEditFlag.Cancel
+                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case ACWC.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case ACWC.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case ACWC.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case ACWC.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

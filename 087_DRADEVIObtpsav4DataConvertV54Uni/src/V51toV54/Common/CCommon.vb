@@ -7,20 +7,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.MMIDimmutable
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.MMIDimmutable
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DeviceDimmutable
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.DeviceDimmutable
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Hidden
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Hidden
-            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Immutable
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Immutable
-            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Invisible
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Invisible
-            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.MMIDHidden
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.MMIDHidden
-            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Mutable
-                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Mutable
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

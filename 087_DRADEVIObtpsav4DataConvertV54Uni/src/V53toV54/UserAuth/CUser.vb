@@ -56,8 +56,8 @@ Namespace V53toV54.UserAuth
                         ' Only destList entries flagged Add or Update are target slots; entries
                         ' with any other flag are skipped.
                         Select Case .Item(i).EditFlag
-                            Case V54.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case V54.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V54.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case V54.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 ' それ以外の場合、何もしない
                                 Continue For
@@ -77,7 +77,7 @@ Namespace V53toV54.UserAuth
                                 ' free slot in order; other flags use no slot. The number of such
                                 ' entries must not exceed iIndexCnt, or intIndex is read past its
                                 ' end.
-                                Case V53.Device.Common.CEnumDefine.EEditFlag.Invalid, V53.Device.Common.CEnumDefine.EEditFlag.Add, V53.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case V53.Device.Common.CEnumDefine.EEditFlag.Registered, V53.Device.Common.CEnumDefine.EEditFlag.Appended, V53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' sourceList の ユーザー情報の編集フラグが「1：有効(システムID指定あり)」「2：有効(システムID指定なし)」「3：更新」のレコードをセットする。
                                     ConvertItem(item, .Item(intIndex(iNewIndexCnt)), oAppOption, IsMonochrome)
                                     iNewIndexCnt += 1

@@ -1,4 +1,4 @@
-Imports DRADEVIO.bt.psa.v4.DataConvertV54.UnityToUnity.my = DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Network
+Imports NetV54 = DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Network
 Imports myParam = DRADEVIO.bt.psa.v4.DataObjectV54.Device.AdminSetting.Network.Parameter
 Namespace V54toV30.Admin
 ''' <summary>
@@ -10,7 +10,7 @@ Public Class CIPFiltering
     ''' <param name="dest">変換先オブジェクト</param>
     ''' <returns>変換先オブジェクト</returns>
     ''' <remarks></remarks>
-    Public Shared Function ConvertItem(ByVal source As my.CIPFiltering, ByRef dest As psa.v3.DataObjectV30.Device.AdminSetting.Network.CIPFiltering) As psa.v3.DataObjectV30.Device.AdminSetting.Network.CIPFiltering
+    Public Shared Function ConvertItem(ByVal source As NetV54.CIPFiltering, ByRef dest As psa.v3.DataObjectV30.Device.AdminSetting.Network.CIPFiltering) As psa.v3.DataObjectV30.Device.AdminSetting.Network.CIPFiltering
         Dim i As Integer = 0
 
         ' Because dest is ByRef, a newly created instance is handed back to the caller as well as

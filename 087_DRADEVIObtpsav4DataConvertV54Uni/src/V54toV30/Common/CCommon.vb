@@ -9,20 +9,20 @@ Namespace V54toV30.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag) As v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Nochange
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Nochange
-                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NoDelete
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoDelete
-                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Create
-                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Place
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Place
+                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class
