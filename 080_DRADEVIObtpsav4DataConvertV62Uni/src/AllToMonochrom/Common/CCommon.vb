@@ -6,20 +6,20 @@ Namespace AllToMonochrom.Common
             ' Starts at the enum's default value, which is returned for any flag not listed below.
             Dim ret As New CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.AddData
-                    Return CEnumDefine.EEditFlag.AddData
-                Case CEnumDefine.EEditFlag.None
-                    Return CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Edit
-                    Return CEnumDefine.EEditFlag.Edit
-                Case CEnumDefine.EEditFlag.AddEdit
-                    Return CEnumDefine.EEditFlag.AddEdit
-                Case CEnumDefine.EEditFlag.DeleteData
-                    Return CEnumDefine.EEditFlag.DeleteData
-                Case CEnumDefine.EEditFlag.AddDelete
-                    Return CEnumDefine.EEditFlag.AddDelete
-                Case CEnumDefine.EEditFlag.EditDelete
-                    Return CEnumDefine.EEditFlag.EditDelete
+                Case CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
 
             End Select

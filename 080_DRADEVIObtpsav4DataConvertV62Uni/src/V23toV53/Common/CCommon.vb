@@ -14,20 +14,20 @@ Public Class CCommon
         ' Maps each V23 edit flag to the V53 flag of the same name. A value outside these seven
         ' cases matches no branch, so the function returns the enum's zero value.
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NEW
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CHANGE
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CHANGE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.COPY
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.COPY
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MOVE
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MOVE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IMPORT
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IMPORT
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NONE
-                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -390,8 +390,8 @@ Namespace V30toV50.UserAuth
             ' Only Delete is changed, and it becomes Edit. Every other flag value is left as it
             ' is.
             Select Case enmEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -15,20 +15,20 @@ Namespace V30toV53.Common
             ' value, and that value is returned.
             Dim enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.GetNew
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetNew
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoSet
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoSet
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.GetNewSet
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetNewSet
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.GetAgainHateExisting
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetAgainHateExisting
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.GetAgainHateNew
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetAgainHateNew
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.GetAgainHateShare
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetAgainHateShare
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.GetAgainHateBase
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetAgainHateBase
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enmEditFlag

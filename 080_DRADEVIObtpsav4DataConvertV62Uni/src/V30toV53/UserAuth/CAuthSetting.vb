@@ -420,8 +420,8 @@ Namespace V30toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetAgainHateNew
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetNew
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

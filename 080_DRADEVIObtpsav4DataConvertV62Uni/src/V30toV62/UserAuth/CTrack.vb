@@ -31,7 +31,7 @@ Namespace V30toV62.UserAuth
 				if ( intStartIndex < .Count - 1 ) then
 					for intIndex = intStartIndex to .Count - 1
 						select case .Item(intIndex).EditFlag
-							case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.New
+							case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
 								redim preserve intNewIndexes(intCount)
 								intNewIndexes(intCount) = intIndex
 								intCount += 1
@@ -44,7 +44,7 @@ Namespace V30toV62.UserAuth
 					if ( intCount > 0 ) then
 						for each sourceItem as DataObjectV30.Device.UserAuth.CTrackInfo in sourceList
 							select case sourceItem.EditFlag
-								case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Normal, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
+								case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
 									ConvertItem(sourceItem, .Item(intNewIndexes(intNext)))
 									intNext += 1
 								' Source items with any other flag are skipped and use up no

@@ -372,8 +372,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 

@@ -32,27 +32,26 @@ Namespace V31toV62.Common
             ' falls through to the Nothing return below.
             Select Case objEditFlag
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Normal
-                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Normal
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Update
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Hide
-                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Hide
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Error
-                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Error
-
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Force
-                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Force
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
             End Select
 

@@ -648,8 +648,8 @@ Namespace V31toV62.UserAuth
             ' Only Normal is changed, to Abstract; every other flag passes through unchanged.
             Select Case enmEditFlag
 
-                Case v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Normal
-                    enmEditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Abstract
+                Case v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

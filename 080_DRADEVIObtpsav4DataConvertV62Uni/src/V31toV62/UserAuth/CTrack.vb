@@ -51,8 +51,8 @@ Public Class CTrack
             ' returned.
             If intStartIndex < (.Count - 1) Then
                 For i = intStartIndex To .Count - 1
-                    If .Item(i).EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eAdded Or _
-                        .Item(i).EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eModified Then
+                    If .Item(i).EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended Or _
+                        .Item(i).EditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' The array grows by one per hit, so intIndexs lists, in ascending order,
                         ' the positions of the added or modified destination entries.
                         ReDim Preserve intIndexs(cnt)
@@ -70,9 +70,9 @@ Public Class CTrack
                             ' by order: the nth added, modified or deleted source entry updates
                             ' the entry at intIndexs(n). The source must not hold more flagged
                             ' entries than cnt, or the array index runs past its bound and throws.
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eAdded, _
-                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eModified, _
-                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eDeleted
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 変換関数呼出し
                                 CTrack.ConvertItem(info, .Item(intIndexs(intSourceCount)))
 

@@ -75,7 +75,7 @@ Namespace V31toV62.UserAuth
                             ' Collects, in list order, the positions of items flagged Add or
                             ' undefined from intStartIndex onward. These are the slots the source
                             ' records are written into.
-                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.undefined
+                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                                 'Listのインデックスを格納
                                 ReDim Preserve intAddIndex(intAddCounter)
                                 intAddIndex(intAddCounter) = intLoopCount
@@ -96,7 +96,7 @@ Namespace V31toV62.UserAuth
                                 ' outnumber the collected slots. Records with any other flag are
                                 ' skipped and use no slot. The item ConvertItem returns is not
                                 ' used here.
-                                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.undefined, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'D→Mの人
                                     'Null以外（ModifyかAdd）なら、変換する
                                     ConvertItem(oSourceItem, .Item(intAddIndex(intMatchCounter)), oAppOption)

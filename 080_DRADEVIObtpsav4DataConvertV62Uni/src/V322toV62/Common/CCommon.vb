@@ -19,20 +19,20 @@ Namespace V322toV62.Common
             ' Each 3.2.2 edit flag maps to the 6.2 member of the same name. Any other value
             ' matches no Case, and the function then returns the 6.2 enum's zero value.
             Select Case objEditFlag
-                Case CV322_Device_CEnumDefine.EEditFlag.NOCHG
-                    Return CV62_Device_CEnumDefine.EEditFlag.NOCHG
-                Case CV322_Device_CEnumDefine.EEditFlag.[IMPORT]
-                    Return CV62_Device_CEnumDefine.EEditFlag.[IMPORT]
-                Case CV322_Device_CEnumDefine.EEditFlag.NEW
-                    Return CV62_Device_CEnumDefine.EEditFlag.NEW
-                Case CV322_Device_CEnumDefine.EEditFlag.DEL
-                    Return CV62_Device_CEnumDefine.EEditFlag.DEL
-                Case CV322_Device_CEnumDefine.EEditFlag.EDIT
-                    Return CV62_Device_CEnumDefine.EEditFlag.EDIT
-                Case CV322_Device_CEnumDefine.EEditFlag.SEARCH
-                    Return CV62_Device_CEnumDefine.EEditFlag.SEARCH
-                Case CV322_Device_CEnumDefine.EEditFlag.IMPORTDEL
-                    Return CV62_Device_CEnumDefine.EEditFlag.IMPORTDEL
+                Case CV322_Device_CEnumDefine.EEditFlag.Modified
+                    Return CV62_Device_CEnumDefine.EEditFlag.Modified
+                Case CV322_Device_CEnumDefine.EEditFlag.Appended
+                    Return CV62_Device_CEnumDefine.EEditFlag.Appended
+                Case CV322_Device_CEnumDefine.EEditFlag.Deleted
+                    Return CV62_Device_CEnumDefine.EEditFlag.Deleted
+                Case CV322_Device_CEnumDefine.EEditFlag.Registered
+                    Return CV62_Device_CEnumDefine.EEditFlag.Registered
+                Case CV322_Device_CEnumDefine.EEditFlag.NotRegistered
+                    Return CV62_Device_CEnumDefine.EEditFlag.NotRegistered
+                Case CV322_Device_CEnumDefine.EEditFlag.OnError
+                    Return CV62_Device_CEnumDefine.EEditFlag.OnError
+                Case CV322_Device_CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CV62_Device_CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

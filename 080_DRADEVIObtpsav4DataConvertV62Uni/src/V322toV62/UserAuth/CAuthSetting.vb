@@ -410,8 +410,8 @@ Namespace V322toV62.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DO_V62.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case CV62_Device_CEnumDefine.EEditFlag.EDIT
-                    enmEditFlag = CV62_Device_CEnumDefine.EEditFlag.NOCHG
+                Case CV62_Device_CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CV62_Device_CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

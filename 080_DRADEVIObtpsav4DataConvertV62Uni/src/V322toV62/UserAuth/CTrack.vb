@@ -35,8 +35,8 @@ Public Class CTrack
 					' Only Delete or Create entries from the start index onward are collected as
 					' slots to overwrite, in list order.
 					Select Case destList.Item(intDestLoopCounter).EditFlag
-						Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete, _
-						DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Create
+						Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+						DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve aryTargetIndexForDest(intTargetCount)
 							aryTargetIndexForDest(intTargetCount) = intDestLoopCounter
 							intTargetCount += 1
@@ -48,9 +48,9 @@ Public Class CTrack
 					' is written into the nth collected slot.
 					For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
 						Select Case sourceItem.EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Create, _
-							DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete, _
-							DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Thru
+							Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+							DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
 								ConvertItem(sourceItem, destList.Item(aryTargetIndexForDest(intSourceLoopCounter)), IsMonochrome)
 								intSourceLoopCounter += 1
 							Case Else

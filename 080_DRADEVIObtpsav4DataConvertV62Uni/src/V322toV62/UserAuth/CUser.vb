@@ -62,8 +62,8 @@ Namespace V322toV62.UserAuth
                     ' users are written into.
                     For intIndex = intStartIndex To (.Count - 1)
                         Select Case .Item(intIndex).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Add
-                            Case Device.Common.CEnumDefine.EEditFlag.MultipleAdd
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -81,9 +81,9 @@ Namespace V322toV62.UserAuth
                         ' any other flag are skipped and do not use up a slot.
                         For Each item In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The slot object already in destList is filled in place, so
                                     ' the return value is not needed. Each converted source item

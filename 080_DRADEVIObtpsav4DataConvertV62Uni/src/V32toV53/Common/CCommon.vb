@@ -10,20 +10,20 @@ Namespace V32toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Initialized
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Initialized
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Lock
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Lock
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -7,20 +7,20 @@ Namespace V32toV62.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return EEditFlag.Del
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return EEditFlag.Edit
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.MoveIn
-                    Return EEditFlag.MoveIn
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.MoveFrom
-                    Return EEditFlag.MoveFrom
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.MoveAndEdit
-                    Return EEditFlag.MoveAndEdit
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DeleteAndEdit
-                    Return EEditFlag.DeleteAndEdit
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
         End Function
         ''' <summary>

@@ -390,8 +390,8 @@ Namespace V32toV62.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag)
             ' Only MoveFrom changes, becoming Add; all other flags pass through unchanged.
             Select Case enmEditFlag
-                Case v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.MoveFrom
-                    enmEditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -50,8 +50,8 @@ Public Class CTrack
                 'カウント
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eModify, _
-                                DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eAdd
+                        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one slot for each qualifying destination entry,
                             ' so intSize always equals its length.
                             ReDim Preserve intDestFrom(intSize)
@@ -65,9 +65,9 @@ Public Class CTrack
             If intSize > 0 Then
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eNone, _
-                            v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eModify, _
-                             v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eAdd
+                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(sourceItem, destList.Item(intDestFrom(intCount)))
                                 intCount = intCount + 1
                         End Select

@@ -49,7 +49,7 @@ Public Class CTrack
             '追加対象のインデックスリストアップ
             For i = intStartIndex To .Count - 1
                 Select Case .Item(i).EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NEW, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.EDIT
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                         ' 追加、変更の場合、配列を再宣言し追加、変更対象インデックスを配列要素に追加
                         ReDim Preserve aintIndex(intCount)
                         aintIndex(intCount) = i
@@ -64,9 +64,9 @@ Public Class CTrack
                 ' destination slot, so both lists must keep the same order.
                 For Each itemSource As DataObjectV345.Device.UserAuth.CTrackInfo In sourceList
                     Select Case itemSource.EditFlag
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NEW, _
-                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '新規・修正・削除はのみコピー対象とする
                             '（変換元のNORMALは変換先にコピーされている）
                             ConvertItem(itemSource, destList.Item(aintIndex(intItemCount)), IsMonochrome)

@@ -14,13 +14,13 @@ Namespace V34toV53.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 			' Maps each V34 flag to the V53 flag of the same name.
 			Select Case objEditFlag
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Changed : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Defined : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Defined
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Holded : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Holded
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Synchronized : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Synchronized
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Ignore : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Ignore
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 			' Any other value returns Nothing, which for an enum is its zero value.

@@ -344,7 +344,7 @@ Namespace V34toV53.UserAuth
 
 			Select Case enmEditFlag
 				Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-					enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
+					enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 			End Select
 
 		End Sub

@@ -8,20 +8,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Del
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Mod
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Mod
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ToMod
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ToMod
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ToDel
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ToDel
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Invalid
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
                 ' Ignore
         End Select

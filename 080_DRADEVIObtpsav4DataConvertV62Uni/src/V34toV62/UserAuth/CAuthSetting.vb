@@ -352,8 +352,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.ToMod
-                enmEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 

@@ -35,9 +35,9 @@ Namespace V401toV62.UserAuth
 			If intStartIndex < destList.Count - 1 Then
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
-						Case V62Common.CEnumDefine.EEditFlag.Add
+						Case V62Common.CEnumDefine.EEditFlag.Appended
 							'Nop
-						Case V62Common.CEnumDefine.EEditFlag.Change
+						Case V62Common.CEnumDefine.EEditFlag.Modified
 							'Nop
 						Case Else
 							Continue For
@@ -56,11 +56,11 @@ Namespace V401toV62.UserAuth
 						' Only source entries flagged None, Add or Change take a slot. Any other
 						' flag is skipped without using one.
 						Select Case sourceItem.EditFlag
-							Case V401Common.CEnumDefine.EEditFlag.None
+							Case V401Common.CEnumDefine.EEditFlag.Registered
 								'Nop
-							Case V401Common.CEnumDefine.EEditFlag.Add
+							Case V401Common.CEnumDefine.EEditFlag.Appended
 								'Nop
-							Case V401Common.CEnumDefine.EEditFlag.Change
+							Case V401Common.CEnumDefine.EEditFlag.Modified
 								'Nop
 							Case Else
 								Continue For

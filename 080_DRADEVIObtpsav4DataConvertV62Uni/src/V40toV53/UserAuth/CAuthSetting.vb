@@ -341,8 +341,8 @@ Namespace V40toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As V53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case V53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_REPLACE
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_ADD
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

@@ -15,26 +15,26 @@ Public Class CCommon
         ' Each V40 flag maps to the V62 member of the same name. A value outside these cases falls
         ' through, and the function then returns the V62 enum's zero value.
         Select Case objEditFlag
-            Case V40.Device.Common.CEnumDefine.EEditFlag.Add
-                Return V62.Device.Common.CEnumDefine.EEditFlag.Add
+            Case V40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V62.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case V40.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return V62.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case V40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V62.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case V40.Device.Common.CEnumDefine.EEditFlag.None
-                Return V62.Device.Common.CEnumDefine.EEditFlag.None
+            Case V40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V62.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-            Case V40.Device.Common.CEnumDefine.EEditFlag.NoneNotTarget
-                Return V62.Device.Common.CEnumDefine.EEditFlag.NoneNotTarget
+            Case V40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V62.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case V40.Device.Common.CEnumDefine.EEditFlag.ReNumber
-                Return V62.Device.Common.CEnumDefine.EEditFlag.ReNumber
+            Case V40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-            Case V40.Device.Common.CEnumDefine.EEditFlag.MakeDefault
-                Return V62.Device.Common.CEnumDefine.EEditFlag.MakeDefault
+            Case V40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V62.Device.Common.CEnumDefine.EEditFlag.OnError
 
-            Case V40.Device.Common.CEnumDefine.EEditFlag.Update
-                Return V62.Device.Common.CEnumDefine.EEditFlag.Update
+            Case V40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
         End Select
 

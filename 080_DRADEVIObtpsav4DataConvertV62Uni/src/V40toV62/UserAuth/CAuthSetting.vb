@@ -389,8 +389,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As V62.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case V62.Device.Common.CEnumDefine.EEditFlag.Delete
-                enmEditFlag = V62.Device.Common.CEnumDefine.EEditFlag.Update
+            Case V62.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = V62.Device.Common.CEnumDefine.EEditFlag.Modified
 
         End Select
     End Sub

@@ -39,7 +39,7 @@ Namespace V40toV62.UserAuth
                 ' intStartIndex on. Only these slots are overwritten, in order.
                 For intTargetIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intTargetIndex).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.EEditFlag_Append, DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.EEditFlag_Replace
+                        Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arySetCount(intTargetCount)
                             arySetCount(intTargetCount) = intTargetIndex
                             intTargetCount = intTargetCount + 1
@@ -57,7 +57,7 @@ Namespace V40toV62.UserAuth
                     ' go there and 2 is returned.
                     For Each itemSource As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                         Select Case itemSource.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EEditFlag_Replace, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EEditFlag_Append, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EEditFlag_Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(itemSource, destList(arySetCount(intSourceCount)))
                                 intSourceCount = intSourceCount + 1
 

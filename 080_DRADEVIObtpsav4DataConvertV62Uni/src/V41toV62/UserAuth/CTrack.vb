@@ -51,8 +51,8 @@ Namespace V41toV62.UserAuth
                         ' Only entries flagged UPDATE or DELETE become slots for reuse; entries
                         ' with any other flag are passed over.
                         Select Case .Item(intIndex).EditFlag
-                            Case EEditFlag.UPDATE
-                            Case EEditFlag.DELETE
+                            Case EEditFlag.Modified
+                            Case EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -68,9 +68,9 @@ Namespace V41toV62.UserAuth
                             ' Source entries flagged ADD, UPDATE or DELETE each take the next slot
                             ' in turn; entries with other flags take no slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The slot entry is overwritten in place, so it keeps its
                                     ' position in destList.
                                     ConvertItem(sourceItem, .Item(intDestIndexList(intDestIndex)))
@@ -134,7 +134,7 @@ Namespace V41toV62.UserAuth
                         Next
                     End With
                 End If
-                .EditFlag = GetEditFlag(source.EditFlag)
+                .EditFlag = CCommon.GetEditFlag(source.EditFlag)
                 .IsExecuteCounterClear = source.IsExecuteCounterClear
             End With
 

@@ -30,7 +30,7 @@ Namespace V421toV62.UserAuth
                         ' Collects, in order, the indices of destination items flagged Update or
                         ' Delete. These are the only slots that receive source data.
                         Select Case .Item(i).EditFlag
-                            Case V62.Device.Common.CEnumDefine.EEditFlag.Update, V62.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V62.Device.Common.CEnumDefine.EEditFlag.Modified, V62.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intIndex(j)
                                 intIndex(j) = i
                                 j += 1
@@ -45,7 +45,7 @@ Namespace V421toV62.UserAuth
                                 ' Source items flagged None, Add or Delete fill the collected
                                 ' slots in order: the k-th such item goes to the k-th collected
                                 ' index. Other flags use no slot.
-                                Case V421.Device.Common.CEnumDefine.EEditFlag.None, V421.Device.Common.CEnumDefine.EEditFlag.Add, V421.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case V421.Device.Common.CEnumDefine.EEditFlag.Registered, V421.Device.Common.CEnumDefine.EEditFlag.Appended, V421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(csrc, .Item(intIndex(k)), IsMonochrome)
                                     k += 1
                                 Case Else

@@ -10,20 +10,20 @@ Namespace V422toV62.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v422_common.EEditFlag) As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v422_common.EEditFlag.Insert
-                    Return CEnumDefine.EEditFlag.Insert
-                Case v422_common.EEditFlag.Normal
-                    Return CEnumDefine.EEditFlag.Normal
-                Case v422_common.EEditFlag.Update
-                    Return CEnumDefine.EEditFlag.Update
-                Case v422_common.EEditFlag.Password
-                    Return CEnumDefine.EEditFlag.Password
-                Case v422_common.EEditFlag.Delete
-                    Return CEnumDefine.EEditFlag.Delete
-                Case v422_common.EEditFlag.TrayName
-                    Return CEnumDefine.EEditFlag.TrayName
-                Case v422_common.EEditFlag.InsertOnTouchPanel
-                    Return CEnumDefine.EEditFlag.InsertOnTouchPanel
+                Case v422_common.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case v422_common.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case v422_common.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case v422_common.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case v422_common.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case v422_common.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case v422_common.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
 

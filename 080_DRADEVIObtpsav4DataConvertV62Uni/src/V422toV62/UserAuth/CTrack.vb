@@ -39,7 +39,7 @@ Public Class CTrack
                     ' Only destination slots flagged Add or Update are collected, in ascending
                     ' index order, as targets to overwrite.
                     Select Case .Item(intCount).EditFlag
-                        Case EnumV62.EEditFlag.Add, EnumV62.EEditFlag.Update
+                        Case EnumV62.EEditFlag.Appended, EnumV62.EEditFlag.Modified
                             ReDim Preserve arrIndex(i)
                             arrIndex(i) = intCount
                             i = i + 1
@@ -51,7 +51,7 @@ Public Class CTrack
                     ' slot, and so on. Other source items are skipped and use no slot.
                     For Each item As UAuthV422.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case EnumV422.EEditFlag.None, EnumV422.EEditFlag.Add, EnumV422.EEditFlag.Update
+                            Case EnumV422.EEditFlag.Registered, EnumV422.EEditFlag.Appended, EnumV422.EEditFlag.Modified
                                 ConvertItem(item, .Item(arrIndex(intSourceCount)), IsMonochrome)
                                 intSourceCount = intSourceCount + 1
                         End Select

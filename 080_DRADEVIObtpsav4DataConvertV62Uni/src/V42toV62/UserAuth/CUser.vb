@@ -75,8 +75,8 @@ Namespace V42toV62.UserAuth
 
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case OutDataV62.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 OutDataV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case OutDataV62.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 OutDataV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'Enlarge array and insert EditFlag item
                                 ReDim Preserve indexes(intDataCount)
                                 ' Indexes are stored in ascending order, so the nth eligible
@@ -97,9 +97,9 @@ Namespace V42toV62.UserAuth
                             Select Case sourceItem.EditFlag
                                 ' The number of source items with these flags must not exceed
                                 ' intDataCount, since each one takes the next collected index.
-                                Case InDataV42.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     InDataV42.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     InDataV42.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case InDataV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     InDataV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     InDataV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The destination object already exists, so it is changed in
                                     ' place and keeps its position in destList; the return value
                                     ' is not needed.

@@ -76,7 +76,7 @@ Public Class CTrack
                 Select Case destList(intDestLoopCtr).EditFlag
                     ' Only Update and Add entries become targets. Their indexes are collected in
                     ' ascending order.
-                    Case EEditFlag.Update, EEditFlag.Add
+                    Case EEditFlag.Modified, EEditFlag.Appended
                         '変更されてる
                     Case Else
                         '変更無し
@@ -102,7 +102,7 @@ Public Class CTrack
                     Select Case source.EditFlag
                         ' Pairing is by position, not by TrackID. The n-th source item with one of
                         ' these flags overwrites the n-th changed destination item.
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DeleteOnAdd
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             'データ変換
                             ConvertItem(source, destList(intChangedIndex(intItemLoopCtr)), IsMonochrome)

@@ -64,8 +64,8 @@ Namespace V52toV62.UserAuth
                         ' indexes are stored in ascending order, so sources fill the lowest free
                         ' slots first. Example: start 1 with flags [OnSet, OnNew, Off, OnInternal,
                         ' OnNew] gives free slots 1, 3 and 4.
-                        If .Item(Index).EditFlag = V62.Device.Common.CEnumDefine.EEditFlag.OnInternal OrElse _
-                            .Item(Index).EditFlag = V62.Device.Common.CEnumDefine.EEditFlag.OnNew Then
+                        If .Item(Index).EditFlag = V62.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                            .Item(Index).EditFlag = V62.Device.Common.CEnumDefine.EEditFlag.Registered Then
                             ' The array grows by one element per free slot and keeps its earlier
                             ' entries.
                             ReDim Preserve aDestEmptyIndex(intEmptyCount)
@@ -80,9 +80,9 @@ Namespace V52toV62.UserAuth
                         ' Only source items flagged Off, OnSet or OnDelete are copied. An item
                         ' with any other flag is skipped and does not use up a slot.
                         Select Case sourceItem.EditFlag
-                            Case V52.Device.Common.CEnumDefine.EEditFlag.Off, _
-                                 V52.Device.Common.CEnumDefine.EEditFlag.OnSet, _
-                                 V52.Device.Common.CEnumDefine.EEditFlag.OnDelete
+                            Case V52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V52.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' コピー実行
                                 CUser.ConvertItem(sourceItem, .Item(aDestEmptyIndex(intCurrentCount)), oAppOption, IsMonochrome)

@@ -51,7 +51,7 @@ Namespace V61toV62.UserAuth
                         ' flag is Add or Modify. Example: start 1, Add at 2 and Modify at 4 gives
                         ' {2, 4}.
                         Select Case .Item(intTotalCount).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '地震情報（EditFlag = Add 又は、Modify)のインデックス一覧を作成する
                                 ReDim Preserve aryUpdateIndex(intUpdate)
                                 'インデックスを追加していく
@@ -73,14 +73,14 @@ Namespace V61toV62.UserAuth
                             ' the array lookup throws. The return value is the number of items
                             ' written.
                             Select Case iSourceUserInfo.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'ソース情報の変換、コピー
                                     'fix Bug-8444 modify start
                                     DRADEVIO.bt.psa.v4.DataConvertV62.UnityToUnity.V61toV62.UserAuth.CUser.ConvertItem(iSourceUserInfo, .Item(aryUpdateIndex(intIndex)), oAppOption, IsMonochrome)
                                     'fix Bug-8444 modify end
                                     'インクリメント
                                     intIndex += 1
-                                Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Initialize
+                                Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '変換情報と同じ地震情報がない場合、何もしない
                             End Select
                         Next

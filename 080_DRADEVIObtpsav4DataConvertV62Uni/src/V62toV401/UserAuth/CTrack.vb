@@ -49,7 +49,7 @@ Public Class CTrack
             For index = intStartIndex To destList.Count - 1
                 '編集フラグを判定
                 Select Case destList(index).EditFlag
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UpdForce, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UpdLock
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one per match, so updateStack holds exactly count
                         ' indexes.
                         ReDim Preserve updateStack(count)
@@ -68,7 +68,7 @@ Public Class CTrack
                 For Each sourceItem As DataObjectV62.Device.UserAuth.CTrackInfo In sourceList
 
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotSet, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.UpdForce
+                        Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
                             '変換元の編集フラグが
                             '"なし"、"設定なし"、"更新（上書き）"である場合
 
