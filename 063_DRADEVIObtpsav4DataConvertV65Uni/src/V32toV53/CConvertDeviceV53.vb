@@ -99,26 +99,26 @@ Namespace V32toV53.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 			' Maps each member by name one-to-one between the two versions.
 			Select Case objEditFlag
-				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 
-				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.PublicUserNone
-					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PublicUserNone
+				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.LocalUserNone
-					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.LocalUserNone
+				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
 
-				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DomainUserNone
-					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DomainUserNone
+				Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
 				Case Else
 					' Unmapped values return the enum's default, zero, instead of raising an

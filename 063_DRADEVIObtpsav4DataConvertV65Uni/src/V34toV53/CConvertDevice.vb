@@ -76,26 +76,26 @@ Namespace V34toV53.Common
             ' value of the V5.3 enum.
             Select Case objEditFlag
 
-                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag._1_New
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag._1_New
+                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag._0_Delete
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag._0_Delete
+                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag._2_Edit
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag._2_Edit
+                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag._3_Delete_After_Change
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag._3_Delete_After_Change
+                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag._4_New_After_Change
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag._4_New_After_Change
+                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag._5_Uneditable
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag._5_Uneditable
+                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag._6_Init_Edit
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag._6_Init_Edit
+                Case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
                 Case Else
                     'なにもしない（値を取っておかない）

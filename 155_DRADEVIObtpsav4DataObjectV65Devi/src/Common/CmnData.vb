@@ -342,6 +342,12 @@ Namespace Common
             PaperSize
             StampOverlay
         End Enum
+
+        Public Enum EEnablePrint
+            All
+            BlackOnly
+            Off
+        End Enum
     End Class
 
 End Namespace

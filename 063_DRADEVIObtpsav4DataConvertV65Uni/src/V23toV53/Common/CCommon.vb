@@ -13,21 +13,20 @@ Namespace V23toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As V23CEnumDefine.EEditFlag) As V53CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V23CEnumDefine.EEditFlag.Add
-                    Return V53CEnumDefine.EEditFlag.Add
-                Case V23CEnumDefine.EEditFlag.Illegal
-                    Return V53CEnumDefine.EEditFlag.Illegal
-                Case V23CEnumDefine.EEditFlag.Invaild
-                    Return V53CEnumDefine.EEditFlag.Invaild
-                Case V23CEnumDefine.EEditFlag.Original
-                    Return V53CEnumDefine.EEditFlag.Original
-                Case V23CEnumDefine.EEditFlag.Update
-                    Return V53CEnumDefine.EEditFlag.Update
-                Case V23CEnumDefine.EEditFlag.Initial
-                    Return V53CEnumDefine.EEditFlag.Initial
-                Case V23CEnumDefine.EEditFlag.Common
-                    Return V53CEnumDefine.EEditFlag.Common
-
+                Case V23CEnumDefine.EEditFlag.Modified
+                    Return V53CEnumDefine.EEditFlag.Modified
+                Case V23CEnumDefine.EEditFlag.Appended
+                    Return V53CEnumDefine.EEditFlag.Appended
+                Case V23CEnumDefine.EEditFlag.Deleted
+                    Return V53CEnumDefine.EEditFlag.Deleted
+                Case V23CEnumDefine.EEditFlag.Registered
+                    Return V53CEnumDefine.EEditFlag.Registered
+                Case V23CEnumDefine.EEditFlag.NotRegistered
+                    Return V53CEnumDefine.EEditFlag.NotRegistered
+                Case V23CEnumDefine.EEditFlag.OnError
+                    Return V53CEnumDefine.EEditFlag.OnError
+                Case V23CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V53CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
         ''' <summary>

@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
-            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Change
-                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Change
-            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoHost
-                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NoHost
-            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.HostErr
-                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.HostErr
-            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Create_Local_Err
-                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Create_Local_Err
+            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -363,7 +363,7 @@ Namespace V30toV50.UserAuth
             ' Only DELETED is replaced, by ADDED; every other edit flag is left as it is.
             Select Case enmEditFlag
                 Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETED
-                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADDED
+                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -14,20 +14,20 @@ Namespace V30toV53.Common
             ' Only the seven listed flags are mapped. Any other value falls through with no
             ' Return, so the function yields the zero value of the V53 enum.
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unspecified
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unspecified
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DefaultSet
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DefaultSet
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Search
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Search
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NonExist
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NonExist
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -406,8 +406,8 @@ Namespace V30toV53.UserAuth
             ' Only DefaultSet is changed, to Add. Every other flag is left as it is.
             Select Case enmEditFlag
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DefaultSet
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 
             End Select
         End Sub

@@ -18,26 +18,27 @@ Namespace V30toV65.Common
             ' A value not listed here falls out of the Select, and the function then returns the
             ' enum's default (zero). A new V30 member therefore needs its own case here.
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.GateClone
-                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.GateClone
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DeleteSync
-                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DeleteSync
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
             End Select
         End Function
 

@@ -234,7 +234,7 @@ Namespace V30toV65.UserAuth
                     End With
 
                     ' TrackMode
-                    With .TrackMode
+                    With dest.TrackMode
                         .TrackType = source.TrackMode.TrackType
                     End With
                 End With
@@ -486,8 +486,8 @@ Namespace V30toV65.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag)
             ' Only GateClone is rewritten, to Add; every other flag passes through unchanged.
             Select Case enmEditFlag
-                Case bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.GateClone
-                    enmEditFlag = bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                Case bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -36,7 +36,7 @@ Namespace V30toV65.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eModified, v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eModifiedForAdd
+                            Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Collects, in ascending order, the indexes of entries flagged
                                 ' modified or modified-for-add. Only these slots are overwritten.
                                 ReDim Preserve intIdxArray(intIdxCounter)
@@ -55,7 +55,7 @@ Namespace V30toV65.UserAuth
                                 ' are converted. Each fills the next collected slot in turn, so
                                 ' the nth matching source record lands in the nth modified
                                 ' destination entry.
-                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eNone, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eDelete, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eModifiedForDelete
+                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(item, .Item(intIdxArray(convIndex)))
                                     convIndex += 1
                             End Select

@@ -49,7 +49,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case EEditFlag65.Modify, EEditFlag65.DeleteModify
+                        Case EEditFlag65.Modified, EEditFlag65.Deleted
                             ReDim Preserve iArray(iEditCount)
                             iArray(iEditCount) = i
                             iEditCount = iEditCount + 1
@@ -65,7 +65,7 @@ Public Class CUser
 
                     For Each tmpInfo In sourceList
                         Select Case tmpInfo.EditFlag
-                            Case EEditFlag30.None, EEditFlag30.Append, EEditFlag30.DeleteAppend
+                            Case EEditFlag30.Registered, EEditFlag30.Appended, EEditFlag30.Deleted
                                 'If EditFlag = 3:[None] or 0:[Append] or 1:[DeleteAppend] then convert 
                                 ConvertItem(tmpInfo, .Item(iArray(iSetCount)), oAppOption)
                                 iSetCount = iSetCount + 1

@@ -306,8 +306,8 @@ Public Class CAuthSetting
         ' Demotes EditForce to EditOnly and leaves every other value as it is, so no server entry
         ' built by ConvertList carries EditForce.
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditForce
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditOnly
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
             Case Else
         End Select
     End Sub

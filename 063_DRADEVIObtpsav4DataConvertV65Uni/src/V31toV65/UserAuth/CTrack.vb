@@ -57,8 +57,8 @@ Namespace V31toV65.UserAuth
                     ' collected in list order, so source items fill them first-come, first-served.
                     ' For example, flags Edited, Locked, BlankForEdit from index 0 give the slot
                     ' order 0, 2.
-                    If .Item(intLoopCount).EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.BlankForEdit _
-                    OrElse .Item(intLoopCount).EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited Then
+                    If .Item(intLoopCount).EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered _
+                    OrElse .Item(intLoopCount).EditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ReDim Preserve intLoopIndex(intTargetCount)
                         intLoopIndex(intTargetCount) = intLoopCount
                         intTargetCount += 1
@@ -74,9 +74,9 @@ Namespace V31toV65.UserAuth
                         ' Source items with any other flag are skipped and use no slot, so
                         ' intCount counts only converted items.
                         Select Case item.EditFlag
-                            Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.BlankForEdit, _
-                                 DataObjectV31.Device.Common.CEnumDefine.EEditFlag.BlankForNew, _
-                                 DataObjectV31.Device.Common.CEnumDefine.EEditFlag.New
+                            Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' At now, BlankForEdit or BlankForNew or New flag is set,
                                 '  it treats as new copy device.
                                 ConvertItem(item, .Item(intLoopIndex(intCount)))

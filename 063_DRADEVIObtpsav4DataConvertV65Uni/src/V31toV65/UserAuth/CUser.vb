@@ -69,8 +69,8 @@ Namespace V31toV65.UserAuth
                     ' Add and Replace have empty Case bodies, so they fall through to the slot
                     ' recording below. Every other flag skips the row.
                     Select Case listUp(intRow).EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.Add
-                        Case Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -89,9 +89,9 @@ Namespace V31toV65.UserAuth
                         Select Case item.EditFlag
                             ' Source items with any other flag are skipped and use no destination
                             ' slot.
-                            Case V31Device.Common.CEnumDefine.EEditFlag.Non _
-                            , V31Device.Common.CEnumDefine.EEditFlag.Update _
-                            , V31Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V31Device.Common.CEnumDefine.EEditFlag.Registered _
+                            , V31Device.Common.CEnumDefine.EEditFlag.Modified _
+                            , V31Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' ***** Field *****
                                 ConvertItem(item, listUp(empList(intCount)), oAppOption)
                                 intCount += 1

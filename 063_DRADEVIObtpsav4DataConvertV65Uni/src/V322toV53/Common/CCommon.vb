@@ -17,20 +17,20 @@ Namespace V322toV53.Common
       ' Maps each V3.2.2 edit flag to the V5.3 flag of the same name. The two enums are distinct
       ' types, so values are matched by name rather than cast.
       Select Case objEditFlag
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.MODIFIED
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MODIFIED
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DEFAULT
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEFAULT
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD_FORCIBLY
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD_FORCIBLY
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.MODIFIED_FORCIBLY
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MODIFIED_FORCIBLY
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AUTHUSER_MODIFIED
-          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AUTHUSER_MODIFIED
+        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+          Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         Case Else
       End Select
     End Function

@@ -383,8 +383,8 @@ Namespace V322toV53.UserAuth
       ' AUTHUSER_MODIFIED becomes MODIFIED_FORCIBLY for server entries. Every other value is left
       ' as it is.
       Select Case enmEditFlag
-        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AUTHUSER_MODIFIED
-          enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MODIFIED_FORCIBLY
+        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+          enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         Case Else
           'そのまま変換
       End Select

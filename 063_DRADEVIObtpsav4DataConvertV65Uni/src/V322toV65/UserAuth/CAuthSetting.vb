@@ -450,8 +450,8 @@ Namespace V322toV65.UserAuth
             ' any other flag is kept. Because the parameter is ByRef, the change reaches
             ' dest.EditFlag.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eNone
-                    enmEditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eChanged
+                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Sub

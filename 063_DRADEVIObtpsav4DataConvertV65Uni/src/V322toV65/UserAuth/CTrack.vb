@@ -49,8 +49,8 @@ Public Class CTrack
                     ' positions are recorded in order. For example, with intStartIndex 2 and flags
                     ' NONE, MODIFY, ADD, DEL at indices 2 to 5, arrIndex becomes {3, 5}.
                     Select Case .Item(ii).EditFlag
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.MODIFY _
-                        , DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DEL
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified _
+                        , DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                         Case Else
                             Continue For
@@ -66,9 +66,9 @@ Public Class CTrack
                     ' past its end.
                     For Each item As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DEL _
-                            , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.MODIFY _
-                            , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                            , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified _
+                            , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The destination item is non-Nothing, so ConvertItem fills it in
                                 ' place and the returned reference is not needed.

@@ -45,8 +45,8 @@ Namespace V322toV65.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case destList(i).EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -63,7 +63,7 @@ Namespace V322toV65.UserAuth
                     If intDestIndexCounter > 0 Then
                         For Each oItemSource As DataObjectV322.Device.UserAuth.CUserInfo In sourceList
                             Select Case oItemSource.EditFlag
-                                Case datacommon.EEditFlag.Add, datacommon.EEditFlag.Edit, datacommon.EEditFlag.Clear
+                                Case datacommon.EEditFlag.Appended, datacommon.EEditFlag.Modified, datacommon.EEditFlag.Deleted
                                     '   ②－（イ）　変換元データに変更があれば、移し先をキーにして移し先データをチェックする
                                     Call ConvertItem(oItemSource, destList(intDestIndexList(intSourceIndexCounter)), oAppOption)
                                     intSourceIndexCounter += 1

@@ -376,9 +376,9 @@ Namespace V32toV53.UserAuth
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
 			' Only PublicUserNone is rewritten, to Add, and every other value is left unchanged.
 			Select Case enmEditFlag
-				Case V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PublicUserNone
+				Case V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 					'Ver3.5では解釈が変わる。
-					enmEditFlag = V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+					enmEditFlag = V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 			End Select
 		End Sub
 	End Class

@@ -18,26 +18,27 @@ Namespace V32toV65.Common
             ' Maps each V32 edit flag to the V65 member of the same name.
             Select Case objEditFlag
 
-                Case DataObjectV32Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV32Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV32Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV32Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV32Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV65Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV32Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV32Common.CEnumDefine.EEditFlag.Reload
-                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Reload
+                Case DataObjectV32Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV32Common.CEnumDefine.EEditFlag.Invalid
-                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Invalid
+                Case DataObjectV32Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV65Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case DataObjectV32Common.CEnumDefine.EEditFlag.Fail
-                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Fail
+                Case DataObjectV32Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV65Common.CEnumDefine.EEditFlag.OnError
 
-                Case DataObjectV32Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV65Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV32Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV65Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
             End Select
 
             ' A value not listed above returns Nothing, which for an enum is its zero value.

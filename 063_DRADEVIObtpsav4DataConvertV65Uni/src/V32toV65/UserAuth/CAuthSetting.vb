@@ -381,8 +381,8 @@ Namespace V32toV65.UserAuth
 
             ' Only None is raised to Modify. Any other flag already on the entry is kept.
             Select Case enmEditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-                    enmEditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modify
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Sub

@@ -67,7 +67,7 @@ Namespace V32toV65.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intTargetIndex = intStartIndex To .Count - 1
                         Select Case .Item(intTargetIndex).EditFlag
-                            Case EEditFlag.Append, EEditFlag.Update
+                            Case EEditFlag.Appended, EEditFlag.Modified
                                 ' The array grows by one slot per match and keeps destination
                                 ' indices in ascending order, which the pairing below relies on.
                                 ReDim Preserve TargetArray(iTargetIndex)
@@ -83,9 +83,9 @@ Namespace V32toV65.UserAuth
                         ' destination slot.
                         For Each wkSource As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case wkSource.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Append, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     '検索時の取得したオブジェクトcreate/updateコマンドの書き換え
                                     CTrack.ConvertItem(wkSource, .Item(TargetArray(iCount)))

@@ -43,8 +43,8 @@ Public Class CUser
                 ' Update. Only these rows get overwritten. For example, flags Read, Create, Update
                 ' from index 0 give iRows = {1, 2}.
                 For intCount = intStartIndex To .Count - 1
-                    Select Case .List(intCount).EditFlag
-                        Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Create, v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Update
+                    Select Case .Item(intCount).EditFlag
+                        Case v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve iRows(k)
                             iRows(k) = intCount
                             k = k + 1
@@ -54,12 +54,12 @@ Public Class CUser
                 If k > 0 Then
                     For Each entryData As v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                         Select Case entryData.EditFlag
-                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Decide, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Read, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Source entries with flag Decide, Read or Update are paired, in
                                 ' order, with the destination rows collected in iRows. If there
                                 ' are more such source entries than collected rows, iRows(count)
                                 ' goes past its end and throws.
-                                ConvertItem(entryData, .List(iRows(count)), oAppOption)
+                                ConvertItem(entryData, .Item(iRows(count)), oAppOption)
                                 count += 1
                         End Select
                     Next

@@ -55,7 +55,7 @@ Namespace V345toV65.UserAuth
                     ' Only destination entries flagged Add or Update become write targets, and
                     ' their positions are kept in tempIndex in order.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve tempIndex(indexCount)
                             tempIndex(indexCount) = i
                             indexCount += 1
@@ -65,9 +65,9 @@ Namespace V345toV65.UserAuth
                 If indexCount > 0 Then
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag._Add, _
-                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag._Normal, _
-                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag._Update
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by order: the nth source item flagged _Add, _Normal
                                 ' or _Update overwrites the nth collected destination entry. With
                                 ' targets at 2 and 5, the first such source item goes to 2 and the

@@ -412,8 +412,8 @@ Namespace V34toV53.UserAuth
             ' Only _4_New_After_Change is rewritten, to _1_New. Any other flag, including the
             ' value a new entry starts with, is left as is.
             Select Case enmEditFlag
-                Case com.CEnumDefine.EEditFlag._4_New_After_Change
-                    enmEditFlag = com.CEnumDefine.EEditFlag._1_New
+                Case com.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = com.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

@@ -362,8 +362,8 @@ Namespace V34toV65.UserAuth
             ' Only Add becomes Select; any other value is left as it is. Callers pass a property
             ' ByRef, so VB copies it in and writes the result back to the property after the call.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Select
+                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

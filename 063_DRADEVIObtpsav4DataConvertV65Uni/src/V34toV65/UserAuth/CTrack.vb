@@ -39,8 +39,8 @@ Namespace V34toV65.UserAuth
                         ' The empty Changed and Added arms fall out of the Select, so only those
                         ' entries are recorded; any other flag skips to the next entry.
                         Select Case .Item(iCnt).EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Changed
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -58,8 +58,8 @@ Namespace V34toV65.UserAuth
                             ' source entry is skipped and takes no destination slot.
                             Select Case sourceItem.EditFlag
                                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unchanged
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Changed
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 Case Else
                                     Continue For
                             End Select

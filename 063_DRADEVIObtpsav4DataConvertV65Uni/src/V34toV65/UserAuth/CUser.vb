@@ -52,8 +52,8 @@ Namespace V34toV65.UserAuth
 					' Edited; these are the only slots that source entries may overwrite.
 					For i = intStartIndex To destList.Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete _
-								, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edited
+							Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted _
+								, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
 							Case Else
 								Continue For
 						End Select
@@ -71,9 +71,9 @@ Namespace V34toV65.UserAuth
 						' into 5, and 2 is returned.
 						For Each sourceItem As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
 							Select Case sourceItem.EditFlag
-								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unknown _
-									, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add _
-									, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
+								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered _
+									, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended _
+									, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
 
 									'ModelData copy.
 									ConvertItem(sourceItem, .Item(intDestIndex(k)), oAppOption)

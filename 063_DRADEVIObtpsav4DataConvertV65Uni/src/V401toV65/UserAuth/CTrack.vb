@@ -37,7 +37,7 @@ Namespace V401toV65.UserAuth
                     ' These are the slots that source items are written into.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the array by one for each match, so target_index ends up
                                 ' with exactly target_count entries.
                                 ReDim Preserve target_index(target_count)
@@ -52,7 +52,7 @@ Namespace V401toV65.UserAuth
                         ' target_index(i_current) throws.
                         For Each sourceItem As CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.All
+                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(sourceItem, .Item(target_index(i_current)))
                                     i_current = i_current + 1
                             End Select

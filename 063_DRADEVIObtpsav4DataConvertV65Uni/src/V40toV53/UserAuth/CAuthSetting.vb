@@ -350,8 +350,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.e_Delete
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.e_NotGet
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 

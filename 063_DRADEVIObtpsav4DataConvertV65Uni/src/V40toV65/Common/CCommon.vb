@@ -15,20 +15,20 @@ Public Class CCommon
         ' Values are mapped by name, not by number. A V40 value outside these cases leaves the
         ' Select with no Return, so the V65 enum's default (0) is returned.
         Select Case objEditFlag
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag._RecordCreate
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag._RecordCreate
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag._Unspecified
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag._Unspecified
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag._RecordModify
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag._RecordModify
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag._RecordDelete
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag._RecordDelete
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag._RecordCopy
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag._RecordCopy
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag._DataEqual
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag._DataEqual
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag._RecordAdd
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag._RecordAdd
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -313,8 +313,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV65.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag._RecordCopy
-                enmEditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag._RecordCreate
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
             Case Else
                 '何もしない
         End Select

@@ -43,7 +43,7 @@ Public Class CTrack
                 ' are flagged NewAdd or Update.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NewAdd, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve saveIndexes(saveCount)
                             saveIndexes(saveCount) = i
                             saveCount += 1
@@ -55,7 +55,7 @@ Public Class CTrack
                     ' entries must not exceed saveCount, or saveIndexes is indexed past its end.
                     For Each item As DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(item, .Item(saveIndexes(saveCnt)))
                                 saveCnt += 1
                         End Select

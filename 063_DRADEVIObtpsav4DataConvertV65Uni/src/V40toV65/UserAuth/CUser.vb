@@ -45,7 +45,7 @@ Namespace V40toV65.UserAuth
                         ' This collects, in order, the indices of rows flagged ADD or CHANGE. Only
                         ' these rows are overwritten.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.CHANGE
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per hit, so it holds exactly
                                 ' intCounter entries.
                                 ReDim Preserve intTargetIndices(intCounter)
@@ -61,7 +61,7 @@ Namespace V40toV65.UserAuth
                         ' intCounter.
                         For Each item As DataObjectV40.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.CHANGE, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE
+                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(item, .Item(intTargetIndices(intUpdateCounter)), oAppOption)
                                     intUpdateCounter = intUpdateCounter + 1
                             End Select

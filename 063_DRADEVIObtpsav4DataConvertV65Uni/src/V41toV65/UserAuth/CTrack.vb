@@ -54,8 +54,8 @@ Namespace V41toV65.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For ii = intStartIndex To .Count - 1
                         ' 登録以外の場合
-                        If .Item(ii).EditFlag <> DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADD _
-                                AndAlso .Item(ii).EditFlag <> DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Unknown Then
+                        If .Item(ii).EditFlag <> DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                AndAlso .Item(ii).EditFlag <> DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered Then
                             ' なにもしない
                             Continue For
                         End If
@@ -71,16 +71,16 @@ Namespace V41toV65.UserAuth
                         For Each trackInfoItem As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
                             ' トラック情報がすべて登録として来る
                             Select Case trackInfoItem.EditFlag
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                        DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DATA, _
-                                        DataObjectV41.Device.Common.CEnumDefine.EEditFlag.REVERT
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 変換
                                     CTrack.ConvertItem(trackInfoItem, .Item(intIndexes(idx)))
                                     idx = idx + 1
                                 ' MODIFY and DELETE items are skipped and do not use up a slot, so
                                 ' they are not counted in the returned total.
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.MODIFY, _
-                                        DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' なにもしない
                             End Select
                         Next

@@ -52,8 +52,8 @@ Namespace V421toV65.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For idx As Integer = intStartIndex To .Count - 1
                         Select Case .Item(idx).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one element per matching entry, so
                                 ' ichgCnt always equals its length.
                                 ReDim Preserve ichgIdx(ichgCnt)
@@ -68,9 +68,9 @@ Namespace V421toV65.UserAuth
                         ' items flagged Change are not transferred.
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The destination entry is updated in place, so the return
                                     ' value is not needed here.
                                     ConvertItem(item, .Item(ichgIdx(intCount)), IsMonochrome)

@@ -57,8 +57,8 @@ Namespace V422toV65.UserAuth
                         ' The None and NotSpecified cases are empty on purpose. They fall out of
                         ' the Select and record the index. Every other flag skips the slot.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotSpecified
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -76,9 +76,9 @@ Namespace V422toV65.UserAuth
                         ' into the lowest free slot. Other source items use no slot.
                         For Each sourceItem As DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                        DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The slot item is overwritten in place, so the return value
                                     ' of ConvertItem is not needed here.
                                     ConvertItem(sourceItem, .Item(indexList(inputCount)), IsMonochrome)

@@ -42,8 +42,8 @@ Namespace V42toV65.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Update, _
-								 DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								 DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
 								' The array grows by one slot for each destination entry marked
 								' Update or Add. Slots keep destination order, so the n-th
 								' matching source item goes to the n-th marked entry.
@@ -63,9 +63,9 @@ Namespace V42toV65.UserAuth
 						' items.
 						For Each sourceItem As DataObjectV42.Device.UserAuth.CTrackInfo In sourceList
 							Select Case sourceItem.EditFlag
-								Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Original, _
-									 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete, _
-									 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+								Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+									 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 									destItem = .Item(ownerIndexList(detailCount))
 									ConvertItem(sourceItem, destItem, IsMonochrome)
 									detailCount += 1

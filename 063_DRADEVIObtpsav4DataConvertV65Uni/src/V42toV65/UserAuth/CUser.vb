@@ -51,8 +51,8 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Exist, _
-                             DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Confirm
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' ReDim Preserve grows the array by one per target and keeps the
                             ' indexes already recorded.
                             ReDim Preserve pointerlist(pointerCnt)
@@ -65,9 +65,9 @@ Public Class CUser
                 If pointerCnt > 0 Then
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Additional, _
-                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Exist, _
-                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Converts into the existing dest object, so nothing is added to
                                 ' the list. Targets are used in ascending index order.
                                 ConvertItem(sourceItem, .Item(pointerlist(itemCnt)), oAppOption)

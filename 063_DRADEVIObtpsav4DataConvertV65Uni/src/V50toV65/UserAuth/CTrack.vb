@@ -27,7 +27,7 @@ Public Class CTrack
                 ' Empty, which may be overwritten.
                 For lngCnt As Integer = intStartIndex To (.Count - 1)
                     Select Case .Item(lngCnt).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Empty
+                        Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve intArray(intCnt2)
                             intArray(intCnt2) = lngCnt
                             intCnt2 += 1
@@ -41,7 +41,7 @@ Public Class CTrack
                         ' Only NoChange, Add and Modify items are carried over; any other source
                         ' item is skipped and uses no free slot.
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoChange, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing target object is filled in place, so the return
                                 ' value of ConvertItem is not needed here.
                                 userauth.CTrack.ConvertItem(item, .Item(intArray(intCnt)), IsMonochrome)

@@ -42,8 +42,8 @@ Namespace V511stoV65.UserAuth
                     For i = intStartIndex To .Count - 1
                         'Edit Flag Check
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.New, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Records the indexes of the New or Update slots, in list order,
                                 ' so source entries can be written into them in turn.
@@ -59,9 +59,9 @@ Namespace V511stoV65.UserAuth
                         ' up no slot.
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Before, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.BeforeNew, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     CTrack.ConvertItem(item, .Item(intArray(intConvertedIndex)), IsMonochrome)
 

@@ -34,8 +34,8 @@ Public Class CTrack
         If intStartIndex < destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.CREATE, _
-                         DataObjectV65.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Record, in ascending order, the index of every target entry from
                         ' intStartIndex on that is flagged CREATE or UPDATE; these are the only
                         ' slots that get filled.
@@ -49,9 +49,9 @@ Public Class CTrack
             If n > 0 Then
                 For Each List As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
                     Select Case List.EditFlag
-                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NOCHANGE, _
-                             DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                             DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Source entries are matched to the recorded slots by position. For
                             ' example, with slots {2, 5}, the first source entry flagged NOCHANGE,
                             ' DELETE or UPDATE fills destList(2) and the second fills destList(5).

@@ -62,8 +62,8 @@ Namespace V515stoV65.UserAuth
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -85,9 +85,9 @@ Namespace V515stoV65.UserAuth
                         Select Case .EditFlag
 
                             ' Items with any other edit flag are skipped and use up no slot.
-                            Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.No_flagSetting, _
-                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.New_data, _
-                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing slot object is filled in place, so the return value
                                 ' is not needed here.
                                 ConvertItem(item, destList(MoveNo(MoveCount)), IsMonochrome)

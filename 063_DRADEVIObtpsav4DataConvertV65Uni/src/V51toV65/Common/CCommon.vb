@@ -5,20 +5,20 @@ Namespace V51toV65.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As DataObjectV65.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Init
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Init
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Clear
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Clear
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.CustomDelete
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.CustomDelete
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     ' For an enum return type, Nothing becomes the zero value. An unlisted flag
                     ' therefore maps to whichever member has value 0.

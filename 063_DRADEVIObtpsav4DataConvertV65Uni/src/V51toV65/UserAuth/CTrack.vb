@@ -47,8 +47,8 @@ Public Class CTrack
                     ' Only Change and Add select a slot. The empty Case branches fall through to
                     ' the recording below, and every other flag skips the index.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Change
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -66,7 +66,7 @@ Public Class CTrack
                     ' 変換元の修正分と追加分を新インスタンスにコピー
                     For Each source As DataObjectV51.Device.UserAuth.CTrackInfo In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Source entries flagged None, Change or Add fill the recorded
                                 ' slots in source order, so the n-th such source entry overwrites
                                 ' the entry at intTarget(n). Source entries with any other flag

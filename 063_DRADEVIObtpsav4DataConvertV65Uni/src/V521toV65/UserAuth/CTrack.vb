@@ -39,7 +39,7 @@ Namespace V521toV65.UserAuth
                         ' Only existing rows marked for update or physical delete can be
                         ' overwritten. All other rows keep their stored values.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.eUpdate, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ePhysicalDelete
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -60,7 +60,7 @@ Namespace V521toV65.UserAuth
                                 ' Only added, updated or physically deleted source records take a
                                 ' flagged slot. Any other EditFlag is passed over and uses no
                                 ' slot.
-                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eUpdate, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ePhysicalDelete
+                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '編集対象箇所に対して変換済み請求情報格納
                                     ConvertItem(sourceItem, .Item(arrDestItem(MatchCount)), IsMonochrome)
                                     MatchCount += 1

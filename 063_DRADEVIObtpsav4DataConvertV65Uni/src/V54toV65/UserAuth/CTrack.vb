@@ -56,7 +56,7 @@ Public Class CTrack
                     ' Only slots flagged Reflect or None can receive data. Slots with any other
                     ' flag are skipped and keep their content.
                     Select Case .Item(index).EditFlag
-                        Case EEditFlag.Reflect, EEditFlag.None
+                        Case EEditFlag.Modified, EEditFlag.Registered
                             ' intTarget grows by one for each matching slot and holds destination
                             ' indexes in ascending order. Example: slots 2 to 5 flagged None,
                             ' CollAdd, Reflect and None give 2, 4 and 5.
@@ -76,7 +76,7 @@ Public Class CTrack
                     ' n-th such item is written into the n-th gathered slot, so source order
                     ' decides which slot it lands in.
                     Select Case item.EditFlag
-                        Case EEditFlag.CollAdd, EEditFlag.CollDelete, EEditFlag.CollUpdate
+                        Case EEditFlag.Registered, EEditFlag.Registered, EEditFlag.Registered
                             ConvertItem(item, .Item(intTarget(intSoruceIndex)), IsMonochrome)
                             intSoruceIndex += 1
                     End Select

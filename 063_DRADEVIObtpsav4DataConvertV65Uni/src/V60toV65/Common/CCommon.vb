@@ -21,20 +21,20 @@ Namespace V60toV65.Common
             ' Each V60 flag maps to the V65 flag of the same name. A flag added to V60 needs its
             ' own case here, or it becomes the zero value without any error.
             Select Case objEditFlag
-                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.UnReference
-                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.UnReference
-                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Unregistered
-                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Unregistered
-                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Preview
-                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Preview
-                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.UpdatePreview
-                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.UpdatePreview
+                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV60bt.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmCurrentlyValue = DataObjectV65bt.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enmCurrentlyValue

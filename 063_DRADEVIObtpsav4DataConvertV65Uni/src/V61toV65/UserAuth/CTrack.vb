@@ -59,8 +59,8 @@ Namespace V61toV65.UserAuth
             Select Case .Item(loopcnt).EditFlag
               ' eAdd and eChange have empty bodies so they fall out of the Select and are
               ' recorded. Every other flag skips the slot.
-              Case V65.Common.CEnumDefine.EEditFlag.eAdd
-              Case V65.Common.CEnumDefine.EEditFlag.eChange
+              Case V65.Common.CEnumDefine.EEditFlag.Appended
+              Case V65.Common.CEnumDefine.EEditFlag.Modified
 
               Case Else
                 Continue For
@@ -82,9 +82,9 @@ Namespace V61toV65.UserAuth
             For Each srcObj In sourceList
               '編集フラグ判定
               Select Case srcObj.EditFlag
-                Case V61.Common.CEnumDefine.EEditFlag.eNone _
-                  , V61.Common.CEnumDefine.EEditFlag.eAdd _
-                  , V61.Common.CEnumDefine.EEditFlag.eChange
+                Case V61.Common.CEnumDefine.EEditFlag.Registered _
+                  , V61.Common.CEnumDefine.EEditFlag.Appended _
+                  , V61.Common.CEnumDefine.EEditFlag.Modified
 
                   ' The existing destination item is overwritten in place, so the returned
                   ' reference is not needed.

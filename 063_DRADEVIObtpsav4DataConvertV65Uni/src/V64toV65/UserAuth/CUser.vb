@@ -62,12 +62,12 @@ Public Class CUser
                     ' Indices of UPDATE and DELETE items are collected in ascending order. They
                     ' are the slots that source items are written into.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                             'element changed in new version,store index 
                             ReDim Preserve aryItemIndex(intItemIndexCount)
                             aryItemIndex(intItemIndexCount) = i
                             intItemIndexCount += 1
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'element changed in new version,store index 
                             ReDim Preserve aryItemIndex(intItemIndexCount)
                             aryItemIndex(intItemIndexCount) = i
@@ -83,8 +83,8 @@ Public Class CUser
                     ' found, aryItemIndex(intCheckCount) throws IndexOutOfRangeException.
                     For Each userInfo In sourceList
                         Select Case userInfo.EditFlag
-                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE, _
-                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.CREATE, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UPDATEALL
+                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot object itself is filled, so the returned reference is
                                 ' not needed here.
                                 ConvertItem(userInfo, .Item(aryItemIndex(intCheckCount)), oAppOption, IsMonochrome)

@@ -7,20 +7,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV65.Device.Common.CEnumDefine.EEditFlag) As DataObjectV40.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NON_EDIT
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NON_EDIT
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EDITED
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EDITED
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NEW_ADDED
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NEW_ADDED
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DELETED
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETED
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ERROR
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ERROR
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NEW_SET_DELETE
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NEW_SET_DELETE
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NEW_SET_EDIT
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NEW_SET_EDIT
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV65.Device.Common.CEnumDefine.EEditFlag) As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Invalid
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Disable
-                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Disable
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DefaultEnable
-                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DefaultEnable
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DefaultDisable
-                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DefaultDisable
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DefaultNone
-                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DefaultNone
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

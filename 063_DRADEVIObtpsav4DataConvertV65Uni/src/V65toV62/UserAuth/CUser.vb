@@ -37,8 +37,8 @@ Namespace V65toV62.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.DEL_ONLY, _
-                            DataObjectV62.Device.Common.CEnumDefine.EEditFlag.EDIT_DEL
+                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                            DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -52,9 +52,9 @@ Namespace V65toV62.UserAuth
                     If intEditIndexCnt1 > 0 Then
                         For Each EditItem In sourceList
                             Select Case EditItem.EditFlag
-                                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADD_ONLY, _
-                                     DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EDIT_ONLY
+                                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Overwrites the next collected slot in place, so the return
                                     ' value of ConvertItem is not needed here. The number of
                                     ' source items flagged NONE, ADD_ONLY or EDIT_ONLY must not

@@ -65,8 +65,8 @@ Namespace V65toV63.UserAuth
                         Select Case .Item(i).EditFlag
                             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''
                             '' 新規、修正、削除の場合
-                            Case V63.Device.Common.CEnumDefine.EEditFlag.SAVE, _
-                                 V63.Device.Common.CEnumDefine.EEditFlag.DEL
+                            Case V63.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V63.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve aryInsertIndex(intInsertIndex)
                                 aryInsertIndex(intInsertIndex) = i
                                 intInsertIndex += 1
@@ -83,9 +83,9 @@ Namespace V65toV63.UserAuth
                         ' flag are skipped and use no slot.
                         For Each userInfo In sourceList
                             Select Case userInfo.EditFlag
-                                Case V65.Device.Common.CEnumDefine.EEditFlag.NOMAL, _
-                                     V65.Device.Common.CEnumDefine.EEditFlag.SAVE, _
-                                     V65.Device.Common.CEnumDefine.EEditFlag.DEL
+                                Case V65.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V65.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V65.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination entry is overwritten in place, so
                                     ' its position in destList is kept.
                                     Call ConvertItem(userInfo, .Item(aryInsertIndex(intArrayIndex)), oAppOption)

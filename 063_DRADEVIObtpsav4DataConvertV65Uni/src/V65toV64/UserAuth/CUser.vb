@@ -55,7 +55,7 @@ Public Class CUser
                 ' and items 2 and 4 flagged, intArray becomes {2, 4}.
                 For iInd = intStartIndex To (.Count - 1)
                     Select Case .Item(iInd).EditFlag
-                        Case bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.AddNew, bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intArray(intCount)
                             intArray(intCount) = iInd
                             intCount += 1
@@ -71,8 +71,8 @@ Public Class CUser
 
                         '対象がある
                         Select Case oUserInfo.EditFlag
-                            Case bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.AddNew, _
-                                    bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete, _
+                            Case bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                     bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Pairing is by position. The nth flagged source item overwrites

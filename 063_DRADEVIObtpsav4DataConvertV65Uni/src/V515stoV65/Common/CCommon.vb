@@ -1,0 +1,47 @@
+Namespace V515stoV65.Common
+
+    ''' <summary>
+    ''' 区分情報の変換クラス
+    ''' </summary>
+    ''' <remarks></remarks>
+    Class CCommon
+
+#Region "public method"
+
+        ''' <summary>
+        ''' 編集区分の変換クラス
+        ''' </summary>
+        ''' <param name="editFlag">変換元編集区分</param>
+        ''' <returns>変換先編集区分</returns>
+        ''' <remarks></remarks>
+        Friend Shared Function GetEditFlag(ByVal editFlag As DRADEVIO.bt.psa.v4.DataObjectV515s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV65.Device.Common.CEnumDefine.EEditFlag
+            ' Assigning Nothing to an enum gives its zero value, so a source flag outside the
+            ' cases below returns the target enum's default instead of throwing.
+            Dim retFlag As DataObjectV65.Device.Common.CEnumDefine.EEditFlag = Nothing
+
+            ' Each edit state maps to the same-named member of the target enum.
+            Select Case editFlag
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    retFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    retFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    retFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    retFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    retFlag = DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            End Select
+
+            Return retFlag
+        End Function
+
+#End Region
+
+    End Class
+
+End Namespace

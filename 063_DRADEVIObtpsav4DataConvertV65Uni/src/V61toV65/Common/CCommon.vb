@@ -1,0 +1,25 @@
+Namespace V61toV65.Common
+  Public Class CCommon
+    ''' <summary>ステータスフラグの取得</summary>
+    Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV61.Device.Common.CEnumDefine.EEditFlag) As DataObjectV65.Device.Common.CEnumDefine.EEditFlag
+      ' A value not listed below falls through without a Return, so the function yields the enum's
+      ' default value, zero.
+      Select Case objEditFlag
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+          Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+          Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+      End Select
+    End Function
+  End Class
+End Namespace
