@@ -19,27 +19,20 @@ Namespace V23tov52.Common
             ' Each V23 edit flag maps to the V52 member of the same name, so a new V23 member
             ' needs its own Case here.
             Select Case (objEditFlag)
-                Case V23Define.EEditFlag.SET
-                    Return V52Define.EEditFlag.SET
-
-                Case V23Define.EEditFlag.NONE
-                    Return V52Define.EEditFlag.NONE
-
-                Case V23Define.EEditFlag.ADD
-                    Return V52Define.EEditFlag.ADD
-
-                Case V23Define.EEditFlag.DELETE
-                    Return V52Define.EEditFlag.DELETE
-
-                Case V23Define.EEditFlag.MODIFY
-                    Return V52Define.EEditFlag.MODIFY
-
-                Case V23Define.EEditFlag.ALL_DELETE_ADD
-                    Return V52Define.EEditFlag.ALL_DELETE_ADD
-
-                Case V23Define.EEditFlag.CHANGE
-                    Return V52Define.EEditFlag.CHANGE
-
+                Case V23Define.EEditFlag.Modified
+                    Return V52Define.EEditFlag.Modified
+                Case V23Define.EEditFlag.Appended
+                    Return V52Define.EEditFlag.Appended
+                Case V23Define.EEditFlag.Deleted
+                    Return V52Define.EEditFlag.Deleted
+                Case V23Define.EEditFlag.Registered
+                    Return V52Define.EEditFlag.Registered
+                Case V23Define.EEditFlag.NotRegistered
+                    Return V52Define.EEditFlag.NotRegistered
+                Case V23Define.EEditFlag.OnError
+                    Return V52Define.EEditFlag.OnError
+                Case V23Define.EEditFlag.OnErrorDuplicate
+                    Return V52Define.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

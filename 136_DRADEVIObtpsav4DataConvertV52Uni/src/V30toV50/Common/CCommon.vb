@@ -18,20 +18,20 @@ Namespace V30toV50.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As V30EnumDefine.EEditFlag) As V50EnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case V30EnumDefine.EEditFlag.Add
-                    Return (V50EnumDefine.EEditFlag.Add)
-                Case V30EnumDefine.EEditFlag.Clear
-                    Return (V50EnumDefine.EEditFlag.Clear)
-                Case V30EnumDefine.EEditFlag.Delete
-                    Return (V50EnumDefine.EEditFlag.Delete)
-                Case V30EnumDefine.EEditFlag.Edit
-                    Return (V50EnumDefine.EEditFlag.Edit)
-                Case V30EnumDefine.EEditFlag.Invalid
-                    Return (V50EnumDefine.EEditFlag.Invalid)
-                Case V30EnumDefine.EEditFlag.Same
-                    Return (V50EnumDefine.EEditFlag.Same)
-                Case V30EnumDefine.EEditFlag.Unusable
-                    Return (V50EnumDefine.EEditFlag.Unusable)
+                Case V30EnumDefine.EEditFlag.Modified
+                    Return (V50EnumDefine.EEditFlag.Modified)
+                Case V30EnumDefine.EEditFlag.Appended
+                    Return (V50EnumDefine.EEditFlag.Appended)
+                Case V30EnumDefine.EEditFlag.Deleted
+                    Return (V50EnumDefine.EEditFlag.Deleted)
+                Case V30EnumDefine.EEditFlag.Registered
+                    Return (V50EnumDefine.EEditFlag.Registered)
+                Case V30EnumDefine.EEditFlag.NotRegistered
+                    Return (V50EnumDefine.EEditFlag.NotRegistered)
+                Case V30EnumDefine.EEditFlag.OnError
+                    Return (V50EnumDefine.EEditFlag.OnError)
+                Case V30EnumDefine.EEditFlag.OnErrorDuplicate
+                    Return (V50EnumDefine.EEditFlag.OnErrorDuplicate)
             End Select
 
         End Function

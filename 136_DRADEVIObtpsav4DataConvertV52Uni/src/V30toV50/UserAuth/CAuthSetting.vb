@@ -357,8 +357,8 @@ Namespace V30toV50.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As V50EnumDefine.EEditFlag)
             ' Only Invalid is rewritten, to Add; every other flag is left as it is.
             Select Case enmEditFlag
-                Case V50EnumDefine.EEditFlag.Invalid
-                    enmEditFlag = V50EnumDefine.EEditFlag.Add
+                Case V50EnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = V50EnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -384,8 +384,8 @@ Namespace V30tov52.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag)
             ' Only ERROR is changed, to EDIT; every other value passes through unchanged.
             Select Case (enmEditFlag)
-                Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ERROR
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EDIT
+                Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -59,8 +59,8 @@ Namespace V30tov52.UserAuth
                     ' nothing and the method returns 0.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The slot array grows by one for each Edit or Delete item and
                                 ' stays Nothing when none is found, which is why the pass below is
                                 ' guarded by intEditFlag.
@@ -73,9 +73,9 @@ Namespace V30tov52.UserAuth
                     If (intEditFlag > 0) Then
                         For Each objTrackInfo As bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                             Select Case objTrackInfo.EditFlag
-                                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                     bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Source items flagged Add, Edit or Delete are paired by
                                     ' position with the slots found above. The first flagged
                                     ' source item overwrites the first slot, the second overwrites

@@ -376,8 +376,8 @@ Public Class CAuthSetting
         ' Only Inherit is promoted to Edit; any other flag is left as it is. Per the remarks, this
         ' matters when registering and is not used when reading.
         Select Case enmEditFlag
-            Case DestCommon.CEnumDefine.EEditFlag.Inherit
-                enmEditFlag = DestCommon.CEnumDefine.EEditFlag.Edit
+            Case DestCommon.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DestCommon.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 End Class

@@ -50,8 +50,8 @@ Namespace V31tov52.UserAuth
                         ' A slot flagged Add or Init counts as free, and its index is recorded in
                         ' order, so index(n) is the n-th free slot at or after intStartIndex.
                         Select Case .Item(intWkIndex).EditFlag
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Init
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 ReDim Preserve index(intMoveCount)
                                 index(intMoveCount) = intWkIndex
                                 intMoveCount = intMoveCount + 1
@@ -66,8 +66,8 @@ Namespace V31tov52.UserAuth
                         ' such items land in slots 2 and 4, and 2 is returned.
                         For Each info As DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
                             Select Case info.EditFlag
-                                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Change
+                                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing slot object is overwritten in place; the list
                                     ' is never added to or reordered.
                                     ConvertItem(info, .Item(index(i)))

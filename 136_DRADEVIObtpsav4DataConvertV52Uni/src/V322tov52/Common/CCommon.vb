@@ -14,20 +14,20 @@ Public Class CCommon
         ' Maps each member by name, not by numeric value. A value outside these seven cases falls
         ' through and returns the new enum's default, zero.
         Select Case objEditFlag
-            Case objEditFlag.None
-                Return [of].EEditFlag.None
-            Case objEditFlag.Edit
-                Return [of].EEditFlag.Edit
-            Case objEditFlag.Add
-                Return [of].EEditFlag.Add
-            Case objEditFlag.Delete
-                Return [of].EEditFlag.Delete
-            Case objEditFlag.Replace
-                Return [of].EEditFlag.Replace
-            Case objEditFlag.Clear
-                Return [of].EEditFlag.Clear
-            Case objEditFlag.BothEdit
-                Return [of].EEditFlag.BothEdit
+            Case objEditFlag.Modified
+                Return [of].EEditFlag.Modified
+            Case objEditFlag.Appended
+                Return [of].EEditFlag.Appended
+            Case objEditFlag.Deleted
+                Return [of].EEditFlag.Deleted
+            Case objEditFlag.Registered
+                Return [of].EEditFlag.Registered
+            Case objEditFlag.NotRegistered
+                Return [of].EEditFlag.NotRegistered
+            Case objEditFlag.OnError
+                Return [of].EEditFlag.OnError
+            Case objEditFlag.OnErrorDuplicate
+                Return [of].EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

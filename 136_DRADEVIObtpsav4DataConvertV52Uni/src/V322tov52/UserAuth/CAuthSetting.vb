@@ -403,9 +403,9 @@ Public Class CAuthSetting
 
         ' Only Add is changed, to Edit. Every other value is left as it was.
         Select Case enmEditFlag
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                enmEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edit
+                enmEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
         End Select
 

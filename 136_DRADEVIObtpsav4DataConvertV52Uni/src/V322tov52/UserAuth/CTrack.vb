@@ -37,7 +37,7 @@ Namespace V322tov52.UserAuth
 					' Searching index of Add/Edit item 
 					For Index = intStartIndex To .Count - 1
 						Select Case .Item(Index).EditFlag
-							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EDIT
+							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The array grows by one slot per match, so it always holds
 								' exactly intCount destination indexes.
 								ReDim Preserve arrIndex(intCount)
@@ -50,9 +50,9 @@ Namespace V322tov52.UserAuth
 					If intCount > 0 Then
 						For Each source As CTrackInfo In sourceList
 							Select Case source.EditFlag
-								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.INITIAL, _
-																	DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD, _
-																	DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDIT
+								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
+																	DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+																	DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 									' The n-th source item flagged INITIAL, ADD or EDIT overwrites
 									' the n-th ADD/EDIT entry of the destination found from
 									' intStartIndex on, so both lists must keep the same relative

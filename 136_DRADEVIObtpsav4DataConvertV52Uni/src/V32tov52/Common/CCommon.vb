@@ -15,20 +15,20 @@ Namespace V32tov52.Common
             ' Each v3.2 flag maps to the v5.2 member of the same name. A value not listed falls
             ' through with no Return and gives the enum's zero value.
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.synchronized
-                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.synchronized
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.none
-                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.none
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag._new
-                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag._new
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.update
-                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.update
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.SyncChange
-                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.SyncChange
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.HistoryluStr01
-                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.HistoryluStr01
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.HistoryluStr02
-                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.HistoryluStr02
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

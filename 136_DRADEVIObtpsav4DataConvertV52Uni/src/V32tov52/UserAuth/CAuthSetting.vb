@@ -355,8 +355,8 @@ Namespace V32tov52.UserAuth
             Select Case enmEditFlag
                 ' Only SyncChange is replaced, by synchronized; every other flag passes through
                 ' unchanged.
-                Case v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.SyncChange
-                    enmEditFlag = v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.synchronized
+                Case v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

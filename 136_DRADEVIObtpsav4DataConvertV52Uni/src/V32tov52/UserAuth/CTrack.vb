@@ -45,8 +45,8 @@ Namespace V32tov52.UserAuth
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
                             'ADD, UPDATE
-                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the array by one per match and keeps ascending index
                                 ' order. For example, with intStartIndex 2 and destination flags
                                 ' at 2..5 of ADD, other, UPDATE, ADD, arrIndex becomes {2, 4, 5}.
@@ -66,9 +66,9 @@ Namespace V32tov52.UserAuth
                             ' scan accepts just ADD and UPDATE.
                             Select Case objItem.EditFlag
                                 'ADD 
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.MOVE
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is updated in place, so the
                                     ' collection entry keeps its identity.
                                     ConvertItem(objItem, .Item(arrIndex(currentCount)))

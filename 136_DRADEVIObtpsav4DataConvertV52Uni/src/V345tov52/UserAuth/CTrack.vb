@@ -73,8 +73,8 @@ Namespace V345tov52.UserAuth
                         Select Case CInt(.Item(i).EditFlag)
                             ' The empty Edited and Sent cases fall through to the recording step
                             ' below. Every other flag skips the entry through Continue For.
-                            Case Is = CInt(DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edited)
-                            Case Is = CInt(DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Sent)
+                            Case Is = CInt(DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified)
+                            Case Is = CInt(DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered)
                             Case Else
                                 Continue For
                         End Select
@@ -100,8 +100,8 @@ Namespace V345tov52.UserAuth
                             ' matching source entries than intCount, or editFlag(intSlaveIndex) is
                             ' out of range.
                             Select Case baseSrc.EditFlag
-                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Sent _
-                                   , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edited _
+                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                   , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified _
                                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' 戻り値の設定
                                     Call CTrack.ConvertItem(baseSrc, .Item(editFlag(intSlaveIndex)))

@@ -370,8 +370,8 @@ Namespace V34tov52.UserAuth
             ' ByRef makes VB copy the value back after the call, so the property itself is
             ' updated.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -55,7 +55,7 @@ Namespace V34tov52.UserAuth
                     For i = intStartIndex To .Count - 1
                         ' 削除対象インデックスを格納する
                         Select Case .Item(i).EditFlag
-                            Case DestCommon.CEnumDefine.EEditFlag.Update, DestCommon.CEnumDefine.EEditFlag.Delete
+                            Case DestCommon.CEnumDefine.EEditFlag.Modified, DestCommon.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve aryIndex(intCnt)
                                 aryIndex(intCnt) = i
                                 intCnt += 1
@@ -70,7 +70,7 @@ Namespace V34tov52.UserAuth
                         ' index. Entries with any other flag consume no slot.
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case SourceCommon.CEnumDefine.EEditFlag.Add, SourceCommon.CEnumDefine.EEditFlag.Update, SourceCommon.CEnumDefine.EEditFlag.Delete
+                                Case SourceCommon.CEnumDefine.EEditFlag.Appended, SourceCommon.CEnumDefine.EEditFlag.Modified, SourceCommon.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(source, .Item(aryIndex(intDelCnt)))
                                     intDelCnt += 1
                                 Case Else

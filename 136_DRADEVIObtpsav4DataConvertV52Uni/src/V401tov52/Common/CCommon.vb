@@ -24,26 +24,26 @@ Namespace V401tov52.Common
             ' reaches End Function and returns the V5.2 enum's zero value.
             Select Case objEditFlag
 
-                Case EEditFlag.Add
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
+                Case EEditFlag.Appended
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case EEditFlag.None
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
+                Case EEditFlag.Registered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case EEditFlag.Delete
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case EEditFlag.Deleted
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case EEditFlag.Change
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Change
+                Case EEditFlag.Modified
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case EEditFlag.NotSet
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotSet
+                Case EEditFlag.NotRegistered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case EEditFlag.NotAllowChangeEntry
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotAllowChangeEntry
+                Case EEditFlag.Modified
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case EEditFlag.NotAllowChangeAll
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotAllowChangeAll
+                Case EEditFlag.Modified
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
             End Select
 

@@ -37,7 +37,7 @@ Public Class CTrack
                 For i = intStartIndex To .Count - 1
 
                     Select Case .Item(i).EditFlag
-                        Case V52.Device.Common.CEnumDefine.EEditFlag.Move, V52.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case V52.Device.Common.CEnumDefine.EEditFlag.Modified, V52.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrIndex(intChangeCount)
                             arrIndex(intChangeCount) = i
                             intChangeCount += 1
@@ -52,7 +52,7 @@ Public Class CTrack
                             ' Stay counts here as well, so each source item flagged Move, Stay or
                             ' Update takes the next collected destination position. There must not
                             ' be more such source items than collected positions.
-                            Case V401.Device.Common.CEnumDefine.EEditFlag.Move, V401.Device.Common.CEnumDefine.EEditFlag.Stay, V401.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V401.Device.Common.CEnumDefine.EEditFlag.Modified, V401.Device.Common.CEnumDefine.EEditFlag.Registered, V401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' change item
                                 ConvertItem(source, .Item(arrIndex(intCopyTargetIndex)))
                                 ' This counts the overwritten destination items and becomes the

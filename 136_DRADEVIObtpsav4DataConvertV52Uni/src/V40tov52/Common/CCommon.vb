@@ -35,18 +35,18 @@ Namespace V40tov52.Common
             Select Case objEditFlag
                 Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Non
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Non
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                 Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AddAfterDeleted
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.AddAfterDeleted
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DelAfterAdded
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.DelAfterAdded
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Used
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Used
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
 

@@ -422,7 +422,7 @@ Namespace V40tov52.UserAuth
             ' ByRef, so the change reaches the caller's EditFlag. When a property is passed,
             ' Visual Basic writes the value back after the call.
             Select Case enmEditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
                     enmEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 Case Else

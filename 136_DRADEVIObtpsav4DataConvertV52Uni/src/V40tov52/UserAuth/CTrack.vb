@@ -47,9 +47,9 @@ Public Class CTrack
                     ' Only Delete and Edited entries are collected as slots to overwrite; all
                     ' other entries are skipped and left untouched.
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'Do nothing for new information not sending
-                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edited
+                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                             'Do nothing for new information not sending
                         Case Else
                             Continue For
@@ -69,9 +69,9 @@ Public Class CTrack
                         ' slots in order. The first such item goes to slot 1 and the second to
                         ' slot 3. Other source items neither use a slot nor count.
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.IsDefault
+                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                                 'Set information for destination collection
                                 ConvertItem(sourceItem, .Item(intArrMergeSort(i)))
                                 i = i + 1

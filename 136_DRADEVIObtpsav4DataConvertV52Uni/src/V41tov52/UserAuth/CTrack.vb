@@ -41,7 +41,7 @@ Namespace V41tov52.UserAuth
                     '登録済みのデータのindexを取得
                     For i = intStartIndex To .Count - 1
                         Select Case (.Item(i).EditFlag)
-                            Case DestCommon.CEnumDefine.EEditFlag.Add, DestCommon.CEnumDefine.EEditFlag.Update
+                            Case DestCommon.CEnumDefine.EEditFlag.Appended, DestCommon.CEnumDefine.EEditFlag.Modified
                                 ' counts holds destination indexes in ascending order. Example:
                                 ' start 2, flags at 2..5 are Add, None, Update, Add, which gives
                                 ' counts {2, 4, 5}.
@@ -57,7 +57,7 @@ Namespace V41tov52.UserAuth
                                 ' Source items with any other flag are skipped and do not use up a
                                 ' destination slot. Example: source flags None, Delete, Add write
                                 ' into items 2 and 4 and return 2.
-                                Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.Update
+                                Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                                     CTrack.ConvertItem(source, .Item(counts(sourceCounter)))
                                     sourceCounter += 1
                                 Case Else

@@ -7,20 +7,20 @@ Public Class CCommon
         ' A value not listed here falls through without a Return. The function then gives the
         ' enum's default (zero) value.
         Select Case objEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Copy
-                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Cut
-                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Cut
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Paste
-                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Paste
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

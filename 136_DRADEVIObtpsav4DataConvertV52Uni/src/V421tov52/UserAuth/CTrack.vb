@@ -42,8 +42,8 @@ Namespace V421tov52.UserAuth
 						' example, flags None, Update, Delete starting at index 2 give targets 3
 						' and 4.
 						Select Case .Item(j).EditFlag
-							Case V52.Device.Common.CEnumDefine.EEditFlag.Update, _
-								V52.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case V52.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								V52.Device.Common.CEnumDefine.EEditFlag.Deleted
 								ReDim Preserve intTargetIndex(c)
 								intTargetIndex(c) = j
 								c += 1
@@ -57,8 +57,8 @@ Namespace V421tov52.UserAuth
 						' collected targets. Other sources are skipped and use no target.
 						For Each source As V421.Device.UserAuth.CTrackInfo In sourceList
 							Select Case source.EditFlag
-								Case V421.Device.Common.CEnumDefine.EEditFlag.None, V421.Device.Common.CEnumDefine.EEditFlag.Update _
-								, V421.Device.Common.CEnumDefine.EEditFlag.Delete
+								Case V421.Device.Common.CEnumDefine.EEditFlag.Registered, V421.Device.Common.CEnumDefine.EEditFlag.Modified _
+								, V421.Device.Common.CEnumDefine.EEditFlag.Deleted
 									ConvertItem(source, .Item(intTargetIndex(i)))
 									i += 1
 								Case Else

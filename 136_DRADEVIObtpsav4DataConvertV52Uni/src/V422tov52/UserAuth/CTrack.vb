@@ -54,7 +54,7 @@ Public Class CTrack
 
             'A0-Get DestIndex s.t. "New" or "Edit" 
             For index = intStartIndex To .Count - 1
-                If (destList(index).EditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.New_) OrElse (destList(index).EditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edit) Then
+                If (destList(index).EditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended) OrElse (destList(index).EditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                     'A0-0 rebuild length of destination array 
                     ReDim Preserve indexarray(destLength)
                     'A0-1 add index to array 
@@ -69,9 +69,9 @@ Public Class CTrack
 
                 'A1-Set destination items from source
                 For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
-                    If (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.New_) OrElse _
-                    (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edit) OrElse _
-                    (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Normal) Then
+                    If (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended) OrElse _
+                    (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified) OrElse _
+                    (sourceItem.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered) Then
                         ' Converts into the existing destination object in place, so other
                         ' references to it see the new values.
                         ConvertItem(sourceItem, destList(indexarray(sourceListLength)))

@@ -39,7 +39,7 @@ Namespace V42tov52.UserAuth
                     ' table becomes {3, 5} and j is 2.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NEW, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The table grows by one slot for each NEW or UPDATE entry found.
                                 ReDim Preserve intIndexTable(j)
                                 intIndexTable(j) = i
@@ -52,7 +52,7 @@ Namespace V42tov52.UserAuth
                         ' source entry needs a slot of its own.
                         For Each item In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NEW, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.StayWithoutChange
+                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                     CTrack.ConvertItem(item, .Item(intIndexTable(intIndex)))
                                     intIndex += 1
                             End Select

@@ -29,7 +29,7 @@ Namespace V50tov52.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Append, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the array by one per match, so it holds exactly
                                 ' intEditFlagCount destination indexes in ascending order.
                                 ReDim Preserve intEditFlag(intEditFlagCount)
@@ -44,7 +44,7 @@ Namespace V50tov52.UserAuth
                         ' any other edit flag are skipped and use no slot.
                         For Each source As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Nop, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Append, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is ignored because the existing destination
                                     ' object is filled in place.
                                     ConvertItem(CType(source, DataObjectV50.Device.UserAuth.CTrackInfo), .Item(intEditFlag(intDestCount)))

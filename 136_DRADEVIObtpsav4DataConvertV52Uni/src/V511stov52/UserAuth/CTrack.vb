@@ -46,7 +46,7 @@ Public Class CTrack
                     Select Case .Item(i).EditFlag
                         ' Only slots marked as added or free may be overwritten. Slots with any
                         ' other flag keep their data and are skipped.
-                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.D_Add, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.H_Free
+                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one entry per slot found, so it holds the free
                             ' slot indexes in ascending order.
                             ReDim Preserve targetIndex(intTargetIndex)
@@ -62,7 +62,7 @@ Public Class CTrack
                         Select Case cTrackInfo.EditFlag
                             ' Only these source flags are copied. Items with any other flag are
                             ' skipped and use up no slot.
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.N_Nop, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.E_Edit, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.A_Allow
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 'コレクションの要素が存在する
                                 '設定項目のコピー
                                 Call ConvertItem(cTrackInfo, .Item(targetIndex(maxCount)))

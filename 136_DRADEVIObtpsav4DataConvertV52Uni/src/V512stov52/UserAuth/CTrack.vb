@@ -73,7 +73,7 @@ Namespace V512stov52.UserAuth
                     ' overwritten; their indexes are kept in list order so source items fill them
                     ' front to back.
                     Select Case myColl(i).EditFlag
-                        Case dDestEnum.EEditFlag.E_EDIT_FLAG_UPDATE, dDestEnum.EEditFlag.E_EDIT_FLAG_INVALID_UPDATE
+                        Case dDestEnum.EEditFlag.Modified, dDestEnum.EEditFlag.NotRegistered
                             'OK
                         Case Else
                             Continue For
@@ -92,9 +92,9 @@ Namespace V512stov52.UserAuth
                             ' Source items with any other flag are skipped and use up no slot.
                             ' Conversion stops once every editable slot is filled, so extra source
                             ' items are dropped.
-                            Case EEditFlag.E_EDIT_FLAG_NOCHANGE _
-                                , EEditFlag.E_EDIT_FLAG_NEW _
-                                , EEditFlag.E_EDIT_FLAG_INVALID
+                            Case EEditFlag.Registered _
+                                , EEditFlag.Appended _
+                                , EEditFlag.NotRegistered
                                 If intAddCount >= intEditableCount Then
                                     Exit For
                                 End If

@@ -57,7 +57,7 @@ Namespace V512stov52.UserAuth
 
 						'Edit区分による設定
 						Select Case .Item(i).EditFlag
-							Case CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.Delete
+							Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
 								' 処理対象
 
 							Case Else
@@ -77,7 +77,7 @@ Namespace V512stov52.UserAuth
 					If index > 0 Then
 						For Each source As DataObjectV512s.Device.UserAuth.CUserInfo In sourceList
 							Select Case source.EditFlag
-								Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.No, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify
+								Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
 									' 処理対象
 									ConvertItem(source, .Item(arrTargetIndex(count)))
 									count += 1

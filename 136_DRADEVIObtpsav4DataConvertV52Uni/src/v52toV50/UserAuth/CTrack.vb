@@ -37,8 +37,8 @@ Namespace v52toV50.UserAuth
                     ' list order, e.g. flags [Update, None, Add] from index 0 give bufList = {0,
                     ' 2}.
                     Select Case destList(i).EditFlag
-                        Case v50.Device.Common.CEnumDefine.EEditFlag.Add
-                        Case v50.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case v50.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case v50.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -56,7 +56,7 @@ Namespace v52toV50.UserAuth
                     ' their edited records in the same order.
                     For Each item As v52.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case v52.Device.Common.CEnumDefine.EEditFlag.Add, v52.Device.Common.CEnumDefine.EEditFlag.Update, v52.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v52.Device.Common.CEnumDefine.EEditFlag.Appended, v52.Device.Common.CEnumDefine.EEditFlag.Modified, v52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing dest object is filled in place, so the entry in
                                 ' destList changes without being reassigned.
                                 ConvertItem(item, destList(bufList(listCount)))
