@@ -3,7 +3,7 @@ Imports DataObjectV23 = DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DataObjectV3 = DRADEVIO.bt.psa.v3.DataObjectV30
 Imports DataObjectV50 = DRADEVIO.bt.psa.v4.DataObjectV50
 Imports DataConvertV23 = DRADEVIO.bt.psa.v2.DataConvertV23
-Imports V3 = DRADEVIO.bt.psa.v3.DataConvertV30
+Imports V30Convert = DRADEVIO.bt.psa.v3.DataConvertV30
 Imports V50 = DRADEVIO.bt.psa.v4.DataConvertV51
 
 Namespace V20toV50.Admin
@@ -25,7 +25,7 @@ Public Class CIPFiltering
         ' Each intermediate starts as Nothing and is passed as its own step's destination; only
         ' the last step gets the caller's ByRef dest.
         oCIPFilteringV23 = DataConvertV23.UnityToUnity.V20toV23.Admin.CIPFiltering.ConvertItem(source, oCIPFilteringV23)
-        oCIPFilteringV30 = V3.UnityToUnity.V23toV30.Admin.CIPFiltering.ConvertItem(oCIPFilteringV23, oCIPFilteringV30)
+        oCIPFilteringV30 = V30Convert.UnityToUnity.V23toV30.Admin.CIPFiltering.ConvertItem(oCIPFilteringV23, oCIPFilteringV30)
         oCIPFilteringV50 = V50.UnityToUnity.V30toV50.Admin.CIPFiltering.ConvertItem(oCIPFilteringV30, dest)
 
         Return oCIPFilteringV50
@@ -41,7 +41,7 @@ Public Class CIPFiltering
         Dim objFilteringAddressRangeV50 As DataObjectV50.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
 
         objFilteringAddressRangeV23 = DataConvertV23.UnityToUnity.V20toV23.Admin.CIPFiltering.ConvertList(source)
-        objFilteringAddressRangeV30 = V3.UnityToUnity.V23toV30.Admin.CIPFiltering.ConvertList(objFilteringAddressRangeV23)
+        objFilteringAddressRangeV30 = V30Convert.UnityToUnity.V23toV30.Admin.CIPFiltering.ConvertList(objFilteringAddressRangeV23)
         objFilteringAddressRangeV50 = V50.UnityToUnity.V30toV50.Admin.CIPFiltering.ConvertList(objFilteringAddressRangeV30)
 
         Return objFilteringAddressRangeV50

@@ -3,7 +3,7 @@ Imports DataObjectV23 = DRADEVIO.bt.psa.v2.DataObjectV23
 Imports DataObjectV3 = DRADEVIO.bt.psa.v3.DataObjectV30
 Imports DataObjectV50 = DRADEVIO.bt.psa.v4.DataObjectV50
 Imports DataConvertV23 = DRADEVIO.bt.psa.v2.DataConvertV23
-Imports V3 = DRADEVIO.bt.psa.v3.DataConvertV30
+Imports V30Convert = DRADEVIO.bt.psa.v3.DataConvertV30
 Imports V50 = DRADEVIO.bt.psa.v4.DataConvertV51
 
 Namespace V20toV50.Admin
@@ -26,7 +26,7 @@ Public Class CWeeklyTimer
         ' VB names are case-insensitive, so cWeeklyTimer here and CWeeklyTimer in the other
         ' methods resolve to the same class.
         objcWeeklyTimerV23 = DataConvertV23.UnityToUnity.V20toV23.Admin.cWeeklyTimer.ConvertItem(source, objcWeeklyTimerV23)
-        objcWeeklyTimerV30 = V3.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertItem(objcWeeklyTimerV23, objcWeeklyTimerV30)
+        objcWeeklyTimerV30 = V30Convert.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertItem(objcWeeklyTimerV23, objcWeeklyTimerV30)
         objcWeeklyTimerV50 = V50.UnityToUnity.V30toV50.Admin.CWeeklyTimer.ConvertItem(objcWeeklyTimerV30, dest)
 
         Return objcWeeklyTimerV50
@@ -42,7 +42,7 @@ Public Class CWeeklyTimer
         Dim objCWeeklyTimersettingColV50 As DataObjectV50.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection
 
         objCWeeklyTimersettingColV23 = DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertList(source)
-        objCWeeklyTimersettingColV30 = V3.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertList(objCWeeklyTimersettingColV23)
+        objCWeeklyTimersettingColV30 = V30Convert.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertList(objCWeeklyTimersettingColV23)
         objCWeeklyTimersettingColV50 = V50.UnityToUnity.V30toV50.Admin.CWeeklyTimer.ConvertList(objCWeeklyTimersettingColV30)
 
         Return objCWeeklyTimersettingColV50
@@ -63,7 +63,7 @@ Public Class CWeeklyTimer
         Dim objCLunchTimeV50 As DataObjectV50.Device.AdminSetting.Permanent.Parameter.CLunchTime
 
         objCLunchTimeV23 = DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertLunchTime(source, objCLunchTimeV23)
-        objCLunchTimeV30 = V3.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertLunchTime(objCLunchTimeV23, objCLunchTimeV30)
+        objCLunchTimeV30 = V30Convert.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertLunchTime(objCLunchTimeV23, objCLunchTimeV30)
         objCLunchTimeV50 = V50.UnityToUnity.V30toV50.Admin.CWeeklyTimer.ConvertLunchTime(objCLunchTimeV30, dest)
 
         Return objCLunchTimeV50
@@ -82,7 +82,7 @@ Public Class CWeeklyTimer
         Dim objCOverTimeV50 As DataObjectV50.Device.AdminSetting.Permanent.Parameter.COverTime
 
         objCOverTimeV23 = DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertOverTime(source, objCOverTimeV23)
-        objCOverTimeV30 = V3.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertOverTime(objCOverTimeV23, objCOverTimeV30)
+        objCOverTimeV30 = V30Convert.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertOverTime(objCOverTimeV23, objCOverTimeV30)
         objCOverTimeV50 = V50.UnityToUnity.V30toV50.Admin.CWeeklyTimer.ConvertOverTime(objCOverTimeV30, dest)
 
         Return objCOverTimeV50

@@ -14,7 +14,7 @@ Public Class CWeeklyTimer
 
         Return DRADEVIO.bt.psa.v4.DataConvertV51.UnityToUnity.V30tov51.Admin.CWeeklyTimer.ConvertItem( _
                 v3.DataConvertV30.UnityToUnity.V23toV30.Admin.CWeeklyTimer.ConvertItem( _
-                v2.DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertItem(source)), dest)
+                v2.DataConvertV23.UnityToUnity.V20toV23.Admin.CWeeklyTimer.ConvertItem(source, Nothing), Nothing), dest)
 
 
     End Function

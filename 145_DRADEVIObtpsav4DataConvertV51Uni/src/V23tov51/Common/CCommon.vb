@@ -18,20 +18,20 @@ Namespace V23tov51.Common
             Dim intEdit As v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OFF
-                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OFF
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ON
-                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.ON
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OptionInvalid
-                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OptionInvalid
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Changed
-                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Changed
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    intEdit = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return intEdit

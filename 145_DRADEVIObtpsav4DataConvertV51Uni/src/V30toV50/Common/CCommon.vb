@@ -11,20 +11,20 @@ Namespace V30toV50.Common
             ' the V50 enum's default value instead of failing.
             Dim enmEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Initialize
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Initialize
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ReadWrite
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ReadWrite
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Create
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Create
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Copy
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CreateCopy
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.CreateCopy
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return enmEditFlag
         End Function

@@ -422,8 +422,8 @@ Namespace V30toV50.UserAuth
             ' Callers pass the EditFlag property ByRef, so VB copies its value in and writes the
             ' result back to the property after the call.
             Select Case enmEditFlag
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Initialize
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

@@ -15,20 +15,20 @@ Namespace V30tov51.Common
             ' leaves the Select without a Return, so the function yields the V51 enum's zero
             ' value.
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Notsend
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Notsend
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Init
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Init
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditFromInit
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EditFromInit
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddFromInit
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.AddFromInit
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -439,8 +439,8 @@ Namespace V30tov51.UserAuth
             ' initial; other values pass through. Whether EditFlag is a field or a property, VB
             ' writes the ByRef result back to it.
             Select Case enmEditFlag
-                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Init
-                    enmEditFlag = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

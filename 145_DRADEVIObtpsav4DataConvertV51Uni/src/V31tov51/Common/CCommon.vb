@@ -13,20 +13,20 @@ Namespace V31tov51.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag
             ' Maps each v31 edit flag to the v51 member of the same name.
             Select Case objEditFlag
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.LOCK
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.LOCK
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.POSTPONE
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.POSTPONE
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UNLOCK
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UNLOCK
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.VIEW
-                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.VIEW
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -363,8 +363,8 @@ Namespace V31tov51.UserAuth
             ' Only EDITFLAG_DELETE is changed, to EDITFLAG_NONE. Every other flag value is left as
             ' it is.
             Select Case enmEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_DELETE
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NONE
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
     End Class

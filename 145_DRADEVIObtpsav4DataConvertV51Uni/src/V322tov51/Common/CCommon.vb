@@ -8,35 +8,20 @@ Namespace V322tov51.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Default
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Default
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Change
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Actual
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Actual
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.CommonSetting
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.CommonSetting
-
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
 

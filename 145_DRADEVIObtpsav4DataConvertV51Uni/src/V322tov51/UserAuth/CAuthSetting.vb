@@ -453,8 +453,8 @@ Namespace V322tov51.UserAuth
            )
             'マスタ予約やID情報予約は、botから受け取った情報をそのまま書き込む。よって全てactualとして保持する。
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Actual
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

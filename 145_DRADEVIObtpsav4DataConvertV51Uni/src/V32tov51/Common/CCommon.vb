@@ -31,20 +31,20 @@ Namespace V32tov51.Common
             Dim enmEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Append
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Append
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Change
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.No
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.No
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enmEditFlag

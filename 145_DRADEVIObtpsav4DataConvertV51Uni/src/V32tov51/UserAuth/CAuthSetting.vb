@@ -409,8 +409,8 @@ Namespace V32tov51.UserAuth
             ' argument is ByRef, a property such as .EditFlag passed here also gets the new value
             ' written back after the call.
             Select Case enmEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Change
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
             End Select
         End Sub

@@ -12,20 +12,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag) As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.New_
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.New_
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewDelete
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NewDelete
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewUpdate
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NewUpdate
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

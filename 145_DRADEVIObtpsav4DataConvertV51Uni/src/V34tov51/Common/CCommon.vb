@@ -12,27 +12,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Non
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Non
-
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Mod
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Mod
-
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Del
-
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Undeterminated
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Undeterminated
-
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Ignore
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Ignore
-
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Location
-                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Location
-
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -345,8 +345,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Undeterminated
-                enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 
     End Sub

@@ -12,26 +12,20 @@ Namespace V40tov51.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ANNOUNCEMENT_ONLY
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.ANNOUNCEMENT_ONLY
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DEL
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DEL
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EDIT
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NON
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NON
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.REGISTRATION
-
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.REGISTRATION
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.USE_SETTING_VALUE
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.USE_SETTING_VALUE
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

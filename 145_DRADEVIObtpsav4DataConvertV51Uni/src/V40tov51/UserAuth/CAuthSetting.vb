@@ -436,9 +436,9 @@ Namespace V40tov51.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.USE_SETTING_VALUE
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.REGISTRATION
+                    enmEditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
 
 
             End Select

@@ -15,27 +15,20 @@ Public Class CCommon
       ByVal objEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag _
       ) As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case V41.Device.Common.CEnumDefine.EEditFlag.CREATED
-                Return V51.Device.Common.CEnumDefine.EEditFlag.CREATED
-
-            Case V41.Device.Common.CEnumDefine.EEditFlag.DELETED
-                Return V51.Device.Common.CEnumDefine.EEditFlag.DELETED
-
-            Case V41.Device.Common.CEnumDefine.EEditFlag.UPDATED
-                Return V51.Device.Common.CEnumDefine.EEditFlag.UPDATED
-
-            Case V41.Device.Common.CEnumDefine.EEditFlag.DEFAULT_CREATED
-                Return V51.Device.Common.CEnumDefine.EEditFlag.DEFAULT_CREATED
-
-            Case V41.Device.Common.CEnumDefine.EEditFlag.DEFAULT_UPDATED
-                Return V51.Device.Common.CEnumDefine.EEditFlag.DEFAULT_UPDATED
-
-            Case V41.Device.Common.CEnumDefine.EEditFlag.DEFAULT_DELETED
-                Return V51.Device.Common.CEnumDefine.EEditFlag.DEFAULT_DELETED
-
-            Case V41.Device.Common.CEnumDefine.EEditFlag.PRESET
-                Return V51.Device.Common.CEnumDefine.EEditFlag.PRESET
-
+            Case V41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V51.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V51.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V51.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V51.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V51.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -11,20 +11,20 @@ Public Class CCommon
    ''' </summary>
    Public Shared Function GetEditFlag(ByVal objEditFlag As PT.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
       Select Case objEditFlag
-         Case PT.CEnumDefine.EEditFlag.Add
-            Return CEnumDefine.EEditFlag.Add
-         Case PT.CEnumDefine.EEditFlag.Delete
-            Return CEnumDefine.EEditFlag.Delete
-         Case PT.CEnumDefine.EEditFlag.Edit
-            Return CEnumDefine.EEditFlag.Edit
-         Case PT.CEnumDefine.EEditFlag.EditAdd
-            Return CEnumDefine.EEditFlag.EditAdd
-         Case PT.CEnumDefine.EEditFlag.None
-            Return CEnumDefine.EEditFlag.None
-         Case PT.CEnumDefine.EEditFlag.Transient
-            Return CEnumDefine.EEditFlag.Transient
-         Case PT.CEnumDefine.EEditFlag.Unknown
-            Return CEnumDefine.EEditFlag.Unknown
+          Case PT.CEnumDefine.EEditFlag.Modified
+              Return CEnumDefine.EEditFlag.Modified
+          Case PT.CEnumDefine.EEditFlag.Appended
+              Return CEnumDefine.EEditFlag.Appended
+          Case PT.CEnumDefine.EEditFlag.Deleted
+              Return CEnumDefine.EEditFlag.Deleted
+          Case PT.CEnumDefine.EEditFlag.Registered
+              Return CEnumDefine.EEditFlag.Registered
+          Case PT.CEnumDefine.EEditFlag.NotRegistered
+              Return CEnumDefine.EEditFlag.NotRegistered
+          Case PT.CEnumDefine.EEditFlag.OnError
+              Return CEnumDefine.EEditFlag.OnError
+          Case PT.CEnumDefine.EEditFlag.OnErrorDuplicate
+              Return CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
    End Function
 

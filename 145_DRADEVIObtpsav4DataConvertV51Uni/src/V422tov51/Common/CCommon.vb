@@ -13,23 +13,20 @@ Public Class CCommon
 
 
         Select Case objEditFlag
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Device
-                Return CEnumDefine.EEditFlag.Device
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
-                Return CEnumDefine.EEditFlag.None
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Cloud
-                Return CEnumDefine.EEditFlag.Cloud
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CloudOverWrite
-                Return CEnumDefine.EEditFlag.CloudOverWrite
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.PcEdited
-                Return CEnumDefine.EEditFlag.PcEdited
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeviceDeleted
-                Return CEnumDefine.EEditFlag.DeviceDeleted
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
             Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -9,20 +9,20 @@ Namespace V42tov51.Common
             Dim retVal As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit
-                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.EnableEdit
-                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EnableEdit
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Copy
-                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CopyEnableEdit
-                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.CopyEnableEdit
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DeleteHold
-                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DeleteHold
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    retVal = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return retVal

@@ -46,8 +46,8 @@ Namespace V42tov51.UserAuth
                         ' Delete and Unchange fall out of the Select and are recorded as free
                         ' slots. Every other flag skips the slot.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Unchange
+                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -62,9 +62,9 @@ Namespace V42tov51.UserAuth
                             ' Source users with any other flag, such as deletion, take no slot and
                             ' are not counted.
                             Select Case value.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.New_, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Unchange, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is passed in, so ConvertItem
                                     ' updates it in place and it keeps its position.
                                     ConvertItem(value, destList.Item(intDestIndex(intSourceCount)), oAppOption)

@@ -17,20 +17,20 @@ Namespace V50tov51.Common
             ' Each old flag maps to the member of the same name; any value not listed leaves res
             ' at the enum's zero value.
             Select Case objEditFlag
-                Case DataObj.Device.Common.CEnumDefine.EEditFlag.None
-                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Unmatch
-                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Unmatch
-                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Insert
-                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Update
-                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Delete
-                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Movable
-                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Movable
-                Case DataObj.Device.Common.CEnumDefine.EEditFlag.UnMovable
-                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.UnMovable
+                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Modified
+                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Appended
+                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObj.Device.Common.CEnumDefine.EEditFlag.Registered
+                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObj.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObj.Device.Common.CEnumDefine.EEditFlag.OnError
+                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObj.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    res = V51DataObj.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return res

@@ -40,8 +40,8 @@ Namespace V50tov51.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NEW_ITEM
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -56,9 +56,9 @@ Namespace V50tov51.UserAuth
                     If intCount > 0 Then
                         For Each srcItem As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case srcItem.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE_ITEM, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 Case Else
                                     Continue For
                             End Select

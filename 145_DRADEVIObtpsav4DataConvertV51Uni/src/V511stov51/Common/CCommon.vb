@@ -7,20 +7,20 @@ Namespace V511stov51.Common
         ''' </summary>
         Public Shared Function GetEditFlag(objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EF_AUTHORITY
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EF_AUTHORITY
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EF_EDIT
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EF_EDIT
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EF_NON
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EF_NON
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EF_READ_AHEAD
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EF_READ_AHEAD
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EF_READ_BEHIND
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EF_READ_BEHIND
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EF_READ_EDIT
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EF_READ_EDIT
-                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EF_THROUGH
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EF_THROUGH
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -12,22 +12,20 @@ Namespace V512stov51.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As V512s.Device.Common.CEnumDefine.EEditFlag) As V51.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case V512s.Device.Common.CEnumDefine.EEditFlag.Download
-					Return V51.Device.Common.CEnumDefine.EEditFlag.Download
-				Case V512s.Device.Common.CEnumDefine.EEditFlag.Edit
-					Return V51.Device.Common.CEnumDefine.EEditFlag.Edit
-				Case V512s.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return V51.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case V512s.Device.Common.CEnumDefine.EEditFlag.Edited
-					Return V51.Device.Common.CEnumDefine.EEditFlag.Edited
-				Case V512s.Device.Common.CEnumDefine.EEditFlag.Regist
-					Return V51.Device.Common.CEnumDefine.EEditFlag.Regist
-				Case V512s.Device.Common.CEnumDefine.EEditFlag.New_
-					Return V51.Device.Common.CEnumDefine.EEditFlag.New_
-
-				Case V512s.Device.Common.CEnumDefine.EEditFlag.Empty
-					Return V51.Device.Common.CEnumDefine.EEditFlag.Empty
-
+			    Case V512s.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return V51.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case V512s.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return V51.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case V512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return V51.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case V512s.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return V51.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case V512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return V51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case V512s.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return V51.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case V512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return V51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

@@ -42,7 +42,7 @@ Namespace V512stov51.UserAuth
                ' indexes 2, 3 and 4 are checked.
                For intIndex As Integer = intStartIndex To .Count - 1
                   Select Case .Item(intIndex).EditFlag
-                     Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.AddNew, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.ModifyNew
+                     Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve arrListEditData(intListCount)
                         arrListEditData(intListCount) = intIndex
                         intListCount += 1
@@ -57,9 +57,9 @@ Namespace V512stov51.UserAuth
                   ' indexes past arrListEditData and throws.
                   For Each dataItem As DataObjectV512s.Device.UserAuth.CUserInfo In sourceList
                      Select Case dataItem.EditFlag
-                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.AddNew, _
-                        DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                        DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                        DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                        DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                            ' The destination item is filled in place, so the returned reference is
                            ' not needed here.
                            ConvertItem(dataItem, .Item(arrListEditData(intEditCount)))

@@ -11,20 +11,20 @@ Namespace v51toV34.Common
             ' Matching by member name rather than by numeric cast keeps the result right even if
             ' the two enums number their members differently.
             Select Case objEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.INSERT
-                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.INSERT
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
-                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DUMMY_ABBR_INFO
-                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DUMMY_ABBR_INFO
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.SHARED_ABBR_INFO
-                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.SHARED_ABBR_INFO
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.PERSONAL_ABBR_INFO
-                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.PERSONAL_ABBR_INFO
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    rtn = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return rtn
         End Function

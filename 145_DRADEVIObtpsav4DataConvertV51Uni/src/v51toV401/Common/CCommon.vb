@@ -11,20 +11,20 @@ Namespace v51toV401.Common
             ' A new member added to the source enum needs a case here, or it falls through to the
             ' default.
             Select Case objEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update
-                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Insert
-                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Error_Retrieve
-                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Error_Retrieve
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Error_Update
-                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Error_Update
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    o = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return o
         End Function

@@ -1,0 +1,12 @@
+Namespace V345tov51.Address
+    ''' <summary>
+    ''' Goes from 3.45 to 5.1 through 5.0: DataConvertV50's V345toV50, then V50tov51.
+    ''' </summary>
+    Public Class CGroupAbbr
+
+        Public Shared Function Convert(ByVal sourceList As Global.DRADEVIO.bt.psa.v4.DataObjectV345.Device.Address.CGroupAbbrCollection) As Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CGroupAbbrCollection
+            Return V50tov51.Address.CGroupAbbr.Convert(Global.DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V345toV50.Address.CGroupAbbr.Convert(sourceList))
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,12 @@
+Namespace V42tov51.Address
+    ''' <summary>
+    ''' Goes from 4.2 to 5.1 through 5.0: DataConvertV50's V42toV50, then V50tov51.
+    ''' </summary>
+    Public Class CProgramKey
+
+        Public Shared Function Convert(ByVal sourceList As Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CProgramKeyCollection) As Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CProgramKeyCollection
+            Return V50tov51.Address.CProgramKey.Convert(Global.DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V42toV50.Address.CProgramKey.Convert(sourceList))
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,12 @@
+Namespace V511stov51.Address
+    ''' <summary>
+    ''' Goes from 5.11s to 5.1 through 5.0: DataConvertV50's V511stoV50, then V50tov51.
+    ''' </summary>
+    Public Class CAbbr
+
+        Public Shared Function CreateCollection(ByVal sourceList As Global.DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Address.CAbbrCollection) As Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CAbbrCollection
+            Return V50tov51.Address.CAbbr.CreateCollection(Global.DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V511stoV50.Address.CAbbr.CreateCollection(sourceList))
+        End Function
+
+    End Class
+End Namespace

@@ -1,0 +1,12 @@
+Namespace V512stov51.Address
+    ''' <summary>
+    ''' Goes from 5.12s to 5.1 through 5.0: DataConvertV50's V512stoV50, then V50tov51.
+    ''' </summary>
+    Public Class CProgramKey
+
+        Public Shared Function Convert(ByVal sourceList As Global.DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Address.CProgramKeyCollection) As Global.DRADEVIO.bt.psa.v4.DataObjectV51.Device.Address.CProgramKeyCollection
+            Return V50tov51.Address.CProgramKey.Convert(Global.DRADEVIO.bt.psa.v4.DataConvertV50.UnityToUnity.V512stoV50.Address.CProgramKey.Convert(sourceList))
+        End Function
+
+    End Class
+End Namespace
