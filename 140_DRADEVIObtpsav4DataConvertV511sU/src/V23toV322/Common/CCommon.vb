@@ -12,21 +12,20 @@ Namespace V23toV322.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As Dev.Common.CEnumDefine.EEditFlag) As Ex.CEnumDefine.EEditFlag
 
             Select Case (objEditFlag)
+                Case Dev.Common.CEnumDefine.EEditFlag.Modified
+                    Return Ex.CEnumDefine.EEditFlag.Modified
+                Case Dev.Common.CEnumDefine.EEditFlag.Appended
+                    Return Ex.CEnumDefine.EEditFlag.Appended
                 Case Dev.Common.CEnumDefine.EEditFlag.Deleted
                     Return Ex.CEnumDefine.EEditFlag.Deleted
-                Case Dev.Common.CEnumDefine.EEditFlag.NotEdited
-                    Return Ex.CEnumDefine.EEditFlag.NotEdited
-                Case Dev.Common.CEnumDefine.EEditFlag.Added
-                    Return Ex.CEnumDefine.EEditFlag.Added
-                Case Dev.Common.CEnumDefine.EEditFlag.Updated
-                    Return Ex.CEnumDefine.EEditFlag.Updated
-                Case Dev.Common.CEnumDefine.EEditFlag.AddedError
-                    Return Ex.CEnumDefine.EEditFlag.AddedError
-                Case Dev.Common.CEnumDefine.EEditFlag.UpdatedError
-                    Return Ex.CEnumDefine.EEditFlag.UpdatedError
-                Case Dev.Common.CEnumDefine.EEditFlag.DeletedError
-                    Return Ex.CEnumDefine.EEditFlag.DeletedError
-                Case Else
+                Case Dev.Common.CEnumDefine.EEditFlag.Registered
+                    Return Ex.CEnumDefine.EEditFlag.Registered
+                Case Dev.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return Ex.CEnumDefine.EEditFlag.NotRegistered
+                Case Dev.Common.CEnumDefine.EEditFlag.OnError
+                    Return Ex.CEnumDefine.EEditFlag.OnError
+                Case Dev.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return Ex.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -9,27 +9,20 @@ Namespace V23toV34.Common
             ' A value outside these seven cases leaves the Select without a Return, so the
             ' function returns the V3.4 enum's default, the member with value zero.
             Select Case (objEditFlag)
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Unknown _
-                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unknown
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Equal _
-                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Equal
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add _
-                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Change _
-                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete _
-                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Internal _
-                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Internal
-
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotSupport _
-                    : Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotSupport
-
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -39,20 +39,20 @@ Namespace V23toV40.Common
             ' underlying values. Any V23 value not listed here falls through without an error,
             ' including a member added later, and the default is returned.
             Select Case objEditFlag
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eADD
-                    objRetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eADD
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eDELETE
-                    objRetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eDELETE
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eEDIT
-                    objRetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eEDIT
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eREPLACE
-                    objRetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eREPLACE
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eWRITE_ADD
-                    objRetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eWRITE_ADD
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eWRITE_DELETE
-                    objRetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eWRITE_DELETE
-                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.eWRITE_EDIT
-                    objRetEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eWRITE_EDIT
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objRetEditFlag

@@ -21,20 +21,20 @@ Namespace V23toV41.Common
             ' Flags are matched by member name into the V41 enum, so the numeric values of the two
             ' enums need not agree.
             Select Case objEditFlag
-                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Append
-                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Append
-                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.SelfDelete
-                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.SelfDelete
+                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case KoObj23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return KoObj41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' Any flag outside the seven listed members returns Nothing, which is the enum value

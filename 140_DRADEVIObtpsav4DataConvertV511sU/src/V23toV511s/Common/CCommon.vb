@@ -23,20 +23,20 @@ Namespace V23toV511s.Common
             ' Flags are matched by member name, not by numeric value, so the V23 and V511s enums
             ' may number their members differently.
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Append
-                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Append
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.SelfDelete
-                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.SelfDelete
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return KoObj511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' A flag outside the seven listed members returns Nothing, which for an enum is the

@@ -58,8 +58,8 @@ Namespace V30toV40.UserAuth
                     For intIndex = intStartIndex To .Count - 1
                         'データフラグがNewかEdit以外は確定してるため変換必要なし
                         Select Case .Item(intIndex).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.New_Renamed
+                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'NOP
                             Case Else
                                 Continue For
@@ -80,9 +80,9 @@ Namespace V30toV40.UserAuth
                             ' flags Edit, Copy, Move put Copy into 3 and Move into 5, and the
                             ' function returns 2.
                             Select Case objSourceCollection.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Copy, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Move
+                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The dest entry is changed in place; destList itself is never
                                     ' replaced.
                                     ConvertItem(objSourceCollection, .Item(indexList(intObjIndex)))

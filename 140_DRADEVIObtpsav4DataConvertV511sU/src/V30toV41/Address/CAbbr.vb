@@ -42,7 +42,7 @@ Namespace V30toV41.Address
         ''' <returns>対象 True</returns>
         Private Overloads Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case CEnumDefine.SendModeType.DestinationGroupType1, CEnumDefine.SendModeType.DestinationGroupType4, CEnumDefine.SendModeType.DestinationGroupType5
+                Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

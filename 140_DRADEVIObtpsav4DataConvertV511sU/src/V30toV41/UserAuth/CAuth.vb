@@ -37,8 +37,8 @@ Public Class CAuthSetting
 
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeletePassive
-                enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteActive
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
             Case Else
         End Select
     End Sub

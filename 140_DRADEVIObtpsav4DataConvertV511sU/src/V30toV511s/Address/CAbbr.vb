@@ -52,7 +52,7 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For idx = intStartIndex To .Count - 1
                     Select Case destList.Item(idx).EditFlag
-                        Case Device.Common.CEnumDefine.EEditFlag.HasChanged, Device.Common.CEnumDefine.EEditFlag.NewItem
+                        Case Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve CopyIndex(CopyCount)
                             CopyIndex(CopyCount) = idx
                             CopyCount = CopyCount + 1
@@ -65,7 +65,7 @@ Public Class CAbbr
                 Dim moveidx As Integer = 0
                 For Each item As DataObjectV30.Device.Address.CAbbr In sourceList
                     Select Case item.EditFlag
-                        Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NewItem, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DeleteActive
+                        Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                             If IsEnableSendMode(item) Then
                                 ' The slot's existing object is overwritten in place.
                                 ConvertItem(item, destList.Item(CopyIndex(moveidx)))
@@ -92,10 +92,10 @@ Public Class CAbbr
 
         Select Case source.WhatIsMySendMode
             Case DataObjectV30.Device.Common.CEnumDefine.SendModeType.None _
-                    , DataObjectV30.Device.Common.CEnumDefine.SendModeType.SipDirectFax _
-                    , DataObjectV30.Device.Common.CEnumDefine.SendModeType.HomeServer _
-                    , DataObjectV30.Device.Common.CEnumDefine.SendModeType.HomeUser _
-                    , DataObjectV30.Device.Common.CEnumDefine.SendModeType.OtherUser
+                    , DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
 
                 Ismode = False

@@ -363,8 +363,8 @@ Namespace V30toV511s.UserAuth
             ' it is. Callers pass the EditFlag property ByRef, so VB writes the changed value back
             ' into the property after the call.
             Select Case enmEditFlag
-                Case V511s.Device.Common.CEnumDefine.EEditFlag.ActiveDirectorySearchTimedOut
-                    enmEditFlag = V511s.Device.Common.CEnumDefine.EEditFlag.NONE
+                Case V511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = V511s.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
         End Sub

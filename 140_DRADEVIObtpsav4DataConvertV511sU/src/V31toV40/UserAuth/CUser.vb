@@ -35,8 +35,8 @@ Namespace V31toV40.UserAuth
         If intStartIndex < .Count - 1 Then
           For intIndex = intStartIndex To .Count - 1
             Select Case .Item(intIndex).EditFlag
-              Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.add _
-              , v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.edit
+              Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended _
+              , v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' The array grows by one per match, so its length always equals intDestIndexCount.
                 ReDim Preserve intDestIndex(intDestIndexCount)
                 intDestIndex(intDestIndexCount) = intIndex
@@ -46,9 +46,9 @@ Namespace V31toV40.UserAuth
           If intDestIndexCount > 0 Then
             For Each sourceItem As v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
               Select Case sourceItem.EditFlag
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.normal _
-                , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.add _
-                , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.edit
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered _
+                , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended _
+                , v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 
                   ' Source and destination are paired by position among the qualifying entries,
                   ' not by any key.

@@ -19,9 +19,9 @@ Namespace V31toV41.Address
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As v3.DataObjectV31.Device.Address.CAbbr) As Boolean
 
-      IsEnableSendMode = Not (source.WhatIsMySendMode() = v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.mail_pull _
-                          OrElse source.WhatIsMySendMode() = v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.mes_discrimination _
-                          OrElse source.WhatIsMySendMode() = v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.mes_discrimination_pull)
+      IsEnableSendMode = Not (source.WhatIsMySendMode() = v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                          OrElse source.WhatIsMySendMode() = v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                          OrElse source.WhatIsMySendMode() = v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered)
     End Function
     Public Shared Function ConvertItem(ByVal source As v3.DataObjectV31.Device.Address.CAbbr, ByRef dest As v4.DataObjectV41.Device.Address.CAbbr) As v4.DataObjectV41.Device.Address.CAbbr
       Return DataConvertV41.UnityToUnity.V31toV41.Address.CAbbr.ConvertItem(source, dest)

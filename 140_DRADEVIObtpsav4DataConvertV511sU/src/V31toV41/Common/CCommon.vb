@@ -5,20 +5,20 @@ Namespace V31toV41.Common
       ' Each V31 flag maps to the V41 member of the same name. A value not listed falls out of the
       ' Select, so the function returns the enum's zero value.
       Select Case objEditFlag
-        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.none
-          Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.none
-        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.normal
-          Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.normal
-        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.add
-          Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.add
-        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.edit
-          Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.edit
-        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.reserve
-          Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.reserve
-        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.delete
-          Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.delete
-        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.deleted
-          Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.deleted
+          Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+              Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+          Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+              Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+          Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+              Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+              Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+          Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+              Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+              Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+          Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+              Return v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
     End Function
 

@@ -90,9 +90,9 @@ Public Class CAuthSetting
         ' passed in. Because the argument is ByRef, the caller's variable is changed.
         Select Case (enmEditFlag)
 
-            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE
+            Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.INSERT
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
         End Select
 

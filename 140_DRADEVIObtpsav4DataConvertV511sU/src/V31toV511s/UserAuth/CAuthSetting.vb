@@ -400,8 +400,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag)
         ' Only Create is changed, to Edited. Every other flag value passes through unchanged.
         Select Case enmEditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Create
-                enmEditFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edited
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 End Class

@@ -69,9 +69,9 @@ Namespace V322toV34.Address
             Select Case source.WhatIsMySendMode
                 ' Only these three send modes give False. Every other mode, including any member
                 ' added to the enum later, gives True.
-                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.DeliveryFrom, _
-                        DataObjectV322.Device.Common.CEnumDefine.SendModeType.PCScan, _
-                        DataObjectV322.Device.Common.CEnumDefine.SendModeType.SharedFolderFrom
+                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     blnEnable = False
                 Case Else
                     blnEnable = True

@@ -87,8 +87,8 @@ Namespace V322toV34.UserAuth
             Select Case enmEditFlag
                 ' Only Delete changes, and it becomes Create. Every other flag stays as passed in.
                 ' Because the argument is ByRef, the caller's variable is overwritten.
-                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Create
+                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

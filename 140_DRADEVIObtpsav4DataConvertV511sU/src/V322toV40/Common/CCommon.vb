@@ -11,20 +11,20 @@ Namespace V322toV40.Common
             ' Each of the seven V322 flags maps to the V40 flag of the same name. A value with no
             ' Case leaves objRet at the V40 enum's zero value, and no error is raised.
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.enAdd
-                    objRet = bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.enAdd
-                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.enNon
-                    objRet = bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.enNon
-                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.enFix
-                    objRet = bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.enFix
-                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.enModify
-                    objRet = bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.enModify
-                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.enFixModify
-                    objRet = bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.enFixModify
-                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.enDelete
-                    objRet = bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.enDelete
-                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.enFixDelete
-                    objRet = bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.enFixDelete
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objRet

@@ -12,22 +12,20 @@ Namespace V322toV401.Common
                                  ) As V401.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case V322.Device.Common.CEnumDefine.EEditFlag.None
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.None
-                Case V322.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.Create
-                Case V322.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V322.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case V322.Device.Common.CEnumDefine.EEditFlag.SetBefore
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.SetBefore
-                Case V322.Device.Common.CEnumDefine.EEditFlag.SetBeforeAndUpdate
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.SetBeforeAndUpdate
-                Case V322.Device.Common.CEnumDefine.EEditFlag.SetBeforeAndRemove
-                    Return V401.Device.Common.CEnumDefine.EEditFlag.SetBeforeAndRemove
-
+                Case V322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

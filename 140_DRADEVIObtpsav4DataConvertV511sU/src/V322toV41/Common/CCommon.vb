@@ -6,20 +6,20 @@ Namespace V322toV41.Common
             ' these cases falls out of the Select and returns the default of the V41 enum, which
             ' is its zero value.
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return EEditFlag.ADD
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.CANCEL
-                    Return EEditFlag.CANCEL
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DUMMY
-                    Return EEditFlag.DUMMY
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EMPTY
-                    Return EEditFlag.EMPTY
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ORIGINAL
-                    Return EEditFlag.ORIGINAL
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return EEditFlag.UPDATE
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return EEditFlag.DELETE
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

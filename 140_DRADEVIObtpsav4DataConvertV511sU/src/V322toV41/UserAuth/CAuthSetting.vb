@@ -69,8 +69,8 @@ Namespace V322toV41.UserAuth
             ' Only ORIGINAL becomes ADD. Every other flag, including UPDATE and DELETE, is left
             ' unchanged. The flag is by reference, so the caller's variable is changed in place.
             Select Case enmEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ORIGINAL
-                    enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -48,8 +48,8 @@ Namespace V32toV40.UserAuth
                         ' Only DeleteBeforeInsertAfter and Update items count as reusable slots,
                         ' and their indexes are collected in ascending order.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DeleteBeforeInsertAfter, _
-                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '追加編集対象
                             Case Else
                                 Continue For
@@ -66,9 +66,9 @@ Namespace V32toV40.UserAuth
                         ' one, in order. Items with any other flag are skipped and use no slot.
                         For Each wkSource As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case wkSource.EditFlag
-                                Case CEnumDefine.EEditFlag.Insert, _
-                                    CEnumDefine.EEditFlag.None, _
-                                    CEnumDefine.EEditFlag.Delete
+                                Case CEnumDefine.EEditFlag.Appended, _
+                                    CEnumDefine.EEditFlag.Registered, _
+                                    CEnumDefine.EEditFlag.Deleted
                                     ' ConvertItem writes into the existing destination object, so
                                     ' the change is visible through destList.
                                     ConvertItem(wkSource, .Item(intEditDestNo(intEditSourceNo)))

@@ -53,9 +53,9 @@ Namespace V32toV41.Address
             ' The decision rests only on WhatIsMySendMode, and only Group, Omit and PC are
             ' rejected.
             Select Case source.WhatIsMySendMode()
-                Case CEnumDefine.SendModeType.Group, _
-                     CEnumDefine.SendModeType.Omit, _
-                     CEnumDefine.SendModeType.PC
+                Case CEnumDefine.SendModeType.NotRegistered, _
+                     CEnumDefine.SendModeType.NotRegistered, _
+                     CEnumDefine.SendModeType.NotRegistered
                     'Group、Omit、PCは変換しない
                     Return False
 

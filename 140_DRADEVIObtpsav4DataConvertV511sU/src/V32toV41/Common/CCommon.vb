@@ -26,27 +26,20 @@ Namespace V32toV41.Common
             ' Maps each V3.2 edit flag to the V4.1 flag of the same name. A value not listed falls
             ' through, and the function then returns the enum's zero value.
             Select Case objEditFlag
-
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Insert
-
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DeleteBeforeInsertAfter
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteBeforeInsertAfter
-
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.RegistBeforeDelete
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.RegistBeforeDelete
-
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -95,9 +95,9 @@ Namespace V32toV41.UserAuth
             ' The mapping reaches the caller through the ByRef argument. Only Duplication changes,
             ' becoming ADDITIONAL, and every other flag is left as it is.
             Select Case enmEditFlag
-                Case com_v5.Common.CEnumDefine.EEditFlag.Duplication
+                Case com_v5.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     '   複製を追加に
-                    enmEditFlag = com_v5.Common.CEnumDefine.EEditFlag.ADDITIONAL
+                    enmEditFlag = com_v5.Common.CEnumDefine.EEditFlag.Appended
 
                     '   デフォルト Nop 
                 Case Else

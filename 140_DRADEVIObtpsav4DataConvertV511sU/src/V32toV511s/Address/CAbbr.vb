@@ -69,7 +69,7 @@ Namespace V32toV511s.Address
                     ' edited source entries may overwrite. They are recorded in ascending index
                     ' order.
                     Select Case destList.Item(index).EditFlag
-                        Case com_v5.Common.CEnumDefine.EEditFlag.UPDATE, com_v5.Common.CEnumDefine.EEditFlag.DELETED
+                        Case com_v5.Common.CEnumDefine.EEditFlag.Modified, com_v5.Common.CEnumDefine.EEditFlag.DELETED
                             ' The array grows by one per slot, so after the loop it holds exactly
                             ' i indexes.
                             ReDim Preserve intEditList(i)
@@ -91,8 +91,8 @@ Namespace V32toV511s.Address
                         ' source fills the first slot, and so on. A source with any other flag
                         ' uses no slot.
                         Select Case source.EditFlag
-                            Case com_v3.Common.CEnumDefine.EEditFlag.ADDITIONAL, _
-                                com_v3.Common.CEnumDefine.EEditFlag.UPDATE, _
+                            Case com_v3.Common.CEnumDefine.EEditFlag.Appended, _
+                                com_v3.Common.CEnumDefine.EEditFlag.Modified, _
                                 com_v3.Common.CEnumDefine.EEditFlag.DELETED
 
                                 ' Each source that passes this check uses one slot. If there are
@@ -123,9 +123,9 @@ Namespace V32toV511s.Address
 
             Dim blnRet As Boolean
             Select Case source.WhatIsMySendMode()
-                Case SendModeType.faxMode, SendModeType.ipAddressFaxMode, SendModeType.sipFaxMode, SendModeType.bocxMode, SendModeType.notification
+                Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered
                     blnRet = False
-                Case SendModeType.emailMode, SendModeType.smbMode, SendModeType.webDavMode, SendModeType.OtherIfax
+                Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered
 
                     blnRet = True
                 ' Unlisted modes also return True, so a new send mode is carried over unless it is

@@ -264,8 +264,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotEdit
-                enmEditFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 End Class

@@ -48,7 +48,7 @@ Public Class CUser
         If intStartIndex >= col1.Count - 1 Then Exit Function
         For i = intStartIndex To col1.Count - 1
             Select Case col1(i).EditFlag
-                Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' Grows the array by one for each hit, keeping the collected row indexes in
                     ' ascending order.
                     ReDim Preserve intSourceRowIndex(intCount)
@@ -61,9 +61,9 @@ Public Class CUser
         For Each source As v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
             Select Case source.EditFlag
                 '更新対象
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                     v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                     v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                     v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' The row is filled in place, so the returned reference is not needed.
                     CUser.ConvertItem(source, col1(intSourceRowIndex(intDestRowIndex)))
                     intDestRowIndex = intDestRowIndex + 1

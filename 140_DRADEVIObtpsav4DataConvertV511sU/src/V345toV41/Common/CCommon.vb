@@ -20,13 +20,20 @@ Namespace V345toV41.Common
             ' Members are mapped by name, not by numeric value, so the two enums may number their
             ' members differently.
             Select Case objEditFlag
-                Case DVCLS.EEditFlag.NONE : objRes = NewDVCLS.EEditFlag.NONE
-                Case DVCLS.EEditFlag.CHANGE : objRes = NewDVCLS.EEditFlag.CHANGE
-                Case DVCLS.EEditFlag.MOVE : objRes = NewDVCLS.EEditFlag.MOVE
-                Case DVCLS.EEditFlag.NEW_ : objRes = NewDVCLS.EEditFlag.NEW_
-                Case DVCLS.EEditFlag.DELETE : objRes = NewDVCLS.EEditFlag.DELETE
-                Case DVCLS.EEditFlag.OLD_ : objRes = NewDVCLS.EEditFlag.OLD_
-                Case DVCLS.EEditFlag.OBSOLETE : objRes = NewDVCLS.EEditFlag.OBSOLETE
+                Case DVCLS.EEditFlag.Modified
+                    Return NewDVCLS.EEditFlag.Modified
+                Case DVCLS.EEditFlag.Appended
+                    Return NewDVCLS.EEditFlag.Appended
+                Case DVCLS.EEditFlag.Deleted
+                    Return NewDVCLS.EEditFlag.Deleted
+                Case DVCLS.EEditFlag.Registered
+                    Return NewDVCLS.EEditFlag.Registered
+                Case DVCLS.EEditFlag.NotRegistered
+                    Return NewDVCLS.EEditFlag.NotRegistered
+                Case DVCLS.EEditFlag.OnError
+                    Return NewDVCLS.EEditFlag.OnError
+                Case DVCLS.EEditFlag.OnErrorDuplicate
+                    Return NewDVCLS.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objRes

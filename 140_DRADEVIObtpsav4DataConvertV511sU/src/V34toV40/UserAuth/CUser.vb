@@ -59,13 +59,13 @@ Namespace V34toV40.UserAuth
 					For i = intStartIndex To (.Count - 1)
 						'登録内容を書き換える以外で編集される可能性のある項目の番号一覧を取得する(追加または更新)
 						Select Case .Item(i).EditFlag
-							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 								' The slot list grows by one per qualifying entry. It starts as
 								' Nothing, which ReDim Preserve accepts.
 								ReDim Preserve intEditFlagItemList(intEditFlagCnt)
 								intEditFlagItemList(intEditFlagCnt) = i
 								intEditFlagCnt += 1
-							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve intEditFlagItemList(intEditFlagCnt)
 								intEditFlagItemList(intEditFlagCnt) = i
 								intEditFlagCnt += 1
@@ -78,9 +78,9 @@ Namespace V34toV40.UserAuth
 						' up no slot.
 						For Each sourceInfo As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
 							Select Case sourceInfo.EditFlag
-								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-										  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete, _
-										  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ReadOnly
+								Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+										  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+										  DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
 									' ConvertItem writes into the existing dest object, so the
 									' collection sees the change without the return value. The
 									' slot's Add or Update flag is replaced by the source entry's

@@ -56,13 +56,13 @@ Namespace V34toV41.Address
 			' unsupported.
 			Select Case source.WhatIsMySendMode()
 
-				Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.eCarGroup
+				Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					IsSapport = False
 
-				Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.eCarSMB_USBOUT
+				Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					IsSapport = False
 
-				Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.eManual_USBOUT
+				Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					IsSapport = False
 
 			End Select

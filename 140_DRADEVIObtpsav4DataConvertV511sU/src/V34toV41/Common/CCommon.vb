@@ -20,20 +20,20 @@ Namespace V34toV41.Common
 			' Each of the seven V34 flags maps to the V41 flag of the same name. A value outside
 			' them falls through without a Return, so the function returns the enum's zero value.
 			Select Case objEditFlag
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Nothing
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Nothing
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Always
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Always
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotSet
-					Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotSet
+			    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 		#End Region

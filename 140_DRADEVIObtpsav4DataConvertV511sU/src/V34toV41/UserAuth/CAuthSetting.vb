@@ -87,8 +87,8 @@ Namespace V34toV41.UserAuth
         ''' <remarks></remarks>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As EditFlag)
             Select Case enmEditFlag
-                Case EditFlag.probDelete
-                    enmEditFlag = EditFlag.EAdd
+                Case EditFlag.Deleted
+                    enmEditFlag = EditFlag.Appended
             End Select
         End Sub
 #End Region

@@ -59,8 +59,8 @@ Namespace V34toV511s.Address
             If (intStartIndex <= destList.Count - 1) Then
                 For intCount As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(intCount).EditFlag
-                        Case EditFlagNew51.EAdd
-                        Case EditFlagNew51.probDelete
+                        Case EditFlagNew51.Appended
+                        Case EditFlagNew51.Deleted
                         Case Else
                             '変換対象外のタイプ
                             Continue For
@@ -81,9 +81,9 @@ Namespace V34toV511s.Address
                         ' slot.
                         Select Case sourceAbbrInfo.EditFlag
                             '新規、変更の場合
-                            Case EditFlagOld34.EAdd, _
-                            EditFlagOld34.EUpdate, _
-                            EditFlagOld34.probDelete
+                            Case EditFlagOld34.Appended, _
+                            EditFlagOld34.Modified, _
+                            EditFlagOld34.Deleted
                                 ' A rejected send mode also does not consume a slot. The slot is
                                 ' then left for the next kept entry.
                                 If (IsEnableSendMode(sourceAbbrInfo)) Then
@@ -115,11 +115,11 @@ Namespace V34toV511s.Address
             ' The five listed modes are rejected. Every other value, including ones not listed, is
             ' accepted.
             Select Case source.WhatIsMySendMode()
-                Case SendModeTypeOld34.Direct_Smtp, _
-                SendModeTypeOld34.Internet_Fax, _
-                SendModeTypeOld34.Network_Fax, _
-                SendModeTypeOld34.IP_Address_Fax, _
-                SendModeTypeOld34.Sip_Fax
+                Case SendModeTypeOld34.NotRegistered, _
+                SendModeTypeOld34.NotRegistered, _
+                SendModeTypeOld34.NotRegistered, _
+                SendModeTypeOld34.NotRegistered, _
+                SendModeTypeOld34.NotRegistered
                     Return False
 
                 Case Else

@@ -318,9 +318,9 @@ Namespace V34toV511s.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
             ' Only Delete is changed; every other flag value is left as it is.
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.Delete
+                Case CEnumDefine.EEditFlag.Deleted
 
-                    enmEditFlag = CEnumDefine.EEditFlag.None
+                    enmEditFlag = CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

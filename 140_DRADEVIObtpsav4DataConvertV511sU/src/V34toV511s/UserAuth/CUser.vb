@@ -49,9 +49,9 @@ Namespace V34toV511s.UserAuth
                         ' DELETE. For example, with Count 5, start 1 and flags NONE_EDIT, EDITED,
                         ' DELETE, NONE_EDIT at indexes 1 to 4, the reusable slots are 1, 3 and 4.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NONE_EDIT
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '変換先の編集フラグ=未変更
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '変換先の編集フラグ=削除
                             Case Else
                                 Continue For
@@ -71,8 +71,8 @@ Namespace V34toV511s.UserAuth
                         ' the slot object in place, so its return value is not kept.
                         For Each addItem As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                             Select Case addItem.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NONE_EDIT, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE _
-                                 , DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EDITED
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                                 , DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'フラグ更新(A→U,U→D・・・や値の代入を行う関数) 
                                     ConvertItem(addItem, .Item(intIndex(intCnt2)))
                                     intCnt2 += 1

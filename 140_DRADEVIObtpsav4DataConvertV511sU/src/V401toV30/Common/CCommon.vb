@@ -20,20 +20,20 @@ Public Class CCommon
         ' leaves the Select without a Return, and the function then returns the V30 enum's default
         ' (zero) value. Any member added to the v4.01 enum needs its own Case.
         Select Case objEditFlag
-            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.KeepChange
-                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.KeepChange
-            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Keep
-                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Keep
-            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DefaultSetting
-                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DefaultSetting
-            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Disabled
-                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Disabled
-            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Change
-                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 #End Region

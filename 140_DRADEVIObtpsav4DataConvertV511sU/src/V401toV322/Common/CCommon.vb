@@ -13,20 +13,20 @@ Namespace V401toV322.Common
             ' Flags are mapped by name, not by number, so the two enums may number the same flag
             ' differently.
             Select Case objEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.EDITED
-                    objRet = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDITED
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NONE
-                    objRet = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADDED
-                    objRet = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADDED
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETED
-                    objRet = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETED
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.MOVED
-                    objRet = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.MOVED
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.COPIED
-                    objRet = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.COPIED
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ERRORED
-                    objRet = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ERRORED
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objRet
         End Function

@@ -14,20 +14,20 @@ Namespace V401toV34.Common
 			' A value outside the seven listed members reaches End Select without a Return. The
 			' function then returns the V34 enum's zero value.
 			Select Case objEditFlag
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoChange
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoChange
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoExist
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoExist
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Disable
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Disable
-				Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DisableAdd
-					Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DisableAdd
+			    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 		End Function

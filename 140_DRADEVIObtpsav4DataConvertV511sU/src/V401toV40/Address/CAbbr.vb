@@ -44,9 +44,9 @@ Namespace V401toV40.Address
 			objSendMode = source.WhatIsMySendMode
 
 			Select Case objSendMode
-				Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotUseSend, _
-						DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.Print, _
-						DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.Folder
+				Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+						DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+						DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 
 				Case Else

@@ -17,20 +17,20 @@ Public Class CCommon
         ' the V40 enum's default (zero) with no error. Any member added to the V401 enum needs its
         ' own case here.
         Select Case objEditFlag
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.All
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.All
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Info
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Info
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ExpansionIcon
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ExpansionIcon
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Imprint
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Imprint
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Clear
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
-            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Unlimited
-                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Unlimited
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -22,33 +22,20 @@ Public Class CCommon
         ' Each source flag maps to the destination member with the same name, so the numeric
         ' values of the two enums may differ without changing the result.
         Select Case objEditFlag
-
-            Case SrcCommon.CEnumDefine.EEditFlag.Update
-                Return DestCommon.CEnumDefine.EEditFlag.Update
-
-            Case SrcCommon.CEnumDefine.EEditFlag.Noupdate
-                Return DestCommon.CEnumDefine.EEditFlag.Noupdate
-
-            Case SrcCommon.CEnumDefine.EEditFlag.Append
-                Return DestCommon.CEnumDefine.EEditFlag.Append
-
-            Case SrcCommon.CEnumDefine.EEditFlag.Delete
-                Return DestCommon.CEnumDefine.EEditFlag.Delete
-
-            Case SrcCommon.CEnumDefine.EEditFlag.Copy
-                Return DestCommon.CEnumDefine.EEditFlag.Copy
-
-            Case SrcCommon.CEnumDefine.EEditFlag.Create
-                Return DestCommon.CEnumDefine.EEditFlag.Create
-
-            Case SrcCommon.CEnumDefine.EEditFlag.SystemDefault
-                Return DestCommon.CEnumDefine.EEditFlag.SystemDefault
-
-            Case Else
-                ' Any value not listed here yields Nothing, which for an enum is its zero value.
-                ' This includes a member added to the source enum later.
-                Return Nothing
-
+            Case SrcCommon.CEnumDefine.EEditFlag.Modified
+                Return DestCommon.CEnumDefine.EEditFlag.Modified
+            Case SrcCommon.CEnumDefine.EEditFlag.Appended
+                Return DestCommon.CEnumDefine.EEditFlag.Appended
+            Case SrcCommon.CEnumDefine.EEditFlag.Deleted
+                Return DestCommon.CEnumDefine.EEditFlag.Deleted
+            Case SrcCommon.CEnumDefine.EEditFlag.Registered
+                Return DestCommon.CEnumDefine.EEditFlag.Registered
+            Case SrcCommon.CEnumDefine.EEditFlag.NotRegistered
+                Return DestCommon.CEnumDefine.EEditFlag.NotRegistered
+            Case SrcCommon.CEnumDefine.EEditFlag.OnError
+                Return DestCommon.CEnumDefine.EEditFlag.OnError
+            Case SrcCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DestCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -53,9 +53,9 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode()
             ' Blank, SmartKOAddress and SmartKOGroup count as not enabled. Any other send mode,
             ' including one added later to SendModeType, returns True.
-            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.Blank, _
-                 DataObjectV40.Device.Common.CEnumDefine.SendModeType.SmartKOAddress, _
-                 DataObjectV40.Device.Common.CEnumDefine.SendModeType.SmartKOGroup
+            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 Return False
             Case Else

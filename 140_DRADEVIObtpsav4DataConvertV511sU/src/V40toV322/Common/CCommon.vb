@@ -21,28 +21,20 @@ Public Class CCommon
         ' Maps each of the seven v40 flags to the v322 flag of the same name. Any other value
         ' leaves the Select and returns the enum default of zero.
         Select Case objEditFlag
-            Case V40Common.CEnumDefine.EEditFlag.Edited
-
-                Return V322Common.CEnumDefine.EEditFlag.Edited
-            Case V40Common.CEnumDefine.EEditFlag.NotEdited
-
-                Return V322Common.CEnumDefine.EEditFlag.NotEdited
-            Case V40Common.CEnumDefine.EEditFlag.Add
-
-                Return V322Common.CEnumDefine.EEditFlag.Add
-            Case V40Common.CEnumDefine.EEditFlag.Delete
-
-                Return V322Common.CEnumDefine.EEditFlag.Delete
-            Case V40Common.CEnumDefine.EEditFlag.AddEdited
-
-                Return V322Common.CEnumDefine.EEditFlag.AddEdited
-            Case V40Common.CEnumDefine.EEditFlag.DeletedNoExist
-
-                Return V322Common.CEnumDefine.EEditFlag.DeletedNoExist
-
-            Case V40Common.CEnumDefine.EEditFlag.Obsolete
-
-                Return V322Common.CEnumDefine.EEditFlag.Obsolete
+            Case V40Common.CEnumDefine.EEditFlag.Modified
+                Return V322Common.CEnumDefine.EEditFlag.Modified
+            Case V40Common.CEnumDefine.EEditFlag.Appended
+                Return V322Common.CEnumDefine.EEditFlag.Appended
+            Case V40Common.CEnumDefine.EEditFlag.Deleted
+                Return V322Common.CEnumDefine.EEditFlag.Deleted
+            Case V40Common.CEnumDefine.EEditFlag.Registered
+                Return V322Common.CEnumDefine.EEditFlag.Registered
+            Case V40Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V322Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V40Common.CEnumDefine.EEditFlag.OnError
+                Return V322Common.CEnumDefine.EEditFlag.OnError
+            Case V40Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V322Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -80,8 +80,8 @@ Public Class CAuthSetting
         ' reaches the caller through ByRef.
         Select Case enmEditFlag
 
-            Case CommonV322.Device.Common.CEnumDefine.EEditFlag.AddEdited
-                enmEditFlag = CommonV322.Device.Common.CEnumDefine.EEditFlag.Edited
+            Case CommonV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = CommonV322.Device.Common.CEnumDefine.EEditFlag.Modified
 
         End Select
 

@@ -9,20 +9,20 @@ Public Class CCommon
         ' Each V40 flag maps to the V34 flag of the same name; Modify stays Modify here and is not
         ' turned into Update.
         Select Case objEditFlag
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
-                enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-                enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
-                enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Error
-                enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Error
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Skip
-                enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Skip
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return enmEditFlag

@@ -65,8 +65,8 @@ Namespace V40toV34.UserAuth
             )
 
             Select Case enmEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
-                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
 
             End Select
 

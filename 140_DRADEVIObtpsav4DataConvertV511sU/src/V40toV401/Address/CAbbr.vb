@@ -36,8 +36,8 @@ Namespace V40toV401.Address
 
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.Fax, _
-                    DataObjectV40.Device.Common.CEnumDefine.SendModeType.App, _
-                    DataObjectV40.Device.Common.CEnumDefine.SendModeType.Tbox
+                    DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

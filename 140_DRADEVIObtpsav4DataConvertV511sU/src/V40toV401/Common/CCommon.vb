@@ -17,29 +17,20 @@ Namespace V40toV401.Common
 
             'EditFlagを取得する
             Select Case objEditFlag
-                ' Each V40 flag maps to the V401 flag of the same name. A value not listed here
-                ' falls out of the Select, and the function returns the zero value of the V401
-                ' enum.
-                Case V40Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return V401Device.Common.CEnumDefine.EEditFlag.ADD
-
-                Case V40Device.Common.CEnumDefine.EEditFlag.FALSE
-                    Return V401Device.Common.CEnumDefine.EEditFlag.FALSE
-
-                Case V40Device.Common.CEnumDefine.EEditFlag.INVALID
-                    Return V401Device.Common.CEnumDefine.EEditFlag.INVALID
-
-                Case V40Device.Common.CEnumDefine.EEditFlag.NOTADD
-                    Return V401Device.Common.CEnumDefine.EEditFlag.NOTADD
-
-                Case V40Device.Common.CEnumDefine.EEditFlag.OMIT
-                    Return V401Device.Common.CEnumDefine.EEditFlag.OMIT
-
-                Case V40Device.Common.CEnumDefine.EEditFlag.TRUE
-                    Return V401Device.Common.CEnumDefine.EEditFlag.TRUE
-
-                Case V40Device.Common.CEnumDefine.EEditFlag.VALID
-                    Return V401Device.Common.CEnumDefine.EEditFlag.VALID
+                Case V40Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V401Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V40Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V401Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V40Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V401Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V40Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V401Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V40Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V401Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V40Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V401Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V40Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V401Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -52,9 +52,9 @@ Namespace V40toV41.Address
             ' Folder, FTP and WS send modes give False. Every other mode gives True, including any
             ' value added to the enum later.
             Select Case source.WhatIsMySendMode()
-                Case V40Device.Common.CEnumDefine.SendModeType.Folder, _
+                Case V40Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      V40Device.Common.CEnumDefine.SendModeType.FTP, _
-                     V40Device.Common.CEnumDefine.SendModeType.WS
+                     V40Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

@@ -70,8 +70,8 @@ Namespace V40toV41.UserAuth
             ' Only OMIT changes, and it becomes ADD. Any other flag stays as passed. Because the
             ' parameter is ByRef, the change reaches the caller.
             Select Case enmEditFlag
-                Case V41Device.Common.CEnumDefine.EEditFlag.OMIT
-                    enmEditFlag = V41Device.Common.CEnumDefine.EEditFlag.ADD
+                Case V41Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = V41Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

@@ -4,16 +4,9 @@ Namespace V40toV41.UserAuth
     ''' name under DataConvertV41 V40toV41, so conversion rules for track data are changed there,
     ''' not here.
     ''' </summary>
-    Public Class CTrack
+    Partial Public Class CTrack
 
 #Region "CollectionÇÃïœä∑"
-        ''' <summary>
-        ''' CollectionÇÃïœä∑
-        ''' </summary>
-        Public Shared Function CreateCollection(ByVal sourceList As DataObjectV40.Device.UserAuth.CTrackInfoCollection) As DataObjectV41.Device.UserAuth.CTrackInfoCollection
-            Return DataConvertV41.UnityToUnity.V40toV41.UserAuth.CTrack.CreateCollection(sourceList)
-        End Function
-
         ''' <summary>
         ''' CollectionÇÃîΩòa
         ''' </summary>

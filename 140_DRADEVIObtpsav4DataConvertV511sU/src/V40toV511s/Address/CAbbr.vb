@@ -68,7 +68,7 @@ Namespace V40toV511s.Address
 
                     ' ïœä∑ëŒè€äO
                     Select Case destList(i).EditFlag
-                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.SkipEpd, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.SkipEpdNotChange
+                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         Case Else
                             'Ç∑Ç◊Çƒîˆê¡
@@ -91,7 +91,7 @@ Namespace V40toV511s.Address
 
                         ' ïœä∑ëŒè€äO
                         Select Case source.EditFlag
-                            Case EEditFlag.NoChange, EEditFlag.Add, EEditFlag.Modify
+                            Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
 
                                 If IsEnableSendMode(source) = False Then
                                     'Ç∑Ç◊Çƒîˆê¡
@@ -133,9 +133,9 @@ Namespace V40toV511s.Address
             ' conversion. Every other value, including any not named here, counts as convertible.
             Select Case source.WhatIsMySendMode
                 ' âΩÇàÍÇ¬Ç‡ånìÆÇ∑ÇÈìxÅ¢Å¢
-                Case SendModeType.SingleMode, SendModeType.GroupMultiMode, _
-                     SendModeType.GroupMultiFax, SendModeType.MultiMode, _
-                     SendModeType.GroupSingleMode
+                Case SendModeType.NotRegistered, SendModeType.NotRegistered, _
+                     SendModeType.NotRegistered, SendModeType.NotRegistered, _
+                     SendModeType.NotRegistered
 
                     Return False
                 Case Else

@@ -59,7 +59,7 @@ Namespace V40toV511s.UserAuth
                     ' overwritten.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DV511s.Common.CEnumDefine.EEditFlag.Updated, DV511s.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DV511s.Common.CEnumDefine.EEditFlag.Modified, DV511s.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve SearchArray(counter)
                                 SearchArray(counter) = i
                                 counter += 1
@@ -81,9 +81,9 @@ Namespace V40toV511s.UserAuth
                     ' not hold more qualifying items than slots were collected.
                     For Each item As DV40.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
-                            Case DV40.Common.CEnumDefine.EEditFlag.None, _
-                                 DV40.Common.CEnumDefine.EEditFlag.New, _
-                                 DV40.Common.CEnumDefine.EEditFlag.Updated
+                            Case DV40.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DV40.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DV40.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(item, .Item(SearchArray(Counter2)))
                                 Counter2 += 1
                         End Select

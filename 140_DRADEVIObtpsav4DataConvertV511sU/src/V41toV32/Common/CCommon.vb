@@ -24,27 +24,20 @@ Public Class CCommon
 		' Members are matched by name, not cast, so the two enums may give the same flag different
 		' numeric values.
 		Select Case objEditFlag
-			Case V41Common.CEnumDefine.EEditFlag.Modify
-				editFlag = V32Common.CEnumDefine.EEditFlag.Modify
-
-			Case V41Common.CEnumDefine.EEditFlag.[Nothing]
-				editFlag = V32Common.CEnumDefine.EEditFlag.[Nothing]
-
-			Case V41Common.CEnumDefine.EEditFlag.ModifyWithNoConvert
-				editFlag = V32Common.CEnumDefine.EEditFlag.ModifyWithNoConvert
-
-			Case V41Common.CEnumDefine.EEditFlag.PrepareDelete
-				editFlag = V32Common.CEnumDefine.EEditFlag.PrepareDelete
-
-			Case V41Common.CEnumDefine.EEditFlag.Destroy
-				editFlag = V32Common.CEnumDefine.EEditFlag.Destroy
-
-			Case V41Common.CEnumDefine.EEditFlag.Suggest 	'064 Add
-				editFlag = V32Common.CEnumDefine.EEditFlag.Suggest
-
-			Case V41Common.CEnumDefine.EEditFlag.Reset 	'070 Add
-				editFlag = V32Common.CEnumDefine.EEditFlag.Reset
-
+		    Case V41Common.CEnumDefine.EEditFlag.Modified
+		        Return V32Common.CEnumDefine.EEditFlag.Modified
+		    Case V41Common.CEnumDefine.EEditFlag.Appended
+		        Return V32Common.CEnumDefine.EEditFlag.Appended
+		    Case V41Common.CEnumDefine.EEditFlag.Deleted
+		        Return V32Common.CEnumDefine.EEditFlag.Deleted
+		    Case V41Common.CEnumDefine.EEditFlag.Registered
+		        Return V32Common.CEnumDefine.EEditFlag.Registered
+		    Case V41Common.CEnumDefine.EEditFlag.NotRegistered
+		        Return V32Common.CEnumDefine.EEditFlag.NotRegistered
+		    Case V41Common.CEnumDefine.EEditFlag.OnError
+		        Return V32Common.CEnumDefine.EEditFlag.OnError
+		    Case V41Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+		        Return V32Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 		End Select
 		' A V4.1 flag without a case above returns the V3.2 enum's default value instead of
 		' raising an error.

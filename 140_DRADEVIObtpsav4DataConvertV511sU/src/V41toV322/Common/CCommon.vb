@@ -1,7 +1,7 @@
-Imports v2 = DRADEVIO.bt.psa.v4.DataObjectV322
+Imports V322 = DRADEVIO.bt.psa.v4.DataObjectV322
 Imports v2_Bs = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine
 
-Imports v4 = DRADEVIO.bt.psa.v4.DataObjectV41
+Imports V41 = DRADEVIO.bt.psa.v4.DataObjectV41
 Imports v4dat = DRADEVIO.bt.psa.v4.DataObjectV41.Device
 Imports v4bs = DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine
 
@@ -12,23 +12,22 @@ Public Class CCommon
     ''' Maps each edit flag to the V322 member of the same name. A value outside the seven listed
     ''' cases matches nothing and returns the zero value of the V322 EEditFlag type.
     ''' </summary>
-    Public Shared Function GetEditFlag(ByVal objEditFlag As v4.Device.Common.CEnumDefine.EEditFlag) As v2.Device.Common.CEnumDefine.EEditFlag
+    Public Shared Function GetEditFlag(ByVal objEditFlag As V41.Device.Common.CEnumDefine.EEditFlag) As V322.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case v4bs.EEditFlag.Add
-                Return v2_Bs.EEditFlag.Add
-            Case v4bs.EEditFlag.None
-                Return v2_Bs.EEditFlag.None
-            Case v4bs.EEditFlag.Delete
-                Return v2_Bs.EEditFlag.Delete
-            Case v4bs.EEditFlag.ReplaceAdd
-                Return v2_Bs.EEditFlag.ReplaceAdd
-            Case v4bs.EEditFlag.ReplaceDelete
-                Return v2_Bs.EEditFlag.ReplaceDelete
-            Case v4bs.EEditFlag.ReplaceModify
-                Return v2_Bs.EEditFlag.ReplaceModify
-            Case v4bs.EEditFlag.Modify
-                Return v2_Bs.EEditFlag.Modify
-
+            Case v4bs.EEditFlag.Modified
+                Return v2_Bs.EEditFlag.Modified
+            Case v4bs.EEditFlag.Appended
+                Return v2_Bs.EEditFlag.Appended
+            Case v4bs.EEditFlag.Deleted
+                Return v2_Bs.EEditFlag.Deleted
+            Case v4bs.EEditFlag.Registered
+                Return v2_Bs.EEditFlag.Registered
+            Case v4bs.EEditFlag.NotRegistered
+                Return v2_Bs.EEditFlag.NotRegistered
+            Case v4bs.EEditFlag.OnError
+                Return v2_Bs.EEditFlag.OnError
+            Case v4bs.EEditFlag.OnErrorDuplicate
+                Return v2_Bs.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

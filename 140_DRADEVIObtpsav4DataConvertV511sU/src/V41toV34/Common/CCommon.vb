@@ -19,20 +19,20 @@ Public Class CCommon
         ' A value not listed here falls through, and the function returns the 3.4 enum's default
         ' value, zero.
         Select Case objEditFlag
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Pending
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Pending
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Initialize
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Initialize
-            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Confirm
-                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Confirm
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 #End Region

@@ -19,27 +19,20 @@ Namespace V41toV345.Common
             ' Each 4.1 flag maps to the 3.4.5 flag of the same name. A flag added to the 4.1 enum
             ' needs its own Case here.
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eAdded
-                    myEEditFlagV105 = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eAdded
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eNone
-                    myEEditFlagV105 = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eNone
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eUpdated
-                    myEEditFlagV105 = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eUpdated
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eDeletedInTheFuture
-                    myEEditFlagV105 = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eDeletedInTheFuture
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.eDeletedInTheFutureAdded
-                    myEEditFlagV105 = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eDeletedInTheFutureAdded
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ePhysicalDeleted
-                    myEEditFlagV105 = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ePhysicalDeleted
-
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ePhysicalDeletedAdded
-                    myEEditFlagV105 = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ePhysicalDeletedAdded
-
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
 

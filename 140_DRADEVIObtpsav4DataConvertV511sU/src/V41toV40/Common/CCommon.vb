@@ -15,20 +15,20 @@ Namespace V41toV40.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag) As DataObjectV40.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NOR
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NOR
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.INS
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.INS
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DEL
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DEL
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UPD
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPD
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NON
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NON
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CLR
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.CLR
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.SPC
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.SPC
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -15,20 +15,20 @@ Namespace V41toV401.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag) As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NOR
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NOR
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.INS
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.INS
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DEL
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DEL
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UPD
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPD
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NON
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NON
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CLR
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CLR
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.SPC
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.SPC
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

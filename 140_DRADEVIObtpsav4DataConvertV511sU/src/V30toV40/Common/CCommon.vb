@@ -1,0 +1,17 @@
+
+Namespace V30toV40.Common
+    ''' <summary>
+    ''' Forwards to the v4 DataConvertV40 class of the same name.
+    ''' </summary>
+    Public Class CCommon
+
+        Public Shared Function GetEditFlag(ByVal objEditFlag As Global.DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As Global.DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V30toV40.Common.CCommon.GetEditFlag(objEditFlag)
+        End Function
+
+        Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean
+            Return Global.DRADEVIO.bt.psa.v4.DataConvertV40.UnityToUnity.V30toV40.Common.CCommon.ChengeBoolean(strParam)
+        End Function
+
+    End Class
+End Namespace
