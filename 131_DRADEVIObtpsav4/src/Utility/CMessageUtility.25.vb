@@ -20,7 +20,7 @@ Namespace Utility
         ''' and order are fixed as written here, and SetDeviceNetworkSetting_AndroidPanel reads this
         ''' same shape back.
         ''' </summary>
-        Public Shared Function GetPermanentSettingAndroidPanelMessage(ByVal AndroidPanel As Device.AdminSetting.Network.CAndroidPanel, ByVal PswcEnable As String, ByVal MessageNamespace As String) As String
+        Public Shared Function GetPermanentSettingAndroidPanelMessage(ByVal AndroidPanel As DataObjectV611.Device.AdminSetting.Network.CAndroidPanel, ByVal PswcEnable As String, ByVal MessageNamespace As String) As String
             Dim oSb As New StringBuilder
 
             'Android Panel

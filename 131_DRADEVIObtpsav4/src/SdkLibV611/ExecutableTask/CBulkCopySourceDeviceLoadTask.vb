@@ -127,8 +127,8 @@ Namespace SdkLibV611.ExecutableTask
                 ' UserPublic simple mode, or a server auth type, turns a successful load into a
                 ' failure and records the matching FaultStatus.
                 If Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.AUTH).DoLoad = True Then
-                    If ((m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.PartPublicUser) _
-                        OrElse (m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserPublic)) Then
+                    If ((m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount) _
+                        OrElse (m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly)) Then
                         m_ExecuteResult = False
                         Me.m_DeviceManagementInfo.FaultStatus = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo.EFaultStatus.AUTHDATA_CONFLICT
                     ElseIf (m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer = True) Then
@@ -308,7 +308,7 @@ Namespace SdkLibV611.ExecutableTask
                         ' address and box steps still run and the method can return True with that
                         ' error recorded.
                         If (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = _
-                            DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserPublic) Then
+                            DRADEVIO.bt.psa.v4.DataObjectV611.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly) Then
                             LastError = DRADEVIO.bt.psa.v4.SdkLibV611.ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA
                             Return False
                         ElseIf (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer = True) Then
