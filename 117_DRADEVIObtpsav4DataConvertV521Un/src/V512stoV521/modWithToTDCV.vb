@@ -250,20 +250,20 @@ Namespace V512stoV521.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV512s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
             Dim eEditFlagPJL As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update
-                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Remove
-                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ComplementAdd
-                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ComplementAdd
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ComplementDelete
-                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ComplementDelete
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ComplementUpdate
-                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ComplementUpdate
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    eEditFlagPJL = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return eEditFlagPJL
         End Function

@@ -25,20 +25,20 @@ Namespace AllToV521Monochrom.Common
             ' Each listed flag maps to itself. A value outside these cases falls through, and the
             ' function returns the enum's default value.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Added
-                    Return CEnumDefine.EEditFlag.Added
-                Case CEnumDefine.EEditFlag.Unchanged
-                    Return CEnumDefine.EEditFlag.Unchanged
                 Case CEnumDefine.EEditFlag.Modified
                     Return CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
                 Case CEnumDefine.EEditFlag.Deleted
                     Return CEnumDefine.EEditFlag.Deleted
-                Case CEnumDefine.EEditFlag.AddedAndDeleted
-                    Return CEnumDefine.EEditFlag.AddedAndDeleted
-                Case CEnumDefine.EEditFlag.AddedAndModified
-                    Return CEnumDefine.EEditFlag.AddedAndModified
-                Case CEnumDefine.EEditFlag.AddedAndModifiedAndDeleted
-                    Return CEnumDefine.EEditFlag.AddedAndModifiedAndDeleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -14,20 +14,20 @@ Namespace V23toV521.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefineV23.EEditFlag) As CEnumDefineV52.EEditFlag
 			Dim objV50 As CEnumDefineV52.EEditFlag
 			Select Case objEditFlag
-				Case CEnumDefineV23.EEditFlag.NotChangeValue
-					objV50 = CEnumDefineV52.EEditFlag.NotChangeValue
-				Case CEnumDefineV23.EEditFlag.ChangeFromInherited
-					objV50 = CEnumDefineV52.EEditFlag.ChangeFromInherited
-				Case CEnumDefineV23.EEditFlag.ChangeValue
-					objV50 = CEnumDefineV52.EEditFlag.ChangeValue
-				Case CEnumDefineV23.EEditFlag.Initialized
-					objV50 = CEnumDefineV52.EEditFlag.Initialized
-				Case CEnumDefineV23.EEditFlag.ProtocolInherited
-					objV50 = CEnumDefineV52.EEditFlag.ProtocolInherited
-				Case CEnumDefineV23.EEditFlag.DeleteProtocol
-					objV50 = CEnumDefineV52.EEditFlag.DeleteProtocol
-				Case CEnumDefineV23.EEditFlag.DeleteAddressbook
-					objV50 = CEnumDefineV52.EEditFlag.DeleteAddressbook
+				Case CEnumDefineV23.EEditFlag.Modified
+					objV50 = CEnumDefineV52.EEditFlag.Modified
+				Case CEnumDefineV23.EEditFlag.Appended
+					objV50 = CEnumDefineV52.EEditFlag.Appended
+				Case CEnumDefineV23.EEditFlag.Deleted
+					objV50 = CEnumDefineV52.EEditFlag.Deleted
+				Case CEnumDefineV23.EEditFlag.Registered
+					objV50 = CEnumDefineV52.EEditFlag.Registered
+				Case CEnumDefineV23.EEditFlag.NotRegistered
+					objV50 = CEnumDefineV52.EEditFlag.NotRegistered
+				Case CEnumDefineV23.EEditFlag.OnError
+					objV50 = CEnumDefineV52.EEditFlag.OnError
+				Case CEnumDefineV23.EEditFlag.OnErrorDuplicate
+					objV50 = CEnumDefineV52.EEditFlag.OnErrorDuplicate
 			End Select
 			' objV50 is never assigned for a value not listed above, so the V521 enum's zero value
 			' is returned.

@@ -13,20 +13,20 @@ Namespace V30toV50.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eAdd
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eAdd
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eNone
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eNone
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eEdit
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eEdit
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eDelete
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eMaster
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eMaster
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ePreAdd
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ePreAdd
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ePreDelete
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ePreDelete
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -397,8 +397,8 @@ Namespace V30toV50.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eMaster
-                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eAdd
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

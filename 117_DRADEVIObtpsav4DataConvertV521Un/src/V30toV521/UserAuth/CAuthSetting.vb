@@ -453,8 +453,8 @@ Namespace V30toV521.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag)
             ' Only Read becomes Modify; every other flag passes through unchanged.
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.Read
-                    enmEditFlag = CEnumDefine.EEditFlag.Modify
+                Case CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -33,7 +33,7 @@ Public Class CTrack
     For i = intStartIndex To .Count - 1
      Select Case .Item(i).EditFlag
       ' Slots flagged eNew or eFree count as free and are collected in ascending index order.
-      Case EEditFlag.eNew, EEditFlag.eFree
+      Case EEditFlag.Appended, EEditFlag.Registered
        'push index
        ReDim Preserve intFreeIndexArray1(intFreeIndexArraySize)
        intFreeIndexArray1(intFreeIndexArraySize) = i
@@ -48,9 +48,9 @@ Public Class CTrack
      ' order; other items are skipped without using a slot.
      For Each srcItem As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
       Select Case srcItem.EditFlag
-       Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eNew, _
-        DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eFree, _
-        DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eUpdate
+       Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+        DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+        DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
        ' The existing object in the slot is overwritten in place, not replaced.
        Call ConvertItem(srcItem, .Item(intFreeIndexArray1(intMoveIndex)))
        intMoveIndex += 1

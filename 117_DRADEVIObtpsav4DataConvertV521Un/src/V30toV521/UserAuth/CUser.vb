@@ -38,8 +38,8 @@ Namespace V30toV521.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For idx = intStartIndex To .Count - 1
                         Select Case .Item(idx).EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else : Continue For
                         End Select
                         ' intIdx grows by one per match, so it holds the matching indexes in
@@ -56,9 +56,9 @@ Namespace V30toV521.UserAuth
                             ' Sources flagged other than None, Add or Edit are skipped and do not
                             ' use up a destination slot.
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is filled in place, so the
                                     ' return value is not needed.
                                     ConvertItem(source, .Item(intIdx(sourceCnt)), oAppOption)

@@ -17,20 +17,20 @@ Namespace V31toV521.Common
       ' Each v3.1 flag maps to the v4 flag of the same name. A value not listed here leaves
       ' _EditFlag at the v4 enum's zero value.
       Select Case objEditFlag
-        Case CEnumDefine.EEditFlag.Add
-          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-        Case CEnumDefine.EEditFlag.Delete
-          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case CEnumDefine.EEditFlag.Edit
-          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edit
-        Case CEnumDefine.EEditFlag.AddUse
-          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AddUse
-        Case CEnumDefine.EEditFlag.DeleteUse
-          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DeleteUse
-        Case CEnumDefine.EEditFlag.EditUse
-          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditUse
-        Case CEnumDefine.EEditFlag.Undefine
-          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Undefine
+        Case CEnumDefine.EEditFlag.Modified
+          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case CEnumDefine.EEditFlag.Appended
+          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case CEnumDefine.EEditFlag.Deleted
+          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case CEnumDefine.EEditFlag.Registered
+          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case CEnumDefine.EEditFlag.NotRegistered
+          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case CEnumDefine.EEditFlag.OnError
+          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case CEnumDefine.EEditFlag.OnErrorDuplicate
+          _EditFlag = DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
 
       Return _EditFlag

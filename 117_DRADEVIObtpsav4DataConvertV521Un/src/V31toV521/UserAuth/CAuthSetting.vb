@@ -463,8 +463,8 @@ Namespace V31toV521.UserAuth
             ' Only UpdateRequest is rewritten. Every other EEditFlag value passes through as it
             ' came in.
             Select Case enmEditFlag
-                Case psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateRequest
-                    enmEditFlag = psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateDone
+                Case psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
     End Class

@@ -39,7 +39,7 @@ Namespace V31toV521.UserAuth
                         ' Only slots flagged Add or Delete are taken as targets, in ascending
                         ' index order. Slots with any other flag are left as they are.
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -55,7 +55,7 @@ Namespace V31toV521.UserAuth
                             ' the collected target slots. Entries with any other flag use up no
                             ' slot.
                             Select Case src.EditFlag
-                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The target object is filled in place. Its TrackSetting is
                                     ' replaced by a new object, and its counter lists are rebuilt
                                     ' whenever the source has a TrackCounter.

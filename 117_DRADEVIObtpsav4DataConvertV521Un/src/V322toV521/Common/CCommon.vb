@@ -22,20 +22,20 @@ Namespace V322toV521.Common
             ' enum needs its own Case here.
             Dim enmEditFlag As EditFlagV521
             Select Case objEditFlag
-                Case EditFlagV322.AddToModify
-                    enmEditFlag = EditFlagV521.AddToModify
-                Case EditFlagV322.None
-                    enmEditFlag = EditFlagV521.None
-                Case EditFlagV322.Modify
-                    enmEditFlag = EditFlagV521.Modify
-                Case EditFlagV322.Delete
-                    enmEditFlag = EditFlagV521.Delete
-                Case EditFlagV322.NonEdit
-                    enmEditFlag = EditFlagV521.NonEdit
-                Case EditFlagV322.Add
-                    enmEditFlag = EditFlagV521.Add
-                Case EditFlagV322.AddToDelete
-                    enmEditFlag = EditFlagV521.AddToDelete
+                Case EditFlagV322.Appended
+                    enmEditFlag = EditFlagV521.Appended
+                Case EditFlagV322.Registered
+                    enmEditFlag = EditFlagV521.Registered
+                Case EditFlagV322.Modified
+                    enmEditFlag = EditFlagV521.Modified
+                Case EditFlagV322.Deleted
+                    enmEditFlag = EditFlagV521.Deleted
+                Case EditFlagV322.Registered
+                    enmEditFlag = EditFlagV521.Registered
+                Case EditFlagV322.Appended
+                    enmEditFlag = EditFlagV521.Appended
+                Case EditFlagV322.Appended
+                    enmEditFlag = EditFlagV521.Appended
             End Select
             Return enmEditFlag
         End Function

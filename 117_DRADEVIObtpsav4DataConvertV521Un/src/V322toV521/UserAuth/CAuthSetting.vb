@@ -164,10 +164,10 @@ Namespace V322toV521.UserAuth
                             Next
                         End If
                     End With
+                End With
                     With .TrackMode
                         .TrackType = source.TrackMode.TrackType
                     End With
-                End With
                 ' Password and the Limit values are copied as stored, while the LimitOn, Print and
                 ' Send strings go through ChengeBoolean.
                 With .PublicUserSetting
@@ -373,8 +373,8 @@ Namespace V322toV521.UserAuth
             ' Only NonEdit is changed, to AddToModify. Any other flag the new entry already holds
             ' is left as it is.
             Select Case (enmEditFlag)
-                Case (DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NonEdit)
-                    enmEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AddToModify
+                Case (DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

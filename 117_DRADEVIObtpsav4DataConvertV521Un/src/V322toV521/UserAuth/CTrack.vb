@@ -53,7 +53,7 @@ Namespace V322toV521.UserAuth
                         ' Only items already flagged Modify or Add are reused as slots. Their
                         ' indexes are collected in ascending order and filled in that order.
                         Select Case .Item(intCnt).EditFlag
-                            Case DstCommon.CEnumDefine.EEditFlag.Modify, DstCommon.CEnumDefine.EEditFlag.Add
+                            Case DstCommon.CEnumDefine.EEditFlag.Modified, DstCommon.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve intUpdIndex(intIndexCnt)
                                 intUpdIndex(intIndexCnt) = intCnt
                                 intIndexCnt = intIndexCnt + 1
@@ -65,9 +65,9 @@ Namespace V322toV521.UserAuth
                             Select Case source.EditFlag
                                 ' Source items with any flag other than Add, None or Modify are
                                 ' skipped and use up no slot.
-                                Case SrcCommon.CEnumDefine.EEditFlag.Add, _
-                                     SrcCommon.CEnumDefine.EEditFlag.None, _
-                                     SrcCommon.CEnumDefine.EEditFlag.Modify
+                                Case SrcCommon.CEnumDefine.EEditFlag.Appended, _
+                                     SrcCommon.CEnumDefine.EEditFlag.Registered, _
+                                     SrcCommon.CEnumDefine.EEditFlag.Modified
                                     ' Conversion stops when the free slots run out, so any further
                                     ' source items are not converted. The returned count tells the
                                     ' caller how many were placed. For example, 5 usable source

@@ -14,21 +14,20 @@ Public Class CCommon
         ' Each V32 flag maps to the V521 member of the same name. A value not listed returns the
         ' enum's zero value.
         Select Case objEditFlag
-            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Create
-                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Create
-            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
-            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UpdateWithoutHash
-                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateWithoutHash
-            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UpdateDBImage
-                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateDBImage
-            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DeleteDBImage
-                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DeleteDBImage
-
+            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                rtnFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return rtnFlag

@@ -355,8 +355,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateDBImage
-                enmEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Create
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 End Class

@@ -47,9 +47,9 @@ Namespace V32toV521.UserAuth
                         ' Only entries flagged EDIT_DELETE or EDIT_MODIFIED are reused as slots.
                         ' Entries with any other flag keep their current data.
                         Select Case .Item(n).EditFlag
-                            Case v5_2_1.Device.Common.CEnumDefine.EEditFlag.EDIT_DELETE
+                            Case v5_2_1.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'SourceにExtしているKeyがあったら、設定対象
-                            Case v5_2_1.Device.Common.CEnumDefine.EEditFlag.EDIT_MODIFIED
+                            Case v5_2_1.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'SourceにExtしているKeyがあったら、設定対象
                             Case Else
                                 '変更対象外
@@ -69,9 +69,9 @@ Namespace V32toV521.UserAuth
                             Select Case srcItm.EditFlag
                                 ' Source items with any other flag, such as deleted ones, are
                                 ' skipped and use no slot.
-                                Case v3_2.Device.Common.CEnumDefine.EEditFlag.EDIT_NONE, _
-                                        v3_2.Device.Common.CEnumDefine.EEditFlag.EDIT_ADD, _
-                                        v3_2.Device.Common.CEnumDefine.EEditFlag.EDIT_MODIFIED
+                                Case v3_2.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        v3_2.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        v3_2.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'データセット
                                     ConvertItem(srcItm, .Item(arySetIndexes(intCount)))
                                     intCount = intCount + 1

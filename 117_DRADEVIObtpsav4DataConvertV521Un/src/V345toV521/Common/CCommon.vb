@@ -13,20 +13,20 @@ Namespace V345toV521.Common
             ' A value not listed here leaves the Select without a Return, so the function gives
             ' the enum's default value, zero.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.AddItem
-                    Return Ev521.CEnumDefine.EEditFlag.AddItem
-                Case CEnumDefine.EEditFlag.None
-                    Return Ev521.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Edited
-                    Return Ev521.CEnumDefine.EEditFlag.Edited
-                Case CEnumDefine.EEditFlag.DeleteItem
-                    Return Ev521.CEnumDefine.EEditFlag.DeleteItem
-                Case CEnumDefine.EEditFlag.Conflict
-                    Return Ev521.CEnumDefine.EEditFlag.Conflict
+                Case CEnumDefine.EEditFlag.Modified
+                    Return Ev521.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return Ev521.CEnumDefine.EEditFlag.Appended
                 Case CEnumDefine.EEditFlag.Deleted
                     Return Ev521.CEnumDefine.EEditFlag.Deleted
-                Case CEnumDefine.EEditFlag.AddItemEdited
-                    Return Ev521.CEnumDefine.EEditFlag.AddItemEdited
+                Case CEnumDefine.EEditFlag.Registered
+                    Return Ev521.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return Ev521.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return Ev521.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return Ev521.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -49,14 +49,14 @@ Namespace V345toV521.UserAuth
                     ' their order.
                     For shtStoragePoint = intStartIndex To (.Count - 1)
                         Select Case .Item(shtStoragePoint).EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NONE
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 Continue For
                             ' Only REGISTER gets past the Select. An empty Case ends the Select
                             ' rather than falling into UPDATE, so UPDATE and DELETE entries are
                             ' skipped like NONE.
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.REGISTER
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 Continue For
                             Case Else
                                 Continue For
@@ -77,11 +77,11 @@ Namespace V345toV521.UserAuth
                         ' NONE and unknown flags use no slot. REGISTER, UPDATE and DELETE each
                         ' take the next recorded slot in source order.
                         Select Case sourceTrack.EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NONE
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                                 Continue For
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.REGISTER, _
-                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The existing destination object is filled in place, so the
                                 ' returned reference is not needed.
                                 ConvertItem(sourceTrack, .Item(intStrageRecord(sCount)), IsMonochrome)

@@ -21,20 +21,20 @@ Namespace V34toV521.Common
             ' V34 member maps only once it is added here.
             Dim getFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
-                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Insert
-                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.InsertOverWrite
-                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.InsertOverWrite
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.InsertOverWriteGigabitFilter
-                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.InsertOverWriteGigabitFilter
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Initialize
-                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Initialize
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    getFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return getFlag

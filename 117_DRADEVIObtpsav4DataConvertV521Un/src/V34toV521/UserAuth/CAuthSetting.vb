@@ -168,11 +168,11 @@ Namespace V34toV521.UserAuth
 
                     End With
 
+                End With
                     'トラック設定を作成する。
                     With .TrackMode
                         .TrackType = source.TrackMode.TrackType
                     End With
-                End With
 
                 'パブリックユーザー設定を作成する。
                 With .PublicUserSetting
@@ -369,8 +369,8 @@ Namespace V34toV521.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.InsertOverWrite     'V22
-                    enmEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update 'V22
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended     'V22
+                    enmEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified 'V22
                 Case Else
             End Select
         End Sub

@@ -52,7 +52,7 @@ Namespace V401toV521.UserAuth
                         ' Only slots flagged New_Edited or Edited become write targets, collected
                         ' in ascending index order.
                         Select Case .Item(i).EditFlag
-                            Case V521Common.CEnumDefine.EEditFlag.New_Edited, V521Common.CEnumDefine.EEditFlag.Edited
+                            Case V521Common.CEnumDefine.EEditFlag.Appended, V521Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve copyIndexes(copyCount)
                                 copyIndexes(copyCount) = i
                                 copyCount = copyCount + 1
@@ -62,7 +62,7 @@ Namespace V401toV521.UserAuth
                     If copyCount > 0 Then
                         For Each dataItem As V401UA.CTrackInfo In sourceList
                             Select Case dataItem.EditFlag
-                                Case V401Common.CEnumDefine.EEditFlag.New_Added, V401Common.CEnumDefine.EEditFlag.Edited, V401Common.CEnumDefine.EEditFlag.Deleted
+                                Case V401Common.CEnumDefine.EEditFlag.Appended, V401Common.CEnumDefine.EEditFlag.Modified, V401Common.CEnumDefine.EEditFlag.Deleted
                                     ' The n-th added, edited or deleted source entry is written
                                     ' into the n-th collected destination slot. Entries are paired
                                     ' by order, not by TrackID.

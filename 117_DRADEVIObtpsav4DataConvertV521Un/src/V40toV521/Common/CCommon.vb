@@ -11,20 +11,20 @@ Namespace V40toV521.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
             Dim obj As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.All_Delete
-                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.All_Delete
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.All_Initilize
-                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.All_Initilize
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Create
-                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.All_Set
-                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.All_Set
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
-                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    obj = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return obj
         End Function

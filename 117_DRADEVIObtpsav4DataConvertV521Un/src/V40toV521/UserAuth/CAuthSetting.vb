@@ -386,8 +386,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
         ' Only All_Initilize changes, to Create. Every other edit flag is left as it is.
         Select Case enmEditFlag
-            Case CEnumDefine.EEditFlag.All_Initilize
-                enmEditFlag = CEnumDefine.EEditFlag.Create
+            Case CEnumDefine.EEditFlag.Registered
+                enmEditFlag = CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
     '20080915 IF要素の追加 End

@@ -21,20 +21,20 @@ Namespace V41toV521.Common
                 ' Each V41 edit flag maps to the V521 member of the same name. A value not listed
                 ' leaves the function without a Return, so the result is the enum's default (0)
                 ' and no error is raised.
-                Case V41.Device.Common.CEnumDefine.EEditFlag.All
-                    Return V521.Device.Common.CEnumDefine.EEditFlag.All
-                Case V41.Device.Common.CEnumDefine.EEditFlag.Current
-                    Return V521.Device.Common.CEnumDefine.EEditFlag.Current
-                Case V41.Device.Common.CEnumDefine.EEditFlag.Model
-                    Return V521.Device.Common.CEnumDefine.EEditFlag.Model
-                Case V41.Device.Common.CEnumDefine.EEditFlag.Product
-                    Return V521.Device.Common.CEnumDefine.EEditFlag.Product
-                Case V41.Device.Common.CEnumDefine.EEditFlag.More
-                    Return V521.Device.Common.CEnumDefine.EEditFlag.More
-                Case V41.Device.Common.CEnumDefine.EEditFlag.Less
-                    Return V521.Device.Common.CEnumDefine.EEditFlag.Less
-                Case V41.Device.Common.CEnumDefine.EEditFlag.Complex
-                    Return V521.Device.Common.CEnumDefine.EEditFlag.Complex
+                Case V41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
 

@@ -35,7 +35,7 @@ Public Class CTrack
                 ' order, starting at intStartIndex.
                 For idx = intStartIndex To .Count - 1
                     Select Case .Item(idx).EditFlag
-                        Case KP.EEditFlag.Add, KP.EEditFlag.Modify
+                        Case KP.EEditFlag.Appended, KP.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -49,9 +49,9 @@ Public Class CTrack
                     ' entry, the second overwrites the second, and so on.
                     For Each itm In sourceList
                         Select Case itm.EditFlag
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select

@@ -14,20 +14,20 @@ Namespace V421toV521.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As src.Common.CEnumDefine.EEditFlag) As dst.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case src.Common.CEnumDefine.EEditFlag.Add
-                    Return dst.Common.CEnumDefine.EEditFlag.Add
-                Case src.Common.CEnumDefine.EEditFlag.Copy
-                    Return dst.Common.CEnumDefine.EEditFlag.Copy
-                Case src.Common.CEnumDefine.EEditFlag.Delete
-                    Return dst.Common.CEnumDefine.EEditFlag.Delete
-                Case src.Common.CEnumDefine.EEditFlag.Edit
-                    Return dst.Common.CEnumDefine.EEditFlag.Edit
-                Case src.Common.CEnumDefine.EEditFlag.Move
-                    Return dst.Common.CEnumDefine.EEditFlag.Move
-                Case src.Common.CEnumDefine.EEditFlag.ReplaceAdd
-                    Return dst.Common.CEnumDefine.EEditFlag.ReplaceAdd
-                Case src.Common.CEnumDefine.EEditFlag.Rotate
-                    Return dst.Common.CEnumDefine.EEditFlag.Rotate
+                Case src.Common.CEnumDefine.EEditFlag.Modified
+                    Return dst.Common.CEnumDefine.EEditFlag.Modified
+                Case src.Common.CEnumDefine.EEditFlag.Appended
+                    Return dst.Common.CEnumDefine.EEditFlag.Appended
+                Case src.Common.CEnumDefine.EEditFlag.Deleted
+                    Return dst.Common.CEnumDefine.EEditFlag.Deleted
+                Case src.Common.CEnumDefine.EEditFlag.Registered
+                    Return dst.Common.CEnumDefine.EEditFlag.Registered
+                Case src.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return dst.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case src.Common.CEnumDefine.EEditFlag.OnError
+                    Return dst.Common.CEnumDefine.EEditFlag.OnError
+                Case src.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return dst.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -59,8 +59,8 @@ Public Class CTrack
                 ' ascending index order.
                 For intCount As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intCount).EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Overwrite _
-                            , DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AddOverwrite
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified _
+                            , DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -76,9 +76,9 @@ Public Class CTrack
                     ' indexed past its end.
                     For Each trackinfo As DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                         Select Case trackinfo.EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add _
-                                , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.AddOverwrite _
-                                , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotChanged
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The item is converted in place into the existing destination
                                 ' object. The return value is not needed.
                                 ConvertItem(trackinfo, .Item(aryPointList(intSourceCount)), IsMonochrome)

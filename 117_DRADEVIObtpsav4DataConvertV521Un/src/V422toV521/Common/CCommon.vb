@@ -21,29 +21,34 @@ Namespace V422toV521.Common
             Dim ReturnEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Normal
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Normal
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UpdateKey
-                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateKey
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Insert
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
+                    ReturnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
                 Case Else
 
             End Select

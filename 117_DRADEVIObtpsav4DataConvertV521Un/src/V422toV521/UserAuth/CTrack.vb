@@ -40,8 +40,8 @@ Namespace V422toV521.UserAuth
                     ' Delete, Update at 3 to 6 gives slots 3, 5 and 6.
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(i).EditFlag
-                            Case KoanFWV521.Device.Common.CEnumDefine.EEditFlag.Update, _
-                            KoanFWV521.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case KoanFWV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            KoanFWV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve DeleteList(j)
                                 DeleteList(j) = i
                                 j = j + 1
@@ -55,9 +55,9 @@ Namespace V422toV521.UserAuth
                         ' past its end.
                         For Each TrackInfo As KoanFW.Device.UserAuth.CTrackInfo In sourceList
                             Select Case TrackInfo.EditFlag
-                                Case KoanFW.Device.Common.CEnumDefine.EEditFlag.Create, _
-                                KoanFW.Device.Common.CEnumDefine.EEditFlag.None, _
-                                KoanFW.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case KoanFW.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                KoanFW.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                KoanFW.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot object is changed in place, so the return value is
                                     ' not needed.
                                     ConvertItem(TrackInfo, .Item(DeleteList(MoveItemCount)), IsMonochrome)

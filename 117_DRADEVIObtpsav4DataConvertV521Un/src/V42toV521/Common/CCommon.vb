@@ -15,20 +15,20 @@ Public Class CCommon
         Dim _EditFlag521 As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case V42.Device.Common.CEnumDefine.EEditFlag.Additional
-                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.Additional
-            Case V42.Device.Common.CEnumDefine.EEditFlag.AllInitialized
-                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.AllInitialized
-            Case V42.Device.Common.CEnumDefine.EEditFlag.Value
-                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.Value
-            Case V42.Device.Common.CEnumDefine.EEditFlag.Identification
-                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.Identification
-            Case V42.Device.Common.CEnumDefine.EEditFlag.Initialized
-                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.Initialized
-            Case V42.Device.Common.CEnumDefine.EEditFlag.DestnationNos
-                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.DestnationNos
-            Case V42.Device.Common.CEnumDefine.EEditFlag.DestnationNosAuth
-                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.DestnationNosAuth
+            Case V42.Device.Common.CEnumDefine.EEditFlag.Modified
+                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V42.Device.Common.CEnumDefine.EEditFlag.Appended
+                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V42.Device.Common.CEnumDefine.EEditFlag.Registered
+                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V42.Device.Common.CEnumDefine.EEditFlag.OnError
+                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                _EditFlag521 = V521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return _EditFlag521

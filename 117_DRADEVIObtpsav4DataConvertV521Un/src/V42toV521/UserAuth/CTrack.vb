@@ -60,9 +60,9 @@ Namespace V42toV521.UserAuth
             If intStartIndex < (destList.Count - 1) Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add_
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                             '追加
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update_
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                             '更新 Break
                         Case Else
                             ' Entries with any other flag are not reserved, so they are never
@@ -85,9 +85,9 @@ Namespace V42toV521.UserAuth
                             ' reserved slot, while other flags are skipped and use no slot. These
                             ' entries must not outnumber the reserved slots, or
                             ' intReserveIndex(intCnt) throws IndexOutOfRangeException.
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update_, _
-                                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add_, _
-                                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NoChange_
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '更新・変更 Move
                                 ConvertItem(srcInfo, destList(intReserveIndex(intCnt)), IsMonochrome)
                                 ' The count of written entries is also the position of the next

@@ -9,20 +9,20 @@ Namespace V50toV521.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As V50Common.CEnumDefine.EEditFlag) As V521Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V50Common.CEnumDefine.EEditFlag.APPEND
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.APPEND
-                Case V50Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case V50Common.CEnumDefine.EEditFlag.EDIT_CONTINUE
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDIT_CONTINUE
-                Case V50Common.CEnumDefine.EEditFlag.EDIT_START
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDIT_START
-                Case V50Common.CEnumDefine.EEditFlag.EDIT_START_END
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDIT_START_END
-                Case V50Common.CEnumDefine.EEditFlag.EDIT_END
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EDIT_END
-                Case V50Common.CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NONE
+                Case V50Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V50Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V50Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V50Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V50Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V50Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V50Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

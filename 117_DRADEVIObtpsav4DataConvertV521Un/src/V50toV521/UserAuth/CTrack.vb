@@ -41,8 +41,8 @@ Namespace V50toV521.UserAuth
 				'書き込みOK・NGリスト作成
 				For i = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
-						Case DestDeviceCommon.CEnumDefine.EEditFlag.Add,
-								 DestDeviceCommon.CEnumDefine.EEditFlag.Update
+						Case DestDeviceCommon.CEnumDefine.EEditFlag.Appended,
+								 DestDeviceCommon.CEnumDefine.EEditFlag.Modified
 
 						Case Else
 							Continue For
@@ -57,9 +57,9 @@ Namespace V50toV521.UserAuth
 				If cnt > 0 Then
 					For Each source As V50UserAuth.CTrackInfo In sourceList
 						Select Case source.EditFlag
-							Case DeviceCommon.CEnumDefine.EEditFlag.Original,
-									 DeviceCommon.CEnumDefine.EEditFlag.Delete,
-									 DeviceCommon.CEnumDefine.EEditFlag.Update
+							Case DeviceCommon.CEnumDefine.EEditFlag.Registered,
+									 DeviceCommon.CEnumDefine.EEditFlag.Deleted,
+									 DeviceCommon.CEnumDefine.EEditFlag.Modified
 
 								' Source and destination are paired by position: the nth source
 								' flagged Original, Delete or Update overwrites the nth collected

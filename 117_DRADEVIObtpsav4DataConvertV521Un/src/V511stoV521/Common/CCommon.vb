@@ -8,20 +8,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
         Dim numFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Internal
-                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Internal
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.InternalTemporary
-                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.InternalTemporary
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.AllForceTemporary
-                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AllForceTemporary
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UnknownForceTemporary
-                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UnknownForceTemporary
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.TemporaryOnly
-                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.TemporaryOnly
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UnknownTemporaryOnly
-                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UnknownTemporaryOnly
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.All
-                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.All
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                numFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return numFlag
     End Function

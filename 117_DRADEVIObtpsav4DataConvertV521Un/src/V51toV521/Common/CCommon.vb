@@ -9,20 +9,20 @@ Public Class CCommon
         ' below.
         Dim objReturn As DataObjectV521.Device.Common.CEnumDefine.EEditFlag = Nothing
         Select Case objEditFlag
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Get
-                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Get
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Put
-                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Put
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update
-                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UpdateCollection
-                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateCollection
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                objReturn = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return objReturn
 

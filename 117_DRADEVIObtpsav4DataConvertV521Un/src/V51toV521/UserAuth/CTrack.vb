@@ -41,7 +41,7 @@ Namespace V51toV521.UserAuth
                     ' slots.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V521Common.CEnumDefine.EEditFlag.Add, V521Common.CEnumDefine.EEditFlag.EditReplace
+                            Case V521Common.CEnumDefine.EEditFlag.Appended, V521Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrIndex(count)
                                 arrIndex(count) = i
                                 count = count + 1
@@ -54,7 +54,7 @@ Namespace V51toV521.UserAuth
                         ' arrIndex(result) is read past its end.
                         For Each source As V51UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
-                                Case V51Common.CEnumDefine.EEditFlag.DeleteAdd, V51Common.CEnumDefine.EEditFlag.EditAdd, V51Common.CEnumDefine.EEditFlag.Unchanged
+                                Case V51Common.CEnumDefine.EEditFlag.Deleted, V51Common.CEnumDefine.EEditFlag.Modified, V51Common.CEnumDefine.EEditFlag.Registered
                                     ' The return value is not needed because the existing
                                     ' destination object is changed in place.
                                     ConvertItem(source, .Item(arrIndex(result)), IsMonochrome)

@@ -47,7 +47,7 @@ Namespace V51toV521.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intDestCnt As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intDestCnt).EditFlag
-                            Case v521.Device.Common.CEnumDefine.EEditFlag.Add, v521.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v521.Device.Common.CEnumDefine.EEditFlag.Appended, v521.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve indexList(intEditIndex)
                                 indexList(intEditIndex) = intDestCnt
                                 intEditIndex += 1
@@ -63,7 +63,7 @@ Namespace V51toV521.UserAuth
                         ' and the source may not hold more flagged items than were collected.
                         For Each srcItem As v51.Device.UserAuth.CUserInfo In sourceList
                             Select Case srcItem.EditFlag
-                                Case v51.Device.Common.CEnumDefine.EEditFlag.Add, v51.Device.Common.CEnumDefine.EEditFlag.Delete, v51.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case v51.Device.Common.CEnumDefine.EEditFlag.Appended, v51.Device.Common.CEnumDefine.EEditFlag.Deleted, v51.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(srcItem, .Item(indexList(intConvertNum)), oAppOption, IsMonochrome)
                                     intConvertNum += 1
 

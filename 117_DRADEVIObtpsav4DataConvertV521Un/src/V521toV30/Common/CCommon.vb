@@ -16,27 +16,20 @@ Namespace V521toV30.Common
             ' through, and the function then returns the V30 enum's default value, zero. Any new
             ' V521 flag needs a case here.
             Select Case objEditFlag
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AddReplace
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddReplace
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Non
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Non
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Replace
-
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

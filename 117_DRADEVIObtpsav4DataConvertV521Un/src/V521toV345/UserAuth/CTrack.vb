@@ -44,8 +44,8 @@ Namespace V521toV345.UserAuth
                         ' Only Add and Modify entries at or after intStartIndex become targets,
                         ' and their indexes are kept in list order.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve tmp(j)
                                 tmp(j) = i
                                 j += 1
@@ -59,9 +59,9 @@ Namespace V521toV345.UserAuth
                         ' slots.
                         For Each source As DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.All
+                                Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(source, destList(tmp(k)))
                                     k += 1
                             End Select

@@ -54,8 +54,8 @@ Namespace V521toV421.Address
                 ' give indexList {1, 3}.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -77,9 +77,9 @@ Namespace V521toV421.Address
             ' exceed listCount, because indexList has no element beyond listCount - 1.
             For Each Abbrinfo In sourceList
                 Select Case Abbrinfo.EditFlag
-                    Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None, _
-                         DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                         If IsEnableSendMode(Abbrinfo) Then
                             ' The slot entry is not Nothing because its EditFlag was read above,
                             ' so ConvertItem overwrites its fields rather than allocating a new
@@ -104,9 +104,9 @@ Namespace V521toV421.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV521.Device.Address.CAbbr) As Boolean
             '対応していない送信モードのデータは移行対象外とする
             Select Case source.WhatIsMySendMode
-                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.Folder, _
+                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DataObjectV521.Device.Common.CEnumDefine.SendModeType.IPAddressFax, _
-                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.Null
+                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                     'データ仕様上存在しない送信モードなので除外
                 Case Else

@@ -60,7 +60,7 @@ Namespace V521toV421.UserAuth
                         ' Collects, in order, the indexes of destination items flagged Add or
                         ' Update. These are the slots that later receive source data.
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -78,7 +78,7 @@ Namespace V521toV421.UserAuth
                         ' than collected slots, or the index into arrList goes out of range.
                         For Each itemSource In sourceList
                             Select Case itemSource.EditFlag
-                                Case EEditFlag5.Delete, EEditFlag5.None, EEditFlag5.Update
+                                Case EEditFlag5.Deleted, EEditFlag5.Registered, EEditFlag5.Modified
                                     ConvertItem(itemSource, .Item(arrList(intCount)))
                                     intCount += 1
                                 Case Else

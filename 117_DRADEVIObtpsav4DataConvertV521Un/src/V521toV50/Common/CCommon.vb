@@ -16,20 +16,20 @@ Namespace V521toV50.Common
             Dim objResult As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edit
-                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Register
-                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Register
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Operation
-                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Operation
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Move
-                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Move
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objResult = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objResult
         End Function

@@ -21,13 +21,20 @@ Public Class CCommon
         ' Each listed flag maps to itself. Any other value falls out of the Select without a
         ' Return, and the function then gives the enum's default value.
         Select Case objEditFlag
-            Case V52.Device.Common.CEnumDefine.EEditFlag.NEW : Return V52.Device.Common.CEnumDefine.EEditFlag.NEW
-            Case V52.Device.Common.CEnumDefine.EEditFlag.Normal : Return V52.Device.Common.CEnumDefine.EEditFlag.Normal
-            Case V52.Device.Common.CEnumDefine.EEditFlag.EDIT : Return V52.Device.Common.CEnumDefine.EEditFlag.EDIT
-            Case V52.Device.Common.CEnumDefine.EEditFlag.DELETE : Return V52.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case V52.Device.Common.CEnumDefine.EEditFlag.ASSIGN : Return V52.Device.Common.CEnumDefine.EEditFlag.ASSIGN
-            Case V52.Device.Common.CEnumDefine.EEditFlag.CANCEL : Return V52.Device.Common.CEnumDefine.EEditFlag.CANCEL
-            Case V52.Device.Common.CEnumDefine.EEditFlag.UNASSIGN : Return V52.Device.Common.CEnumDefine.EEditFlag.UNASSIGN
+            Case V52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V52.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V52.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V52.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V52.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V52.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V52.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 #End Region

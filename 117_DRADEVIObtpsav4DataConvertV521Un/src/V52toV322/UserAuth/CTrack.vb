@@ -41,8 +41,8 @@ Namespace V52toV322.UserAuth
                         ' Only Delete and Empty slots are reusable. Their empty Case branches fall
                         ' through to the recording below, and every other flag skips the slot.
                         Select Case .Item(intListCounter).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case Device.Common.CEnumDefine.EEditFlag.Empty
+                            Case Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             Case Else
                                 Continue For
                         End Select
@@ -61,9 +61,9 @@ Namespace V52toV322.UserAuth
                             Select Case sourceItem.EditFlag
                                 ' Only these source items are written. Delete and Empty sources
                                 ' use no slot, so qualifying sources fill the free slots in order.
-                                Case Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                     Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     Device.Common.CEnumDefine.EEditFlag.Create
+                                Case Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     Device.Common.CEnumDefine.EEditFlag.Appended
                                     'Source Data がUpdateもしくはCreate時はdestの定義フィールドのみを変更する
                                     ConvertItem(sourceItem, .Item(editDestList(intDestCounter)))
                                     intDestCounter = intDestCounter + 1

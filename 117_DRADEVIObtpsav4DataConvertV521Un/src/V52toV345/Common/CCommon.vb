@@ -14,20 +14,20 @@ Namespace V52toV345.Common
 
 			Dim retEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NEW
-					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NEW
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.MODIFIED
-					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.MODIFIED
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETED
-					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DELETED
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NEW_DELETED
-					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NEW_DELETED
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ORIGINAL
-					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ORIGINAL
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NOTHING
-					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NOTHING
-				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NEW_MODIFIED
-					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NEW_MODIFIED
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					retEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 			Return retEditFlag

@@ -47,7 +47,7 @@ Public Class CTrack
                     ' Only entries flagged Update or Delete from intStartIndex onward are
                     ' collected as slots to refill. All other entries keep their data.
                     Select Case .Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve ary(intCount)
                             ary(intCount) = i
                             intCount = intCount + 1
@@ -65,10 +65,10 @@ Public Class CTrack
                         ' the next collected slot in order, so the j-th such source overwrites the
                         ' entry at index ary(j).
                         Select Case source.EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Nothing, CEnumDefine.EEditFlag.Update
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
                                 ConvertItem(source, .Item(ary(j)))
                                 j = j + 1
-                            Case CEnumDefine.EEditFlag.Delete
+                            Case CEnumDefine.EEditFlag.Deleted
                         End Select
 
                     Next

@@ -16,23 +16,23 @@ Public Class CCommon
 
         ' Fallback result for values that match no Case.
         Dim retFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag = _
-                               DataObjectV521.Device.Common.CEnumDefine.EEditFlag.No_Edit
+                               DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
 
         Select Case objEditFlag
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.No_Edit
-                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.No_Edit
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edited
-                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edited
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                 retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Stand_By
-                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Stand_By
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Error
-                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Error
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                retFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return retFlag

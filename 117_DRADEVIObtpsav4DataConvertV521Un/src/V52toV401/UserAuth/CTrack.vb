@@ -53,7 +53,7 @@ Namespace V52toV401.UserAuth
                         ' Only items flagged Additional or Deleted count as free slots; every
                         ' other flag skips to the next index.
                         Select Case destList(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Additional
+                            Case CEnumDefine.EEditFlag.Appended
                             Case CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
@@ -75,7 +75,7 @@ Namespace V52toV401.UserAuth
                             Select Case sourceTrackInfo.EditFlag
                                 ' Only sources flagged None, Added or Edited are written; any
                                 ' other source is skipped and uses up no free slot.
-                                Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Added, CEnumDefine.EEditFlag.Edited
+                                Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                     ' The chosen dest item is overwritten in place, so free slots
                                     ' fill in index order.
                                     ConvertItem(sourceTrackInfo, destList(intTempArray(intTempArrayIndex)))

@@ -12,20 +12,20 @@ Namespace V52toV421.Common
             ' its zero value. New flags must be added here to survive the conversion.
             Dim _returnEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag = Nothing
             Select Case objEditFlag
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_CREATE
-                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_CREATE
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_DO_NOT_USE
-                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_DO_NOT_USE
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_EDIT_DATA
-                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_EDIT_DATA
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_EDIT_KEY
-                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_EDIT_KEY
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_INIT
-                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_INIT
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_KEY_INIT
-                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_KEY_INIT
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_TEMP_SAVE
-                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FLG_UNITY_TEMP_SAVE
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    _returnEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return _returnEditFlag
 

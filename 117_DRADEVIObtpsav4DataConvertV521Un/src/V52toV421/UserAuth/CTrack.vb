@@ -43,7 +43,7 @@ Namespace V52toV421.UserAuth
                     '-- 変更元コレクションの中でModify/Delete(Modify)対象となるIndexを保持する
                     For intOriginalIndex = intStartIndex To (.Count - 1)
                         Select Case .Item(intOriginalIndex).EditFlag
-                            Case EEditFlag.Modify, EEditFlag.Delete_Modify
+                            Case EEditFlag.Modified, EEditFlag.Deleted
                                 ' The array grows by one slot per match, so its order follows
                                 ' destList order from intStartIndex upward.
                                 ReDim Preserve aryModifyIndex(intModifyIndex)
@@ -60,7 +60,7 @@ Namespace V52toV421.UserAuth
                             ' Delete_Modify are skipped and use no slot. There must be at least as
                             ' many collected slots as qualifying source items.
                             Select Case sourceItem.EditFlag
-                                Case EEditFlag.None, EEditFlag.Add, EEditFlag.Delete
+                                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Deleted
                                     ' The return value is ignored because the existing destList
                                     ' item is overwritten in place. No item is added to or removed
                                     ' from destList.

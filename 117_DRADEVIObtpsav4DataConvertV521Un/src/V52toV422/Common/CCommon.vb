@@ -25,20 +25,20 @@ Namespace V52toV422.Common
             ' instead.
             Dim objEdtFlag As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.EDIT_NONE
-                    objEdtFlag = CEnumDefine.EEditFlag.EDIT_NONE
-                Case CEnumDefine.EEditFlag.EDIT_ADD
-                    objEdtFlag = CEnumDefine.EEditFlag.EDIT_ADD
-                Case CEnumDefine.EEditFlag.EDIT_UPD
-                    objEdtFlag = CEnumDefine.EEditFlag.EDIT_UPD
-                Case CEnumDefine.EEditFlag.EDIT_DEL
-                    objEdtFlag = CEnumDefine.EEditFlag.EDIT_DEL
-                Case CEnumDefine.EEditFlag.EDIT_GETNEW
-                    objEdtFlag = CEnumDefine.EEditFlag.EDIT_GETNEW
-                Case CEnumDefine.EEditFlag.EDIT_SETNEW
-                    objEdtFlag = CEnumDefine.EEditFlag.EDIT_SETNEW
-                Case CEnumDefine.EEditFlag.EDIT_USERLISTSET
-                    objEdtFlag = CEnumDefine.EEditFlag.EDIT_USERLISTSET
+                Case CEnumDefine.EEditFlag.Modified
+                    objEdtFlag = CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    objEdtFlag = CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    objEdtFlag = CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    objEdtFlag = CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    objEdtFlag = CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    objEdtFlag = CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objEdtFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objEdtFlag

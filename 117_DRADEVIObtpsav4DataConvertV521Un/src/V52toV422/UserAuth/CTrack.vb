@@ -34,7 +34,7 @@ Public Class CTrack
                 ' list order.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.ADD, CEnumDefine.EEditFlag.NONE
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -50,7 +50,7 @@ Public Class CTrack
                     ' end.
                     For Each sourceItem As CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case CEnumDefine.EEditFlag.NOCHANGE, CEnumDefine.EEditFlag.UPDATE, CEnumDefine.EEditFlag.DELETE
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(sourceItem, .Item(destIndex(destCount)))
                                 destCount += 1
                         End Select

@@ -13,23 +13,20 @@ Public Class CCommon
         Dim retEditFlag As EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete '削除
-                retEditFlag = EEditFlag.Delete 'レ点なし
-
-            Case EEditFlag.None
-                retEditFlag = EEditFlag.None '処理しない
-            Case EEditFlag.Add '新規作成
-                retEditFlag = EEditFlag.Add 'レ点あり
-            Case EEditFlag.Update '変更
-                retEditFlag = EEditFlag.Update 'レ点あり
-
-            Case EEditFlag.PrintAllData
-                retEditFlag = EEditFlag.PrintAllData
-            Case EEditFlag.PrintMEAPData
-                retEditFlag = EEditFlag.PrintMEAPData
-
-            Case EEditFlag.Name
-                retEditFlag = EEditFlag.Name 'レ点は常に 'レ'(前面有り)
+            Case EEditFlag.Modified
+                retEditFlag = EEditFlag.Modified
+            Case EEditFlag.Appended
+                retEditFlag = EEditFlag.Appended
+            Case EEditFlag.Deleted
+                retEditFlag = EEditFlag.Deleted
+            Case EEditFlag.Registered
+                retEditFlag = EEditFlag.Registered
+            Case EEditFlag.NotRegistered
+                retEditFlag = EEditFlag.NotRegistered
+            Case EEditFlag.OnError
+                retEditFlag = EEditFlag.OnError
+            Case EEditFlag.OnErrorDuplicate
+                retEditFlag = EEditFlag.OnErrorDuplicate
         End Select
 
         Return retEditFlag

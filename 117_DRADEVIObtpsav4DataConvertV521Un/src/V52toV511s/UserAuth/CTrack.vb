@@ -81,8 +81,8 @@ Namespace V52toV511s.UserAuth
 					For index = intStartIndex To .Count - 1
 						' Only Normal or Move slots may be overwritten. Slots already carrying
 						' Add, Modify or Delete are kept.
-						If .Item(index).EditFlag <> CEnumDefine.EEditFlag.Normal AndAlso _
-						   .Item(index).EditFlag <> CEnumDefine.EEditFlag.Move Then
+						If .Item(index).EditFlag <> CEnumDefine.EEditFlag.Registered AndAlso _
+						   .Item(index).EditFlag <> CEnumDefine.EEditFlag.Registered Then
 
 							Continue For
 
@@ -109,7 +109,7 @@ Namespace V52toV511s.UserAuth
 							Select Case itme.EditFlag
 
 								' Normal or Move source items are not written and use up no slot.
-								Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.Delete
+								Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
 									' The slot object is updated in place and the return value is
 									' not needed. Its TrackSetting is replaced, and its
 									' TrackCounter is replaced only when the source has one.

@@ -14,26 +14,26 @@ Namespace V52toV512s.Common
 			' its default, the enum's zero value, so it is never passed through unchanged.
 			Dim RetEditFlag As CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case CEnumDefine.EEditFlag.Move
-					RetEditFlag = CEnumDefine.EEditFlag.Move
+				Case CEnumDefine.EEditFlag.Modified
+					RetEditFlag = CEnumDefine.EEditFlag.Modified
 					Exit Select
-				Case CEnumDefine.EEditFlag.None
-					RetEditFlag = CEnumDefine.EEditFlag.None
+				Case CEnumDefine.EEditFlag.Appended
+					RetEditFlag = CEnumDefine.EEditFlag.Appended
 					Exit Select
-				Case CEnumDefine.EEditFlag.Add
-					RetEditFlag = CEnumDefine.EEditFlag.Add
+				Case CEnumDefine.EEditFlag.Deleted
+					RetEditFlag = CEnumDefine.EEditFlag.Deleted
 					Exit Select
-				Case CEnumDefine.EEditFlag.Edit
-					RetEditFlag = CEnumDefine.EEditFlag.Edit
+				Case CEnumDefine.EEditFlag.Registered
+					RetEditFlag = CEnumDefine.EEditFlag.Registered
 					Exit Select
-				Case CEnumDefine.EEditFlag.Delete
-					RetEditFlag = CEnumDefine.EEditFlag.Delete
+				Case CEnumDefine.EEditFlag.NotRegistered
+					RetEditFlag = CEnumDefine.EEditFlag.NotRegistered
 					Exit Select
-				Case CEnumDefine.EEditFlag.DeleteSet
-					RetEditFlag = CEnumDefine.EEditFlag.DeleteSet
+				Case CEnumDefine.EEditFlag.OnError
+					RetEditFlag = CEnumDefine.EEditFlag.OnError
 					Exit Select
-				Case CEnumDefine.EEditFlag.ExtraRead
-					RetEditFlag = CEnumDefine.EEditFlag.ExtraRead
+				Case CEnumDefine.EEditFlag.OnErrorDuplicate
+					RetEditFlag = CEnumDefine.EEditFlag.OnErrorDuplicate
 					Exit Select
 			End Select
 			Return RetEditFlag

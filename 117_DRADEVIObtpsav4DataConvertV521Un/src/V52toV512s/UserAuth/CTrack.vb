@@ -56,7 +56,7 @@ Public Class CTrack
                     ' Collects, in order, the positions of Update or Add entries from
                     ' intStartIndex on; these are the slots that get refilled.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve idx(c)
                             idx(c) = i
                             c = c + 1
@@ -68,7 +68,7 @@ Public Class CTrack
                     ' of range.
                     For Each source As DataObjectV521.Device.UserAuth.CTrackInfo In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(source, .Item(idx(j)))
                                 j = j + 1
                         End Select

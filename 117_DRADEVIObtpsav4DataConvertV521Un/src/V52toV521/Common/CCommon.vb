@@ -13,26 +13,26 @@ Namespace V52toV521.Common
             ' A source value with no matching Case leaves objResult unassigned, so the V521 member
             ' whose underlying value is 0 is returned and no error is raised.
             Select Case objEditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Creating
-                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Creating
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Updating
-                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Updating
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleting
-                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleting
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.DeletingError
-                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.DeletingError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UpdateDeniedError
-                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdateDeniedError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UpdatingError
-                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.UpdatingError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    objResult = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
             End Select
 

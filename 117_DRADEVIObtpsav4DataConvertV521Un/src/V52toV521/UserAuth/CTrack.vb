@@ -60,12 +60,12 @@ Namespace V52toV521.UserAuth
                     ' example, with intStartIndex 2 and flags eNone, (other), eModify at 2, 3 and
                     ' 4, ary_Index becomes {2, 4}.
                     Select Case destList.Item(intCount).EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eModify
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                             '新規データが存在した場合
                             ReDim Preserve ary_Index(DESTATA_BASE)
                             ary_Index(DESTATA_BASE) = intCount
                             DESTATA_BASE += 1
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eNone
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                             '更新データが存在した場合
                             ReDim Preserve ary_Index(DESTATA_BASE)
                             ary_Index(DESTATA_BASE) = intCount
@@ -82,11 +82,11 @@ Namespace V52toV521.UserAuth
                         ' entry 4. The existing object is updated in place, so the return value of
                         ' ConvertItem is not needed.
                         Select Case infoItem.EditFlag
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eNew
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '新規データの場合は何もしない
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eModify, _
-                                DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eNone, _
-                                DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '修正・無し・削除だった場合、データを上書き
                                 ConvertItem(infoItem, destList.Item(ary_Index(j)), IsMonochrome)
                                 j += 1

@@ -1,0 +1,29 @@
+Namespace V521toV31.Address
+    ''' <summary>
+    ''' V5.2.1の短縮宛先をV3.1へ変換する（V5.3を経由する）
+    ''' </summary>
+    Public Class CAbbr
+
+        ''' <summary>
+        ''' 短縮宛先のコレクションを作成する
+        ''' </summary>
+        Public Shared Function CreateCollection(ByVal sourceList As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbrCollection) As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbrCollection
+            Return DRADEVIO.bt.psa.v4.DataConvertV53.UnityToUnity.V53toV31.Address.CAbbr.CreateCollection(V521toV53.Address.CAbbr.CreateCollection(sourceList))
+        End Function
+
+        ''' <summary>
+        ''' 短縮宛先をコピーする
+        ''' </summary>
+        Public Shared Function ConvertItem(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbr, ByRef dest As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbr) As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbr
+            Return DRADEVIO.bt.psa.v4.DataConvertV53.UnityToUnity.V53toV31.Address.CAbbr.ConvertItem(V521toV53.Address.CAbbr.ConvertItem(source, Nothing), dest)
+        End Function
+
+        ''' <summary>
+        ''' 短縮宛先のコレクションを変換する
+        ''' </summary>
+        Public Shared Function Convert(ByVal sourceList As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbrCollection) As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbrCollection
+            Return DRADEVIO.bt.psa.v4.DataConvertV53.UnityToUnity.V53toV31.Address.CAbbr.Convert(V521toV53.Address.CAbbr.Convert(sourceList))
+        End Function
+
+    End Class
+End Namespace
