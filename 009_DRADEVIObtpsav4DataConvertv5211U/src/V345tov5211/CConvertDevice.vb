@@ -10,8 +10,8 @@ Namespace V345tov5211
         ''' Copies only the device identity fields into a new object. The source must not be
         ''' Nothing.
         ''' </summary>
-        Public Shared Function Devicetov5211(ByVal _Device As DataObjectV345.CDevice) As Device.CDevice
-            Dim Dest As New Device.CDevice
+        Public Shared Function Devicetov5211(ByVal _Device As DataObjectV345.CDevice) As DataObjectV5211.CDevice
+            Dim Dest As New DataObjectV5211.CDevice
             Dest.FWVersion = _Device.FWVersion
             Dest.HostAddress = _Device.HostAddress
             Dest.MacAddress = _Device.MacAddress

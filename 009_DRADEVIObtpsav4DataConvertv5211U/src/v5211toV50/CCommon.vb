@@ -48,7 +48,7 @@ Public Class CTrack
                         ' Only entries flagged None or Registed may be overwritten. Their indexes
                         ' are gathered in ascending order, so the earliest free slot is filled
                         ' first.
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registed
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve intCorrespondenceKeyList(intDataNum)
                             intCorrespondenceKeyList(intDataNum) = i
                             intDataNum += 1
@@ -64,7 +64,7 @@ Public Class CTrack
                             ' slots as eligible source items. For example, with free slots [1,3,4]
                             ' and source flags Update, (other), None, entries 1 and 3 are
                             ' overwritten and 2 is returned.
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registed, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is ignored because the existing entry is edited
                                 ' in place. Its TrackSetting is replaced by a new object, not
                                 ' edited. Its counters are replaced only when the source has
@@ -265,7 +265,7 @@ Namespace UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registed
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve intCorrespondenceKeyList(intDataNum)
                                 intCorrespondenceKeyList(intDataNum) = i
                                 intDataNum += 1
@@ -278,7 +278,7 @@ Namespace UserAuth
                                 ' Each source item flagged None, Registed or Update takes the next
                                 ' gathered slot, in order. Other flags are skipped. There must be
                                 ' at least as many free slots as eligible items.
-                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registed, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing entry is edited in place. Its AuthUserSetting
                                     ' is replaced by a new object, so its previous refer-licence
                                     ' data is dropped.

@@ -9,20 +9,20 @@ Public Class CCommon
     Public Overloads Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
         Dim _returnValue As CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.nochg
-                _returnValue = CEnumDefine.EEditFlag.nochg
-            Case CEnumDefine.EEditFlag.del
-                _returnValue = CEnumDefine.EEditFlag.del
-            Case CEnumDefine.EEditFlag.Add
-                _returnValue = CEnumDefine.EEditFlag.Add
-            Case CEnumDefine.EEditFlag.Chg
-                _returnValue = CEnumDefine.EEditFlag.Chg
-            Case CEnumDefine.EEditFlag.InLock
-                _returnValue = CEnumDefine.EEditFlag.InLock
-            Case CEnumDefine.EEditFlag.ForceDel
-                _returnValue = CEnumDefine.EEditFlag.ForceDel
-            Case CEnumDefine.EEditFlag.ChgAdd
-                _returnValue = CEnumDefine.EEditFlag.ChgAdd
+            Case CEnumDefine.EEditFlag.Modified
+                _returnValue = CEnumDefine.EEditFlag.Modified
+            Case CEnumDefine.EEditFlag.Appended
+                _returnValue = CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Deleted
+                _returnValue = CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Registered
+                _returnValue = CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.NotRegistered
+                _returnValue = CEnumDefine.EEditFlag.NotRegistered
+            Case CEnumDefine.EEditFlag.OnError
+                _returnValue = CEnumDefine.EEditFlag.OnError
+            Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                _returnValue = CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return _returnValue
     End Function

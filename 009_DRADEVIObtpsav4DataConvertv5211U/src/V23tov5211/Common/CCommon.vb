@@ -8,20 +8,20 @@ Namespace V23tov5211.Common
             Dim DataObjectVersion As CEnumDefine.EEditFlag
             Select Case objEditFlag
 
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-                    Return CEnumDefine.EEditFlag.OVERWRITE
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.INVALID
-                    Return CEnumDefine.EEditFlag.INVALID
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return CEnumDefine.EEditFlag.ADD
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NOTEDIT
-                    Return CEnumDefine.EEditFlag.NOTEDIT
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NOTEDIT_REGISTERED
-                    Return CEnumDefine.EEditFlag.NOTEDIT_REGISTERED
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NOTEDIT_UNREGISTERED
-                    Return CEnumDefine.EEditFlag.NOTEDIT_UNREGISTERED
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return CEnumDefine.EEditFlag.DELETE
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' Reached only for a value not listed above. DataObjectVersion is never assigned, so

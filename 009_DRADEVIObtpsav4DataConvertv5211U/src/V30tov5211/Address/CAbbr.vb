@@ -53,8 +53,8 @@ Namespace V30tov5211.Address
                 ' is Add or Changed. Only these slots are overwritten.
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Changed
+                        Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element for each matching slot.
                             ReDim Preserve intAddIndex(intAddCount)
                             intAddIndex(intAddCount) = intIndex
@@ -71,9 +71,9 @@ Namespace V30tov5211.Address
                     ' then stops before C and returns 2.
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Changed, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 If IsEnableSendMode(sourceItem) Then
                                     ' The slot is not Nothing, so ConvertItem writes into the
@@ -108,8 +108,8 @@ Namespace V30tov5211.Address
             ' excluded by both CreateCollection and MoveCollection.
             Select Case source.WhatIsMySendMode()
                 Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NONE, _
-                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.VirtualAbbreviationNumber, _
-                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.ApplicationAbbreviationNumber
+                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

@@ -306,8 +306,8 @@ Namespace V30tov5211.UserAuth
             ' writes the new value back after the call. Flags other than DeleteLogical are left
             ' unchanged.
             Dim eFlag As Device.Common.CEnumDefine.EEditFlag = enmEditFlag
-            If eFlag = Device.Common.CEnumDefine.EEditFlag.DeleteLogical Then
-                enmEditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+            If eFlag = Device.Common.CEnumDefine.EEditFlag.Deleted Then
+                enmEditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
             End If
         End Sub
     End Class

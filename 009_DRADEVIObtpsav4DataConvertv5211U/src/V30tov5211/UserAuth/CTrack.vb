@@ -63,7 +63,7 @@ Namespace V30tov5211.UserAuth
                         Select Case .Item(intLoopCount).EditFlag
                             ' Records, in order, the positions of deleted or logically deleted
                             ' entries so they can be reused for incoming entries.
-                            Case Device.Common.CEnumDefine.EEditFlag.Delete, Device.Common.CEnumDefine.EEditFlag.DeleteLogical
+                            Case Device.Common.CEnumDefine.EEditFlag.Deleted, Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ReDim Preserve arrDestIndex(intCount)
                                 arrDestIndex(intCount) = intLoopCount
@@ -83,7 +83,7 @@ Namespace V30tov5211.UserAuth
                         For Each source In sourceList
                             Select Case source.EditFlag
 
-                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Replace, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ' ConvertItem changes the existing item in place. Its dest is
                                     ' ByVal, but the object itself is shared, so the collection

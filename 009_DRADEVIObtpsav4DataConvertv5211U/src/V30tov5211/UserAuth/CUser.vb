@@ -58,7 +58,7 @@ Public Class CUser
                     ' is eEdit or eNone; other entries are never overwritten. Example: flags
                     ' [eNone, eNew, eEdit] from index 0 give slots {0, 2}.
                     Select Case .Item(I).EditFlag
-                        Case bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.eEdit, bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.eNone
+                        Case bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' ReDim Preserve grows the array by one per hit and keeps the slot
                             ' indices already recorded.
                             ReDim Preserve intEditIndex(intEditCount)
@@ -75,7 +75,7 @@ Public Class CUser
                     ' intEditIndex(index) throws.
                     For Each source As DataObjectV30.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
-                            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eEdit, bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eNone, bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eNew
+                            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'ポインタを設定する
                                 'DestがEditObjectの場合は処理を行わない。
                                 n = intEditIndex(index)

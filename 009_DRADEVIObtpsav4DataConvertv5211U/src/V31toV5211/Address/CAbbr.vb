@@ -65,8 +65,8 @@ Namespace V31tov5211.Address
                         ' example, with start 2 and flags EditItem, NoEdit, BeforeRead, EditItem
                         ' at 2 to 5, the table is {2, 4, 5}.
                         Select Case .Item(intIndex).EditFlag
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.EditItem, _
-                                 v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.BeforeRead
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one element per match, so its length always
                                 ' equals intUpdateSourceIndexTable_Len.
                                 ReDim Preserve intUpdateSourceIndexTable(intUpdateSourceIndexTable_Len)
@@ -86,9 +86,9 @@ Namespace V31tov5211.Address
                             ' up a slot.
                             Select Case recInfoTable.EditFlag
 
-                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddItem, _
-                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EditItem
+                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 送信方式判定
                                     If IsEnableSendMode(recInfoTable) = True Then
                                         ' The slot already holds an object, so ConvertItem
@@ -123,9 +123,9 @@ Namespace V31tov5211.Address
             ' Only these three send modes are excluded. Every other mode, including any added to
             ' the enumeration later, is converted.
             Select Case source.WhatIsMySendMode()
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.LocalPrintGateway, _
-                     v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.ProcessControlGatewayFTP, _
-                     v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.DirectFaxMode
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

@@ -9,20 +9,20 @@ Namespace V31tov5211.Common
 
 			' Maps each v31 edit state to the v5211 member of the same name.
 			Select Case objEditFlag
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Updated
-					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Updated
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
-					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
 				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
 					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Fixed
-					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Fixed
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Added
-					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Checked
-					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Checked
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddErr
-					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.AddErr
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+					Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
 				Case Else
 					' An unknown value becomes the enum's default, the member equal to zero,

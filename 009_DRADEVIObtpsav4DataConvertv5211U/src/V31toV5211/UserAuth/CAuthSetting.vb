@@ -206,8 +206,8 @@ Namespace V31tov5211.UserAuth
 			' Only Added changes, to Updated; every other state is left as it is. A property
 			' passed ByRef is written back after the call.
 			Select Case enmEditFlag
-				Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added
-					enmEditFlag = v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Updated
+				Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+					enmEditFlag = v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 				Case Else
 			End Select
 

@@ -53,11 +53,11 @@ Namespace V31tov5211.UserAuth
                         ' Records, in list order, the positions of entries marked INSERT or
                         ' UPDATE. Entries with any other flag are neither recorded nor changed.
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.INSERT
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve iIndex(shEditFlagCount)
                                 iIndex(shEditFlagCount) = i
                                 shEditFlagCount += 1
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve iIndex(shEditFlagCount)
                                 iIndex(shEditFlagCount) = i
                                 shEditFlagCount += 1
@@ -74,9 +74,9 @@ Namespace V31tov5211.UserAuth
                         ' positions, because iIndex is read at shCount.
                         For Each oSourceInstance As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CTrackInfo In sourceList
                             Select Case oSourceInstance.EditFlag
-                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INSERT, _
-                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(oSourceInstance, .Item(iIndex(shCount)))
                                     shCount += 1
                             End Select

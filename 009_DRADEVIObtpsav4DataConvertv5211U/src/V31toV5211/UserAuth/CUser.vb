@@ -55,11 +55,11 @@ Namespace V31tov5211.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.INSERT
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve iIndex(shEditFlagCount)
                                 iIndex(shEditFlagCount) = i
                                 shEditFlagCount += 1
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve iIndex(shEditFlagCount)
                                 iIndex(shEditFlagCount) = i
                                 shEditFlagCount += 1
@@ -71,9 +71,9 @@ Namespace V31tov5211.UserAuth
                     If shEditFlagCount > 0 Then
                         For Each oSourceInstance As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
                             Select Case oSourceInstance.EditFlag
-                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INSERT, _
-                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' There must be no more matching source entries than recorded
                                     ' destination positions, since iIndex is read at shCount.
                                     ConvertItem(oSourceInstance, .Item(iIndex(shCount)), oAppOption)

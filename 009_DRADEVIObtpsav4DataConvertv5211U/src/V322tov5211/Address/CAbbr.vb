@@ -70,9 +70,9 @@ Namespace V322tov5211.Address
 
             ' Only the TWAIN modes and NoMode are rejected; every other send mode is carried over.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.Network_TWAIN, _
-                    DataObjectV322.Device.Common.CEnumDefine.SendModeType.HDD_TWAIN, _
-                    DataObjectV322.Device.Common.CEnumDefine.SendModeType.NoMode
+                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     bIsEnable = False
                 Case Else
                     bIsEnable = True

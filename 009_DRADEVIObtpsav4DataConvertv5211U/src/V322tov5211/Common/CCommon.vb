@@ -7,20 +7,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag) _
     As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Entry
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Entry
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DataInvalid
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DataInvalid
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DelFrom
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DelFrom
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteQ
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DeleteQ
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EntryQ
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.EntryQ
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoProcess
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoProcess
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

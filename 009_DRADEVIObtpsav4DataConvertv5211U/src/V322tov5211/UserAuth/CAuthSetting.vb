@@ -244,8 +244,8 @@ Public Class CAuthSetting
         ' Only DeleteQ is changed, to Entry, and every other flag is left as it is. On a freshly
         ' built record this matters only if its constructor starts the flag at DeleteQ.
         Select Case enmEditFlag
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DeleteQ
-                enmEditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Entry
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
 
         End Select
 

@@ -58,9 +58,9 @@ Public Class CTrack
             ' skipped and left untouched.
             For index = intStartIndex To .Count - 1
                 Select Case .Item(index).EditFlag
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                         'スルー
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                         'スルー
                     Case Else
                         Continue For
@@ -80,9 +80,9 @@ Public Class CTrack
             Dim destItem As DataObjectV5211.Device.UserAuth.CTrackInfo
             For Each sourceItem As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
                 Select Case sourceItem.EditFlag
-                    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None _
-                        , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add _
-                        , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered _
+                        , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended _
+                        , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Source items flagged None, Add or Modify fill the collected slots in
                         ' order, so the n-th qualifying source item lands in indexList(n). The
                         ' return value is not needed because the existing slot object is changed

@@ -65,8 +65,8 @@ Namespace V322tov5211.UserAuth
                 If (intStartIndex < (.Count - 1)) Then
                     For idx = intStartIndex To (.Count - 1)
                         Select Case .Item(idx).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 '削除されていない項目のindexをsourceIdxListに保存する
                                 ReDim Preserve sourceIdxList(count)
@@ -83,9 +83,9 @@ Namespace V322tov5211.UserAuth
                     If (count > 0) Then
                         For Each sourceObj In sourceList
                             Select Case sourceObj.EditFlag
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Notification
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' Pairing is by position only: the n-th qualifying source
                                     ' record is written onto the n-th collected destination index.

@@ -65,7 +65,7 @@ Namespace V32tov5211.Address
                 For i = intStartIndex To destList.Count - 1
 
                     Select Case destList.Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Create, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                             'Ok
                         Case Else
                             Continue For
@@ -86,7 +86,7 @@ Namespace V32tov5211.Address
                     For Each element As DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbr In sourceList
 
                         Select Case element.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Create, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The nth qualifying source entry is written to slot
                                 ' localIndex(n). The qualifying source entries must not outnumber
@@ -126,8 +126,8 @@ Namespace V32tov5211.Address
 
             Select Case source.WhatIsMySendMode
 
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.FollowMeFaxMode, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.FollowMeScanToMeMode, _
-                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.FollowMeEcoPrintMode
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 Case Else
                     isEnable = True

@@ -20,20 +20,20 @@ Namespace V32tov5211.Common
             ' Each old edit flag maps to the new flag of the same name, so every copied setting
             ' keeps its edit status through the upgrade.
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AllKeep
-                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.AllKeep
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Keep
-                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Keep
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update_Change
-                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update_Change
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Display
-                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Display
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
 
             End Select

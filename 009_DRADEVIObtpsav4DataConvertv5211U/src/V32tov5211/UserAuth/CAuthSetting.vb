@@ -252,8 +252,8 @@ Namespace V32tov5211.UserAuth
 
             ' Only Update_Change is changed, to Update; every other flag passes through unchanged.
             Select Case enmEditFlag
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update_Change
-                    enmEditFlag = v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
 

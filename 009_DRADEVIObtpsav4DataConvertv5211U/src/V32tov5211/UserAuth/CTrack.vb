@@ -58,7 +58,7 @@ Namespace V32tov5211.UserAuth
                         ' are slots to overwrite. Their positions are collected in ascending
                         ' order.
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Keep, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update_Change
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' ReDim Preserve grows the array by one while keeping the
                                 ' positions already stored.
@@ -79,7 +79,7 @@ Namespace V32tov5211.UserAuth
                         ' index_s(count) is out of range.
                         For Each destData As v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                             Select Case destData.EditFlag
-                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AllKeep, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' ConvertItem writes into the existing slot object, so the
                                     ' entry keeps its position in destList but takes the source's
                                     ' converted edit flag.

@@ -42,7 +42,7 @@ Namespace V32tov5211.UserAuth
                 ' only these receive converted data.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             ReDim Preserve c(iCopyIndex)
                             c(iCopyIndex) = i
                             iCopyIndex += 1
@@ -59,7 +59,7 @@ Namespace V32tov5211.UserAuth
                             ' order, with the collected destination indexes. If more source items
                             ' match than indexes were collected, c(iCopyToIndex) raises an
                             ' IndexOutOfRangeException.
-                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 d2 = destList(c(iCopyToIndex))
                                 ConvertItem(d1, d2, oAppOption)
                                 iCopyToIndex += 1

@@ -62,8 +62,8 @@ Namespace V345tov5211.Address
                 For i = intStartIndex To destList.Count - 1
                     '編集対象数をカウントし、尚且つインデックステーブルを作成
                     Select Case destList(i).EditFlag
-                        Case V5211.Device.Common.CEnumDefine.EEditFlag.UPD, _
-                         V5211.Device.Common.CEnumDefine.EEditFlag.DEL
+                        Case V5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         V5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The index table grows by one element per hit and stays Nothing when
                             ' there are none. Example: with intStartIndex 2 and flags UPD, ADD,
                             ' DEL at 2, 3 and 4, it ends as {2, 4} and iCountTargets is 2.
@@ -81,9 +81,9 @@ Namespace V345tov5211.Address
                         ' mode, are skipped and use up no slot, so later entries keep their order
                         ' of pairing.
                         Select Case targetBase.EditFlag
-                            Case V345.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 V345.Device.Common.CEnumDefine.EEditFlag.UPD, _
-                                 V345.Device.Common.CEnumDefine.EEditFlag.DEL
+                            Case V345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V345.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 V345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '編集対象である場合
 
                                 '送信モードの確認

@@ -11,20 +11,20 @@ Namespace V345tov5211.Common
             Dim ReturnValue As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Auto
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Auto
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Both
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Both
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edited
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Fax
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Fax
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Panel
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Panel
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Pc
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Pc
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unknown
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' Any value not listed above reaches here with ReturnValue never assigned, so it comes

@@ -37,7 +37,7 @@ Namespace V345tov5211.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.eDelete, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.eNormal
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else : Continue For
                         End Select
                         ReDim Preserve intListIndex(c)
@@ -50,7 +50,7 @@ Namespace V345tov5211.UserAuth
                     If c > 0 Then
                         For Each oItem As DataObjectV345.Device.UserAuth.CTrackInfo In Sourcelist
                             Select Case oItem.EditFlag
-                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eDelete, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eNormal, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eAdd
+                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing slot object is passed, so the conversion writes
                                     ' into it in place. Source records with other flags take no
                                     ' slot.

@@ -52,7 +52,7 @@ Namespace V345tov5211.UserAuth
                     ' destination are never reused.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.eDelete, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.eNormal
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else : Continue For
                         End Select
                         ' ReDim Preserve grows the array by one per matching slot and keeps the
@@ -67,7 +67,7 @@ Namespace V345tov5211.UserAuth
                     If c > 0 Then
                         For Each oItem As DataObjectV345.Device.UserAuth.CUserInfo In sourceList
                             Select Case oItem.EditFlag
-                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eDelete, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eNormal, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.eAdd
+                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing item is passed, so ConvertItem writes into it
                                     ' and the returned reference is not needed. A source record
                                     ' with any other edit flag takes no slot, so the next eligible

@@ -59,7 +59,7 @@ Namespace V34tov5211.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The slot array grows by one per match and stays Nothing when
                                 ' nothing matches, in which case intassistCount of 0 skips the
                                 ' copy loop.
@@ -74,7 +74,7 @@ Namespace V34tov5211.Address
                             Select Case src.EditFlag
                                 ' Source entries with any other EditFlag, or with a send mode that
                                 ' IsEnableSendMode rejects, use up no slot.
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(src) Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' that object's fields and the entry keeps its position in
@@ -105,7 +105,7 @@ Namespace V34tov5211.Address
                 ' Entries with one of these three send modes are converted by neither
                 ' CreateCollection nor MoveCollection. Every other mode, including any not listed
                 ' here, is kept.
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.ScanTo, DataObjectV34.Device.Common.CEnumDefine.SendModeType.SipFax, DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV34.Device.Common.CEnumDefine.SendModeType.SipFax, DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                     Return False
                 Case Else
                     Return True

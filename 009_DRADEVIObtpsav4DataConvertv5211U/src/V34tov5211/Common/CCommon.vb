@@ -17,20 +17,20 @@ Namespace V34tov5211.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
             Dim enmFlag As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added
-                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                     enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Maintenanced
-                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Maintenanced
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Updated
-                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Updated
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Restored
-                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Restored
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.FilteredBackup
-                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.FilteredBackup
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    enmFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return enmFlag
         End Function

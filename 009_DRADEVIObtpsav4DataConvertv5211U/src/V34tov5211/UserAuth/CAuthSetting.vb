@@ -238,8 +238,8 @@ Namespace V34tov5211.UserAuth
             ' Because the argument is ByRef, a property passed here gets the new value written
             ' back after the call.
             Select Case enmEditFlag
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Maintenanced
-                    enmEditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

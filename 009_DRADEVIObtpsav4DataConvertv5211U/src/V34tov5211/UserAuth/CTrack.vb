@@ -60,7 +60,7 @@ Namespace V34tov5211.UserAuth
                     'インデックス退避
                     For intLoopCounter = intStartIndex To .Count - 1
                         Select Case .Item(intLoopCounter).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Maintenanced
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one for each reusable slot, so the positions
                                 ' stay in ascending order.
                                 ReDim Preserve arrIndex(intArrCounter)
@@ -76,9 +76,9 @@ Namespace V34tov5211.UserAuth
                         ' and raises IndexOutOfRangeException.
                         For Each objItem In sourceList
                             Select Case objItem.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None, _
-                                	DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                	DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Updated
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                	DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                	DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot's existing object is filled in place, so the return
                                     ' value is not needed.
                                     ConvertItem(objItem, .Item(arrIndex(intCounter)))

@@ -54,7 +54,7 @@ Namespace V34tov5211.UserAuth
             ' fill them front to back.
             For intCnt = intStartIndex To destList.Count - 1
                 Select Case destList(intCnt).EditFlag
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NewAdvance, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -73,7 +73,7 @@ Namespace V34tov5211.UserAuth
             ' source items are skipped without advancing intDestEndCnt.
             For Each source As DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                 Select Case source.EditFlag
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.AllClear, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NewAdvance, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Matching is by position: the nth qualifying source item is written into
                         ' the nth collected dest slot. For example, if the dest slots at indices 2
                         ' and 5 are editable, the first qualifying source goes into destList(2)

@@ -82,8 +82,8 @@ Namespace V401tov5211.Address
             For i = intStartIndex To destList.Count - 1
                ' Slots with any other flag are skipped and never receive source data.
                Select Case destList(i).EditFlag
-                  Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ADD
-                  Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.EDIT
+                  Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                  Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                   Case Else
                      Continue For
                End Select
@@ -102,9 +102,9 @@ Namespace V401tov5211.Address
                      ' Source items with any other edit flag are skipped and consume no slot. NONE
                      ' items are accepted here, unlike the destination scan, which accepts only
                      ' ADD and EDIT.
-                     Case Device.Common.CEnumDefine.EEditFlag.ADD, _
-                          Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                          Device.Common.CEnumDefine.EEditFlag.NONE
+                     Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                          Device.Common.CEnumDefine.EEditFlag.Modified, _
+                          Device.Common.CEnumDefine.EEditFlag.Registered
                         ' 送信先が使用可能なものは追加する
                         If IsEnableSendMode(sourceItem) = True Then
                            ' Each written item takes the next unused collected slot, so intMove is
@@ -145,18 +145,18 @@ Namespace V401tov5211.Address
          ' mode, including ones not listed, is accepted.
          Select Case source.WhatIsMySendMode
 
-            Case Device.Common.CEnumDefine.SendModeType.S_MODE_NETWORKBROWSER, _
-                 Device.Common.CEnumDefine.SendModeType.S_MODE_SIP_FAX, _
-                 Device.Common.CEnumDefine.SendModeType.S_MODE_IPADDRESS_FAX
+            Case Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                Return False
 
             ' These modes are named explicitly but give the same result as Case Else.
-            Case Device.Common.CEnumDefine.SendModeType.S_MODE_SWS_EXTERNALAPI, _
-                 Device.Common.CEnumDefine.SendModeType.S_MODE_SCANTOBOX, _
-                 Device.Common.CEnumDefine.SendModeType.S_MODE_SCANTOBOX_URL, _
-                 Device.Common.CEnumDefine.SendModeType.S_MODE_MOBILE_PORTAL, _
-                 Device.Common.CEnumDefine.SendModeType.UCF
+            Case Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                Return True
 

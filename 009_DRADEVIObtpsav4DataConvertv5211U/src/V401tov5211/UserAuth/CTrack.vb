@@ -57,13 +57,13 @@ Namespace V401tov5211.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The index array grows by one per marked entry, so intEdit holds
                                 ' the marked indexes in ascending order.
                                 ReDim Preserve intEdit(j)
                                 intEdit(j) = i
                                 j = j + 1
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intEdit(j)
                                 intEdit(j) = i
                                 j = j + 1
@@ -78,9 +78,9 @@ Namespace V401tov5211.UserAuth
                         ' send the Add item to 3 and the Modify item to 4, returning 2.
                         For Each oSource In sourceList
                             Select Case oSource.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(oSource, .Item(intEdit(c)))
                                     c = c + 1
                             End Select

@@ -64,9 +64,9 @@ Namespace V40tov5211.Address
                         ' 登録_v4のコレクション中のifelse文：登録チェックを行う
                         Select Case .Item(i).EditFlag
                             '更新
-                            Case V5211.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '削除
-                            Case V5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Entries with any other flag are never used as targets.
                             Case Else
                                 Continue For
@@ -89,9 +89,9 @@ Namespace V40tov5211.Address
 
 
                                 '新規・更新中のものを
-                                Case V40.Device.Common.CEnumDefine.EEditFlag.New_, _
-                                     V40.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                     V40.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case V40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V40.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' This is the same filter as CreateCollection, so dropped
                                     ' items use no slot. The t-th qualifying source item goes into
@@ -126,9 +126,9 @@ Namespace V40tov5211.Address
 
             '引き継げないモード
             Select Case eumMode
-                Case V40.Device.Common.CEnumDefine.SendModeType.CheckOne, _
-                     V40.Device.Common.CEnumDefine.SendModeType.SetFolder, _
-                     V40.Device.Common.CEnumDefine.SendModeType.SetSearchType
+                Case V40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

@@ -7,13 +7,13 @@ Namespace V40tov5211.Common
                                                 As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotExecuted : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotExecuted
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Keep : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Keep
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Error : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Error
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Executed : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Executed
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate : Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 ' Any other value ends here, and Nothing becomes the new enum's zero value rather
                 ' than an error, so an unknown old flag passes on without notice.
                 Case Else : Return Nothing

@@ -227,8 +227,8 @@ Namespace V40tov5211.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Error
-                    enmEditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Keep
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    enmEditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

@@ -42,8 +42,8 @@ Namespace V40tov5211.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case dest.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 dest.Device.Common.CEnumDefine.EEditFlag.Error
+                            Case dest.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 dest.Device.Common.CEnumDefine.EEditFlag.OnError
 
                                 ' The array grows by one per match and stays Nothing when none
                                 ' match, which is why intCount is checked before it is used.
@@ -60,9 +60,9 @@ Namespace V40tov5211.UserAuth
                     If intCount > 0 Then
                         For Each source As source.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Keep, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotExecuted
+                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' Matching source entries must not outnumber the collected
                                     ' slots, because an extra one indexes past arytargetIndex and

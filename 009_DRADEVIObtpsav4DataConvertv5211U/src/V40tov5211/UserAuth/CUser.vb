@@ -38,7 +38,7 @@ Namespace V40tov5211.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NEW, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.UPDATE
+							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 							Case Else
 								Continue For
 						End Select
@@ -52,7 +52,7 @@ Namespace V40tov5211.UserAuth
 					If intNum > 0 Then
 						For Each source In sourceList
 							Select Case source.EditFlag
-								Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NEW, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE
+								Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 									' Pairing is by position. The n-th source record with a NONE,
 									' NEW or UPDATE flag overwrites the n-th collected slot, and
 									' any other source record is skipped without using a slot.

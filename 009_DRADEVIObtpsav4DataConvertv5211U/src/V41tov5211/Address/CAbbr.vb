@@ -62,7 +62,7 @@ Namespace V41tov5211.Address
                         ' _editFlag holds list positions, not flags. Example: from index 0, flags
                         ' other, Added, other, Modified give _editFlag = {1, 3}.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added, _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                 DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Do nothing
                             Case Else
@@ -89,7 +89,7 @@ CONTINUE_COLLECTION:
                         For Each _item In sourceList
                             Select Case _item.EditFlag
                                 Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Added, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                     DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     'Not Condition
@@ -120,9 +120,9 @@ CONTINUE_COLLECTION:
             ' NotificationToOwn entries are dropped; every other value, including any not listed
             ' here, is kept.
             Select Case source.WhatIsMySendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.EXMode, _
-                        DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.Notification, _
-                        DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotificationToOwn
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

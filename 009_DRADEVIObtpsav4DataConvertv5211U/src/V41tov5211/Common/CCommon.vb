@@ -12,20 +12,20 @@ Namespace V41tov5211.Common
         ''' <returns>編集状態</returns>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV41.Device.Common.CEnumDefine.EEditFlag) As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ENABLE
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ENABLE
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.No
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.No
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Yes
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Yes
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -57,7 +57,7 @@ Namespace V421tov5211.Address
                         ' ascending index order. For example, start 2 with slots 3 and 7 free
                         ' gives freeIndexList {3, 7} and freeCount 2.
                         Select Case .Item(li).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unused
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 ReDim Preserve freeIndexList(freeCount)
                                 freeIndexList(freeCount) = li
                                 freeCount += 1
@@ -72,7 +72,7 @@ Namespace V421tov5211.Address
                                 ' send mode take a slot, in source order, each taking the next
                                 ' free index. There must be at least as many free slots as such
                                 ' sources, since freeIndexList holds exactly freeCount entries.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NoEdit, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then
                                         ' The existing slot object is overwritten in place. Its
                                         ' fields that ConvertItem does not set keep their old
@@ -103,9 +103,9 @@ Namespace V421tov5211.Address
             ' Group, InternetFax, SipFax, IPAddressFax and WebDav entries are not carried over by
             ' CreateCollection or MoveCollection. Convert does not call this check.
             Select Case source.WhatIsMySendMode
-                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.Group
+                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Result = False
-                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.InternetFax
+                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Result = False
                 Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.SipFax
                     Result = False

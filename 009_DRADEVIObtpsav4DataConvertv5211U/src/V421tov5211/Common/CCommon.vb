@@ -16,20 +16,20 @@ Public Class CCommon
         ' trips the assert in debug builds. Otherwise the function ends without Return and yields
         ' the enum's zero value, so add a case whenever the V421 enum gains a member.
         Select Case objEditFlag
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Change
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Change
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ModifyEncrypted
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ModifyEncrypted
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.APEntryForEncrypted
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.APEntryForEncrypted
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.APEntry
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.APEntry
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.APDelete
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.APDelete
-            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.HDEntry
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.HDEntry
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
                 Debug.Assert(False)
         End Select

@@ -57,8 +57,8 @@ Public Class CTrack
         If intStartIndex < destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                        DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Insert
+                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                        DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case Else
                         Continue For
                 End Select
@@ -76,9 +76,9 @@ Public Class CTrack
             If intArrayCount > 0 Then
                 For Each item As SrcUserAuth.CTrackInfo In sourceList
                     Select Case item.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                            DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.AfterAdd, _
-                            DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The source entry overwrites the j-th writable slot. Slot order
                             ' follows the destination list, not the source.
                             ConvertItem(item, destList.Item(lngSourceIndex(j)), IsMonochrome)

@@ -55,8 +55,8 @@ Public Class CUser
         If intStartIndex < destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                        DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Insert
+                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                        DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                     Case Else
                         Continue For
                 End Select
@@ -72,9 +72,9 @@ Public Class CUser
             If intArrayCount > 0 Then
                 For Each item As SrcUserAuth.CUserInfo In sourceList
                     Select Case item.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                            DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.AfterAdd, _
-                            DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                             ConvertItem(item, destList.Item(lngSourceIndex(j)), oAppOption)
                             j = j + 1
                     End Select

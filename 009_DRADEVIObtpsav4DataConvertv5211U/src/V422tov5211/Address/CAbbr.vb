@@ -55,7 +55,7 @@ Namespace V422tov5211.Address
                     ' any other flag stay as they are. Example: from index 0, flags other, ADD,
                     ' DELETE, other give targetsIdx = {1, 2}.
                     Select Case destList(i).EditFlag
-                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -74,9 +74,9 @@ Namespace V422tov5211.Address
                         ' slot, in source order. All other sources are skipped without advancing
                         ' cnt.
                         Select Case source.EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
                                     ' targetsIdx holds exactly cntTarget entries, so sourceList
                                     ' must not yield more qualifying items than there are slots.
@@ -109,7 +109,7 @@ Namespace V422tov5211.Address
             ' Entries addressed by FTP server, SMB or Box are rejected, and any other send mode
             ' value is accepted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.FtpServer, _
+                Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DataObjectV422.Device.Common.CEnumDefine.SendModeType.Smb, _
                      DataObjectV422.Device.Common.CEnumDefine.SendModeType.Box
 

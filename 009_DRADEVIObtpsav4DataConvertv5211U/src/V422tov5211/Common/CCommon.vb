@@ -14,22 +14,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As Object_v422.Device.Common.CEnumDefine.EEditFlag) As Object_v5211.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.None
-                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.None
-            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Create
-                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Create
-            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Update
-                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Update
-            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Transfer
-                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Transfer
-            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Original
-                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Original
-                '>>>>>>>2017/12/01 BugTracker #17895
-            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Disable
-                ' Without this case, a Disable flag would not reach either of the returns above.
-                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Disable
+            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case Object_v422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return Object_v5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 '<<<<<<<2017/12/01 BugTracker #17895
         End Select
     End Function

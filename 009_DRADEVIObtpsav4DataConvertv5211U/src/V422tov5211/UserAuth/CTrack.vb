@@ -196,7 +196,7 @@ Namespace V422tov5211.UserAuth
 				i = intStartIndex
 				Do While (i <= (list.Count - 1))
 					Select Case list.Item(i).EditFlag
-						Case DstCommon.CEnumDefine.EEditFlag.Add, DstCommon.CEnumDefine.EEditFlag.Update
+						Case DstCommon.CEnumDefine.EEditFlag.Appended, DstCommon.CEnumDefine.EEditFlag.Modified
 							' Grows the array by one slot for each match, keeping the earlier
 							' positions.
 							ReDim Preserve indexes(length)
@@ -211,7 +211,7 @@ Namespace V422tov5211.UserAuth
 						Do While enumerator.MoveNext
 							Dim current As Src.CTrackInfo = CType(enumerator.Current, Src.CTrackInfo)
 							Select Case current.EditFlag
-								Case SrcCommon.CEnumDefine.EEditFlag.NoChange, SrcCommon.CEnumDefine.EEditFlag.NoCheck, SrcCommon.CEnumDefine.EEditFlag.[Delete]
+								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Deleted
 									ConvertItem(current, list.Item(indexes(destPos)), IsMonochrome)
 									destPos += 1
 							End Select

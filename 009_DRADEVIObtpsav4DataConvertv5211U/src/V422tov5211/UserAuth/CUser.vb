@@ -63,7 +63,7 @@ Namespace V422tov5211.UserAuth
                     ' This runs only when intStartIndex is below the last index of destList.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ModifiedAndDelete
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '更新対象の場合
 
                             Case Else
@@ -89,7 +89,7 @@ Namespace V422tov5211.UserAuth
                             ' Source and destination flags use different enums, and here Added and
                             ' Deleted source entries count as well as Modified ones.
                             Select Case source.EditFlag
-                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '更新対象の場合
 
                                 Case Else

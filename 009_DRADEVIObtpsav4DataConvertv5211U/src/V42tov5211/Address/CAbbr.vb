@@ -43,8 +43,8 @@ Public Class CAbbr
                 ' NoChange_Added] starting at 3 give ary = {3, 5}.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edited, _
-                             DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoChange_Added
+                        Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' ReDim Preserve grows the array by one slot per match and keeps the
                             ' earlier indices.
                             ReDim Preserve ary(intNum)
@@ -61,9 +61,9 @@ Public Class CAbbr
                         ' Entries with any other flag, and entries whose send mode is rejected,
                         ' are passed over without using a slot.
                         Select Case abbr.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Added, _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NoChange
+                                 DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If (IsEnableSendMode(abbr)) = True Then
                                     ' There must be no more qualifying source entries than
                                     ' collected slots. Otherwise ary(loopNum) runs past the array
@@ -89,9 +89,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV42.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode()
-            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.BoxMode, _
-                 DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.WebDAVMode, _
-                 DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.SipFaxMode
+            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 Return False
             Case Else

@@ -47,8 +47,8 @@ Namespace V42tov5211.UserAuth
                         ' branches fall through to the index recording below, while every other
                         ' flag skips the entry.
                         Select Case .Item(i).EditFlag
-                            Case v5211.Device.Common.CEnumDefine.EEditFlag.Update
-                            Case v5211.Device.Common.CEnumDefine.EEditFlag.Read
+                            Case v5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case v5211.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
 
@@ -71,9 +71,9 @@ Namespace V42tov5211.UserAuth
                         ' read past its end.
                         For Each targetInfo In sourceList
                             Select Case targetInfo.EditFlag
-                                Case v42.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        v42.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                        v42.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case v42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        v42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                        v42.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The slot is filled in place, so the destination collection
                                     ' is changed without adding or removing entries.

@@ -72,13 +72,13 @@ Public Class CUser
                     ' Only Add and Delete entries of the destination become slots; any other flag
                     ' is passed over.
                     Select Case .Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.Add
+                        Case CEnumDefine.EEditFlag.Appended
                             ' The array grows by one per hit, so its length always equals
                             ' intValidCount; hits at 2 and 5 give {2, 5} and a count of 2.
                             ReDim Preserve intIndex(intValidCount)
                             intIndex(intValidCount) = i
                             intValidCount = intValidCount + 1
-                        Case CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intIndex(intValidCount)
                             intIndex(intValidCount) = i
                             intValidCount = intValidCount + 1
@@ -93,9 +93,9 @@ Public Class CUser
                         ' Source flags are V42 values, checked against the V42 enum, not the V5211
                         ' one used above.
                         Select Case Item.EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by position: the nth source item flagged Add, Delete
                                 ' or Update is written into the nth collected slot. Such source
                                 ' items must not outnumber the slots, or intIndex is read past its

@@ -57,15 +57,15 @@ Namespace V50tov5211.Address
                         ' Only destination entries flagged Add or Update become slots, in index
                         ' order. Entries flagged Delete or anything else are passed over.
                         Select Case .Item(intIdx).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add _
-                                , DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '編集対象
                                 ReDim Preserve arrEditItemList(intEditItemIdx)
                                 ' Example: if indexes 2, 3 and 4 are flagged Add, Delete and
                                 ' Update, the slots are {2, 4}.
                                 arrEditItemList(intEditItemIdx) = intIdx
                                 intEditItemIdx += 1
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '編集修正なしと同じ
                         End Select
                     Next
@@ -78,9 +78,9 @@ Namespace V50tov5211.Address
                                 ' Source entries flagged Delete are skipped and use up no slot.
                                 ' Nonedit, Add and Update entries can all be written.
                                 Select Case .EditFlag
-                                    Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Nonedit _
-                                        , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add _
-                                        , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                                    Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                        , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                        , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                         ' A source entry must also have a usable send mode.
                                         ' Entries that fail this check do not use up a slot
                                         ' either.
@@ -93,7 +93,7 @@ Namespace V50tov5211.Address
                                             Call ConvertItem(source, destList.Item(arrEditItemList(retRegCount)))
                                             retRegCount += 1
                                         End If
-                                    Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
+                                    Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
                                         '編集削除なら何もしない
                                 End Select
                             End With
@@ -117,8 +117,8 @@ Namespace V50tov5211.Address
             ' 送信モード
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.None _
-                    , DataObjectV50.Device.Common.CEnumDefine.SendModeType.Server _
-                    , DataObjectV50.Device.Common.CEnumDefine.SendModeType.Network
+                    , DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     retFlag = False
             End Select
 

@@ -9,22 +9,20 @@ Namespace V50tov5211.Common
 Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag) As Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Add
-                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Add
-            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.None
-                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.None
-            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Change
-                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Change
-            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Copy
-                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Move
-                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Move
-            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.NoChange
-                ' A value with no Case reaches End Function and returns the default value of the
-                ' target enum.
-                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.NoChange
+            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case Plugin2DataObject.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return Plugin11DataObject.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -44,7 +44,7 @@ Public Class CTrack
         If (intStartIndex < destList.Count - 1) Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Del, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' The array grows one slot per match and keeps the earlier values, so
                         ' targetIndex holds the matching positions in ascending order.
                         ReDim Preserve targetIndex(cnt)
@@ -60,7 +60,7 @@ Public Class CTrack
                 ' since targetIndex(ii) is read with no bound check.
                 For Each targetItem As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                     Select Case targetItem.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Non, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Mod, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Chg_NoDisp
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The existing entry is overwritten in place, including its EditFlag,
                             ' so the return value is not needed here.
                             ConvertItem(targetItem, destList(targetIndex(ii)), IsMonochrome)

@@ -45,7 +45,7 @@ Public Class CUser
         If (intStartIndex < destList.Count - 1) Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Del, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' The array grows one slot per match and keeps earlier values, so the
                         ' positions stay in ascending order.
                         ReDim Preserve targetIndex(cnt)
@@ -61,7 +61,7 @@ Public Class CUser
                 ' because targetIndex(ii) is read with no bound check.
                 For Each targetItem As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                     Select Case targetItem.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Non, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Mod, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Chg_NoDisp
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The entry is overwritten in place, EditFlag included, so the
                             ' returned reference is dropped.
                             ConvertItem(targetItem, destList(targetIndex(ii)), oAppOption, IsMonochrome)

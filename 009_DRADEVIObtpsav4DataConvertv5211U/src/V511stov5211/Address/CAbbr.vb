@@ -50,8 +50,8 @@ Namespace V511stov5211.Address
 				' [1, 3]. Slots with any other flag are left alone.
 				For intIndex = intStartIndex To destWork.Count - 1 'Chk Specified Range By Destination
 					Select Case destWork.Item(intIndex).EditFlag
-						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.EDIT
-						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DELETE
+						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 						Case Else
 							Continue For
 					End Select
@@ -68,7 +68,7 @@ Namespace V511stov5211.Address
 					' intCntIndex counts the slots filled.
 					For Each item As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Address.CAbbr In sourceList
 						Select Case item.EditFlag
-							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.INIT, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.COPY
+							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
 
 								If IsEnableSendMode(item) = True Then
 									' The existing slot object is written in place, so its
@@ -99,11 +99,11 @@ Namespace V511stov5211.Address
             ' Returns False for OneTouch, FC and Invalid send modes and True for every other
             ' value. Both CreateCollection and MoveCollection rely on this to skip those entries.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.OneTouch
+                Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.FC
+                Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Invalid
+                Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

@@ -6,20 +6,20 @@ Public Class CCommon
     ''' </summary>
     Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Group
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Group
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.[Shared]
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.[Shared]
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Terminal
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Terminal
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UseRegistration
-                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.UseRegistration
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -49,7 +49,7 @@ Public Class CTrack
                 For i = intStartIndex To .Count - 1
                     ''変換元がEditのものの配列を取得
                     Select Case .Item(i).EditFlag
-                        Case V5211.Device.Common.CEnumDefine.EEditFlag.Update, V5211.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case V5211.Device.Common.CEnumDefine.EEditFlag.Modified, V5211.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' ReDim Preserve grows the array by one per hit and keeps the earlier
                             ' indexes. aryIndex stays Nothing when nothing matches, which the
                             ' aryIndexL check below guards.
@@ -64,7 +64,7 @@ Public Class CTrack
                     For Each source In sourceList
                         ''変換元がSyncDelのアイテムは除く
                         Select Case source.EditFlag
-                            Case V511s.Device.Common.CEnumDefine.EEditFlag.Update, V511s.Device.Common.CEnumDefine.EEditFlag.Del, V511s.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case V511s.Device.Common.CEnumDefine.EEditFlag.Modified, V511s.Device.Common.CEnumDefine.EEditFlag.Deleted, V511s.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Pairing is by position: the n-th qualifying source item goes
                                 ' into the n-th collected destination index. Example: destination
                                 ' hits at 2 and 5 take the first and second qualifying source

@@ -50,7 +50,7 @@ Public Class CUser
                 For i = intStartIndex To .Count - 1
                     ''変換元がEditのものの配列を取得
                     Select Case .Item(i).EditFlag
-                        Case V5211.Device.Common.CEnumDefine.EEditFlag.Update, V5211.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case V5211.Device.Common.CEnumDefine.EEditFlag.Modified, V5211.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve aryIndex(aryIndexL)
                             aryIndex(aryIndexL) = i
                             aryIndexL += 1
@@ -62,7 +62,7 @@ Public Class CUser
                     For Each source In sourceList
                         ''変換元がSyncDelのアイテムは除く
                         Select Case source.EditFlag
-                            Case V511s.Device.Common.CEnumDefine.EEditFlag.Update, V511s.Device.Common.CEnumDefine.EEditFlag.Del, V511s.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case V511s.Device.Common.CEnumDefine.EEditFlag.Modified, V511s.Device.Common.CEnumDefine.EEditFlag.Deleted, V511s.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The n-th qualifying source user fills the n-th collected
                                 ' destination index, so both lists must keep the same order. More
                                 ' qualifying source users than collected indexes would run

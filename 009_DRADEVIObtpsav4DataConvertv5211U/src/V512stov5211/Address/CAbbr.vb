@@ -47,7 +47,7 @@ Public Class CAbbr
                 ' Only slots at or after intStartIndex that are flagged Add or Update are reused.
                 ' Slots with any other edit flag stay untouched.
                 Select Case destList.Item(i).EditFlag
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one per matching slot, so intMove holds 0-origin slot
                         ' indices in ascending order. For example, five entries, start 1, and Add
                         ' at 2 and 4 give intMove = {2, 4}.
@@ -62,8 +62,8 @@ Public Class CAbbr
                     Select Case source.EditFlag
                         ' Only sources flagged Start, Unreslove or None fill slots. Sources with
                         ' other flags are skipped and use no slot.
-                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Start, _
-                         DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Unreslove, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                             If (IsEnableSendMode(source)) Then
                                 ' The existing dest entry is overwritten in place. An eligible
                                 ' source beyond the number of slots indexes past the end of
@@ -85,9 +85,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV512s.Device.Address.CAbbr) As Boolean
         ' Entries in FCode, subnet or no-data send mode are not carried over. Every other mode is.
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.FCode, _
-                DataObjectV512s.Device.Common.CEnumDefine.SendModeType.SEND_MODE_TYPE_SUBNET, _
-                DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NoData
+            Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -54,7 +54,7 @@ Public Class CTrack
                     ' DeleteThenInsert or Modify become overwrite slots, kept in ascending index
                     ' order.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DeleteThenInsert, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                             'Insertなら上書きリストに追加
                             ReDim Preserve intOverwriteItemIndexArray(intOverwriteItemCount)
                             intOverwriteItemIndexArray(intOverwriteItemCount) = i
@@ -66,7 +66,7 @@ Public Class CTrack
                 If intOverwriteItemCount > 0 Then
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Each source item flagged Add, Delete or Modify fills the next
                                 ' collected slot in order. With slots 2 and 5, the first such item
                                 ' overwrites index 2 and the second overwrites index 5. Items with

@@ -51,7 +51,7 @@ Namespace V51tov5211.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(i).EditFlag
-                            Case V5211Def.EEditFlag.Edited, V5211Def.EEditFlag.Added
+                            Case V5211Def.EEditFlag.Modified, V5211Def.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -68,7 +68,7 @@ Namespace V51tov5211.Address
                                 ' Only source items flagged None, Edited or Deleted are copied.
                                 ' Items with any other flag leave their slot for the next
                                 ' qualifying item.
-                                Case V51Def.EEditFlag.None, V51Def.EEditFlag.Edited, V51Def.EEditFlag.Deleted
+                                Case V51Def.EEditFlag.Registered, V51Def.EEditFlag.Modified, V51Def.EEditFlag.Deleted
                                     If (IsEnableSendMode(itemSource) = True) Then
                                         ' The nth qualifying source item fills the nth recorded
                                         ' slot. There must be no more qualifying source items than
@@ -94,9 +94,9 @@ Namespace V51tov5211.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV51.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case V51Def.SendModeType.SendRemoteFax, _
-                     V51Def.SendModeType.SendIPAddressFax, _
-                     V51Def.SendModeType.SendSipFax
+                Case V51Def.SendModeType.NotRegistered, _
+                     V51Def.SendModeType.NotRegistered, _
+                     V51Def.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

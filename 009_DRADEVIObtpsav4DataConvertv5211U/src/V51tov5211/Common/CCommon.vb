@@ -12,26 +12,27 @@ Namespace V51tov5211.Common
     Public Shared Function GetEditFlag(objEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As mfplistCommon.CEnumDefine.EEditFlag
       Select Case objEditFlag
 
-        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Changed
-          Return mfplistCommon.CEnumDefine.EEditFlag.Changed
+        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return mfplistCommon.CEnumDefine.EEditFlag.Modified
 
-        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-          Return mfplistCommon.CEnumDefine.EEditFlag.None
+        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return mfplistCommon.CEnumDefine.EEditFlag.Appended
+
+        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return mfplistCommon.CEnumDefine.EEditFlag.Deleted
 
         Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
           Return mfplistCommon.CEnumDefine.EEditFlag.Registered
 
-        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Temporary
-          Return mfplistCommon.CEnumDefine.EEditFlag.Temporary
+        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Return mfplistCommon.CEnumDefine.EEditFlag.NotRegistered
 
-        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Reserved01
-          Return mfplistCommon.CEnumDefine.EEditFlag.Reserved01
+        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+          Return mfplistCommon.CEnumDefine.EEditFlag.OnError
 
-        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Reserved02
-          Return mfplistCommon.CEnumDefine.EEditFlag.Reserved02
+        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+          Return mfplistCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
-          Return mfplistCommon.CEnumDefine.EEditFlag.Deleted
         Case Else
           Return New mfplistCommon.CEnumDefine.EEditFlag
       End Select

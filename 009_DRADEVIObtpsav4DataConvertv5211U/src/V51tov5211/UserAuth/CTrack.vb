@@ -42,11 +42,11 @@ Public Class CTrack
             ' Slot indexes are kept in list order because the pairing below is positional.
             For intIndex = intStartIndex To destList.Count - 1
                 Select Case destList.Item(intIndex).EditFlag
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add_
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                         ReDim Preserve intArrIndex(intEditCnt)
                         intArrIndex(intEditCnt) = intIndex
                         intEditCnt = intEditCnt + 1
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Change
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve intArrIndex(intEditCnt)
                         intArrIndex(intEditCnt) = intIndex
                         intEditCnt = intEditCnt + 1
@@ -61,9 +61,9 @@ Public Class CTrack
                 ' are skipped without using a slot.
                 For Each sourceItem In sourceList
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add_, _
-                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ConvertItem(sourceItem, destList(intArrIndex(intMergeCnt)), IsMonochrome)
                             intMergeCnt = intMergeCnt + 1

@@ -46,11 +46,11 @@ Public Class CUser
             ' Add_ or Change. Only these slots receive data.
             For intIndex = intStartIndex To destList.Count - 1
                 Select Case destList.Item(intIndex).EditFlag
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add_
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                         ReDim Preserve intArrIndex(intEditCnt)
                         intArrIndex(intEditCnt) = intIndex
                         intEditCnt = intEditCnt + 1
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Change
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve intArrIndex(intEditCnt)
                         intArrIndex(intEditCnt) = intIndex
                         intEditCnt = intEditCnt + 1
@@ -66,9 +66,9 @@ Public Class CUser
                 ' no slot.
                 For Each sourceItem In sourceList
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add_, _
-                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ConvertItem(sourceItem, destList(intArrIndex(intMergeCnt)), oAppOption, IsMonochrome)
                             intMergeCnt = intMergeCnt + 1

@@ -54,7 +54,7 @@ Public Class CAbbr
                 ' Only slots marked Register or Update count as free to overwrite. Their indexes
                 ' are kept in ascending order.
                 Select Case destList.Item(i).EditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Register, DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' The array grows by one per hit. It stays Nothing when none match, which the
                     ' cntEditFlag check below guards.
                     ReDim Preserve arrEditFlag(cntEditFlag)
@@ -73,9 +73,9 @@ Public Class CAbbr
                     ' Only NoEdit, Addition and Delete source items are moved. Other flags are
                     ' skipped and use no slot.
                     Select Case sourceData.EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                    DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Addition, _
-                    DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                    DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                    DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                         If IsEnableSendMode(sourceData) Then               'バージョン間で送信方法で拡張された場合、機能できない送信方法の場合は変換しない。
                             ' The slot's existing object is passed, so ConvertItem fills it
                             ' instead of creating one. Its EditFlag is replaced by the mapped
@@ -106,9 +106,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Address.CAbbr) As Boolean
         ' Only SMB, Internet fax and WebDAV are refused. Any other value of the enum passes.
         Select Case source.WhatIsMySendMode()
-            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SmbTarget _
-                , DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.IfaxTarget _
-                , DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.WebdavTarget
+            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                , DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                , DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else                               'あて先か、メールかPC等の場合は機能します。
                 Return True

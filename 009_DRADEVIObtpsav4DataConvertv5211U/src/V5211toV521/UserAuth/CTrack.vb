@@ -65,10 +65,10 @@ Namespace V5211toV521.UserAuth
           For i = intStartIndex To .Count - 1
             ' Only Add and LoadEdited slots are collected as targets, in ascending index order.
             Select Case CType(.Item(i), DestUserAuth.CTrackInfo).EditFlag
-              Case DestCommon.CEnumDefine.EEditFlag.Add
+              Case DestCommon.CEnumDefine.EEditFlag.Appended
                 ' 作成時
 
-              Case DestCommon.CEnumDefine.EEditFlag.LoadEdited
+              Case DestCommon.CEnumDefine.EEditFlag.Modified
                 ' 既存編集時
 
               Case Else
@@ -88,7 +88,7 @@ Namespace V5211toV521.UserAuth
             ' must not be smaller than the number of matching sources.
             For Each sourceItem As SrcUserAuth.CTrackInfo In sourceList
               Select Case sourceItem.EditFlag
-                Case SrcCommon.CEnumDefine.EEditFlag.NonEdit, SrcCommon.CEnumDefine.EEditFlag.LoadEdited, SrcCommon.CEnumDefine.EEditFlag.Delete
+                Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
                   ' The conversion updates the slot object directly.
                   ConvertItem(sourceItem, .Item(SearchIndex(idx)), oAppOption, IsMonochrome)
                   idx += 1

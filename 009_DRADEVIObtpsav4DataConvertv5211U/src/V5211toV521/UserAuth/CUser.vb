@@ -65,10 +65,10 @@ Namespace V5211toV521.UserAuth
             ' Only slots flagged Add or LoadEdited can receive converted data. Every other slot is
             ' skipped and keeps its position.
             Select Case CType(.Item(i), DestUserAuth.CUserInfo).EditFlag
-              Case DestCommon.CEnumDefine.EEditFlag.Add
+              Case DestCommon.CEnumDefine.EEditFlag.Appended
                 ' 作成時
 
-              Case DestCommon.CEnumDefine.EEditFlag.LoadEdited
+              Case DestCommon.CEnumDefine.EEditFlag.Modified
                 ' 既存編集時
 
               Case Else
@@ -89,7 +89,7 @@ Namespace V5211toV521.UserAuth
             ' slots as matching source items.
             For Each sourceItem As SrcUserAuth.CUserInfo In sourceList
               Select Case sourceItem.EditFlag
-                Case SrcCommon.CEnumDefine.EEditFlag.NonEdit, SrcCommon.CEnumDefine.EEditFlag.LoadEdited, SrcCommon.CEnumDefine.EEditFlag.Delete
+                Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
                   ' The item is converted in place, so the returned reference is not needed.
                   ConvertItem(sourceItem, .Item(SearchIndex(idx)), oAppOption)
                   idx += 1

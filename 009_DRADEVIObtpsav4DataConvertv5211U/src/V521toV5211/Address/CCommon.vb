@@ -49,8 +49,8 @@ Namespace V521toV5211.Address
                     For lngI = intStartIndex To .Count - 1
                         ' Records the indices of the Add or Update entries in ascending order.
                         ' Each one is a slot that one source entry can fill.
-                        If .Item(lngI).EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                            .Item(lngI).EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update Then
+                        If .Item(lngI).EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                            .Item(lngI).EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified Then
                             ReDim Preserve aryDestIndex(intTempContol)
                             aryDestIndex(intTempContol) = lngI
                             intTempContol += 1
@@ -62,9 +62,9 @@ Namespace V521toV5211.Address
                             ' Source entries with any other flag neither take a slot nor advance
                             ' intCnt. A Delete entry does take a slot.
                             Select Case Abbr.EditFlag
-                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                     DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Entries with an excluded send mode take no slot, so later
                                     ' entries move up into the free slots.
                                     If IsEnableSendMode(Abbr) = True Then
@@ -92,9 +92,9 @@ Namespace V521toV5211.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV521.Device.Address.CAbbr) As Boolean
 
             Select Case source.WhatIsMySendMode
-                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.BoxMode, _
-                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.ScanToMyFolder, _
-                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.ScanToAnotherFolder
+                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

@@ -7,20 +7,20 @@ Namespace V521toV5211.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag) As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.WriteOnly
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.WriteOnly
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -48,8 +48,8 @@ Namespace V521toV5211.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -62,9 +62,9 @@ Namespace V521toV5211.UserAuth
                     If intNum > 0 Then
                         For Each item In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None,
-                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ReadOnly,
-                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.WriteOnly
+                                Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Overwrites the slot's fields, including its EditFlag, which
                                     ' then takes the source item's flag.
                                     ConvertItem(item, .Item(arrInt(intCount)), IsMonochrome)

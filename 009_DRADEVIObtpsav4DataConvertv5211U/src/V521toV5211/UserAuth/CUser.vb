@@ -50,7 +50,7 @@ Namespace V521toV5211.UserAuth
                     Select Case destList.Item(index).EditFlag
                         ' Only slots flagged Clear or Nothing are free; every other flag keeps its
                         ' record untouched.
-                        Case EEditFlag.Clear, EEditFlag.Nothing
+                        Case EEditFlag.Deleted, EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -69,7 +69,7 @@ Namespace V521toV5211.UserAuth
                             ' Only source records flagged Nothing, Clear or Add are written. Each
                             ' one takes the next free slot in order, so the first two go to slots
                             ' 2 and 4 in the example above.
-                            Case SrcEnumDefine.EEditFlag.Nothing, SrcEnumDefine.EEditFlag.Clear, SrcEnumDefine.EEditFlag.Add
+                            Case SrcEnumDefine.EEditFlag.Registered, SrcEnumDefine.EEditFlag.Deleted, SrcEnumDefine.EEditFlag.Appended
                                 ' The converted record is written into the existing destination
                                 ' object, so the change shows in destList without reassigning the
                                 ' slot.

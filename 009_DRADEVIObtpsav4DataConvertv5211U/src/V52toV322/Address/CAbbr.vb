@@ -58,8 +58,8 @@ Public Class CAbbr
                     ' A slot counts as free when its EditFlag is Delete or Empty. Other slots are
                     ' never written.
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Empty
+                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             ' arrIndex starts as Nothing and grows by one per free slot. It ends
                             ' with exactly intCount entries in ascending slot order.
                             ReDim Preserve arrIndex(intCount)
@@ -76,9 +76,9 @@ Public Class CAbbr
                         ' Source entries flagged Delete or Empty are skipped, as are those
                         ' IsEnableSendMode rejects. Neither uses up a slot.
                         Select Case itr.EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' unused do not send
                                 If IsEnableSendMode(itr) Then
                                     ' Precondition: there may be at most intCount sendable source
@@ -111,9 +111,9 @@ Public Class CAbbr
         ' returns True.
         Select Case sendMode
 
-            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.CHaitaMode, _
-                    DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.CWebDAVMode, _
-                    DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.CSekiaMode
+            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -12,20 +12,20 @@ Public Class CCommon
         ' Each known flag maps to the same flag. Any other value falls through, and Return Nothing
         ' then yields the enum's zero value.
         Select Case objEditFlag
-            Case EEditFlag.Edited
-                Return EEditFlag.Edited
-            Case EEditFlag.NotEdit
-                Return EEditFlag.NotEdit
-            Case EEditFlag.Add
-                Return EEditFlag.Add
-            Case EEditFlag.Delete
-                Return EEditFlag.Delete
-            Case EEditFlag.Invalid
-                Return EEditFlag.Invalid
-            Case EEditFlag.Valid
-                Return EEditFlag.Valid
-            Case EEditFlag.ValidOnly
-                Return EEditFlag.ValidOnly
+            Case EEditFlag.Modified
+                Return EEditFlag.Modified
+            Case EEditFlag.Appended
+                Return EEditFlag.Appended
+            Case EEditFlag.Deleted
+                Return EEditFlag.Deleted
+            Case EEditFlag.Registered
+                Return EEditFlag.Registered
+            Case EEditFlag.NotRegistered
+                Return EEditFlag.NotRegistered
+            Case EEditFlag.OnError
+                Return EEditFlag.OnError
+            Case EEditFlag.OnErrorDuplicate
+                Return EEditFlag.OnErrorDuplicate
         End Select
         Return Nothing
     End Function

@@ -47,7 +47,7 @@ Namespace V52toV322.UserAuth
                         ' Rows flagged Add or Modify from intStartIndex onward become write slots,
                         ' kept in row order.
                         Select Case .Item(intRow).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 追加・更新の場合、書込み用配列に行インデックスを格納する
                                 ReDim Preserve intWriteArray(intWriteCount)
                                 intWriteArray(intWriteCount) = intRow
@@ -65,7 +65,7 @@ Namespace V52toV322.UserAuth
                                 ' intWriteIndex. Example: dest flags from row 1 are Add, NoChange,
                                 ' Modify, so the slots are rows 1 and 3. Two qualifying source
                                 ' items overwrite those rows and 2 is returned.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoCheck, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoChange, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Converts into the existing row object in place, so the
                                     ' return value is not needed.
                                     ConvertItem(sourceData, .Item(intWriteArray(intWriteIndex)))

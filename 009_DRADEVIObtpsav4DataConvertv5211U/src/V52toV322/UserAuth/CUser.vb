@@ -55,7 +55,7 @@ Namespace V52toV322.UserAuth
                         ' Only rows flagged Add or Modify from intStartIndex onward are recorded
                         ' as write positions.
                         Select Case .Item(intRow).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 追加・更新の場合、書込み用配列に行インデックスを格納する
                                 ReDim Preserve intWriteArray(intWriteCount)
                                 intWriteArray(intWriteCount) = intRow
@@ -72,7 +72,7 @@ Namespace V52toV322.UserAuth
                                 ' indexes intWriteArray by intWriteIndex. Example: slots at rows 2
                                 ' and 5 with two NoChange source items overwrite those rows and
                                 ' return 2.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoCheck, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoChange, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing row object is updated in place, so the return
                                     ' value is not needed.
                                     ConvertItem(sourceData, .Item(intWriteArray(intWriteIndex)), oAppOption)

@@ -64,8 +64,8 @@ Namespace V52toV345.Address
                         ' indexes 1 to 4, destIndexList becomes {2, 3} and destIndexCount becomes
                         ' 2.
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Delete, _
-                                CEnumDefine.EEditFlag.None
+                            Case CEnumDefine.EEditFlag.Deleted, _
+                                CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one element per free slot, and ReDim Preserve
                                 ' keeps the indexes already stored.
                                 ReDim Preserve destIndexList(destIndexCount)
@@ -83,9 +83,9 @@ Namespace V52toV345.Address
                             ' those only the ones that pass IsEnableSendMode. Each one takes the
                             ' next free slot in order.
                             Select Case value.EditFlag
-                                Case CEnumDefine.EEditFlag.Add, _
-                                    CEnumDefine.EEditFlag.Copy, _
-                                    CEnumDefine.EEditFlag.Update
+                                Case CEnumDefine.EEditFlag.Appended, _
+                                    CEnumDefine.EEditFlag.Registered, _
+                                    CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(value) = True Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' it in place instead of creating one. Fields that
@@ -116,9 +116,9 @@ Namespace V52toV345.Address
             ' Group, CC directory and program key entries are treated as not sendable. Every other
             ' send mode, including any value not listed here, counts as enabled.
             Select Case source.WhatIsMySendMode
-                Case CEnumDefine.SendModeType.Group, _
-                     CEnumDefine.SendModeType.CcDirectory, _
-                     CEnumDefine.SendModeType.ProgramKey
+                Case CEnumDefine.SendModeType.NotRegistered, _
+                     CEnumDefine.SendModeType.NotRegistered, _
+                     CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

@@ -8,20 +8,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As EEditFlag) As EEditFlag
         Select Case objEditFlag
-            Case EEditFlag.[New]
-                Return EEditFlag.[New]
-            Case EEditFlag.Unedit
-                Return EEditFlag.Unedit
-            Case EEditFlag.Edited
-                Return EEditFlag.Edited
+            Case EEditFlag.Modified
+                Return EEditFlag.Modified
+            Case EEditFlag.Appended
+                Return EEditFlag.Appended
             Case EEditFlag.Deleted
                 Return EEditFlag.Deleted
-            Case EEditFlag.Reference
-                Return EEditFlag.Reference
-            Case EEditFlag.Obsolete
-                Return EEditFlag.Obsolete
-            Case EEditFlag.EditNew
-                Return EEditFlag.EditNew
+            Case EEditFlag.Registered
+                Return EEditFlag.Registered
+            Case EEditFlag.NotRegistered
+                Return EEditFlag.NotRegistered
+            Case EEditFlag.OnError
+                Return EEditFlag.OnError
+            Case EEditFlag.OnErrorDuplicate
+                Return EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

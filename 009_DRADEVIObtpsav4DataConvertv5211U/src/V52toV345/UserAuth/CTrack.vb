@@ -37,8 +37,8 @@ Namespace V52toV345.UserAuth
                 For i = intStartIndex To dest.Count - 1
                     Select Case dest(i).EditFlag
                         ' Get/New の場合
-                        Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Existing, _
-                        v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve destIndexList(cnt)
                             destIndexList(cnt) = i
                             cnt += 1
@@ -52,9 +52,9 @@ Namespace V52toV345.UserAuth
                     For Each item As v4.DataObjectV5211.Device.UserAuth.CTrackInfo In sourceList
                         ' new の場合
                         Select Case item.EditFlag
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unrelated, _
-                             v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Related, _
-                             v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Additional
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Writes into the existing destination item in place, so the
                                 ' result is not reassigned.
                                 ConvertItem(item, dest(destIndexList(Index)))

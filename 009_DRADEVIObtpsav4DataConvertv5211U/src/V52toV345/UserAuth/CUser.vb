@@ -40,8 +40,8 @@ Namespace V52toV345.UserAuth
                 For i = intStartIndex To dest.Count - 1
                     Select Case dest(i).EditFlag
                         ' Get/New の場合
-                        Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Existing, _
-                        v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve destIndexList(cnt)
                             destIndexList(cnt) = i
                             cnt += 1
@@ -55,9 +55,9 @@ Namespace V52toV345.UserAuth
                     For Each item As v4.DataObjectV5211.Device.UserAuth.CUserInfo In sourceList
                         ' new の場合
                         Select Case item.EditFlag
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unrelated, _
-                             v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Related, _
-                             v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Additional
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Values are written into the existing destination object, so the
                                 ' item inside destList changes without being reassigned. The
                                 ' return value is not needed.

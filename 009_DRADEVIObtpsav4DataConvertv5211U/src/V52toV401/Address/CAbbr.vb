@@ -61,7 +61,7 @@ Namespace V52toV401.Address
                         ' Only slots flagged Delete or None count as free. Slots holding Normal,
                         ' Update or Add data are left untouched.
                         Select Case .Item(i).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Delete, Device.Common.CEnumDefine.EEditFlag.None
+                            Case Device.Common.CEnumDefine.EEditFlag.Deleted, Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -79,7 +79,7 @@ Namespace V52toV401.Address
                             ' Sources flagged Delete or None are not moved and do not use up a
                             ' slot.
                             Select Case source.EditFlag
-                                Case Device.Common.CEnumDefine.EEditFlag.Normal, Device.Common.CEnumDefine.EEditFlag.Update, Device.Common.CEnumDefine.EEditFlag.Add
+                                Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.Appended
                                     If CAbbr.IsEnableSendMode(source) Then
                                         ' The slot object is not Nothing, so ConvertItem writes
                                         ' into it in place. Each qualifying source takes the next
@@ -109,7 +109,7 @@ Namespace V52toV401.Address
             ' Only these three modes are excluded, and every other value of WhatIsMySendMode
             ' returns True.
             Select Case source.WhatIsMySendMode()
-                Case Device.Common.CEnumDefine.SendModeType.Ifax, Device.Common.CEnumDefine.SendModeType.SipFax, Device.Common.CEnumDefine.SendModeType.Nop
+                Case Device.Common.CEnumDefine.SendModeType.Ifax, Device.Common.CEnumDefine.SendModeType.SipFax, Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

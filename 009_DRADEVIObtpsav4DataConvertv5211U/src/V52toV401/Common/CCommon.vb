@@ -11,20 +11,20 @@ Namespace V52toV401.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag) As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NewEntry
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NewEntry
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Entry
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Entry
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DeleteInsert
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DeleteInsert
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unknown
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
             End Select
 

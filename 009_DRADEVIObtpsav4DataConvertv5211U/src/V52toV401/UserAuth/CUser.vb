@@ -47,8 +47,8 @@ Namespace V52toV401.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v5211Device.Common.CEnumDefine.EEditFlag.Add
-                            Case v5211Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v5211Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case v5211Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -62,9 +62,9 @@ Namespace V52toV401.UserAuth
                         ' past arrEditList and throw.
                         For Each source As v5211Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case v5211Device.Common.CEnumDefine.EEditFlag.NoUse _
-                                     , v5211Device.Common.CEnumDefine.EEditFlag.Current _
-                                     , v5211Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case v5211Device.Common.CEnumDefine.EEditFlag.Registered _
+                                     , v5211Device.Common.CEnumDefine.EEditFlag.Registered _
+                                     , v5211Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' The slot item is passed as dest, so ConvertItem writes into
                                     ' it instead of creating a new item.

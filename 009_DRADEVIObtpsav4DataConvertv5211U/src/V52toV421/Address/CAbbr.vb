@@ -63,7 +63,7 @@ Public Class CAbbr
                     ' Only eDelete and eUpdate entries at or after intStartIndex count as free
                     ' slots. All other entries keep their content.
                     Select Case .Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.eDelete, CEnumDefine.EEditFlag.eUpdate
+                        Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Modified
                             ' The index array grows by one for each slot found. It stays Nothing
                             ' when no slot is found, which the count check below guards against.
                             ReDim Preserve intEditAbbrIndex(intEditAbbrCount)
@@ -81,7 +81,7 @@ Public Class CAbbr
                         Select Case source.EditFlag
                             ' Only sources flagged eNone, eNow or eOLD are moved. Sources carrying
                             ' any other flag are skipped and use no slot.
-                            Case CEnumDefine.EEditFlag.eNone, CEnumDefine.EEditFlag.eNow, CEnumDefine.EEditFlag.eOLD
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered
                                 ' 送信モードが入出力なのかチェックする。入出力の場合スルー
                                 If IsEnableSendMode(source) Then
                                     ' The existing entry is overwritten in place, field by field.
@@ -110,9 +110,9 @@ Public Class CAbbr
         Dim enableSendMode As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType
         enableSendMode = source.WhatIsMySendMode()
         Select Case enableSendMode
-            Case CEnumDefine.SendModeType.eDetail _
-               , CEnumDefine.SendModeType.eSendGroup _
-               , CEnumDefine.SendModeType.eOneTouchProgram
+            Case CEnumDefine.SendModeType.NotRegistered _
+               , CEnumDefine.SendModeType.NotRegistered _
+               , CEnumDefine.SendModeType.NotRegistered
                 ' 送信モードが入出力なのかチェックする
                 Return False
             Case Else

@@ -10,26 +10,27 @@ Namespace V52toV421.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.ADD
-                    Return CEnumDefine.EEditFlag.ADD
+                Case CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
 
-                Case CEnumDefine.EEditFlag.DELETE
-                    Return CEnumDefine.EEditFlag.DELETE
+                Case CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
 
-                Case CEnumDefine.EEditFlag.EDIT
-                    Return CEnumDefine.EEditFlag.EDIT
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
 
-                Case CEnumDefine.EEditFlag.NONE
-                    Return CEnumDefine.EEditFlag.NONE
+                Case CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
 
-                Case CEnumDefine.EEditFlag.RESERVE1
-                    Return CEnumDefine.EEditFlag.RESERVE1
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
 
-                Case CEnumDefine.EEditFlag.RESERVE2
-                    Return CEnumDefine.EEditFlag.RESERVE2
+                Case CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
 
-                Case CEnumDefine.EEditFlag.UNKNOWN
-                    Return CEnumDefine.EEditFlag.UNKNOWN
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
+
 
             End Select
         End Function

@@ -47,8 +47,8 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For intRow = intStartIndex To destList.Count - 1
                     Select Case .Item(intRow).EditFlag
-                        Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Insert
-                        Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -67,9 +67,9 @@ Public Class CUser
                     ' many as those source items.
                     For Each item As CommonObjectDataV5211.Device.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
-                            Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.None
-                            Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Insert
-                            Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case CommonObjectDataV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select

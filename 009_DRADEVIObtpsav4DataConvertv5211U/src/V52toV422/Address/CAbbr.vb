@@ -63,8 +63,8 @@ Namespace V52toV422.Address
                         ' Only NoChange and Delete entries fall through and are recorded as slots;
                         ' every other flag goes straight to the next index.
                         Select Case .Item(intCount).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                 Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -80,9 +80,9 @@ Namespace V52toV422.Address
                         ' next recorded slot, in order. Other source entries use no slot.
                         For Each abbr As Device.Address.CAbbr In sourceList
                             Select Case abbr.EditFlag
-                                Case Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     Device.Common.CEnumDefine.EEditFlag.OriginalAdd, _
-                                     Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     '送信機能が利用可能なモードであれば、コレクション追加
                                     If (IsEnableSendMode(abbr) = True) Then
@@ -127,21 +127,21 @@ Namespace V52toV422.Address
             ' Only No, AddressRangeError and NotFound exclude an entry. Every other mode,
             ' including ones not named below, counts as able to send.
             Select Case source.WhatIsMySendMode()
-                Case Device.Common.CEnumDefine.SendModeType.No _
-                     , Device.Common.CEnumDefine.SendModeType.AddressRangeError _
-                     , Device.Common.CEnumDefine.SendModeType.NotFound
+                Case Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     '送信モードなし、送信モードあり（アドレス範囲外）の場合は、
                     '対象外とする
                     Return (False)
 
                 Case Device.Common.CEnumDefine.SendModeType.Email _
-                     , Device.Common.CEnumDefine.SendModeType.ExternalArchive _
-                     , Device.Common.CEnumDefine.SendModeType.FtpServer _
-                     , Device.Common.CEnumDefine.SendModeType.SmbServer _
-                     , Device.Common.CEnumDefine.SendModeType.BoxArchive _
-                     , Device.Common.CEnumDefine.SendModeType.AdobecloudArchive _
-                     , Device.Common.CEnumDefine.SendModeType.WebdavArchive
+                     , Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                     , Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     '上記以外、送信機能ありのため対象
                     Return (True)

@@ -16,33 +16,34 @@ Namespace V52toV422.Common
             ' enum's default, the member whose value is zero, rather than throwing.
             Select Case objEditFlag
 
-                Case KOAXCommon.CEnumDefine.EEditFlag.Add
+                Case KOAXCommon.CEnumDefine.EEditFlag.Modified
 
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case KOAXCommon.CEnumDefine.EEditFlag.Check
+                Case KOAXCommon.CEnumDefine.EEditFlag.Appended
 
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Check
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case KOAXCommon.CEnumDefine.EEditFlag.CheckEdit
+                Case KOAXCommon.CEnumDefine.EEditFlag.Deleted
 
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.CheckEdit
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case KOAXCommon.CEnumDefine.EEditFlag.Copy
+                Case KOAXCommon.CEnumDefine.EEditFlag.Registered
 
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Copy
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case KOAXCommon.CEnumDefine.EEditFlag.Delete
+                Case KOAXCommon.CEnumDefine.EEditFlag.NotRegistered
 
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case KOAXCommon.CEnumDefine.EEditFlag.Edit
+                Case KOAXCommon.CEnumDefine.EEditFlag.OnError
 
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case KOAXCommon.CEnumDefine.EEditFlag.Nothing
+                Case KOAXCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
 
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Nothing
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
 
             End Select
 

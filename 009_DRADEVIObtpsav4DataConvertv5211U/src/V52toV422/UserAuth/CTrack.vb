@@ -50,8 +50,8 @@ Public Class CTrack
 				For index = intStartIndex To .Count - 1
 					'新規/削除
 					Select Case .Item(index).EditFlag
-						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NewAdd, _
-						DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+						DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 							'新規/削除の場合
 						Case Else
 							Continue For
@@ -69,9 +69,9 @@ Public Class CTrack
 					For Each sourceItem As DataObjectV5211.Device.UserAuth.CTrackInfo In sourceList
 						Select Case sourceItem.EditFlag
 							'変更の場合
-							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.All, _
-							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Default, _
-							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 								ConvertItem(sourceItem, .Item(index_buf(sourceindex)))
 								sourceindex += 1
 							Case Else

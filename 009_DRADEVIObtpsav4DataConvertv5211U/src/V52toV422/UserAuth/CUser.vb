@@ -52,8 +52,8 @@ Public Class CUser
 				For index = intStartIndex To .Count - 1
 					'新規/削除
 					Select Case .Item(index).EditFlag
-						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NewAdd, _
-						DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+						DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 							'新規/削除の場合
 						Case Else
 							Continue For
@@ -70,9 +70,9 @@ Public Class CUser
 					For Each sourceItem As DataObjectV5211.Device.UserAuth.CUserInfo In sourceList
 						Select Case sourceItem.EditFlag
 							'変更の場合
-							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.All, _
-							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Default, _
-							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+							DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 								ConvertItem(sourceItem, .Item(index_buf(sourceindex)), oAppOption)
 								sourceindex += 1
 							Case Else

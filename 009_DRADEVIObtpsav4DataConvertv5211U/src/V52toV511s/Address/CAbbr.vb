@@ -53,7 +53,7 @@ Namespace V52toV511s.Address
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Insert, EEditFlag.Modify
+                            Case EEditFlag.Appended, EEditFlag.Modified
                                 ' Slots are kept in ascending index order, and the array grows by
                                 ' one element per match. For example, Insert at 3 and Modify at 5
                                 ' give arry = {3, 5}.
@@ -69,7 +69,7 @@ Namespace V52toV511s.Address
                         ' slot, so the source may hold no more such entries than there are slots.
                         For Each s In sourceList
                             Select Case s.EditFlag
-                                Case EEditFlag.Delete, EEditFlag.Normal, EEditFlag.None
+                                Case EEditFlag.Deleted, EEditFlag.Registered, EEditFlag.Registered
                                     ' 有効なモードだった場合
                                     If IsEnableSendMode(s) Then
                                         ConvertItem(s, .Item(arry(ret)))
@@ -90,8 +90,8 @@ Namespace V52toV511s.Address
             ' Box, Ifax, SMB, WebDAV and NotAvailable are the send modes the target version does
             ' not support. Every other mode is kept.
             Select Case source.WhatIsMySendMode
-                Case SendModeType.BoxMode, SendModeType.IfaxMode, SendModeType.SmbMode, _
-                    SendModeType.WebdavMode, SendModeType.NotAvailableMode
+                Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered, _
+                    SendModeType.NotRegistered, SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

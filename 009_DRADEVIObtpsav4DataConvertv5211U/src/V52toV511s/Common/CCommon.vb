@@ -8,20 +8,20 @@ Namespace V52toV511s.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_ADD
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_ADD
-                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_DELETE
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_DELETE
-                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_KEEP
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_KEEP
-                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_MODIFY
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_MODIFY
-                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_REPLACE
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_REPLACE
-                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_REPLACE_ADD
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_REPLACE_ADD
-                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_REPLACE_DELETE
-                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.VALUE_REPLACE_DELETE
+                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

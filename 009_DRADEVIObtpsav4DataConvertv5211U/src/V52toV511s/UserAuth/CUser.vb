@@ -1,7 +1,7 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common
 Imports DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth
 Imports DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth.Parameter
-Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine
+Imports AppOption = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
 
 Namespace V52toV511s.UserAuth
 
@@ -45,7 +45,7 @@ Namespace V52toV511s.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intCnt = intStartIndex To .Count - 1
                         Select Case .Item(intCnt).EditFlag
-                            Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Empty
+                            Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.NotRegistered
                             Case Else
                                 Continue For
                         End Select
@@ -57,7 +57,7 @@ Namespace V52toV511s.UserAuth
                     If intIdxCnt > 0 Then
                         For Each source As CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case CEnumDefine.EEditFlag.Nothing, CEnumDefine.EEditFlag.Append, CEnumDefine.EEditFlag.Update
+                                Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                     ConvertItem(source, .Item(intIdxList(moveCnt)), oAppOption)
                                     moveCnt = moveCnt + 1
                                 Case Else

@@ -63,7 +63,7 @@ Namespace V52toV512s.Address
                         ' A slot counts as free only when its EditFlag is None or Empty, so slots
                         ' already holding edited data keep their contents.
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Empty
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.NotRegistered
                                 ReDim Preserve intIndex(j)
                                 intIndex(j) = i
                                 j = j + 1
@@ -77,9 +77,9 @@ Namespace V52toV512s.Address
                             ' Entries flagged Delete are moved too, so a deletion also takes up a
                             ' free slot. Unedited source entries are never moved.
                             Select Case sourceAddr.EditFlag
-                                Case CEnumDefine.EEditFlag.Add, _
-                                    CEnumDefine.EEditFlag.Change, _
-                                    CEnumDefine.EEditFlag.Delete
+                                Case CEnumDefine.EEditFlag.Appended, _
+                                    CEnumDefine.EEditFlag.Modified, _
+                                    CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(sourceAddr) = True Then
                                         ' There must be at least as many free slots as edited,
                                         ' usable source entries. One more would read past the end
@@ -111,11 +111,11 @@ Namespace V52toV512s.Address
                 ' Vacant pages and every removed-address type count as unused. Any other send mode
                 ' value counts as usable.
                 Select Case .WhatIsMySendMode()
-                    Case CEnumDefine.SendModeType.VacantPage, _
-                        CEnumDefine.SendModeType.AddressRemoved9, _
-                        CEnumDefine.SendModeType.AddressRemoved8000A, _
-                        CEnumDefine.SendModeType.AddressRemoved8000B, _
-                        CEnumDefine.SendModeType.AddressRemovedUnknown
+                    Case CEnumDefine.SendModeType.NotRegistered, _
+                        CEnumDefine.SendModeType.NotRegistered, _
+                        CEnumDefine.SendModeType.NotRegistered, _
+                        CEnumDefine.SendModeType.NotRegistered, _
+                        CEnumDefine.SendModeType.NotRegistered
                         Return False
                     Case Else
                         Return True

@@ -8,20 +8,20 @@ Namespace V52toV512s.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.None
-                    Return CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Update
-                    Return CEnumDefine.EEditFlag.Update
-                Case CEnumDefine.EEditFlag.Delete
-                    Return CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.CheckOnly
-                    Return CEnumDefine.EEditFlag.CheckOnly
-                Case CEnumDefine.EEditFlag.ReadOnly
-                    Return CEnumDefine.EEditFlag.ReadOnly
-                Case CEnumDefine.EEditFlag.Syncrhonize
-                    Return CEnumDefine.EEditFlag.Syncrhonize
+                Case CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -51,7 +51,7 @@ Namespace V52toV512s.UserAuth
                     ' appended to. For example, flags at 3 and 6 give arrIndex = {3, 6}.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Delete, EEditFlag.AddDelete
+                            Case EEditFlag.Deleted, EEditFlag.Appended
                                 ReDim Preserve arrIndex(intEditFlagNullIndex)
                                 arrIndex(intEditFlagNullIndex) = i
                                 intEditFlagNullIndex += 1
@@ -66,7 +66,7 @@ Namespace V52toV512s.UserAuth
                         ' than slots, or arrIndex is read past its end and throws.
                         For Each oSourceItem As CTrackInfo In sourceList
                             Select Case oSourceItem.EditFlag
-                                Case EEditFlag.[Nothing], EEditFlag.Add, EEditFlag.Update
+                                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ' ConvertItem writes into the object already held in destList,
                                     ' so its return value is not needed.
                                     ConvertItem(oSourceItem, destList(arrIndex(intEditFlagNotNullIndex)))

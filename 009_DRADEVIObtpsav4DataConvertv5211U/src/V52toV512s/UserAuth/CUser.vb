@@ -51,7 +51,7 @@ Namespace V52toV512s.UserAuth
                     ' = {1, 4}.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Delete, EEditFlag.AddDelete
+                            Case EEditFlag.Deleted, EEditFlag.Appended
                                 ReDim Preserve arrIndex(intEditFlagNullIndex)
                                 arrIndex(intEditFlagNullIndex) = i
                                 intEditFlagNullIndex += 1
@@ -66,7 +66,7 @@ Namespace V52toV512s.UserAuth
                         ' slots, or arrIndex is read past its end and throws.
                         For Each oSourceItem As CUserInfo In sourceList
                             Select Case oSourceItem.EditFlag
-                                Case EEditFlag.[Nothing], EEditFlag.Add, EEditFlag.Update
+                                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ' The existing object in destList is overwritten in place, so
                                     ' the return value is not needed.
                                     ConvertItem(oSourceItem, destList(arrIndex(intEditFlagNotNullIndex)), oAppOption)

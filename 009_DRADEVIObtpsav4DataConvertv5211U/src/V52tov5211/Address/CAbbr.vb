@@ -55,7 +55,7 @@ Namespace V52tov5211.Address
                 If intStartIndex < .Count - 1 Then
                     For lngIndex = intStartIndex To .Count - 1
                         Select Case .Item(lngIndex).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -72,7 +72,7 @@ Namespace V52tov5211.Address
                         ' sendable. Entries flagged Delete are passed over.
                         For Each source As DataObjectV52.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.New_, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) = True Then
 
                                         ' There must be a free slot for every qualifying source
@@ -100,8 +100,8 @@ Namespace V52tov5211.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV52.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV52.Device.Common.CEnumDefine.SendModeType.NetworkFax, _
-                     DataObjectV52.Device.Common.CEnumDefine.SendModeType.Connector, _
+                Case DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DataObjectV52.Device.Common.CEnumDefine.SendModeType.SipFax
                     Return False
                 Case Else

@@ -14,20 +14,20 @@ Namespace V52tov5211.Common
             ' here leaves EditFlag at its default, the enum's zero value, and that value is what
             ' gets returned.
             Select Case objEditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
-                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
-                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Change
-                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoneChange
-                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoneChange
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Valid
-                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Valid
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Invalid
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return EditFlag
         End Function

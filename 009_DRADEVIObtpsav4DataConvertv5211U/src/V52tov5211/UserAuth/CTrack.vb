@@ -31,8 +31,8 @@ Namespace V52tov5211.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intCount = intStartIndex To .Count - 1
                         Select Case .Item(intCount).EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoneChange
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The number of slots is not known in advance, so the index array
                                 ' grows by one per match.
@@ -49,9 +49,9 @@ Namespace V52tov5211.UserAuth
                         For Each objUser In sourceList
 
                             Select Case objUser.EditFlag
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Change
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The destination entry is updated in place, so the same
                                     ' object stays in destList.

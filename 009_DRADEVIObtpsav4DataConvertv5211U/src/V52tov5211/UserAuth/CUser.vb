@@ -48,8 +48,8 @@ Public Class CUser
 				For intIndex = intStartIndex To .Count - 1
 					'データ更新と新規登録の位置を退避する
 					Select Case .Item(intIndex).EditFlag
-						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.UPDATE_DATA, _
-							 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ADD_DATA
+						Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+							 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
 							' Grows the array by one for each match, so saved positions stay in
 							' ascending order.
 							ReDim Preserve intDestIndexList(intDestIndexNo)
@@ -62,9 +62,9 @@ Public Class CUser
 				If intDestIndexNo > 0 Then
 					For Each sourceItem As DataObjectV52.Device.UserAuth.CUserInfo In sourceList
 						Select Case sourceItem.EditFlag
-							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ADJUST_DATA, _
-								 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.DELETE_DATA, _
-								 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UPDATE_DATA
+							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+								 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The nth qualifying source item goes into the nth saved position.
 								' ConvertItem fills the existing object, so the entry in destList
 								' is changed without being replaced.

@@ -18,20 +18,20 @@ Namespace v5211toV30.Common
             ' the two models does not matter. A flag not listed runs no Return and yields the
             ' enum's default value of zero.
             Select Case objEditFlag
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Bypass
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Bypass
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DummyEntry
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DummyEntry
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoEntry
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoEntry
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.AddPublic
-                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddPublic
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
             End Select
 

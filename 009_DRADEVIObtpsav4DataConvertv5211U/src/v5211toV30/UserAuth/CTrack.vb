@@ -63,7 +63,7 @@ Public Class CTrack
                 For intLoop = intStartIndex To .Count - 1
 
                     Select Case .Item(intLoop).EditFlag
-                        Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NewData, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UpdateData
+                        Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one for each match so that slot order follows the
                             ' destination order.
                             ReDim Preserve intEditWithAuthList(intEditCount)
@@ -85,8 +85,8 @@ Public Class CTrack
 
                         ' EditFlag = 0, 1, 3 do convert only
                         Select Case srcTrackInfo.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoOperation, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NewData, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DeleteData
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Each qualifying source item fills the next collected slot, so
                                 ' the number of NoOperation, NewData or DeleteData source items
                                 ' must not exceed the number of slots, or this index runs past the

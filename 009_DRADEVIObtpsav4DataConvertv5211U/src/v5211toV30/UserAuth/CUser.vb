@@ -55,7 +55,7 @@ Namespace v5211toV30.UserAuth
 
 					Select Case destList(intIndex).EditFlag
 
-						Case v30.Device.Common.CEnumDefine.EEditFlag.Add, v30.Device.Common.CEnumDefine.EEditFlag.Update
+						Case v30.Device.Common.CEnumDefine.EEditFlag.Appended, v30.Device.Common.CEnumDefine.EEditFlag.Modified
 
 							ReDim Preserve arrUpdateTargetIndex(intSourceIndex)
 							arrUpdateTargetIndex(intSourceIndex) = intIndex
@@ -74,9 +74,9 @@ Namespace v5211toV30.UserAuth
 						Select Case sourceItem.EditFlag
 
 							Case _
-							v5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-							v5211.Device.Common.CEnumDefine.EEditFlag.NoUpdate, _
-							v5211.Device.Common.CEnumDefine.EEditFlag.Update
+							v5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							v5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+							v5211.Device.Common.CEnumDefine.EEditFlag.Modified
 
 								' The nth source item flagged Add, NoUpdate or Update is written
 								' into the nth collected slot. It is converted in place into the

@@ -52,8 +52,8 @@ Namespace v5211toV31.Address
                     ' 更新対象のindexesを調べる
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
-                            Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per match, so its length always
                                 ' equals intEditSize.
                                 ReDim Preserve intEditIndexes(intEditSize)
@@ -70,9 +70,9 @@ Namespace v5211toV31.Address
                         ' collected indexes, or the array lookup throws.
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case V4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                V4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                V4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case V4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                V4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                V4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' A skipped source takes no slot, so the next eligible source
                                     ' gets the index it would have used.
                                     If IsEnableSendMode(source) Then
@@ -98,11 +98,11 @@ Namespace v5211toV31.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As V4.DataObjectV5211.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case V4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NetworkFaxAndFtpServer, _
-                V4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NetworkFaxAndFtpClient, _
-                V4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NetworkFaxAndSmb
+                Case V4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case V4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.UsbMemory
+                Case V4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

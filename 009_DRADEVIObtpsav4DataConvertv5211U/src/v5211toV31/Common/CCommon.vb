@@ -11,25 +11,34 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag) As DataObjectV31.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ADD
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ADD
+                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NOT_USE
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NOT_USE
+                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NO_REGISTER  'v5211
-                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NO_REGISTER
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.REGISTERED   'v5211
-                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.REGISTERED
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.IMPOSSIBLE_SET 'v5211
-                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.IMPOSSIBLE_SET
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.INVALID 'v5211
-                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INVALID
+                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+
+                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+
+                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+
+                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
+                Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
         End Select
     End Function
 

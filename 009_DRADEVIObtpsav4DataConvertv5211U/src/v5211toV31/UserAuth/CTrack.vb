@@ -28,8 +28,8 @@ Namespace v5211toV31.UserAuth
                     ' Only these slots are written over below.
                     For idx = intStartIndex To .Count - 1
                         Select Case .Item(idx).EditFlag
-                            Case EEditFlag.Add
-                            Case EEditFlag.Replace
+                            Case EEditFlag.Appended
+                            Case EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -43,9 +43,9 @@ Namespace v5211toV31.UserAuth
                         ' no slot.
                         For Each oneSource As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth.CTrackInfo In sourceList
                             Select Case oneSource.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Replace
+                                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(oneSource, .Item(aryIdx(intCntr)))
                                     intCntr = intCntr + 1
                                 Case Else

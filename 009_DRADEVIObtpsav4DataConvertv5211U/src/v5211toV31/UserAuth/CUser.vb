@@ -58,7 +58,7 @@ Namespace v5211toV31.UserAuth
                 ' 変更対象インデックスリストの取得
                 For destIndex = intStartIndex To destList.Count - 1
                     Select Case destList(destIndex).EditFlag
-                        Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddUpdate, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' 変更対象リストに追加
                             ReDim Preserve updateIndexList(updateCount)
                             ' Records the positions of entries from intStartIndex onward that are
@@ -76,7 +76,7 @@ Namespace v5211toV31.UserAuth
                         ' Only items flagged NONE, Add or Update are converted. Items with other
                         ' flags are skipped and do not use up a destination slot.
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NONE, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' 変換処理の呼び出し
                                 ConvertItem(sourceItem, destList(updateIndexList(copyCount)), oAppOption)
                                 ' カウントアップ

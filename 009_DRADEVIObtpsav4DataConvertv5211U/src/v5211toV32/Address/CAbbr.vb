@@ -57,8 +57,8 @@ Namespace v5211toV32.Address
                         ' skipped. Example: Count 5, intStartIndex 1, and Update at indexes 2 and
                         ' 4 give intEditIndex = {2, 4} and intLoop = 2.
                         Select Case .Item(i).EditFlag
-                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Invalid
+                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -78,7 +78,7 @@ Namespace v5211toV32.Address
                         For Each item As v4.DataObjectV5211.Device.Address.CAbbr In sourceList
                             'アドレス編集コントロール非表示　短縮No.50
                             Select Case item.EditFlag
-                                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Invalid
+                                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' 未設定の場合は処理をスキップする
                                     If Not CAbbr.IsEnableSendMode(item) Then
                                         Continue For
@@ -114,8 +114,8 @@ Namespace v5211toV32.Address
 
             Select Case source.WhatIsMySendMode
                 Case v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.None _
-                    , v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.TwainDriver _
-                    , v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Fax2TwainDriver
+                    , v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ' 未設定の場合は処理をスキップする
                     Return False
 

@@ -26,26 +26,27 @@ Namespace v5211toV32.Common
             ' A member added to the newer enum with no matching Case falls to Case Else and does
             ' not raise an error.
             Select Case objEditFlag
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoChange
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Copy
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Move
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Move
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Init
-                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Init
+                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
 
                 Case Else
                     Return eReturnEditFlag

@@ -47,8 +47,8 @@ Namespace v5211toV32.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         'コピーするレコード検索
-                        If .Item(i).EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify _
-                            OrElse .Item(i).EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add Then
+                        If .Item(i).EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified _
+                            OrElse .Item(i).EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                             ' Grows the index array by one for each match, so intDestIndex lists
                             ' the flagged destination rows in list order.
@@ -66,8 +66,8 @@ Namespace v5211toV32.UserAuth
                             ' so both lists must be in the same order. The qualifying source
                             ' records must not outnumber intCopyCount.
                             Select Case oldObj.EditFlag
-                                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ConvertItem(oldObj, .Item(intDestIndex(intIndex)))
                                     intIndex += 1
                             End Select

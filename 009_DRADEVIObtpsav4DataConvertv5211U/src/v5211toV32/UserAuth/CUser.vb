@@ -53,7 +53,7 @@ Namespace v5211toV32.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For cnt = intStartIndex To destList.Count - 1
                     Select Case destList(cnt).EditFlag
-                        Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eADD, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eSTS
+                        Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' Grows the index array by one for each matching slot, so existIndex
                             ' holds exactly existCnt entries.
                             ReDim Preserve existIndex(existCnt)
@@ -71,7 +71,7 @@ Namespace v5211toV32.UserAuth
                             ' Only these source flags consume a slot. There must be no more of
                             ' them than the existCnt collected slots, or existIndex(j) runs past
                             ' its end.
-                            Case EEditFlag.eADD, EEditFlag.eOnlynotdefault, EEditFlag.eOnlyIDbyBackup
+                            Case EEditFlag.Appended, EEditFlag.Registered, EEditFlag.Registered
                                 ' The return value is not needed, because ConvertItem fills the
                                 ' passed destination object itself.
                                 ConvertItem(source, destList(existIndex(j)), oAppOption)

@@ -49,8 +49,8 @@ Namespace v5211toV322.Address
                     For intIndex = intStartIndex To (.Count - 1)
 
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.MODIFY _
-                                , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                , DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one slot for each match, so objChgList holds
                                 ' the matching destination indices in ascending order.
                                 ReDim Preserve objChgList(intChgCount)
@@ -69,9 +69,9 @@ Namespace v5211toV322.Address
                             ' Source entries with any other edit flag are left out and use up no
                             ' destination slot.
                             Select Case v5211CAbbr.EditFlag
-                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ADD _
-                                    , DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.MODIFY _
-                                    , DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' Fax-type entries are skipped here too, so the returned count
                                     ' covers only entries that were actually written.
@@ -101,9 +101,9 @@ Namespace v5211toV322.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV5211.Device.Address.CAbbr) As Boolean
 
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Network_Fax, _
-                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Internet_Fax, _
-                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SIP_Fax
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -45,8 +45,8 @@ Public Class CTrack
                 '新規追加、編集のみ取得する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.Add, _
-                             CEnumDefine.EEditFlag.Edit
+                        Case CEnumDefine.EEditFlag.Appended, _
+                             CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -65,9 +65,9 @@ Public Class CTrack
                     ' tracks in the same order.
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The existing entry is filled in place, so the returned reference
                                 ' is not needed.
                                 ConvertItem(item, destList.Item(arrIndex(index)))

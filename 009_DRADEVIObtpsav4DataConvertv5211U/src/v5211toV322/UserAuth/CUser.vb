@@ -49,8 +49,8 @@ Public Class CUser
                 '新規追加、編集のみ取得する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.Add, _
-                             CEnumDefine.EEditFlag.Edit
+                        Case CEnumDefine.EEditFlag.Appended, _
+                             CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -66,9 +66,9 @@ Public Class CUser
                         ' Pairing is by position only, so both lists must hold the same users in
                         ' the same order.
                         Select Case item.EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(item, destList.Item(arrIndex(index)), oAppOption)
                                 index += 1
                             Case Else

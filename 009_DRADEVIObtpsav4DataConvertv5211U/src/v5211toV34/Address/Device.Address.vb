@@ -59,7 +59,7 @@ Namespace v5211toV34.Address
                         ' flag skips this index.
                         Select Case (.Item(i).EditFlag)
                             Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -76,7 +76,7 @@ Namespace v5211toV34.Address
                             Select Case (sourceItem.EditFlag)
                                 ' Only source items flagged Normal, Modified or Added are used;
                                 ' any other flag is passed over without taking a destination slot.
-                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Normal, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added
+                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ' Skipped send modes take no slot, so the nth accepted source
                                     ' item lands in the nth recorded destination position. For
@@ -111,7 +111,7 @@ Namespace v5211toV34.Address
             ' MoveCollection leave those entries out; every other mode passes. Convert does not
             ' call this check.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.EtcMode, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.FtpFileShare, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.WSScanMode
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -45,13 +45,13 @@ Public Shared Function MoveCollection(ByVal sourceList As DataObjectV5211.Device
             If intEditCount > 0 Then
                 For Each sourceItem As DataObjectV5211.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The n-th changed source item overwrites the n-th collected slot, in
                             ' list order. NoChange items and other flags do not consume a slot.
                             ConvertItem(sourceItem, .Item(intIndex(intCurrent)))
                             intCurrent = intCurrent + 1
 
-                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoChange
+                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' 何もしない
 
                         Case Else

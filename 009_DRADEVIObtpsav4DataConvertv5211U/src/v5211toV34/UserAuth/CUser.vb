@@ -55,8 +55,8 @@ Namespace v5211toV34.UserAuth
 
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD
-                            Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EDITED
+                            Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -72,9 +72,9 @@ Namespace v5211toV34.UserAuth
                             ' Only source items flagged NON, ADD or DELETE take a slot. Items with
                             ' any other flag are skipped without using up a destination entry.
                             Select Case sourceTempItem.EditFlag
-                                Case bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NON, _
-                                     bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                     bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     Call ConvertItem(sourceTempItem, destList.Item(arrIndex(intDestIndex)), oAppOption)
                                     intDestIndex += 1
                                 Case Else

@@ -46,7 +46,7 @@ Namespace v5211toV345.Address
                     ' targets, and they are recorded in order.
                     For j As Integer = intStartIndex To .Count - 1
                         Select Case .Item(j).EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element per slot found. It stays Nothing
                                 ' when no slot qualifies, which the count check below guards
                                 ' against.
@@ -64,7 +64,7 @@ Namespace v5211toV345.Address
                             Select Case address.EditFlag
                                 ' Entries with other flags, and entries with a rejected send mode,
                                 ' take no slot.
-                                Case EEditFlag.NoChange, EEditFlag.Add, EEditFlag.Update
+                                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     If IsEnableSendMode(address) Then
                                         ' The slot object is filled in place, and its EditFlag is
                                         ' replaced from the source flag.
@@ -90,10 +90,10 @@ Namespace v5211toV345.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV5211.Device.Address.CAbbr) As Boolean
             ' SmbModeは除く
             Select Case source.WhatIsMySendMode()
-                Case SendModeType.SmbMode, SendModeType.ChooseAnyOne, SendModeType.ErrorMode
+                Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered
                     Return False
-                Case SendModeType.EmailMode, SendModeType.FaxMode, SendModeType.FtpServerMode, SendModeType.BoxMode, _
-                    SendModeType.IfaxMode, SendModeType.IPAddressFaxMode, SendModeType.SipFaxMode, SendModeType.WebDavMode
+                Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered, _
+                    SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered
                     Return True
             End Select
             Return True

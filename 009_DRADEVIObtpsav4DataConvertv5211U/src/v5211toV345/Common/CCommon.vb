@@ -15,20 +15,20 @@ Namespace v5211toV345.Common
             ' seven cases matches none of them. setEditFlag then keeps its default, and the
             ' function returns the V345 enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.[Nothing]
                 Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                     setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                     setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.CompulsionModified
-                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.CompulsionModified
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.CompulsionAdded
-                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.CompulsionAdded
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.CompulsionDeleted
-                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.CompulsionDeleted
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    setEditFlag = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return setEditFlag
         End Function

@@ -42,7 +42,7 @@ Namespace v5211toV345.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one slot per match, and Preserve keeps the
                             ' positions already stored.
                             ReDim Preserve aryIndexOfCollection(iArrayCount)
@@ -57,9 +57,9 @@ Namespace v5211toV345.UserAuth
                 If iArrayCount > 0 Then
                     For Each objTrackInfoSource As DataObjectV5211.Device.UserAuth.CTrackInfo In sourceList
                         Select Case objTrackInfoSource.EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Change, _
-                                    DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                    DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Changed, deleted and added source items are matched in order to
                                 ' the Add or Change positions found in destList. Example: if
                                 ' positions 3 and 5 were found, the first such source item is

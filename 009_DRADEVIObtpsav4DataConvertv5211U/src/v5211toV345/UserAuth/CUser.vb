@@ -47,7 +47,7 @@ Namespace v5211toV345.UserAuth
                     ' flagged Delete or Update; these slots are overwritten in place.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Delete, EEditFlag.Update
+                            Case EEditFlag.Deleted, EEditFlag.Modified
                                 ReDim Preserve arrIndex(intLength)
                                 arrIndex(intLength) = i
                                 intLength = intLength + 1
@@ -60,7 +60,7 @@ Namespace v5211toV345.UserAuth
                         ' slot.
                         For Each sourceItem As DataObjectV5211.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, .Item(arrIndex(intCount)), oAppOption)
                                     intCount = intCount + 1
                             End Select

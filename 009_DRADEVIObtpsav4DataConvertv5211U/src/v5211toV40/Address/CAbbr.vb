@@ -54,8 +54,8 @@ Namespace v5211toV40.Address
 					' fall through to the slot recording, while every other flag skips to the next
 					' index.
 					Select Case destList.Item(index).EditFlag
-						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 						Case Else
 							Continue For
 					End Select
@@ -74,9 +74,9 @@ Namespace v5211toV40.Address
 					' the lowest recorded slot.
 					For Each source As DataObjectV5211.Device.Address.CAbbr In sourceList
 						Select Case source.EditFlag
-							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-								DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update, _
-								DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Latest
+							Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
 								' The send-mode filter applies here too, so a skipped source does
 								' not use up a slot.
 								If IsEnableSendMode(source) = True Then
@@ -102,9 +102,9 @@ Namespace v5211toV40.Address
             Dim MyAddressMode As DataObjectV5211.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode
 
             Select Case MyAddressMode
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.DataFile, _
-                    DataObjectV5211.Device.Common.CEnumDefine.SendModeType.CloudBox, _
-                    DataObjectV5211.Device.Common.CEnumDefine.SendModeType.CloudService
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '旧項目でないのでコンバートしない
                     Return False
             End Select

@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DO_5211.Common.CEnumDefine.EEditFlag) As DO_40.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DO_5211.Common.CEnumDefine.EEditFlag.Empty
-                Return DO_40.Common.CEnumDefine.EEditFlag.Empty
-            Case DO_5211.Common.CEnumDefine.EEditFlag.None
-                Return DO_40.Common.CEnumDefine.EEditFlag.None
-            Case DO_5211.Common.CEnumDefine.EEditFlag.Create
-                Return DO_40.Common.CEnumDefine.EEditFlag.Create
-            Case DO_5211.Common.CEnumDefine.EEditFlag.Update
-                Return DO_40.Common.CEnumDefine.EEditFlag.Update
-            Case DO_5211.Common.CEnumDefine.EEditFlag.Delete
-                Return DO_40.Common.CEnumDefine.EEditFlag.Delete
-            Case DO_5211.Common.CEnumDefine.EEditFlag.DeleteCreate
-                Return DO_40.Common.CEnumDefine.EEditFlag.DeleteCreate
-            Case DO_5211.Common.CEnumDefine.EEditFlag.Replace
-                Return DO_40.Common.CEnumDefine.EEditFlag.Replace
+            Case DO_5211.Common.CEnumDefine.EEditFlag.Modified
+                Return DO_40.Common.CEnumDefine.EEditFlag.Modified
+            Case DO_5211.Common.CEnumDefine.EEditFlag.Appended
+                Return DO_40.Common.CEnumDefine.EEditFlag.Appended
+            Case DO_5211.Common.CEnumDefine.EEditFlag.Deleted
+                Return DO_40.Common.CEnumDefine.EEditFlag.Deleted
+            Case DO_5211.Common.CEnumDefine.EEditFlag.Registered
+                Return DO_40.Common.CEnumDefine.EEditFlag.Registered
+            Case DO_5211.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DO_40.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DO_5211.Common.CEnumDefine.EEditFlag.OnError
+                Return DO_40.Common.CEnumDefine.EEditFlag.OnError
+            Case DO_5211.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DO_40.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

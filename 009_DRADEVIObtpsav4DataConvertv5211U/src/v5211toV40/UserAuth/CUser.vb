@@ -70,9 +70,9 @@ Namespace v5211toV40.UserAuth
                     ' Or Queing or Entry Or Revised are collected. A row with any further bit set
                     ' is skipped.
                     Select Case .Item(intRow).EditFlag
-                        Case ObjectV40.Device.Common.CEnumDefine.EEditFlag.Entry Or _
-                            ObjectV40.Device.Common.CEnumDefine.EEditFlag.Queing, _
-                            ObjectV40.Device.Common.CEnumDefine.EEditFlag.Entry Or ObjectV40.Device.Common.CEnumDefine.EEditFlag.Revised
+                        Case ObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered Or _
+                            ObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            ObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered Or ObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' queIndex grows by one per match and keeps the row indices in
                             ' ascending order, so source items fill the collected rows top to
                             ' bottom.
@@ -87,9 +87,9 @@ Namespace v5211toV40.UserAuth
                         Select Case scrItem.EditFlag
                             ' Only source items flagged NoEdit, Revised or Deleted_Revised are
                             ' moved. Others neither take a row nor count in the result.
-                            Case ObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                ObjectV5211.Device.Common.CEnumDefine.EEditFlag.Revised, _
-                                ObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted_Revised
+                            Case ObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                ObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                ObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The row object is filled in place, so the return value is not
                                 ' needed. Its AuthUserSetting is replaced by a new object, not
                                 ' merged.

@@ -43,13 +43,13 @@ Public Class CAbbr
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
 
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' The array grows by one per flagged slot, and Preserve keeps the indexes
                         ' already stored.
                         ReDim Preserve intEditIndex(intCount)
                         intEditIndex(intCount) = i
                         intCount = intCount + 1
-                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Remove
+                    Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ReDim Preserve intEditIndex(intCount)
                         intEditIndex(intCount) = i
                         intCount = intCount + 1
@@ -60,9 +60,9 @@ Public Class CAbbr
             If intCount > 0 Then
                 For Each source As DataObjectV5211.Device.Address.CAbbr In sourceList
                     Select Case source.EditFlag
-                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None, _
-                             DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.WithdrawRemove
+                        Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                             If (IsEnableSendMode(source) = True) Then
                                 ' The slot is not Nothing, so its existing object is overwritten
                                 ' field by field, EditFlag included, instead of being replaced.
@@ -90,9 +90,9 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV5211.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode
-            Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Scan_HDD, _
-                 DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Fax_HDD, _
-                 DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Fax_IPAddressFax
+            Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
 
             Case Else

@@ -63,8 +63,8 @@ Public Class CTrack
                 'インデックス退避
                 For intSort = intStartIndex To .Count - 1
                     Select Case .Item(intSort).EditFlag
-                        Case DataObjectJalnevo.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                             DataObjectJalnevo.Device.Common.CEnumDefine.EEditFlag.Update_Delete
+                        Case DataObjectJalnevo.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectJalnevo.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element for each matching position, so
                             ' intWork always equals its length.
                             ReDim Preserve intIndexes(intWork)
@@ -78,7 +78,7 @@ Public Class CTrack
                     'ソースから対象インデックスへコピー
                     For Each ElementSource As CTrackInfo In sourceList
                         Select Case ElementSource.EditFlag
-                            Case CNS.EEditFlag.Insert, CNS.EEditFlag.Normal, CNS.EEditFlag.Update_Delete
+                            Case CNS.EEditFlag.Appended, CNS.EEditFlag.Registered, CNS.EEditFlag.Modified
                                 ConvertItem(ElementSource, .Item(intIndexes(intCount)))
                                 intCount += 1
                             Case Else

@@ -55,7 +55,7 @@ Public Class CUser
           ' that same order.
           For i As Integer = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
-              Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Replace
+              Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                 ReDim Preserve poolIndexes(poolCount)
                 poolIndexes(poolCount) = i
 
@@ -72,7 +72,7 @@ Public Class CUser
             ' IndexOutOfRangeException is raised.
             For Each entry As SrcUserAuth.CUserInfo In sourceList
               Select Case entry.EditFlag
-                Case SrcCommon.CEnumDefine.EEditFlag.Nothing, SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.Replace
+                Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                   ' The pooled entry is passed as dest, so it is overwritten in place and the
                   ' return value is not needed.
                   ConvertItem(entry, .Item(poolIndexes(destIndex)), oAppOption)

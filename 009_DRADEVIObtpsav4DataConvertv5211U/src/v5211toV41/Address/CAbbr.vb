@@ -60,8 +60,8 @@ Namespace v5211toV41.Address
                     ' positions 2, 3, 4 with intStartIndex 2 give arySearchList {2, 4}.
                     Select Case destList(intIndex).EditFlag
 
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Copy
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' ReDim Preserve grows the array by one per match and keeps earlier
                             ' entries; the array stays Nothing while no slot is found.
                             ReDim Preserve arySearchList(intNum)
@@ -83,9 +83,9 @@ Namespace v5211toV41.Address
 
                             ' Only NonEdit, Edit and Replacement entries fill slots; an entry with
                             ' any other flag is passed over without using a slot.
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NonEdit, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Replacement
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' An entry with a send mode v4.1 cannot hold uses no slot, so the
                                 ' next qualifying entry takes that slot.
@@ -124,7 +124,7 @@ Namespace v5211toV41.Address
             ' GroupNone, None and SipFax entries are dropped because v4.1 cannot hold them; every
             ' other send mode is kept.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.GroupNone, _
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DataObjectV5211.Device.Common.CEnumDefine.SendModeType.None, _
                      DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SipFax
                     Return False

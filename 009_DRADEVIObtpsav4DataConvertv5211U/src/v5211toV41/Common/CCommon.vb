@@ -7,20 +7,20 @@ Namespace v5211toV41.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag) As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DeviceSetting
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeviceSetting
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DestChanged
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DestChanged
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.ParentChanged
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ParentChanged
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
             End Select
 

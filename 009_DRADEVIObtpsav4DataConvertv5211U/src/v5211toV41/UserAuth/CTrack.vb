@@ -47,7 +47,7 @@ Namespace v5211toV41.UserAuth
                         ' Only destination items flagged None or Add are reused as targets, and
                         ' their indices are kept in list order.
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Add
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve doSetDestFlag(intDestFlagIndex)
                                 doSetDestFlag(intDestFlagIndex) = i
                                 intDestFlagIndex = intDestFlagIndex + 1
@@ -58,9 +58,9 @@ Namespace v5211toV41.UserAuth
                         ' Insert Dest
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None,
-                                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add,
-                                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                     DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Qualifying source items (None, Add, Delete) fill the
                                     ' collected slots one by one, so the nth qualifying source
                                     ' item lands on the nth reusable destination item. Source

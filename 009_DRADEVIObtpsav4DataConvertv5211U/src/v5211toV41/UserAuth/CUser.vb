@@ -37,8 +37,8 @@ Namespace v5211toV41.UserAuth
                         ' Only destination entries flagged Insert or Update are reused as targets,
                         ' and their indexes are collected in list order.
                         Select Case .Item(intIndex).EditFlag
-                            Case dstDest.Common.CEnumDefine.EEditFlag.Insert
-                            Case dstDest.Common.CEnumDefine.EEditFlag.Update
+                            Case dstDest.Common.CEnumDefine.EEditFlag.Appended
+                            Case dstDest.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -56,9 +56,9 @@ Namespace v5211toV41.UserAuth
                         ' are skipped and use no slot.
                         For Each item As dstSource.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case dstSource.Common.CEnumDefine.EEditFlag.None
-                                Case dstSource.Common.CEnumDefine.EEditFlag.Insert
-                                Case dstSource.Common.CEnumDefine.EEditFlag.Update
+                                Case dstSource.Common.CEnumDefine.EEditFlag.Registered
+                                Case dstSource.Common.CEnumDefine.EEditFlag.Appended
+                                Case dstSource.Common.CEnumDefine.EEditFlag.Modified
                                 Case Else
                                     Continue For
                             End Select

@@ -44,8 +44,8 @@ Public Class CAbbr
             For intLoop = intStartIndex To destList.Count - 1
 
                 Dim flag As Boolean = _
-                    destList.Item(intLoop).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Y_MODIFIED OrElse _
-                    destList.Item(intLoop).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Y_DELETE
+                    destList.Item(intLoop).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                    destList.Item(intLoop).EditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                 If Not flag Then
                     Continue For
@@ -65,9 +65,9 @@ Public Class CAbbr
             ' such entries than collected slots, since intTarget is indexed by intSetCount.
             For Each item As DataObjectV5211.Device.Address.CAbbr In sourceList
                 Select Case item.EditFlag
-                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Y_ADDED, _
-                            DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Y_DELETE, _
-                            DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Y_MODIFIED
+                    Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                            DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         'ChangeListがある場合のみコピー実行
                         If IsEnableSendMode(item) Then
@@ -86,7 +86,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV5211.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.IPAddress_Fax, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SIP_FAX, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.WebDAV
+            Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.WebDAV
                 '作成しない
                 Return False
             Case Else

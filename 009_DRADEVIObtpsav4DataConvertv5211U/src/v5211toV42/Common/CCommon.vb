@@ -20,20 +20,20 @@ Public Class CCommon
         ' function then gives the V42 enum's zero value. A member added to the V5211 enum needs
         ' its own Case here.
         Select Case objEditFlag
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Added
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
             Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edited
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edited
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Equal
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Equal
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Init
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Init
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Moved
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Moved
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotFound
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotFound
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
         End Select
 

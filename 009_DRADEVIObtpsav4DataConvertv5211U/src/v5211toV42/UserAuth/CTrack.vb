@@ -58,7 +58,7 @@ Namespace v5211toV42.UserAuth
                         ' positions are collected in order so that source items can fill them one
                         ' after another.
                         Select Case .EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.AddData, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.AlreadyData
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve intMap(intMapCount)
                                 intMap(intMapCount) = intLoopCounter
                                 intMapCount += 1
@@ -74,7 +74,7 @@ Namespace v5211toV42.UserAuth
                             ' Each source item flagged Add, Already or Update overwrites the next
                             ' reusable row in place. For example, if the reusable rows are {1, 3},
                             ' the first such item goes to row 1 and the second to row 3.
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Already, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceItem, destList(intMap(intIndex)))
                                 intIndex += 1
                             Case Else

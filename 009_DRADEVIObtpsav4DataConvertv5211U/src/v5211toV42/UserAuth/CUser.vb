@@ -68,7 +68,7 @@ Namespace v5211toV42.UserAuth
                     For intCnt = intStartIndex To .Count - 1
                         '## 処理対象確認
                         Select Case .Item(intCnt).EditFlag
-                            Case DstCommon.CEnumDefine.EEditFlag.INSERT, DstCommon.CEnumDefine.EEditFlag.UPDATE
+                            Case DstCommon.CEnumDefine.EEditFlag.Appended, DstCommon.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 '### 処理対象外
                                 Continue For
@@ -89,7 +89,7 @@ Namespace v5211toV42.UserAuth
                         For Each sourceItem In sourceList
 
                             Select Case sourceItem.EditFlag
-                                Case SrcCommon.CEnumDefine.EEditFlag.INSERT, SrcCommon.CEnumDefine.EEditFlag.NONE, SrcCommon.CEnumDefine.EEditFlag.UPDATE
+                                Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified
                                     ' Source items flagged INSERT, NONE or UPDATE fill the saved
                                     ' slots in order: the first such item overwrites the dest item
                                     ' at the first saved index, the second goes to the next, and

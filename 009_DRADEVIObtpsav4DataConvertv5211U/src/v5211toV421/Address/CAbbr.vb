@@ -62,8 +62,8 @@ Namespace v5211toV421.Address
                 ' Update at 2 to 5 gives slots 2, 4 and 5.
                 For i = intStartIndex To destInstance.Count - 1
                     Select Case destInstance.Item(i).EditFlag
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Append
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             'DO NOTHING
                             Continue For
@@ -81,9 +81,9 @@ Namespace v5211toV421.Address
                     For Each source As DataObjectV5211.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
 
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Append, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 If True = IsEnableSendMode(source) Then
                                     ' Overwrites the existing target object in place. Its EditFlag

@@ -19,13 +19,13 @@ Public Class CCommon
         ' value of the destination enum. A flag added to the source enum needs a matching Case
         ' here to be carried over.
         Select Case objEditFlag
-            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.none : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.none
-            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.add : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.add
-            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.edit : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.edit
-            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.remove : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.remove
-            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.complete : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.complete
-            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.invalid : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.invalid
-            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.valid : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.valid
+            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.Modified : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.Appended : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.Deleted : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.Registered : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.OnError : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case CDataObjectSourceV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate : Return CDataObjectDestV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

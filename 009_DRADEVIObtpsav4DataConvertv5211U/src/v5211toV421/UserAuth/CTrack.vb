@@ -69,11 +69,11 @@ Namespace v5211toV421.UserAuth
 					' Rewrite. These are the slots to fill.
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DstCommon.CEnumDefine.EEditFlag.New_
+							Case DstCommon.CEnumDefine.EEditFlag.Appended
 								ReDim Preserve intArray(0 To intCount)
 								intArray(intCount) = i
 								intCount = intCount + 1
-							Case DstCommon.CEnumDefine.EEditFlag.Rewrite
+							Case DstCommon.CEnumDefine.EEditFlag.Registered
 								ReDim Preserve intArray(0 To intCount)
 								intArray(intCount) = i
 								intCount = intCount + 1
@@ -89,7 +89,7 @@ Namespace v5211toV421.UserAuth
 						' intArray(count) runs past its end.
 						For Each vSourceItem As Src.CTrackInfo In sourceList
 							Select Case vSourceItem.EditFlag
-								Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.Update, SrcCommon.CEnumDefine.EEditFlag.Delete
+								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
 									' ConvertItem fills the passed entry itself, so the collection
 									' sees the change without storing the return value.
 									vDestItem = ConvertItem(CType(vSourceItem, Src.CTrackInfo), .Item(intArray(count)))

@@ -78,11 +78,11 @@ Namespace v5211toV421.UserAuth
 					' Rewrite as the slots to fill.
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DstCommon.CEnumDefine.EEditFlag.New_
+							Case DstCommon.CEnumDefine.EEditFlag.Appended
 								ReDim Preserve intArray(0 To intCount)
 								intArray(intCount) = i
 								intCount = intCount + 1
-							Case DstCommon.CEnumDefine.EEditFlag.Rewrite
+							Case DstCommon.CEnumDefine.EEditFlag.Registered
 								ReDim Preserve intArray(0 To intCount)
 								intArray(intCount) = i
 								intCount = intCount + 1
@@ -95,7 +95,7 @@ Namespace v5211toV421.UserAuth
 						' makes intArray(count) run past its end.
 						For Each vSourceItem As Src.CUserInfo In sourceList
 							Select Case vSourceItem.EditFlag
-								Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.Update, SrcCommon.CEnumDefine.EEditFlag.Delete
+								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
 									vDestItem = ConvertItem(CType(vSourceItem, Src.CUserInfo), .Item(intArray(count)), oAppOption)
 									count = count + 1
 							End Select

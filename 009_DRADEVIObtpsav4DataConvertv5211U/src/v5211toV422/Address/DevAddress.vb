@@ -38,7 +38,7 @@ Namespace v5211toV422.Address
             If (intStartIndex < destList.Count - 1) Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NewWithoutUse
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve listUpdItem(intCounter)
                             listUpdItem(intCounter) = i
                             intCounter += 1
@@ -53,7 +53,7 @@ Namespace v5211toV422.Address
                     ' past the end of listUpdItem and throw.
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.[New], DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NewWithoutUse
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 If (IsEnableSendMode(item) = True) Then
                                     ' ConvertItem is handed an existing item, so only the fields
                                     ' it assigns change. Other fields of the reused entry keep
@@ -74,7 +74,7 @@ Namespace v5211toV422.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV5211.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.InternetFaxMail, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SipFax, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.TsiFax
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SipFax, DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

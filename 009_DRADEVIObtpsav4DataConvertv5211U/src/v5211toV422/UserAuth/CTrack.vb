@@ -72,8 +72,8 @@ Public Class CTrack
                 ' None, Update, Add at indexes 1 to 4 with start 1 give the slots [1, 3, 4].
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag._Add, _
-                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag._Update
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per slot found, so after the loop its length
                             ' equals intTargetCount.
                             ReDim Preserve copyTargetArrayIndex(intTargetCount)
@@ -89,9 +89,9 @@ Public Class CTrack
                         ' Only sources flagged _None, _Add or _Update are copied. Other sources
                         ' are skipped and do not use up a slot.
                         Select Case currentSourceObject.EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag._None, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag._Add, _
-                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag._Update
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Stops once every collected slot has been filled, so extra
                                 ' sources are dropped.
                                 If currentTargetIndex >= intTargetCount Then

@@ -77,8 +77,8 @@ Public Class CUser
                     ' Only destination items flagged _Add or _Update become slots, in list order.
                     ' For example, flags Update, None, Add from the start index give two slots.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag._Add, _
-                                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag._Update
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve copyTargetArrayIndex(intTargetCount)
                             copyTargetArrayIndex(intTargetCount) = i
                             intTargetCount += 1
@@ -92,9 +92,9 @@ Public Class CUser
                         ' Sources flagged _None, _Add or _Update fill the slots in order. Other
                         ' sources are skipped without using up a slot.
                         Select Case currentSourceObject.EditFlag
-                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag._None, _
-                                DataObjectV5211.Device.Common.CEnumDefine.EEditFlag._Add, _
-                                DataObjectV5211.Device.Common.CEnumDefine.EEditFlag._Update
+                            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Stops once every slot is filled, so extra sources are dropped.
                                 If currentTargetIndex >= intTargetCount Then
                                     Exit For

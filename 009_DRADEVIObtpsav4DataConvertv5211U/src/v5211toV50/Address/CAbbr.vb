@@ -52,8 +52,8 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                            DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows one element at a time, so after the loop
                             ' arrNewCollectionIndex(k) holds the destination index of the k-th
                             ' reusable slot.
@@ -71,9 +71,9 @@ Public Class CAbbr
                     ' would index past the array.
                     For Each element As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Address.CAbbr In sourceList
                         Select Case element.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-                                DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.AddTail, _
-                                DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Unsendable entries are skipped without using a slot, which keeps
                                 ' the slots packed in source order.
                                 If IsEnableSendMode(element) Then
@@ -100,9 +100,9 @@ Public Class CAbbr
         ' No mode, SMB PC fax and SMB PC scan count as not sendable. Every other send mode,
         ' including any added later to the enum, is treated as sendable.
         Select Case source.WhatIsMySendMode
-            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NothingMode, _
-                DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SmbPCFaxMode, _
-                DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SmbPCScanMode
+            Case DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DRADEVIO.bt.psa.v4.DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

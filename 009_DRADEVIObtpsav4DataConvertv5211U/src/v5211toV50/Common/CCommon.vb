@@ -17,20 +17,20 @@ Namespace v5211toV50.Common
             ' Maps each edit flag by name, not by numeric value. A value not listed here falls out
             ' of the Select, and the function then returns the zero value of the V50 enum.
             Select Case objEditFlag
-                Case V5Dev.Common.CEnumDefine.EEditFlag.NewData
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NewData
-                Case V5Dev.Common.CEnumDefine.EEditFlag.UnKnown
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UnKnown
-                Case V5Dev.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V5Dev.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V5Dev.Common.CEnumDefine.EEditFlag.ManualUpdate
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ManualUpdate
-                Case V5Dev.Common.CEnumDefine.EEditFlag.AutoCompleteCreate
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AutoCompleteCreate
-                Case V5Dev.Common.CEnumDefine.EEditFlag.AutoCompleteUpdate
-                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AutoCompleteUpdate
+                Case V5Dev.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V5Dev.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V5Dev.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V5Dev.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V5Dev.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V5Dev.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V5Dev.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

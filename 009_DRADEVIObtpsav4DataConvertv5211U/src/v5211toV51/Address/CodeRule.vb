@@ -53,7 +53,7 @@ Namespace v5211toV51.Address
                     '置き換えできる場所を検索する
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Empty
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 ' Grows by one for each free slot, so slot indexes are held in
                                 ' ascending order. Example: Count 5, intStartIndex 1 and flags at
                                 ' positions 1 to 4 of Update, Delete, Empty, UnChange give slots 2
@@ -72,9 +72,9 @@ Namespace v5211toV51.Address
                             ' Source entries flagged other than UnChange, Add or Update, such as
                             ' Delete, are skipped and use up no slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.UnChange, _
-                                     DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(sourceItem) Then            '挿入対象項目がEditFlagにて条件を満たす場合、挿入を行い挿入件数をアップする
                                         ' Eligible entries fill the slots in order. In the example
                                         ' the first goes to slot 2, the second to slot 3, and 2 is
@@ -108,9 +108,9 @@ Namespace v5211toV51.Address
             '***************************************
 
             Select Case source.WhatIsMySendMode
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Sip_Fax _
-                    , DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Group _
-                    , DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Polling
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -20,26 +20,27 @@ Namespace v5211toV51.Common
             ' Maps by member name, not by numeric value, so the two enums may number their members
             ' differently.
             Select Case objEditFlag
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DelFun_MFP
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DelFun_MFP
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.AddGroup
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.AddGroup
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.DelGroup_DelAbbr
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DelGroup_DelAbbr
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.LinkGroup
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.LinkGroup
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+
 
             End Select
 

@@ -68,7 +68,7 @@ Namespace v5211toV51.UserAuth
                 ' these are the only slots the source items are written into.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
                             '追加または更新
                             '後続に追加
                         Case Else
@@ -89,7 +89,7 @@ Namespace v5211toV51.UserAuth
                     ' collected slots would index past intIndexList.
                     For Each oItem As CTrackInfo In sourceList
                         Select Case oItem.EditFlag
-                            Case EEditFlag.None, EEditFlag.Update, EEditFlag.Add
+                            Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Appended
                                 '同一ＩＤが存在する場合は、上書きなので、同じインデックスを対象にする
                                 ConvertItem(oItem, .Item(intIndexList(intDestIndex)), oAppOption, IsMonochrome)
                                 intDestIndex += 1

@@ -74,8 +74,8 @@ Namespace v5211toV51.UserAuth
                     ' New/Edit at 2, 3 and 5 the array is {2, 3, 5}.
                     Select Case .Item(i).EditFlag
                         ' New か Edit なら対象と判定
-                        Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.New_Renamed, _
-                             v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' 1ずつインクリメントしてもし失敗したときは, チューニングする.
                             ReDim Preserve intTargetIndex(intTargetCount)
                             ' The array grows by one element per match, so its length always
@@ -93,9 +93,9 @@ Namespace v5211toV51.UserAuth
                         ' Editflagを変換して判別する.
                         Select Case sourceItem.EditFlag
                             ' New/Edit/NoChangedの場合だけコピー
-                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.New_Renamed, _
-                                 v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoChanged
+                            Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' 上書きコピー
                                 ConvertItem(sourceItem, .Item(intTargetIndex(intDestCount)), oAppOption)
                                 ' Each source item flagged New, Edit or NoChanged takes the next

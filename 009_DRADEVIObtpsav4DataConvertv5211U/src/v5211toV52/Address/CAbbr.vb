@@ -47,8 +47,8 @@ Namespace v5211toV52.Address
                 If intStartIndex < .Count - 1 Then
                     For j = intStartIndex To .Count - 1
                         Select Case .Item(j).EditFlag
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edited, _
-                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one slot for each edited row, so it holds
                                 ' exactly intIndex entries in list order.
                                 ReDim Preserve intList(intIndex)
@@ -70,8 +70,8 @@ Namespace v5211toV52.Address
                                 ' written. They fill the recorded rows in order, so with {3, 5}
                                 ' the first such entry goes to row 3 and the second to row 5, and
                                 ' 2 is returned.
-                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.RESERVE, _
-                                     DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Added, _
+                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                      DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'sendModeにより
                                     If IsEnableSendMode(abbr) Then
@@ -99,9 +99,9 @@ Namespace v5211toV52.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV5211.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
 
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.DELETED, _
-                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.GROUP, _
-                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.GROUPINGMEMBER
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

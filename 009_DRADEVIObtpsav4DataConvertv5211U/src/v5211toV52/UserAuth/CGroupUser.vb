@@ -64,8 +64,8 @@ Namespace v5211toV52.UserAuth
                     ' Modify or Delete. Only these slots are ever written.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'Only when flag is Modify or Delete
                                 'Get idx of destination
                                 ReDim Preserve aryIndex(intCount)
@@ -83,9 +83,9 @@ Namespace v5211toV52.UserAuth
                             ' slots {2, 5} and source flags Add, Delete, Modify put the first item
                             ' into 2 and the third into 5, and the function returns 2.
                             Select Case intci.EditFlag
-                                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                                    v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The item is converted into the existing destination object,
                                     ' so the return value is not needed. TrackSetting is replaced,
                                     ' but a source with no TrackCounter leaves that slot's
@@ -335,8 +335,8 @@ Namespace v5211toV52.UserAuth
                     ' index order.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'Only when flag is Modify or Delete
                                 'Get idx of destination
                                 ReDim Preserve aryIndex(intCount)
@@ -352,9 +352,9 @@ Namespace v5211toV52.UserAuth
                             ' Unchanged, Add and Modify source items fill the collected slots in
                             ' order. Other flags are skipped and use no slot.
                             Select Case intci.EditFlag
-                                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                                    v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    v4.DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The item is written in place. AuthUserSetting is always
                                     ' replaced, but AuthCounter is replaced only when the source
                                     ' has one.

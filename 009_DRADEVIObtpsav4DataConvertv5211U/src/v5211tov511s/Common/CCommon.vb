@@ -6,20 +6,20 @@ Namespace v5211tov511s.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV5211.Device.Common.CEnumDefine.EEditFlag) As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.FAV0_Lock
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.FAV0_Lock
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.FAV0_NotLoock
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.FAV0_NotLoock
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.FAV1_AllLock
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.FAV1_AllLock
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.FAV2_FullEdit
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.FAV2_FullEdit
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.FAV3_EditMinimum
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.FAV3_EditMinimum
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.FAV4_EasyAuth
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.FAV4_EasyAuth
-                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.FAV5_OpenAll
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.FAV5_OpenAll
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

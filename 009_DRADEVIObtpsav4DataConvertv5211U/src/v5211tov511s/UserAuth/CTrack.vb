@@ -51,10 +51,10 @@ Public Class CTrack
                     ' Only entries flagged NONE or EDIT can receive data. Entries with any other
                     ' flag are skipped.
                     Select Case .Item(i).EditFlag
-                        Case V511s.Device.Common.CEnumDefine.EEditFlag.NONE
+                        Case V511s.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' Do nothing
 
-                        Case V511s.Device.Common.CEnumDefine.EEditFlag.EDIT
+                        Case V511s.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Do nothing
 
                         Case Else
@@ -81,9 +81,9 @@ Public Class CTrack
                         ' More matching items than targets throws an index error.
                         Select Case item.EditFlag
 
-                            Case V5211.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                 V5211.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                                 V5211.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case V5211.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V5211.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 V5211.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ConvertItem(item, .Item(TargetArray(TargetCounter)))
                                 TargetCounter += 1

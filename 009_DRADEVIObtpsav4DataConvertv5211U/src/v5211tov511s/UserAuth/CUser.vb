@@ -50,7 +50,7 @@ Namespace v5211tov511s.UserAuth
                         ' A slot is reusable when its flag is Delete or NoEdit. Items flagged Add
                         ' or Edit are left untouched.
                         Select Case .Item(cntItem).EditFlag
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one per hit, so after the loop it holds
                                 ' exactly reusableCount indices in ascending order.
                                 ReDim Preserve reusableIndexList(reusableCount)
@@ -70,7 +70,7 @@ Namespace v5211tov511s.UserAuth
                             Select Case sourceItem.EditFlag
                                 ' Source items with any other flag are skipped and consume no
                                 ' slot.
-                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing object in place, so destList
                                     ' sees the change without the return value being stored.
                                     ConvertItem(sourceItem, .Item(reusableIndexList(cntProcess)), oAppOption)

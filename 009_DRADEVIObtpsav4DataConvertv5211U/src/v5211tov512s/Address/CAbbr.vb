@@ -48,7 +48,7 @@ Namespace v5211tov512s.Address
                     With destList
                         ' Only slots flagged Delete or NONE are reusable; every other slot keeps
                         ' its entry untouched.
-                        If ((.Item(i).EditFlag <> DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete) AndAlso (.Item(i).EditFlag <> DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NONE)) Then
+                        If ((.Item(i).EditFlag <> DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted) AndAlso (.Item(i).EditFlag <> DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered)) Then
                             Continue For
                         End If
                     End With
@@ -67,8 +67,8 @@ Namespace v5211tov512s.Address
                             ' Source entries with any other edit flag take no slot and do not
                             ' advance pos.
                             If (.Equals(DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified) = True) _
-                            OrElse (.Equals(DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NONE) = True) _
-                            OrElse (.Equals(DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add) = True) Then
+                            OrElse (.Equals(DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered) = True) _
+                            OrElse (.Equals(DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended) = True) Then
                                 If CAbbr.IsEnableSendMode(s) = True Then
                                     ' The slot already holds an entry, so ConvertItem overwrites
                                     ' it field by field. Fields that ConvertItem does not assign
@@ -99,17 +99,17 @@ Namespace v5211tov512s.Address
             Dim sendMode As DataObjectV5211.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode
 
             Select Case sendMode
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.ConnectionSetting, _
-                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.LanFaxFax, _
-                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SipFaxFax, _
-                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.IfaxFax, _
-                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.IPAddressFaxFax
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 ' These single fax modes have empty branches and fall through to Return True, the
                 ' same result as for unlisted modes.
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.LanFax
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.SipFax
-                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.AnalogFax
+                Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.Ifax
                 Case DataObjectV5211.Device.Common.CEnumDefine.SendModeType.IPAddressFax
             End Select

@@ -16,20 +16,20 @@ Public Class CCommon
 
 
         Select Case objEditFlag
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Before
-                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Before
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Create
-                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Create
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.CreateImage
-                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.CreateImage
-            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.UpdateImage
-                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.UpdateImage
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
 
 

@@ -50,8 +50,8 @@ Namespace v5211tov512s.UserAuth
                     ' Collect, in list order, the positions of destination items flagged Confirmed
                     ' or SkipConfirmed. Only these slots are overwritten.
                     For i = intStartIndex To .Count - 1
-                        If .Item(i).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Confirmed OrElse _
-                            .Item(i).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.SkipConfirmed Then
+                        If .Item(i).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                            .Item(i).EditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered Then
                             ReDim Preserve lIndex(lCounter)
                             lIndex(lCounter) = i
 
@@ -66,9 +66,9 @@ Namespace v5211tov512s.UserAuth
                         ' There must be no more qualifying source items than collected slots, or
                         ' lIndex(m) is read past its end.
                         For Each source As DRADEVIO.bt.psa.v4.DataObjectV5211.Device.UserAuth.CUserInfo In sourceList
-                            If source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.None OrElse _
-                                source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                                source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.SkipAdd Then
+                            If source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                                source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                                source.EditFlag = DataObjectV5211.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                                 ConvertItem(source, .Item(lIndex(m)), oAppOption)
                                 m += 1
