@@ -545,9 +545,9 @@ Public Class CFileImportController
 
                                     For i As Integer = 0 To .AbbrCollection.Count - 1
                                         Select Case .AbbrCollection(i).EditFlag
-                                            ' Only records flagged Create, Modified or NONE count.
+                                            ' Only records flagged Appended, Modified or Registered count.
                                             ' Records with any other edit flag are skipped.
-                                            Case CEnumDefine.EEditFlag.Create, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.NONE
+                                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                                 ' SendMode is matched against these exact strings,
                                                 ' case-sensitive. A record with any other mode never
                                                 ' counts.
@@ -651,7 +651,7 @@ Public Class CFileImportController
 
                                     For i As Integer = 0 To .TrackCollection.Count - 1
                                         Select Case .TrackCollection(i).EditFlag
-                                            Case CEnumDefine.EEditFlag.Create, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.NONE
+                                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                                 ' Password mode needs both TrackPassword and
                                                 ' TrackInfo filled. Every other mode needs only
                                                 ' TrackName.
@@ -697,7 +697,7 @@ Public Class CFileImportController
 
                                     For i As Integer = 0 To .UserCollection.Count - 1
                                         Select Case .UserCollection(i).EditFlag
-                                            Case CEnumDefine.EEditFlag.Create, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.NONE
+                                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                                 If .UserCollection(i).AuthUserSetting.UserName <> "" Then
                                                     bolCheck = True
                                                     Exit For

@@ -39,7 +39,7 @@ Namespace Utility
         '****************************************************************************
         Private Shared Function getDataV2(ByVal objDevice As CDevice) As CDevice
             ' Returns a new CDevice holding only the address, track and user entries whose
-            ' EditFlag is NONE, ADD or UPDATE, in their source order. Entries with any other flag
+            ' EditFlag is Registered, Appended or Modified, in their source order. Entries with any other flag
             ' are left out, and objDevice is only read, never changed.
             Dim objResult As New CDevice
             Dim I As Integer
@@ -62,9 +62,9 @@ Namespace Utility
                                 ' The same three flags are accepted in all three loops. A flag
                                 ' added to the enum is dropped here until it is listed in each
                                 ' Select Case.
-                                Case CEnumDefine.EEditFlag.NONE _
-                                    , CEnumDefine.EEditFlag.ADD _
-                                    , CEnumDefine.EEditFlag.UPDATE
+                                Case CEnumDefine.EEditFlag.Registered _
+                                    , CEnumDefine.EEditFlag.Appended _
+                                    , CEnumDefine.EEditFlag.Modified
                                     'OR条件にマッチして処理を継続する
                                 Case Else
                                     ' 処理対象外なので次のデータへ
@@ -87,9 +87,9 @@ Namespace Utility
                         For I = 0 To .TrackCollection.Count - 1
                             ' Updateされた新規レコードのみ取得
                             Select Case .TrackCollection(I).EditFlag
-                                Case CEnumDefine.EEditFlag.NONE _
-                                    , CEnumDefine.EEditFlag.ADD _
-                                    , CEnumDefine.EEditFlag.UPDATE
+                                Case CEnumDefine.EEditFlag.Registered _
+                                    , CEnumDefine.EEditFlag.Appended _
+                                    , CEnumDefine.EEditFlag.Modified
                                     'OR条件にマッチして処理を継続する
                                 Case Else
                                     ' 処理対象外なので次のデータへ
@@ -115,9 +115,9 @@ Namespace Utility
                         For J = 0 To .UserCollection.Count - 1
                             ' Updateされたレコードのみ取得
                             Select Case .UserCollection(J).EditFlag
-                                Case CEnumDefine.EEditFlag.NONE _
-                                    , CEnumDefine.EEditFlag.ADD _
-                                    , CEnumDefine.EEditFlag.UPDATE
+                                Case CEnumDefine.EEditFlag.Registered _
+                                    , CEnumDefine.EEditFlag.Appended _
+                                    , CEnumDefine.EEditFlag.Modified
                                     ' OR条件にマッチして処理を継続する
                                 Case Else
                                     ' 処理対象外なので次のデータへ

@@ -42,7 +42,7 @@ Friend Class FFileImportSelectRecord
     ''' コンストラクタ 
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub New(ByVal objFileImportData As CFileImportData)
+    Public Sub New(ByVal objFileImportData As Data.CFileImportData)
         '初期処理
         MyBase.New()
         InitializeComponent()
@@ -810,7 +810,7 @@ Friend Class FFileImportSelectRecord
                                 End If
 
                                 ' Both flags are combined on every record built from a file.
-                                objAbbr.EditFlag = dvc.Common.CEnumDefine.EEditFlag.Update Or dvc.Common.CEnumDefine.EEditFlag.Insert
+                                objAbbr.EditFlag = dvc.Common.CEnumDefine.EEditFlag.Modified Or dvc.Common.CEnumDefine.EEditFlag.Appended
                                 ' Resultにセット
                                 .Result.DataObjectV30.DeviceData.Address.AbbrCollection.Add(objAbbr)
 
@@ -838,7 +838,7 @@ Friend Class FFileImportSelectRecord
                                     End Select
                                 Next
 
-                                objTrack.EditFlag = dvc.Common.CEnumDefine.EEditFlag.Update Or dvc.Common.CEnumDefine.EEditFlag.Insert
+                                objTrack.EditFlag = dvc.Common.CEnumDefine.EEditFlag.Modified Or dvc.Common.CEnumDefine.EEditFlag.Appended
                                 'オブジェクト内に追加
                                 .Result.DataObjectV30.DeviceData.Authentication.TrackCollection.Add(objTrack)
 
@@ -868,7 +868,7 @@ Friend Class FFileImportSelectRecord
                                     End Select
                                 Next
 
-                                objUserInfo.EditFlag = dvc.Common.CEnumDefine.EEditFlag.Update Or dvc.Common.CEnumDefine.EEditFlag.Insert
+                                objUserInfo.EditFlag = dvc.Common.CEnumDefine.EEditFlag.Modified Or dvc.Common.CEnumDefine.EEditFlag.Appended
                                 'オブジェクト内に追加
                                 .Result.DataObjectV30.DeviceData.Authentication.UserCollection.Add(objUserInfo)
 
