@@ -394,14 +394,14 @@ Public Class CFileImportController
                                     End If
 
                                     ' One entry is enough. It counts only if its EditFlag is
-                                    ' Normal, Add or Modify, its send mode is enabled in the
+                                    ' Registered, Appended or Modified, its send mode is enabled in the
                                     ' request, and that mode's key field is not empty.
                                     Dim chkData As Boolean = False
                                     For i As Integer = 0 To .AbbrCollection.Count - 1
                                         Select Case .AbbrCollection.Item(i).EditFlag
-                                            Case Is = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify
+                                            Case Is = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                                 ' Each mode is judged by its own key field: ToInfo
                                                 ' for Email and Ifax, PhoneNumber for Fax and
                                                 ' SipFax, Host for Smb and IPAddressFax, User for
@@ -495,9 +495,9 @@ Public Class CFileImportController
                                     Dim chkData As Boolean = False
                                     For i As Integer = 0 To .TrackCollection.Count - 1
                                         Select Case .TrackCollection.Item(i).EditFlag
-                                            Case Is = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify
+                                            Case Is = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                                 ' Password-type entries need both TrackPassword and
                                                 ' TrackInfo. Other types need only TrackName.
                                                 If .AuthSetting.TrackMode.TrackType = "Password" Then
@@ -537,9 +537,9 @@ Public Class CFileImportController
                                     Dim chkData As Boolean = False
                                     For i As Integer = 0 To .UserCollection.Count - 1
                                         Select Case .UserCollection.Item(i).EditFlag
-                                            Case Is = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify
+                                            Case Is = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                                        DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                                 If Not (.UserCollection.Item(i).AuthUserSetting.UserName = "") Then
                                                     chkData = True
                                                     Exit For

@@ -938,7 +938,7 @@ Friend Class FFileImportSelectRecord
                             End If
 
                             ' Records built from file rows are always flagged as additions.
-                            objWk.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                            objWk.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
 
                             myFileImportData.Result.DataObjectV31.DeviceData.Address.AbbrCollection.Add(objWk)
 
@@ -968,7 +968,7 @@ Friend Class FFileImportSelectRecord
 
                             Next
 
-                            objWk.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                            objWk.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
 
                             myFileImportData.Result.DataObjectV31.DeviceData.Authentication.TrackCollection.Add(objWk)
 
@@ -1001,7 +1001,7 @@ Friend Class FFileImportSelectRecord
 
                             Next
 
-                            objWk.EditFlag = Device.Common.CEnumDefine.EEditFlag.Add
+                            objWk.EditFlag = Device.Common.CEnumDefine.EEditFlag.Appended
 
                             myFileImportData.Result.DataObjectV31.DeviceData.Authentication.UserCollection.Add(objWk)
 
