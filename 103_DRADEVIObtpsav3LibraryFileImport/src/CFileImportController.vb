@@ -406,14 +406,14 @@ Public Class CFileImportController
 
                                     Dim flg As Boolean = False
                                     ' The file is usable if at least one entry is not marked
-                                    ' deleted (EditFlag NONE, INSERT or UPDATE), its send mode
+                                    ' deleted (EditFlag Registered, Appended or Modified), its send mode
                                     ' is enabled in the request, and the key field for that
                                     ' mode is not empty. The first such entry ends the scan.
                                     For idx As Integer = 0 To .AbbrCollection.Count - 1
                                         Select Case (.AbbrCollection(idx)).EditFlag
-                                            Case EEditFlag.NONE, _
-                                                 EEditFlag.INSERT, _
-                                                 EEditFlag.UPDATE
+                                            Case EEditFlag.Registered, _
+                                                 EEditFlag.Appended, _
+                                                 EEditFlag.Modified
 
                                                 Select Case .AbbrCollection(idx).SendConfiguration.AddressInfo.SendMode
                                                     Case "Email"
@@ -501,9 +501,9 @@ Public Class CFileImportController
                                     Dim flg As Boolean = False
                                     For idx As Integer = 0 To .TrackCollection.Count - 1
                                         Select Case (.TrackCollection(idx)).EditFlag
-                                            Case EEditFlag.NONE, _
-                                                 EEditFlag.INSERT, _
-                                                 EEditFlag.UPDATE
+                                            Case EEditFlag.Registered, _
+                                                 EEditFlag.Appended, _
+                                                 EEditFlag.Modified
 
                                                 ' In Password mode an entry needs both a password
                                                 ' and info. In every other mode a non-empty name is
@@ -546,9 +546,9 @@ Public Class CFileImportController
                                     ' is needed.
                                     For idx As Integer = 0 To .UserCollection.Count - 1
                                         Select Case (.UserCollection(idx)).EditFlag
-                                            Case EEditFlag.NONE, _
-                                                 EEditFlag.INSERT, _
-                                                 EEditFlag.UPDATE
+                                            Case EEditFlag.Registered, _
+                                                 EEditFlag.Appended, _
+                                                 EEditFlag.Modified
 
                                                 If .UserCollection(idx).AuthUserSetting.UserName <> "" Then
                                                     flg = True

@@ -681,8 +681,8 @@ Friend Class FFileImportSelectRecord
                                     objAbbr.SearchKey = CommonUtl.GetSearchKey(Me.Handle, "", .Request.CommonSetting.IsJapan)
                                 End If
                                 ' Rows built from CSV or XLS are new objects and are flagged
-                                ' AddNew. Only rows marked SELECTED_TEXT_SELECT are imported.
-                                objAbbr.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddNew
+                                ' Appended. Only rows marked SELECTED_TEXT_SELECT are imported.
+                                objAbbr.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                 .Result.DataObjectV32.DeviceData.Address.AbbrCollection.Add(objAbbr)
                             End If
                         Next
@@ -703,7 +703,7 @@ Friend Class FFileImportSelectRecord
                                         End Select
                                     End With
                                 Next
-                                objTrack.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddNew
+                                objTrack.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                 .Result.DataObjectV32.DeviceData.Authentication.TrackCollection.Add(objTrack)
                             End If
                         Next
@@ -726,7 +726,7 @@ Friend Class FFileImportSelectRecord
                                         End Select
                                     End With
                                 Next
-                                objUser.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddNew
+                                objUser.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                 .Result.DataObjectV32.DeviceData.Authentication.UserCollection.Add(objUser)
                             End If
                         Next
