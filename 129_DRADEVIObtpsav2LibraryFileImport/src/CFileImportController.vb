@@ -423,11 +423,11 @@ Public Class CFileImportController
                                 Else
                                     Dim Flg As Boolean = False
                                     For i As Integer = 0 To myAddress.AbbrCollection.Count() - 1
-                                        ' Only entries flagged NONE, NEW or UPDATE count, and any
+                                        ' Only entries flagged Registered, Appended or Modified count, and any
                                         ' other edit flag is ignored. One usable entry is enough,
                                         ' so the loop stops at the first.
                                         Select Case myAddress.AbbrCollection(i).EditFlag
-                                            Case CEnumDefine.EEditFlag.NONE, CEnumDefine.EEditFlag.NEW, CEnumDefine.EEditFlag.UPDATE
+                                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                                 ' An entry counts only when its send mode is enabled
                                                 ' in the request and its key field is filled. Email
                                                 ' and Ifax need ToInfo, Fax and SipFax a phone
@@ -513,7 +513,7 @@ Public Class CFileImportController
                                     Dim Flg As Boolean = False
                                     For i As Integer = 0 To myAuthentication.TrackCollection.Count() - 1
                                         Select Case myAuthentication.TrackCollection(i).EditFlag
-                                            Case CEnumDefine.EEditFlag.NONE, CEnumDefine.EEditFlag.NEW, CEnumDefine.EEditFlag.UPDATE
+                                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                                 ' Password-type entries need both TrackPassword and
                                                 ' TrackInfo, while every other type needs only
                                                 ' TrackName.
@@ -550,7 +550,7 @@ Public Class CFileImportController
                                         Dim Flg As Boolean = False
                                         For i As Integer = 0 To myAuthentication.UserCollection.Count() - 1
                                             Select Case myAuthentication.UserCollection(i).EditFlag
-                                                Case CEnumDefine.EEditFlag.NONE, CEnumDefine.EEditFlag.NEW, CEnumDefine.EEditFlag.UPDATE
+                                                Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                                     If myAuthentication.UserCollection(i).AuthUserSetting.UserName <> "" Then
                                                         Flg = True
                                                         Exit For

@@ -717,7 +717,7 @@ Friend Class FFileImportSelectRecord
                                     objAbbr.SearchKey = CommonUtl.GetSearchKey(Me.Handle, "", .Request.CommonSetting.IsJapan)
                                 End If
                                 ' Objects built from CSV rows are all flagged to overwrite.
-                                objAbbr.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OverWrite
+                                objAbbr.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
                                 .Result.DataObjectV23.DeviceData.Address.AbbrCollection.Add(objAbbr)
                             End If
                         Next ll
@@ -736,7 +736,7 @@ Friend Class FFileImportSelectRecord
                                             objTrackInfo.TrackSetting.TrackInfo = lstData.Items(o).SubItems(p + 1).Text
                                     End Select
                                 Next p
-                                objTrackInfo.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OverWrite
+                                objTrackInfo.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
                                 .Result.DataObjectV23.DeviceData.Authentication.TrackCollection.Add(objTrackInfo)
                             End If
 
@@ -759,7 +759,7 @@ Friend Class FFileImportSelectRecord
                                     End Select
                                 Next l
 
-                                objUserInfo.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OverWrite
+                                objUserInfo.EditFlag = DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
                                 .Result.DataObjectV23.DeviceData.Authentication.UserCollection.Add(objUserInfo)
                             End If
 
