@@ -572,11 +572,11 @@ Public Class CFileImportController
                                     '-------------------------------------------------
                                     '編集フラグチェック
                                     Select Case clsAuth.TrackCollection(iDataIdx).EditFlag
-                                        ' Only Unknown, Added and Updated entries count; entries
+                                        ' Only Registered, Appended and Modified entries count; entries
                                         ' with any other edit flag are ignored even if filled.
-                                        Case CEnumDefine.EEditFlag.Unknown, _
-                                             CEnumDefine.EEditFlag.Added, _
-                                             CEnumDefine.EEditFlag.Updated
+                                        Case CEnumDefine.EEditFlag.Registered, _
+                                             CEnumDefine.EEditFlag.Appended, _
+                                             CEnumDefine.EEditFlag.Modified
                                             '-------------------------------------------------
                                             '部門管理パススルーの場合、取込ファイル種別で判断
                                             If clsAuth.AuthSetting.TrackMode.AuthType = "Pass" Then
@@ -638,14 +638,14 @@ Public Class CFileImportController
                                         '-------------------------------------------------
                                         '編集フラグチェック
                                         Select Case .UserCollection(iDataIdx).EditFlag
-                                            Case CEnumDefine.EEditFlag.Unknown, _
-                                                 CEnumDefine.EEditFlag.Added, _
-                                                 CEnumDefine.EEditFlag.Updated
+                                            Case CEnumDefine.EEditFlag.Registered, _
+                                                 CEnumDefine.EEditFlag.Appended, _
+                                                 CEnumDefine.EEditFlag.Modified
                                                 '-------------------------------------------------
                                                 '名称チェック
                                                 If .UserCollection(iDataIdx).Name <> "" Then
-                                                    ' A user entry counts when its edit flag is Unknown,
-                                                    ' Added or Updated and its name is non-empty. A
+                                                    ' A user entry counts when its edit flag is Registered,
+                                                    ' Appended or Modified and its name is non-empty. A
                                                     ' Nothing name compares equal to "".
                                                     bolNodata = True
                                                     Exit For

@@ -71,6 +71,7 @@ Public Class Fixed
         ABBR
         TRACK
         USER
+        SUMMARY
     End Enum
 
     ''' -----------------------------------------------------------------------

@@ -873,7 +873,7 @@ Friend Class FFileImportSelectRecord
 
                                 Next
 
-                                objTrack.EditFlag = CEnumDefine.EEditFlag.Add
+                                objTrack.EditFlag = CEnumDefine.EEditFlag.Appended
 
                                 Dim newID As String = ""
                                 Dim intInsertIndex As Integer
@@ -929,8 +929,8 @@ Friend Class FFileImportSelectRecord
 
                                 Next
 
-                                ' Users get EditFlag Add but, unlike tracks, no ID here.
-                                objUser.EditFlag = CEnumDefine.EEditFlag.Add
+                                ' Users get EditFlag Appended but, unlike tracks, no ID here.
+                                objUser.EditFlag = CEnumDefine.EEditFlag.Appended
 
                                 'ID採番処理は削除
 

@@ -6,6 +6,7 @@ Friend Class FStructuredTextItemSetting
     Inherits FileImportLibEmPPh10.GUI.Base.FDialog
 
 #Region " 内部変数宣言 "
+    Private Const vbSoh As String = ChrW(1)
     Private myFileImportData As FileImportLibEmPPh10.Data.CFileImportData
     Private myActivate As Boolean
 
