@@ -332,20 +332,20 @@ Namespace EmPToUnity.EmPPh10toV30.Common
             ' function returns the V30 enum's default, which is zero. A new EmPPh10 member needs
             ' its own Case here.
             Select Case src
-                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
-                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
-                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
-                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
-                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
-                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
-                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Getting, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
-                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Getting, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
-                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Allclear, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
-                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Allclear, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
-                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.SettingOne, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
-                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SettingOne, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
-                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.DeleteAll, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
-                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DeleteAll, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
+                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
+                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
+                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
+                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
+                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
+                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
+                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
+                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
+                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
+                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
+                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
+                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
+                Case CType(DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate, DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag)
+                    Return CType(DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate, DataObjectV30.Device.Common.CEnumDefine.EEditFlag)
             End Select
 
         End Function

@@ -22,20 +22,20 @@ Namespace UnityToEmP.V30toEmPPh10.Common
             ' The mapping goes member to member by the same name. A member added to the source
             ' enum needs its own Case here, or it converts silently to the default.
             Select Case src
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ADD
-                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NONE
-                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NOTOPERATION
-                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.NOTOPERATION
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.FROMNONUSABLE
-                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.FROMNONUSABLE
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NONUSABLE
-                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.NONUSABLE
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    dst = DataObjectEmPPh10.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
             ' Both the user and track converters call this, so a change here affects both kinds of
             ' entry.

@@ -76,7 +76,7 @@ Namespace UnityToEmP.V30toEmPPh10.UserAuth
                         .TrackMode.IsDoTrackSetting = False
                         .TrackMode.AuthType = "Name&Pass"
                         .UserMode.IsDoUserSetting = False
-                    Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CAuthSetting.EAuthModeSimple.TRACK
+                    Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                         .TrackMode.IsDoTrackSetting = True
                         .TrackMode.AuthType = "Name&Pass"
                         .UserMode.IsDoUserSetting = False
@@ -84,12 +84,12 @@ Namespace UnityToEmP.V30toEmPPh10.UserAuth
                         .TrackMode.IsDoTrackSetting = True
                         .TrackMode.AuthType = "Pass"
                         .UserMode.IsDoUserSetting = False
-                    Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER
+                    Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                         .TrackMode.IsDoTrackSetting = False
                         .TrackMode.AuthType = "Name&Pass"
                         .UserMode.IsDoUserSetting = True
                     ' This case sets no AuthType, so TrackMode.AuthType keeps its prior value.
-                    Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CAuthSetting.EAuthModeSimple.USERTRACK
+                    Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                         .TrackMode.IsDoTrackSetting = True
                         .UserMode.IsDoUserSetting = True
                 End Select
