@@ -79,6 +79,15 @@ Public Class CFileImportController
                     End If
                 End With
 
+                ' BIN で機器データが渡されない場合は、暗号化キーを入力させてファイルを復号する
+                If myRequest.ImportData.Device Is Nothing AndAlso .SettingData.FileData.FileClass = Fixed.EFileClass.BIN Then
+                    If New GUI.Bin.FInputCryptoKey(myFileImportData).ShowDialog() <> DialogResult.OK Then
+                        If .Result.Status = Fixed.EStatus.NONE Then .Result.Status = Fixed.EStatus.CANCEL
+                        myResult = .Result.Copy()
+                        Return myResult
+                    End If
+                End If
+
                 '-------------------------------------------------------------------
                 '   2013/06/07 対応 開始
                 '-------------------------------------------------------------------

@@ -52,7 +52,22 @@ Friend Class ConvertDataObject
 #Region " メソッド "            '################################################################################
     '   メソッド                                                                                        '
     '################################################################################
+    ''' <summary>
+    ''' 復号処理: プラグインがローカルファイル・バックアップとして保存した .bin
+    ''' (バックアップコンテナの XML を暗号化キーで AES 暗号化したもの) を読み込み、
+    ''' 先頭の機器のデータを getDataV2 で絞り込んで返す。
+    ''' キー不一致・形式不正・未対応の版数は False。
+    ''' </summary>
     Friend Function Decode(ByVal strFileName As String, ByVal strCryptoKey As String, ByRef objDevice As DataObject.CDevice) As Boolean
+        Dim objContainer As DRADEVIO.bt.psa.v2.Backup.CCommonBackupContainer = DRADEVIO.bt.psa.v2.Backup.CBackupDataFactory.LoadFromFileWithCrypto(strFileName, strCryptoKey)
+        If objContainer Is Nothing OrElse objContainer.MfpDataList.Count = 0 OrElse objContainer.MfpDataList(0).IntegratedMfpData Is Nothing Then
+            Return False
+        End If
+        Select Case objContainer.FileHeader.FileFormatVersion
+            Case VERSION_V1, VERSION_V2
+                objDevice = getDataV2(objContainer.MfpDataList(0).IntegratedMfpData.Device)
+                Return True
+        End Select
         Return False
     End Function
 

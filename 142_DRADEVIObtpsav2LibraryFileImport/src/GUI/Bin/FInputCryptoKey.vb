@@ -2,8 +2,8 @@ Imports DRADEVIO.bt.psa.v2.Library.FileImportLib.GUI.Base
 
 Namespace GUI.Bin
 ''' <summary>
-''' Dialog that asks for the key of an encrypted import file. It keeps the caller's import data only
-''' to read the help path from it.
+''' Dialog that asks for the key of an encrypted import file. OK decrypts the file named in the
+''' caller's import data and hands its device on there.
 ''' </summary>
 Class FInputCryptoKey
     Inherits FDialog
@@ -63,7 +63,11 @@ Class FInputCryptoKey
 #Region "OKボタン押下処理"
 
     Private Sub btnOK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnOK.Click
-        Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        If chkBinFile() Then
+            Me.DialogResult = Windows.Forms.DialogResult.OK
+        Else
+            Me.DialogResult = Windows.Forms.DialogResult.Cancel
+        End If
     End Sub
 
 #End Region
@@ -88,9 +92,22 @@ Class FInputCryptoKey
         txtPassword.SelectAll()
     End Sub
 
+    ''' <summary>
+    ''' 入力されたキーでファイルを復号し、機器データを取込データに渡す。
+    ''' 復号できなければ結果をパスワード不一致とする。
+    ''' </summary>
     Private Function chkBinFile() As Boolean
         Dim ret As Boolean = True
+        Dim objDevice As DataObject.CDevice = Nothing
 
+        With myFileImportData
+            If New Utility.ConvertDataObject().Decode(.SettingData.FileData.Name, txtPassword.Text, objDevice) Then
+                .SettingData.FileData.Device = objDevice
+            Else
+                .Result.Status = Constant.Fixed.EStatus.ERROR_UNMATCH_PASSWORD
+                ret = False
+            End If
+        End With
 
         Return ret
     End Function

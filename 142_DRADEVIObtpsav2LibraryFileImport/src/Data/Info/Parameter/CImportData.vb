@@ -57,7 +57,7 @@ Namespace Data.Info.Parameter
         Private myFileName As String
         Private myFileData As String
         Private myFileLineData As String()
-        Private myDevice As New DataObject.CDevice
+        Private myDevice As DataObject.CDevice
 
     End Class
 End Namespace
