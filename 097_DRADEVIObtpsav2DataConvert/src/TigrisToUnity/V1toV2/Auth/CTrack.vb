@@ -68,12 +68,12 @@ Namespace TigrisToUnity.V1toV2.Auth
         If intStartIndex < .Count - 1 Then
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
-              Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.eToBeAdded, DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.eToBeModified
+              Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 ' 変換元が無効な場合は除く
               Case Else
                 Continue For
             End Select
-            ' Records, in order, the index of each eToBeAdded or eToBeModified slot from
+            ' Records, in order, the index of each NotRegistered or Registered slot from
             ' intStartIndex on.
             ReDim Preserve intInvalidIndex(intChangeCount)
             intInvalidIndex(intChangeCount) = i
@@ -82,7 +82,7 @@ Namespace TigrisToUnity.V1toV2.Auth
 
           If intChangeCount > 0 Then
             ' Source entries with a non-empty name fill the recorded slots in order, and the
-            ' number of slots written is returned. Each filled slot becomes eModified, so a later
+            ' number of slots written is returned. Each filled slot becomes Modified, so a later
             ' run does not pick it again.
             For Each objTigrisTrack As CTrackInfo In objTigrisTrackCollection
               If objTigrisTrack.TrackName <> "" Then
@@ -115,10 +115,10 @@ Namespace TigrisToUnity.V1toV2.Auth
         ' EditFlag反映
         If objTigrisTrack.TrackName = "" Then
           ' In VB, a name that is empty or Nothing compares equal to "". Both callers skip such
-          ' entries, so from them the flag is always eModified.
-          .EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.eDeleted
+          ' entries, so from them the flag is always Modified.
+          .EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
         Else
-          .EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.eModified
+          .EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
         End If
 
         ' 名称

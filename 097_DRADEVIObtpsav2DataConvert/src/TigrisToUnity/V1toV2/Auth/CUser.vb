@@ -70,12 +70,12 @@ Namespace TigrisToUnity.V1toV2.Auth
         If intStartIndex < .Count - 1 Then
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
-              Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.eToBeAdded, DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.eToBeModified
+              Case DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 ' 変換元が無効な場合は除く
               Case Else
                 Continue For
             End Select
-            ' Records, in order, the index of each eToBeAdded or eToBeModified slot from
+            ' Records, in order, the index of each NotRegistered or Registered slot from
             ' intStartIndex on.
             ReDim Preserve intInvalidIndex(intChangeCount)
             intInvalidIndex(intChangeCount) = i
@@ -84,7 +84,7 @@ Namespace TigrisToUnity.V1toV2.Auth
 
           If intChangeCount > 0 Then
             ' Source accounts with a non-empty name fill the recorded slots in order, and the
-            ' number of slots written is returned. Each filled slot becomes eModified, so a later
+            ' number of slots written is returned. Each filled slot becomes Modified, so a later
             ' run does not pick it again.
             For Each objTigrisUser In objTigrisUserCollection
               If objTigrisUser.UserName <> "" Then
@@ -117,10 +117,10 @@ Namespace TigrisToUnity.V1toV2.Auth
         ' EditFlag反映
         If objTigrisUser.UserName = "" Then
           ' In VB, a name that is empty or Nothing compares equal to "". Both callers skip such
-          ' accounts, so from them the flag is always eModified.
-          .EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.eDeleted
+          ' accounts, so from them the flag is always Modified.
+          .EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
         Else
-          .EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.eModified
+          .EditFlag = DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
         End If
 
         ' Only the name, password and e-mail address are taken from the source account.

@@ -171,7 +171,7 @@ Namespace UnityToTigris.V1toV1.Abbr
 
               Select Case CBool(objUnityAbbr.AddressInfo.Ftp.Anonymous)
                 Case False
-                  .Anonymous = "ON"
+                  .Anonymous = "OFF"
                 Case True
                   .Anonymous = "ON"
               End Select

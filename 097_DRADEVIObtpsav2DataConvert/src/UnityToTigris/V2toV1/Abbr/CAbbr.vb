@@ -39,9 +39,9 @@ Public Class CAbbr
             objTigrisAbbr = New TigrisAbbr.Info.CABUDataInfo(objTigrisDeviceInfo)
 
             Select Case objUnityAbbr.EditFlag
-                Case UnityCommon.CEnumDefine.EEditFlag.Add, _
-                     UnityCommon.CEnumDefine.EEditFlag.None, _
-                     UnityCommon.CEnumDefine.EEditFlag.Edit
+                Case UnityCommon.CEnumDefine.EEditFlag.Appended, _
+                     UnityCommon.CEnumDefine.EEditFlag.Registered, _
+                     UnityCommon.CEnumDefine.EEditFlag.Modified
                     ' Passing False here means an entry whose send mode is "None" gets no scanner
                     ' destination when a new collection is built.
                     objTigrisAbbrCollection.Add(ConvertItem(objUnityAbbr, objTigrisAbbr, objTigrisDeviceInfo, False))
@@ -90,9 +90,9 @@ Public Class CAbbr
                         Select Case objUnityAbbr.EditFlag
                             ' Each converted entry takes the next collected slot, so the free
                             ' slots found must be at least as many as the entries converted.
-                            Case UnityCommon.CEnumDefine.EEditFlag.Add, _
-                                 UnityCommon.CEnumDefine.EEditFlag.None, _
-                                 UnityCommon.CEnumDefine.EEditFlag.Edit
+                            Case UnityCommon.CEnumDefine.EEditFlag.Appended, _
+                                 UnityCommon.CEnumDefine.EEditFlag.Registered, _
+                                 UnityCommon.CEnumDefine.EEditFlag.Modified
                                 'convert item
                                 ConvertItem(objUnityAbbr, _
                                             .Item(aryTargetIndex(intSourceIndex)), _

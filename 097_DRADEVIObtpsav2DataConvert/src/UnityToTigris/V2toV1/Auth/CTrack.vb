@@ -37,9 +37,9 @@ Public Class CTrack
             With objUnityTrack
                 Select Case .EditFlag
                     ' 新規・ノーマル・修正の場合 
-                    Case UnityCommon.CEnumDefine.EEditFlag.Add, _
-                         UnityCommon.CEnumDefine.EEditFlag.None, _
-                         UnityCommon.CEnumDefine.EEditFlag.Edit
+                    Case UnityCommon.CEnumDefine.EEditFlag.Appended, _
+                         UnityCommon.CEnumDefine.EEditFlag.Registered, _
+                         UnityCommon.CEnumDefine.EEditFlag.Modified
 
                         ' トラック情報コレクションに追加する 
                         objTigrisTrackCollection.Add(ConvertItem(objUnityTrack, objTigrisTrack))
@@ -97,9 +97,9 @@ Public Class CTrack
                         ' 編集がある場合
                         Select Case objUnityTrack.EditFlag
                             ' 新規・ノーマル・修正の場合
-                            Case UnityCommon.CEnumDefine.EEditFlag.Add, _
-                                 UnityCommon.CEnumDefine.EEditFlag.None, _
-                                 UnityCommon.CEnumDefine.EEditFlag.Edit
+                            Case UnityCommon.CEnumDefine.EEditFlag.Appended, _
+                                 UnityCommon.CEnumDefine.EEditFlag.Registered, _
+                                 UnityCommon.CEnumDefine.EEditFlag.Modified
 
                                 ' トラック情報を上書きする   
                                 ConvertItem(objUnityTrack, objTigrisTrackCollection.Item(aryTargetIndex(intSourceIndex)))

@@ -37,9 +37,9 @@ Public Class CUser
             With objUnityUser
                 Select Case .EditFlag
                     ' 新規・ノーマル・修正の場合
-                    Case UnityCommon.CEnumDefine.EEditFlag.Add, _
-                         UnityCommon.CEnumDefine.EEditFlag.None, _
-                         UnityCommon.CEnumDefine.EEditFlag.Edit
+                    Case UnityCommon.CEnumDefine.EEditFlag.Appended, _
+                         UnityCommon.CEnumDefine.EEditFlag.Registered, _
+                         UnityCommon.CEnumDefine.EEditFlag.Modified
 
 
                         ' ユーザー情報コレクションに追加する   
@@ -100,9 +100,9 @@ Public Class CUser
                         Select Case objUnityUser.EditFlag
 
                             ' 新規・ノーマル・修正の場合
-                            Case UnityCommon.CEnumDefine.EEditFlag.Add, _
-                                 UnityCommon.CEnumDefine.EEditFlag.None, _
-                                 UnityCommon.CEnumDefine.EEditFlag.Edit
+                            Case UnityCommon.CEnumDefine.EEditFlag.Appended, _
+                                 UnityCommon.CEnumDefine.EEditFlag.Registered, _
+                                 UnityCommon.CEnumDefine.EEditFlag.Modified
 
                                 ' ユーザー情報を上書きする 
                                 ConvertItem(objUnityUser, objTigrisUserCollection.Item(aryTargetIndex(intSourceIndex)))

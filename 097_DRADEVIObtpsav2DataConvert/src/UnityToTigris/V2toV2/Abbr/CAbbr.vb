@@ -63,7 +63,7 @@ Public Class CAbbr
                     ' slot.
                     For Each objUnityAbbr As DataObject.Device.Address.CAbbr In objUnityAbbrCollection
                         Select Case objUnityAbbr.EditFlag
-                            Case DataObject.Device.Common.CEnumDefine.EEditFlag.None, DataObject.Device.Common.CEnumDefine.EEditFlag.Add, DataObject.Device.Common.CEnumDefine.EEditFlag.Edit    'None, Add, Edit
+                            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered, DataObject.Device.Common.CEnumDefine.EEditFlag.Appended, DataObject.Device.Common.CEnumDefine.EEditFlag.Modified    'None, Add, Edit
                                 ' Fax is always checked as G3 here, even when ConvertItem later
                                 ' writes G3-1 or G3-2 for a two-line device.
                                 If objTigrisDeviceInfo.IsEnabledComModePhase2(SendModeToComMode(objUnityAbbr.SendConfiguration.AddressInfo.SendMode), False) = True Then

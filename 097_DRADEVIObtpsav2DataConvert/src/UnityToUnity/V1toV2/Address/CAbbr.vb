@@ -43,18 +43,18 @@ Namespace UnityToUnity.V1toV2.Address
                 ' Flags are matched by name between the two enums. A value not listed leaves the
                 ' new item's default flag.
                 Select Case objV1Abbr.EditFlag
-                    Case CEnumDefine.EEditFlag.Add
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Add
-                    Case CEnumDefine.EEditFlag.Delete
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case CEnumDefine.EEditFlag.DeleteOnly
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.DeleteOnly
-                    Case CEnumDefine.EEditFlag.None
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.None
-                    Case CEnumDefine.EEditFlag.AddOnly
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.AddOnly
-                    Case CEnumDefine.EEditFlag.Edit
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Add
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Delete
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.DeleteOnly
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.None
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.AddOnly
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Edit
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                 End Select
 
                 .AbbrNo = objV1Abbr.AbbrNo

@@ -37,18 +37,18 @@ Namespace UnityToUnity.V1toV2.UserAuth
                 ' Maps the V1 edit flag to the V2 enum one to one. A value outside these six cases
                 ' leaves EditFlag unset here, so the V2 default stays.
                 Select Case objV1User.EditFlag
-                    Case DataObject.Constant.EditFlag.New_
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.New_
-                    Case DataObject.Constant.EditFlag.Modified
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.New
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Modified
                         .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
-                    Case DataObject.Constant.EditFlag.Deleted
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Deleted
                         .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    Case DataObject.Constant.EditFlag.None
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.None
-                    Case DataObject.Constant.EditFlag.Err
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Err
-                    Case DataObject.Constant.EditFlag.Unknown
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Unknown
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.None
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Err
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Unknown
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 Dim objSetting As CAuthUserSetting = .AuthUserSetting
@@ -219,18 +219,18 @@ Namespace UnityToUnity.V1toV2.UserAuth
                 ' Uses the same six-way edit flag mapping as users. Unlisted values leave EditFlag
                 ' unset here.
                 Select Case objV1Track.EditFlag
-                    Case DataObject.Constant.EditFlag.New_
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.New_
-                    Case DataObject.Constant.EditFlag.Modified
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.New
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Modified
                         .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
-                    Case DataObject.Constant.EditFlag.Deleted
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Deleted
                         .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    Case DataObject.Constant.EditFlag.None
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.None
-                    Case DataObject.Constant.EditFlag.Err
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Err
-                    Case DataObject.Constant.EditFlag.Unknown
-                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Unknown
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.None
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Err
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Case DRADEVIO.PSA.Common.CEnumDefine.EDirtyFlag.Unknown
+                        .EditFlag = DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 Dim objSetting As CTrackSetting = .TrackSetting

@@ -32,8 +32,8 @@ Public Class CTrack
     End Function
 
     ''' <summary>
-    ''' Appends to the caller's collection only the entries whose EditFlag is AddNewData, UpdateData
-    ''' or DeleteData, and returns how many were appended. For example, three entries flagged Add,
+    ''' Appends to the caller's collection only the entries whose EditFlag is Appended, Modified
+    ''' or Deleted, and returns how many were appended. For example, three entries flagged Add,
     ''' Update and Delete plus two with any other flag give 3.
     ''' </summary>
     Public Shared Function AddCollection(objV2TrackCollection As types_v2.CTrackInfoCollection, objV1TrackCollection As TrackInfoDataCollection) As Integer
@@ -45,10 +45,10 @@ Public Class CTrack
         For Each objV2Track As types_v2.CTrackInfo In objV2TrackCollection
             Select Case objV2Track.EditFlag
                 ' Every selected entry goes in with EditFlag Add, including one flagged
-                ' DeleteData.
-                Case bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.AddNewData _
-                    , bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.UpdateData _
-                    , bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.DeleteData
+                ' Deleted.
+                Case bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    , bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified _
+                    , bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     ' 現地点
                     converted = New TrackInfo()

@@ -31,8 +31,8 @@ Public Class CUser
     End Function
 
     ''' <summary>
-    ''' Appends to the caller's collection only the entries flagged AddNewData, UpdateData or
-    ''' DeleteData, and returns how many were appended. Entries with any other flag are skipped.
+    ''' Appends to the caller's collection only the entries flagged Appended, Modified or
+    ''' Deleted, and returns how many were appended. Entries with any other flag are skipped.
     ''' </summary>
     Public Shared Function AddCollection(objV2UserCollection As types_v2.CUserInfoCollection, objV1UserCollection As UserInfoDataCollection) As Integer
         Dim converted As UserInfo
@@ -44,9 +44,9 @@ Public Class CUser
             Select Case objV2User.EditFlag
                 ' Selected entries, deleted ones included, go in with EditFlag Add. Because the
                 ' flag is set before ConvertItem runs, the remapping there leaves Add unchanged.
-                Case bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.AddNewData _
-                    , bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.UpdateData _
-                    , bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.DeleteData
+                Case bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    , bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Modified _
+                    , bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     ' 現地点
                     converted = New UserInfo()
