@@ -58,8 +58,8 @@ Namespace V20toV53.Address
         ''' <remarks>新規作成を行う際にはdest に"nothingオブジェクト"を渡す</remarks>
         Public Overloads Shared Function ConvertItem( _
                                                     ByVal source As DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr, _
-                                                    ByRef dest As CAbbr _
-                                                    ) As CAbbr
+                                                    ByRef dest As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr _
+                                                    ) As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr
             ' The intermediate steps always get Nothing as dest, so they build fresh objects. Only
             ' the final V30 to V53 step receives the caller's dest.
             Return DRADEVIO.bt.psa.v4.DataConvertV70.UnityToUnity.V30toV53.Address.CAbbr.ConvertItem( _

@@ -23,21 +23,20 @@ Namespace V23toV53.Common
             ' Each V23 flag maps to the V53 flag of the same name. Members are compared by value,
             ' so both enums must keep these names.
             Select Case objEditFlag
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoEditFlag
-                    EditFlagReturn = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEditFlag
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.AddFlag
-                    EditFlagReturn = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddFlag
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.UpdateFlag
-                    EditFlagReturn = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateFlag
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DeleteFlag
-                    EditFlagReturn = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteFlag
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NumDeleteRes0
-                    EditFlagReturn = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NumDeleteRes0
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NumDeleteRes1
-                    EditFlagReturn = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NumDeleteRes1
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NumDeleteRes2
-                    EditFlagReturn = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NumDeleteRes2
-
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             ' The V30 enum is never used here. This maps V23 straight to V53, unlike the V23toV30

@@ -11,20 +11,20 @@ Namespace V23toV70.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV23_Device.Common.CEnumDefine.EEditFlag) As DataObjectV70_Device.Common.CEnumDefine.EEditFlag
             Dim rtnFlag As DataObjectV70_Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    rtnFlag = DataObjectV70_Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.NONE
-                    rtnFlag = DataObjectV70_Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.CREATE
-                    rtnFlag = DataObjectV70_Device.Common.CEnumDefine.EEditFlag.CREATE
-                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.DELETE
-                    rtnFlag = DataObjectV70_Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.DELETE_ALL
-                    rtnFlag = DataObjectV70_Device.Common.CEnumDefine.EEditFlag.DELETE_ALL
-                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.IMPORT
-                    rtnFlag = DataObjectV70_Device.Common.CEnumDefine.EEditFlag.IMPORT
-                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.EXPORT
-                    rtnFlag = DataObjectV70_Device.Common.CEnumDefine.EEditFlag.EXPORT
+                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV70_Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV70_Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV70_Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV70_Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV70_Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV70_Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV23_Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV70_Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return rtnFlag
         End Function

@@ -391,8 +391,8 @@ Namespace V30toV50.UserAuth
             ' Only Clear is raised to Change. Any other flag is left as it is, so an existing edit
             ' state is not overwritten.
             Select Case enmEditFlag
-                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Clear
-                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Change
+                Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -7,13 +7,13 @@ Namespace V30toV53.Common
     Public Class CCommon
         Public Shared Function GetEditFlag(ByVal objEditFlag As bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As EditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change : Return EditFlag.Change
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Clear : Return EditFlag.Clear
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Default : Return EditFlag.Default
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditError : Return EditFlag.EditError
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Exchange : Return EditFlag.Exchange
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None : Return EditFlag.None
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Output : Return EditFlag.Output
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified : Return EditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended : Return EditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted : Return EditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered : Return EditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered : Return EditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError : Return EditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate : Return EditFlag.OnErrorDuplicate
             End Select
         End Function
         ''' <summary>

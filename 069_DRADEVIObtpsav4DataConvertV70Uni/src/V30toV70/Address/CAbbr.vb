@@ -50,7 +50,7 @@ Namespace V30toV70.Address
             If intStartIndex < destList.Count - 1 Then
                 For idxDest = intStartIndex To destList.Count - 1
                     Select Case destList(idxDest).EditFlag
-                        Case CEnumDefine.EEditFlag.SendParam, CEnumDefine.EEditFlag.deleteSendParam
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve editFlagPositionList(editFlagPositionCounter)
                             editFlagPositionList(editFlagPositionCounter) = idxDest
                             editFlagPositionCounter = editFlagPositionCounter + 1
@@ -69,7 +69,7 @@ Namespace V30toV70.Address
                         ' and destList(5), and 2 is returned. There must be at least as many
                         ' collected slots as qualifying sources, or indexing editFlagPositionList
                         ' goes past its end.
-                        Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Normal, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.deleteNormal, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Lock
+                        Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                             If IsEnableSendMode(source) Then
                                 ' The slot object is not Nothing, so ConvertItem writes into it in
                                 ' place. Its EditFlag is replaced by the mapped source flag, so
@@ -94,7 +94,7 @@ Namespace V30toV70.Address
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr) As Boolean
             ' Destination not saved on HDD
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.noSave, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.SecureDocument, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.DocumentHold
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -424,8 +424,8 @@ Namespace V30toV70.UserAuth
             ' Only A is rewritten, to M, so entries built here are never marked as added. Every
             ' other flag passes through unchanged.
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.A
-                    enmEditFlag = CEnumDefine.EEditFlag.M
+                Case CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

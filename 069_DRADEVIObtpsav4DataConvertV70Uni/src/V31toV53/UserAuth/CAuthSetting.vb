@@ -306,8 +306,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case (enmEditFlag)
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Enm_DELETE
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Enm_UPDATE
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 

@@ -8,28 +8,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.CREATED
-                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.CREATED
-
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NOCHANCE
-                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NOCHANCE
-
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETED
-                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.DELETED
-
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDITED
-                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.EDITED
-
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INVALID
-                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.INVALID
-
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UNSOLVED
-                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UNSOLVED
-
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.WITHDRAWN
-                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.WITHDRAWN
-
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -301,8 +301,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.INVALID
-                enmEditFlag = v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.CREATED
+            Case v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                enmEditFlag = v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
             Case Else
                 Return
         End Select

@@ -45,8 +45,8 @@ Namespace V31toV70.UserAuth
                     ' in ascending order so source items fill them front to back.
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eNone, _
-                            DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve arrIndex(intArrayCount)
                                 arrIndex(intArrayCount) = i
                                 intArrayCount += 1
@@ -57,9 +57,9 @@ Namespace V31toV70.UserAuth
                         ' the next free slot; others are skipped and use no slot.
                         For Each oSource As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
                             Select Case oSource.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eNone, _
-                                DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                                DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.eDelete
+                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The slot object is overwritten in place, so destList keeps
                                     ' its count and order and only the contents change.
                                     ConvertItem(oSource, .Item(arrIndex(intListCount)), oAppOption)

@@ -12,20 +12,20 @@ Namespace V322toV53.Common
       ' Each V3.2 flag maps to the V5.3 member of the same name. A value not listed returns the
       ' zero value of the V5.3 enum.
       Select Case objEditFlag
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE
-          objEditFlagRetVal = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ENTRY
-          objEditFlagRetVal = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ENTRY
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.INIT
-          objEditFlagRetVal = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INIT
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.INIT_DELETE
-          objEditFlagRetVal = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INIT_DELETE
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.INIT_ENTRY
-          objEditFlagRetVal = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INIT_ENTRY
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.STOP
-          objEditFlagRetVal = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.STOP
-        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DISPONLY_DELETE
-          objEditFlagRetVal = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DISPONLY_DELETE
+          Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+              Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+          Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+              Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+          Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+              Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+              Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+          Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+              Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+              Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+          Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+              Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
 
       Return objEditFlagRetVal

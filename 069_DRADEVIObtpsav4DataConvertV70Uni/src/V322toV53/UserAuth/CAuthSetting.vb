@@ -407,8 +407,8 @@ Namespace V322toV53.UserAuth
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
       ' Only DISPONLY_DELETE changes, to ENTRY. Every other flag passes through unchanged.
       Select Case enmEditFlag
-        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DISPONLY_DELETE
-          enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ENTRY
+        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+          enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
       End Select
     End Sub
 #End Region

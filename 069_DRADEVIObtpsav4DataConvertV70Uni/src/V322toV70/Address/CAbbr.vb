@@ -29,7 +29,7 @@ Namespace V322toV70.Address
 			_sendModeType = source.WhatIsMySendMode()
 
 			' 送付先なし、サーバーにある場合は対象外とする
-			If _sendModeType = DataObjectV322.Device.Common.CEnumDefine.SendModeType.None OrElse _sendModeType = DataObjectV322.Device.Common.CEnumDefine.SendModeType.SearchPDF OrElse _sendModeType = DataObjectV322.Device.Common.CEnumDefine.SendModeType.SearchURL Then
+			If _sendModeType = DataObjectV322.Device.Common.CEnumDefine.SendModeType.None OrElse _sendModeType = DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered OrElse _sendModeType = DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered Then
 				Return False
 			End If
 
@@ -243,7 +243,7 @@ Namespace V322toV70.Address
 					' indices are collected in ascending order, and the array grows by one per
 					' hit.
 					Select Case destList.Item(_intTypeIndex).EditFlag
-						Case Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_ADD, Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_NO_DATA_ADD
+						Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve _intIndexList(_intIndexCount)
 							_intIndexList(_intIndexCount) = _intTypeIndex
 							_intIndexCount += 1
@@ -259,9 +259,9 @@ Namespace V322toV70.Address
 					For Each _sendAddress As DataObjectV322.Device.Address.CAbbr In sourceList
 						Select Case _sendAddress.EditFlag
 
-							Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_NONE,
-									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_DELETE_ADD,
-									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_MODIFY
+							Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified,
+									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted,
+									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 
 								' 2.2 データタイプの判別処理
 								If (IsEnableSendMode(_sendAddress) = True) Then

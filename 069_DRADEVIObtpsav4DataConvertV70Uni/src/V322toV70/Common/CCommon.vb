@@ -10,24 +10,20 @@ Namespace V322toV70.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
             Dim enmValue As EEditFlag
             Select Case objEditFlag
-                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify
-                    enmValue = EEditFlag.Modify
-
-                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Loaded
-                    enmValue = EEditFlag.Loaded
-                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Create
-                    enmValue = EEditFlag.Create
-                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Created
-                    enmValue = EEditFlag.Created
-                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmValue = EEditFlag.Delete
-
+                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
                 Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    enmValue = EEditFlag.Deleted
-
-                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Cancel
-                    enmValue = EEditFlag.Cancel
-
+                    Return EEditFlag.Deleted
+                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
 
             Return enmValue

@@ -352,8 +352,8 @@ Namespace V322toV70.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
 
             Select Case enmEditFlag
-                Case EEditFlag.Delete
-                    enmEditFlag = EEditFlag.Modify
+                Case EEditFlag.Deleted
+                    enmEditFlag = EEditFlag.Modified
             End Select
 
         End Sub

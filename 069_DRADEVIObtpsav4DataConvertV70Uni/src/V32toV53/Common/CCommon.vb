@@ -1,5 +1,5 @@
 Imports bt64To32 = DRADEVIO.bt.psa.v3.DataObjectV32
-Imports bt = DRADEVIO.bt.psa.v4.DataObjectV53
+Imports btV53 = DRADEVIO.bt.psa.v4.DataObjectV53
 
 Namespace V32toV53.Common
 
@@ -19,32 +19,25 @@ Namespace V32toV53.Common
 		''' <remarks>
 		''' </remarks>
 		''' ************************************************************************************************
-		Public Overloads Shared Function GetEditFlag(ByVal objEditFlag As bt64To32.Device.Common.CEnumDefine.EEditFlag) As bt.Device.Common.CEnumDefine.EEditFlag
+		Public Overloads Shared Function GetEditFlag(ByVal objEditFlag As bt64To32.Device.Common.CEnumDefine.EEditFlag) As btV53.Device.Common.CEnumDefine.EEditFlag
 
 			' Each old edit flag maps to the new flag of the same name. A value not listed here
 			' leaves the return value unassigned, so the caller gets the new enum's zero value.
 			Select Case objEditFlag
-				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.AFTER
-					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.AFTER
-
-				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.Before
-					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.Before
-
-				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.TmpAdded
-					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.TmpAdded
-
-				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.TmpDeleted
-					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.TmpDeleted
-
-				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.TmpEdited
-					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.TmpEdited
-
-				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.OffAddedDefault
-					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.OffAddedDefault
-
-				Case bt64To32.Device.Common.CEnumDefine.EEditFlag.OffEditedDefault
-					GetEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.OffEditedDefault
-
+			    Case bt64To32.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return btV53.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case bt64To32.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return btV53.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case bt64To32.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return btV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case bt64To32.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return btV53.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case bt64To32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return btV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case bt64To32.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return btV53.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case bt64To32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return btV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 		End Function

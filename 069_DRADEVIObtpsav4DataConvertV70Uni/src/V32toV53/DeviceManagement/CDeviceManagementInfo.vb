@@ -1,5 +1,5 @@
 Imports bt64To32 = DRADEVIO.bt.psa.v3.BackupV32
-Imports bt = DRADEVIO.bt.psa.v4.BackupV53
+Imports btV53 = DRADEVIO.bt.psa.v4.BackupV53
 
 Namespace V32toV53.DeviceManagement
 
@@ -23,12 +23,12 @@ Namespace V32toV53.DeviceManagement
 		''' </remarks>
 		''' ************************************************************************************************
 		Public Overloads Shared Function ConvertItem(ByVal source As bt64To32.MfpData.DeviceManagement.CBackupDeviceManagementInfo, _
-													ByRef dest As bt.MfpData.DeviceManagement.CBackupDeviceManagementInfo) As bt.MfpData.DeviceManagement.CBackupDeviceManagementInfo
+													ByRef dest As btV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo) As btV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 
 			' dest is ByRef, so an object created here also replaces the caller's Nothing; an
 			' existing dest is returned as it is.
 			If dest Is Nothing Then
-				dest = New bt.MfpData.DeviceManagement.CBackupDeviceManagementInfo
+				dest = New btV53.MfpData.DeviceManagement.CBackupDeviceManagementInfo
 			End If
 
 			' The returned object and dest are always the same instance.

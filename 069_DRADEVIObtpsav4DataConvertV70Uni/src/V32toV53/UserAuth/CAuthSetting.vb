@@ -1,5 +1,5 @@
 Imports bt64To32 = DRADEVIO.bt.psa.v3.DataObjectV32
-Imports bt = DRADEVIO.bt.psa.v4.DataObjectV53
+Imports btV53 = DRADEVIO.bt.psa.v4.DataObjectV53
 
 Namespace V32toV53.UserAuth
 
@@ -23,7 +23,7 @@ Namespace V32toV53.UserAuth
 		''' </remarks>
 		''' ************************************************************************************************
 		Public Overloads Shared Function ConvertItem(ByVal source As bt64To32.Device.UserAuth.CAuthSetting, _
-													ByRef dest As bt.Device.UserAuth.CAuthSetting) As bt.Device.UserAuth.CAuthSetting
+													ByRef dest As btV53.Device.UserAuth.CAuthSetting) As btV53.Device.UserAuth.CAuthSetting
 
 			' i is reused by every loop below; each For sets its own start value, so nothing
 			' carries over between loops.
@@ -31,7 +31,7 @@ Namespace V32toV53.UserAuth
 			Dim AuthType As String
 
 			If dest Is Nothing Then
-				dest = New bt.Device.UserAuth.CAuthSetting
+				dest = New btV53.Device.UserAuth.CAuthSetting
 			End If
 
 			' source and all of its nested settings are read without Nothing checks, so each of
@@ -119,7 +119,7 @@ Namespace V32toV53.UserAuth
 
 						' A new list replaces whatever dest held, so converting into an existing
 						' dest does not append to it.
-						.ActiveDirectoryDomainInfoList = New bt.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList
+						.ActiveDirectoryDomainInfoList = New btV53.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList
 
 						' Ver3.8 項目追加 NOTEで追加がなかった[取り切らない為]
 						For i = 0 To source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1
@@ -131,7 +131,7 @@ Namespace V32toV53.UserAuth
 						' EntryCount is the next free server index; it stays 1 when no server
 						' entry is made, and then all twenty slots are blank.
 						EntryCount = 1
-						.AuthenticationServerInfoList = New bt.Device.UserAuth.Parameter.CAuthenticationServerInfoList
+						.AuthenticationServerInfoList = New btV53.Device.UserAuth.Parameter.CAuthenticationServerInfoList
 
 						' Only the Server authentication type gets real server entries; any other
 						' type leaves the list to the padding below.
@@ -167,7 +167,7 @@ Namespace V32toV53.UserAuth
 							End Select
 						End If
 
-						Dim info As bt.Device.UserAuth.Parameter.CAuthenticationServerInfo
+						Dim info As btV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
 						' Pads the list with blank entries whose indexes run from EntryCount to
 						' 20. Example: Nds gives one entry and EntryCount 2, so blanks 2 to 20
@@ -175,7 +175,7 @@ Namespace V32toV53.UserAuth
 						' nothing is added.
 						If EntryCount < 20 Then
 							For i = EntryCount To 20
-								info = New bt.Device.UserAuth.Parameter.CAuthenticationServerInfo
+								info = New btV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 								info.Index = i.ToString
 								.AuthenticationServerInfoList.Add(info)
 							Next
@@ -310,12 +310,12 @@ Namespace V32toV53.UserAuth
 		''' </remarks>
 		''' ************************************************************************************************
 		Public Overloads Shared Function ConvertList(ByVal source As bt64To32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo, _
-													ByRef dest As bt.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As bt.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
+													ByRef dest As btV53.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As btV53.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
 
 			' dest is ByRef; when it is Nothing, a new object is created and also handed back to
 			' the caller's variable.
 			If dest Is Nothing Then
-				dest = New bt.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
+				dest = New btV53.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
 			End If
 
 			With dest
@@ -337,10 +337,10 @@ Namespace V32toV53.UserAuth
 		''' <remarks>
 		''' </remarks>
 		''' ************************************************************************************************
-		Public Overloads Shared Function ConvertList(ByVal source As bt64To32.Device.UserAuth.Parameter.CServerSetting) As bt.Device.UserAuth.Parameter.CAuthenticationServerInfo
+		Public Overloads Shared Function ConvertList(ByVal source As bt64To32.Device.UserAuth.Parameter.CServerSetting) As btV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
 			' A new entry is made on each call, so list items never share an object.
-			Dim info As New bt.Device.UserAuth.Parameter.CAuthenticationServerInfo
+			Dim info As New btV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
 			With info
 				' A server type other than these three returns an entry with only the values its
@@ -389,9 +389,9 @@ Namespace V32toV53.UserAuth
 		''' <remarks>
 		''' </remarks>
 		''' ************************************************************************************************
-		Public Overloads Shared Function ConvertList(ByVal source As bt64To32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As bt.Device.UserAuth.Parameter.CAuthenticationServerInfo
+		Public Overloads Shared Function ConvertList(ByVal source As bt64To32.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As btV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
-			Dim info As New bt.Device.UserAuth.Parameter.CAuthenticationServerInfo
+			Dim info As New btV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
 
 			With info
 				' The index comes from the domain entry itself, not from EntryCount in
@@ -416,12 +416,12 @@ Namespace V32toV53.UserAuth
 		''' <remarks>
 		''' </remarks>
 		''' ************************************************************************************************
-		Private Shared Sub SetEditFlag(ByRef enmEditFlag As bt.Device.Common.CEnumDefine.EEditFlag)
+		Private Shared Sub SetEditFlag(ByRef enmEditFlag As btV53.Device.Common.CEnumDefine.EEditFlag)
 
 			' Only TmpEdited changes; every other flag passes through unchanged.
 			Select Case enmEditFlag
-				Case bt.Device.Common.CEnumDefine.EEditFlag.TmpEdited
-					enmEditFlag = bt.Device.Common.CEnumDefine.EEditFlag.AFTER
+				Case btV53.Device.Common.CEnumDefine.EEditFlag.Modified
+					enmEditFlag = btV53.Device.Common.CEnumDefine.EEditFlag.Registered
 			End Select
 
 		End Sub

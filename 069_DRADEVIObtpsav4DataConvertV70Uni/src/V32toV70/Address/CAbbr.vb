@@ -44,7 +44,7 @@ Namespace V32toV70.Address
                     ' Only slots flagged Add or Modified are collected as targets; every other
                     ' slot is left untouched.
                     Select Case destList(intIndex).EditFlag
-                        Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The index array grows by one per target, so targets stay in
                             ' ascending slot order.
                             ReDim Preserve intMoveIndex(intMoveIndexCount)
@@ -59,7 +59,7 @@ Namespace V32toV70.Address
                         ' Source items flagged Invalid, None or Modified are eligible; any other
                         ' flag skips the item without using a slot.
                         Select Case item.EditFlag
-                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Invalid, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Disabled send modes are skipped here as in CreateCollection, and
                                 ' they consume no slot.
                                 If IsEnableSendMode(item) = True Then
@@ -87,7 +87,7 @@ Namespace V32toV70.Address
             ' Any send mode other than the three listed, including values not named here, counts
             ' as enabled.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV32.Device.Common.CEnumDefine.SendModeType.Internet, DataObjectV32.Device.Common.CEnumDefine.SendModeType.IFAX, DataObjectV32.Device.Common.CEnumDefine.SendModeType.SIP_FAX
+                Case DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV32.Device.Common.CEnumDefine.SendModeType.IFAX, DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -21,20 +21,20 @@ Namespace V32toV70.Common
             ' here falls out of the Select, and the function returns the enum's default (zero)
             ' value.
             Select Case objEditFlag
-                Case V32Common.CEnumDefine.EEditFlag.eAdd
-                    Return V70Common.CEnumDefine.EEditFlag.eAdd
-                Case V32Common.CEnumDefine.EEditFlag.eNone
-                    Return V70Common.CEnumDefine.EEditFlag.eNone
-                Case V32Common.CEnumDefine.EEditFlag.eEdit
-                    Return V70Common.CEnumDefine.EEditFlag.eEdit
-                Case V32Common.CEnumDefine.EEditFlag.eDelete
-                    Return V70Common.CEnumDefine.EEditFlag.eDelete
-                Case V32Common.CEnumDefine.EEditFlag.eInitialize
-                    Return V70Common.CEnumDefine.EEditFlag.eInitialize
-                Case V32Common.CEnumDefine.EEditFlag.eStop
-                    Return V70Common.CEnumDefine.EEditFlag.eStop
-                Case V32Common.CEnumDefine.EEditFlag.ePowerOff
-                    Return V70Common.CEnumDefine.EEditFlag.ePowerOff
+                Case V32Common.CEnumDefine.EEditFlag.Modified
+                    Return V70Common.CEnumDefine.EEditFlag.Modified
+                Case V32Common.CEnumDefine.EEditFlag.Appended
+                    Return V70Common.CEnumDefine.EEditFlag.Appended
+                Case V32Common.CEnumDefine.EEditFlag.Deleted
+                    Return V70Common.CEnumDefine.EEditFlag.Deleted
+                Case V32Common.CEnumDefine.EEditFlag.Registered
+                    Return V70Common.CEnumDefine.EEditFlag.Registered
+                Case V32Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V70Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V32Common.CEnumDefine.EEditFlag.OnError
+                    Return V70Common.CEnumDefine.EEditFlag.OnError
+                Case V32Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V70Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -401,8 +401,8 @@ Namespace V32toV70.UserAuth
             With enmEditFlag
 
                 Select Case enmEditFlag
-                    Case bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eInitialize
-                        enmEditFlag = bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eAdd
+                    Case bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        enmEditFlag = bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 End Select
 

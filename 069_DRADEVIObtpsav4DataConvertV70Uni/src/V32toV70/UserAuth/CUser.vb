@@ -40,7 +40,7 @@ Namespace V32toV70.UserAuth
 					For index As Integer = intStartIndex To .Count - 1
 
 						Select Case CType(.Item(index), v4.DataObjectV70.Device.UserAuth.CUserInfo).EditFlag
-							Case v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UPDATE, v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.ERROR_BUT_EDITED	' -- アップデート、読み込みエラーかつ更新
+							Case v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError	' -- アップデート、読み込みエラーかつ更新
 								' Grows the index array by one slot per match. The array stays
 								' Nothing while no entry matches.
 								ReDim Preserve intUpdateIndexList(intUpdateCount)
@@ -62,7 +62,7 @@ Namespace V32toV70.UserAuth
 						For Each sourceItem As v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
 
 							Select Case sourceItem.EditFlag
-								Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NEW, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DELETE, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.READ_ERROR
+								Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
 
 									ConvertItem(sourceItem, .Item(intUpdateIndexList(intConvertCount)), oAppOption)
 

@@ -1,6 +1,6 @@
-Imports DataObjectV345 = DRADEVIO.bt.psa.v4.DataObjectV345.Device.AdminSetting.Permanent
+Imports ObjV345 = DRADEVIO.bt.psa.v4.DataObjectV345.Device.AdminSetting.Permanent
 Imports ConverterV70 = DRADEVIO.bt.psa.v4.DataConvertV70.UnityToUnity.V345toV70
-Imports DataObjectV70 = DRADEVIO.bt.psa.v4.DataObjectV70.Device.AdminSetting.Permanent
+Imports ObjV70 = DRADEVIO.bt.psa.v4.DataObjectV70.Device.AdminSetting.Permanent
 
 Namespace V345toV70.Admin
 Public Class CWeeklyTimer
@@ -10,11 +10,11 @@ Public Class CWeeklyTimer
     ''' ByRef, the caller's variable then holds the new object, and the same object is also
     ''' returned.
     ''' </summary>
-    Public Shared Function ConvertItem(ByVal source As DataObjectV345.CWeeklyTimer, _
-                                       ByRef dest As DataObjectV70.CWeeklyTimer) As DataObjectV70.CWeeklyTimer
+    Public Shared Function ConvertItem(ByVal source As ObjV345.CWeeklyTimer, _
+                                       ByRef dest As ObjV70.CWeeklyTimer) As ObjV70.CWeeklyTimer
 
         If dest Is Nothing Then
-            dest = New DataObjectV70.CWeeklyTimer
+            dest = New ObjV70.CWeeklyTimer
         End If
         With dest
 
@@ -22,7 +22,7 @@ Public Class CWeeklyTimer
             ' Count is read with no Nothing check, so source must always carry a list. An empty
             ' list gives a fresh, empty V70 list.
             If source.WeeklyTimerSettingList.Count = 0 Then
-                .WeeklyTimerSettingList = New DataObjectV70.Parameter.CWeeklyTimerSettingCollection
+                .WeeklyTimerSettingList = New ObjV70.Parameter.CWeeklyTimerSettingCollection
             Else
                 .WeeklyTimerSettingList = ConvertList(source.WeeklyTimerSettingList)
             End If
@@ -47,13 +47,13 @@ Public Class CWeeklyTimer
     ''' Builds one new V70 setting per source entry, in source order. An empty source gives an empty
     ''' list.
     ''' </summary>
-    Public Shared Function ConvertList(ByVal sourceList As DataObjectV345.Parameter.CWeeklyTimerSettingCollection) As DataObjectV70.Parameter.CWeeklyTimerSettingCollection
+    Public Shared Function ConvertList(ByVal sourceList As ObjV345.Parameter.CWeeklyTimerSettingCollection) As ObjV70.Parameter.CWeeklyTimerSettingCollection
 
         Dim i As Integer = 0
-        Dim list As New DataObjectV70.Parameter.CWeeklyTimerSettingCollection
+        Dim list As New ObjV70.Parameter.CWeeklyTimerSettingCollection
 
         For i = 0 To sourceList.Count - 1
-            Dim fp As New DataObjectV70.Parameter.CWeeklyTimerSetting
+            Dim fp As New ObjV70.Parameter.CWeeklyTimerSetting
             fp.IsEnable = sourceList(i).IsEnable
             fp.Week = sourceList(i).Week
             ' The new setting's OnTime and OffTime are filled in place, so they must already exist
@@ -79,11 +79,11 @@ Public Class CWeeklyTimer
 
     End Function
 
-    Public Shared Function ConvertLunchTime(ByVal source As DataObjectV345.Parameter.CLunchTime, _
-                                            ByRef dest As DataObjectV70.Parameter.CLunchTime) As DataObjectV70.Parameter.CLunchTime
+    Public Shared Function ConvertLunchTime(ByVal source As ObjV345.Parameter.CLunchTime, _
+                                            ByRef dest As ObjV70.Parameter.CLunchTime) As ObjV70.Parameter.CLunchTime
 
         If dest Is Nothing Then
-            dest = New DataObjectV70.Parameter.CLunchTime
+            dest = New ObjV70.Parameter.CLunchTime
         End If
 
         With dest
@@ -111,12 +111,12 @@ Public Class CWeeklyTimer
     ''' Creates dest when it is Nothing. Password is copied exactly as stored, with no change of
     ''' form.
     ''' </summary>
-    Public Shared Function ConvertOverTime(ByVal source As DataObjectV345.Parameter.COverTime, _
-                                           ByRef dest As DataObjectV70.Parameter.COverTime) As DataObjectV70.Parameter.COverTime
+    Public Shared Function ConvertOverTime(ByVal source As ObjV345.Parameter.COverTime, _
+                                           ByRef dest As ObjV70.Parameter.COverTime) As ObjV70.Parameter.COverTime
 
 
         If dest Is Nothing Then
-            dest = New DataObjectV70.Parameter.COverTime
+            dest = New ObjV70.Parameter.COverTime
         End If
 
         With dest

@@ -14,20 +14,20 @@ Public Class CCommon
         ByVal objEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag) _
         As DataObjectV70.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.[Error]
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.[Error]
-            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.[New]
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.[New]
-            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.None
-            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Own
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Own
-            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Simple
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Simple
+            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case Is = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
 
     End Function

@@ -1,5 +1,5 @@
-Imports DataObjectV70 = DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth
-Imports DataObjectV345 = DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth
+Imports ObjV70 = DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth
+Imports ObjV345 = DRADEVIO.bt.psa.v4.DataObjectV345.Device.UserAuth
 Imports ConverterV70 = DRADEVIO.bt.psa.v4.DataConvertV70.UnityToUnity.V345toV70
 
 
@@ -12,11 +12,11 @@ Public Class CAuthSetting
     ''' TrackMode and PublicUserSetting with its limits are never created here, so dest must already
     ''' hold them. dest itself is created when Nothing and handed back through the ByRef argument.
     ''' </summary>
-    Public Shared Function ConvertItem(ByVal source As DataObjectV345.CAuthSetting, _
-                                       ByRef dest As DataObjectV70.CAuthSetting) As DataObjectV70.CAuthSetting
+    Public Shared Function ConvertItem(ByVal source As ObjV345.CAuthSetting, _
+                                       ByRef dest As ObjV70.CAuthSetting) As ObjV70.CAuthSetting
 
         If dest Is Nothing Then
-            dest = New DataObjectV70.CAuthSetting
+            dest = New ObjV70.CAuthSetting
         End If
 
         With dest
@@ -47,7 +47,7 @@ Public Class CAuthSetting
                     ' A fresh list is assigned before the loop, so converting into an existing
                     ' dest replaces the domain entries instead of appending duplicates. Entries
                     ' keep their source order and Index.
-                    .ActiveDirectoryDomainInfoList = New DataObjectV70.Parameter.CActiveDirectoryDomainInfoList
+                    .ActiveDirectoryDomainInfoList = New ObjV70.Parameter.CActiveDirectoryDomainInfoList
                     Dim i As Integer = 0
 
                     For i = 0 To source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1
@@ -217,8 +217,8 @@ Public Class CAuthSetting
 
     End Function
 
-    Public Shared Function ConvertList(ByVal source As DataObjectV345.Parameter.CActiveDirectoryDomainInfo) As DataObjectV70.Parameter.CActiveDirectoryDomainInfo
-        Dim info As New DataObjectV70.Parameter.CActiveDirectoryDomainInfo
+    Public Shared Function ConvertList(ByVal source As ObjV345.Parameter.CActiveDirectoryDomainInfo) As ObjV70.Parameter.CActiveDirectoryDomainInfo
+        Dim info As New ObjV70.Parameter.CActiveDirectoryDomainInfo
         info.Index = source.Index
         info.Entry = source.Entry
         info.ActiveDirectoryDomain = source.ActiveDirectoryDomain

@@ -13,20 +13,20 @@ Namespace V34toV53.Common
             ' falls out of the Select, and the function then returns the destination enum's
             ' default value.
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Applied
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Applied
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DefaultValue
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DefaultValue
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.InitialValue
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.InitialValue
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OmissionValue
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OmissionValue
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.PreValue
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PreValue
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.SpecifiedValue
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SpecifiedValue
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Validated
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Validated
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -356,7 +356,7 @@ Namespace V34toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
                 Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Applied
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 #End Region

@@ -46,7 +46,7 @@ Namespace V34toV70.Address
                 With destList
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modify   '更新または追加対象の場合
+                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified   '更新または追加対象の場合
                                 ' list grows by one per slot found, so it holds dest indexes in
                                 ' ascending order.
                                 ReDim Preserve list(Editcount)
@@ -58,7 +58,7 @@ Namespace V34toV70.Address
                     If Editcount > 0 Then
                         For Each source As DataObjectV34.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.No, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Select
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(source) Then     'Faxが含まれるのを除く
                                         ConvertItem(source, .Item(list(insertCount)))
                                         insertCount = insertCount + 1
@@ -76,7 +76,7 @@ Namespace V34toV70.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV34.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.ModeIFax, DataObjectV34.Device.Common.CEnumDefine.SendModeType.ModeIpAddressFax, DataObjectV34.Device.Common.CEnumDefine.SendModeType.ModeSipFax
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

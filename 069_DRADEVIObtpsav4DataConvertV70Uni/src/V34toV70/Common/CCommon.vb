@@ -16,20 +16,20 @@ Namespace V34toV70.Common
             ' Mapping is by member name, not by number, so the two enums may number their members
             ' differently.
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.LOAD
-                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.LOAD
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
-                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW
-                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NEW
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.VALUE
-                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.VALUE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.MULTI
-                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.MULTI
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return enmEditFlag
         End Function

@@ -349,8 +349,8 @@ Namespace V34toV70.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV70.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.VALUE
-                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.LOAD
+                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

@@ -58,7 +58,7 @@ Namespace V34toV70.UserAuth
 					' Update or Delete; these are the slots that source items are written into.
 					For intDestCount As Integer = intStartIndex To (.Count - 1)
 						Select Case .Item(intDestCount).EditFlag
-							Case eEditFlag.Update, eEditFlag.Delete
+							Case eEditFlag.Modified, eEditFlag.Deleted
 								' The array grows by one per match and stays Nothing when none
 								' match, which the count check below guards against.
 								ReDim Preserve intEditCountToDest(intEditCountToDestNum)
@@ -74,7 +74,7 @@ Namespace V34toV70.UserAuth
 						' to the second, and so on. Source items with any other flag take no slot.
 						For Each objSource As V34_DataObject.Device.UserAuth.CUserInfo In sourceList
 							Select Case objSource.EditFlag
-								Case V34_DataObject.Device.Common.CEnumDefine.eEditFlag.NoSet, V34_DataObject.Device.Common.CEnumDefine.eEditFlag.Add, V34_DataObject.Device.Common.CEnumDefine.eEditFlag.Update
+								Case V34_DataObject.Device.Common.CEnumDefine.eEditFlag.Registered, V34_DataObject.Device.Common.CEnumDefine.eEditFlag.Appended, V34_DataObject.Device.Common.CEnumDefine.eEditFlag.Modified
 									' The existing destination entry is passed as dest, so
 									' ConvertItem fills that entry and its return value is not
 									' needed.

@@ -394,8 +394,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Undefined
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Regist
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 End Class

@@ -17,26 +17,20 @@ Public Class CCommon
     '-----------------------------------------------------------------------------
     Public Shared Function GetEditFlag(ByVal objEditFlag As ED40.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
         Select Case objEditFlag
-            Case ED40.Device.Common.CEnumDefine.EEditFlag.Add
-                Return EEditFlag.Add
-
-            Case ED40.Device.Common.CEnumDefine.EEditFlag.None
-                Return EEditFlag.None
-
-            Case ED40.Device.Common.CEnumDefine.EEditFlag.Update
-                Return EEditFlag.Update
-
-            Case ED40.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return EEditFlag.Delete
-
-            Case ED40.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                Return EEditFlag.DeleteAdd
-
-            Case ED40.Device.Common.CEnumDefine.EEditFlag.AddUpdate
-                Return EEditFlag.AddUpdate
-
-            Case ED40.Device.Common.CEnumDefine.EEditFlag.AddDelete
-                Return EEditFlag.AddDelete
+            Case ED40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return EEditFlag.Modified
+            Case ED40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return EEditFlag.Appended
+            Case ED40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return EEditFlag.Deleted
+            Case ED40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return EEditFlag.Registered
+            Case ED40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return EEditFlag.NotRegistered
+            Case ED40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return EEditFlag.OnError
+            Case ED40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

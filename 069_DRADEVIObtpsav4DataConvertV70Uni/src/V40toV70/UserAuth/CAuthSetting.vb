@@ -336,8 +336,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As ED70.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case ED70.Device.Common.CEnumDefine.EEditFlag.NewAdd
-                enmEditFlag = ED70.Device.Common.CEnumDefine.EEditFlag.Add
+            Case ED70.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = ED70.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 

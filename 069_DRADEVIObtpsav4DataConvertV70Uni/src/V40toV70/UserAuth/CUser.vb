@@ -62,8 +62,8 @@ Namespace V40toV70.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Change      '追加・変更の場合
+                            Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified      '追加・変更の場合
 
                                 ' The array grows by one slot per hit. After three hits it holds
                                 ' three destination indices in ascending order.
@@ -83,9 +83,9 @@ Namespace V40toV70.UserAuth
                     For Each item As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CUserInfo In sourceList
 
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Change      '追加・変更の場合
+                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified      '追加・変更の場合
 
                                 ' The source may hold no more matching items than there are
                                 ' collected indices. A surplus item reads past the end of

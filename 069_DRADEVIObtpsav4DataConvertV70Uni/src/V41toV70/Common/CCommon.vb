@@ -11,20 +11,20 @@ Namespace V41toV70.Common
             ' A value not listed leaves _resultEditFlag unassigned, so the function returns the
             ' zero value of the V70 enum. Every new V41 member needs a case here.
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Insert
-                    _resultEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-                    _resultEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
-                    _resultEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Remove
-                    _resultEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.AuthChanged
-                    _resultEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.AuthChanged
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.RemoveDeviceStatusAutoDeliveryOptions
-                    _resultEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.RemoveDeviceStatusAutoDeliveryOptions
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CommonDataUpdated
-                    _resultEditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.CommonDataUpdated
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return _resultEditFlag

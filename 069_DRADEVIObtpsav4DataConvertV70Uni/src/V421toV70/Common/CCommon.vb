@@ -11,27 +11,20 @@ Namespace V421toV70.Common
         Public Shared Function GetEditFlag(objEditFlag As V421Common.CEnumDefine.EEditFlag) As V70Common.CEnumDefine.EEditFlag
             Dim objReturnEditFlag As V70Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V421Common.CEnumDefine.EEditFlag.Added
-
-                    objReturnEditFlag = V70Common.CEnumDefine.EEditFlag.Added
-                Case V421Common.CEnumDefine.EEditFlag.AddInfoChanged
-
-                    objReturnEditFlag = V70Common.CEnumDefine.EEditFlag.AddInfoChanged
-                Case V421Common.CEnumDefine.EEditFlag.CanBeChanged
-
-                    objReturnEditFlag = V70Common.CEnumDefine.EEditFlag.CanBeChanged
-                Case V421Common.CEnumDefine.EEditFlag.Changed
-
-                    objReturnEditFlag = V70Common.CEnumDefine.EEditFlag.Changed
+                Case V421Common.CEnumDefine.EEditFlag.Modified
+                    Return V70Common.CEnumDefine.EEditFlag.Modified
+                Case V421Common.CEnumDefine.EEditFlag.Appended
+                    Return V70Common.CEnumDefine.EEditFlag.Appended
                 Case V421Common.CEnumDefine.EEditFlag.Deleted
-
-                    objReturnEditFlag = V70Common.CEnumDefine.EEditFlag.Deleted
-                Case V421Common.CEnumDefine.EEditFlag.NotChanged
-
-                    objReturnEditFlag = V70Common.CEnumDefine.EEditFlag.NotChanged
-                Case V421Common.CEnumDefine.EEditFlag.WrongKey
-
-                    objReturnEditFlag = V70Common.CEnumDefine.EEditFlag.WrongKey
+                    Return V70Common.CEnumDefine.EEditFlag.Deleted
+                Case V421Common.CEnumDefine.EEditFlag.Registered
+                    Return V70Common.CEnumDefine.EEditFlag.Registered
+                Case V421Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V70Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V421Common.CEnumDefine.EEditFlag.OnError
+                    Return V70Common.CEnumDefine.EEditFlag.OnError
+                Case V421Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V70Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objReturnEditFlag
         End Function

@@ -24,27 +24,20 @@ Public Class CCommon
         ' Each V42 edit flag maps to the V70 member of the same name. A value outside these seven
         ' cases leaves eResult unassigned, so the V70 enum's zero value is returned.
         Select Case objEditFlag
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.del
-                eResult = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.del
-
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.edit
-                eResult = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.edit
-
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.def
-                eResult = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.def
-
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.none
-                eResult = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.none
-
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.newReg
-                eResult = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.newReg
-
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.newEdit
-                eResult = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.newEdit
-
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.newDel
-                eResult = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.newDel
-
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return eResult
     End Function

@@ -43,7 +43,7 @@ Namespace V42toV70.UserAuth
                     '追加対象の要素を抽出する
                     For index = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, _
+                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '追加項目であればインデックスを記憶
                                 ReDim Preserve destAddList(count)
@@ -61,9 +61,9 @@ Namespace V42toV70.UserAuth
                             ' callers must supply at least as many slots.
                             For Each sourceItem As DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                                 Select Case sourceItem.EditFlag
-                                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, _
+                                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                          DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
+                                         DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                         ' The existing V70 object is passed in, so it is updated
                                         ' in place, but its AuthUserSetting is still replaced by a
                                         ' new one.

@@ -8,20 +8,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.ADD
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.MODIFY
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NONE
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NONE
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.MAKE
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.MAKE
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SETCOPY
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.SETCOPY
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SENDCOPY
-                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.SENDCOPY
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -13,20 +13,20 @@ Namespace V511stoV70.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV70.Device.Common.CEnumDefine.EEditFlag
 			Dim EditFlag As DataObjectV70.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.All
-					EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.All
-				Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None
-					EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.None
-				Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ProgramDest
-					EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.ProgramDest
-				Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.User
-					EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.User
-				Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Abbr
-					EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Abbr
-				Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Destination
-					EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Destination
-				Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Group
-					EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Group
+			    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 			Return EditFlag
 		End Function

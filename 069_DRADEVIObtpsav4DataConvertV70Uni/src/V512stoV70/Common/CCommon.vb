@@ -13,20 +13,20 @@ Public Class CCommon
 		' Values map by name, not by number, so renumbering either enum keeps the mapping. An
 		' unlisted value returns the V70 enum's zero value.
 		Select Case objEditFlag
-			Case objEditFlag.Add      '=1
-				resultFlag = EEditFlag.Add
-			Case objEditFlag.Delete       '=0
-				resultFlag = EEditFlag.Delete
-			Case objEditFlag.None '= 2
-				resultFlag = EEditFlag.None
-			Case objEditFlag.Update      '=3
-				resultFlag = EEditFlag.Update
-			Case objEditFlag.DeleteAdd      '=4
-				resultFlag = EEditFlag.DeleteAdd
-			Case objEditFlag.UpdateAdd      '=5
-				resultFlag = EEditFlag.UpdateAdd
-			Case objEditFlag.AddDefault      '=6
-				resultFlag = EEditFlag.AddDefault
+			Case objEditFlag.Modified
+				resultFlag = EEditFlag.Modified
+			Case objEditFlag.Appended
+				resultFlag = EEditFlag.Appended
+			Case objEditFlag.Deleted
+				resultFlag = EEditFlag.Deleted
+			Case objEditFlag.Registered
+				resultFlag = EEditFlag.Registered
+			Case objEditFlag.NotRegistered
+				resultFlag = EEditFlag.NotRegistered
+			Case objEditFlag.OnError
+				resultFlag = EEditFlag.OnError
+			Case objEditFlag.OnErrorDuplicate
+				resultFlag = EEditFlag.OnErrorDuplicate
 		End Select
 
 		Return resultFlag

@@ -18,20 +18,20 @@ Namespace V515stoV70.Common
             ' A value that matches no case leaves the local at its default, so the V70 enum's zero
             ' value is returned.
             Select Case objEditFlag
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.None
-                    _DataObjectV300EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add
-                    _DataObjectV300EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modify
-                    _DataObjectV300EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Delete
-                    _DataObjectV300EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Recreate
-                    _DataObjectV300EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Recreate
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Arranged
-                    _DataObjectV300EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Arranged
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Reserve
-                    _DataObjectV300EditFlag = DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Reserve
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             GetEditFlag = _DataObjectV300EditFlag

@@ -17,26 +17,20 @@ Public Class CCommon
         Dim retEditFlag As C.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case EEditFlag.New_
-                retEditFlag = C.Device.Common.CEnumDefine.EEditFlag.New_
-
-            Case EEditFlag.DefaultValue
-                retEditFlag = C.Device.Common.CEnumDefine.EEditFlag.DefaultValue
-
-            Case EEditFlag.None
-                retEditFlag = C.Device.Common.CEnumDefine.EEditFlag.None
-
-            Case EEditFlag.Deleted
-                retEditFlag = C.Device.Common.CEnumDefine.EEditFlag.Deleted
-
-            Case EEditFlag.EditTarget
-                retEditFlag = C.Device.Common.CEnumDefine.EEditFlag.EditTarget
-
             Case EEditFlag.Modified
-                retEditFlag = C.Device.Common.CEnumDefine.EEditFlag.Modified
-
-            Case EEditFlag.Transmit
-                retEditFlag = C.Device.Common.CEnumDefine.EEditFlag.Transmit
+                Return C.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case EEditFlag.Appended
+                Return C.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case EEditFlag.Deleted
+                Return C.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case EEditFlag.Registered
+                Return C.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case EEditFlag.NotRegistered
+                Return C.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case EEditFlag.OnError
+                Return C.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case EEditFlag.OnErrorDuplicate
+                Return C.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return retEditFlag

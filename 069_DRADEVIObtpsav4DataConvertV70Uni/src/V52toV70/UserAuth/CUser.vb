@@ -45,7 +45,7 @@ Namespace V52toV70.UserAuth
                         ' Only entries flagged eModified or eNone become write slots. Entries with
                         ' any other flag keep their data.
                         Select Case .Item(targetIndex).EditFlag
-                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eModified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eNone
+                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
                                 'コピーソースを作成
                                 ReDim Preserve arryTargetIndex(myCount)
                                 arryTargetIndex(myCount) = targetIndex
@@ -62,7 +62,7 @@ Namespace V52toV70.UserAuth
                             ' the next slot in order, so these users must not outnumber the slots
                             ' collected above, or arryTargetIndex is read past its end.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eNone, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eModified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eContinue
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(sourceItem, .Item(arryTargetIndex(DestIndex)), oAppOption, IsMonochrome)
                                     DestIndex += 1
                                 Case Else

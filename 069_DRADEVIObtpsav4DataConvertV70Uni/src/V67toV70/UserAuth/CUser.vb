@@ -50,7 +50,7 @@ Namespace V67toV70.UserAuth
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
                         'Modify 110409
-                        Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                             '' Modify 110409
                             ReDim Preserve ConvIndex(counter)
                             ConvIndex(counter) = i
@@ -64,7 +64,7 @@ Namespace V67toV70.UserAuth
                     '' end
                     For Each item As CUserv67 In sourceList
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The nth qualifying source entry goes into the nth flagged slot.
                                 ' Each call needs at least as many flagged slots as qualifying
                                 ' source entries, or ConvIndex(index) runs past its end. Example:

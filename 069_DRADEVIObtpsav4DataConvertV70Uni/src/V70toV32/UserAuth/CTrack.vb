@@ -28,7 +28,7 @@ Public Class CTrack
                 ' Collect, in order, the indexes of the slots flagged Add or Edit; only these
                 ' slots get filled.
                 Select Case destList(i).EditFlag
-                    Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve arrIndex(arrCount)
                         arrIndex(arrCount) = i
                         arrCount += 1
@@ -40,9 +40,9 @@ Public Class CTrack
                 ' so on. Items with any other flag are skipped and use no slot.
                 For Each item In sourceList
                     Select Case item.EditFlag
-                        Case v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                             v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NONE
+                        Case v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' The slot object is filled in place, so the returned reference is not
                             ' needed.

@@ -41,8 +41,8 @@ Namespace V70toV322.UserAuth
                         ' Only UPD and TMP entries in the V322 list become targets. An ADD entry
                         ' is never overwritten here.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDIT_UPD,
-                                 DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDIT_TMP
+                            Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                 DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Target indexes are kept in list order so that source items can
                                 ' fill them one by one.
                                 ReDim Preserve intTargetList(intTargetCount)
@@ -58,9 +58,9 @@ Namespace V70toV322.UserAuth
                         ' and so on.
                         For Each sourceTrackInfo In sourceList
                             Select Case sourceTrackInfo.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.EDIT_ADD,
-                                     DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.EDIT_UPD,
-                                     DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.EDIT_TMP
+                                Case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                     DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                     DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'ターゲットが決まっているので、ここでconvertする
                                     CTrack.ConvertItem(sourceTrackInfo, .Item(intTargetList(intMoveCount)))
                                     ' This value is both the next target slot and the count

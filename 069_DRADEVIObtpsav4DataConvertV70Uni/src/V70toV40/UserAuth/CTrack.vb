@@ -33,7 +33,7 @@ Namespace V70toV40.UserAuth
                 For i As Integer = intStartIndex To (destList.Count - 1)
                     Dim t = destList(i)
                     Select Case t.EditFlag
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADDED, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.MODIFIED
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the index list by one for each match. For example, flags
                             ' ADDED, NONE, MODIFIED at 2..4 give slots {2, 4}.
                             ReDim Preserve array(arrayCount)
@@ -47,9 +47,9 @@ Namespace V70toV40.UserAuth
 
                     For Each track As DataObjectV70.Device.UserAuth.CTrackInfo In sourceList
                         Select Case track.EditFlag
-                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                 DataObjectV70.Device.Common.CEnumDefine.EEditFlag.ADDED, _
-                                 DataObjectV70.Device.Common.CEnumDefine.EEditFlag.MODIFIED
+                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ConvertItem changes the destination object itself, so the
                                 ' returned reference is not needed.
                                 ConvertItem(track, destList(array(execCount)))

@@ -49,7 +49,7 @@ Namespace V70toV401.UserAuth
                         ' Only destination items flagged NONE or UPD are collected as slots to
                         ' overwrite. Items with any other flag are skipped.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPD
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '変換先の格納場所を 作成して値をセットする
                                 ReDim Preserve destIndex(copyCount)
                                 '変換先の格納場所をセット
@@ -66,9 +66,9 @@ Namespace V70toV401.UserAuth
                                 ' example, if start is 2 and items 2..5 are NONE, other, UPD,
                                 ' NONE, the slots are 2, 4 and 5, and the first three NONE/UPD/DEL
                                 ' source items go there.
-                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UPD, _
-                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.DEL
+                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'Bタイプ⇒Dタイプへの変換
                                     ConvertItem(item, .Item(destIndex(destCount)))
                                     destCount += 1

@@ -35,7 +35,7 @@ Namespace V70toV421.UserAuth
                         ' Only Add and Update destination entries get a slot; other flags are
                         ' never overwritten here.
                         Select Case .Item(intLoop).EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intEditTrackArray(j)
                                 intEditTrackArray(j) = intLoop
                                 j += 1
@@ -49,7 +49,7 @@ Namespace V70toV421.UserAuth
                         ' the same tracks in the same sequence.
                         For Each dtoV70 As DRADEVIO.bt.psa.v4.DataObjectV70.Device.UserAuth.CTrackInfo In sourceList
                             Select Case dtoV70.EditFlag
-                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NoChange
+                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Source entries with any other flag are skipped and use no
                                     ' slot.
                                     ConvertItem(dtoV70, .Item(intEditTrackArray(intLoopCount)))

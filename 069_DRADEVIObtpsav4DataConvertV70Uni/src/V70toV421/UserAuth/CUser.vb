@@ -105,7 +105,7 @@ Namespace V70toV421.UserAuth
 				'開始Indexから有効データをアレイに登録する
 				For intIndex = intStartIndex To destList.Count - 1
 					Select Case destList(intIndex).EditFlag
-						Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.LevelModify
+						Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The array grows by one slot per match and stays Nothing when nothing
 							' matches, which is why intCount is checked before it is used.
 							ReDim Preserve aryList(intCount)
@@ -121,7 +121,7 @@ Namespace V70toV421.UserAuth
 					' overwrite indexes 2, 4 and 5.
 					For Each sourceItem In sourceList
 						Select Case sourceItem.EditFlag
-							Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.LevelModify
+							Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
 								CUser.ConvertItem(sourceItem, destList(aryList(intListCount)), oAppOption)
 								intListCount += 1
 						End Select

@@ -52,7 +52,7 @@ Namespace V70toV422.UserAuth
                         ' match.
                         Select Case .Item(i).EditFlag
 
-                            Case Global.DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CHANGE, Global.DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case Global.DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, Global.DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one for each match and stays Nothing when
                                 ' nothing matches, which is why the copyNum check below guards its
                                 ' use.
@@ -69,7 +69,7 @@ Namespace V70toV422.UserAuth
                         ' use no slot.
                         For Each item In sourceList
                             Select Case item.EditFlag
-                                Case Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NONE, Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.CHANGE, Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, Global.DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(item, .Item(copyFromIndexList(moveCount)))
                                     moveCount += 1
                             End Select

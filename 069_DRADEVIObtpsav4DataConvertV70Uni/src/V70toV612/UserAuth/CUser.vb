@@ -47,7 +47,7 @@ Namespace V70toV612.UserAuth
                     ' Get Edit flag item
                     For n As Integer = intStartIndex To .Count - 1
                         Select Case .Item(n).EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one on each match and keeps the earlier
                                 ' values, so it holds the flagged destination positions in
                                 ' ascending order.
@@ -61,7 +61,7 @@ Namespace V70toV612.UserAuth
                     If (iFlgEditCount > 0) Then
                         For Each item As DataObjectV70.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Pairs by order: the nth source item with flag Add, Update or
                                     ' None is written into the nth flagged destination entry.
                                     ' Source items with any other flag are skipped and use up no
