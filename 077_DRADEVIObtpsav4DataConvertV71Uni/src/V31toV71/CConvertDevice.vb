@@ -41,7 +41,7 @@ Public Class CConvertDevice
             ' Authentication stays unset when the source has none. User and track collections are
             ' converted only when present.
             _DeviceDataV71.Authentication = New DRADEVIO.bt.psa.v4.DataObjectV71.Device.CAuthentication
-            _DeviceDataV71.Authentication.AuthSetting = UnityToUnity.V31toV71.UserAuth.CAuthSetting.ConvertItem(source.Authentication.AuthSetting)
+            _DeviceDataV71.Authentication.AuthSetting = UnityToUnity.V31toV71.UserAuth.CAuthSetting.ConvertItem(source.Authentication.AuthSetting, Nothing)
             If source.Authentication.UserCollection IsNot Nothing Then
                 _DeviceDataV71.Authentication.UserCollection = UnityToUnity.V31toV71.UserAuth.CUser.CreateCollection(source.Authentication.UserCollection, oAppOption)
             End If

@@ -19,20 +19,20 @@ Namespace V23toV53.Common
             ' Values are mapped by member name, not by number, so the two enums may number their
             ' members differently.
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    retFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                    retFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-                    retFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                    retFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Copy
-                    retFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Move
-                    retFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Move
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Replace
-                    retFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return retFlag
         End Function

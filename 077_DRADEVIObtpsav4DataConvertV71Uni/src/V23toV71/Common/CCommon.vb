@@ -17,20 +17,20 @@ Public Class CCommon
         ' values, so a numeric cast would not match. Any other value falls past End Select and
         ' returns EEditFlag's default.
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.COPY
-                Return EEditFlag.DATA_MAINTENANCE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.D_VIEW
-                Return EEditFlag.D_VIEW
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NEW
-                Return EEditFlag.SINGLE_MAINTENANCE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NMAINTENANCE
-                Return EEditFlag.OLD_MAINTENANCE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.RECEIVE_MAINTENANCE
-                Return EEditFlag.RECEIVE_MAINTENANCE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.SINGLE_EXISTS_MAINTENANCE
-                Return EEditFlag.SINGLE_EXISTS_MAINTENANCE
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.STRUCTURE_MAINTENANCE
-                Return EEditFlag.STRUCTURE_MAINTENANCE
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -360,8 +360,8 @@ Namespace V30toV50.UserAuth
 		''' </summary>
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
 			Select Case enmEditFlag
-				Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SendAlways
-					enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ModifySendPartially
+				Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+					enmEditFlag = v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 			End Select
 		End Sub
 

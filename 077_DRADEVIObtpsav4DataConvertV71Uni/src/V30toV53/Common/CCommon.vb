@@ -13,20 +13,20 @@ Namespace V30toV53.Common
             ' A value with no matching Case falls out of the Select, and the function then returns
             ' the zero value of EEditFlag.
             Select Case objEditFlag
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return EEditFlag.Add
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.[Default]
-                    Return EEditFlag.Default
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return EEditFlag.Delete
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return EEditFlag.Edit
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Return EEditFlag.Insert
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoAssign
-                    Return EEditFlag.NoAssign
-                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Push
-                    Return EEditFlag.Push
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -350,8 +350,8 @@ Namespace V30toV53.UserAuth
             ' pass the flag of a newly constructed entry, so the result depends on that entry's
             ' initial value.
             Select Case enmEditFlag
-                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert
-                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

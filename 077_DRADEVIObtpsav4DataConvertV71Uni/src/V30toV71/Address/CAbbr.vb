@@ -42,7 +42,7 @@ Namespace V30toV71.Address
                         ' Count 5, start 1, items 2 and 4 MODIFIED gives intEditIndex = {2, 4}.
                         Select Case .Item(intCnt).EditFlag
                             Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.MODIFIED _
-                            , DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.MODIFIED_AND_DELETED
+                            , DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' Grows the array by one each time, so it holds exactly intEditCnt
                                 ' positions.
@@ -57,8 +57,8 @@ Namespace V30toV71.Address
                             ' Only NOTHING, ADDED and MODIFIED sources are written. Source entries
                             ' with any other flag use no slot.
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NOTHING _
-                                    , DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ADDED _
+                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended _
                                     , DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.MODIFIED
                                     '送信者が、送信できる送信者のみ更新
                                     If IsEnableSendMode(source) Then
@@ -86,8 +86,8 @@ Namespace V30toV71.Address
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr) As Boolean
             Dim Mode As DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
             Select Case Mode
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.SendMode_Folder, _
-                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.SendMode_WebDAV, _
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.None
 
                     Return False

@@ -23,20 +23,20 @@ Namespace V30toV71.Common
             ' Each old flag maps to the new flag of the same name. A value not listed here leaves
             ' the Select, and the function returns the new enum's default value.
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Clear
-                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Clear
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.[New]
-                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.[New]
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Lock
-                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Lock
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unlock
-                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Unlock
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.LockDelete
-                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.LockDelete
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -339,8 +339,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add_
-                enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+            Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 #End Region

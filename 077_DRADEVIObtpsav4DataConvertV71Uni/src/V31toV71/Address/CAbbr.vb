@@ -39,7 +39,7 @@ Public Class CAbbr
             For i = intStartIndex To destList.Count - 1
                 ' Only slots flagged Add or Edit may be reused; other slots keep their data.
                 Select Case destList.Item(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The index array grows by one per match, so it stays Nothing when no slot
                         ' matches; the check on j below keeps it from being read then.
                         ReDim Preserve editIndexList(j)
@@ -57,7 +57,7 @@ Public Class CAbbr
                     ' the V71 enum used for the destination slots above.
                     Select Case source.EditFlag
                         ' Sources with any other flag are skipped and use up no slot.
-                        Case CEnumDefine.EEditFlag.nothing, CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Edit
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(source) = True Then
                                 ' Fields that ConvertItem does not set keep the values already in
                                 ' the reused slot.
@@ -86,9 +86,9 @@ Public Class CAbbr
 
         ' ユニークファンクションの場合は統合しない
         Select Case model
-            Case CEnumDefine.SendModeType.ufunct_scanto, _
-                 CEnumDefine.SendModeType.address_sync, _
-                 CEnumDefine.SendModeType.address_letter
+            Case CEnumDefine.SendModeType.NotRegistered, _
+                 CEnumDefine.SendModeType.NotRegistered, _
+                 CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -18,20 +18,20 @@ Namespace V31toV71.Common
             ' Maps each V31 edit flag to the V71 member of the same name. A value not listed here
             ' falls out of the Select, and the function then returns the V71 enum's default value.
             Select Case objEditFlag
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag._Delete
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag._Delete
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag._None
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag._None
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag._Add
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag._Add
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag._ID_Add
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag._ID_Add
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag._ID_Edit_Delete
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag._ID_Edit_Delete
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag._Edit_Add
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag._Edit_Add
-                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag._Edit_Delete
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag._Edit_Delete
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 #End Region

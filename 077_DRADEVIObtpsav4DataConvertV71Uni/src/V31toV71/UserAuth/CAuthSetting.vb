@@ -393,8 +393,8 @@ Namespace V31toV71.UserAuth
             ' Only _ID_Edit_Delete is changed, to _Delete; every other flag passes through. Here
             ' it is applied to the flag of a newly created entry.
             Select Case enmEditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag._ID_Edit_Delete
-                    enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag._Delete
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
         End Sub
 #End Region

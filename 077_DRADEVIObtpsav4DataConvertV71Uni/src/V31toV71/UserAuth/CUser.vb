@@ -54,7 +54,7 @@ Namespace V31toV71.UserAuth
 					' is NORMAL or TMPDEL; only these slots are overwritten.
 					For i As Integer = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case EEditFlag.NORMAL, EEditFlag.TMPDEL
+							Case EEditFlag.Registered, EEditFlag.Registered
 								' The index array grows by one per matching slot, e.g. matches at
 								' 3 and 5 give {3, 5}.
 								ReDim Preserve arrEditFlagIndex(intEditFlagCount)
@@ -68,7 +68,7 @@ Namespace V31toV71.UserAuth
 							Select Case item.EditFlag
 								' Source items flagged NORMAL, EDIT or TMPDEL fill the collected
 								' slots in order; other source items are skipped and use no slot.
-								Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NORMAL, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDIT, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.TMPDEL
+								Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
 									' Converts into the existing slot object, so its fields are
 									' updated in place rather than replaced by a new instance.
 									ConvertItem(item, .Item(arrEditFlagIndex(intLoopCount)), oAppOption)

@@ -389,8 +389,8 @@ Namespace V322toV53.UserAuth
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
       Select Case enmEditFlag
-        Case EEditFlag.BackupForModify
-          enmEditFlag = EEditFlag.Backup
+        Case EEditFlag.Modified
+          enmEditFlag = EEditFlag.Registered
         Case Else
           '処理なし
       End Select

@@ -56,8 +56,8 @@ Namespace V322toV71.Address
 			If intStartIndex < destList.Count - 1 Then
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
-						Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add, _
-							DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddUpdate
+						Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
 							' The array grows by one per match, so after the scan, index equals
 							' the number of reusable slots.
 							ReDim Preserve indexList(index)
@@ -75,11 +75,11 @@ Namespace V322toV71.Address
 						' Edit flags other than the four listed match no case and are skipped
 						' without using a slot.
 						Select Case oSource.EditFlag
-							Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Del
+							Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 								Continue For
-							Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, _
-							   DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddUpdate, _
-								 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Non
+							Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							   DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
 								If IsEnableSendMode(oSource) = True Then
 									' The slot entry is not Nothing, since its EditFlag was read
 									' above, so ConvertItem writes into that existing object
@@ -106,9 +106,9 @@ Namespace V322toV71.Address
 			' Only these three send modes are excluded. Every other mode, including any added
 			' later, counts as convertible.
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.ScanToUserBox, _
-					DataObjectV322.Device.Common.CEnumDefine.SendModeType.OnetoOneMessage, _
-					DataObjectV322.Device.Common.CEnumDefine.SendModeType.OnetoSMS
+				Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 			End Select
 

@@ -21,20 +21,20 @@ Namespace V322toV71.Common
             ' Each source edit state maps to the V71 state of the same name, so edit progress
             ' survives the conversion.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Edit
-                    enmEditFlag = OCommon.CEnumDefine.EEditFlag.Edit
-                Case CEnumDefine.EEditFlag.NoExecute
-                    enmEditFlag = OCommon.CEnumDefine.EEditFlag.NoExecute
-                Case CEnumDefine.EEditFlag.Lock
-                    enmEditFlag = OCommon.CEnumDefine.EEditFlag.Lock
-                Case CEnumDefine.EEditFlag.ToBeAdded
-                    enmEditFlag = OCommon.CEnumDefine.EEditFlag.ToBeAdded
-                Case CEnumDefine.EEditFlag.ToBeDeleted
-                    enmEditFlag = OCommon.CEnumDefine.EEditFlag.ToBeDeleted
-                Case CEnumDefine.EEditFlag.ToBeReplaced
-                    enmEditFlag = OCommon.CEnumDefine.EEditFlag.ToBeReplaced
-                Case CEnumDefine.EEditFlag.ToBeSentOnly
-                    enmEditFlag = OCommon.CEnumDefine.EEditFlag.ToBeSentOnly
+                Case CEnumDefine.EEditFlag.Modified
+                    Return OCommon.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return OCommon.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return OCommon.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return OCommon.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return OCommon.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return OCommon.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return OCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enmEditFlag

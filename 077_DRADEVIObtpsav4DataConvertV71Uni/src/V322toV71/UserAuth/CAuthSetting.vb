@@ -161,7 +161,7 @@ Namespace V322toV71.UserAuth
                         End If
                     End With
 
-                    With .TrackMode
+                    With dest.TrackMode
                         .TrackType = source.TrackMode.TrackType
                     End With
                 End With
@@ -346,8 +346,8 @@ Namespace V322toV71.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.ToBeDeleted
-                    enmEditFlag = CEnumDefine.EEditFlag.Edit
+                Case CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -49,8 +49,8 @@ Public Class CUser
                     ' Only Add and Delete_Add slots from intStartIndex onward are recorded. Slots
                     ' before intStartIndex, and slots with other flags, are never written.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add,
-                             DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete_Add
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one per hit. New entries found at indexes 3 and 5
                             ' give elementIndex = {3, 5} and elementCount = 2.
                             ReDim Preserve elementIndex(elementCount)
@@ -65,9 +65,9 @@ Public Class CUser
                     'ユーザー認証情報リストに対し
                     For Each userInfo In sourceList
                         Select Case userInfo.EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete_Add, _
-                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Source items flagged Add, Delete_Add or Modify are paired with
                                 ' the recorded slots by position. The first such item overwrites
                                 ' the slot at elementIndex(0), the next the slot at

@@ -322,8 +322,8 @@ Namespace V32toV53.UserAuth
             ' Only NoAuth is rewritten, to Add; every other flag, including whatever a new entry
             ' starts with, is kept.
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoAuth
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
                     'DO NOTHING
             End Select

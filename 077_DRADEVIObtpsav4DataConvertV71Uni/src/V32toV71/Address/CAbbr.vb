@@ -61,7 +61,7 @@ Namespace V32toV71.Address
                         ' Only enumNormalMod and enumNew slots become targets; slots with any
                         ' other flag are left untouched.
                         Select Case .Item(intItemCount).EditFlag
-                            Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.enumNormalMod, v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.enumNew
+                            Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve arr_intModifyIndexList(intModifyCount)
                                 arr_intModifyIndexList(intModifyCount) = intItemCount
                                 intModifyCount += 1
@@ -80,9 +80,9 @@ Namespace V32toV71.Address
                             ' intModifyCount.
                             Select Case source.EditFlag
                                 ' Sources with any other edit flag are skipped and use up no slot.
-                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.enumNormal, _
-                                     v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.enumNormalMod, _
-                                     v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.enumNew
+                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' 下記以外を変換送信については、契約が必要な短縮項目としてメボシ化を行う
                                     If IsEnableSendMode(source) Then
                                         ' The slot already holds an object, so ConvertItem writes

@@ -20,18 +20,18 @@ Namespace V32toV71.Common
             Select Case objEditFlag
                 Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Resister
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Resister
-                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Vector
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Vector
-                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Append
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Append
-                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
-                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.All
-                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.All
+                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case INFRAME.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -402,7 +402,7 @@ Namespace V32toV71.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As OUTFRAME.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                     enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 

@@ -33,8 +33,8 @@ Namespace V32toV71.UserAuth
                 For i As Integer = intStartIndex To destList.Count - 1
                     ' Only slots flagged EDIT or DEL can be reused. Their positions are collected
                     ' in ascending order.
-                    If destList.Item(i).EditFlag = V71Common.CEnumDefine.EEditFlag.EDIT Or _
-                        destList.Item(i).EditFlag = V71Common.CEnumDefine.EEditFlag.DEL Then
+                    If destList.Item(i).EditFlag = V71Common.CEnumDefine.EEditFlag.Modified Or _
+                        destList.Item(i).EditFlag = V71Common.CEnumDefine.EEditFlag.Deleted Then
                         ' The index array grows by one element for each slot found, keeping
                         ' earlier entries.
                         ReDim Preserve indexs(addCounter)
@@ -48,9 +48,9 @@ Namespace V32toV71.UserAuth
                     ' first such item goes to the first slot found, the second to the next, and so
                     ' on.
                     For Each item As V32.CUserInfo In sourceList
-                        If item.EditFlag = V32Common.CEnumDefine.EEditFlag.NONE Or _
-                            item.EditFlag = V32Common.CEnumDefine.EEditFlag.ADD Or _
-                            item.EditFlag = V32Common.CEnumDefine.EEditFlag.DEL Then
+                        If item.EditFlag = V32Common.CEnumDefine.EEditFlag.Registered Or _
+                            item.EditFlag = V32Common.CEnumDefine.EEditFlag.Appended Or _
+                            item.EditFlag = V32Common.CEnumDefine.EEditFlag.Deleted Then
                             ' The slot object is updated in place, so the returned value can be
                             ' ignored.
                             ConvertItem(item, destList.Item(indexs(editCounter)), oAppOption)

@@ -20,27 +20,20 @@ Namespace V345toV71.Common
             Dim dest As DataObjectV71.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Change
-                    dest = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Change
-
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Equivalence
-                    dest = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Equivalence
-
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                    dest = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Adding
-                    dest = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Adding
-
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ADuplication
-                    dest = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ADuplication
-
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.BDuplication
-                    dest = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.BDuplication
-
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ABDuplication
-                    dest = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.ABDuplication
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return dest
         End Function

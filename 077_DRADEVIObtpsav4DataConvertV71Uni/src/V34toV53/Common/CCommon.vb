@@ -24,18 +24,18 @@ Public Class CCommon
         Select Case objEditFlag
             Case EEditFlag.Modified
                 Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
-            Case EEditFlag.Created
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Created
+            Case EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             Case EEditFlag.Deleted
                 Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-            Case EEditFlag.Replaced
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Replaced
-            Case EEditFlag.Current
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Current
-            Case EEditFlag.Overwritten
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Overwritten
-            Case EEditFlag.Renamed
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Renamed
+            Case EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -358,7 +358,7 @@ Public Class CAuthSetting
         ' Only Current becomes Modified; every other flag is left as is. When the argument is a
         ' property such as .EditFlag, VB copies the changed value back after the call.
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Current
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                 enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub

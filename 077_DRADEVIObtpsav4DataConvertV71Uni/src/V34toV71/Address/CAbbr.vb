@@ -47,7 +47,7 @@ Namespace V34toV71.Address
                 ' is Free or Del. These are the only slots that may be overwritten.
                 For intIndex As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Free, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Del
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one for each free slot, so its length always
                             ' equals intAryIndex.
                             ReDim Preserve aryFreeIndex(intAryIndex)
@@ -64,9 +64,9 @@ Namespace V34toV71.Address
                         ' Only Free, Change and Add sources are moved. Other edit states,
                         ' including Del, are skipped.
                         Select Case source.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Free, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' This is the same send-mode filter as CreateCollection, so group
                                 ' entries never take a slot.
                                 If IsEnableSendMode(source) Then
@@ -89,8 +89,8 @@ Namespace V34toV71.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV34.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
                 Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.None, _
-                     DataObjectV34.Device.Common.CEnumDefine.SendModeType.Group, _
-                     DataObjectV34.Device.Common.CEnumDefine.SendModeType.GroupAddress
+                     DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return (False)
             End Select
             Return (True)

@@ -16,20 +16,20 @@ Namespace V34toV71.Common
             Dim enmEditFlag As WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added
-                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Added
-                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
-                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Allocated
-                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Allocated
-                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.AddedEdited
-                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddedEdited
-                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Backuped
-                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Backuped
-                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Defalt
-                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Defalt
-                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.MinimumUse
-                    enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.MinimumUse
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case WELTAREL.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return (enmEditFlag)
         End Function

@@ -361,7 +361,7 @@ Namespace V34toV71.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag)
             '2012/01/06追加
             Select Case enmEditFlag
-                Case WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Backuped
+                Case WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
                     enmEditFlag = WELTAREL.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Added
             End Select
         End Sub

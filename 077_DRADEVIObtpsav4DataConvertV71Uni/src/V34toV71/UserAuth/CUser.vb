@@ -49,8 +49,8 @@ Public Class CUser
                     ' Records, in order, the indexes of destination entries flagged NotEdit or
                     ' IsEdit. Only these slots can receive converted data.
                     Select Case .Item(intCount).EditFlag
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotEdit, _
-                             DataObjectV71.Device.Common.CEnumDefine.EEditFlag.IsEdit
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intEditIndex(intEditIndexCount)
                             intEditIndex(intEditIndexCount) = intCount
                             intEditIndexCount += 1
@@ -64,9 +64,9 @@ Public Class CUser
                             ' source entry fills the nth recorded destination slot. For example,
                             ' with recorded slots {2, 5} the first qualifying source entry goes to
                             ' index 2 and the second to index 5.
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotEdit, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IsEdit, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Skip
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem fills the existing destination object, so the return
                                 ' value is not needed here.
                                 ConvertItem(source, destList(intEditIndex(intSourceEditCount)), oAppOption)

@@ -345,8 +345,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case CEnumDefineV53.EEditFlag.Move
-                enmEditFlag = CEnumDefineV53.EEditFlag.Add
+            Case CEnumDefineV53.EEditFlag.Modified
+                enmEditFlag = CEnumDefineV53.EEditFlag.Appended
         End Select
     End Sub
 End Class

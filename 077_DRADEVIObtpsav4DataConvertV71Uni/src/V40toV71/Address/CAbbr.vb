@@ -45,8 +45,8 @@ Public Class CAbbr
                     ' Only Add and Edit entries receive data. Entries with other flags are left
                     ' untouched.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve AddEditFlagIndex(EditCount)
                             AddEditFlagIndex(EditCount) = i
                             EditCount += 1
@@ -60,9 +60,9 @@ Public Class CAbbr
                     'AddとEditのものがある場合データ移動する
                     For Each abbr As DataObjectV40.Device.Address.CAbbr In sourceList
                         Select Case abbr.EditFlag
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                            DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ServerErr
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
                                 '次期送信モードが取得できない場合または取得できる次期送信モードが不明の場合
                                 If IsEnableSendMode(abbr) Then
                                     '項目の移動
@@ -91,9 +91,9 @@ Public Class CAbbr
         ' Noneset and the two IP-address-to-fax modes are not carried into V71. Every other value,
         ' including any added later, counts as usable.
         Select Case source.WhatIsMySendMode
-            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.Noneset, _
-            DataObjectV40.Device.Common.CEnumDefine.SendModeType.IPAddressToFaxMode1, _
-            DataObjectV40.Device.Common.CEnumDefine.SendModeType.IPAddressToFaxMode2
+            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -7,20 +7,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DataObjectV71.Device.Common.CEnumDefine.EEditFlag
         Dim enmEditFlag As DataObjectV71.Device.Common.CEnumDefine.EEditFlag
         Select Case (objEditFlag)
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-                enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
-                enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.SimpleModify
-                enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SimpleModify
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Clear
-                enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Clear
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AllClear
-                enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AllClear
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return enmEditFlag
     End Function

@@ -414,8 +414,8 @@ Namespace V40toV71.UserAuth
 
             ' Only SimpleModify is changed, to Add; every other value is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SimpleModify
-                    enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
 
             End Select
 

@@ -59,7 +59,7 @@ Public Class CUser
                 ' recorded in ascending order, so earlier slots are filled first.
                 For i As Integer = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Primary_Insert, bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Primary_PrimaryInsert
+                        Case bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intIndexing(intSaveCount)
                             intIndexing(intSaveCount) = i
                             intSaveCount += 1
@@ -74,7 +74,7 @@ Public Class CUser
                     ' end.
                     For Each oSource In sourceList
                         Select Case oSource.EditFlag
-                            Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Secondary_Delete, bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Secondary_PrimaryDelete, bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Secondary_Insert
+                            Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' ConvertItem fills the existing slot object in place, so its
                                 ' return value is not needed. Inside it, the slot's
                                 ' AuthUserSetting and AuthCounter are replaced with new objects,

@@ -1,4 +1,4 @@
-Imports V4 = DRADEVIO.bt.psa.v4.DataObjectV41
+Imports ObjV41 = DRADEVIO.bt.psa.v4.DataObjectV41
 Imports V71 = DRADEVIO.bt.psa.v4.DataObjectV71
 
 Namespace V41toV71.Common
@@ -8,24 +8,24 @@ Namespace V41toV71.Common
         ''' cases matches no branch, and since EditFlag is never assigned it returns the enum's zero
         ''' value.
         ''' </summary>
-        Public Shared Function GetEditFlag(ByVal objEditFlag As V4.Device.Common.CEnumDefine.EEditFlag) As V71.Device.Common.CEnumDefine.EEditFlag
+        Public Shared Function GetEditFlag(ByVal objEditFlag As ObjV41.Device.Common.CEnumDefine.EEditFlag) As V71.Device.Common.CEnumDefine.EEditFlag
             Dim EditFlag As V71.Device.Common.CEnumDefine.EEditFlag
 
-            Select Case CType(objEditFlag, V4.Device.Common.CEnumDefine.EEditFlag)
-                Case V4.Device.Common.CEnumDefine.EEditFlag.Add
-                    EditFlag = V71.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V4.Device.Common.CEnumDefine.EEditFlag.Duplicate
-                    EditFlag = V71.Device.Common.CEnumDefine.EEditFlag.Duplicate
-                Case V4.Device.Common.CEnumDefine.EEditFlag.None
-                    EditFlag = V71.Device.Common.CEnumDefine.EEditFlag.None
-                Case V4.Device.Common.CEnumDefine.EEditFlag.OverWrite
-                    EditFlag = V71.Device.Common.CEnumDefine.EEditFlag.OverWrite
-                Case V4.Device.Common.CEnumDefine.EEditFlag.Remove
-                    EditFlag = V71.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case V4.Device.Common.CEnumDefine.EEditFlag.Other
-                    EditFlag = V71.Device.Common.CEnumDefine.EEditFlag.Other
-                Case V4.Device.Common.CEnumDefine.EEditFlag.Update
-                    EditFlag = V71.Device.Common.CEnumDefine.EEditFlag.Update
+            Select Case CType(objEditFlag, ObjV41.Device.Common.CEnumDefine.EEditFlag)
+                Case ObjV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case ObjV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case ObjV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case ObjV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case ObjV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case ObjV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case ObjV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return EditFlag

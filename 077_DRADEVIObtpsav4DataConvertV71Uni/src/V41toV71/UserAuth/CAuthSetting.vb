@@ -1,4 +1,4 @@
-Imports V4 = DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth
+Imports ObjV41 = DRADEVIO.bt.psa.v4.DataObjectV41.Device.UserAuth
 Imports V71 = DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth
 
 Namespace V41toV71.UserAuth
@@ -11,7 +11,7 @@ Namespace V41toV71.UserAuth
         ''' PublicUserSetting with its print and send parts. They must therefore already exist on
         ''' dest.
         ''' </summary>
-        Public Shared Function ConvertItem(ByVal source As V4.CAuthSetting, ByRef dest As V71.CAuthSetting) As V71.CAuthSetting
+        Public Shared Function ConvertItem(ByVal source As ObjV41.CAuthSetting, ByRef dest As V71.CAuthSetting) As V71.CAuthSetting
             Dim i As Integer = 0
             If dest Is Nothing Then dest = New V71.CAuthSetting
             With dest
@@ -243,7 +243,7 @@ Namespace V41toV71.UserAuth
         ''' <summary>
         ''' Builds a new V71 entry from the three fields. Index is kept, not renumbered.
         ''' </summary>
-        Public Shared Function ConvertList(ByVal source As V4.Parameter.CActiveDirectoryDomainInfo) As V71.Parameter.CActiveDirectoryDomainInfo
+        Public Shared Function ConvertList(ByVal source As ObjV41.Parameter.CActiveDirectoryDomainInfo) As V71.Parameter.CActiveDirectoryDomainInfo
 
             Return New V71.Parameter.CActiveDirectoryDomainInfo With {.Index = source.Index, .Entry = source.Entry, .ActiveDirectoryDomain = source.ActiveDirectoryDomain}
 

@@ -12,13 +12,20 @@ Namespace V421toV71.Common
             ' Values are matched by member name rather than by number, so differing underlying
             ' values between the two enums do not matter.
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add : result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Change : result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deny : result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deny
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Minus : result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Minus
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None : result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Read : result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Read
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Write : result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Write
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return result

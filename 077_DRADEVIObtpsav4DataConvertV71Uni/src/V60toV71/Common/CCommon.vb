@@ -22,20 +22,20 @@ Namespace V60toV71.Common
             ' The mapping is by member name, not by numeric value, so the two versions may number
             ' their flags differently.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.None
-                    retValue = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Registered
-                    retValue = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
-                Case CEnumDefine.EEditFlag.Added
-                    retValue = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Added
                 Case CEnumDefine.EEditFlag.Modified
-                    retValue = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case CEnumDefine.EEditFlag.PasswordChanged
-                    retValue = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.PasswordChanged
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case CEnumDefine.EEditFlag.Deleted
-                    retValue = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case CEnumDefine.EEditFlag.DeletedTrack
-                    retValue = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.DeletedTrack
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return retValue
         End Function

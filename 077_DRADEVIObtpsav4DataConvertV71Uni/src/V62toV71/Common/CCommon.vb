@@ -26,31 +26,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As v4.dataobjectv62.device.common.cenumdefine.eeditflag) As v4.dataobjectv71.device.common.cenumdefine.eeditflag
         Select Case objEditFlag
-
-            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Normal
-                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Normal
-
-
-            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Edit
-
-
-            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Delete
-
-
-            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Apply
-                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Apply
-
-            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Import
-                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Import
-
-            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.BrokenData
-                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.BrokenData
-
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case dataobjectv62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.dataobjectv71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         ' Returning Nothing from an enum-typed function yields its zero value. An unmatched flag
         ' therefore silently becomes whichever V71 member is 0.

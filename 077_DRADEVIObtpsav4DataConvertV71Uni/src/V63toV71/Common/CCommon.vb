@@ -29,20 +29,20 @@ Namespace V63toV71.Common
             ' leaves ObjResult at the enum's default, which is then returned.
             Dim ObjResult As V71.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V63.Device.Common.CEnumDefine.EEditFlag.Add
-                    ObjResult = V71.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V63.Device.Common.CEnumDefine.EEditFlag.Delete
-                    ObjResult = V71.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V63.Device.Common.CEnumDefine.EEditFlag.Edit
-                    ObjResult = V71.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case V63.Device.Common.CEnumDefine.EEditFlag.Reset
-                    ObjResult = V71.Device.Common.CEnumDefine.EEditFlag.Reset
-                Case V63.Device.Common.CEnumDefine.EEditFlag.Sort
-                    ObjResult = V71.Device.Common.CEnumDefine.EEditFlag.Sort
-                Case V63.Device.Common.CEnumDefine.EEditFlag.Assign
-                    ObjResult = V71.Device.Common.CEnumDefine.EEditFlag.Assign
-                Case V63.Device.Common.CEnumDefine.EEditFlag.Replace
-                    ObjResult = V71.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case V63.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V63.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V63.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return ObjResult
         End Function

@@ -1,0 +1,38 @@
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
+Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V71 = DRADEVIO.bt.psa.v4.DataObjectV71.Device
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v4.DataConvertV71.UnityToUnity
+
+''' <summary>Part 077: V2.0 data up to V7.1, and V7.1 data down the formats plug-in 035 saves.</summary>
+Public Class V71ConvertTests
+
+    <Fact>
+    Public Sub DeviceDataGoesUpToV71AndDownTheOlderFormats()
+        Dim opt As New CAppOption
+        Dim v71Data As V71.CDeviceData = V20toV71.CConvertDevice.DataDatatoV71(V23ConvertTests.NewV20Data(), opt, False)
+
+        Assert.Equal("Sales", v71Data.Address.AbbrCollection(0).Name)
+        Assert.Equal("bob-pw", v71Data.Authentication.UserCollection(1).AuthUserSetting.Password)
+        Assert.Equal("Accounting", v71Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Assert.Equal("Sales", V71toV70.CConvertDevice.DataDatatoV70(v71Data, opt, False).Address.AbbrCollection(0).Name)
+        Assert.Equal("alice", V71toV612.CConvertDevice.DataDatatoV612(v71Data, opt, False).Authentication.UserCollection(0).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", V71toV515s.CConvertDevice.DataDatatoV515s(v71Data, opt).Authentication.TrackCollection(0).TrackSetting.TrackName)
+        Assert.Equal("bob", V71toV42.CConvertDevice.DataDataToV42(v71Data, opt).Authentication.UserCollection(1).AuthUserSetting.UserName)
+
+        ' The plug-in's chain below V3.4: V3.4 -> V4.0 -> V3.2 -> V3.1 -> V3.0 -> V2.3 and V2.0.
+        Dim v34Data = V71toV34.CConvertDevice.DataDataToV34(v71Data, opt)
+        Dim v30Data As V30.CDeviceData = V31toV30.CConvertDevice.DataDataToV30(V32toV31.CConvertDevice.DataDataToV31(
+            V40toV32.CConvertDevice.DataDataToV32(V34toV40.CConvertDevice.DataDataToV40(v34Data))))
+        Dim v23Data As V23.CDeviceData = V30toV23.CConvertDevice.DataDataToV23(v30Data)
+        Assert.Equal("alice-pw", v23Data.Authentication.UserCollection(0).AuthUserSetting.Password)
+        Assert.Equal("Accounting", V30toV20.CConvertDevice.DataDataToV20(v30Data).Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Dim v20Data As V20.CDeviceData = V71toV20.CConvertDevice.DataDataToV20(v71Data, opt)
+        Assert.Equal("sales@example.com", v20Data.Address.AbbrCollection(0).SendConfiguration.AddressInfo.EmailMode.ToInfo)
+        Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
+    End Sub
+
+End Class
