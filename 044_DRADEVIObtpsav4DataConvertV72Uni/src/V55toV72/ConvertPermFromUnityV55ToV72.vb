@@ -221,20 +221,20 @@ Namespace V55toV72.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV55.Device.Common.CEnumDefine.EEditFlag) As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Dim objResult As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Select Case (objEditFlag)
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-                    objResult = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                    objResult = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objResult = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    objResult = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Change
-                    objResult = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Rename
-                    objResult = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Rename
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Download
-                    objResult = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Download
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objResult
         End Function

@@ -93,20 +93,20 @@ Public Class CCommon
         ' Only the seven listed flags map across. Any other value, such as the V72 Correct flag
         ' the summary mentions, matches no Case and returns the default value of the V422 enum.
         Select Case objEditFlag
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eAdd
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eAdd
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eChange
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eChange
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eCopy
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eCopy
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eDelete
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eDelete
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eLock
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eLock
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eNC
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eNC
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eUnLock
-                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eUnLock
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

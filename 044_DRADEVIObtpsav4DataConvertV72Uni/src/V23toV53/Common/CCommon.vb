@@ -21,20 +21,20 @@ Namespace V23toV53.Common
             ' differently. A member added to either enum needs its own Case here.
             Dim ret As KM.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case KOM.Device.Common.CEnumDefine.EEditFlag.Add
-                    ret = KM.Device.Common.CEnumDefine.EEditFlag.Add
-                Case KOM.Device.Common.CEnumDefine.EEditFlag.Delete
-                    ret = KM.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case KOM.Device.Common.CEnumDefine.EEditFlag.Max
-                    ret = KM.Device.Common.CEnumDefine.EEditFlag.Max
-                Case KOM.Device.Common.CEnumDefine.EEditFlag.None
-                    ret = KM.Device.Common.CEnumDefine.EEditFlag.None
-                Case KOM.Device.Common.CEnumDefine.EEditFlag.Read
-                    ret = KM.Device.Common.CEnumDefine.EEditFlag.Read
-                Case KOM.Device.Common.CEnumDefine.EEditFlag.Write
-                    ret = KM.Device.Common.CEnumDefine.EEditFlag.Write
-                Case KOM.Device.Common.CEnumDefine.EEditFlag.Complete
-                    ret = KM.Device.Common.CEnumDefine.EEditFlag.Complete
+                Case KOM.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return KM.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case KOM.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return KM.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case KOM.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return KM.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case KOM.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return KM.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case KOM.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return KM.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case KOM.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return KM.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case KOM.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return KM.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return ret
         End Function

@@ -11,20 +11,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.New_Modify
-                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.New_Modify
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Regist
-                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Regist
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Temporary_Modify
-                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Temporary_Modify
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Temporary_None
-                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Temporary_None
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -428,8 +428,8 @@ Public Class CAuthSetting
         ' inserted rather than merged; any other flag passes through unchanged. Callers pass the
         ' EditFlag property ByRef, which Visual Basic copies back to the property after the call.
         Select Case enmEditFlag
-            Case CEnumDefine.EEditFlag.MARGED
-                enmEditFlag = CEnumDefine.EEditFlag.INSERTED
+            Case CEnumDefine.EEditFlag.Registered
+                enmEditFlag = CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
     'add end driver V34

@@ -398,8 +398,8 @@ Namespace V30toV53.UserAuth
                 ' Only Non is replaced, and every other flag is left as it is. Callers pass a
                 ' property ByRef, and VB writes the changed value back to the property after the
                 ' call.
-                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Non
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Register
+                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

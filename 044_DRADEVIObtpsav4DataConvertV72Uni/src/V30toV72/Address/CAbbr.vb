@@ -55,7 +55,7 @@ Namespace V30toV72.Address
 					' values.
 					For intDestIndex = intStartIndex To .Count - 1
 						Select Case .Item(intDestIndex).EditFlag
-							Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Change
+							Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
 								ReDim Preserve intArray(intCount)
 								intArray(intCount) = intDestIndex
 								intCount += 1
@@ -71,7 +71,7 @@ Namespace V30toV72.Address
 							' A source entry qualifies only with edit flag Non, Add or Change and
 							' a send mode accepted by IsEnableSendMode.
 							Select Case source.EditFlag
-								Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Non, V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
+								Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
 									If IsEnableSendMode(source) Then
 										' The existing destination object is updated in place, so
 										' it keeps its position in destList.
@@ -95,8 +95,8 @@ Namespace V30toV72.Address
 		Private Shared Function IsEnableSendMode(ByVal source As V3Address.CAbbr) As Boolean
 			' Only INVALID, MIXED and NONE are rejected; every other send mode counts as usable.
 			Select Case source.WhatIsMySendMode()
-				Case V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.INVALID, _
-				 V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.MIXED, _
+				Case V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				 V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
 				 V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NONE
 					Return False
 				Case Else

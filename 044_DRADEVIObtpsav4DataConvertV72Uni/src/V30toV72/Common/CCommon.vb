@@ -17,21 +17,20 @@ Namespace V30toV72.Common
             Dim enmEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
-                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Init
-                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Init
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Nochange
-                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Nochange
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoTarget
-                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoTarget
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Unknown
-
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enmEditFlag

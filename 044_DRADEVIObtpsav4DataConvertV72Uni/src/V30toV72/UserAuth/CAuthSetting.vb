@@ -443,8 +443,8 @@ Namespace V30toV72.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag) '----- 2013.03.12
 
             Select Case enmEditFlag 'swich文(EditFlag)
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Nochange '----- 2013.03.12
-                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered '----- 2013.03.12
+                    enmEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
                     '何もしない
             End Select

@@ -43,8 +43,8 @@ Namespace V30toV72.UserAuth
                     Dim eFlagStatus As DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag = destList.Item(i).EditFlag
                     ' Only records flagged Delete or NoChange are reusable slots, collected in
                     ' ascending index order.
-                    If eFlagStatus = bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete OrElse _
-                    eFlagStatus = bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoChange Then
+                    If eFlagStatus = bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted OrElse _
+                    eFlagStatus = bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         ' The array grows by one element for each reusable slot found.
                         ReDim Preserve destUpdateIndex(intCountDestUpdateIndex)
                         destUpdateIndex(intCountDestUpdateIndex) = i
@@ -60,9 +60,9 @@ Namespace V30toV72.UserAuth
                         ' destUpdateIndex is indexed past its end and an IndexOutOfRangeException
                         ' is raised.
                         Select Case sourceData.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                            DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Logic, _
-                            DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceData, destList.Item(destUpdateIndex(intIndexAdd)))
                                 intIndexAdd = intIndexAdd + 1
                         End Select

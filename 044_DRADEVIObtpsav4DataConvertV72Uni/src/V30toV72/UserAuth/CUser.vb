@@ -52,7 +52,7 @@ Namespace V30toV72.UserAuth
                         ' Origin and Delete entries are never collected, so their data stays as it
                         ' was.
                         Select Case .Item(intDestIndex).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Insert, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intSubIndex(intSubIndexCount)
                                 intSubIndex(intSubIndexCount) = intDestIndex
                                 intSubIndexCount = intSubIndexCount + 1
@@ -68,7 +68,7 @@ Namespace V30toV72.UserAuth
                             ' with slots at 3 and 5, the first Origin, Insert or Modify item goes
                             ' to 3 and the second to 5.
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Origin, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Insert, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is filled in place, so the
                                     ' collection entry keeps its identity. The return value can
                                     ' therefore be ignored.

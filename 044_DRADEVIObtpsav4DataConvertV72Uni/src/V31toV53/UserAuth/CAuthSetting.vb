@@ -377,10 +377,10 @@ Namespace V31toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                     '元の真理表とは異なりますが
                     '変わっていないことを新規扱い(全て維持)にする
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

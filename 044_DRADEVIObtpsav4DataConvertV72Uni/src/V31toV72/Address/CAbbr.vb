@@ -42,8 +42,8 @@ Namespace V31toV72.Address
                 ' at 3 and Insert at 6 give intIndexArray = {3, 6}.
                 For idx As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(idx).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Insert
+                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one per match, so it always holds exactly
                             ' intDetArray elements.
                             ReDim Preserve intIndexArray(intDetArray)
@@ -58,9 +58,9 @@ Namespace V31toV72.Address
                     ' slot, the next into the second, and so on. Other sources use no slot.
                     For Each source As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
                                     ' The slot is not Nothing here, so ConvertItem overwrites that
                                     ' entry's fields in place instead of creating a new entry.
@@ -82,8 +82,8 @@ Namespace V31toV72.Address
         Private Shared Function IsEnableSendMode(source As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
                 Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.None, _
-                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.Facsimile, _
-                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.FacsimileInternet
+                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

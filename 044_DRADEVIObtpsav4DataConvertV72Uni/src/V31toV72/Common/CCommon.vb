@@ -17,20 +17,20 @@ Namespace V31toV72.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine_V31.EEditFlag) As CEnumDefine_V72.EEditFlag
             Dim enmEditFlag As CEnumDefine_V72.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine_V31.EEditFlag.Add
-                    enmEditFlag = CEnumDefine_V72.EEditFlag.Create
-                Case CEnumDefine_V31.EEditFlag.Modify
-                    enmEditFlag = CEnumDefine_V72.EEditFlag.Modify
-                Case CEnumDefine_V31.EEditFlag.Delete
-                    enmEditFlag = CEnumDefine_V72.EEditFlag.Delete
-                Case CEnumDefine_V31.EEditFlag.NoChange
-                    enmEditFlag = CEnumDefine_V72.EEditFlag.NoChange
-                Case CEnumDefine_V31.EEditFlag.Default
-                    enmEditFlag = CEnumDefine_V72.EEditFlag.Default
-                Case CEnumDefine_V31.EEditFlag.Shadow
-                    enmEditFlag = CEnumDefine_V72.EEditFlag.Shadow
-                Case CEnumDefine_V31.EEditFlag.ForceSet
-                    enmEditFlag = CEnumDefine_V72.EEditFlag.ForceSet
+                Case CEnumDefine_V31.EEditFlag.Modified
+                    Return CEnumDefine_V72.EEditFlag.Modified
+                Case CEnumDefine_V31.EEditFlag.Appended
+                    Return CEnumDefine_V72.EEditFlag.Appended
+                Case CEnumDefine_V31.EEditFlag.Deleted
+                    Return CEnumDefine_V72.EEditFlag.Deleted
+                Case CEnumDefine_V31.EEditFlag.Registered
+                    Return CEnumDefine_V72.EEditFlag.Registered
+                Case CEnumDefine_V31.EEditFlag.NotRegistered
+                    Return CEnumDefine_V72.EEditFlag.NotRegistered
+                Case CEnumDefine_V31.EEditFlag.OnError
+                    Return CEnumDefine_V72.EEditFlag.OnError
+                Case CEnumDefine_V31.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine_V72.EEditFlag.OnErrorDuplicate
             End Select
             Return enmEditFlag
         End Function

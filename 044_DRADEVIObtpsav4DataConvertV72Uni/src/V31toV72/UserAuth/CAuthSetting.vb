@@ -439,8 +439,8 @@ Namespace V31toV72.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine_V72.EEditFlag)
             Select Case enmEditFlag
-                Case CEnumDefine_V72.EEditFlag.Default
-                    enmEditFlag = CEnumDefine_V72.EEditFlag.Create
+                Case CEnumDefine_V72.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine_V72.EEditFlag.Appended
                 Case Else
             End Select
         End Sub

@@ -45,7 +45,7 @@ Namespace V31toV72.UserAuth
 					' ascending order. Only these positions are later overwritten.
 					For iCount As Integer = intStartIndex To .Count - 1
 						Select Case .Item(iCount).EditFlag
-							Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.SetResistration, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed
+							Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed
 								ReDim Preserve arrAuthNo(numIndex)
 								'変更された部分だけindexを記録
 								arrAuthNo(numIndex) = iCount

@@ -15,27 +15,20 @@ Namespace V322toV53.Common
             ' Each old flag maps to the same-named new flag. A value not listed falls through and
             ' returns the enum's zero value.
             Select Case objEditFlag
-
                 Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted_Logical
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted_Logical
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Hide
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Hide
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 #End Region

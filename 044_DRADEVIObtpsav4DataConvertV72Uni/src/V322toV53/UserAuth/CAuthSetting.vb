@@ -374,7 +374,7 @@ Namespace V322toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted_Logical
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                     enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub

@@ -114,7 +114,7 @@ Namespace V322toV72.Address
                         Select Case editFlag
                             'addedとmodifySuspectは更新対象
                             Case CCM.CEnumDefine.EEditFlag.added, _
-                                 CCM.CEnumDefine.EEditFlag.modifySuspect
+                                 CCM.CEnumDefine.EEditFlag.Modified
 
                                 '更新対象のindexを書き込むバッファを拡張し、格納する
                                 ReDim Preserve all(indexInAll)
@@ -139,9 +139,9 @@ Namespace V322toV72.Address
                                 ' The source side accepts modified as well as added and
                                 ' modifySuspect, a wider set than the slot flags. Items with any
                                 ' other flag consume no slot.
-                                Case SCCM.CEnumDefine.EEditFlag.added, _
+                                Case SCCM.CEnumDefine.EEditFlag.Appended, _
                                      SCCM.CEnumDefine.EEditFlag.modified, _
-                                     SCCM.CEnumDefine.EEditFlag.modifySuspect
+                                     SCCM.CEnumDefine.EEditFlag.Modified
                                     'sourceItemの送信モードがVer4に対応していれば、
                                     'collectionに格納する。
                                     If IsEnableSendMode(tmpItem) Then
@@ -189,8 +189,8 @@ Namespace V322toV72.Address
 
                 ' These three send modes are rejected. Such items are left out by CreateCollection
                 ' and skipped by MoveCollection.
-                Case SCCM.CEnumDefine.SendModeType.LDAP, _
-                     SCCM.CEnumDefine.SendModeType.PCModeOff, SCCM.CEnumDefine.SendModeType.PCModeOn
+                Case SCCM.CEnumDefine.SendModeType.NotRegistered, _
+                     SCCM.CEnumDefine.SendModeType.NotRegistered, SCCM.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 ' Any other value, including one not named in the Case list, counts as supported.

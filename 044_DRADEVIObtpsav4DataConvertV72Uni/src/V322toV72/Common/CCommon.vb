@@ -19,20 +19,20 @@ Namespace V322toV72.Common
 			' Maps each old edit state to the new one of the same name. A value outside these
 			' seven falls through, and the function returns the enum's zero value.
 			Select Case objEditFlag
-				Case V322.Device.Common.CEnumDefine.EEditFlag.NoChange
-					Return V72.Device.Common.CEnumDefine.EEditFlag.NoChange
-				Case V322.Device.Common.CEnumDefine.EEditFlag.Add
-					Return V72.Device.Common.CEnumDefine.EEditFlag.Add
-				Case V322.Device.Common.CEnumDefine.EEditFlag.Edit
-					Return V72.Device.Common.CEnumDefine.EEditFlag.Edit
-				Case V322.Device.Common.CEnumDefine.EEditFlag.Delete
-					Return V72.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case V322.Device.Common.CEnumDefine.EEditFlag.NA
-					Return V72.Device.Common.CEnumDefine.EEditFlag.NA
-				Case V322.Device.Common.CEnumDefine.EEditFlag.Invalid
-					Return V72.Device.Common.CEnumDefine.EEditFlag.Invalid
-				Case V322.Device.Common.CEnumDefine.EEditFlag.Busy
-					Return V72.Device.Common.CEnumDefine.EEditFlag.Busy
+			    Case V322.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return V72.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case V322.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return V72.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case V322.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return V72.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case V322.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return V72.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case V322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return V72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case V322.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return V72.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case V322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return V72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

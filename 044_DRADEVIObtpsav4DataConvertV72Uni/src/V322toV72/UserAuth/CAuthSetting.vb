@@ -154,7 +154,7 @@ Namespace V322toV72.UserAuth
 					End With
 
 					'トラック設定
-					.TrackMode.TrackType = source.TrackMode.TrackType
+					dest.TrackMode.TrackType = source.TrackMode.TrackType
 
 				End With
 
@@ -327,8 +327,8 @@ Namespace V322toV72.UserAuth
 		''' </summary>
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As V72.Device.Common.CEnumDefine.EEditFlag)
 			Select Case enmEditFlag
-				Case V72.Device.Common.CEnumDefine.EEditFlag.NA
-					enmEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.NoChange
+				Case V72.Device.Common.CEnumDefine.EEditFlag.Registered
+					enmEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.Registered
 			End Select
 		End Sub
 

@@ -46,7 +46,7 @@ Namespace V322toV72.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For intL As Integer = intStartIndex To (.Count - 1)
                         Select Case .Item(intL).EditFlag
-                            Case EEditFlag.Add, EEditFlag.Update
+                            Case EEditFlag.Appended, EEditFlag.Modified
                                 ReDim Preserve intD(intStore)
                                 intD(intStore) = intL
                                 intStore += 1
@@ -57,9 +57,9 @@ Namespace V322toV72.UserAuth
                             ' Source items with any other edit flag are skipped and do not use up
                             ' a destination slot.
                             Select Case SourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoChange
+                                Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Source and destination are paired by order: the n-th
                                     ' Add/Update/NoChange source item fills the n-th Add/Update
                                     ' slot in intD. If there are more such source items than

@@ -48,7 +48,7 @@ Namespace V322toV72.UserAuth
                 ' read.
                 For intCnt As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intCnt).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             'ここの処理でsourceList.Count分のIndexesを用意する
                             ReDim Preserve tmpIndexes(intEditCount)
                             tmpIndexes(intEditCount) = intCnt
@@ -64,7 +64,7 @@ Namespace V322toV72.UserAuth
                 ' recorded target. Source items flagged Add take no target and are not counted.
                 For Each tmpData In sourceList
                     Select Case tmpData.EditFlag
-                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.No, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' ConvertItem writes into the existing destination object, so the
                             ' collection entry itself changes. The return value is not needed
                             ' here.

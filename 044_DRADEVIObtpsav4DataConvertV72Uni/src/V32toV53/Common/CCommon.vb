@@ -34,20 +34,20 @@ Namespace V32toV53.Common
             ' here reaches End Function, so the result is the default (zero) value of the V53
             ' enum.
             Select Case objEditFlag
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UnUsed
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UnUsed
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.PrintDelete_ReAdd
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PrintDelete_ReAdd
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.PrintDelete_ReAdd_Change
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PrintDelete_ReAdd_Change
-                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.SafeDelete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SafeDelete
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
 
         End Function

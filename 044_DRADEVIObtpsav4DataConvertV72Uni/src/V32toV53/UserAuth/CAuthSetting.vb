@@ -367,8 +367,8 @@ Namespace V32toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.PrintDelete_ReAdd
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                     Exit Sub
 
                 Case Else

@@ -62,8 +62,8 @@ Namespace V32toV72.Address
                     For iIndex = intStartIndex To .Count - 1
                         ' Get Index of Restore Items. Restore Item with flag = Edit or Add
                         Select Case .Item(iIndex).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Move this Item to Destination
                                 ReDim Preserve arrIndex(iTempCount)
                                 arrIndex(iTempCount) = iIndex
@@ -79,9 +79,9 @@ Namespace V32toV72.Address
                             ' Source items whose flag is not None, Edit or Add are skipped and do
                             ' not use up a destination slot.
                             Select Case abbr.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                    DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ' Pairing is by position: the n-th accepted source item fills
                                     ' the n-th collected slot. For example, with collected slots
@@ -115,9 +115,9 @@ Namespace V32toV72.Address
             ' Only SMB, WebDAV and unknown send modes are rejected. Every other mode is converted.
             Dim wSendMode As DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
             'If Send Mode is SendModeType.SmbMode then remove the data.
-            If wSendMode = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.SmbMode OrElse _
-                wSendMode = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.WebDavMode OrElse _
-                wSendMode = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Unknown Then
+            If wSendMode = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered OrElse _
+                wSendMode = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered OrElse _
+                wSendMode = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered Then
                 Return False
             Else
                 Return True

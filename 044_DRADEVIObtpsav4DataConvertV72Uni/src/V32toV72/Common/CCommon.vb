@@ -12,27 +12,20 @@ Namespace V32toV72.Common
             Dim enmEditFlag As DSV72.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DSV32.Common.CEnumDefine.EEditFlag.Create
-                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.Create
-
-                Case DSV32.Common.CEnumDefine.EEditFlag.Read
-                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.Read
-
-                Case DSV32.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.Update
-
-                Case DSV32.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DSV32.Common.CEnumDefine.EEditFlag.OutOfPolicy
-                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.OutOfPolicy
-
-                Case DSV32.Common.CEnumDefine.EEditFlag.OutOfRangePublicBoxNo
-                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.OutOfRangePublicBoxNo
-
-                Case DSV32.Common.CEnumDefine.EEditFlag.OutOfRangeGroupBoxNo
-                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.OutOfRangeGroupBoxNo
-
+                Case DSV32.Common.CEnumDefine.EEditFlag.Modified
+                    Return DSV72.Common.CEnumDefine.EEditFlag.Modified
+                Case DSV32.Common.CEnumDefine.EEditFlag.Appended
+                    Return DSV72.Common.CEnumDefine.EEditFlag.Appended
+                Case DSV32.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DSV72.Common.CEnumDefine.EEditFlag.Deleted
+                Case DSV32.Common.CEnumDefine.EEditFlag.Registered
+                    Return DSV72.Common.CEnumDefine.EEditFlag.Registered
+                Case DSV32.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DSV72.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DSV32.Common.CEnumDefine.EEditFlag.OnError
+                    Return DSV72.Common.CEnumDefine.EEditFlag.OnError
+                Case DSV32.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DSV72.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enmEditFlag

@@ -365,8 +365,8 @@ Namespace V32toV72.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DSV72.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DSV72.Common.CEnumDefine.EEditFlag.Replace
-                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.Create
+                Case DSV72.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DSV72.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
             End Select
         End Sub

@@ -45,8 +45,8 @@ Namespace V32toV72.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For intIndexTemp As Integer = intStartIndex To .Count - 1
 						Select Case .Item(intIndexTemp).EditFlag
-							Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-							  v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+							Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							  v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve intMoveIndexs(intMoveIndexsCount)
 								intMoveIndexs(intMoveIndexsCount) = intIndexTemp
 								intMoveIndexsCount += 1
@@ -59,9 +59,9 @@ Namespace V32toV72.UserAuth
 						' Edit record found, the second overwrites the second, and so on.
 						For Each sourceData In sourceList
 							Select Case sourceData.EditFlag
-								Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Synchro, _
-								  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-								  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
+								Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								  v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 									ConvertItem(sourceData, .Item(intMoveIndexs(intIndex)))
 									intIndex += 1
 							End Select

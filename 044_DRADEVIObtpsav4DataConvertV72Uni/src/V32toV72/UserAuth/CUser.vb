@@ -40,7 +40,7 @@ Namespace V32toV72.UserAuth
                     ' collected as write targets. Entries with any other flag are skipped.
                     For intCnt As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intCnt).EditFlag
-                            Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index list grows by one element per match. It stays Nothing
                                 ' when no entry qualifies, and the count check below relies on
                                 ' that.
@@ -56,7 +56,7 @@ Namespace V32toV72.UserAuth
                             Select Case tItemSource.EditFlag
                                 ' Source records with a flag other than None, Add or Edit are
                                 ' skipped and do not use up a destination slot.
-                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Source and destination are paired by position, not by key.
                                     ' The n-th qualifying source record overwrites the n-th
                                     ' Add/Edit destination entry. With Add/Edit entries at indices

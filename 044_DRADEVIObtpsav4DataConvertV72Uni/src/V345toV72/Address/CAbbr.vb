@@ -42,8 +42,8 @@ Public Class CAbbr
         ' INSERTED or UPDATED. These are the slots that qualifying source entries will fill.
         For intDestLoop = intStartIndex To destList.Count - 1
             Select Case destList(intDestLoop).EditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.INSERTED, _
-                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' The array grows by one element per match. For example, if indices 5 and 7
                     ' match, the array is {5, 7}.
                     ReDim Preserve intEditAllData(intEditAllIndex)
@@ -58,8 +58,8 @@ Public Class CAbbr
                 ' Only source entries marked INSERTED, UPDATED or DELETED take part. DELETED
                 ' entries also fill a slot.
                 Select Case data.EditFlag
-                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.INSERTED, _
-                         DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UPDATED, _
+                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
                          DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETED
                     Case Else
                         Continue For
@@ -87,8 +87,8 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode()
             Case _
                 SendModeType.NONE, _
-                SendModeType.DEFAULT, _
-                SendModeType.ERROR
+                SendModeType.NotRegistered, _
+                SendModeType.NotRegistered
                 Return False
             
             Case Else

@@ -11,20 +11,20 @@ Namespace V345toV72.Common
             ' Members are matched by name, not by number, so the two enums can order or number
             ' their members differently.
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Added
-                    result = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    result = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
-                    result = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-                    result = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.PartialModified
-                    result = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.PartialModified
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Renamed
-                    result = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Renamed
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ModifiedAndRenamed
-                    result = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ModifiedAndRenamed
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return result

@@ -49,7 +49,7 @@ Public Class CTrack
 
                     Select Case .Item(intIndex).EditFlag
 
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ReDim Preserve intArrayIndex(intMod)
                             intArrayIndex(intMod) = intIndex
@@ -68,7 +68,7 @@ Public Class CTrack
                     For Each sourceItem In sourceList
 
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Unknwon
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                                 CTrack.ConvertItem(sourceItem, .Item(intArrayIndex(intModCount)), IsMonochrome)
                                 intModCount += 1
                         End Select

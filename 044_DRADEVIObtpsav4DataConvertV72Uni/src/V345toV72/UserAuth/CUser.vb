@@ -43,7 +43,7 @@ Namespace V345toV72.UserAuth
 
                     For ii = intStartIndex To .Count - 1
                         Select Case .Item(ii).EditFlag 'DestListのそれぞれのEditFlagを参照し、conversionの対象とする項目を決定
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AllChanged
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intDestIndex(intCount)
                                 intDestIndex(intCount) = ii
                                 intCount += 1
@@ -53,7 +53,7 @@ Namespace V345toV72.UserAuth
                     If intCount > 0 Then
                         For Each source In sourceList
                             Select Case source.EditFlag 'SourceListの各項目が変わっていれば、お互いのproperty情報を反映させる
-                                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None, v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Changed, v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.AllChanged
+                                Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(source, .Item(intDestIndex(intSourceCount)), oAppOption)
                                     intSourceCount += 1
                             End Select

@@ -18,20 +18,20 @@ Namespace V34toV53.Common
             Dim objRet As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                    objRet = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Association
-                    objRet = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Association
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Clear
-                    objRet = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Clear
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objRet = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    objRet = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
-                    objRet = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Order
-                    objRet = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Order
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             GetEditFlag = objRet

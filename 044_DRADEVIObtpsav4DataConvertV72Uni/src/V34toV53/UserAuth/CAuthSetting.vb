@@ -345,8 +345,8 @@ Namespace V34toV53.UserAuth
             ' Only None is changed; every other flag, including Add and Delete, passes through
             ' unchanged.
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Sub

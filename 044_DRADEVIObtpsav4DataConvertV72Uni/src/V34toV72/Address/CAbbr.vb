@@ -48,8 +48,8 @@ Namespace V34toV72.Address
                     ' EDIT_NO_ADDRESS_MODEL_CHANGE become slots. Other entries at or after
                     ' intStartIndex are left alone.
                     Select Case destList.Item(intLoop).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EDIT_HAS_ADDRESS_MODEL_CHANGE, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EDIT_NO_ADDRESS_MODEL_CHANGE
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one element per matching slot, and Preserve keeps
                             ' the positions already stored.
                             ReDim Preserve arrIndexOldMode(arrIndex)
@@ -67,9 +67,9 @@ Namespace V34toV72.Address
                         Select Case source.EditFlag
                             ' The number of qualifying source entries must not exceed the length
                             ' of arrIndexOldMode, or the next slot lookup falls past its end.
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IS_NO_EDIT, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.IS_DELETE, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EDIT_NO_ADDRESS_MODEL_CHANGE
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                                 If IsEnableSendMode(source) Then
                                     ' The slot's existing object is passed in, so it is filled in
                                     ' place instead of being replaced.
@@ -96,7 +96,7 @@ Namespace V34toV72.Address
             ' HDD, Bonjour and USB send modes return False and are left out of both the create and
             ' the move. Every other value returns True, including any value not listed here.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.HDD_SEND, DataObjectV34.Device.Common.CEnumDefine.SendModeType.BONJOUR_SEND, DataObjectV34.Device.Common.CEnumDefine.SendModeType.USB_SEND
+                Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

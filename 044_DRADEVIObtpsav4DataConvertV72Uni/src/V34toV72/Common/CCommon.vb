@@ -17,20 +17,20 @@ Public Class CCommon
         ' Each old flag maps to the new flag of the same name. A value not listed falls out of the
         ' Select with no Return, so the function yields the new enum's zero value.
         Select Case objEditFlag
-            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.add
-                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.add
-            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.none
-                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.none
-            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.[delete]
-                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.[delete]
-            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.update
-                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.update
-            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.Forced_add
-                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Forced_add
-            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.Forced_delete
-                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Forced_delete
-            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.temporary_save
-                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.temporary_save
+            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case dataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return dataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

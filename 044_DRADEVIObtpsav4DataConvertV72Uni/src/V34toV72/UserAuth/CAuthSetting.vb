@@ -421,8 +421,8 @@ Public Class CAuthSetting
     ''' <remarks></remarks>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As dataObjectV72.Device.Common.CEnumDefine.EEditFlag)
         ' Only Forced_add is changed, to add; every other flag is left as is.
-        If enmEditFlag = dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Forced_add Then
-            enmEditFlag = dataObjectV72.Device.Common.CEnumDefine.EEditFlag.add
+        If enmEditFlag = dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended Then
+            enmEditFlag = dataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
         End If
     End Sub
 

@@ -62,7 +62,7 @@ Namespace V34toV72.UserAuth
                     ' 削除は行われないので無視している。
                     For intIndexCounter = intStartIndex To .Count - 1
                         Select Case .Item(intIndexCounter).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Original
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve arrDestIndex(i)
                                 arrDestIndex(i) = intIndexCounter
                                 i += 1
@@ -83,13 +83,13 @@ Namespace V34toV72.UserAuth
                                 ' next recorded slot, in order. Their number must not exceed
                                 ' intCorrectItemCount, because arrDestIndex has exactly that many
                                 ' entries.
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.New, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Original
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' コピーする
                                     ConvertItem(srcItem, .Item(arrDestIndex(intDestCounter)))
                                     ' This counts the overwritten slots and becomes the return
                                     ' value. NOP and Delete source items use no slot.
                                     intDestCounter += 1
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NOP, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' 処理を行わない
                             End Select
                         Next

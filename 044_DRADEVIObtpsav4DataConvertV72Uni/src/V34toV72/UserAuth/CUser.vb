@@ -37,7 +37,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For destIdx = intStartIndex To .Count - 1
                     Select Case .Item(destIdx).EditFlag
-                        Case V4Common.CEnumDefine.EEditFlag.Create, V4Common.CEnumDefine.EEditFlag.CreateOrModify
+                        Case V4Common.CEnumDefine.EEditFlag.Appended, V4Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one per match and holds destination indexes in
                             ' ascending order.
                             ReDim Preserve arryChangeIndexList(intUpdateCount)
@@ -48,9 +48,9 @@ Public Class CUser
                 If intUpdateCount > 0 Then
                     For Each oSourceData As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                         Select Case oSourceData.EditFlag
-                            Case V34Common.CEnumDefine.EEditFlag.Create, _
-                                 V34Common.CEnumDefine.EEditFlag.CreateOrModify, _
-                                 V34Common.CEnumDefine.EEditFlag.Modify
+                            Case V34Common.CEnumDefine.EEditFlag.Appended, _
+                                 V34Common.CEnumDefine.EEditFlag.Appended, _
+                                 V34Common.CEnumDefine.EEditFlag.Modified
                                 ' Source records flagged Create, CreateOrModify or Modify are
                                 ' paired in order with the collected destination slots. The nth
                                 ' such record overwrites the nth Create/CreateOrModify entry in

@@ -57,8 +57,8 @@ Namespace V401toV72.Address
                 '開始行から最大レコード行まで検索し、未使用の行のインデックスを採番する
                 If intStartIndex < (.Count - 1) Then
                     For intIndex As Integer = intStartIndex To (.Count - 1)
-                        If .Item(intIndex).EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Insert Or _
-                                .Item(intIndex).EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Move Then
+                        If .Item(intIndex).EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended Or _
+                                .Item(intIndex).EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified Then
                             ' The array grows by one slot per free row, so after the scan cntDest
                             ' equals its length. With no free rows it stays Nothing and the copy
                             ' step is skipped.
@@ -73,9 +73,9 @@ Namespace V401toV72.Address
                             ' Only sources flagged None, Update or Delete are moved. Sources
                             ' flagged Insert, Move or any other value never take a free row.
                             Select Case source.EditFlag
-                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None, _
-                                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Entries without a usable send mode take no row. The row
                                     ' object already exists, so ConvertItem fills it in place and
                                     ' replaces its Insert or Move flag with the source's mapped
@@ -113,9 +113,9 @@ Namespace V401toV72.Address
             Dim sendModeType As DataObjectV401.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
 
             Select Case sendModeType
-                Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.Empty, _
-                        DataObjectV401.Device.Common.CEnumDefine.SendModeType.IDGroup, _
-                        DataObjectV401.Device.Common.CEnumDefine.SendModeType.IDAbbr_Number
+                Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     retValue = False
 
                 Case Else

@@ -28,20 +28,20 @@ Public Class CCommon
         Dim ret As O72.Device.Common.CEnumDefine.EEditFlag
         ' Members are matched by name, so the two enums may number them differently.
         Select Case objEditFlag
-            Case O401.Device.Common.CEnumDefine.EEditFlag.ADJUST
-                ret = O72.Device.Common.CEnumDefine.EEditFlag.ADJUST
-            Case O401.Device.Common.CEnumDefine.EEditFlag.BLOCK
-                ret = O72.Device.Common.CEnumDefine.EEditFlag.BLOCK
-            Case O401.Device.Common.CEnumDefine.EEditFlag.EDIT
-                ret = O72.Device.Common.CEnumDefine.EEditFlag.EDIT
-            Case O401.Device.Common.CEnumDefine.EEditFlag.INHIBIT
-                ret = O72.Device.Common.CEnumDefine.EEditFlag.INHIBIT
-            Case O401.Device.Common.CEnumDefine.EEditFlag.NOTSET
-                ret = O72.Device.Common.CEnumDefine.EEditFlag.NOTSET
-            Case O401.Device.Common.CEnumDefine.EEditFlag.PASSWORD
-                ret = O72.Device.Common.CEnumDefine.EEditFlag.PASSWORD
-            Case O401.Device.Common.CEnumDefine.EEditFlag.USE
-                ret = O72.Device.Common.CEnumDefine.EEditFlag.USE
+            Case O401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return O72.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case O401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return O72.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case O401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return O72.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case O401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return O72.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case O401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return O72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case O401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return O72.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case O401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return O72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return ret
     End Function

@@ -38,7 +38,7 @@ Namespace V401toV72.UserAuth
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         ' Value was changed and Added only
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the array by one per match, so it holds destination indexes in
                             ' ascending order, e.g. {2, 5} when only items 2 and 5 are Add or
                             ' Edit.
@@ -52,9 +52,9 @@ Namespace V401toV72.UserAuth
                 If Cnt > 0 Then
                     For Each info As DataObjectV401.Device.UserAuth.CTrackInfo In sourceList
                         Select Case info.EditFlag
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Not_Send
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Source and destination are paired by position: the nth source
                                 ' entry flagged Add, Edit or Not_Send fills the nth flagged
                                 ' destination slot. Both lists must list changed entries in the

@@ -54,7 +54,7 @@ Namespace V401toV72.UserAuth
                 'Add or Delete,Updateの項目数を求める
                 For lngRet = intStartIndex To destList.Count - 1
                     cEditFlag = destList.Item(lngRet).EditFlag
-                    If cEditFlag = CEnumDefine.EEditFlag.Add OrElse cEditFlag = CEnumDefine.EEditFlag.Update Then
+                    If cEditFlag = CEnumDefine.EEditFlag.Appended OrElse cEditFlag = CEnumDefine.EEditFlag.Modified Then
                         ' The array grows by one for each Add or Update slot found, so it holds
                         ' the slot indexes in ascending order.
                         ReDim Preserve iFlag(i)
@@ -71,7 +71,7 @@ Namespace V401toV72.UserAuth
 
                     For Each cItem As DataObjectV401.Device.UserAuth.CUserInfo In sourceList
                         Select Case cItem.EditFlag
-                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(cItem, destList.Item(iFlag(j)), oAppOption)
                                 j = j + 1
                         End Select

@@ -21,20 +21,20 @@ Namespace V40toV32.Common
 
             ' Each V40 edit flag maps to the V32 flag of the same name, one to one.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    eRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.None
-                    eRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Delete
-                    eRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.Update
-                    eRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                Case CEnumDefine.EEditFlag.Replace
-                    eRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case CEnumDefine.EEditFlag.Skip
-                    eRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Skip
-                Case CEnumDefine.EEditFlag.Invalid
-                    eRet = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Invalid
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return eRet

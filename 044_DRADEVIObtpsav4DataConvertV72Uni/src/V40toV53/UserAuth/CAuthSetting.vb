@@ -341,7 +341,7 @@ Public Class CAuthSetting
         ' parameter is ByRef, the caller's EditFlag property is written back.
         Select Case enmEditFlag
             Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETED
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 

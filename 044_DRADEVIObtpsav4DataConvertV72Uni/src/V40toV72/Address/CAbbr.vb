@@ -56,8 +56,8 @@ Namespace V40toV72.Address
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ADD _
-                            , DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.MODIFE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one per match. Example: with
                                 ' intStartIndex 2 and flags ADD, none and MODIFE at indexes 2, 3
                                 ' and 4, lstIndex ends as {2, 4} and intCount as 2.
@@ -76,9 +76,9 @@ Namespace V40toV72.Address
                             ' flag across.
                             Select Case sourceAbbr.EditFlag
                                 '新規・編集・削除(disabled)が移行対象
-                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD _
-                                   , DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE _
-                                   , DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.MODIFE
+                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                   , DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                                   , DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'send modeチェック trueなら移行対象
                                     If IsEnableSendMode(sourceAbbr) Then
                                         ' The j-th eligible source entry overwrites slot
@@ -114,9 +114,9 @@ Namespace V40toV72.Address
             ' other send mode returns True.
             Select Case source.WhatIsMySendMode()
                 'OneTouchの場合false
-                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.OneTouch _
-                   , DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.Detail_SIP _
-                   , DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.Detail_E_Mail
+                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                   , DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                   , DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -21,27 +21,20 @@ Namespace V40toV72.Common
          ' Each V40 edit flag maps to the V72 member of the same name. A value not listed leaves
          ' the Select without a Return, so the V72 enum's default (zero) is returned.
          Select Case objEditFlag
-
-            Case CommonV40.CEnumDefine.EEditFlag.Add
-               Return CommonV72.CEnumDefine.EEditFlag.Add
-
-            Case CommonV40.CEnumDefine.EEditFlag.NoEdit
-               Return CommonV72.CEnumDefine.EEditFlag.NoEdit
-
-            Case CommonV40.CEnumDefine.EEditFlag.DeleteError
-               Return CommonV72.CEnumDefine.EEditFlag.DeleteError
-
-            Case CommonV40.CEnumDefine.EEditFlag.Deleted
-               Return CommonV72.CEnumDefine.EEditFlag.Deleted
-
-            Case CommonV40.CEnumDefine.EEditFlag.Edited
-               Return CommonV72.CEnumDefine.EEditFlag.Edited
-
-            Case CommonV40.CEnumDefine.EEditFlag.DeleteStatus
-               Return CommonV72.CEnumDefine.EEditFlag.DeleteStatus
-
-            Case CommonV40.CEnumDefine.EEditFlag.EditError
-               Return CommonV72.CEnumDefine.EEditFlag.EditError
+             Case CommonV40.CEnumDefine.EEditFlag.Modified
+                 Return CommonV72.CEnumDefine.EEditFlag.Modified
+             Case CommonV40.CEnumDefine.EEditFlag.Appended
+                 Return CommonV72.CEnumDefine.EEditFlag.Appended
+             Case CommonV40.CEnumDefine.EEditFlag.Deleted
+                 Return CommonV72.CEnumDefine.EEditFlag.Deleted
+             Case CommonV40.CEnumDefine.EEditFlag.Registered
+                 Return CommonV72.CEnumDefine.EEditFlag.Registered
+             Case CommonV40.CEnumDefine.EEditFlag.NotRegistered
+                 Return CommonV72.CEnumDefine.EEditFlag.NotRegistered
+             Case CommonV40.CEnumDefine.EEditFlag.OnError
+                 Return CommonV72.CEnumDefine.EEditFlag.OnError
+             Case CommonV40.CEnumDefine.EEditFlag.OnErrorDuplicate
+                 Return CommonV72.CEnumDefine.EEditFlag.OnErrorDuplicate
          End Select
       End Function
       '----------------------------------------------------------------------

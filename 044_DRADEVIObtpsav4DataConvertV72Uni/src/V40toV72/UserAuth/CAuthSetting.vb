@@ -374,7 +374,7 @@ Namespace V40toV72.UserAuth
          Select Case enmEditFlag
 
             Case CommonV72.CEnumDefine.EEditFlag.Edited
-               enmEditFlag = CommonV72.CEnumDefine.EEditFlag.Add
+               enmEditFlag = CommonV72.CEnumDefine.EEditFlag.Appended
 
                Exit Select
          End Select

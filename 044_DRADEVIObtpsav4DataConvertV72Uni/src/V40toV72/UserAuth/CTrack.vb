@@ -31,7 +31,7 @@ Namespace V40toV72.UserAuth
                     ' Delete; these are the slots that get overwritten.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intDestIndex(intCounter)
                                 intDestIndex(intCounter) = i
                                 intCounter += 1
@@ -43,7 +43,7 @@ Namespace V40toV72.UserAuth
                         ' on. Items with any other flag are skipped and take no slot.
                         For Each item As DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Undefine
+                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(item, .Item(intDestIndex(intSourceCount)))
                                     intSourceCount += 1
                             End Select

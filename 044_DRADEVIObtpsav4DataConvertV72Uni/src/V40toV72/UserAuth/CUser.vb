@@ -56,7 +56,7 @@ Namespace V40toV72.UserAuth
                     For intIndex = intStartIndex To .Count - 1
                         'フラグが【追加】or【追加・更新】のもの
                         Select Case .Item(intIndex).EditFlag
-                            Case CommonV72.CEnumDefine.EEditFlag.Add, CommonV72.CEnumDefine.EEditFlag.AddAndUpdate
+                            Case CommonV72.CEnumDefine.EEditFlag.Appended, CommonV72.CEnumDefine.EEditFlag.Appended
                                 'フラグが該当のインデックスを格納
                                 ReDim Preserve m_aryIndex(m_intIndex)
                                 m_aryIndex(m_intIndex) = intIndex
@@ -73,9 +73,9 @@ Namespace V40toV72.UserAuth
                         ' any other flag are skipped and use up no slot.
                         For Each source As UserAuthV40.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case CommonV40.CEnumDefine.EEditFlag.None,
-                                     CommonV40.CEnumDefine.EEditFlag.Add,
-                                     CommonV40.CEnumDefine.EEditFlag.Update
+                                Case CommonV40.CEnumDefine.EEditFlag.Registered,
+                                     CommonV40.CEnumDefine.EEditFlag.Appended,
+                                     CommonV40.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem writes into the existing destination object in
                                     ' place, so its return value is not needed here.
                                     ConvertItem(source, .Item(m_aryIndex(intCopy)), oAppOption)

@@ -57,7 +57,7 @@ Namespace V41toV72.Address
                     ' order, so the n-th qualifying source item overwrites the n-th collected
                     ' slot.
                     Select Case destList.Item(i).EditFlag
-                        Case OBJV72.Device.Common.CEnumDefine.EEditFlag.Modified, OBJV72.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case OBJV72.Device.Common.CEnumDefine.EEditFlag.Modified, OBJV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve arrayIndex(intCount)
                             arrayIndex(intCount) = i
                             intCount = intCount + 1
@@ -71,8 +71,8 @@ Namespace V41toV72.Address
                     For Each source As OBJV41A.CAbbr In sourceList
                         ' Source items with any other edit flag are skipped and use up no slot.
                         Select Case source.EditFlag
-                            Case OBJV41.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    OBJV41.Device.Common.CEnumDefine.EEditFlag.Same, _
+                            Case OBJV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    OBJV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                     OBJV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' This is the same send-mode filter as CreateCollection, so both
                                 ' paths carry the same entries.
@@ -103,7 +103,7 @@ Namespace V41toV72.Address
             ' The summary remark names other modes, but the code excludes FAX, NONE and P2pAdd,
             ' and every other value returns True.
             Select Case source.WhatIsMySendMode()
-                Case OBJC41.CEnumDefine.SendModeType.FAX, OBJC41.CEnumDefine.SendModeType.NONE, OBJC41.CEnumDefine.SendModeType.P2pAdd
+                Case OBJC41.CEnumDefine.SendModeType.FAX, OBJC41.CEnumDefine.SendModeType.NONE, OBJC41.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -13,20 +13,20 @@ Namespace V41toV72.Common
             Dim objRet As V72_Device_Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case V41_Device_Common.CEnumDefine.EEditFlag.Update
-                    objRet = V72_Device_Common.CEnumDefine.EEditFlag.Update
-                Case V41_Device_Common.CEnumDefine.EEditFlag.None
-                    objRet = V72_Device_Common.CEnumDefine.EEditFlag.None
-                Case V41_Device_Common.CEnumDefine.EEditFlag.Create
-                    objRet = V72_Device_Common.CEnumDefine.EEditFlag.Create
-                Case V41_Device_Common.CEnumDefine.EEditFlag.Delete
-                    objRet = V72_Device_Common.CEnumDefine.EEditFlag.Delete
-                Case V41_Device_Common.CEnumDefine.EEditFlag.Copy
-                    objRet = V72_Device_Common.CEnumDefine.EEditFlag.Copy
-                Case V41_Device_Common.CEnumDefine.EEditFlag.Public
-                    objRet = V72_Device_Common.CEnumDefine.EEditFlag.Public
-                Case V41_Device_Common.CEnumDefine.EEditFlag.Master
-                    objRet = V72_Device_Common.CEnumDefine.EEditFlag.Master
+                Case V41_Device_Common.CEnumDefine.EEditFlag.Modified
+                    Return V72_Device_Common.CEnumDefine.EEditFlag.Modified
+                Case V41_Device_Common.CEnumDefine.EEditFlag.Appended
+                    Return V72_Device_Common.CEnumDefine.EEditFlag.Appended
+                Case V41_Device_Common.CEnumDefine.EEditFlag.Deleted
+                    Return V72_Device_Common.CEnumDefine.EEditFlag.Deleted
+                Case V41_Device_Common.CEnumDefine.EEditFlag.Registered
+                    Return V72_Device_Common.CEnumDefine.EEditFlag.Registered
+                Case V41_Device_Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V72_Device_Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V41_Device_Common.CEnumDefine.EEditFlag.OnError
+                    Return V72_Device_Common.CEnumDefine.EEditFlag.OnError
+                Case V41_Device_Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V72_Device_Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objRet

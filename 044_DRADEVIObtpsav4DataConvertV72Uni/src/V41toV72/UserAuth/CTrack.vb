@@ -47,8 +47,8 @@ Public Class CTrack
             ' Only destination entries flagged Add or Update are taken as targets, in list order.
             For intCount As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(intCount).EditFlag
-                    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                          DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                          DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve intEditArray(intEditCount)
                         intEditArray(intEditCount) = intCount
                         intEditCount += 1
@@ -60,9 +60,9 @@ Public Class CTrack
                 ' of targets, or intEditArray is indexed past its end.
                 For Each orgListItem As OriginTrackInfo In sourceList
                     Select Case orgListItem.EditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Initialize, _
-                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
+                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                             CTrack.ConvertItem(orgListItem, destList(intEditArray(intEditIndex)))
                             intEditIndex += 1
                     End Select

@@ -53,8 +53,8 @@ Namespace V41toV72.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Update,
-                                CEnumDefine.EEditFlag.Delete
+                            Case CEnumDefine.EEditFlag.Modified,
+                                CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one for each Update or Delete entry from
                                 ' intStartIndex onward, recording its position in destList.
                                 ReDim Preserve intIndexes(intConvertCount)
@@ -70,9 +70,9 @@ Namespace V41toV72.UserAuth
                         ' with other flags are skipped and take no slot.
                         For Each source As SrcUserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case SrcCommon.CEnumDefine.EEditFlag.None,
-                                    SrcCommon.CEnumDefine.EEditFlag.Create,
-                                    SrcCommon.CEnumDefine.EEditFlag.Update
+                                Case SrcCommon.CEnumDefine.EEditFlag.Registered,
+                                    SrcCommon.CEnumDefine.EEditFlag.Appended,
+                                    SrcCommon.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(source, .Item(intIndexes(intUpdateCount)), oAppOption)
                                     intUpdateCount += 1
                             End Select

@@ -38,7 +38,7 @@ Namespace V421toV72.Address
             If intStartIndex < (destList.Count - 1) Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case CType(destList.Item(i).EditFlag, V72.Device.Common.CEnumDefine.EEditFlag)
-                        Case V72.Device.Common.CEnumDefine.EEditFlag._Add, V72.Device.Common.CEnumDefine.EEditFlag._Modified
+                        Case V72.Device.Common.CEnumDefine.EEditFlag.Appended, V72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the array by one slot per match and keeps the earlier entries,
                             ' so it ends with exactly MoveCount indices in ascending order.
                             ReDim Preserve arrUpdateFlagIndex(MoveCount)
@@ -57,9 +57,9 @@ Namespace V421toV72.Address
                         Select Case CType(source.EditFlag, V421.Device.Common.CEnumDefine.EEditFlag)
                             ' A source with any other edit flag, or with an excluded send mode,
                             ' uses up no slot.
-                            Case V421.Device.Common.CEnumDefine.EEditFlag._NONE, _
-                                     V421.Device.Common.CEnumDefine.EEditFlag._Add, _
-                                     V421.Device.Common.CEnumDefine.EEditFlag._Modified
+                            Case V421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(source) Then
                                     ' The existing item is updated in place. Qualifying sources
                                     ' must not outnumber the collected slots; one more raises
@@ -85,9 +85,9 @@ Namespace V421toV72.Address
         Private Shared Function IsEnableSendMode(source As V421.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
 
-                Case V421.Device.Common.CEnumDefine.SendModeType.SendFaxMode, V421.Device.Common.CEnumDefine.SendModeType.SendIfaxMode, _
-                         V421.Device.Common.CEnumDefine.SendModeType.SendIPAddressFaxMode, V421.Device.Common.CEnumDefine.SendModeType.SendSIPFaxMode, _
-                         V421.Device.Common.CEnumDefine.SendModeType.SendExternalServer
+                Case V421.Device.Common.CEnumDefine.SendModeType.NotRegistered, V421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                         V421.Device.Common.CEnumDefine.SendModeType.NotRegistered, V421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                         V421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -11,20 +11,20 @@ Namespace V421toV72.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag) As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Dim flag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                    flag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                    flag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
-                    flag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                    flag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Duplicate
-                    flag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Duplicate
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Fixed
-                    flag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Fixed
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Insert
-                    flag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Insert
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return flag
         End Function

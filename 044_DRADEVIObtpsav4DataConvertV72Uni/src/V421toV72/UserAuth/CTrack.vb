@@ -43,8 +43,8 @@ Namespace V421toV72.UserAuth
                     ' intStartIndex 1 give EditIndex = {1, 2, 4}.
                     For iRecCount As Integer = intStartIndex To .Count - 1
                         Select Case .Item(iRecCount).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element per match, so after the loop it
                                 ' holds exactly iRecCnt entries.
                                 ReDim Preserve EditIndex(iRecCnt)
@@ -59,9 +59,9 @@ Namespace V421toV72.UserAuth
                         ' EditIndex(sourcePos) runs past the end.
                         For Each sourceRecord As DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceRecord.EditFlag
-                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Move, _
-                                DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, _
-                                DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination item is overwritten in place, so
                                     ' the return value is not needed here.
                                     ConvertItem(sourceRecord, .Item(EditIndex(sourcePos)), IsMonochrome)

@@ -47,8 +47,8 @@ Namespace V421toV72.UserAuth
                         Dim einfo As DataObjectV72.Device.Common.CEnumDefine.EEditFlag = .Item(i).EditFlag
                         Dim validEditFlag As Boolean = False
                         Select Case einfo
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add _
-                             , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddDel
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended _
+                             , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                 validEditFlag = True
                         End Select
                         If (validEditFlag) Then
@@ -66,9 +66,9 @@ Namespace V421toV72.UserAuth
                         Dim userInfo2 As DataObjectV421.Device.UserAuth.CUserInfo
                         For Each userInfo2 In sourceList
                             Select Case userInfo2.EditFlag
-                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None _
-                                    , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update _
-                                    , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UpdateDel
+                                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
 
                                     ' The return value is not used. The slot object passed as dest

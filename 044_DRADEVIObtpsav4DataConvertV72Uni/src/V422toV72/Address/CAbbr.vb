@@ -73,9 +73,9 @@ Namespace V422toV72.Address
 
                             ' Source items with any other flag are skipped and use up no slot.
                             Select Case s.EditFlag
-                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Changed, _
+                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted, _
-                                    DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotEdited
+                                    DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The n-th qualifying source item goes into the n-th collected
                                     ' slot. For example, slots 3 and 7 take the first and second
                                     ' qualifying items. There must be no more qualifying source
@@ -107,9 +107,9 @@ Namespace V422toV72.Address
             ' Else.
             Select Case source.WhatIsMySendMode()
                 '2.2.0の時代にはなかった送信機能の場合リストに含めない
-                Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.QuickSend, _
-                    DataObjectV422.Device.Common.CEnumDefine.SendModeType.MoveFileSend, _
-                    DataObjectV422.Device.Common.CEnumDefine.SendModeType.SharingQuickSend
+                Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

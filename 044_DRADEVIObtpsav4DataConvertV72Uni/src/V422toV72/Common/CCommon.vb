@@ -8,20 +8,20 @@ Namespace V422toV72.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Initial
-                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Initial
-                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Key_Add
-                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Key_Add
-                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Key_Delete
-                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Key_Delete
-                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Key_Edit
-                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Key_Edit
+                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

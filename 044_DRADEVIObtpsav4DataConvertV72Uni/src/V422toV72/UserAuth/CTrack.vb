@@ -48,9 +48,9 @@ Namespace V422toV72.UserAuth
                     ' slot.
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoChange, _
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                                DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Added
+                                DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(sourceItem, destList(changedNumberList(sourceIndex)), IsMonochrome)
                                 sourceIndex += 1
                         End Select

@@ -46,7 +46,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eEditFlag_ADD, bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eEditFlag_NORMAL
+                        Case bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve preEditFlg(preEditCount)
                             preEditFlg(preEditCount) = index
                             preEditCount += 1
@@ -57,9 +57,9 @@ Public Class CUser
                 '取得データリストからデータ作成
                 For Each _SourceData As bt.psa.v4.DataObjectV422.Device.UserAuth.CUserInfo In sourceList
                     Select Case _SourceData.EditFlag
-                        Case bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eEditFlag_ADD,
-                            bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eEditFlag_NORMAL,
-                            bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.eEditFlag_MODIFY
+                        Case bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended,
+                            bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified,
+                            bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Each source item flagged ADD, NORMAL or MODIFY takes the next
                             ' collected slot in order, so the first qualifying item fills
                             ' preEditFlg(0), the second preEditFlg(1) and so on. More qualifying

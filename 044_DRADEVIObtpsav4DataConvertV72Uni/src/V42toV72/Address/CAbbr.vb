@@ -39,7 +39,7 @@ Namespace V42toV72.Address
             If intStartIndex < destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case CEnumDefine.EEditFlag.Changed, CEnumDefine.EEditFlag.[New]
+                        Case CEnumDefine.EEditFlag.Changed, CEnumDefine.EEditFlag.[Appended]
                             ' The slot array grows by one per match. It stays unallocated when
                             ' nothing matches, which the count check below relies on.
                             ReDim Preserve intIndex(intArrayCount)
@@ -52,7 +52,7 @@ Namespace V42toV72.Address
                 If intArrayCount > 0 Then
                     For Each entry As V42.Address.CAbbr In sourceList
                         Select Case entry.EditFlag
-                            Case V42.Common.CEnumDefine.EEditFlag.None, V42.Common.CEnumDefine.EEditFlag.Width, V42.Common.CEnumDefine.EEditFlag.Delete
+                            Case V42.Common.CEnumDefine.EEditFlag.Registered, V42.Common.CEnumDefine.EEditFlag.Registered, V42.Common.CEnumDefine.EEditFlag.Deleted
                                 If CAbbr.IsEnableSendMode(entry) = True Then
                                     ' Each qualifying source entry needs a remaining slot. One
                                     ' more than intArrayCount indexes past the array and throws.
@@ -79,7 +79,7 @@ Namespace V42toV72.Address
             Select Case source.WhatIsMySendMode()
                 Case V42.Common.CEnumDefine.SendModeType.NONE
                     Return False
-                Case V42.Common.CEnumDefine.SendModeType.QR_SEND, V42.Common.CEnumDefine.SendModeType.OPENAPI
+                Case V42.Common.CEnumDefine.SendModeType.NotRegistered, V42.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

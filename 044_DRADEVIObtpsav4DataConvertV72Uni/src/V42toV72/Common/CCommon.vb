@@ -21,20 +21,20 @@ Public Class CCommon
         ' Maps each V42 edit flag constant to its V72 counterpart. A value matching none of these
         ' cases returns the default (zero) value of the V72 enum.
         Select Case objEditFlag
-            Case V42_DC_Constant.EDIT_FLAG_ADD
-                enmEditFlag = V4_DC_V72_Constant.EDIT_FLAG_ADD
-            Case V42_DC_Constant.EDIT_FLAG_DEL
-                enmEditFlag = V4_DC_V72_Constant.EDIT_FLAG_DEL
-            Case V42_DC_Constant.EDIT_FLAG_EDIT
-                enmEditFlag = V4_DC_V72_Constant.EDIT_FLAG_EDIT
-            Case V42_DC_Constant.EDIT_FLAG_NONE
-                enmEditFlag = V4_DC_V72_Constant.EDIT_FLAG_NONE
-            Case V42_DC_Constant.EDIT_FLAG_ADD_DEL
-                enmEditFlag = V4_DC_V72_Constant.EDIT_FLAG_ADD_DEL
-            Case V42_DC_Constant.EDIT_FLAG_ADD_EDIT
-                enmEditFlag = V4_DC_V72_Constant.EDIT_FLAG_ADD_EDIT
-            Case V42_DC_Constant.EDIT_FLAG_EDIT_DEL
-                enmEditFlag = V4_DC_V72_Constant.EDIT_FLAG_EDIT_DEL
+            Case V42_DO_Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = V4_DO_V72_Common.CEnumDefine.EEditFlag.Modified
+            Case V42_DO_Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = V4_DO_V72_Common.CEnumDefine.EEditFlag.Appended
+            Case V42_DO_Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = V4_DO_V72_Common.CEnumDefine.EEditFlag.Deleted
+            Case V42_DO_Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = V4_DO_V72_Common.CEnumDefine.EEditFlag.Registered
+            Case V42_DO_Common.CEnumDefine.EEditFlag.NotRegistered
+                enmEditFlag = V4_DO_V72_Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V42_DO_Common.CEnumDefine.EEditFlag.OnError
+                enmEditFlag = V4_DO_V72_Common.CEnumDefine.EEditFlag.OnError
+            Case V42_DO_Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                enmEditFlag = V4_DO_V72_Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return enmEditFlag

@@ -47,7 +47,7 @@ Namespace V42toV72.UserAuth
                         ' Only entries flagged Add or Update become target slots; all others keep
                         ' their current contents.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve dest(destIndex)
                                 dest(destIndex) = i
                                 destIndex = destIndex + 1
@@ -68,7 +68,7 @@ Namespace V42toV72.UserAuth
                     ' There must be no more of them than collected slots, or dest(wkIndex) is out
                     ' of range.
                     Select Case item.EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NoUse
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The existing destination entry is overwritten in place, so the
                             ' returned count is also the number of slots used.
                             ConvertItem(item, .Item(dest(wkIndex)), IsMonochrome)

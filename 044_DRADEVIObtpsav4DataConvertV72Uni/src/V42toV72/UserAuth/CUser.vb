@@ -43,7 +43,7 @@ Namespace V42toV72.UserAuth
                         ' Only slots flagged Edit or EditDefault are reusable. Their indexes are
                         ' kept in ascending order in UpdateNo.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditDefault
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve UpdateNo(UpdateNoCount)
                                 UpdateNo(UpdateNoCount) = i
                                 UpdateNoCount = UpdateNoCount + 1
@@ -57,7 +57,7 @@ Namespace V42toV72.UserAuth
                         ' end. Items with other flags are skipped and take no slot.
                         For Each sourceItem As DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.AddDefault, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(sourceItem, .Item(UpdateNo(SourceCount)), oAppOption)
                                     SourceCount = SourceCount + 1
                             End Select

@@ -50,8 +50,8 @@ Public Class CAbbr
         If intStartIndex < destList.Count - 1 Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eAdded, _
-                        DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eUpdated
+                    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                        DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The slot array grows by one per match. For example, start 2 with flags
                         ' Added, None, Updated, Added at items 2 to 5 gives slots {2, 4, 5}.
                         ReDim Preserve intSaveIndex(intIndexCount)
@@ -66,9 +66,9 @@ Public Class CAbbr
                 For Each Abbr As DataObjectV50.Device.Address.CAbbr _
                 In sourceList
                     Select Case Abbr.EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eSystem, _
-                            DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eAdded, _
-                            DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eUpdated
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                             If Not IsEnableSendMode(Abbr) Then Continue For
                             ' ConvertItem writes into the existing slot object and creates none.
                             ' If more source entries qualify than there are slots,
@@ -96,9 +96,9 @@ Public Class CAbbr
         ' These three modes make CreateCollection and MoveCollection skip the entry. Every other
         ' mode is converted.
         Select Case source.WhatIsMySendMode
-            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.ePcFax, _
-                DataObjectV50.Device.Common.CEnumDefine.SendModeType.eGroup, _
-                DataObjectV50.Device.Common.CEnumDefine.SendModeType.eUnknown
+            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
 
             Case Else

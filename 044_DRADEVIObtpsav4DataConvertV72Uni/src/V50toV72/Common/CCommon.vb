@@ -10,20 +10,20 @@ Namespace V50toV72.Common
       ' Matching is by member, not by number, so the two enums may number their members
       ' differently.
       Select Case objEditFlag
-        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edited
-          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edited
-        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
-          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
-        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
-          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
-        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Copied
-          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Copied
-        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Temporary
-          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Temporary
-        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.FWLock
-          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.FWLock
-        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Discarded
-          retFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Discarded
+          Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+          Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+          Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+          Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+          Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
       Return retFlag
     End Function

@@ -59,7 +59,7 @@ Public Class CTrack
                     ' Only items flagged NewEdited or EditFromShop are collected, in list order.
                     ' Other destination items are left unchanged.
                     Select Case .Item(ii).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NewEdited, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditFromShop
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' ReDim Preserve grows the index array one slot at a time and keeps
                             ' earlier entries. Example: if items 3 and 5 match, arrayIndex is {3,
@@ -80,9 +80,9 @@ Public Class CTrack
                         ' Source items with any other flag are skipped and do not use up a
                         ' destination slot.
                         Select Case SourceItem.EditFlag
-                            Case CEnumDefine.EEditFlag.DATA_ADD, _
-                                CEnumDefine.EEditFlag.DATA_UPD, _
-                                CEnumDefine.EEditFlag.DATA_DEL
+                            Case CEnumDefine.EEditFlag.Appended, _
+                                CEnumDefine.EEditFlag.Modified, _
+                                CEnumDefine.EEditFlag.Registered
 
                                 ConvertItem(SourceItem, .Item(arrayIndex(jj)), IsMonochrome)
                                 jj += 1

@@ -62,7 +62,7 @@ Public Class CUser
 
                     '未設定項目の場合
                     Select Case .Item(index).EditFlag
-                        Case CEnumDefine.EEditFlag.EMPTY, CEnumDefine.EEditFlag.INSERT
+                        Case CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.Appended
                             ' intUnCreate grows by one per EMPTY or INSERT slot and holds the free
                             ' indices in ascending order. Example: flags at 2..5 of EMPTY, UPDATE,
                             ' INSERT, EMPTY give {2, 4, 5}.
@@ -78,7 +78,7 @@ Public Class CUser
                         ' Only source items flagged NONE, EMPTY or INSERT take a slot. Items with
                         ' any other flag are skipped and use none.
                         Select Case item.EditFlag
-                            Case V50Common.CEnumDefine.EEditFlag.NONE, V50Common.CEnumDefine.EEditFlag.EMPTY, V50Common.CEnumDefine.EEditFlag.INSERT
+                            Case V50Common.CEnumDefine.EEditFlag.Registered, V50Common.CEnumDefine.EEditFlag.NotRegistered, V50Common.CEnumDefine.EEditFlag.Appended
                                 ' The k-th matching source item is written into the k-th free
                                 ' slot. The number of matching source items must not exceed the
                                 ' number of free slots found. The dest object is changed in place,

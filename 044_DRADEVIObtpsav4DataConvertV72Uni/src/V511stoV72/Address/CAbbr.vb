@@ -41,7 +41,7 @@ Namespace V511stoV72.Address
       If intStartIndex < destList.Count - 1 Then
         For i As Integer = intStartIndex To destList.Count - 1
           Select Case destList(i).EditFlag
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
               ' Grows the index list by one slot per match. It stays Nothing until the first Add
               ' or Update entry is found, which is why the overwrite loop is guarded by intCount.
               ReDim Preserve intConvertItemList(intCount)
@@ -55,7 +55,7 @@ Namespace V511stoV72.Address
           For Each itemSource As DataObjectV511s.Device.Address.CAbbr In sourceList
             Select Case itemSource.EditFlag
               ' Source entries with any other flag are skipped and do not use up a target slot.
-              Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Unknown, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update
+              Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                 If IsEnableSendMode(itemSource) Then
                   ' The target keeps its position in destList. Only the fields ConvertItem copies
                   ' are replaced, so every other field keeps its old value.
@@ -81,8 +81,8 @@ Namespace V511stoV72.Address
 
       Select Case sendMode
         Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Fax,
-                DataObjectV511s.Device.Common.CEnumDefine.SendModeType.IP_Address_Fax,
-                DataObjectV511s.Device.Common.CEnumDefine.SendModeType.SIP_Fax
+                DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered
           ret = False
         Case Else
           ret = True

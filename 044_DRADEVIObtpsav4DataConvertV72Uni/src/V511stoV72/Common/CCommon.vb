@@ -16,37 +16,20 @@ Namespace V511stoV72.Common
             ' is 0.
             Dim edit As V72.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V511s.Device.Common.CEnumDefine.EEditFlag.eInvalid
-
-                    edit = V72.Device.Common.CEnumDefine.EEditFlag.Invalid
-
-                    Exit Select
-                Case V511s.Device.Common.CEnumDefine.EEditFlag.eRegister
-
-                    edit = V72.Device.Common.CEnumDefine.EEditFlag.Register
-
-                    Exit Select
-                Case V511s.Device.Common.CEnumDefine.EEditFlag.eUpdate
-
-                    edit = V72.Device.Common.CEnumDefine.EEditFlag.Update
-
-                    Exit Select
-                Case V511s.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    edit = V72.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                    Exit Select
-                ' This Case ends without Exit Select. A VB Case block never falls through, so the
-                ' result is the same.
-                Case V511s.Device.Common.CEnumDefine.EEditFlag.eNonOperation
-                    edit = V72.Device.Common.CEnumDefine.EEditFlag.NonOperation
-
-                Case V511s.Device.Common.CEnumDefine.EEditFlag.eRegistering
-                    edit = V72.Device.Common.CEnumDefine.EEditFlag.Registering
-
-                    Exit Select
-                Case V511s.Device.Common.CEnumDefine.EEditFlag.eDeleting
-                    edit = V72.Device.Common.CEnumDefine.EEditFlag.Deleting
-                    Exit Select
+                Case V511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return edit
         End Function

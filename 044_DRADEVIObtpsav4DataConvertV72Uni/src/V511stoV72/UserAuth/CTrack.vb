@@ -39,8 +39,8 @@ Namespace V511stoV72.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the index array by one element per match.
                                 ReDim Preserve editIndex(editCount)
                                 editIndex(editCount) = i
@@ -52,9 +52,9 @@ Namespace V511stoV72.UserAuth
                         ' in turn. Items with any other flag are skipped and take no slot.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, _
                                      destList.Item(editIndex(j)), _
                                      IsMonochrome)

@@ -64,7 +64,7 @@ Namespace V511stoV72.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For loop1 = intStartIndex To .Count - 1
                         Select Case .Item(loop1).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Udpated
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve selectedIndex(selectedCount)
                                 selectedIndex(selectedCount) = loop1
                                 selectedCount += 1
@@ -78,9 +78,9 @@ Namespace V511stoV72.UserAuth
                         ' the next free listed slot. Source items with other flags use no slot.
                         For Each source As DRADEVIO.bt.psa.v4.DataObjectV511s.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None, _
-                                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Create, _
-                                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Udpated
+                                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ConvertItem(source, .Item(selectedIndex(consumerCount)), oAppOption)
                                     consumerCount += 1

@@ -58,8 +58,8 @@ Namespace V512stoV72.Address
                     EditFlag = destList(intCt).EditFlag
                     ' Only slots marked Edit or Delete are collected; entries with other flags are
                     ' left untouched.
-                    If EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit OrElse _
-                       EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                       EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         ' arIndex grows by one per match, so it stays unallocated when no slot
                         ' qualifies. The intEditCt check below keeps it from being read in that
                         ' case.
@@ -74,9 +74,9 @@ Namespace V512stoV72.Address
                     For Each aSource In sourceList
                         Select Case aSource.EditFlag
                             ' Sources with any other flag are not moved and take no slot.
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Unregistered, _
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
                                  DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, _
-                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Edit
+                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' This is the same filter as CreateCollection, so a skipped entry
                                 ' does not use up a slot.
                                 If IsEnableSendMode(aSource) Then
@@ -103,9 +103,9 @@ Namespace V512stoV72.Address
             ' FromUserBox, Slip and ReserveDetail entries are not carried into 7.2; every other
             ' send mode is.
             Dim send5120SendMode As DataObjectV512s.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
-            If send5120SendMode = DataObjectV512s.Device.Common.CEnumDefine.SendModeType.FromUserBox OrElse _
-               send5120SendMode = DataObjectV512s.Device.Common.CEnumDefine.SendModeType.Slip OrElse _
-               send5120SendMode = DataObjectV512s.Device.Common.CEnumDefine.SendModeType.ReserveDetail Then
+            If send5120SendMode = DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered OrElse _
+               send5120SendMode = DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered OrElse _
+               send5120SendMode = DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered Then
                 Return False
             End If
             Return True

@@ -31,7 +31,7 @@ Public Class CTrack
             If Not (intStartIndex >= (.Count - 1)) Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NEW_INSERT, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.WAIT_INSERT
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' idx keeps the positions of insert-flagged items in list order, so
                             ' the nth qualifying source item pairs with the nth such slot.
                             ReDim Preserve idx(idxCount)
@@ -45,9 +45,9 @@ Public Class CTrack
                     ' idx(intCounter) would otherwise run past the end of idx.
                     For Each item As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OLD_NONE, _
-                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OLD_UPDATE, _
-                                        DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.WAIT_DELETE
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The item is changed in place, so the entry already in destList
                                 ' receives the values and the return value is not needed.
                                 ConvertItem(item, .Item(idx(intCounter)), IsMonochrome)

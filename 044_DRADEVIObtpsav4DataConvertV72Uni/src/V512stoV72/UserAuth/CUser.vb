@@ -36,7 +36,7 @@ Public Class CUser
                     ' Only slots flagged Del_Add_Add or Set_Add_Add, from intStartIndex onward,
                     ' can be reused. Their indexes are kept in order in intMoveTo.
                     Select Case destList.Item(inti).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Del_Add_Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Set_Add_Add
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intMoveTo(intAddedCnt)
                             intMoveTo(intAddedCnt) = inti
                             intAddedCnt += 1
@@ -49,7 +49,7 @@ Public Class CUser
                         Select Case item.EditFlag
                             ' Source users flagged Non, Add or Chg fill the reused slots in order.
                             ' Other flags are skipped and take no slot.
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Non, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Chg
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(item, destList.Item(intMoveTo(intMoveCnt)), oAppOption)
                                 intMoveCnt += 1
                         End Select

@@ -75,9 +75,9 @@ Namespace V51toV72.Address
                         For Each abbr As DataObjectV51.Device.Address.CAbbr In sourceList
                             Select Case abbr.EditFlag
                                 ' Source entries with any other flag are skipped and use no slot.
-                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Updated, _
-                                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(abbr) = True Then
                                         ' Slots are filled in source order. If there are more
                                         ' qualifying source entries than free slots,
@@ -103,8 +103,8 @@ Namespace V51toV72.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV51.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.IPAddressFax, _
-                     DataObjectV51.Device.Common.CEnumDefine.SendModeType.IPAddressFaxReceiveOnly, _
-                     DataObjectV51.Device.Common.CEnumDefine.SendModeType.Undefined
+                     DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -16,21 +16,20 @@ Namespace V51toV72.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DeleteAfterDownload
-                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeleteAfterDownload
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Replace
-                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Replace
-
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -60,7 +60,7 @@ Namespace V51toV72.UserAuth
                     For i = intStartIndex To (.Count - 1)
                         ' extend
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddUsed,
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended,
                                  DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The array grows by one per match. For example, matches at 3 and
@@ -78,8 +78,8 @@ Namespace V51toV72.UserAuth
                                 ' Source items with any other flag are skipped and take no slot,
                                 ' so the k-th qualifying source item lands in the k-th collected
                                 ' slot.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Unknown,
-                                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Used,
+                                Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered,
+                                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered,
                                      DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' There must be no more qualifying source items than collected

@@ -51,7 +51,7 @@ Public Class CUser
                     iEditFlag = .Item(i).EditFlag
                     ' Only Create and Update slots can take new data; other entries are kept as
                     ' they are.
-                    If iEditFlag = EEditFlag.Create OrElse iEditFlag = EEditFlag.Update Then
+                    If iEditFlag = EEditFlag.Appended OrElse iEditFlag = EEditFlag.Modified Then
                         ReDim Preserve intIDList(intCheckCount)
                         intIDList(intCheckCount) = i
                         intCheckCount += 1
@@ -64,9 +64,9 @@ Public Class CUser
                     ' flagged items than slots were found.
                     For Each objSourceItem As V51UserAuth.CUserInfo In sourceList
                         Select Case objSourceItem.EditFlag
-                            Case V51EnumDefine.EEditFlag.Update,
-                                 V51EnumDefine.EEditFlag.Create,
-                                 V51EnumDefine.EEditFlag.Delete
+                            Case V51EnumDefine.EEditFlag.Modified,
+                                 V51EnumDefine.EEditFlag.Appended,
+                                 V51EnumDefine.EEditFlag.Deleted
                                 ConvertItem(objSourceItem, .Item(intIDList(intMoveCount)), oAppOption, IsMonochrome)
                                 intMoveCount += 1
                         End Select

@@ -60,7 +60,7 @@ Namespace V521toV72.Address
                     ' EditFlag is eEdited or eNew. Only these positions are overwritten.
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.eEdited, EEditFlag.eNew
+                            Case EEditFlag.Modified, EEditFlag.Appended
                                 ReDim Preserve arrDestIndex(intDestCountLp)
                                 arrDestIndex(intDestCountLp) = i
                                 intDestCountLp = intDestCountLp + 1
@@ -73,7 +73,7 @@ Namespace V521toV72.Address
                         ' a rejected send mode, use no slot.
                         For Each objTarget In sourceList
                             Select Case objTarget.EditFlag
-                                Case VOLD.Common.CEnumDefine.EEditFlag.eNochange, VOLD.Common.CEnumDefine.EEditFlag.eEdited, VOLD.Common.CEnumDefine.EEditFlag.eNew
+                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(objTarget) Then
                                         ' There must be at least as many collected slots as
                                         ' qualifying source entries, or indexing arrDestIndex
@@ -104,9 +104,9 @@ Namespace V521toV72.Address
             ' Returns False only for the three FTP send modes; every other mode, including ones
             ' added later, converts.
             Select Case source.WhatIsMySendMode
-                Case VOLD.Common.CEnumDefine.SendModeType.eFtpMailBox
+                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case VOLD.Common.CEnumDefine.SendModeType.eFtpServer, VOLD.Common.CEnumDefine.SendModeType.eFtpServerMailBox
+                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -20,28 +20,20 @@ Namespace V521toV72.Common
             ' of the V7.2 enum.
             Dim editFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edit
-                    editFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Loaded
-                    editFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Loaded
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                    editFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Create
-                    editFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Create
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                    editFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                    editFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    editFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Invalid
-
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return editFlag
         End Function

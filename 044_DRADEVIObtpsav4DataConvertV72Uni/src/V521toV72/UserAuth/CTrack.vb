@@ -36,7 +36,7 @@ Public Class CTrack
                 ' onward. These are the only slots that source items are written into.
                 For intIdx = intStartIndex To .Count - 1
                     Select Case .Item(intIdx).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.CHANGE, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NEW
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intChangeBaseIndex(intChangeBaseIndexCount)
                             intChangeBaseIndex(intChangeBaseIndexCount) = intIdx
                             intChangeBaseIndexCount += 1
@@ -49,9 +49,9 @@ Public Class CTrack
                 If intChangeBaseIndexCount > 0 Then
                     For Each SourceItem As DataObjectV521.Device.UserAuth.CTrackInfo In sourceList
                         Select Case SourceItem.EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CHANGE, _
-                                DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NEW, _
-                                DataObjectV521.Device.Common.CEnumDefine.EEditFlag.KEEP
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem fills the existing destination object, so its return
                                 ' value is not needed here.
                                 ConvertItem(SourceItem, .Item(intChangeBaseIndex(intIndex)), IsMonochrome)

@@ -28,7 +28,7 @@ Namespace V521toV72.UserAuth
 			If intStartIndex < (destList.Count - 1) Then
 				For index As Integer = intStartIndex To destList.Count - 1
 					Select Case destList(index).EditFlag
-						Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EE_DELETE, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EE_CHANGE
+						Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 							ReDim Preserve indexList(i)
 							indexList(i) = index
 							i += 1
@@ -41,8 +41,8 @@ Namespace V521toV72.UserAuth
 					' and use no slot.
 					For Each child As DataObjectV521.Device.UserAuth.CUserInfo In sourceList
 						Select Case child.EditFlag
-							Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EE_NONE,
-								DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EE_ADD, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EE_CHANGE
+							Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered,
+								DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The return value is ignored because the existing destination
 								' entry is filled in place.
 								ConvertItem(child, destList(indexList(j)), oAppOption, IsMonochrome)

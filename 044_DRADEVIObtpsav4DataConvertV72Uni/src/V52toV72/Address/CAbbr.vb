@@ -56,7 +56,7 @@ Namespace V52toV72.Address
                     ' NoChange at indexes 3 to 6 with intStartIndex 3 give slots 4 and 5.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one for each slot found. It stays Nothing
                                 ' when none is found, and the count check below relies on that.
                                 ReDim Preserve destIndexList(numMergeEndIndex)
@@ -71,9 +71,9 @@ Namespace V52toV72.Address
                         ' the first two eligible source entries overwrite indexes 4 and 5.
                         For Each org In sourceList
                             Select Case org.EditFlag
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoSetting _
-                                    , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoChange _
-                                    , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     If IsEnableSendMode(org) Then
                                         ' The slot item is not Nothing, so ConvertItem overwrites
@@ -104,9 +104,9 @@ Namespace V52toV72.Address
             ' These three send modes are the ones the new format cannot use. Every other mode is
             ' accepted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV52.Device.Common.CEnumDefine.SendModeType.LocalDevice _
-                    , DataObjectV52.Device.Common.CEnumDefine.SendModeType.EmailApplication _
-                    , DataObjectV52.Device.Common.CEnumDefine.SendModeType.ScanToEmailFromPC
+                Case DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -10,20 +10,20 @@ Namespace V52toV72.Common
             Dim output As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    output = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eDelete
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eNew
-                    output = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eNew
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-                    output = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ePasswordChanged
-                    output = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ePasswordChanged
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eSettingChanged
-                    output = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eSettingChanged
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eCharacterChanged
-                    output = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eCharacterChanged
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.SettingDisable
-                    output = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.SettingDisable
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return output
         End Function

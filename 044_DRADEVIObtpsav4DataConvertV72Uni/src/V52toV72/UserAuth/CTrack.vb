@@ -41,7 +41,7 @@ Namespace V52toV72.UserAuth
                     ' or Replace. These are the only slots that source items are written into.
                     For locationV52 = intStartIndex To .Count - 1
                         eEditFlag = .Item(locationV52).EditFlag
-                        If (eEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add) OrElse (eEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Replace) Then
+                        If (eEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended) OrElse (eEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                             ReDim Preserve arrayLocation(locationV52Count)
                             arrayLocation(locationV52Count) = locationV52
                             locationV52Count += 1
@@ -54,7 +54,7 @@ Namespace V52toV72.UserAuth
                             ' slot. The nth such item goes to the nth collected position. There
                             ' must be no more of these items than collected positions, or
                             ' arrayLocation is indexed past its end.
-                            If eSourceEditFlag <= DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add OrElse eSourceEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Remove Then
+                            If eSourceEditFlag <= DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended OrElse eSourceEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                                 ' ConvertItem writes into the existing destination item, so its
                                 ' return value is not needed here.
                                 ConvertItem(item, .Item(arrayLocation(intSourceCount)), IsMonochrome)

@@ -48,7 +48,7 @@ Namespace V52toV72.UserAuth
                     ' Only these slots receive converted data.
                     For ListIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(ListIndex).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrList(CounterAdd)
                                 arrList(CounterAdd) = ListIndex
                                 CounterAdd += 1
@@ -61,7 +61,7 @@ Namespace V52toV72.UserAuth
                         ' items go to items 0 and 2. Source items with any other flag are skipped.
                         For Each oItem As DataObjectV52.Device.UserAuth.CUserInfo In sourceList
                             Select Case oItem.EditFlag
-                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' ConvertItem fills the existing dest entry in place, so the
                                     ' collection's count does not change here.
                                     ConvertItem(oItem, .Item(arrList(CounterDeside)), oAppOption, IsMonochrome)

@@ -32,7 +32,7 @@ Namespace V53toV72.Address
                 With destList
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.CreateFlag, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpdateFlag
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrEvent(intCount)
                                 arrEvent(intCount) = i
                                 intCount += 1
@@ -45,7 +45,7 @@ Namespace V53toV72.Address
                         ' arrEvent, or arrEvent(index) goes out of range and throws.
                         For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ReadFlag, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CreateFlag, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateFlag
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then
                                         ' The slot's item was read above, so it is not Nothing,
                                         ' and ConvertItem fills that object rather than creating a
@@ -67,7 +67,7 @@ Namespace V53toV72.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV53.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.SipFax, DataObjectV53.Device.Common.CEnumDefine.SendModeType.IPAddressFax, DataObjectV53.Device.Common.CEnumDefine.SendModeType.LINE
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.SipFax, DataObjectV53.Device.Common.CEnumDefine.SendModeType.IPAddressFax, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -13,21 +13,20 @@ Namespace V53toV72.Common
             Dim rtnEditFlag As V72.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Add
-                    rtnEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V53.Device.Common.CEnumDefine.EEditFlag.None
-                    rtnEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.None
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Remove
-                    rtnEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Update
-                    rtnEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Modify
-                    rtnEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case V53.Device.Common.CEnumDefine.EEditFlag.AddWithPublicAdd
-                    rtnEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.AddWithPublicAdd
-                Case V53.Device.Common.CEnumDefine.EEditFlag.TreeAdd
-                    rtnEditFlag = V72.Device.Common.CEnumDefine.EEditFlag.TreeAdd
-                Case Else
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return rtnEditFlag

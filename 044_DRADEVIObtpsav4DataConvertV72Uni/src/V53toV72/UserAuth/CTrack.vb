@@ -49,7 +49,7 @@ Namespace V53toV72.UserAuth
 			' Collects the slot indexes first, so the second loop can fill them in order.
 			For iLoop As Integer = intStartIndex To (destList.Count - 1) Step 1
 				Select Case destList.Item(iLoop).EditFlag
-					Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Create
+					Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
 						ReDim Preserve intTargets(intTargetCnt)
 						intTargets(intTargetCnt) = iLoop
 						intTargetCnt = intTargetCnt + 1
@@ -65,7 +65,7 @@ Namespace V53toV72.UserAuth
 			' the n-th collected slot.
 			For Each source As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
 				Select Case source.EditFlag
-					Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoUpdate
+					Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 						CTrack.ConvertItem(source, destList.Item(intTargets(intConvertCnt)), IsMonochrome)
 						intConvertCnt = intConvertCnt + 1
 				End Select

@@ -35,7 +35,7 @@ Namespace V53toV72.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For intDestCount As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intDestCount).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.CREATED, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element for each editable slot found.
                             ReDim Preserve intEditableIndex(intEditableCount)
                             intEditableIndex(intEditableCount) = intDestCount
@@ -48,7 +48,7 @@ Namespace V53toV72.UserAuth
                     ' goes to the first slot. There must be no more qualifying sources than slots.
                     For Each oSource As CUserInfo In sourceList
                         Select Case oSource.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CREATED, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(oSource, destList(intEditableIndex(intSourceCount)), oAppOption, IsMonochrome)
                                 intSourceCount += 1
                         End Select

@@ -55,8 +55,8 @@ Namespace V54toV72.Address
                 ' the only slots that get overwritten.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the array by one and keeps the old entries, so intArrayTemp
                             ' always holds exactly intCnt indices, in ascending order.
                             ReDim Preserve intArrayTemp(intCnt)
@@ -73,9 +73,9 @@ Namespace V54toV72.Address
                     ' sources fill them in that order and return 3.
                     For Each oldItem As DataObjectV54.Device.Address.CAbbr In sourceList
                         Select Case oldItem.EditFlag
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete_, _
-                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Move
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(oldItem) Then
                                     ' The caller must supply at least as many Add or Edit slots as
                                     ' there are qualifying source entries, because intArrayTemp
@@ -102,7 +102,7 @@ Namespace V54toV72.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(source As DataObjectV54.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case SendModeType.NONE, SendModeType.DirectFax, SendModeType.DirectIFax
+                Case SendModeType.NONE, SendModeType.NotRegistered, SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -26,13 +26,20 @@ Namespace V54toV72.Common
 			' Maps by member name, not by numeric value, so the V54 and V72 enums need not share
 			' underlying numbers.
 			Select Case objEditFlag
-				Case V54DeviceCommon.CEnumDefine.EEditFlag.Add : objReturn = V72DeviceCommon.CEnumDefine.EEditFlag.Add
-				Case V54DeviceCommon.CEnumDefine.EEditFlag.Delete : objReturn = V72DeviceCommon.CEnumDefine.EEditFlag.Delete
-				Case V54DeviceCommon.CEnumDefine.EEditFlag.Edit : objReturn = V72DeviceCommon.CEnumDefine.EEditFlag.Edit
-				Case V54DeviceCommon.CEnumDefine.EEditFlag.NC : objReturn = V72DeviceCommon.CEnumDefine.EEditFlag.NC
-				Case V54DeviceCommon.CEnumDefine.EEditFlag.OK : objReturn = V72DeviceCommon.CEnumDefine.EEditFlag.OK
-				Case V54DeviceCommon.CEnumDefine.EEditFlag.OnlyMe : objReturn = V72DeviceCommon.CEnumDefine.EEditFlag.OnlyMe
-				Case V54DeviceCommon.CEnumDefine.EEditFlag.ReadOnly : objReturn = V72DeviceCommon.CEnumDefine.EEditFlag.ReadOnly
+			    Case V54DeviceCommon.CEnumDefine.EEditFlag.Modified
+			        Return V72DeviceCommon.CEnumDefine.EEditFlag.Modified
+			    Case V54DeviceCommon.CEnumDefine.EEditFlag.Appended
+			        Return V72DeviceCommon.CEnumDefine.EEditFlag.Appended
+			    Case V54DeviceCommon.CEnumDefine.EEditFlag.Deleted
+			        Return V72DeviceCommon.CEnumDefine.EEditFlag.Deleted
+			    Case V54DeviceCommon.CEnumDefine.EEditFlag.Registered
+			        Return V72DeviceCommon.CEnumDefine.EEditFlag.Registered
+			    Case V54DeviceCommon.CEnumDefine.EEditFlag.NotRegistered
+			        Return V72DeviceCommon.CEnumDefine.EEditFlag.NotRegistered
+			    Case V54DeviceCommon.CEnumDefine.EEditFlag.OnError
+			        Return V72DeviceCommon.CEnumDefine.EEditFlag.OnError
+			    Case V54DeviceCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return V72DeviceCommon.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 			Return objReturn

@@ -50,7 +50,7 @@ Namespace V54toV72.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For intLoopIndex As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intLoopIndex).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Mod
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' Grows the array by one slot per match and keeps the indices already
                             ' stored.
                             ReDim Preserve iWork(AddCount)
@@ -62,8 +62,8 @@ Namespace V54toV72.UserAuth
                 If AddCount > 0 Then
                     For Each sourceItem As DataObjectV54.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None, _
-                            DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Mod
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The existing destination object is updated in place, so the
                                 ' return value is not needed here.
                                 ConvertItem(sourceItem, destList(iWork(destListCnt)), IsMonochrome)

@@ -37,8 +37,8 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the slot array by one per match, keeping the destination
                             ' indexes in ascending order.
                             ReDim Preserve intIndex(ArrayCount)
@@ -50,7 +50,7 @@ Public Class CUser
                 If ArrayCount > 0 Then
                     For Each Item As DF.UserAuth.CUserInfo In sourceList
                         Select Case Item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Original
+                            Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Each source record flagged Add, Update or Original takes the
                                 ' next collected slot in order. Source records with any other flag
                                 ' are skipped and use no slot.

@@ -58,8 +58,8 @@ Namespace V55toV72.Address
                 If (intStartIndex < destList.Count - 1) Then
                     For intCount = intStartIndex To destList.Count - 1
                         Select Case destList(intCount).EditFlag
-                            Case V72Common.CEnumDefine.EEditFlag.Remove, _
-                                 V72Common.CEnumDefine.EEditFlag.Purge
+                            Case V72Common.CEnumDefine.EEditFlag.Deleted, _
+                                 V72Common.CEnumDefine.EEditFlag.Registered
                                 ' Grows the array by one per match and keeps earlier slot indexes,
                                 ' so the indexes stay in ascending order.
                                 ReDim Preserve arrListIndex(intListCount)
@@ -73,9 +73,9 @@ Namespace V55toV72.Address
                             ' Only source entries flagged Clean, RemoveAll or Update are moved.
                             ' Entries with any other flag are ignored and do not use up a slot.
                             Select Case item.EditFlag
-                                Case V55Common.CEnumDefine.EEditFlag.Clean, _
-                                     V55Common.CEnumDefine.EEditFlag.RemoveAll, _
-                                     V55Common.CEnumDefine.EEditFlag.Update
+                                Case V55Common.CEnumDefine.EEditFlag.Registered, _
+                                     V55Common.CEnumDefine.EEditFlag.Deleted, _
+                                     V55Common.CEnumDefine.EEditFlag.Modified
 
                                     If IsEnableSendMode(item) Then
                                         ' The existing slot object is passed in, so ConvertItem
@@ -104,9 +104,9 @@ Namespace V55toV72.Address
         Private Shared Function IsEnableSendMode(ByVal source As V55Address.CAbbr) As Boolean
             Dim result As Boolean
             Select Case source.WhatIsMySendMode()
-                Case V55Common.CEnumDefine.SendModeType.Invalid,
-                     V55Common.CEnumDefine.SendModeType.FtpReadOnly,
-                     V55Common.CEnumDefine.SendModeType.SmbReadOnly
+                Case V55Common.CEnumDefine.SendModeType.NotRegistered,
+                     V55Common.CEnumDefine.SendModeType.NotRegistered,
+                     V55Common.CEnumDefine.SendModeType.NotRegistered
                     result = False
                 Case Else
                     result = True

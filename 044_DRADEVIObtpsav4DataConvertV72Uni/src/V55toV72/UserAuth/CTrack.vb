@@ -42,7 +42,7 @@ Namespace V55toV72.UserAuth
                 ' receive converted rows.
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.C_EDIT_SET, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.C_EDIT_APPEND
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve arrIndex(intDestCount)
                             arrIndex(intDestCount) = i
                             intDestCount += 1
@@ -59,7 +59,7 @@ Namespace V55toV72.UserAuth
                 ' overwritten.
                 For Each mSetrow As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                     Select Case mSetrow.EditFlag
-                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.C_EDIT_SET, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.C_EDIT_APPEND, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.C_EDIT_TRANSACT
+                        Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                             ConvertItem(mSetrow, .Item(arrIndex(intCount)), IsMonochrome)
                             intCount += 1 'CountUP
                     End Select

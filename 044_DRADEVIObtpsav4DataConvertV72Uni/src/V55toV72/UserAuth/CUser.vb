@@ -45,8 +45,8 @@ Namespace V55toV72.UserAuth
 				' reused. Their indices are kept in ascending order in arrCopyIndex.
 				For loopIndex As Integer = intStartIndex To destList.Count - 1
 					Select Case destList(loopIndex).EditFlag
-						Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-							 DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddDelete
+						Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							 DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 							ReDim Preserve arrCopyIndex(intArrCopyIndexLength)
 							arrCopyIndex(intArrCopyIndexLength) = loopIndex
@@ -57,9 +57,9 @@ Namespace V55toV72.UserAuth
 				If (intArrCopyIndexLength > 0) Then
 					For Each targetItem As DRADEVIO.bt.psa.v4.DataObjectV55.Device.UserAuth.CUserInfo In sourceList
 						Select Case targetItem.EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-								 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update, _
-								 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								 DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 								' Source items flagged None, Update or Delete fill the collected
 								' slots one by one in list order; items with other flags take no

@@ -52,8 +52,8 @@ Namespace V60toV72.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NewAdd, _
-                                    DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpDate
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve aNewIndexList(aNewIndexCount)
                                 aNewIndexList(aNewIndexCount) = i
                                 aNewIndexCount += 1
@@ -72,9 +72,9 @@ Namespace V60toV72.Address
                         ' IndexOutOfRangeException.
                         For Each source As DataObjectV60.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NewAdd, _
-                                DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Move, _
-                                DataObjectV60.Device.Common.CEnumDefine.EEditFlag.UpDate
+                                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Entries skipped here do not use up a slot, so source and
                                     ' destination are paired by count, not by position.
@@ -110,9 +110,9 @@ Namespace V60toV72.Address
             ' Only the User, Email and FileName send modes are rejected; every other value is
             ' converted.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV60.Device.Common.CEnumDefine.SendModeType.User 'User
+                Case DataObjectV60.Device.Common.CEnumDefine.SendModeType.NotRegistered 'User
                     Return False
-                Case DataObjectV60.Device.Common.CEnumDefine.SendModeType.Email, DataObjectV60.Device.Common.CEnumDefine.SendModeType.FileName 'email/FileName
+                Case DataObjectV60.Device.Common.CEnumDefine.SendModeType.Email, DataObjectV60.Device.Common.CEnumDefine.SendModeType.NotRegistered 'email/FileName
                     Return False
                 Case Else
                     Return True

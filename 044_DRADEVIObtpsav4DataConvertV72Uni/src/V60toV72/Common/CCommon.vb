@@ -10,20 +10,20 @@ Namespace V60toV72.Common
             Dim ret As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-                    ret = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
-                    ret = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
-                    ret = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
-                    ret = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotEdit
-                    ret = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotEdit
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.AuthError
-                    ret = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AuthError
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotWorkMFP
-                    ret = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotWorkMFP
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return ret

@@ -48,7 +48,7 @@ Public Class CTrack
             ' Only rows flagged Add or Edit can receive source data. With 5 rows, a start of 1 and
             ' those flags on rows 2 and 4, aryEditedRowIndex becomes {2, 4}.
             Select Case destColl(i).EditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                     ReDim Preserve aryEditedRowIndex(intEditedCount)
                     aryEditedRowIndex(intEditedCount) = i
                     intEditedCount += 1
@@ -62,8 +62,8 @@ Public Class CTrack
                     ' Records with any other flag are skipped and use up no destination row. The
                     ' nth eligible record therefore lands on the nth edited row, paired by
                     ' position and not by TrackID.
-                    Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, _
-                           DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                           DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' ConvertItem overwrites the existing destination object in place, so the
                         ' caller's list changes even though the returned value is only a count.
                         ConvertItem(track, destColl(aryEditedRowIndex(intSourceIndex)), IsMonochrome)

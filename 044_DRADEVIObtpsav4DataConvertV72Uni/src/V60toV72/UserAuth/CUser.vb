@@ -68,7 +68,7 @@ Namespace V60toV72.UserAuth
                     ' positions are kept in ascending order, so the first matching source entry
                     ' fills the first such slot.
                     Select Case destList.Item(indexDest).EditFlag
-                        Case V72Enum.EEditFlag.Add, V72Enum.EEditFlag.Edit
+                        Case V72Enum.EEditFlag.Appended, V72Enum.EEditFlag.Modified
                             'Addのインデックスを登録
                             ReDim Preserve IndexList(countList)
                             IndexList(countList) = indexDest
@@ -82,7 +82,7 @@ Namespace V60toV72.UserAuth
                         Select Case sourceItem.EditFlag
                             ' Source entries flagged Add are skipped and use no slot. Entries
                             ' flagged None, Delete or Edit take the next collected slot in order.
-                            Case V60Enum.EEditFlag.None, V60Enum.EEditFlag.Delete, V60Enum.EEditFlag.Edit
+                            Case V60Enum.EEditFlag.Registered, V60Enum.EEditFlag.Deleted, V60Enum.EEditFlag.Modified
                                 '対象のインデックス位置にコンバート元からコンバートする
                                 ConvertItem(sourceItem, destList.Item(IndexList(indexSource)), oAppOption, IsMonochrome)
                                 ' Counts source entries written so far. The returned value is this

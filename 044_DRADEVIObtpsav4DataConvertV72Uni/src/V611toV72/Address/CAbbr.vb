@@ -64,7 +64,7 @@ Namespace V611toV72.Address
                         ' become targets. Their indices go into aryint in ascending order.
                         ' Example: start 3 with Change/Add at 4 and 7 gives aryint = {4, 7}.
                         Select Case .Item(intLoop).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' ReDim Preserve grows the array by one element and keeps the
                                 ' indices already stored.
                                 ReDim Preserve aryint(intCount)
@@ -79,7 +79,7 @@ Namespace V611toV72.Address
                             ' Sources with any other edit flag take no slot, so they do not shift
                             ' where later sources land.
                             Select Case source.EditFlag
-                                Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.None, CEnumDefine.EEditFlag.Change
+                                Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
                                     '上位クラスからLDCAPからの一括設定を呼ばれた時に
                                     'アドレス配下のパラメータが不正値になっていた場合にスキップするようにする為
                                     '1.送信方法(エミュと通常モード)によるチェックを行う
@@ -122,7 +122,7 @@ Namespace V611toV72.Address
             ' Directory, scan-to-USB-memory and personal-folder entries are never converted. Every
             ' other send mode is.
             Select Case source.WhatIsMySendMode
-                Case CEnumDefine.SendModeType.Directory, CEnumDefine.SendModeType.SCANTOUSBMEMORY, CEnumDefine.SendModeType.PERSONALFOLDER
+                Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered
                     '対象外
                     Return False
             End Select

@@ -21,20 +21,20 @@ Namespace V611toV72.Common
             Dim iReturn As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Dim eEditFlag As DataObjectV611.Device.Common.CEnumDefine.EEditFlag = objEditFlag
             Select Case eEditFlag
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                    iReturn = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    iReturn = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Copy
-                    iReturn = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit
-                    iReturn = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-                    iReturn = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
-                    iReturn = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Move
-                    iReturn = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Move
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return iReturn

@@ -44,7 +44,7 @@ Namespace V611toV72.UserAuth
                         ' as the slots to overwrite. For example, if entries 3 and 5 carry those
                         ' flags, destIndex becomes {3, 5}.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element for each matching entry and keeps
                                 ' the indices already stored.
                                 ReDim Preserve destIndex(editFlagIndex)
@@ -62,7 +62,7 @@ Namespace V611toV72.UserAuth
                             Select Case source.EditFlag
                                 ' Source entries flagged with anything other than None, Add or
                                 ' Modify are skipped and take no slot.
-                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The n-th accepted source entry fills the n-th collected
                                     ' slot, so with slots {3, 5} the first accepted entry goes to
                                     ' index 3 and the second to index 5.

@@ -45,7 +45,7 @@ Namespace V611toV72.UserAuth
                     'New or Edit項目のListを構築
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the array by one slot for each match, so it holds exactly
                                 ' sourceItemListCount dest indexes.
                                 ReDim Preserve srcIndexList(sourceItemListCount)
@@ -58,7 +58,7 @@ Namespace V611toV72.UserAuth
                     If sourceItemListCount > 0 Then
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each call consumes the next stored dest index, which keeps
                                     ' the pairing in the same order on both sides.
                                     ConvertItem(sourceItem, .Item(srcIndexList(sourceItemListIndex)), oAppOption, IsMonochrome)

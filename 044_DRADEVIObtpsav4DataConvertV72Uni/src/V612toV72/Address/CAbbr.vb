@@ -52,7 +52,7 @@ Namespace V612toV72.Address
             If (intStartIndex < destList.Count - 1) Then
                 For i = intStartIndex  To destList.Count - 1
                     Select Case (destList(i).EditFlag)
-                        Case CEnumDefineV72.EEditFlag.Add, CEnumDefineV72.EEditFlag.Update
+                        Case CEnumDefineV72.EEditFlag.Appended, CEnumDefineV72.EEditFlag.Modified
                             ' The index array grows by one element per matching slot. It stays
                             ' Nothing when no slot matches, which is why the move below is guarded
                             ' by intCount.
@@ -68,9 +68,9 @@ Namespace V612toV72.Address
                         ' Sources with any other edit flag, such as Delete, are skipped and take
                         ' no slot.
                         Select Case (source.EditFlag)
-                            Case CEnumDefine.EEditFlag.Add, _
-                                 CEnumDefine.EEditFlag.Update, _
-                                 CEnumDefine.EEditFlag.None
+                            Case CEnumDefine.EEditFlag.Appended, _
+                                 CEnumDefine.EEditFlag.Modified, _
+                                 CEnumDefine.EEditFlag.Registered
                                 If (IsEnableSendMode(source)) Then
                                     ' Passing an existing entry makes ConvertItem overwrite its
                                     ' fields instead of creating a new object, so the list keeps
@@ -97,7 +97,7 @@ Namespace V612toV72.Address
                 ' counts as sendable.
                 Case CEnumDefine.SendModeType.IPAddressFax, _
                      CEnumDefine.SendModeType.Ifax, _
-                     CEnumDefine.SendModeType.SIPFaxMode
+                     CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -13,20 +13,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV612.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
         Dim edtFlag As CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.TRANSFER_FAIL
-                edtFlag = CEnumDefine.EEditFlag.TRANSFER_FAIL
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NEW_ADD
-                edtFlag = CEnumDefine.EEditFlag.NEW_ADD
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NEW_SKIP
-                edtFlag = CEnumDefine.EEditFlag.NEW_SKIP
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DUPLICATE_OVERRIDE
-                edtFlag = CEnumDefine.EEditFlag.DUPLICATE_OVERRIDE
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DUPLICATE_SKIP
-                edtFlag = CEnumDefine.EEditFlag.DUPLICATE_SKIP
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.LIMITOVER
-                edtFlag = CEnumDefine.EEditFlag.LIMITOVER
-            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.COPY_TO_OTHER
-                edtFlag = CEnumDefine.EEditFlag.COPY_TO_OTHER
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return edtFlag
     End Function

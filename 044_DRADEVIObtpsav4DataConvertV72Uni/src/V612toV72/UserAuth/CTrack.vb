@@ -50,7 +50,7 @@ Namespace V612toV72.UserAuth
                 If (intStartIndex < (.Count - 1)) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Updated, _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' tmpList grows by one element per match, so after the loop index
                                 ' equals its length. Example: matches at 3 and 7 give tmpList =
@@ -66,9 +66,9 @@ Namespace V612toV72.UserAuth
                         For Each item In sourceList
                             '新規追加削除中以外
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Updated
+                                Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The i-th qualifying source item overwrites the i-th
                                     ' extracted slot, pairing by order, not by TrackID. There must
                                     ' be no more qualifying source items than extracted slots, or

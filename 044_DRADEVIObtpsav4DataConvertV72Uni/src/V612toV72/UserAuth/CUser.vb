@@ -51,9 +51,9 @@ Namespace V612toV72.UserAuth
           If intToCheckCount > 0 Then
             For Each oldItem In sourceList
               Select Case oldItem.EditFlag
-                Case V612_Common.CEnumDefine.EEditFlag.Unregistered,
-                     V612_Common.CEnumDefine.EEditFlag.Added,
-                     V612_Common.CEnumDefine.EEditFlag.Edited
+                Case V612_Common.CEnumDefine.EEditFlag.NotRegistered,
+                     V612_Common.CEnumDefine.EEditFlag.Appended,
+                     V612_Common.CEnumDefine.EEditFlag.Modified
                   ConvertItem(oldItem, .Item(intToCheckItemArray(intToCheckIndex)), oAppOption, IsMonochrome)
                   intToCheckIndex += 1
               End Select

@@ -51,8 +51,8 @@ Namespace V613toV72.Address
 
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NEW_,
-                            DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DEL_
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended,
+                            DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one element per matching slot, so when no slot
                             ' matches, intIndexes stays Nothing and j stays 0.
                             ReDim Preserve intIndexes(j)
@@ -69,9 +69,9 @@ Namespace V613toV72.Address
                         ' caller must not supply more qualifying entries than there are slots. One
                         ' extra entry would index past the end of intIndexes and throw.
                         Select Case item.EditFlag
-                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.STD_,
-                                DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NEW_,
-                                DataObjectV613.Device.Common.CEnumDefine.EEditFlag.CHG_
+                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) = True Then
                                     ' ConvertItem writes into the existing object at this slot.
                                     ' Its return value is not needed because dest is not Nothing.
@@ -79,7 +79,7 @@ Namespace V613toV72.Address
                                     retCnt += 1
                                 End If
 
-                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DEL_
+                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
 
                     Next
@@ -98,8 +98,8 @@ Namespace V613toV72.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case SendModeType.PassbookFaxSend _
-                    , SendModeType.Passbook1Send, SendModeType.Passbook2Send
+                Case SendModeType.NotRegistered _
+                    , SendModeType.NotRegistered, SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -12,21 +12,20 @@ Namespace V613toV72.Common
             Dim objRet As v72Common.EEditFlag
 
             Select Case objEditFlag
-                Case v613Common.EEditFlag.Add
-                    objRet = v72Common.EEditFlag.Add
-                Case v613Common.EEditFlag.Normal
-                    objRet = v72Common.EEditFlag.Normal
-                Case v613Common.EEditFlag.Del
-                    objRet = v72Common.EEditFlag.Del
-                Case v613Common.EEditFlag.Change
-
-                    objRet = v72Common.EEditFlag.Change
-                Case v613Common.EEditFlag.Hold
-                    objRet = v72Common.EEditFlag.Hold
-                Case v613Common.EEditFlag.Auth
-                    objRet = v72Common.EEditFlag.Auth
-                Case v613Common.EEditFlag.AuthChange
-                    objRet = v72Common.EEditFlag.AuthChange
+                Case v613Common.EEditFlag.Modified
+                    Return v72Common.EEditFlag.Modified
+                Case v613Common.EEditFlag.Appended
+                    Return v72Common.EEditFlag.Appended
+                Case v613Common.EEditFlag.Deleted
+                    Return v72Common.EEditFlag.Deleted
+                Case v613Common.EEditFlag.Registered
+                    Return v72Common.EEditFlag.Registered
+                Case v613Common.EEditFlag.NotRegistered
+                    Return v72Common.EEditFlag.NotRegistered
+                Case v613Common.EEditFlag.OnError
+                    Return v72Common.EEditFlag.OnError
+                Case v613Common.EEditFlag.OnErrorDuplicate
+                    Return v72Common.EEditFlag.OnErrorDuplicate
             End Select
             Return objRet
         End Function

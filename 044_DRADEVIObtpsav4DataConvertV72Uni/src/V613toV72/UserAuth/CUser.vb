@@ -62,7 +62,7 @@ Namespace V613toV72.UserAuth
                     '適用範囲内に変更データが存在するか
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Default
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one slot per match, so TargetIndex keeps the
                                 ' matching destination positions in ascending order.
                                 ReDim Preserve TargetIndex(idx)

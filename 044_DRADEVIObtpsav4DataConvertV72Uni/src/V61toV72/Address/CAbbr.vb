@@ -48,7 +48,7 @@ Namespace V61toV72.Address
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
 
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.modify
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per match. Indexes 4 and 7 matching
                                 ' gives lstWhereEF = {4, 7} and intCntEF = 2.
                                 ReDim Preserve lstWhereEF(intCntEF)
@@ -64,8 +64,8 @@ Namespace V61toV72.Address
                         ' Entries with any other flag, or an unsupported mode, use no slot.
                         For Each src In sourceList
                             Select Case src.EditFlag
-                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.same, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.add, _
-                                     DataObjectV61.Device.Common.CEnumDefine.EEditFlag.modify
+                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     If IsEnableSendMode(src) Then
                                         ' Passing an existing entry makes ConvertItem fill it in
@@ -90,8 +90,8 @@ Namespace V61toV72.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(source As DataObjectV61.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.SendModeTypeScanToIFax64 _
-                    , DataObjectV61.Device.Common.CEnumDefine.SendModeType.SendModeTypeScanToWebDav, DataObjectV61.Device.Common.CEnumDefine.SendModeType.SendModeTypeScanToImageSend
+                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True
@@ -336,7 +336,7 @@ Namespace V61toV72.Address
 
 
             ' Copies matching properties from the older object onto the newer one by reflection.
-            Transfer.CTransferByReflection.Transfer(source, CObj(retAddr))
+            CTransferByReflection.Transfer(source, CObj(retAddr))
 
             'EditFlag
             retAddr.EditFlag = CCommon.GetEditFlag(source.EditFlag)

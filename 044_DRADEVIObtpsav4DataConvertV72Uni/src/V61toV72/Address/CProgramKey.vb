@@ -28,7 +28,7 @@ Namespace V61toV72.Address
             retAddr.SetDefault(True)
 
             ' The EditFlag assigned after this copy overrides whatever the transfer left there.
-            Transfer.CTransferByReflection.Transfer(source, CObj(retAddr))
+            CTransferByReflection.Transfer(source, CObj(retAddr))
 
             'EditFlag
             retAddr.EditFlag = CCommon.GetEditFlag(source.EditFlag)

@@ -10,20 +10,20 @@ Namespace V61toV72.Common
             Dim objAC110EditFlag As New DataObjectV72.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                    objAC110EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objAC110EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit
-                    objAC110EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DataList
-                    objAC110EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DataList
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.RegisterCancel
-                    objAC110EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.RegisterCancel
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.BatchRegistration
-                    objAC110EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.BatchRegistration
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ExternalAdd
-                    objAC110EditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ExternalAdd
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objAC110EditFlag
         End Function

@@ -51,13 +51,13 @@ Namespace V61toV72.UserAuth
                 ' intStartIndex onward. These are the slots that source items are written into.
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one per match, so intAddCount is both its length
                             ' and the next free index.
                             ReDim Preserve intAddIndexList(intAddCount)
                             intAddIndexList(intAddCount) = i
                             intAddCount = intAddCount + 1
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intAddIndexList(intAddCount)
                             intAddIndexList(intAddCount) = i
                             intAddCount = intAddCount + 1
@@ -70,9 +70,9 @@ Namespace V61toV72.UserAuth
                     ' goes to slot 2 and the third to slot 5.
                     For Each itm In sourceList
                         Select Case itm.EditFlag
-                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None,
-                            DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Del,
-                            DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered,
+                            DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted,
+                            DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The collected entry is passed as dest, so ConvertItem fills that
                                 ' entry rather than creating a new one.
                                 ConvertItem(itm, destList(intAddIndexList(idxMove)), IsMonochrome)

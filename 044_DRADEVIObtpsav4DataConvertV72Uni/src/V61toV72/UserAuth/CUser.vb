@@ -56,7 +56,7 @@ Namespace V61toV72.UserAuth
                     For intLoop = intStartIndex To .Count - 1 Step 1
                         With .Item(intLoop)
                             Select Case .EditFlag
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The array starts as Nothing and grows by one slot per Add or
                                     ' Edit item, so it holds destination positions in ascending
@@ -82,7 +82,7 @@ Namespace V61toV72.UserAuth
                             ' method returns 2. A third qualifying item would index past the array
                             ' and throw.
                             Select Case item.EditFlag
-                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' コピー実施
                                     ConvertItem(item, .Item(intEditIndex(intCount)), oAppOption, IsMonochrome)

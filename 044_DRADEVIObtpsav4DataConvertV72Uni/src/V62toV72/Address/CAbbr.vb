@@ -46,7 +46,7 @@ Namespace V62toV72.Address
 			If intStartIndex < destList.Count() - 1 Then
 				For i As Integer = intStartIndex To destList.Count() - 1
 					Select Case destList(i).EditFlag
-						Case bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete, bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeleteLocal
+						Case bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 							' The array grows by one per freed slot, so editIndexes holds slot
 							' positions in ascending order. For example, deleted slots at 3 and 7
 							' give {3, 7}.
@@ -61,7 +61,7 @@ Namespace V62toV72.Address
 				If (cnt > 0) Then
 					For Each source As bt.psa.v4.DataObjectV62.Device.Address.CAbbr In sourceList
 						Select Case source.EditFlag
-							Case EEditFlag.None, EEditFlag.New, EEditFlag.Edited
+							Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
 								'処理不能
 								If ((Not (IsEnableSendMode(source)))) Then
 									Continue For
@@ -89,7 +89,7 @@ Namespace V62toV72.Address
 		''' </summary>
 		Private Shared Function IsEnableSendMode(ByVal source As bt.psa.v4.DataObjectV62.Device.Address.CAbbr) As Boolean
 			Select Case source.WhatIsMySendMode
-				Case SendModeType.BLIMITED, SendModeType.ALIMITED, SendModeType.NONE
+				Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NONE
 					Return False
 				Case Else
 					Return True

@@ -18,20 +18,20 @@ Public Class CCommon
         Dim oEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                oEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
-                oEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edit
-                oEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                oEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Raw
-                oEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Raw
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Refer
-                oEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Refer
-            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Relay
-                oEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Relay
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return oEditFlag

@@ -50,7 +50,7 @@ Public Class CTrack
             '編集情報がある項目のIndexを取得
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DestCommon.CEnumDefine.EEditFlag.Add, DestCommon.CEnumDefine.EEditFlag.Edit
+                    Case DestCommon.CEnumDefine.EEditFlag.Appended, DestCommon.CEnumDefine.EEditFlag.Modified
                         ' Grows the array by one slot for each Add/Edit row found.
                         ReDim Preserve intEditIndexes(intEditIndexCount)
                         intEditIndexes(intEditIndexCount) = i
@@ -61,7 +61,7 @@ Public Class CTrack
             If intEditIndexCount > 0 Then
                 For Each sourceInfo As SrcUserAuth.CTrackInfo In sourceList
                     Select Case sourceInfo.EditFlag
-                        Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.ReadOnly, SrcCommon.CEnumDefine.EEditFlag.Delete
+                        Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Deleted
                             ' Source rows are matched to target rows by position. The n-th source
                             ' row marked None, ReadOnly or Delete overwrites the n-th Add/Edit row
                             ' in place. For example, with Add/Edit rows at 3 and 5, the first two

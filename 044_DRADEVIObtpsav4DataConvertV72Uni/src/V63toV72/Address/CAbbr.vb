@@ -48,7 +48,7 @@ Namespace V63toV72.Address
                     ' end that are already marked Update or Add. Slots with any other flag are
                     ' never written.
                     Select Case destList(cntIdx).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' ReDim Preserve grows the array by one and keeps the indexes already
                             ' stored. abbrNoEdit stays Nothing until the first match, which is why
                             ' the pass below is guarded by updNum.
@@ -66,7 +66,7 @@ Namespace V63toV72.Address
                         Select Case source.EditFlag
                             ' Delete entries are written too and take up a slot like Update and
                             ' Add entries.
-                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Entries with a filtered send mode take no slot and do not
                                 ' advance count.
                                 If IsEnableSendMode(source) Then
@@ -91,9 +91,9 @@ Namespace V63toV72.Address
 
 
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.Favorite _
-                    , DataObjectV63.Device.Common.CEnumDefine.SendModeType.SubMode1 _
-                    , DataObjectV63.Device.Common.CEnumDefine.SendModeType.SubMode2
+                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
                 Case Else

@@ -54,7 +54,7 @@ Namespace V63toV72.UserAuth
 					' overwritten.
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case V72Common.CEnumDefine.EEditFlag.eInsert, V72Common.CEnumDefine.EEditFlag.eUpdate
+							Case V72Common.CEnumDefine.EEditFlag.Appended, V72Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve arrIndex(intCheckNum)
 								arrIndex(intCheckNum) = i
 								intCheckNum += 1
@@ -66,9 +66,9 @@ Namespace V63toV72.UserAuth
 						' Source items with any other edit flag are skipped and use no slot.
 						For Each item As V63Auth.CTrackInfo In sourceList
 							Select Case item.EditFlag
-								Case V63Common.CEnumDefine.EEditFlag.eNormal, _
-									 V63Common.CEnumDefine.EEditFlag.eInsert, _
-									 V63Common.CEnumDefine.EEditFlag.eUpdate
+								Case V63Common.CEnumDefine.EEditFlag.Registered, _
+									 V63Common.CEnumDefine.EEditFlag.Appended, _
+									 V63Common.CEnumDefine.EEditFlag.Modified
 									' The n-th source item with eNormal, eInsert or eUpdate is
 									' written into the n-th collected slot, so order is paired by
 									' position. If the source has more such items than there are

@@ -52,8 +52,8 @@ Public Class CUser
                 ' write targets, taken in ascending index order.
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Up
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ReDim Preserve intMoveIndexes(intMoveIndexCount)
                             intMoveIndexes(intMoveIndexCount) = intIndex
@@ -64,9 +64,9 @@ Public Class CUser
                 If intMoveIndexCount > 0 Then
                     For Each target As DataObjectV63.Device.UserAuth.CUserInfo In sourceList
                         Select Case target.EditFlag
-                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Unknown, _
-                                 DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered, _
+                                 DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The k-th source entry flagged Unknown, Delete or Modify
                                 ' overwrites the k-th slot collected above, and source entries

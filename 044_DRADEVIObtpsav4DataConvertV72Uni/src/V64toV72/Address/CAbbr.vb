@@ -59,7 +59,7 @@ Namespace V64toV72.Address
 						' Only Added or NotUsed rows are treated as free slots. Rows with any
 						' other flag are never overwritten.
 						Select Case destList(intIndex).EditFlag
-							Case CEnumDefine.EEditFlag.Added, CEnumDefine.EEditFlag.NotUsed
+							Case CEnumDefine.EEditFlag.Added, CEnumDefine.EEditFlag.Registered
 								ReDim Preserve intAddIndex(intAddItemCnt)
 								intAddIndex(intAddItemCnt) = intIndex
 								intAddItemCnt = intAddItemCnt + 1
@@ -72,7 +72,7 @@ Namespace V64toV72.Address
 							Select Case tmpdata.EditFlag
 								' Source entries flagged Added are not moved. None, Modified and
 								' Removed entries are, as long as their send mode is enabled.
-								Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Removed
+								Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
 									If IsEnableSendMode(tmpdata) Then
 										' The existing destination row is filled in place, so it
 										' stays the same object in destList. The slot list is used
@@ -100,9 +100,9 @@ Namespace V64toV72.Address
 			' Only the three fax-type modes are excluded. Any other value, including an unlisted
 			' one, counts as enabled.
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV64.Device.Common.CEnumDefine.SendModeType.IFAXMODE
+				Case DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
-				Case DataObjectV64.Device.Common.CEnumDefine.SendModeType.IPADDRESSFAXMODE, DataObjectV64.Device.Common.CEnumDefine.SendModeType.SIPFAXMODE
+				Case DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

@@ -46,7 +46,7 @@ Namespace V64toV72.UserAuth
                             ' Only none, unchanged and added source items are copied. Changed and
                             ' deleted items are skipped and use up no slot, so the j-th copied
                             ' item goes to the j-th collected slot.
-                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.none, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.unchanged, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.added
+                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The return value is not needed because ConvertItem fills the
                                 ' existing destination object in place.
                                 ConvertItem(currentItem, destList(arrIndex(j)), IsMonochrome)

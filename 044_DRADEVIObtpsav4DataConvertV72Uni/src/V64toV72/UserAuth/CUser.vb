@@ -52,8 +52,8 @@ Namespace V64toV72.UserAuth
                     ' 移行上書き可能なインデックスを取得する
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Updated, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve intNormalIndex(dataCount)
                                 intNormalIndex(dataCount) = intIndex
                                 dataCount = dataCount + 1
@@ -65,9 +65,9 @@ Namespace V64toV72.UserAuth
 
                             ' 移行元 削除利用フラグを判定する
                             Select Case item.EditFlag
-                                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV64.Device.Common.CEnumDefine.EEditFlag.New, _
-                                     DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Updated
+                                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 移行する
                                     CUser.ConvertItem(item, .Item(intNormalIndex(intRet)), oAppOption, IsMonochrome)
                                     intRet = intRet + 1

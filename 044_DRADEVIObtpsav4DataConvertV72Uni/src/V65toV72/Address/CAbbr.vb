@@ -40,7 +40,7 @@ Public Class CAbbr
 			If intStartIndex < (.Count - 1) Then
 				For i As Integer = intStartIndex To (.Count - 1)
 					Select Case (.Item(i).EditFlag)
-						Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
+						Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The array grows by one per match and stays Nothing when nothing
 							' matches, which is why the loop below is guarded by intCount.
 							ReDim Preserve intIndexList(intCount)
@@ -55,7 +55,7 @@ Public Class CAbbr
 						Select Case (sourceItem.EditFlag)
 							' Only source EditFlag values 0, 1 and 3 are moved. Any other value is
 							' skipped and does not use up a slot.
-							Case 0 To 1, 3
+							Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
 								If (IsEnableSendMode(sourceItem)) Then
 									' Accepted source entries must not outnumber the slots found
 									' above, or intIndexList is indexed past its end. The slot was
@@ -82,8 +82,8 @@ Public Class CAbbr
 	Private Shared Function IsEnableSendMode(ByVal source As DataObjectV65.Device.Address.CAbbr) As Boolean
 
 		Dim compare As DataObjectV65.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
-		If (compare = DataObjectV65.Device.Common.CEnumDefine.SendModeType.INVALID _
-		     OrElse compare = DataObjectV65.Device.Common.CEnumDefine.SendModeType.Tw_Fax OrElse compare = DataObjectV65.Device.Common.CEnumDefine.SendModeType.Tw_Ifax) Then
+		If (compare = DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+		     OrElse compare = DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered OrElse compare = DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered) Then
 			Return False
 		End If
 		Return True

@@ -18,35 +18,20 @@ Public Class CCommon
         ' Members are mapped by name, one to one. A V65 value not listed leaves returnFlag at its
         ' default, the V72 member whose value is 0.
         Select Case objEditFlag
-
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
-
-                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-
-                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Replace
-
-                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Replace
-
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
-
-                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Merge
-
-                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Merge
-
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Connect
-
-                returnFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Connect
-
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return returnFlag

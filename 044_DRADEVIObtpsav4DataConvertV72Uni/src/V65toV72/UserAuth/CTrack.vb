@@ -51,7 +51,7 @@ Namespace V65toV72.UserAuth
                         ' Only destination items flagged Add or Update from the start index onward
                         ' are recorded as targets. Others keep their position and contents.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The index array grows by one slot per match, so after the loop
                                 ' it holds exactly intAddCnt positions in ascending order.
@@ -67,9 +67,9 @@ Namespace V65toV72.UserAuth
                         '同期依頼の場合、未追加分を追加
                         For Each itemSorce In sourceList
                             Select Case itemSorce.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Source items flagged None, Add or Update are paired in order
                                     ' with the collected destination positions, so the Nth such

@@ -46,7 +46,7 @@ Namespace V65toV72.UserAuth
                     ' LocalTemp at 2 to 4 gives slots {2, 4}.
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.LocalTemp
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The slot array grows by one element per match, keeping earlier
                                 ' positions.
                                 ReDim Preserve arrIndex(intCount)
@@ -57,7 +57,7 @@ Namespace V65toV72.UserAuth
                     If intCount > 0 Then
                         For Each obj As DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CUserInfo In sourceList
                             Select Case obj.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.No, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Change, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each qualifying source record overwrites the next collected
                                     ' slot in place, in order. The number of source records
                                     ' flagged No, Change or Delete must not exceed the slots

@@ -23,9 +23,9 @@ Namespace V66stoV72.Address
             Dim enumSendMode As V66sCommon.CEnumDefine.SendModeType = _
                 source.WhatIsMySendMode
 
-            If enumSendMode = V66sCommon.CEnumDefine.SendModeType.WebdavMode OrElse _
-                enumSendMode = V66sCommon.CEnumDefine.SendModeType.Dpws OrElse _
-                enumSendMode = V66sCommon.CEnumDefine.SendModeType.DpwsFromFax Then
+            If enumSendMode = V66sCommon.CEnumDefine.SendModeType.NotRegistered OrElse _
+                enumSendMode = V66sCommon.CEnumDefine.SendModeType.NotRegistered OrElse _
+                enumSendMode = V66sCommon.CEnumDefine.SendModeType.NotRegistered Then
                 Return False
             End If
             Return True
@@ -278,8 +278,8 @@ Namespace V66stoV72.Address
                     ' give slots 4 and 5.
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
-                            Case V72Common.CEnumDefine.EEditFlag.Created, _
-                                V72Common.CEnumDefine.EEditFlag.Updated
+                            Case V72Common.CEnumDefine.EEditFlag.Appended, _
+                                V72Common.CEnumDefine.EEditFlag.Modified
 
                                 ReDim Preserve arrInt(intWorkCounter)
                                 arrInt(intWorkCounter) = intLoop
@@ -298,9 +298,9 @@ Namespace V66stoV72.Address
                             ' next slot, so the Nth qualifying source lands in the Nth collected
                             ' slot.
                             Select Case source.EditFlag
-                                Case V66sCommon.CEnumDefine.EEditFlag.Normal, _
-                                    V66sCommon.CEnumDefine.EEditFlag.Created, _
-                                    V66sCommon.CEnumDefine.EEditFlag.Updated
+                                Case V66sCommon.CEnumDefine.EEditFlag.Registered, _
+                                    V66sCommon.CEnumDefine.EEditFlag.Appended, _
+                                    V66sCommon.CEnumDefine.EEditFlag.Modified
 
                                     If IsEnableSendMode(source) Then   'アドレス帳メタを返さない
                                         intLoop2 = arrInt(intDestConut)

@@ -25,20 +25,20 @@ Namespace V66stoV72.Common
       Dim enumRetEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
 
       Select Case objEditFlag
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Add
-          enumRetEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Copy
-          enumRetEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Copy
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Delete
-          enumRetEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Edit
-          enumRetEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.LsSet
-          enumRetEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.LsSet
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Move
-          enumRetEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Move
-        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.SecuritySet
-          enumRetEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.SecuritySet
+          Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+          Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+          Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+          Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnError
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+          Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+              Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
 
       Return enumRetEditFlag

@@ -45,7 +45,7 @@ Public Class CTrack
                     ' Only destination items flagged Add or Change receive data. Their indexes are
                     ' collected in order.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intChangeArray(intChangeCount)
                             intChangeArray(intChangeCount) = i
                             intChangeCount = intChangeCount + 1
@@ -58,8 +58,8 @@ Public Class CTrack
                     ' at 2 to 4, the first two such source items fill items 2 and 4.
                     For Each sourceItem As DataObjectV66s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.NotChange, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot is converted in place, so the destination item object
                                 ' stays the same one.
                                 Call ConvertItem(sourceItem, .Item(intChangeArray(intSourceCount)), IsMonochrome)

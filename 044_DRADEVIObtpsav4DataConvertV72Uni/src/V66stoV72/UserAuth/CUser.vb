@@ -62,8 +62,8 @@ Namespace V66stoV72.UserAuth
                     ' at 3, 4 and 5 give {3, 5}.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve listDestAuthNo(AuthEditCount)
                                 listDestAuthNo(AuthEditCount) = i
                                 AuthEditCount += 1
@@ -77,9 +77,9 @@ Namespace V66stoV72.UserAuth
                     Dim item As DataObjectV66s.Device.UserAuth.CUserInfo
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Pairing is by position: the n-th source item flagged Add, Edit
                                 ' or None updates the n-th collected index. Source items flagged
                                 ' Delete use no slot. There must be no more matching source items

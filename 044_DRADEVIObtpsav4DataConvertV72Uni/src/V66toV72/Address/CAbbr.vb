@@ -39,7 +39,7 @@ Public Class CAbbr
             For i As Integer = intStartIndex To destList.Count - 1
                 'Item Replace
                 Select Case destList(i).EditFlag
-                    Case V72.Common.CEnumDefine.EEditFlag.Delete, V72.Common.CEnumDefine.EEditFlag.Empty
+                    Case V72.Common.CEnumDefine.EEditFlag.Deleted, V72.Common.CEnumDefine.EEditFlag.NotRegistered
                         ' The array grows by one per free slot, so selectdest holds the free slot
                         ' indexes in ascending order and the lowest slots are filled first.
                         ReDim Preserve selectdest(intCopyCount)
@@ -55,7 +55,7 @@ Public Class CAbbr
                     Select Case source.EditFlag
                         ' Sources flagged Delete or Empty are not moved, so they do not use up a
                         ' free slot.
-                        Case V66.Common.CEnumDefine.EEditFlag.None, V66.Common.CEnumDefine.EEditFlag.Update, V66.Common.CEnumDefine.EEditFlag.Add
+                        Case V66.Common.CEnumDefine.EEditFlag.Registered, V66.Common.CEnumDefine.EEditFlag.Modified, V66.Common.CEnumDefine.EEditFlag.Appended
                             If CAbbr.IsEnableSendMode(source) = True Then
                                 ' Once every free slot is used, the remaining sources are left
                                 ' unwritten. The caller can tell only through the returned count.
@@ -80,7 +80,7 @@ Public Class CAbbr
         ' Entries that send by SMB or are set to receive fax or IFax are not converted. Every
         ' other mode is.
         Select Case source.WhatIsMySendMode()
-            Case V66.Common.CEnumDefine.SendModeType.Smb, V66.Common.CEnumDefine.SendModeType.ReceiveFax, V66.Common.CEnumDefine.SendModeType.ReceiveIFax
+            Case V66.Common.CEnumDefine.SendModeType.Smb, V66.Common.CEnumDefine.SendModeType.NotRegistered, V66.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -11,20 +11,20 @@ Namespace V66toV72.Common
 
             Dim enumEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.bAdd
-                    enumEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.bAdd
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.bDelete
-                    enumEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.bDelete
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.bEdit
-                    enumEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.bEdit
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.bMove
-                    enumEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.bMove
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    enumEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.bLabel
-                    enumEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.bLabel
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.bChangeContent
-                    enumEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.bChangeContent
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enumEditFlag

@@ -64,8 +64,8 @@ Namespace V66toV72.UserAuth
                     ' Only slots flagged Delete or None can be reused. Slots flagged Add, Update
                     ' or Readonly already hold data and are never overwritten.
                     Select Case wkDL(intCnt).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve aryDestIndex(intCount)
                             aryDestIndex(intCount) = intCnt
                             intCount += 1
@@ -77,9 +77,9 @@ Namespace V66toV72.UserAuth
                     For Each newA As CTrackInfo In sourceList
                         ' Source items with any other flag are skipped and use up no slot.
                         Select Case newA.EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Readonly
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Each Add, Update or Readonly source item fills the next reusable
                                 ' slot in order, so sourceList must not hold more of these than
                                 ' there are reusable slots. The slot's existing object is filled

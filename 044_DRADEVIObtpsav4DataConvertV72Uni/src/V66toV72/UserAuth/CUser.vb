@@ -52,7 +52,7 @@ Namespace V66toV72.UserAuth
                         ' as targets. Example: with 6 items and intStartIndex 2, flags None,
                         ' Delete, Update, Add at 2 to 5 give target slots 2 and 4.
                         Select Case destList.Item(j).EditFlag
-                            Case bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve NoChangeIndex(NoChangeListCount)
                                 NoChangeIndex(NoChangeListCount) = j
                                 NoChangeListCount += 1
@@ -66,7 +66,7 @@ Namespace V66toV72.UserAuth
                             ' order; other source items are skipped and use no slot. The return
                             ' value is the number of slots overwritten, 2 in the example above.
                             Select Case source.EditFlag
-                                Case bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None, bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(source, (destList.Item(NoChangeIndex(FixedItemIndex))), oAppOption, IsMonochrome)
                                     FixedItemIndex += 1
                             End Select

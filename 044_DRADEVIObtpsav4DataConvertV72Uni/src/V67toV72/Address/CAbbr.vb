@@ -49,7 +49,7 @@ Namespace V67toV72.Address
                         ' are kept in order in arr, so the first qualifying source fills the first
                         ' such slot. Example: flags NON, ADD, EDIT from index 0 give arr = {1, 2}.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ADD, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EDIT
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' arr grows by one element per slot found. It stays Nothing when
                                 ' no slot is found, which the check below guards.
                                 ReDim Preserve arr(TargetCount)
@@ -64,7 +64,7 @@ Namespace V67toV72.Address
                             Select Case source.EditFlag
                                 ' Source entries with any other edit flag are skipped and use no
                                 ' slot. Entries rejected by IsEnableSendMode use none either.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ADD, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NON, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDIT
+                                Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If (IsEnableSendMode(source) = True) Then
                                         ' Overwrites the existing dest entry in place rather than
                                         ' adding one. There must be at least as many slots as
@@ -93,7 +93,7 @@ Namespace V67toV72.Address
             Select Case CType(source.WhatIsMySendMode(), DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType)
                 ' Send modes 4, 11 and 12 are not carried into V72. Any other value is accepted,
                 ' including one outside the enum.
-                Case 4, 11, 12
+                Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.Box, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.BoxBody, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.SendModeType.BoxFiery
                     ret = False
             End Select
             Return ret

@@ -12,21 +12,20 @@ Namespace V67toV72.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Dim RetflagNo As DataObjectV72.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.New
-                    RetflagNo = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.New
-                Case CEnumDefine.EEditFlag.None
-                    RetflagNo = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Delete
-                    RetflagNo = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.Edit
-                    RetflagNo = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case CEnumDefine.EEditFlag.ManualReload
-                    RetflagNo = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ManualReload
-                Case CEnumDefine.EEditFlag.MergeDeviceToUnity
-                    RetflagNo = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.MergeDeviceToUnity
-                Case CEnumDefine.EEditFlag.MergeUnityToDevice
-
-                    RetflagNo = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.MergeUnityToDevice
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return RetflagNo
         End Function

@@ -50,7 +50,7 @@ Namespace V67toV72.UserAuth
                         ' 5 qualify, the first accepted source item fills entry 3 and the second
                         ' fills entry 5.
                         Select Case .Item(intCount).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.CREAT_NEW, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot for each qualifying entry.
                                 ReDim Preserve intAllArray(intAllArrayCount)
                                 intAllArray(intAllArrayCount) = intCount
@@ -65,7 +65,7 @@ Namespace V67toV72.UserAuth
                             Select Case data.EditFlag
                                 ' Source items with any other edit flag are skipped and use up no
                                 ' target slot.
-                                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NOTHING, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.MODIFY, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.MODIFY_FROM_CREAT_CANCEL
+                                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so the list keeps its object references and the return value
                                     ' is not needed here.

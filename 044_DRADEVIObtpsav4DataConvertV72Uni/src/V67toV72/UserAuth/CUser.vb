@@ -39,7 +39,7 @@ Public Class CUser
         ' Collects, in order, the slots from intStartIndex on that are Deleted or Empty. Only
         ' these slots can be overwritten.
         Select Case destList.Item(i).EditFlag
-          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Empty
+          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             ReDim Preserve arrSelectIndex(iCountSelect)
             arrSelectIndex(iCountSelect) = i
             iCountSelect = iCountSelect + 1
@@ -53,7 +53,7 @@ Public Class CUser
             ' than free slots, or indexing arrSelectIndex throws.
             Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotEdited, _
             DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, _
-            DataObjectV67.Device.Common.CEnumDefine.EEditFlag.RowAdded
+            DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
               ConvertItem(sourceItem, destList.Item(arrSelectIndex(intMovedCount)), oAppOption, IsMonochrome)
               intMovedCount += 1
             Case Else

@@ -48,8 +48,8 @@ Namespace V70toV72.Address
             If intStartIndex < destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     intEditFlag = destList.Item(i).EditFlag
-                    If intEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eeNew _
-                    OrElse intEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eeChanged Then
+                    If intEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    OrElse intEditFlag = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' Grows the array by one element per hit, so its length always equals
                         ' SearchCount + 1 after this line.
                         ReDim Preserve SearchIndices(SearchCount)
@@ -66,9 +66,9 @@ Namespace V70toV72.Address
                 For Each element As DataObjectV70.Device.Address.CAbbr In sourceList
                     Select Case element.EditFlag
                         ' Source entries flagged eeNew fall to Case Else and are not moved here.
-                        Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eeNone, _
-                             DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eeDeleted, _
-                             DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eeChanged
+                        Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' there is not in SearchIndices
                             If IsEnableSendMode(element) = False Then
                                 Continue For
@@ -95,9 +95,9 @@ Namespace V70toV72.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV70.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV70.Device.Common.CEnumDefine.SendModeType.ForwardNewScan, _
-                    DataObjectV70.Device.Common.CEnumDefine.SendModeType.ForwardDirMailScan, _
-                    DataObjectV70.Device.Common.CEnumDefine.SendModeType.ForwardMailManuScan
+                Case DataObjectV70.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV70.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV70.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ' not copy
                     Return False
                 Case Else
@@ -330,7 +330,7 @@ Namespace V70toV72.Address
             dest.SetDefault(True)
 
             ' Convert same value
-            CTransferByReflection.Transfer(source, CObject(dest))
+            CTransferByReflection.Transfer(source, CObj(dest))
 
             ' Edit flag
             dest.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)

@@ -40,7 +40,7 @@ Namespace V70toV72.Address
             dest.SetDefault(True)
 
             '同名のプロパティに値を設定
-            CTransferByReflection.Transfer(source, CObject(dest))
+            CTransferByReflection.Transfer(source, CObj(dest))
 
             'EditFlagの設定
             dest.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)

@@ -16,20 +16,20 @@ Namespace V70toV72.Common
             ' A flag added to either enum needs its own case here. Without one it silently falls
             ' through to the zero value.
             Select Case objEditFlag
-                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.ADD
-                    EditFlagV72 = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NONE
-                    EditFlagV72 = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    EditFlagV72 = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    EditFlagV72 = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.INVALID
-                    EditFlagV72 = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.INVALID
-                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.VALID
-                    EditFlagV72 = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.VALID
-                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.MERGE
-                    EditFlagV72 = DataObjectV72.Device.Common.CEnumDefine.EEditFlag.MERGE
+                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return EditFlagV72
         End Function

@@ -59,8 +59,8 @@ Public Class CTrack
                 ' example, flags at 2 and 4 give aryAddFlag = {2, 4}.
                 For cntVer = intStartIndex To .Count - 1
                     Select Case .Item(cntVer).EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Change,
-                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ChangeTemp
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified,
+                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve aryAddFlag(intAdd)
                             aryAddFlag(intAdd) = cntVer
                             intAdd += 1
@@ -73,9 +73,9 @@ Public Class CTrack
                     ' collected slots must be at least as many as these items.
                     For Each wsrc As DataObjectV70.Device.UserAuth.CTrackInfo In sourceList
                         Select Case wsrc.EditFlag
-                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Origin,
-                                DataObjectV70.Device.Common.CEnumDefine.EEditFlag.ReadOnly,
-                                DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Writes into the existing destination object in place, so the
                                 ' return value is not needed.
                                 ConvertItem(wsrc, .Item(aryAddFlag(intOrg)), IsMonochrome)

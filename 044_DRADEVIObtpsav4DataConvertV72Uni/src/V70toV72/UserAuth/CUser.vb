@@ -37,8 +37,8 @@ Namespace V70toV72.UserAuth
                     ' other flag are kept as they are.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element per free slot, so strArY(k) is
                                 ' the list index of the k-th free slot.
                                 ReDim Preserve strArY(intCount)
@@ -57,9 +57,9 @@ Namespace V70toV72.UserAuth
                             ' 5. Three eligible sources overwrite them in that order, and the
                             ' function returns 3.
                             Select Case source.EditFlag
-                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot is converted in place, so the existing V72 object
                                     ' is reused rather than replaced.
                                     ConvertItem(source, .Item(strArY(intSubIndex)), oAppOption, IsMonochrome)

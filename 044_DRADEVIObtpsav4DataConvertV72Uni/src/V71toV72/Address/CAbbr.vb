@@ -76,7 +76,7 @@ Namespace V71toV72.Address
                 ' array grows by one element per match.
                 For intLoop = intStartIndex To (.Count - 1)
                     Select Case .Item(intLoop).EditFlag
-                        Case CommonV72.CEnumDefine.EEditFlag.Add, CommonV72.CEnumDefine.EEditFlag.Edit
+                        Case CommonV72.CEnumDefine.EEditFlag.Appended, CommonV72.CEnumDefine.EEditFlag.Modified
                             'Add index
                             ReDim Preserve intChangedDataIndexList(intPickCount)
                             intChangedDataIndexList(intPickCount) = intLoop
@@ -93,7 +93,7 @@ Namespace V71toV72.Address
             For Each sourceItem In sourceList
                 Select Case sourceItem.EditFlag
                     ' Entries with any other edit flag are skipped and do not use up a slot.
-                    Case CommonV71.CEnumDefine.EEditFlag.None, CommonV71.CEnumDefine.EEditFlag.Add, CommonV71.CEnumDefine.EEditFlag.Edit
+                    Case CommonV71.CEnumDefine.EEditFlag.Registered, CommonV71.CEnumDefine.EEditFlag.Appended, CommonV71.CEnumDefine.EEditFlag.Modified
                         If Not IsEnableSendMode(sourceItem) Then
                             Continue For
                         End If
@@ -118,8 +118,8 @@ Namespace V71toV72.Address
         Private Shared Function IsEnableSendMode( _
                         ByVal source As abbrV71.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case CommonV71.CEnumDefine.SendModeType.InList, CommonV71.CEnumDefine.SendModeType.InLineup, _
-                        CommonV71.CEnumDefine.SendModeType.DomainAccess
+                Case CommonV71.CEnumDefine.SendModeType.NotRegistered, CommonV71.CEnumDefine.SendModeType.NotRegistered, _
+                        CommonV71.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             ' Every other send mode is converted.

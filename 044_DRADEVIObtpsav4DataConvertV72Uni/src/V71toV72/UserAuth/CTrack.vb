@@ -60,7 +60,7 @@ Public Class CTrack
                 For i = intStartIndex To .Count - 1
 
                     Select Case .Item(i).EditFlag
-                        Case EEditFlag.Add, EEditFlag.ReNew
+                        Case EEditFlag.Appended, EEditFlag.Appended
 
                             ' The slot array grows by one per Add or ReNew item. It stays Nothing
                             ' while no item matches, and the intCount check below guards that
@@ -78,7 +78,7 @@ Public Class CTrack
 
                         ' Source items with any other flag are skipped and use up no slot.
                         Select Case source.EditFlag
-                            Case V71Enum.EEditFlag.None, V71Enum.EEditFlag.Edit, V71Enum.EEditFlag.Delete
+                            Case V71Enum.EEditFlag.Registered, V71Enum.EEditFlag.Modified, V71Enum.EEditFlag.Deleted
 
                                 ' There must be at least as many slots as source items flagged
                                 ' None, Edit or Delete. Otherwise intIndex is read past its end

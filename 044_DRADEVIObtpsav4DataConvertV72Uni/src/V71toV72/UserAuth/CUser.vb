@@ -49,8 +49,8 @@ Namespace V71toV72.UserAuth
 					' Only slots flagged Create_New or Yet are collected as free targets, in
 					' ascending index order.
 					Select Case destList(i).EditFlag
-						Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Create_New, _
-								v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Yet
+						Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
 							ReDim Preserve intIndexArray(intAddCount)
 							intIndexArray(intAddCount) = i
 							intAddCount += 1
@@ -61,9 +61,9 @@ Namespace V71toV72.UserAuth
 					' users with any other flag are skipped and use up no slot.
 					For Each item As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CUserInfo In sourceList
 						Select Case item.EditFlag
-							Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NoChg, _
-								v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modify, _
-								v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Yet
+							Case v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
 								' The returned value is ignored because the slot object itself is
 								' filled in.
 								ConvertItem(item, destList(intIndexArray(intTargetCount)), oAppOption, IsMonochrome)

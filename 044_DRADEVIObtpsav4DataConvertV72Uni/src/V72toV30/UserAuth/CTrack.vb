@@ -47,7 +47,7 @@ Namespace V72toV30.UserAuth
                     ' start index 2 with flags Add, Delete, Replace at 2, 3 and 4 gives arr = {2,
                     ' 4}.
                     Select Case destList.Item(i).EditFlag
-                        Case CDefV30.EEditFlag.Add, CDefV30.EEditFlag.Replace
+                        Case CDefV30.EEditFlag.Appended, CDefV30.EEditFlag.Modified
                             ' Grows arr by one slot for each match and keeps the earlier
                             ' positions.
                             ReDim Preserve arr(intLenth)
@@ -63,7 +63,7 @@ Namespace V72toV30.UserAuth
                             ' Source items flagged Add, NoEdit or Replace fill those slots in
                             ' order. The first such item goes to arr(0), the next to arr(1), and
                             ' so on. Items with other flags are skipped and use no slot.
-                            Case CDefV72.EEditFlag.Add, CDefV72.EEditFlag.NoEdit, CDefV72.EEditFlag.Replace
+                            Case CDefV72.EEditFlag.Appended, CDefV72.EEditFlag.Registered, CDefV72.EEditFlag.Modified
                                 'Call ConvertItem() Method
                                 ConvertItem(item, destList.Item(arr(index)))
                                 'Increase index by 1 unit

@@ -55,7 +55,7 @@ Namespace V72toV30.UserAuth
 						Select Case .Item(i).EditFlag
 							' Only dest entries flagged Update or Remove become targets, and their
 							' indexes are collected in ascending order.
-							Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Remove
+							Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
 								ReDim Preserve destArray(tmpDCArrayCount)
 								destArray(tmpDCArrayCount) = i
 								tmpDCArrayCount += 1
@@ -68,7 +68,7 @@ Namespace V72toV30.UserAuth
 							Select Case tmpUserInfo_1.EditFlag
 								' Source items flagged None, Update or Remove each take the next
 								' target slot. Items with other flags are skipped and use no slot.
-								Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Remove
+								Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Pairing is by position: the n-th qualifying source item
 									' overwrites the dest item at the n-th collected index. Both
 									' lists must therefore hold the existing users in the same

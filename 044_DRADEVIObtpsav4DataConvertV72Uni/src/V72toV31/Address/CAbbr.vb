@@ -47,8 +47,8 @@ Namespace V72toV31.Address
                 If intStartIndex < .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V31.Common.CEnumDefine.EEditFlag.Not_Edit, _
-                                 V31.Common.CEnumDefine.EEditFlag.Edit_Modified
+                            Case V31.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V31.Common.CEnumDefine.EEditFlag.Modified
                                 ' ReDim Preserve grows the array by one and keeps earlier values,
                                 ' so index holds the eligible positions in ascending order.
                                 ReDim Preserve index(cnt)
@@ -62,9 +62,9 @@ Namespace V72toV31.Address
                         ' flags, or whose send mode is not enabled, use up no slot.
                         For Each source As V72.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case V72.Common.CEnumDefine.EEditFlag.Not_Edit, _
-                                     V72.Common.CEnumDefine.EEditFlag.Edit_Modified, _
-                                     V72.Common.CEnumDefine.EEditFlag.Edit_Added
+                                Case V72.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V72.Common.CEnumDefine.EEditFlag.Modified, _
+                                     V72.Common.CEnumDefine.EEditFlag.Appended
                                     If (IsEnableSendMode(source)) Then
                                         ' The slot is not Nothing, so ConvertItem overwrites the
                                         ' existing V31 entry in place instead of adding a new one.
@@ -93,7 +93,7 @@ Namespace V72toV31.Address
             Select Case sendType
                 ' ALL, EMAIL and FTP return False, so CreateCollection and MoveCollection never
                 ' convert these entries.
-                Case V72.Common.CEnumDefine.SendModeType.ALL, _
+                Case V72.Common.CEnumDefine.SendModeType.NotRegistered, _
                      V72.Common.CEnumDefine.SendModeType.EMAIL, _
                      V72.Common.CEnumDefine.SendModeType.FTP       ' 全て, Email, SMB・FTP
                     Return False
@@ -101,10 +101,10 @@ Namespace V72toV31.Address
                 ' empty branches, so they leave the Select and reach Return True.
                 Case V72.Common.CEnumDefine.SendModeType.BOX       ' BOX
                 Case V72.Common.CEnumDefine.SendModeType.FAX       ' Fax
-                Case V72.Common.CEnumDefine.SendModeType.SERVER    ' Server
-                Case V72.Common.CEnumDefine.SendModeType.SEND_1to4 ' Scan4to
+                Case V72.Common.CEnumDefine.SendModeType.NotRegistered    ' Server
+                Case V72.Common.CEnumDefine.SendModeType.NotRegistered ' Scan4to
                 ' INVALID is excluded like ALL, EMAIL and FTP.
-                Case V72.Common.CEnumDefine.SendModeType.INVALID   ' 無効
+                Case V72.Common.CEnumDefine.SendModeType.NotRegistered   ' 無効
                     Return False
             End Select
             ' Reached for BOX, FAX, SERVER, SEND_1to4 and any send mode not listed above.

@@ -23,20 +23,20 @@ Public Class CCommon
         ' through the Select, and the function then returns the default value of the V31 enum
         ' type.
         Select Case objEditFlag
-            Case V72Device.Common.CEnumDefine.EEditFlag.Add
-                Return V31Device.Common.CEnumDefine.EEditFlag.Add
-            Case V72Device.Common.CEnumDefine.EEditFlag.Delete
-                Return V31Device.Common.CEnumDefine.EEditFlag.Delete
-            Case V72Device.Common.CEnumDefine.EEditFlag.N
-                Return V31Device.Common.CEnumDefine.EEditFlag.N
-            Case V72Device.Common.CEnumDefine.EEditFlag.None
-                Return V31Device.Common.CEnumDefine.EEditFlag.None
-            Case V72Device.Common.CEnumDefine.EEditFlag.Update
-                Return V31Device.Common.CEnumDefine.EEditFlag.Update
-            Case V72Device.Common.CEnumDefine.EEditFlag.SmallAdd
-                Return V31Device.Common.CEnumDefine.EEditFlag.SmallAdd
-            Case V72Device.Common.CEnumDefine.EEditFlag.SmallDelete
-                Return V31Device.Common.CEnumDefine.EEditFlag.SmallDelete
+            Case V72Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V31Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V72Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V31Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V72Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V31Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V72Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V31Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V72Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V31Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V72Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V31Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V72Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V31Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -30,8 +30,8 @@ Namespace V72toV31.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For n As Integer = intStartIndex To .Count - 1
                         Select Case .Item(n).EditFlag
-                            Case psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one slot per match, so indexes() lists the
                                 ' matching destination positions in ascending order.
                                 ReDim Preserve indexes(count)
@@ -44,9 +44,9 @@ Namespace V72toV31.UserAuth
                     If count > 0 Then
                         For Each source As psa.v4.DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
-                                Case psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoEdt, _
-                                     psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Pairing is by position: the i-th source flagged NoEdt, Add
                                     ' or Delete overwrites the i-th destination item flagged
                                     ' Update or Delete. More such sources than collected indexes

@@ -50,8 +50,8 @@ Namespace V72toV31.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                    v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATEDADD
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one for each ADD or UPDATEDADD slot, so
                                 ' intMoveIndex holds destination indexes in scan order. For
                                 ' example, items 1 and 3 flagged ADD give {1,3}.
@@ -69,8 +69,8 @@ Namespace V72toV31.UserAuth
                             Select Case oSourceData.EditFlag
                                 ' Source items with any other edit flag are skipped and use no
                                 ' slot.
-                                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NONE, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                     v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Each source item is written into the existing destination
                                     ' item in place, taking the slots in ascending order. There

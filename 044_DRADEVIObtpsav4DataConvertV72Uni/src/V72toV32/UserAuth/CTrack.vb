@@ -27,7 +27,7 @@ Namespace V72toV32.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CommonV32.CEnumDefine.EEditFlag.Added, CommonV32.CEnumDefine.EEditFlag.Modified
+                            Case CommonV32.CEnumDefine.EEditFlag.Appended, CommonV32.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve indexes(index)
                                 indexes(index) = i
                                 index += 1

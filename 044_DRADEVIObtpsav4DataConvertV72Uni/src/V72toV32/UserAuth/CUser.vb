@@ -65,7 +65,7 @@ Namespace V72toV32.UserAuth
         If intStartIndex >= .Count - 1 Then Exit Function
         For intfor As Integer = intStartIndex To .Count - 1
           Select Case .Item(intfor).EditFlag
-            Case UnityObj32.Device.Common.CEnumDefine.EEditFlag.Edit, UnityObj32.Device.Common.CEnumDefine.EEditFlag.Update
+            Case UnityObj32.Device.Common.CEnumDefine.EEditFlag.Modified, UnityObj32.Device.Common.CEnumDefine.EEditFlag.Modified
               ' The index array grows by one for each match. For example, if only entries 2 and 5
               ' from the start index onward are marked Edit or Update, the array ends up as {2,
               ' 5}.
@@ -84,7 +84,7 @@ Namespace V72toV32.UserAuth
         ' on. Users with other flags are skipped and use no slot.
         For Each item As CUserInfo In sourceList
           Select Case item.EditFlag
-            Case Unity.CEnumDefine.EEditFlag.Add, Unity.CEnumDefine.EEditFlag.UnChanged, Unity.CEnumDefine.EEditFlag.SetDefault
+            Case Unity.CEnumDefine.EEditFlag.Appended, Unity.CEnumDefine.EEditFlag.UnChanged, Unity.CEnumDefine.EEditFlag.Registered
               ' The entry is converted in place, so the existing target object is changed rather
               ' than replaced.
               ConvertItem(item, destList(intEditIndex(intMoveItemCtr)), oAppOption)

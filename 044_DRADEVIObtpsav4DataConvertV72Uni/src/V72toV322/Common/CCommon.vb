@@ -20,20 +20,20 @@ Namespace V72toV322.Common
             ' Each value is mapped by name, not by number, so the result stays right even if the
             ' two enums number their members differently.
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                    _retValue = DataObject.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Default
-                    _retValue = DataObject.Device.Common.CEnumDefine.EEditFlag.Default
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
-                    _retValue = DataObject.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Remove
-                    _retValue = DataObject.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ListAdd
-                    _retValue = DataObject.Device.Common.CEnumDefine.EEditFlag.ListAdd
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ListModify
-                    _retValue = DataObject.Device.Common.CEnumDefine.EEditFlag.ListModify
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ListRemove
-                    _retValue = DataObject.Device.Common.CEnumDefine.EEditFlag.ListRemove
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObject.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return _retValue
         End Function

@@ -27,7 +27,7 @@ Namespace V72toV322.UserAuth
                     'item overwrite
                     For ii As Integer = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(ii).EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDIT_UPDATE, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EDIT_DELETE
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Collects the overwritable indexes in ascending order. For
                                 ' example, flags at 2..5 of (ADD, UPDATE, ADD, DELETE) give {3,
                                 ' 5}.

@@ -61,7 +61,7 @@ Public Class CUser
         For intIndex As Integer = intStartIndex To (.Count - 1)
 
           Select Case .Item(intIndex).EditFlag
-            Case EEditFlag.Add, EEditFlag.Update
+            Case EEditFlag.Appended, EEditFlag.Modified
               ReDim Preserve intChangedIndex(intChangedCount)
               intChangedIndex(intChangedCount) = intIndex
               intChangedCount = intChangedCount + 1
@@ -74,9 +74,9 @@ Public Class CUser
           For Each sourceItem As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
             Select Case sourceItem.EditFlag
               ' Items with any other edit flag are skipped and use up no slot in intChangedIndex.
-              Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, _
-                   DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                   DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+              Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                   DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                   DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' Items are matched by position, not by key: the nth source item flagged None, Add
                 ' or Update overwrites the nth changed dest item. For example, if the changed dest
                 ' indexes are 3 and 5, the first two such source items go to 3 and 5. The source

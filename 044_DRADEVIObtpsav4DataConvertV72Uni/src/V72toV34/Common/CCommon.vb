@@ -8,20 +8,20 @@ Public Class CCommon
         Dim enumEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                enumEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                enumEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                enumEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                enumEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit_Delete
-                enumEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit_Delete
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add_Edit
-                enumEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add_Edit
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add_Delete
-                enumEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add_Delete
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return enumEditFlag

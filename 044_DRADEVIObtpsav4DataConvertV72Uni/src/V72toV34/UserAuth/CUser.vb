@@ -30,7 +30,7 @@ Namespace V72toV34.UserAuth
             If intStartIndex < targetList.Count - 1 Then
                 For index As Integer = intStartIndex To targetList.Count - 1
                     Select Case targetList(index).EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Changed
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The index array grows by one slot per match, so moveIndex holds the
                             ' matching positions in ascending order.
                             ReDim Preserve moveIndex(moveCount)
@@ -46,7 +46,7 @@ Namespace V72toV34.UserAuth
                         ' n-th NoChange, Added or Changed source item overwrites the entry at
                         ' moveIndex(n), so the count of such items must not exceed moveCount.
                         Select Case userInfo.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Changed
                                 ConvertItem(userInfo, targetList.Item(moveIndex(count)), oAppOption)
                                 count += 1
                         End Select

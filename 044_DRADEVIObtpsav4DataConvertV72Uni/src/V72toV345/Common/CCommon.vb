@@ -18,27 +18,20 @@ Namespace V72toV345.Common
             Dim objRet As DataObjectV345.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.[New]
-                    objRet = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.[New]
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                    objRet = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-
                 Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
-                    objRet = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
-
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    objRet = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NewDeleted
-                    objRet = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewDeleted
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NewModified
-                    objRet = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NewModified
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ModifiedDeleted
-                    objRet = DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ModifiedDeleted
-
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objRet

@@ -29,8 +29,8 @@ Public Class CTrack
             ' and their indices are kept in list order.
             For num_index As Integer = intStartIndex To .Count - 1
                 Select Case .Item(num_index).EditFlag
-                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EditAdd, _
-                            DataObjectV345.Device.Common.CEnumDefine.EEditFlag.EditUpdate
+                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve arrIndexList(intNextIndexCount)
                         arrIndexList(intNextIndexCount) = num_index
                         intNextIndexCount = intNextIndexCount + 1
@@ -49,9 +49,9 @@ Public Class CTrack
             ' entry 4, returning 2.
             For Each item As DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
                 Select Case item.EditFlag
-                    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditNone, _
-                            DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditAdd, _
-                            DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditUpdate
+                    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                         ConvertItem(item, destList.Item(arrIndexList(intConvertCount)))
                         intConvertCount = intConvertCount + 1
                 End Select

@@ -38,7 +38,7 @@ Namespace V72toV345.UserAuth
                 ' 5 and 7.
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case V345.Device.Common.CEnumDefine.EEditFlag.Add, V345.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case V345.Device.Common.CEnumDefine.EEditFlag.Appended, V345.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve destDataIndex(max)
 
                             destDataIndex(max) = i
@@ -52,7 +52,7 @@ Namespace V72toV345.UserAuth
                     ' no position.
                     For Each sourceData In sourceList
                         Select Case sourceData.EditFlag
-                            Case V72.Device.Common.CEnumDefine.EEditFlag.Add, V72.Device.Common.CEnumDefine.EEditFlag.Edit, V72.Device.Common.CEnumDefine.EEditFlag.NON
+                            Case V72.Device.Common.CEnumDefine.EEditFlag.Appended, V72.Device.Common.CEnumDefine.EEditFlag.Modified, V72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(sourceData, .Item(destDataIndex(index)), oAppOption)
                                 index = index + 1
                         End Select

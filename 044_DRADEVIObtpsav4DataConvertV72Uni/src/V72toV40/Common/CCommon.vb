@@ -12,20 +12,20 @@ Public Class CCommon
         ' A value with no case here returns the V40 enum's zero value. A new V72 member needs its
         ' own case.
         Select Case objEditFlag
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                intEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                intEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                intEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Initialize
-                intEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Initialize
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NOP
-                intEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NOP
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotDefine
-                intEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotDefine
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.PreConfig
-                intEditFlag = DataObjectV40.Device.Common.CEnumDefine.EEditFlag.PreConfig
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return intEditFlag
     End Function

@@ -48,7 +48,7 @@ Public Class CTrack
                     ' Collects, in order, the indexes of destination items flagged Add or Update.
                     ' These are the only slots that source items are written into.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrSub(intSubCount)
                             arrSub(intSubCount) = i
                             intSubCount += 1
@@ -58,9 +58,9 @@ Public Class CTrack
                 If intSubCount > 0 Then
                     For Each sourceItem As DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.No
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Source items flagged Add, Update or No fill the collected slots
                                 ' one by one in source order. Items with any other flag are
                                 ' skipped and take no slot.

@@ -77,8 +77,8 @@ Namespace V72toV40.UserAuth
                     ' their values.
                     For intIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case CEnumDefine.EEditFlag.Edit, _
-                                 CEnumDefine.EEditFlag.Delete
+                            Case CEnumDefine.EEditFlag.Modified, _
+                                 CEnumDefine.EEditFlag.Deleted
                                 ' Editフラグの場合
                                 ReDim Preserve arrDestIndex(intCountOld)
                                 arrDestIndex(intCountOld) = intIndex
@@ -101,9 +101,9 @@ Namespace V72toV40.UserAuth
                     ' no destination index.
                     For Each item As CUserInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The nth source item flagged None, Edit or Delete is written into
                                 ' the nth recorded destination index, so both sides must list
                                 ' these records in the same order. If there are more such source

@@ -11,20 +11,20 @@ Public Class CCommon
 	Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag) As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
 		Dim objRet As DataObjectV401.Device.Common.CEnumDefine.EEditFlag
 		Select Case objEditFlag
-			Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Realtime
-				objRet = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Realtime
-			Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Sequence
-				objRet = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Sequence
-			Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Image
-				objRet = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Image
-			Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.All
-				objRet = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.All
-			Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Use
-				objRet = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Use
-			Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.[Error]
-				objRet = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.[Error]
-			Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Server
-				objRet = DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Server
+		    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+		        Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+		    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+		        Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+		    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+		        Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+		    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+		        Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+		    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+		        Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+		    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+		        Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+		    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+		        Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 		End Select
 		Return objRet
 	End Function

@@ -47,7 +47,7 @@ Namespace V72toV401.UserAuth
                         ' The indices of added or modified destination rows are collected in list
                         ' order, and these rows become the conversion targets.
                         Select Case .Item(i).EditFlag
-                            Case ObjV401.Device.Common.CEnumDefine.EEditFlag.ADD_EDITDATA, ObjV401.Device.Common.CEnumDefine.EEditFlag.MOD_EDITDATA
+                            Case ObjV401.Device.Common.CEnumDefine.EEditFlag.Appended, ObjV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one element for each matching row.
                                 ReDim Preserve intCurrIndexList(intCurrIndexCount)
                                 intCurrIndexList(intCurrIndexCount) = i
@@ -64,7 +64,7 @@ Namespace V72toV401.UserAuth
                         ' were collected.
                         For Each trackInfo As ObjV72.Device.UserAuth.CTrackInfo In sourceList
                             Select Case trackInfo.EditFlag
-                                Case ObjV72.Device.Common.CEnumDefine.EEditFlag.ADD_EDITDATA, ObjV72.Device.Common.CEnumDefine.EEditFlag.MOD_EDITDATA, ObjV72.Device.Common.CEnumDefine.EEditFlag.NONE
+                                Case ObjV72.Device.Common.CEnumDefine.EEditFlag.Appended, ObjV72.Device.Common.CEnumDefine.EEditFlag.Modified, ObjV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(trackInfo, .Item(intCurrIndexList(intDestIndex)))
                                     intDestIndex += 1
                                 Case Else

@@ -17,20 +17,20 @@ Public Class CCommon
         ' Each V72 flag maps to the V41 flag of the same name. A value outside these seven cases
         ' raises no error; ret stays at its default, the zero value of the V41 enum.
         Select Case objEditFlag
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                ret = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                ret = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                ret = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Move
-                ret = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Move
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Unknown
-                ret = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Unknown
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeviceDelete
-                ret = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DeviceDelete
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ServerDelete
-                ret = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ServerDelete
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return ret
     End Function

@@ -31,7 +31,7 @@ Namespace V72toV41.UserAuth
                     ' marked Delete or Modify; these are the slots that get overwritten.
                     For i = intStartIndex To destList.Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Modify
+                            Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrOldIndex(intIndex)
                                 arrOldIndex(intIndex) = i
                                 intIndex = intIndex + 1
@@ -47,7 +47,7 @@ Namespace V72toV41.UserAuth
                                 ' others are skipped and use no slot. There must be at least as
                                 ' many collected slots as such entries, or arrOldIndex is indexed
                                 ' past its end and throws.
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Nothing, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Renew
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The existing destination object is updated in place, so the
                                     ' list keeps the same object at that index.
                                     CTrack.ConvertItem(PrintTime, .Item(arrOldIndex(intIndex)))

@@ -42,8 +42,8 @@ Namespace V72toV41.UserAuth
                     For destIndex = intStartIndex To .Count - 1
                         'Where条件で選択しDestIndexで変換するたNOを取得
                         Select Case .Item(destIndex).EditFlag
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The array grows by one slot per match, so updateCount always
                                 ' equals its length.
@@ -62,7 +62,7 @@ Namespace V72toV41.UserAuth
                             Select Case obj.EditFlag
                                 ' Source items flagged otherwise are skipped and consume no
                                 ' collected position.
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NonSupport, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is ignored because the existing entry is
                                     ' updated in place.
                                     ConvertItem(obj, .Item(updateIndexes(sourceIndex)), oAppOption)

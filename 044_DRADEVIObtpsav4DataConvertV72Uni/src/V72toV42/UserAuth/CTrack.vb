@@ -66,7 +66,7 @@ Namespace V72toV42.UserAuth
                     ' 一旦変更フラグを確認して検索処理
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.DeleteModify
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
 
                                 ReDim Preserve arrModFlgIdxList(intModCnt)
                                 arrModFlgIdxList(intModCnt) = i
@@ -85,8 +85,8 @@ Namespace V72toV42.UserAuth
                             ' Items with any other flag are skipped and do not use up a slot.
                             Select Case sourceItem.EditFlag
                                 ' 新規(11)の場合はコピー処理へ
-                                Case V72.Device.Common.CEnumDefine.EEditFlag.NoChange, V72.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                     V72.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case V72.Device.Common.CEnumDefine.EEditFlag.Registered, V72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     V72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination object is updated in place, so
                                     ' other references to it see the new values.
                                     CTrack.ConvertItem(sourceItem, .Item(arrModFlgIdxList(intAddCnt)))

@@ -14,27 +14,20 @@ Namespace V72toV421.Common
             Dim objDestEditFlag As DataObjectV421.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.None
-                    objDestEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case CEnumDefine.EEditFlag.Add
-                    objDestEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case CEnumDefine.EEditFlag.Modify
-                    objDestEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify
-
-                Case CEnumDefine.EEditFlag.Delete
-                    objDestEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case CEnumDefine.EEditFlag.Enable
-                    objDestEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Enable
-
-                Case CEnumDefine.EEditFlag.Disable
-                    objDestEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Disable
-
-                Case CEnumDefine.EEditFlag.Change
-                    objDestEditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Change
-
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objDestEditFlag

@@ -52,7 +52,7 @@ Namespace V72toV421.UserAuth
                 Dim tmpIndex As Integer = 0
                 For tmpIndex = intStartIndex To destList.Count - 1
                     Select Case destList(tmpIndex).EditFlag
-                        Case CEnumDefine.EEditFlag.MODIFY, CEnumDefine.EEditFlag.DELETE
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one slot for each MODIFY or DELETE entry found,
                             ' so changedIndex lists those destList positions in ascending order.
                             ReDim Preserve changedIndex(changedCount)
@@ -63,9 +63,9 @@ Namespace V72toV421.UserAuth
                 If changedCount > 0 Then
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Items are paired by order: the nth ADD/DELETE/MODIFY source item
                                 ' overwrites the nth changed destList entry in place. sourceList
                                 ' must hold no more such items than changedCount, or

@@ -64,7 +64,7 @@ Namespace V72toV421.UserAuth
                     ' Only entries marked eAdd or eReplace at or after intStartIndex can receive
                     ' data. Their positions are recorded in list order.
                     Select Case destList(j).EditFlag
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.eReplace
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per match, so it always holds exactly
                             ' intIndexCount positions.
                             ReDim Preserve intIndex(intIndexCount)
@@ -83,15 +83,15 @@ Namespace V72toV421.UserAuth
 
                         'Destに積む
                         Select Case key.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eReplace, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eNone
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The slot object is overwritten in place, so the return value is
                                 ' not needed. Its AuthUserSetting is replaced by a new object, and
                                 ' its EditFlag becomes the mapped source flag.
                                 ConvertItem(key, destList(intIndex(intSrcNum)), oAppOption)
                                 intSrcNum = intSrcNum + 1
 
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     Next
                 End If

@@ -57,7 +57,7 @@ Namespace V72toV422.UserAuth
                 ' Get modify record list
                 For intCount = intStartIndex To .Count - 1
                     Select Case .Item(intCount).EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EditEdited, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EditSaved
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per match, so it holds dest indexes in
                             ' ascending order, e.g. edited entries at 2 and 5 give {2, 5}.
                             ReDim Preserve lstIntModifyIndex(intModifyCount)
@@ -76,9 +76,9 @@ Namespace V72toV422.UserAuth
                         Select Case item.EditFlag
                             ' Only these three source flags consume a dest slot; items with any
                             ' other flag are skipped and do not advance intUpdateItemCount.
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditNormal, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditSaved, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditNew
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'Update data
                                 ConvertItem(item, .Item(lstIntModifyIndex(intUpdateItemCount)))
                                 intUpdateItemCount = intUpdateItemCount + 1

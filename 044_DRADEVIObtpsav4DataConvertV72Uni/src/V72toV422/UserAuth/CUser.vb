@@ -39,8 +39,8 @@ Public Class CUser
                 ' 更新状態に応じてDestのインデックスを処理する
                 For intDestIndex = intStartIndex To .Count - 1
                     Select Case .Item(intDestIndex).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' 更新対象の場合、インデックス配列を作成
                             ReDim Preserve aryIndex(intAryIndex)
                             aryIndex(intAryIndex) = intDestIndex
@@ -59,9 +59,9 @@ Public Class CUser
                     For Each oSource As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CUserInfo _
                     In sourceList
                         Select Case oSource.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Move
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ADD START 2016/06/13 LANDISK連番対応
                                 ConvertItem(oSource, .Item(aryIndex(intIndex)), oAppOption)
                                 ' ADD END 2016/06/13 LANDISK連番対応

@@ -10,19 +10,19 @@ Namespace V72toV50.Common
 		Public Shared Function GetEditFlag(objEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag) As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
 			Dim objRet As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
+				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
 					objRet = 1
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Normal
+				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
 					objRet = 0
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeleteIP
+				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 					objRet = 2
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeleteName
+				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 					objRet = 3
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeleteUserID
+				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 					objRet = 4
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeleteUserAuthentication
+				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 					objRet = 5
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeleteCodeConv
+				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 					objRet = 6
 			End Select
 			Return objRet

@@ -51,7 +51,7 @@ Namespace V72toV50.UserAuth
             If intStartIndex < toList.Count - 1 Then
                 For i = intStartIndex To toList.Count - 1
                     Select Case toList.Item(i).EditFlag
-                        Case V50Device.Common.CEnumDefine.EEditFlag.Update, V50Device.Common.CEnumDefine.EEditFlag.Duplication
+                        Case V50Device.Common.CEnumDefine.EEditFlag.Modified, V50Device.Common.CEnumDefine.EEditFlag.Registered
                             ' Records, in list order, the positions of destination items flagged
                             ' Update or Duplication. These are the only slots that source items
                             ' are written back into.
@@ -67,7 +67,7 @@ Namespace V72toV50.UserAuth
                     ' source items than recorded slots.
                     For Each prmSource In sourceList
                         Select Case prmSource.EditFlag
-                            Case V72Device.Common.CEnumDefine.EEditFlag.None, V72Device.Common.CEnumDefine.EEditFlag.Update, V72Device.Common.CEnumDefine.EEditFlag.Duplication
+                            Case V72Device.Common.CEnumDefine.EEditFlag.Registered, V72Device.Common.CEnumDefine.EEditFlag.Modified, V72Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Passing the existing destination item makes ConvertItem update
                                 ' it in place, so the returned reference is not needed here.
                                 ConvertItem(prmSource, toList.Item(indexList(listIndex)), oAppOption, IsMonochrome)

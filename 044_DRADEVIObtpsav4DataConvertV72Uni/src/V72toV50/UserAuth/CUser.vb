@@ -38,8 +38,8 @@ Public Class CUser
             '差分のコピー先indexを取得
             For i As Integer = intStartIndex To (.Count - 1)
                 Select Case .Item(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Updated, _
-                            DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Moved
+                    Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' The array grows by one element per match. After three matches it holds
                         ' three indexes.
@@ -56,9 +56,9 @@ Public Class CUser
                 ' no slot.
                 For Each oItem As CUserInfo In sourceList
                     Select Case oItem.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, _
+                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
                             DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added, _
-                            DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Moved
+                            DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ConvertItem(oItem, .Item(intEditFlagTarget(intEditFlagConvertedCount)), oAppOption)
                             intEditFlagConvertedCount += 1

@@ -11,20 +11,20 @@ Namespace V72toV51.Common
             Dim ret As DataObjectV51.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.C
-                    ret = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.C
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.D
-                    ret = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.D
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.M
-                    ret = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.M
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                    ret = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.P
-                    ret = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.P
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.S
-                    ret = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.S
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.V
-                    ret = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.V
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return ret

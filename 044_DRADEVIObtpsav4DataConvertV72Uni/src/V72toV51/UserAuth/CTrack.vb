@@ -61,8 +61,8 @@ Namespace V72toV51.UserAuth
         ' Only entries flagged Modify or None become target slots; entries with other flags are
         ' skipped and left untouched.
         Select Case destList(index).EditFlag
-          Case V51.Device.Common.CEnumDefine.EEditFlag.Modify, _
-               V51.Device.Common.CEnumDefine.EEditFlag.None
+          Case V51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+               V51.Device.Common.CEnumDefine.EEditFlag.Registered
 
             ReDim Preserve arrIndex(arrCount)
             arrIndex(arrCount) = index
@@ -82,9 +82,9 @@ Namespace V72toV51.UserAuth
         ' destList flags None, Delete, Modify and start 0, the slots are 0 and 2, so the first
         ' such source entry overwrites destList(0) and the second overwrites destList(2).
         Select Case infoSource.EditFlag
-          Case V72.Device.Common.CEnumDefine.EEditFlag.Add, _
-               V72.Device.Common.CEnumDefine.EEditFlag.Modify, _
-               V72.Device.Common.CEnumDefine.EEditFlag.None
+          Case V72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+               V72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+               V72.Device.Common.CEnumDefine.EEditFlag.Registered
 
             ' There must be no more qualifying source entries than slots, or arrIndex is indexed
             ' past its end and throws.

@@ -7,20 +7,20 @@ Namespace V72toV511s.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag) As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag
             Dim result As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                    result = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Comp
-                    result = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Comp
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                    result = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                    result = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.New_Regist
-                    result = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.New_Regist
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    result = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Error
-                    result = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Error
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return result
         End Function

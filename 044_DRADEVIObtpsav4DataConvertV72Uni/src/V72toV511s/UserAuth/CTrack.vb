@@ -54,7 +54,7 @@ Public Class CTrack
                 ' Source entries with any other edit flag are skipped and use no slot.
                 For Each source In sourceList
                     Select Case source.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
+                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                              DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Each qualifying source needs its own recorded slot. If there are

@@ -45,7 +45,7 @@ Namespace V72toV511s.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UpdatedFromDevice, DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edited
+                        Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The slot list grows by one per match, so it holds destination
                             ' indices in ascending order. For example, matches at 3 and 7 give {3,
                             ' 7}.
@@ -60,8 +60,8 @@ Namespace V72toV511s.UserAuth
                     ' each one takes the next recorded slot.
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Updated _
-                                , DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpdatedFromHost _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                , DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified _
                                 , DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edited
                                 ' Converting into an existing entry replaces its AuthUserSetting
                                 ' and AuthCounter with new objects rather than merging them.

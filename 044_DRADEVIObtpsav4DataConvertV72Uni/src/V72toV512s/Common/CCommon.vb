@@ -13,20 +13,20 @@ Namespace V72toV512s.Common
             ' A value matching no case leaves ret at its default, the enum's zero value, and
             ' raises no error. A new V72 flag needs its own case here.
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Create
-                    ret = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                    ret = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Replace
-                    ret = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Replace
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EnvDelete
-                    ret = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.EnvDelete
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EnvCreate
-                    ret = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.EnvCreate
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EnvReplace
-                    ret = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.EnvReplace
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                    ret = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return ret
         End Function

@@ -42,7 +42,7 @@ Public Class CTrack
                 For intFind = intStartIndex To .Count - 1
 
                     Select Case CType(.Item(intFind).EditFlag, Com.EEditFlag)
-                        Case Com.EEditFlag.Add, Com.EEditFlag.Rename
+                        Case Com.EEditFlag.Appended, Com.EEditFlag.Registered
                             ' aryIndex holds, in list order, the positions of destination slots
                             ' that can receive a record.
                             ReDim Preserve aryIndex(intPos)
@@ -56,9 +56,9 @@ Public Class CTrack
                         ' Remove counts as a change on the source side, so a removed record also
                         ' uses up one destination slot.
                         Select Case CType(srcItem.EditFlag, Device.Common.CEnumDefine.EEditFlag)
-                            Case Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 Device.Common.CEnumDefine.EEditFlag.Rename, _
-                                 Device.Common.CEnumDefine.EEditFlag.Remove
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The destination object is overwritten in place, so the list
                                 ' keeps its count and order.
                                 ConvertItem(srcItem, .Item(aryIndex(intIndex)))

@@ -79,8 +79,8 @@ Namespace V72toV512s.UserAuth
                 ' Only those slots are overwritten. None and Add entries are kept as they are.
                 For intIndex = intStartIndex To oParam.Count - 1
                     oEditFlag = oParam.Item(intIndex).EditFlag
-                    If oEditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Mod OrElse _
-                       oEditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Del Then
+                    If oEditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                       oEditFlag = DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         ' The index array grows by one element per matching slot, so it stays
                         ' unallocated when nothing matches.
                         ReDim Preserve aryIndex(intIndexCount)
@@ -97,9 +97,9 @@ Namespace V72toV512s.UserAuth
                             ' destination flags None, Mod, Add, Del give slots 1 and 3. Source
                             ' flags Add, Del, Mod then write source 0 into destination 1 and
                             ' source 2 into destination 3, and the function returns 2.
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, _
-                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Mod
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The existing destination object is updated in place, so the
                                 ' return value is not needed. Its AuthUserSetting and counter

@@ -10,20 +10,20 @@ Namespace V72toV52.Common
             Dim ret As CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edited
-                    ret = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edited
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.KeepCurrentValue
-                    ret = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.KeepCurrentValue
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    ret = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OverwriteNotAllow
-                    ret = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OverwriteNotAllow
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.PartialSucceeded
-                    ret = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.PartialSucceeded
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.RecordNotExist
-                    ret = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.RecordNotExist
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UserRequest
-                    ret = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UserRequest
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return ret
         End Function

@@ -56,7 +56,7 @@ Namespace V72toV52.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case CType(destList.Item(i), V52.CTrackInfo).EditFlag
-                        Case V52Common.CEnumDefine.EEditFlag.Add, V52Common.CEnumDefine.EEditFlag.Replace
+                        Case V52Common.CEnumDefine.EEditFlag.Appended, V52Common.CEnumDefine.EEditFlag.Modified
                             'デスティネーション(変換先)で、追加・置き換えに設定されているデータのListインデックスを記録する。
                             ReDim Preserve iSrcReplaceList(intReplaceNdx)
                             iSrcReplaceList(intReplaceNdx) = i
@@ -80,9 +80,9 @@ Namespace V72toV52.UserAuth
                     '最新の処理済み配列番号から調べる。
                     Select Case source.EditFlag
 
-                        Case V72Common.CEnumDefine.EEditFlag.Add, _
-                             V72Common.CEnumDefine.EEditFlag.Replace, _
-                             V72Common.CEnumDefine.EEditFlag.None
+                        Case V72Common.CEnumDefine.EEditFlag.Appended, _
+                             V72Common.CEnumDefine.EEditFlag.Modified, _
+                             V72Common.CEnumDefine.EEditFlag.Registered
 
                             ' Source entries not marked Delete fill the recorded destination slots
                             ' in order, so the n-th such source goes to the n-th recorded index.

@@ -40,7 +40,7 @@ Namespace V72toV52.UserAuth
 			If intStartIndex < ((destList.Count) - 1) Then
 				For intNum As Integer = intStartIndex To ((destList.Count) - 1)
 					Select Case destList(intNum).EditFlag
-						Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
 							ReDim Preserve targetArray(targetArrayIndex)
 							targetArray(targetArrayIndex) = intNum
 							targetArrayIndex += 1
@@ -51,7 +51,7 @@ Namespace V72toV52.UserAuth
 					Dim sourceItem As DataObjectV72.Device.UserAuth.CUserInfo
 					For Each sourceItem In sourceList
 						Select Case sourceItem.EditFlag
-							Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 								ConvertItem(sourceItem, destList.Item(targetArray(targetCounter)), oAppOption)
 								targetCounter += 1
 						End Select

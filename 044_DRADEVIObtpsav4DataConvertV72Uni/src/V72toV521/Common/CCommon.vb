@@ -19,34 +19,20 @@ Namespace V72toV521.Common
             ' Each flag is mapped by name rather than by numeric value, so the two enums may
             ' number their members differently.
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ConflictDirty
-
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.ConflictDirty
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Dirty
-
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Dirty
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.FWUpdateDirty
-
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.FWUpdateDirty
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.PasswordChangeDirty
-
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.PasswordChangeDirty
-
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
 

@@ -51,7 +51,7 @@ Namespace V72toV521.UserAuth
                         Select Case .Item(intLoopCounter).EditFlag
 
                             Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.New
+                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 ' Grows the index array by one for each marked slot and keeps the
                                 ' earlier entries.
@@ -75,9 +75,9 @@ Namespace V72toV521.UserAuth
 
                                 ' Only these flags take a slot. A source with any other flag is
                                 ' skipped and does not move on to the next slot.
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Finished, _
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.New
+                                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ' Writes into the existing slot object in place, so the return
                                     ' value is not needed. Eligible sources fill the marked slots

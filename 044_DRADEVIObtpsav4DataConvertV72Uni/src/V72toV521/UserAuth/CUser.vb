@@ -66,7 +66,7 @@ Namespace V72toV521.UserAuth
           ' Only destination entries flagged Modify or ModifyZeroClear can receive converted
           ' users. Their positions are kept in list order.
           Select Case CType(.Item(index).EditFlag, CEnumDefine.EEditFlag)
-            Case CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.ModifyZeroClear
+            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
               'Add array
               ReDim Preserve aryTarget(intNewCnt)
               aryTarget(intNewCnt) = index
@@ -80,7 +80,7 @@ Namespace V72toV521.UserAuth
         'Convert data
         For Each objSource As SrcUser.CUserInfo In sourceList
           Select Case CType(objSource.EditFlag, SrcCommon.CEnumDefine.EEditFlag)
-            Case SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.Modify, SrcCommon.CEnumDefine.EEditFlag.Delete
+            Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
               ConvertItem(objSource, .Item(aryTarget(intIndex)), oAppOption)
               intIndex += 1
             Case Else

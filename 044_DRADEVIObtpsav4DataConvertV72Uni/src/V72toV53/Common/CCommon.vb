@@ -14,13 +14,20 @@ Namespace V72toV53.Common
             ' Each case maps to the member of the same name. Any other value matches no case and
             ' returns the default (zero) value of the older enum.
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Copy : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Max : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Max
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Move : Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Move
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -43,8 +43,8 @@ Namespace V72toV53.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.addExist, _
-                            DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.replace
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per match. It stays Nothing when
                                 ' nothing matches, which the editFlagCount check guards against.
                                 ReDim Preserve editList(editFlagCount)
@@ -59,9 +59,9 @@ Namespace V72toV53.UserAuth
                     If editFlagCount > 0 Then
                         For Each info As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
                             Select Case info.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.none, _
-                                DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.create, _
-                                DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each source entry flagged none, create or delete overwrites
                                     ' the next collected target, in order. Entries with any other
                                     ' flag are skipped and use no target. More matching source

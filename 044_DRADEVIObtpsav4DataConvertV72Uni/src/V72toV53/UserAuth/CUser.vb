@@ -46,8 +46,8 @@ Namespace V72toV53.UserAuth
                         ' Only entries flagged DELETE or OVER_WRITE count as slots. Their indexes
                         ' are kept in ascending order.
                         Select Case .Item(idx).EditFlag
-                            Case V53Data.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                 V53Data.Device.Common.CEnumDefine.EEditFlag.OVER_WRITE
+                            Case V53Data.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 V53Data.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve aryintTarget(iCountTarget)
                                 aryintTarget(iCountTarget) = idx
                                 iCountTarget += 1
@@ -63,9 +63,9 @@ Namespace V72toV53.UserAuth
                         ' entries with other flags use no slot.
                         For Each sourceItem As V72Data.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case V72Data.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                     V72Data.Device.Common.CEnumDefine.EEditFlag.OVER_WRITE, _
-                                     V72Data.Device.Common.CEnumDefine.EEditFlag.CHANGE_READ_AUTH
+                                Case V72Data.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     V72Data.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     V72Data.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, .Item(aryintTarget(iCountResult)), oAppOption)
                                     iCountResult += 1
                             End Select

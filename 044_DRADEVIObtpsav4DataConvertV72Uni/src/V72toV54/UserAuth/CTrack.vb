@@ -32,8 +32,8 @@ Public Class CTrack
                     ' Only entries flagged ByDevice or Overwrite are reused, and their positions
                     ' are kept in order. For example, flags [None, ByDevice, Overwrite] scanned
                     ' from index 0 give arrIndex = {1, 2}.
-                    If .Item(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ByDevice OrElse _
-                    .Item(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Overwrite Then
+                    If .Item(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                    .Item(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ReDim Preserve arrIndex(intArrIndex)
                         arrIndex(intArrIndex) = i
                         intArrIndex += 1
@@ -44,9 +44,9 @@ Public Class CTrack
                         ' Source entries with any other edit flag are skipped and take no slot. So
                         ' the n-th matching source entry is written into the n-th collected slot.
                         Select Case oSourceInfo.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ByPC, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Overwrite
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is filled in place, so the
                                 ' return value is not needed.
                                 ConvertItem(oSourceInfo, .Item(arrIndex(intIndex)), oAppOption, IsMonochrome)

@@ -49,8 +49,8 @@ Namespace V72toV54.UserAuth
                     ' reusable slots, and their indexes are kept in ascending order.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update _
-                                    , DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one per match. ReDim Preserve keeps the
                                 ' indexes already stored.
                                 ReDim Preserve indexList(indexCount)
@@ -64,9 +64,9 @@ Namespace V72toV54.UserAuth
                         ' source records. Records with any other flag are skipped and use no slot.
                         For Each oUserInfo As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
                             Select Case oUserInfo.EditFlag
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None _
-                                        , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Create _
-                                        , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                        , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                        , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem writes into the existing destination object, so
                                     ' the collection keeps the same instance at that index.
                                     CUser.ConvertItem(oUserInfo, .Item(indexList(position)), oAppOption)

@@ -8,20 +8,20 @@ Namespace V72toV55.Common
             Dim displayEditFlag As v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ADD
-                    displayEditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NONE
-                    displayEditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.REMOVE
-                    displayEditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.REMOVE
-                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    displayEditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.KEEP
-                    displayEditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.KEEP
-                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ADD_FAIL
-                    displayEditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD_FAIL
-                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UPDATE_FAIL
-                    displayEditFlag = v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPDATE_FAIL
+                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return displayEditFlag

@@ -39,15 +39,15 @@ Namespace V72toV55.UserAuth
                     'index項目の確認
                     For i = intStartIndex To .Count - 1
                         Select Case (.Item(i).EditFlag)
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Read
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' Only Update and Delete items become write targets. Read and Create
                             ' items are left untouched.
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '更新データの時
                                 ReDim Preserve itemList(itemMax)
                                 itemList(itemMax) = i
                                 itemMax += 1
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Create
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                         End Select
                     Next
                     If itemMax > 0 Then
@@ -57,7 +57,7 @@ Namespace V72toV55.UserAuth
                                 ' or Delete overwrites the n-th collected slot. Both lists must be
                                 ' in the same order, and there must be no more such source items
                                 ' than itemMax. Create sources are skipped.
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Read, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     Call CTrack.ConvertItem(val, destList(itemList(ctr)), oAppOption, IsMonochrome)
                                     ctr += 1
                                 Case Else

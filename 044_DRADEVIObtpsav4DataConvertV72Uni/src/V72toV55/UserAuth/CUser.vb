@@ -55,7 +55,7 @@ Namespace V72toV55.UserAuth
             ' Free slots are those flagged None or NotUse, collected in ascending index order from
             ' intStartIndex.
             Select Case .Item(i).EditFlag
-              Case EEditFlag.None, EEditFlag.NotUse
+              Case EEditFlag.Registered, EEditFlag.Registered
                 ReDim Preserve intTargets(intTargetsCnt)
                 intTargets(intTargetsCnt) = i
                 intTargetsCnt += 1
@@ -71,7 +71,7 @@ Namespace V72toV55.UserAuth
               ' at least as many free slots as such sources, or intTargets(intCnt) runs past its
               ' end and throws.
               Select Case oSource.EditFlag
-                  Case MapsEnum.EEditFlag.Add, MapsEnum.EEditFlag.Update, MapsEnum.EEditFlag.Delete
+                  Case MapsEnum.EEditFlag.Appended, MapsEnum.EEditFlag.Modified, MapsEnum.EEditFlag.Deleted
                     ' Example: Count 6, start 2, slots 2 to 5 flagged Update, None, NotUse, None
                     ' give targets {3, 4, 5}. Two Add sources land in slots 3 and 4, and 2 is
                     ' returned.

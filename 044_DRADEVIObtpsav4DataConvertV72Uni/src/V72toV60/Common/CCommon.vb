@@ -12,20 +12,20 @@ Namespace V72toV60.Common
             ' A one-to-one mapping by member name. A value not listed falls out of the Select, and
             ' the function returns the enum's default (zero).
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Non
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Non
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Del
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeviceOverwrite
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.DeviceOverwrite
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ServerOverwrite
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.ServerOverwrite
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete_Ex
-                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete_Ex
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -44,7 +44,7 @@ Namespace V72toV60.UserAuth
                 If (intStartIndex < .Count - 1) Then
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
-                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.All
+                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' destIndexArray grows by one for each matching slot and holds, in
                                 ' order, the destination indexes that may be overwritten. For
                                 ' example, flags Add, None, All from intStartIndex 0 give 0 and 2.
@@ -57,7 +57,7 @@ Namespace V72toV60.UserAuth
                     If countTrackID > 0 Then
                         For Each itemX As CTrackInfo In sourceList
                             Select Case itemX.EditFlag
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.All, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The n-th source item flagged Add, All or Update is written
                                     ' into the n-th destination slot flagged Add or All. Both
                                     ' lists must hold these items in the same order.

@@ -54,7 +54,7 @@ Namespace V72toV60.UserAuth
                 ' overwritten.
                 For i = intStartIndex To dest.Count - 1
                     Select Case dest(i).EditFlag
-                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve aryChangeIndexList(intChangeIndexCnt)
                             aryChangeIndexList(intChangeIndexCnt) = i
                             intChangeIndexCnt += 1
@@ -67,9 +67,9 @@ Namespace V72toV60.UserAuth
                     ' sources. Sources with any other flag take no slot.
                     For Each source In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoChange
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Converts into the existing dest entry, so that entry's object is
                                 ' kept and filled in place.
                                 CUser.ConvertItem(source, dest(aryChangeIndexList(intAddDataCnt)), oAppOption)

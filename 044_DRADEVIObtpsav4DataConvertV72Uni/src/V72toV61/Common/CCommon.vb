@@ -9,20 +9,20 @@ Namespace V72toV61.Common
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag) As DataObjectV61.Device.Common.CEnumDefine.EEditFlag
       Dim objEditFlag61 As DataObjectV61.Device.Common.CEnumDefine.EEditFlag
       Select Case objEditFlag
-        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.USEONLY_BY_APPMANAGER
-          objEditFlag61 = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.USEONLY_BY_APPMANAGER
-        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NONE
-          objEditFlag61 = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NONE
-        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NOT_DEL_VISIBLE_DIFF_SETTING_ENABLED
-          objEditFlag61 = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NOT_DEL_VISIBLE_DIFF_SETTING_ENABLED
-        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NOT_DEL_VISIBLE_DIFF_SETTING_UNABLE
-          objEditFlag61 = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NOT_DEL_VISIBLE_DIFF_SETTING_UNABLE
-        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT_DEL_VISIBLE_DIFF_SETTING_ENABLED
-          objEditFlag61 = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT_DEL_VISIBLE_DIFF_SETTING_ENABLED
-        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT_DEL_VISIBLE_DIFF_SETTING_UNABLE
-          objEditFlag61 = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT_DEL_VISIBLE_DIFF_SETTING_UNABLE
-        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT_VISIBLE_DIFF_SETTING_UNABLE
-          objEditFlag61 = DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT_VISIBLE_DIFF_SETTING_UNABLE
+          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+              Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+              Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+              Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+              Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+              Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+              Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+          Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+              Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
       Return objEditFlag61
     End Function

@@ -39,7 +39,7 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Additional, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per matching slot, so the indices stay in
                             ' ascending destination order.
                             ReDim Preserve aryIndex(intIndex)
@@ -52,9 +52,9 @@ Public Class CTrack
                     For Each item As DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
 
                         Select Case item.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Auto, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Additional, _
-                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The n-th qualifying source item always lands in the n-th
                                 ' collected slot. If there are more qualifying source items than
                                 ' slots, this lookup throws.

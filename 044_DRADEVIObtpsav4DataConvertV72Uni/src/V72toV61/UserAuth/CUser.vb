@@ -54,8 +54,8 @@ Namespace V72toV61.UserAuth
                     ' Only dest entries flagged Chg or TempTargeted_Chg from intStartIndex onward
                     ' can receive converted data. Other entries are never written.
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Chg, _
-                                    DataObjectV61.Device.Common.CEnumDefine.EEditFlag.TempTargeted_Chg
+                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one slot for each match. For example, matches at
                             ' indexes 3 and 5 give UpdateList = {3, 5} and num = 2.
                             ReDim Preserve UpdateList(num)
@@ -68,9 +68,9 @@ Namespace V72toV61.UserAuth
                 If num > 0 Then
                     For Each tempV72 In sourceList
                         Select Case tempV72.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Chg, _
-                                        DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Keep
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '
                                 CUser.ConvertItem(tempV72, destList.Item(UpdateList(j)), oAppOption)
                                 j += 1

@@ -28,20 +28,20 @@ Namespace V72toV611.Common
             Dim objResultVal As DataObjectV611.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.All
-                    objResultVal = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.All
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                    objResultVal = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Enable
-                    objResultVal = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Enable
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                    objResultVal = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                    objResultVal = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objResultVal = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditOnly
-                    objResultVal = DataObjectV611.Device.Common.CEnumDefine.EEditFlag.EditOnly
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV611.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objResultVal

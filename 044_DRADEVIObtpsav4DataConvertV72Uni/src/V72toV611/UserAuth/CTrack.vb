@@ -97,8 +97,8 @@ Namespace V72toV611.UserAuth
                     ' first.
                     For nPos = intStartIndex To (.Count - 1)
                         Select Case .Item(nPos).EditFlag
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eNew _
-                            , DataObjectV611.Device.Common.CEnumDefine.EEditFlag.eDNewU
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one element per free slot found. It stays
                                 ' Nothing when no slot is free, and the guard below stops it from
                                 ' being read then.
@@ -116,9 +116,9 @@ Namespace V72toV611.UserAuth
                         ' other flag is skipped and does not use up a slot.
                         For Each targetItem In sourceList
                             Select Case targetItem.EditFlag
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eNone _
-                                   , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eOld _
-                                   , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eDeleted
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                   , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                   , DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '-----------------------------------------------
                                     ' Convert each element
                                     '-----------------------------------------------

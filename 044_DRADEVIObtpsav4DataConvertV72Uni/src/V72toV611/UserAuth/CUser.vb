@@ -54,8 +54,8 @@ Public Class CUser
                     ' Only slots flagged NoCheck or Delete are collected as reusable, in ascending
                     ' index order.
                     Select Case .Item(intItemOfIndex1).EditFlag
-                        Case DataMDD711.Device.Common.CEnumDefine.EEditFlag.NoCheck, _
-                            DataMDD711.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataMDD711.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataMDD711.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ReDim Preserve destIndex(intIndex1)
                             destIndex(intIndex1) = intItemOfIndex1
@@ -68,9 +68,9 @@ Public Class CUser
                     'Update original item
                     For Each sourceItem As DataMDD72.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataMDD72.Device.Common.CEnumDefine.EEditFlag.NoCheck, _
-                                 DataMDD72.Device.Common.CEnumDefine.EEditFlag.AllChange, _
-                                 DataMDD72.Device.Common.CEnumDefine.EEditFlag.Reservation
+                            Case DataMDD72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataMDD72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataMDD72.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The qualifying source items fill the collected slots in order.
                                 ' For example, if slots 3 and 5 were collected and two source
                                 ' items qualify, the first overwrites slot 3 and the second slot

@@ -26,20 +26,20 @@ Namespace V72toV612.Common
 
             ' Members are matched by name, so the two enums may number their members differently.
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                    objNewFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objNewFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
-                    objNewFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpdateForPatch
-                    objNewFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UpdateForPatch
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpdateFileSend
-                    objNewFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UpdateFileSend
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpdateUserAuth
-                    objNewFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UpdateUserAuth
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpdateTrackAuth
-                    objNewFlag = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UpdateTrackAuth
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objNewFlag

@@ -65,7 +65,7 @@ Namespace V72toV612.UserAuth
                         ' Only destination entries flagged Add or Modified are used as targets,
                         ' and their indexes are kept in list order.
                         Select Case .Item(cnt).EditFlag
-                            Case v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one per match and keeps the earlier indexes.
                                 ReDim Preserve indexDestList(i)
                                 indexDestList(i) = cnt
@@ -81,7 +81,7 @@ Namespace V72toV612.UserAuth
                         For Each item In sourceList
 
                             Select Case item.EditFlag
-                                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Original, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
+                                Case v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                       v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'コピー先データのインデックス番号を取り出し、データをコピーする
                                     ConvertItem(item, .Item(indexDestList(idx)), oAppOption, IsMonochrome)

@@ -37,8 +37,8 @@ Namespace V72toV612.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intPos = intStartIndex To .Count - 1
                         Select Case .Item(intPos).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per match, so it holds the matching
                                 ' positions in ascending order.
                                 ReDim Preserve intIndex(intIndexCounter)
@@ -53,9 +53,9 @@ Namespace V72toV612.UserAuth
                         ' throws.
                         For Each oUser In sourceList
                             Select Case oUser.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Original, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddByDevice
+                                Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The destination entry is updated in place, so the return
                                     ' value of ConvertItem is not needed here.
                                     ConvertItem(oUser, destList.Item(intIndex(intConutCounter)), oAppOption)

@@ -11,20 +11,20 @@ Namespace V72toV613.Common
             Dim objRetEditFlag As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                    objRetEditFlag = EEditFlag.Edit
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add
-                    objRetEditFlag = EEditFlag.Add
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objRetEditFlag = EEditFlag.Delete
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Sort
-                    objRetEditFlag = EEditFlag.Sort
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Clear
-                    objRetEditFlag = EEditFlag.Clear
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Del_Root
-                    objRetEditFlag = EEditFlag.Del_Root
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add_Root
-                    objRetEditFlag = EEditFlag.Add_Root
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
 
             Return objRetEditFlag

@@ -57,8 +57,8 @@ Namespace V72toV613.UserAuth
           For i As Integer = intStartIndex To .Count - 1
             'UpdateByAdd,DeleteByUpdateの場合は無条件でEditItemIndexに追加
             Select Case .Item(i).EditFlag
-              Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.UpdateByAdd, _
-                   DataObjectV613.Device.Common.CEnumDefine.EEditFlag.DeleteByUpdate
+              Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                   DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
                 ' ReDim Preserve grows the array by one and keeps earlier entries, so the indexes
                 ' stay in ascending order.
                 ReDim Preserve DestEditItemIndex(EditItemCount)
@@ -78,9 +78,9 @@ Namespace V72toV613.UserAuth
                 ' next collected destination index in order. For example, if the edited entries
                 ' sit at indexes 3 and 7, the first matching source item updates entry 3 and the
                 ' second updates entry 7.
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None,
-                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NewAdd,
-                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered,
+                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended,
+                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                   ' dest is an existing entry, so its fields are set in place and the return value
                   ' is not needed.

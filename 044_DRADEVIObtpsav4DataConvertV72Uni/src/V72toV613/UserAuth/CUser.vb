@@ -53,7 +53,7 @@ Namespace V72toV613.UserAuth
                     ' entries flagged Update or Set as slots to overwrite in place.
                     For destIndex = intStartIndex To .Count - 1 '次の位置から最後まで
                         Select Case .Item(destIndex).EditFlag
-                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Set
+                            Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one per match. Example: with start 2 and
                                 ' flags Update, None, Set, Update at 2 to 5, the slots are 2, 4
                                 ' and 5.
@@ -68,7 +68,7 @@ Namespace V72toV613.UserAuth
                         ' and other flags are skipped.
                         For Each item As cUserV61.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case cCommonV61.CEnumDefine.EEditFlag.None, cCommonV61.CEnumDefine.EEditFlag.Insert, cCommonV61.CEnumDefine.EEditFlag.Reset
+                                Case cCommonV61.CEnumDefine.EEditFlag.Registered, cCommonV61.CEnumDefine.EEditFlag.Appended, cCommonV61.CEnumDefine.EEditFlag.Registered
                                     'アイテム変換
                                     ConvertItem(item, .Item(wUpdateArray(wSourceIndex)), oAppOption)
                                     wSourceIndex += 1

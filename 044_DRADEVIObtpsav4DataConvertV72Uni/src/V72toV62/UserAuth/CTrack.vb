@@ -72,7 +72,7 @@ Public Class CTrack
             ' and entries 2 and 4 carry those flags, so EditIndex becomes {2, 4}.
             For index As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(index).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' The array grows by one slot per match, so EditIndex(n) is the n-th
                         ' matching position.
                         ReDim Preserve EditIndex(EditIndexCount)
@@ -88,7 +88,7 @@ Public Class CTrack
                         ' collected position. Entries with any other flag are skipped and use no
                         ' position. In the example, the first two such entries overwrite
                         ' destList(2) and destList(4), and the method returns 2.
-                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, CType(3, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag), DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, CType(3, DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag), DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' There must be no more qualifying source entries than collected
                             ' positions, or EditIndex(SourceIndex) is out of range and throws. The
                             ' return value is discarded, and the merge relies on ConvertItem

@@ -61,7 +61,7 @@ Namespace V72toV62.UserAuth
                     For i = intStartIndex To .Count - 1
                         Dim enumEditFLagBuff As V62.Device.Common.CEnumDefine.EEditFlag
                         enumEditFLagBuff = .Item(i).EditFlag
-                        If enumEditFLagBuff = V62.Device.Common.CEnumDefine.EEditFlag.Modify OrElse enumEditFLagBuff = V62.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                        If enumEditFLagBuff = V62.Device.Common.CEnumDefine.EEditFlag.Modified OrElse enumEditFLagBuff = V62.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             ' ReDim Preserve grows the index array by one per match and keeps the
                             ' earlier indices. The array stays Nothing when nothing matches.
                             ReDim Preserve aryUpdateIndex(intArrayIndexForUpdate)
@@ -78,9 +78,9 @@ Namespace V72toV62.UserAuth
                             ' Source entries with any other flag, such as Delete, are skipped and
                             ' do not use up a destination slot.
                             Select Case objSourceObj.EditFlag
-                                Case V72.Device.Common.CEnumDefine.EEditFlag.Create, _
-                                     V72.Device.Common.CEnumDefine.EEditFlag.UnChange, _
-                                     V72.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case V72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairing is by position only: the nth source entry flagged
                                     ' Create, UnChange or Modify overwrites the nth destination
                                     ' entry flagged Modify or Delete. If there are more such

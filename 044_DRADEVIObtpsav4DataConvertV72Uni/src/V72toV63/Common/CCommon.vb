@@ -9,20 +9,20 @@ Public Class CCommon
     As DataObjectV63.Device.Common.CEnumDefine.EEditFlag
         Dim E_EditFlag As DataObjectV63.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Create
-                E_EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Create
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-                E_EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-                E_EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                E_EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                E_EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Overwrite
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Replace
-                E_EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Replace
-            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Unchanged
-                E_EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Unchanged
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return E_EditFlag
     End Function

@@ -71,7 +71,7 @@ Namespace V72toV63.UserAuth
                 ' Count 6, intStartIndex 1 and those flags at 2 and 4, intArray becomes {2, 4}.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.Update, DestCommon.CEnumDefine.EEditFlag.Add
+                        Case DestCommon.CEnumDefine.EEditFlag.Modified, DestCommon.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intArray(intPutCount)
                             intArray(intPutCount) = i
                             intPutCount = intPutCount + 1
@@ -90,7 +90,7 @@ Namespace V72toV63.UserAuth
                 ' slots have already been overwritten.
                 For Each element In sourceList
                     Select Case element.EditFlag
-                        Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.Update, SrcCommon.CEnumDefine.EEditFlag.Add
+                        Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Appended
                             ConvertItem(element, .Item(intArray(intIndex)), oAppOption, IsMonochrome)
                             intIndex = intIndex + 1
                     End Select

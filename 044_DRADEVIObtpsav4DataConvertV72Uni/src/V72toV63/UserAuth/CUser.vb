@@ -44,7 +44,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For idx As Integer = intStartIndex To .Count - 1
                     Select Case .Item(idx).EditFlag
-                        Case EEditFlag.Modified, EEditFlag.Delete
+                        Case EEditFlag.Modified, EEditFlag.Deleted
                             ' Slot indices are stored in ascending list order, which sets the
                             ' order in which source entries are written back.
                             ReDim Preserve intCopyIndex(intCCount)
@@ -60,8 +60,8 @@ Public Class CUser
                     ' intCopyIndex(intCount) indexes past the array and throws.
                     For Each itm As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
                         Select Case itm.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, _
-                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(itm, destList(intCopyIndex(intCount)), oAppOption)
                                 intCount += 1
                             Case Else

@@ -19,28 +19,20 @@ Public Class CCommon
     ' Each V72 flag maps to the V64 flag of the same name. Any other value falls through and
     ' returns the V64 enum's zero value.
     Select Case objEditFlag
-      Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.ADD
-        editflag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.ADD
-
-      Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.All
-        editflag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.All
-
-      Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Delete
-        editflag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
-
-      Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.DeleteAndAdd
-        editflag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DeleteAndAdd
-
-      Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Edit
-        editflag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit
-
-      Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-        editflag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-
-      Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Replace
-        editflag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Replace
-
-
+        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+            Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+            Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+            Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+            Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
     End Select
     Return editflag
   End Function

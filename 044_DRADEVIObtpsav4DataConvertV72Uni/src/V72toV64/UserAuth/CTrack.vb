@@ -38,7 +38,7 @@ Public Class CTrack
                 ' NEED_DELETE. These are the slots that source edits may overwrite.
                 For inti As Integer = intStartIndex To .Count - 1
                     Select Case .Item(inti).EditFlag
-                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DISP_EDIT, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NEED_DELETE
+                        Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intEditPoint(intEditPointCount)
                             intEditPoint(intEditPointCount) = inti
                             intEditPointCount += 1
@@ -53,9 +53,9 @@ Public Class CTrack
                     ' returned.
                     For Each itemSource As DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
                         Select Case itemSource.EditFlag
-                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.CIO, _
-                                    DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                                    DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NEED_ADD
+                            Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Passing the existing entry makes ConvertItem write into it
                                 ' instead of creating a new one, so the destination list keeps its
                                 ' length and order.

@@ -38,7 +38,7 @@ Public Class CUser
         If intStartIndex < (destList.Count - 1) Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
-                    Case EEditFlag.New, EEditFlag.Modified
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         ReDim Preserve aryModifiedIndex(intModifiedCount)
                         aryModifiedIndex(intModifiedCount) = i
                         intModifiedCount += 1
@@ -50,7 +50,7 @@ Public Class CUser
                 ' than slots, or aryModifiedIndex(index) goes past the array.
                 For Each source As SrcUserAuth.CUserInfo In sourceList
                     Select Case source.EditFlag
-                        Case SrcEnumDefine.EEditFlag.New, SrcEnumDefine.EEditFlag.Modified,
+                        Case SrcEnumDefine.EEditFlag.Appended, SrcEnumDefine.EEditFlag.Modified,
                         SrcEnumDefine.EEditFlag.Unchanged
                             ' The result is not needed because the existing dest entry is changed
                             ' in place.

@@ -11,20 +11,20 @@ Namespace V72toV65.Common
             Dim NewEditFlag As V65.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case V72.Device.Common.CEnumDefine.EEditFlag.Add
-                    NewEditFlag = V65.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V72.Device.Common.CEnumDefine.EEditFlag.Delete
-                    NewEditFlag = V65.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V72.Device.Common.CEnumDefine.EEditFlag.LockAdd
-                    NewEditFlag = V65.Device.Common.CEnumDefine.EEditFlag.LockAdd
-                Case V72.Device.Common.CEnumDefine.EEditFlag.LockDelete
-                    NewEditFlag = V65.Device.Common.CEnumDefine.EEditFlag.LockDelete
-                Case V72.Device.Common.CEnumDefine.EEditFlag.LockReplace
-                    NewEditFlag = V65.Device.Common.CEnumDefine.EEditFlag.LockReplace
-                Case V72.Device.Common.CEnumDefine.EEditFlag.NoAction
-                    NewEditFlag = V65.Device.Common.CEnumDefine.EEditFlag.NoAction
-                Case V72.Device.Common.CEnumDefine.EEditFlag.Replace
-                    NewEditFlag = V65.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case V72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V65.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V65.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V65.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V65.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return NewEditFlag

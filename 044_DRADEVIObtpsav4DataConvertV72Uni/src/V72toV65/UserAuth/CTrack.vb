@@ -30,7 +30,7 @@ Public Class CTrack
 			For i As Integer = intStartIndex To destList.Count - 1
 				Select Case destList(i).EditFlag
 					Case CType(DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag), _
-																	CType(DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DeletedAfterModified, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag)
+																	CType(DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag)
 						' The index array grows by one for each matching slot, so intCount always
 						' equals its length.
 						ReDim Preserve arrIndex(intCount)
@@ -43,7 +43,7 @@ Public Class CTrack
 				' slots in source order. Items with any other flag are skipped and use no slot.
 				For Each sourceObject As DRADEVIO.bt.psa.v4.DataObjectV72.Device.UserAuth.CTrackInfo In sourceList
 					Select Case sourceObject.EditFlag
-						Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Nothing, _
+						Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
 							DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted, _
 							DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added
 							ConvertItem(sourceObject, destList(arrIndex(iNowCount)), oAppOption, IsMonochrome)

@@ -27,8 +27,8 @@ Namespace V72toV65.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Inserted, _
-                            DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Updated
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve moveTo(moveToCount)
                             moveTo(moveToCount) = i
                             moveToCount = moveToCount + 1
@@ -42,8 +42,8 @@ Namespace V72toV65.UserAuth
                 ' at least as many flagged source items as slots found, or indexing moveTo throws.
                 For Each item As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
                     Select Case item.EditFlag
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Inserted, _
-                               DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Updated, _
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                               DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ConvertItem(item, destList(moveTo(moveCount)), oAppOption)
                             moveCount = moveCount + 1

@@ -39,7 +39,7 @@ Namespace V72toV66.UserAuth
 						' indexes are collected in ascending order, so sources fill them front to
 						' back.
 						Select Case .Item(i).EditFlag
-							Case TmpFileTool.Device.Common.CEnumDefine.EEditFlag.insert, TmpFileTool.Device.Common.CEnumDefine.EEditFlag.update
+							Case TmpFileTool.Device.Common.CEnumDefine.EEditFlag.Appended, TmpFileTool.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The array grows by one for each matching slot. For example,
 								' matches at 3 and 5 give intAddObj = {3, 5}.
 								ReDim Preserve intAddObj(intAddObjCount)
@@ -53,9 +53,9 @@ Namespace V72toV66.UserAuth
 						For Each TrackInfo In sourceList
 							' Source items with any other edit flag are skipped and use up no
 							' slot.
-							If TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.none Or _
-								 TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.insert Or _
-								 TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.update Then
+							If TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.Registered Or _
+								 TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.Appended Or _
+								 TrackInfo.EditFlag = KoFileTool.Device.Common.CEnumDefine.EEditFlag.Modified Then
 								' intCount also indexes intAddObj, so the number of qualifying
 								' sources must not exceed the collected slots, or this index goes
 								' past the array.

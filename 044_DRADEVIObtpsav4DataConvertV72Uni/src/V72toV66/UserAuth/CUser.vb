@@ -40,7 +40,7 @@ Public Class CUser
         ' {2, 5}.
         For intCnt = intStartIndex To objDst.Count - 1
             Select Case objDst.Item(intCnt).EditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditFlag_Delete, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditFlag_New
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                     ReDim Preserve aryIndex(intCount)
                     aryIndex(intCount) = intCnt
                     intCount += 1
@@ -50,7 +50,7 @@ Public Class CUser
         If intCount > 0 Then
             For Each oItem As DataObjectV72.Device.UserAuth.CUserInfo In sourceList
                 Select Case oItem.EditFlag
-                    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditFlag_Normal, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditFlag_Modify, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditFlag_New
+                    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' Each source user flagged Normal, Modify or New fills the next collected
                         ' slot in place. Users with other flags are skipped and take no slot.
                         Call ConvertItem(oItem, objDst.Item(aryIndex(intCount2)), oAppOption)

@@ -12,20 +12,20 @@ Namespace V72toV66s.Common
             ' V66s enum.
             Dim retFlag As DataObjectV66s.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                    retFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    retFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditOK
-                    retFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.EditOK
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditNG
-                    retFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.EditNG
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditNG_DeviceNG
-                    retFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.EditNG_DeviceNG
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditNG_ModelNG
-                    retFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.EditNG_ModelNG
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.EditNG_Parameter
-                    retFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.EditNG_Parameter
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return retFlag

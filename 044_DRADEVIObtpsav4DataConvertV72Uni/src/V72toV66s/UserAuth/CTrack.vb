@@ -60,8 +60,8 @@ Namespace V72toV66s.UserAuth
                 For intLoop = intStartIndex To (.Count - 1)
                     '1st Editflagが更新or追加なら移行対象にする
                     Select Case .Item(intLoop).EditFlag
-                        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Def_EditFlag_Update, _
-                             DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Def_EditFlag_Add
+                        Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended
 
                             ReDim Preserve intAryIndex(intIndex)
                             intAryIndex(intIndex) = intLoop
@@ -82,9 +82,9 @@ Namespace V72toV66s.UserAuth
                         ' 5], the first such source item overwrites dest(2) and the second
                         ' overwrites dest(5). Source items with any other flag are skipped and use
                         ' up no slot.
-                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Def_EditFlag_Update, _
-                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Def_EditFlag_Add, _
-                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Def_EditFlag_NoUpdate
+                        Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' ConvertItem fills the existing dest object in place, so the matching
                             ' entry in destList is updated without being replaced.
                             ConvertItem(item, _

@@ -56,8 +56,8 @@ Namespace V72toV66s.UserAuth
                     ' the entries that receive converted data in place.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.AddData, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one slot per match, starting from the
                                 ' empty array declared above.
                                 ReDim Preserve arrList(i)
@@ -76,9 +76,9 @@ Namespace V72toV66s.UserAuth
                             ' the first qualifying source item goes to index 2 and the second to
                             ' index 4.
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddData, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '-- データコピー
                                     ConvertItem(item, .Item(arrList(j)), oAppOption)
                                     ' j counts the copied items and is the return value.

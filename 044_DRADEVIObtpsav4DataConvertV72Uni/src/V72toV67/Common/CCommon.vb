@@ -13,20 +13,20 @@ Public Class CCommon
         ' Any value not listed leaves result at the enum's zero value, because result is never
         ' initialised.
         Select Case objEditFlag
-            Case V72.Device.Common.CEnumDefine.EEditFlag.Normal
-                result = V67.Device.Common.CEnumDefine.EEditFlag.Normal
-            Case V72.Device.Common.CEnumDefine.EEditFlag.None
-                result = V67.Device.Common.CEnumDefine.EEditFlag.None
-            Case V72.Device.Common.CEnumDefine.EEditFlag.Clear
-                result = V67.Device.Common.CEnumDefine.EEditFlag.Clear
-            Case V72.Device.Common.CEnumDefine.EEditFlag.UIDChange
-                result = V67.Device.Common.CEnumDefine.EEditFlag.UIDChange
-            Case V72.Device.Common.CEnumDefine.EEditFlag.GroupChange
-                result = V67.Device.Common.CEnumDefine.EEditFlag.GroupChange
-            Case V72.Device.Common.CEnumDefine.EEditFlag.UIDAndGroupChange
-                result = V67.Device.Common.CEnumDefine.EEditFlag.UIDAndGroupChange
-            Case V72.Device.Common.CEnumDefine.EEditFlag.TargetNone
-                result = V67.Device.Common.CEnumDefine.EEditFlag.TargetNone
+            Case V72.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V67.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V72.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V67.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V72.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V67.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V72.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V67.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V72.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V67.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return result

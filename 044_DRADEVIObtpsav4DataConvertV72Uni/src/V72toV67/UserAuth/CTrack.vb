@@ -39,7 +39,7 @@ Namespace V72toV67.UserAuth
                     ' overwrite, kept in list order.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case EEditFlag.Add, EEditFlag.Replace
+                            Case EEditFlag.Appended, EEditFlag.Modified
                                 ReDim Preserve aryTargetIndex(intListCount)
                                 aryTargetIndex(intListCount) = intIndex
                                 intListCount = intListCount + 1
@@ -56,7 +56,7 @@ Namespace V72toV67.UserAuth
                             Select Case sourceItem.EditFlag
                                 ' Source records flagged Add or Replace take no slot and do not
                                 ' move intListIndex forward.
-                                Case EEditFlag.None, EEditFlag.Update, EEditFlag.Delete
+                                Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Deleted
                                     ' The record at the slot is updated in place. The return value
                                     ' is not needed because the same object is changed.
                                     ConvertItem(sourceItem, destList.Item(aryTargetIndex(intListIndex)), oAppOption, IsMonochrome)

@@ -49,7 +49,7 @@ Namespace V72toV67.UserAuth
                 ' aryArgs becomes {1, 3, 4}.
                 For intDestIndex As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intDestIndex).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.Modify, DestCommon.CEnumDefine.EEditFlag.Overwrite
+                        Case DestCommon.CEnumDefine.EEditFlag.Modified, DestCommon.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element for each matching slot.
                             ReDim Preserve aryArgs(intArgCount)
                             aryArgs(intArgCount) = intDestIndex
@@ -63,7 +63,7 @@ Namespace V72toV67.UserAuth
                     ' other flags are skipped and take no slot.
                     For Each oSource As SrcUserAuth.CUserInfo In sourceList
                         Select Case oSource.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.NoChange, SrcCommon.CEnumDefine.EEditFlag.Overwrite, SrcCommon.CEnumDefine.EEditFlag.UnRegistered
+                            Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.NotRegistered
                                 ' Converts into the existing dest object, so the return value is
                                 ' not needed here.
                                 ConvertItem(oSource, destList(aryArgs(intCount)), oAppOption)

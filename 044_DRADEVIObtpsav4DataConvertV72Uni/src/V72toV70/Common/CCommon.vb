@@ -11,20 +11,20 @@ Namespace V72toV70.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV72.Device.Common.CEnumDefine.EEditFlag) As DataObjectV70.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added
-					Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Added
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
-					Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Merged
-					Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Merged
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-					Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.None
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Renamed
-					Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Renamed
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpdatedNumber
-					Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UpdatedNumber
-				Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.UpdatedSetting
-					Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UpdatedSetting
+			    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 #End Region

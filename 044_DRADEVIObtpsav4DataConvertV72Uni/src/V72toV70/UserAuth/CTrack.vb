@@ -46,7 +46,7 @@ Namespace V72toV70.UserAuth
                 If (intStartIndex < .Count() - 1) Then
                     For i = intStartIndex To .Count() - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.eFlgChange
+                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Collects the positions of entries that may be overwritten, in
                                 ' list order. For example, flags None, Add, None, FlgChange from
                                 ' index 0 give slots 1 and 3.
@@ -62,7 +62,7 @@ Namespace V72toV70.UserAuth
                         ' indexing past the array throws.
                         For Each sourceData In sourceList
                             Select Case sourceData.EditFlag
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eNone, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.eFlgChange
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed, because the existing
                                     ' destination object is changed in place.
                                     CTrack.ConvertItem(sourceData, .Item(destListEditIndex(intIndex)), oAppOption, IsMonochrome)

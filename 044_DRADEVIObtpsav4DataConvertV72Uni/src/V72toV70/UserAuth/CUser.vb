@@ -76,7 +76,7 @@ Namespace V72toV70.UserAuth
                     ' written into.
                     For iID = intStartIndex To .Count - 1 Step 1
                         Select Case CType(.Item(iID).EditFlag, EEditFlag)
-                            Case EEditFlag.Update, EEditFlag.AddUpdate
+                            Case EEditFlag.Modified, EEditFlag.Appended
                                 ' The array grows by one slot per match, so after the loop copyArr
                                 ' holds exactly iEditFlag indices.
                                 ReDim Preserve copyArr(iEditFlag)
@@ -96,9 +96,9 @@ Namespace V72toV70.UserAuth
                             ' and AddUpdate mark a destination slot. The number of flagged source
                             ' items must not exceed the number of collected slots.
                             Select Case CType(item.EditFlag, DataObjectV72.Device.Common.CEnumDefine.EEditFlag)
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddUpdate
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ConvertItem(item, .Item(copyArr(alertReset)), oAppOption)
                                     alertReset = alertReset + 1
                             End Select

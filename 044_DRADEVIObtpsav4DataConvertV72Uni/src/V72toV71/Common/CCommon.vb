@@ -12,20 +12,20 @@ Namespace V72toV71.Common
 
             Dim iEditFlag As DataObjectV71.Device.Common.CEnumDefine.EEditFlag = Nothing
             Select Case objEditFlag
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Added
-                    iEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.None
-                    iEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Updated
-                    iEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Updated
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    iEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddedFromOther
-                    iEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddedFromOther
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddedFromOtherDeleted
-                    iEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddedFromOtherDeleted
-                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.AddedFromOtherUpdated
-                    iEditFlag = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.AddedFromOtherUpdated
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return iEditFlag
         End Function

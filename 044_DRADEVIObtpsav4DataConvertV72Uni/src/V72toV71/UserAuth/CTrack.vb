@@ -61,8 +61,8 @@ Namespace V72toV71.UserAuth
                         ''Update destList
                         For Each itemSource As CTrackInfo In sourceList
                             Select Case itemSource.EditFlag
-                                Case EEditFlag.All,
-                                     EEditFlag.Created,
+                                Case EEditFlag.Registered,
+                                     EEditFlag.Appended,
                                      EEditFlag.Changed
                                     ConvertItem(itemSource, .Item(arrIndex(i)), oAppOption, IsMonochrome)
                                     i += 1

@@ -55,7 +55,7 @@ Namespace V72toV71.UserAuth
                         ' Only Append and Update slots receive converted data. All other slots
                         ' from intStartIndex on are left untouched.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Append, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '追加・更新用のデータが配列に何件あるかカウントし保持
                                 ReDim Preserve changeListIndex(changeCount)
                                 ' Slot positions are kept in ascending order, which sets the order
@@ -73,7 +73,7 @@ Namespace V72toV71.UserAuth
                                 ' written into the n-th collected slot: with slots 3 and 7
                                 ' collected and source entries A then B, A goes into slot 3 and B
                                 ' into slot 7.
-                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Append, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.NoAction, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV72.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '追加・更新用のデータを上記で検索した配列に返す
                                     ConvertItem(source, .Item(changeListIndex(moveCount)), oAppOption)
 

@@ -1,0 +1,37 @@
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
+Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V72 = DRADEVIO.bt.psa.v4.DataObjectV72.Device
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v4.DataConvertV72.UnityToUnity
+
+''' <summary>Part 044: V2.0 data up to V7.2, and V7.2 data down the part's own older formats.</summary>
+Public Class V72ConvertTests
+
+    <Fact>
+    Public Sub DeviceDataGoesUpToV72AndDownTheOlderFormats()
+        Dim opt As New CAppOption
+        Dim v72Data As V72.CDeviceData = V20toV72.CConvertDevice.DataDatatoV72(V23ConvertTests.NewV20Data(), opt, False)
+
+        Assert.Equal("Sales", v72Data.Address.AbbrCollection(0).Name)
+        Assert.Equal("bob-pw", v72Data.Authentication.UserCollection(1).AuthUserSetting.Password)
+        Assert.Equal("Accounting", v72Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Assert.Equal("Sales", V72toV71.CConvertDevice.DataDatatoV71(v72Data, opt, False).Address.AbbrCollection(0).Name)
+        Assert.Equal("alice", V72toV613.CConvertDevice.DataDatatoV613(v72Data, opt, False).Authentication.UserCollection(0).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", V72toV55.CConvertDevice.DataDataToV55(v72Data, opt, False).Authentication.TrackCollection(0).TrackSetting.TrackName)
+        Assert.Equal("bob", V72toV42.CConvertDevice.DataDataToV42(v72Data, opt).Authentication.UserCollection(1).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", V72toV34.CConvertDevice.DataDataToV34(v72Data, opt).Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Dim v30Data As V30.CDeviceData = V72toV30.CConvertDevice.DataDataToV30(v72Data, opt)
+        Dim v23Data As V23.CDeviceData = V30toV23.CConvertDevice.DataDataToV23(v30Data)
+        Assert.Equal("alice-pw", v23Data.Authentication.UserCollection(0).AuthUserSetting.Password)
+
+        ' Below V3.1 the part drops e-mail and FTP entries (V72toV31's IsEnableSendMode): fax and box stay.
+        Dim v20Data As V20.CDeviceData = V72toV20.CConvertDevice.DataDataToV20(v72Data, opt)
+        Assert.Equal(2, v20Data.Address.AbbrCollection.Count)
+        Assert.Equal("0123456789", v20Data.Address.AbbrCollection(0).SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+        Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
+    End Sub
+
+End Class
