@@ -78,20 +78,20 @@ Namespace V53toV40.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV40.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NEW_DATA
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NEW_DATA
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ALL
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ALL
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.BC_ADDRESS_ADMIN
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.BC_ADDRESS_ADMIN
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.BC_ADDRESS_ADMIN_MFP_PRIORITY
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.BC_ADDRESS_ADMIN_MFP_PRIORITY
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

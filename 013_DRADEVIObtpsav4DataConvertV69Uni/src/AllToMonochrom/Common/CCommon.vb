@@ -19,20 +19,20 @@ Namespace AllToMonochrom.Common
             ' Each listed flag maps to itself. A value not listed falls out of the Select, and the
             ' function then returns the enum's default (zero) value.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.CF_ADD
-                    Return CEnumDefine.EEditFlag.CF_ADD
-                Case CEnumDefine.EEditFlag.CF_NOT_EXIST_GET
-                    Return CEnumDefine.EEditFlag.CF_NOT_EXIST_GET
-                Case CEnumDefine.EEditFlag.CF_UPDATE
-                    Return CEnumDefine.EEditFlag.CF_UPDATE
-                Case CEnumDefine.EEditFlag.CF_UNKNOWN
-                    Return CEnumDefine.EEditFlag.CF_UNKNOWN
-                Case CEnumDefine.EEditFlag.CF_LATEST
-                    Return CEnumDefine.EEditFlag.CF_LATEST
-                Case CEnumDefine.EEditFlag.CF_DELETE
-                    Return CEnumDefine.EEditFlag.CF_DELETE
-                Case CEnumDefine.EEditFlag.CF_READ_FAILURE
-                    Return CEnumDefine.EEditFlag.CF_READ_FAILURE
+                Case CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -14,20 +14,20 @@ Namespace V23toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.emNone
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.emNone
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.emAdd
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.emAdd
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.emDelete
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.emDelete
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.emSignChange
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.emSignChange
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.emIgnore
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.emIgnore
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.emUserChange
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.emUserChange
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.emUserAdd
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.emUserAdd
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

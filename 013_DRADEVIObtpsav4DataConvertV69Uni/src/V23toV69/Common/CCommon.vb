@@ -15,20 +15,20 @@ Namespace V23toV69.Common
             ' number their members differently. A value not listed here returns the zero value of
             ' the 6.9 enum.
             Select Case objEditFlag
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modify
-                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deny
-                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Deny
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Undone
-                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Undone
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Unchange
-                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Unchange
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Remove
-                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Detail
-                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Detail
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    _EditFlag = dataobjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
             Return _EditFlag
         End Function

@@ -9,20 +9,20 @@ Namespace V30toV23.Common
             ' An unlisted value falls out of the Select, and the function returns zero without
             ' error. Add a Case whenever a flag is added to V30.
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.通常処理
-                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.通常処理
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.実行依頼
-                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.実行依頼
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.キャンセル
-                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.キャンセル
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.操作登録_設定1
-                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.操作登録_設定1
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.操作登録_設定2
-                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.操作登録_設定2
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.操作登録_設定3
-                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.操作登録_設定3
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.操作登録_削除
-                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.操作登録_削除
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -7,20 +7,20 @@ Namespace V30toV50.Common
             Dim objNewEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
             ' A value not listed here leaves the result at the enum's default value of zero.
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UpdatePwd
-                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UpdatePwd
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Copy
-                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.CopyNew
-                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.CopyNew
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objNewEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
             Return objNewEditFlag
         End Function

@@ -396,8 +396,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Overloads Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 

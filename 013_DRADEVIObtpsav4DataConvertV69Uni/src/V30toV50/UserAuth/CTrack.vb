@@ -25,7 +25,7 @@ Namespace V30toV50.UserAuth
 			If intStartIndex < destList.Count - 1 Then
 				For intIndex As Integer = intStartIndex To destList.Count - 1
 					Select Case destList(intIndex).EditFlag
-						Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eDelete, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eEdit
+						Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 							' Grows the list of reusable row indexes by one slot for each match.
 							ReDim Preserve ErrRowIndex(ErrRow)
 							ErrRowIndex(ErrRow) = intIndex
@@ -37,7 +37,7 @@ Namespace V30toV50.UserAuth
 						Select Case source.EditFlag
 							' Source rows flagged as deleted or edited are skipped, so they take
 							' no destination row.
-							Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eAdd, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eNoChange, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eTemp
+							Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
 								ConvertItem(source, destList(ErrRowIndex(intSourceRow)))
 								intSourceRow += 1
 						End Select

@@ -44,7 +44,7 @@ Namespace V30toV50.UserAuth
                         ' Only slots flagged NEW or EDIT count as writable. Their indexes are kept
                         ' in ascending order.
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NEW, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EDIT
+                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intAddIndexList(intAddCount)
                                 intAddIndexList(intAddCount) = i
                                 intAddCount += 1
@@ -57,7 +57,7 @@ Namespace V30toV50.UserAuth
                             ' Source items with any other flag are skipped and do not use up a
                             ' slot.
                             Select Case item.EditFlag
-                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NEW, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EDIT, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '移行先情報の取得・設定
                                     ConvertItem(item, .Item(intAddIndexList(intDestID)), oAppOption)
 

@@ -46,8 +46,8 @@ Public Class CAbbr
         If intStartIndex < destList.Count - 1 Then
             For intCount As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(intCount).EditFlag
-                Case CV53.CEnumDefine.EEditFlag.Add,
-                      CV53.CEnumDefine.EEditFlag.Modify
+                Case CV53.CEnumDefine.EEditFlag.Appended,
+                      CV53.CEnumDefine.EEditFlag.Modified
                     ' The array grows one slot per match and stays Nothing when nothing matches.
                     ' The intTargetCount check below keeps that Nothing array from being indexed.
                     ReDim Preserve intEditIndex(intTargetCount)
@@ -58,9 +58,9 @@ Public Class CAbbr
             If intTargetCount > 0 Then
                 For Each item As AV30.CAbbr In sourceList
                     Select Case item.EditFlag
-                    Case CV30.CEnumDefine.EEditFlag.UseAddress,
-                         CV30.CEnumDefine.EEditFlag.UseGroup,
-                         CV30.CEnumDefine.EEditFlag.Delete
+                    Case CV30.CEnumDefine.EEditFlag.Appended,
+                         CV30.CEnumDefine.EEditFlag.Registered,
+                         CV30.CEnumDefine.EEditFlag.Deleted
                         If IsEnableSendMode(item) Then
                             ' Passing the existing entry makes ConvertItem update it rather than
                             ' create a new one, so properties ConvertItem does not set keep their
@@ -87,15 +87,15 @@ Public Class CAbbr
         ' Case Else returns True, so any send mode not named here is treated as convertible. Only
         ' Group, WebDav and Unknown are excluded.
         Select Case source.WhatIsMySendMode()
-        Case CV30.CEnumDefine.SendModeType.Group,
-             CV30.CEnumDefine.SendModeType.WebDav,
-             CV30.CEnumDefine.SendModeType.Unknown
+        Case CV30.CEnumDefine.SendModeType.NotRegistered,
+             CV30.CEnumDefine.SendModeType.NotRegistered,
+             CV30.CEnumDefine.SendModeType.NotRegistered
             ret = False
         Case CV30.CEnumDefine.SendModeType.Email,
-             CV30.CEnumDefine.SendModeType.ScanToBox,
-             CV30.CEnumDefine.SendModeType.Print,
-             CV30.CEnumDefine.SendModeType.External,
-             CV30.CEnumDefine.SendModeType.CallToMakeFax
+             CV30.CEnumDefine.SendModeType.NotRegistered,
+             CV30.CEnumDefine.SendModeType.NotRegistered,
+             CV30.CEnumDefine.SendModeType.NotRegistered,
+             CV30.CEnumDefine.SendModeType.NotRegistered
             ret = True
         Case Else
             ret = True

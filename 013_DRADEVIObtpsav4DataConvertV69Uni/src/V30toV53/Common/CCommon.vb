@@ -14,20 +14,20 @@ Namespace V30toV53.Common
             ' Each V30 flag maps to the V53 flag of the same name. A value not listed falls
             ' through and returns the V53 enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Default
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Default
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Disabled
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Disabled
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SubAdded
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SubAdded
                 Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.SubModified
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SubModified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

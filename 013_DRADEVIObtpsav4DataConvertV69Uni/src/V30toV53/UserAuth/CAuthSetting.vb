@@ -388,8 +388,8 @@ Namespace V30toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
             Select Case enmEditFlag
-                Case EEditFlag.SubAdded
-                    enmEditFlag = EEditFlag.Added
+                Case EEditFlag.Appended
+                    enmEditFlag = EEditFlag.Appended
             End Select
         End Sub
 

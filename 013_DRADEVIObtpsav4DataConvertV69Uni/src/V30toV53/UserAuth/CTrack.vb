@@ -48,8 +48,8 @@ Public Class CTrack
                 ' search new data 
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case NEW_Device_Common.CEnumDefine.EEditFlag.Modify _
-                            , NEW_Device_Common.CEnumDefine.EEditFlag.Add
+                        Case NEW_Device_Common.CEnumDefine.EEditFlag.Modified _
+                            , NEW_Device_Common.CEnumDefine.EEditFlag.Appended
                             ' The index array grows by one for each flagged destination item, so
                             ' it holds exactly n entries.
                             ReDim Preserve intIndexList(n)
@@ -65,9 +65,9 @@ Public Class CTrack
                     ' intStartIndex, so both lists must keep the same order.
                     For Each olditem As OLD_Device_UserAuth.CTrackInfo In sourceList
                         Select Case olditem.EditFlag
-                            Case OLD_Device_Common.CEnumDefine.EEditFlag.[nothing] _
-                                , OLD_Device_Common.CEnumDefine.EEditFlag.Modify _
-                                , OLD_Device_Common.CEnumDefine.EEditFlag.Add
+                            Case OLD_Device_Common.CEnumDefine.EEditFlag.Registered _
+                                , OLD_Device_Common.CEnumDefine.EEditFlag.Modified _
+                                , OLD_Device_Common.CEnumDefine.EEditFlag.Appended
                                 ' This overwrites the existing destination item in place rather
                                 ' than adding a new one.
                                 ConvertItem(olditem, .Item(intIndexList(intCount)))

@@ -67,8 +67,8 @@ Namespace V30toV53.UserAuth
                     ' n-th usable slot.
                     For intSourceCount = intStartIndex To .Count - 1
                         Select Case .Item(intSourceCount).EditFlag
-                            Case V53Common.CEnumDefine.EEditFlag.NOEDIT, _
-                                V53Common.CEnumDefine.EEditFlag.UPDATE
+                            Case V53Common.CEnumDefine.EEditFlag.Registered, _
+                                V53Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arySourceIndex(intCnt)
                                 arySourceIndex(intCnt) = intSourceCount
                                 intCnt += 1
@@ -81,9 +81,9 @@ Namespace V30toV53.UserAuth
                             ' NOEDIT, INSERT or UPDATE flag overwrites the n-th collected slot.
                             ' Sources with any other flag are skipped and use up no slot.
                             Select Case sourceData.EditFlag
-                                Case V30Common.CEnumDefine.EEditFlag.NOEDIT, _
-                                    V30Common.CEnumDefine.EEditFlag.INSERT, _
-                                    V30Common.CEnumDefine.EEditFlag.UPDATE
+                                Case V30Common.CEnumDefine.EEditFlag.Registered, _
+                                    V30Common.CEnumDefine.EEditFlag.Appended, _
+                                    V30Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing V53 object is changed in place, not replaced.
                                     ' Its position in destList therefore stays the same.
                                     CUser.ConvertItem(sourceData, .Item(arySourceIndex(intDestCount)), oAppOption)

@@ -57,8 +57,8 @@ Namespace V30toV69.Address
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eAdd,                  ' Addの[ABBR change]
-                                 bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eDelete                ' Deleteの[ABBR change]
+                            Case bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended,                  ' Addの[ABBR change]
+                                 bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted                ' Deleteの[ABBR change]
                                 ' The array grows by one element per reusable slot. It therefore
                                 ' holds slot indexes in ascending order, and intIndex is its
                                 ' length.
@@ -81,9 +81,9 @@ Namespace V30toV69.Address
                             ' Source entries flagged eAdd or eDelete are dropped, as are entries
                             ' whose send mode IsEnableSendMode rejects.
                             Select Case item.EditFlag
-                                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eNone,
-                                     bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eUpdate,           ' Updateの[ABBR change]
-                                     bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eNothing           ' Nothingの[ABBR change]
+                                Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified,           ' Updateの[ABBR change]
+                                     bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered           ' Nothingの[ABBR change]
                                     If IsEnableSendMode(item) Then
                                         ' Slots are used in ascending order, one per moved entry.
                                         ' ConvertItem receives the existing slot entry, so its
@@ -119,9 +119,9 @@ Namespace V30toV69.Address
 
             Select Case source.WhatIsMySendMode()
 
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.eSmb_MME2743, _
-                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.eWebdav, _
-                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.eSharepointOnline_Online_Unsupport
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     Return False
 

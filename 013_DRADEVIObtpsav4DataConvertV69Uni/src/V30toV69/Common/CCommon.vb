@@ -13,20 +13,20 @@ Namespace V30toV69.Common
             ' A V3.0 value that matches no Case leaves the result at the enum's zero value, so a
             ' new V3.0 member needs its own Case here.
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.IsEnable
-                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.IsEnable
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.HasData
-                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.HasData
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.IsInvalidData
-                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.IsInvalidData
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotSet_And_HasData
-                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotSet_And_HasData
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotSet_And_IsInvalidData
-                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotSet_And_IsInvalidData
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.[Set]
-                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.[Set]
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagRet = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
             Return objEditFlagRet

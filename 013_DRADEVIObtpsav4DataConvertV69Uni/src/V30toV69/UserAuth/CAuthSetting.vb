@@ -404,8 +404,8 @@ Namespace V30toV69.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.IsInvalidData
-                    enmEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.IsEnable
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
 

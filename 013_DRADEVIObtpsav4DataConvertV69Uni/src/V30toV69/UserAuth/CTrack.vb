@@ -34,7 +34,7 @@ Namespace V30toV69.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' indexArr grows by one per match, so it holds exactly updateFlag slot
                             ' positions in ascending order.
                             ReDim Preserve indexArr(updateFlag)
@@ -46,7 +46,7 @@ Namespace V30toV69.UserAuth
                 If updateFlag > 0 Then
                     For Each item As DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Keep, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 CTrack.ConvertItem(item, destList(indexArr(updateIndex)))
                                 updateIndex += 1
                         End Select

@@ -51,7 +51,7 @@ Namespace V30toV69.UserAuth
                     ' give slots 1 and 3.
                     For intIdx = intStartIndex To .Count - 1
                         Select Case .Item(intIdx).EditFlag
-                            Case V69Device.Common.CEnumDefine.EEditFlag.Added, V69Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case V69Device.Common.CEnumDefine.EEditFlag.Appended, V69Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve arrIdxDest(intIdxOfArray)
                                 arrIdxDest(intIdxOfArray) = intIdx
                                 intIdxOfArray += 1
@@ -68,7 +68,7 @@ Namespace V30toV69.UserAuth
                             ' With the example slots, the first two such items land in dest(1) and
                             ' dest(3), and 2 is returned.
                             Select Case objInfoSource.EditFlag
-                                Case V30Device.Common.CEnumDefine.EEditFlag.Added, V30Device.Common.CEnumDefine.EEditFlag.Deleted, V30Device.Common.CEnumDefine.EEditFlag.Modified
+                                Case V30Device.Common.CEnumDefine.EEditFlag.Appended, V30Device.Common.CEnumDefine.EEditFlag.Deleted, V30Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' There must be no more flagged source items than slots, or
                                     ' the next index runs past arrIdxDest and throws. The existing
                                     ' dest item is updated in place, so the return value is not

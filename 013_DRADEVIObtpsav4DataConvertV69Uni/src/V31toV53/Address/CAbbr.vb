@@ -83,7 +83,7 @@ Namespace V31toV53.Address
                 If intStartIndex < destList.Count - 1 Then
                     For intTypeCount = intStartIndex To destList.Count - 1
                         Select Case .Item(intTypeCount).EditFlag
-                            Case V53COM.CEnumDefine.EEditFlag.Update, V53COM.CEnumDefine.EEditFlag.Delete
+                            Case V53COM.CEnumDefine.EEditFlag.Modified, V53COM.CEnumDefine.EEditFlag.Deleted
                                 ' ReDim Preserve grows the array by one for each free slot. For
                                 ' example, Count 6, start 2, and flags Update, another flag,
                                 ' Delete, Update at 2..5 give arrSelectDelete {2, 4, 5} and
@@ -101,9 +101,9 @@ Namespace V31toV53.Address
                             ' Only sources marked Insert, Update or Delete are moved. Entries with
                             ' any other flag are not carried over and use no slot.
                             Select Case source.EditFlag
-                                Case V31OBJ.Device.Common.CEnumDefine.EEditFlag.Insert _
-                                    , V31OBJ.Device.Common.CEnumDefine.EEditFlag.Update _
-                                    , V31OBJ.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case V31OBJ.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , V31OBJ.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , V31OBJ.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Receive-only sources are skipped here as in
                                     ' CreateCollection, so they never use a slot.
                                     If IsEnableSendMode(source) = True Then
@@ -134,9 +134,9 @@ Namespace V31toV53.Address
 
             '送信機能がなくまたは受信機能のみの場合はスキップする
             Select Case source.WhatIsMySendMode
-                Case V31OBJ.Device.Common.CEnumDefine.SendModeType.Reception _
-                    , V31OBJ.Device.Common.CEnumDefine.SendModeType.QuickMemoOrPrint _
-                    , V31OBJ.Device.Common.CEnumDefine.SendModeType.ReceptionAndSend
+                Case V31OBJ.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , V31OBJ.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , V31OBJ.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
             End Select

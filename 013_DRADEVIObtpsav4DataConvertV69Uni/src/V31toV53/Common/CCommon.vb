@@ -10,20 +10,20 @@ Namespace V31toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Dim reFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit
-                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
-                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DefaultSetting
-                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DefaultSetting
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Initialize
-                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Initialize
-                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[Nothing]
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    reFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
             Return reFlag
         End Function

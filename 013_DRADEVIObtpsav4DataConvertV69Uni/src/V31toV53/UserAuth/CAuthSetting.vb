@@ -368,8 +368,8 @@ Namespace V31toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.All
-                    enmEditFlag = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

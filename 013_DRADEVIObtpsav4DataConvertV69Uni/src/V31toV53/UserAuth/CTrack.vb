@@ -42,8 +42,8 @@ Public Class CTrack
             ' 追加位置検索
             For intSourceList = intStartIndex To destList.Count - 1
                 Select Case destList(intSourceList).EditFlag
-                    Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added _
-                        , bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edited
+                    Case bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                        , bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' 変更データ
                         ReDim Preserve intAddDestIndex(intAddDestCount)
                         ' Only Added or Edited entries from intStartIndex on are collected as
@@ -59,9 +59,9 @@ Public Class CTrack
                     ' source goes into the nth slot. The number of such sources must not exceed
                     ' intAddDestCount. Sources with any other flag are skipped and use no slot.
                     Select Case source.EditFlag
-                        Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Added _
-                            , bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edited _
-                            , bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
+                        Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified _
+                            , bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' データ作成
                             ConvertItem(source, destList(intAddDestIndex(intDestList)))
                             intDestList += 1

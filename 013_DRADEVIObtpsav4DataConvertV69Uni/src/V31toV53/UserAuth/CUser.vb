@@ -55,7 +55,7 @@ Namespace V31toV53.UserAuth
 						' kept in ascending order.
 						Select Case .Item(row).EditFlag
 							' Update
-							Case CEnumDefine.EEditFlag.eUpdate, CEnumDefine.EEditFlag.eClear
+							Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
 								ReDim Preserve aryNo(index)
 								aryNo(index) = row
 								index += 1
@@ -69,7 +69,7 @@ Namespace V31toV53.UserAuth
 						' such source entries than collected rows.
 						For Each userInfo As V31UserAuth.CUserInfo In sourceList
 							Select Case userInfo.EditFlag
-								Case V31Common.CEnumDefine.EEditFlag.eNone, V31Common.CEnumDefine.EEditFlag.eCreate, V31Common.CEnumDefine.EEditFlag.eDelete
+								Case V31Common.CEnumDefine.EEditFlag.Registered, V31Common.CEnumDefine.EEditFlag.Appended, V31Common.CEnumDefine.EEditFlag.Deleted
 									Call ConvertItem(userInfo, .Item(aryNo(count)), oAppOption)
 									count += 1
 							End Select

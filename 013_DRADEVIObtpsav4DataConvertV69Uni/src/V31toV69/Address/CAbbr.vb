@@ -58,8 +58,8 @@ Namespace V31toV69.Address
                     ' Only Add and Delete entries become slots. Edit and UnChanged entries in the
                     ' range are left untouched.
                     Select Case destList(intNowIndex).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add _
-                           , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended _
+                           , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The table grows by one element for each slot found. When no slot is
                             ' found it is never allocated, so it must not be read unless intMax is
                             ' above 0.
@@ -75,9 +75,9 @@ Namespace V31toV69.Address
                         ' Source entries with any other flag, such as Delete, are not carried over
                         ' and use up no slot.
                         Select Case item.EditFlag
-                            Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add _
-                               , DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit _
-                               , DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UnChanged
+                            Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended _
+                               , DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified _
+                               , DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Applies the same send-mode filter as CreateCollection, and slots
                                 ' are filled in source order. Example: sources A (Add), B (FTP)
                                 ' and C (Edit) with slots at 3 and 5 give A to 3 and C to 5, and

@@ -57,7 +57,7 @@ Public Class CTrack
                     Select Case CType(.Item(intIndex).EditFlag, DataObjectV69.Device.Common.CEnumDefine.EEditFlag)
 
                         ' Not found in Source so have to DELETE
-                        Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, _
+                        Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                              v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' Keep Delete or Update position in Dest to change
@@ -78,9 +78,9 @@ Public Class CTrack
                     ' Source items flagged Add, Modified or Delete each use up one slot. Items
                     ' with any other flag are skipped and do not advance intPosAdd.
                     Select Case CType(sItem.EditFlag, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag)
-                        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
+                        Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                             v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+                             v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' Change or Delete in Dest
                             ConvertItem(sItem, destList.Item(intArrAdd(intPosAdd)))

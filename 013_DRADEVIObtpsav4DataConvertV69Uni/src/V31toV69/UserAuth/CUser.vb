@@ -66,8 +66,8 @@ Namespace V31toV69.UserAuth
                             ' recorded, while on the source side Modify also qualifies. The
                             ' qualifying source items must not outnumber the recorded indexes, or
                             ' WorkIndexes is read past its end.
-                            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddModify, _
-                                 v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddModifyDelete
+                            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' 転記元のAddModifyは転記するので、転記先の添え字を控える
                                 ReDim Preserve WorkIndexes(workIndex)
                                 ' WorkIndexes grows by one slot per match through ReDim Preserve.
@@ -83,9 +83,9 @@ Namespace V31toV69.UserAuth
 
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddModify, _
-                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddModifyDelete
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(sourceItem, destList(WorkIndexes(intSourceCount)), oAppOption)
                                 intSourceCount = intSourceCount + 1
                         End Select

@@ -57,7 +57,7 @@ Namespace V322toV53.Address
                     ' Only slots flagged EditOK or Added may receive data. Their indexes are
                     ' collected in ascending order, so source items fill them front to back.
                     Select Case destList(ii).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditOK, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve targetList(targetCount)
                             targetList(targetCount) = ii
                             targetCount += 1
@@ -69,9 +69,9 @@ Namespace V322toV53.Address
                         ' flag leaves the entry out and uses no slot.
                         Select Case item.EditFlag
 
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EditOK,
-                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added,
-                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Changed
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' An entry that passes the flag check but has an excluded send
                                 ' mode also uses no slot, so later entries move up.
@@ -107,7 +107,7 @@ Namespace V322toV53.Address
             ' Group, None and AllSend have no counterpart entry to convert, so both
             ' CreateCollection and MoveCollection drop such entries.
             Select Case source.WhatIsMySendMode
-                Case SendModeType.Group, SendModeType.None, SendModeType.AllSend
+                Case SendModeType.NotRegistered, SendModeType.None, SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -17,26 +17,26 @@ Namespace V322toV53.Common
 
             Select Case objEditFlag
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Insert
-                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DontCare
-                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DontCare
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DontSend
-                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DontSend
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteThenInsert
-                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteThenInsert
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.GetDetail
-                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetDetail
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.CheckStatus
-                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CheckStatus
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlg = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
             End Select
 

@@ -415,8 +415,8 @@ Namespace V322toV53.UserAuth
 
             ' Only DeleteThenInsert is changed, to Insert; every other flag is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteThenInsert
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

@@ -39,8 +39,8 @@ Public Class CTrack
             If (intStartIndex < .Count - 1) Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case WELTAREL_PSA4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INSERT, _
-                             WELTAREL_PSA4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case WELTAREL_PSA4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             WELTAREL_PSA4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ReDim Preserve indexOfChanged(changedCnt)
                             indexOfChanged(changedCnt) = i
@@ -55,9 +55,9 @@ Public Class CTrack
                     For Each info As WELTAREL_PSA4.DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
                         Select Case info.EditFlag
                             '  Actionカラムがすべて変更だった場合を想定
-                            Case WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.INSERT, _
-                                 WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, _
-                                 WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 WELTAREL_PSA4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(info, .Item(indexOfChanged(setPos)), IsMonochrome)
                                 setPos += 1
                         End Select

@@ -46,7 +46,7 @@ Public Class CUser
                 ' and 4, and 2 is returned.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case V53Device.Common.CEnumDefine.EEditFlag.Add, V53Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case V53Device.Common.CEnumDefine.EEditFlag.Appended, V53Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intNewIndex(intIndex2)
                             intNewIndex(intIndex2) = i
                             intIndex2 += 1
@@ -58,7 +58,7 @@ Public Class CUser
 
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case V322Device.Common.CEnumDefine.EEditFlag.Add, V322Device.Common.CEnumDefine.EEditFlag.Modify, V322Device.Common.CEnumDefine.EEditFlag.Refer
+                            Case V322Device.Common.CEnumDefine.EEditFlag.Appended, V322Device.Common.CEnumDefine.EEditFlag.Modified, V322Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Writes into the existing destination object, so that item keeps
                                 ' its place and any fields the conversion does not set.
                                 destItem = .Item(intNewIndex(intIndex))

@@ -56,8 +56,8 @@ Namespace V322toV69.Address
                     'データの存在を判断するためのワークデータを作成
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case CType(.Item(i).EditFlag, DataObjectV69.Device.Common.CEnumDefine.EEditFlag)
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ReEdit
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' intwork grows by one per matching slot, so after the loop it
                                 ' holds exactly iCount slot indices.
                                 ReDim Preserve intwork(iCount)
@@ -75,9 +75,9 @@ Namespace V322toV69.Address
                             Select Case CType(entryData.EditFlag, DataObjectV322.Device.Common.CEnumDefine.EEditFlag)
                                 ' Only source entries flagged Add, ReEdit or Non are moved. Any
                                 ' other flag is skipped and does not take a slot.
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ReEdit, _
-                                        DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Non
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Entries rejected by IsEnableSendMode also take no slot, so
                                     ' ret counts only the entries actually written. The number of
                                     ' qualifying entries must not exceed iCount, because each one
@@ -105,8 +105,8 @@ Namespace V322toV69.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV322.Device.Address.CAbbr) As Boolean
             Select Case CType(source.WhatIsMySendMode, DataObjectV322.Device.Common.CEnumDefine.SendModeType)
                 Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.NONE, _
-                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.SEND_TOO_LARGE, _
-                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.SEND_TOO_MANY
+                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

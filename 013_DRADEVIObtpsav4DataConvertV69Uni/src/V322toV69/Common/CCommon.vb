@@ -17,20 +17,20 @@ Namespace V322toV69.Common
             ' Maps by member name, not by numeric value, so the two enums may number their members
             ' differently.
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Added
-                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Normal
-                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Normal
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Changed
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                     objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Changed
                 Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                     objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.RestoredAdded
-                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RestoredAdded
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.RestoredChanged
-                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RestoredChanged
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.RestoredDeleted
-                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RestoredDeleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objEditFlagRet = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
 
             Return objEditFlagRet

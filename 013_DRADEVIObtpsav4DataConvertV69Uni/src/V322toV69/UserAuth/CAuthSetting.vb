@@ -444,8 +444,8 @@ Namespace V322toV69.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RestoredAdded
-                    enmEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

@@ -35,7 +35,7 @@ Public Class CUser
         If intStartIndex < destList.Count - 1 Then
             For i As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' Grows the array by one per matching slot, so intNotFound holds the free
                         ' slot indexes in ascending order.
                         ReDim Preserve intNotFound(intIndex)
@@ -48,7 +48,7 @@ Public Class CUser
                 For Each sourceItem As DataObjectV322.Device.UserAuth.CUserInfo In sourceList
                     ' Source users flagged Delete are skipped and use up no slot.
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Nothing, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Each converted user takes the next free slot in order and is written
                             ' into it in place. If there are more eligible users than free slots,
                             ' the index runs past the end of intNotFound and throws

@@ -50,8 +50,8 @@ Public Class CAbbr
                 ' A slot counts as unused only when its flag is NoDefinition or None. Slots with
                 ' any other flag are left untouched.
                 Select Case destList(index).EditFlag
-                    Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NoDefinition, _
-                        bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None
+                    Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                        bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
                         ' The array grows by one element per free slot and keeps slot indexes in
                         ' ascending order, so slots are filled front to back.
                         ReDim Preserve existIndexList(existCount)
@@ -66,9 +66,9 @@ Public Class CAbbr
                 For Each source As DRADEVIO.bt.psa.v3.DataObjectV32.Device.Address.CAbbr In sourceList
                     ' Source entries with any other edit flag are not moved and use up no slot.
                     Select Case source.EditFlag
-                        Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None,
-                            bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Change,
-                            bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoDefinition
+                        Case bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered,
+                            bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified,
+                            bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                             If IsEnableSendMode(source) = True Then
                                 ' The existing slot object is updated in place. Fields that
                                 ' ConvertItem does not set keep the slot's previous values.

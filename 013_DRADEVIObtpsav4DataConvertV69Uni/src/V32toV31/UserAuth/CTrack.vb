@@ -54,8 +54,8 @@ Namespace V32toV31.UserAuth
                 ' New at 2 to 5 gives slots 2, 4 and 5.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.entNew, _
-                             DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.entUpdate
+                        Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the index array by one for each match, keeping earlier
                             ' entries.
                             ReDim Preserve addList(addCount)
@@ -72,9 +72,9 @@ Namespace V32toV31.UserAuth
                     For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
                             ' Source entries with any other edit flag are skipped and use no slot.
-                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.entNone, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.entNew, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.entUpdate
+                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Converts into the existing dest object in place, so the list
                                 ' keeps the same instance.
                                 ConvertItem(item, destList(addList(moved)))

@@ -48,7 +48,7 @@ Namespace V32toV31.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one per matching entry and holds the destList
                                 ' indexes of ADD or DELETE entries in ascending order.
                                 ReDim Preserve array(arrayIndex)
@@ -65,7 +65,7 @@ Namespace V32toV31.UserAuth
                                 ' and the k-th such entry fills the k-th collected slot in place.
                                 ' For example, with slots 3 and 7 collected, the first matching
                                 ' source entry overwrites item 3 and the second overwrites item 7.
-                                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EDIT, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.PASSWORD_EDIT
+                                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ConvertItem(temp, .Item(array(UpDate)))
 

@@ -61,7 +61,7 @@ Namespace V32toV53.Address
 						' and are overwritten below, so the positions of the other entries do not
 						' change.
 						Select Case .Item(i).EditFlag
-							Case V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.D, V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.S
+							Case V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 								ReDim Preserve intRemoveItemArray(intDeleteCount)
 								intRemoveItemArray(intDeleteCount) = i
 								intDeleteCount += 1
@@ -74,7 +74,7 @@ Namespace V32toV53.Address
 							Select Case xmlItem.EditFlag
 								' Only source entries flagged N, U or UP are carried over. Entries
 								' with any other flag are ignored.
-								Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.N, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.U, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UP
+								Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
 									' The same send mode filter as CreateCollection applies, so a
 									' skipped entry does not use up a slot.
 									If CAbbr.IsEnableSendMode(xmlItem) = True Then
@@ -106,7 +106,7 @@ Namespace V32toV53.Address
 			' Any send mode not listed here counts as convertible, including values added to the
 			' enum later.
 			Select Case source.WhatIsMySendMode
-				Case V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Multi, V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Ifax, V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.SmbBox
+				Case V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Ifax, V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

@@ -14,20 +14,20 @@ Namespace V32toV53.Common
             ' Maps by member name, not by numeric value. A flag outside these seven matches no
             ' case, and the function then returns the enum's zero value.
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.INVALID
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.INVALID
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UNREGIST
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UNREGIST
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.VALID
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.VALID
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NODELETE
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NODELETE
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

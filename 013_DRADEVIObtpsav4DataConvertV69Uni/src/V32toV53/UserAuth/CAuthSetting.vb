@@ -356,8 +356,8 @@ Namespace V32toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -48,8 +48,8 @@ Namespace V32toV53.UserAuth
                     '===========================================================================
                     For i = intStartIndex To (destList.Count - 1)
                         Select Case destList(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Inserted, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Updated
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one for each Inserted or Updated entry, so
                                 ' positions stay in ascending order.
                                 ReDim Preserve orgIndex(intOrgListCount)
@@ -72,9 +72,9 @@ Namespace V32toV53.UserAuth
                             Select Case mItem.EditFlag
                                 ' Source items with any other flag are skipped and do not use up a
                                 ' destination position.
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EInserted, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EUpdated, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EUnchange
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     '===========================================================================
                                     ' Convert the related values

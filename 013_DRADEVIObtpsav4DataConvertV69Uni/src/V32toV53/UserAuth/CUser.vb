@@ -30,8 +30,8 @@ Namespace V32toV53.UserAuth
                     ' ModifyInNotExist. Entries flagged exist are left untouched.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.exist
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ModifyInNotExist
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot for each match, so Index holds
                                 ' exactly IndexCount positions.
                                 ReDim Preserve Index(IndexCount)
@@ -47,12 +47,12 @@ Namespace V32toV53.UserAuth
                         For Each item As bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
 
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ModifyInNotExist
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Converts into the existing destination object, so the list
                                     ' entry is updated in place.
                                     ConvertItem(item, .Item(Index(Count)), oAppOption)
                                     Count += 1
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.[New]
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ConvertItem(item, .Item(Index(Count)), oAppOption)
                                     Count += 1
                             End Select

@@ -58,8 +58,8 @@ Namespace V32toV69.Address
                         ' Only Active and Dirty slots are targets. Edit slots and any other flag
                         ' are left untouched.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Active, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Dirty
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one element per matching slot. After the
                                 ' loop, destIndexNo holds those slot indexes in ascending order.
                                 ReDim Preserve destIndexNo(intDestIndexNo)
@@ -75,9 +75,9 @@ Namespace V32toV69.Address
                             ' and an allowed send mode. Only entries that pass use up a
                             ' destination slot.
                             Select Case Source.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Active, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Dirty
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '使用可能な送信モードを持つデバイスのみ
                                     If IsEnableSendMode(Source) Then
                                         'DestのDeviceにSourceのDeviceをコピー
@@ -104,9 +104,9 @@ Namespace V32toV69.Address
             ' Only these three modes are rejected. Every other value, including any SendModeType
             ' member not listed, counts as usable.
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.EMail_GWFM, _
-                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.Error, _
-                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NX_Group
+                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

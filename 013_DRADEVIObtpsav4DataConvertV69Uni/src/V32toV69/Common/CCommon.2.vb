@@ -17,20 +17,20 @@ Namespace V32toV69.Common
             ' the enum's zero value, because objFlag is never assigned.
             Dim objFlag As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    objFlag = CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Unchanged
-                    objFlag = CEnumDefine.EEditFlag.Unchanged
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag._add_copy_
-                    objFlag = CEnumDefine.EEditFlag._add_copy_
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag._add_copy_All_
-                    objFlag = CEnumDefine.EEditFlag._add_copy_All_
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag._add_new_
-                    objFlag = CEnumDefine.EEditFlag._add_new_
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag._delete_
-                    objFlag = CEnumDefine.EEditFlag._delete_
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag._update_
-                    objFlag = CEnumDefine.EEditFlag._update_
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objFlag = CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objFlag = CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objFlag = CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objFlag = CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objFlag = CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objFlag = CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objFlag = CEnumDefine.EEditFlag.Modified
             End Select
 
             Return objFlag

@@ -346,8 +346,8 @@ Namespace V32toV69.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag)
             ' Only _add_new_ is rewritten. Every other value passes through unchanged.
             Select Case enmEditFlag
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag._add_new_
-                    enmEditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -23,7 +23,7 @@ Public Class CTrack
             If intStartIndex < (.Count - 1) Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Grows the array by one slot per match, so intIndexes holds the
                             ' matching positions in ascending order.
                             ReDim Preserve intIndexes(intIndex2)
@@ -36,7 +36,7 @@ Public Class CTrack
                 If intIndex2 > 0 Then
                     For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The nth edited source item goes into the nth collected slot. The
                                 ' source must not have more edited items than there are slots.
                                 ' Unflagged source items take no slot.

@@ -53,7 +53,7 @@ Namespace V32toV69.UserAuth
                     'u00 新規、属性変更（新規）の行を抽出
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.New
+                            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 '新規追加、新規
                                 ReDim Preserve ArrPointNew(CountNew)
                                 ArrPointNew(CountNew) = i
@@ -71,9 +71,9 @@ Namespace V32toV69.UserAuth
                         '' MoveNext
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.New, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Source records marked Add, New or Edit are paired in order
                                     ' with the marked destination positions, so the nth such
                                     ' source record fills the nth collected index. The source and

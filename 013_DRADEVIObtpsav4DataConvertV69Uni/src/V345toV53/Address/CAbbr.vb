@@ -56,8 +56,8 @@ Namespace V345toV53.Address
                 ' or NoUpdate keep their data.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case V53Common.CEnumDefine.EEditFlag.Delete, _
-                         V53Common.CEnumDefine.EEditFlag.Default
+                        Case V53Common.CEnumDefine.EEditFlag.Deleted, _
+                         V53Common.CEnumDefine.EEditFlag.Registered
                             ' tmpMaxIndex is both the count of free slots and the next array
                             ' position. The array grows by one for each slot found.
                             ReDim Preserve tmpArrayIndex(tmpMaxIndex)
@@ -72,9 +72,9 @@ Namespace V345toV53.Address
                         ' Source items flagged Delete or Default are not carried over and use no
                         ' slot.
                         Select Case item.EditFlag
-                            Case V345Common.CEnumDefine.EEditFlag.Add, _
-                                V345Common.CEnumDefine.EEditFlag.Update, _
-                                V345Common.CEnumDefine.EEditFlag.NoUpdate
+                            Case V345Common.CEnumDefine.EEditFlag.Appended, _
+                                V345Common.CEnumDefine.EEditFlag.Modified, _
+                                V345Common.CEnumDefine.EEditFlag.Registered
                                 ' Skipped send modes use no slot either. The slot index advances
                                 ' only when a slot is really written. If more items qualify than
                                 ' there are free slots, reading tmpArrayIndex past its end throws.
@@ -103,9 +103,9 @@ Namespace V345toV53.Address
         Private Shared Function IsEnableSendMode(ByVal source As V345Address.CAbbr) As Boolean
             ' Any send mode not listed here, including values added later, counts as usable.
             Select Case source.WhatIsMySendMode()
-                Case V345Common.CEnumDefine.SendModeType.eNetworkFax, _
-                    V345Common.CEnumDefine.SendModeType.eIfax, _
-                    V345Common.CEnumDefine.SendModeType.eWebDav
+                Case V345Common.CEnumDefine.SendModeType.NotRegistered, _
+                    V345Common.CEnumDefine.SendModeType.NotRegistered, _
+                    V345Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

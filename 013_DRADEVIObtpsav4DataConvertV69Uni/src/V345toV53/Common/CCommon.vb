@@ -7,20 +7,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.BlackOnly
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.BlackOnly
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Color
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Color
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DeleteBlackOnly
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteBlackOnly
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DeleteColor
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteColor
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Password
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Password
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.LimitMode
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.LimitMode
-            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.FunctionLimit
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.FunctionLimit
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

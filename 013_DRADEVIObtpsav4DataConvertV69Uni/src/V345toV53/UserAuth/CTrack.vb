@@ -61,7 +61,7 @@ Public Class CTrack
         If intStartIndex < destList.Count Then              '明細件数 <= フリーズされている件数なら処理してはいけない
             For index = intStartIndex To destList.Count - 1
                 Select Case destList(index).EditFlag
-                    Case DstEnum.EEditFlag.Modify, DstEnum.EEditFlag.Delete
+                    Case DstEnum.EEditFlag.Modified, DstEnum.EEditFlag.Deleted
                         ' The array grows by one slot per matching row. It stays Nothing when no
                         ' row matches, which is why the loop below runs only when intCount > 0.
                         ReDim Preserve rowNums(intCount)        '　要素数を追加する
@@ -76,7 +76,7 @@ Public Class CTrack
             If intCount > 0 Then
                 For Each trackInfo As SrcAuth.CTrackInfo In sourceList
                     Select Case trackInfo.EditFlag
-                        Case SrcEnum.EEditFlag.Add, SrcEnum.EEditFlag.Modify, SrcEnum.EEditFlag.Delete
+                        Case SrcEnum.EEditFlag.Appended, SrcEnum.EEditFlag.Modified, SrcEnum.EEditFlag.Deleted
                             ' Source entries flagged Add, Modify or Delete are paired with the
                             ' collected destination rows by position, in order. Example: rowNums =
                             ' {6, 8}, so the first changed source item is written over destList(6)

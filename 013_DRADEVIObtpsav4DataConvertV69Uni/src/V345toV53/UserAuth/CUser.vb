@@ -43,8 +43,8 @@ Namespace V345toV53.UserAuth
                 ' holds 3 then 5.
                 For intCnt = intStartIndex To destList.Count - 1
                     Select Case destList.Item(intCnt).EditFlag
-                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Empty,
-                            v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered,
+                            v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' The array grows by one element per free slot and stays Nothing until
                             ' one is found.
@@ -63,9 +63,9 @@ Namespace V345toV53.UserAuth
                         ' Only Edit, Add and Default users are moved. Empty and Delete source
                         ' entries take no slot and do not advance CopyCount.
                         Select Case item.EditFlag
-                            Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit,
-                                v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add,
-                                v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Default
+                            Case v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The existing destination object is filled in place, so the user
                                 ' keeps that slot's position in destList.
                                 ConvertItem(item, destList.Item(MoveItemIndexArray(CopyCount)), oAppOption)

@@ -47,8 +47,8 @@ Namespace V345toV69.Address
                 ' EditFlag is Add or Update. Only these slots may be reused.
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the slot array by one element per match and keeps the indexes
                             ' already stored.
                             ReDim Preserve intDestData(lngIndex)
@@ -65,9 +65,9 @@ Namespace V345toV69.Address
                     ' entries 2, 4 and 5 in that order.
                     For Each item As DataObjectV345.Device.Address.CAbbr In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                  DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                  DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                  DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                  DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Print-only entries use up no slot, so the next sendable item
                                 ' takes the slot they would have used.
                                 If IsEnableSendMode(item) Then
@@ -92,13 +92,13 @@ Namespace V345toV69.Address
             ' Only these three modes are excluded. Every other value is treated as sendable,
             ' including modes not named here.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.Print
+                Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
-                Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.MasterPrint
+                Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
-                Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.MasterPrintFax
+                Case DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 ' Any other send mode is kept.

@@ -13,26 +13,26 @@ Public Class CCommon
         Dim iEditFlag As EEditFlag
 
         Select Case objEditFlag
-            Case V345_Device_Common_CEnumDefine.EEditFlag.NoEdit
-                iEditFlag = EEditFlag.NoEdit
+            Case V345_Device_Common_CEnumDefine.EEditFlag.Registered
+                iEditFlag = EEditFlag.Registered
 
-            Case V345_Device_Common_CEnumDefine.EEditFlag.None
-                iEditFlag = EEditFlag.None
+            Case V345_Device_Common_CEnumDefine.EEditFlag.Registered
+                iEditFlag = EEditFlag.Registered
 
-            Case V345_Device_Common_CEnumDefine.EEditFlag.Add
-                iEditFlag = EEditFlag.Add
+            Case V345_Device_Common_CEnumDefine.EEditFlag.Appended
+                iEditFlag = EEditFlag.Appended
 
-            Case V345_Device_Common_CEnumDefine.EEditFlag.Del
-                iEditFlag = EEditFlag.Del
+            Case V345_Device_Common_CEnumDefine.EEditFlag.Deleted
+                iEditFlag = EEditFlag.Deleted
 
-            Case V345_Device_Common_CEnumDefine.EEditFlag.Edit
-                iEditFlag = EEditFlag.Edit
+            Case V345_Device_Common_CEnumDefine.EEditFlag.Modified
+                iEditFlag = EEditFlag.Modified
 
-            Case V345_Device_Common_CEnumDefine.EEditFlag.Unknown
-                iEditFlag = EEditFlag.Unknown
+            Case V345_Device_Common_CEnumDefine.EEditFlag.Registered
+                iEditFlag = EEditFlag.Registered
 
-            Case V345_Device_Common_CEnumDefine.EEditFlag.Other
-                iEditFlag = EEditFlag.Other
+            Case V345_Device_Common_CEnumDefine.EEditFlag.Registered
+                iEditFlag = EEditFlag.Registered
 
         End Select
 

@@ -54,8 +54,8 @@ Namespace V345toV69.UserAuth
                             ' Only items flagged No or Mod_ from the start index on are reused as
                             ' targets; their positions are collected in list order.
                             Select Case .EditFlag
-                                Case CEnumDefine.EEditFlag.No,
-                                     CEnumDefine.EEditFlag.Mod_
+                                Case CEnumDefine.EEditFlag.Registered,
+                                     CEnumDefine.EEditFlag.Modified
                                     ReDim Preserve moveIdx(setIdx)
                                     moveIdx(setIdx) = i
                                     setIdx += 1
@@ -69,7 +69,7 @@ Namespace V345toV69.UserAuth
                                 ' collected targets one by one in order, so the first such item
                                 ' goes to the first collected position. Items with any other flag
                                 ' are skipped and use no target.
-                                Case OldCommon.CEnumDefine.EEditFlag.No, OldCommon.CEnumDefine.EEditFlag.Add, OldCommon.CEnumDefine.EEditFlag.Mod_
+                                Case OldCommon.CEnumDefine.EEditFlag.Registered, OldCommon.CEnumDefine.EEditFlag.Appended, OldCommon.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(item, destList(moveIdx(intMoveCnt)), IsMonochrome)
                                     intMoveCnt += 1
                             End Select

@@ -67,7 +67,7 @@ Namespace V345toV69.UserAuth
                     For i As Integer = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(i).EditFlag
                                 '追加アイテムの場合
-                            Case CDI69.Device.Common.CEnumDefine.EEditFlag.ADD, CDI69.Device.Common.CEnumDefine.EEditFlag.COPY
+                            Case CDI69.Device.Common.CEnumDefine.EEditFlag.Appended, CDI69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve addItemIndex(intAddleng)
                                 addItemIndex(intAddleng) = i
                                 intAddleng += 1
@@ -81,7 +81,7 @@ Namespace V345toV69.UserAuth
                         ' than there are slots.
                         For Each oSource In sourceList
                             Select Case oSource.EditFlag
-                                Case CDI345.Device.Common.CEnumDefine.EEditFlag.ADD, CDI345.Device.Common.CEnumDefine.EEditFlag.COPY, CDI345.Device.Common.CEnumDefine.EEditFlag.EDIT
+                                Case CDI345.Device.Common.CEnumDefine.EEditFlag.Appended, CDI345.Device.Common.CEnumDefine.EEditFlag.Registered, CDI345.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot item is converted in place, so its position in
                                     ' destList does not change.
                                     ConvertItem(oSource, destList(addItemIndex(intDestIndex)), oAppOption)

@@ -34,7 +34,7 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Blank
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             ' Free slot indexes are collected in ascending order; for example,
                             ' free slots 3 and 7 give {3, 7}.
                             ReDim Preserve intIndexList(intCount)
@@ -48,7 +48,7 @@ Public Class CAbbr
                         Select Case item.EditFlag
                             ' Only entries flagged None, Add or Change that also have an enabled
                             ' send mode are moved. Deleted or blank source entries are skipped.
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) = True Then
                                     ' The n-th qualifying entry goes to the n-th free slot. Fields
                                     ' that ConvertItem does not set keep the slot's previous
@@ -70,7 +70,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV34.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Box, DataObjectV34.Device.Common.CEnumDefine.SendModeType.WebDav, DataObjectV34.Device.Common.CEnumDefine.SendModeType.Group
+            Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Box, DataObjectV34.Device.Common.CEnumDefine.SendModeType.WebDav, DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             ' Both this branch and Case Else return True, so the explicit list changes nothing.
             Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.Fax, DataObjectV34.Device.Common.CEnumDefine.SendModeType.Ifax, DataObjectV34.Device.Common.CEnumDefine.SendModeType.SipFax, DataObjectV34.Device.Common.CEnumDefine.SendModeType.IPAddressFax, DataObjectV34.Device.Common.CEnumDefine.SendModeType.Smb
@@ -218,9 +218,9 @@ Public Class CAbbr
                     End With
                 End With
             End With
-            ' The edit flag is mapped through the DataConvertV41 helper because the two formats
+            ' The edit flag is mapped through the CCommon helper because the two formats
             ' use different enum types.
-            .EditFlag = DataConvertV41.UnityToUnity.V34toV40.Common.CCommon.GetEditFlag(source.EditFlag)
+            .EditFlag = DataConvertV69.UnityToUnity.V34toV40.Common.CCommon.GetEditFlag(source.EditFlag)
         End With
         Return dest
     End Function

@@ -4,9 +4,8 @@ Public Class CProgramKey
         Dim data As New DataObjectV40.Device.Address.CProgramKeyCollection
 
         For Each item As DataObjectV34.Device.Address.CProgramKey In sourceList
-            ' Each item goes through the CProgramKey converter in the DataConvertV401 namespace,
-            ' not through the overload below.
-            data.Add(DataConvertV401.UnityToUnity.V34toV40.Address.CProgramKey.Convert(item))
+            ' Each item goes through the CProgramKey converter overload below.
+            data.Add(DataConvertV69.UnityToUnity.V34toV40.Address.CProgramKey.Convert(item))
         Next item
         Return data
     End Function

@@ -27,7 +27,7 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' This grows by one slot per match, so the array holds only the
                             ' indexes of Add or Update entries, in ascending order.
                             ReDim Preserve intChangeIDList(intChangeFlag)
@@ -42,7 +42,7 @@ Public Class CTrack
                         Select Case sourceItem.EditFlag
                             ' Delete entries also use up a destination slot here, so the source
                             ' order must match the destination order.
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is overwritten in place, so the
                                 ' caller's list reflects the change without reassignment.
                                 ConvertItem(sourceItem, .Item(intChangeIDList(intCount)))
@@ -107,7 +107,7 @@ Public Class CTrack
             End If
             ' The edit flag goes through the shared mapping instead of a direct copy, because the
             ' V34 and V40 enums are separate types.
-            .EditFlag = DataConvertV41.UnityToUnity.V34toV40.Common.CCommon.GetEditFlag(source.EditFlag)
+            .EditFlag = DataConvertV69.UnityToUnity.V34toV40.Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
         End With
         Return dest

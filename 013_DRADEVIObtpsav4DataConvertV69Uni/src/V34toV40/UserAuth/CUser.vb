@@ -6,7 +6,7 @@ Imports DestCommon = DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common
 Imports DestUserAuth = DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth
 Imports DestParameter = DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.Parameter
 
-Imports ConvertCommon = DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V34toV40.Common
+Imports ConvertCommon = DRADEVIO.bt.psa.v4.DataConvertV69.UnityToUnity.V34toV40.Common
 
 Namespace V34toV40.UserAuth
 	Public Class CUser
@@ -47,13 +47,13 @@ Namespace V34toV40.UserAuth
 						enumFlag = .Item(intIndex).EditFlag
 
 						Select Case enumFlag
-							Case DestCommon.CEnumDefine.EEditFlag.DELETE
+							Case DestCommon.CEnumDefine.EEditFlag.Deleted
 								' The index array grows by one for each flagged entry. Example:
 								' entries 2 and 5 are flagged, so the array holds {2, 5}.
 								ReDim Preserve intDeleteIndexes(intItemCount)
 								intDeleteIndexes(intItemCount) = intIndex
 								intItemCount = intItemCount + 1
-							Case DestCommon.CEnumDefine.EEditFlag.MODIFY
+							Case DestCommon.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve intDeleteIndexes(intItemCount)
 								intDeleteIndexes(intItemCount) = intIndex
 								intItemCount = intItemCount + 1
@@ -73,7 +73,7 @@ Namespace V34toV40.UserAuth
 							' must be no more qualifying items than collected slots, or the index
 							' array is read past its end.
 							Select Case enumFlag
-								Case SourceCommon.CEnumDefine.EEditFlag.MODIFY, SourceCommon.CEnumDefine.EEditFlag.NONE, SourceCommon.CEnumDefine.EEditFlag.ADD
+								Case SourceCommon.CEnumDefine.EEditFlag.Modified, SourceCommon.CEnumDefine.EEditFlag.Registered, SourceCommon.CEnumDefine.EEditFlag.Appended
 									Call ConvertItem(item, .Item(intDeleteIndexes(intModifyItemCount)))
 									intModifyItemCount = intModifyItemCount + 1
 								' Other flags use no slot, so the next qualifying item takes that

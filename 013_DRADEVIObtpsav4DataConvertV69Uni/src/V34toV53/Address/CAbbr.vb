@@ -67,7 +67,7 @@ Public Class CAbbr
                 ' Matching indexes are collected in ascending order, and the array grows by one
                 ' each time. It stays Nothing when none match, which the count check below guards.
                 Select Case destList(i).EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Add/Modifyの情報を変換して再設定
                         ReDim Preserve sourceIndexs(count)
                         sourceIndexs(count) = i
@@ -83,7 +83,7 @@ Public Class CAbbr
                     Select Case item.EditFlag
                         ' Source items with any other EditFlag are skipped and do not use up a
                         ' slot.
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NON
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             If IsEnableSendMode(item) Then
                                 ' This entry's EditFlag was read above, so it is not Nothing and
                                 ' ConvertItem fills it in place. V53 fields that ConvertItem does
@@ -111,7 +111,7 @@ Public Class CAbbr
         ' Any send mode value other than the three below is treated as enabled.
         Dim sendmode As v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
         Select Case sendmode
-            Case v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.Internet_Fax, v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.IP_Address_Fax, v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.IP_Address_Fax_SIP
+            Case v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
         Return True

@@ -12,20 +12,20 @@ Public Class CCommon
         Dim enmReturn As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.Create
-                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create
-            Case CEnumDefine.EEditFlag.Initial
-                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Initial
-            Case CEnumDefine.EEditFlag.Delete
-                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case CEnumDefine.EEditFlag.ReadOnly
-                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-            Case CEnumDefine.EEditFlag.Immutability
-                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Immutability
-            Case CEnumDefine.EEditFlag.Update
-                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-            Case CEnumDefine.EEditFlag.Remove
-                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Remove
+            Case CEnumDefine.EEditFlag.Appended
+                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Registered
+                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.Deleted
+                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Registered
+                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.Registered
+                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.Modified
+                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CEnumDefine.EEditFlag.Deleted
+                enmReturn = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
         End Select
 
         Return enmReturn

@@ -41,7 +41,7 @@ Namespace V34toV53.UserAuth
                         ' kept in ascending order, for example flags [eAdd, eNone, eUpdate] from
                         ' index 4 give slots {4, 6}.
                         Select Case .Item(intIndex).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAdd, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element for each matching slot, so its
                                 ' length always equals intNewItemCount.
                                 ReDim Preserve aryInsertIndex(intNewItemCount)
@@ -57,7 +57,7 @@ Namespace V34toV53.UserAuth
                                 ' free slot in order. Entries with any other flag are skipped and
                                 ' use no slot. There must be no more such entries than slots,
                                 ' otherwise aryInsertIndex is indexed past its end.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eAdd, DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eNone, DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(itemSource, .Item(aryInsertIndex(intCurrentIndex)))
                                     intCurrentIndex += 1
                             End Select

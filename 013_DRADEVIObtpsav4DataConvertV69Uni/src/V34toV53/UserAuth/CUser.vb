@@ -58,7 +58,7 @@ Namespace V34toV53.UserAuth
                         ' Only Update and Delete entries from intStartIndex onward become targets.
                         ' Entries with other flags are never written.
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Update, EEditFlag.Delete
+                            Case EEditFlag.Modified, EEditFlag.Deleted
                                 ReDim Preserve pos(j)
                                 pos(j) = i
                                 j = j + 1
@@ -69,9 +69,9 @@ Namespace V34toV53.UserAuth
                     If j > 0 Then
                         For Each info As V34.CUserInfo In sourceList
                             Select Case info.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NOCHANGE, _
-                                     DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Source and destination are paired by order: the k-th source
                                     ' item flagged NOCHANGE, Update or Delete overwrites the k-th
                                     ' recorded slot. Source items with any other flag are skipped.

@@ -48,8 +48,8 @@ Public Class CAbbr
                 ' intStartIndex is below the last index of destList. Otherwise nothing is recorded
                 ' or written and 0 is returned.
                 Select Case destList.Item(i).EditFlag
-                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify
+                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one element for each match, keeping earlier entries.
                         ReDim Preserve intDestStartIndex(intDestStartIndexCount)
                         intDestStartIndex(intDestStartIndexCount) = i
@@ -67,9 +67,9 @@ Public Class CAbbr
                     ' Add, None, Modify, source 1 overwrites dest 3, source 3 overwrites dest 7,
                     ' and the function returns 2.
                     Select Case itemSource.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Slots are used in recorded order. The number of qualifying source
                             ' items must not exceed the recorded slots, or the index runs past
                             ' intDestStartIndex.
@@ -97,9 +97,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV34.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode
-            Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.BrPrint, _
-                    DataObjectV34.Device.Common.CEnumDefine.SendModeType.Network, _
-                    DataObjectV34.Device.Common.CEnumDefine.SendModeType.Unkown
+            Case DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
         Return True

@@ -8,20 +8,20 @@ Namespace V34toV69.Common
 		''' </summary>
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
 			Select Case (objEditFlag)
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.INSERT
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.INSERT
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPDATE
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATE
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OtherDevice_INSERT
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OtherDevice_INSERT
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OtherDevice_UPDATE
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OtherDevice_UPDATE
-				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OtherDevice_NOCHANGE
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OtherDevice_NOCHANGE
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 		''' <summary>

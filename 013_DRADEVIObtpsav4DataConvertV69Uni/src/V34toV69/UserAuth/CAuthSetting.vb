@@ -325,8 +325,8 @@ Namespace V34toV69.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case (enmEditFlag)
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    enmEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.INSERT
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

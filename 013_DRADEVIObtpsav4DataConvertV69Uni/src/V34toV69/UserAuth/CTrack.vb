@@ -44,11 +44,11 @@ Namespace V34toV69.UserAuth
                 ' only these slots get overwritten, so other destination items keep their values.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve iIndexIgnore(intIndCount)
                             iIndexIgnore(intIndCount) = i
                             intIndCount = intIndCount + 1
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve iIndexIgnore(intIndCount)
                             iIndexIgnore(intIndCount) = i
                             intIndCount = intIndCount + 1
@@ -60,9 +60,9 @@ Namespace V34toV69.UserAuth
                     ' than collected slots, or iIndexIgnore is read past its end.
                     For Each CAppSrcItem As bt.psa.v4.DataObjectV34.Device.UserAuth.CTrackInfo In sourceList
                         Select Case CAppSrcItem.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE, _
-                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(CAppSrcItem, destList(iIndexIgnore(iIndexDest)))
                                 iIndexDest = iIndexDest + 1
                         End Select

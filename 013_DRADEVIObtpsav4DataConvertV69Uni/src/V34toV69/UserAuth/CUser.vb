@@ -45,8 +45,8 @@ Namespace V34toV69.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intWork = intStartIndex To .Count - 1 Step 1
                         Select Case (.Item(intWork).EditFlag)
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Invalid _
-                               , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Get
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered _
+                               , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The index array grows by one per match, so its length always
                                 ' equals intAddCount.
                                 ReDim Preserve aryAdd(intAddCount)
@@ -57,9 +57,9 @@ Namespace V34toV69.UserAuth
                     If intAddCount > 0 Then
                         For Each Item As DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                             Select Case Item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Invalid _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Get
+                                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The converted values are written into the existing slot
                                     ' object, so the return value is not needed here.
                                     ConvertItem(Item, .Item(aryAdd(intIndex)), oAppOption)

@@ -51,8 +51,8 @@ Public Class CAbbr
 
 				For i As Integer = intStartIndex To (.Count - 1)
 					Select Case .Item(i).EditFlag
-						Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-								DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
+						Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 							' The array grows by one per match. It stays Nothing when nothing
 							' matches, which the count check below guards against.
@@ -67,9 +67,9 @@ Public Class CAbbr
 					For Each Item As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.CAbbr In sourceList
 						Select Case Item.EditFlag
 
-							Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CREATE, _
-									DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.READONLY, _
-									DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPDATE
+							Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 
 								' There must be no more qualifying source entries than collected
 								' slots, or the slot lookup runs past the end of intCheckArray.
@@ -99,9 +99,9 @@ Public Class CAbbr
 	''' </summary>
 	Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.CAbbr) As Boolean
 		Select Case source.WhatIsMySendMode()
-			Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.FaxOption, _
-				 DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NetworkFaxOption, _
-				 DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.SMimeOption
+			Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				 DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				 DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
 				Return False
 		End Select

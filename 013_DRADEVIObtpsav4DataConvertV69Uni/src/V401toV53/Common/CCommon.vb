@@ -11,20 +11,20 @@ Namespace V401toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV401.Device.Common.CEnumDefine.EEditFlag) As V53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Enable
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Enable
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Disable
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Disable
-                Case V53.Device.Common.CEnumDefine.EEditFlag.UnRegistration
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.UnRegistration
-                Case V53.Device.Common.CEnumDefine.EEditFlag.UnSpecified
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.UnSpecified
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

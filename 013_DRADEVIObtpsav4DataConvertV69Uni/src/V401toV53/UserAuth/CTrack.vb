@@ -32,7 +32,7 @@ Public Class CTrack
             For idx As Integer = intStartIndex To dObj.Count - 1
                 '対象の異常をチェックする。
                 Select Case dObj.Item(idx).EditFlag
-                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.flgAdd, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.flgModify
+                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' Grows the array by one slot per match, so it stays Nothing when no entry
                         ' qualifies.
@@ -48,9 +48,9 @@ Public Class CTrack
                 ' the recorded slots.
                 For Each selem As DataObjectV401.Device.UserAuth.CTrackInfo In sourceList
                     Select Case selem.EditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.flgAdd, _
-                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.flgDelete, _
-                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.flgModify
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                             Call ConvertItem(selem, dObj.Item(arrConvertService(nPosition)))
                             nPosition = nPosition + 1
                     End Select

@@ -39,7 +39,7 @@ Namespace V401toV53.UserAuth
                     For i = intStartIndex To .Count - 1
                         ' Only ADD and DEL destination items receive converted data; other items
                         ' from intStartIndex onward are skipped and left unchanged.
-                        If .Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD OrElse .Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL Then
+                        If .Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended OrElse .Item(i).EditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             ReDim Preserve pos(num)
                             pos(num) = i
                             num += 1
@@ -51,7 +51,7 @@ Namespace V401toV53.UserAuth
                                 ' A BACKUP source also takes a destination slot, so it shifts the
                                 ' pairing for every flagged source after it; sources with any
                                 ' other flag take none.
-                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.BACKUP, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DEL
+                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The nth flagged source is written into the nth collected
                                     ' destination position, so items are paired by their order in
                                     ' each list, not by AuthNo or any other key.

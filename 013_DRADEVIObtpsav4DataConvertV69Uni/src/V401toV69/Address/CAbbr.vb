@@ -54,7 +54,7 @@ Namespace V401toV69.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddFlag, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RemoveFlag
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'アドレス帳に追加、削除するアドレス帳だけを追加
                                 ReDim Preserve addIndex(listIndex)
                                 ' Slot positions are kept in list order. For example, if entries 2
@@ -70,7 +70,7 @@ Namespace V401toV69.Address
                             ' Source entries are chosen by AddFlag, UpdateFlag or RemoveFlag,
                             ' while slots were chosen only by AddFlag or RemoveFlag.
                             Select Case sourceSubItem.EditFlag
-                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.AddFlag, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UpdateFlag, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.RemoveFlag
+                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'アドレス帳に追加、更新、削除するアドレス帳だけを追加
                                     If Not IsEnableSendMode(sourceSubItem) Then
 
@@ -104,9 +104,9 @@ Namespace V401toV69.Address
             ' CreateCollection and MoveCollection both use this filter, so a mode added here is
             ' skipped by both.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.bt, _
-                DataObjectV401.Device.Common.CEnumDefine.SendModeType.bt_ftp, _
-                DataObjectV401.Device.Common.CEnumDefine.SendModeType.bt_smb
+                Case DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -8,20 +8,20 @@ Namespace V401toV69.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV401.Device.Common.CEnumDefine.EEditFlag) As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
             Dim editFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD
-                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NONE
-                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.REMOVE
-                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.REMOVE
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UP
-                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UP
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DOWN
-                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DOWN
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ARRANGE
-                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ARRANGE
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    editFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
             Return editFlag
 

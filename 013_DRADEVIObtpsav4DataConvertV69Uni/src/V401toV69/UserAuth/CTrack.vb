@@ -54,7 +54,7 @@ Public Class CTrack
 				For i As Integer = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
 						' EditFlag = Add/Updated
-						Case V69Common.CEnumDefine.EEditFlag.eAdd, V69Common.CEnumDefine.EEditFlag.eUpdated
+						Case V69Common.CEnumDefine.EEditFlag.Appended, V69Common.CEnumDefine.EEditFlag.Modified
 							' Marked positions are collected in ascending order, so targets are
 							' filled from the start index onward.
 							ReDim Preserve indexes(intResult)
@@ -71,7 +71,7 @@ Public Class CTrack
 					For Each item As V401UserAuth.CTrackInfo In sourceList
 						Select Case item.EditFlag
 							' EditFlag = Nothing, Add, Updated
-							Case V401Common.CEnumDefine.EEditFlag.none, V401Common.CEnumDefine.EEditFlag.eAdd, V401Common.CEnumDefine.EEditFlag.eUpdated
+							Case V401Common.CEnumDefine.EEditFlag.Registered, V401Common.CEnumDefine.EEditFlag.Appended, V401Common.CEnumDefine.EEditFlag.Modified
 								' Update data
 								ConvertItem(item, .Item(indexes(counter)))
 								counter += 1

@@ -40,8 +40,8 @@ Public Class CUser
 			If intStartIndex < .Count - 1 Then
 				For i = intStartIndex To .Count - 1
 					Select Case (.Item(i).EditFlag)
-						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-							 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 							' Collects, in order, the indexes of destination entries flagged Add
 							' or Update from intStartIndex onward.
 							ReDim Preserve array(intTotal)
@@ -57,9 +57,9 @@ Public Class CUser
 					' not use up a slot.
 					For Each item As DataObjectV401.Device.UserAuth.CUserInfo In sourceList
 						Select Case item.EditFlag
-							Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, _
-								 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.FlagOn, _
-								 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The return value is not needed because the destination entry is
 								' changed in place. Its AuthUserSetting and AuthCounter are
 								' replaced rather than merged.

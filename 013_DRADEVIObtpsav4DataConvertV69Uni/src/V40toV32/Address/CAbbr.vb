@@ -32,9 +32,9 @@ Public Class CAbbr
 		Dim enumSendMode As DataObjectV40.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode
 
 		Select Case enumSendMode
-			Case v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.WIA,
-				v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.DPWS,
-				v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.XDW
+			Case v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+				v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+				v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
 				Return False
 			Case Else
 				Return True

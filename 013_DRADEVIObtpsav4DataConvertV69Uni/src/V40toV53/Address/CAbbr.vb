@@ -45,7 +45,7 @@ Public Class CAbbr
                 'データを移動する場合
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ModifyOrder
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per matching slot. Example: Modify flags at 2
                             ' and 4 give tempDataIndexList = {2, 4}.
                             ReDim Preserve tempDataIndexList(intTempDataIndex)
@@ -61,7 +61,7 @@ Public Class CAbbr
                         ' Source entries flagged Modify, ModifyOrder, ModifyNo or Copy are never
                         ' copied here.
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Non, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.[New], DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '有効なデータかチェック
                                 If IsEnableSendMode(sourceItem) = True Then
                                     ' The k-th qualifying source entry fills the k-th gathered
@@ -87,9 +87,9 @@ Public Class CAbbr
         ' These three modes are left out of both CreateCollection and MoveCollection. Every other
         ' mode passes, including any the V40 enum gains later.
         Select Case source.WhatIsMySendMode()
-            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.ContentsServer, _
-                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.SendBox, _
-                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.DLNAServer
+            Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
                 'Add 20160605 送信設定が有効かのチェック追加 START
             Case Else

@@ -10,20 +10,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                Return CEnumDefine.EEditFlag.Add
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return CEnumDefine.EEditFlag.Delete
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoSetting
-                Return CEnumDefine.EEditFlag.NoSetting
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.SetValue
-                Return CEnumDefine.EEditFlag.SetValue
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.InitializeValue
-                Return CEnumDefine.EEditFlag.InitValue
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Temporary
-                Return CEnumDefine.EEditFlag.Temporary
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.TempDelete
-                Return CEnumDefine.EEditFlag.TempDelete
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -371,8 +371,8 @@ Namespace V40toV53.UserAuth
 
             ' Only Add is changed, to Edit; every other flag is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                 Case Else
             End Select
         End Sub

@@ -37,7 +37,7 @@ Namespace V40toV53.UserAuth
                     For i As Integer = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.HaveNoChanged
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one for each match, so it holds target
                                 ' indices in ascending order.
                                 ReDim Preserve iDestList(intCount)
@@ -49,7 +49,7 @@ Namespace V40toV53.UserAuth
                         For Each source As DataObjectV40.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
 
-                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnlyCounterInTouched
+                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' ConvertItem changes the existing entry itself, so its return
                                     ' value is not needed here.
                                     ConvertItem(source, .Item(iDestList(ia)))

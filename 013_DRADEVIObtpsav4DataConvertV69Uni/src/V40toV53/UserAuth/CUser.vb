@@ -48,7 +48,7 @@ Namespace V40toV53.UserAuth
                         ' Records, in ascending order, the destList positions flagged add-new or
                         ' update; these are the slots the source items fill.
                         Select Case .Item(intIndex).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAddnew, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the array by one per match, so it always holds exactly
                                 ' intEditLength entries.
                                 ReDim Preserve arrEditIndex(intEditLength)
@@ -67,7 +67,7 @@ Namespace V40toV53.UserAuth
                                 ' each into the next recorded slot in turn: the first such item
                                 ' goes to arrEditIndex(0), the second to arrEditIndex(1). Other
                                 ' source items are skipped and use up no slot.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eAddnew, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eUpdate, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eDelete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The dest item is changed in place, so the return value is
                                     ' not needed.
                                     ConvertItem(oItem, .Item(arrEditIndex(intEditIndex)), oAppOption)

@@ -54,7 +54,7 @@ Namespace V40toV69.Address
                 ' written into.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case Mode.EEditFlag.Add, Mode.EEditFlag.Edit
+                        Case Mode.EEditFlag.Appended, Mode.EEditFlag.Modified
                             ' The array grows by one element for each match, so after the loop it
                             ' holds exactly intAddCnt positions.
                             ReDim Preserve iIndexes(intAddCnt)
@@ -73,7 +73,7 @@ Namespace V40toV69.Address
                         Select Case source.EditFlag
                             ' Delete entries also take a slot here, even though only Add and Edit
                             ' entries were counted on the destination side.
-                            Case EEditFlag.Add, EEditFlag.Edit, EEditFlag.Delete
+                            Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Deleted
                                 ' Uses the same send mode filter as CreateCollection, so skipped
                                 ' entries consume no slot and do not advance j.
                                 If IsEnableSendMode(source) = True Then
@@ -106,11 +106,11 @@ Namespace V40toV69.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV40.Device.Address.CAbbr) As Boolean
 
             Select Case source.WhatIsMySendMode
-                Case SendModeType.USBMEMORY
+                Case SendModeType.NotRegistered
                     Return False
-                Case SendModeType.HDD_WITH_PASSWORD
+                Case SendModeType.NotRegistered
                     Return False
-                Case SendModeType.IMAGEDIRECTCONNECTIONFOLDER
+                Case SendModeType.NotRegistered
                     Return False
             End Select
 

@@ -13,22 +13,20 @@ Namespace V40toV69.Common
             ' Maps each V4.0 edit flag to the V6.9 flag of the same name. A value not listed here
             ' reaches End Function and returns the enum's default value.
             Select Case objEditFlag
-                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditIns
-                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditIns
-                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditNone
-                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditNone
-                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditUpd
-                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditUpd
-                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditDel
-                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditDel
-
-                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Disable
-                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Disable
-                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ErrorCheck
-                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ErrorCheck
-                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.EditReset
-                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditReset
-
+                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -61,8 +61,8 @@ Namespace V40toV69.UserAuth
                         ' targets, kept in ascending index order. Example: with a start of 0 and
                         ' those flags at indexes 2 and 5, intId becomes {2, 5} and intCounter
                         ' becomes 2.
-                        If .Item(intI).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update OrElse _
-                            .Item(intI).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added Then
+                        If .Item(intI).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                            .Item(intI).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                             '更新引数を更新したデータ件数分の配列を作成
                             ReDim Preserve intId(intCounter)
@@ -85,8 +85,8 @@ Namespace V40toV69.UserAuth
                             ' target slot in order; entries with any other flag are skipped and
                             ' use no slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NonUpdate, _
+                                Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                      DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The existing destination object is filled in place, so the
                                     ' return value of ConvertItem is not needed here.

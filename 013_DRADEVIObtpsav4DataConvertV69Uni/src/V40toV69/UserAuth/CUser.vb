@@ -52,8 +52,8 @@ Namespace V40toV69.UserAuth
 			  For intDestList = intStartIndex To .Count - 1 
 			  
 				 Select Case .Item(intDestList).EditFlag 
-					Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-					     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+					Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+					     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 					   ReDim Preserve oDestCollection(intCount)
 					   oDestCollection(intCount) = intDestList							
 					   intCount += 1
@@ -68,13 +68,13 @@ Namespace V40toV69.UserAuth
 					' example, if the targets are indices 3 and 5 and the sources are flagged None
 					' and Add, they go into items 3 and 5 and the function returns 2.
 					Select Case oSource.EditFlag 
-					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
+					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)
 						   intSource += 1
-					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
+					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)
 						   intSource += 1
-					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
+					   Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
 						   ConvertItem(oSource, .Item(oDestCollection(intSource)), oAppOption)						   
 						   intSource += 1
 					End Select 

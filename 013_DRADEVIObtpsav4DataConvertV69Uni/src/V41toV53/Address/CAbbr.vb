@@ -64,7 +64,7 @@ Namespace V41toV53.Address
         If intStartIndex < .Count - 1 Then
           For index = intStartIndex To .Count - 1
             Select Case .Item(index).EditFlag
-              Case NewEnum.EEditFlag.Append, NewEnum.EEditFlag.Update
+              Case NewEnum.EEditFlag.Appended, NewEnum.EEditFlag.Modified
                 ' The array grows by one per matching slot and stays Nothing when none match. That
                 ' is why the transfer below runs only when indexList is above zero.
                 ReDim Preserve list(indexList)
@@ -83,7 +83,7 @@ Namespace V41toV53.Address
             ' Source entries with any other flag take no slot, so they do not shift later entries
             ' onto other slots.
             Select Case abbr.EditFlag
-              Case OldEnum.EEditFlag.Append, OldEnum.EEditFlag.Update, OldEnum.EEditFlag.Non
+              Case OldEnum.EEditFlag.Appended, OldEnum.EEditFlag.Modified, OldEnum.EEditFlag.Registered
                 '送信先種別
                 If IsEnableSendMode(abbr) Then
                   ' ConvertItem fills the existing item, so fields it does not assign keep the
@@ -123,8 +123,8 @@ Namespace V41toV53.Address
       Select Case source.WhatIsMySendMode()
         ' These send modes are not carried into the new format. CreateCollection and
         ' MoveCollection both use this check, so they skip the same entries; Convert does not.
-        Case OldEnum.SendModeType.NotSet, OldEnum.SendModeType.Ftp_SecondUse, _
-             OldEnum.SendModeType.Smb_SecondUse
+        Case OldEnum.SendModeType.NotRegistered, OldEnum.SendModeType.NotRegistered, _
+             OldEnum.SendModeType.NotRegistered
           Return False
         Case Else
           '処理なし

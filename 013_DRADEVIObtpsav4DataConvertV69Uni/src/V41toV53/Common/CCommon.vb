@@ -14,20 +14,20 @@ Public Class CCommon
         ' A value with no matching case leaves _ReturnValue unassigned, so the enum's default of
         ' zero is returned.
         Select Case objEditFlag
-            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Absent
-                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Absent
-            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Create
-                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Create
-            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Delete
-                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Modify
-                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.NoChange
-                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.NoChange
-            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.None
-                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Undefined
-                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Undefined
+            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectSrcV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                _ReturnValue = DataObjectDestV53.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
 
         Return _ReturnValue

@@ -45,8 +45,8 @@ Namespace V41toV53.UserAuth
                         ' Only records flagged Update or Delete are reused as targets, and their
                         ' own EditFlag is later replaced by the one mapped from the source.
                         Select Case .Item(i).EditFlag
-                            Case Dt53.Device.Common.CEnumDefine.EEditFlag.Update _
-                             , Dt53.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case Dt53.Device.Common.CEnumDefine.EEditFlag.Modified _
+                             , Dt53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intUpdateIndex(intUpdateIndexCount)
                                 intUpdateIndex(intUpdateIndexCount) = i
                                 intUpdateIndexCount += 1
@@ -60,9 +60,9 @@ Namespace V41toV53.UserAuth
                         Dim itemSreceArray As Dt41.Device.UserAuth.CTrackInfo
                         For Each itemSreceArray In sourceList
                             Select Case itemSreceArray.EditFlag
-                                Case Dt41.Device.Common.CEnumDefine.EEditFlag.Add _
-                                    , Dt41.Device.Common.CEnumDefine.EEditFlag.Noting _
-                                    , Dt41.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case Dt41.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , Dt41.Device.Common.CEnumDefine.EEditFlag.NotRegistered _
+                                    , Dt41.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(itemSreceArray, .Item(intUpdateIndex(intExceptCount)))
                                     intExceptCount += 1
                                 Case Else

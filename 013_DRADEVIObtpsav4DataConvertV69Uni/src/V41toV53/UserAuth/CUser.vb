@@ -51,8 +51,8 @@ Namespace V41toV53.UserAuth
 					' or Modify. These are the only entries this method overwrites.
 					For i As Integer = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert, _
-									DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
 								' The array grows by one slot for each match, so its length always
 								' equals intEditItemCount.
@@ -69,9 +69,9 @@ Namespace V41toV53.UserAuth
 						' edited entries in the same order.
 						For Each sourceItem In sourceList
 							Select Case sourceItem.EditFlag
-								Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete, _
-										DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify, _
-										DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Insert
+								Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+										DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+										DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 
 									destItem = .Item(arEditDestItem(intDestIndex))
 									' The result can be ignored because destItem is changed in

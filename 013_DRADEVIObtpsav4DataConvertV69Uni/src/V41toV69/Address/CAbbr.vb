@@ -63,7 +63,7 @@ Namespace V41toV69.Address
                         ' Slot indices are collected in ascending order, so the first qualifying
                         ' source fills the lowest free slot.
                         Select Case .Item(intLoopCnt).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NEW, _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETED
                                 ' The array grows by one for each match, so its length always
                                 ' equals intMatchCnt.
@@ -76,9 +76,9 @@ Namespace V41toV69.Address
                     If intMatchCnt > 0 Then
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.BASIC, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.CHANGED, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.IGNORED
+                                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' intDelIndex advances only when a source is actually
                                     ' converted, so a skipped source does not use up a slot.
                                     ' Example: with slots 2 and 5 and three sources where the
@@ -113,7 +113,7 @@ Namespace V41toV69.Address
             ' This is the single exclusion list for both CreateCollection and MoveCollection, so
             ' changing it changes what both of them drop.
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.FtpServer, _
+                Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.Fax, _
                      DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                     Return False

@@ -15,27 +15,20 @@ Namespace V41toV69.Common
             ' Each V41 edit flag maps to the V69 member of the same name. A value outside these
             ' cases reaches End Function and returns the V69 enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modify
-
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Clear
-
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Clear
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Lock
-
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Lock
-                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UnLock
-
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UnLock
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

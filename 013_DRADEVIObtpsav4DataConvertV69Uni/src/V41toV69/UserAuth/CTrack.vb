@@ -32,7 +32,7 @@ Namespace V41toV69.UserAuth
 				'コピー先配列の編集フラグを元に、適用可能なインデックス一覧を作成する
 				For intIndex As Integer = intStartIndex To destList.Count - 1
 					Select Case destList.Item(intIndex).EditFlag
-						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Editing, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddOrEditing
+						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
 							' The index array grows by one slot per match and keeps destination
 							' order.
 							ReDim Preserve sourceIndexList(sourceIndexListType)
@@ -49,7 +49,7 @@ Namespace V41toV69.UserAuth
 					' the nth matching destination slot, in order.
 					For Each sourceItem As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
 						Select Case sourceItem.EditFlag
-							Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Editing, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Must, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.AddOrEditing
+							Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 								ConvertItem(sourceItem, destList.Item(sourceIndexList(intSourceIndex)))
 								intSourceIndex += 1
 							Case Else

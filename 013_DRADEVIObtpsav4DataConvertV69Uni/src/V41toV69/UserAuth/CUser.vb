@@ -49,7 +49,7 @@ Namespace V41toV69.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case (.Item(i).EditFlag)
-                            Case DstEnum.EEditFlag.Add, DstEnum.EEditFlag.None
+                            Case DstEnum.EEditFlag.Appended, DstEnum.EEditFlag.Registered
                                 ' Records, in order, the destination slots with an Add or None
                                 ' flag; only these may be overwritten, and items with any other
                                 ' flag keep their data.
@@ -62,7 +62,7 @@ Namespace V41toV69.UserAuth
                     If checkIndex > 0 Then
                         For Each item As SrcUserAuth.CUserInfo In sourceList
                             Select Case (item.EditFlag)
-                                Case SrcEnum.EEditFlag.Add, SrcEnum.EEditFlag.None, SrcEnum.EEditFlag.Modify
+                                Case SrcEnum.EEditFlag.Appended, SrcEnum.EEditFlag.Registered, SrcEnum.EEditFlag.Modified
                                     ' Each qualifying source item fills the next recorded slot in
                                     ' order, and source items with other flags use no slot. There
                                     ' must be no more qualifying source items than recorded slots,

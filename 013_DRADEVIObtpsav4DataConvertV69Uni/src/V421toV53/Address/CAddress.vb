@@ -60,8 +60,8 @@ Namespace V421toV53.Address
                 ' slots, start 1 and Edit flags at 2 and 4, arrIndex becomes {2, 4}.
                 For i As Integer = intStartIndex To dest.Count - 1
                     Select Case dest(i).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DefaultEdit, _
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element per writable slot, so arrIndex always
                             ' holds exactly indexCount entries.
                             ReDim Preserve arrIndex(indexCount)
@@ -77,9 +77,9 @@ Namespace V421toV53.Address
                         ' Source entries flagged DefaultEdit, Delete or Edit are moved. Entries
                         ' with any other flag are skipped and use no slot.
                         Select Case abbr.EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DefaultEdit, _
-                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' An entry with an unusable send mode is skipped without taking a
                                 ' slot, so the next kept entry goes into that same slot.
                                 If IsEnableSendMode(abbr) Then
@@ -112,17 +112,17 @@ Namespace V421toV53.Address
             Dim ret As Boolean = True
 
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendNotSupport, _
-                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendUsb, _
-                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendDpws, _
-                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendScanToMe, _
-                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendScanToHome
+                Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ret = False
-                Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendEmail, _
-                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendFtp, _
-                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendSmb, _
-                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendWebDav, _
-                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.SendBox
+                Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ret = True
                 Case Else
                     ret = True

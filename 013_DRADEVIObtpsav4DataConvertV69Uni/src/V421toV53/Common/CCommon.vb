@@ -13,27 +13,20 @@ Namespace V421toV53.Common
             ' Matching by name means the two enums need not share numeric values. A value not
             ' listed here falls through, and the function returns the enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.APP
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.APP
-
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UNKNOWN
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UNKNOWN
-
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.WSD
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.WSD
-
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.LDAP
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.LDAP
-
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.LOCAL_USER_AUTH
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.LOCAL_USER_AUTH
-
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.EXTERNAL_USER_AUTH
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EXTERNAL_USER_AUTH
-
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OTHER
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OTHER
-
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

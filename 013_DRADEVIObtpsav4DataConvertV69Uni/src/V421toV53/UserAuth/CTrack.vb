@@ -45,7 +45,7 @@ Public Class CTrack
                     Select Case .Item(intCounter).EditFlag
                         ' Only destination items marked Modify or Delete become targets, kept in
                         ' index order.
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one per hit, so intChnageIndex(k) holds the list
                             ' index of the k-th target.
                             ReDim Preserve intChnageIndex(intChangedCount)
@@ -63,7 +63,7 @@ Public Class CTrack
                             ' the collected targets: the first such item goes into the first
                             ' target, the second into the second, and so on. Source items with
                             ' other flags are skipped and use no target.
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(trackinfo, .Item(intChnageIndex(intExecICount)), IsMonochrome)
                                 intExecICount = intExecICount + 1
                         End Select

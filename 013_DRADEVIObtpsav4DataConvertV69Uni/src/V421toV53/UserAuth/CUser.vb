@@ -71,8 +71,8 @@ Public Class CUser
                         ' Only destination slots flagged Add or Delete take converted data. Their
                         ' indices are collected in ascending order and are later filled one by
                         ' one.
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '------------------------------------------------------
                             ' Add,Delete時
                             ' 配列を拡張し、Add/Deleteが必要なindex値を格納する
@@ -96,9 +96,9 @@ Public Class CUser
                         ' EditFlag判定
                         '------------------------------------------------------
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-                            DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '------------------------------------------------------
                                 ' Add,Modifyの場合、処理を行う
                                 '------------------------------------------------------
@@ -108,7 +108,7 @@ Public Class CUser
                                 ' [Modify, Delete, Add], source 0 goes into dest 3 and source 2
                                 ' into dest 4, and the function returns 2.
                                 intCnt += 1
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '削除フラグが立っているデータは何もしない
                         End Select
                     Next

@@ -50,7 +50,7 @@ Public Class CAbbr
                 ' gives positions 2, 4 and 5.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve indexs(j)
                             indexs(j) = i
                             j += 1
@@ -64,7 +64,7 @@ Public Class CAbbr
                 If (j > 0) Then
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Copy, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 If (IsEnableSendMode(source)) Then
                                     ' The slot is not Nothing, so ConvertItem fills the existing
@@ -91,8 +91,8 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.EmailIFax, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.FtpAndBoxAndSmb, _
-                DataObjectV421.Device.Common.CEnumDefine.SendModeType.GroupAbbr, DataObjectV421.Device.Common.CEnumDefine.SendModeType.SipFax, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.SmbAndFtpAndBox
+            Case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV421.Device.Common.CEnumDefine.SendModeType.GroupAbbr, DataObjectV421.Device.Common.CEnumDefine.SendModeType.SipFax, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

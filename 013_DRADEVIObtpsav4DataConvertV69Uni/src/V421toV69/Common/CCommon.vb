@@ -12,27 +12,20 @@ Namespace V421toV69.Common
 
             Select Case objEditFlag
 
-                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.Edit
-
-                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.Event
-                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.Event
-
-                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.EventCustomize
-                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.EventCustomize
-
-                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.EventNewCreate
-                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.EventNewCreate
-
-                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.False
-                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.False
-
-                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.None
-                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.None
-
+                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CommonCSVDataV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CommonCSVDataV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -40,8 +40,8 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To (.Count - 1)
                     Select Case (.Item(i).EditFlag)
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Records matching slot positions in order. For example, flags Change,
                             ' None, Add, Change at indices 2 to 5 with intStartIndex 2 give {2, 4,
                             ' 5}.
@@ -55,9 +55,9 @@ Public Class CTrack
                 If intSearch > 0 Then
                     For Each item In sourceList
                         Select Case (item.EditFlag)
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Change, _
-                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Transfer
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(item, .Item(intParamList(intMove)), IsMonochrome)
                                 intMove += 1
                         End Select

@@ -55,7 +55,7 @@ Namespace V421toV69.UserAuth
                         ' Only destination rows flagged NONE or EDIT receive data. Rows with any
                         ' other flag are skipped and keep their contents.
                         Select Case .Item(intProcessIndex).EditFlag()
-                            Case CEnumDefine.EEditFlag.NONE, CEnumDefine.EEditFlag.EDIT
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified
                                 'Add Process Target to Array
                                 ReDim Preserve aryProcessIndex(intRowCount)
                                 aryProcessIndex(intRowCount) = intProcessIndex
@@ -72,7 +72,7 @@ Namespace V421toV69.UserAuth
                         ' array lookup runs past its end.
                         For Each item As SrcUserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case SrcCommon.CEnumDefine.EEditFlag.NONE, SrcCommon.CEnumDefine.EEditFlag.EDIT, SrcCommon.CEnumDefine.EEditFlag.DELETE
+                                Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(item, .Item(aryProcessIndex(intWorkIndex)), oAppOption)
                                     intWorkIndex = intWorkIndex + 1
                                 Case Else

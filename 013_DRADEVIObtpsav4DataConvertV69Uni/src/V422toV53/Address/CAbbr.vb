@@ -54,8 +54,8 @@ Namespace V422toV53.Address
                     ' Only slots already marked EndEdit_Add or EndEdit_Delete can be reused. Slots
                     ' in any other state are left alone.
                     Select Case destList(i).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EndEdit_Add, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EndEdit_Delete
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per hit, and Preserve keeps the indices
                             ' already stored.
                             ReDim Preserve arySearchIndex(IntCount)
@@ -72,9 +72,9 @@ Namespace V422toV53.Address
                     ' Source items in any edit state other than these three are skipped and take
                     ' no slot.
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EndEdit_Add, _
-                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EndEdit_None, _
-                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EndEdit_Update
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' This is the same send-mode filter as CreateCollection, so only
                             ' entries CreateCollection would keep are placed here.
@@ -107,8 +107,8 @@ Namespace V422toV53.Address
             ' CreateCollection and MoveCollection. Every other mode passes.
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.none, _
-                     DataObjectV422.Device.Common.CEnumDefine.SendModeType.Smime, _
-                     DataObjectV422.Device.Common.CEnumDefine.SendModeType.Setting_To_From
+                     DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -46,7 +46,7 @@ Namespace V422toV53.UserAuth
                     'Edit, Deleteフラグのインデックスを抽出
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case V53.Device.Common.CEnumDefine.EEditFlag.Edit, V53.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V53.Device.Common.CEnumDefine.EEditFlag.Modified, V53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array starts unallocated and grows by one per match, so it
                                 ' is only read when intCounter is above zero.
                                 ReDim Preserve intNewIndex(intCounter)
@@ -58,9 +58,9 @@ Namespace V422toV53.UserAuth
                     If intCounter > 0 Then
                         For Each item As V422.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case V422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     V422.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     V422.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case V422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V422.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Eligible source items fill the collected slots in order: the
                                     ' nth Add, None or Edit item overwrites the destination item
                                     ' at intNewIndex(n). Such items must not outnumber the

@@ -79,7 +79,7 @@ Namespace V422toV53.UserAuth
             If intStartIndex < destIF.Count - 1 Then
                 For s = intStartIndex To destIF.Count - 1
                     Select Case destIF(s).EditFlag
-                        Case EEditFlag.Regist, EEditFlag.Delete
+                        Case EEditFlag.Registered, EEditFlag.Deleted
                             ' The array grows by one for each slot, and Preserve keeps the indices
                             ' already stored.
                             ReDim Preserve intArray(intCount)
@@ -96,9 +96,9 @@ Namespace V422toV53.UserAuth
                         ' None or Change record takes the next slot. There must be at least as
                         ' many slots as such records, or intArray(j) runs past its end.
                         Select Case sourceIF.EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Regist, _
-                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing dest record is updated in place, so destList itself
                                 ' is never reassigned despite being ByRef.
                                 ConvertItem(sourceIF, destIF(intArray(j)), oAppOption)

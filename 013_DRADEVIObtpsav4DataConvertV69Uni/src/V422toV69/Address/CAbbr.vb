@@ -42,7 +42,7 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UpdateAdd
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element per match and stays Nothing when no
                             ' slot qualifies. The cnt check below keeps it from being read in that
                             ' case.
@@ -55,7 +55,7 @@ Public Class CAbbr
                 If cnt > 0 Then
                     For Each s As DataObjectV422.Device.Address.CAbbr In sourceList
                         Select Case s.EditFlag
-                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.DeleteUpdate
+                            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(s) = True Then
                                     ' A qualifying source beyond the last target slot makes
                                     ' aryTargetIndex(si) throw IndexOutOfRangeException. The
@@ -83,7 +83,7 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode()
             Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.SMB, _
                  DataObjectV422.Device.Common.CEnumDefine.SendModeType.Box, _
-                 DataObjectV422.Device.Common.CEnumDefine.SendModeType.IfaxSip
+                 DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
 
         End Select

@@ -10,20 +10,20 @@ Namespace V422toV69.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV422.Device.Common.CEnumDefine.EEditFlag) As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.WaitForAdd
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.WaitForAdd
-                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.WaitForDelete
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.WaitForDelete
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

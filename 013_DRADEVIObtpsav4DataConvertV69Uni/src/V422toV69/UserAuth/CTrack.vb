@@ -33,7 +33,7 @@ Namespace V422toV69.UserAuth
                     ' skipped but keep their positions in destList.
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NoChange
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve intMatchIndex(intMatchCount)
                                 intMatchIndex(intMatchCount) = i
                                 intMatchCount += 1
@@ -48,7 +48,7 @@ Namespace V422toV69.UserAuth
                                 ' Only NoChange, Change and Error source items use up a matched
                                 ' slot. The number of such items must not exceed intMatchCount,
                                 ' because intMatchIndex is indexed by intExistingCount.
-                                Case Device.Common.CEnumDefine.EEditFlag.NoChange, Device.Common.CEnumDefine.EEditFlag.Change, Device.Common.CEnumDefine.EEditFlag.Error
+                                Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified, Device.Common.CEnumDefine.EEditFlag.OnError
                                     ConvertItem(sourceItem, .Item(intMatchIndex(intExistingCount)), IsMonochrome)
                                     intExistingCount += 1
                                 Case Else

@@ -39,8 +39,8 @@ Namespace V422toV69.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intCount As Integer = intStartIndex To .Count - 1
                         Select Case (.Item(intCount).EditFlag)
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edited, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one slot per match and keeps earlier slots,
                                 ' so it holds the matching destination positions in ascending
                                 ' order.
@@ -58,9 +58,9 @@ Namespace V422toV69.UserAuth
                                 ' Each source user with one of these flags takes the next
                                 ' collected position in order. Their number must not exceed
                                 ' intCurrentIndex.
-                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Edited, _
-                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(item, .Item(intIndexList(intCheck)), oAppOption)
                                     intCheck += 1
                             End Select

@@ -49,7 +49,7 @@ Namespace V42toV53.Address
 				If intStartIndex < (.Count - 1) Then
 					For intCnt = intStartIndex To .Count - 1
 						Select Case .Item(intCnt).EditFlag
-							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MOD, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL
+							Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 								' The array grows by one for each flagged slot. For example, MOD
 								' at index 2 and DEL at index 5 give intEditSum = {2, 5}.
 								ReDim Preserve intEditSum(intLen)

@@ -19,20 +19,20 @@ Public Class CCommon
         ' numeric values differ between versions. A value not listed returns the zero value of the
         ' V53 enum.
         Select Case objEditFlag
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Base
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Base
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Factory
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Factory
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.LdapDelete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.LdapDelete
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.LdapNewAdd
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.LdapNewAdd
-            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -52,7 +52,7 @@ Namespace V42toV53.UserAuth
                     ' Only destination entries flagged Add or Update are targets. Their indices
                     ' are collected in ascending order, so source entries fill them in list order.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per matching slot. It stays Nothing when
                             ' nothing matches, which is why the conversion below runs only when
                             ' iActive is above zero.
@@ -70,7 +70,7 @@ Namespace V42toV53.UserAuth
                 For Each prop As DataObjectV42.Device.UserAuth.CTrackInfo In sourceList
                     Select Case prop.EditFlag
                         ' Entries with any other flag are skipped and use up no slot.
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' ConvertItem writes into the existing destination object in place, so
                             ' its return value is not needed here.
                             ConvertItem(prop, destList.Item(arrindex(tmpcount)), IsMonochrome)

@@ -56,8 +56,8 @@ Namespace V42toV53.UserAuth
             ' Source items flagged None, Modified or Added are written; any other flag is skipped
             ' and uses no slot.
             Select Case oSource.EditFlag
-              Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None, _
-                   DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Added
+              Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                   DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                 ' Each eligible source item overwrites the next collected slot in ascending index
                 ' order, so the first eligible source lands in the lowest free slot at or after
                 ' intStartIndex.

@@ -44,7 +44,7 @@ Namespace V42toV69.Address
                 If intStartIndex < .Count - 1 Then
                     For OverNo = intStartIndex To .Count - 1
                         Select Case .Item(OverNo).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one per slot and stays Nothing when no slot
                                 ' is found, which is why it is read only after the intOverNo
                                 ' check.
@@ -61,7 +61,7 @@ Namespace V42toV69.Address
                                 ' Source entries flagged Modify are skipped, as are entries whose
                                 ' send mode IsEnableSendMode rejects. A skipped entry does not use
                                 ' up a slot.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NonEdit, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(sourceitem) Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' that instance in place rather than creating a new one.

@@ -7,20 +7,20 @@ Namespace V42toV69.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag) As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
             Dim objEditFlagV42 As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.enumNone
-                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumNone
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.enumModify
-                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumModify
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.enumAdd
-                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumAdd
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.enumDelete
-                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumDelete
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.enumTarget
-                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumTarget
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.enumInherit
-                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumInherit
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.enumUpdate
-                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumUpdate
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objEditFlagV42 = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
             Return objEditFlagV42
         End Function

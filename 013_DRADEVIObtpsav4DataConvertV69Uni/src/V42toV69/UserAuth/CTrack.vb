@@ -44,7 +44,7 @@ Namespace V42toV69.UserAuth
                         ' that may be overwritten, collected in index order. Example: flags [Sync,
                         ' Del, Add, Replace] with start 0 give arrIndex = [1, 3].
                         Select Case .Item(destIndex).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Del, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Replace
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrIndex(intMoveCount)
                                 arrIndex(intMoveCount) = destIndex
                                 intMoveCount += 1
@@ -57,7 +57,7 @@ Namespace V42toV69.UserAuth
                                 ' Only Add, Replace and Sync sources are written. The n-th such
                                 ' source fills the n-th collected slot in place, so in the example
                                 ' above the first two go to items 1 and 3.
-                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Replace, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Sync
+                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(source, .Item(arrIndex(dynamicCount)), IsMonochrome)
                                     dynamicCount += 1
                             End Select

@@ -58,15 +58,15 @@ Namespace V42toV69.UserAuth
                     '登録・更新対象の取得
                     For intIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case v4_Device.Common.CEnumDefine.EEditFlag.AddItem
+                            Case v4_Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The index list grows by one per match, so it holds exactly
                                 ' intDestindex entries, in dest order.
                                 ReDim Preserve intDestIndexList(intDestindex)
                                 intDestIndexList(intDestindex) = intIndex
                                 intDestindex += 1
                             ' Unchanged dest entries take no slot.
-                            Case v4_Device.Common.CEnumDefine.EEditFlag.NONE
-                            Case v4_Device.Common.CEnumDefine.EEditFlag.UpdateItem
+                            Case v4_Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case v4_Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intDestIndexList(intDestindex)
                                 intDestIndexList(intDestindex) = intIndex
                                 intDestindex += 1
@@ -83,7 +83,7 @@ Namespace V42toV69.UserAuth
                                 ' dest entry. Source entries flagged NONE take a slot, unlike NONE
                                 ' dest entries. More qualifying source entries than collected
                                 ' indexes raises IndexOutOfRangeException.
-                                Case v4_DeviceV42.Common.CEnumDefine.EEditFlag.AddItem, v4_DeviceV42.Common.CEnumDefine.EEditFlag.NONE, v4_DeviceV42.Common.CEnumDefine.EEditFlag.UpdateItem
+                                Case v4_DeviceV42.Common.CEnumDefine.EEditFlag.Appended, v4_DeviceV42.Common.CEnumDefine.EEditFlag.Registered, v4_DeviceV42.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed, because ConvertItem writes
                                     ' into the dest entry passed to it.
                                     ConvertItem(info, destList.Item(intDestIndexList(intSourceIndex)), oAppOption)

@@ -37,7 +37,7 @@ Public Class CTrack
             ' Entries before intStartIndex are never touched.
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' Grows the array by one element for each match while keeping the indices
                         ' already found.
                         ReDim Preserve tgtIndexList(intCount)
@@ -51,7 +51,7 @@ Public Class CTrack
                     Select Case item.EditFlag
                         ' None counts here even though None destination entries are not collected.
                         ' Any other source flag is skipped and does not use up a slot.
-                        Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
+                        Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' Updates the existing destination entry in place, so the return value
                             ' is not needed. The nth qualifying source item goes to the nth
                             ' collected slot. For example, if the destination flags from index 2

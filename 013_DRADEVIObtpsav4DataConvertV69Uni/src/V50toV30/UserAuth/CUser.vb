@@ -37,8 +37,8 @@ Namespace V50toV30.UserAuth
                 With destList
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Invalid, _
-                                 v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 '移行コレクション項目数のカウントと現在位置の記憶
                                 ReDim Preserve arrListLimitOn(intCurrentCount)
@@ -55,9 +55,9 @@ Namespace V50toV30.UserAuth
                     ' 2 is returned.
                     For Each srcitem As v4.DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                         Select Case srcitem.EditFlag
-                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Create, _
-                                 v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Fix, _
-                                 v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '作成、適用済、更新の場合コンバートする
                                 ConvertItem(srcitem, destList.Item(arrListLimitOn(intCounter)), oAppOption)
                                 intCounter += 1

@@ -1,6 +1,6 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common
-Imports DRADEVIO.bt.psa.v4.DataConvertV69.UnityToUnity.V50toV53.Common
+Imports DRADEVIO.bt.psa.v4.DataConvertV69.UnityToUnity.V50toV53.Common.CCommon
 
 Namespace V50toV53.Address
 ''' <summary>
@@ -48,8 +48,8 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.New_, _
-                            DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Rewrite
+                        Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The index array grows by one per match and stays Nothing when no
                             ' entry matches. arrTargetCount guards its use below.
                             ReDim Preserve arrTargetIndex(arrTargetCount)
@@ -64,9 +64,9 @@ Public Class CAbbr
                         Select Case source.EditFlag
                             ' Sources with any other edit flag, and sources failing
                             ' IsEnableSendMode, use up no target slot.
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                 bIsEnableSendMode = IsEnableSendMode(source)
                                 If bIsEnableSendMode Then
                                     ' ConvertItem writes into the existing target object in place,
@@ -88,9 +88,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.IpFaxSend, _
-                 DataObjectV50.Device.Common.CEnumDefine.SendModeType.UnknownSend, _
-                 DataObjectV50.Device.Common.CEnumDefine.SendModeType.PBoxSend
+            Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

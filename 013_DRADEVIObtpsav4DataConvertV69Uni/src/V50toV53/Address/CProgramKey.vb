@@ -1,6 +1,6 @@
 Imports DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address
 Imports DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common
-Imports DRADEVIO.bt.psa.v4.DataConvertV69.UnityToUnity.V50toV53.Common
+Imports DRADEVIO.bt.psa.v4.DataConvertV69.UnityToUnity.V50toV53.Common.CCommon
 
 Namespace V50toV53.Address
 

@@ -8,27 +8,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
 
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Disable
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Disable
-
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Enable
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Enable
-
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ForceDisable
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ForceDisable
-
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ForceEnable
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ForceEnable
-
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UnLock
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UnLock
-
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Lock
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Lock
-
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Factory
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Factory
-
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -27,7 +27,7 @@ Public Class CTrack
                 ' slots to reuse. Entries with other flags keep their contents.
                 For DestIndex = intStartIndex To .Count - 1
                     Select Case .Item(DestIndex).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve NoEditIndex(NoEditCount)
                             NoEditIndex(NoEditCount) = DestIndex
                             NoEditCount = NoEditCount + 1
@@ -42,7 +42,7 @@ Public Class CTrack
                     ' function returns 2.
                     For Each Item As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                         Select Case Item.EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is ignored because the existing entry is
                                 ' changed in place. TrackSetting is still replaced by a new
                                 ' object. TrackCounter is replaced only when the source has one,

@@ -59,7 +59,7 @@ Namespace V50toV53.UserAuth
                     ' index 0 give idx = 1, 2, 3.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve idx(updIdx)
                                 idx(updIdx) = i
                                 updIdx += 1
@@ -68,8 +68,8 @@ Namespace V50toV53.UserAuth
                     If updIdx > 0 Then
                         For Each info As DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                             Select Case info.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Active, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The j-th source item with flag Active, Add or Update is
                                     ' written over the j-th collected slot, in order. Source items
                                     ' with any other flag are skipped and use no slot. There must

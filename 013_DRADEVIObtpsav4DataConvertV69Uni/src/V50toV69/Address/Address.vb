@@ -61,7 +61,7 @@ Namespace V50toV69.Address
                         ' A slot is free when its flag is Delete or Empty. Free indexes are
                         ' collected in ascending order.
                         Select Case .Item(intLoop).EditFlag
-                            Case V69Enum.EEditFlag.Delete, V69Enum.EEditFlag.Empty
+                            Case V69Enum.EEditFlag.Deleted, V69Enum.EEditFlag.NotRegistered
                                 ' The array grows by one per free slot and keeps the indexes
                                 ' already found.
                                 ReDim Preserve intIndexList(intCount)
@@ -76,7 +76,7 @@ Namespace V50toV69.Address
                             ' Only entries flagged None, Add or Update are moved. Source entries
                             ' with any other flag are ignored and take no slot.
                             Select Case source.EditFlag
-                                Case V50Enum.EEditFlag.None, V50Enum.EEditFlag.Add, V50Enum.EEditFlag.Update
+                                Case V50Enum.EEditFlag.Registered, V50Enum.EEditFlag.Appended, V50Enum.EEditFlag.Modified
                                     If IsEnableSendMode(source) Then
                                         ' Slots are filled in the order found. If there are more
                                         ' eligible source entries than free slots, intIndexList is
@@ -110,7 +110,7 @@ Namespace V50toV69.Address
             ' Only Box, Dpws and Url are rejected. Every other send mode, including any not listed
             ' here, is converted.
             Select Case source.WhatIsMySendMode()
-                Case V50Enum.SendModeType.Box, V50Enum.SendModeType.Dpws, V50Enum.SendModeType.Url
+                Case V50Enum.SendModeType.Box, V50Enum.SendModeType.NotRegistered, V50Enum.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

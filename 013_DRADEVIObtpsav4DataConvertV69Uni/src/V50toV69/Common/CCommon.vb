@@ -18,20 +18,20 @@ Public Class CCommon
         ' value not listed here leaves r at its default, the V69 member whose underlying value is
         ' 0.
         Select Case objEditFlag
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoCleared
-                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NoCleared
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotSet
-                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotSet
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.RecUnusedClear
-                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RecUnusedClear
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UnknownClear
-                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UnknownClear
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Valid
-                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Valid
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.InvalidAddrBook
-                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.InvalidAddrBook
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.InvalidAddrBookWithEncrypt
-                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.InvalidAddrBookWithEncrypt
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                r = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 
         Return r

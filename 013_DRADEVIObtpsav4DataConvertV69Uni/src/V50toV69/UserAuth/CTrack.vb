@@ -62,7 +62,7 @@ Namespace V50toV69.UserAuth
                         ' overwritten. For example, flags Modify, Add, Delete, Duplicate at
                         ' indices 2 to 5 give addList = {3, 5}.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Duplicate
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                                 'ReDimで領域確保
                                 ReDim Preserve addList(addCnt)
                                 'インデックスを格納
@@ -83,7 +83,7 @@ Namespace V50toV69.UserAuth
                                 ' ConvertItem fills the existing destination item in place and
                                 ' also sets its EditFlag from the source. A slot found as Add or
                                 ' Duplicate therefore takes the source entry's translated flag.
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoChanged, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Ignore
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                     'データコピー(歯抜けを考慮してaddList(j)を指定)
                                     ConvertItem(moveElement, .Item(addList(j)), IsMonochrome)
                                     '移送済みデータ数をインクリメント

@@ -34,7 +34,7 @@ Namespace V50toV69.UserAuth
                 For index = intStartIndex To destCollection.Count - 1
                     ' 更新データ、削除データの場合
                     Select Case destCollection(index).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EUpdate, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EDelete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one slot per match, so its length always equals
                             ' modifiedIndex.
                             ReDim Preserve modifiedIndexList(modifiedIndex)
@@ -50,7 +50,7 @@ Namespace V50toV69.UserAuth
                     ' are skipped and use no slot.
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV50.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ERegist, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EUpdate, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EUndefined
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(source, destCollection(modifiedIndexList(convertIndex)), oAppOption, IsMonochrome)
                                 convertIndex += 1
                         End Select

@@ -48,8 +48,8 @@ Public Class CAbbr
 
                 For j As Integer = intStartIndex To .Count - 1
                     Select Case .Item(j).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                            DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GetOnly
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one per qualifying slot and keeps earlier
                             ' indices. For example, with start 1 and qualifying entries at 2 and
                             ' 5, intArray becomes {2, 5}.
@@ -69,9 +69,9 @@ Public Class CAbbr
                             ' Source entries must be Read, Update or GetOnly and pass
                             ' IsEnableSendMode. Their number must not exceed count, otherwise
                             ' intArray(i) throws IndexOutOfRangeException.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Read, _
-                                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.GetOnly
+                            Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 '↓2012.04.05 #130 add start
                                 If IsEnableSendMode(item) Then
@@ -102,9 +102,9 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode()
 
             '2012.05.24 #232対応 VolumeSetを送信可にする
-            Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.AddressBookEntry, _
-                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.AllFunction, _
-                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.DeviceAddress
+            Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
 
             Case Else

@@ -12,20 +12,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ADD
-                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DEL
-                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.KEEP_OLD
-                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.KEEP_OLD
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.SET_NEW
-                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SET_NEW
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.SET_NULL
-                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SET_NULL
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.SET_ZERO
-                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SET_ZERO
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return KM.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

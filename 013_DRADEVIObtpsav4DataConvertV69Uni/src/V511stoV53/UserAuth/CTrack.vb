@@ -48,7 +48,7 @@ Namespace V511stoV53.UserAuth
                         ' Collects, in ascending order, the indexes of entries flagged Delete or
                         ' DeleteByOther so they can be reused as slots.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_DeleteByOther, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Delete
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve HostIndexes(DestIndex)
                                 HostIndexes(DestIndex) = i
                                 DestIndex += 1
@@ -62,7 +62,7 @@ Namespace V511stoV53.UserAuth
                             ' delete-flagged slot. Items with any other flag are skipped and use
                             ' up no slot.
                             Select Case objSource.EditFlag
-                                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Add, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_NC, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.E_EditFlag_Edit
+                                Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(objSource, .Item(HostIndexes(CollIndex)), IsMonochrome)
                                     CollIndex += 1
                             End Select

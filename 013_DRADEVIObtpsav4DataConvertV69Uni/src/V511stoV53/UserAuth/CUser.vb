@@ -44,8 +44,8 @@ Public Class CUser
                     ' Only New or NoEdit entries are used as targets. Entries with other flags
                     ' keep their history and are skipped.
                     Select Case .Item(intCnt).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.New, _
-                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve intIndex(intUpdateCnt)
                             intIndex(intUpdateCnt) = intCnt
                             intUpdateCnt += 1
@@ -57,9 +57,9 @@ Public Class CUser
                         ' Source items with any other edit flag are neither written nor counted,
                         ' so they do not use up a slot.
                         Select Case SourceItem.EditFlag
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.New, _
-                                DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Qualifying source items fill the collected slots in order, so
                                 ' the first goes to intIndex(0), the second to intIndex(1), and so
                                 ' on. If there are more of them than slots, intIndex(intSourceCnt)

@@ -47,8 +47,8 @@ Public Class CAbbr
             ' overwritten. Other entries are left as they are.
             For len = intStartIndex To destList.Count - 1
                 Select Case destList(len).EditFlag
-                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEW, _
-                         DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_EDIT
+                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         '追加
                         ReDim Preserve copyIndex(listCount)
@@ -67,9 +67,9 @@ Public Class CAbbr
                 ' order.
                 For Each source As DataObjectV511s.Device.Address.CAbbr In sourceList
                     Select Case source.EditFlag
-                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_NEW, _
-                             DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_EDIT, _
-                             DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.EDITFLAG_DELETE
+                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                             '変換対象
                             If IsEnableSendMode(source) = True Then
                                 ' dest is not Nothing here, so ConvertItem fills the existing
@@ -98,9 +98,9 @@ Public Class CAbbr
         ' CreateCollection and MoveCollection. Every other mode counts as enabled.
         Dim result As Boolean = True
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Non, _
-                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.Fax_V3Box_V3Address, _
-                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.IFax_V3Box_V3Address      'add 2011/09/02
+            Case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered      'add 2011/09/02
                 result = False
         End Select
         Return result

@@ -33,7 +33,7 @@ Public Class CTrack
                 ' Update; these are the only slots that get overwritten.
                 For i = intStartIndex To .Count - 1
                     Select Case CType(.Item(i).EditFlag, DataObjectV69.Device.Common.CEnumDefine.EEditFlag)
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arIndex(Index)
                             arIndex(Index) = i
                             Index += 1
@@ -45,7 +45,7 @@ Public Class CTrack
                     ' no more of them than collected slots, or arIndex(intCount) is out of range.
                     For Each item As DataObjectV511s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case CType(item.EditFlag, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag)
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(item, .Item(arIndex(intCount)), IsMonochrome)
                                 intCount += 1
                         End Select

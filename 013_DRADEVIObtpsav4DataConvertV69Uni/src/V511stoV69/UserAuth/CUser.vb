@@ -47,7 +47,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The index array grows by one slot per match, keeping the destination
                             ' positions in ascending order.
                             ReDim Preserve indexList(cnt)
@@ -62,8 +62,8 @@ Public Class CUser
                         ' Source items flagged Add are skipped; Edit, Original and Delete items
                         ' are written, in order, into the collected Edit/Add slots of destList.
                         Select Case objSource.EditFlag
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Original, _
-                                DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is ignored because ConvertItem fills the
                                 ' existing destination object in place.
                                 ConvertItem(objSource, .Item(indexList(j)), oAppOption)

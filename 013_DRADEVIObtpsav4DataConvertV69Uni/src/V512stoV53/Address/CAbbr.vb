@@ -23,7 +23,7 @@ Namespace V512stoV53.Address
             For Each orgItem As DRADEVIO.BT.PSA.V4.DataObjectV512s.Device.Address.CAbbr In sourceList
 
                 If IsEnableSendMode(orgItem) Then
-                    dest.Add(ConvertItem(orgItem))
+                    dest.Add(ConvertItem(orgItem, Nothing))
                 End If
 
             Next
@@ -57,12 +57,12 @@ Namespace V512stoV53.Address
                     ' Blank, Deleted, NoEdited, Blank at 5 to 9, the free slots are 6, 7 and 9.
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case CEnumDefine.EEditFlag.Blank, CEnumDefine.EEditFlag.Deleted
+                            Case CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.Deleted
                                 '移動可能なインデックスを取得
                                 ReDim Preserve intTarget(intTargetCount)
                                 intTarget(intTargetCount) = index
                                 intTargetCount += 1
-                            Case CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.NoEdited
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                 '何もしない
                         End Select
                     Next
@@ -77,7 +77,7 @@ Namespace V512stoV53.Address
                         ' entries land in 6 and 7 and 2 is returned.
                         For Each orgItem As DRADEVIO.BT.PSA.V4.DataObjectV512s.Device.Address.CAbbr In sourceList
                             Select Case orgItem.EditFlag
-                                Case CEnumDefine.EEditFlag.Added, CEnumDefine.EEditFlag.Edited, CEnumDefine.EEditFlag.NoEdited
+                                Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
 
                                     If IsEnableSendMode(orgItem) Then
                                         '並び順はコレクション順に複製します
@@ -102,7 +102,7 @@ Namespace V512stoV53.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.BT.PSA.V4.DataObjectV512s.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case CEnumDefine.SendModeType.EScanEDocBox, CEnumDefine.SendModeType.EScanFolder, CEnumDefine.SendModeType.EScanFolder_BoxAuth
+                Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered
                     '"e-DocBox", "フォルダを範囲指定してスキャン(SMB)", "フォルダを範囲指定してスキャン"
                     Return False
                 Case Else

@@ -10,20 +10,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV512s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Dim re As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Edited
-                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edited
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
-                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Overwrite
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Copy
-                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Move
-                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Move
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                re = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
         ' A source value not listed above leaves re unassigned, so it returns the zero value of
         ' the newer enum.

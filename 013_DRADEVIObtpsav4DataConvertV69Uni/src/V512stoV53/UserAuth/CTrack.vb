@@ -45,8 +45,8 @@ Namespace V512stoV53.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For intLocalSourceIndex As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intLocalSourceIndex).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' The array grows by one slot for each Add or Modify item found from
                             ' intStartIndex onward.
@@ -64,9 +64,9 @@ Namespace V512stoV53.UserAuth
                     ' the array.
                     For Each sourceItem As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The returned item is not needed here because the existing
                                 ' destination object is filled in place.

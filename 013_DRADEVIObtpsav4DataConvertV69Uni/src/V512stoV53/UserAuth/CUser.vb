@@ -75,7 +75,7 @@ Public Class CUser
                 ' Only entries at or after intStartIndex flagged AddAccept or ModifyAccptRjct
                 ' become write slots, recorded by their index in destListWork, in list order.
                 Select Case destListWork(i).EditFlag
-                    Case EEditFlag.AddAccept, EEditFlag.ModifyAccptRjct
+                    Case EEditFlag.Appended, EEditFlag.Modified
                         ReDim Preserve intEditArray(intEditCount)
                         intEditArray(intEditCount) = i
                         intEditCount += 1
@@ -94,7 +94,7 @@ Public Class CUser
                 ' matching source item goes to 3 and the second to 5.
                 For Each tmp_info As SrcUserAuth.CUserInfo In sourceList
                     Select Case tmp_info.EditFlag
-                        Case SrcEnumDefine.EEditFlag.Undefine, SrcEnumDefine.EEditFlag.OnlyInformation, SrcEnumDefine.EEditFlag.ModifyRequire
+                        Case SrcEnumDefine.EEditFlag.Registered, SrcEnumDefine.EEditFlag.Registered, SrcEnumDefine.EEditFlag.Modified
                             ' The dest entry is updated in place, so converted values land in the
                             ' caller's list objects.
                             Call ConvertItem(tmp_info, destListWork(intEditArray(intPosision)), oAppOption)

@@ -40,7 +40,7 @@ Namespace V512stoV69.Address
                 If intStartIndex < destList.Count - 1 Then
                     For index As Integer = intStartIndex To destList.Count - 1
                         Select Case destList(index).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eDeleteRecord, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eAddRecord
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' ReDim Preserve grows the slot array by one per match, keeping
                                 ' the slot indices already stored.
                                 ReDim Preserve skipList(skipIndex)
@@ -55,7 +55,7 @@ Namespace V512stoV69.Address
                                 ' Source entries marked not-edited are ignored. Each remaining
                                 ' entry with an enabled send mode takes the next slot in order, so
                                 ' there must be at least as many slots as such entries.
-                                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eAddRecord, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eDeleteRecord, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eEditRecord
+                                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If CAbbr.IsEnableSendMode(src) = True Then
                                         ' The slot already holds an object, so ConvertItem fills
                                         ' it in place and the entry keeps its position in the

@@ -11,20 +11,20 @@ Namespace V512stoV69.Common
         ''' </summary>
         Public Shared Function GetEditFlag(objEditFlag As V512sEnum.EEditFlag) As V69Enum.EEditFlag
             Select Case objEditFlag
-                Case V512sEnum.EEditFlag.None
-                    Return V69Enum.EEditFlag.None
-                Case V512sEnum.EEditFlag.Default
-                    Return V69Enum.EEditFlag.Default
-                Case V512sEnum.EEditFlag.Add
-                    Return V69Enum.EEditFlag.Add
-                Case V512sEnum.EEditFlag.Edit
-                    Return V69Enum.EEditFlag.Edit
-                Case V512sEnum.EEditFlag.Delete
-                    Return V69Enum.EEditFlag.Delete
-                Case V512sEnum.EEditFlag.DefaultAdd
-                    Return V69Enum.EEditFlag.DefaultAdd
-                Case V512sEnum.EEditFlag.DefaultEdit
-                    Return V69Enum.EEditFlag.DefaultEdit
+                Case V512sEnum.EEditFlag.Modified
+                    Return V69Enum.EEditFlag.Modified
+                Case V512sEnum.EEditFlag.Appended
+                    Return V69Enum.EEditFlag.Appended
+                Case V512sEnum.EEditFlag.Deleted
+                    Return V69Enum.EEditFlag.Deleted
+                Case V512sEnum.EEditFlag.Registered
+                    Return V69Enum.EEditFlag.Registered
+                Case V512sEnum.EEditFlag.NotRegistered
+                    Return V69Enum.EEditFlag.NotRegistered
+                Case V512sEnum.EEditFlag.OnError
+                    Return V69Enum.EEditFlag.OnError
+                Case V512sEnum.EEditFlag.OnErrorDuplicate
+                    Return V69Enum.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

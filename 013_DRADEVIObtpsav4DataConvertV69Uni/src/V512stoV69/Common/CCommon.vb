@@ -21,14 +21,14 @@ Namespace V512stoV69.Common
 
             ' Each of the four edit states maps to the same-named member of the target enum.
             Select Case editFlag
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eAddRecord
-                    retFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eAddRecord
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eDeleteRecord
-                    retFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eDeleteRecord
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eEditRecord
-                    retFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eEditRecord
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.eNotEdit
-                    retFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eNotEdit
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    retFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    retFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
             Return retFlag

@@ -40,7 +40,7 @@ Namespace V512stoV69.UserAuth
                 ' ascending order.
                 For editIndex = intStartIndex To destList.Count - 1
                     Select Case destList(editIndex).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve deleteIndex(deleteCount)
                             deleteIndex(deleteCount) = editIndex
                             deleteCount = deleteCount + 1
@@ -54,9 +54,9 @@ Namespace V512stoV69.UserAuth
                     ' source 3 in slot 5, and return 2.
                     For Each Item As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case Item.EditFlag
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None _
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered _
                             , DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified _
-                            , DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.All_Delivery
+                            , DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '通信件数分処理を行う
                                 ConvertItem(Item, destList(deleteIndex(intRet)), IsMonochrome)
                                 intRet = intRet + 1

@@ -39,8 +39,8 @@ Namespace V512stoV69.UserAuth
             ' Only entries flagged DeleteFromMFP or UpdateAfterGet from intStartIndex onward
             ' receive values. Their indexes are kept in list order.
             Select Case .Item(i).EditFlag
-              Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeleteFromMFP, _
-                   DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.UpdateAfterGet
+              Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                   DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                 ReDim Preserve arrayEditIndex(counter1)
                 arrayEditIndex(counter1) = i
                 counter1 += 1
@@ -51,9 +51,9 @@ Namespace V512stoV69.UserAuth
           If counter1 > 0 Then
             For Each source As V512s.CUserInfo In sourceList
               Select Case source.EditFlag
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeleteCancel, _
-                     DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeleteFromHDD, _
-                     DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.UpdateAfterSet
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                     DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                     DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                   ' The n-th matching source entry is written into the n-th flagged destination
                   ' entry. Pairing is by position only, so the number of matching source entries
                   ' must not exceed counter1.

@@ -54,7 +54,7 @@ Namespace V51toV53.Address
                     ' what they hold. Example: with a start of 2 and flags at 2..5 of Fixing,
                     ' other, NewTag, Fixing, the slots are 2, 4 and 5.
                     Select Case destList(intForIndex).EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Fixing, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewTag
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' ReDim Preserve grows the array by one on each hit and keeps the slot
                             ' indexes already stored.
                             ReDim Preserve intIndexList(intCounter)
@@ -77,9 +77,9 @@ Namespace V51toV53.Address
                         ' Only sources flagged Fixing, Update or NewTag are merged. Sources with
                         ' any other flag, or with a send mode V53 cannot hold, use up no slot.
                         Select Case source.EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Fixing, _
-                                DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NewTag
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 '----- 変換判断 -----
                                 If IsEnableSendMode(source) = False Then Continue For
@@ -111,9 +111,9 @@ Namespace V51toV53.Address
             ' CreateCollection and MoveCollection skip entries for which this returns False. The
             ' Convert overloads never call it and keep every entry.
             Select Case (source.WhatIsMySendMode())
-                Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.SMBLMode, _
-                    DataObjectV51.Device.Common.CEnumDefine.SendModeType.BlueDragonMode, _
-                    DataObjectV51.Device.Common.CEnumDefine.SendModeType.SpeedDialMode
+                Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ' V53 has no place for these three send modes.
                     Return False
                 Case Else

@@ -7,20 +7,20 @@ Namespace V51toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV51.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.LockOut
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.LockOut
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.KeepRestriction
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.KeepRestriction
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.AddUserMask
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddUserMask
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DeletetUserMask
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeletetUserMask
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.TopView
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.TopView
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
         End Function

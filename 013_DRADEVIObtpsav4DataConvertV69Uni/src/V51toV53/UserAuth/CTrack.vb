@@ -49,7 +49,7 @@ Public Class CTrack
                 ' order; these are the only slots this method writes into.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one per match. Example: matches at indices 3 and
                             ' 5 give {3, 5} and intTargetCount = 2.
                             ReDim Preserve intTargetIndexList(intTargetCount)
@@ -64,9 +64,9 @@ Public Class CTrack
                         ' Only None, Add and LimitChange sources are copied. Sources with any
                         ' other flag are skipped and do not use up a slot.
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.LimitChange
+                            Case DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Each copied source fills the next collected slot in order, so
                                 ' the number of qualifying sources must not exceed intTargetCount.

@@ -67,8 +67,8 @@ Namespace V51toV53.UserAuth
           '次イベント通知要素であればデータ移送リストに登録
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
-              Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                   DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Mod
+              Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                   DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                 '-----------------------------------------------------------------------
                 ' EditFlagがAdd, Modであれば変換したデータを移送リストに登録する.
                 '-----------------------------------------------------------------------
@@ -90,9 +90,9 @@ Namespace V51toV53.UserAuth
               ' n-th registered destination index. A Del item also uses up a slot, so the source
               ' order and count must line up with the registered destination items.
               Select Case item.EditFlag
-                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add, _
-                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Mod, _
-                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Del
+                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
                   'Add, Mod, Del(ゴミデータ用)である場合
                   'CUserInfo個別に処理
                   ConvertItem(item, .Item(intRegister(intMoveIndex)), oAppOption, _

@@ -49,8 +49,8 @@ Public Class CAbbr
       ' and unchanged slots are left as they are.
       For intPos = intStartIndex To destList.Count - 1
         Select Case destList.Item(intPos).EditFlag
-          Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create, _
-             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+          Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
             ' Grows by one for each match, so positions are stored in ascending order. For
             ' example, flags Create, Modify, Delete at positions 2, 3, 4 give {2, 4}.
             ReDim Preserve intDestIndexes(intCount)
@@ -67,9 +67,9 @@ Public Class CAbbr
 
           Select Case item.EditFlag
 
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Create, _
-                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modify
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
 
               If IsEnableSendMode(item) Then
 

@@ -8,20 +8,20 @@ Public Class CCommon
         Dim retEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotEdit
-                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotEdit
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
-                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edit
-                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
-                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Replace
-                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Replace
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Copy
-                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Error
-                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Error
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                retEditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
         End Select
 
         Return retEditFlag

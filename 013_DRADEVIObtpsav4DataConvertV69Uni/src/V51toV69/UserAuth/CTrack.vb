@@ -51,8 +51,8 @@ Namespace V51toV69.UserAuth
                         ' Only entries flagged add or merge, from intStartIndex onward, are reused
                         ' as targets. Their indexes are recorded in ascending order.
                         Select Case (destList.Item(i).EditFlag)
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.add, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.merge
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The array grows by one slot per match. For example, matches at 3
                                 ' and 5 give intAdvance = {3, 5}.
@@ -69,9 +69,9 @@ Namespace V51toV69.UserAuth
                         ' target in order. Any other item is skipped and uses no slot.
                         For Each source As DataObjectV51.Device.UserAuth.CTrackInfo In sourceList
                             Select Case (source.EditFlag)
-                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.add, _
-                                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.modify, _
-                                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.merge
+                                Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
 
 
 

@@ -42,8 +42,8 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one slot per match, so it ends up holding the
                             ' positions of Add and Update items in list order.
                             ReDim Preserve arrListIndex(intListIndex)
@@ -60,8 +60,8 @@ Public Class CUser
                     ' collected positions, or the index below runs past the array.
                     For Each oSourceInfo As DataObjectV51.Device.UserAuth.CUserInfo In sourceList
                         Select Case oSourceInfo.EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(oSourceInfo, .Item(arrListIndex(intConvertedCount)), oAppOption, IsMonochrome)
                                 intConvertedCount += 1
                         End Select

@@ -57,8 +57,8 @@ Namespace V521toV53.Address
         ' flagged, the first two qualifying source entries go to indexes 3 and 5.
         For index As Integer = intStartIndex To destList.Count - 1
           Select Case destList(index).EditFlag
-            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added, _
-                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edited
+            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
               ' Grows the array by one per hit and keeps the indexes already recorded.
               ReDim Preserve arrIndexNew(cntAdd)
               arrIndexNew(cntAdd) = index
@@ -73,8 +73,8 @@ Namespace V521toV53.Address
           For Each inData As DRADEVIO.bt.psa.v4.DataObjectV521.Device.Address.CAbbr In sourceList
             Select Case inData.EditFlag
               ' Source entries flagged Added are skipped and never use up a slot.
-              Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotChanged, _
-                   DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edited, _
+              Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                   DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                 If CAbbr.IsEnableSendMode(inData) = True Then
                   ' Only members that ConvertItem assigns are overwritten. Any other member of the
@@ -99,8 +99,8 @@ Namespace V521toV53.Address
 
         Select Case source.WhatIsMySendMode()
             Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.SendModeType.IFax, _
-                 DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.SendModeType.FaxTel, _
-                 DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.SendModeType.All
+                 DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 '全てのユーザへは変換しない
                 ret = False
         End Select

@@ -9,20 +9,20 @@ Namespace V521toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditCom
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditCom
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditDetail
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditDetail
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditSelectDetail
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditSelectDetail
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CopyCom
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CopyCom
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CopyDetail
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CopyDetail
-                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.CopySelectDetail
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CopySelectDetail
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

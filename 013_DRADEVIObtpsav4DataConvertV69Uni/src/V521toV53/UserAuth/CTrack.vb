@@ -46,13 +46,13 @@ Public Class CTrack
                     ' = {2, 4}.
                     Select Case .Item(i).EditFlag
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unchanged
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' 変更なし
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             '変更有り
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotDefault, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' 設定なし項目, 削除
                             ReDim Preserve arrIdx(counter)
                             arrIdx(counter) = i
@@ -72,9 +72,9 @@ Public Class CTrack
                     For Each data As DRADEVIO.bt.psa.v4.DataObjectV521.Device.UserAuth.CTrackInfo In sourceList
 
                         Select Case data.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Unchanged _
-                                 , DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Changed _
-                                 , DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                 , DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                 , DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 ' Each Unchanged, Changed or Added source entry overwrites the
                                 ' next free slot in place, in source order. Deleted and NotDefault

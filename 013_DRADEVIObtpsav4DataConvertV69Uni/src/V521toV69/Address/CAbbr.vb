@@ -49,7 +49,7 @@ Namespace V521toV69.Address
                         ' Every slot flagged add or overwrite is recorded in list order. These are
                         ' the only places where converted entries can land.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.overwrite
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve addArray(addCount)
                                 addArray(addCount) = i
                                 addCount = addCount + 1
@@ -63,7 +63,7 @@ Namespace V521toV69.Address
                             Select Case source.EditFlag
                                 ' Source entries flagged add, overwrite or delete each take the
                                 ' next free slot in turn. Entries with any other flag are ignored.
-                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.add, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.overwrite, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.delete
+                                Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Entries whose send mode is rejected are skipped without
                                     ' using up a slot.
                                     If IsEnableSendMode(source) Then
@@ -92,9 +92,9 @@ Namespace V521toV69.Address
             ' Internal, external access-number and no-use fax modes have no counterpart in the
             ' newer model. Every other mode passes.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.InternelFaxMode, _
-                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.ExternelAccessNumberFaxMode, _
-                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.NoUseFaxMode
+                Case DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV521.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     'V69に存在しないパラメータ(内線FAX、外線FAX、非利用FAX)
                     Return False
                 Case Else

@@ -9,20 +9,20 @@ Namespace V521toV69.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    Return CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.Confirm
-                    Return CEnumDefine.EEditFlag.Confirm
-                Case CEnumDefine.EEditFlag.Delete
-                    Return CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.Edit
-                    Return CEnumDefine.EEditFlag.Edit
-                Case CEnumDefine.EEditFlag.Follow
-                    Return CEnumDefine.EEditFlag.Follow
-                Case CEnumDefine.EEditFlag.Lock
-                    Return CEnumDefine.EEditFlag.Lock
-                Case CEnumDefine.EEditFlag.Unlock
-                    Return CEnumDefine.EEditFlag.Unlock
+                Case CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -44,8 +44,8 @@ Public Class CTrack
                     Select Case .Item(i).EditFlag
                         '[項目の編集有り]
                         '---[2008/11/04] For Collation Check <Delete Item>
-                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eChangeItem, _
-                         DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eDeleteItem
+                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' The index array grows by one for each flagged item, so it holds exactly
                         ' ConvertTargetCount entries, in ascending order.
                         ReDim Preserve ConvertTargetIndexList(ConvertTargetCount)
@@ -57,8 +57,8 @@ Public Class CTrack
                 If ConvertTargetCount > 0 Then
                     For Each thisItem In sourceList
                         Select Case thisItem.EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eNothing, _
-                                DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eChangeRuleInfo, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.eUnknown
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Source items are paired in order with the flagged destination
                                 ' items, so the nth qualifying source item overwrites the nth
                                 ' changed or deleted slot. Source items with any other edit flag

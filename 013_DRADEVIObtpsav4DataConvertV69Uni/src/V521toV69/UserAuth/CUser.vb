@@ -40,8 +40,8 @@ Namespace V521toV69.UserAuth
                 ' users overwrite.
                 For i = intStartIndex To seqDst.Count - 1
                     Select Case seqDst.Item(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ReDim Preserve companyList(j)
                             companyList(j) = i
@@ -55,9 +55,9 @@ Namespace V521toV69.UserAuth
                     ' at 2 and 4, and the function returns 2.
                     For Each uInfp As DataObjectV521.Device.UserAuth.CUserInfo In sourceList
                         Select Case uInfp.EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Write, _
-                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' its return value is not needed here.
                                 ConvertItem(uInfp, seqDst(companyList(intCount)), oAppOption, IsMonochrome)

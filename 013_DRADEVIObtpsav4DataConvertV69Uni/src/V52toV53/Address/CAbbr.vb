@@ -48,8 +48,8 @@ Public Class CAbbr
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case V53.Device.Common.CEnumDefine.EEditFlag.Add _
-                        , V53.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                        , V53.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The index array grows one slot per match. It stays Nothing when no
                             ' entry from intStartIndex on is marked Add or Delete.
                             ReDim Preserve BackupTargetIndexList(BackupTargetCount)
@@ -69,9 +69,9 @@ Public Class CAbbr
                             ' Only sources marked Add, Update or Delete with an accepted send mode
                             ' take a slot. Unchanged entries and rejected send modes are skipped
                             ' without consuming one.
-                            Case V52.Device.Common.CEnumDefine.EEditFlag.Add _
-                            , V52.Device.Common.CEnumDefine.EEditFlag.Update _
-                            , V52.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V52.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , V52.Device.Common.CEnumDefine.EEditFlag.Modified _
+                            , V52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) Then
                                     ' The existing object is passed in, so ConvertItem overwrites
                                     ' its fields in place rather than creating a new entry.
@@ -97,7 +97,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(source As V52.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode
-            Case V52.Device.Common.CEnumDefine.SendModeType.BoxSaveMail, V52.Device.Common.CEnumDefine.SendModeType.PrintDeliveryMail, V52.Device.Common.CEnumDefine.SendModeType.PrintMail
+            Case V52.Device.Common.CEnumDefine.SendModeType.NotRegistered, V52.Device.Common.CEnumDefine.SendModeType.NotRegistered, V52.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
 

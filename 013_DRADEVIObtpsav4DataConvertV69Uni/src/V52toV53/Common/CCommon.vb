@@ -24,34 +24,20 @@ Public Class CCommon
         ' member that is.
         Select Case objEditFlag
 
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Busy
-
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Busy
-
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NonEntry
-
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NonEntry
-
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Init
-
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Init
-
-            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Read
-
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Read
-
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -49,8 +49,8 @@ Public Class CTrack
                     ' Destination entries flagged ADD or NOCHG are the slots that may be
                     ' overwritten; entries with any other flag are never touched.
                     Select Case .Item(intSrcCollectPos).EditFlag
-                        Case DO53.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                             DO53.Device.Common.CEnumDefine.EEditFlag.NOCHG
+                        Case DO53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DO53.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve intSrcUncopedPosList(intSrcUncopedNum)
                             intSrcUncopedPosList(intSrcUncopedNum) = intSrcCollectPos
                             intSrcUncopedNum += 1
@@ -65,7 +65,7 @@ Public Class CTrack
                         ' Source entries with any other flag are neither converted nor counted, so
                         ' they use up no slot.
                         Select Case SrcTrackInfo.EditFlag
-                            Case DO52.Device.Common.CEnumDefine.EEditFlag.ADD, DO52.Device.Common.CEnumDefine.EEditFlag.EDIT, DO52.Device.Common.CEnumDefine.EEditFlag.NOCHG
+                            Case DO52.Device.Common.CEnumDefine.EEditFlag.Appended, DO52.Device.Common.CEnumDefine.EEditFlag.Modified, DO52.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Each ADD, EDIT or NOCHG source entry takes the next collected
                                 ' position in ascending order. For example, with free positions 3
                                 ' and 5, the first such source entry is written to 3 and the

@@ -45,7 +45,7 @@ Public Class CUser
             If intStartIndex < (.Count - 1) Then
                 For iCount = intStartIndex To .Count - 1
                     Select Case CType(.Item(iCount).EditFlag, DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Decrease, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Reprint
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve arrDeleteItem(NoOfIncrease)
                             arrDeleteItem(NoOfIncrease) = iCount
                             NoOfIncrease += 1
@@ -58,7 +58,7 @@ Public Class CUser
                 For Each oClass As DataObjectV52.Device.UserAuth.CUserInfo In sourceList
                     'Apply
                     Select Case CType(oClass.EditFlag, DataObjectV52.Device.Common.CEnumDefine.EEditFlag)
-                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Increase, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Reuses the next collected slot in order, so the k-th applicable
                             ' source item lands in the k-th Decrease/Reprint slot. The number of
                             ' Increase, None and Update source items must not exceed the number of

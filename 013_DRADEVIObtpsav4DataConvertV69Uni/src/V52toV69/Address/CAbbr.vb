@@ -58,7 +58,7 @@ Namespace V52toV69.Address
 			If intStartIndex < destCol.Count - 1 Then
 				For i = intStartIndex To destCol.Count - 1
 					Select Case destCol(i).EditFlag
-						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
+						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 							ReDim Preserve abbrNoList(count)
 							abbrNoList(count) = i
 							count += 1
@@ -69,7 +69,7 @@ Namespace V52toV69.Address
 					For Each abbr In sourceList
 						Select Case abbr.EditFlag
 							' Source entries with any other edit flag take no slot.
-							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Rdelete
+							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
 								'送信モードが変換後に未使用になる場所(web)は削除するので生成しない
 								If IsEnableSendMode(abbr) Then
 									' CounterOrg advances only when a slot is written, so filtered
@@ -101,7 +101,7 @@ Namespace V52toV69.Address
 			' The same test decides both creation in CreateCollection and slot use in
 			' MoveCollection.
 			Select Case source.WhatIsMySendMode()
-				Case DataObjectV52.Device.Common.CEnumDefine.SendModeType.Smb, DataObjectV52.Device.Common.CEnumDefine.SendModeType.WebFolder, DataObjectV52.Device.Common.CEnumDefine.SendModeType.Others
+				Case DataObjectV52.Device.Common.CEnumDefine.SendModeType.Smb, DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV52.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

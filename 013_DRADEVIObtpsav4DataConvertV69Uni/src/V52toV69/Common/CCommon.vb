@@ -6,20 +6,20 @@ Namespace V52toV69.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag) As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ConfirmPassword
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ConfirmPassword
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Equal
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Equal
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Left
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Left
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.LeftEqual
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.LeftEqual
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Right
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Right
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.RightEqual
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RightEqual
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Unknow
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Unknow
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

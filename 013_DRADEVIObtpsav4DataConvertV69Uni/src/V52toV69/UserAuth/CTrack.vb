@@ -44,8 +44,8 @@ Namespace V52toV69.UserAuth
                     ' intStartIndex, may be reused. Their indexes are kept in ascending order.
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NoEdit_Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve intIndexList(intPos)
                                 intIndexList(intPos) = intIndex
                                 intPos = intPos + 1
@@ -58,9 +58,9 @@ Namespace V52toV69.UserAuth
                         ' slots {3, 5} receive the first and second matching source items.
                         For Each itemSource In sourceList
                             Select Case itemSource.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoEdit_NoAction, _
-                                        DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoEdit_Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' There must be no more matching source items than collected
                                     ' slots. Otherwise intIndexList(intCount) throws
                                     ' IndexOutOfRangeException.

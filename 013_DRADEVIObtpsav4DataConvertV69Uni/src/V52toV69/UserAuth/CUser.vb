@@ -51,8 +51,8 @@ Public Class CUser
                 ' onward whose EditFlag is Create or UpDate. Only these slots can be overwritten.
                 For intTrg1 As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intTrg1).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create, _
-                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UpDate
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' コレクションにインデックスを保存する
                             ReDim Preserve destIndex(intWork)
@@ -68,9 +68,9 @@ Public Class CUser
                     ' are skipped and use no slot.
                     For Each Item As DataObjectV52.Device.UserAuth.CUserInfo In sourceList
                         Select Case Item.EditFlag()
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Create, _
-                                DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UpDate, _
-                                DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The return value is ignored because the existing destination
                                 ' object is changed in place.
                                 ConvertItem(Item, .Item(destIndex(intCnt)), oAppOption, IsMonochrome)

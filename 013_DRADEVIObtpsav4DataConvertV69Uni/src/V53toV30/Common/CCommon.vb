@@ -10,27 +10,20 @@ Namespace V53toV30.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As D53.Common.CEnumDefine.EEditFlag) As D30.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case D53.Common.CEnumDefine.EEditFlag.Edit
-                    Return D30.Common.CEnumDefine.EEditFlag.Edit
-
-                Case D53.Common.CEnumDefine.EEditFlag.Normal
-                    Return D30.Common.CEnumDefine.EEditFlag.Normal
-
-                Case D53.Common.CEnumDefine.EEditFlag.Add
-                    Return D30.Common.CEnumDefine.EEditFlag.Add
-
-                Case D53.Common.CEnumDefine.EEditFlag.Delete
-                    Return D30.Common.CEnumDefine.EEditFlag.Delete
-
-                Case D53.Common.CEnumDefine.EEditFlag.System
-                    Return D30.Common.CEnumDefine.EEditFlag.System
-
-                Case D53.Common.CEnumDefine.EEditFlag.Original
-                    Return D30.Common.CEnumDefine.EEditFlag.Original
-
-                Case D53.Common.CEnumDefine.EEditFlag.Fixed
-                    Return D30.Common.CEnumDefine.EEditFlag.Fixed
-
+                Case D53.Common.CEnumDefine.EEditFlag.Modified
+                    Return D30.Common.CEnumDefine.EEditFlag.Modified
+                Case D53.Common.CEnumDefine.EEditFlag.Appended
+                    Return D30.Common.CEnumDefine.EEditFlag.Appended
+                Case D53.Common.CEnumDefine.EEditFlag.Deleted
+                    Return D30.Common.CEnumDefine.EEditFlag.Deleted
+                Case D53.Common.CEnumDefine.EEditFlag.Registered
+                    Return D30.Common.CEnumDefine.EEditFlag.Registered
+                Case D53.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return D30.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case D53.Common.CEnumDefine.EEditFlag.OnError
+                    Return D30.Common.CEnumDefine.EEditFlag.OnError
+                Case D53.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return D30.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -44,8 +44,8 @@ Namespace V53toV30.UserAuth
                 For iIndex As Integer = intStartIndex To destList.Count - 1
                     ' Only dest entries flagged ADD or UPDATE from intStartIndex onward are
                     ' recorded as write targets, in list order.
-                    If destList.Item(iIndex).EditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ADD _
-                        OrElse destList.Item(iIndex).EditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UPDATE Then
+                    If destList.Item(iIndex).EditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended _
+                        OrElse destList.Item(iIndex).EditFlag = v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified Then
 
                         ' The index array grows by one slot per match, keeping earlier positions.
                         ReDim Preserve iMoveIndex(iMoveCount)
@@ -61,9 +61,9 @@ Namespace V53toV30.UserAuth
                         ' order with the recorded dest positions: the first match goes to the
                         ' first slot, and so on. Other source entries are skipped without using up
                         ' a slot.
-                        If sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD _
-                            OrElse sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE _
-                            OrElse sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.BELOW_ADD_UPDATE Then
+                        If sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            OrElse sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
+                            OrElse sourceItem.EditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
                             ' ConvertItem overwrites the existing dest entry, including its
                             ' EditFlag.

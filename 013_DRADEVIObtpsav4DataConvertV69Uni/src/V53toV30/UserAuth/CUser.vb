@@ -54,8 +54,8 @@ Public Class CUser
         If intStartIndex < destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1 Step 1
                 Select Case destList(i).EditFlag
-                    Case V30.Device.Common.CEnumDefine.EEditFlag._Add,
-                         V30.Device.Common.CEnumDefine.EEditFlag._Edit
+                    Case V30.Device.Common.CEnumDefine.EEditFlag.Appended,
+                         V30.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' The array grows by one slot per match. It holds the destination indexes
                         ' that may be overwritten.
@@ -70,9 +70,9 @@ Public Class CUser
                 ' not at its own position.
                 For Each sourceClass As V53.Device.UserAuth.CUserInfo In sourceList
                     Select Case sourceClass.EditFlag
-                        Case V53.Device.Common.CEnumDefine.EEditFlag._Add,
-                             V53.Device.Common.CEnumDefine.EEditFlag._Edit,
-                             V53.Device.Common.CEnumDefine.EEditFlag._NoChange
+                        Case V53.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             V53.Device.Common.CEnumDefine.EEditFlag.Modified,
+                             V53.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' Qualifying source items fill the collected destination rows in
                             ' order. The count of source items flagged _Add, _Edit or _NoChange

@@ -67,11 +67,11 @@ Namespace V53toV31.Address
                         ' INVALID_UNDELETE, and the index list grows by one per slot found. For
                         ' example, flags at indexes 2 to 5 of valid, INVALID_DELETE, valid,
                         ' INVALID_UNDELETE give slots 3 and 5.
-                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INVALID_DELETE
+                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intAllInvalid(intInvalidMin)
                             intAllInvalid(intInvalidMin) = i
                             intInvalidMin += 1
-                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INVALID_UNDELETE
+                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intAllInvalid(intInvalidMin)
                             intAllInvalid(intInvalidMin) = i
                             intInvalidMin += 1
@@ -85,9 +85,9 @@ Namespace V53toV31.Address
                     ' second index 5, and 2 is returned.
                     For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE,
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.VALID_DELETE,
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.VALID_UNDELETE
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted,
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If Not IsEnableSendMode(source) = True Then Continue For
                                 ' ConvertItem writes into the existing slot object, so fields it
                                 ' does not assign keep the slot's previous values.
@@ -117,9 +117,9 @@ Namespace V53toV31.Address
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.BOX
                     Return False
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.FTPEnhance
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.SMBEnhance
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.IPADDRESSFAX
                     Return False

@@ -19,33 +19,33 @@ Namespace V53toV31.Common
 
             Select Case objEditFlag
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Pause
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Pause
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Inherit
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Inherit
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Check
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Check
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Down
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Down
+                    flgMode = DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
 
             End Select
 

@@ -54,7 +54,7 @@ Namespace V53toV31.UserAuth
                 ' positions 2, 3, 4 give indexArr = {2, 4}.
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DstCommon.CEnumDefine.EEditFlag.NONE, DstCommon.CEnumDefine.EEditFlag.UPDATE
+                        Case DstCommon.CEnumDefine.EEditFlag.Registered, DstCommon.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve indexArr(intStackCounter)
                             indexArr(intStackCounter) = i
                             intStackCounter += 1
@@ -66,7 +66,7 @@ Namespace V53toV31.UserAuth
                     ' order. Items with any other flag consume no slot.
                     For Each item As SrcAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.INSERT, SrcCommon.CEnumDefine.EEditFlag.UPDATE, SrcCommon.CEnumDefine.EEditFlag.NONE
+                            Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(item, destList(indexArr(intIndex)))
                                 intIndex += 1
                         End Select

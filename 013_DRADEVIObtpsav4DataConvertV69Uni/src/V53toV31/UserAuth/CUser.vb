@@ -46,7 +46,7 @@ Namespace V53toV31.UserAuth
                 ' so they become the targets for the pairing below.
                 For iCnt As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(iCnt).EditFlag
-                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrAdd(intAddCount)
                             arrAdd(intAddCount) = iCnt
                             intAddCount += 1
@@ -59,9 +59,9 @@ Namespace V53toV31.UserAuth
                     ' each one takes the next index from arrAdd.
                     For Each oItem As DataObjectV53.Device.UserAuth.CUserInfo In sourceList
                         Select Case oItem.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteAndAdd
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(oItem, destList(arrAdd(intCurrentIndex)), oAppOption)
                                 intCurrentIndex += 1
                         End Select

@@ -17,9 +17,9 @@ Namespace V53toV32.Address
             ' Select Case True runs the first Case whose expression is True, so any of the three
             ' modes listed together makes the entry unconvertible.
             Select Case True
-                Case enTargetSendMode = DataObjectV53.Device.Common.CEnumDefine.SendModeType.ICC, _
+                Case enTargetSendMode = DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      enTargetSendMode = DataObjectV53.Device.Common.CEnumDefine.SendModeType.WebDav, _
-                     enTargetSendMode = DataObjectV53.Device.Common.CEnumDefine.SendModeType.SSDirect
+                     enTargetSendMode = DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                     ' ICCカード　、　WebDAV、　SSDirectは未対応の為変換を行わない
                     Return False
@@ -65,8 +65,8 @@ Namespace V53toV32.Address
             If intStartIndex < destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.append, _
-                            DataObjectV32.Device.Common.CEnumDefine.EEditFlag.update
+                        Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element per match and stays Nothing until the
                             ' first one, which is why it is only read after the intTempIndex > 0
                             ' check.
@@ -79,9 +79,9 @@ Namespace V53toV32.Address
                 If intTempIndex > 0 Then
                     For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.append, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.update, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.remain
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' 変換可能な送信モードの場合追加
                                 If IsEnableSendMode(source) Then
                                     With destList

@@ -11,20 +11,20 @@ Namespace V53toV32.Common
 
       ' A value with no case here returns the zero value of the V32 enum.
       Select Case objEditFlag
-        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[New]
-          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.[New]
-        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
-          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Changed
-        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotSet
-          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotSet
-        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotSupport
-          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotSupport
-        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OverLimit
-          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OverLimit
-        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Original
-          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Original
+        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+          _ReturnValue = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
       End Select
       Return _ReturnValue
     End Function

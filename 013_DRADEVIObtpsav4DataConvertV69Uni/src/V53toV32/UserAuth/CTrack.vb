@@ -30,7 +30,7 @@ Namespace V53toV32.UserAuth
                         ' Only items marked NEW or UPDATE get an index, so NO_EDIT items in the
                         ' list are never overwritten.
                         Select Case .Item(idx).EditFlag
-                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NEW, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Add index to array
                                 ReDim Preserve intIndexes(i)
                                 intIndexes(i) = idx
@@ -47,7 +47,7 @@ Namespace V53toV32.UserAuth
                         ' intIndexes(0), the next intIndexes(1), and so on. There must be no more
                         ' changed source items than collected indexes, or intIndexes(j) throws.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NEW, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'Convert when have index to convert 
                                 ConvertItem(sourceItem, .Item(intIndexes(j)))
                                 j += 1

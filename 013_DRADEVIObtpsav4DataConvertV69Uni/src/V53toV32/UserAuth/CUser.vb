@@ -29,7 +29,7 @@ Public Class CUser
                 ' entries 2 to 5 flagged other, Update, Delete, Update, the slots are 3, 4 and 5.
                 For intTmpIndex As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intTmpIndex).EditFlag
-                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intTmpList(intTmpCount)
                             intTmpList(intTmpCount) = intTmpIndex
                             '処理をインクリメント
@@ -40,8 +40,8 @@ Public Class CUser
                 If intTmpCount > 0 Then
                     For Each item As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create, _
-                            DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Pairing is positional. The nth source item flagged Create,
                                 ' Update or Delete is written over the nth Update or Delete slot
                                 ' found above. Source items with any other flag are skipped and

@@ -14,20 +14,20 @@ Namespace V53toV322.Common
             ' A value with no matching Case is never assigned, so the method returns the zero
             ' value of the V322 enum.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.NoChange
-                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case CEnumDefine.EEditFlag.Update
-                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-                Case CEnumDefine.EEditFlag.Delete
-                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.InValid
-                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.InValid
-                Case CEnumDefine.EEditFlag.Equal
-                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Equal
-                Case CEnumDefine.EEditFlag.Imported
-                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Imported
+                Case CEnumDefine.EEditFlag.Appended
+                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Registered
+                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.Modified
+                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Deleted
+                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.Registered
+                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.Registered
+                    objEditFlagV322 = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
             Return objEditFlagV322
         End Function

@@ -31,8 +31,8 @@ Namespace V53toV322.UserAuth
                     ' Collects, in list order, the indexes of entries flagged New or
                     ' Change_DeleteSame. These are the slots that source items are written into.
                     For intCounter As Integer = intStartIndex To .Count - 1
-                        If .Item(intCounter).EditFlag = CEnumDefine.EEditFlag.[New] _
-                        OrElse .Item(intCounter).EditFlag = CEnumDefine.EEditFlag.Change_DeleteSame Then
+                        If .Item(intCounter).EditFlag = CEnumDefine.EEditFlag.Appended _
+                        OrElse .Item(intCounter).EditFlag = CEnumDefine.EEditFlag.Modified Then
                             ' The array grows by one for each matching entry, so it always holds
                             ' exactly intValidCount indexes.
                             ReDim Preserve intValidArr(intValidCount)
@@ -49,9 +49,9 @@ Namespace V53toV322.UserAuth
                             ' Only source items flagged None, Change or Delete take a slot. Items
                             ' with any other flag are skipped and do not advance intIndex.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change, _
-                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The n-th qualifying source item overwrites the n-th
                                     ' collected slot in place, so the slot keeps its position in
                                     ' destList.

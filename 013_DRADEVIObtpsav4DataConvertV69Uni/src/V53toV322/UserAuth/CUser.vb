@@ -33,7 +33,7 @@ Public Class CUser
 				For Index = intStartIndex To .Count - 1
 					Select Case .Item(Index).EditFlag
 						'変更なし、削除なし、以外は一括比較対象
-						Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 							' The array grows by one slot per hit. For example, with start 3 and
 							' items 3..5 flagged Add, NotEdit, Delete, sesrchNo becomes {3, 5} and
 							' searchCnt becomes 2.
@@ -48,7 +48,7 @@ Public Class CUser
 					For Each infoSource As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo In sourceList
 						Select Case infoSource.EditFlag
 								'追加された項目が見つかっていれば追加
-							Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotEdit, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 								' Qualifying source items fill the collected slots strictly in
 								' order, overwriting the existing target object in place. The
 								' first fills sesrchNo(0), the next sesrchNo(1), and so on. Source

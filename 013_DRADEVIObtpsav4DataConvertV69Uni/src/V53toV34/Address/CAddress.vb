@@ -68,7 +68,7 @@ Namespace V53toV34.Address
                     ' overwritten. For example, flags [Edit, Delete, New, Unknown] with start 0
                     ' give aryTempList = {1, 3}.
                     Select Case destList(i).EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unknown, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one per free slot, and j ends as the number of
                             ' slots found. aryTempList stays Nothing when j is 0, which is why the
                             ' update step is guarded by j > 0.
@@ -88,9 +88,9 @@ Namespace V53toV34.Address
                         Select Case source.EditFlag
                             ' Source items flagged Delete or Unknown are never written back. Only
                             ' new, edited and moved entries are carried into the free slots.
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[New], _
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Move
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 '送信種別が一致する場合のみ、上書きする
                                 If IsEnableSendMode(source) = True Then
                                     ' Each accepted item takes the next free slot in ascending
@@ -125,11 +125,11 @@ Namespace V53toV34.Address
             ' Notify, Error and None are the only rejected modes. Every other value, including any
             ' added later to SendModeType, is accepted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.TypeNotify
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.TypeError
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.TypeNone
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     '上記以外は全て適用

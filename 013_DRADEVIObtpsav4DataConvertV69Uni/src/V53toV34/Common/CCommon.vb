@@ -9,21 +9,20 @@ Namespace V53toV34.Common
         ''' </summary>
         Public Shared Function GetEditFlag(objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV34.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteChange
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeleteChange
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeleteAdd
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnTimeChange
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnTimeChange
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OffTimeChange
-                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OffTimeChange
-
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

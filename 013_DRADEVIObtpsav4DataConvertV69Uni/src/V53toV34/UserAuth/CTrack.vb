@@ -30,7 +30,7 @@ Public Class CTrack
                 ' slots, collected in ascending index order.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case V34EnumDefine.EEditFlag.None, V34EnumDefine.EEditFlag.Unused
+                        Case V34EnumDefine.EEditFlag.Registered, V34EnumDefine.EEditFlag.NotRegistered
                             ReDim Preserve destIndexList(destIndexCount)
                             destIndexList(destIndexCount) = i
                             destIndexCount = destIndexCount + 1
@@ -44,7 +44,7 @@ Public Class CTrack
                 ' and the second to row 5.
                 For Each value As V53UserAuth.CTrackInfo In sourceList
                     Select Case value.EditFlag
-                        Case V53EnumDefine.EEditFlag.Added, V53EnumDefine.EEditFlag.Modified, V53EnumDefine.EEditFlag.Deleted
+                        Case V53EnumDefine.EEditFlag.Appended, V53EnumDefine.EEditFlag.Modified, V53EnumDefine.EEditFlag.Deleted
                             ' The existing destination row is overwritten in place, so the list's
                             ' size never changes here.
                             CTrack.ConvertItem(value, destList(destIndexList(destColCount)))

@@ -31,7 +31,7 @@ Namespace V53toV34.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' intArray collects, in list order, the indexes of dest items
                                 ' flagged ADD or OVERWRITE. It grows by one entry per match.
                                 ReDim Preserve intArray(intCount)
@@ -47,7 +47,7 @@ Namespace V53toV34.UserAuth
                         ' other flags are skipped and use no slot.
                         For Each data As CUserInfo In sourceList
                             Select Case data.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NO_EDIT, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE_ALL
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     CUser.ConvertItem(data, destList.Item(intArray(intIndex)), oAppOption)
                                     intIndex += 1
                                 Case Else

@@ -59,8 +59,8 @@ Namespace V53toV345.Address
                 '更新、削除された床番号の取得
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one for each matching index. Example: start 2
                             ' with flags Normal, Update, Delete at 2, 3, 4 gives intArray = {3, 4}
                             ' and intFmlCnt = 2.
@@ -78,9 +78,9 @@ Namespace V53toV345.Address
                     ' network send mode, takes no slot.
                     For Each source As DataObjectV53.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AllDelete
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) Then
                                     ' ConvertItem writes into the existing destList entry rather
                                     ' than adding one, so the collection keeps its length.
@@ -106,8 +106,8 @@ Namespace V53toV345.Address
             ' including one added to the enum later, counts as enabled.
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.None, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.DocumentBoxStorage, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.HDDStorage
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

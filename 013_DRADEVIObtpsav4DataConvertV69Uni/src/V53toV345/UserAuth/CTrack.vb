@@ -28,8 +28,8 @@ Public Class CTrack
             For i = intStartIndex To destList.Count - 1
 
                 Select Case destList(i).EditFlag
-                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edited,
-                         DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Added
+                    Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified,
+                         DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                         ReDim Preserve indexArray(index)
                         indexArray(index) = i
                         index = index + 1
@@ -42,9 +42,9 @@ Public Class CTrack
                 ' many slots as such items, or indexArray(moveCount) is out of range.
                 For Each sourceItem As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added,
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edited,
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified,
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                             ConvertItem(sourceItem, destList(indexArray(moveCount)))
                             moveCount = moveCount + 1
                     End Select

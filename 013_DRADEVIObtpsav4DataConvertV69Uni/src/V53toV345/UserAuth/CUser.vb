@@ -65,7 +65,7 @@ Namespace V53toV345.UserAuth
                     ' into intArray in ascending order, and the array grows by one element per
                     ' slot found.
                     Select Case destList.Item(i).EditFlag
-                        Case EEditFlag.Delete, EEditFlag.Other
+                        Case EEditFlag.Deleted, EEditFlag.Registered
                             ReDim Preserve intArray(intCnt)
                             intArray(intCnt) = i
                             intCnt = intCnt + 1
@@ -78,7 +78,7 @@ Namespace V53toV345.UserAuth
                         ' reusable slots in list order. Items with any other flag are skipped and
                         ' use no slot.
                         Select Case sourceItem.EditFlag
-                            Case EEditFlag.Add, EEditFlag.NoChange, EEditFlag.Update
+                            Case EEditFlag.Appended, EEditFlag.Registered, EEditFlag.Modified
                                 ' The existing destination item is overwritten in place instead of
                                 ' being replaced, so the list keeps its length and slot positions.
                                 ConvertItem(sourceItem, destList.Item(intArray(m)), oAppOption)

@@ -63,7 +63,7 @@ Public Class CAbbr
                 ' are the slots that converted entries may overwrite. For example, with flags
                 ' NONE, ADD, SET, DEL at positions 2 to 5 and a start of 2, the slots are {3, 4}.
                 Select Case dest(paramIndex).EditFlag
-                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.SET 'デバイス設定値も含める
+                    Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered 'デバイス設定値も含める
                         ' The array grows by one element per slot, and Preserve keeps the
                         ' positions already stored.
                         ReDim Preserve intParentIndex(intParentCnt)
@@ -83,11 +83,11 @@ Public Class CAbbr
                     ' Only NONE, ADD and EDIT entries are written. DEL and any other flag are
                     ' skipped without using a slot, so the next eligible entry takes that slot.
                     Select Case parentItem.EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DEL                        'バックアップでは、削除以外を対象とする
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted                        'バックアップでは、削除以外を対象とする
                             Continue For
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The same send-mode rule as CreateCollection applies, and a skipped
                             ' entry does not use a slot.
                             If True = IsEnableSendMode(parentItem) Then
@@ -115,9 +115,9 @@ Public Class CAbbr
         ' Only notification, dispatch and group send modes are excluded; every other send mode
         ' counts as convertible.
         Select Case source.WhatIsMySendMode
-            Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NOTIFICATION, _
-                 DataObjectV53.Device.Common.CEnumDefine.SendModeType.DISPATCH, _
-                 DataObjectV53.Device.Common.CEnumDefine.SendModeType.GROUP 'ディスパッチの場合
+            Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered 'ディスパッチの場合
                 Return False
         End Select
 

@@ -43,8 +43,8 @@ Public Class CTrack
                 For i As Integer = intStartIndex To .Count - 1
                     ' Only slots flagged UpdateEntry or AddedEntry are collected. Their positions
                     ' are kept in ascending order and filled in that order.
-                    If .Item(i).EditFlag = CEnumDefine.EEditFlag.UpdateEntry _
-                        OrElse .Item(i).EditFlag = CEnumDefine.EEditFlag.AddedEntry Then
+                    If .Item(i).EditFlag = CEnumDefine.EEditFlag.Modified _
+                        OrElse .Item(i).EditFlag = CEnumDefine.EEditFlag.Appended Then
                         ReDim Preserve indexes(0 To count)
                         indexes(count) = i
                         count += 1
@@ -56,9 +56,9 @@ Public Class CTrack
                         ' collected slot. A source entry flagged UpdateEntry is passed over and
                         ' uses no slot.
                         Select Case item.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddedEntry, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeletedEntry, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Untouched
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(item, .Item(indexes(indexCount)))
                                 indexCount += 1
                         End Select

@@ -62,7 +62,7 @@ Namespace V53toV40.UserAuth
                 For intLoopIdx = intStartIndex To destList.Count - 1
 
                     Select Case destList.Item(intLoopIdx).EditFlag
-                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one per match, so its length always equals
                             ' intTmpCount.
                             ReDim Preserve intUpdateIndex(intTmpCount)
@@ -81,7 +81,7 @@ Namespace V53toV40.UserAuth
                     For Each oSourceUser As DataObjectV53.Device.UserAuth.CUserInfo In sourceList
                         Select Case oSourceUser.EditFlag
 
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NOCHANGE, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(oSourceUser, destList.Item(intUpdateIndex(intWorkIdx)), oAppOption)
                                 intWorkIdx += 1
                         End Select

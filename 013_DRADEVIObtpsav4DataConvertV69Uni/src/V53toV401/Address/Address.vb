@@ -43,7 +43,7 @@ Namespace V53toV401.Address
                 ' in ascending order.
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNew, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eUpdated
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one each time a slot is found, so with no matches
                             ' it stays Nothing.
                             ReDim Preserve intIndex(intCount)
@@ -60,7 +60,7 @@ Namespace V53toV401.Address
                         Select Case main.EditFlag
                             ' Deleted source entries also take a slot, so the deletion flag
                             ' reaches the destination through ConvertItem.
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eNew, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUpdated, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDeleted
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If (IsEnableSendMode(main)) Then
                                     ' The destination entry already exists here, so its fields are
                                     ' written in place and no new object is created.
@@ -81,9 +81,9 @@ Namespace V53toV401.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV53.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.eNone, _
-                    DataObjectV53.Device.Common.CEnumDefine.SendModeType.eMemoryBox, _
-                    DataObjectV53.Device.Common.CEnumDefine.SendModeType.eBoxAndUserBox
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -13,23 +13,20 @@ Namespace V53toV401.Common
             ' Maps by member name, not by numeric value, so the two enums may number their members
             ' differently.
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DiffIn
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DiffIn
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DiffNotIn
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DiffNotIn
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Verify
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Verify
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Check
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Check
-                ' Nothing in an enum-returning function yields the value 0, so an unlisted input
-                ' comes back as 0 rather than as an error, indistinguishable from any member
-                ' numbered 0.
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return Nothing
             End Select

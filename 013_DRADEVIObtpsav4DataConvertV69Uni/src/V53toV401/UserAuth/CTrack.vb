@@ -39,7 +39,7 @@ ByVal sourceList As DataObjectV53.Device.UserAuth.CTrackInfoCollection _
                 ' 移行するもののキーを取得
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case CEnumDefine.EEditFlag.Insert, CEnumDefine.EEditFlag.Update
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             ' Each collected key is the destination index of an Insert or Update
                             ' entry, kept in list order.
                             ReDim Preserve arySortKey(intIndex)
@@ -52,7 +52,7 @@ ByVal sourceList As DataObjectV53.Device.UserAuth.CTrackInfoCollection _
                 If intIndex > 0 Then
                     For Each item As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update_Professional
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by order only: the nth flagged source item overwrites
                                 ' the nth flagged destination slot collected above, so both lists
                                 ' must list their new and changed accounts in the same order.

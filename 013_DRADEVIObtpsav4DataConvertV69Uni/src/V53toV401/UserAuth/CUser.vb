@@ -49,7 +49,7 @@ Public Class CUser
                     ' Only entries loaded from the device with an Updated or Deleted flag become
                     ' write targets. They are kept in list order.
                     Select Case .Item(i).EditFlag
-                        Case v401.Device.Common.CEnumDefine.EEditFlag.Updated, v401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case v401.Device.Common.CEnumDefine.EEditFlag.Modified, v401.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one slot per match, so destIndexList(k) is the
                             ' list position of the k-th matching entry.
                             ReDim Preserve destIndexList(intIndex)
@@ -61,9 +61,9 @@ Public Class CUser
                     For Each obj As v53.Device.UserAuth.CUserInfo In sourceList
                         ' EditFlagによる処理の振り分け
                         Select Case obj.EditFlag
-                            Case v53.Device.Common.CEnumDefine.EEditFlag.Updated, _
+                            Case v53.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  v53.Device.Common.CEnumDefine.EEditFlag.Deleted, _
-                                 v53.Device.Common.CEnumDefine.EEditFlag.Unregisted
+                                 v53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 ' The n-th source flagged Updated, Deleted or Unregisted is
                                 ' written into the n-th collected entry. Each such source has
                                 ' exactly one target, so the number of these sources must not

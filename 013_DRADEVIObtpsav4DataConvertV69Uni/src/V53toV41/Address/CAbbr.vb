@@ -50,8 +50,8 @@ Namespace V53toV41.Address
                     ' Example: from intStartIndex 2, with flags Add, None and Update at positions
                     ' 2, 3 and 4, the index list becomes {2, 4} and intCommitCount is 2.
                     Select Case destList(i).EditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Valueに添字の値をセットする
                             ReDim Preserve intDeleteIndexList(intCommitCount)
                             intDeleteIndexList(intCommitCount) = i
@@ -66,9 +66,9 @@ Namespace V53toV41.Address
 
                         ' Source entries flagged None or Unknown are skipped and use up no slot.
                         Select Case source.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) = True Then
                                     ' The n-th qualifying source entry overwrites the n-th
                                     ' collected slot in place, so the qualifying source entries

@@ -9,20 +9,20 @@ Namespace V53toV41.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Changed
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Current
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Current
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Total
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Total
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Empty
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Empty
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Charge
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Charge
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -16,19 +16,19 @@ Class CCommon
     Friend Shared Function GetEditFlag(ByVal eSource As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
         ' Starts as Unknown, so any V53 value outside the five cases below comes back as Unknown
         ' instead of failing.
-        Dim eTarget As DataObjectV41.Device.Common.CEnumDefine.EEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Unknown
+        Dim eTarget As DataObjectV41.Device.Common.CEnumDefine.EEditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
 
         Select Case eSource
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unknown
-                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Unknown
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                eTarget = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
             Case Else
                 ' nop
         End Select

@@ -42,8 +42,8 @@ Public Class CTrack
             For idx = intStartIndex To destList.Count - 1
                 ' Destination entries flagged Delete or None count as free slots. Their indices
                 ' are collected in ascending order.
-                If destList(idx).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete OrElse _
-                   destList(idx).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None Then
+                If destList(idx).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted OrElse _
+                   destList(idx).EditFlag = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     ReDim Preserve arrDestIndex(intArrayIndex)
                     arrDestIndex(intArrayIndex) = idx
                     intArrayIndex = intArrayIndex + 1
@@ -55,9 +55,9 @@ Public Class CTrack
                 For Each item As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                     ' Only Add, Edit or Undefined source items are copied. Items with any other
                     ' flag are skipped and do not use up a slot.
-                    If item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add OrElse _
-                       item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit OrElse _
-                       item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Undefined Then
+                    If item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended OrElse _
+                       item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                       item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         ' ConvertItem overwrites the existing destination object in place, so its
                         ' return value is not needed here.
                         ConvertItem(item, destList(arrDestIndex(intCount)))

@@ -60,8 +60,8 @@ Namespace V53toV41.UserAuth
 						' become slots. For example, with flags Insert, Update, Refer_Insert from
 						' index 2, the slots are 2 and 4.
 						Select Case .Item(index).EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Insert, _
-								 DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Refer_Insert
+							Case DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								 DRADEVIO.bt.psa.v4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
 								ReDim Preserve indexArray(intArrayCount)
 								indexArray(intArrayCount) = index
 								intArrayCount += 1
@@ -72,9 +72,9 @@ Namespace V53toV41.UserAuth
 					If intArrayCount > 0 Then
 						For Each item As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo In sourceList
 							Select Case item.EditFlag
-								Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert, _
-									 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Nothing, _
-									 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+								Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									 DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
 									' Each matching source item fills the next collected slot, in
 									' order. There must be at least as many slots as source items

@@ -48,7 +48,7 @@ Namespace V53toV42.Address
                         Select Case .EditFlag
                             ' Only slots flagged Change or None are reused; slots with any other
                             ' flag are left untouched.
-                            Case K.Device.Common.CEnumDefine.EEditFlag.Change, K.Device.Common.CEnumDefine.EEditFlag.None
+                            Case K.Device.Common.CEnumDefine.EEditFlag.Modified, K.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve Array(IndexOfSend)
                                 Array(IndexOfSend) = IndexofDest
                                 IndexOfSend += 1
@@ -67,7 +67,7 @@ Namespace V53toV42.Address
                             ' This is the V53 enum from the imported namespace, while the slot
                             ' check above uses the V42 enum. Sources with other flags are skipped
                             ' and use up no slot.
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Change, CEnumDefine.EEditFlag.None
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) Then
                                     ' The existing object in that slot is passed, so ConvertItem
                                     ' creates no new entry and overwrites its fields.

@@ -8,20 +8,20 @@ Public Class CCommon
     Dim returnValue As New DataObjectV42.Device.Common.CEnumDefine.EEditFlag
 
     Select Case objEditFlag
-      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Clear
-        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Clear
-      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Default
-        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Default
-      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit
-      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert
-        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Insert
-      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Move
-        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Move
-      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Remove
-        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Remove
-      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Skip
-        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Skip
+      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+      Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+        returnValue = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
     End Select
 
     Return returnValue

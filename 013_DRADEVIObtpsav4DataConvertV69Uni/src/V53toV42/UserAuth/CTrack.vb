@@ -38,7 +38,7 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve SourceIndexList(counter)
                             SourceIndexList(counter) = i
                             counter += 1
@@ -52,7 +52,7 @@ Public Class CTrack
                     ' None, another flag and Modified, the targets are 2 and 4.
                     For Each item As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, _
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The target is updated in place, so destList keeps the same

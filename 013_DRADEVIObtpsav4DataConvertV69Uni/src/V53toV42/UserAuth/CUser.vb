@@ -54,8 +54,8 @@ Namespace V53toV42.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For intTempDestLast = intStartIndex To .Count - 1
                         Select Case .Item(intTempDestLast).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update _
-                                , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intDestIndexTable(intReplaceCount)
                                 intDestIndexTable(intReplaceCount) = intTempDestLast
                                 intReplaceCount += 1
@@ -73,9 +73,9 @@ Namespace V53toV42.UserAuth
                         ' then written into indices 1 and 2, and the function returns 2.
                         For Each oSourceItem In sourceList
                             Select Case oSourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Create _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is converted in place, so
                                     ' the call's return value is not needed.
                                     ConvertItem(oSourceItem, .Item(intDestIndexTable(intCreateCount)), oAppOption)

@@ -43,11 +43,11 @@ Namespace V53toV421.Address
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case V421.Device.Common.CEnumDefine.EEditFlag.Add, V421.Device.Common.CEnumDefine.EEditFlag.Edited
+                        Case V421.Device.Common.CEnumDefine.EEditFlag.Appended, V421.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve intTargetIndex(intCounter)
                             intTargetIndex(intCounter) = i
                             intCounter += 1
-                        Case V421.Device.Common.CEnumDefine.EEditFlag.NoSetting, V421.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V421.Device.Common.CEnumDefine.EEditFlag.Registered, V421.Device.Common.CEnumDefine.EEditFlag.Deleted
                     End Select
                 Next
                 ' Qualifying sources fill the collected slots one by one in source order. There
@@ -58,16 +58,16 @@ Namespace V53toV421.Address
                         Select Case source.EditFlag
                             ' Deleted sources are skipped and use up no slot, so the nth
                             ' qualifying source lands in the nth slot.
-                            Case V53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    V53.Device.Common.CEnumDefine.EEditFlag.Edited, _
-                                    V53.Device.Common.CEnumDefine.EEditFlag.NoSetting
+                            Case V53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    V53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    V53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' This is the same send-mode filter as CreateCollection, so
                                 ' entries dropped there are not written here either.
                                 If IsEnableSendMode(source) = True Then
                                     ConvertItem(source, destList(intTargetIndex(intCount)))
                                     intCount += 1
                                 End If
-                            Case V53.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V53.Device.Common.CEnumDefine.EEditFlag.Deleted
                         End Select
                     Next
 
@@ -82,9 +82,9 @@ Namespace V53toV421.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As V53.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case V53.Device.Common.CEnumDefine.SendModeType.BoxMode, _
-                        V53.Device.Common.CEnumDefine.SendModeType.IPAddressFaxMode, _
-                        V53.Device.Common.CEnumDefine.SendModeType.SipFaxMode
+                Case V53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        V53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        V53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '--------------------------------------------------------------------------------
                     '   IP送信,IPアドレスFAX,SipFaxはV4.2.1に無いので反映しない
                     '--------------------------------------------------------------------------------

@@ -12,20 +12,20 @@ Public Class CCommon
         ' listed below.
         Dim result As New DataObjectV421.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.FromClient
-                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.FromClient
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.FromServer
-                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.FromServer
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ItemDelete
-                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ItemDelete
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ItemEdited
-                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ItemEdited
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ItemNew
-                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ItemNew
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Normal
-                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Normal
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                result = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
         Return result
     End Function

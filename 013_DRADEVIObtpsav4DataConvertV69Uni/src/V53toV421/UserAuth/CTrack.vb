@@ -47,7 +47,7 @@ Namespace V53toV421.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For intPos As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intPos).EditFlag
-                        Case EEditFlag.add, EEditFlag.edit
+                        Case EEditFlag.Appended, EEditFlag.Modified
                             ReDim Preserve intEditFlagIndex(intIndex)
                             intEditFlagIndex(intIndex) = intPos
                             intIndex += 1
@@ -60,9 +60,9 @@ Namespace V53toV421.UserAuth
                         ' Sources also accept edit_download, which is not counted when scanning
                         ' the destinations.
                         Select Case source.EditFlag
-                            Case ObjV53.Device.Common.CEnumDefine.EEditFlag.add, _
-                                 ObjV53.Device.Common.CEnumDefine.EEditFlag.edit, _
-                                 ObjV53.Device.Common.CEnumDefine.EEditFlag.edit_download
+                            Case ObjV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 ObjV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 ObjV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Sources and destinations are paired by order. The nth added or
                                 ' edited source is written into the nth added or edited
                                 ' destination found above. The source list must not hold more such

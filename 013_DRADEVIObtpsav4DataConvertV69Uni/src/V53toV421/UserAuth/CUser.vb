@@ -59,7 +59,7 @@ Public Class CUser
                         ' Only entries flagged None or Update count as reusable slots. Their
                         ' indices are collected in list order, so the first qualifying source item
                         ' lands in the first such slot.
-                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrDestIndex(intMoveCount)
                             arrDestIndex(intMoveCount) = i
                             intMoveCount = intMoveCount + 1
@@ -73,7 +73,7 @@ Public Class CUser
                         Select Case oSource.EditFlag
                             ' Source items with any other edit flag are skipped and use up no
                             ' slot.
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Each qualifying source item takes the next collected slot, so
                                 ' sourceList must not hold more None, Insert or Update items than
                                 ' there are slots. For example, 3 slots and 2 such sources

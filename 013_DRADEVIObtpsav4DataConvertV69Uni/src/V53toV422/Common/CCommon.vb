@@ -11,21 +11,20 @@ Namespace V53toV422.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As commondate.Device.Common.CEnumDefine.EEditFlag) As newdate.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case commondate.Device.Common.CEnumDefine.EEditFlag.[New]
-                    Return newdate.Device.Common.CEnumDefine.EEditFlag.New1
-                Case commondate.Device.Common.CEnumDefine.EEditFlag.Clear
-                    Return newdate.Device.Common.CEnumDefine.EEditFlag.Clear
-
-                Case commondate.Device.Common.CEnumDefine.EEditFlag.NotChanged
-                    Return newdate.Device.Common.CEnumDefine.EEditFlag.NotChanged
-                Case commondate.Device.Common.CEnumDefine.EEditFlag.OutOfRange
-                    Return newdate.Device.Common.CEnumDefine.EEditFlag.OutOfRange
-                Case commondate.Device.Common.CEnumDefine.EEditFlag.DefaultSetting_PrivatePrint
-                    Return newdate.Device.Common.CEnumDefine.EEditFlag.DefaultSetting_PrivatePrint
-                Case commondate.Device.Common.CEnumDefine.EEditFlag.DefaultSetting_BoxDeleteOnAuthNone
-                    Return newdate.Device.Common.CEnumDefine.EEditFlag.DefaultSetting_BoxDeleteOnAuthNone
-                Case commondate.Device.Common.CEnumDefine.EEditFlag.UsrSetCheck
-                    Return newdate.Device.Common.CEnumDefine.EEditFlag.UsrSetCheck
+                Case commondate.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return newdate.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case commondate.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return newdate.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case commondate.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return newdate.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case commondate.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return newdate.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case commondate.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return newdate.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case commondate.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return newdate.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case commondate.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return newdate.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

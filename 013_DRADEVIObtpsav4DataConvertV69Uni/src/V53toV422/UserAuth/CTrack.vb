@@ -43,7 +43,7 @@ Public Class CTrack
 				' Records, in list order, the positions of destination entries flagged Reference
 				' or Delete. These are the only slots that source entries may overwrite.
 				Select Case refDestList.Item(i).EditFlag
-					Case DestCommon.CEnumDefine.EEditFlag.Reference, DestCommon.CEnumDefine.EEditFlag.Delete
+					Case DestCommon.CEnumDefine.EEditFlag.Registered, DestCommon.CEnumDefine.EEditFlag.Deleted
 						' 測賤岆瘁凳瘍善善爵陔崝
 						ReDim Preserve arrEditIndex(intEditCount)
 						arrEditIndex(intEditCount) = i
@@ -60,7 +60,7 @@ Public Class CTrack
 					' Reference or Write overwrites the nth recorded slot. Each such source entry
 					' needs a recorded slot left.
 					Select Case objInfo.EditFlag
-						Case SrcCommon.CEnumDefine.EEditFlag.Delete, SrcCommon.CEnumDefine.EEditFlag.Reference, SrcCommon.CEnumDefine.EEditFlag.Write
+						Case SrcCommon.CEnumDefine.EEditFlag.Deleted, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Registered
 							' 盉杅擂蚚誧
 							ConvertItem(objInfo, refDestList.Item(arrEditIndex(intCount)))
 							intCount += 1

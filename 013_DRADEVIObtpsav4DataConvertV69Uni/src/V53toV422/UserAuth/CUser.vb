@@ -52,8 +52,8 @@ Public Class CUser
                 'EditFlag の変更があったインデックスを調べる
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one element per match, so after the loop
                             ' intNewCount equals its length. It stays Nothing when nothing
                             ' matches.
@@ -71,9 +71,9 @@ Public Class CUser
                     '変更(Modify, Add)があったインデックスに従って、後ろに追加していく
                     For Each sItem As DataObjectV53.Device.UserAuth.CUserInfo In sourceList
                         Select Case sItem.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination item is updated in place. Its
                                 ' AuthUserSetting and, when the source has counters, its
                                 ' AuthCounter are replaced with new objects, not merged.

@@ -38,7 +38,7 @@ Namespace V53toV50.Address
                         ' Only slots marked LeftNoEditMode or NoEdtiMode are collected as targets,
                         ' so entries being edited in the destination are never overwritten here.
                         Select Case CType(.Item(i), DRADEVIO.bt.psa.v4.DataObjectV50.Device.Address.CAbbr).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.LeftNoEditMode, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NoEdtiMode
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one for each free slot found. It stays
                                 ' Nothing when none is found, which is why size is checked before
                                 ' use.
@@ -53,7 +53,7 @@ Namespace V53toV50.Address
                             Select Case source.EditFlag
                                 ' Entries in any other edit state are not moved and do not use up
                                 ' a slot.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewMode, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateMode, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteMode
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Entries the older format cannot hold are skipped before a
                                     ' slot is taken, so cnt counts only entries actually written.
                                     Dim bOk As Boolean = IsEnableSendMode(source)
@@ -80,9 +80,9 @@ Namespace V53toV50.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal [source] As DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NOTIFICATION, _
-                    DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.GROUP_RELAYBOX, _
-                    DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.GROUP_NORMAL_FAX
+                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

@@ -10,20 +10,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As V50.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.Add
-                Return V50.Device.Common.CEnumDefine.EEditFlag.Add
-            Case CEnumDefine.EEditFlag.Delete
-                Return V50.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case CEnumDefine.EEditFlag.Insert
-                Return V50.Device.Common.CEnumDefine.EEditFlag.Insert
-            Case CEnumDefine.EEditFlag.Permit_AdminEdit
-                Return V50.Device.Common.CEnumDefine.EEditFlag.Permit_AdminEdit
-            Case CEnumDefine.EEditFlag.Permit_UserEdit
-                Return V50.Device.Common.CEnumDefine.EEditFlag.Permit_UserEdit
-            Case CEnumDefine.EEditFlag.Update
-                Return V50.Device.Common.CEnumDefine.EEditFlag.Update
-            Case CEnumDefine.EEditFlag.Invalid
-                Return V50.Device.Common.CEnumDefine.EEditFlag.Invalid
+            Case CEnumDefine.EEditFlag.Modified
+                Return V50.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CEnumDefine.EEditFlag.Appended
+                Return V50.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Deleted
+                Return V50.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Registered
+                Return V50.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.NotRegistered
+                Return V50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case CEnumDefine.EEditFlag.OnError
+                Return V50.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -56,7 +56,7 @@ Namespace V53toV50.UserAuth
 
                         Select Case CType(.Item(i), OldObject.CTrackInfo).EditFlag
 
-                            Case OldCommon.EEditFlag.Delete, OldCommon.EEditFlag.Overwrite
+                            Case OldCommon.EEditFlag.Deleted, OldCommon.EEditFlag.Modified
 
                                 ' The array grows by one for each match. It stays Nothing when
                                 ' nothing matches, which the intDelCount check guards.
@@ -77,7 +77,7 @@ Namespace V53toV50.UserAuth
                             ' slot.
                             Select Case cItem.EditFlag
 
-                                Case EEditFlag.None, EEditFlag.Append, EEditFlag.Overwrite
+                                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     ' Converts into the existing entry in place, so the collected
                                     ' Delete or Overwrite slots are reused in index order. The
                                     ' return value of ConvertItem is not needed here.

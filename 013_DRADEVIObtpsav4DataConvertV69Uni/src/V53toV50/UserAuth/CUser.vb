@@ -35,7 +35,7 @@ Namespace V53toV50.UserAuth
                     ' The scan includes intStartIndex itself and runs to the end of the list.
                     For intCounter = intStartIndex To .Count - 1
                         Select Case .Item(intCounter).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
                                 'ê›íËÉfÅ[É^åüçıÇ≈Ç»Ç©Ç¡ÇΩÅCÇ‹ÇΩÇÕïœçXñ≥
                                 ReDim Preserve arrayIndex(intArrayNum)
                                 arrayIndex(intArrayNum) = intCounter
@@ -52,9 +52,9 @@ Namespace V53toV50.UserAuth
                                     ' collected position in order. The list therefore needs at
                                     ' least as many collected positions as such source entries.
                                     ' Entries with other flags are skipped and use up no position.
-                                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                         DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                         DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                                    Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                         DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                         DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                         ' The return value is not used. The existing destination
                                         ' object is changed in place, but its AuthUserSetting and

@@ -50,7 +50,7 @@ Namespace V53toV51.Address
                     For i = intStartIndex To destList.Count - 1
 
                         Select Case destList(i).EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Updated, _
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                 DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' arrIndex grows by one per flagged slot and holds the slot
@@ -67,9 +67,9 @@ Namespace V53toV51.Address
                     If arrIndexLimit > 0 Then
                         For Each moveAbbrE In sourceList
                             Select Case moveAbbrE.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Updated, _
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Readded
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                                     If IsEnableSendMode(moveAbbrE) = True Then
                                         ' The existing slot object is passed in, so ConvertItem
                                         ' writes into it in place. Fields ConvertItem does not
@@ -106,9 +106,9 @@ Namespace V53toV51.Address
             ' use them, and every other mode converts.
             Dim enumSendMode As DataObjectV53.Device.Common.CEnumDefine.SendModeType = source.WhatIsMySendMode()
             Select Case enumSendMode
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.none_Renamed _
-                , DataObjectV53.Device.Common.CEnumDefine.SendModeType.comm_relay _
-                , DataObjectV53.Device.Common.CEnumDefine.SendModeType.replay
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                , DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                , DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

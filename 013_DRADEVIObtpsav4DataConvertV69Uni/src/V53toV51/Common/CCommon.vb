@@ -9,20 +9,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As V53.Device.Common.CEnumDefine.EEditFlag) As V51.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case V53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return V51.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case V53.Device.Common.CEnumDefine.EEditFlag.[ReadOnly]
-                Return V51.Device.Common.CEnumDefine.EEditFlag.[ReadOnly]
-            Case V53.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Return V51.Device.Common.CEnumDefine.EEditFlag.Unknown
-            Case V53.Device.Common.CEnumDefine.EEditFlag.UserRW
-                Return V51.Device.Common.CEnumDefine.EEditFlag.UserRW
-            Case V53.Device.Common.CEnumDefine.EEditFlag.[New]
-                Return V51.Device.Common.CEnumDefine.EEditFlag.[New]
-            Case V53.Device.Common.CEnumDefine.EEditFlag.NewByReadOnly
-                Return V51.Device.Common.CEnumDefine.EEditFlag.NewByReadOnly
-            Case V53.Device.Common.CEnumDefine.EEditFlag.NewByUserRW
-                Return V51.Device.Common.CEnumDefine.EEditFlag.NewByUserRW
+            Case V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V51.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V51.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V51.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V51.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V51.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -37,7 +37,7 @@ Namespace V53toV51.UserAuth
                     ' スタート位置より後ろに廃止されていない要素がいくつあるか数えながらフラグ設定
                     For intCount As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intCount).EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve Flg(FlgCount)
                                 Flg(FlgCount) = intCount
                                 FlgCount += 1
@@ -50,7 +50,7 @@ Namespace V53toV51.UserAuth
                         ' Flg(1), and so on. Items with other flags are skipped and take no slot.
                         For Each trackInfo As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                             Select Case trackInfo.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Created
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so the item keeps its position in destList.
                                     ConvertItem(trackInfo, destList.Item(Flg(intSourceIndex)), oAppOption, IsMonochrome)

@@ -43,8 +43,8 @@ Namespace V53toV51.UserAuth
 
 				'addデータの位置登録用
 				For i = intStartIndex To destList.Count - 1
-					If destList(i).EditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add Or _
-					   destList(i).EditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.ReAdd Then
+					If destList(i).EditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended Or _
+					   destList(i).EditFlag = DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
 						' The array grows by one slot per hit, so tempList(k) holds the index of
 						' the k-th add entry.

@@ -63,8 +63,8 @@ Namespace V53toV52.Address
             If intStartIndex < destList.Count - 1 Then
                 For index = intStartIndex To destList.Count - 1
                     Select Case destList(index).EditFlag
-                        Case UnityV52.Common.CEnumDefine.EEditFlag.Add _
-                            , UnityV52.Common.CEnumDefine.EEditFlag.Delete
+                        Case UnityV52.Common.CEnumDefine.EEditFlag.Appended _
+                            , UnityV52.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' The array starts as Nothing and grows by one for each matching slot.
                             ' For example, slots found at 3 and 5 give {3, 5}.
@@ -80,9 +80,9 @@ Namespace V53toV52.Address
                     ' with an unsupported send mode.
                     For Each Source As UnityV53.Address.CAbbr In sourceList
                         Select Case Source.EditFlag
-                            Case UnityV53.Common.CEnumDefine.EEditFlag.Add _
-                                , UnityV53.Common.CEnumDefine.EEditFlag.None _
-                                , UnityV53.Common.CEnumDefine.EEditFlag.Update
+                            Case UnityV53.Common.CEnumDefine.EEditFlag.Appended _
+                                , UnityV53.Common.CEnumDefine.EEditFlag.Registered _
+                                , UnityV53.Common.CEnumDefine.EEditFlag.Modified
 
                                 If IsEnableSendMode(Source) Then
                                     ' Each moved entry goes into the next collected slot, in
@@ -114,7 +114,7 @@ Namespace V53toV52.Address
             ' These three modes are dropped when converting to V52. Every other mode is kept.
             Select Case source.WhatIsMySendMode()
                 Case UnityV53.Common.CEnumDefine.SendModeType.Ifax, _
-                    UnityV53.Common.CEnumDefine.SendModeType.IPFax, _
+                    UnityV53.Common.CEnumDefine.SendModeType.NotRegistered, _
                     UnityV53.Common.CEnumDefine.SendModeType.SipFax
                     Return False
                 Case Else

@@ -8,20 +8,20 @@ Namespace V53toV52.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) As DataObjectV52.Device.Common.CEnumDefine.EEditFlag
             Dim retStrEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Non
-                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Non
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateAll
-                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.UpdateAll
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddAll
-                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.AddAll
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    retStrEditFlag = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
             End Select
             Return retStrEditFlag
         End Function

@@ -54,8 +54,8 @@ Namespace V53toV52.UserAuth
                     ' kept in ascending order.
                     For I As Integer = intStartIndex To .Count - 1
                         Select Case .Item(I).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one per match. For example, matches at
                                 ' indexes 3 and 5 give {3, 5}.
                                 ReDim Preserve intTargetIndex(intTargetCount)
@@ -70,9 +70,9 @@ Namespace V53toV52.UserAuth
                         ' skipped and use no slot.
                         For Each item As USRAUTH.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The count of qualifying source items must not exceed the
                                     ' collected slots, because intTargetIndex(intCount) is read
                                     ' without a bounds check.

@@ -38,9 +38,9 @@ Namespace V53toV52.UserAuth
                         ' EXISTED_MODIFIED entries from intStartIndex on become target slots, kept
                         ' in list order.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'Do Nothing.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.GENERATED, DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EXISTED_MODIFIED
+                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'Dest user to be modify.
                                 ReDim Preserve targetIndexs(targetCount)
                                 targetIndexs(targetCount) = i
@@ -55,11 +55,11 @@ Namespace V53toV52.UserAuth
                             ' Source items with EXISTED_DELETE or any flag not listed below are
                             ' skipped and use no slot.
                             Select Case oItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EXISTED_DELETE
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'Nothing will happen!
-                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.GENERATED, _
-                                        DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EXISTED_MODIFIED, _
-                                        DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.KEY_CHANGED
+                                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' Eligible source items are paired in order with the collected
                                     ' slots: the first goes into targetIndexs(0), the second into

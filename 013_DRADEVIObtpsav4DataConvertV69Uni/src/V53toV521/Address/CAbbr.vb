@@ -45,7 +45,7 @@ Namespace V53toV521.Address
                 ' intStartIndex 1 give TargetList {2, 3}.
                 For intIndex As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
-                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Get, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.SetEdit
+                        Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per match. It stays Nothing while TargetCount
                             ' is 0, which is why the loop below is guarded.
                             ReDim Preserve TargetList(TargetCount)
@@ -60,7 +60,7 @@ Namespace V53toV521.Address
                         ' Only sources flagged Add_New, Get or SetEdit are moved; every other flag
                         ' is ignored.
                         Select Case source.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add_New, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Get, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SetEdit
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'V50以降を参照する場合、以下SendModeは除外
                                 If IsEnableSendMode(source) Then
                                     ' Qualifying sources fill the collected slots in order, one
@@ -86,15 +86,15 @@ Namespace V53toV521.Address
             Select Case source.WhatIsMySendMode()
                 ' These modes match with an empty body, so control leaves the Select and reaches
                 ' the final Return True. They are kept just like Case Else.
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Ifax_Full, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.Ifax_Simplified, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.Ifax_Single, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.SIP_FAX_Single, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.SIP_FAX_Level2
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 'レベル２またはレベル４を取り得る場合
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Ifax_Level2, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.Level2, _
-                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.Level4
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 'レベル２またはレベル４以外の場合
                 Case Else

@@ -23,20 +23,20 @@ Namespace V53toV521.Common
 
             '// Conversion from V53 to V521
             Select Case objEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Valid
-                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Valid
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Other
-                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Other
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rEditFlag = DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
             Return rEditFlag

@@ -64,7 +64,7 @@ Public Class CTrack
                         ' Only destination entries whose EditFlag is Update or None are gathered
                         ' as slots to overwrite, in ascending index order starting at
                         ' intStartIndex.
-                        Case CDCT2V521Common.EEditFlag.Update, CDCT2V53Common.EEditFlag.None
+                        Case CDCT2V521Common.EEditFlag.Modified, CDCT2V53Common.EEditFlag.Registered
                             ' 変換しないケースが該当
                             ReDim Preserve intTargetIndex(intIndex)
                             intTargetIndex(intIndex) = i
@@ -81,7 +81,7 @@ Public Class CTrack
                             ' target slot. Items with any other flag are skipped and use no slot.
                             ' Example: targets at indices 3 and 5, source flags None, New, Update;
                             ' the first item goes to 3, the third to 5, and 2 is returned.
-                            Case CDCT2V53Common.EEditFlag.None, CDCT2V53Common.EEditFlag.Update, CDCT2V53Common.EEditFlag.Delete
+                            Case CDCT2V53Common.EEditFlag.Registered, CDCT2V53Common.EEditFlag.Modified, CDCT2V53Common.EEditFlag.Deleted
                                 ' Converting into an existing slot overwrites its fields in place.
                                 ' Its counters are replaced only when the source carries a
                                 ' TrackCounter.

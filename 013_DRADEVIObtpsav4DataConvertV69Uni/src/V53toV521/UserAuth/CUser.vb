@@ -64,8 +64,8 @@ Namespace V53toV521.UserAuth
                         ' EditUpdate become slots that may be reused. Other entries keep their
                         ' data.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditAdd, _
-                                        DataObjectV521.Device.Common.CEnumDefine.EEditFlag.EditUpdate
+                            Case DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one for each slot found. It holds destination
                                 ' indexes in ascending order.
                                 ReDim Preserve dimArray(intAddressIndex)
@@ -80,9 +80,9 @@ Namespace V53toV521.UserAuth
                         ' slots in order. Items with any other flag are skipped and use no slot.
                         For Each sourceinfo In sourceList
                             Select Case sourceinfo.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditNone, _
-                                    DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditCFS, _
-                                    DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditSJIS
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Overwrites the existing destination item in place rather
                                     ' than adding a new one. For example, with start 2 and items 2
                                     ' to 5 flagged Add, None, Update, Add, the slots are {2, 4,

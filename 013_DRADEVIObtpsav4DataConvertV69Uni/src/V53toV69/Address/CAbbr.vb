@@ -69,11 +69,11 @@ Namespace V53toV69.Address
                     For i As Integer = intStartIndex To .Count - 1
                         '//Destの項目を検索し、Editの項目を検索
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve intDestIndexs(intCount)
                                 intDestIndexs(intCount) = i
                                 intCount += 1
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Member
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve intDestIndexs(intCount)
                                 intDestIndexs(intCount) = i
                                 intCount += 1
@@ -93,9 +93,9 @@ Namespace V53toV69.Address
                             ' at least as many slots as eligible source entries, or
                             ' intDestIndexs(intPtr) goes out of range.
                             Select Case objSorceStruct.EditFlag
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Non_Edit, _
-                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update   '//Non Edit or Add or Update
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified   '//Non Edit or Add or Update
 
                                     '送信可能なモードのデータのみコレクションに入れる
                                     Dim bRet As Boolean = IsEnableSendMode(objSorceStruct)
@@ -124,9 +124,9 @@ Namespace V53toV69.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV53.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.InvalidMode, _
-                    DataObjectV53.Device.Common.CEnumDefine.SendModeType.Fax_Folder, _
-                    DataObjectV53.Device.Common.CEnumDefine.SendModeType.OffRamp_Folder
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ' 表示しない
                     Return False
 

@@ -9,26 +9,26 @@ Namespace V53toV69.Common
             ' must get its own case here or it converts without error to that value.
             Select Case objEditFlag
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Import
-                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Import
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Initialized
-                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Initialized
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[New]
-                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.[New]
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AppendUpdate
-                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AppendUpdate
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    result = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
 
             End Select
 

@@ -45,7 +45,7 @@ Namespace V53toV69.UserAuth
                 ' collected in index order.
                 For idx = intStartIndex To destList_x.Count - 1
                     Select Case destList_x.Item(idx).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added, _
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the index list by one for each target slot found.
                             ReDim Preserve updateList(updateCnt)
@@ -59,9 +59,9 @@ Namespace V53toV69.UserAuth
                     ' items with any other flag are skipped and use no slot.
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Added, _
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
-                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
+                                 DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' With targets at indexes 1 and 3, the first qualifying source
                                 ' item goes into slot 1 and the second into slot 3, giving a
                                 ' return value of 2.

@@ -43,7 +43,7 @@ Namespace V53toV69.UserAuth
 
                     Select Case destList(intIndex).EditFlag
                         ''EditFlagを条件にココで分類しちゃえば、ＣＰ処理を減らせる。
-                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one per match, so after the loop it holds exactly
                             ' intcount destination indices. It stays Nothing when nothing matches,
                             ' which the check below guards.
@@ -59,7 +59,7 @@ Namespace V53toV69.UserAuth
                 If intcount > 0 Then
                     For Each oTemp As DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.CUserInfo In sourceList
                         Select Case oTemp.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Records are paired by position. The nth source record flagged
                                 ' Add, Update or Delete is written into the nth destination slot
                                 ' flagged Update or Delete, in list order. The return value is

@@ -46,7 +46,7 @@ Namespace V53tov511s.Address
         ' 3 give doubts = {3, 5, 6} and j = 3.
         For i = intStartIndex To destList.Count - 1 'V5.1SのDeviceでV4のアドレスを使っても、New,Deletedを使っておく。変換される側(ココだとUniry)はどうせNew,Deleted分は移されない
           Select Case destList(i).EditFlag
-            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
               ReDim Preserve doubts(j)
               doubts(j) = i
               j += 1
@@ -59,7 +59,7 @@ Namespace V53tov511s.Address
             Select Case data.EditFlag
               ' Only source items flagged Add, Deleted or Changed are moved; unchanged items never
               ' consume a slot.
-              Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Changed
+              Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' 送信モードがMTP,SFTPに切り替わった場合、必要な情報が無いので移行しない
                 If (IsEnableSendMode(data)) Then
                   ' Qualifying source items overwrite the collected slots in order, so their count
@@ -81,7 +81,7 @@ Namespace V53tov511s.Address
       Select Case source.WhatIsMySendMode()
         ' Ftp, Sftp, Mtp, Smb1 and Smb2 all return False, so items in any of these five send modes
         ' are left out by both CreateCollection and MoveCollection.
-        Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Ftp, DataObjectV53.Device.Common.CEnumDefine.SendModeType.Sftp, DataObjectV53.Device.Common.CEnumDefine.SendModeType.Mtp, DataObjectV53.Device.Common.CEnumDefine.SendModeType.Smb1, DataObjectV53.Device.Common.CEnumDefine.SendModeType.Smb2
+        Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Ftp, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered
           Return False
         Case Else
       End Select

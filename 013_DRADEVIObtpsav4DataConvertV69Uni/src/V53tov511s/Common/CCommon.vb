@@ -19,20 +19,20 @@ Public Class CCommon
 
         ' A value not listed below matches no Case. It returns the V511s enum's zero value.
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.None
-                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None
-            Case CEnumDefine.EEditFlag.Add
-                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
-            Case CEnumDefine.EEditFlag.Delete
-                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case CEnumDefine.EEditFlag.DirectSet
-                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.DirectSet
-            Case CEnumDefine.EEditFlag.Update
-                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update
-            Case CEnumDefine.EEditFlag.Invalid
-                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Invalid
-            Case CEnumDefine.EEditFlag.GetFalied
-                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.GetFalied
+            Case CEnumDefine.EEditFlag.Registered
+                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.Appended
+                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Deleted
+                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Registered
+                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.Modified
+                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CEnumDefine.EEditFlag.Registered
+                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.Registered
+                ret = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
 
         Return ret

@@ -52,7 +52,7 @@ Public Class CTrack
                     ' Only entries already flagged AddExisting or Update are collected as update
                     ' targets; other destination entries are left untouched.
                     Select Case .Item(index).EditFlag
-                        Case CEnumDefine.EEditFlag.AddExisting, CEnumDefine.EEditFlag.Update
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             ' editFlagIn stays Nothing until the first match and grows by one slot
                             ' per matching index.
                             ReDim Preserve editFlagIn(intListCount)
@@ -66,9 +66,9 @@ Public Class CTrack
                     ''変換元と先でインデックスが合っていない問題を修正
                     For Each sourceItem As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddNewly, _
-                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddExisting, _
-                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The n-th source item flagged AddNewly, AddExisting or Update is
                                 ' written into the n-th eligible destination entry, pairing by
                                 ' order rather than by index. For example, with eligible

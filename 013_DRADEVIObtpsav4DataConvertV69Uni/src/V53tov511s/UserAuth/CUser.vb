@@ -50,7 +50,7 @@ Namespace V53tov511s.UserAuth
 					' 4 give the target positions {2, 4}.
 					For intIdx = intStartIndex To .Count - 1
 						Select Case .Item(intIdx).EditFlag
-							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
+							Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve alTargetList(intArrCount)
 								alTargetList(intArrCount) = intIdx
 								intArrCount = intArrCount + 1
@@ -64,9 +64,9 @@ Namespace V53tov511s.UserAuth
 						' position.
 						For Each bInfo In sourceList
 							Select Case bInfo.EditFlag
-								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ActiveAdd _
-									, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ActiveEdit _
-									, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ActiveDelete
+								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended _
+									, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified _
+									, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
 									ConvertItem(bInfo, .Item(alTargetList(intOutCount)), oAppOption)
 									intOutCount = intOutCount + 1
 							End Select

@@ -50,7 +50,7 @@ Namespace V53tov512s.Address
 					'空き位置を取得
 					For intCount = intStartIndex To .Count - 1
 						Select Case .Item(intCount).EditFlag
-							Case DestCommon.CEnumDefine.EEditFlag.Delete, DestCommon.CEnumDefine.EEditFlag.Empty
+							Case DestCommon.CEnumDefine.EEditFlag.Deleted, DestCommon.CEnumDefine.EEditFlag.NotRegistered
 								ReDim Preserve intIndexList(intDelCount)
 								intIndexList(intDelCount) = intCount
 								intDelCount += 1
@@ -63,7 +63,7 @@ Namespace V53tov512s.Address
 						' order and overwrite the existing objects there.
 						For Each source As SrcAddress.CAbbr In sourceList
 							Select Case source.EditFlag
-								Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.Modify
+								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
 									If IsEnableSendMode(source) Then
 										ConvertItem(source, .Item(intIndexList(intMoveCount)))
 										intMoveCount += 1
@@ -87,7 +87,7 @@ Namespace V53tov512s.Address
 			' Box, Pc, Dpws, Usb and Memory are rejected. Every other mode is accepted, including
 			' any mode not listed here.
 			Select Case source.WhatIsMySendMode()
-				Case SrcCommon.CEnumDefine.SendModeType.Box, SrcCommon.CEnumDefine.SendModeType.Pc, SrcCommon.CEnumDefine.SendModeType.Dpws, SrcCommon.CEnumDefine.SendModeType.Usb, SrcCommon.CEnumDefine.SendModeType.Memory
+				Case SrcCommon.CEnumDefine.SendModeType.Box, SrcCommon.CEnumDefine.SendModeType.NotRegistered, SrcCommon.CEnumDefine.SendModeType.NotRegistered, SrcCommon.CEnumDefine.SendModeType.NotRegistered, SrcCommon.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case SrcCommon.CEnumDefine.SendModeType.Fax, SrcCommon.CEnumDefine.SendModeType.Ifax, SrcCommon.CEnumDefine.SendModeType.SipFax, SrcCommon.CEnumDefine.SendModeType.IPAddressFax, SrcCommon.CEnumDefine.SendModeType.WebDav
 					Return True

@@ -12,14 +12,20 @@ Public Class CCommon
         ' Maps each V53 edit flag one to one to the V512s member of the same name.
         Select Case objEditFlag
 
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.N : Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.N
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.E : Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.E
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.C : Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.C
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.D : Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.D
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.User : Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.User
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeptNomal : Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeptNomal
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DeptConnect : Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeptConnect
-
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         ' Any value not matched above returns Nothing, which for an enum return type is its zero

@@ -41,7 +41,7 @@ Namespace V53tov512s.UserAuth
                     ' Only destination entries flagged A or D become slots, kept in list order;
                     ' every other entry is left untouched.
                     Select Case .Item(index).EditFlag
-                        Case CEnumDefine.EEditFlag.A, CEnumDefine.EEditFlag.D
+                        Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered
                             ReDim Preserve indexList(indexCount)
                             indexList(indexCount) = index
                             indexCount += 1
@@ -53,7 +53,7 @@ Namespace V53tov512s.UserAuth
                     ' number of such sources must not exceed indexCount.
                     For Each source As aSource.CTrackInfo In sourceList
                         Select Case source.EditFlag
-                            Case CommonSource.CEnumDefine.EEditFlag.U, CommonSource.CEnumDefine.EEditFlag.A, CommonSource.CEnumDefine.EEditFlag.D
+                            Case CommonSource.CEnumDefine.EEditFlag.Registered, CommonSource.CEnumDefine.EEditFlag.Registered, CommonSource.CEnumDefine.EEditFlag.Registered
                                 ' ConvertItem fills the existing destination object in place, so
                                 ' the entry keeps its position in destList.
                                 Call ConvertItem(source, .Item(indexList(indexDest)))

@@ -49,7 +49,7 @@ Namespace V53tov512s.UserAuth
 						' Only entries flagged Delete or Normal count as reusable slots. Their
 						' indexes are collected in ascending order.
 						Select Case .Item(i).EditFlag
-							Case EEditFlag.Delete, EEditFlag.Normal
+							Case EEditFlag.Deleted, EEditFlag.Registered
 								ReDim Preserve deleteIndexs(deleteCount)
 								deleteIndexs(deleteCount) = i
 								deleteCount += 1
@@ -63,7 +63,7 @@ Namespace V53tov512s.UserAuth
 						' slots makes deleteIndexs(updateCount) throw IndexOutOfRangeException.
 						For Each sourceItem As DataObjectV53.Device.UserAuth.CUserInfo In sourceList
 							Select Case sourceItem.EditFlag
-								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Normal, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+								Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 									destIndex = deleteIndexs(updateCount)
 									ConvertItem(sourceItem, destList.Item(destIndex), oAppOption)
 									updateCount += 1

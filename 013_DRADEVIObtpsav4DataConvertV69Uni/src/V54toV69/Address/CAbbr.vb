@@ -54,8 +54,8 @@ Public Class CAbbr
                 ' Target slots whose flag is DEL or NEW are treated as free and may be
                 ' overwritten. Slots with any other flag are never touched.
                 Select Case destList.Item(i).EditFlag
-                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DEL, _
-                        DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NEW
+                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                        DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' The key array grows by one element for each free slot and holds destList
                         ' indexes in ascending order.
                         ReDim Preserve key(j)
@@ -72,9 +72,9 @@ Public Class CAbbr
                     ' Only source entries marked DEL, EDIT or NEW are moved. Unchanged entries are
                     ' skipped even when free slots remain.
                     Select Case oldData.EditFlag
-                        Case DataObj54.Common.CEnumDefine.EEditFlag.DEL, _
-                            DataObj54.Common.CEnumDefine.EEditFlag.EDIT, _
-                            DataObj54.Common.CEnumDefine.EEditFlag.NEW
+                        Case DataObj54.Common.CEnumDefine.EEditFlag.Deleted, _
+                            DataObj54.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObj54.Common.CEnumDefine.EEditFlag.Appended
                             If IsEnableSendMode(oldData) Then
                                 ' Qualifying source entries fill the free slots in order. If there
                                 ' are more of them than free slots, key(idx) throws

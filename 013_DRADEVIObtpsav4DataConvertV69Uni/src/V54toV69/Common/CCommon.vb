@@ -16,20 +16,20 @@ Namespace V54toV69.Common
         ' not listed leaves objResult at the V69 enum's zero default.
         Dim objResult As CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Added
-                objResult = CEnumDefine.EEditFlag.Added
-            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.BasedOldData
-                objResult = CEnumDefine.EEditFlag.BasedOldData
+            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                objResult = CEnumDefine.EEditFlag.Appended
+            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                objResult = CEnumDefine.EEditFlag.Registered
             Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
                 objResult = CEnumDefine.EEditFlag.Deleted
-            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.InvisibleSimpleFunctionValue
-                objResult = CEnumDefine.EEditFlag.InvisibleSimpleFunctionValue
+            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                objResult = CEnumDefine.EEditFlag.Registered
             Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                 objResult = CEnumDefine.EEditFlag.Modified
-            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.ObjectificationalAttributeValue
-                objResult = CEnumDefine.EEditFlag.ObjectificationalAttributeValue
-            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NoSetting
-                objResult = CEnumDefine.EEditFlag.NoSetting
+            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                objResult = CEnumDefine.EEditFlag.Registered
+            Case v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                objResult = CEnumDefine.EEditFlag.Registered
         End Select
         Return objResult
     End Function

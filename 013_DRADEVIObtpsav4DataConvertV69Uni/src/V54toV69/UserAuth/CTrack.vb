@@ -40,7 +40,7 @@ Namespace V54toV69.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag._Add, CEnumDefine.EEditFlag._Update
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve indexList(indexCompList)
                                 indexList(indexCompList) = i
                                 indexCompList += 1
@@ -51,9 +51,9 @@ Namespace V54toV69.UserAuth
                             ' Source items with any flag other than None, Add or Update are
                             ' skipped and use up no slot.
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag._None _
-                                   , DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag._Add _
-                                   , DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag._Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                   , DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                   , DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The slot item is changed in place, and its EditFlag is
                                     ' overwritten by the converted source flag.

@@ -40,7 +40,7 @@ Namespace V54toV69.UserAuth
                     ' are flagged Create or Edit. Entries before intStartIndex are never updated.
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot per hit, so hits at indexes 3 and 7
                                 ' leave it holding {3, 7}.
                                 ReDim Preserve intEditAry(intEditNumber)
@@ -52,7 +52,7 @@ Namespace V54toV69.UserAuth
                     If intEditNumber > 0 Then
                         For Each sourceItem As DataObjectV54.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case EEditFlag.Create, EEditFlag.Edit, EEditFlag.All
+                                Case EEditFlag.Appended, EEditFlag.Modified, EEditFlag.Registered
                                     ' Source and destination entries are paired by order: the n-th
                                     ' edited source item overwrites the destination entry at
                                     ' intEditAry(n). The number of source items flagged Create,

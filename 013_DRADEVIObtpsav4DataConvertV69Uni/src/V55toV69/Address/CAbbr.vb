@@ -53,7 +53,7 @@ Namespace V55toV69.Address
             If intStartIndex < destList.Count - 1 Then
                 For Cursor = intStartIndex To destList.Count - 1
                     Select Case destList(Cursor).EditFlag
-                        Case V69.Device.Common.CEnumDefine.EEditFlag.NoEdit, V69.Device.Common.CEnumDefine.EEditFlag.NoData
+                        Case V69.Device.Common.CEnumDefine.EEditFlag.Registered, V69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             ' ReDim Preserve grows the array by one for each free slot and keeps
                             ' the indices already found.
                             ReDim Preserve intArrayTarget(intIndexArray)
@@ -67,7 +67,7 @@ Namespace V55toV69.Address
                     For Each src In sourceList
                         Select Case src.EditFlag
                                 ' 新規追加、編集と削除のみ取り込む
-                            Case EEditFlag.EditNew, EEditFlag.EditOnly, EEditFlag.Delete
+                            Case EEditFlag.Modified, EEditFlag.Modified, EEditFlag.Deleted
                                 ' macで来たものがNoSetでなければ詰める
                                 If IsEnableSendMode(src) = True Then
                                     ' Qualifying sources must not outnumber the free slots, since
@@ -90,7 +90,7 @@ Namespace V55toV69.Address
         Private Shared Function IsEnableSendMode(ByVal source As V55.Device.Address.CAbbr) As Boolean
 
             Select Case source.WhatIsMySendMode
-                Case V55.Device.Common.CEnumDefine.SendModeType.NoSet, V55.Device.Common.CEnumDefine.SendModeType.Dummy, V55.Device.Common.CEnumDefine.SendModeType.Research
+                Case V55.Device.Common.CEnumDefine.SendModeType.NotRegistered, V55.Device.Common.CEnumDefine.SendModeType.NotRegistered, V55.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

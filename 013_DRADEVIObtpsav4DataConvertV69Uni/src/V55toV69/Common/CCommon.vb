@@ -24,20 +24,20 @@ Namespace V55toV69.Common
             ' Members are matched by name, not by number, so the two enums may use different
             ' underlying values.
             Select Case objEditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD
-                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NONE
-                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.EDIT
-                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EDIT
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD_NOW
-                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD_NOW
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETE_NOW
-                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE_NOW
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.FAILURE_IN_RESULT
-                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.FAILURE_IN_RESULT
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    returnValue = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
 
             '返却

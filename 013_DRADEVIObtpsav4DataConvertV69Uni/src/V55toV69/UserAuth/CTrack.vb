@@ -38,7 +38,7 @@ Public Class CTrack
             ' order from intStartIndex. indexList grows by one entry for each match.
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
-                    Case V69.Common.CEnumDefine.EEditFlag.MoveToAdd, V69.Common.CEnumDefine.EEditFlag.MoveToEnd
+                    Case V69.Common.CEnumDefine.EEditFlag.Appended, V69.Common.CEnumDefine.EEditFlag.Registered
                         ReDim Preserve indexList(intTargetCount)
                         indexList(intTargetCount) = i
                         intTargetCount += 1
@@ -53,7 +53,7 @@ Public Class CTrack
                 ' 1, so there must not be more qualifying source items than slots.
                 For Each item As V55.UserAuth.CTrackInfo In sourceList
                     Select Case item.EditFlag
-                        Case V55.Common.CEnumDefine.EEditFlag.Add, V55.Common.CEnumDefine.EEditFlag.Edit, V55.Common.CEnumDefine.EEditFlag.UnChg
+                        Case V55.Common.CEnumDefine.EEditFlag.Appended, V55.Common.CEnumDefine.EEditFlag.Modified, V55.Common.CEnumDefine.EEditFlag.Registered
                             ' ConvertItem writes into the existing dest object, so its return
                             ' value is not needed here.
                             ConvertItem(item, destList.Item(indexList(intCount)), IsMonochrome)

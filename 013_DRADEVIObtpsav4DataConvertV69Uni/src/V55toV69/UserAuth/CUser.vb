@@ -59,8 +59,8 @@ Public Class CUser
                     ' Collects, in list order, the indexes of destination entries flagged Add or
                     ' Update. These are the slots the edited source entries are written into.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' Grows the index array by one for each matching entry, so its length
                             ' equals intlistCount.
@@ -80,9 +80,9 @@ Public Class CUser
                         'まずは新規および更新
                         Select Case source2.EditFlag
 
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.AppOption, _
-                                   DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                  DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                   DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Converts into the existing destination object, so the entry
                                 ' keeps its position in destList.

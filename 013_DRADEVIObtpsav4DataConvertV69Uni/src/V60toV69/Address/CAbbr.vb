@@ -49,7 +49,7 @@ Public Class CAbbr
                 ' Collects the writable slot positions. Example: start 2 with flags None, Added,
                 ' Modified, None at positions 2 to 5 gives slots 2, 4 and 5.
                 Select Case CInt(refDestList(intLoop).EditFlag)
-                    Case V69.Device.Common.CEnumDefine.EEditFlag.None, V69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case V69.Device.Common.CEnumDefine.EEditFlag.Registered, V69.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve intListIndexes(intListIdx)
                         intListIndexes(intListIdx) = intLoop
                         intListIdx += 1
@@ -65,7 +65,7 @@ Public Class CAbbr
                 ' entries in the example above, slots 2 and 4 are overwritten and 2 is returned.
                 For Each Item As V60.Device.Address.CAbbr In sourceList
                     Select Case CInt(Item.EditFlag)
-                        Case V60.Device.Common.CEnumDefine.EEditFlag.Added, V60.Device.Common.CEnumDefine.EEditFlag.Modified, V60.Device.Common.CEnumDefine.EEditFlag.None
+                        Case V60.Device.Common.CEnumDefine.EEditFlag.Appended, V60.Device.Common.CEnumDefine.EEditFlag.Modified, V60.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The number of source entries passing both the flag and the send mode
                             ' checks must not exceed the number of collected slots, since
                             ' intListIndexes has exactly that many elements.
@@ -93,7 +93,7 @@ Public Class CAbbr
 	''' </summary>
 	Private Shared Function IsEnableSendMode(ByVal source As V60.Device.Address.CAbbr) As Boolean
 		Select Case source.WhatIsMySendMode
-			Case V60.Device.Common.CEnumDefine.SendModeType.Obj_Merge_Address, V60.Device.Common.CEnumDefine.SendModeType.LDAP, V60.Device.Common.CEnumDefine.SendModeType.LDAPGroup
+			Case V60.Device.Common.CEnumDefine.SendModeType.NotRegistered, V60.Device.Common.CEnumDefine.SendModeType.NotRegistered, V60.Device.Common.CEnumDefine.SendModeType.NotRegistered
 				Return False
 			Case Else
 				Return True
@@ -320,7 +320,7 @@ Public Class CAbbr
         ' Defaults are set first so that values written by the transfer take precedence over them.
         dest.SetDefault(True)
 
-        Transfer.CTransferByReflection.Transfer(source, CObj(dest))
+        CTransferByReflection.Transfer(source, CObj(dest))
 
         ' Set after the transfer so that the mapped flag is the one kept.
         dest.EditFlag = CCommon.GetEditFlag(source.EditFlag)

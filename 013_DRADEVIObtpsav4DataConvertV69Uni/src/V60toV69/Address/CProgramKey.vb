@@ -24,7 +24,7 @@ Public Class CProgramKey
 
         dest.SetDefault(True)
 
-        Transfer.CTransferByReflection.Transfer(source, CObj(dest))
+        CTransferByReflection.Transfer(source, CObj(dest))
 
         dest.EditFlag = CCommon.GetEditFlag(source.EditFlag)
 

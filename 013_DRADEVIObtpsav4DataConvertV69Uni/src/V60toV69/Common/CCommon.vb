@@ -8,20 +8,20 @@ Namespace V60toV69.Common
 			' Maps each V60 edit flag to the V69 flag of the same name. A value not listed falls
 			' out of the Select, and the function then returns the enum's zero value.
 			Select Case objEditFlag
-				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
-				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.ColorPrintSendChange
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ColorPrintSendChange
-				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.EditAuthUserChange
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditAuthUserChange
-				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.AuthUserChange
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AuthUserChange
-				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.InitColorPrintSendChange
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.InitColorPrintSendChange
-				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NoneChange
-					Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NoneChange
+				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 		End Function

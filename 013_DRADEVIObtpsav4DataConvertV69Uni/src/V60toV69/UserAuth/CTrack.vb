@@ -54,7 +54,7 @@ Namespace V60toV69.UserAuth
                         ' Only destination entries flagged Add or Update are collected as slots
                         ' that source items may overwrite, kept in ascending index order.
                         Select Case CType(.Item(i).EditFlag, CEnumDefine.EEditFlag)
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Update
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element per match, so after the loop idx
                                 ' holds exactly cnt indices.
                                 ReDim Preserve idx(cnt)
@@ -70,7 +70,7 @@ Namespace V60toV69.UserAuth
                         For Each item As DataObjectV60.Device.UserAuth.CTrackInfo In sourceList
                             Dim editFlag As DataObjectV60.Device.Common.CEnumDefine.EEditFlag = item.EditFlag
                             Select Case CType(editFlag, DataObjectV60.Device.Common.CEnumDefine.EEditFlag)
-                                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NoSetting
+                                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The number of such source items must not exceed cnt,
                                     ' otherwise idx(j) raises IndexOutOfRangeException.
                                     ConvertItem(item, .Item(idx(j)), IsMonochrome)

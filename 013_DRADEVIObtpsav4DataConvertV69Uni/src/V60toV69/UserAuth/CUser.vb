@@ -57,8 +57,8 @@ Public Class CUser
                 '移行済みリスト作成
                 For intLoop As Integer = intStartIndex To .Count - 1
                     '移行処理済
-                    If (.Item(intLoop).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create _
-                        Or .Item(intLoop).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete) Then
+                    If (.Item(intLoop).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended _
+                        Or .Item(intLoop).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         ' The array grows by one slot per hit. For example, hits at indices 3 and
                         ' 5 give {3, 5} with intHistoryCount = 2.
                         ReDim Preserve intHistoryArray(intHistoryCount)
@@ -77,9 +77,9 @@ Public Class CUser
                         ' index.
                         Select Case OldItem.EditFlag
 
-                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Create, _
-                            DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update, _
-                            DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The k-th source item flagged Create, Update or Delete is written
                                 ' into the k-th flagged destination index, so order, not identity,

@@ -53,8 +53,8 @@ Namespace V61toV69.Address
                     ' other flags are left untouched and keep their place, and slot indexes are
                     ' stored in ascending order.
                     Select Case destList(intIndex).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotEdit,
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UpdateEdit
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered,
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per slot, so after the loop it holds exactly
                             ' c indexes.
                             ReDim Preserve IndexAddOrUpdate(c)
@@ -69,9 +69,9 @@ Namespace V61toV69.Address
                         ' Source entries with any other flag are not converted and do not use up a
                         ' slot.
                         Select Case source.EditFlag
-                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.New_,
-                                 DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotEdit,
-                                 DataObjectV61.Device.Common.CEnumDefine.EEditFlag.UpdateEdit
+                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                 DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                 DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 Dim enableSendMode As Boolean = IsEnableSendMode(source)
                                 If enableSendMode Then
                                     ' Each qualifying source entry overwrites the next collected
@@ -108,9 +108,9 @@ Namespace V61toV69.Address
             ' Returns False for Mail, Umail and Space, and callers skip those entries. Every other
             ' send mode passes.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.Mail,
-                     DataObjectV61.Device.Common.CEnumDefine.SendModeType.Umail,
-                     DataObjectV61.Device.Common.CEnumDefine.SendModeType.Space
+                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
             End Select

@@ -5,20 +5,20 @@ Namespace V61toV69.Common
       ' A value not listed below falls through without a Return, so the function yields the enum's
       ' default value, zero.
       Select Case objEditFlag
-        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Unit
-          Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Unit
-        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
-          Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-          Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Copy
-          Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Copy
-        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
-          Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit
-          Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
-        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.KeepKey
-          Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.KeepKey
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+            Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+            Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+            Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+            Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
     End Function
   End Class

@@ -49,7 +49,7 @@ Namespace V61toV69.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one slot for each Modify or Delete entry and
                             ' holds its index in destList.
                             ReDim Preserve intUpdateArray(intUpdateArrayCount)
@@ -64,7 +64,7 @@ Namespace V61toV69.UserAuth
                         ' Source entries that are not Add, Modify or Delete are skipped and use up
                         ' no destination slot.
                         Select Case item.EditFlag
-                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The Nth flagged source entry overwrites the Nth flagged
                                 ' destination entry. Pairing is by position only, never by
                                 ' TrackID, so both lists must list the changed entries in the same

@@ -62,7 +62,7 @@ Namespace V61toV69.UserAuth
 				For i = intStartIndex To destListWork.Count - 1
 					eField1 = destListWork.Item(i).EditFlag
 					Select Case eField1
-						Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Hold
+						Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 							ReDim Preserve intEditIndex(intEditcount)
 							intEditIndex(intEditcount) = i
 							intEditcount += 1
@@ -78,7 +78,7 @@ Namespace V61toV69.UserAuth
 
 						eField2 = item.EditFlag
 						Select Case eField2
-							Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Hold
+							Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
 
 								destItem = destListWork.Item(intEditIndex(intCount))
 

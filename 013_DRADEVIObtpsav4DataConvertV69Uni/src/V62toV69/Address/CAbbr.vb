@@ -37,7 +37,7 @@ Namespace V62toV69.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.[New], DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Replace
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the slot array by one per match, so cnt always equals its
                                 ' length.
                                 ReDim Preserve indexList(cnt)
@@ -51,9 +51,9 @@ Namespace V62toV69.Address
                     If cnt > 0 Then
                         For Each buff As DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.CAbbr In sourceList
                             Select Case buff.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Replace, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Unknown
+                                Case DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' Entries with a dropped send mode take no slot, so later
                                     ' entries move up onto the earlier slots.

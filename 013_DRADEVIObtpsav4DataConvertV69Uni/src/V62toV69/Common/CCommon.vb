@@ -16,20 +16,20 @@ Namespace V62toV69.Common
             ' The mapping therefore holds even if the two enums number their members differently.
             ' A member added to either enum needs its own case here.
             Select Case objEditFlag
-                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NA
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NA
-                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NG_Conflict
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NG_Conflict
-                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NG_Forcelock
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NG_Forcelock
-                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
+                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -37,7 +37,7 @@ Public Class CTrack
                 ' edited. Only these positions are targets for the update.
                 For nIndex = intStartIndex To .Count - 1
                     Select Case .Item(nIndex).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eEdit
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve nSearchIndico(nCountNextDestListIndex)
                             nSearchIndico(nCountNextDestListIndex) = nIndex
                             nCountNextDestListIndex += 1
@@ -54,9 +54,9 @@ Public Class CTrack
                             ' edited or deleted is written into the nth recorded destination
                             ' position. Example: recorded positions 3 and 5 take the first and
                             ' second such source entries.
-                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-                                 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eEdit, _
-                                 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' ConvertItem fills the given destination object itself, so the
                                 ' return value is not needed here.
                                 CTrack.ConvertItem(oSourceListItem, .Item(nSearchIndico(nRet)), IsMonochrome)

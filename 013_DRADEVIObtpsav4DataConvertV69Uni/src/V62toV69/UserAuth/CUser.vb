@@ -58,8 +58,8 @@ Public Class CUser
                     Select Case .Item(intIndex).EditFlag
                         ' Only entries already marked Update or Delete, from intStartIndex onward,
                         ' receive converted data. Their indexes are collected in list order.
-                        Case V69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                            V69.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            V69.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             'コレクション編集が行われた要素のindexを作成
                             ReDim Preserve aryMakeNewIndex(iMakeNewCount)
@@ -81,9 +81,9 @@ Public Class CUser
                     ' returns 2.
                     For Each sourceItem As V62.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case V62.Device.Common.CEnumDefine.EEditFlag.INVALID, _
-                                V62.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                V62.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V62.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                V62.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                V62.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceItem, .Item(aryMakeNewIndex(iMakeNewIndex)), oAppOption, IsMonochrome)
 
                                 '追加分の要素用のカウンタを追加

@@ -60,8 +60,8 @@ Namespace V63toV69.Address
                     '空きの短縮番号を取得する
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Blank
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                 ' Free slots are those flagged Delete or Blank. Their indices are
                                 ' gathered in ascending order and filled front to back, one per
                                 ' moved entry. For example, with slots 3 and 7 free, the first
@@ -78,7 +78,7 @@ Namespace V63toV69.Address
                             ' Update entries take a slot only if IsEnableSendMode accepts them, so
                             ' skipped entries do not advance intMoveCount.
                             Select Case source.EditFlag
-                                Case EEditFlag.NoChange, EEditFlag.Add, EEditFlag.Update
+                                Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Modified
                                     '送信可能なデータのみ移動する
                                     If IsEnableSendMode(source) = True Then
                                         ' ConvertItem writes into the free slot's existing object
@@ -110,9 +110,9 @@ Namespace V63toV69.Address
             ' The three *_INDEX send modes are rejected. Any other value, including one not
             ' defined in SendModeType, is accepted.
             Select Case CType(source.WhatIsMySendMode, SendModeType)
-                Case SendModeType.FAX_INDEX, _
-                     SendModeType.SIP_FAX_INDEX, _
-                     SendModeType.IP_ADDRESS_FAX_INDEX
+                Case SendModeType.NotRegistered, _
+                     SendModeType.NotRegistered, _
+                     SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

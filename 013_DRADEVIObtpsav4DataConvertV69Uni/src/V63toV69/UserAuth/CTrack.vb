@@ -43,8 +43,8 @@ Namespace V63toV69.UserAuth
                     ' ascending order. For example, flags at 3 and 5 give isEditIndexes = {3, 5}.
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one slot for each match, so it stays Nothing
                                 ' when no entry matches.
                                 ReDim Preserve isEditIndexes(isEditCount)
@@ -60,9 +60,9 @@ Namespace V63toV69.UserAuth
                         ' dest(3) and the second fills dest(5).
                         For Each item As DataObjectV63.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                        DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' sourceList must not hold more Add/Modify/Delete items than
                                     ' isEditCount, or this index lookup throws.
                                     ConvertItem(item, .Item(isEditIndexes(cnt)), IsMonochrome)

@@ -44,8 +44,8 @@ Namespace V63toV69.UserAuth
 				'先に一致indexを検索しておく
 				For intIndex = intStartIndex To objdestList.Count - 1
 					Select Case objdestList.Item(intIndex).EditFlag
-						Case DestCommon.CEnumDefine.EEditFlag.Update, _
-						DestCommon.CEnumDefine.EEditFlag.Delete
+						Case DestCommon.CEnumDefine.EEditFlag.Modified, _
+						DestCommon.CEnumDefine.EEditFlag.Deleted
 							ReDim Preserve aryMatchIndex(intCopy)
 							aryMatchIndex(intCopy) = intIndex
 							intCopy = intCopy + 1
@@ -54,7 +54,7 @@ Namespace V63toV69.UserAuth
 				If intCopy > 0 Then
 					For Each itySource In sourceList
 						Select Case itySource.EditFlag
-							Case SrcCommon.CEnumDefine.EEditFlag.Add, SrcCommon.CEnumDefine.EEditFlag.Update, SrcCommon.CEnumDefine.EEditFlag.Reserve
+							Case SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered
 								' Source items flagged Add, Update or Reserve are written, in
 								' source order, into the matched slots in turn. Each existing
 								' destination object is overwritten in place, so the list itself

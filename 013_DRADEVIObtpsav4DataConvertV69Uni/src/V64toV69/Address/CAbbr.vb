@@ -55,8 +55,8 @@ Namespace V64toV69.Address
                 ' Add or Update. These are the slots that get overwritten.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows the array by one so it can hold index j; after two matches its
                             ' length is 2.
                             ReDim Preserve intList(j)
@@ -71,9 +71,9 @@ Namespace V64toV69.Address
                         Select Case source.EditFlag
                             ' Sources with no Add, Delete or Update flag take no slot and are
                             ' skipped.
-                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The same send mode filter as CreateCollection applies, so a
                                 ' filtered source does not use up a slot.
@@ -99,9 +99,9 @@ Namespace V64toV69.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(source As DataObjectV64.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case SendModeType.SMB_FOLDER, _
-                    SendModeType.SMB_FAX, _
-                    SendModeType.IP_ADDRESS_FAX
+                Case SendModeType.NotRegistered, _
+                    SendModeType.NotRegistered, _
+                    SendModeType.NotRegistered
                     Return False
                 Case Else
 					Return True

@@ -11,20 +11,20 @@ Namespace V64toV69.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag) As DataObjectV69.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UnEdit
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UnEdit
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                     Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Pending
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Pending
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Outdated
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Outdated
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DeleteRequest
-                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DeleteRequest
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -41,7 +41,7 @@ Namespace V64toV69.UserAuth
                     ' iIdx = [5, 7].
                     For idx As Integer = intStartIndex To .Count - 1
                         Select Case .Item(idx).EditFlag
-                            Case OVCommon.CEnumDefine.EEditFlag.Add, OVCommon.CEnumDefine.EEditFlag.Edit
+                            Case OVCommon.CEnumDefine.EEditFlag.Appended, OVCommon.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve iIdx(j)
                                 iIdx(j) = idx
                                 j += 1
@@ -54,7 +54,7 @@ Namespace V64toV69.UserAuth
                         ' slot.
                         For Each userInfo As IVDS.CUserInfo In sourceList
                             Select Case userInfo.EditFlag
-                                Case IVCommon.CEnumDefine.EEditFlag.Still, IVCommon.CEnumDefine.EEditFlag.Edit, IVCommon.CEnumDefine.EEditFlag.Delete
+                                Case IVCommon.CEnumDefine.EEditFlag.Registered, IVCommon.CEnumDefine.EEditFlag.Modified, IVCommon.CEnumDefine.EEditFlag.Deleted
                                     ' i starts at 0 by default and counts both the slots used and
                                     ' the return value.
                                     ConvertItem(userInfo, .Item(iIdx(i)), oAppOption, IsMonochrome)

@@ -63,8 +63,8 @@ Namespace V64toV69.UserAuth
                             ' Only Initialize and UnEdit items count as free slots. Their indices
                             ' are collected in ascending order, so the first qualifying source
                             ' item fills the lowest free slot.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Initialize, _
-                                DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UnEdit
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The array grows by one per match. For example, free items at 3
                                 ' and 7 give destIndex = {3, 7} and count = 2.
@@ -88,7 +88,7 @@ Namespace V64toV69.UserAuth
 
                                     ' Only Edit, Delete and Special items are carried over. All
                                     ' other source items are skipped and use up no slot.
-                                    Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Special
+                                    Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                         ' 空の項目へコンバート
                                         CTrack.ConvertItem(item, destList.Item(destIndex(index)), IsMonochrome)

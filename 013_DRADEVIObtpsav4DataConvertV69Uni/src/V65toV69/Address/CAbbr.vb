@@ -56,8 +56,8 @@ Namespace V65toV69.Address
 			If intStartIndex < destList.Count - 1 Then
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList(i).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                        DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NEW
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                        DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
 
 							' ReDim Preserve keeps the indexes already found. For example, a
 							' destList of 6 with intStartIndex 2, where items 3 and 5 are UPDATE
@@ -74,9 +74,9 @@ Namespace V65toV69.Address
                     ' REPLACE qualifies a source but never marks a destination slot.
                     For Each src As DataObjectV65.Device.Address.CAbbr In sourceList
                         Select Case src.EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                            DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NEW, _
-                            DataObjectV65.Device.Common.CEnumDefine.EEditFlag.REPLACE
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' This is the same filter as CreateCollection, so a skipped entry
                                 ' uses no slot.
                                 If IsEnableSendMode(src) Then
@@ -99,9 +99,9 @@ Namespace V65toV69.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV65.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.USERCUSTOMBOX, _
-                                            DataObjectV65.Device.Common.CEnumDefine.SendModeType.SECUREDPRINT, _
-                                            DataObjectV65.Device.Common.CEnumDefine.SendModeType.QUICKCUSTOMBOX
+                Case DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                                            DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                                            DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 			End Select
 

@@ -13,20 +13,20 @@ Namespace V65toV69.Common
 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DeleteCommit
-                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DeleteCommit
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DeleteTmp
-                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DeleteTmp
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DeleteRev
-                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DeleteRev
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EditCommit
-                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditCommit
-                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EditTmp
-                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditTmp
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

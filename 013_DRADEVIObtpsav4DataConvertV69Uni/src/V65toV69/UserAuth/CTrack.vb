@@ -46,8 +46,8 @@ Namespace V65toV69.UserAuth
                         ' Only Add and Addded entries are collected as targets; entries flagged
                         ' otherwise are never overwritten.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Addded
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The index array grows by one slot per match, so it always holds
                                 ' exactly intArrayCounter positions.
                                 ReDim Preserve intArrayIndex(intArrayCounter)
@@ -60,9 +60,9 @@ Namespace V65toV69.UserAuth
                             Select Case obj2.EditFlag
                                 ' Edit entries in the source are also written, so one source edit
                                 ' takes up one pending destination slot.
-                                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Addded, _
-                                    DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Converts in place into the recorded item, so the entry stays
                                     ' at its position in destList.
                                     ConvertItem(obj2, .Item(intArrayIndex(intAddCounter)), IsMonochrome)

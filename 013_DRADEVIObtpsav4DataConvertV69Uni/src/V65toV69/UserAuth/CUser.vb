@@ -37,8 +37,8 @@ Namespace V65toV69.UserAuth
                     ' EditFlag that ConvertItem rewrites cannot change which slots are chosen.
                     For ii As Integer = intStartIndex To .Count - 1
                         Select Case destList(ii).EditFlag
-                            Case v69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 v69.Device.Common.CEnumDefine.EEditFlag.Both
+                            Case v69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 v69.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' Grows the array by one per match. For example, start 2 with
                                 ' Update at 3 and Both at 5 gives index = {3, 5} and len = 2.
@@ -52,9 +52,9 @@ Namespace V65toV69.UserAuth
                     If len > 0 Then
                         For Each source As v65.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case v65.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     v65.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     v65.Device.Common.CEnumDefine.EEditFlag.Both
+                                Case v65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v65.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     v65.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' Pairing is by order, not by key: the nth source entry
                                     ' flagged Add, Update or Both overwrites the nth destination

@@ -49,7 +49,7 @@ Public Class CAbbr
             If intStartIndex < (.Count - 1) Then
                 For iTemp = intStartIndex To .Count - 1
                     ' Collects the indexes of the usable slots into s.
-                    If .Item(iTemp).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.wfUpdate OrElse .Item(iTemp).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.wfRegister Then
+                    If .Item(iTemp).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified OrElse .Item(iTemp).EditFlag = v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         ' The slot array grows by one element for each slot found.
                         ReDim Preserve s(intArrIndex)
                         s(intArrIndex) = iTemp
@@ -63,7 +63,7 @@ Public Class CAbbr
                     For Each c In sourceList
                         ' Only source entries flagged wfAdd, wfUpdate or wfDelete are written, and
                         ' of those only the ones that pass IsEnableSendMode.
-                        If c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.wfAdd OrElse c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.wfUpdate OrElse c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.wfDelete Then
+                        If c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended OrElse c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified OrElse c.EditFlag = v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             If IsEnableSendMode(c) Then
                                 ' The slot entry is passed in, so ConvertItem overwrites its
                                 ' fields instead of creating a new entry.
@@ -87,7 +87,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(source As v4.DataObjectV66s.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.IPAddressFax, v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.IpFax, v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.SipFax
+            Case v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.IPAddressFax, v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.SipFax
                 Return False
         End Select
 

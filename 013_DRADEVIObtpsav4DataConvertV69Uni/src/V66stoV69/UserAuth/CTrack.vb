@@ -46,7 +46,7 @@ Namespace V66stoV69.UserAuth
                     For i = intStartIndex To .Count - 1
                         ' Deleted 対象のインデックスを配列にストアする
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETED, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETED_ADD
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETED, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' For example, with slots 3 and 5 deleted and intStartIndex 2,
                                 ' index becomes {3, 5}.
                                 ReDim Preserve index(count)
@@ -62,7 +62,7 @@ Namespace V66stoV69.UserAuth
                         ' is returned.
                         For Each sourcetrack As DRADEVIO.bt.psa.v4.DataObjectV66s.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourcetrack.EditFlag
-                                Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.ADDED, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.UPDATED, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.DELETED_ADD
+                                Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The result is not stored because the existing slot object is
                                     ' filled in place.
                                     ConvertItem(sourcetrack, .Item(index(cnt)), IsMonochrome)

@@ -39,8 +39,8 @@ Namespace V66stoV69.UserAuth
                         ' Only destination slots flagged Add or Update are collected as targets;
                         ' other slots keep their contents.
                         Select Case .Item(indexBuffer).EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' work grows by one entry per matching slot, so it holds exactly
                                 ' intWorkCount indexes.
                                 ReDim Preserve work(intWorkCount)
@@ -59,7 +59,7 @@ Namespace V66stoV69.UserAuth
                             Select Case sourceItem.EditFlag
                                 ' The source side also accepts UpdateOnlyAuthValue, which the
                                 ' destination side does not use to pick slots.
-                                Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.UpdateOnlyAuthValue
+                                Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, .Item(work(intMoveCount)), oAppOption, IsMonochrome)
                                     intMoveCount += 1
                                 Case Else

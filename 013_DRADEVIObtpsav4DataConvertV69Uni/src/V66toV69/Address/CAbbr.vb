@@ -41,7 +41,7 @@ Public Class CAbbr
         If intStartIndex < destList.Count - 1 Then
             'ターゲットのインデックスを取得
             For i = intStartIndex To destList.Count - 1
-                If destList(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.New_ Or destList(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                If destList(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended Or destList(i).EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                     ' The array grows by one for each match. It stays Nothing when no slot
                     ' matches.
                     ReDim Preserve targetIndex(iCnt)
@@ -55,9 +55,9 @@ Public Class CAbbr
                 ' and 5 are found and there are three eligible entries, the first two are written
                 ' into slots 3 and 5, the third is dropped, and 2 is returned.
                 For Each item As DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr In sourceList
-                    If item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify Or _
-                       item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete Or _
-                       item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UseDeviceOption Then
+                    If item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Or _
+                       item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted Or _
+                       item.EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered Then
                         If IsEnableSendMode(item) Then
                             '新規追加されているデータのインデックスに対して移し変えるデータ、なければ移し変え終了
                             If movedCount >= iCnt Then Exit For
@@ -82,9 +82,9 @@ Public Class CAbbr
         ' mode goes to Case Else and returns True.
         Select Case source.WhatIsMySendMode()
             '使用しないもの
-            Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.BOX_SEND_TYPE
-            Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.NONE_SEND_TYPE
-            Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.FAX_SEND_TYPE
+            Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
+            Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
+            Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
             Case Else
                 Return True
         End Select

@@ -32,7 +32,7 @@ Public Class CTrack
         intProjectCount = 0
         For i = intStartIndex To .Count - 1 Step 1
           Select Case .Item(i).EditFlag
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Replace
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
               ' The array grows by one per matching slot, so it holds exactly intProjectCount
               ' indexes.
               ReDim Preserve aryIndex(intProjectCount)
@@ -43,7 +43,7 @@ Public Class CTrack
         If intProjectCount > 0 Then
           For Each objFrom As DataObjectV66.Device.UserAuth.CTrackInfo In sourceList
             Select Case objFrom.EditFlag
-              Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Replace
+              Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' Source entries fill destination slots by position. The n-th source entry flagged
                 ' Add, None or Replace overwrites the n-th destination entry flagged Add or
                 ' Replace at or after intStartIndex. For example, destination flags from index 2

@@ -40,7 +40,7 @@ Namespace V66toV69.UserAuth
                 ' Add give slots 3 and 4.
                 For i As Integer = intStartIndex To (destList.Count - 1)
                     Select Case destList(i).EditFlag
-                        Case CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Delete
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve UpdateIndex(UpdateCount)
                             UpdateIndex(UpdateCount) = i
                             UpdateCount += 1
@@ -51,7 +51,7 @@ Namespace V66toV69.UserAuth
                     ' source item overwrites the n-th collected slot in place.
                     For Each itemSource As DataObjectV66.Device.UserAuth.CUserInfo In sourceList
                         Select Case itemSource.EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(itemSource, destList(UpdateIndex(ProcCount)), oAppOption, IsMonochrome)
                                 ProcCount += 1
                         End Select

@@ -50,7 +50,7 @@ Public Class CAbbr
         If intStartIndex <= CType(destList, System.Collections.CollectionBase).Count - 1 Then
             For intIndex = intStartIndex To CType(destList, System.Collections.CollectionBase).Count - 1
                 Select Case destList(intIndex).EditFlag
-                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                         'Faxにのみに登録されている場合
                         ReDim Preserve enableIndexList(intCnt)
                         enableIndexList(intCnt) = intIndex
@@ -63,7 +63,7 @@ Public Class CAbbr
                     Select Case abbr.EditFlag
                         ' Only source entries flagged Add, None or Update are candidates. Any
                         ' other flag is skipped without using a slot.
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                             '送信先モードがFax系以外の場合は通常登録
                             If IsEnableSendMode(abbr) Then
                                 ' The n-th qualifying source entry overwrites the n-th slot, so
@@ -91,7 +91,7 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV67.Device.Address.CAbbr) As Boolean
         ' Only these three send modes are refused; every other value is accepted.
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV67.Device.Common.CEnumDefine.SendModeType.IFAXMODE, DataObjectV67.Device.Common.CEnumDefine.SendModeType.FAXMODE, DataObjectV67.Device.Common.CEnumDefine.SendModeType.SIPFAXMODE
+            Case DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -23,20 +23,20 @@ Namespace V67toV69.Common
 			' Each V67 edit flag maps to the V69 member of the same name, so adding a member to
 			' either enum needs a new case here.
 			Select Case objEditFlag
-				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_None
-					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_None
-				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Add
-					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Add
-				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Delete
-					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Delete
-				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Drop
-					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Drop
-				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Edit
-					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Edit
-                Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Function1
-                    ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Function1
-                Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Function2
-                    ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Function2
+				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+					ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                    ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                    ConvertFlag = bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
             Return ConvertFlag

@@ -65,8 +65,8 @@ Namespace V67toV69.UserAuth
 						' Only records flagged Modify or NoModify can be overwritten. Records with
 						' any other flag are skipped and keep their contents.
 						Select Case .Item(intIndex).EditFlag
-							Case V69.Device.Common.CEnumDefine.EEditFlag.Modify _
-							 , V69.Device.Common.CEnumDefine.EEditFlag.NoModify '変更有 or 未変更
+							Case V69.Device.Common.CEnumDefine.EEditFlag.Modified _
+							 , V69.Device.Common.CEnumDefine.EEditFlag.Registered '変更有 or 未変更
 
 								' The index array grows by one for each match and keeps the
 								' earlier indices. For example, matches at 2 and 5 give {2, 5}.
@@ -83,9 +83,9 @@ Namespace V67toV69.UserAuth
 							' the n-th collected destination record. Pairing is by order alone,
 							' not by TrackID.
 							Select Case info.EditFlag
-								Case V67.Device.Common.CEnumDefine.EEditFlag.Delete _
-								 , V67.Device.Common.CEnumDefine.EEditFlag.Modify _
-								 , V67.Device.Common.CEnumDefine.EEditFlag.Add '削除 or 変更 or 追加フラグ有
+								Case V67.Device.Common.CEnumDefine.EEditFlag.Deleted _
+								 , V67.Device.Common.CEnumDefine.EEditFlag.Modified _
+								 , V67.Device.Common.CEnumDefine.EEditFlag.Appended '削除 or 変更 or 追加フラグ有
 
 									ConvertItem(info, .Item(intEditFlask(intConvCtr)), IsMonochrome)
 									intConvCtr += 1

@@ -42,7 +42,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For intLoop As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intLoop).EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.edit, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.none
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' arrInt collects the indexes of reusable destination slots in
                             ' ascending order, growing by one per match.
                             ReDim Preserve arrInt(intCount)
@@ -59,9 +59,9 @@ Public Class CUser
                     ' skipped and use no slot.
                     For Each vSource As DataObjectV67.Device.UserAuth.CUserInfo In sourceList
                         Select Case vSource.EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.edit, _
-                                    DataObjectV67.Device.Common.CEnumDefine.EEditFlag.none, _
-                                    DataObjectV67.Device.Common.CEnumDefine.EEditFlag.undefined
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The return value is ignored because ConvertItem writes into the
                                 ' destination object it is given.
                                 ConvertItem(vSource, .Item(arrInt(intIndexCount)), oAppOption, IsMonochrome)

@@ -31,8 +31,8 @@ Namespace V69toV30.UserAuth
                     ' entries 2 and 4 flagged Add, the slots are {2, 4}.
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AllNew
+                            Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve ret(iChangeCount)
                                 ret(iChangeCount) = i
                                 iChangeCount += 1
@@ -46,9 +46,9 @@ Namespace V69toV30.UserAuth
                         ' and an IndexOutOfRangeException is thrown.
                         For Each item As CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RegisteredDelayApply, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Register
+                                Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(item, destList.Item(ret(iAddCount)), oAppOption)
                                     iAddCount += 1
                             End Select

@@ -44,7 +44,7 @@ Namespace V69toV30.UserAuth
                 ' overwrite.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case EEditFlag.MODIFY, EEditFlag.DELETE
+                        Case EEditFlag.Modified, EEditFlag.Deleted
                             ReDim Preserve ArrayDiff(intAddCount)
                             ArrayDiff(intAddCount) = i
                             intAddCount = intAddCount + 1
@@ -58,7 +58,7 @@ Namespace V69toV30.UserAuth
                     ' skipped and use no slot.
                     For Each info As SrcUserAuth.CTrackInfo In sourceList
                         Select Case info.EditFlag
-                            Case SrcCommon.EEditFlag.ADD, SrcCommon.EEditFlag.MODIFY, SrcCommon.EEditFlag.DELETE
+                            Case SrcCommon.EEditFlag.Appended, SrcCommon.EEditFlag.Modified, SrcCommon.EEditFlag.Deleted
                                 ConvertItem(info, .Item(ArrayDiff(intSourceIndex)))
                                 intSourceIndex = intSourceIndex + 1
                             Case Else

@@ -56,8 +56,8 @@ Namespace V69toV31.Address
 
 				For index = intStartIndex To destList.Count - 1
 					Select Case destList(index).EditFlag
-						Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete _
-						   , DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+						Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted _
+						   , DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The array grows by one per match, so it holds exactly
 							' deleteOrEidtOldEntitiesCount indexes in ascending order.
 							ReDim Preserve deleteOrEidtOldEntities(deleteOrEidtOldEntitiesCount)
@@ -79,9 +79,9 @@ Namespace V69toV31.Address
 
 							' Source entries flagged Update fall outside these cases and are never
 							' written.
-							Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.none _
-							   , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete _
-							   , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create                 '@@@ not use EEditFlag.Create, Extracter to make only data of EEditFlag.none
+							Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered _
+							   , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted _
+							   , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended                 '@@@ not use EEditFlag.Create, Extracter to make only data of EEditFlag.none
 
 								' ##Delete/Update and enable send mode, to be replaced with the old one
 								If IsEnableSendMode(disItem) Then
@@ -114,12 +114,12 @@ Namespace V69toV31.Address
 			' entries.
 			Select Case source.WhatIsMySendMode
 
-				Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.send_smtp _
-					 , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.send_lan_fax _
-					 , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.send_int_fax
+				Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					 , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+					 , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 
-				Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.send_sip
+				Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 
 				Case Else

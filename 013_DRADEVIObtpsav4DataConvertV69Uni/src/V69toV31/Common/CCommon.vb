@@ -18,20 +18,20 @@ Public Class CCommon
         ' The mapping goes by member name, not numeric value, so the two enums need not share
         ' numbers.
         Select Case objEditFlag
-            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eAdd
-                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.eAdd
-            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eNone
-                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.eNone
-            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eInherit
-                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.eInherit
-            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eDelete
-                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.eDelete
-            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eUpdate
-                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.eUpdate
-            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eConflict
-                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.eConflict
-            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eReserve
-                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.eReserve
+            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                ef = v3_31.Device.Common.CEnumDefine.EEditFlag.Registered
             ' Any source value not listed returns ef unassigned, which is the numeric zero value
             ' of the V3.31 enum.
             Case Else

@@ -43,7 +43,7 @@ Namespace V69toV31.UserAuth
                         ' untouched.
                         Select Case .Item(intWorkCounter).EditFlag()
 
-                            Case Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.insert, Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.original
+                            Case Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, Global.DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ReDim Preserve arrIndex(intSurplusCounter)
                                 arrIndex(intSurplusCounter) = intWorkCounter
@@ -62,7 +62,7 @@ Namespace V69toV31.UserAuth
                         ' intSurplusCounter.
                         For Each trackInfo As Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                             Select Case trackInfo.EditFlag()
-                                Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.original, Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.update, Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.delete
+                                Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(trackInfo, .Item(arrIndex(intMoveCounter)))
                                     intMoveCounter += 1
                                 Case Else

@@ -51,8 +51,8 @@ Namespace V69toV31.UserAuth
                     For i = intStartIndex To .Count - 1
                         '新規追加分を除外する
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Udate,
-                                DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intUpdateIndex(j)
                                 intUpdateIndex(j) = i
                                 j = j + 1
@@ -62,9 +62,9 @@ Namespace V69toV31.UserAuth
                     If j > 0 Then
                         For Each oSource As DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.CUserInfo In sourceList
                             Select Case oSource.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add,
-                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None,
-                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                     'コピー元の編集フラグによる処理
                                     ConvertItem(oSource, .Item(intUpdateIndex(intCopyCount)), oAppOption)
 

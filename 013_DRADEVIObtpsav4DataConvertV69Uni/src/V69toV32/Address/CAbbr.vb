@@ -57,7 +57,7 @@ Namespace V69toV32.Address
                 ' Add, none, Edit, Add at 3..6, ConvertModeList becomes {3, 5, 6}.
                 For indexDest = intStartIndex To (destList.Count - 1)
                     Select Case destList(indexDest).EditFlag
-                        Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Edit
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             '更新対象インデックスの更新
                             ReDim Preserve ConvertModeList(converModeCnt)
                             ConvertModeList(converModeCnt) = indexDest
@@ -71,7 +71,7 @@ Namespace V69toV32.Address
                     ' entries than converModeCnt, otherwise the array index runs out of range.
                     For Each itemSource In sourceList
                         Select Case itemSource.EditFlag
-                            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(itemSource) = True Then
                                     ' dest is an existing entry here, so ConvertItem updates it in
                                     ' place. That includes its EditFlag, which becomes the one
@@ -100,14 +100,14 @@ Namespace V69toV32.Address
 
             Select Case sendmode
 
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.Fax, v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.Scan, _
-                        v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.Forward
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.Fax, v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 ' These modes give the same result as Case Else.
                 Case v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.Box, _
-                        v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.Email, v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.FtpServer, _
-                        v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.SMB, v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.SharePoint, _
+                        v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.Email, v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.SMB, v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                         v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.WebDav
                     Return True
 

@@ -9,20 +9,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.normal
-                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.normal
-            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
-                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Remove
-                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Remove
-            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddUpdate
-                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddUpdate
-            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddUpdateDelete
-                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddUpdateDelete
+            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

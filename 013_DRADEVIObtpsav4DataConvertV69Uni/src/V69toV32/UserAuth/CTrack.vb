@@ -32,7 +32,7 @@ Public Class CTrack
                 ' items.
                 For intLast = intStartIndex To .Count - 1
                     Select Case .Item(intLast).EditFlag
-                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ADDDED,
+                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended,
                              DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.DELETED
                             ReDim Preserve intIndex(intCount)
                             intIndex(intCount) = intLast
@@ -46,8 +46,8 @@ Public Class CTrack
                             ' Source items flagged as added are skipped. The others fill the
                             ' collected slots one by one in source order, so the first such item
                             ' lands in the first slot.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATE,
-                                 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE,
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered,
                                  DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETED
                                 ConvertItem(Item, .Item(intIndex(i)))
                                 i += 1

@@ -39,7 +39,7 @@ Public Class CUser
             ' intStartIndex 2 give the slots 2, 4 and 5.
             For intCnt = intStartIndex To destList.Count - 1
                 Select Case destList(intCnt).EditFlag
-                    Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.UpdateAndDelete
+                    Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve intDeleteIndexAry(intNewCnt)
                         intDeleteIndexAry(intNewCnt) = intCnt
                         intNewCnt = intNewCnt + 1
@@ -53,7 +53,7 @@ Public Class CUser
                 ' and use no slot.
                 For Each oItem In sourceList
                     Select Case oItem.EditFlag
-                        Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             CUser.ConvertItem(oItem, destList(intDeleteIndexAry(intLoop2)), oAppOption)
                             intLoop2 = intLoop2 + 1
                     End Select

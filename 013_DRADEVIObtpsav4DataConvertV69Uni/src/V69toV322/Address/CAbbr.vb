@@ -52,7 +52,7 @@ Namespace V69toV322.Address
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
                         'Edit
-                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UpDown
+                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per flagged slot. For example, if slots 3 and
                             ' 7 are flagged, the list becomes {3, 7}.
                             ReDim Preserve intVirtualIndexList(intUpdownCount)
@@ -68,8 +68,8 @@ Namespace V69toV322.Address
                         ' Other entries use up no slot.
                         Select Case item.EditFlag
                             'Edit
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UpDown, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Through
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' A candidate whose send mode is not sendable is also skipped
                                 ' without using up a slot.
                                 Dim blnFlg As Boolean = IsEnableSendMode(item)
@@ -98,11 +98,11 @@ Namespace V69toV322.Address
             ' Ifax, SipLine1 and PcFax modes are reported as unsendable. Every other value,
             ' including any not listed here, passes.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.SendModeTypeIfax
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.SendModeTypeSipLine1
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.SendModeTypePcFax
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

@@ -10,20 +10,20 @@ Public Class CCommon
         Dim retEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Insert
-                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Insert
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
-                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Insert_Delete
-                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Insert_Delete
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update_Delete
-                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Update_Delete
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Read
-                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Read
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Insert_Update_Delete
-                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Insert_Update_Delete
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                retEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 
         Return retEditFlag

@@ -31,7 +31,7 @@ Namespace V69toV322.UserAuth
                     Select Case destList(i).EditFlag
                         ' Only slots marked Del or Reg count as free. Their indexes are kept in
                         ' ascending order.
-                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Del, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Reg
+                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve arysrc(arysrcCount)
                             arysrc(arysrcCount) = i
                             arysrcCount += 1
@@ -42,7 +42,7 @@ Namespace V69toV322.UserAuth
                     For Each source As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                         Select Case source.EditFlag
                             ' Sources with any other flag are skipped and use up no slot.
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Non, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Upd
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(source, destList(arysrc(destCount)))
                                 destCount += 1
                             Case Else

@@ -47,7 +47,7 @@ Namespace V69toV322.UserAuth
                         ' Items flagged Du or Ud count as free slots. They are recorded in
                         ' ascending index order, so they are filled front to back.
                         Select Case .Item(intDestIndex).EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Du, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Ud
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve intIndex(intAddCount)
                                 intIndex(intAddCount) = intDestIndex
                                 intAddCount += 1
@@ -59,7 +59,7 @@ Namespace V69toV322.UserAuth
                             ' Only None, Add and Edit entries take a slot. Other source entries
                             ' are skipped and use up no slot.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing slot object is updated in place, so the return
                                     ' value is not needed here.
                                     ConvertItem(sourceItem, .Item(intIndex(intMoveCount)), oAppOption)

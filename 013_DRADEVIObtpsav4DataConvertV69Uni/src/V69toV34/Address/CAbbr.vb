@@ -60,13 +60,13 @@ Namespace V69toV34.Address
                         ' This relies on the V34 and V69 EEditFlag values being numerically equal.
                         source69 = CType(.Item(i).EditFlag, Integer)
                         Select Case source69
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EF_Edit
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' array grows by one per match and holds destination indexes only.
                                 ' Its length always equals intCount.
                                 ReDim Preserve array(intCount)
                                 array(intCount) = i
                                 intCount += 1
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EF_Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve array(intCount)
                                 array(intCount) = i
                                 intCount += 1
@@ -86,9 +86,9 @@ Namespace V69toV34.Address
 
                             Select Case dest3410
 
-                                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EF_New, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EF_Edit, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EF_Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' Email、IFax 以外ならば、copy
                                     bResult = IsEnableSendMode(obj69)

@@ -45,7 +45,7 @@ Public Class CTrack
                 ' Only Existing or Modified entries count as reusable slots, collected in
                 ' ascending index order.
                 Select Case destListTmp.Item(intLoop).EditFlag
-                    Case EEditFlag.Existing, EEditFlag.Modified
+                    Case EEditFlag.Registered, EEditFlag.Modified
                         ReDim Preserve removeImage(removeImageIndex)
                         removeImage(removeImageIndex) = intLoop
                         removeImageIndex += 1
@@ -61,8 +61,8 @@ Public Class CTrack
                     ' Source records with any other edit flag are skipped and use up no slot.
                     Select Case item.EditFlag
 
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotChanged, _
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' ConvertItem overwrites the slot in place, so the k-th qualifying

@@ -49,7 +49,7 @@ Namespace V69toV34.UserAuth
                         ' eNEW and eDELETE entries count as free slots; their indices are gathered
                         ' in order from intStartIndex onward.
                         Select Case .Item(i).EditFlag
-                            Case V34.Device.Common.CEnumDefine.EEditFlag.eNEW, V34.Device.Common.CEnumDefine.EEditFlag.eDELETE
+                            Case V34.Device.Common.CEnumDefine.EEditFlag.Appended, V34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve pOutArray(pArrayCount)
                                 pOutArray(pArrayCount) = i
                                 pArrayCount += 1
@@ -63,9 +63,9 @@ Namespace V69toV34.UserAuth
                                 ' slot object in place, so the return value of ConvertItem is not
                                 ' needed. There must be at least as many free slots as such
                                 ' entries, or pOutArray(intIndex) goes out of range.
-                                Case V69.Device.Common.CEnumDefine.EEditFlag.eREFERENCE _
-                                         , V69.Device.Common.CEnumDefine.EEditFlag.eCREATE _
-                                         , V69.Device.Common.CEnumDefine.EEditFlag.eUPDATE
+                                Case V69.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                         , V69.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                         , V69.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '追加
                                     ConvertItem(pin, .Item(pOutArray(intIndex)), oAppOption)
                                     intIndex += 1

@@ -59,7 +59,7 @@ Namespace V69toV345.Address
                     ' collected in ascending order, so the lowest free slot is filled first.
                     Select Case destList.Item(i).EditFlag
                         Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.deleted, _
-                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.current
+                             DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one element for each free slot found.
                             ' indexArrayLength ends up as the number of free slots.
                             ReDim Preserve indexArray(indexArrayLength)
@@ -73,9 +73,9 @@ Namespace V69toV345.Address
                         Select Case source.EditFlag
                             ' Only sources flagged added, set or updated are written. Sources with
                             ' any other flag are passed over and use no slot.
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.added, _
-                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.set, _
-                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.updated
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 If IsEnableSendMode(source) = True Then
 
@@ -100,9 +100,9 @@ Namespace V69toV345.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV69.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.RittaiDial, _
-                     DataObjectV69.Device.Common.CEnumDefine.SendModeType.WebService, _
-                     DataObjectV69.Device.Common.CEnumDefine.SendModeType.Factory
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -11,20 +11,20 @@ Namespace V69toV345.Common
       ' A value not listed reaches End Function without throwing and returns the default value of
       ' the V345 enum.
       Select Case objEditFlag
-        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.[New]
-          Return EEditFlag.[New]
-        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-          Return EEditFlag.None
-        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Changed
-          Return EEditFlag.Changed
-        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotChanged
-          Return EEditFlag.NotChanged
-        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Synchronized
-          Return EEditFlag.Synchronized
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+            Return EEditFlag.Modified
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+            Return EEditFlag.Appended
         Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
-          Return EEditFlag.Deleted
-        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Duplicate
-          Return EEditFlag.Duplicate
+            Return EEditFlag.Deleted
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+            Return EEditFlag.Registered
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Return EEditFlag.NotRegistered
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+            Return EEditFlag.OnError
+        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Return EEditFlag.OnErrorDuplicate
       End Select
     End Function
   End Class

@@ -51,7 +51,7 @@ Public Class CTrack
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
                         'Edit flag of the destItem is UnKnown, so this item is not filled.
-                    Case V345Device.Common.CEnumDefine.EEditFlag.Add, V345Device.Common.CEnumDefine.EEditFlag.Unknown
+                    Case V345Device.Common.CEnumDefine.EEditFlag.Appended, V345Device.Common.CEnumDefine.EEditFlag.Registered
                         ReDim Preserve intUnknownIndexes(intUnknownCount)
                         intUnknownIndexes(intUnknownCount) = i
                         intUnknownCount = intUnknownCount + 1
@@ -64,7 +64,7 @@ Public Class CTrack
                         ' Only source items flagged None, Edit or Delete are written; Add items
                         ' are skipped and take no slot. Each written item needs its own free slot,
                         ' so more such items than slots raises IndexOutOfRangeException.
-                        Case V69DeVice.Common.CEnumDefine.EEditFlag.None, V69DeVice.Common.CEnumDefine.EEditFlag.Edit, V69DeVice.Common.CEnumDefine.EEditFlag.Delete
+                        Case V69DeVice.Common.CEnumDefine.EEditFlag.Registered, V69DeVice.Common.CEnumDefine.EEditFlag.Modified, V69DeVice.Common.CEnumDefine.EEditFlag.Deleted
                             ConvertItem(source, destList.Item(intUnknownIndexes(intSrcIndex)))
                             intSrcIndex = intSrcIndex + 1
                     End Select

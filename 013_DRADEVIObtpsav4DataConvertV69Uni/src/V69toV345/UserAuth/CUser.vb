@@ -44,7 +44,7 @@ Namespace V69toV345.UserAuth
                     ' in ascending index order from intStartIndex.
                     Select Case dest.Item(index).EditFlag
                         '一致結果が一致(N:既存)
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UNCHANGED, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETED
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETED
                             ' The slot array grows by one element for each match, so its length
                             ' always equals cntRow.
                             ReDim Preserve redirect(cntRow)
@@ -58,7 +58,7 @@ Namespace V69toV345.UserAuth
                         Select Case row.EditFlag
                             ' Each NEW, UPDATED or UNDEFINED source row takes the next collected
                             ' slot in order. There must be at least as many slots as such rows.
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UNDEFINED, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NEW, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '一致結果を元に戻す
                                 ConvertItem(row, dest.Item(redirect(j)), oAppOption)
                                 j = j + 1

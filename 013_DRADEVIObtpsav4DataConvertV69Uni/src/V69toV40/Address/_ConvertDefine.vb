@@ -49,8 +49,8 @@ Namespace V69toV40.Address
 				For i = intStartIndex To destList.Count - 1
 
 					Select Case destList(i).EditFlag
-						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete, _
-							 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Unused
+						Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+							 DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 							' Grows the array by one per free slot, so intArrayIndex ends up
 							' holding exactly intStartNoIndex slot indexes in ascending order.
 							ReDim Preserve intArrayIndex(intStartNoIndex)
@@ -68,9 +68,9 @@ Namespace V69toV40.Address
 						' Only NonEdit, Add and Edit entries are carried over. Entries with any
 						' other flag are skipped and use no slot.
 						Select Case sourceAbbr.EditFlag
-							Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NonEdit, _
-								 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-								 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+							Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
 								If IsEnableSendMode(sourceAbbr) Then
 									' Free slots are filled in the order they were found. For
@@ -99,9 +99,9 @@ Namespace V69toV40.Address
 
 			Select Case source.WhatIsMySendMode()
 
-				Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.Password
+				Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
-				Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.CfmxPassword
+				Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.WebDav
 					Return False

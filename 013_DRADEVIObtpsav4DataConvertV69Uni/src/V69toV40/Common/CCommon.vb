@@ -13,20 +13,20 @@ Namespace V69toV40.Common
             Dim outputEditFlag As CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                    outputEditFlag = CEnumDefine.EEditFlag.Add
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Normal
-                    outputEditFlag = CEnumDefine.EEditFlag.Normal
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
-                    outputEditFlag = CEnumDefine.EEditFlag.Edit
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                    outputEditFlag = CEnumDefine.EEditFlag.Delete
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    outputEditFlag = CEnumDefine.EEditFlag.Appended
                 Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                     outputEditFlag = CEnumDefine.EEditFlag.Registered
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Unregister
-                    outputEditFlag = CEnumDefine.EEditFlag.Unregister
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Dummy
-                    outputEditFlag = CEnumDefine.EEditFlag.Dummy
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    outputEditFlag = CEnumDefine.EEditFlag.Modified
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    outputEditFlag = CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    outputEditFlag = CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    outputEditFlag = CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    outputEditFlag = CEnumDefine.EEditFlag.Registered
             End Select
 
             Return outputEditFlag

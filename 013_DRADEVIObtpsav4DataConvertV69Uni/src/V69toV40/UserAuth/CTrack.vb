@@ -41,7 +41,7 @@ Namespace V69toV40.UserAuth
                     ' slots 2 and 5 qualify from intStartIndex 1, aryIndex becomes {2, 5}.
                     For i = intStartIndex To .Count - 1 Step 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NEW_, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 'コピー
                                 ReDim Preserve aryIndex(arrayLength)
@@ -60,7 +60,7 @@ Namespace V69toV40.UserAuth
                                 ' Only NEW_, NO_EDIT and UPDATE source items use a slot. Any other
                                 ' flag is skipped and does not advance sourceCnt. So the n-th such
                                 ' item fills the n-th collected slot.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NEW_, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NO_EDIT, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, destList.Item(aryIndex(sourceCnt)))
                                     sourceCnt = sourceCnt + 1
                             End Select

@@ -49,7 +49,7 @@ Public Class CUser
 			If intStartIndex < .Count - 1 Then
 				For i As Integer = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
-						Case V40Common.CEnumDefine.EEditFlag.Edited, V40Common.CEnumDefine.EEditFlag.Added
+						Case V40Common.CEnumDefine.EEditFlag.Modified, V40Common.CEnumDefine.EEditFlag.Appended
 							' Collects, in order, the dest slots marked Edited or Added; only
 							' these receive converted data.
 							ReDim Preserve intDestIndex(intIndexOfIntDestIndex)
@@ -64,7 +64,7 @@ Public Class CUser
 					' items.
 					For Each sourceItem As V69UserAuth.CUserInfo In sourceList
 						Select Case sourceItem.EditFlag
-							Case V69Common.CEnumDefine.EEditFlag.None, V69Common.CEnumDefine.EEditFlag.Added, V69Common.CEnumDefine.EEditFlag.Edited
+							Case V69Common.CEnumDefine.EEditFlag.Registered, V69Common.CEnumDefine.EEditFlag.Appended, V69Common.CEnumDefine.EEditFlag.Modified
 								ConvertItem(sourceItem, .Item(intDestIndex(intIndexOfSourceList)), oAppOption)
 								intIndexOfSourceList += 1
 						End Select

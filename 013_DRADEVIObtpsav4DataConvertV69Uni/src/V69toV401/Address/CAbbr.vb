@@ -49,7 +49,7 @@ Namespace V69toV401.Address
                     ' Only Add and Upd slots from intStartIndex onward are reused, collected in
                     ' ascending index order. Slots with any other flag are left untouched.
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Upd
+                        Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                             'カウント数で拡張
                             ReDim Preserve arrayEditFlag(count)
                             '一応、更新/追加を意味するindexで補欠しておく
@@ -68,9 +68,9 @@ Namespace V69toV401.Address
                         Select Case source.EditFlag
                             ' Keep counts as movable on the source side, although only Add and Upd
                             ' mark a destination slot as reusable.
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Upd, _
-                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Keep
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' A rejected entry does not use up a slot, so the next eligible
                                 ' entry takes it.
                                 If IsEnableSendMode(source) Then
@@ -102,9 +102,9 @@ Namespace V69toV401.Address
 
             mode = source.WhatIsMySendMode()
             Select Case mode
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.Smime, _
-                DataObjectV69.Device.Common.CEnumDefine.SendModeType.Iccard, _
-                DataObjectV69.Device.Common.CEnumDefine.SendModeType.File_Tag
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '返す内容に含まれないので、これらの項目はコピーしない
                     Return False
                 Case Else

@@ -14,20 +14,20 @@ Namespace V69toV401.Common
             ' Values are mapped by member name, not by number. A V69 value not listed here returns
             ' the zero value of V401.EEditFlag, whichever member that is.
             Select Case objEditFlag
-                Case V69.EEditFlag.Add
-                    objEditFlagV2 = V401.EEditFlag.Add
-                Case V69.EEditFlag.Delete
-                    objEditFlagV2 = V401.EEditFlag.Delete
-                Case V69.EEditFlag.Modify_Add
-                    objEditFlagV2 = V401.EEditFlag.Modify_Add
-                Case V69.EEditFlag.Modify_Delete
-                    objEditFlagV2 = V401.EEditFlag.Modify_Delete
-                Case V69.EEditFlag.SlideDown
-                    objEditFlagV2 = V401.EEditFlag.SlideDown
-                Case V69.EEditFlag.SlideUp
-                    objEditFlagV2 = V401.EEditFlag.SlideUp
-                Case V69.EEditFlag.Unknown
-                    objEditFlagV2 = V401.EEditFlag.Unknown
+                Case V69.EEditFlag.Appended
+                    objEditFlagV2 = V401.EEditFlag.Appended
+                Case V69.EEditFlag.Deleted
+                    objEditFlagV2 = V401.EEditFlag.Deleted
+                Case V69.EEditFlag.Modified
+                    objEditFlagV2 = V401.EEditFlag.Modified
+                Case V69.EEditFlag.Modified
+                    objEditFlagV2 = V401.EEditFlag.Modified
+                Case V69.EEditFlag.Registered
+                    objEditFlagV2 = V401.EEditFlag.Registered
+                Case V69.EEditFlag.Registered
+                    objEditFlagV2 = V401.EEditFlag.Registered
+                Case V69.EEditFlag.Registered
+                    objEditFlagV2 = V401.EEditFlag.Registered
             End Select
             Return objEditFlagV2
         End Function

@@ -50,7 +50,7 @@ Public Class CTrack
                 ' Records, in list order, the positions of destination entries flagged ADD or
                 ' UPDATE. These are the only entries the source items can be written into.
                 Select Case destList.Item(intIndex).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD, DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one slot per match, and intIndexStoreValue holds how
                         ' many positions it holds.
                         ReDim Preserve intIndexStore(intIndexStoreValue)
@@ -65,9 +65,9 @@ Public Class CTrack
                 ' no slot.
                 For Each SourceItem As DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                     Select Case SourceItem.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                             DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                             DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             ConvertItem(SourceItem, destList.Item(intIndexStore(intIndexSource)))
                             intIndexSource += 1
                     End Select

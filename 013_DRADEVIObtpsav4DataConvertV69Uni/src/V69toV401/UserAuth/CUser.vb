@@ -46,13 +46,13 @@ Namespace V69toV401.UserAuth
 					Select Case destList.Item(i).EditFlag
 						' Only None and Touch slots may be overwritten; Updated and Deleted slots
 						' are left as they are.
-						Case DestDevice.Common.CEnumDefine.EEditFlag.None, DestDevice.Common.CEnumDefine.EEditFlag.Touch
+						Case DestDevice.Common.CEnumDefine.EEditFlag.Registered, DestDevice.Common.CEnumDefine.EEditFlag.Registered
 							' The array grows by one for each free slot, so editFlagIndex(k) holds
 							' the destination index of the k-th free slot.
 							ReDim Preserve editFlagIndex(editFlagCount)
 							editFlagIndex(editFlagCount) = i
 							editFlagCount = editFlagCount + 1
-						Case DestDevice.Common.CEnumDefine.EEditFlag.Updated, DestDevice.Common.CEnumDefine.EEditFlag.Deleted
+						Case DestDevice.Common.CEnumDefine.EEditFlag.Modified, DestDevice.Common.CEnumDefine.EEditFlag.Deleted
 							'何もしない
 						Case Else
 							'何もしない
@@ -62,7 +62,7 @@ Namespace V69toV401.UserAuth
 				If editFlagCount > 0 Then
 					For Each sourceItem As SrcDevice.UserAuth.CUserInfo In sourceList
 						Select Case sourceItem.EditFlag
-							Case SrcDevice.Common.CEnumDefine.EEditFlag.None, SrcDevice.Common.CEnumDefine.EEditFlag.Created, SrcDevice.Common.CEnumDefine.EEditFlag.Updated
+							Case SrcDevice.Common.CEnumDefine.EEditFlag.Registered, SrcDevice.Common.CEnumDefine.EEditFlag.Appended, SrcDevice.Common.CEnumDefine.EEditFlag.Modified
 								' Free slots are filled in source order. If there are more
 								' None/Created/Updated source items than free slots,
 								' editFlagIndex(movCount) throws IndexOutOfRangeException.

@@ -63,8 +63,8 @@ Namespace V69toV41.Address
                     ' intStartIndex is at or past the last index, nothing is searched and 0 is
                     ' returned.
                     Select Case destList.Item(iSearchPtr).EditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.EDIT
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' 差分更新対象のインデックスを配列に追加
                             ReDim Preserve intNot0Index(iCount)
                             ' The array grows by one per hit, so the indices stay in ascending
@@ -83,9 +83,9 @@ Namespace V69toV41.Address
                     ' destList(7). The return value is the number of slots overwritten.
                     For Each sourceItem As DataObjectV69.Device.Address.CAbbr In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EDIT, _
-                                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 送信モードが存在する場合、返却コレクションの情報を更新する
                                 If IsEnableSendMode(sourceItem) = True Then
                                     ' Qualifying source items must not outnumber the collected
@@ -118,9 +118,9 @@ Namespace V69toV41.Address
             ' The summary marks these three modes as not convertible. Every other mode value falls
             ' to Case Else and is converted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.FAKE_SMB, _
-                    DataObjectV69.Device.Common.CEnumDefine.SendModeType.REFER, _
-                    DataObjectV69.Device.Common.CEnumDefine.SendModeType.REFER_GROUP
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -13,20 +13,20 @@ Namespace V69toV41.Common
 
             Dim objEditFlag41 As EEditFlag41
             Select Case objEditFlag
-                Case EEditFlag.Add
-                    objEditFlag41 = EEditFlag41.Add
-                Case EEditFlag.Delete
-                    objEditFlag41 = EEditFlag41.Delete
-                Case EEditFlag.None
-                    objEditFlag41 = EEditFlag41.None
-                Case EEditFlag.Reload
-                    objEditFlag41 = EEditFlag41.Reload
-                Case EEditFlag.Update
-                    objEditFlag41 = EEditFlag41.Update
-                Case EEditFlag.UpdateDeviceAfterDelete
-                    objEditFlag41 = EEditFlag41.UpdateDeviceAfterDelete
-                Case EEditFlag.UpdateDeviceBeforeDelete
-                    objEditFlag41 = EEditFlag41.UpdateDeviceBeforeDelete
+                Case EEditFlag.Appended
+                    objEditFlag41 = EEditFlag41.Appended
+                Case EEditFlag.Deleted
+                    objEditFlag41 = EEditFlag41.Deleted
+                Case EEditFlag.Registered
+                    objEditFlag41 = EEditFlag41.Registered
+                Case EEditFlag.Registered
+                    objEditFlag41 = EEditFlag41.Registered
+                Case EEditFlag.Modified
+                    objEditFlag41 = EEditFlag41.Modified
+                Case EEditFlag.Modified
+                    objEditFlag41 = EEditFlag41.Modified
+                Case EEditFlag.Modified
+                    objEditFlag41 = EEditFlag41.Modified
             End Select
 
             Return objEditFlag41

@@ -57,8 +57,8 @@ Namespace V69toV41.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The array grows by one for each match, so its length always equals
                             ' intCount.
                             ReDim Preserve aryIndex(intCount)
@@ -70,9 +70,9 @@ Namespace V69toV41.UserAuth
                 If intCount > 0 Then
                     For Each item As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ConvertItem(item, destList.Item(aryIndex(intListIndex)))
                                 intListIndex += 1

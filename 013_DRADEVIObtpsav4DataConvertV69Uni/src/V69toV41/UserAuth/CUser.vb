@@ -46,7 +46,7 @@ Public Class CUser
                     ' Only slots flagged Add or None are collected as free targets, in index
                     ' order.
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' Grows the index array by one per free slot, so intArray(n) holds the
                             ' n-th free slot.
                             ReDim Preserve intArray(intArrayCount)
@@ -60,9 +60,9 @@ Public Class CUser
                         ' Sources flagged Add, Edit or None each take the next free slot in order;
                         ' any other flag is skipped and uses no slot.
                         Select Case source.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add,
-                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit,
-                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                    DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(source, .Item(intArray(intConvertCount)), oAppOption)
                                 intConvertCount += 1
                         End Select

@@ -57,7 +57,7 @@ Public Class CAbbr
             If intStartIndex < (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.New_ADD, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.MODIFY
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                             '変更、新規のインデックスを控える
                             ReDim Preserve updateIndexs(idxCount)
                             ' The array grows by one per match, so after the loop it holds exactly
@@ -73,9 +73,9 @@ Public Class CAbbr
                     For Each source As DataObjectV69.Device.Address.CAbbr In sourceList
                         ' Deleted sources are moved as well, so a deleted source also takes a
                         ' slot.
-                        If source.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.New_ADD OrElse
-                            source.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.MODIFY OrElse
-                            source.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                        If source.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended OrElse
+                            source.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified OrElse
+                            source.EditFlag = DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                             If IsEnableSendMode(source) = True Then
                                 ' Sources and slots pair up by order. With slots at 3 and 5, the
@@ -111,9 +111,9 @@ Public Class CAbbr
         sendMode = source.WhatIsMySendMode()
 
         Select Case sendMode
-            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.QuickRegistSend,
-                  DataObjectV69.Device.Common.CEnumDefine.SendModeType.EtrasSendList,
-                  DataObjectV69.Device.Common.CEnumDefine.SendModeType.EtrasAvailableRegisterList
+            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                  DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                  DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -50,8 +50,8 @@ Namespace V69toV42.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For id = intStartIndex To .Count - 1
                         Select Case .Item(id).EditFlag
-                            Case V42Common.CEnumDefine.EEditFlag.eEdit, _
-                                 V42Common.CEnumDefine.EEditFlag.eRegister
+                            Case V42Common.CEnumDefine.EEditFlag.Modified, _
+                                 V42Common.CEnumDefine.EEditFlag.Registered
                                 ' Records, in list order, the positions of entries flagged eEdit
                                 ' or eRegister. These are the only targets that source items may
                                 ' overwrite.
@@ -65,9 +65,9 @@ Namespace V69toV42.UserAuth
                     If intDestIndexCount > 0 Then
                         For Each sourceItem As V69.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case V69Common.CEnumDefine.EEditFlag.eRegister, _
-                                     V69Common.CEnumDefine.EEditFlag.eAlreadyRegister, _
-                                     V69Common.CEnumDefine.EEditFlag.eEdit
+                                Case V69Common.CEnumDefine.EEditFlag.Registered, _
+                                     V69Common.CEnumDefine.EEditFlag.Registered, _
+                                     V69Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairs by position: the nth source item flagged eRegister,
                                     ' eAlreadyRegister or eEdit overwrites the nth recorded entry.
                                     ' There must be at least as many recorded entries as matching

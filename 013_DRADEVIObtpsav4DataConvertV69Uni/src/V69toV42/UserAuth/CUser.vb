@@ -50,7 +50,7 @@ Public Class CUser
                 '編集行を特定する
                 For intLoop = intStartIndex To .Count - 1 Step 1
                     Select Case .Item(intLoop).EditFlag
-                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve aryEditPos(intEditCount)
                             aryEditPos(intEditCount) = intLoop
                             intEditCount = intEditCount + 1
@@ -63,7 +63,7 @@ Public Class CUser
                     ' edit positions, or aryEditPos is indexed past its end.
                     For Each source As DataObjectV69.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(source, .Item(aryEditPos(intIndex)), oAppOption)
                                 intIndex = intIndex + 1
                         End Select

@@ -48,8 +48,8 @@ Namespace V69toV421.Address
 					' Only Added or Edited slots are targets. For example, flags Edited, Non,
 					' Added from the start index give the slots start and start+2.
 					Select Case destList.Item(itemCount).EditFlag
-						Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Added,
-							 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edited
+						Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended,
+							 DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 							'この時点で領域を確保する
 							ReDim Preserve arrayList(addedIndex)
 							arrayList(addedIndex) = itemCount
@@ -62,9 +62,9 @@ Namespace V69toV421.Address
 					For Each i As DataObjectV69.Device.Address.CAbbr In sourceList
 						' Source items with other edit flags are skipped and use no slot.
 						Select Case i.EditFlag
-							Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added,
-								 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edited,
-								 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Non
+							Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended,
+								 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified,
+								 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 								If IsEnableSendMode(i) Then
 									' Overwrites the existing destination item in place, filling
 									' the collected slots in the order they were found.
@@ -93,9 +93,9 @@ Namespace V69toV421.Address
 			' Only these three modes are refused. Every other mode, including ones added later, is
 			' converted.
 			Select Case strMode
-				Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.Password,
-					 DataObjectV69.Device.Common.CEnumDefine.SendModeType.BasicAdmission,
-					 DataObjectV69.Device.Common.CEnumDefine.SendModeType.BasicRejection
+				Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+					 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+					 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
 					Return False
 			End Select

@@ -13,20 +13,20 @@ Namespace V69toV421.Common
 			Dim eReturn As DataObjectV421.Device.Common.CEnumDefine.EEditFlag
 
 			Select Case objEditFlag
-				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotChanged
-					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotChanged
-				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added
-					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Added
+				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
 				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
-				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Moved
-					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Moved
-				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Renamed
-					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Renamed
+				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
 				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
-				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Invalid
-					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Invalid
+				Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+					eReturn = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
 			End Select
 
 			Return eReturn

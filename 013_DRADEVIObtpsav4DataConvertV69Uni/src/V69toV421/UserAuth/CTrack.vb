@@ -53,8 +53,8 @@ Namespace V69toV421.UserAuth
                 '後方から削除と追加を同時に行っているかチェックしてインデックスを保持
                 If intStartIndex < destList.Count - 1 Then
                     For i = intStartIndex To destList.Count - 1
-                        If .Item(i).EditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete _
-                        OrElse .Item(i).EditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Create_and_delete Then
+                        If .Item(i).EditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                        OrElse .Item(i).EditFlag = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended Then
                             ReDim Preserve nullableArray(j)
                             nullableArray(j) = i
                             j += 1
@@ -65,9 +65,9 @@ Namespace V69toV421.UserAuth
                         '削除位置に追加処理
                         For Each entry As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                             Select Case entry.EditFlag
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create _
-                                   , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update _
-                                   , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create_and_update
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                   , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                   , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ''追加
                                     CTrack.ConvertItem(entry, .Item(nullableArray(k)))
                                     k += 1

@@ -60,15 +60,15 @@ Namespace V69toV421.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None _
-                                    , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Upd
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' For example, dest flags None, Del, Upd from intStartIndex 2 give
                                 ' intDestIndex {2, 4}. Deleted slots are skipped so that the n-th
                                 ' surviving source entry lands in the n-th surviving dest entry.
                                 ReDim Preserve intDestIndex(intDestCount)
                                 intDestIndex(intDestCount) = i
                                 intDestCount += 1
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Del
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' 削除されたものなので、インデックスにしない。
                         End Select
                     Next
@@ -80,14 +80,14 @@ Namespace V69toV421.UserAuth
                         ' the array lookup throws.
                         For Each oUserInfo As DataObjectV69.Device.UserAuth.CUserInfo In sourceList
                             Select Case oUserInfo.EditFlag
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None _
-                                        , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Upd
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                        , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' 前項にも記載があれ百ように、addはUpdとして扱われる
                                     ConvertItem(oUserInfo, .Item(intDestIndex(intConvertedCount)), oAppOption)
                                     ' Counts only source entries written into dest, so deleted
                                     ' source entries are not included in the returned total.
                                     intConvertedCount += 1
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Del
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' 削除のため何もしない
                             End Select
                         Next

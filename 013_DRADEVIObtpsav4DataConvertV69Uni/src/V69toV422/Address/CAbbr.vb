@@ -37,7 +37,7 @@ Namespace V69toV422.Address
             If intStartIndex < destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Create, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The slot array grows by one per match, so after the loop ns holds
                             ' exactly idx entries. For example, free slots 2, 3 and 6 give ns =
                             ' {2, 3, 6}.
@@ -61,7 +61,7 @@ Namespace V69toV422.Address
                             ' moved like None and Create ones. Each accepted entry takes the next
                             ' free slot in ns, so the number of accepted entries must not exceed
                             ' idx, the length of ns.
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) Then
                                     With destList
                                         ' The existing destination object is passed in and
@@ -88,7 +88,7 @@ Namespace V69toV422.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV69.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.Box, DataObjectV69.Device.Common.CEnumDefine.SendModeType.XpsSecure, DataObjectV69.Device.Common.CEnumDefine.SendModeType.PdfSearchable
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.Box, DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -10,21 +10,21 @@ Namespace V69toV422.Common
          ' A value outside the seven listed cases falls through and returns the V4.2.2 enum's zero
          ' value instead of throwing.
          Select Case objEditFlag
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Common
-               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Common
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Created
-               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Created
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Updated
-               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Updated
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.HID_Common
-               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.HID_Common
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.HID_Created
-               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.HID_Created
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.HID_Updated
-               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.HID_Updated
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+               ieFlag = DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
 
          End Select
 

@@ -76,8 +76,8 @@ Namespace V69toV422.UserAuth
             ' positions are kept in ascending order.
             Select Case .Item(c1).EditFlag
 
-              Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.isUpdate, _
-                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.isAdd
+              Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                  DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 '位置配列をひとつ増やす
                 ReDim Preserve aryIndex(c2)
@@ -98,9 +98,9 @@ Namespace V69toV422.UserAuth
             ' slot per item.
             For Each objIn As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
               Select Case objIn.EditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.isUpdate, _
-                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.isAdd, _
-                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.isUse
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 
                   ConvertItem(objIn, .Item(aryIndex(c3)))
 

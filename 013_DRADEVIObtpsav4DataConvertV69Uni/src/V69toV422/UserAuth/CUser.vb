@@ -60,7 +60,7 @@ Public Class CUser
                 '変換要素IndexのList作成
                 For intIndex As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case DstEnum.EEditFlag.Added, DstEnum.EEditFlag.Edited
+                        Case DstEnum.EEditFlag.Appended, DstEnum.EEditFlag.Modified
                             ' The array grows by one slot per match. For example, flagged entries
                             ' at 3 and 5 give {3, 5}.
                             ReDim Preserve intEditPrintModeListIndex(intEditFlagNumber)
@@ -75,7 +75,7 @@ Public Class CUser
                         Select Case oItem.EditFlag
                             ' Items flagged None still use up a destination slot. Deleted items
                             ' are skipped and do not advance intSourceIndex.
-                            Case SrcEnum.EEditFlag.Added, SrcEnum.EEditFlag.Edited, SrcEnum.EEditFlag.None
+                            Case SrcEnum.EEditFlag.Appended, SrcEnum.EEditFlag.Modified, SrcEnum.EEditFlag.Registered
                                 ' Pairing is by position: the nth non-deleted source item is
                                 ' written into the nth Added or Edited destination entry. There
                                 ' must be no more non-deleted source items than collected indices,

@@ -69,8 +69,8 @@ Namespace V69toV50.Address
                     ' left as they are.
                     Select Case destList.Item(i).EditFlag
 
-                        Case pa5c.CEnumDefine.EEditFlag.add, _
-                             pa5c.CEnumDefine.EEditFlag.edit
+                        Case pa5c.CEnumDefine.EEditFlag.Appended, _
+                             pa5c.CEnumDefine.EEditFlag.Modified
 
                             ' The slot array grows by one per match and stays Nothing until the
                             ' first match, which is why deleteCnt is checked before it is used.
@@ -90,7 +90,7 @@ Namespace V69toV50.Address
 
                             Select Case source1.EditFlag
 
-                                Case pa69c.CEnumDefine.EEditFlag.add, pa69c.CEnumDefine.EEditFlag.edit, pa69c.CEnumDefine.EEditFlag.delete
+                                Case pa69c.CEnumDefine.EEditFlag.Appended, pa69c.CEnumDefine.EEditFlag.Modified, pa69c.CEnumDefine.EEditFlag.Deleted
 
                                     ' Entries rejected by send mode use no slot, so the next
                                     ' accepted entry takes the same dest position.
@@ -128,9 +128,9 @@ Namespace V69toV50.Address
 
             Select Case source.WhatIsMySendMode
 
-                Case pa69c.CEnumDefine.SendModeType.CommandCenter, _
-                     pa69c.CEnumDefine.SendModeType.WSFax, _
-                     pa69c.CEnumDefine.SendModeType.WSScan
+                Case pa69c.CEnumDefine.SendModeType.NotRegistered, _
+                     pa69c.CEnumDefine.SendModeType.NotRegistered, _
+                     pa69c.CEnumDefine.SendModeType.NotRegistered
 
                     retVal = False
 

@@ -7,20 +7,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
         Dim reEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD
-                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
-            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NOUPDATE
-                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NOUPDATE, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
-            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
-            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.REGREPLACE
-                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.REGREPLACE, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
-            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.REPLACE, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
-            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EXT
-                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EXT, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
-            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.IMAGE_REPLACE
-                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.IMAGE_REPLACE, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
+            Case Global.DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                reEditFlag = CType(DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
         End Select
         Return reEditFlag
     End Function

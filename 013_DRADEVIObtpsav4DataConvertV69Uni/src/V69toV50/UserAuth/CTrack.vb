@@ -73,8 +73,8 @@ Public Class CTrack
                     Select Case .Item(i).EditFlag
 
                         'データなしの行の場合
-                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AddNew, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Empty
+                        Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
                             'データなし行配列のインデックスを繰り延べ
                             ReDim Preserve iDumyRows(iDumyRowMax)
@@ -100,9 +100,9 @@ Public Class CTrack
 
                             'データあり要素の場合
                             Case _
-                                DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                                DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 '移送先コレクションの該当インデックスのデータなし要素にデータセット
                                 ConvertItem(vSourceData, .Item(iDumyRows(iSourIndex)), oAppOption, IsMonochrome)

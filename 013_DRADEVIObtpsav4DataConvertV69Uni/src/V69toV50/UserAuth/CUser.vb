@@ -39,7 +39,7 @@ Namespace V69toV50.UserAuth
                         ' Only slots flagged Added or Edited in dest are reused as targets. Their
                         ' positions are kept in scan order.
                         Select Case .Item(indexNo).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edited
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrAddableItems(intAddableItems)
                                 arrAddableItems(intAddableItems) = indexNo
                                 intAddableItems += 1
@@ -52,9 +52,9 @@ Namespace V69toV50.UserAuth
                         ' since each one takes the next slot index.
                         For Each item As DataObjectV69.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EMPTY _
-                                    , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added _
-                                    , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NoDelete
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered _
+                                    , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' ConvertItem fills the slot object in place, so its return
                                     ' value is not needed here.
                                     ConvertItem(item, .Item(arrAddableItems(intDestCount)), oAppOption)

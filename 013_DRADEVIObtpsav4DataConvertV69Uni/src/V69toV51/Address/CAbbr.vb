@@ -58,7 +58,7 @@ Namespace V69toV51.Address
                 ' untouched.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The index array grows by one per matching slot, so it stays Nothing
                             ' when no slot matches.
                             ReDim Preserve intConvertIndexList(intConvertCount)
@@ -74,7 +74,7 @@ Namespace V69toV51.Address
                         ' Source items flagged Add are never moved here; only None, Edited and
                         ' Delete count.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(sourceItem) = True Then
                                     ' There must be no more qualifying source items than collected
                                     ' slots, since each one takes the next slot index. ConvertItem
@@ -104,8 +104,8 @@ Namespace V69toV51.Address
             ' Only these three send modes return False. Every other send mode returns True and is
             ' converted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NetworkFax, _
-                    DataObjectV69.Device.Common.CEnumDefine.SendModeType.ServerFax, _
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                     DataObjectV69.Device.Common.CEnumDefine.SendModeType.SipFax
                     '本関数でのFaxタイプの設定は不要
                     Return False

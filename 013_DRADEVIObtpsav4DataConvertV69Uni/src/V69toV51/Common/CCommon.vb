@@ -10,20 +10,20 @@ Namespace V69toV51.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.CHANGED
-                    Return CEnumDefine.EEditFlag.CHANGED
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.IGNORE
-                    Return CEnumDefine.EEditFlag.IGNORE
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Return CEnumDefine.EEditFlag.Insert
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NIC
-                    Return CEnumDefine.EEditFlag.NIC
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE
-                    Return CEnumDefine.EEditFlag.NO_CHANGE
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE_NIC
-                    Return CEnumDefine.EEditFlag.NO_CHANGE_NIC
-                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETED
-                    Return CEnumDefine.EEditFlag.DELETED
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
         ''Update by 20150710 For Setup List Function Modify(PDL->ALL) For Task 15227

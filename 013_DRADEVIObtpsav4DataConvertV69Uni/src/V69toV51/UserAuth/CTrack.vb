@@ -50,7 +50,7 @@ Namespace V69toV51.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.NONE, EEditFlag.DELETE
+                            Case EEditFlag.Registered, EEditFlag.Deleted
                                 ReDim Preserve arrDestIndex(intCount)
                                 arrDestIndex(intCount) = i
                                 intCount = intCount + 1
@@ -59,7 +59,7 @@ Namespace V69toV51.UserAuth
                     If intCount > 0 Then
                         For Each source As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EDIT, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(source, .Item(arrDestIndex(intCurrentItem)), oAppOption, IsMonochrome)
                                     intCurrentItem = intCurrentItem + 1
                             End Select

@@ -47,7 +47,7 @@ Namespace V69toV51.UserAuth
 						' Only existing EDIT or DEL entries are reused as targets; other
 						' destination entries stay untouched.
 						Select Case .Item(i).EditFlag
-							Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.EDIT, v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.DEL
+							Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
 								ReDim Preserve intAry(n)
 								intAry(n) = i
 								n = n + 1
@@ -60,7 +60,7 @@ Namespace V69toV51.UserAuth
 							Select Case sourceItem.EditFlag
 								' Source items with any other flag are skipped and use up no
 								' destination slot.
-								Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EDIT, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DEL
+								Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Source and destination are paired by position, not by
 									' AuthNo: the Nth flagged source item overwrites the Nth EDIT
 									' or DEL slot found from intStartIndex. The number of flagged

@@ -43,8 +43,8 @@ Public Class CAbbr
         If intStartIndex < destList.Count - 1 Then
             For cntSearch As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(cntSearch).EditFlag
-                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Confirmed, _
-                         DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NonReference ' Confirmed.
+                    Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered ' Confirmed.
                         ' The array grows by one slot for each matching entry.
                         ReDim Preserve aryIndexList(intCount)
                         aryIndexList(intCount) = cntSearch
@@ -57,9 +57,9 @@ Public Class CAbbr
             If 0 < intCount Then ' Second reference (confirmed or edited).
                 For Each objSource As DataObjectV69.Device.Address.CAbbr In sourceList
                     Select Case objSource.EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Non, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edited, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Skipped source entries use no slot, so slots are filled in source
                             ' order. There must be no more qualifying source entries than
                             ' collected slots, or aryIndexList is read past its end and throws.
@@ -84,11 +84,11 @@ Public Class CAbbr
         Dim elem As DataObjectV69.Device.Common.CEnumDefine.SendModeType
         elem = source.WhatIsMySendMode()
         Select Case elem
-            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.Hold, _
-                DataObjectV69.Device.Common.CEnumDefine.SendModeType.InetFax, _
-                DataObjectV69.Device.Common.CEnumDefine.SendModeType.SMTPFax, _
-                DataObjectV69.Device.Common.CEnumDefine.SendModeType.CIFSTX, _
-                DataObjectV69.Device.Common.CEnumDefine.SendModeType.WSD
+            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
         Return True

@@ -46,7 +46,7 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For iLoop As Integer = intStartIndex To .Count - 1
                     Select Case .Item(iLoop).EditFlag
-                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Normal, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve aryEditLocUnit(countUnit)
                             aryEditLocUnit(countUnit) = iLoop
                             countUnit = countUnit + 1
@@ -58,7 +58,7 @@ Public Class CTrack
                 If countUnit > 0 Then
                     For Each srcLocate As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                         Select Case srcLocate.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.SetValue
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The Nth source item flagged Add, Delete or SetValue overwrites
                                 ' the Nth collected slot. If there are more such source items than
                                 ' slots, the array lookup throws IndexOutOfRangeException.

@@ -36,7 +36,7 @@ Namespace V69toV511s.UserAuth
           ' receive a source user.
           For i = intStartIndex To .Count - 1
             Select Case .Item(i).EditFlag
-              Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Normal, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+              Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
               Case Else
                 Continue For
             End Select
@@ -48,7 +48,7 @@ Namespace V69toV511s.UserAuth
             For Each sourceItem As DataObjectV69.Device.UserAuth.CUserInfo In sourceList
               '2011.10.31 Add ソースのEditFlagでチェック 
               Select Case sourceItem.EditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Normal
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                   ' 対象外
                   Continue For
                 Case Else

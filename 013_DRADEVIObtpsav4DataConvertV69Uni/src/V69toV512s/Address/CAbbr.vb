@@ -57,8 +57,8 @@ Namespace V69toV512s.Address
                     ' items flagged create or update are taken.
                     For intIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DO512.Device.Common.CEnumDefine.EEditFlag.create, _
-                                 DO512.Device.Common.CEnumDefine.EEditFlag.update
+                            Case DO512.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DO512.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve paths(lnt)
                                 paths(lnt) = intIndex
                                 lnt = lnt + 1
@@ -75,9 +75,9 @@ Namespace V69toV512s.Address
                                 ' Delete-flagged items are written too, so a slot can receive a
                                 ' deleted entry. GetEditFlag in ConvertItem then sets that slot's
                                 ' flag.
-                                Case DO69.Device.Common.CEnumDefine.EEditFlag.create, _
-                                       DO69.Device.Common.CEnumDefine.EEditFlag.update, _
-                                       DO69.Device.Common.CEnumDefine.EEditFlag.delete
+                                Case DO69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                       DO69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                       DO69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(sourceItem) = True Then
                                         ' The slot item is not Nothing, since its EditFlag was
                                         ' read above. ConvertItem therefore fills it in place and
@@ -108,16 +108,16 @@ Namespace V69toV512s.Address
             ' later, returns True and keeps the entry.
             Select Case source.WhatIsMySendMode()
                 ' 送信１モードに設定がない場合
-                Case DO69.Device.Common.CEnumDefine.SendModeType.Nothing
+                Case DO69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ' An entry with no first send mode has nothing to convert.
                     Return False
                     ' 送信１モードがFAXの場合
-                Case DO69.Device.Common.CEnumDefine.SendModeType.Fax01
+                Case DO69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     ' Fax-type first send modes are excluded. The fax settings below are still
                     ' copied for the entries that remain.
                     Return False
                     ' 送信１モードがIFAXの場合
-                Case DO69.Device.Common.CEnumDefine.SendModeType.Ifax01
+                Case DO69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                     ' 送信１モードがSIPFAXの場合
                 Case DO69.Device.Common.CEnumDefine.SendModeType.Sipfax

@@ -13,20 +13,20 @@ Namespace V69toV512s.Common
             ' members differently. A value not listed here falls through, and the function then
             ' returns the enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Updated
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Updated
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Leaved
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Leaved
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Ready
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Ready
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Upgraded
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Upgraded
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

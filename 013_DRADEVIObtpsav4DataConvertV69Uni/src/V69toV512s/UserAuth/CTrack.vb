@@ -44,8 +44,8 @@ Namespace V69toV512s.UserAuth
 
                 For ii As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(ii).EditFlag
-                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The index array grows by one per matching slot, so its length always
                             ' equals intAddNum.
                             ReDim Preserve intIndexDest(intAddNum)
@@ -61,9 +61,9 @@ Namespace V69toV512s.UserAuth
                     ' IndexOutOfRangeException.
                     For Each sourceItem As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceItem, destList.Item(intIndexDest(intCopyIndex)))
                                 intCopyIndex = intCopyIndex + 1
                         End Select

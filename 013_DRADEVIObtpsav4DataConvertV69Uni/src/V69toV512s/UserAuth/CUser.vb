@@ -33,7 +33,7 @@ Namespace V69toV512s.UserAuth
                     ' example, flags update, none, delete at indexes 2 to 4 give slots {2, 4}.
                     For intLoopA = intStartIndex To (.Count - 1)
                         Select Case .Item(intLoopA).EditFlag
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.E_UPDATE, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.E_DELETE
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intReplaceRefValNo(intCount)
                                 intReplaceRefValNo(intCount) = intLoopA
                                 intCount += 1
@@ -46,7 +46,7 @@ Namespace V69toV512s.UserAuth
                         ' outnumber the slots collected.
                         For Each source As CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.E_ADD, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.E_UPDATE, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.E_DELETE
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(source, .Item(intReplaceRefValNo(intReplaceCounter)), oAppOption)
                                     intReplaceCounter += 1
                                 Case Else

@@ -50,7 +50,7 @@ Public Class CAbbr
                 Select Case destList(i).EditFlag
                     ' Only Update and NoEdit entries are reusable slots. Entries with any other
                     ' flag at or after intStartIndex are left untouched.
-                    Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                    Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                         ' The array grows by one element per hit, so positions stay in ascending
                         ' order.
                         ReDim Preserve strAbbrNoAry(intTmpCount)
@@ -65,9 +65,9 @@ Public Class CAbbr
                     Select Case p_Abbr.EditFlag
                         ' Source entries with any other flag neither fill a slot nor advance
                         ' intPos.
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NoEdit
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                             If IsEnableSendMode(p_Abbr) Then
 
                                 ' The slot is overwritten in place, including AbbrNo and EditFlag
@@ -98,9 +98,9 @@ Public Class CAbbr
     ''' <remarks></remarks>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV69.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.Regist, _
-                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.SMBPrint, _
-                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.BoxRegist
+            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

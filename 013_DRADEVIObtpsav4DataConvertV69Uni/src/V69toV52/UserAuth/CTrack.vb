@@ -37,8 +37,8 @@ Namespace V69toV52.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case V52.Common.CEnumDefine.EEditFlag.Add _
-                        , V52.Common.CEnumDefine.EEditFlag.Modify
+                        Case V52.Common.CEnumDefine.EEditFlag.Appended _
+                        , V52.Common.CEnumDefine.EEditFlag.Modified
                             ' Collects, in order, the indexes of destination entries flagged Add
                             ' or Modify. Only these entries get overwritten. Example: with start 2
                             ' and flags None, Add, Modify, None at 2..5, the slots are 3 and 4.
@@ -53,9 +53,9 @@ Namespace V69toV52.UserAuth
                     ' after another. Entries with any other flag are skipped and use up no slot.
                     For Each oTrackInfo As CTrackInfo In sourceList
                         Select Case oTrackInfo.EditFlag
-                            Case CEnumDefine.EEditFlag.Add _
-                            , CEnumDefine.EEditFlag.None _
-                            , CEnumDefine.EEditFlag.Modify
+                            Case CEnumDefine.EEditFlag.Appended _
+                            , CEnumDefine.EEditFlag.Registered _
+                            , CEnumDefine.EEditFlag.Modified
                                 ' ConvertItem writes into the existing destination object, so
                                 ' destList entries are updated in place rather than replaced.
                                 ConvertItem(oTrackInfo, destList(oIndexList(intCopyIndex)), oAppOption, IsMonochrome)

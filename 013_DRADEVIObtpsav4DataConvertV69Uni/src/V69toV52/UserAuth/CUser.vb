@@ -50,7 +50,7 @@ Namespace V69toV52.UserAuth
 					' the only slots that source data may overwrite.
 					For intCnt1 = intStartIndex To .Count - 1 Step 1
 						Select Case .Item(intCnt1).EditFlag
-							Case v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
 								ReDim Preserve arrNum(intCnt2)
 								arrNum(intCnt2) = intCnt1
 								intCnt2 = intCnt2 + 1
@@ -64,7 +64,7 @@ Namespace V69toV52.UserAuth
 						' overwrites item 7.
 						For Each userInfo As v4.DataObjectV69.Device.UserAuth.CUserInfo In sourceList
 							Select Case userInfo.EditFlag
-								Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Remove
+								Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' Writes into the existing destination object, so the
 									' converted values land in destList at that slot.
 									ConvertItem(userInfo, .Item(arrNum(intCount)), oAppOption)

@@ -55,8 +55,8 @@ Public Class CAbbr
             ' these slots can be overwritten.
             For listIndex = intStartIndex To (destList.Count - 1) Step 1
                 Select Case destList.Item(listIndex).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update _
-                       , DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified _
+                       , DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                         ' The array grows by one for each matching slot, so after the loop
                         ' DataIndex holds exactly destIndex positions.
@@ -73,9 +73,9 @@ Public Class CAbbr
                     ' Only source entries flagged Delete, None or Any are written; entries with
                     ' any other flag use no slot.
                     Select Case src.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete _
-                           , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None _
-                           , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Any
+                        Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                           , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered _
+                           , DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' 存在しているデータの読み飛ばし
                             If IsEnableSendMode(src) = False Then Continue For
@@ -105,9 +105,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV69.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode()
-            Case SendModeType.IFaxSend _
-               , SendModeType.PCSendFTP _
-               , SendModeType.PCSendSMB
+            Case SendModeType.NotRegistered _
+               , SendModeType.NotRegistered _
+               , SendModeType.NotRegistered
 
                 Return False
 

@@ -8,20 +8,20 @@ Namespace V69toV521.Common
             ' Only the seven listed members are mapped. Any other value falls out of the Select,
             ' and the function returns the enum's default zero value.
             Select Case objEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.RemoveAll
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.RemoveAll
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Unknown
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
 

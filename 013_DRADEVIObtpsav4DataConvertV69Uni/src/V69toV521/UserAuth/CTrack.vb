@@ -76,8 +76,8 @@ Namespace V69toV521.UserAuth
                         ' recorded in list order. For example, start 1 with rows 1 to 4 flagged
                         ' Add, Edit, Append, Add gives oDestArray = {1, 3, 4}.
                         Select Case .Item(intTmp).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AppendDevice, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.AddDevice
+                            Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 '' 配列を拡張
                                 ReDim Preserve oDestArray(oDestArrayIndex)
@@ -99,9 +99,9 @@ Namespace V69toV521.UserAuth
                             Select Case oSource.EditFlag
                                 ' Source rows with any other flag are skipped and use up no
                                 ' destination row.
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Append, _
-                                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The n-th qualifying source row fills the n-th recorded
                                     ' destination row in place. There must be at least as many

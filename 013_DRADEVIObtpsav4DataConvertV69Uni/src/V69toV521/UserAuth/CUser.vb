@@ -63,11 +63,11 @@ Namespace V69toV521.UserAuth
                     'Create Add Item Array
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlagV521.eAdd, _
-                                 EEditFlagV521.eNoChange
+                            Case EEditFlagV521.Appended, _
+                                 EEditFlagV521.Registered
                                 'No Thing to do here
-                            Case EEditFlagV521.eDelete, _
-                                 EEditFlagV521.eUpdate
+                            Case EEditFlagV521.Deleted, _
+                                 EEditFlagV521.Modified
                                 ' Only items flagged Delete or Update count as reusable slots,
                                 ' kept in list order. Add and NoChange items from intStartIndex on
                                 ' are never overwritten.
@@ -82,9 +82,9 @@ Namespace V69toV521.UserAuth
                     If j > 0 Then
                         For Each sourceItem As DataObjectV69.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case EEditFlagV69.eAdd, _
-                                     EEditFlagV69.eNoChange, _
-                                     EEditFlagV69.eUpdate
+                                Case EEditFlagV69.Appended, _
+                                     EEditFlagV69.Registered, _
+                                     EEditFlagV69.Modified
                                     ' Each non-deleted source item takes the next reusable slot in
                                     ' order. The list must hold at least as many slots as such
                                     ' source items, or intAddItem runs out of range. The return
@@ -94,7 +94,7 @@ Namespace V69toV521.UserAuth
                                 ' Deleted source items use no slot and are not counted. With
                                 ' source flags Add, Delete, Update, two slots are filled and 2 is
                                 ' returned.
-                                Case EEditFlagV69.eDelete
+                                Case EEditFlagV69.Deleted
                                     'No Data
                             End Select
                         Next

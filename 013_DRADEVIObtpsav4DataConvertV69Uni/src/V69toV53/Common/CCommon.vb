@@ -25,19 +25,19 @@ Namespace V69toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
                 Case 1
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DelUnlock
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case 0
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DelLock
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case 2
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DelPass
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case 3
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddUnlock
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case 4
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddLock
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case 5
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddPass
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case 6
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddOnlyPass
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Function
 

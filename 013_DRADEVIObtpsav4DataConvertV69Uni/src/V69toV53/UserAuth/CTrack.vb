@@ -43,7 +43,7 @@ Namespace V69toV53.UserAuth
                     ' uses their positions rather than the order of the source list.
                     With _destlist.Item(i)
                         Select Case .EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETEALL, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ONLYDELETE
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve sameIndexList(k)
                                 sameIndexList(k) = i
                                 k += 1
@@ -60,7 +60,7 @@ Namespace V69toV53.UserAuth
                 If k > 0 Then
                     For Each item As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ONLYUPDATE, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADDNEW
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Each kept source item uses up the next collected slot. j is both
                                 ' the slot cursor and the result.
                                 ConvertItem(item, _destlist.Item(sameIndexList(j)), oAppOption, IsMonochrome)

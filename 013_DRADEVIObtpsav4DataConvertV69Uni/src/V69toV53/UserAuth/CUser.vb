@@ -41,7 +41,7 @@ Namespace V69toV53.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Collects, in order, the destination positions flagged Add or
                                 ' Edit. For example, flags Add, None, Edit at positions 2, 3, 4
                                 ' give the map {2, 4}.
@@ -58,7 +58,7 @@ Namespace V69toV53.UserAuth
                                 ' Edit or Verification overwrites the destination entry at the nth
                                 ' map position, so the number of such source entries must not
                                 ' exceed intTargetCount.
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Verification
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(Item, .Item(intTargetIndexMap(intIndex)), oAppOption)
                                     intIndex = intIndex + 1
                             End Select

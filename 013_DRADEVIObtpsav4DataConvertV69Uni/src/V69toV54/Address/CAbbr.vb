@@ -54,8 +54,8 @@ Public Class CAbbr
                 ' Entries marked Delete or NoUse count as free slots to reuse. For example, with 5
                 ' entries, intStartIndex 1 and entries 2 and 4 marked Delete, indexList becomes
                 ' {2, 4}.
-                If destList(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.enumDelete OrElse _
-                    destList(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.enumNoUse Then
+                If destList(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted OrElse _
+                    destList(i).EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered Then
                     ' ReDim Preserve grows the array by one each time and keeps the earlier
                     ' positions.
                     ReDim Preserve indexList(index)
@@ -70,9 +70,9 @@ Public Class CAbbr
                 ' free slot in ascending position order.
                 For Each sourceItem As DataObjectV69.Device.Address.CAbbr In sourceList
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumNotDef, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumUpdate, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.enumMerge
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' 送信機能が無効の場合はスキップ
                             If Not IsEnableSendMode(sourceItem) Then
                                 ' A skipped entry does not use up a slot, so convertIndex does not
@@ -104,9 +104,9 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV69.Device.Address.CAbbr) As Boolean
 
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.enumIFax, _
-                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.enumInch, _
-                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.enumMm
+            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -34,7 +34,7 @@ Public Class CTrack
                     ' from intStartIndex onward. For example, with a start of 2 and those flags at
                     ' 2 and 4, IndexAry becomes {2, 4}.
                     Select Case .Item(i).EditFlag
-                        Case EEditFlag.eInsert, EEditFlag.eNew
+                        Case EEditFlag.Appended, EEditFlag.Appended
                             ReDim Preserve IndexAry(DestIndex)
                             IndexAry(DestIndex) = i
                             DestIndex = DestIndex + 1
@@ -47,7 +47,7 @@ Public Class CTrack
                     ' IndexAry(intnum) is out of range.
                     For Each item As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eDelete, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eUpdate, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.eNew
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The return value is discarded because ConvertItem writes into
                                 ' the existing destination object in place.
                                 CTrack.ConvertItem(item, .Item(IndexAry(intnum)), oAppOption, IsMonochrome)

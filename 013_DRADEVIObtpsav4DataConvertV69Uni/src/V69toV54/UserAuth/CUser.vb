@@ -57,7 +57,7 @@ Public Class CUser
                     ' Only entries flagged Add or Delete become slots for writing. Edit-flagged
                     ' and other entries are passed over and keep their contents.
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' 該当要素数を拡張
                             ReDim Preserve destIndex(intIndexCount)
                             destIndex(intIndexCount) = intIndex
@@ -72,7 +72,7 @@ Public Class CUser
                         ' order. Other entries use no slot. The number of such entries must not be
                         ' more than the number of slots collected.
                         Select Case userInfo.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is not needed because the slot's object is
                                 ' updated in place.
                                 ConvertItem(userInfo, .Item(destIndex(intCount)), oAppOption)

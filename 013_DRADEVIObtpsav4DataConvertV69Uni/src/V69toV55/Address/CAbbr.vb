@@ -38,7 +38,7 @@ Public Class CAbbr
         ' Add, None, Delete from index 0 give keys = {0, 2}.
         For i = intStartIndex To destList.Count - 1
             Select Case destList.Item(i).EditFlag
-                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ReDim Preserve keys(count)
                     keys(count) = i
                     count += 1
@@ -53,9 +53,9 @@ Public Class CAbbr
         ' collected. Otherwise keys(idx) throws IndexOutOfRangeException.
         For Each source As DataObjectV69.Device.Address.CAbbr In sourceList
             Select Case source.EditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                     DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' Sources filtered out here do not use up a slot, so the next accepted source
                     ' takes the same slot.
                     If IsEnableSendMode(source) Then
@@ -77,9 +77,9 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV69.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.BoxMode, _
-                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.SmimeSetting, _
-                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.UnknownMode
+            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -9,20 +9,20 @@ Namespace V69toV55.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Copy
-                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
-                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Search
-                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Search
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Move
-                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Move
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Up
-                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Up
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Down
-                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Down
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
 

@@ -50,8 +50,8 @@ Namespace V69toV55.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one slot for each flagged destination entry,
                                 ' so its length always equals intCountOfEditUser.
                                 ReDim Preserve intIndexList(intCountOfEditUser)
@@ -70,9 +70,9 @@ Namespace V69toV55.UserAuth
                         ' destList(5).
                         For Each userAddNow In sourceList
                             Select Case userAddNow.EditFlag
-                                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                     v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                     '追加データ処理
                                     ConvertItem(userAddNow, .Item(intIndexList(intEditUserCount1)), oAppOption)
 

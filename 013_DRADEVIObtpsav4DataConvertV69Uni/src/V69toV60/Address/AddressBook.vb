@@ -47,8 +47,8 @@ Public Class CAbbr
             For i = intStartIndex To destList.Count - 1
                 ' [ 操作種別 ]　と　[ 処理区分 ] により事前退避範囲を選択
                 Select Case destList(i).EditFlag
-                    Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ReDim Preserve arrBackup(intBackupCount)
                         arrBackup(intBackupCount) = i
@@ -65,9 +65,9 @@ Public Class CAbbr
                     ' recorded positions. Other flags are not moved.
                     Select Case value.EditFlag
 
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Unknown, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Clear, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             If IsEnableSendMode(value) Then
                                 ' 送信先のセンドモードの情報が 暗号種別FTP/SMB、(ダウンロード種別、暗号種別FTP/SMB)だった場合リストに追加しない
@@ -94,9 +94,9 @@ Public Class CAbbr
 
             ' These send modes are not supported by the older model, so such destinations are left
             ' out of both CreateCollection and MoveCollection.
-            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.DownloadTypeSmb, _
-                 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.EncryptTypeFtp, _
-                 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.EncryptTypeSmb
+            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 ' 送信先のセンドモードの情報が 暗号種別FTP/SMB、(ダウンロード種別、暗号種別FTP/SMB)だった場合リストに追加しない
                 Return False

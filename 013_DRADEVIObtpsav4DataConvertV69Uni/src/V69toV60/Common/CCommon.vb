@@ -11,20 +11,20 @@ Public Class CCommon
     ''' </summary>
     Public Overloads Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As OLD.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, OLD.Device.Common.CEnumDefine.EEditFlag)
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, OLD.Device.Common.CEnumDefine.EEditFlag)
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
-                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, OLD.Device.Common.CEnumDefine.EEditFlag)
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Reset
-                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Reset, OLD.Device.Common.CEnumDefine.EEditFlag)
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Change
-                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Change, OLD.Device.Common.CEnumDefine.EEditFlag)
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.TypeChange
-                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.TypeChange, OLD.Device.Common.CEnumDefine.EEditFlag)
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Move
-                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Move, OLD.Device.Common.CEnumDefine.EEditFlag)
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, OLD.Device.Common.CEnumDefine.EEditFlag)
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, OLD.Device.Common.CEnumDefine.EEditFlag)
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, OLD.Device.Common.CEnumDefine.EEditFlag)
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, OLD.Device.Common.CEnumDefine.EEditFlag)
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, OLD.Device.Common.CEnumDefine.EEditFlag)
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, OLD.Device.Common.CEnumDefine.EEditFlag)
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CType(DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, OLD.Device.Common.CEnumDefine.EEditFlag)
         End Select
     End Function
 

@@ -41,7 +41,7 @@ Namespace V69toV60.UserAuth
                         ' Only entries flagged Delete or Modify are collected as slots that can be
                         ' overwritten, in ascending index order.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intDestIndexArray(intDestCount)
                                 intDestIndexArray(intDestCount) = i
                                 intDestCount += 1
@@ -53,7 +53,7 @@ Namespace V69toV60.UserAuth
                             Select Case oItem.EditFlag
                                 ' Source items flagged Delete are skipped and take no slot. Every
                                 ' other item takes the next collected slot, in source order.
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UnChanged, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem fills the existing destination object in place,
                                     ' so its return value is not needed here.
                                     ConvertItem(oItem, .Item(intDestIndexArray(intSourceIndex)), oAppOption, IsMonochrome)

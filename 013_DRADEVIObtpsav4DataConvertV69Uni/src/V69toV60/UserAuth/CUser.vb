@@ -50,8 +50,8 @@ Namespace V69toV60.UserAuth
 						' Only CHANGE and DELETE entries from intStartIndex onward are reused as
 						' write targets, in their list order.
 						Select Case .Item(min).EditFlag
-							Case DatObj60.Common.CEnumDefine.EEditFlag.CHANGE, _
-								 DatObj60.Common.CEnumDefine.EEditFlag.DELETE
+							Case DatObj60.Common.CEnumDefine.EEditFlag.Modified, _
+								 DatObj60.Common.CEnumDefine.EEditFlag.Deleted
 								' 変更、削除の場合
 								ReDim Preserve lstEdit(intCount)
 								lstEdit(intCount) = min
@@ -69,9 +69,9 @@ Namespace V69toV60.UserAuth
 						For Each item As DatObj69.UserAuth.CUserInfo In sourceList
 
 							Select Case item.EditFlag
-								Case DatObj69.Common.CEnumDefine.EEditFlag.NON, _
-									 DatObj69.Common.CEnumDefine.EEditFlag.NEW, _
-									 DatObj69.Common.CEnumDefine.EEditFlag.CHANGE
+								Case DatObj69.Common.CEnumDefine.EEditFlag.Registered, _
+									 DatObj69.Common.CEnumDefine.EEditFlag.Appended, _
+									 DatObj69.Common.CEnumDefine.EEditFlag.Modified
 									' 新規、変更、NONの場合
 									ConvertItem(item, .Item(lstEdit(intMoveCount)), oAppOption)
 									' 更新数インクリメント

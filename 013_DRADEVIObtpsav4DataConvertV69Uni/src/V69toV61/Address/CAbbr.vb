@@ -59,8 +59,8 @@ Public Class CAbbr
 				'対象はDestにあって、SourceにないAddress(元となったAddressが削除された)。
 				'またはお気にいり一覧で、かつ送信モードでなくなったAddressがあった場合。
 				Select Case destList(intIndexOrig).EditFlag
-					Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete,
-						DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deletion
+					Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted,
+						DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
 						' intArr grows by one per free slot and holds destList indices in
 						' ascending order. Free slots 3 and 5 give {3, 5}.
 						ReDim Preserve intArr(intCount)
@@ -74,9 +74,9 @@ Public Class CAbbr
 				' send mode use no slot.
 				For Each source As DataObjectV69.Device.Address.CAbbr In sourceList
 					Select Case source.EditFlag
-						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add,
-								DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit,
-								DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OtherEdit
+						Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended,
+								DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified,
+								DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 							If IsEnableSendMode(source) Then
 								'【VISDMパラ対策】
 								'動的配列のインデックスに+1を加算し、
@@ -108,9 +108,9 @@ Public Class CAbbr
 		' Only these three send modes are rejected. Any other value counts as sendable and is
 		' kept.
 		Select Case source.WhatIsMySendMode
-			Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.CardApp,
-					DataObjectV69.Device.Common.CEnumDefine.SendModeType.HddArchive,
-					DataObjectV69.Device.Common.CEnumDefine.SendModeType.Print
+			Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+					DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+					DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
 				Return False
 
 			Case Else

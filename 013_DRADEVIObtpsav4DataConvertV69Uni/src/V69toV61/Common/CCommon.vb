@@ -26,20 +26,20 @@ Public Class CCommon
         ' Values are matched by member name, not by number, so the two enums may number their
         ' members differently.
         Select Case objEditFlag
-            Case SrcEditFlag.Add
-                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Add
-            Case SrcEditFlag.None
-                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.None
-            Case SrcEditFlag.Update
-                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Update
-            Case SrcEditFlag.Delete
-                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case SrcEditFlag.UpdateAdd
-                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.UpdateAdd
-            Case SrcEditFlag.UpdateDelete
-                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
-            Case SrcEditFlag.AddDelete
-                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.AddDelete
+            Case SrcEditFlag.Appended
+                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case SrcEditFlag.Registered
+                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case SrcEditFlag.Modified
+                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case SrcEditFlag.Deleted
+                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case SrcEditFlag.Modified
+                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case SrcEditFlag.Modified
+                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case SrcEditFlag.Appended
+                objReturn = ClassV61.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 
         Return objReturn

@@ -44,7 +44,7 @@ Namespace V69toV61.UserAuth
                         ' UPDATED and DELETED entries are both treated as free slots. Their
                         ' indexes are collected in list order.
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.UPDATED
+                            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intRemoveIndex(intRemoveMaxIndex)
                                 intRemoveIndex(intRemoveMaxIndex) = intIndex
                                 intRemoveMaxIndex += 1
@@ -60,9 +60,9 @@ Namespace V69toV61.UserAuth
                             Select Case sourceTracInfo.EditFlag
                                 ' Source entries flagged NONE, INSERTED or MOVED each take the
                                 ' next free slot in turn. Other flags are skipped and use no slot.
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                        DataObjectV69.Device.Common.CEnumDefine.EEditFlag.INSERTED, _
-                                        DataObjectV69.Device.Common.CEnumDefine.EEditFlag.MOVED
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Example: destList entries 2 to 5 are flagged NONE, UPDATED,
                                     ' DELETED, NONE and intStartIndex is 2. The free slots are 3
                                     ' and 4, so two eligible source entries overwrite entry 3 and

@@ -53,7 +53,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edited
+                        Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The index array grows by one for each Added or Edited destination
                             ' item. Hits at 3 and 5 give intEditIdx = {3, 5} and intEditCnt = 2.
                             ReDim Preserve intEditIdx(intEditCnt)
@@ -68,7 +68,7 @@ Public Class CUser
                 If intEditCnt > 0 Then
                     For Each sourceObject As DRADEVIO.bt.psa.v4.DataObjectV69.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceObject.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edited, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(sourceObject, .Item(intEditIdx(intExeCnt)), oAppOption)
                                 intExeCnt = intExeCnt + 1
                         End Select

@@ -63,8 +63,8 @@ Public Class CAbbr
         If intStartIndex < destList.Count - 1 Then
             For loopCnt As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(loopCnt).EditFlag
-                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.AddOnce, _
-                         DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' The array grows by one per matching slot, so newIndex holds slot
                         ' positions in ascending order. For example, flags at 5 and 8 give {5, 8}.
                         ReDim Preserve newIndex(addCount)
@@ -79,9 +79,9 @@ Public Class CAbbr
                     ' The source flag is compared as an Integer against the source model's own
                     ' enum values.
                     Select Case CType(abbr.EditFlag, Integer)
-                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddOnce, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, _
-                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                             If (IsEnableSendMode(abbr)) Then
                                 ' The slot object is updated in place. Its EditFlag becomes the
                                 ' mapped flag of the source entry, and members ConvertItem does
@@ -106,9 +106,9 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DataObjectV69.Device.Address.CAbbr) As Boolean
         Select Case (source.WhatIsMySendMode())
-            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.OpenWithPasswordBox, _
-                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.JobStorageBox, _
-                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.ConfidentialBox
+            Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                 DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 Return False
             Case Else

@@ -15,21 +15,20 @@ Namespace V69toV62.Common
             ' Maps each member to the one of the same name. Any other value falls through to End
             ' Function and returns the enum's default value (0).
             Select Case objEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Send
-                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Send
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.View
-                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.View
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Copy
-
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

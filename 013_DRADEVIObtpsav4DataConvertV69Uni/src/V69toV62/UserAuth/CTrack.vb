@@ -66,7 +66,7 @@ Namespace V69toV62.UserAuth
 				For intIdx = intStartIndex To destList.Count - 1
 
 					Select Case destList(intIdx).EditFlag
-						Case V62.Device.Common.CEnumDefine.EEditFlag.Edited _
+						Case V62.Device.Common.CEnumDefine.EEditFlag.Modified _
 						   , V62.Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve intIndex(intCount)
 							intIndex(intCount) = intIdx
@@ -80,9 +80,9 @@ Namespace V69toV62.UserAuth
 					' slot in order. Items with any other flag are skipped and take no slot.
 					For Each item As V69.Device.UserAuth.CTrackInfo In sourceList
 						Select Case item.EditFlag
-							Case V69.Device.Common.CEnumDefine.EEditFlag.Edited _
+							Case V69.Device.Common.CEnumDefine.EEditFlag.Modified _
 							   , V69.Device.Common.CEnumDefine.EEditFlag.Appended _
-							   , V69.Device.Common.CEnumDefine.EEditFlag.None
+							   , V69.Device.Common.CEnumDefine.EEditFlag.Registered
 
 								ConvertItem(item, destList(intIndex(intSetCount)), oAppOption, IsMonochrome)
 								intSetCount += 1

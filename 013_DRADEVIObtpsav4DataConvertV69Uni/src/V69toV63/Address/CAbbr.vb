@@ -39,7 +39,7 @@ Namespace V69toV63.Address
                 If intStartIndex <= destList.Count - 1 Then
                     For intCount As Integer = intStartIndex To destList.Count - 1
                         Select Case destList(intCount).EditFlag
-                            Case EEditFlag.Regist, EEditFlag.Overwrite
+                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array starts as Nothing and grows by one per hit, so it
                                 ' holds the matching slot indexes in ascending order.
                                 ReDim Preserve aryDestOrignalAbbrList(intTotalAbbrCount)
@@ -57,7 +57,7 @@ Namespace V69toV63.Address
                                 Select Case .EditFlag
                                     ' Delete entries also take a slot, so the slot gets the
                                     ' converted delete flag instead of being skipped.
-                                    Case EEditFlag.Regist, EEditFlag.Delete, EEditFlag.Overwrite
+                                    Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                         ' Each qualifying source item takes the next slot index in
                                         ' order; the slot array holds only as many indexes as
                                         ' slots were found.
@@ -83,7 +83,7 @@ Namespace V69toV63.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV69.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.News, DataObjectV69.Device.Common.CEnumDefine.SendModeType.Chat, DataObjectV69.Device.Common.CEnumDefine.SendModeType.Sharepoint
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -8,20 +8,20 @@ Namespace V69toV63.Common
             ' Each edit flag maps to the V63 member of matching meaning and number (0–6). A value
             ' outside these cases matches nothing and returns the enum's zero value.
             Select Case objEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Change '1
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Changed '1
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None '0
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None '0
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete '2
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted '2
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.[New] '3
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.[New] '3
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Reset '4
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Reset '4
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.WithPassword1 '5
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.WithPassword1 '5
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.WithPassword2 '6
-                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.WithPassword2 '6
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

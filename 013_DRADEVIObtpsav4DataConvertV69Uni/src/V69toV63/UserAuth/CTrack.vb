@@ -31,7 +31,7 @@ Namespace V69toV63.UserAuth
                 ' in list order.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve arrMatchIndex(intMatchCount)
                             arrMatchIndex(intMatchCount) = i
                             intMatchCount += 1
@@ -44,7 +44,7 @@ Namespace V69toV63.UserAuth
                         Select Case item.EditFlag
                             ' Source items flagged Delete are skipped. Each remaining item takes
                             ' the next collected slot.
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is ignored because the existing destination
                                 ' object is filled in directly.
                                 CTrack.ConvertItem(item, destList(arrMatchIndex(intIndex)), oAppOption, IsMonochrome)

@@ -55,8 +55,8 @@ Public Class CUser
                 ' make a list of Add and Delete item on collection of destination
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' Grows the array by one per match and keeps earlier entries, so
                             ' indexList holds destination positions in list order.
@@ -74,9 +74,9 @@ Public Class CUser
                     For Each oItem As DataObjectV69.Device.UserAuth.CUserInfo In sourceList
 
                         Select Case oItem.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The n-th source item flagged Add, Update or Delete is written
                                 ' into the n-th Add or Delete slot of destList. If the source has

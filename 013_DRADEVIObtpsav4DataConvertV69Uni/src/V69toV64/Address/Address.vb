@@ -55,13 +55,13 @@ Namespace V69toV64.Address
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
 
-                        Case V64Common.CEnumDefine.EEditFlag.Add
+                        Case V64Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one per reusable slot, so lstEnable holds the
                             ' slot indices in ascending order.
                             ReDim Preserve lstEnable(intTotalCount)
                             lstEnable(intTotalCount) = intIndex
                             intTotalCount = intTotalCount + 1
-                        Case V64Common.CEnumDefine.EEditFlag.None
+                        Case V64Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve lstEnable(intTotalCount)
                             lstEnable(intTotalCount) = intIndex
                             intTotalCount = intTotalCount + 1
@@ -76,7 +76,7 @@ Namespace V69toV64.Address
 
                             ' Source entries with any other edit flag are not carried over and use
                             ' no slot.
-                            Case V69Common.CEnumDefine.EEditFlag.Add, V69Common.CEnumDefine.EEditFlag.Edit, V69Common.CEnumDefine.EEditFlag.None
+                            Case V69Common.CEnumDefine.EEditFlag.Appended, V69Common.CEnumDefine.EEditFlag.Modified, V69Common.CEnumDefine.EEditFlag.Registered
                                 ' Entries go into the reusable slots in order. For example, if
                                 ' only indices 3 and 5 are reusable, the first accepted source
                                 ' goes to destList(3), the second to destList(5), and 2 is
@@ -104,13 +104,13 @@ Namespace V69toV64.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As V69.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case V69Common.CEnumDefine.SendModeType.Email_Ifax
+                Case V69Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
-                Case V69Common.CEnumDefine.SendModeType.InternetFax
+                Case V69Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
-                Case V69Common.CEnumDefine.SendModeType.InternetFax_Email
+                Case V69Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
 
                 Case Else

@@ -16,20 +16,20 @@ Public Class CCommon
         ' Each V69 edit flag maps to the V64 flag of the same name. A value not listed matches no
         ' Case, so the function returns the default value of the V64 enum.
         Select Case objEditFlag
-            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
-            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
-                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
-            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
-                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
-            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddAndUpdate
-                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.AddAndUpdate
-            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.UpdateAndDelete
-                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UpdateAndDelete
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

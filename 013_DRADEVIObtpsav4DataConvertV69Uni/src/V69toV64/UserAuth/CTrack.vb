@@ -52,8 +52,8 @@ Namespace V69toV64.UserAuth
                         ' Added, None, Updated, Added at positions 2 to 5, arrInfo becomes {2, 4,
                         ' 5}.
                         Select Case .Item(index).EditFlag
-                            Case V64.Device.Common.CEnumDefine.EEditFlag.Added_2, _
-                                 V64.Device.Common.CEnumDefine.EEditFlag.Updated_4
+                            Case V64.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V64.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The array grows by one element per match, so it always holds
                                 ' exactly count positions, in destList order.
@@ -68,9 +68,9 @@ Namespace V69toV64.UserAuth
                         ' コレクションを変換する
                         For Each item As V69.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case V69.Device.Common.CEnumDefine.EEditFlag.None_0, _
-                                     V69.Device.Common.CEnumDefine.EEditFlag.Deleted_1, _
-                                     V69.Device.Common.CEnumDefine.EEditFlag.Deleted_1 Or V69.Device.Common.CEnumDefine.EEditFlag.Added_2
+                                Case V69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V69.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     V69.Device.Common.CEnumDefine.EEditFlag.Deleted Or V69.Device.Common.CEnumDefine.EEditFlag.Appended
 
 
                                     ' Source entries flagged None, Deleted or Deleted|Added fill

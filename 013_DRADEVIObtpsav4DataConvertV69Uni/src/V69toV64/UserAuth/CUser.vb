@@ -43,7 +43,7 @@ Namespace V69toV64.UserAuth
                         '編集フラグで条件分け
                         Select Case (.Item(i)).EditFlag
                             Case V64Common.CEnumDefine.EEditFlag.Deleted _
-                               , V64Common.CEnumDefine.EEditFlag.Nothing
+                               , V64Common.CEnumDefine.EEditFlag.Registered
                                 ' Free slots are those marked Deleted or Nothing. Their indices
                                 ' are kept in list order, so sources fill the lowest free slots
                                 ' first.
@@ -58,9 +58,9 @@ Namespace V69toV64.UserAuth
                         '編集フラグが「入力済」「追加」の場合
                         For Each userInfo As V69UserAuth.CUserInfo In sourceList
                             Select Case userInfo.EditFlag
-                                Case V69Common.CEnumDefine.EEditFlag.Added _
-                                   , V69Common.CEnumDefine.EEditFlag.Update _
-                                   , V69Common.CEnumDefine.EEditFlag.DirectEdited
+                                Case V69Common.CEnumDefine.EEditFlag.Appended _
+                                   , V69Common.CEnumDefine.EEditFlag.Modified _
+                                   , V69Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot object is overwritten in place, so its previous
                                     ' contents are replaced field by field.
                                     ConvertItem(userInfo, .Item(targetArray(zCounter)), oAppOption)

@@ -66,7 +66,7 @@ Namespace V69toV65.Address
                     ' Destination flags use the V65 enum. Only Updated and Deleted entries become
                     ' slots; Added ones are left alone.
                     Select Case destList(intIDX).EditFlag
-                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Updated, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve arrDstIndex(intCount)
                             arrDstIndex(intCount) = intIDX
                             intCount = intCount + 1
@@ -82,7 +82,7 @@ Namespace V69toV65.Address
                         Select Case item.EditFlag
                             ' Source flags use the V69 enum, and Added also counts here, so a new
                             ' source entry can take over an Updated or Deleted destination slot.
-                            Case EEditFlag.Updated, EEditFlag.Deleted, EEditFlag.Added
+                            Case EEditFlag.Modified, EEditFlag.Deleted, EEditFlag.Appended
                                 ' Entries in skipped send modes consume no slot, which matches the
                                 ' filtering in CreateCollection.
                                 If IsEnableSendMode(item) Then
@@ -115,11 +115,11 @@ Namespace V69toV65.Address
             ' Only these three modes are rejected. Any other value, including ones not listed
             ' here, counts as sendable.
             Select Case source.WhatIsMySendMode()
-                Case SendModeType.PrintMode
+                Case SendModeType.NotRegistered
                     Return False
-                Case SendModeType.UsbMode
+                Case SendModeType.NotRegistered
                     Return False
-                Case SendModeType.NAModeType
+                Case SendModeType.NotRegistered
                     Return False
             End Select
             Return True

@@ -6,20 +6,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DataObjectV65.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ADD
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADD
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DELETE
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DELETE_COMPLETE
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DELETE_COMPLETE
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.DUMMY
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DUMMY
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.MERGE_DESTINATION
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.MERGE_DESTINATION
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.MERGE_SOURCE
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.MERGE_SOURCE
-            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE
-                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NONE
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

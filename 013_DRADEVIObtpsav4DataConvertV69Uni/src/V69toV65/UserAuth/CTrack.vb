@@ -56,8 +56,8 @@ Namespace V69toV65.UserAuth
                         Select Case .Item(intCount1).EditFlag
                             ' Only slots flagged Delete or Clear are reused. Their indexes are
                             ' collected in ascending order, growing intIndex one entry at a time.
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete _
-                            , DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Clear
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                            , DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '項目生成
                                 ReDim Preserve intIndex(intItemCount)
                                 intIndex(intItemCount) = intCount1
@@ -73,9 +73,9 @@ Namespace V69toV65.UserAuth
                         ' and 2 is returned.
                         For Each element As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList	'Get each TrackInfo from source collection
                             Select Case element.EditFlag
-                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None _
-                                , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Create _
-                                , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     'Set ConvertItem values to Destination class
                                     CTrack.ConvertItem(element, .Item(intIndex(intItemSum)), oAppOption, IsMonochrome)

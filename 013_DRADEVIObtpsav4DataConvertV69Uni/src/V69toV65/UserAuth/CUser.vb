@@ -66,8 +66,8 @@ Namespace V69toV65.UserAuth
                         ' Slot indices are kept in ascending list order, which fixes the dest
                         ' entry each source item lands in.
                         Select Case .Item(i).EditFlag
-                            Case V65.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                 V65.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case V65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V65.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' add element
                                 ReDim Preserve arrDestIndex(iCount)
@@ -91,9 +91,9 @@ Namespace V69toV65.UserAuth
 
                             ' Source items with any other flag are skipped and use up no slot.
                             Select Case item.EditFlag
-                                Case V69.Device.Common.CEnumDefine.EEditFlag.NORMAL, _
-                                     V69.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                                     V69.Device.Common.CEnumDefine.EEditFlag.MOVE
+                                Case V69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     V69.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Each qualifying source item overwrites the next collected
                                     ' slot in order, so there must be at least as many ADD or
                                     ' DELETE slots as qualifying source items. The slot object is

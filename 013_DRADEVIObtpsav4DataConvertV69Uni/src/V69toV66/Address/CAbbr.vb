@@ -53,7 +53,7 @@ Public Class CAbbr
 			For index As Integer = intStartIndex To destList.Count - 1
 
 				Select Case destList.Item(index).EditFlag
-					Case DV66C.CEnumDefine.EEditFlag.Delete, DV66C.CEnumDefine.EEditFlag.Invalid
+					Case DV66C.CEnumDefine.EEditFlag.Deleted, DV66C.CEnumDefine.EEditFlag.Registered
 						'更新作成
 						ReDim Preserve updateIndexList(updateIndex)
 						' Slots flagged Delete or Invalid are reused in ascending index order. For
@@ -68,7 +68,7 @@ Public Class CAbbr
 			If updateIndex > 0 Then
 				For Each source As DV69.CAbbr In sourceList
 					Select Case source.EditFlag
-						Case DV69C.CEnumDefine.EEditFlag.None, DV69C.CEnumDefine.EEditFlag.Create, DV69C.CEnumDefine.EEditFlag.Update
+						Case DV69C.CEnumDefine.EEditFlag.Registered, DV69C.CEnumDefine.EEditFlag.Appended, DV69C.CEnumDefine.EEditFlag.Modified
 							' The same send mode filter as CreateCollection applies, so a skipped
 							' source does not use up a slot.
 							If IsEnableSendMode(source) Then
@@ -95,7 +95,7 @@ Public Class CAbbr
 		' Entries with these three send modes are left out of the V66 data. Every other send mode
 		' is converted.
 		Select Case source.WhatIsMySendMode()
-			Case DV69C.CEnumDefine.SendModeType.CONTENTSREFERENCE, DV69C.CEnumDefine.SendModeType.HTTP, DV69C.CEnumDefine.SendModeType.STANDARD
+			Case DV69C.CEnumDefine.SendModeType.NotRegistered, DV69C.CEnumDefine.SendModeType.NotRegistered, DV69C.CEnumDefine.SendModeType.NotRegistered
 				Return False
 
 			Case Else

@@ -9,20 +9,20 @@ Namespace V69toV66.Common
       Dim editFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
 
       Select Case objEditFlag
-        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
-          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
-          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
-          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Noexec
-          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Noexec
-        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
-          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddAndDelete
-        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.EditAndDelete
-          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditAndDelete
-        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.AddAndEditAndDelete
-          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddAndEditAndDelete
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+          editFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
       End Select
 
       Return editFlag

@@ -58,7 +58,7 @@ Namespace V69toV66.UserAuth
                         ' start 2 and flags Add, Modify, None, Delete at indices 2 to 5, the free
                         ' slots are 2 and 4.
                         Select Case .Item(intIndex).EditFlag
-                            Case V66Common.CEnumDefine.EEditFlag.Add, V66Common.CEnumDefine.EEditFlag.None
+                            Case V66Common.CEnumDefine.EEditFlag.Appended, V66Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one element per free slot found, so its
                                 ' length always equals intIndexListFind.
                                 ReDim Preserve blnFind(intIndexListFind)
@@ -73,7 +73,7 @@ Namespace V69toV66.UserAuth
                         ' runs past the end of the array.
                         For Each item As V69Auth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case V69Common.CEnumDefine.EEditFlag.Modify, V69Common.CEnumDefine.EEditFlag.None, V69Common.CEnumDefine.EEditFlag.Delete
+                                Case V69Common.CEnumDefine.EEditFlag.Modified, V69Common.CEnumDefine.EEditFlag.Registered, V69Common.CEnumDefine.EEditFlag.Deleted
                                     ' The return value is dropped because ConvertItem writes into
                                     ' the existing list object.
                                     ConvertItem(item, .Item(blnFind(intFindCount)), oAppOption, IsMonochrome)

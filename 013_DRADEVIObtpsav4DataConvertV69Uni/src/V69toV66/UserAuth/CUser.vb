@@ -52,8 +52,8 @@ Namespace V69toV66.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case V66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                            V66.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case V66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            V66.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one for each matching item, so after the loop it
                             ' holds exactly intAddCount indexes in ascending order.
                             ReDim Preserve intListSubscript(intAddCount)
@@ -65,9 +65,9 @@ Namespace V69toV66.UserAuth
                 If intAddCount > 0 Then
                     For Each OldItem As V69.Device.UserAuth.CUserInfo In sourceList
                         Select Case OldItem.EditFlag
-                            Case V69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                V69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                V69.Device.Common.CEnumDefine.EEditFlag.Move
+                            Case V69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                V69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                V69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Items are paired by order. The nth Add, Update or Move item in
                                 ' sourceList is written in place into the nth Add or Update slot
                                 ' recorded above. Items with any other flag are skipped on both

@@ -44,8 +44,8 @@ Namespace V69toV66s.Address
         For i = intStartIndex To destList.Count - 1
           ' Only slots flagged Delete or NoEdit count as free. Slots with any other flag are never
           ' overwritten.
-          If destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Delete OrElse _
-             destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.NoEdit Then
+          If destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted OrElse _
+             destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered Then
             ' The array grows by one per free slot and keeps indices in ascending order, so slots
             ' are filled front to back.
             ReDim Preserve deleteArray(intDeleteCount)
@@ -57,7 +57,7 @@ Namespace V69toV66s.Address
           For Each source As DRADEVIO.bt.psa.v4.DataObjectV69.Device.Address.CAbbr In sourceList
             Select Case source.EditFlag
               ' Source entries with any other edit flag are skipped and use no slot.
-              Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Overwrite
+              Case DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                 If IsEnableSendMode(source) Then
                   ' There must be at least as many free slots as qualifying source entries. One
                   ' more entry indexes past deleteArray and throws IndexOutOfRangeException. The

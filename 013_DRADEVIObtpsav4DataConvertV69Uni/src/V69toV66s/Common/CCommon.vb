@@ -11,20 +11,20 @@ Namespace V69toV66s.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV69.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66s.Device.Common.CEnumDefine.EEditFlag
             Dim objReturn As DataObjectV66s.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Added
-                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
+                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                     objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
                     objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ModifiedAndAdded
-                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.ModifiedAndAdded
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
-                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ModifiedAndSecurity
-                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.ModifiedAndSecurity
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ModifiedAndAddedAndSecurity
-                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.ModifiedAndAddedAndSecurity
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
+                    objReturn = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
             Return objReturn
         End Function

@@ -39,7 +39,7 @@ Public Class CTrack
                 ' overwrites.
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case EEditFlag.Modify, EEditFlag.Delete
+                        Case EEditFlag.Modified, EEditFlag.Deleted
                             ReDim Preserve pdfList(count)
                             pdfList(count) = i
                             count = count + 1
@@ -61,10 +61,10 @@ Public Class CTrack
                             ' recorded slot. Add entries are skipped and use no slot. For example,
                             ' source [Modify, Add, None] with slots [3, 5] writes source 0 into
                             ' dest 3 and source 2 into dest 5, and the function returns 2.
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(item, .Item(pdfList(index)), oAppOption, IsMonochrome)
                                 index = index + 1
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended
                         End Select
                     Next
                 End If

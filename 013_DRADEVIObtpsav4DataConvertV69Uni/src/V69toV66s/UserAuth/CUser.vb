@@ -80,7 +80,7 @@ Namespace V69toV66s.UserAuth
                     Select Case destList(index).EditFlag
                         ' Only items flagged Add or Update are reused as targets. All other
                         ' destination items are left untouched.
-                        Case DestCommon.CEnumDefine.EEditFlag.enmAdd, DestCommon.CEnumDefine.EEditFlag.enmUpdate
+                        Case DestCommon.CEnumDefine.EEditFlag.Appended, DestCommon.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve idxArr(cnt)
                             idxArr(cnt) = index
                             cnt += 1
@@ -94,7 +94,7 @@ Namespace V69toV66s.UserAuth
                 If cnt > 0 Then
                     For Each userInfo As SrcUser.CUserInfo In sourceList
                         Select Case userInfo.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.enmNone, SrcCommon.CEnumDefine.EEditFlag.enmAdd, SrcCommon.CEnumDefine.EEditFlag.enmUpdate
+                            Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                                 ' The result is not stored, because ConvertItem fills the existing
                                 ' destList item in place.
                                 ConvertItem(userInfo, destList(idxArr(idx)), oAppOption)

@@ -64,7 +64,7 @@ Namespace V69toV67.Address
                     ' 2.0は先頭にデータがあればありえない。
                     ' 追加 or 編集の場合
                     Select Case destList(i).EditFlag
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' saveIndex starts as Nothing. Each ReDim Preserve grows it by one
                             ' element and keeps the indices already stored.
                             ReDim Preserve saveIndex(newIndex)
@@ -83,7 +83,7 @@ Namespace V69toV67.Address
                         Select Case source.EditFlag
                             ' Entries with any other flag are skipped and use no slot. Delete
                             ' entries do take a slot.
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(source) = True Then
                                     ' dest is not Nothing here, so ConvertItem overwrites that
                                     ' existing entry in place, including its EditFlag.
@@ -111,7 +111,7 @@ Namespace V69toV67.Address
             ' Entries whose send mode is not set, a user box or a folder are dropped by both
             ' CreateCollection and MoveCollection. Every other mode passes.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.E_NOT_SETTING, DataObjectV69.Device.Common.CEnumDefine.SendModeType.E_USERBOX, DataObjectV69.Device.Common.CEnumDefine.SendModeType.E_FOLDER ' 4:E_NOT_SETTING, 11:E_USERBOX, 12:E_FOLDER
+                Case DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV69.Device.Common.CEnumDefine.SendModeType.NotRegistered ' 4:E_NOT_SETTING, 11:E_USERBOX, 12:E_FOLDER
                     Return False
             End Select
             Return True

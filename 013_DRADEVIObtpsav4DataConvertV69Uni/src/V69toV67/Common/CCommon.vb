@@ -13,20 +13,20 @@ Namespace V69toV67.Common
                                        As DataObjectV67.Device.Common.CEnumDefine.EEditFlag
             Dim rtn As DataObjectV67.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.A
-                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.A
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.NONE
-                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Own
-                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Own
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ReadOnly
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.User
-                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.User
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Department
-                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Department
-                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.IC_Card
-                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.IC_Card
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered
+                    rtn = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
 
             End Select
             Return rtn

@@ -59,8 +59,8 @@ Namespace V69toV67.UserAuth
                 ' flagged Add or Delete; these are the slots that receive source data.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intList(intListCnt)
                             intList(intListCnt) = i
                             intListCnt = intListCnt + 1
@@ -73,9 +73,9 @@ Namespace V69toV67.UserAuth
                     ' not exceed the number of slots, because intList(j) is read for each one.
                     For Each itemSource As DataObjectV69.Device.UserAuth.CTrackInfo In sourceList
                         Select Case itemSource.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(itemSource, destList(intList(j)), oAppOption, IsMonochrome)
                                 j = j + 1
                         End Select

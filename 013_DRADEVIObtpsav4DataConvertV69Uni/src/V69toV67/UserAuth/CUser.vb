@@ -39,8 +39,8 @@ Public Class CUser
                     ' Collects, in list order, the indices of dest items flagged Add or Edit.
                     ' These are the slots that source items are written into.
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                             '編集対象が見つかった
                             ReDim Preserve targetIndexArray(targetIndexArrayIndex)
                             targetIndexArray(targetIndexArrayIndex) = intIndex
@@ -55,9 +55,9 @@ Public Class CUser
                         ' dest slots one after another, in order. Any other source item is skipped
                         ' and uses no slot.
                         Select Case oSourceItem.EditFlag
-                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV69.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ConvertItem(oSourceItem, .Item(targetIndexArray(sourceIndex)), oAppOption)
                                 sourceIndex = sourceIndex + 1
