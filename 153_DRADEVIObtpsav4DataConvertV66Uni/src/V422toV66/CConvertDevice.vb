@@ -100,20 +100,20 @@ Namespace V422toV66.Common
       ' Each member maps to the member of the same name. A member added to either enum needs a
       ' case here.
       Select Case objEditFlag
-        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
-          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
-        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
-          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Get
-          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Get
-        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Search
-          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Search
-        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Clear
-          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Clear
+        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case V4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+          objOutputEditFlag = V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
       End Select
 
       Return objOutputEditFlag

@@ -17,20 +17,20 @@ Namespace V66toV60
                 ' Each known flag maps to the V60 member of the same name. Any other value returns
                 ' the V60 enum's zero value, not an error.
                 Select Case objEditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Max
-                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Max
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Read
-                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Read
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Write
-                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Write
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                        Return DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     Case Else
                         Dim objret As New DataObjectV60.Device.Common.CEnumDefine.EEditFlag()
                         Return objret

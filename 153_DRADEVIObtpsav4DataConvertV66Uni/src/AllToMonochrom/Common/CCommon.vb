@@ -9,13 +9,20 @@ Namespace AllToMonochrom.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.CREATE : Return CEnumDefine.EEditFlag.CREATE
-                Case CEnumDefine.EEditFlag.MODIFY : Return CEnumDefine.EEditFlag.MODIFY
-                Case CEnumDefine.EEditFlag.DELETE : Return CEnumDefine.EEditFlag.DELETE
-                Case CEnumDefine.EEditFlag.ADD_MODIFY : Return CEnumDefine.EEditFlag.ADD_MODIFY
-                Case CEnumDefine.EEditFlag.UPDATE : Return CEnumDefine.EEditFlag.UPDATE
-                Case CEnumDefine.EEditFlag.RETRY_ADD_MODIFY : Return CEnumDefine.EEditFlag.RETRY_ADD_MODIFY
-                Case CEnumDefine.EEditFlag.RETRY_UPDATE : Return CEnumDefine.EEditFlag.RETRY_UPDATE
+                Case CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
         ''' ****************************************************************************************************

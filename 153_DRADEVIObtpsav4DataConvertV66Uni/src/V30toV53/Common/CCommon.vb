@@ -6,20 +6,20 @@ Namespace V30toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eAdded
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAdded
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eDeleted
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eDeleted
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eEdited
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eEdited
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eExists
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eExists
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eAddOrEdit
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAddOrEdit
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eUnknown
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eUnknown
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.eReset
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eReset
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

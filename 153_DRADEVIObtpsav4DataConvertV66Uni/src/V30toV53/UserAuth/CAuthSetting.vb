@@ -419,8 +419,8 @@ Namespace V30toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAddOrEdit
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAdded
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 #End Region

@@ -62,8 +62,8 @@ Namespace V30toV66.Address
                     ' EditNew become targets, kept in ascending index order.
                     Select Case destList(index).EditFlag
 
-                        Case V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditChange, _
-                             V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditNew
+                        Case V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             V4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             '変換対象フラグ
                             ReDim Preserve intChangeList(intChangeMemory)
                             ' intChangeMemory is both the next free slot and the count of targets
@@ -85,9 +85,9 @@ Namespace V30toV66.Address
                         Select Case item.EditFlag
                             ' Source items with any other edit flag are skipped and use up no
                             ' target.
-                            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AllReplace, _
-                                 V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 V3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) = True Then
                                     ' dest is not Nothing here, so ConvertItem fills the existing
                                     ' entry instead of creating one.
@@ -114,9 +114,9 @@ Namespace V30toV66.Address
             ' FTP, Box and IP-address fax entries are excluded. Every other send mode counts as
             ' enabled, including values not listed here.
             Select Case source.WhatIsMySendMode
-                Case V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.FtpMode, _
-                     V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.BoxMode, _
-                     V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.IPAddressFaxMode
+                Case V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

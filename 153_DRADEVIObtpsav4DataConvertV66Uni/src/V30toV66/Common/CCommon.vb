@@ -15,20 +15,20 @@ Namespace V30toV66.Common
             Dim enmEditFlag As DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             '編集フラグの変換を行います
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Insert
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.InsertUserID
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.InsertUserID
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.InsertTrackID
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.InsertTrackID
-                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.InsertUserName
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.InsertUserName
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
             Return enmEditFlag

@@ -360,8 +360,8 @@ Namespace V30toV66.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.InsertUserID
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Insert
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

@@ -41,7 +41,7 @@ Public Class CTrack
                 'UI移行対象をindex配列に格納する
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Records destination positions of ADD and UPDATE entries; for example
                             ' ADD, another flag, UPDATE from intStartIndex 0 give arrIndex = {0,
                             ' 2}.
@@ -56,7 +56,7 @@ Public Class CTrack
                             ' STATUS_CHANGE source entries also count, so the n-th source entry
                             ' flagged ADD, UPDATE or STATUS_CHANGE overwrites the n-th destination
                             ' entry flagged ADD or UPDATE.
-                            Case v3_Device.Common.CEnumDefine.EEditFlag.ADD, v3_Device.Common.CEnumDefine.EEditFlag.UPDATE, v3_Device.Common.CEnumDefine.EEditFlag.STATUS_CHANGE
+                            Case v3_Device.Common.CEnumDefine.EEditFlag.Appended, v3_Device.Common.CEnumDefine.EEditFlag.Modified, v3_Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(v3, .Item(arrIndex(sourceIndex)))
                                 sourceIndex += 1
                         End Select

@@ -59,13 +59,13 @@ Namespace V30toV66.UserAuth
                 ' written into.
                 For intLoop = intStartIndex To destList.Count - 1
                     Select Case destList(intLoop).EditFlag
-                        Case CEnumDefine.EEditFlag.Added
+                        Case CEnumDefine.EEditFlag.Appended
                             ' ReDim Preserve grows the array by one slot per match and keeps the
                             ' indices already stored. The Changed case below does the same thing.
                             ReDim Preserve arrayAddChange(intArrayCount)
                             arrayAddChange(intArrayCount) = intLoop
                             intArrayCount = intArrayCount + 1
-                        Case CEnumDefine.EEditFlag.Changed
+                        Case CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrayAddChange(intArrayCount)
                             arrayAddChange(intArrayCount) = intLoop
                             intArrayCount = intArrayCount + 1
@@ -82,14 +82,14 @@ Namespace V30toV66.UserAuth
                     ' written into those two, in that order.
                     For Each sourceItem As bt.psa.v3.DataObjectV30.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Added
+                            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(sourceItem, destList(arrayAddChange(intArrayIndex)), oAppOption)
                                 intArrayIndex += 1
                             ' Undefined source items use no target slot, so later items still line
                             ' up with the collected targets.
-                            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Undefined
+                            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                                 Continue For
-                            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Changed
+                            Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(sourceItem, destList(arrayAddChange(intArrayIndex)), oAppOption)
                                 intArrayIndex += 1
                             Case bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted

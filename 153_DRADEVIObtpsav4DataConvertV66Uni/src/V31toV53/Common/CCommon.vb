@@ -16,33 +16,33 @@ Public Class CCommon
 
         '選択項目の設定値が EDIT_FLAG_NULL(Disable) なら、選択値はDisable固定
         Select Case objEditFlag
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_UNITY_ADMIN '管理者(VC,V30,V31)
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified '管理者(VC,V30,V31)
                 'Admin権限
-                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_UNITY_ADMIN
+                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_BSD_ADMIN '管理者(V23)
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified '管理者(V23)
                 'BSD Admin権限
-                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_BSD_ADMIN
+                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_NULL
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                 '禁止
-                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_NULL
+                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_SALES_REP '管理者(VC,V30,V31)
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified '管理者(VC,V30,V31)
                 'Sales Rep.
-                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_SALES_REP
+                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_AUTHORIZED_SERVICE_REP '管理者(VC,V30,V31)
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified '管理者(VC,V30,V31)
                 'Authorized Service Rep.
-                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_AUTHORIZED_SERVICE_REP
+                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_CUSTOM_SERVICE_REP '管理者(VC,V30,V31)
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified '管理者(VC,V30,V31)
                 'Custom Service Rep.
-                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_CUSTOM_SERVICE_REP
+                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_GENERAL_USER '一般ユーザー
+            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified '一般ユーザー
                 '一般（機能制限）：プライバシー(C1 ADMIN)
-                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_FLAG_GENERAL_USER
+                objNewEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
         End Select
 

@@ -40,7 +40,7 @@ Public Class CAbbr
             ' overwritten.
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.efModifyWriteType, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.efModifyNoWriteType
+                    Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve EditFlagIndexList(intListIndex)
                         EditFlagIndexList(intListIndex) = i
                         intListIndex += 1
@@ -57,7 +57,7 @@ Public Class CAbbr
                         ' Source flags here use the older enum, while the destination flags above
                         ' use the newer one. Entries with any other source flag are skipped and
                         ' take no slot.
-                        Case CEnumDefine.EEditFlag.efNoEdit, CEnumDefine.EEditFlag.efInsertType, CEnumDefine.EEditFlag.efDeleteType
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
                             ' Entries with an excluded send mode take no slot either, so later
                             ' entries move up to fill the slots.
                             If IsEnableSendMode(source) Then
@@ -81,7 +81,7 @@ Public Class CAbbr
         Select Case source.WhatIsMySendMode()
             ' Returning False here drops the entry in CreateCollection and skips it in
             ' MoveCollection.
-            Case CEnumDefine.SendModeType.sntHCFBox, CEnumDefine.SendModeType.sntInternalMemoryBox, CEnumDefine.SendModeType.sntAddit
+            Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
         Return True

@@ -14,27 +14,20 @@ Namespace V31toV66.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
 
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.AddData
-					Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddData
-
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EditData
-					Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditData
-
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DeleteData
-					Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DeleteData
-
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.EnableData
-					Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EnableData
-
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DisableData
-					Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DisableData
-
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DefaultData
-					Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DefaultData
-
-				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NoneData
-					Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoneData
-
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

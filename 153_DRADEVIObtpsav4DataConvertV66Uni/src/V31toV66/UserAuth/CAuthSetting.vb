@@ -335,8 +335,8 @@ Namespace V31toV66.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DeleteData
-                    enmEditFlag = v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditData
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
 

@@ -67,7 +67,7 @@ Namespace V31toV66.UserAuth
                         ' example, with Count 5, start 1 and flags Added, Deleted, Existed, Added
                         ' at indexes 1 to 4, copySortArray becomes {1, 3, 4}.
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Added, EEditFlag.Existed
+                            Case EEditFlag.Appended, EEditFlag.Registered
                                 ' The array grows by one slot per match, so its length always
                                 ' equals intCount.
                                 ReDim Preserve copySortArray(intCount)
@@ -87,7 +87,7 @@ Namespace V31toV66.UserAuth
                         ' entries with other flags consume no slot.
                         For Each csort In sourceList
                             Select Case csort.EditFlag
-                                Case EEditFlagV3.Existed, EEditFlagV3.Changed, EEditFlagV3.Added
+                                Case EEditFlagV3.Registered, EEditFlagV3.Modified, EEditFlagV3.Appended
                                     ' Passing an existing item makes ConvertItem overwrite it in
                                     ' place, so the entry keeps its position in destList.
                                     ConvertItem(csort, .Item(copySortArray(intSortCount)))

@@ -49,8 +49,8 @@ Namespace V31toV66.UserAuth
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case DV66.Common.CEnumDefine.EEditFlag.Update, _
-                                 DV66.Common.CEnumDefine.EEditFlag.Add
+                            Case DV66.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DV66.Common.CEnumDefine.EEditFlag.Appended
                                 '追加・更新用のソース検索対象
                             Case Else
                                 Continue For
@@ -70,9 +70,9 @@ Namespace V31toV66.UserAuth
                         ' not by key.
                         For Each oItem As DV31.UserAuth.CUserInfo In sourceList
                             Select Case oItem.EditFlag
-                                Case DV31.Common.CEnumDefine.EEditFlag.Add, _
-                                     DV31.Common.CEnumDefine.EEditFlag.Update, _
-                                     DV31.Common.CEnumDefine.EEditFlag.NoOperation
+                                Case DV31.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DV31.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DV31.Common.CEnumDefine.EEditFlag.Registered
                                     '変換
                                     ConvertItem(oItem, .Item(aryDestIdx(intUpdateIdx)), oAppOption)
                                     intUpdateIdx += 1

@@ -14,21 +14,20 @@ Namespace V322toV53.Common
             GetEditFlag = Nothing
 
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.non
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.non
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add_Change
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add_Change
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add_Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add_Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change_Delete
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change_Delete
-
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -420,8 +420,8 @@ Namespace V322toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
 
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add_Change
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

@@ -53,7 +53,7 @@ Namespace V322toV66.Address
                     ' Only these slots may be overwritten.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eAddChg, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eDelete
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' cnvList grows by one element per flagged slot. l ends as the
                                 ' number of slots found, e.g. 3 flagged slots give cnvList(0..2)
                                 ' and l = 3.
@@ -67,9 +67,9 @@ Namespace V322toV66.Address
                             Select Case srcItem.EditFlag
                                 ' Only added, changed or unflagged source entries are copied. Any
                                 ' other flag on the source entry skips it without using a slot.
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eAddition, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eChange, _
-                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eNoneFlag
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Each accepted source entry takes the next free slot. The
                                     ' accepted entries must not outnumber l, or cnvList(intRet)
                                     ' indexes past the end of the array and throws.
@@ -95,8 +95,8 @@ Namespace V322toV66.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(source As DataObjectV322.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.eUserBox, DataObjectV322.Device.Common.CEnumDefine.SendModeType.eRemoteFax, _
-                    DataObjectV322.Device.Common.CEnumDefine.SendModeType.eIP
+                Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

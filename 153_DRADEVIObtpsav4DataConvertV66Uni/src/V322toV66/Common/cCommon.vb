@@ -16,20 +16,20 @@ Namespace V322toV66.Common
             ' differently. A value with no Case here falls through and the function returns the
             ' zero default of the V66 enum.
             Select Case objEditFlag
-                Case V322.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return V66Common.CEnumDefine.EEditFlag.ADD
-                Case V322.Device.Common.CEnumDefine.EEditFlag.MASK
-                    Return V66Common.CEnumDefine.EEditFlag.MASK
-                Case V322.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Return V66Common.CEnumDefine.EEditFlag.MODIFY
-                Case V322.Device.Common.CEnumDefine.EEditFlag.TOP
-                    Return V66Common.CEnumDefine.EEditFlag.TOP
-                Case V322.Device.Common.CEnumDefine.EEditFlag.EMPTY_
-                    Return V66Common.CEnumDefine.EEditFlag.EMPTY_
-                Case V322.Device.Common.CEnumDefine.EEditFlag.ACOM
-                    Return V66Common.CEnumDefine.EEditFlag.ACOM
-                Case V322.Device.Common.CEnumDefine.EEditFlag.NOSET
-                    Return V66Common.CEnumDefine.EEditFlag.NOSET
+                Case V322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V66Common.CEnumDefine.EEditFlag.Modified
+                Case V322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V66Common.CEnumDefine.EEditFlag.Appended
+                Case V322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V66Common.CEnumDefine.EEditFlag.Deleted
+                Case V322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V66Common.CEnumDefine.EEditFlag.Registered
+                Case V322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V66Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V66Common.CEnumDefine.EEditFlag.OnError
+                Case V322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V66Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -465,8 +465,8 @@ Namespace V322toV66.UserAuth
             '変換則①星取表のEditFlag変換タイミングはADDにする（2014/09/01決定）
             Select Case enmEditFlag
                 ' Only EMPTY_ is changed; every other flag passes through unchanged.
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EMPTY_
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
 
         End Sub

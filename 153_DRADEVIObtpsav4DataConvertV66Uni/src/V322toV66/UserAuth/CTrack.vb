@@ -53,11 +53,11 @@ Namespace V322toV66.UserAuth
 						' Only Modify and NoEdit_Modify entries at or after intStartIndex are
 						' collected as targets. Their indexes are stored in list order.
 						Select Case .Item(i).EditFlag
-							Case v66Common.CEnumDefine.EEditFlag.Modify
+							Case v66Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve EditIndexes(EditItemsCount)
 								EditIndexes(EditItemsCount) = i
 								EditItemsCount = EditItemsCount + 1
-							Case v66Common.CEnumDefine.EEditFlag.NoEdit_Modify
+							Case v66Common.CEnumDefine.EEditFlag.Registered
 								ReDim Preserve EditIndexes(EditItemsCount)
 								EditIndexes(EditItemsCount) = i
 								EditItemsCount = EditItemsCount + 1
@@ -69,7 +69,7 @@ Namespace V322toV66.UserAuth
 					If EditItemsCount > 0 Then
 						For Each Item As v322Trk.CTrackInfo In sourceList
 							Select Case Item.EditFlag
-								Case v322Common.CEnumDefine.EEditFlag.Add, v322Common.CEnumDefine.EEditFlag.Initialize_State, v322Common.CEnumDefine.EEditFlag.Modify
+								Case v322Common.CEnumDefine.EEditFlag.Appended, v322Common.CEnumDefine.EEditFlag.Registered, v322Common.CEnumDefine.EEditFlag.Modified
 									' The n-th Add, Initialize_State or Modify source item is
 									' written into the n-th edited destination slot, matched by
 									' order and not by TrackID. More such source items than edited

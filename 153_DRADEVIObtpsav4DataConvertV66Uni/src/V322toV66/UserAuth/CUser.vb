@@ -83,7 +83,7 @@ Namespace V322toV66.UserAuth
                         ' Their indexes are kept in list order, so the target order follows the
                         ' destination list.
                         Select Case .Item(intCount).EditFlag
-                            Case CommonV66.CEnumDefine.EEditFlag.Delete, CommonV66.CEnumDefine.EEditFlag.Edit
+                            Case CommonV66.CEnumDefine.EEditFlag.Deleted, CommonV66.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intUpdateTagetIndex(intWorkCount)
                                 intUpdateTagetIndex(intWorkCount) = intCount
                                 intWorkCount = intWorkCount + 1
@@ -103,7 +103,7 @@ Namespace V322toV66.UserAuth
                             ' as Delete, are skipped and leave the slot for the next qualifying
                             ' item.
                             Select Case sourceItem.EditFlag
-                                Case V322.Device.Common.CEnumDefine.EEditFlag.None, V322.Device.Common.CEnumDefine.EEditFlag.Add, V322.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case V322.Device.Common.CEnumDefine.EEditFlag.Registered, V322.Device.Common.CEnumDefine.EEditFlag.Appended, V322.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairing is by position: the n-th qualifying source item
                                     ' overwrites the n-th collected Edit/Delete slot. The number
                                     ' of qualifying source items must not exceed the number of

@@ -335,8 +335,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
         Select enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eParentAdded
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eAdded
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
 
     End Sub

@@ -48,8 +48,8 @@ Public Class CAbbr
                     ' Only entries already flagged as add or update count as slots. Their
                     ' positions are gathered first so the source can be poured into them in order.
                     Select Case destList.Item(intIdx).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eADD, _
-                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             '追加、更新のみ取り扱う
                             ReDim Preserve Target(intCount)
                             Target(intCount) = intIdx
@@ -67,9 +67,9 @@ Public Class CAbbr
                         ' Source entries with any flag other than normal, add or update use no
                         ' slot.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eNormal, _
-                                 DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eADD, _
-                                 DataObjectV32.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                            Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(sourceItem) = True Then
                                     ' The slot entry is not Nothing, so ConvertItem fills that
                                     ' existing entry in place rather than creating one.
@@ -95,9 +95,9 @@ Public Class CAbbr
         As Boolean
         Dim bRet As Boolean = True
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV32.Device.Common.CEnumDefine.SendModeType.eFAX_PC, _
-                DataObjectV32.Device.Common.CEnumDefine.SendModeType.eNETWORKFAX, _
-                DataObjectV32.Device.Common.CEnumDefine.SendModeType.eSIPFAX
+            Case DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 bRet = False
             Case Else
         End Select

@@ -10,20 +10,20 @@ Namespace V32toV66.Common
             ' Each V32 flag maps to the V66 member of the same name. A value outside these cases
             ' reaches Case Else and the function returns the enum's default value.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Edit
-                    Return V66.CEnumDefine.EEditFlag.Edit
-                Case CEnumDefine.EEditFlag.Non
-                    Return V66.CEnumDefine.EEditFlag.Non
-                Case CEnumDefine.EEditFlag.Add
-                    Return V66.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.Pending
-                    Return V66.CEnumDefine.EEditFlag.Pending
-                Case CEnumDefine.EEditFlag.Del
-                    Return V66.CEnumDefine.EEditFlag.Del
-                Case CEnumDefine.EEditFlag.ApplyCurrent
-                    Return V66.CEnumDefine.EEditFlag.ApplyCurrent
-                Case CEnumDefine.EEditFlag.ApplyEdit
-                    Return V66.CEnumDefine.EEditFlag.ApplyEdit
+                Case CEnumDefine.EEditFlag.Modified
+                    Return V66.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return V66.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return V66.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return V66.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return V66.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return V66.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V66.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
         End Function

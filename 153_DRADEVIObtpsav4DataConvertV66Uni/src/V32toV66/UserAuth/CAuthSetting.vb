@@ -320,8 +320,8 @@ Namespace V32toV66.UserAuth
         ''' </summary>
         Private Overloads Shared Sub SetEditFlag(ByRef enmEditFlag As v66Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case v66Common.CEnumDefine.EEditFlag.Del
-                    enmEditFlag = v66Common.CEnumDefine.EEditFlag.Edit
+                Case v66Common.CEnumDefine.EEditFlag.Deleted
+                    enmEditFlag = v66Common.CEnumDefine.EEditFlag.Modified
                 Case Else
 
             End Select

@@ -44,7 +44,7 @@ Namespace V32toV66.UserAuth
                     ' Edit. Only these slots are written to below.
                     For I = intStartIndex To .Count() - 1
                         Select Case .Item(I).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve tmpIndex(intDestCount)
                                 tmpIndex(intDestCount) = I
                                 intDestCount += 1
@@ -58,9 +58,9 @@ Namespace V32toV66.UserAuth
                                 ' Each source item flagged np, Add or Edit takes the next
                                 ' collected slot in order. The number of such items must not
                                 ' exceed intDestCount, or tmpIndex is indexed past its end.
-                                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.np, _
-                                     DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
+                                Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is not needed here: dest is a class
                                     ' instance, so the existing entry is changed in place.
                                     ConvertItem(sourceItem, .Item(tmpIndex(intDestIndex)))

@@ -59,8 +59,8 @@ Public Class CUser
                 ' Only destination items flagged Add or Clear from intStartIndex onward are
                 ' collected as slots to receive converted source items; other flags are skipped.
                 For intCounter As Integer = intStartIndex To .Count - 1
-                    If Not (.Item(intCounter).EditFlag = EEditFlag.Add) AndAlso _
-                       Not (.Item(intCounter).EditFlag = EEditFlag.Clear) Then
+                    If Not (.Item(intCounter).EditFlag = EEditFlag.Appended) AndAlso _
+                       Not (.Item(intCounter).EditFlag = EEditFlag.Deleted) Then
                         Continue For
                     End If
 
@@ -79,9 +79,9 @@ Public Class CUser
                 ' written into the nth collected slot, so the number of such source items must not
                 ' exceed intNoresCount.
                 For Each item As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
-                    If item.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Inherit OrElse _
-                       item.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit OrElse _
-                       item.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If item.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered OrElse _
+                       item.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified OrElse _
+                       item.EditFlag = DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                         ' The existing destination item is filled in place, so the return value of
                         ' ConvertItem is not needed here.

@@ -64,7 +64,7 @@ Namespace V345toV66.Address
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DefEnumV66.CEnumDefine.EEditFlag.Add, DefEnumV66.CEnumDefine.EEditFlag.Modify
+                            Case DefEnumV66.CEnumDefine.EEditFlag.Appended, DefEnumV66.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -83,7 +83,7 @@ Namespace V345toV66.Address
                                 ' counts only on this side, since slots are chosen from Add and
                                 ' Modify alone. Source entries with any other flag are skipped and
                                 ' use no slot.
-                                Case SrcEnumV345.CEnumDefine.EEditFlag.Add, SrcEnumV345.CEnumDefine.EEditFlag.Modify, SrcEnumV345.CEnumDefine.EEditFlag.None
+                                Case SrcEnumV345.CEnumDefine.EEditFlag.Appended, SrcEnumV345.CEnumDefine.EEditFlag.Modified, SrcEnumV345.CEnumDefine.EEditFlag.Registered
                                     ' Entries with a send mode that V66 cannot use also take no
                                     ' slot.
                                     If IsEnableSendMode(sourceObj) = False Then
@@ -115,9 +115,9 @@ Namespace V345toV66.Address
             ' False means the entry is not converted to V66. FTP pull, IP address fax and network
             ' fax send modes are dropped, and every other mode passes.
             Select Case source.WhatIsMySendMode
-                Case SrcEnumV345.CEnumDefine.SendModeType.FTP_PULL, _
-                     SrcEnumV345.CEnumDefine.SendModeType.IP_ADDRESS_FAX_SEND, _
-                     SrcEnumV345.CEnumDefine.SendModeType.NETWORK_FAX_SEND
+                Case SrcEnumV345.CEnumDefine.SendModeType.NotRegistered, _
+                     SrcEnumV345.CEnumDefine.SendModeType.NotRegistered, _
+                     SrcEnumV345.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -10,25 +10,20 @@ Namespace V345toV66.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag) As v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case EEditFlag.Updatedata
-                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Updatedata
-
-                Case EEditFlag.Invalid
-                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Invalid
-
-                Case EEditFlag.Create
-                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Create
-
-                Case EEditFlag.NewInvalid
-                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NewInvalid
-
-                Case EEditFlag.NewDelete
-                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NewDelete
-
-                Case EEditFlag.Delete
-                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case EEditFlag.UpdateDataInvalid
-                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UpdateDataInvalid
+                Case EEditFlag.Modified
+                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case EEditFlag.Appended
+                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case EEditFlag.Deleted
+                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case EEditFlag.Registered
+                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case EEditFlag.NotRegistered
+                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case EEditFlag.OnError
+                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -46,7 +46,7 @@ Namespace V345toV66.UserAuth
                     ' list order; they are the slots that source items fill.
                     For i = intStartIndex To .Count - 1
                         Select Case CType(.Item(i), CTrackInfo).EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Updated
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -65,9 +65,9 @@ Namespace V345toV66.UserAuth
                             ' destination slots 2 and 5 give source 1 into slot 2, source 3 into
                             ' slot 5, and a result of 2.
                             Select Case Item.EditFlag
-                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add _
-                                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Updated _
-                                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     '新規・更新
                                     ConvertItem(CType(Item, DataObjectV345.Device.UserAuth.CTrackInfo), .Item(lngKeyIndex(k)), IsMonochrome)
                                     ' k counts the conversions done, so the result is the number

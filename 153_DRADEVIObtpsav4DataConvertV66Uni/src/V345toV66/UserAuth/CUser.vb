@@ -58,8 +58,8 @@ Namespace V345toV66.UserAuth
                 For iLoopCnt1 = intStartIndex To destList.Count - 1
                     '処理対象条件
                     Select Case destList(iLoopCnt1).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Recover
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' The array grows by one per match, so intLen always equals the number
                             ' of slots collected.
@@ -80,9 +80,9 @@ Namespace V345toV66.UserAuth
                         ' Source and target must therefore list the same users in the same order.
                         ' If more source items qualify than there are slots, aryIndex(intConvCnt)
                         ' throws.
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add,
-                            DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit,
-                            DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Recover
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended,
+                            DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified,
+                            DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
 
                             ' The slot is passed as dest, so the existing target object is updated
                             ' rather than replaced.

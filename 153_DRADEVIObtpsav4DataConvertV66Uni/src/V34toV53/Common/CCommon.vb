@@ -9,20 +9,20 @@ Namespace V34toV53.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As V34.Device.Common.CEnumDefine.EEditFlag) As V53.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V34.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case V34.Device.Common.CEnumDefine.EEditFlag.None
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.None
-                Case V34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V34.Device.Common.CEnumDefine.EEditFlag.UpdateDeleteAndInsert
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.UpdateDeleteAndInsert
-                Case V34.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V34.Device.Common.CEnumDefine.EEditFlag.OnlyUpdate
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnlyUpdate
-                Case V34.Device.Common.CEnumDefine.EEditFlag.OnlyDelete
-                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnlyDelete
+                Case V34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -352,8 +352,8 @@ Namespace V34toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As V53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case V53.Device.Common.CEnumDefine.EEditFlag.Update
-                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Insert
+                Case V53.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = V53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -52,7 +52,7 @@ Namespace V34toV66.Address
                 ' are flagged AddData or ChangeData. Only these slots are overwritten.
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddData, bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ChangeData
+                        Case bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve targetList(targetIndex)
                             targetList(targetIndex) = i
                             targetIndex += 1
@@ -67,7 +67,7 @@ Namespace V34toV66.Address
                     ' are skipped and use no slot.
                     For Each source As bt.psa.v4.DataObjectV34.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Same, bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.AllData, bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeleteData
+                            Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'コピー
                                 If IsEnableSendMode(source) = True Then
                                     ' Because the slot is not Nothing, ConvertItem fills that
@@ -93,11 +93,11 @@ Namespace V34toV66.Address
             ' Only the three Unknown values exclude an entry. Every other send mode counts as
             ' convertible.
             Select Case source.WhatIsMySendMode()
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.Unknown
+                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.Unknown1
+                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
-                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.Unknown2
+                Case bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -9,20 +9,20 @@ Namespace V34toV66.Common
             ' Maps each V34 edit flag to the V66 member of the same name. A value not listed here
             ' leaves the Select, and the function returns the default value of the V66 enum.
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Added
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Added
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Updated
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Updated
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ForUpdate
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ForUpdate
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UserCheck
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UserCheck
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.CopyDelete
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CopyDelete
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
         ''' <summary>

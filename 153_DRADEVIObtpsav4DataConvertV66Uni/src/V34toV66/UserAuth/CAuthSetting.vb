@@ -329,8 +329,8 @@ Namespace V34toV66.UserAuth
             ' Turns ForUpdate into Added and leaves every other flag as it was. Because the
             ' argument is ByRef, VB writes the result back even when EditFlag is a property.
             Select Case enmEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ForUpdate
-                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Added
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -34,8 +34,8 @@ Namespace V34toV66.UserAuth
         If (intStartIndex < .Count - 1) Then
           For i = intStartIndex To .Count - 1
             Select Case (.Item(i).EditFlag)
-              Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-              DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edited
+              Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+              DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                 ReDim Preserve targetList(countNewItem)
                 targetList(countNewItem) = i
                 countNewItem += 1
@@ -48,9 +48,9 @@ Namespace V34toV66.UserAuth
             ' and so on.
             For Each item In sourceList
               Select Case (item.EditFlag)
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                   index = CInt(targetList(j))
                   ConvertItem(item, .Item(index))
                   j += 1

@@ -44,8 +44,8 @@ Namespace V34toV66.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intLoop = intStartIndex To .Count - 1
                         Select Case .Item(intLoop).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddItem
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ModifiedItem
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -59,11 +59,11 @@ Namespace V34toV66.UserAuth
                         Dim intCount2 As Integer = 0
                         For Each source As DataObjectV34.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.AddItem
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ModifiedItem
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Deleted source items also take a destination slot, although
                                 ' deleted destination items were not collected as slots.
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeletedItem
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 Case Else
                                     Continue For
                             End Select

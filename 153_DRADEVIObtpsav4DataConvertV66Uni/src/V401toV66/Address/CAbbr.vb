@@ -1,5 +1,5 @@
 Imports System.Linq
-Imports BT = DRADEVIO.bt.psa.v4
+Imports BTv4 = DRADEVIO.bt.psa.v4
 
 Namespace V401toV66.Address
     ''' <summary>
@@ -13,12 +13,12 @@ Namespace V401toV66.Address
         ''' entry give 4.
         ''' </summary>
         Public Shared Function CreateCollection( _
-            ByVal sourceList As BT.DataObjectV401.Device.Address.CAbbrCollection _
-            ) As BT.DataObjectV66.Device.Address.CAbbrCollection
+            ByVal sourceList As BTv4.DataObjectV401.Device.Address.CAbbrCollection _
+            ) As BTv4.DataObjectV66.Device.Address.CAbbrCollection
 
-            Dim destList As New BT.DataObjectV66.Device.Address.CAbbrCollection
+            Dim destList As New BTv4.DataObjectV66.Device.Address.CAbbrCollection
 
-            Dim sourceItem As BT.DataObjectV401.Device.Address.CAbbr
+            Dim sourceItem As BTv4.DataObjectV401.Device.Address.CAbbr
             For Each sourceItem In sourceList
                 If IsEnableSendMode(sourceItem) = True Then
                     destList.Add(ConvertItem(sourceItem, Nothing))
@@ -35,8 +35,8 @@ Namespace V401toV66.Address
         ''' overwritten.
         ''' </summary>
         Public Shared Function MoveCollection( _
-          ByVal sourceList As BT.DataObjectV401.Device.Address.CAbbrCollection, _
-          ByRef destList As BT.DataObjectV66.Device.Address.CAbbrCollection, _
+          ByVal sourceList As BTv4.DataObjectV401.Device.Address.CAbbrCollection, _
+          ByRef destList As BTv4.DataObjectV66.Device.Address.CAbbrCollection, _
           ByVal intStartIndex As Integer _
           ) As Integer
             Dim i As Integer     ' For文用
@@ -45,16 +45,16 @@ Namespace V401toV66.Address
             Dim intEnableIndex As Integer = 0
 
 
-            Dim OriginalItem As BT.DataObjectV401.Device.Address.CAbbr
-            Dim DestItem As BT.DataObjectV66.Device.Address.CAbbr
+            Dim OriginalItem As BTv4.DataObjectV401.Device.Address.CAbbr
+            Dim DestItem As BTv4.DataObjectV66.Device.Address.CAbbr
 
             With destList
                 If intStartIndex < .Count - 1 Then
                     'ｲﾝﾃﾞｯｸｽが足りなければ調べてない
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case BT.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                BT.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case BTv4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                BTv4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ReDim Preserve grows the array by one per match and keeps the
                                 ' indexes already stored.
                                 ReDim Preserve arryEditList(intIndex)
@@ -73,9 +73,9 @@ Namespace V401toV66.Address
                             ' mode is accepted. Skipped entries do not use up a destination
                             ' position.
                             Select Case OriginalItem.EditFlag
-                                Case BT.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                    BT.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                    BT.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case BTv4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    BTv4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    BTv4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(OriginalItem) = True Then
                                         ' The destination item is not Nothing here, since its
                                         ' EditFlag was just read, so ConvertItem overwrites that
@@ -101,12 +101,12 @@ Namespace V401toV66.Address
         ''' CreateCollection and MoveCollection use this to leave such entries out.
         ''' </summary>
         Private Shared Function IsEnableSendMode( _
-            ByVal source As BT.DataObjectV401.Device.Address.CAbbr _
+            ByVal source As BTv4.DataObjectV401.Device.Address.CAbbr _
             ) As Boolean
             Select Case source.WhatIsMySendMode
-                Case BT.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NFC,
-                    BT.DataObjectV401.Device.Common.CEnumDefine.SendModeType.SIP,
-                    BT.DataObjectV401.Device.Common.CEnumDefine.SendModeType.WEBDAV
+                Case BTv4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                    BTv4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                    BTv4.DataObjectV401.Device.Common.CEnumDefine.SendModeType.WEBDAV
                     Return False
 
                 Case Else
@@ -116,10 +116,10 @@ Namespace V401toV66.Address
         ''' <summary>
         ''' アドレス帳 1要素
         ''' </summary>
-        Public Shared Function ConvertItem(ByVal source As BT.DataObjectV401.Device.Address.CAbbr, ByRef dest As BT.DataObjectV66.Device.Address.CAbbr) As BT.DataObjectV66.Device.Address.CAbbr
+        Public Shared Function ConvertItem(ByVal source As BTv4.DataObjectV401.Device.Address.CAbbr, ByRef dest As BTv4.DataObjectV66.Device.Address.CAbbr) As BTv4.DataObjectV66.Device.Address.CAbbr
             ' A Nothing dest is replaced with a new object that also reaches the caller through
             ' the ByRef parameter.
-            If dest Is Nothing Then dest = New BT.DataObjectV66.Device.Address.CAbbr
+            If dest Is Nothing Then dest = New BTv4.DataObjectV66.Device.Address.CAbbr
 
             With dest
                 .AbbrNo = source.AbbrNo
@@ -131,7 +131,7 @@ Namespace V401toV66.Address
                 ' ReferLicence is always replaced. UseReferLicence is fixed to "Level" and
                 ' ReferGroupNo to "0" whatever the source held, and only ReferPossibleLevel is
                 ' carried over. CGroupAbbr.Convert copies all three instead.
-                .ReferLicence = New BT.DataObjectV66.Device.Address.Parameter.CReferLicence
+                .ReferLicence = New BTv4.DataObjectV66.Device.Address.Parameter.CReferLicence
                 .ReferLicence.UseReferLicence = "Level"
                 .ReferLicence.ReferPossibleLevel = source.ReferLicence.ReferPossibleLevel
                 .ReferLicence.ReferGroupNo = "0"
@@ -320,12 +320,12 @@ Namespace V401toV66.Address
         ''' <summary>
         ''' アドレス帳一覧変換 複数
         ''' </summary>
-        Public Shared Function Convert(ByVal sourceList As BT.DataObjectV401.Device.Address.CAbbrCollection) As BT.DataObjectV66.Device.Address.CAbbrCollection
+        Public Shared Function Convert(ByVal sourceList As BTv4.DataObjectV401.Device.Address.CAbbrCollection) As BTv4.DataObjectV66.Device.Address.CAbbrCollection
             ' Unlike CreateCollection, every entry is converted with no send-mode filter, so the
             ' result has the same count and order as sourceList.
-            Dim destList As New BT.DataObjectV66.Device.Address.CAbbrCollection
+            Dim destList As New BTv4.DataObjectV66.Device.Address.CAbbrCollection
 
-            Dim sourceItem As BT.DataObjectV401.Device.Address.CAbbr
+            Dim sourceItem As BTv4.DataObjectV401.Device.Address.CAbbr
             For Each sourceItem In sourceList
                 destList.Add(Convert(sourceItem))
             Next sourceItem
@@ -339,8 +339,8 @@ Namespace V401toV66.Address
         ''' </summary>
         ''' <param name="source">変換元オブジェクト</param>
         ''' <returns>変換したいオブジェクト</returns>
-        Public Shared Function Convert(ByVal source As BT.DataObjectV401.Device.Address.CAbbr) As BT.DataObjectV66.Device.Address.CAbbr
-            Dim destination As New BT.DataObjectV66.Device.Address.CAbbr
+        Public Shared Function Convert(ByVal source As BTv4.DataObjectV401.Device.Address.CAbbr) As BTv4.DataObjectV66.Device.Address.CAbbr
+            Dim destination As New BTv4.DataObjectV66.Device.Address.CAbbr
 
             ' Defaults are set first so properties the reflection transfer does not fill keep
             ' their default values.

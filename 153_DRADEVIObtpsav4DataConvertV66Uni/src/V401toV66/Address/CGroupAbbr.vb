@@ -1,4 +1,4 @@
-Imports BT = DRADEVIO.bt.psa.v4
+Imports BTv4 = DRADEVIO.bt.psa.v4
 
 Namespace V401toV66.Address
     ''' <summary>
@@ -27,8 +27,8 @@ Namespace V401toV66.Address
         ''' </summary>
         ''' <param name="source">変換元オブジェクト</param>
         ''' <returns>変換したいオブジェクト</returns>
-        Public Shared Function Convert(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.CGroupAbbr) As BT.DataObjectV66.Device.Address.CGroupAbbr
-            Dim destination As New BT.DataObjectV66.Device.Address.CGroupAbbr
+        Public Shared Function Convert(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV401.Device.Address.CGroupAbbr) As BTv4.DataObjectV66.Device.Address.CGroupAbbr
+            Dim destination As New BTv4.DataObjectV66.Device.Address.CGroupAbbr
 
             ' Defaults are set before the explicit copies below, so any property not assigned here
             ' keeps its default.
@@ -39,7 +39,7 @@ Namespace V401toV66.Address
 
             ' A new list replaces the default one. Abbreviation numbers are appended in source
             ' order as they are, duplicates included.
-            destination.AbbrNoList = New BT.DataObjectV66.Device.Address.Parameter.CAbbrNoList
+            destination.AbbrNoList = New BTv4.DataObjectV66.Device.Address.Parameter.CAbbrNoList
 
             Dim rowSource As String
             For Each rowSource In source.AbbrNoList

@@ -1,4 +1,4 @@
-Imports BT = DRADEVIO.bt.psa.v4
+Imports BTv4 = DRADEVIO.bt.psa.v4
 
 
 Namespace V401toV66.Address

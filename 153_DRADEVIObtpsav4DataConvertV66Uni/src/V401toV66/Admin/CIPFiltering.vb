@@ -1,5 +1,5 @@
 Imports System
-Imports BT = DRADEVIO.bt.psa.v4
+Imports BTv4 = DRADEVIO.bt.psa.v4
 
 Namespace V401toV66.Admin
     ''' <summary>
@@ -9,13 +9,13 @@ Namespace V401toV66.Admin
         ''' <summary>
         ''' IPフィルタリング設定 1要素
         ''' </summary>
-        Public Shared Function ConvertItem(ByVal source As BT.DataObjectV401.Device.AdminSetting.Network.CIPFiltering, ByRef dest As BT.DataObjectV66.Device.AdminSetting.Network.CIPFiltering) As BT.DataObjectV66.Device.AdminSetting.Network.CIPFiltering
+        Public Shared Function ConvertItem(ByVal source As BTv4.DataObjectV401.Device.AdminSetting.Network.CIPFiltering, ByRef dest As BTv4.DataObjectV66.Device.AdminSetting.Network.CIPFiltering) As BTv4.DataObjectV66.Device.AdminSetting.Network.CIPFiltering
 
             Dim i As Integer = 0
 
             ' A Nothing dest is replaced with a new object. Because dest is ByRef, the caller's
             ' variable gets it as well as the return value.
-            If dest Is Nothing Then dest = New BT.DataObjectV66.Device.AdminSetting.Network.CIPFiltering
+            If dest Is Nothing Then dest = New BTv4.DataObjectV66.Device.AdminSetting.Network.CIPFiltering
 
             With dest
                 '許可
@@ -45,8 +45,8 @@ Namespace V401toV66.Admin
         ''' Builds a new V66 range from one V401 range, copying Index, StartAddress and EndAddress
         ''' unchanged.
         ''' </summary>
-        Public Shared Function ConvertList(ByVal sourceList As BT.DataObjectV401.Device.AdminSetting.Network.Parameter.CFilteringAddressRange) As BT.DataObjectV66.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
-            Dim destData As New BT.DataObjectV66.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
+        Public Shared Function ConvertList(ByVal sourceList As BTv4.DataObjectV401.Device.AdminSetting.Network.Parameter.CFilteringAddressRange) As BTv4.DataObjectV66.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
+            Dim destData As New BTv4.DataObjectV66.Device.AdminSetting.Network.Parameter.CFilteringAddressRange
 
             With destData
                 .Index = sourceList.Index

@@ -17,20 +17,20 @@ Namespace V401toV66.Common
             ' falls through, and the function returns the default of EEditFlag, which is its zero
             ' value.
             Select Case objEditFlag
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.E_Add
-                    Return EEditFlag.E_Add
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.E_Delete
-                    Return EEditFlag.E_Delete
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.E_Locked
-                    Return EEditFlag.E_Locked
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.E_Modify
-                    Return EEditFlag.E_Modify
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.E_Move
-                    Return EEditFlag.E_Move
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.E_Normal
-                    Return EEditFlag.E_Normal
-                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.E_Request
-                    Return EEditFlag.E_Request
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -27,8 +27,8 @@ Namespace V401toV66.UserAuth
 				If intStartIndex < (.Count - 1) Then
 					For i = intStartIndex To .Count - 1
 						Select Case destList(i).EditFlag
-							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-								 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eEdit
+							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The index array grows by one element per matching destination
 								' entry.
 								ReDim Preserve intInsertList(intInsertCnt)
@@ -43,9 +43,9 @@ Namespace V401toV66.UserAuth
 					If intInsertCnt > 0 Then
 						For Each item As DataObjectV401.Device.UserAuth.CTrackInfo In sourceList
 							Select Case item.EditFlag
-								Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eAdd, _
-									 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eEdit, _
-									 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.eNONE
+								Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
+									 DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
 									' The existing destination object is overwritten in place, so
 									' the collection keeps its order and count.
 									CTrack.ConvertItem(item, .Item(intInsertList(intCnt)))

@@ -51,7 +51,7 @@ Public Class CUser
                 Select Case destList(i).EditFlag
                     ' Only slots flagged Nop or Touch are collected as reusable. Slots with any
                     ' other flag are left untouched.
-                    Case V66.Device.Common.CEnumDefine.EEditFlag.Nop, V66.Device.Common.CEnumDefine.EEditFlag.Touch
+                    Case V66.Device.Common.CEnumDefine.EEditFlag.Registered, V66.Device.Common.CEnumDefine.EEditFlag.Registered
                         ReDim Preserve r(c)
 
                         r(c) = i
@@ -64,7 +64,7 @@ Public Class CUser
                     Select Case source.EditFlag
                         ' Only Add, Touch and Modify users are moved. Source entries with other
                         ' flags are skipped and use up no slot.
-                        Case V401.Device.Common.CEnumDefine.EEditFlag.Add, V401.Device.Common.CEnumDefine.EEditFlag.Touch, V401.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case V401.Device.Common.CEnumDefine.EEditFlag.Appended, V401.Device.Common.CEnumDefine.EEditFlag.Registered, V401.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Users fill the reusable slots in order. For example, with reusable
                             ' slots at 3 and 7, the first moved user goes to 3 and the second to
                             ' 7.

@@ -45,8 +45,8 @@ Namespace V40toV32.Address
             ' True.
             Select Case source.WhatIsMySendMode()
                 Case V40.Device.Common.CEnumDefine.SendModeType.None, _
-                     V40.Device.Common.CEnumDefine.SendModeType.PublicFolder, _
-                     V40.Device.Common.CEnumDefine.SendModeType.PCFolder
+                     V40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     V40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

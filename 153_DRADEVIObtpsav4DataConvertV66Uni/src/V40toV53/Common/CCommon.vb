@@ -11,22 +11,20 @@ Public Class CCommon
         ' Each flag is matched by name, not by numeric value, so the two enums may number their
         ' members differently.
         Select Case objEditFlag
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Complete_Update
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Complete_Update
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Complete_Add
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Complete_Add
-            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Complete_Delete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Complete_Delete
-            ' Any other value, such as an undefined integer cast to the enum, maps to the enum's
-            ' zero value.
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
                 Return New DataObjectV53.Device.Common.CEnumDefine.EEditFlag
         End Select

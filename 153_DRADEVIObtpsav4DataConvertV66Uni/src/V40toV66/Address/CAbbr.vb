@@ -41,7 +41,7 @@ Public Class CAbbr
                 'DeltaData.New追加対応時に、全Addressを0から調査するため、全て調査する必要がない
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Updated
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The index array grows by one for each free slot, so it always holds
                             ' exactly intListCount indices.
                             ReDim Preserve list(intListCount)
@@ -57,7 +57,7 @@ Public Class CAbbr
                             ' Other states, and entries with a hidden send mode, are skipped and
                             ' use no slot. Each written source takes the next free slot, so
                             ' qualifying sources must not outnumber the free slots found.
-                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Unchanged, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Created, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Reset
+                            Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(source) Then
                                     ' The slot entry is passed as dest, so ConvertItem writes into
                                     ' it rather than adding an entry. The returned reference is
@@ -80,7 +80,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.SmTaro, DataObjectV40.Device.Common.CEnumDefine.SendModeType.MyFolder, DataObjectV40.Device.Common.CEnumDefine.SendModeType.RestoreMyFolder
+            Case DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

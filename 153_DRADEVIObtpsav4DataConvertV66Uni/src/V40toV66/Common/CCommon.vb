@@ -8,21 +8,20 @@ Namespace V40toV66.Common
 		Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV40.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
 
-				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eAdd
-					Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eAdd
-				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eDelete
-					Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eDelete
-				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eEdit
-					Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eEdit
-				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eError
-					Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eError
-				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eNone
-					Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eNone
-				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eNotSend
-					Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eNotSend
-				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.eRegister
-					Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eRegister
-
+				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 		End Function

@@ -371,8 +371,8 @@ Namespace V40toV66.UserAuth
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag)
 			Select Case enmEditFlag
 
-				Case CEnumDefine.EEditFlag.eRegister
-					enmEditFlag = CEnumDefine.EEditFlag.eAdd
+				Case CEnumDefine.EEditFlag.Registered
+					enmEditFlag = CEnumDefine.EEditFlag.Appended
 			End Select
 		End Sub
 

@@ -57,8 +57,8 @@ Namespace V40toV66.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Reference
+                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Grows the array by one per match. It records the indices of
                                 ' Modify or Reference entries at or after intStartIndex, in
                                 ' ascending order. For example, flags Modify, Add, Reference from
@@ -71,9 +71,9 @@ Namespace V40toV66.UserAuth
                     If intCount > 0 Then
                         For Each item As DRADEVIO.bt.psa.v4.DataObjectV40.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoData
+                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                                     ' Source entries flagged Add, Modify or NoData are paired in
                                     ' order with the collected slots: the first such entry
                                     ' overwrites the first Modify/Reference slot, the second the

@@ -55,8 +55,8 @@ Namespace V41toV66.Address
                         ' The empty Edit and Add cases fall out of the Select and record the row;
                         ' every other flag skips to the next row.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -78,9 +78,9 @@ Namespace V41toV66.Address
                             Select Case source.EditFlag
                                 ' Only source entries flagged None, Initialization or Delete are
                                 ' moved; Edit and Add entries in the source are skipped.
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Initialization, _
-                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' 有効な送信モードの場合（非対応のFTP込みアドレス、組織が含まれた場合とかを排除）
                                     If IsEnableSendMode(source) Then
                                         ' Overwrites an existing dest row in place rather than
@@ -115,9 +115,9 @@ Namespace V41toV66.Address
             Select Case source.WhatIsMySendMode
                 ' Only these three modes are rejected. Any other value, including one not listed
                 ' here, counts as a valid mode.
-                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.ClusterMode, _
-                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.GroupMode, _
-                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.ProgramKeyMode
+                Case DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

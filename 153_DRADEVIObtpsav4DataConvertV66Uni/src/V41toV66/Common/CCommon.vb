@@ -19,20 +19,20 @@ Namespace V41toV66.Common
             ' Values are matched by member name, so the numeric values of the V41 and V66 enums
             ' need not agree. A member added to either enum needs its own Case here.
             Select Case objEditFlag
-                Case V41.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case V41.Device.Common.CEnumDefine.EEditFlag.ORIGINAL
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ORIGINAL
-                Case V41.Device.Common.CEnumDefine.EEditFlag.DEL
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DEL
-                Case V41.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case V41.Device.Common.CEnumDefine.EEditFlag.APPEND
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.APPEND
-                Case V41.Device.Common.CEnumDefine.EEditFlag.CurrentTimeGet
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CurrentTimeGet
-                Case V41.Device.Common.CEnumDefine.EEditFlag.CurrentTimeSet
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CurrentTimeSet
+                Case V41.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V41.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V41.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V41.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
         End Function

@@ -46,7 +46,7 @@ Public Class CTrack
                 ' Only Added or Modified items from intStartIndex onward become target slots. When
                 ' none exist, arrChangeCtl stays Nothing and the source is not read.
                 Select Case .Item(intLoopCnt1).EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Added
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                         ReDim Preserve arrChangeCtl(intChangeCount)
                         arrChangeCtl(intChangeCount) = intLoopCnt1
                         intChangeCount += 1
@@ -56,7 +56,7 @@ Public Class CTrack
             If intChangeCount > 0 Then
                 For Each vCtl As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
                     Select Case vCtl.EditFlag
-                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Each source item that is Added, None or Deleted overwrites the next
                             ' collected slot, in collection order; source items flagged Modified
                             ' use no slot. There must be at least as many collected slots as such

@@ -36,7 +36,7 @@ Namespace V41toV66.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DelFromDefault, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DelAddFromAdd
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 'データあり
                             Case Else
                                 'それ以外（データなし）
@@ -57,7 +57,7 @@ Namespace V41toV66.UserAuth
                                 ' collected slot. If more such items exist than free slots,
                                 ' intIndexArray(intIndex) raises IndexOutOfRangeException after
                                 ' the earlier slots have already been overwritten.
-                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Type
+                                Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
                                     'データなし（追加・削除・処理なし）
                                     CUser.ConvertItem(item, .Item(intIndexArray(intIndex)), oAppOption)
                                     intIndex += 1

@@ -49,8 +49,8 @@ Namespace V421toV66.Address
 					' DELETE from intStartIndex on. These are the only slots that may be reused.
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.MODIFY
-							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE
+							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 							Case Else
 								Continue For
 						End Select
@@ -69,9 +69,9 @@ Namespace V421toV66.Address
 						' more such entries than collected slots.
 						For Each item As DRADEVIO.bt.psa.v4.DataObjectV421.Device.Address.CAbbr In sourceList
 							Select Case item.EditFlag
-								Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ADD, _
-										DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.[NEW], _
-										DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.MODIFY
+								Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+										DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+										DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
 									If IsEnableSendMode(item) Then
 										' The destination entry is not Nothing here, so
 										' ConvertItem fills it in place and the entry keeps its
@@ -99,10 +99,10 @@ Namespace V421toV66.Address
 
 			Select Case source.WhatIsMySendMode
 				Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.Smb, _
-					DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.Sip, _
+					DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
 					DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.Ftp, _
 					DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.WebDav, _
-					DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.WsScan
+					DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					retSendMode = False
 				Case Else
 			End Select

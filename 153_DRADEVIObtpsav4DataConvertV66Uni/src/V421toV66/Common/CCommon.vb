@@ -10,20 +10,20 @@ Namespace V421toV66.Common
             ' Flags are matched by member name, not by numeric value, so the two enums may number
             ' their members differently. Any V421 value without a case here falls to Case Else.
             Select Case objEditFlag
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.CannotDo
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CannotDo
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.WriteError
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.WriteError
-                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.EraseError
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EraseError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return defaultFlag
             End Select

@@ -39,7 +39,7 @@ Public Class CTrack
                     Select Case .Item(intIndex).EditFlag
                         ' Slot indexes are collected in ascending order, so the slots are filled
                         ' front to back.
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NEW_CREATED, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UPDATE_CREATED
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             '' 該当レコードのインデックスを保存
                             ReDim Preserve arr(intEditIndex)
                             '' 該当レコードのインデックスを保存
@@ -60,7 +60,7 @@ Public Class CTrack
                             ' skipped. Pairing is by position. With flagged slots at 3 and 7 and
                             ' source items A (NASI), B (other flag), C (UPDATE), A goes into slot
                             ' 3, C into slot 7, and 2 is returned.
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NASI, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The slot object is overwritten in place, so other references to
                                 ' it see the new values.
                                 ConvertItem(source:=item, dest:=.Item(arr(intMoveCount)), IsMonochrome:=IsMonochrome)
@@ -155,7 +155,7 @@ Public Class CTrack
 
             ' The flag is mapped through GetEditFlag rather than copied, because the two formats
             ' use different flag enums.
-            .EditFlag = Common.CCommon.GetEditFlag(flag:=source.EditFlag)
+            .EditFlag = Common.CCommon.GetEditFlag(source.EditFlag)
             .IsExecuteCounterClear = source.IsExecuteCounterClear
 
         End With

@@ -56,7 +56,7 @@ Public Class CUser
                     ' Only slots flagged CreateDelete or Sync are refilled; their indexes are
                     ' collected in ascending order.
                     Select Case destList(iLoop).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CreateDelete, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Sync
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve aryIndex(iFound)
                             aryIndex(iFound) = iLoop
                             iFound += 1
@@ -70,9 +70,9 @@ Public Class CUser
                         ' order. With slots found at 3 and 5 and two such source items A and B, A
                         ' goes into slot 3, B into slot 5, and 2 is returned.
                         Select Case userInfo.EditFlag
-                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Create, _
-                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                    DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' Converts into the existing destination object in place, so its
                                 ' fields are overwritten rather than the slot being replaced.

@@ -53,7 +53,7 @@ Namespace V422toV66.Address
 					' to 4, target holds {1, 3, 4}.
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve target(cnt)
 								target(cnt) = i
 								cnt += 1
@@ -68,7 +68,7 @@ Namespace V422toV66.Address
 						For Each source As DataObjectV422.Device.Address.CAbbr In sourceList
 							Select Case source.EditFlag
 								' Sources with any other edit flag are skipped and use up no slot.
-								Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
+								Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
 									'送信モードがシステム専用の場合は除外
 									If IsEnableSendMode(source) Then
 										' The slot takes its EditFlag from the source. Fields that
@@ -95,9 +95,9 @@ Namespace V422toV66.Address
 			Dim blnReturn As Boolean = True
 			'送信モードがシステム専用の場合は除外
 			Select Case source.WhatIsMySendMode
-				Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.FAX_USE, _
-				DataObjectV422.Device.Common.CEnumDefine.SendModeType.FAX_LOCAL, _
-				DataObjectV422.Device.Common.CEnumDefine.SendModeType.SYSTEM_USE
+				Case DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+				DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					blnReturn = False
 			End Select
 			Return blnReturn

@@ -45,8 +45,8 @@ Namespace V422toV66.UserAuth
                     ' indexes are kept in ascending order.
                     For intLoop = intStartIndex To (.Count - 1) Step 1
                         Select Case .Item(intLoop).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DeleteOriginal
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -65,9 +65,9 @@ Namespace V422toV66.UserAuth
                         ' those slots.
                         For Each sourceItem As DataObjectV422.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.No
+                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(sourceItem, .Item(aryIndex(aryIndexEnumCount)), IsMonochrome)
                                     aryIndexEnumCount = aryIndexEnumCount + 1
                             End Select

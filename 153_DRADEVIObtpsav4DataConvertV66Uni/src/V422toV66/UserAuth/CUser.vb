@@ -47,7 +47,7 @@ Namespace V422toV66.UserAuth
                         ' can receive converted data. Their positions are recorded in order in
                         ' aryIndex.
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve aryIndex(intCount)
                                 aryIndex(intCount) = intIndex
                                 intCount += 1
@@ -56,9 +56,9 @@ Namespace V422toV66.UserAuth
                     If (intCount > 0) Then
                         For Each oSource In sourceList
                             Select Case oSource.EditFlag
-                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None, _
-                                        DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The nth source entry whose flag is Add, None or Modify is
                                     ' written into the nth collected destination slot, in order.
                                     ' Entries with any other flag are skipped and use no slot, so

@@ -48,7 +48,7 @@ Namespace V42toV66.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one per match, so slot indices stay in
                                 ' ascending order, which is the order the source entries fill
                                 ' them.
@@ -61,9 +61,9 @@ Namespace V42toV66.Address
                     If iEditCount > 0 Then
                         For Each iItem As DataObjectV42.Device.Address.CAbbr In sourceList
                             Select Case iItem.EditFlag
-                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' An entry with an unsupported send mode is skipped without
                                     ' using a slot, so it never shifts the pairing of later
                                     ' entries.
@@ -93,9 +93,9 @@ Namespace V42toV66.Address
              ) As Boolean
 
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.Unknown, _
-                    DataObjectV42.Device.Common.CEnumDefine.SendModeType.BT_SMTP, _
-                    DataObjectV42.Device.Common.CEnumDefine.SendModeType.NoSupportNowSend
+                Case DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

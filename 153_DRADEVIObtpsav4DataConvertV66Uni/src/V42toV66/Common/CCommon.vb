@@ -15,20 +15,20 @@ Namespace V42toV66.Common
       ' differently. A value not listed falls through without a Return, and the function yields
       ' the V6.6 enum's zero value.
       Select Case objEditFlag
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eEdited
-          Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eEdited
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eOriginalData
-          Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eOriginalData
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eRemovedData
-          Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eRemovedData
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eStored
-          Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eStored
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eUnconverted
-          Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eUnconverted
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eUnstored
-          Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eUnstored
-        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.eUnsupported
-          Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eUnsupported
+        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+            Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+            Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+            Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+            Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
     End Function
 

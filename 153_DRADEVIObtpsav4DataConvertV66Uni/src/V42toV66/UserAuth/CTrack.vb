@@ -45,8 +45,8 @@ Namespace V42toV66.UserAuth
                     '基本設定のトラックIDを取得(条件絞込用)
                     For idxDest = intStartIndex To .Count - 1
                         Select Case .Item(idxDest).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve arrIndex(countEdit)
                                 arrIndex(countEdit) = idxDest
                                 countEdit += 1
@@ -57,16 +57,16 @@ Namespace V42toV66.UserAuth
                     If countEdit > 0 Then
                         For Each oPrev As DataObjectV42.Device.UserAuth.CTrackInfo In sourceList
                             Select Case oPrev.EditFlag
-                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Source and destination are paired by position. The n-th
                                     ' source item that is not Delete goes into the n-th Add/Update
                                     ' slot in arrIndex, and Delete items use no slot. More
                                     ' non-Delete source items than countEdit overruns arrIndex.
                                     ConvertItem(oPrev, .Item(arrIndex(idxDetail)), IsMonochrome)
                                     idxDetail += 1
-                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                             End Select
                         Next
                     End If

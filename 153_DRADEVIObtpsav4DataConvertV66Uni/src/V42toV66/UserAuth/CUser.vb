@@ -50,8 +50,8 @@ Public Class CUser
             'GETマップ
             For _cnt = intStartIndex To .Count - 1
                 Select Case .Item(_cnt).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Move
+                    Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                     Case Else
                         Continue For
                 End Select
@@ -72,9 +72,9 @@ Public Class CUser
             'コピーLoop
             For Each _Item As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                 Select Case _Item.EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.keep, _
-                         DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.add, _
-                         DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.update
+                    Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                         DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Source items flagged keep, add or update overwrite the mapped slots in
                         ' order, the first one going to _editMap(0). destList must hold at least
                         ' as many Delete or Move slots as there are such items; one more item

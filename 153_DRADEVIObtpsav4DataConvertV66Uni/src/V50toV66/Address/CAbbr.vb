@@ -82,8 +82,8 @@ Namespace V50toV66.Address
                         ' Only Update and Add slots are taken. The empty Case bodies fall through
                         ' to the ReDim below, and every other flag skips the index.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -105,9 +105,9 @@ Namespace V50toV66.Address
                             ' Source items flagged Add, or with any flag other than Current,
                             ' Delete or Update, are not written and use up no slot.
                             Select Case srcItem.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Current _
-                                    , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete _
-                                    , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                                    , DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     '移行対象かどうか判定する.　（ - チェックする -）
                                     If IsEnableSendMode(srcItem) = True Then
@@ -139,7 +139,7 @@ Namespace V50toV66.Address
             ' Returns False only for Protocol, Fax_SIP and Fax_IPAddress.
             Select Case source.WhatIsMySendMode()
 
-                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.Protocol, DataObjectV50.Device.Common.CEnumDefine.SendModeType.Fax_SIP, DataObjectV50.Device.Common.CEnumDefine.SendModeType.Fax_IPAddress
+                Case DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV50.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '移行対象外
                     Return False
 

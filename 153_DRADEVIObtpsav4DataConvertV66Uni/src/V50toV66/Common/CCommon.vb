@@ -29,20 +29,20 @@ Namespace V50toV66.Common
                 ' Each member is matched by name, so the mapping holds even if the two enums
                 ' number their members differently. A value outside the listed cases reaches End
                 ' Function without a Return and yields the enum's default value, zero.
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Read
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Read
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.System
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.System
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Empty
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Empty
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.SysClear
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.SysClear
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 #End Region

@@ -52,7 +52,7 @@ Namespace V50toV66.UserAuth
                         ' Only Added and Modify entries become slots. Entries with any other flag
                         ' from intStartIndex on are left untouched and are not counted.
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The index array grows by one per match, so it stays Nothing when
                                 ' no slot qualifies. In that case the intCount check below skips
                                 ' conversion.
@@ -68,9 +68,9 @@ Namespace V50toV66.UserAuth
                     If intCount > 0 Then
                         For Each wSourceItem In sourceList
                             Select Case wSourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EditedBeforeUpdate, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The n-th source item flagged Added, EditedBeforeUpdate or
                                     ' Modify fills the n-th slot collected in Step1, in list
                                     ' order. The entry is overwritten in place, so the return

@@ -52,9 +52,9 @@ Namespace V50toV66.UserAuth
 						' Only dest entries flagged insert or update from intStartIndex onward are
 						' used as targets, and they are kept in list order.
 						Select Case .Item(intIndex).EditFlag
-							Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EN_UE_INSERT
+							Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
 								'追加
-							Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EN_UE_UPDATE
+							Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 								'更新
 							Case Else
 								'何もしない
@@ -73,9 +73,9 @@ Namespace V50toV66.UserAuth
 							' Pairing is by position. The nth source item flagged insert, delete
 							' or update is written into the nth target collected above.
 							Select Case sourceItem.EditFlag
-								Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EN_UE_INSERT, _
-									v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EN_UE_DELETE, _
-									v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.EN_UE_UPDATE
+								Case v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+									v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
 
 									'旧コレクション内の全てのﾌﾟﾛﾊﾟﾃｨをｺﾋﾟｰ
 									ConvertItem(sourceItem, .Item(intMovePointList(intSourceIndex)), oAppOption, IsMonochrome)

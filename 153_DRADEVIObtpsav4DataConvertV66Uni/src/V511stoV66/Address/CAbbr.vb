@@ -67,7 +67,7 @@ Public Class CAbbr
 			' intStartIndex is past the last position, nothing is collected and 0 is returned.
 			For i = intStartIndex To destList.Count - 1
 				Select Case destList(i).EditFlag
-					Case CEnumDeviceV66.EEditFlag.UPDATE, CEnumDeviceV66.EEditFlag.LOCALUPDATE
+					Case CEnumDeviceV66.EEditFlag.Modified, CEnumDeviceV66.EEditFlag.Modified
 					Case Else : Continue For
 				End Select
 				' 処理対象データを保持
@@ -84,7 +84,7 @@ Public Class CAbbr
 				Dim srcCommunicationItem As DataObjectV511s.Device.Address.CAbbr
 				For Each srcCommunicationItem In sourceList
 					Select Case srcCommunicationItem.EditFlag
-						Case CEnumDeviceV51s.EEditFlag.NONE, CEnumDeviceV51s.EEditFlag.UPDATE, CEnumDeviceV51s.EEditFlag.LOCALUPDATE
+						Case CEnumDeviceV51s.EEditFlag.Registered, CEnumDeviceV51s.EEditFlag.Modified, CEnumDeviceV51s.EEditFlag.Modified
 							If IsEnableSendMode(srcCommunicationItem) Then
 								' dest is not Nothing here, so ConvertItem fills the existing
 								' entry field by field instead of creating a new one.
@@ -109,7 +109,7 @@ Public Class CAbbr
 	Private Shared Function IsEnableSendMode(ByVal source As DataObjectV511s.Device.Address.CAbbr) As Boolean
 		' Only these three fax types are rejected, and any other send mode value returns True.
 		Select Case source.WhatIsMySendMode()
-			Case CEnumDeviceV51s.SendModeType.FAXSENDTYPE, CEnumDeviceV51s.SendModeType.SIPFAXSENDTYPE, CEnumDeviceV51s.SendModeType.IPADDRESSFAXSENDTYPE
+			Case CEnumDeviceV51s.SendModeType.NotRegistered, CEnumDeviceV51s.SendModeType.NotRegistered, CEnumDeviceV51s.SendModeType.NotRegistered
 				Return False
 			Case Else
 				Return True

@@ -11,13 +11,20 @@ Namespace V511stoV66.Common
             ' new names: CLEARREG becomes synchronize, SEND becomes synchronize_send and RECEIVE
             ' becomes synchronize_receive.
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.EDIT : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case CEnumDefine.EEditFlag.NOEDIT : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case CEnumDefine.EEditFlag.DELETE : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.CLEARREG : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.synchronize
-                Case CEnumDefine.EEditFlag.SEND : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.synchronize_send
-                Case CEnumDefine.EEditFlag.RECEIVE : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.synchronize_receive
-                Case CEnumDefine.EEditFlag.ADD : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

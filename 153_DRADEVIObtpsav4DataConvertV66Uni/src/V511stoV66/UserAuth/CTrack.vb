@@ -53,8 +53,8 @@ Public Class CTrack
                     ' their indexes are kept in list order. For example, flags Keep, Delete, Add
                     ' from index 0 give targets 0 and 2.
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Keep
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve arrayDestEditIndex(editCount)
                             arrayDestEditIndex(editCount) = i
                             editCount += 1
@@ -68,9 +68,9 @@ Public Class CTrack
                         ' Source entries flagged Add, Keep or Update fill the collected slots one
                         ' by one in order. Entries with other flags are skipped and use no slot.
                         Select Case itemList.EditFlag
-                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Keep, _
-                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is overwritten in place, so the
                                 ' collection keeps its item references.
                                 CTrack.ConvertItem(itemList, .Item(arrayDestEditIndex(innerMovedIndex)), IsMonochrome)

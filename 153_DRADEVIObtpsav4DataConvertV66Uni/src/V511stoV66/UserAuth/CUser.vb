@@ -62,8 +62,8 @@ Public Class CUser
                 For i = intStartIndex To .Count - 1
 
                     Select Case .Item(i).EditFlag
-                        Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per slot, so after the loop sourceIndex holds
                             ' the slot count.
                             ReDim Preserve toMoveIndexes(sourceIndex)
@@ -82,9 +82,9 @@ Public Class CUser
                     For Each source As v4.DataObjectV511s.Device.UserAuth.CUserInfo In sourceList
                         ' Source items with any other edit flag take no slot and are not counted.
                         Select Case source.EditFlag
-                            Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                 v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' ConvertItem writes into the existing destination object, so the
                                 ' return value is not needed here.
                                 ConvertItem(source, .Item(toMoveIndexes(destIndex)), oAppOption)

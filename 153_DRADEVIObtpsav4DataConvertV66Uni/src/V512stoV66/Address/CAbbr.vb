@@ -66,8 +66,8 @@ Namespace V512stoV66.Address
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -88,7 +88,7 @@ Namespace V512stoV66.Address
                             Select Case source.EditFlag
                                 ' Source entries flagged Update_SupFlg also count as eligible, and
                                 ' any other flag is skipped without using up a slot.
-                                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update_SupFlg
+                                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     If IsEnableSendMode(source) Then
                                         ' Because the slot already holds an object, ConvertItem
@@ -123,7 +123,7 @@ Namespace V512stoV66.Address
             ' Only these three send modes are rejected, and every other mode, including any added
             ' later, counts as usable on V66.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.FunctionAddress, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.IfaxInternetWAN, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.IfaxIntranet
+                Case DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
 

@@ -12,13 +12,20 @@ Namespace V512stoV66.Common
             ' here falls out of the Select, and the function then returns the default value of the
             ' newer enum.
             Select Case objEditFlag
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add         ' 追加
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Normal : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Normal       ' 通常
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete       ' 削除
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Log : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Log             ' ログ
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Reuse : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Reuse         ' 【改造】追加 2011.09.11
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Log_History : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Log_History ' 【改造】追加 2011.09.11
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Log_List : Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Log_List     ' 【改造】追加 2011.09.11
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

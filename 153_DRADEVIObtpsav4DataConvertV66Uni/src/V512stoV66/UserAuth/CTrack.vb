@@ -56,8 +56,8 @@ Namespace V512stoV66.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For intCnt = intStartIndex To .Count - 1
 						If _
-						.Item(intCnt).EditFlag = DestCommon.CEnumDefine.EEditFlag.Append _
-						OrElse .Item(intCnt).EditFlag = DestCommon.CEnumDefine.EEditFlag.Change Then
+						.Item(intCnt).EditFlag = DestCommon.CEnumDefine.EEditFlag.Appended _
+						OrElse .Item(intCnt).EditFlag = DestCommon.CEnumDefine.EEditFlag.Modified Then
 
 							ReDim Preserve intKey(intKeyCnt)
 							intKey(intKeyCnt) = intCnt
@@ -72,7 +72,7 @@ Namespace V512stoV66.UserAuth
 						' slots filled.
 						For Each srcItem In sourceList
 							Select Case srcItem.EditFlag
-								Case SrcCommon.CEnumDefine.EEditFlag.None, SrcCommon.CEnumDefine.EEditFlag.Change, SrcCommon.CEnumDefine.EEditFlag.Delete
+								Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Deleted
 									ConvertItem(srcItem, .Item(intKey(intMoveCnt)), IsMonochrome)
 									intMoveCnt += 1
 							End Select

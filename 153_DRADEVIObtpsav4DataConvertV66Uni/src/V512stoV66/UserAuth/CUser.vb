@@ -36,8 +36,8 @@ Namespace V512stoV66.UserAuth
                 ' records are flagged Update or Insert; only these slots may be overwritten.
                 For index = intStartIndex To destList.Count - 1
                     Select Case destList(index).EditFlag
-                        Case DeviceV66.Common.CEnumDefine.EEditFlag.Update
-                        Case DeviceV66.Common.CEnumDefine.EEditFlag.Insert
+                        Case DeviceV66.Common.CEnumDefine.EEditFlag.Modified
+                        Case DeviceV66.Common.CEnumDefine.EEditFlag.Appended
                         Case Else
                             Continue For
                     End Select
@@ -56,7 +56,7 @@ Namespace V512stoV66.UserAuth
                     ' second, and so on. Records with any other flag are skipped and use no slot.
                     For Each item As DeviceV512s.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
-                            Case DeviceV512s.Common.CEnumDefine.EEditFlag.Normal, DeviceV512s.Common.CEnumDefine.EEditFlag.Insert, DeviceV512s.Common.CEnumDefine.EEditFlag.Update
+                            Case DeviceV512s.Common.CEnumDefine.EEditFlag.Registered, DeviceV512s.Common.CEnumDefine.EEditFlag.Appended, DeviceV512s.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(item, destList(editFlagIndexList(moveCount)), oAppOption)
                                 moveCount = moveCount + 1
                             Case Else

@@ -49,8 +49,8 @@ Namespace V515stoV66.Address
                     ' 追加操作・上書き操作があるか確認します
                     For j = intStartIndex To .Count - 1
                         Select Case .Item(j).EditFlag
-                            Case CommonV66.CEnumDefine.EEditFlag.Add, _
-                                 CommonV66.CEnumDefine.EEditFlag.Overwrite
+                            Case CommonV66.CEnumDefine.EEditFlag.Appended, _
+                                 CommonV66.CEnumDefine.EEditFlag.Modified
 
                                 ' The array grows by one per match, so slot indices stay in
                                 ' ascending order.
@@ -66,9 +66,9 @@ Namespace V515stoV66.Address
                         ' sourceListのコピーを取ります
                         For Each itemSource As AbbrV515s.CAbbr In sourceList
                             Select Case itemSource.EditFlag
-                                Case CommonV515s.CEnumDefine.EEditFlag.Add, _
-                                     CommonV515s.CEnumDefine.EEditFlag.Delete, _
-                                     CommonV515s.CEnumDefine.EEditFlag.Overwrite
+                                Case CommonV515s.CEnumDefine.EEditFlag.Appended, _
+                                     CommonV515s.CEnumDefine.EEditFlag.Deleted, _
+                                     CommonV515s.CEnumDefine.EEditFlag.Modified
                                     ' An entry with a disallowed send mode does not use up a slot.
                                     If IsEnableSendMode(itemSource) Then
                                         ' There must be no more qualifying source entries than
@@ -94,9 +94,9 @@ Namespace V515stoV66.Address
             ' Any send mode not listed here, including values added later to the enum, is
             ' accepted.
             Select Case source.WhatIsMySendMode
-                Case CommonV515s.CEnumDefine.SendModeType.MeapHSDS, _
-                    CommonV515s.CEnumDefine.SendModeType.MeapHSDSOther, _
-                    CommonV515s.CEnumDefine.SendModeType.Scan2PC
+                Case CommonV515s.CEnumDefine.SendModeType.NotRegistered, _
+                    CommonV515s.CEnumDefine.SendModeType.NotRegistered, _
+                    CommonV515s.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

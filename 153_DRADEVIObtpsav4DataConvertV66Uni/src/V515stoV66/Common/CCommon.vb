@@ -32,20 +32,20 @@ Public Class CCommon
         ' here reaches End Function and returns the default value of DestEnum.EEditFlag. Any
         ' member added to SourceEnum.EEditFlag therefore needs its own Case.
         Select Case objEditFlag
-            Case SourceEnum.EEditFlag.All_Add
-                Return DestEnum.EEditFlag.All_Add
-            Case SourceEnum.EEditFlag.Non
-                Return DestEnum.EEditFlag.Non
-            Case SourceEnum.EEditFlag.SameID_Add
-                Return DestEnum.EEditFlag.SameID_Add
-            Case SourceEnum.EEditFlag.Add_B
-                Return DestEnum.EEditFlag.Add_B
-            Case SourceEnum.EEditFlag.SameID_Add_B
-                Return DestEnum.EEditFlag.SameID_Add_B
-            Case SourceEnum.EEditFlag.SameID_Add_D
-                Return DestEnum.EEditFlag.SameID_Add_D
-            Case SourceEnum.EEditFlag.SameID_Rev
-                Return DestEnum.EEditFlag.SameID_Rev
+            Case SourceEnum.EEditFlag.Modified
+                Return DestEnum.EEditFlag.Modified
+            Case SourceEnum.EEditFlag.Appended
+                Return DestEnum.EEditFlag.Appended
+            Case SourceEnum.EEditFlag.Deleted
+                Return DestEnum.EEditFlag.Deleted
+            Case SourceEnum.EEditFlag.Registered
+                Return DestEnum.EEditFlag.Registered
+            Case SourceEnum.EEditFlag.NotRegistered
+                Return DestEnum.EEditFlag.NotRegistered
+            Case SourceEnum.EEditFlag.OnError
+                Return DestEnum.EEditFlag.OnError
+            Case SourceEnum.EEditFlag.OnErrorDuplicate
+                Return DestEnum.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

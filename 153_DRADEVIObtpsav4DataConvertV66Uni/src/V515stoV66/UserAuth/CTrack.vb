@@ -33,7 +33,7 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Edit
+                        Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -50,9 +50,9 @@ Public Class CTrack
                     ' source items are skipped and use up no slot.
                     For Each srcItem In sourceList
                         Select Case srcItem.EditFlag
-                            Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The return value is dropped because the slot's existing object
                                 ' is filled in place.
                                 ConvertItem(srcItem, .Item(arrIndex(intCounter)), IsMonochrome)

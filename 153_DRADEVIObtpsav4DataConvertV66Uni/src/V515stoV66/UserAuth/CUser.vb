@@ -45,7 +45,7 @@ Namespace V515stoV66.UserAuth
                     ' Replace; these are the slots that edited source items are written into.
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Replace
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve aryIndex(intCounter)
                                 aryIndex(intCounter) = i
                                 intCounter += 1
@@ -60,7 +60,7 @@ Namespace V515stoV66.UserAuth
                         ' collected positions, or aryIndex(j) runs past its end.
                         For Each sourceInfo As DataObjectV515s.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceInfo.EditFlag
-                                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Replace
+                                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceInfo, .Item(aryIndex(j)), oAppOption)
                                     j += 1
                             End Select

@@ -48,7 +48,7 @@ Namespace V51toV66.Address
             If intStartIndex < destList.Count - 1 Then
                 For intIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intIndex).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.added, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.modified
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.modified
                             ' Grows by one slot per match, so aryIndex holds the flagged dest
                             ' positions in ascending order.
                             ReDim Preserve aryIndex(intNewIndex)
@@ -64,7 +64,7 @@ Namespace V51toV66.Address
                         Select Case item.EditFlag
                             ' Deleted source entries count as well, so a deletion uses up a
                             ' flagged slot just as an addition does.
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.added, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.deleted, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.modified
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.deleted, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.modified
                                 If IsEnableSendMode(item) = True Then
                                     ' The existing dest entry is passed in, so ConvertItem updates
                                     ' it in place instead of creating a new one.
@@ -87,9 +87,9 @@ Namespace V51toV66.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV51.Device.Address.CAbbr) As Boolean
             With source
                 Select Case .WhatIsMySendMode()
-                    Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.AddressTypeMax, DataObjectV51.Device.Common.CEnumDefine.SendModeType.GroupAddress, DataObjectV51.Device.Common.CEnumDefine.SendModeType.SmimeAddress
+                    Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered
                         Return False
-                    Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.Ldap, DataObjectV51.Device.Common.CEnumDefine.SendModeType.LdapServer, DataObjectV51.Device.Common.CEnumDefine.SendModeType.Ldap_SingleMode, DataObjectV51.Device.Common.CEnumDefine.SendModeType.UseSearchableDevice, DataObjectV51.Device.Common.CEnumDefine.SendModeType.MultipleMode, DataObjectV51.Device.Common.CEnumDefine.SendModeType.Ldap_MultipleMode, DataObjectV51.Device.Common.CEnumDefine.SendModeType.ProgramkeyAddress, DataObjectV51.Device.Common.CEnumDefine.SendModeType.Ldap_ProgramkeyMode, DataObjectV51.Device.Common.CEnumDefine.SendModeType.DefaultDisplayModeOfLDAPToMachineName, DataObjectV51.Device.Common.CEnumDefine.SendModeType.MachineName
+                    Case DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered
                         Return True
                     Case Else
                         Return True

@@ -54,7 +54,7 @@ Public Class CTrack
                 ' overwritten. The loop runs only when intStartIndex is below the last index.
                 For index As Integer = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.DISPLAY_CHANGED, DestCommon.CEnumDefine.EEditFlag.NON_DISPLAY_CHANGED
+                        Case DestCommon.CEnumDefine.EEditFlag.Modified, DestCommon.CEnumDefine.EEditFlag.Modified
                             'データがある事が条件
                             ReDim Preserve indexes(count)
                             indexes(count) = index
@@ -71,7 +71,7 @@ Public Class CTrack
                     ' sources A and B, A goes into item 2, B into item 4, and 2 is returned.
                     For Each inInfo As SrcUserAuth.CTrackInfo In sourceList
                         Select Case inInfo.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.NON_DISPLAY_NO_CHANGED, SrcCommon.CEnumDefine.EEditFlag.DISPLAY_NO_CHANGED, SrcCommon.CEnumDefine.EEditFlag.NON_DISPLAY_INSERT
+                            Case SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Appended
                                 ' The destination item is updated in place, so the return value is
                                 ' not needed.
                                 ConvertItem(inInfo, .Item(indexes(convertCount)), IsMonochrome)

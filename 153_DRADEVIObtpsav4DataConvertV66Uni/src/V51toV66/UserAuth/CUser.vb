@@ -49,8 +49,8 @@ Namespace V51toV66.UserAuth
                     ' Delete. Only these slots can be overwritten.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -65,9 +65,9 @@ Namespace V51toV66.UserAuth
                         ' and 5. The first three such source items go into those slots.
                         For Each objItem In sourceList
                             Select Case objItem.EditFlag
-                                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.[New], _
-                                     v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(objItem, .Item(intTargetListIndex(intTargetCount)), oAppOption, IsMonochrome)
                                     intTargetCount += 1
                             End Select

@@ -59,8 +59,8 @@ Namespace V521toV66.Address
                         ' every other flag skips the entry. Example: with start 2 and flags Add,
                         ' Nothing, Edit, Delete at indexes 2 to 5, the recorded slots are {2, 4}.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -77,7 +77,7 @@ Namespace V521toV66.Address
                             ' flag names come from the older format's enum. Entries with other
                             ' flags are ignored here.
                             Select Case listOneData.EditFlag
-                                Case CEnumDefine.EEditFlag.Nothing, CEnumDefine.EEditFlag.Read, CEnumDefine.EEditFlag.Copy
+                                Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Registered
                                     If IsEnableSendMode(listOneData) Then
                                         ' The n-th moved source entry goes into the n-th recorded
                                         ' slot, in order. Because that target is not Nothing,
@@ -104,7 +104,7 @@ Namespace V521toV66.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV521.Device.Address.CAbbr) As Boolean
             ' Any send mode not listed below counts as supported.
             Select Case source.WhatIsMySendMode()
-                Case CEnumDefine.SendModeType.ScanToIFax, CEnumDefine.SendModeType.ScanToIPAddressFax, CEnumDefine.SendModeType.ScanToSipFax
+                Case CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered, CEnumDefine.SendModeType.NotRegistered
                     '設定不能 (ファクシミリ)
                     Return False
                 Case Else

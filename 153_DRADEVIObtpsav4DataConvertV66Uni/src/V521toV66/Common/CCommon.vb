@@ -3,20 +3,20 @@ Namespace V521toV66.Common
 
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV521.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case objEditFlag.Update
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
-                Case objEditFlag.NoEdit
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case objEditFlag.Add
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Case objEditFlag.Delete
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case objEditFlag.Unknown
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case objEditFlag.NoSupported
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoSupported
-                Case objEditFlag.Warning
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Warning
+                Case objEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case objEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case objEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case objEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case objEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case objEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case objEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
 

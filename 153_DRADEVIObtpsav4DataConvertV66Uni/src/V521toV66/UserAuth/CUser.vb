@@ -65,8 +65,8 @@ Namespace V521toV66.UserAuth
 						' Source entries flagged Deleted are skipped. Every other listed flag
 						' takes the next collected slot.
 						Select Case Item.EditFlag
-							Case V521Common.CEnumDefine.EEditFlag.None, _
-								 V521Common.CEnumDefine.EEditFlag.Modified, V521Common.CEnumDefine.EEditFlag.Added
+							Case V521Common.CEnumDefine.EEditFlag.Registered, _
+								 V521Common.CEnumDefine.EEditFlag.Modified, V521Common.CEnumDefine.EEditFlag.Appended
 
 								' Records pair by position: the n-th qualifying source record
 								' overwrites the n-th collected slot. So both lists must keep the

@@ -55,8 +55,8 @@ Public Class CAbbr
         '上書きされたデータ数のカウント
         Dim intRewriteCount As Integer = 0
 
-        Const constEditFlagNew As V66.Device.Common.CEnumDefine.EEditFlag = V66.Device.Common.CEnumDefine.EEditFlag.New_
-        Const constEditFlagDelete As V66.Device.Common.CEnumDefine.EEditFlag = V66.Device.Common.CEnumDefine.EEditFlag.Delete
+        Const constEditFlagNew As V66.Device.Common.CEnumDefine.EEditFlag = V66.Device.Common.CEnumDefine.EEditFlag.Appended
+        Const constEditFlagDelete As V66.Device.Common.CEnumDefine.EEditFlag = V66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
         'まず全体の吸い上げ終了位置を取得
         '緊急吸い上げは末尾から吸い上げ開始位置の間
@@ -92,9 +92,9 @@ Public Class CAbbr
                     ' are written.
                     For Each cItem In sourceList
                         Select Case cItem.EditFlag
-                            Case V52.Device.Common.CEnumDefine.EEditFlag.None,
-                                V52.Device.Common.CEnumDefine.EEditFlag.Edit,
-                                V52.Device.Common.CEnumDefine.EEditFlag.UndoDelete
+                            Case V52.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                V52.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                V52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If IsEnableSendMode(cItem) = True Then
                                     ' The n-th qualifying source entry goes into the n-th
                                     ' collected slot, so the qualifying entries must not outnumber
@@ -126,9 +126,9 @@ Public Class CAbbr
 
         ' Any send mode other than these three is accepted.
         Select Case source.WhatIsMySendMode
-            Case V52.Device.Common.CEnumDefine.SendModeType.NotYetAuth, _
-                V52.Device.Common.CEnumDefine.SendModeType.ProxyServer, _
-                V52.Device.Common.CEnumDefine.SendModeType.ProxyHistory
+            Case V52.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V52.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V52.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 Return False
 

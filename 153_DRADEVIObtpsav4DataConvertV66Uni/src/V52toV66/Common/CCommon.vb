@@ -7,20 +7,20 @@ Namespace V52toV66.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV52.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             Dim _EditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Del
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.AddDel
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddDel
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.InitData
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.InitData
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Others
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Others
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Unknown
-                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
             Return _EditFlag

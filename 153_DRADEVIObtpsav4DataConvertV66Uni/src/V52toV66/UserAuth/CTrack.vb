@@ -33,7 +33,7 @@ Namespace V52toV66.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve intList(intListCount)
 								intList(intListCount) = i
 								intListCount += 1
@@ -45,7 +45,7 @@ Namespace V52toV66.UserAuth
 							Select Case si.EditFlag
 								' Only unedited, void or read-only source items are copied, each
 								' onto the next collected Add or Modify entry in list order.
-								Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Void, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ReadOnly
+								Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
 									Call ConvertItem(si, .Item(intList(intSourceCounter)), IsMonochrome)
 									intSourceCounter += 1
 							End Select

@@ -58,8 +58,8 @@ Public Class CUser
                 '-- 更新対象のインデックス一覧取得
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.MODIFY, _
-                            DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intModIndexList(intModCount)
                             intModIndexList(intModCount) = i
                             intModCount += 1
@@ -72,9 +72,9 @@ Public Class CUser
                     ' intModIndexList(intCount) goes past its last element and throws.
                     For Each sourceItem In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.ADD_MODIFY
+                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                 ' The return value is not needed, because the existing entry is
                                 ' passed in and ConvertItem fills that object in place.

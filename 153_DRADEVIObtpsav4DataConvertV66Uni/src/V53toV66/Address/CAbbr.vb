@@ -70,8 +70,8 @@ Namespace V53toV66.Address
                             ' Add and AbbrNoChange have empty branches, so execution falls through
                             ' past End Select and the index is recorded. Any other flag skips the
                             ' slot.
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AbbrNoChange
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -105,9 +105,9 @@ Namespace V53toV66.Address
                         ' Only None, Delete and Modify items are written. An item with any other
                         ' flag, or with a send mode rejected by IsEnableSendMode, takes no slot.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None _
-                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete _
-                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered _
+                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                            , DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 If IsEnableSendMode(sourceItem) Then
 
@@ -142,8 +142,8 @@ Namespace V53toV66.Address
                 ' WSD, mobile fax and WebDAV entries are dropped from CreateCollection and
                 ' MoveCollection output. Every other send mode is kept. Convert does not apply
                 ' this check.
-                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.Wsd _
-                   , DataObjectV53.Device.Common.CEnumDefine.SendModeType.MobileFax _
+                Case DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                   , DataObjectV53.Device.Common.CEnumDefine.SendModeType.NotRegistered _
                    , DataObjectV53.Device.Common.CEnumDefine.SendModeType.WebDav
                     Return False
             End Select

@@ -11,20 +11,20 @@ Public Class CCommon
         Dim objEditFlagRet As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
         ' A member added to either enum needs a matching Case here.
         Select Case objEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Addition
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Addition
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateAll
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UpdateAll
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateEnableOnly
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UpdateEnableOnly
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateIconOnly
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UpdateIconOnly
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateNameOnly
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UpdateNameOnly
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UpdateNotOverwriteIfExists
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UpdateNotOverwriteIfExists
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
 

@@ -41,8 +41,8 @@ Namespace V53toV66.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Copy
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one per match, so it holds the destination
                                 ' indices of Add and Copy entries in list order.
                                 ReDim Preserve AddIndexList(intAddIndexCount)
@@ -57,9 +57,9 @@ Namespace V53toV66.UserAuth
                 Dim Source As DataObjectV53.Device.UserAuth.CTrackInfo
                 For Each Source In sourceList
                     Select Case Source.EditFlag
-                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Copy
+                        Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The n-th source flagged Edit, Add or Copy is written into the n-th
                             ' collected slot, in ascending index order. Other source flags are
                             ' skipped and use no slot. There must be no more qualifying sources

@@ -54,8 +54,8 @@ Namespace V53toV66.UserAuth
                         Select Case .Item(Index).EditFlag
                             ' ADD and INSERT have empty bodies so they fall through to recording
                             ' the index; every other flag skips the entry.
-                            Case psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD
-                            Case psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.INSERT
+                            Case psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -79,7 +79,7 @@ Namespace V53toV66.UserAuth
 
                             Select Case sourceitem.EditFlag
 
-                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AS_IS, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.DELETE, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Source items flagged AS_IS, DELETE or UPDATE fill the
                                     ' pending entries in order, so the nth such item goes to the
                                     ' nth ADD or INSERT entry; other source flags are skipped. The

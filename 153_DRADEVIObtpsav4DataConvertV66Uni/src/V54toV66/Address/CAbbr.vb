@@ -53,7 +53,7 @@ Namespace V54toV66.Address
                     ' ascending order, so source entries fill them from first to last. The array
                     ' grows by one element for each slot found.
                     Select Case destList(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Added, _
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve defaultTargetArray(intSetDefaultCount)
                             defaultTargetArray(intSetDefaultCount) = i
@@ -75,8 +75,8 @@ Namespace V54toV66.Address
                             ' a slot. The qualifying entries must not outnumber the slots
                             ' collected above. Otherwise the next lookup runs past the end of the
                             ' array and throws IndexOutOfRangeException.
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Original, _
-                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Added, _
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 If (IsEnableSendMode(item) = True) Then
                                     ' The slot already holds an object, so ConvertItem writes its
@@ -102,7 +102,7 @@ Namespace V54toV66.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV54.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV54.Device.Common.CEnumDefine.SendModeType.OFF, _
+                Case DataObjectV54.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                      DataObjectV54.Device.Common.CEnumDefine.SendModeType.WebDav, _
                      DataObjectV54.Device.Common.CEnumDefine.SendModeType.IPAddressFax
                     Return False

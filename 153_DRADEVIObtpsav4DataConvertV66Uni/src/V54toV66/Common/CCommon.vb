@@ -13,20 +13,20 @@ Namespace V54toV66.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV54.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.[New]
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.[New]
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.New_のコピー
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.New_のコピー
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

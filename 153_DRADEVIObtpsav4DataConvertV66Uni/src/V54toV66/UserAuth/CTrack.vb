@@ -62,8 +62,8 @@ Public Class CTrack
                 ' positions are 2, 4 and 5.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edited, _
-                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Added
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                             'フラグが一致した場合はidnexを記録
                             ReDim Preserve intIndexes(intCount)
                             intIndexes(intCount) = i
@@ -80,9 +80,9 @@ Public Class CTrack
                     ' skipped and use up no position.
                     For Each srcInfo In sourceList
                         Select Case srcInfo.EditFlag
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NonceAuth
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The destination entry is updated in place, so the returned
                                 ' reference is not needed. Its TrackSetting is always replaced by

@@ -52,8 +52,8 @@ Public Class CUser
             If intStartIndex < destList.Count - 1 Then
                 For i = intStartIndex To destList.Count - 1
                     Select Case destList.Item(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -69,9 +69,9 @@ Public Class CUser
                     For Each item As DataObjectV54.Device.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
                             ' Source items with any other EditFlag are skipped and take no slot.
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(item, destList.Item(destIndex(totalIndex)), oAppOption, IsMonochrome)
                                 totalIndex += 1
                             Case Else

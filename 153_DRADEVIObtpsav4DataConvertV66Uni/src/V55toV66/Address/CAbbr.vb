@@ -50,8 +50,8 @@ Namespace V55toV66.Address
             If intStartIndex < CType(destList, CollectionBase).Count - 1 Then
                 For i = intStartIndex To CType(destList, CollectionBase).Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' Grows the slot array by one while keeping the indexes already found.
                             ReDim Preserve intNo(intCount)
@@ -68,9 +68,9 @@ Namespace V55toV66.Address
                     ' slots are 2 and 4, the first such entry goes to 2 and the second to 4.
                     For Each source As DataObjectV55.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add _
-                                , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify _
-                                , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                , DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 If IsEnableSendMode(source) Then
                                     ' The number of qualifying source entries must not exceed the
@@ -100,7 +100,7 @@ Namespace V55toV66.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV55.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV55.Device.Common.CEnumDefine.SendModeType.SipFax _
-                    , DataObjectV55.Device.Common.CEnumDefine.SendModeType.InternetFax _
+                    , DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered _
                     , DataObjectV55.Device.Common.CEnumDefine.SendModeType.WebDav
                     Return False
             End Select

@@ -10,20 +10,20 @@ Public Class CCommon
         ' through to End Function, which returns the enum's default value. Add a case here when
         ' either enum gains a member.
         Select Case objEditFlag
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Putoff
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Putoff
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ModeChange
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ModeChange
-            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Complete
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Complete
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

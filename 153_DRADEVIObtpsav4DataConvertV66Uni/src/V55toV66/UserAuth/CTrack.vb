@@ -66,8 +66,8 @@ Namespace V55toV66.UserAuth
                         ' example, a start index of 2 with Add at index 3 and Update at index 5
                         ' gives intArrayMap = {3, 5}.
                         Select Case .Item(intCnt).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The array grows by one slot per match, so its upper bound is
                                 ' always intArrayCount - 1.
@@ -94,9 +94,9 @@ Namespace V55toV66.UserAuth
                             ' intArrayCount, because a further item would index past the end of
                             ' intArrayMap.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The existing destination object is overwritten in place, so
                                     ' the return value is not needed here.

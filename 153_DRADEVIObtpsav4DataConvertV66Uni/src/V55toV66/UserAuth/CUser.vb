@@ -36,8 +36,8 @@ Public Class CUser
             End If
             For intIndex = intStartIndex To .Count - 1
                 Select Case .Item(intIndex).EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Case Else
                         Continue For
                 End Select
@@ -53,9 +53,9 @@ Public Class CUser
             End If
             For Each User As DataObjectV55.Device.UserAuth.CUserInfo In sourceList
                 Select Case User.EditFlag
-                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                     ' Source users with any other flag are skipped and use up no slot.
                     Case Else
                         Continue For

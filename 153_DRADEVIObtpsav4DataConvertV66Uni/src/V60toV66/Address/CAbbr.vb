@@ -40,7 +40,7 @@ Namespace V60toV66.Address
                 ' found, which is why the copy loop is guarded by intArrIndex.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.New
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Grows the array by one slot per hit. With three hits, arrIndex ends
                             ' as three indexes, for example {4, 7, 9}.
                             ReDim Preserve arrIndex(intArrIndex)
@@ -55,8 +55,8 @@ Namespace V60toV66.Address
                     ' skipped and use up no slot.
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV60.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Added, _
+                            Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                  DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If (IsEnableSendMode(source)) Then
                                     ' The n-th accepted source entry goes into the n-th collected
@@ -84,8 +84,8 @@ Namespace V60toV66.Address
         Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV60.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
                 Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.Email, _
-                     DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.PCScan, _
-                     DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.IFaxMode
+                     DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
             Return True

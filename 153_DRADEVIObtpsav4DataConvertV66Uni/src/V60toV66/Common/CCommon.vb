@@ -13,21 +13,20 @@ Namespace V60toV66.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV60.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Error
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Error
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotSet
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotSet
-
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -59,7 +59,7 @@ Namespace V60toV66.UserAuth
                         Select Case .Item(index).EditFlag
                             ' Only Modifed and Deleted entries become slots that may be
                             ' overwritten. Entries with any other flag are left as they are.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modifed, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 'skip that is not different
                                 Continue For
@@ -79,7 +79,7 @@ Namespace V60toV66.UserAuth
                             ' Only None, Added and DeleteFailed source items are moved. Items with
                             ' other flags are skipped and use no slot.
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.DeleteFailed
+                                Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The i-th qualifying source item overwrites the i-th
                                     ' collected slot in place. arr has cnt entries, so sourceList
                                     ' must not hold more qualifying items than there are collected

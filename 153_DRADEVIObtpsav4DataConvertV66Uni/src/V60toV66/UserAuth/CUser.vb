@@ -42,8 +42,8 @@ Public Class CUser
                 ' targets, collected in ascending index order.
                 For intLoopCnt = intStartIndex To .Count - 1
                     Select Case .Item(intLoopCnt).EditFlag
-                        Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                             v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Send
+                        Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                             v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve intIdxList(intIdxCnt)
                             intIdxList(intIdxCnt) = intLoopCnt
                             intIdxCnt += 1
@@ -60,9 +60,9 @@ Public Class CUser
                     ' skipped and use up no slot.
                     For Each sourceItem As v4.DataObjectV60.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Chenge, _
-                                 v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Clear, _
-                                 v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Same
+                            Case v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' An existing dest is overwritten in place, so the item keeps its
                                 ' position in destList.
                                 ConvertItem(sourceItem, .Item(intIdxList(intConvCnt)), oAppOption, IsMonochrome)

@@ -53,8 +53,8 @@ Namespace V61toV66.Address
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case destList.Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.INSERT
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                             Case Else
                                 Continue For
                         End Select
@@ -72,9 +72,9 @@ Namespace V61toV66.Address
                     If count > 0 Then   '有効データを更新するデータがある場合
                         For Each source As DataObjectV61.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                     DataObjectV61.Device.Common.CEnumDefine.EEditFlag.REPLACE, _
-                                     DataObjectV61.Device.Common.CEnumDefine.EEditFlag.INSERT
+                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     ' retCount only advances for converted sources, so a source
                                     ' with a skipped send mode does not use up a slot. Sources
@@ -108,9 +108,9 @@ Namespace V61toV66.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV61.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
-                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.BUSINESS_CARD _
-                    , DataObjectV61.Device.Common.CEnumDefine.SendModeType.MOBILE_FAX _
-                    , DataObjectV61.Device.Common.CEnumDefine.SendModeType.NOTHING          '対象外データはFalse
+                Case DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DataObjectV61.Device.Common.CEnumDefine.SendModeType.NotRegistered          '対象外データはFalse
                     Return False
 
                 Case Else

@@ -21,20 +21,20 @@ Public Class CCommon
         ' Each V61 edit flag maps to the V66 flag of the same name. A value not listed falls out
         ' of the Select, and the function then returns the V66 enum's zero value.
         Select Case objEditFlag
-            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.AddBackUp
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddBackUp
-            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditBackUp
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditBackUp
-            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ForceDelete
-                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ForceDelete
+            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -55,7 +55,7 @@ Namespace V61toV66.UserAuth
                 If (intStartIndex < (.Count - 1)) Then
                     For i = intStartIndex To .Count - 1
                         Select Case CType(.Item(i), DataObjectV66.Device.UserAuth.CTrackInfo).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditAndAdded
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' mArrIndex grows by one for each added slot found and holds slot
                                 ' indexes in ascending order. For example, with intStartIndex 2
                                 ' and flags Unedit, Added, EditAndAdded, Edited at 2 to 5,
@@ -73,7 +73,7 @@ Namespace V61toV66.UserAuth
                             Select Case s.EditFlag
                                 ' Only these source flags are copied. Other source items are
                                 ' skipped and use up no slot.
-                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Unedit, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EditAndAdded
+                                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The slot object is updated in place, so the return value of
                                     ' ConvertItem is not needed. Sources fill the collected slots
                                     ' in order: first eligible source to mArrIndex(0), next to

@@ -44,8 +44,8 @@ Namespace V61toV66.UserAuth
                 ' grows by one slot per match.
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve idxArr(j)
                             idxArr(j) = i
                             j = j + 1
@@ -59,9 +59,9 @@ Namespace V61toV66.UserAuth
                 ' uses up no slot.
                 For Each targetObj As DataObjectV61.Device.UserAuth.CUserInfo In sourceList
                     Select Case targetObj.EditFlag
-                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                             DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' There must be no more eligible source users than collected slots.
                             ' Otherwise idxArr(k) throws IndexOutOfRangeException. The return
                             ' value is ignored because dest is filled in place.

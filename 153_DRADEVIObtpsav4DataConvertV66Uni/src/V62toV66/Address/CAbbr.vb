@@ -46,7 +46,7 @@ Namespace V62toV66.Address
                     For i As Integer = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one per matching record, so updatedRecord
                                 ' holds destList positions in ascending order and index ends as
                                 ' their count.
@@ -65,9 +65,9 @@ Namespace V62toV66.Address
                     ' Delete, are skipped and use no slot.
                     For Each source As DataObjectV62.Device.Address.CAbbr In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Qualifying source entries must not outnumber the collected
                                 ' slots; one more indexes past updatedRecord and throws
@@ -99,8 +99,8 @@ Namespace V62toV66.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV62.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode
                 Case DataObjectV62.Device.Common.CEnumDefine.SendModeType.Fax, _
-                    DataObjectV62.Device.Common.CEnumDefine.SendModeType.GroupIfax, _
-                    DataObjectV62.Device.Common.CEnumDefine.SendModeType.HybridFax
+                    DataObjectV62.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                    DataObjectV62.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     '' SendMode is 4 , 11 , 12 return false
                     Return False
                 ' Every other send mode, including values not listed, is converted.

@@ -48,8 +48,8 @@ Namespace V62toV66.UserAuth
                     ' the only slots the source items are copied into.
                     For destIndex = intStartIndex To .Count - 1
                         Select Case .Item(destIndex).EditFlag
-                            Case KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.New, _
-                                   KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                   KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve projList(projListCount)
                                 projList(projListCount) = destIndex
                                 projListCount += 1
@@ -63,9 +63,9 @@ Namespace V62toV66.UserAuth
                         For Each projItem As KM.DataObjectV62.Device.UserAuth.CTrackInfo In sourceList
                             ' Source items with any other flag are skipped and use up no slot.
                             Select Case projItem.EditFlag
-                                Case KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.New, _
-                                     KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                     KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     KM.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The i-th qualifying source item goes into the i-th recorded
                                     ' slot, so both lists are paired purely by order.
                                     ConvertItem(projItem, .Item(projList(i)), IsMonochrome)

@@ -57,8 +57,8 @@ Namespace V62toV66.UserAuth
 					' are the only slots that may be overwritten.
 					For i = idx To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, '"Add"
-							DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update '"Update"
+							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, '"Add"
+							DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified '"Update"
 								'更新または追加対象のインデックスを保持する
 								ReDim Preserve indexAry(intCount)
 								indexAry(intCount) = i
@@ -73,9 +73,9 @@ Namespace V62toV66.UserAuth
 
 						For Each tmpSource As DataObjectV62.Device.UserAuth.CUserInfo In sourceList
 							Select Case tmpSource.EditFlag
-								Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None,
-								DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Delete,
-								DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Missing
+								Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered,
+								DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted,
+								DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
 									' The nth source item flagged None, Delete or Missing
 									' overwrites the nth collected destination slot, so both lists
 									' are paired purely by order. Source items with any other flag

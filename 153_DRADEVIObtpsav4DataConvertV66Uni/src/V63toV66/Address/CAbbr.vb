@@ -60,7 +60,7 @@ Namespace V63toV66.Address
                 ' eUpdate. Other slots are never written.
                 For intCnt As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(intCnt).EditFlag
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eAdd, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eUpdate
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select 'editflag
@@ -76,9 +76,9 @@ Namespace V63toV66.Address
                     ' send mode is accepted. Each such entry fills the next collected slot.
                     For Each cAbbr As DataObjectV63.Device.Address.CAbbr In sourceList
                         Select Case cAbbr.EditFlag
-                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eNone, _
-                                    DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eUpdate, _
-                                    DataObjectV63.Device.Common.CEnumDefine.EEditFlag.eAdd
+                            Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                                 'OK
 
                             Case Else
@@ -114,9 +114,9 @@ Namespace V63toV66.Address
             ' Fax OSS, group and program key entries are not carried as address entries. Group and
             ' program key data are converted by CGroupAbbr and CProgramKey.
             Select Case source.WhatIsMySendMode
-                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.eFaxOSS, _
-                        DataObjectV63.Device.Common.CEnumDefine.SendModeType.eGroup, _
-                        DataObjectV63.Device.Common.CEnumDefine.SendModeType.eProgramKey
+                Case DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                     'Exclude Key
                 Case Else

@@ -10,20 +10,20 @@ Namespace V63toV66.Common
             Dim objV66EditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NonFlug
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NonFlug
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddForDeviceReg
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddForDeviceReg
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddForDeviceFaxData
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddForDeviceFaxData
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddForDeviceScanIdentificationData
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddForDeviceScanIdentificationData
-                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddForDeviceWebAccess
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddForDeviceWebAccess
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     ' Any value not listed falls back to the V66 enum's zero value, because
                     ' objV66EditFlag is never assigned. A member added to either enum needs its

@@ -49,8 +49,8 @@ Public Class CTrack
                     ' Only destination entries flagged Delete or Unknown become slots for source
                     ' data; every other flag is skipped.
                     Select Case .Item(intIndex).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Unknown
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                         Case Else
                             Continue For
                     End Select
@@ -68,9 +68,9 @@ Public Class CTrack
                         ' Only source entries flagged Add, Update or Unknown take a slot; other
                         ' source entries are passed over and do not advance intSrcIndex.
                         Select Case src_item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Unknown
+                            Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The n-th qualifying source entry overwrites, in place, the
                                 ' destination entry at the n-th collected slot, so the destination
                                 ' list keeps its count.

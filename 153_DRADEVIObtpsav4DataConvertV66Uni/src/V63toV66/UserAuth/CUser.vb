@@ -62,7 +62,7 @@ Namespace V63toV66.UserAuth
                     ' destList are never overwritten.
                     For i = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Change, v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intArry(intCount)
                                 intArry(intCount) = i
                                 intCount += 1
@@ -71,7 +71,7 @@ Namespace V63toV66.UserAuth
                     If intCount > 0 Then
                         For Each sourceItem In sourceList                      '  変更のみ
                             Select Case sourceItem.EditFlag
-                                Case v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Change, v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Pairing is by order: the n-th edited source item overwrites
                                     ' the n-th flagged destination item, so there must be no more
                                     ' edited source items than indices collected in intArry.

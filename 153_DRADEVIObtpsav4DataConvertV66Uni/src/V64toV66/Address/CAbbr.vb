@@ -51,9 +51,9 @@ Namespace V64toV66.Address
                     Select Case .Item(intCnt).EditFlag
                         ' Modify has an empty branch, so it leaves the Select and is recorded the
                         ' same way as Delete. Only Case Else skips an element.
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' 該当項目がApp制限外で変更直前に削除のケースは考慮せず
-                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                         Case Else
                             Continue For
                     End Select
@@ -72,7 +72,7 @@ Namespace V64toV66.Address
                     ' pickupIndexes(insert) runs past the end of the array.
                     For Each Element In sourceList
                         Select Case Element.EditFlag
-                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(Element) Then
                                     ' The element passed here is not Nothing, so ConvertItem
                                     ' writes into the existing destList element instead of
@@ -100,9 +100,9 @@ Namespace V64toV66.Address
             ' Only these three fax send modes are rejected; every other value of WhatIsMySendMode
             ' is accepted.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV64.Device.Common.CEnumDefine.SendModeType.eAppFax, _
-                     DataObjectV64.Device.Common.CEnumDefine.SendModeType.eInternetFax, _
-                     DataObjectV64.Device.Common.CEnumDefine.SendModeType.eSipFax
+                Case DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -8,27 +8,20 @@ Namespace V64toV66.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV64.Device.Common.CEnumDefine.EEditFlag) As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.All_COM_Asterisk_Sign
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.All_COM_Asterisk_Sign
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.ALL_COM_Display_Mask
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ALL_COM_Display_Mask
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.All_Editable
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.All_Editable
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.All_Invisible
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.All_Invisible
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit_Asterisk_Sign
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit_Asterisk_Sign
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Display_Mask
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Display_Mask
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Invisible
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Invisible
-
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

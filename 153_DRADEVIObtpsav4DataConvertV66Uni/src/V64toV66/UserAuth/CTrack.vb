@@ -36,7 +36,7 @@ Public Class CTrack
             ' Collects the positions of the writable destination slots in ascending order.
             For i = intStartIndex To .Count - 1
                 Select Case .Item(i).EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.sync, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.edit
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve intIndexList(intCount)
                         intIndexList(intCount) = i
                         intCount += 1
@@ -50,7 +50,7 @@ Public Class CTrack
             ' slots, or indexing intIndexList throws IndexOutOfRangeException.
             For Each scrItem As DataObjectV64.Device.UserAuth.CTrackInfo In sourceList
                 Select Case scrItem.EditFlag
-                    Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.add, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.sync, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.edit
+                    Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' The existing destination item is updated in place, so the return value
                         ' of ConvertItem is not needed here.
                         ConvertItem(scrItem, .Item(intIndexList(intLoopCount)), IsMonochrome)

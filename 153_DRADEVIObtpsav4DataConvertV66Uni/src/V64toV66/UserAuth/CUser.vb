@@ -53,7 +53,7 @@ Namespace V64toV66.UserAuth
                         Select Case .Item(iStartIndex).EditFlag
                             ' Only destination slots flagged Edit or Replace may receive converted
                             ' data. Their positions are collected in ascending order.
-                            Case v66Device.Common.CEnumDefine.EEditFlag.Edit, v66Device.Common.CEnumDefine.EEditFlag.Replace
+                            Case v66Device.Common.CEnumDefine.EEditFlag.Modified, v66Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Redim for one array item
                                 ReDim Preserve intIndex(iIndex_v66)
                                 ' Add Ageeava70's location to array
@@ -74,9 +74,9 @@ Namespace V64toV66.UserAuth
                             ' Only source items flagged Add, Edit or Delete use up a slot. Any
                             ' other item is skipped without advancing the slot index.
                             Select Case oInfoSource.EditFlag
-                                Case v64Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     v64Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                     v64Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case v64Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     v64Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     v64Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' The item is written into the existing destination object, so
                                     ' the return value is not needed. For example, with slots 2

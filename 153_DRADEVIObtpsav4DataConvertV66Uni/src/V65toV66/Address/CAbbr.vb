@@ -61,8 +61,8 @@ Namespace V65toV66.Address
                 If intStartIndex < .Count - 1 Then
                     For intIndex = intStartIndex To .Count - 1
                         Select Case CType(.Item(intIndex), DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Change
+                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' The array grows by one for each target, so iDestIndex holds
                                 ' target positions in ascending order. For example, flags Normal,
@@ -81,9 +81,9 @@ Namespace V65toV66.Address
                         ' must be at least as many recorded positions as such source entries.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address.CAbbr In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Change
+                                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                     If IsEnableSendMode(sourceItem) = True Then
                                         ' The existing destination entry is updated in place, so
                                         ' the returned object is not needed here.
@@ -110,9 +110,9 @@ Namespace V65toV66.Address
 
             ' Ifax, TWAIN scan and FOIP entries are rejected. Every other send mode is accepted.
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.IfaxMode, _
-                     DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.TWAINSCANMode, _
-                     DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.FOIPMode
+                Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
             End Select
 

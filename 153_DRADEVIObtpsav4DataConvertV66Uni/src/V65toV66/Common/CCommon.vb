@@ -25,26 +25,26 @@ Public Class CCommon
         Select Case objEditFlag
             ' Each 6.5 edit flag maps to the 6.6 member of the same name. A value matching no case
             ' returns the 6.6 enum's zero value, because returnEnum starts as New EEditFlag.
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.IsNew
-                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.IsNew
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
 
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
 
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.IsEdit
-                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.IsEdit
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.IsDelete
-                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.IsDelete
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.DataUpdate
-                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DataUpdate
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NameChange
-                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NameChange
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
-            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NumChange
-                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NumChange
+            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                returnEnum = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
         End Select
         'データを返却

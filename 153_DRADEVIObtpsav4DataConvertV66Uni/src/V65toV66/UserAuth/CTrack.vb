@@ -27,8 +27,8 @@ Namespace V65toV66.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Case Else
                                 Continue For
                         End Select
@@ -48,9 +48,9 @@ Namespace V65toV66.UserAuth
                         ' than collected indexes.
                         For Each srcItem In sourceList
                             Select Case srcItem.EditFlag
-                                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None,
-                                  DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add,
-                                  DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotSupported
+                                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                  DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                  DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The converted item is written into the existing destination
                                     ' object, so the return value is not needed here.
                                     ConvertItem(srcItem, .Item(corresdestIndexes(iIndex)), IsMonochrome)

@@ -63,8 +63,8 @@ Namespace V65toV66.UserAuth
                     '新規or更新があるか調べる
                     For intDestCount = intStartIndex To .Count - 1
                         Select Case .Item(intDestCount).EditFlag
-                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' 作業領域拡張
                                 ReDim Preserve intIndex(intCount)
@@ -79,9 +79,9 @@ Namespace V65toV66.UserAuth
                         Dim oUserInfo As DRADEVIO.bt.psa.v4.DataObjectV65.Device.UserAuth.CUserInfo
                         For Each oUserInfo In sourceList
                             Select Case oUserInfo.EditFlag
-                                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NOCHANGE, _
-                                    DataObjectV65.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                                    DataObjectV65.Device.Common.CEnumDefine.EEditFlag.ADDUPDATE
+                                Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The n-th source item flagged NOCHANGE, UPDATE or ADDUPDATE
                                     ' is written into the n-th ADD or UPDATE item found from
                                     ' intStartIndex on. Source items with any other flag take no

@@ -43,7 +43,7 @@ Public Class CAbbr
                     ' Only items flagged New or Edit, from intStartIndex onward, count as reusable
                     ' slots. Their indices are kept in ascending order.
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.New, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrMoveIndex(intIndex)
                             arrMoveIndex(intIndex) = i
                             intIndex += 1
@@ -57,7 +57,7 @@ Public Class CAbbr
                         Select Case sourceitem.EditFlag
                             ' Source items flagged anything other than New, Edit or None are
                             ' skipped and use no slot.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.New, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Edit, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
                                 If IsEnableSendMode(sourceitem) Then
                                     ' Each qualifying source item fills the next slot in order.
                                     ' Qualifying items must not outnumber the slots, because one
@@ -83,7 +83,7 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode()
-            Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.Register, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.Reception, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.Mypc
+            Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered, DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -7,21 +7,20 @@ Namespace V66stoV66.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DataObjectV66.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Add
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case CEnumDefine.EEditFlag.None
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.AddRejected
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddRejected
-                Case CEnumDefine.EEditFlag.DeleteRejected
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DeleteRejected
-                Case CEnumDefine.EEditFlag.ModfiyRejected
-                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ModfiyRejected
-
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

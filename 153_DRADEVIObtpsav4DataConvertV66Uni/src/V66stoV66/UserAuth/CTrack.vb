@@ -53,8 +53,8 @@ Namespace V66stoV66.UserAuth
                         ' the empty Case bodies fall through to the step that records the index,
                         ' and every other flag skips the record.
                         Select Case .Item(intIdx).EditFlag
-                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify           '変更
-                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete           '削除
+                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified           '変更
+                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted           '削除
                             Case Else
                                 Continue For
                         End Select
@@ -72,14 +72,14 @@ Namespace V66stoV66.UserAuth
                             ' order, so the n-th such record overwrites the record at
                             ' intCopyItems(n). Delete and Maintenance records use no slot.
                             Select Case srcList.EditFlag
-                                Case v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None, v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Addition, v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modify  '無し・追加・変更
+                                Case v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified  '無し・追加・変更
                                     ' The existing object in destList is passed as dest, so it is
                                     ' changed in place and its EditFlag becomes the converted
                                     ' source flag.
                                     CTrack.ConvertItem(srcList, .Item(intCopyItems(intMoveCount)), IsMonochrome)
                                     intMoveCount += 1
-                                Case v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Delete                '削除
-                                Case v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Maintenance        'メンテナンス
+                                Case v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted                '削除
+                                Case v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered        'メンテナンス
                             End Select
                         Next
                     End If

@@ -59,8 +59,8 @@ Namespace V66stoV66.UserAuth
                     ' array grows by one slot for each match.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.追加,
-                                 DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.変更
+                            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                 DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve srcIndex(srcIndexCount)
                                 srcIndex(srcIndexCount) = i
                                 srcIndexCount += 1
@@ -74,9 +74,9 @@ Namespace V66stoV66.UserAuth
                     If srcIndexCount > 0 Then
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV66s.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.デフォルト,
-                                     DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.追加,
-                                     DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.変更
+                                Case DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                     DRADEVIO.bt.psa.v4.DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' ConvertItem writes into the existing destination object, so
                                     ' that row's EditFlag and AuthUserSetting are replaced from
                                     ' the source.

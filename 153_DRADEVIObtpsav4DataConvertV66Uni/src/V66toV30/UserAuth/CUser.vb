@@ -59,6 +59,8 @@ Public Class CUser
 
     'ユーザー情報を変換します。
     Public Shared Function ConvertItem(ByVal source As v4.DataObjectV66.Device.UserAuth.CUserInfo, ByVal dest As v3.DataObjectV30.Device.UserAuth.CUserInfo, ByVal oAppOption As v2.Plugin.InterfaceDefine.AppOption.CAppOption) As v3.DataObjectV30.Device.UserAuth.CUserInfo
+        Dim i As Integer
+        Dim j As Integer
         If dest Is Nothing Then dest = New v3.DataObjectV30.Device.UserAuth.CUserInfo
 
         ' A passed-in dest is filled in place. AuthUserSetting is always rebuilt, because Nothing
@@ -70,35 +72,62 @@ Public Class CUser
 
             .EditFlag = CCommonV30.GetEditFlag(source.EditFlag)
 
-            ' Job parameters are assigned as they are, without conversion.
-            .MakeJobParameter = source.MakeJobParameter
-            .BrowseJobParameter = source.BrowseJobParameter
-
             '認証設定クラス
             .AuthUserSetting = ConvertAuthUserSetting(source.AuthUserSetting, Nothing, oAppOption)
 
-            'ユーザー別種別已設定枚数コレクション
-            .TypeCounterCol = New v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounterCollection
-            ' Both counter collections are replaced with new ones before filling, so entries from
-            ' the transfer or from a passed-in dest are discarded. They are then rebuilt one by
-            ' one in source order.
-            Dim objSource As v4.DataObjectV66.Device.UserAuth.Parameter.CTypeCounter
-            Dim objDest As v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter
+            ' When the source has no counter, the counter block is skipped. A reused dest
+            ' keeps its previous AuthCounter, and the refer level and refer groups below are
+            ' left unset.
+            If (Not source.AuthCounter Is Nothing) Then
+                .AuthCounter = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CAuthCounter
+                With .AuthCounter
+                    .AuthNo = source.AuthCounter.AuthNo
+                    .UserType = source.AuthCounter.UserType
+                    i = 0
+                    .TotalCounterList = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounterCollection
+                    ' Every source counter list must be non-Nothing, or reading Count throws
+                    ' NullReferenceException.
+                    For i = 0 To source.AuthCounter.TotalCounterList.Count - 1
+                        .TotalCounterList.Add(ConvertTypeCounter(source.AuthCounter.TotalCounterList(i), Nothing))
+                    Next
 
-            For Each objSource In source.TypeCounterCol
-                objDest = ConvertTypeCounter(objSource, Nothing)
-                .TypeCounterCol.Add(objDest)
-            Next
+                    .CopyCounterList = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounterCollection
+                    For i = 0 To source.AuthCounter.CopyCounterList.Count - 1
+                        .CopyCounterList.Add(ConvertTypeCounter(source.AuthCounter.CopyCounterList(i), Nothing))
+                    Next
 
-            'ユーザー別サイズ別已設定枚数コレクション
-            .SizeCounterCol = New v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounterCollection
-            Dim objSizeSource As v4.DataObjectV66.Device.UserAuth.Parameter.CSizeCounter
-            Dim objSizeDest As v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter
+                    .PrintCounterList = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounterCollection
+                    For i = 0 To source.AuthCounter.PrintCounterList.Count - 1
+                        .PrintCounterList.Add(ConvertTypeCounter(source.AuthCounter.PrintCounterList(i), Nothing))
+                    Next
 
-            For Each objSizeSource In source.SizeCounterCol
-                objSizeDest = ConvertSizeCounter(objSizeSource, Nothing)
-                .SizeCounterCol.Add(objSizeDest)
-            Next
+                    .ScanFaxCounterList = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounterCollection
+                    For i = 0 To source.AuthCounter.ScanFaxCounterList.Count - 1
+                        .ScanFaxCounterList.Add(ConvertTypeCounter(source.AuthCounter.ScanFaxCounterList(i), Nothing))
+                    Next
+
+                    .TotalSizeCounterList = New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounterCollection
+                    For i = 0 To source.AuthCounter.TotalSizeCounterList.Count - 1
+                        .TotalSizeCounterList.Add(ConvertSizeCounter(source.AuthCounter.TotalSizeCounterList(i), Nothing))
+                    Next
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferLevelSetting
+                    .IsEnableReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.IsEnableReferLevel
+                    .ReferLevel = source.AuthUserSetting.ReferLicence.ReferLevelSetting.ReferLevel
+                End With
+
+                With .AuthUserSetting.ReferLicence.ReferGroupSetting
+                    ' Appends refer groups numbered "1" to "20" to the newly created setting
+                    ' for every user that has a counter.
+                    For j = 1 To 20
+                        Dim referlicence As New DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CUserReferLicenceGroup
+                        referlicence.ReferGroupNo = j.ToString()
+                        .ReferGroupList.Add(referlicence)
+                    Next j
+                End With
+
+            End If
 
         End With
 
@@ -112,22 +141,123 @@ Public Class CUser
         If dest Is Nothing Then dest = New v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting
 
         With dest
-            'ユーザー属性情報
-            .DomainKind = source.DomainKind
-            ' UserCode is set through SetValue on dest's existing UserCode object rather than
-            ' replaced.
-            .UserCode.SetValue(source.UserCode.Value)
-            .DisplayName = source.DisplayName
-            .AuthenticationPassword = source.AuthenticationPassword
-            ' ValidityPeriodInfo and FunctionList are assigned as they are, without conversion.
-            .ValidityPeriodInfo = source.ValidityPeriodInfo
-            .FunctionList = source.FunctionList
-            ' Cleared first so that a reused dest ends with exactly the source's group names, with
-            ' no entries left from earlier contents.
-            .GroupNameList.Clear()
-            For Each Group As String In source.GroupNameList
-                .GroupNameList.Add(Group)
-            Next
+            .AuthNo = source.AuthNo
+            .UserType = source.UserType
+            .Address = source.Address
+            .UserName = source.UserName
+            .OverWritePassword = source.OverWritePassword
+            .Password = source.Password
+            .TargetTrackType = source.TargetTrackType
+            .TrackID = source.TrackID
+            .TrackName = source.TrackName
+
+            With .TotalPrint
+                .Limit = source.TotalPrint.Limit
+                .IsLimitOn = source.TotalPrint.IsLimitOn
+            End With
+
+            With .BwPrint
+                .IsLimitOn = source.BwPrint.IsLimitOn
+                .IsPrint = source.BwPrint.IsPrint
+                .Limit = source.BwPrint.Limit
+            End With
+
+            With .ColorPrint
+                .IsLimitOn = source.ColorPrint.IsLimitOn
+                .IsPrint = source.ColorPrint.IsPrint
+                .Limit = source.ColorPrint.Limit
+            End With
+
+            With .ColorSend
+                .IsSend = source.ColorSend.IsSend
+            End With
+
+            With .FunctionLimit
+                .IsEnablePrint = source.FunctionLimit.IsEnablePrint
+                .IsEnableScan = source.FunctionLimit.IsEnableScan
+                .IsEnablePrintSend = source.FunctionLimit.IsEnablePrintSend
+                .IsEnableCopy = source.FunctionLimit.IsEnableCopy
+                .IsEnableFaxSend = source.FunctionLimit.IsEnableFaxSend
+                .IsEnableBox = source.FunctionLimit.IsEnableBox
+                ' The five flags copied just above are overwritten here from the string
+                ' values, so only IsEnableBox keeps its copied value. "All" gives True,
+                ' "BlackOnly" gives the application option's value, and anything else, Nothing
+                ' included, gives False. oAppOption is read only when a value is "BlackOnly",
+                ' so it may be Nothing only if none is.
+                With source.FunctionLimit
+                    If .EnablePrint2 = "BlackOnly" Then
+                        If oAppOption.BulkFunctionConvertBluckOnlyIsTrue Then
+                            dest.FunctionLimit.IsEnablePrint = True
+                        Else
+                            dest.FunctionLimit.IsEnablePrint = False
+                        End If
+                    ElseIf .EnablePrint2 = "All" Then
+                        dest.FunctionLimit.IsEnablePrint = True
+                    Else
+                        dest.FunctionLimit.IsEnablePrint = False
+                    End If
+                    If .EnablePrintSend2 = "BlackOnly" Then
+                        If oAppOption.BulkFunctionConvertBluckOnlyIsTrue Then
+                            dest.FunctionLimit.IsEnablePrintSend = True
+                        Else
+                            dest.FunctionLimit.IsEnablePrintSend = False
+                        End If
+                    ElseIf .EnablePrintSend2 = "All" Then
+                        dest.FunctionLimit.IsEnablePrintSend = True
+                    Else
+                        dest.FunctionLimit.IsEnablePrintSend = False
+                    End If
+                    If .EnableCopy2 = "BlackOnly" Then
+                        If oAppOption.BulkFunctionConvertBluckOnlyIsTrue Then
+                            dest.FunctionLimit.IsEnableCopy = True
+                        Else
+                            dest.FunctionLimit.IsEnableCopy = False
+                        End If
+                    ElseIf .EnableCopy2 = "All" Then
+                        dest.FunctionLimit.IsEnableCopy = True
+                    Else
+                        dest.FunctionLimit.IsEnableCopy = False
+                    End If
+                    If .EnableScan2 = "BlackOnly" Then
+                        If oAppOption.BulkFunctionConvertBluckOnlyIsTrue Then
+                            dest.FunctionLimit.IsEnableScan = True
+                        Else
+                            dest.FunctionLimit.IsEnableScan = False
+                        End If
+                    ElseIf .EnableScan2 = "All" Then
+                        dest.FunctionLimit.IsEnableScan = True
+                    Else
+                        dest.FunctionLimit.IsEnableScan = False
+                    End If
+                    If .EnableFaxSend2 = "BlackOnly" Then
+                        If oAppOption.BulkFunctionConvertBluckOnlyIsTrue Then
+                            dest.FunctionLimit.IsEnableFaxSend = True
+                        Else
+                            dest.FunctionLimit.IsEnableFaxSend = False
+                        End If
+                    ElseIf .EnableFaxSend2 = "All" Then
+                        dest.FunctionLimit.IsEnableFaxSend = True
+                    Else
+                        dest.FunctionLimit.IsEnableFaxSend = False
+                    End If
+                    ' These three overrides come after the ColorSend, ColorPrint and BwPrint
+                    ' copies above, so the source values of IsSend and both IsPrint flags
+                    ' never reach the output; they are always True. Colour limits survive only
+                    ' through the function flags.
+                    dest.ColorSend.IsSend = True
+                    dest.ColorPrint.IsPrint = True
+                    dest.BwPrint.IsPrint = True
+                End With
+            End With
+
+            ' Both limit pairs are copied: IsLimitOn with Limit, and LimitOn with LimitValue.
+            With .BoxNumberLimit
+                .IsLimitOn = source.BoxNumberLimit.IsLimitOn
+                .Limit = source.BoxNumberLimit.Limit
+                .LimitOn = source.BoxNumberLimit.LimitOn
+                .LimitValue = source.BoxNumberLimit.LimitValue
+            End With
+
         End With
 
         Return dest
@@ -138,9 +268,8 @@ Public Class CUser
     Public Shared Function ConvertTypeCounter(ByVal source As v4.DataObjectV66.Device.UserAuth.Parameter.CTypeCounter, ByRef dest As v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter) As v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter
         If dest Is Nothing Then dest = New v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter
 
-        ' Only TypeKey and Counter are carried over.
-        dest.TypeKey = source.TypeKey
-        dest.Counter = source.Counter
+        dest.CounterType = source.CounterType
+        dest.Count = source.Count
 
         Return dest
 
@@ -150,53 +279,8 @@ Public Class CUser
     Public Shared Function ConvertSizeCounter(ByVal source As v4.DataObjectV66.Device.UserAuth.Parameter.CSizeCounter, ByRef dest As v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter) As v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter
         If dest Is Nothing Then dest = New v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter
 
-        ' Every counter field is copied one by one. A field added to both versions must also be
-        ' added here, or it is left unset in dest.
-        With dest
-            .FunctionKindAll = source.FunctionKindAll
-            .MonoPaperLong = source.MonoPaperLong
-            .MonoPaperThick = source.MonoPaperThick
-            .MonoPaperA3 = source.MonoPaperA3
-            .MonoPaperB4 = source.MonoPaperB4
-            .MonoPaperA4 = source.MonoPaperA4
-
-            .ColorPaperLong = source.ColorPaperLong
-            .ColorPaperThick = source.ColorPaperThick
-            .ColorPaperA3 = source.ColorPaperA3
-            .ColorPaperB4 = source.ColorPaperB4
-            .ColorPaperA4 = source.ColorPaperA4
-
-            .MonoFullColorPaperLong = source.MonoFullColorPaperLong
-            .MonoFullColorPaperThick = source.MonoFullColorPaperThick
-            .MonoFullColorPaperA3 = source.MonoFullColorPaperA3
-            .MonoFullColorPaperB4 = source.MonoFullColorPaperB4
-            .MonoFullColorPaperA4 = source.MonoFullColorPaperA4
-
-            .OverColorPaperLong = source.OverColorPaperLong
-            .OverColorPaperThick = source.OverColorPaperThick
-            .OverColorPaperA3 = source.OverColorPaperA3
-            .OverColorPaperB4 = source.OverColorPaperB4
-            .OverColorPaperA4 = source.OverColorPaperA4
-
-            'Resource集計対応 start
-            .OneColorPaperLong = source.OneColorPaperLong
-            .OneColorPaperThick = source.OneColorPaperThick
-            .OneColorPaperA3 = source.OneColorPaperA3
-            .OneColorPaperB4 = source.OneColorPaperB4
-            .OneColorPaperA4 = source.OneColorPaperA4
-            .SpotColorPaperLong = source.SpotColorPaperLong
-            .SpotColorPaperThick = source.SpotColorPaperThick
-            .SpotColorPaperA3 = source.SpotColorPaperA3
-            .SpotColorPaperB4 = source.SpotColorPaperB4
-            .SpotColorPaperA4 = source.SpotColorPaperA4
-            .PagePrintLong = source.PagePrintLong
-            .PagePrintThick = source.PagePrintThick
-            .PagePrintA3 = source.PagePrintA3
-            .PagePrintB4 = source.PagePrintB4
-            .PagePrintA4 = source.PagePrintA4
-            'Resource集計対応 End
-
-        End With
+        dest.SizeCode = source.SizeCode
+        dest.Count = source.Count
 
         Return dest
 

@@ -20,20 +20,20 @@ Namespace V66toV31.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.READ
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.READ
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.COPY
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.COPY
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.PRINT
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.PRINT
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UP
-                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UP
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -6,22 +6,22 @@ Namespace V66toV32.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag) As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CanEdit
-                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CanEdit
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Invisible
-                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Invisible
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CanNotEdit
-                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CanNotEdit
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CanNotEditAsBlack
-                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CanNotEditAsBlack
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CanNotEditAsGray
-                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CanNotEditAsGray
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CanNotEditAsEnableOnly
-                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.CanNotEditAsEnableOnly
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' None is mapped explicitly. A value with no Case returns the V32 enum's zero
                 ' value, which need not be None.
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Function
     End Class

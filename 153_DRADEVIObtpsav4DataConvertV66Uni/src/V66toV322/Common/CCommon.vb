@@ -10,23 +10,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag) As DataObjectV322.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddEdit
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AddEdit
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ChangeKey
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ChangeKey
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Check
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Check
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UserPassword
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UserPassword
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AdminPassword
-
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.AdminPassword
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ForgeryPassword
-                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ForgeryPassword
-
-
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

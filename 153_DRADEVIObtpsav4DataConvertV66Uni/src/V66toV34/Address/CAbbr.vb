@@ -58,8 +58,8 @@ Namespace V66toV34.Address
                         ' Delete and None drop out of the Select and record the index. Every other
                         ' flag skips the slot, so slots holding pending edits are left untouched.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             Case Else
                                 Continue For
                         End Select
@@ -74,9 +74,9 @@ Namespace V66toV34.Address
                     If Cnt > 0 Then
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                        DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                        DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' There must be at least as many free slots as qualifying
                                     ' sources. Once sourceArrayCnt reaches Cnt,
                                     ' indexArray(sourceArrayCnt) throws IndexOutOfRangeException.
@@ -107,8 +107,8 @@ Namespace V66toV34.Address
             Dim bReturn = True
 
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.Null, _
-                        DataObjectV66.Device.Common.CEnumDefine.SendModeType.PCFax, _
+                Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                        DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
                         DataObjectV66.Device.Common.CEnumDefine.SendModeType.IPAddressFax
 
                     bReturn = False

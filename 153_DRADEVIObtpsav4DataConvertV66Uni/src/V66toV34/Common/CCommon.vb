@@ -13,26 +13,20 @@ Public Class CCommon
         ' its type.
         Select Case objEditFlag
 
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag._None_
-                Return CEnumDefine.EEditFlag._None_
-
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Added
-                Return CEnumDefine.EEditFlag.Added
-
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Updated
-                Return CEnumDefine.EEditFlag.Updated
-
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
             Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return CEnumDefine.EEditFlag.Deleted
-
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Received
-                Return CEnumDefine.EEditFlag.Received
-
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DoneCreateUser
-                Return CEnumDefine.EEditFlag.DoneCreateUser
-
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DoneUpdateUser
-                Return CEnumDefine.EEditFlag.DoneUpdateUser
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -46,8 +46,8 @@ Namespace V66toV345.Address
                     For i = intStartIndex To .Count - 1
 
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update,
-                                    DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.PassThrough
+                            Case DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                    DRADEVIO.bt.psa.v4.DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The slot array grows by one element per match, so it always
                                 ' holds exactly intCount indices.
@@ -63,9 +63,9 @@ Namespace V66toV345.Address
                         ' slots as such entries.
                         For Each aAbbr As DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr In sourceList
                             Select Case aAbbr.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Unknown,
-                                        DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add,
-                                        DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                        DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                        DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' Entries with an unsupported send mode are skipped without
                                     ' using a slot.
@@ -90,7 +90,7 @@ Namespace V66toV345.Address
             ' The same check gates both CreateCollection and MoveCollection. Adding a mode here
             ' removes those entries from both.
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.SipFaxDirectMode,
+                Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered,
                         DataObjectV66.Device.Common.CEnumDefine.SendModeType.IpAddressFax,
                         DataObjectV66.Device.Common.CEnumDefine.SendModeType.None
                     '登録不可

@@ -12,20 +12,20 @@ Namespace V66toV40.Common
         ''' <remarks></remarks>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag) As DataObjectV40.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Changed
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Changed
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ForceDelete
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ForceDelete
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ForceNewLine
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ForceNewLine
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DontOverwrite
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DontOverwrite
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Allocate
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Allocate
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotificationError
-                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotificationError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -48,8 +48,8 @@ Namespace V66toV401.Address
                     '削除以外をカウント
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.ADD _
-                            , DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , DRADEVIO.bt.psa.v4.DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' addList grows one slot at a time and holds the destList indexes
                                 ' to overwrite, in order. For example, flags DELETE, ADD, UPDATE,
                                 ' DELETE at indexes 2 to 5 give addList = {3, 4}.
@@ -65,9 +65,9 @@ Namespace V66toV401.Address
                             ' A source entry with any other flag is not written and does not use
                             ' up a slot.
                             Select Case source.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None _
-                                , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD _
-                                , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     If IsEnableSendMode(source) = True Then
                                         ' The qualifying source entries must not outnumber
@@ -94,9 +94,9 @@ Namespace V66toV401.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As OLD.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.UNKNOWN _
-                    , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.JOB_FLOW _
-                    , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.FTP_INDIRECT
+                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered _
+                    , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

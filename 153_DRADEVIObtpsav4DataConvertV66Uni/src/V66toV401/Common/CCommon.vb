@@ -18,21 +18,20 @@ Namespace V66toV401.Common
             ' members differently. A value not listed falls out of the Select, and the function
             ' returns the V401 enum's zero value without an error.
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.New_
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.New_
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.CompressionUpdate
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.CompressionUpdate
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.FolderUpdate
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.FolderUpdate
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Refresh
-                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Refresh
-
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

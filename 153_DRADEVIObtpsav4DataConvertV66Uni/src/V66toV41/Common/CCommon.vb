@@ -11,27 +11,20 @@ Namespace V66toV41.Common
                 ' Each V66 flag maps to the V41 flag of the same name. Any value not listed
                 ' reaches End Function, and the function returns the default value of the V41
                 ' enum.
-                Case EEditFlag.Delete
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case EEditFlag.None
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case EEditFlag.Update
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case EEditFlag.New_Delete
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.New_Delete
-
-                Case EEditFlag.New_None
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.New_None
-
-                Case EEditFlag.New_Update
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.New_Update
-
-                Case EEditFlag.New
-                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.New
-
+                Case EEditFlag.Modified
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case EEditFlag.Appended
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case EEditFlag.Deleted
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case EEditFlag.Registered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case EEditFlag.NotRegistered
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case EEditFlag.OnError
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case EEditFlag.OnErrorDuplicate
+                    Return DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
             End Select
         End Function

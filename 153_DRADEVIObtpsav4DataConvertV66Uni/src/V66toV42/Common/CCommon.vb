@@ -18,27 +18,20 @@ Public Class CCommon
         ' becomes Register. A value not listed falls out of the Select, and the function then
         ' returns the default value of the V42 enum.
         Select Case objEditFlag
-            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.None
-
-            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Rigister
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Register
-
-            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Reset
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Reset
-
-            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
-
-            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UpdateWithoutReset
-                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.UpdateWithoutReset
-
+            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 #End Region

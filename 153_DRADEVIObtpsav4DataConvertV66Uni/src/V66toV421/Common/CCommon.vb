@@ -12,13 +12,20 @@ Namespace V66toV421.Common
             ' through and returns the target enum's default zero value rather than raising an
             ' error. Any member added to either enum must also be added here to be mapped.
             Select Case objEditFlag
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Asterisk : Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Asterisk
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Common : Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Common
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Except : Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Except
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Override : Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Override
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.View : Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.View
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.YesNo : Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.YesNo
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Visible : Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Visible
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return set_flag
 

@@ -35,10 +35,10 @@ Namespace V66toV421.UserAuth
                     ' names, so the text must match exactly. Combined device and server
                     ' authentication falls back to the source's default type. Device with external
                     ' server becomes device-only. Any other value is copied unchanged.
-                    If source.AuthMode.AuthType = DataObjectV421.Device.UserAuth.Parameter.CEnumDefine.EAuthType.DeviceAndServer.ToString() Then
+                    If source.AuthMode.AuthType = "DeviceAndServer" Then
                         .AuthType = source.AuthMode.DefaultAuthType
-                    ElseIf source.AuthMode.AuthType = DataObjectV421.Device.UserAuth.Parameter.CEnumDefine.EAuthType.DeviceAndExtServer.ToString() Then
-                        .AuthType = DataObjectV421.Device.UserAuth.Parameter.CEnumDefine.EDeviceAuthType.Device.ToString
+                    ElseIf source.AuthMode.AuthType = "DeviceAndExtServer" Then
+                        .AuthType = "Device"
                     Else
                         .AuthType = source.AuthMode.AuthType
                     End If

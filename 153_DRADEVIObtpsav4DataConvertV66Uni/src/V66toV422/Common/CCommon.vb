@@ -9,20 +9,20 @@ Namespace V66toV422.Common
             ' differently. An unlisted value matches no Case. There is no Case Else, so the
             ' function then returns the V422 enum's default (zero) value.
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EditWithPreScan
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.EditWithPreScan
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NonePreScan
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NonePreScan
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Preset
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Preset
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.SetWithPreScan
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SetWithPreScan
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.SetWithScan
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SetWithScan
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.SetWithTempWPreScan
-                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.SetWithTempWPreScan
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

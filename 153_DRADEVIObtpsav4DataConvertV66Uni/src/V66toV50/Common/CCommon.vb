@@ -13,20 +13,20 @@ Namespace V66toV50.Common
             ' Maps each member to the V50 member of the same name. Any other value returns
             ' Nothing, which for an enum return type is its zero value rather than an error.
             Select Case objEditFlag
-                Case V66.Device.Common.CEnumDefine.EEditFlag.[New]
-                    Return V50.Device.Common.CEnumDefine.EEditFlag.[New]
-                Case V66.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return V50.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                Case V66.Device.Common.CEnumDefine.EEditFlag.Update
-                    Return V50.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return V50.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V66.Device.Common.CEnumDefine.EEditFlag.Create
-                    Return V50.Device.Common.CEnumDefine.EEditFlag.Create
-                Case V66.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    Return V50.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Case V66.Device.Common.CEnumDefine.EEditFlag.Duplicate
-                    Return V50.Device.Common.CEnumDefine.EEditFlag.Duplicate
+                Case V66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return Nothing
             End Select

@@ -6,20 +6,20 @@ Namespace V66toV51.Common
             ' Flags are mapped member by member by name, not by numeric value. A value not listed
             ' falls through to Return Nothing, which for an enum yields its default value.
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.IsAdd
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.IsAdd
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.IsDelete
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.IsDelete
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.IsEdit
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.IsEdit
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.IsFavorite
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.IsFavorite
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.IsRegistration
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.IsRegistration
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Undefined
-                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Undefined
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return Nothing

@@ -12,27 +12,20 @@ Namespace V66toV511s.Common
 
             Select Case objEditFlag
 
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None
-
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ReAdd
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ReAdd
-
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ReDelete
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.ReDelete
-
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Edit
-
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Undefined
-                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Undefined
-
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

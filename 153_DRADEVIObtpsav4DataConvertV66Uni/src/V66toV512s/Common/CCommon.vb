@@ -9,20 +9,20 @@ Namespace V66toV512s.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag) As DataObjectV512s.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.AddError
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.AddError
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ModifyError
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.ModifyError
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DeleteError
-                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeleteError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

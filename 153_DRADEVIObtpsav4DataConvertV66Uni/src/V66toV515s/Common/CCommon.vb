@@ -11,20 +11,20 @@ Namespace V66toV515s.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag) As DataObjectV515s.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DataSync
-                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.DataSync
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EnergySaving
-                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.EnergySaving
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.PowerOn
-                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.PowerOn
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Processing
-                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Processing
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -9,24 +9,20 @@ Namespace V66toV52.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV66.Device.Common.CEnumDefine.EEditFlag) As DataObjectV52.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eNew
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eNew
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eUpdate
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eUpdate
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eDelete
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eDelete
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eLoad
-
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eLoad
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eGroup
-
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eGroup
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eForward
-
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eForward
-                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.eCopy
-
-                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.eCopy
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     ' For an enum return type, Nothing is the value 0, so an unknown flag returns
                     ' 0 instead of raising an error.

@@ -13,20 +13,20 @@ Namespace V66toV521.Common
             ' Maps one to one by member name, so the numeric values of the two enums need not
             ' match.
             Select Case objEditFlag
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoAdd_NoEdit_NoDelete
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NoAdd_NoEdit_NoDelete
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoAdd_NoEdit_Delete
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NoAdd_NoEdit_Delete
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoAdd_Edit_Delete
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NoAdd_Edit_Delete
-                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoAdd_Edit_NoDelete
-                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NoAdd_Edit_NoDelete
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     ' Any other value yields the default (zero) value of the V521 enum.
                     Return New DataObjectV521.Device.Common.CEnumDefine.EEditFlag

@@ -55,8 +55,8 @@ Public Class CAbbr
                     ' ADD and UPDATE have empty branches so they fall out of the Select and record
                     ' the index. Every other flag skips the entry.
                     Select Case .Item(i).EditFlag
-                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -76,9 +76,9 @@ Public Class CAbbr
                         ' destination position. Example: recorded positions 446 and 450 with
                         ' qualifying source entries A then B puts A at 446 and B at 450.
                         Select Case sourceItem.EditFlag
-                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                            v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                            v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                            v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' This is the same filter as CreateCollection, so the excluded
                                 ' send modes never take a destination slot here either.
@@ -112,7 +112,7 @@ Public Class CAbbr
         Dim bRet As Boolean = True
         Select Case source.WhatIsMySendMode
         ' Entries with PULL_DOWNLOAD, INETFAX or SENDREADY are not copied to V53.
-        Case v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.PULL_DOWNLOAD, v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.INETFAX, v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.SENDREADY
+        Case v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered, v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
             'Pullの場合コピーしない
             bRet = False
 

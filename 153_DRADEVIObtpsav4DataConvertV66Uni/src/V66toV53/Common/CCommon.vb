@@ -15,20 +15,20 @@ Namespace V66toV53.Common
             ' The mapping goes member to member by name, so the result is correct even if the two
             ' enums use different numbers.
             Select Case objEditFlag
-                Case _V66EnumDefine.EEditFlag.Add
-                    Return _V53EnumDefine.EEditFlag.Add
-                Case _V66EnumDefine.EEditFlag.Removed
-                    Return _V53EnumDefine.EEditFlag.Removed
-                Case _V66EnumDefine.EEditFlag.Editing
-                    Return _V53EnumDefine.EEditFlag.Editing
-                Case _V66EnumDefine.EEditFlag.Error
-                    Return _V53EnumDefine.EEditFlag.Error
-                Case _V66EnumDefine.EEditFlag.AddButErr
-                    Return _V53EnumDefine.EEditFlag.AddButErr
-                Case _V66EnumDefine.EEditFlag.RemButErr
-                    Return _V53EnumDefine.EEditFlag.RemButErr
-                Case _V66EnumDefine.EEditFlag.EditButErr
-                    Return _V53EnumDefine.EEditFlag.EditButErr
+                Case _V66EnumDefine.EEditFlag.Modified
+                    Return _V53EnumDefine.EEditFlag.Modified
+                Case _V66EnumDefine.EEditFlag.Appended
+                    Return _V53EnumDefine.EEditFlag.Appended
+                Case _V66EnumDefine.EEditFlag.Deleted
+                    Return _V53EnumDefine.EEditFlag.Deleted
+                Case _V66EnumDefine.EEditFlag.Registered
+                    Return _V53EnumDefine.EEditFlag.Registered
+                Case _V66EnumDefine.EEditFlag.NotRegistered
+                    Return _V53EnumDefine.EEditFlag.NotRegistered
+                Case _V66EnumDefine.EEditFlag.OnError
+                    Return _V53EnumDefine.EEditFlag.OnError
+                Case _V66EnumDefine.EEditFlag.OnErrorDuplicate
+                    Return _V53EnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return ret
         End Function

@@ -53,8 +53,8 @@ Namespace V66toV60.Address
                     '更新対象のインデックス獲得
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.INSERT_UPDATE _
-                                , DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.REFERENCE_UPDATE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' ary grows by one element per match, so its length always equals
                                 ' intNum.
                                 ReDim Preserve ary(intNum)
@@ -70,9 +70,9 @@ Namespace V66toV60.Address
 
                             '更新フラグの確認
                             Select Case src.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NORMAL _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.INSERT _
-                                    , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.DELETE
+                                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                    , DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' Precondition: eligible sources must not outnumber the
                                     ' collected slots, because intIndex indexes ary directly with

@@ -44,8 +44,8 @@ Namespace V66toV60.UserAuth
             ' Only target entries flagged Insert or Update are collected as slots to overwrite;
             ' all others are skipped.
             Select Case .Item(intIndexTo).EditFlag
-              Case V60.Device.Common.CEnumDefine.EEditFlag.Insert
-              Case V60.Device.Common.CEnumDefine.EEditFlag.Update
+              Case V60.Device.Common.CEnumDefine.EEditFlag.Appended
+              Case V60.Device.Common.CEnumDefine.EEditFlag.Modified
 
               Case Else
                 Continue For
@@ -65,7 +65,7 @@ Namespace V66toV60.UserAuth
 
                 ' Source entries flagged Delete, None or Update are written over the collected
                 ' target entries, in order; Insert entries are left out and use no slot.
-                Case V66.Device.Common.CEnumDefine.EEditFlag.Delete, V66.Device.Common.CEnumDefine.EEditFlag.None, V66.Device.Common.CEnumDefine.EEditFlag.Update
+                Case V66.Device.Common.CEnumDefine.EEditFlag.Deleted, V66.Device.Common.CEnumDefine.EEditFlag.Registered, V66.Device.Common.CEnumDefine.EEditFlag.Modified
                   ConvertItem(oSource, .Item(intIndex(intDestCount)), oAppOption, IsMonochrome)
                   intDestCount += 1
                 Case Else

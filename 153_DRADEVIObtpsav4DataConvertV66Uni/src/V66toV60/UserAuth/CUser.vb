@@ -36,8 +36,8 @@ Namespace V66toV60.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For index = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows the array by one per match, so it holds the matching
                                 ' destination row indexes in ascending order.
                                 ReDim Preserve listAddItemNo(addItemCount)
@@ -49,9 +49,9 @@ Namespace V66toV60.UserAuth
                     If addItemCount > 0 Then
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Refer, _
-                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Pairs rows by order: the i-th source row flagged Add, Refer
                                     ' or Update is written into the i-th destination row flagged
                                     ' Add or Update. If the source has more such rows than

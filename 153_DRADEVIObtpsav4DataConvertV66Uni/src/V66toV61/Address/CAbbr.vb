@@ -50,11 +50,11 @@ Public Class CAbbr
         ' Free slot indices are collected in list order, so slots are reused front to back.
         For intIndex = intStartIndex To DestList1.Count - 1
             Select Case DestList1.Item(intIndex).EditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Replace
+                Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
                     ReDim Preserve aryIndex(intCount)
                     aryIndex(intCount) = intIndex
                     intCount += 1
-                Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ReDim Preserve aryIndex(intCount)
                     aryIndex(intCount) = intIndex
                     intCount += 1
@@ -72,9 +72,9 @@ Public Class CAbbr
             ' Source items flagged Delete, or with any flag other than NoSet, Add or Update, never
             ' take a slot.
             Select Case Source1.EditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoSet,
-                        DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add,
-                        DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered,
+                        DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended,
+                        DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                     If IsEnableSendMode(Source1) Then
                         ' The slot object is filled in place, so fields ConvertItem does not set
                         ' keep their previous values. Each eligible source takes the next free
@@ -100,7 +100,7 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(source As DataObjectV66.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode
             Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.FTP,
-                DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.INTERNETFAX,
+                DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered,
                 DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.IPADDRESSFAX
                 Return False
             Case Else

@@ -13,20 +13,20 @@ Namespace V66toV61.Common
 			' Each flag maps to the V61 flag of the same name. Any other value reaches Case Else,
 			' and the function then returns the V61 enum's default value of zero.
 			Select Case objEditFlag
-				Case EEditFlag.Item_Enable_Only
-					Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Item_Enable_Only
-				Case EEditFlag.Item_None
-					Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Item_None
-				Case EEditFlag.Item_ONOFF
-					Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Item_ONOFF
-				Case EEditFlag.Item_value
-					Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Item_value
-				Case EEditFlag.User_Enable_Only
-					Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.User_Enable_Only
-				Case EEditFlag.User_None
-					Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.User_None
-				Case EEditFlag.User_ONOFF
-					Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.User_ONOFF
+				Case EEditFlag.Modified
+				    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case EEditFlag.Appended
+				    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case EEditFlag.Deleted
+				    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case EEditFlag.Registered
+				    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case EEditFlag.NotRegistered
+				    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case EEditFlag.OnError
+				    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case EEditFlag.OnErrorDuplicate
+				    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 				Case Else
 			End Select
 		End Function

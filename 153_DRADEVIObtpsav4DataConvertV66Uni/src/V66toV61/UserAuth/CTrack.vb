@@ -44,8 +44,8 @@ Namespace V66toV61.UserAuth
                 For intIndex As Integer = intStartIndex To destList.Count - 1
 
                     Select Case destList(intIndex).EditFlag
-                        Case V61.Device.Common.CEnumDefine.EEditFlag.Add
-                        Case V61.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case V61.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case V61.Device.Common.CEnumDefine.EEditFlag.Modified
                         Case Else
                             Continue For
                     End Select
@@ -66,9 +66,9 @@ Namespace V66toV61.UserAuth
                         ' each one overwrites the next recorded position. Source records with any
                         ' other flag are skipped and use no slot.
                         Select Case refSource.EditFlag
-                            Case V66.Device.Common.CEnumDefine.EEditFlag.None _
-                               , V66.Device.Common.CEnumDefine.EEditFlag.Add _
-                               , V66.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case V66.Device.Common.CEnumDefine.EEditFlag.Registered _
+                               , V66.Device.Common.CEnumDefine.EEditFlag.Appended _
+                               , V66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 intUpdateCount += 1
                                 ConvertItem(refSource, destList(arrUpdateIndex(intUpdateCount - 1)), oAppOption, IsMonochrome)

@@ -57,8 +57,8 @@ Namespace V66toV61.UserAuth
                     ' Only Normal and Modify entries become overwrite slots. Entries with other
                     ' flags are skipped and their index is not recorded.
                     Select Case destList(i).EditFlag
-                        Case KMDataV61.Device.Common.CEnumDefine.EEditFlag.Normal, _
-                             KMDataV61.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case KMDataV61.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             KMDataV61.Device.Common.CEnumDefine.EEditFlag.Modified
                             '削除と追加の配列を取得
                         Case Else
                             Continue For
@@ -76,9 +76,9 @@ Namespace V66toV61.UserAuth
                     ' the slots, adds(cnt) is out of range and throws.
                     For Each source As KMDataV66.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
-                            Case KMDataV66.Device.Common.CEnumDefine.EEditFlag.Del, _
-                                 KMDataV66.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                 KMDataV66.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case KMDataV66.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 KMDataV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 KMDataV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(source, destList(adds(cnt)), oAppOption)
                                 cnt += 1
                         End Select

@@ -44,8 +44,8 @@ Namespace V66toV62.Address
                 ' scans slots 3 and 4, while a start of 4 does nothing and returns 0.
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
-                        If .Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add _
-                          OrElse .Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None Then
+                        If .Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended _
+                          OrElse .Item(i).EditFlag = DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered Then
                             ' The array grows by one per slot, so it holds exactly intSelectCount
                             ' indices in ascending order.
                             ReDim Preserve intSelectAddBookArr(intSelectCount)
@@ -58,9 +58,9 @@ Namespace V66toV62.Address
                         ' least as many slots as qualifying sources. Example: with slots {2, 4},
                         ' two qualifying sources fill items 2 and 4 and the function returns 2.
                         For Each source As DataObjectV66.Device.Address.CAbbr In sourceList
-                            If source.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add _
-                            OrElse source.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete _
-                            OrElse source.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit Then
+                            If source.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            OrElse source.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                            OrElse source.EditFlag = DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified Then
                                 If IsEnableSendMode(source) Then
                                     ' This slot's EditFlag was read above, so it is not Nothing,
                                     ' and ConvertItem overwrites that existing object instead of

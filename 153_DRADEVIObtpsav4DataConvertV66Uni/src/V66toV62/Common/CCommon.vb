@@ -11,20 +11,20 @@ Public Class CCommon
         ' A value outside these seven cases matches no Case and returns the V62 enum's zero value
         ' instead of throwing.
         Select Case objEditFlag
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotSet
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotSet
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Ignore
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Ignore
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Default
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Default
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Set
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Set
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Unsupport
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Unsupport
-            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Medium
-                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Medium
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -52,7 +52,7 @@ Namespace V66toV62.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case V62Common.CEnumDefine.EEditFlag.EDITED_MODIFIED, V62Common.CEnumDefine.EEditFlag.EDITED_INSERTED
+                            Case V62Common.CEnumDefine.EEditFlag.Modified, V62Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one for each matching slot, so it ends up
                                 ' holding exactly iSourceCount destination indexes, in ascending
                                 ' order.
@@ -71,7 +71,7 @@ Namespace V66toV62.UserAuth
                                 ' flag are skipped and use no slot. The number of taken items must
                                 ' not exceed iSourceCount, or arrayDest is indexed past its end
                                 ' and throws IndexOutOfRangeException.
-                                Case V66Common.CEnumDefine.EEditFlag.NOT_EDITED, V66Common.CEnumDefine.EEditFlag.EDITED_DELETED, V66Common.CEnumDefine.EEditFlag.EDITED_ADDED
+                                Case V66Common.CEnumDefine.EEditFlag.Registered, V66Common.CEnumDefine.EEditFlag.Modified, V66Common.CEnumDefine.EEditFlag.Modified
                                     ' Passing the existing item updates it in place, so the entry
                                     ' in destList changes without being replaced.
                                     ConvertItem(infoSource, .Item(arrayDest(intDestIndex)), oAppOption, IsMonochrome)

@@ -35,7 +35,7 @@ Namespace V66toV62.UserAuth
                         ' Collect, in order, the indices of destination entries flagged Add or
                         ' Modify; only these receive converted data.
                         Select Case .Item(intCnt).EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Modify
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intEditList(intEditListCnt)
                                 intEditList(intEditListCnt) = intCnt
                                 intEditListCnt += 1
@@ -49,7 +49,7 @@ Namespace V66toV62.UserAuth
                         ' hold at least as many entries as there are qualifying source items.
                         For Each sourceItem In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(sourceItem, .Item(intEditList(intSourceCnt)), oAppOption)
                                     intSourceCnt += 1
                             End Select

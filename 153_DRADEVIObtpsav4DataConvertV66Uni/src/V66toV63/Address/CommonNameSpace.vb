@@ -48,8 +48,8 @@ Namespace V66toV63.Address
 						' B and D have empty branches, so they fall through and their index is
 						' recorded. Every other flag skips the slot.
 						Select Case .Item(intIndex).EditFlag
-							Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EEditFlagB
-							Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.EEditFlagD
+							Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+							Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
 							Case Else
 								Continue For
 						End Select
@@ -64,9 +64,9 @@ Namespace V66toV63.Address
 							' Only source entries flagged NULL, A or C are placed. Entries with
 							' any other flag are passed over without taking a slot.
 							Select Case abbrItem.EditFlag
-								Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EEditFlagNULL, _
-																		DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EEditFlagA, _
-																		DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EEditFlagC
+								Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+																		DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+																		DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 									' The send-mode check comes before the slot is taken, so
 									' skipped entries leave the next free slot for the following
 									' source entry.
@@ -93,9 +93,9 @@ Namespace V66toV63.Address
 		''' </summary>
 		Private Shared Function IsEnableSendMode(ByVal source As DataObjectV66.Device.Address.CAbbr) As Boolean
 			Select Case source.WhatIsMySendMode()
-				Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.Department, _
-					 DataObjectV66.Device.Common.CEnumDefine.SendModeType.SmbPcDestination, _
-					DataObjectV66.Device.Common.CEnumDefine.SendModeType.Sharp_OSCL_SMB
+				Case DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					 DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+					DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
 					Return False
 				Case Else

@@ -13,20 +13,20 @@ Namespace V66toV63.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Created
-                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Created
-                Case CEnumDefine.EEditFlag.None
-                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None
-                Case CEnumDefine.EEditFlag.Restrict
-                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Restrict
-                Case CEnumDefine.EEditFlag.RestrictView
-                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.RestrictView
-                Case CEnumDefine.EEditFlag.Updated
-                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Updated
-                Case CEnumDefine.EEditFlag.UserLock
-                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.UserLock
-                Case CEnumDefine.EEditFlag.View
-                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.View
+                Case CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -54,8 +54,8 @@ Namespace V66toV63.UserAuth
 				' are flagged Add or Update. These are the only entries the source can overwrite.
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList(i).EditFlag
-						Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add _
-						  , DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update
+						Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended _
+						  , DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
 							ReDim Preserve arrMasterCompare(intCompareCount)
 							arrMasterCompare(intCompareCount) = i
 							intCompareCount = intCompareCount + 1
@@ -70,9 +70,9 @@ Namespace V66toV63.UserAuth
 					' no position.
 					For Each tmpSource As DataObjectV66.Device.UserAuth.CTrackInfo In sourceList
 						Select Case tmpSource.EditFlag
-							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoChange _
-							  , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add _
-							  , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered _
+							  , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended _
+							  , DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The existing destList entry is overwritten in place, so it keeps
 								' its position in the list.
 								Call ConvertItem(tmpSource, destList(arrMasterCompare(intResultCount)), oAppOption, IsMonochrome)

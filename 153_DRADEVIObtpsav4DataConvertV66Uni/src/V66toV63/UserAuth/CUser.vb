@@ -66,13 +66,13 @@ Public Class CUser
                 ' Only Add and Edit entries are kept. Unchanged entries at or after intStartIndex
                 ' are never overwritten.
                 Select Case destList.Item(i).EditFlag
-                    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
+                    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                         ' The array grows by one element per match, and Preserve keeps the indexes
                         ' already stored.
                         ReDim Preserve pOLDIndexes(intLength)
                         pOLDIndexes(intLength) = i
                         intLength += 1
-                    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve pOLDIndexes(intLength)
                         pOLDIndexes(intLength) = i
                         intLength += 1
@@ -86,9 +86,9 @@ Public Class CUser
         If (intLength > 0) Then
             For Each source As DataObjectV66.Device.UserAuth.CUserInfo In sourceList
                 Select Case source.EditFlag
-                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add, _
-                         DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                         DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete           ' V65で追加
+                    Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                         DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                         DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted           ' V65で追加
                         ' The nth source flagged Add, Edit or Delete is written into the nth saved
                         ' index, so pairing is by order alone. There must be no more such sources
                         ' than saved indexes, or pOLDIndexes(intCount) goes out of range.

@@ -51,11 +51,11 @@ Namespace V66toV64.Address
 				' whose flag is New or OnLine. These are the slots that receive source items.
 				For sourceIndex = intStartIndex To destList.Count - 1
 					Select Case destList(sourceIndex).EditFlag
-						Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.[New]
+						Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve indexArrayNo(intCount)
 							indexArrayNo(intCount) = sourceIndex
 							intCount += 1
-						Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnLine
+						Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
 							ReDim Preserve indexArrayNo(intCount)
 							indexArrayNo(intCount) = sourceIndex
 							intCount += 1
@@ -75,16 +75,16 @@ Namespace V66toV64.Address
 						' the number of collected slots, otherwise indexArrayNo is read past its
 						' end.
 						Select Case sItem.EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OffLine, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 								If IsEnableSendMode(sItem) Then
 									' The slot already holds an object, so ConvertItem overwrites
 									' it in place rather than creating a new one.
 									ConvertItem(sItem, destList.Item(indexArrayNo(intReturnCount)))
 									intReturnCount = intReturnCount + 1
 								End If
-							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.[New]
+							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
 								''NOP()
-							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.OnLine
+							Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
 								''NOP()
 							Case Else
 								''NOP()
@@ -107,11 +107,11 @@ Namespace V66toV64.Address
 		Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.CAbbr) As Boolean
 			' PC, DDSEtrn and E_TBox are the only rejected modes; every other value is accepted.
 			Select Case source.WhatIsMySendMode()
-				Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.PC
+				Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
-				Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.DDSEtrn
+				Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
-				Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.E_TBox
+				Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.SendModeType.NotRegistered
 					Return False
 				Case Else
 					Return True

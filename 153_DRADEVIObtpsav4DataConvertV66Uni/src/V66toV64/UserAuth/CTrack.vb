@@ -49,9 +49,9 @@ Namespace V66toV64.UserAuth
                         ' are collected as slots to fill. All other flags are skipped.
                         Select Case .Item(i).EditFlag
                             ' Add.
-                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' Update.
-                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                             Case Else
                                 Continue For
                         End Select
@@ -70,9 +70,9 @@ Namespace V66toV64.UserAuth
                         For Each item As DataObjectV66.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
                                 ' None.
-                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None,
-                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NoSend,
-                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ConvertItem(item, destList.Item(ary(idx)), oAppOption, IsMonochrome)
                                     idx += 1

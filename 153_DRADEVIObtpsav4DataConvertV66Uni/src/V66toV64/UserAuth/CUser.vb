@@ -46,8 +46,8 @@ Namespace V66toV64.UserAuth
                     ' Modify or Delete. Only these slots can be overwritten.
                     For i = intStartIndex To (.Count - 1) Step 1
                         Select Case .Item(i).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve UpdateList(intCount)
                                 UpdateList(intCount) = i
                                 intCount = intCount + 1
@@ -63,9 +63,9 @@ Namespace V66toV64.UserAuth
                         For Each sourceItem In sourceList
                             ' Source items with any other flag are skipped and use up no slot.
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Others
+                                Case DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The existing destination object is changed in place,
                                     ' including its EditFlag, so the collection itself is not
                                     ' rebuilt.

@@ -55,8 +55,8 @@ Namespace V66toV65.Address
                         Select Case .Item(i).EditFlag
                             ' Add and Modify fall through to record the index; every other flag
                             ' skips the entry.
-                            Case KON_Device.Common.CEnumDefine.EEditFlag.Add
-                            Case KON_Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case KON_Device.Common.CEnumDefine.EEditFlag.Appended
+                            Case KON_Device.Common.CEnumDefine.EEditFlag.Modified
 
                             Case Else
                                 Continue For
@@ -77,9 +77,9 @@ Namespace V66toV65.Address
                         ' Only Read, Delete and Modify sources take part; an Add source never
                         ' fills a slot.
                         Select Case sourceData.EditFlag
-                            Case Imp_KON_Device.Common.CEnumDefine.EEditFlag.Read, _
-                                 Imp_KON_Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 Imp_KON_Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case Imp_KON_Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 Imp_KON_Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 Imp_KON_Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' A source with an unsupported send mode uses up no slot, so the
                                 ' next eligible source takes it.
@@ -112,9 +112,9 @@ Namespace V66toV65.Address
             ' IFAX_NOTIFICATION, SIP_FAX and SCAN_TX have no counterpart in the older model, so
             ' such destinations are dropped instead of converted.
             Select Case source.WhatIsMySendMode()
-                Case Imp_KON_Device.Common.CEnumDefine.SendModeType.IFAX_NOTIFICATION, _
-                     Imp_KON_Device.Common.CEnumDefine.SendModeType.SIP_FAX, _
-                     Imp_KON_Device.Common.CEnumDefine.SendModeType.SCAN_TX
+                Case Imp_KON_Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     Imp_KON_Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     Imp_KON_Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

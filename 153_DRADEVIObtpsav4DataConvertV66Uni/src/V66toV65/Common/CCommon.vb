@@ -22,34 +22,20 @@ Namespace V66toV65.Common
             ' default zero value.
             Select Case objEditFlag
 
-                Case EEditFlag.Add  'Add
-                    '追加
-                    Return CenumDefineV65.EEditFlag.Add
-
-                Case EEditFlag.None  'None
-                    'なし
-                    Return CenumDefineV65.EEditFlag.None
-
-                Case EEditFlag.Delete  'Delete
-                    '削除
-                    Return CenumDefineV65.EEditFlag.Delete
-
-                Case EEditFlag.Edit  'Edit
-                    '編集されています
-                    Return CenumDefineV65.EEditFlag.Edit
-
-                Case EEditFlag.ChangeIndex  'ChangeIndex
-                    'インデックス変更
-                    Return CenumDefineV65.EEditFlag.ChangeIndex
-
-                Case EEditFlag.Reflected  'Reflected
-                    '本体に一旦反映している
-                    Return CenumDefineV65.EEditFlag.Reflected
-
-                Case EEditFlag.Registing  'Registing
-                    '本体の登録中
-                    Return CenumDefineV65.EEditFlag.Registing
-
+                Case EEditFlag.Modified
+                    Return CenumDefineV65.EEditFlag.Modified
+                Case EEditFlag.Appended
+                    Return CenumDefineV65.EEditFlag.Appended
+                Case EEditFlag.Deleted
+                    Return CenumDefineV65.EEditFlag.Deleted
+                Case EEditFlag.Registered
+                    Return CenumDefineV65.EEditFlag.Registered
+                Case EEditFlag.NotRegistered
+                    Return CenumDefineV65.EEditFlag.NotRegistered
+                Case EEditFlag.OnError
+                    Return CenumDefineV65.EEditFlag.OnError
+                Case EEditFlag.OnErrorDuplicate
+                    Return CenumDefineV65.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

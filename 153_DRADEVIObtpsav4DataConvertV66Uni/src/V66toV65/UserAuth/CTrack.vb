@@ -45,8 +45,8 @@ Namespace V66toV65.UserAuth
                         ' list order. For example, with start 2 and flags Add, NoEdit, Modify at
                         ' 2..4, updNo is {2, 4}.
                         Select Case .Item(cnt).EditFlag
-                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve updNo(updCnt)
                                 updNo(updCnt) = cnt
                                 updCnt = updCnt + 1
@@ -59,9 +59,9 @@ Namespace V66toV65.UserAuth
                         ' flag are skipped and use up no row.
                         For Each trackInfoItem In sourceList
                             Select Case trackInfoItem.EditFlag
-                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NO_EDIT, _
-                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.MODIFY, _
-                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD
+                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended
                                     Call ConvertItem(trackInfoItem, destList.Item(updNo(hitCnt)), oAppOption, IsMonochrome)
                                     hitCnt = hitCnt + 1
                             End Select

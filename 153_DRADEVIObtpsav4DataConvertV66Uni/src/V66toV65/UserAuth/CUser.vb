@@ -53,8 +53,8 @@ Namespace V66toV65.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CommonV65.CEnumDefine.EEditFlag.Modify _
-                            , CommonV65.CEnumDefine.EEditFlag.Delete
+                            Case CommonV65.CEnumDefine.EEditFlag.Modified _
+                            , CommonV65.CEnumDefine.EEditFlag.Deleted
 
                                 ReDim Preserve intEditIndex(intDestLastIndex)
                                 intEditIndex(intDestLastIndex) = i
@@ -68,9 +68,9 @@ Namespace V66toV65.UserAuth
                 If intDestLastIndex > 0 Then
                     For Each sourceItem As CLicenceV66.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case CommonV66.CEnumDefine.EEditFlag.None _
-                            , CommonV66.CEnumDefine.EEditFlag.Create _
-                            , CommonV66.CEnumDefine.EEditFlag.Delete
+                            Case CommonV66.CEnumDefine.EEditFlag.Registered _
+                            , CommonV66.CEnumDefine.EEditFlag.Appended _
+                            , CommonV66.CEnumDefine.EEditFlag.Deleted
 
                                 ' Each matching source item takes the next collected slot in
                                 ' order, so the source must hold no more None, Create or Delete
