@@ -18,20 +18,20 @@ Public Class CCommon
         'スイッチ文では定義されていない値があればエラーになるため
         'それぞれの項目の変換は必須となる。
         Select Case objEditFlag
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Default
-                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Default
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IP4
-                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IP4
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.IP6
-                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.IP6
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.email
-                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.email
-            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update
-                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                strEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
 
         Return strEditFlag

@@ -12,22 +12,20 @@ Namespace V23toV67.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag) As bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.None
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Change
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ChangeEmpty
-                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ChangeEmpty
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Remove
-                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.AddTrack
-                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.AddTrack
-                ' An unlisted value becomes New EEditFlag, which is the enum's zero value rather
-                ' than a flag picked by name. A flag added to V23 needs its own Case here.
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return New bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag
             End Select

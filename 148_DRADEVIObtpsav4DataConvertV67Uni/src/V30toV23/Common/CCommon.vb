@@ -17,22 +17,20 @@ Namespace V30toV23.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV30.Device.Common.CEnumDefine.EEditFlag) As DataObjectV23.Device.Common.CEnumDefine.EEditFlag
             Dim objResult As DataObjectV23.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Move
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Move
-                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Error
-                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Error
-                ' A V30 flag with no matching case returns objResult, which is never assigned and
-                ' so holds the V23 enum's zero value.
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     Return objResult
             End Select

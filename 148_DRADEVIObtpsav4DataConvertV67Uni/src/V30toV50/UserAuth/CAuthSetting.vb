@@ -386,8 +386,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV50.Device.Common.CEnumDefine.EEditFlag)
         ' Only Default_ is changed to Add. Any other flag is left as it is.
         Select Case enmEditFlag
-            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Default_
-                enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
         End Select
     End Sub
 #End Region

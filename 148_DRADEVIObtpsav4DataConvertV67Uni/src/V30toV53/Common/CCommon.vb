@@ -8,20 +8,20 @@ Namespace V30toV53.Common
             ' function then returns the enum's zero value.
             Select Case objEditFlag
                 'View
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.View
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.View
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.[New]
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[New]
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Copy_Edit
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Copy_Edit
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Copy_Add
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Copy_Add
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -352,8 +352,8 @@ Namespace V30toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             ' Only New is rewritten, to View. Every other flag is left as it came.
             Select Case enmEditFlag
-                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.[New]
-                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.View
+                Case v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

@@ -10,20 +10,20 @@ Namespace V30toV67.Common
         ''' </summary>
         Public Shared Function GetEditFlag(objEditFlag As CEnumDefine.EEditFlag) As DataObjectV67.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case CEnumDefine.EEditFlag.Self
-                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Self
-                Case CEnumDefine.EEditFlag.Backup
-                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Backup
-                Case CEnumDefine.EEditFlag.Add
-                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-                Case CEnumDefine.EEditFlag.Update
-                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
-                Case CEnumDefine.EEditFlag.Situation
-                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Situation
-                Case CEnumDefine.EEditFlag.SelectAtMfp
-                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.SelectAtMfp
-                Case CEnumDefine.EEditFlag.InheritCopy
-                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.InheritCopy
+                Case CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -411,8 +411,8 @@ Namespace V30toV67.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV67.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Situation
-                    enmEditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Self
+                Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
             End Select
         End Sub
     End Class

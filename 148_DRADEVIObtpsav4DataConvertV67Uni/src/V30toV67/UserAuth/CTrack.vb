@@ -53,7 +53,7 @@ Namespace V30toV67.UserAuth
                     ' in list order.
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Add
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
                                 'targets配列にi番目のデータのpsa版のインデックス番号の値を入れる
                                 '更新・追加フラグが立っている
                             Case Else
@@ -75,7 +75,7 @@ Namespace V30toV67.UserAuth
                             ' to targets(0), the next to targets(1), and so on. There must be no
                             ' more of these items than target_count.
                             Select Case psaItem.EditFlag
-                                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Original, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoCheck
+                                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                                     'SVFprivateのデータをIDをキーにして更新
                                     ConvertItem(psaItem, .Item(targets(count)))
                                     count = count + 1

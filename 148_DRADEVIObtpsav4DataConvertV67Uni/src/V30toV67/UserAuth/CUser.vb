@@ -61,7 +61,7 @@ Namespace V30toV67.UserAuth
                         Select Case .Item(intIndex).EditFlag
                             ' Items in destList marked New or None are not targets; only Change
                             ' and Delete positions are recorded.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Change, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve objIndexArray(intArrayIndex)
                                 objIndexArray(intArrayIndex) = intIndex
                                 intArrayIndex += 1
@@ -80,9 +80,9 @@ Namespace V30toV67.UserAuth
 
                             'Newを除いて変換を実行
                             Select Case objItem.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     'Change, Deleteがある場合
                                     ConvertItem(objItem, .Item(objIndexArray(intCount)), oAppOption)

@@ -383,8 +383,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag) 'ADD 00323 10.10.25
         Select Case enmEditFlag
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eNew
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.eModified
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
 
     End Sub

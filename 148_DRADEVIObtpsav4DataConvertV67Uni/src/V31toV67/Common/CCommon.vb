@@ -18,20 +18,20 @@ Namespace V31toV67.Common
             ' New, Upd and Del are renamed to Add, Update and Delete. The other flags keep their
             ' names.
             Select Case objEditFlag
-                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.[New]
-                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Non
-                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Non
-                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Upd
-                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
-                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Readonly
-                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Readonly
-                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Disp
-                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Disp
+                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case Else
                     ' Returning Nothing from an enum-typed function yields its zero value, so an
                     ' unrecognised flag does not raise an error.

@@ -467,8 +467,8 @@ Namespace V31toV67.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV67.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case Is = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Readonly
-                    enmEditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
+                Case Is = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -53,7 +53,7 @@ Public Class CTrack
 
                     ' Only records flagged INSERT or UPDATE can receive converted data. Their
                     ' positions are kept in ascending order.
-                    Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.INSERT, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                    Case DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         ' The index array grows by one element per flagged record, so it holds
                         ' exactly u entries.
@@ -76,9 +76,9 @@ Public Class CTrack
 
                         ' Source records with any other edit flag are skipped and do not use up a
                         ' destination slot.
-                        Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NORMAL, _
-                             DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.INSERT, _
-                             DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' Source records are matched to flagged destination slots purely by
                             ' order: the j-th NORMAL, INSERT or UPDATE source record overwrites

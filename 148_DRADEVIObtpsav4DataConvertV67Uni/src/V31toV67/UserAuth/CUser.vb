@@ -53,7 +53,7 @@ Namespace V31toV67.UserAuth
                 ' Only entries flagged Create or Delete from intStartIndex onward are recorded as
                 ' targets to be overwritten.
                 For i = intStartIndex To destList.Count - 1
-                    If (destList.Item(i).EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Create) Or (destList.Item(i).EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete) Then
+                    If (destList.Item(i).EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended) Or (destList.Item(i).EditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted) Then
                         ' The array grows by one slot for each hit, so it holds exactly
                         ' intCountArr positions, in ascending order.
                         ReDim Preserve arrDestIndex(intCountArr)
@@ -74,7 +74,7 @@ Namespace V31toV67.UserAuth
                     ' Source items flagged Create, None or Update are paired in order with the
                     ' recorded positions: the first such item overwrites the first recorded
                     ' position, and so on. Source items with any other flag take no position.
-                    If (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Create) Or (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None) Or (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update) Then
+                    If (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended) Or (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered) Or (item.EditFlag = v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified) Then
                         ''追加・更新・変更なし → 設定値を更新
                         ConvertItem(item, destList(arrDestIndex(intCountDestFor)), oAppOption)
                         intCountDestFor += 1

@@ -16,20 +16,20 @@ Namespace V322toV53.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As EEditFlag) As NewCEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case EEditFlag.CREATE
-                    Return NewCEnumDefine.EEditFlag.CREATE
-                Case EEditFlag.EDIT
-                    Return NewCEnumDefine.EEditFlag.EDIT
-                Case EEditFlag.DELETE
-                    Return NewCEnumDefine.EEditFlag.DELETE
-                Case EEditFlag.UNKNOWN
-                    Return NewCEnumDefine.EEditFlag.UNKNOWN
-                Case EEditFlag.Entry_CREATE
-                    Return NewCEnumDefine.EEditFlag.Entry_CREATE
-                Case EEditFlag.Entry_DELETE
-                    Return NewCEnumDefine.EEditFlag.Entry_DELETE
-                Case EEditFlag.Entry_EDIT
-                    Return NewCEnumDefine.EEditFlag.Entry_EDIT
+                Case EEditFlag.Modified
+                    Return NewCEnumDefine.EEditFlag.Modified
+                Case EEditFlag.Appended
+                    Return NewCEnumDefine.EEditFlag.Appended
+                Case EEditFlag.Deleted
+                    Return NewCEnumDefine.EEditFlag.Deleted
+                Case EEditFlag.Registered
+                    Return NewCEnumDefine.EEditFlag.Registered
+                Case EEditFlag.NotRegistered
+                    Return NewCEnumDefine.EEditFlag.NotRegistered
+                Case EEditFlag.OnError
+                    Return NewCEnumDefine.EEditFlag.OnError
+                Case EEditFlag.OnErrorDuplicate
+                    Return NewCEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

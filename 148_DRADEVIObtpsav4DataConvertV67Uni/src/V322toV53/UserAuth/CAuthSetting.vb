@@ -423,9 +423,9 @@ Namespace V322toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
 
             ' Only CREATE changes, and it becomes EDIT. Every other flag is left as it is.
-            If enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CREATE Then
+            If enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended Then
 
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
 
             End If
 

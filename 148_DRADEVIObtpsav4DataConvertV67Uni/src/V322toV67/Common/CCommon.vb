@@ -27,20 +27,20 @@ Public Class CCommon
         ' Maps member by member between the two enums. A value not listed falls out of the Select,
         ' and the function returns the enum's zero value.
         Select Case objEditFlag
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Change
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.rename
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.rename
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.SwapIndex
-                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.SwapIndex
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -457,8 +457,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV67.Device.Common.CEnumDefine.EEditFlag)
         ' Only SwapIndex is changed, to rename; every other value passes through unchanged.
         Select Case enmEditFlag
-            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.SwapIndex
-                enmEditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.rename
+            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
     End Sub
 

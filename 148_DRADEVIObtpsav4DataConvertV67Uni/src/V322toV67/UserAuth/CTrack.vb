@@ -60,7 +60,7 @@ Public Class CTrack
             If (intStartIndex < .Count - 1) Then
                 For index = intStartIndex To .Count - 1
                     Select Case destList.Item(index).EditFlag
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eNew, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.eDelete
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Slots flagged eNew or eDelete count as free, and their indices are
                             ' kept in ascending order.
                             ReDim Preserve vIndex(normalIndex)
@@ -74,9 +74,9 @@ Public Class CTrack
                     ' slot.
                     For Each item As DataObjectV322.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eUnspecified, _
-                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eUpdate, _
-                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eReDownload
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The slot object is filled in place, so the return value is not
                                 ' needed. Its TrackSetting is replaced, and its TrackCounter is
                                 ' replaced only when the source has one.

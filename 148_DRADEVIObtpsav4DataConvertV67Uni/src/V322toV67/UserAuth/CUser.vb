@@ -35,8 +35,8 @@ Namespace V322toV67.UserAuth
 				If intStartIndex < (.Count - 1) Then
 					For I = intStartIndex To .Count - 1
 						Select Case .Item(I).EditFlag
-							Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NONE
-							Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NEW
+							Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+							Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
 							Case Else
 								Continue For
 						End Select
@@ -54,9 +54,9 @@ Namespace V322toV67.UserAuth
 						' no slot.
 						For Each o In sourceList
 							Select Case o.EditFlag
-								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE, _
-									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NEW, _
-									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.UPDATE
+								Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
 									CUser.ConvertItem(o, .Item(intIdx(J)), oAppOption)
 
 									J += 1

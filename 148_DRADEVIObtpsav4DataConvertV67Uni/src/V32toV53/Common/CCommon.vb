@@ -23,28 +23,20 @@ Namespace V32toV53.Common
 
             Select Case objEditFlag
 
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Del
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Del
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Mod
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Mod
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Log
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Log
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.AddXG
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.AddXG
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Thum
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Thum
-
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Ext
-
-                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Ext
-
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enmEditFlagDst

@@ -452,8 +452,8 @@ Namespace V32toV53.UserAuth
             ' VB writes a property argument back after the call. Only Ext is changed, to Add;
             ' every other value stays as it is.
             Select Case enmEditFlag
-                Case (v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Ext)
-                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
+                Case (v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered)
+                    enmEditFlag = v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -7,13 +7,20 @@ Namespace V345toV67.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV345.Device.Common.CEnumDefine.EEditFlag) As DataObjectV67.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Non : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Non
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Remove : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Remove
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.FaxRemove : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.FaxRemove
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.FaxUpdate : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.FaxUpdate
-                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.MailRemove : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.MailRemove
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

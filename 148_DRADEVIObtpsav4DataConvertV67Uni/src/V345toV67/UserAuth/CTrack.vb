@@ -42,14 +42,14 @@ Public Class CTrack
                 ' Records the destination indices flagged Create or Delete, in ascending order.
                 ' Entries with any other flag are never used as targets.
                 Select Case objDest(lngLoop).EditFlag
-                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.None
+                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
                         Exit Select
-                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Create
+                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
                         ReDim Preserve arrOperationalList(lngTargetCount)
                         arrOperationalList(lngTargetCount) = lngLoop
                         lngTargetCount += 1
                         Exit Select
-                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ReDim Preserve arrOperationalList(lngTargetCount)
                         arrOperationalList(lngTargetCount) = lngLoop
                         lngTargetCount += 1
@@ -67,21 +67,21 @@ Public Class CTrack
                 ' 5 and return 2. There must be at least as many slots as such source entries.
                 For Each objTarget In sourceList
                     Select Case objTarget.EditFlag
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                             Exit Select
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Create
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                             CTrack.ConvertItem(objTarget, objDest(arrOperationalList(lngSourceCount)), IsMonochrome)
                             lngSourceCount += 1
                             Exit Select
                         ' None and Memory entries are skipped and take no slot, so later entries
                         ' still line up with the recorded slots.
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Memory
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
                             Exit Select
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                             CTrack.ConvertItem(objTarget, objDest(arrOperationalList(lngSourceCount)), IsMonochrome)
                             lngSourceCount += 1
                             Exit Select
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
                             CTrack.ConvertItem(objTarget, objDest(arrOperationalList(lngSourceCount)), IsMonochrome)
                             lngSourceCount += 1
                             Exit Select

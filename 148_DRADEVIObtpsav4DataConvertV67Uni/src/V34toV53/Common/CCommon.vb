@@ -7,20 +7,20 @@ Namespace V34toV53.Common
             ' Each V34 flag maps to the V53 flag of the same name. A value not listed here leaves
             ' the return value at the V53 enum's default (zero) value.
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Append
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Append
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.CopyWan
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CopyWan
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.CopyLan
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CopyLan
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.New_Add
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.New_Add
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.New_Overwrite
-                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.New_Overwrite
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    GetEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Function
 

@@ -134,7 +134,7 @@ Namespace V34toV53.UserAuth
                             ' which is 16 entries, for 20 in all. When intIndex is 20 or more,
                             ' nothing is added.
                             For intIdx = intIndex To 20
-                                Dim objAuthenticationServerInfo As CAuthenticationServerInfo = New CAuthenticationServerInfo()
+                                Dim objAuthenticationServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
                                 objAuthenticationServerInfo.Index = intIdx.ToString()
                                 .AuthenticationServerInfoList.Add(objAuthenticationServerInfo)
                             Next
@@ -274,7 +274,7 @@ Namespace V34toV53.UserAuth
         ''' already hold them.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DataObjectV34.Device.UserAuth.Parameter.CServerSetting) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
-            Dim objAuthenticationServerInfo As CAuthenticationServerInfo = New CAuthenticationServerInfo()
+            Dim objAuthenticationServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
 
             With objAuthenticationServerInfo
                 Select Case source.ServerType
@@ -323,7 +323,7 @@ Namespace V34toV53.UserAuth
         ''' through CBool directly, without ChengeBoolean's empty-string handling.
         ''' </summary>
         Public Shared Function ConvertList(ByVal source As DataObjectV34.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo
-            Dim objAuthenticationServerInfo As CAuthenticationServerInfo = New CAuthenticationServerInfo()
+            Dim objAuthenticationServerInfo As DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo = New DataObjectV53.Device.UserAuth.Parameter.CAuthenticationServerInfo()
             With objAuthenticationServerInfo
                 .Index = source.Index
                 .IsEntryInfo = CBool(source.Entry)
@@ -345,8 +345,8 @@ Namespace V34toV53.UserAuth
         ''' </summary>
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV53.Device.Common.CEnumDefine.EEditFlag)
             Select Case enmEditFlag
-                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.CopyLan
-                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Append
+                Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
 

@@ -10,20 +10,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As PsaV34.Device.Common.CEnumDefine.EEditFlag) As PsaV67.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.None
-                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.None
-            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.Add
-                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.Add
-            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.Update
-                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.Update
-            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.Copy
-                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.Copy
-            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.CheckOnly
-                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.CheckOnly
-            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.CheckError
-                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.CheckError
+            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case PsaV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return PsaV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             Case Else
         End Select
     End Function

@@ -343,8 +343,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As PsaV67.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case PsaV67.Device.Common.CEnumDefine.EEditFlag.Delete
-                enmEditFlag = PsaV67.Device.Common.CEnumDefine.EEditFlag.None
+            Case PsaV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+                enmEditFlag = PsaV67.Device.Common.CEnumDefine.EEditFlag.Registered
             Case Else
         End Select
     End Sub

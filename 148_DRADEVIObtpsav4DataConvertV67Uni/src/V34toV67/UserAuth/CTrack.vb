@@ -44,7 +44,7 @@ Namespace V34toV67.UserAuth
                     Select Case targetDestList(intCnt).EditFlag
                         ' Only entries already marked Add or Edit are overwritten. Entries with
                         ' other flags keep their contents.
-                        Case CNV6701.CEnumDefine.EEditFlag.Add, CNV6701.CEnumDefine.EEditFlag.Edit
+                        Case CNV6701.CEnumDefine.EEditFlag.Appended, CNV6701.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per match, so intIndex holds exactly
                             ' intEditCount destination indexes, in list order.
                             ReDim Preserve intIndex(intEditCount)
@@ -59,7 +59,7 @@ Namespace V34toV67.UserAuth
 
                     For Each itemSource In sourceList
                         Select Case itemSource.EditFlag
-                            Case CNV3401.CEnumDefine.EEditFlag.Add, CNV3401.CEnumDefine.EEditFlag.Edit, CNV3401.CEnumDefine.EEditFlag.NoEdit
+                            Case CNV3401.CEnumDefine.EEditFlag.Appended, CNV3401.CEnumDefine.EEditFlag.Modified, CNV3401.CEnumDefine.EEditFlag.Registered
                                 ' The nth source entry flagged Add, Edit or NoEdit is written over
                                 ' the nth Add/Edit slot recorded above. Entries with any other
                                 ' flag are skipped and use no slot.

@@ -52,11 +52,11 @@ Namespace V401toV67.UserAuth
                         ' from intStartIndex on. For example, start 2 with those flags at 3 and 5
                         ' gives {3, 5}.
                         Select Case .Item(intItemIndex).EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve intEffectIndex(intEffectCount)
                                 intEffectIndex(intEffectCount) = intItemIndex
                                 intEffectCount += 1
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intEffectIndex(intEffectCount)
                                 intEffectIndex(intEffectCount) = intItemIndex
                                 intEffectCount += 1
@@ -71,9 +71,9 @@ Namespace V401toV67.UserAuth
                         ' intEffectCount, or intEffectIndex(intResultIndex) goes out of range.
                         For Each sourceItem As PSA.v4.DataObjectV401.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Complete, _
-                                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ConvertItem(sourceItem, .Item(intEffectIndex(intResultIndex)))
                                     intResultIndex += 1
                             End Select

@@ -399,8 +399,8 @@ Namespace V40toV53.UserAuth
 
             '4の場合、1にする
             Select Case enmEditFlag
-                Case CEnumDefine.EEditFlag.VersionUp
-                    enmEditFlag = CEnumDefine.EEditFlag.Insert
+                Case CEnumDefine.EEditFlag.Registered
+                    enmEditFlag = CEnumDefine.EEditFlag.Appended
             End Select
         End Sub
     End Class

@@ -11,27 +11,20 @@ Namespace V40toV67.Common
             ' Each V40 flag maps to the V67 flag of the same name. A value not listed falls out of
             ' the Select, and the function then returns the enum's zero value.
             Select Case objEditFlag
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NoEdit
-                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NoEdit
-
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modify
-
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.ReDownload
-                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ReDownload
-
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.AddModify
-                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.AddModify
-
-                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Reset
-                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Reset
-
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -349,8 +349,8 @@ Namespace V40toV67.UserAuth
 		''' </summary>
 		Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag)
 			Select Case enmEditFlag
-				Case v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ReDownload
-					enmEditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
+				Case v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+					enmEditFlag = v4.DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
 			End Select
 		End Sub
 

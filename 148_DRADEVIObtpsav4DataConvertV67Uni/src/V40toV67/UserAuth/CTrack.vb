@@ -47,7 +47,7 @@ Public Class CTrack
             If (intStartIndex < .Count - 1) Then
                 For ixTarget = intStartIndex To .Count - 1
                     Select Case (.Item(ixTarget).EditFlag())
-                        Case V67Enum.EEditFlag.eAdd, V67Enum.EEditFlag.eAddImmediately
+                        Case V67Enum.EEditFlag.Appended, V67Enum.EEditFlag.Appended
                             ' The array grows by one for each Add slot found. For example, if Add
                             ' slots sit at indexes 3 and 5, aryTarget becomes {3, 5}.
                             ReDim Preserve aryTarget(indexCounter)
@@ -70,7 +70,7 @@ Public Class CTrack
                             '   -----------------------------------------------------------------
                             '    Flag checking
                             '   -----------------------------------------------------------------
-                            Case V40Enum.EEditFlag.eNothing, V40Enum.EEditFlag.eUpdate, V40Enum.EEditFlag.eDelete
+                            Case V40Enum.EEditFlag.Registered, V40Enum.EEditFlag.Modified, V40Enum.EEditFlag.Deleted
                                 ' Each placed source entry fills the next collected Add slot in
                                 ' order, so the number of such entries must not exceed the number
                                 ' of slots found. The converted item is written into the existing

@@ -18,13 +18,20 @@ Public Class CCommon
         ' Maps each old edit flag to its new value. Etc values map to the Unkown values. Any other
         ' value falls through and returns the enum's default value.
         Select Case objEditFlag
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NoCopy : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NoCopy
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Etc : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Unkown
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Logic : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Logic
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Logic_Etc : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Logic_Unkown
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.LogicWithId : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.LogicWithId
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.LogicWithId_Etc : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.LogicWithId_Unkown
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Password : Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Password
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

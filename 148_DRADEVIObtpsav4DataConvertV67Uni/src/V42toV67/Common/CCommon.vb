@@ -11,20 +11,20 @@ Namespace V42toV67.Common
 			' Values are matched member by member by name, so the two enum types need not share
 			' numeric values. Adding a member to the V42 enum means adding a Case here.
 			Select Case objEditFlag
-				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-					Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Clear
-					Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Clear
-				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Change
-					Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Change
-				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Clearall
-					Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Clearall
-				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ModelErr
-					Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ModelErr
-				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.VersionErr
-					Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.VersionErr
-				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotSupportedErr
-					Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotSupportedErr
+				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+				    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+				    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+				    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+				    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+				    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+				Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+				    Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

@@ -43,12 +43,12 @@ Namespace V42toV67.UserAuth
                 ' k ends up holding exactly count entries.
                 For i = intStartIndex To List.Count - 1
                     Select Case List.Item(i).EditFlag
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Replace
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                             '上書き対象のため、インデックスを記録しておく
                             ReDim Preserve k(count)
                             k(count) = i
                             count += 1
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ReplaceReserved
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                             '上書き対象のため、インデックスを記録しておく
                             ReDim Preserve k(count)
                             k(count) = i
@@ -69,7 +69,7 @@ Namespace V42toV67.UserAuth
                     ' skipped and take no slot.
                     For Each user As DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                         Select Case user.EditFlag
-                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NoSelect, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.New, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is not needed because the slot object itself is
                                 ' overwritten, including its EditFlag and a freshly built
                                 ' AuthUserSetting.

@@ -12,20 +12,20 @@ Namespace V511stoV67.Common
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag) As DataObjectV67.Device.Common.CEnumDefine.EEditFlag
 
       Select Case objEditFlag
-        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add
-          Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete
-          Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modify
-          Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modify
-        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Refference
-          Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Refference
-        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Assign
-          Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Assign
-        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Migration
-          Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Migration
-        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Change
-          Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Change
+        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+            Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+            Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+            Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+        Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+            Return DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
       End Select
 
     End Function

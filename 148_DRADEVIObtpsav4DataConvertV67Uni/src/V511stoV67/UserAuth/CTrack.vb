@@ -59,7 +59,7 @@ Namespace V511stoV67.UserAuth
                 If (intStartIndex < (.Count - 1)) Then
                     For i = intStartIndex To .Count - 1
                         Select Case (.Item(i).EditFlag)
-                            Case CEnumDefine.EEditFlag.EDIT_INSERT, CEnumDefine.EEditFlag.EDIT_UPDATE
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified
                                 ' Holds the indexes of pending records (insert or update) in list
                                 ' order, growing by one slot per match.
                                 ReDim Preserve intMatched(intTarget)
@@ -78,9 +78,9 @@ Namespace V511stoV67.UserAuth
                                 ' records strictly by position. There must be no more qualifying
                                 ' source records than matched indexes, or the lookup runs past the
                                 ' end of intMatched.
-                                Case CDataObjectEnumDefine.EEditFlag.EDIT_DELETED, _
-                                     CDataObjectEnumDefine.EEditFlag.EDIT_NONE, _
-                                     CDataObjectEnumDefine.EEditFlag.EDIT_UPDATED
+                                Case CDataObjectEnumDefine.EEditFlag.Modified, _
+                                     CDataObjectEnumDefine.EEditFlag.Modified, _
+                                     CDataObjectEnumDefine.EEditFlag.Modified
 
                                     ConvertItem(info, .Item(intMatched(intCounter)), IsMonochrome)
                                     intCounter = intCounter + 1

@@ -20,29 +20,20 @@ Public Class CCommon
         ' members differently.
         Select Case objEditFlag
 
-            Case V512sCommon.EEditFlag.Change
-                Return V67Common.EEditFlag.Change
-
-            Case V512sCommon.EEditFlag.UnEdit
-                Return V67Common.EEditFlag.UnEdit
-
-            Case V512sCommon.EEditFlag.Create
-                Return V67Common.EEditFlag.Create
-
-            Case V512sCommon.EEditFlag.Delete
-                Return V67Common.EEditFlag.Delete
-
-            Case V512sCommon.EEditFlag.Control
-                Return V67Common.EEditFlag.Control
-
-            Case V512sCommon.EEditFlag.UpdateParam
-                Return V67Common.EEditFlag.UpdateParam
-
-            Case V512sCommon.EEditFlag.UnEditDB
-                Return V67Common.EEditFlag.UnEditDB
-
-            ' Any other value falls through without a Return, so the function gives the V67 enum's
-            ' default zero value.
+            Case V512sCommon.EEditFlag.Modified
+                Return V67Common.EEditFlag.Modified
+            Case V512sCommon.EEditFlag.Appended
+                Return V67Common.EEditFlag.Appended
+            Case V512sCommon.EEditFlag.Deleted
+                Return V67Common.EEditFlag.Deleted
+            Case V512sCommon.EEditFlag.Registered
+                Return V67Common.EEditFlag.Registered
+            Case V512sCommon.EEditFlag.NotRegistered
+                Return V67Common.EEditFlag.NotRegistered
+            Case V512sCommon.EEditFlag.OnError
+                Return V67Common.EEditFlag.OnError
+            Case V512sCommon.EEditFlag.OnErrorDuplicate
+                Return V67Common.EEditFlag.OnErrorDuplicate
             Case Else
 
         End Select

@@ -61,8 +61,8 @@ Namespace V512stoV67.UserAuth
         If intStartIndex <= (.Count - 1) Then
           For i = intStartIndex To (.Count - 1)
             Select Case .Item(i).EditFlag
-              Case DataObject.Device.Common.CEnumDefine.EEditFlag.NO_EDIT
-              Case DataObject.Device.Common.CEnumDefine.EEditFlag.EXECUTE_COUNTER_CLEAR
+              Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
+              Case DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
               Case Else
                 Continue For
             End Select
@@ -83,7 +83,7 @@ Namespace V512stoV67.UserAuth
               ' from index 2 of [NO_EDIT, ADD, EXECUTE_COUNTER_CLEAR] record slots {2, 4}, so only
               ' two source items can be placed.
               Select Case sourceApp.EditFlag
-                Case KMDataObject.Device.Common.CEnumDefine.EEditFlag.NO_EDIT, KMDataObject.Device.Common.CEnumDefine.EEditFlag.ADD, KMDataObject.Device.Common.CEnumDefine.EEditFlag.EXECUTE_COUNTER_CLEAR
+                Case KMDataObject.Device.Common.CEnumDefine.EEditFlag.Registered, KMDataObject.Device.Common.CEnumDefine.EEditFlag.Appended, KMDataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
                   ConvertItem(sourceApp, .Item(intArrDestPoint(intIndex)), IsMonochrome)
                   intIndex += 1
               End Select

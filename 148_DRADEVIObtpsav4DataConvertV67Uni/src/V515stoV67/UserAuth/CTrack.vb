@@ -46,7 +46,7 @@ Public Class CTrack
           ' Only records flagged Add or Update are collected as target slots, in ascending index
           ' order.
           Select Case .Item(intIndex).EditFlag
-            Case CommonDefineV67.CEnumDefine.EEditFlag.Add, CommonDefineV67.CEnumDefine.EEditFlag.Update
+            Case CommonDefineV67.CEnumDefine.EEditFlag.Appended, CommonDefineV67.CEnumDefine.EEditFlag.Modified
               'Do nothings
             Case Else
               Continue For
@@ -64,10 +64,10 @@ Public Class CTrack
             Select Case trackSource.EditFlag
               ' The nth source record flagged Add, Delete or Update overwrites the nth collected
               ' slot. NoChange and Read records are skipped and use no slot.
-              Case CommonDefineV515s.CEnumDefine.EEditFlag.Add, CommonDefineV515s.CEnumDefine.EEditFlag.Delete, CommonDefineV515s.CEnumDefine.EEditFlag.Update
+              Case CommonDefineV515s.CEnumDefine.EEditFlag.Appended, CommonDefineV515s.CEnumDefine.EEditFlag.Deleted, CommonDefineV515s.CEnumDefine.EEditFlag.Modified
                 ConvertItem(trackSource, .Item(intArraysIndex(intArrayNumber)), IsMonochrome)
                 intArrayNumber += 1
-              Case CommonDefineV515s.CEnumDefine.EEditFlag.NoChange, CommonDefineV515s.CEnumDefine.EEditFlag.Read
+              Case CommonDefineV515s.CEnumDefine.EEditFlag.Registered, CommonDefineV515s.CEnumDefine.EEditFlag.Registered
                 'Do nothings
             End Select
           Next

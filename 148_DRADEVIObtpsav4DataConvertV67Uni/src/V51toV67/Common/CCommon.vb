@@ -12,20 +12,20 @@ Public Class CCommon
         ' 設定の取得
         Select Case objEditFlag
             ' Each value maps to the same-named value of the newer enum.
-            Case Biz.Device.Common.CEnumDefine.EEditFlag.CopyHostData
-                Return Dest.Device.Common.CEnumDefine.EEditFlag.CopyHostData
-            Case Biz.Device.Common.CEnumDefine.EEditFlag.None
-                Return Dest.Device.Common.CEnumDefine.EEditFlag.None
-            Case Biz.Device.Common.CEnumDefine.EEditFlag.Reset
-                Return Dest.Device.Common.CEnumDefine.EEditFlag.Reset
-            Case Biz.Device.Common.CEnumDefine.EEditFlag.ReverseCopyHostData
-                Return Dest.Device.Common.CEnumDefine.EEditFlag.ReverseCopyHostData
-            Case Biz.Device.Common.CEnumDefine.EEditFlag.ReverseWriteBackHostData
-                Return Dest.Device.Common.CEnumDefine.EEditFlag.ReverseWriteBackHostData
-            Case Biz.Device.Common.CEnumDefine.EEditFlag.WriteBackHostData
-                Return Dest.Device.Common.CEnumDefine.EEditFlag.WriteBackHostData
-            Case Biz.Device.Common.CEnumDefine.EEditFlag.All
-                Return Dest.Device.Common.CEnumDefine.EEditFlag.All
+            Case Biz.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return Dest.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case Biz.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return Dest.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case Biz.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return Dest.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case Biz.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return Dest.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case Biz.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return Dest.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case Biz.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return Dest.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case Biz.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return Dest.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -49,8 +49,8 @@ Public Class CUser
                 ' The Add and Update cases are empty so that they leave the Select and reach the
                 ' ReDim that records the index. Any other flag skips the entry.
                 Select Case destList.Item(i).EditFlag
-                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                     Case Else
                         Continue For
                 End Select
@@ -66,9 +66,9 @@ Public Class CUser
                 ' there and 2 is returned.
                 For Each source As DataObjectV52.Device.UserAuth.CUserInfo In sourceList
                     Select Case source.EditFlag
-                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add _
-                           , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None _
-                           , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended _
+                           , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered _
+                           , DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' Qualifying source entries must not outnumber the collected slots, or
                             ' intDestIndexList is read past its end and throws. ConvertItem fills

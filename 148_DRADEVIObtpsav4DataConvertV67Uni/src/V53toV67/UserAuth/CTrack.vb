@@ -41,8 +41,8 @@ Public Class CTrack
                 For i = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
                         ' 追加・更新データの場合
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Insert
-                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                        Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
 
                         Case Else
                             Continue For
@@ -61,9 +61,9 @@ Public Class CTrack
                     For Each TrackItem As DataObjectV53.Device.UserAuth.CTrackInfo In sourceList
                         Select Case TrackItem.EditFlag
                             ' 追加・更新・設定無しデータの場合
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert, _
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NON
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The existing dest entry is filled in place, so references
                                 ' already held to it see the new values and the return value is
                                 ' not needed.

@@ -46,7 +46,7 @@ Public Class CTrack
                     ' Collects, in order, the destList positions flagged Add or Update. These are
                     ' the only entries that receive converted data.
                     Select Case (destList(i).EditFlag)
-                        Case V67.Device.Common.CEnumDefine.EEditFlag.Add, V67.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case V67.Device.Common.CEnumDefine.EEditFlag.Appended, V67.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve targetIndex(targetCount)
                             targetIndex(targetCount) = i
                             targetCount += 1
@@ -61,7 +61,7 @@ Public Class CTrack
                         ' number of such source items must not exceed targetCount, or
                         ' targetIndex(count) goes out of range.
                         Select Case sourceItem.EditFlag
-                            Case V65.Device.Common.CEnumDefine.EEditFlag.None, V65.Device.Common.CEnumDefine.EEditFlag.Unregistered, V65.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case V65.Device.Common.CEnumDefine.EEditFlag.Registered, V65.Device.Common.CEnumDefine.EEditFlag.NotRegistered, V65.Device.Common.CEnumDefine.EEditFlag.Modified
                                 'コンバート
                                 ConvertItem(sourceItem, destList.Item(targetIndex(count)), IsMonochrome)
                                 'カウントアップ

@@ -44,7 +44,7 @@ Namespace V66toV67.UserAuth
                         ' Only slots from intStartIndex onward that are flagged ADD or EDIT become
                         ' targets, and their indices are kept in ascending order.
                         Select Case .Item(intCount).EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.ADD, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.EDIT
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '配列領域の確保
                                 ReDim Preserve arrAddIndex(intAddDataCount)
                                 '登録先インデックスの退避
@@ -63,9 +63,9 @@ Namespace V66toV67.UserAuth
                         'ソースデータから削除データを除いてコピー
                         For Each objSourceData As DataObjectV66.Device.UserAuth.CUserInfo In sourceList
                             Select Case objSourceData.EditFlag
-                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                    DataObjectV66.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                    DataObjectV66.Device.Common.CEnumDefine.EEditFlag.EDIT
+                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                    DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The return value is ignored because the slot is filled in
                                     ' place. Example: target slots 1 and 3 and source flags NONE,
                                     ' (other), EDIT put item 0 in slot 1 and item 2 in slot 3, and

@@ -1,0 +1,184 @@
+Namespace V67toV65.UserAuth
+''' <summary>
+''' Copies the newer authentication settings (common mode, auth mode, tracking and public user) into
+''' the older shape. Only a few values are converted; the rest are copied as they are.
+''' </summary>
+Public Class CAuthSetting
+    ''' <summary>
+    ''' source and every nested object read from it must not be Nothing. When dest is Nothing, a new
+    ''' object is created and written back through ByRef. Otherwise dest's fields are overwritten in
+    ''' place. The same object is returned either way.
+    ''' </summary>
+    Public Overloads Shared Function ConvertItem(ByVal source As DataObjectV67.Device.UserAuth.CAuthSetting, ByRef dest As DataObjectV65.Device.UserAuth.CAuthSetting, ByVal IsNeedTrack As Boolean) As DataObjectV65.Device.UserAuth.CAuthSetting
+        Dim tempIndex As Integer = 0
+        If dest Is Nothing Then
+            dest = New DataObjectV65.Device.UserAuth.CAuthSetting()
+        End If
+        With dest
+            With .CommonMode
+                .LimitAction = source.CommonMode.LimitAction
+                .IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn
+                .IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn
+            End With
+
+            With .AuthMode
+                ' Only DeviceAndExtServer is rewritten, to Device. Every other value,
+                ' DeviceAndServer included, is copied unchanged.
+                If source.AuthMode.AuthType = "DeviceAndServer" Then
+                    .AuthType = source.AuthMode.AuthType
+                ElseIf source.AuthMode.AuthType = "DeviceAndExtServer" Then
+                    .AuthType = "Device"
+                Else
+                    .AuthType = source.AuthMode.AuthType
+                End If
+
+                .IsListOn = source.AuthMode.IsListOn
+                .AssignedAuthUser = source.AuthMode.AssignedAuthUser
+                .IsPublicUser = source.AuthMode.IsPublicUser
+                .IsBoxAdmin = source.AuthMode.IsBoxAdmin
+                With .ServerSetting
+                    .ServerType = source.AuthMode.ServerSetting.ServerType
+                    .ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain
+                    .NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain
+                    .NdsTree = source.AuthMode.ServerSetting.NdsTree
+                    .NdsContext = source.AuthMode.ServerSetting.NdsContext
+                    .AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword
+                    .DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain
+                    ' The list is always replaced, so entries already in an existing dest are
+                    ' dropped rather than merged. Item order follows the source.
+                    .ActiveDirectoryDomainInfoList = New DataObjectV65.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList()
+                    For tempIndex = 0 To source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1
+                        .ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList(tempIndex)))
+                    Next
+                    With .FunctionLimit
+                        .IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint
+                        .IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan
+                        .IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend
+                        .IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy
+                        .IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend
+                        .IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox
+                        .IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb
+                        .EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput
+                        .IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice
+                        .IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint
+                        .IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead
+                        .IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser
+                        .IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload
+                        .IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload
+                        ' These five flags overwrite the values copied just above. The string
+                        ' fields therefore decide the final result for print, print send, copy,
+                        ' scan and fax send.
+                        With source.AuthMode.ServerSetting.FunctionLimit
+                            ' Any value other than exactly Off, Nothing included, counts as
+                            ' enabled.
+                            If .EnablePrint2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = True
+                            End If
+                            If .EnablePrintSend2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = True
+                            End If
+                            If .EnableCopy2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = True
+                            End If
+                            If .EnableScan2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = True
+                            End If
+                            If .EnableFaxSend2 = "Off" Then
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = False
+                            Else
+                                dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = True
+                            End If
+                        End With
+                    End With
+                End With
+
+            End With
+
+            With .TrackMode
+                .TrackType = source.TrackMode.TrackType
+                ' UserSelect is resolved here to either OnWithUserAuthentication or None. Every
+                ' other tracking type passes through unchanged.
+                If .TrackType = "UserSelect" Then
+                    If IsNeedTrack Then
+                        .TrackType = "OnWithUserAuthentication"
+                    Else
+                        .TrackType = "None"
+                    End If
+                End If
+
+            End With
+
+            With .PublicUserSetting
+                .AuthNo = source.PublicUserSetting.AuthNo
+                .UserType = source.PublicUserSetting.UserType
+                .Address = source.PublicUserSetting.Address
+                .UserName = source.PublicUserSetting.UserName
+                .OverWritePassword = source.PublicUserSetting.OverWritePassword
+                .Password = source.PublicUserSetting.Password
+                .TargetTrackType = source.PublicUserSetting.TargetTrackType
+                .TrackID = source.PublicUserSetting.TrackID
+                .TrackName = source.PublicUserSetting.TrackName
+                .IconID = source.PublicUserSetting.IconID
+                With .TotalPrint
+                    .Limit = source.PublicUserSetting.TotalPrint.Limit
+                    .IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn
+                End With
+                With .BwPrint
+                    .IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn
+                    .IsPrint = source.PublicUserSetting.BwPrint.IsPrint
+                    .Limit = source.PublicUserSetting.BwPrint.Limit
+                End With
+                With .ColorPrint
+                    .IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn
+                    .IsPrint = source.PublicUserSetting.ColorPrint.IsPrint
+                    .Limit = source.PublicUserSetting.ColorPrint.Limit
+                End With
+
+                With .ColorSend
+                    .IsSend = source.PublicUserSetting.ColorSend.IsSend
+                End With
+
+                With .FunctionLimit
+                    .EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint
+                    .EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan
+                    .EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend
+                    .EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy
+                    .EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend
+                    .IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox
+                    .EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput
+                    .IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb
+                    .IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice
+                    .IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint
+                    .IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead
+                    .IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser
+                    .IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload
+                    .IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload
+
+                End With
+            End With
+        End With
+        Return dest
+    End Function
+
+    ''' <summary>
+    ''' Builds a new item on every call, so the result never holds the source item itself.
+    ''' </summary>
+    Public Shared Function ConvertList(ByVal source As DataObjectV67.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo) As DataObjectV65.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo
+        Dim destItem As New DataObjectV65.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo()
+        With destItem
+            .Index = source.Index
+            .Entry = source.Entry
+            .ActiveDirectoryDomain = source.ActiveDirectoryDomain
+        End With
+        Return destItem
+    End Function
+End Class
+End Namespace
