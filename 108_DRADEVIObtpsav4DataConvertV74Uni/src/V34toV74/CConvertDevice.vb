@@ -43,7 +43,7 @@ Public Class CConvertDevice
             ' being created empty.
             dest.Authentication = New V74.Device.CAuthentication
             '2-1 認証機能設定(情報)  '任意'
-            dest.Authentication.AuthSetting = CAuthSetting.ConvertItem(source.Authentication.AuthSetting)
+            dest.Authentication.AuthSetting = CAuthSetting.ConvertItem(source.Authentication.AuthSetting, Nothing)
 
             '2-2. ローカルユーザー情報   '任意'
             If Not source.Authentication.UserCollection Is Nothing Then

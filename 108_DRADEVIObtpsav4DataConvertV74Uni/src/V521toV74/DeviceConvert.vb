@@ -110,19 +110,19 @@ Namespace V521toV74
 				Select Case objEditFlag
 
 					Case 1
-						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Created
+						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 					Case 0
-						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Default
+						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 					Case 2
 						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited
 					Case 3
-						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Locked
+						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 					Case 4
-						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Prohibit
+						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 					Case 5
-						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Disable
+						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 					Case 6
-						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotDefault
+						GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 
 
 				End Select

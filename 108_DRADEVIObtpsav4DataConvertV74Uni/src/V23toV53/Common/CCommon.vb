@@ -9,20 +9,20 @@ Public Class CCommon
         ' Each V2.3 flag maps to the V5.3 flag of the same name. A value not listed falls out of
         ' the Select, and the function returns the enum's default value, zero.
         Select Case objEditFlag
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Del
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Del
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.EditAdd
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EditAdd
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NoUpdate
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NoUpdate
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotExistSet
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotExistSet
-            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 

@@ -390,8 +390,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case CEnumDefine.EEditFlag.NewEntryIsMain
-                enmEditFlag = CEnumDefine.EEditFlag.Modifyed
+            Case CEnumDefine.EEditFlag.Appended
+                enmEditFlag = CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 

@@ -43,7 +43,7 @@ Namespace V30toV74.Address
                     ' intStartIndex 1, items 2 and 4 flagged NewData gives slots {2, 4}.
                     For MyIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(MyIndex).EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ModifiedData, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NewData
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve MyAbbrArray(MyCount)
                                 MyAbbrArray(MyCount) = MyIndex
                                 MyCount += 1
@@ -59,9 +59,9 @@ Namespace V30toV74.Address
                         ' items 2 and 4.
                         For Each source As v3.DataObjectV30.Device.Address.CAbbr In sourceList
                             Select Case source.EditFlag
-                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Current _
-                                    , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.ModifiedData _
-                                    , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NewData
+                                Case v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                    , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified _
+                                    , v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' Uses the same send mode filter as CreateCollection, so both
                                     ' methods keep the same set of entries.
                                     If (IsEnableSendMode(source) = True) Then
@@ -84,7 +84,7 @@ Namespace V30toV74.Address
             ' any added later, is kept.
             Dim SendModeTyp = source.WhatIsMySendMode
             Select Case SendModeTyp
-                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Groupfax, v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.Groupemail, v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.email
+                Case v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered, v3.DataObjectV30.Device.Common.CEnumDefine.SendModeType.email
                     Return False
                 Case Else
                     Return True

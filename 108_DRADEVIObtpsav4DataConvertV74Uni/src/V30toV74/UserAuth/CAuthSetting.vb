@@ -431,8 +431,8 @@ Namespace V30toV74.UserAuth
             ' is passed ByRef, VB writes the new value back to EditFlag when the sub returns.
             Select Case enmEditFlag
 
-                Case EEditFlag.Edit
-                    enmEditFlag = EEditFlag.Add
+                Case EEditFlag.Modified
+                    enmEditFlag = EEditFlag.Appended
 
             End Select
 

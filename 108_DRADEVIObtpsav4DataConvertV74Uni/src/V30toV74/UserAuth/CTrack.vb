@@ -57,8 +57,8 @@ Namespace V30toV74.UserAuth
                         ' Only destination slots flagged UPDATE or NONE may receive data; slots
                         ' with any other flag are skipped and left as they are.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NONE
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The index array grows by one per matching slot, so it always
                                 ' holds intListCount entries in ascending order of position.
                                 ReDim Preserve intIndexList(intListCount)
@@ -75,9 +75,9 @@ Namespace V30toV74.UserAuth
                         ' IndexOutOfRangeException.
                         For Each wk As DataObjectV30.Device.UserAuth.CTrackInfo In sourceList
                             Select Case wk.EditFlag
-                                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.INSERT, _
-                                     DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                                     DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NONE
+                                Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
                                     '--- コピー先リストの登録Indexを取得
                                     ConvertItem(wk, destList.Item(intIndexList(intSearchIndex)))
                                     '--- コピー元Indexを更新

@@ -53,7 +53,7 @@ Namespace V30toV74.UserAuth
                     ' This collects, in order, the indices of destination rows flagged Add or
                     ' Change. These are the slots that receive source data.
                     Select Case destList(i).EditFlag                            'Flag           -- EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Change 'Add, Change
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified 'Add, Change
                             ' The array grows by one element per match. intIndex stays Nothing
                             ' when no row matches, and the check on intCnt guards its use.
                             ReDim Preserve intIndex(intCnt)                     'Add
@@ -73,7 +73,7 @@ Namespace V30toV74.UserAuth
                         ' Add] then write the first row to the first slot and the third row to the
                         ' second slot, and the function returns 2.
                         Select Case sourceUser.EditFlag
-                            Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Change 'None, Add, Change
+                            Case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified 'None, Add, Change
                                 ' There must be no more qualifying source rows than collected
                                 ' slots, or intIndex is read past its end and throws
                                 ' IndexOutOfRangeException. The existing destination object is

@@ -396,8 +396,8 @@ Namespace V31toV53.UserAuth
 
             Select Case enmEditFlag
 
-                Case weltarel4.Device.Common.CEnumDefine.EEditFlag.CreatedFromDat
-                    enmEditFlag = weltarel4.Device.Common.CEnumDefine.EEditFlag.Add
+                Case weltarel4.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = weltarel4.Device.Common.CEnumDefine.EEditFlag.Appended
 
             End Select
 

@@ -46,7 +46,7 @@ Namespace V31toV74.Address
                 ' Count 6, UPDATE at 3 and DELETE at 5 gives idxList {3, 5}.
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case V74.Device.Common.CEnumDefine.EEditFlag.C_EDITFLAG_UPDATE, V74.Device.Common.CEnumDefine.EEditFlag.C_EDITFLAG_DELETE
+                        Case V74.Device.Common.CEnumDefine.EEditFlag.Modified, V74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per match, so idxListCnt always equals its
                             ' length.
                             ReDim Preserve idxList(idxListCnt)
@@ -62,7 +62,7 @@ Namespace V31toV74.Address
                     ' 2 is returned.
                     For Each tmpAbbr In sourceList
                         Select Case tmpAbbr.EditFlag
-                            Case V31.Device.Common.CEnumDefine.EEditFlag.NONE, V31.Device.Common.CEnumDefine.EEditFlag.UPDATE, V31.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case V31.Device.Common.CEnumDefine.EEditFlag.Registered, V31.Device.Common.CEnumDefine.EEditFlag.Modified, V31.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 '送信モードがドライバ・ドライバ指定、サーバー指定の場合のデータは本処理で作成対象外
                                 If IsEnableSendMode(tmpAbbr) = False Then Continue For
                                 ' There must be no more qualifying source entries than collected
@@ -85,9 +85,9 @@ Namespace V31toV74.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As V31.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case V31.Device.Common.CEnumDefine.SendModeType.CLASSIC,
-                     V31.Device.Common.CEnumDefine.SendModeType.PREMIUM,
-                     V31.Device.Common.CEnumDefine.SendModeType.SERVER
+                Case V31.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     V31.Device.Common.CEnumDefine.SendModeType.NotRegistered,
+                     V31.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

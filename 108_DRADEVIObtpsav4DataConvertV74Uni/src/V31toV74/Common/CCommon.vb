@@ -17,19 +17,19 @@ Namespace V31toV74.Common
             ' the old enum needs its own case here. An unlisted value reaches End Function and
             ' returns the enum's default value.
             Select Case CType(objEditFlag, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag)
-                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Added _
+                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended _
                     : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Added
                 Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted _
                     : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
-                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Duplicated _
-                    : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Duplicated
+                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate _
+                    : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified _
                     : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
-                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MofiyAdded _
-                    : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.MofiyAdded
-                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None _
-                    : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotApplicable _
+                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered _
+                    : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered _
                     : Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotApplicable
                 Case Else
             End Select

@@ -55,7 +55,7 @@ Namespace V31toV74.UserAuth
                     For index = intStartIndex To .Count - 1
 
                         Select Case .Item(index).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.New_Item, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update_Item
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Grows by one slot per match, so changeIndex holds exactly
                                 ' wkIndex positions of new or updated entries, in list order.
                                 ReDim Preserve changeIndex(wkIndex)
@@ -69,7 +69,7 @@ Namespace V31toV74.UserAuth
                         For Each value In sourceList
 
                             Select Case value.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Nomal, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.New_Item, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update_Item
+                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Qualifying source entries fill the recorded slots in order,
                                     ' so the third one overwrites the entry at changeIndex(2).
                                     ' There must be at least as many slots as qualifying source

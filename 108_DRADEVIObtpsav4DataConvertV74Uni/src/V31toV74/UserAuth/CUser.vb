@@ -63,7 +63,7 @@ Namespace V31toV74.UserAuth
                         ' Their indexes are collected in ascending order, e.g. start 2 with flags
                         ' Add, None, Change at 2..4 gives {2, 4}.
                         Select Case .Item(intCnt).EditFlag
-                            Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Change
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Modified
                                 ' ReDim Preserve grows the array by one per slot and keeps the
                                 ' indexes already collected.
                                 ReDim Preserve intDestIndexList(intSourceCnt)
@@ -78,9 +78,9 @@ Namespace V31toV74.UserAuth
                         ' source order. Items with any other flag are skipped and use up no slot.
                         For Each oItem As DRADEVIO.bt.psa.v3.DataObjectV31.Device.UserAuth.CUserInfo In sourceList
                             Select Case oItem.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Change
+                                Case DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                     ' The slot object is updated in place, so the return value of
                                     ' ConvertItem is not needed here.

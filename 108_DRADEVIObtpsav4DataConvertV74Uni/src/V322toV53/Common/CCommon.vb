@@ -12,20 +12,20 @@ Public Class CCommon
         ' Same-named members map one to one. Any value outside these seven falls through, and the
         ' function then returns the enum's default value (zero).
         Select Case objEditFlag
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.All
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.All
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Non
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Non
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Insert
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Insert
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Excluded
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Excluded
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Error
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Error
-            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -399,8 +399,8 @@ Public Class CAuthSetting
         ' works because VB writes the value back after the call.
         Select Case enmEditFlag
             'Fig0ではListのEditFlagは全てAllで扱うのでその対応を行う。
-            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Excluded
-                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.All
+            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                enmEditFlag = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
         End Select
 
     End Sub

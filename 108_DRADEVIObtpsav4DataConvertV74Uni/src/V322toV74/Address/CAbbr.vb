@@ -51,7 +51,7 @@ Namespace V322toV74.Address
                         ' Only entries marked Add or Edit become slots to overwrite, and their
                         ' indexes are collected in ascending order.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one for each slot. For example, Add or Edit
                                 ' entries at 3 and 5 give AddList = {3, 5}.
                                 ReDim Preserve AddList(iCount)
@@ -65,9 +65,9 @@ Namespace V322toV74.Address
                             ' deletion are moved. Source entries marked Add or Edit are ignored
                             ' here.
                             Select Case iAbbrList.EditFlag
-                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Non, _
-                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Initial, _
-                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     If IsEnableSendMode(iAbbrList) Then
                                         ' Each qualifying entry takes the next collected slot, so
                                         ' there must be at least as many slots as qualifying
@@ -93,8 +93,8 @@ Namespace V322toV74.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV322.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
                 Case DataObjectV322.Device.Common.CEnumDefine.SendModeType.Ifax, _
-                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.NetworkFAX1, _
-                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.NetworkFAX2
+                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                     DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -7,20 +7,20 @@ Namespace V322toV74.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV322.Device.Common.CEnumDefine.EEditFlag) As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
             Dim enmRet As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Update
-                    enmRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Update
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_None
-                    enmRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_None
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Add
-                    enmRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Add
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Copy
-                    enmRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Copy
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Delete
-                    enmRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Delete
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Move
-                    enmRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Move
-                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Error
-                    enmRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Error
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return enmRet
         End Function

@@ -333,8 +333,8 @@ Namespace V322toV74.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag)
             ' Only Delete is rewritten, to Update. Every other flag is left unchanged.
             Select Case enmEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Delete
-                    enmEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EnumEditFlag_Update
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
         End Sub
     End Class

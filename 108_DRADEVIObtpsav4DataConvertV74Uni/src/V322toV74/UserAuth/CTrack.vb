@@ -45,8 +45,8 @@ Namespace V322toV74.UserAuth
             If intStartIndex < d.Count - 1 Then
                 For m = intStartIndex To d.Count - 1
                     Select Case d.Item(m).EditFlag
-                        Case V74.Device.Common.CEnumDefine.EEditFlag.New_, _
-                             V74.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case V74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             V74.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Collects, in order, the positions of New_ and Add entries from
                             ' intStartIndex onward. These are the only slots that source entries
                             ' are written into.
@@ -63,9 +63,9 @@ Namespace V322toV74.UserAuth
                     ' throws.
                     For Each srcSub As CTrackInfo In sourceList
                         Select Case srcSub.EditFlag
-                            Case V322.Device.Common.CEnumDefine.EEditFlag.NoChange_, _
-                                 V322.Device.Common.CEnumDefine.EEditFlag.Change_, _
-                                 V322.Device.Common.CEnumDefine.EEditFlag.Delete_
+                            Case V322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 V322.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 V322.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ConvertItem(srcSub, d.Item(i(nDestCount)), IsMonochrome)
 

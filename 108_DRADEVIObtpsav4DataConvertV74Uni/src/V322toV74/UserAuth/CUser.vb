@@ -40,7 +40,7 @@ Public Class CUser
                 ' ascending order; these are the only slots that get overwritten.
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case CEnumDefine.EEditFlag.Change, CEnumDefine.EEditFlag.ChangeAuto
+                        Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrChange(numOfChange)
                             arrChange(numOfChange) = index
                             numOfChange += 1
@@ -53,9 +53,9 @@ Public Class CUser
                     ' entries overwrite entry 3, then entry 7.
                     For Each sourceItem As DataObjectV322.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None, _
-                                DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The destination entry is converted in place, so its own edit
                                 ' flag is replaced by the one mapped from the source.

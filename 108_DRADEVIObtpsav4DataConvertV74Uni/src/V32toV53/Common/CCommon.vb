@@ -12,20 +12,20 @@ Namespace V32toV53.Common
            ByVal objEditFlag As v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag) As EEditFlag
 
             Select Case objEditFlag
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.dummy
-                    Return EEditFlag.dummy
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.others
-                    Return EEditFlag.others
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.add
-                    Return EEditFlag.add
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.change
-                    Return EEditFlag.change
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.del
-                    Return EEditFlag.del
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ready
-                    Return EEditFlag.ready
-                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.reflect
-                    Return EEditFlag.reflect
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

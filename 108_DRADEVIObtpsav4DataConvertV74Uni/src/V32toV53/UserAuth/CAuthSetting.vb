@@ -370,8 +370,8 @@ Namespace V32toV53.UserAuth
         Private Shared Sub SetEditFlag(ByRef enmEditFlag As EEditFlag)
             ' Only reflect is changed, to change. Every other flag stays as it is.
             Select Case enmEditFlag
-                Case EEditFlag.reflect
-                    enmEditFlag = EEditFlag.change
+                Case EEditFlag.Registered
+                    enmEditFlag = EEditFlag.Modified
             End Select
         End Sub
 

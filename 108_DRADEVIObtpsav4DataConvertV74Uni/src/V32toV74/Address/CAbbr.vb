@@ -73,9 +73,9 @@ Public Class CAbbr
             ' sourceListの有効なアイテムのみ、destListに上書き
             For Each sourceItem As V3.DataObjectV32.Device.Address.CAbbr In sourceList
                 Select Case sourceItem.EditFlag
-                    Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Added,
-                        V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoChanged,
-                        V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Changed
+                    Case V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended,
+                        V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered,
+                        V3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' Deleted source entries and unsupported send modes consume no slot. The
                         ' eligible entries must not outnumber the collected slots, or indexing
                         ' arrayList throws IndexOutOfRangeException.
@@ -101,9 +101,9 @@ Public Class CAbbr
         ' IRDS, AIS and AIP entries are dropped because the new format has no matching send mode.
         ' Every other mode is kept.
         Select Case source.WhatIsMySendMode()
-            Case V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.IRDS, _
-                V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.AIS, _
-                V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.AIP
+            Case V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V3.DataObjectV32.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

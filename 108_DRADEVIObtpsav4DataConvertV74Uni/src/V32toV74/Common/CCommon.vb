@@ -16,20 +16,20 @@ Public Class CCommon
         ' added to the source enum needs its own Case here.
         Dim enmEditFlag As v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case CEnumDefine.EEditFlag.EditDelete
-                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditDelete
-            Case CEnumDefine.EEditFlag.EditModify
-                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditModify
-            Case CEnumDefine.EEditFlag.EditNew
-                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditNew
-            Case CEnumDefine.EEditFlag.EditOriginal
-                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditOriginal
-            Case CEnumDefine.EEditFlag.EditPrivate
-                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditPrivate
-            Case CEnumDefine.EEditFlag.EditRecovery     '20120403
-                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditRecovery '20120403
-            Case CEnumDefine.EEditFlag.EditReset    '20120604
-                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditReset    '20120604
+            Case CEnumDefine.EEditFlag.Modified
+                Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CEnumDefine.EEditFlag.Appended
+                Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CEnumDefine.EEditFlag.Deleted
+                Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CEnumDefine.EEditFlag.Registered
+                Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CEnumDefine.EEditFlag.NotRegistered
+                Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case CEnumDefine.EEditFlag.OnError
+                Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return enmEditFlag
     End Function

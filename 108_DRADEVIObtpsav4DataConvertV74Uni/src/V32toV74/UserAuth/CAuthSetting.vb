@@ -356,8 +356,8 @@ Public Class CAuthSetting
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag)
         '共通情報をnew以外を属性指定
         Select Case enmEditFlag
-            Case v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditOriginal
-                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditNew
+            Case v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
     End Sub
 

@@ -32,8 +32,8 @@ Public Class CTrack
         If intStartIndex < destList.Count - 1 Then
             ' 追加部分のインデックスリストを作成する
             For i As Integer = intStartIndex To destList.Count - 1
-                If destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add OrElse
-                       destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update Then
+                If destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse
+                       destList(i).EditFlag = DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ' The array grows by one slot for each match, so it holds exactly count
                     ' indexes.
                     ReDim Preserve indexList(count)
@@ -45,7 +45,7 @@ Public Class CTrack
             If count > 0 Then
                 For Each source As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CTrackInfo In sourceList
                     Select Case source.EditFlag
-                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnlyCondition
+                        Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' The k-th source entry flagged Add, Update or OnlyCondition is
                             ' written into the k-th destination entry flagged Add or Update, so
                             ' both lists must list their edited entries in the same order. There

@@ -31,8 +31,8 @@ Namespace V32toV74.UserAuth
                     '空室の設定を転記
                     For intItem As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intItem).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element per matching slot and stays
                                 ' Nothing when none match, which the i > 0 check below relies on.
                                 ReDim Preserve arr構成クラスのindex削除(i)
@@ -48,9 +48,9 @@ Namespace V32toV74.UserAuth
                         ' Source entries with any other flag are skipped and use up no slot.
                         For Each sourceItem As DRADEVIO.bt.psa.v3.DataObjectV32.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     'sourceItem => .Item(arr構成クラスのindex削除(j))
                                     CUser.ConvertItem(sourceItem, .Item(arr構成クラスのindex削除(j)), oAppOption)
                                     ' j is both the next slot to fill and the count returned to

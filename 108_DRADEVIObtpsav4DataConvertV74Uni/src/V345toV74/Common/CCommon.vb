@@ -18,20 +18,20 @@ Namespace V345toV74.Common
       ' members differently. Any value not listed reaches End Function and returns the enum
       ' default, 0.
       Select Case objEditFlag
-        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Accept
-          Return EEditFlag.Accept
-        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add
-          Return EEditFlag.Add
-        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Cancel
-          Return EEditFlag.Cancel
-        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-          Return EEditFlag.Delete
-        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Edit
-          Return EEditFlag.Edit
-        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.None
-          Return EEditFlag.None
-        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Replace
-          Return EEditFlag.Replace
+        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return EEditFlag.Registered
+        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
+          Return EEditFlag.Appended
+        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return EEditFlag.Registered
+        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+          Return EEditFlag.Deleted
+        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return EEditFlag.Modified
+        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+          Return EEditFlag.Registered
+        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
+          Return EEditFlag.Modified
       End Select
     End Function
 

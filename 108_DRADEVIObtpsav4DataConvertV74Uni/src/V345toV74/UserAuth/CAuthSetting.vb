@@ -135,6 +135,8 @@ Namespace V345toV74.UserAuth
 
           End With
 
+        End With
+
           ' .TrackMode
           .TrackMode.TrackType = source.TrackMode.TrackType
 
@@ -245,8 +247,6 @@ Namespace V345toV74.UserAuth
             End With
 
           End With
-
-        End With
 
       End With
 

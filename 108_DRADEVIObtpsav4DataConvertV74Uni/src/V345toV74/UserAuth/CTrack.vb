@@ -45,7 +45,7 @@ Public Class CTrack
             If (intStartIndex < .Count - 1) Then
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DELETE
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Holds the destination positions of UPDATE or DELETE entries in list
                             ' order, so the n-th matching source item goes into the n-th such
                             ' slot.
@@ -65,7 +65,7 @@ Public Class CTrack
                         ' Source items with any other flag are skipped and use no slot. The
                         ' matching items must not outnumber the collected slots, or junIndex is
                         ' indexed past its end.
-                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.NOCHANGE, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.CLEAR, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.DELETE, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The return value is ignored because the existing destination object
                             ' is filled in place.
                             ConvertItem(item, .Item(junIndex(intItemCount)), IsMonochrome)

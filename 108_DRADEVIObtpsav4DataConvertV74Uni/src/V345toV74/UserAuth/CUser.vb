@@ -70,8 +70,8 @@ Namespace V345toV74.UserAuth
             ' Add or Update. These are the slots that source items are written into.
             Select Case .Item(index).EditFlag
 
-              Case V74.Device.Common.CEnumDefine.EEditFlag.Add,
-                    V74.Device.Common.CEnumDefine.EEditFlag.Update
+              Case V74.Device.Common.CEnumDefine.EEditFlag.Appended,
+                    V74.Device.Common.CEnumDefine.EEditFlag.Modified
 
                 ' Grows the array by one slot for each match. Example: matches at indexes 3 and 5
                 ' give aryIndex = {3, 5}.
@@ -95,9 +95,9 @@ Namespace V345toV74.UserAuth
                 ' Source items flagged Add, UnChange or Update fill the collected slots in source
                 ' order. Other flags use no slot. The number of such items must not exceed
                 ' intItemCount, or aryIndex is indexed past its end.
-                Case V345.Device.Common.CEnumDefine.EEditFlag.Add,
-                    V345.Device.Common.CEnumDefine.EEditFlag.UnChange,
-                    V345.Device.Common.CEnumDefine.EEditFlag.Update
+                Case V345.Device.Common.CEnumDefine.EEditFlag.Appended,
+                    V345.Device.Common.CEnumDefine.EEditFlag.Registered,
+                    V345.Device.Common.CEnumDefine.EEditFlag.Modified
 
                   ConvertItem(_source, .Item(aryIndex(intArraySize)), oAppOption)
                   intArraySize += 1

@@ -37,20 +37,20 @@ Namespace V34toV53.Common
             ' Members are matched by name, not by numeric value. A value not listed drops out of
             ' the Select, and the function then returns the zero value of the newer enum.
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Change
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Initialize
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Initialize
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Question
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Question
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Reboot
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Reboot
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Restart
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Restart
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unknown
-                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unknown
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

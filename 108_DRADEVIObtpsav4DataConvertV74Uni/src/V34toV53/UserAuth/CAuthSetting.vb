@@ -350,8 +350,8 @@ Namespace V34toV53.UserAuth
 
             ' Only NewPassword is rewritten. Every other flag is left as it is.
             Select Case enmEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NewPassword
-                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Change
+                Case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                    enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
         End Sub

@@ -45,7 +45,7 @@ Public Class CAbbr
                     ' Only entries flagged Update or UpdateDelete become targets. Entries are
                     ' never added or removed here.
                     Select Case .Item(i).EditFlag
-                        Case v74.Device.Common.CEnumDefine.EEditFlag.Update, v74.Device.Common.CEnumDefine.EEditFlag.UpdateDelete
+                        Case v74.Device.Common.CEnumDefine.EEditFlag.Modified, v74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve chkList(index)
                             chkList(index) = i
                             index += 1
@@ -58,9 +58,9 @@ Public Class CAbbr
                     ' is returned.
                     For Each item As v34.Device.Address.CAbbr In sourceList  ' 全移行オブジェクトの内容を移行
                         Select Case item.EditFlag
-                            Case v34.Device.Common.CEnumDefine.EEditFlag.Create, _
-                                 v34.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 v34.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 v34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 v34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 If IsEnableSendMode(item) Then
                                     ' If there are more qualifying source entries than targets,
                                     ' chkList(move) runs past its end and throws
@@ -85,8 +85,8 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As v34.Device.Address.CAbbr) As Boolean
         ' Every send mode other than these three delay modes is kept.
         Select Case source.WhatIsMySendMode
-            Case v34.Device.Common.CEnumDefine.SendModeType.FaxDelay, _
-                v34.Device.Common.CEnumDefine.SendModeType.IFAXDELAY_TX, v34.Device.Common.CEnumDefine.SendModeType.IFAXDELAY_FWD
+            Case v34.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                v34.Device.Common.CEnumDefine.SendModeType.NotRegistered, v34.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
             Case Else
                 Return True

@@ -12,20 +12,20 @@ Namespace V34toV74.Common
 
             ' Maps each V3.4 edit flag to the V7.4 flag of the same name.
             Select Case objEditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NONE
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Unused
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Unused
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Authentication
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Authentication
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Decrypt
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Decrypt
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

@@ -353,8 +353,8 @@ Namespace V34toV74.UserAuth
 
             ' Only Modify is changed, to Add; every other flag is left as it is.
             Select Case enmEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
-                    enmEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    enmEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case Else
             End Select
 

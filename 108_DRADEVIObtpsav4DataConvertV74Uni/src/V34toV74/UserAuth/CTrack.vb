@@ -50,7 +50,7 @@ Public Class CTrack
                 ' Only Dirty or New destination entries from intStartIndex onward become target
                 ' slots, and arr keeps their indices in ascending order.
                 Select Case destData.EditFlag
-                    Case EEditFlag.Dirty, EEditFlag.New
+                    Case EEditFlag.Registered, EEditFlag.Appended
                         ReDim Preserve arr(idxArr)
                         arr(idxArr) = c1
                         idxArr += 1
@@ -61,7 +61,7 @@ Public Class CTrack
             If idxArr > 0 Then
                 For Each sourceData As S.CTrackInfo In sourceList
                     Select Case sourceData.EditFlag
-                        Case kmEditFlag.Dirty, kmEditFlag.New, kmEditFlag.Delete
+                        Case kmEditFlag.Registered, kmEditFlag.Appended, kmEditFlag.Deleted
                             ' Source items flagged Dirty, New or Delete are written in order into
                             ' the collected slots, and the existing destination objects are filled
                             ' in place. If there are more such source items than slots, arr(idx)

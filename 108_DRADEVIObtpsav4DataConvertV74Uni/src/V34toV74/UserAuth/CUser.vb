@@ -56,8 +56,8 @@ Public Class CUser
                     Select Case .Item(intCnt).EditFlag
                         ' Entries flagged Edit or Add are the slots to overwrite; their indexes
                         ' are collected in ascending order.
-                        Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                            DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' 無効変数を検出した場合
                             ' 巡回処理のIndexに反映する
                             ReDim Preserve intIndexList(intListCount)
@@ -74,9 +74,9 @@ Public Class CUser
                         ' 1件ずつ巡回する
                         Select Case sourceItem.EditFlag
                             ' Add Or Edit
-                            Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' Each source item flagged Edit, Add or Delete takes the next
                                 ' collected slot in order, so the number of such items must not

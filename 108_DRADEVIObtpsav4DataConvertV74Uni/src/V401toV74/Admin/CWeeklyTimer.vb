@@ -1,3 +1,5 @@
+Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports V74 = DRADEVIO.bt.psa.v4.DataObjectV74
 Imports DRADEVIO.bt.psa.v4.DataObjectV74.Device.AdminSetting.Permanent
 
 Namespace V401toV74.Admin

@@ -1,3 +1,5 @@
+Imports V401 = DRADEVIO.bt.psa.v4.DataObjectV401
+Imports V74 = DRADEVIO.bt.psa.v4.DataObjectV74
 Imports DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common
 
 Namespace V401toV74.Common
@@ -12,20 +14,20 @@ Namespace V401toV74.Common
             Dim objFlag As V74.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    objFlag = CEnumDefine.EEditFlag.Invalid
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Add
-                    objFlag = CEnumDefine.EEditFlag.Add
-                Case V401.Device.Common.CEnumDefine.EEditFlag.None
-                    objFlag = CEnumDefine.EEditFlag.None
-                Case V401.Device.Common.CEnumDefine.EEditFlag.LocalChange
-                    objFlag = CEnumDefine.EEditFlag.LocalChange
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objFlag = CEnumDefine.EEditFlag.Delete
-                Case V401.Device.Common.CEnumDefine.EEditFlag.Construct
-                    objFlag = CEnumDefine.EEditFlag.Construct
-                Case V401.Device.Common.CEnumDefine.EEditFlag.ReConstruct
-                    objFlag = CEnumDefine.EEditFlag.ReConstruct
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case V401.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case V401.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case V401.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case V401.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objFlag

@@ -49,7 +49,7 @@ Namespace V401toV74.UserAuth
                 ' Same. Only these entries may be overwritten.
                 For i = intStartIndex To d.Count - 1
                     Select Case d(i).EditFlag
-                        Case V74.Common.CEnumDefine.EEditFlag.Add, V74.Common.CEnumDefine.EEditFlag.Same
+                        Case V74.Common.CEnumDefine.EEditFlag.Appended, V74.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve blnFlag(intCount)
                             blnFlag(intCount) = i
                             intCount += 1
@@ -60,9 +60,9 @@ Namespace V401toV74.UserAuth
                     For Each trackInfo As V401.UserAuth.CTrackInfo In s
                         Select Case trackInfo.EditFlag
                             Case _
-                                V401.Common.CEnumDefine.EEditFlag.Add, _
-                                V401.Common.CEnumDefine.EEditFlag.Same, _
-                                V401.Common.CEnumDefine.EEditFlag.Edit
+                                V401.Common.CEnumDefine.EEditFlag.Appended, _
+                                V401.Common.CEnumDefine.EEditFlag.Registered, _
+                                V401.Common.CEnumDefine.EEditFlag.Modified
                                 ' Source entries with the Add, Same or Edit flag fill the
                                 ' collected destination slots in order. If there are more of them
                                 ' than slots, blnFlag(intIndex) throws IndexOutOfRangeException.

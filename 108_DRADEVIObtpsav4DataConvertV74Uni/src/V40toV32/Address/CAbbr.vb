@@ -35,7 +35,7 @@ Public Class CAbbr
     Private Shared Function IsEnableSendMode(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.CAbbr) As Boolean
         '#5_112_6 Start
         Select Case source.WhatIsMySendMode()
-            Case SendModeType.Box, SendModeType.SMBPC, SendModeType.IFax
+            Case SendModeType.Box, SendModeType.NotRegistered, SendModeType.IFax
                 Return False
         End Select
         Return True

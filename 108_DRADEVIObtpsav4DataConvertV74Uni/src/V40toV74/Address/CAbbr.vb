@@ -60,7 +60,7 @@ Public Class CAbbr
                 ' Only destination items flagged Update or Change are recorded. Their positions
                 ' are kept in iEdited in ascending order.
                 Select Case destList(i).EditFlag
-                    Case V74.Device.Common.CEnumDefine.EEditFlag.Update, V74.Device.Common.CEnumDefine.EEditFlag.Change
+                    Case V74.Device.Common.CEnumDefine.EEditFlag.Modified, V74.Device.Common.CEnumDefine.EEditFlag.Modified
                         '// アプリケーションでの編集件数を退避
                         ReDim Preserve iEdited(iEditedCount)
                         iEdited(iEditedCount) = i        '// ItemOnly およびGroupの最初を除いたインデックスを記録する
@@ -79,9 +79,9 @@ Public Class CAbbr
                     Select Case oAbbr.EditFlag
                         '// BEDLを反複し、目的の項目を探す
                         '// new,updateのときだけEditFlagを見る
-                        Case V40.Device.Common.CEnumDefine.EEditFlag.Update, _
-                            V40.Device.Common.CEnumDefine.EEditFlag.Nononsense, _
-                            V40.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V40.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            V40.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            V40.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' This is the same send mode filter CreateCollection uses, so entries
                             ' skipped there are skipped here as well.
                             If IsEnableSendMode(oAbbr) Then
@@ -105,9 +105,9 @@ Public Class CAbbr
     ''' </summary>
     Private Shared Function IsEnableSendMode(ByVal source As V40.Device.Address.CAbbr) As Boolean
         Select Case source.WhatIsMySendMode
-            Case V40.Device.Common.CEnumDefine.SendModeType.RomafinerGroup, _
-                V40.Device.Common.CEnumDefine.SendModeType.CloudGroup, _
-            V40.Device.Common.CEnumDefine.SendModeType.Invalid
+            Case V40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+                V40.Device.Common.CEnumDefine.SendModeType.NotRegistered, _
+            V40.Device.Common.CEnumDefine.SendModeType.NotRegistered
                 Return False
         End Select
         Return True

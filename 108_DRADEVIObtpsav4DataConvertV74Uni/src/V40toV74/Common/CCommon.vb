@@ -15,20 +15,20 @@ Public Class CCommon
         ' Each v40 value maps to the v74 value of the same name. Any other value falls through,
         ' and the function returns the v74 enum's default (zero) value.
         Select Case objEditFlag
-            Case v40.Device.Common.CEnumDefine.EEditFlag.Add
-                Return v74.Device.Common.CEnumDefine.EEditFlag.Add
-            Case v40.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return v74.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case v40.Device.Common.CEnumDefine.EEditFlag.EditAdd
-                Return v74.Device.Common.CEnumDefine.EEditFlag.EditAdd
-            Case v40.Device.Common.CEnumDefine.EEditFlag.EditDelete
-                Return v74.Device.Common.CEnumDefine.EEditFlag.EditDelete
-            Case v40.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Return v74.Device.Common.CEnumDefine.EEditFlag.NoChange
-            Case v40.Device.Common.CEnumDefine.EEditFlag.Read
-                Return v74.Device.Common.CEnumDefine.EEditFlag.Read
-            Case v40.Device.Common.CEnumDefine.EEditFlag.Update
-                Return v74.Device.Common.CEnumDefine.EEditFlag.Update
+            Case v40.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return v74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v40.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return v74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v40.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return v74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v40.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return v74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v40.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return v74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v40.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return v74.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v40.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return v74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
     Public Shared Function ChengeBoolean(ByVal strParam As String) As Boolean

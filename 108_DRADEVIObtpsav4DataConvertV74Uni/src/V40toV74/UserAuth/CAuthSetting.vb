@@ -355,8 +355,8 @@ Public Class CAuthSetting
     ''' </summary>
     Private Shared Sub SetEditFlag(ByRef enmEditFlag As v74.Device.Common.CEnumDefine.EEditFlag)
         Select Case enmEditFlag
-            Case v74.Device.Common.CEnumDefine.EEditFlag.EditAdd
-                enmEditFlag = v74.Device.Common.CEnumDefine.EEditFlag.Add     'EditAdd  -> Add
+            Case v74.Device.Common.CEnumDefine.EEditFlag.Modified
+                enmEditFlag = v74.Device.Common.CEnumDefine.EEditFlag.Appended     'EditAdd  -> Add
         End Select
     End Sub
 #End Region

@@ -54,8 +54,8 @@ Public Class CTrack
 
                         Dim editFlag As V40.Device.Common.CEnumDefine.EEditFlag = item.EditFlag
                         ' Source items with any other edit flag are skipped and use up no target.
-                        If editFlag = V40.Device.Common.CEnumDefine.EEditFlag.Unchanged OrElse
-                           editFlag = V40.Device.Common.CEnumDefine.EEditFlag.Changed OrElse
+                        If editFlag = V40.Device.Common.CEnumDefine.EEditFlag.Registered OrElse
+                           editFlag = V40.Device.Common.CEnumDefine.EEditFlag.Modified OrElse
                            editFlag = V40.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                             ConvertItem(item, .Item(arrayIndex(int)))

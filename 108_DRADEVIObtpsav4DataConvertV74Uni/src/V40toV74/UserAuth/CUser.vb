@@ -44,7 +44,7 @@ Namespace V40toV74.UserAuth
                 If (intStartIndex < ((.Count) - 1)) Then
                     For index = intStartIndex To ((.Count) - 1)
                         Select Case (.Item(index).EditFlag)
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD_ITEM, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE_ITEM
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '' Added,Updated Item
                                 ReDim Preserve flagArray(flagIndex)
                                 flagArray(flagIndex) = index
@@ -54,7 +54,7 @@ Namespace V40toV74.UserAuth
                     If (flagIndex > 0) Then
                         For Each currentItem In sourceList
                             Select Case currentItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NO_ITEM, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NO_UPDATE, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.REMOVE_ITEM
+                                Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' The destination item is updated in place, so the return
                                     ' value is not needed here.
                                     ConvertItem(currentItem, .Item(flagArray(isConverted)), oAppOption)

@@ -12,20 +12,20 @@ Namespace V41toV74.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As V41EnumDefine.EEditFlag) As V74EnumDefine.EEditFlag
             Select Case objEditFlag
-                Case V41EnumDefine.EEditFlag.None
-                    Return V74EnumDefine.EEditFlag.None
-                Case V41EnumDefine.EEditFlag.Add
-                    Return V74EnumDefine.EEditFlag.Add
-                Case V41EnumDefine.EEditFlag.Change
-                    Return V74EnumDefine.EEditFlag.Change
-                Case V41EnumDefine.EEditFlag.Delete
-                    Return V74EnumDefine.EEditFlag.Delete
-                Case V41EnumDefine.EEditFlag.Soft
-                    Return V74EnumDefine.EEditFlag.Soft
-                Case V41EnumDefine.EEditFlag.NameChange
-                    Return V74EnumDefine.EEditFlag.NameChange
-                Case V41EnumDefine.EEditFlag.NameCheck
-                    Return V74EnumDefine.EEditFlag.NameCheck
+                Case V41EnumDefine.EEditFlag.Modified
+                    Return V74EnumDefine.EEditFlag.Modified
+                Case V41EnumDefine.EEditFlag.Appended
+                    Return V74EnumDefine.EEditFlag.Appended
+                Case V41EnumDefine.EEditFlag.Deleted
+                    Return V74EnumDefine.EEditFlag.Deleted
+                Case V41EnumDefine.EEditFlag.Registered
+                    Return V74EnumDefine.EEditFlag.Registered
+                Case V41EnumDefine.EEditFlag.NotRegistered
+                    Return V74EnumDefine.EEditFlag.NotRegistered
+                Case V41EnumDefine.EEditFlag.OnError
+                    Return V74EnumDefine.EEditFlag.OnError
+                Case V41EnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V74EnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

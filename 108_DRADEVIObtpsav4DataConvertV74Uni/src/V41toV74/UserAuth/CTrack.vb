@@ -53,8 +53,8 @@ Public Class CTrack
 			With destList
 				For i = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
-						Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DATA_ADDED, _
-							 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DATA_MODIFIED
+						Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+							 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The array grows by one per match, so indexList(k) holds the k-th
 							' flagged slot.
 							ReDim Preserve indexList(newItemCount)
@@ -78,9 +78,9 @@ Public Class CTrack
 		' IndexOutOfRangeException.
 		For Each item As DataObjectV41.Device.UserAuth.CTrackInfo In sourceList
 			Select Case item.EditFlag
-				Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DATA_ADDED, _
-					DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DATA_MODIFIED, _
-					DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DATA_DELETED
+				Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended, _
+					DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+					DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
 					ConvertItem(item, destList.Item(indexList(index)))
 					index += 1
 			End Select

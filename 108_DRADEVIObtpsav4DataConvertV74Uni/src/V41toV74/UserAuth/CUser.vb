@@ -64,7 +64,7 @@ Public Class CUser
 
                     oDestItem = destList(intIndex)
                     Select Case oDestItem.EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update_Add
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             '追加、追加・更新の項目のインデクスを控えておく
                             ReDim Preserve intEtcIndex(intEtcIndexCount)
                             intEtcIndex(intEtcIndexCount) = intIndex
@@ -83,9 +83,9 @@ Public Class CUser
                         ' source order decides which slot each user lands in.
                         Select Case oSourceUnitUserInfo.EditFlag
 
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.None, _
-                            DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Delete, _
-                            DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                            DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                            DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Passing the existing slot makes ConvertItem write into that
                                 ' object rather than return a new one.

@@ -14,13 +14,13 @@ Namespace V421toV74.Common
             ' number their members differently.
             Dim returnValue As V74Define.EEditFlag
             Select Case objEditFlag
-                Case (V421.Device.Common.CEnumDefine.EEditFlag.AddNew) : returnValue = V74Define.EEditFlag.AddNew
-                Case (V421.Device.Common.CEnumDefine.EEditFlag.Delete) : returnValue = V74Define.EEditFlag.Delete
-                Case (V421.Device.Common.CEnumDefine.EEditFlag.Mask) : returnValue = V74Define.EEditFlag.Mask
-                Case (V421.Device.Common.CEnumDefine.EEditFlag.None) : returnValue = V74Define.EEditFlag.None
-                Case (V421.Device.Common.CEnumDefine.EEditFlag.Overwrite) : returnValue = V74Define.EEditFlag.Overwrite
-                Case (V421.Device.Common.CEnumDefine.EEditFlag.Private) : returnValue = V74Define.EEditFlag.Private
-                Case (V421.Device.Common.CEnumDefine.EEditFlag.Temporary) : returnValue = V74Define.EEditFlag.Temporary
+                Case (V421.Device.Common.CEnumDefine.EEditFlag.Appended) : returnValue = V74Define.EEditFlag.Appended
+                Case (V421.Device.Common.CEnumDefine.EEditFlag.Deleted) : returnValue = V74Define.EEditFlag.Deleted
+                Case (V421.Device.Common.CEnumDefine.EEditFlag.Registered) : returnValue = V74Define.EEditFlag.Registered
+                Case (V421.Device.Common.CEnumDefine.EEditFlag.Registered) : returnValue = V74Define.EEditFlag.Registered
+                Case (V421.Device.Common.CEnumDefine.EEditFlag.Modified) : returnValue = V74Define.EEditFlag.Modified
+                Case (V421.Device.Common.CEnumDefine.EEditFlag.Registered) : returnValue = V74Define.EEditFlag.Registered
+                Case (V421.Device.Common.CEnumDefine.EEditFlag.Registered) : returnValue = V74Define.EEditFlag.Registered
             End Select
             Return returnValue
         End Function

@@ -39,7 +39,7 @@ Namespace V421toV74.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.AddNew, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited
                                 ReDim Preserve idxList(idxCount)
                                 idxList(idxCount) = index
                                 idxCount += 1
@@ -52,7 +52,7 @@ Namespace V421toV74.UserAuth
                         ' idxList(idxFlag) throws.
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV421.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Transmitted, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Refrected, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Checked
+                                Case DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ConvertItem(sourceItem, .Item(idxList(idxFlag)), IsMonochrome)
                                     idxFlag += 1
                             End Select

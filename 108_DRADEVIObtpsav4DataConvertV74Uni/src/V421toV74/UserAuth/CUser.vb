@@ -46,8 +46,8 @@ Public Class CUser
             If intStartIndex < destList.Count - 1 Then
                 For ie = intStartIndex To destList.Count - 1
                     Select Case destList(ie).EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit,
-                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified,
+                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one slot per match and records destination
                             ' positions marked Edit or Add, in list order.
                             ReDim Preserve updateFlagIndex(updateFlagCount)
@@ -60,9 +60,9 @@ Public Class CUser
                 If updateFlagCount > 0 Then
                     For Each _source As DataObjectV421.Device.UserAuth.CUserInfo In sourceList
                         Select Case _source.EditFlag
-                            Case EEditFlag.Non,
-                             EEditFlag.Add,
-                             EEditFlag.Edit
+                            Case EEditFlag.Registered,
+                             EEditFlag.Appended,
+                             EEditFlag.Modified
                                 ' Each non-Delete source fills the next recorded slot in order.
                                 ' For example, sources [Non, Delete, Edit] with slots [3, 7] write
                                 ' source 0 into entry 3 and source 2 into entry 7. More non-Delete
@@ -70,7 +70,7 @@ Public Class CUser
                                 ConvertItem(_source,
                                     DirectCast(destList(updateFlagIndex(actionCount)), DataObjectV74.Device.UserAuth.CUserInfo), oAppOption)
                                 actionCount += 1
-                            Case EEditFlag.Delete
+                            Case EEditFlag.Deleted
                                 '移行先に対応する項目が存在しないため何もしない
                         End Select
 

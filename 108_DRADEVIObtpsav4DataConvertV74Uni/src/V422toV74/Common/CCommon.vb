@@ -15,27 +15,20 @@ Public Class CCommon
         ' A value not listed below falls off the end of the function and returns the default
         ' (zero) value of the V74 enum, so a new flag needs its own case here to carry over.
         Select Case objEditFlag
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.InUse
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.InUse
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Disuse
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Disuse
-
-            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.CheckConfirm
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CheckConfirm
-
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
     End Function
 End Class

@@ -55,7 +55,7 @@ Public Class CTrack
             ' IntDestIndex lookup runs past the array.
             For Each source As SrcAuth.CTrackInfo In sourceList
                 Select Case source.EditFlag
-                    Case SrcCommon.CEnumDefine.EEditFlag.Default, SrcCommon.CEnumDefine.EEditFlag.Changed, SrcCommon.CEnumDefine.EEditFlag.Added
+                    Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Appended
                         ' The target entry is edited in place, so the returned reference is not
                         ' needed.
                         ConvertItem(source, destList(IntDestIndex(sourceCount)), IsMonochrome)

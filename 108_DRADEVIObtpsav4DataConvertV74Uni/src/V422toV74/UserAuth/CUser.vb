@@ -69,7 +69,7 @@ Namespace V422toV74.UserAuth
                     ' example, flags U, R, A at positions 5, 6, 7 give the slots 5 and 7.
                     For intCount = intStartIndex To .Count - 1
                         Select Case .Item(intCount).EditFlag
-                            Case DestEnumDefine.EEditFlag.U, DestEnumDefine.EEditFlag.A
+                            Case DestEnumDefine.EEditFlag.Registered, DestEnumDefine.EEditFlag.Registered
                                 ReDim Preserve arrDestIndex(intArrIndex)
                                 arrDestIndex(intArrIndex) = intCount
                                 intArrIndex = intArrIndex + 1
@@ -85,7 +85,7 @@ Namespace V422toV74.UserAuth
                                 ' Only source rows flagged A, U, R or D are converted, and each
                                 ' one fills the next recorded slot in order. Source rows with any
                                 ' other flag are skipped and use no slot.
-                                Case SrcEnumDefine.EEditFlag.A, SrcEnumDefine.EEditFlag.U, SrcEnumDefine.EEditFlag.R, SrcEnumDefine.EEditFlag.D
+                                Case SrcEnumDefine.EEditFlag.Registered, SrcEnumDefine.EEditFlag.Registered, SrcEnumDefine.EEditFlag.Registered, SrcEnumDefine.EEditFlag.Registered
                                     ' The existing destination row is passed in, so ConvertItem
                                     ' overwrites that object in place instead of creating a new
                                     ' one.

@@ -19,20 +19,20 @@ Namespace V42toV74.Common
             ' default, numeric zero, is returned instead.
             Dim fraField As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CHANGED
-                    fraField = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CHANGED
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NEW_ENTRY
-                    fraField = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NEW_ENTRY
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CHANGE_NAME
-                    fraField = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CHANGE_NAME
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CHANGE_PRIORITY
-                    fraField = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CHANGE_PRIORITY
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CHANGE_NAME_PRIORITY
-                    fraField = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CHANGE_NAME_PRIORITY
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETED
-                    fraField = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DELETED
-                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NON_EDIT
-                    fraField = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NON_EDIT
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return fraField
         End Function

@@ -45,7 +45,7 @@ Namespace V42toV74.UserAuth
                 ' added. These are the slots the source entries are written into.
                 For i = intStartIndex To listItem.Count - 1
                     EditFlag = listItem(i).EditFlag
-                    If EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.INSERT_EDIT OrElse EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD_EDIT Then
+                    If EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse EditFlag = Global.DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         ReDim Preserve arrIndex(intCnt)
                         arrIndex(intCnt) = i
                         intCnt += 1
@@ -58,7 +58,7 @@ Namespace V42toV74.UserAuth
                     ' same order.
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.INSERT_EDIT, Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ADD_EDIT, Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETE_EDIT
+                            Case Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended, Global.DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The destination object is updated in place, so destList itself
                                 ' is not reassigned.
                                 ConvertItem(item, listItem(arrIndex(intArrIndex)), IsMonochrome)

@@ -28,7 +28,7 @@ Public Class CUser
             ' onward.
             For destIndex = intStartIndex To destList.Count - 1
                 Select Case destList(destIndex).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve sourceEditFlagList(listCounter)
                         sourceEditFlagList(listCounter) = destIndex
                         listCounter += 1 'indexの項目を入れる
@@ -42,9 +42,9 @@ Public Class CUser
                 ' Other flags are skipped and use no position.
                 For Each oSource As DRADEVIO.bt.psa.v4.DataObjectV42.Device.UserAuth.CUserInfo In sourceList
                     Select Case oSource.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.View _
-                         , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add _
-                         , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered _
+                         , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended _
+                         , DRADEVIO.bt.psa.v4.DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' The return value is not needed because a non-Nothing dest is filled
                             ' in place.

@@ -13,20 +13,20 @@ Namespace V50toV74.Common
             Dim EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DEFAULTDELETE
-                    EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DEFAULTDELETE
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NONE
-                    EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NOTUPDATE
-                    EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NOTUPDATE
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.IGNORE
-                    EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.IGNORE
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.RESET
-                    EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.RESET
-                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ERROR
-                    EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ERROR
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return EditFlag

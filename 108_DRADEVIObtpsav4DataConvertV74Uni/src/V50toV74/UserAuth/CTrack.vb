@@ -64,7 +64,7 @@ Namespace V50toV74.UserAuth
                         ' Only items marked Updated or Added become targets, and every other item
                         ' in the range is left untouched.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Updated, _
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                  DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Added
                                 ' The array grows by one per match, so matches at 2 and 4 give
                                 ' updatedIndex = {2, 4}.
@@ -81,9 +81,9 @@ Namespace V50toV74.UserAuth
                         ' exceed intUpdatedCount.
                         For Each sourceItem As DataObjectV50.Device.UserAuth.CTrackInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Unknown, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Added, _
-                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Updated
+                                Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destList item is changed in place and the
                                     ' returned reference is not needed. Its TrackSetting is
                                     ' replaced with a new object, while its TrackCounter is

@@ -57,7 +57,7 @@ Namespace V50toV74.UserAuth
 
                         Select Case .Item(i).EditFlag
 
-                            Case CEnumDefine.EEditFlag.[New], CEnumDefine.EEditFlag.Delete
+                            Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
                                 '新規のインデックスを退避（【参考】No.4）
 
                                 ReDim Preserve intEdittedIndex(intEdittedCount)
@@ -86,9 +86,9 @@ Namespace V50toV74.UserAuth
                         ' ConvertItem's return value is ignored here because a non-Nothing dest is
                         ' reused, so the slot's CUserInfo object is filled in place.
                         Select Case result
-                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Lock _
-                               , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Refer _
-                               , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered _
+                               , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered _
+                               , DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 '上書き
                                 ConvertItem(_source, .Item(intEdittedIndex(intProcessCount)), oAppOption, IsMonochrome)
                                 intProcessCount += 1

@@ -14,20 +14,20 @@ Namespace V511stoV74.Common
             Dim EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.LDL_COMMON_EDIT_FLAG_DL
-                    EditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditFlag_DL
-                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.LDL_COMMON_EDIT_FLAG_MV
-                    EditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditFlag_MV
-                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.LDL_COMMON_EDIT_FLAG_NA
-                    EditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditFlag_NA
-                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.LDL_COMMON_EDIT_FLAG_NO
-                    EditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditFlag_NO
-                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.LDL_COMMON_EDIT_FLAG_RE
-                    EditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditFlag_RE
-                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.LDL_COMMON_EDIT_FLAG_UN
-                    EditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditFlag_UN
-                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.LDL_COMMON_EDIT_FLAG_UP
-                    EditFlag = v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditFlag_UP
+                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             ' Callers get no signal that an unmatched input fell through to the default.
             Return EditFlag

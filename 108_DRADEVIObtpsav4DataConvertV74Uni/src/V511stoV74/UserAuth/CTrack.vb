@@ -31,7 +31,7 @@ Public Class CTrack
 			Dim editFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
 			For i = intStartIndex To dest.Count - 1
 				editFlag = dest(i).EditFlag
-				If editFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add OrElse editFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update Then
+				If editFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse editFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified Then
 					' Positions are kept in ascending order so the nth matching source item lands
 					' on the nth collected position.
 					ReDim Preserve inds(count)
@@ -45,7 +45,7 @@ Public Class CTrack
 					Select Case item.EditFlag
 						' Source items with any other flag are skipped and use up no destination
 						' slot.
-						Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Nothing, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update
+						Case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
 							ConvertItem(item, dest(inds(index)), IsMonochrome)
 							index += 1
 					End Select

@@ -18,21 +18,20 @@ Namespace V512stoV74.Common
             ' Values are mapped by member name, not by number, so the two enums may number their
             ' members differently.
             Select Case (objEditFlag)
-
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Add
-                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Update
-                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Merge
-                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Merge
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.All
-                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.All
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.None
-                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.DeleteAll
-                    objReturn = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DeleteAll
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objReturn

@@ -38,7 +38,7 @@ Public Class CTrack
             If intStartIndex < (.Count - 1) Then
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Grows by one per match, so it holds exactly editfNum destination
                             ' indexes.
                             ReDim Preserve editIndexList(editfNum)
@@ -50,7 +50,7 @@ Public Class CTrack
                 If editfNum > 0 Then
                     For Each source As DataObjectV512s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NoEdit, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(source, .Item(editIndexList(sourceCount)), IsMonochrome)
                                 sourceCount += 1
                         End Select

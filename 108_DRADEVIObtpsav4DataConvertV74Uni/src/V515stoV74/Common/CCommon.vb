@@ -18,20 +18,20 @@ Namespace V515stoV74.Common
             ' Values are matched by member name, so differing underlying numbers between the two
             ' enums do not matter.
             Select Case objEditFlag
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add
-                    objV7EditFlag = CEnumDefine.EEditFlag.Add
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Non
-                    objV7EditFlag = CEnumDefine.EEditFlag.Non
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Update
-                    objV7EditFlag = CEnumDefine.EEditFlag.Update
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Lock
-                    objV7EditFlag = CEnumDefine.EEditFlag.Lock
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.UnLock
-                    objV7EditFlag = CEnumDefine.EEditFlag.UnLock
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Delete
-                    objV7EditFlag = CEnumDefine.EEditFlag.Delete
-                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Amend
-                    objV7EditFlag = CEnumDefine.EEditFlag.Amend
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return objV7EditFlag
         End Function

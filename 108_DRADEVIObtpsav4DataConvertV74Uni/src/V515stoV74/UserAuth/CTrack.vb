@@ -51,7 +51,7 @@ Public Class CTrack
                 ' Update. For example, flags at 2, 5 and 6 give EditIdxList = {2, 5, 6}.
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve EditIdxList(ii)
                             EditIdxList(ii) = i
                             ii += 1
@@ -64,9 +64,9 @@ Public Class CTrack
                     ' other flag are skipped and do not advance jj.
                     For Each sourceItem As DataObjectV515s.Device.UserAuth.CTrackInfo In sourceList
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ConvertItem(sourceItem, .Item(EditIdxList(jj)), IsMonochrome)
                                 jj += 1

@@ -10,34 +10,20 @@ Public Class CCommon
         Dim newEditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eNew
-
-                newEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eNew
-
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eNone
-
-                newEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eNone
-
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eLoad
-
-                newEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eLoad
-
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eModify
-
-                newEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eModify
-
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eSave
-
-                newEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eSave
-
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eDelete
-
-                newEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eDelete
-
-            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.eErr
-
-                newEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eErr
-
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return newEditFlag

@@ -37,7 +37,7 @@ Namespace V51toV74.UserAuth
                 For i As Integer = intStartIndex To destList.Count - 1
                     'UPDATEか新規のUPDATE対象のみ取り出す
                     Select Case destList(i).EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UpdNew
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The index array grows by one per matching entry, so it stays Nothing
                             ' when none match, which the count check below guards against.
                             ReDim Preserve intUpdateIndex(intUpdateIndexCount)
@@ -48,7 +48,7 @@ Namespace V51toV74.UserAuth
                 If intUpdateIndexCount > 0 Then
                     For Each s As DataObjectV51.Device.UserAuth.CTrackInfo In sourceList
                         Select Case s.EditFlag
-                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Create, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NoChange
+                            Case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' Source entries flagged Create, Update or NoChange are paired in
                                 ' order with the collected destination slots: the nth such source
                                 ' overwrites the nth Update or UpdNew entry. Other source entries

@@ -46,7 +46,7 @@ Namespace V51toV74.UserAuth
             If intStartIndex < workDestList.Count - 1 Then
                 For i = intStartIndex To workDestList.Count - 1
                     Select Case workDestList(i).EditFlag
-                        Case V74Common.CEnumDefine.EEditFlag.Delete, V74Common.CEnumDefine.EEditFlag.NoEditDelete
+                        Case V74Common.CEnumDefine.EEditFlag.Deleted, V74Common.CEnumDefine.EEditFlag.Registered
                             ' Collects the indices of the Delete and NoEditDelete slots in
                             ' ascending order.
                             ReDim Preserve array(flagDeletedCount)
@@ -61,7 +61,7 @@ Namespace V51toV74.UserAuth
                     ' source flags are skipped and use no slot.
                     For Each sourceElement In sourceList
                         Select Case sourceElement.EditFlag
-                            Case V51Common.CEnumDefine.EEditFlag.NoEdit, V51Common.CEnumDefine.EEditFlag.Edit, V51Common.CEnumDefine.EEditFlag.Converted
+                            Case V51Common.CEnumDefine.EEditFlag.Registered, V51Common.CEnumDefine.EEditFlag.Modified, V51Common.CEnumDefine.EEditFlag.Registered
                                 ' The existing slot object is updated in place, so references held
                                 ' elsewhere see the new data.
                                 ConvertItem(sourceElement, workDestList(array(hitCount)), oAppOption, IsMonochrome)

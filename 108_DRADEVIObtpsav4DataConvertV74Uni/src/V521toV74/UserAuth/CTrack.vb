@@ -55,7 +55,7 @@ Namespace V521toV74.UserAuth
                 'Get list changed
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case V74.Device.Common.CEnumDefine.EEditFlag.Add, V74.Device.Common.CEnumDefine.EEditFlag.Modify
+                        Case V74.Device.Common.CEnumDefine.EEditFlag.Appended, V74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve editedFlag(editedIndex)
                             editedFlag(editedIndex) = i
                             editedIndex += 1
@@ -71,7 +71,7 @@ Namespace V521toV74.UserAuth
                 ' function returns 2.
                 For Each sourceItem As V521.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
-                        Case V521.Device.Common.CEnumDefine.EEditFlag.Current, V521.Device.Common.CEnumDefine.EEditFlag.Add, V521.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V521.Device.Common.CEnumDefine.EEditFlag.Registered, V521.Device.Common.CEnumDefine.EEditFlag.Appended, V521.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' The return value is ignored because the existing destination entry
                             ' is filled in place.
                             ConvertItem(sourceItem, .Item(editedFlag(k)), IsMonochrome)

@@ -57,7 +57,7 @@ Namespace V521toV74.UserAuth
                     For ii = intStartIndex To .Count - 1
                         ' 値の比較
                         Select Case .Item(ii).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one element for each match and holds target
                                 ' indexes in ascending order, for example matches at 2 and 5 give
                                 ' {2, 5}.
@@ -73,9 +73,9 @@ Namespace V521toV74.UserAuth
                             Select Case sourceInfo.EditFlag
                                 ' Source entries with any other flag are skipped and use up no
                                 ' target slot, so later entries move up to fill the earlier slots.
-                                Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.None, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' 使用される箇所の変換
                                     ConvertItem(sourceInfo, .Item(intCalcList(intCalcIndex)), oAppOption, IsMonochrome)

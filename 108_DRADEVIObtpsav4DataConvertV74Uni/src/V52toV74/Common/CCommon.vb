@@ -17,20 +17,20 @@ Namespace V52toV74.Common
             ' destination enum's zero value is returned.
             Dim retEditFlag As DestinationConfigure.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.EF_Add
-                    retEditFlag = DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.EF_Add
-                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.EF_Original
-                    retEditFlag = DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.EF_Original
-                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.EF_Delete
-                    retEditFlag = DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.EF_Delete
-                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.EF_Update
-                    retEditFlag = DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.EF_Update
-                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.EF_NoChange
-                    retEditFlag = DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.EF_NoChange
-                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.EF_AddUpdate
-                    retEditFlag = DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.EF_AddUpdate
-                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.EF_NoAuthUpdate
-                    retEditFlag = DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.EF_NoAuthUpdate
+                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case SourceConfigure.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DestinationConfigure.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return retEditFlag
         End Function

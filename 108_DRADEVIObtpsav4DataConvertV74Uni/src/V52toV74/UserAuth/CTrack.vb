@@ -46,7 +46,7 @@ Namespace V52toV74.UserAuth
 				'カスタマイズ情報を検索
 				For i As Integer = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
-						Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DEFAULT, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CUSTOMIZED
+						Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 							'カスタマイズ書き込み設定の場合
 							ReDim Preserve indexHash(hashCnt)
 							' indexHash holds, in ascending order, the positions in destList whose
@@ -64,7 +64,7 @@ Namespace V52toV74.UserAuth
 					' such items.
 					For Each objSourceItem As DataObjectV52.Device.UserAuth.CTrackInfo In sourceList
 						Select Case objSourceItem.EditFlag
-							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.DEFAULT, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.CUSTOMIZED, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.FORCED
+							Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
 								' The slot's existing object is filled in place and the return
 								' value is not needed. If the source has no TrackCounter, the slot
 								' keeps its current counters.

@@ -47,7 +47,7 @@ Namespace V52toV74.UserAuth
             If intStartIndex <= destList.Count - 1 Then
                 For index As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(index).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Added, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Grows the array by one per hit. For example, hits at rows 3 and 7
                             ' give editIndexes = {3, 7}.
                             ReDim Preserve editIndexes(editRows)
@@ -62,9 +62,9 @@ Namespace V52toV74.UserAuth
                     ' slots as such source items.
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV52.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotEdited, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edited, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(source, destList(editIndexes(moveRows)), oAppOption, IsMonochrome)
                                 moveRows += 1
                         End Select

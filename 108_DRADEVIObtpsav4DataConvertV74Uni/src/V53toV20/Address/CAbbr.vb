@@ -37,7 +37,7 @@ Namespace V53toV20.Address
                                            ) As DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr
 
             Return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem( _
-                DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V53toV30.Address.CAbbr.ConvertItem(source)), dest)
+                DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V53toV30.Address.CAbbr.ConvertItem(source, Nothing), Nothing), dest)
 
         End Function
 

@@ -15,7 +15,7 @@ Namespace V53toV20.Admin
 			
 			Dim vo20 As DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer = Nothing
 			
-			vo20 = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V53toV30.Admin.CWeeklyTimer.ConvertItem(source))
+			vo20 = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V53toV30.Admin.CWeeklyTimer.ConvertItem(source, Nothing), Nothing)
 			
 			' dest is ByRef, so an object created here when the caller passes Nothing is also
 			' handed back through the argument, not only through the return value.
@@ -42,7 +42,7 @@ Namespace V53toV20.Admin
 
             Dim vo20 As DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime = Nothing
             vo20 = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime( _
-                DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V53toV30.Admin.CWeeklyTimer.ConvertLunchTime(source))
+                DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V53toV30.Admin.CWeeklyTimer.ConvertLunchTime(source, Nothing), Nothing)
 
             If dest Is Nothing Then dest = New DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Permanent.Parameter.CLunchTime
             Return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertLunchTime(vo20, dest)
@@ -53,7 +53,7 @@ Namespace V53toV20.Admin
 
             Dim vo20 As DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime = Nothing
             vo20 = DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime( _
-                DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V53toV30.Admin.CWeeklyTimer.ConvertOverTime(source))
+                DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V53toV30.Admin.CWeeklyTimer.ConvertOverTime(source, Nothing), Nothing)
 
             If dest Is Nothing Then dest = New DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Permanent.Parameter.COverTime
             Return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertOverTime(vo20, dest)

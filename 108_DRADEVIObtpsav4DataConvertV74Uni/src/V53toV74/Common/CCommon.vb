@@ -16,20 +16,20 @@ Public Class CCommon
         ' leaves objFlag at the zero value of the V74 enum, and that value is returned without
         ' error. A new V53 member therefore needs its own Case.
         Select Case objEditFlag
-            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.MODIFY_ID
-                objFlag = DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.MODIFY_ID
-            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
-                objFlag = DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NONE
-            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.TYPE_CHANGE
-                objFlag = DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.TYPE_CHANGE
-            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_COPY_INITIAL_SMB_SMB
-                objFlag = DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EDIT_COPY_INITIAL_SMB_SMB
-            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_COPY_INITIAL_OTHER
-                objFlag = DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EDIT_COPY_INITIAL_OTHER
-            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.EDIT_COPY_OTHER
-                objFlag = DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EDIT_COPY_OTHER
-            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NEW_ADD
-                objFlag = DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NEW_ADD
+            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DRADEVIO.BT.PSA.V4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DRADEVIO.BT.PSA.V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return objFlag
     End Function

@@ -39,7 +39,7 @@ Public Class CTrack
                 ' these are the slots that will be overwritten.
                 For intLoop = intStartIndex To .Count - 1
                     Select Case .Item(intLoop).EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.New_, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve CreateIndexList(CreateIndex)
                             CreateIndexList(CreateIndex) = intLoop
                             CreateIndex += 1
@@ -52,7 +52,7 @@ Public Class CTrack
                 If CreateIndex > 0 Then
                     For Each item In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Undefined, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.New_, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(item, .Item(CreateIndexList(i)), IsMonochrome)
                                 i += 1
                             Case Else

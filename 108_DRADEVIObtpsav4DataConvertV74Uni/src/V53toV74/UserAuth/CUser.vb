@@ -40,11 +40,11 @@ Public Class CUser
                 ' destList.
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.E_EDIT
+                        Case DestCommon.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrCreateItems(count)
                             arrCreateItems(count) = i
                             count = count + 1
-                        Case DestCommon.CEnumDefine.EEditFlag.E_CREATE
+                        Case DestCommon.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve arrCreateItems(count)
                             arrCreateItems(count) = i
                             count = count + 1
@@ -53,7 +53,7 @@ Public Class CUser
                 If (count > 0) Then
                     For Each objSource As SrcUserAuth.CUserInfo In sourceList
                         Select Case objSource.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.E_EDIT, SrcCommon.CEnumDefine.EEditFlag.E_NONE, SrcCommon.CEnumDefine.EEditFlag.E_CREATE
+                            Case SrcCommon.CEnumDefine.EEditFlag.Modified, SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended
                                 ' Each matching source item takes the next collected slot in
                                 ' order, so there must be at least as many slots as matching
                                 ' source items.

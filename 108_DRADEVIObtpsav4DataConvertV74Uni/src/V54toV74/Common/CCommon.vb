@@ -23,20 +23,20 @@ Public Class CCommon
         Dim objRet As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
         ' Values are mapped by name, so the numeric values may differ between versions.
         Select Case objEditFlag
-            Case v4DObjectV54.CEnumDefine.EEditFlag.ADD_ONLY_PERMISSION_ONLY_ACTIVE_DOMAIN
-                objRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD_ONLY_PERMISSION_ONLY_ACTIVE_DOMAIN
-            Case v4DObjectV54.CEnumDefine.EEditFlag.ADD_PERMISSION_NO_ACTIVE_DOMAIN_ONLY_INACTIVE_DOMAIN
-                objRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD_PERMISSION_NO_ACTIVE_DOMAIN_ONLY_INACTIVE_DOMAIN
-            Case v4DObjectV54.CEnumDefine.EEditFlag.ADD_PERMISSION_NOT_COPY_V523_ONLY_INACTIVE_DOMAIN
-                objRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD_PERMISSION_NOT_COPY_V523_ONLY_INACTIVE_DOMAIN
-            Case v4DObjectV54.CEnumDefine.EEditFlag.ADD_WITH_PERMISSION
-                objRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD_WITH_PERMISSION
-            Case v4DObjectV54.CEnumDefine.EEditFlag.ADD_WITHOUT_PERMISSION
-                objRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD_WITHOUT_PERMISSION
-            Case v4DObjectV54.CEnumDefine.EEditFlag.ADD_ONLY_PERMISSION
-                objRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD_ONLY_PERMISSION
-            Case v4DObjectV54.CEnumDefine.EEditFlag.REPLACE
-                objRet = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.REPLACE
+            Case v4DObjectV54.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case v4DObjectV54.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case v4DObjectV54.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case v4DObjectV54.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case v4DObjectV54.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case v4DObjectV54.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case v4DObjectV54.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return objRet
     End Function

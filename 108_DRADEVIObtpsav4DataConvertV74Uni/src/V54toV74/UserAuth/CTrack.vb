@@ -35,8 +35,8 @@ Public Class CTrack
             ' give intListIndex = {3, 4}.
             For index As Integer = intStartIndex To destList.Count - 1
                 Select Case destList(index).EditFlag
-                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add,
-                         DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
+                    Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended,
+                         DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve intListIndex(sourceCount)
                         intListIndex(sourceCount) = index
                         sourceCount = sourceCount + 1
@@ -48,9 +48,9 @@ Public Class CTrack
                 ' position. The number of such source items must not exceed sourceCount.
                 For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CTrackInfo In sourceList
                     Select Case sourceItem.EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.None,
-                             DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add,
-                             DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered,
+                             DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                             ConvertItem(sourceItem, destList(intListIndex(destCount)), IsMonochrome)
                             destCount = destCount + 1
                     End Select

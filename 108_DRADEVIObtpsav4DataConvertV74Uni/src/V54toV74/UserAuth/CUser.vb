@@ -44,7 +44,7 @@ Namespace V54toV74.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case EEditFlag.Changed, EEditFlag.DuplicatedNew
+                            Case EEditFlag.Changed, EEditFlag.OnErrorDuplicate
                                 ' The index array grows by one per match, so its length always
                                 ' equals j.
                                 ReDim Preserve intIndex(j)
@@ -56,8 +56,8 @@ Namespace V54toV74.UserAuth
                     If j > 0 Then
                         For Each sourceItem As DRADEVIO.bt.psa.v4.DataObjectV54.Device.UserAuth.CUserInfo In sourceList
                             Select Case sourceItem.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.New,
-                                        DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Nothing,
+                                Case DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                        DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered,
                                         DRADEVIO.bt.psa.v4.DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Inside ConvertItem the slot's own edit flag is replaced by
                                     ' the one mapped from the source entry.

@@ -9,20 +9,20 @@ Namespace V55toV74.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag) As DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag
             Dim EEditFlag As DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD
-                    EEditFlag = EEditFlag.ADD
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DISCARD
-                    EEditFlag = EEditFlag.DISCARD
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.MODIFY
-                    EEditFlag = EEditFlag.MODIFY
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NONE
-                    EEditFlag = EEditFlag.NONE
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    EEditFlag = EEditFlag.DELETE
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.CANCEL
-                    EEditFlag = EEditFlag.CANCEL
-                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.REPLACE
-                    EEditFlag = EEditFlag.REPLACE
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return EEditFlag.Modified
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return EEditFlag.Appended
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return EEditFlag.Deleted
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return EEditFlag.Registered
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return EEditFlag.NotRegistered
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return EEditFlag.OnError
+                Case DRADEVIO.bt.psa.v4.DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return EEditFlag.OnErrorDuplicate
             End Select
             ' A source value that matches no Case leaves the local unassigned, so the V74 enum's
             ' zero value is returned and no error is raised.

@@ -32,7 +32,7 @@ Public Class CTrack
             ' to back.
             For intLoop As Integer = intStartIndex To .Count - 1
                 Select Case .Item(intLoop).EditFlag
-                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD
+                    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                         ReDim Preserve intEditIndex(intEditCount)
                         intEditIndex(intEditCount) = intLoop
                         intEditCount += 1
@@ -50,7 +50,7 @@ Public Class CTrack
             ' IndexOutOfRangeException. Any other source flag is skipped without using a slot.
             For Each source As DataObjectV55.Device.UserAuth.CTrackInfo In sourceList
                 Select Case source.EditFlag
-                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NONE, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.UPDATE, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.ADD
+                    Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
                         ConvertItem(source, .Item(intEditIndex(intCount)), IsMonochrome)
                         intCount += 1
                 End Select

@@ -48,7 +48,7 @@ Namespace V55toV74.UserAuth
                     For intIndex = intStartIndex To .Count - 1
                         'With条件内と同一でIfを外す(都度、判定しない)
                         Select Case .Item(intIndex).EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Add, Device.Common.CEnumDefine.EEditFlag.Update
+                            Case Device.Common.CEnumDefine.EEditFlag.Appended, Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one for each match, so it holds the editable
                                 ' destination indices in ascending order. Only Add and Update
                                 ' records count as editable.
@@ -62,7 +62,7 @@ Namespace V55toV74.UserAuth
                         '変換元のデータの中から変換可能なものに対して処理を行う
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Each convertible source fills the next editable destination
                                     ' slot in order. Delete sources are skipped and use no slot.
                                     ' For example, with destination flags from the start index
@@ -71,7 +71,7 @@ Namespace V55toV74.UserAuth
                                     ' the third to start+2, and 2 is returned.
                                     ConvertItem(source, .Item(intArray(intDataCount)), oAppOption, IsMonochrome)
                                     intDataCount += 1
-                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 Case Else
                             End Select
                         Next

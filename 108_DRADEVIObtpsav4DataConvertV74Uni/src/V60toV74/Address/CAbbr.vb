@@ -9,24 +9,10 @@ Public Class CAbbr
         ' When dest is Nothing, a new entry is created and handed back through the ByRef
         ' parameter.
         If dest Is Nothing Then dest = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.Address.CAbbr
-        dest.ID = source.ID
-        dest.Entry = source.Entry
+        ' The V60 and V74 entries share their member names: strings are copied and the nested
+        ' settings that dest already holds are filled by name.
+        CTransferByReflection.Transfer(source, dest)
 
-        ' ConvertDetail only assigns fields, so dest.Detail and its Destination must already exist
-        ' on the V74 entry.
-        Call ConvertDetail(source, dest.Detail)
-
-    End Sub
-
-    Public Shared Sub ConvertDetail(ByVal source As DRADEVIO.bt.psa.v4.DataObjectV60.Device.Address.CAbbr _
-                                    , ByRef dest As DRADEVIO.bt.psa.v4.DataObjectV74.Device.Address.CAbbr.CDetail)
-
-        dest.Destination.Type = source.Detail.Destination.Type
-        dest.Destination.Data = source.Detail.Destination.Data
-        dest.Destination.ID = source.Detail.Destination.ID
-
-        dest.UserName = source.Detail.UserName
-        dest.Password = source.Detail.Password
     End Sub
 
     Public Shared Function CreateCollection(ByVal _Source As DRADEVIO.bt.psa.v4.DataObjectV60.Device.Address.CAbbrCollection) _

@@ -9,19 +9,9 @@ Public Class CGroupAbbr
                                   , ByRef dest As DRADEVIO.bt.psa.v4.DataObjectV74.Device.Address.CGroupAbbr)
 
         If dest Is Nothing Then dest = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.Address.CGroupAbbr
-        dest.ID = source.ID
-        dest.Entry = source.Entry
-
-        ' Group members are converted only when the new V74 group already has a
-        ' DestinationCollection. If it is Nothing, members are not carried over. The existing
-        ' collection is passed to the converter and replaced by its result.
-        If Not dest.Detail.DestinationCollection Is Nothing Then
-            With dest.Detail
-                Dim converter As New DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V60toV74.Misc.CDestinationCollection
-                .DestinationCollection = converter.ConvertCollection(source.Detail.DestinationCollection _
-                                                                                               , .DestinationCollection)
-            End With
-        End If
+        ' The V60 and V74 entries share their member names: strings are copied and the nested
+        ' settings that dest already holds are filled by name.
+        CTransferByReflection.Transfer(source, dest)
 
     End Sub
 

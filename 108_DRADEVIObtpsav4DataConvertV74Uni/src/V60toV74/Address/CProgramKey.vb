@@ -11,20 +11,9 @@ Public Class CProgramKey
         ' When dest is Nothing, a new program is created and handed back through the ByRef
         ' parameter.
         If dest Is Nothing Then dest = New DRADEVIO.bt.psa.v4.DataObjectV74.Device.Address.CProgramKey
-        dest.ID = source.ID
-        dest.Entry = source.Entry
-        dest.Type = source.Type
-
-        ' As for groups, destinations are converted only when the new V74 program already has a
-        ' DestinationCollection. Otherwise they are not carried over.
-        If Not dest.Detail.DestinationCollection Is Nothing Then
-            With dest.Detail
-                Dim converter As New DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity.V60toV74.Misc.CDestinationCollection
-
-                .DestinationCollection = converter.ConvertCollection(source.Detail.DestinationCollection _
-                                                                                               , .DestinationCollection)
-            End With
-        End If
+        ' The V60 and V74 entries share their member names: strings are copied and the nested
+        ' settings that dest already holds are filled by name.
+        CTransferByReflection.Transfer(source, dest)
 
     End Sub
 

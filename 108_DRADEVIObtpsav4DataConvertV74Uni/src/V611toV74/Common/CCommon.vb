@@ -25,27 +25,20 @@ Namespace V611toV74.Common
             ' Each edit flag maps to the member of the same name. A value not listed here leaves
             ' EditFlagOut unassigned, so the enum's zero value is returned.
             Select Case CType(objEditFlag, v611Object.Device.Common.CEnumDefine.EEditFlag)
-                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Add
-                    EditFlagOut = v74Common.CEnumDefine.EEditFlag.Add
-
-                Case v611Object.Device.Common.CEnumDefine.EEditFlag.None
-                    EditFlagOut = v74Common.CEnumDefine.EEditFlag.None
-
-                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Upd
-                    EditFlagOut = v74Common.CEnumDefine.EEditFlag.Upd
-
-                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Del
-                    EditFlagOut = v74Common.CEnumDefine.EEditFlag.Del
-
-                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Skip
-                    EditFlagOut = v74Common.CEnumDefine.EEditFlag.Skip
-
-                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Mix
-                    EditFlagOut = v74Common.CEnumDefine.EEditFlag.Mix
-
-                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Replace
-                    EditFlagOut = v74Common.CEnumDefine.EEditFlag.Replace
-
+                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return v74Common.CEnumDefine.EEditFlag.Modified
+                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return v74Common.CEnumDefine.EEditFlag.Appended
+                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return v74Common.CEnumDefine.EEditFlag.Deleted
+                Case v611Object.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return v74Common.CEnumDefine.EEditFlag.Registered
+                Case v611Object.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return v74Common.CEnumDefine.EEditFlag.NotRegistered
+                Case v611Object.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return v74Common.CEnumDefine.EEditFlag.OnError
+                Case v611Object.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return v74Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return EditFlagOut

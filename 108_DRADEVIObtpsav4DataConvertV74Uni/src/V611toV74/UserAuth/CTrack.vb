@@ -54,7 +54,7 @@ Namespace V611toV74.UserAuth
 				' Modified. Only these entries may be overwritten.
 				For i As Integer = intStartIndex To destList.Count - 1
 					Select Case destList.Item(i).EditFlag
-						Case EEditFlagV74.Add, EEditFlagV74.Modified
+						Case EEditFlagV74.Appended, EEditFlagV74.Modified
 							ReDim Preserve arr(cnt)
 							arr(cnt) = i
 							cnt = cnt + 1
@@ -66,7 +66,7 @@ Namespace V611toV74.UserAuth
 						' Only Add, NoEdit and Modified entries are moved. Entries with other
 						' flags are skipped and take no target slot.
 						Select Case sourceItem.EditFlag
-							Case EEditFlagV611.Add, EEditFlagV611.NoEdit, EEditFlagV611.Modified
+							Case EEditFlagV611.Appended, EEditFlagV611.Registered, EEditFlagV611.Modified
 								' Each qualifying source entry fills the next collected slot in
 								' ascending index order. The number of such source entries must
 								' not exceed cnt, or arr(ccnt) goes out of range. The return value

@@ -76,8 +76,8 @@ Namespace V611toV74.UserAuth
                     ' with any other flag take no target and do not advance counter.
                     For Each sourceCollIte As DataObjectV611.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceCollIte.EditFlag
-                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.None, _
-                                        DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Added, _
+                            Case DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                         DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing destination object is updated in place, so destList
                                 ' keeps its order and length.

@@ -20,20 +20,20 @@ Namespace V612toV74.Common
             ' Matching by member name keeps the mapping correct even if the two enum versions
             ' number their members differently.
             Select Case objEditFlag
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.FLAG_EFFECTIVEONLY
-                    GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FLAG_EFFECTIVEONLY
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.FLAG_EDIT
-                    GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FLAG_EDIT
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.FLAG_DELETE
-                    GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FLAG_DELETE
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.FLAG_NEW
-                    GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FLAG_NEW
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.FLAG_NEWEDIT
-                    GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FLAG_NEWEDIT
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.FLAG_NEWEFFECTIVEONLY
-                    GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FLAG_NEWEFFECTIVEONLY
-                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.FLAG_INVALID
-                    GetEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FLAG_INVALID
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

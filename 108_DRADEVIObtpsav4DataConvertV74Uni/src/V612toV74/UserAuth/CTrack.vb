@@ -52,9 +52,9 @@ Namespace V612toV74.UserAuth
                 For Each item As DataObjectV612.Device.UserAuth.CTrackInfo In sourceList
                     Select Case item.EditFlag
                         ' Source items with any other flag are skipped and take no target slot.
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Unchanged, _
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, _
                              DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Changed, _
-                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Added
+                             DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Each qualifying source item overwrites the next collected target
                             ' slot in order, so there must be no more such source items than
                             ' collected slots.

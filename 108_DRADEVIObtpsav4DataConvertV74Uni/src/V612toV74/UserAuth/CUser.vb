@@ -33,7 +33,7 @@ Namespace V612toV74.UserAuth
                 ' receive converted data. They are collected in ascending index order.
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve editIndexes(intEditIndexCnt)
                             editIndexes(intEditIndexCnt) = i
                             intEditIndexCnt = intEditIndexCnt + 1
@@ -43,7 +43,7 @@ Namespace V612toV74.UserAuth
                 If intEditIndexCnt > 0 Then
                     For Each item As DataObjectV612.Device.UserAuth.CUserInfo In sourceList
                         Select Case item.EditFlag
-                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Normal, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Source items and edited destination slots are paired by
                                 ' position: the n-th source item flagged Delete, Normal or Update
                                 ' fills the n-th collected slot. Source items flagged Add take no

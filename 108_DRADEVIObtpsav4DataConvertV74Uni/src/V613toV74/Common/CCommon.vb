@@ -12,20 +12,20 @@ Namespace V613toV74.Common
             ' Mapping by member name keeps the result correct even if the two enums number their
             ' members differently.
             Select Case objEditFlag
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Delete
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Executed
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Executed
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotExecute
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotExecute
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Edit
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.RD_Add
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.RD_Add
-                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.RD_Delete
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.RD_Delete
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return result
 

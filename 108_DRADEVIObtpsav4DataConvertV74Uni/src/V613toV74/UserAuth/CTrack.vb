@@ -35,7 +35,7 @@ Namespace V613toV74.UserAuth
 				If intStartIndex < ((.Count) - 1) Then
 					For i As Integer = intStartIndex To ((.Count) - 1)
 						Select Case .Item(i).EditFlag
-							Case CEnumDefine.EEditFlag.Update, CEnumDefine.EEditFlag.Delete
+							Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
 								ReDim Preserve arrDestIndex(arrCount)
 								arrDestIndex(arrCount) = i
 								arrCount += 1
@@ -46,7 +46,7 @@ Namespace V613toV74.UserAuth
 					If arrCount > 0 Then
 						For Each source As DRADEVIO.bt.psa.v4.DataObjectV613.Device.UserAuth.CTrackInfo In sourceList
 							Select Case source.EditFlag
-								Case CEnumDefine.EEditFlag.Blank, CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.Continue
+								Case CEnumDefine.EEditFlag.NotRegistered, CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Registered
 									' The slot object is filled in place, so the returned
 									' reference is not needed here.
 									ConvertItem(source, .Item(arrDestIndex(intCount)), IsMonochrome)

@@ -54,8 +54,8 @@ Namespace V613toV74.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eEdit, _
-                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eReget
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' The array grows by one per match and keeps destination positions
                                 ' in ascending order, so the pairing below follows list order.
                                 ReDim Preserve intIndex(intCount)
@@ -74,9 +74,9 @@ Namespace V613toV74.UserAuth
                         ' indices, or intIndex(intResultCount) reads past the array and throws.
                         For Each oSource As CUserInfo In sourceList
                             Select Case oSource.EditFlag
-                                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.eNone, _
-                                     DataObjectV613.Device.Common.CEnumDefine.EEditFlag.eDelete, _
-                                     DataObjectV613.Device.Common.CEnumDefine.EEditFlag.eAdd
+                                Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                     DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                                     '編集／再取得のフラグが立っている項目について処理を行う
                                     ConvertItem(oSource, .Item(intIndex(intResultCount)), oAppOption, IsMonochrome)
                                     ' This counts converted pairs only, so it is both the return

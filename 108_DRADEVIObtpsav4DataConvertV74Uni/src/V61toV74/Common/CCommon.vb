@@ -15,20 +15,20 @@ Namespace V61toV74.Common
             ' falls out of the Select, and the function then returns the V74 enum's zero value. So
             ' any further V61 member needs its own Case here.
             Select Case objEditFlag
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.New_Reprint
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.New_Reprint
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit_Update
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit_Update
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edited_Update
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited_Update
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted_Update
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted_Update
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.New_Reprint_Confirm
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.New_Reprint_Confirm
-                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Disabled
-                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Disabled
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
     End Class

@@ -24,7 +24,7 @@ Public Class CTrack
                     ' Entries flagged Add or Delete count as free slots and are collected in
                     ' ascending index order.
                     Select Case .Item(index).EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intDstIndexes(intDstIndexesCount)
                             intDstIndexes(intDstIndexesCount) = index
                             intDstIndexesCount = intDstIndexesCount + 1
@@ -38,7 +38,7 @@ Public Class CTrack
                             ' next free slot. For example, with slots at 3 and 5 and sources
                             ' flagged NON, Add, Update, the first and third sources go to 3 and 5,
                             ' and the result is 2.
-                            Case EEditFlag.NON, EEditFlag.Update, EEditFlag.Move
+                            Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Registered
                                 ' intSrcIndex counts both the sources written and the slot to use.
                                 ' More qualifying sources than free slots raises
                                 ' IndexOutOfRangeException, so callers must supply enough slots.

@@ -62,8 +62,8 @@ Public Class CUser
 				Dim i As Integer
 				For i = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
-						Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify _
-						, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified _
+						, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
 
 							' The index array grows by one slot per match and stays Nothing when
 							' no item in range is marked Modify or Delete.
@@ -84,9 +84,9 @@ Public Class CUser
 						' item from the start index, the second overwrites the second, and so on.
 						' Sources flagged Modify are skipped and use up no slot.
 						Select Case source.EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add _
-							, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete _
-							, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Normal
+							Case DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended _
+							, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted _
+							, DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
 
 								'同じ位置にある項目のパラメータを地変更する
 								ConvertItem(source, .Item(editIndex(intSecondCnt)), oAppOption, IsMonochrome)

@@ -13,20 +13,20 @@ Namespace V62toV74.Common
             Dim objEditFlagV42 As V74.Common.CEnumDefine.EEditFlag
             ' Each source edit flag maps to the target member of the same name.
             Select Case objEditFlag
-                Case V62.Common.CEnumDefine.EEditFlag._add
-                    objEditFlagV42 = V74.Common.CEnumDefine.EEditFlag._add
-                Case V62.Common.CEnumDefine.EEditFlag._copy
-                    objEditFlagV42 = V74.Common.CEnumDefine.EEditFlag._copy
-                Case V62.Common.CEnumDefine.EEditFlag._delete
-                    objEditFlagV42 = V74.Common.CEnumDefine.EEditFlag._delete
-                Case V62.Common.CEnumDefine.EEditFlag._modify
-                    objEditFlagV42 = V74.Common.CEnumDefine.EEditFlag._modify
-                Case V62.Common.CEnumDefine.EEditFlag._none
-                    objEditFlagV42 = V74.Common.CEnumDefine.EEditFlag._none
-                Case V62.Common.CEnumDefine.EEditFlag._check
-                    objEditFlagV42 = V74.Common.CEnumDefine.EEditFlag._check
-                Case V62.Common.CEnumDefine.EEditFlag._confirm
-                    objEditFlagV42 = V74.Common.CEnumDefine.EEditFlag._confirm
+                Case V62.Common.CEnumDefine.EEditFlag.Modified
+                    Return V74.Common.CEnumDefine.EEditFlag.Modified
+                Case V62.Common.CEnumDefine.EEditFlag.Appended
+                    Return V74.Common.CEnumDefine.EEditFlag.Appended
+                Case V62.Common.CEnumDefine.EEditFlag.Deleted
+                    Return V74.Common.CEnumDefine.EEditFlag.Deleted
+                Case V62.Common.CEnumDefine.EEditFlag.Registered
+                    Return V74.Common.CEnumDefine.EEditFlag.Registered
+                Case V62.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return V74.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case V62.Common.CEnumDefine.EEditFlag.OnError
+                    Return V74.Common.CEnumDefine.EEditFlag.OnError
+                Case V62.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return V74.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objEditFlagV42

@@ -44,7 +44,7 @@ Public Class CTrack
 				' or Edit. These are the slots that source items are written into.
 				For intIndex = intStartIndex To .Count - 1
 					Select Case .Item(intIndex).EditFlag
-						Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Append, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
+						Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 							' The index array grows by one element for each slot found.
 							ReDim Preserve intAddr(intAddrCounter)
 							intAddr(intAddrCounter) = intIndex
@@ -60,8 +60,8 @@ Public Class CTrack
 						Select Case item.EditFlag
 							' Only None, Append and Edit items are transferred. Items with any
 							' other flag are skipped and use up no slot.
-							Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Append, _
-								DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Edit
+							Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 								ConvertItem(item, .Item(intAddr(intCounter)), IsMonochrome)
 								intCounter += 1
 						End Select

@@ -43,8 +43,8 @@ Namespace V62toV74.UserAuth
 					For i = intStartIndex To .Count - 1
 						' new item
 						Select Case .Item(i).EditFlag
-							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
-								 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Replace
+							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 								' The array grows by one slot per match, so intList holds, in
 								' ascending order, the indexes of destList items from
 								' intStartIndex onward that are flagged Add or Replace.
@@ -60,9 +60,9 @@ Namespace V62toV74.UserAuth
 						' (Delete) and C (Add), A goes into item 3 and C into item 5.
 						For Each itemV62 As DataObjectV62.Device.UserAuth.CUserInfo In sourceList
 							Select Case itemV62.EditFlag
-								Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-									 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Add, _
-									 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Replace
+								Case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended, _
+									 DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified
 									ConvertItem(itemV62, _
 												.Item(intList(intResultCount)), _
 												oAppOption, _

@@ -19,27 +19,20 @@ Public Class CCommon
 
 		'Select分でEditFlagを判断し、EnumEditFlagをセットする
 		Select Case objEditFlag
-			' Each V63 flag maps to the V74 flag of the same name.
-			Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
-				enumEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-
-			Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.none
-				enumEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.none
-
-			Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Delete
-				enumEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-
-			Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Replace
-				enumEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Replace
-
-			Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.AddReplace
-				enumEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.AddReplace
-
-			Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ReplaceAll
-				enumEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ReplaceAll
-
-			Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ReplaceVar
-				enumEditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ReplaceVar
+		    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified
+		        Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+		    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
+		        Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+		    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted
+		        Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+		    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered
+		        Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+		    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+		        Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+		    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnError
+		        Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+		    Case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+		        Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 		End Select
 
 		' A flag with no matching case returns the zero value of the V74 enum, so every new flag

@@ -43,7 +43,7 @@ Public Class CTrack
                     Select Case .Item(loop1).EditFlag
                         ' Destination entries flagged Delete or Verify count as free slots that
                         ' can be refilled.
-                        Case CEnumDefine.EEditFlag.Delete, CEnumDefine.EEditFlag.Verify
+                        Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Registered
                             ' The array grows by one per free slot, so it holds slot indexes in
                             ' ascending order.
                             ReDim Preserve deleteIndexList(deleteItemCount)
@@ -59,7 +59,7 @@ Public Class CTrack
                         ' Hence, We need another count instead where deleteItemCount / intStartIndex
                         ' If we use deleteItemCount = deleteItemCount + 1 and destList(deleteIndexList(deleteItemCount)).EditFlag = CEnumDefine.EEditFlag.Delete
                         ' then deleteItemCount will be increment but not process so we will get a missing in source record or extra value
-                        If item.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add OrElse item.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.None OrElse item.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Verify Then
+                        If item.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended OrElse item.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered OrElse item.EditFlag = DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered Then
                             ' Each qualifying source item takes the next freed slot in ascending
                             ' index order, and the slot's object is overwritten in place. For
                             ' example, with free slots at 3 and 7 and source items Add, Delete,

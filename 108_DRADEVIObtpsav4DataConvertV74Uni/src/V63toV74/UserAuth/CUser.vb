@@ -43,7 +43,7 @@ Namespace V63toV74.UserAuth
                 ' only slots that get overwritten.
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case CommonV74.CEnumDefine.EEditFlag.Update, CommonV74.CEnumDefine.EEditFlag.Add
+                        Case CommonV74.CEnumDefine.EEditFlag.Modified, CommonV74.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intappendIndex(j)
                             intappendIndex(j) = i
                             j += 1
@@ -58,9 +58,9 @@ Namespace V63toV74.UserAuth
                         Select Case item.EditFlag
                             ' Delete-flagged source users also use up a slot, so the destination
                             ' keeps a matching entry that carries the delete flag.
-                            Case CommonV63.CEnumDefine.EEditFlag.Update, _
-                                CommonV63.CEnumDefine.EEditFlag.Add, _
-                                    CommonV63.CEnumDefine.EEditFlag.Delete
+                            Case CommonV63.CEnumDefine.EEditFlag.Modified, _
+                                CommonV63.CEnumDefine.EEditFlag.Appended, _
+                                    CommonV63.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(item, destList(intappendIndex(intCount)), oAppOption, IsMonochrome)
                                 intCount += 1
                         End Select

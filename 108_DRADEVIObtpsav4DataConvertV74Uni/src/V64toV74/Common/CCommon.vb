@@ -10,27 +10,20 @@ Namespace V64toV74.Common
             Dim result As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Add
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoChange
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NoLoad
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoLoad
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Update
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UnAuthorized
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UnAuthorized
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UnAuthorizedEdit
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UnAuthorizedEdit
-
-                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Delete
-                    result = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return result
         End Function

@@ -31,7 +31,7 @@ Namespace V64toV74.UserAuth
                     ' intStartIndex on that are marked ADD or UPDATE. For example, flags NORMAL,
                     ' ADD, UPDATE from index 0 give indices 1 and 2.
                     Select Case destListTemp.Item(j).EditFlag
-                        Case DstCommon.CEnumDefine.EEditFlag.ADD, DstCommon.CEnumDefine.EEditFlag.UPDATE
+                        Case DstCommon.CEnumDefine.EEditFlag.Appended, DstCommon.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrInt(count)
                             arrInt(count) = j
                             count += 1
@@ -40,7 +40,7 @@ Namespace V64toV74.UserAuth
                 If count > 0 Then
                     For Each help As SrcUserAuth.CTrackInfo In sourceList
                         Select Case help.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.NORMAL, SrcCommon.CEnumDefine.EEditFlag.ADD, SrcCommon.CEnumDefine.EEditFlag.UPDATE
+                            Case SrcCommon.CEnumDefine.EEditFlag.Registered, SrcCommon.CEnumDefine.EEditFlag.Appended, SrcCommon.CEnumDefine.EEditFlag.Modified
                                 ' Source entries with NORMAL, ADD or UPDATE are paired in order
                                 ' with the collected destination entries, so the first such source
                                 ' entry fills the first ADD or UPDATE destination entry. There

@@ -55,7 +55,7 @@ Public Class CUser
         If intStartIndex < (destList.Count - 1) Then
             For iCnt = intStartIndex To destList.Count - 1
                 Select Case destList(iCnt).EditFlag
-                    Case V74Common.CEnumDefine.EEditFlag.Add, V74Common.CEnumDefine.EEditFlag.Edit
+                    Case V74Common.CEnumDefine.EEditFlag.Appended, V74Common.CEnumDefine.EEditFlag.Modified
                         ' The array grows by one for each match. For example, with intStartIndex =
                         ' 2 and entries 2, 3 and 4 flagged Add, None and Edit, arrTargetIdx
                         ' becomes {2, 4}.
@@ -70,7 +70,7 @@ Public Class CUser
                         ' Source users flagged Add, Edit or None are converted. Any other flag is
                         ' skipped and uses up no target slot, unlike CreateCollection, which
                         ' converts every source user.
-                        Case V64Common.CEnumDefine.EEditFlag.Add, V64Common.CEnumDefine.EEditFlag.Edit, V64Common.CEnumDefine.EEditFlag.None
+                        Case V64Common.CEnumDefine.EEditFlag.Appended, V64Common.CEnumDefine.EEditFlag.Modified, V64Common.CEnumDefine.EEditFlag.Registered
                             ' Sources and targets are paired by order: the nth qualifying source
                             ' user is written into the nth Add/Edit entry of destList.
                             ' arrTargetIdx holds only as many slots as targets were found, so the

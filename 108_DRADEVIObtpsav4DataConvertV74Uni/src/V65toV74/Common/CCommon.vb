@@ -21,28 +21,20 @@ Namespace V65toV74.Common
 			' matches no Case, so the target enum's zero value is returned. A member added to the
 			' older enum therefore needs its own Case.
 			Select Case objEditFlag
-
-				Case DataV65.Device.Common.CEnumDefine.EEditFlag.CREATE
-					retFlag = DataV74.Device.Common.CEnumDefine.EEditFlag.CREATE
-
-				Case DataV65.Device.Common.CEnumDefine.EEditFlag.NONE
-					retFlag = DataV74.Device.Common.CEnumDefine.EEditFlag.NONE
-
-				Case DataV65.Device.Common.CEnumDefine.EEditFlag.UPDATE
-					retFlag = DataV74.Device.Common.CEnumDefine.EEditFlag.UPDATE
-
-				Case DataV65.Device.Common.CEnumDefine.EEditFlag.DELETE
-					retFlag = DataV74.Device.Common.CEnumDefine.EEditFlag.DELETE
-
-				Case DataV65.Device.Common.CEnumDefine.EEditFlag.IMPORT
-					retFlag = DataV74.Device.Common.CEnumDefine.EEditFlag.IMPORT
-
-				Case DataV65.Device.Common.CEnumDefine.EEditFlag.STAY_IMPORT
-					retFlag = DataV74.Device.Common.CEnumDefine.EEditFlag.STAY_IMPORT
-
-				Case DataV65.Device.Common.CEnumDefine.EEditFlag.OVER_WRITE_TARGET
-					retFlag = DataV74.Device.Common.CEnumDefine.EEditFlag.OVER_WRITE_TARGET
-
+			    Case DataV65.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataV74.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataV65.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataV74.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataV65.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataV74.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataV65.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataV74.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 			Return retFlag

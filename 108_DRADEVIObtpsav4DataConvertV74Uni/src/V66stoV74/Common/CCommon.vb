@@ -19,20 +19,20 @@ Public Class CCommon
         ' Each V66s edit flag maps to the V74 member of the same name. A value outside the seven
         ' listed leaves objResult unassigned, so the enum's zero value is returned.
         Select Case objEditFlag
-            Case CV66s.Device.Common.CEnumDefine.EEditFlag.Add
-                objResult = CV74.Device.Common.CEnumDefine.EEditFlag.Add
-            Case CV66s.Device.Common.CEnumDefine.EEditFlag.Change
-                objResult = CV74.Device.Common.CEnumDefine.EEditFlag.Change
-            Case CV66s.Device.Common.CEnumDefine.EEditFlag.Delete
-                objResult = CV74.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case CV66s.Device.Common.CEnumDefine.EEditFlag.NonAssign
-                objResult = CV74.Device.Common.CEnumDefine.EEditFlag.NonAssign
-            Case CV66s.Device.Common.CEnumDefine.EEditFlag.SeqDelete
-                objResult = CV74.Device.Common.CEnumDefine.EEditFlag.SeqDelete
-            Case CV66s.Device.Common.CEnumDefine.EEditFlag.SeqInsert
-                objResult = CV74.Device.Common.CEnumDefine.EEditFlag.SeqInsert
-            Case CV66s.Device.Common.CEnumDefine.EEditFlag.SeqInsertPassword
-                objResult = CV74.Device.Common.CEnumDefine.EEditFlag.SeqInsertPassword
+            Case CV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CV74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case CV66s.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CV74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case CV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case CV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case CV66s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case CV66s.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CV74.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case CV66s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return objResult

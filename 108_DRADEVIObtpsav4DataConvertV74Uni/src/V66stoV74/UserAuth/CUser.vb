@@ -55,7 +55,7 @@ Namespace V66stoV74.UserAuth
                 If intCount > 0 Then
                     For Each source In sourceList
                         Select Case source.EditFlag
-                            Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.none, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.edited, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.edited2
+                            Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' There must be no more qualifying source items than collected
                                 ' slots. One more would index past the end of intEdit and throw.
                                 ConvertItem(source, destList(intEdit(intSource)), oAppOption, IsMonochrome)

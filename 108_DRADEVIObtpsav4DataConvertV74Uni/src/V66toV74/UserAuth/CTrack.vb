@@ -30,7 +30,7 @@ Namespace V66toV74.UserAuth
                     ' overwritten.
                     For i As Integer = intStartIndex To (.Count - 1)
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve aryNewIndex(intNewCount)
                                 aryNewIndex(intNewCount) = i
                                 intNewCount += 1
@@ -39,9 +39,9 @@ Namespace V66toV74.UserAuth
                     If intNewCount > 0 Then
                         For Each item As DataObjectV66.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.None,
-                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Add,
-                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Appended,
+                                     DataObjectV66.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Each source item flagged None, Add or Delete takes the next
                                     ' collected slot in order, and Edit-flagged source items are
                                     ' skipped. aryNewIndex has exactly intNewCount slots, so more

@@ -76,9 +76,9 @@ Namespace V66toV74.UserAuth
 						Dim sourceFlag As SourceCommon.CEnumDefine.EEditFlag = source.EditFlag
 						' Deleted source items and items with any other flag are skipped and do
 						' not use up a target row.
-						If sourceFlag = SourceCommon.CEnumDefine.EEditFlag.edited OrElse _
-								sourceFlag = SourceCommon.CEnumDefine.EEditFlag.added OrElse _
-								sourceFlag = SourceCommon.CEnumDefine.EEditFlag.none Then
+						If sourceFlag = SourceCommon.CEnumDefine.EEditFlag.Modified OrElse _
+								sourceFlag = SourceCommon.CEnumDefine.EEditFlag.Appended OrElse _
+								sourceFlag = SourceCommon.CEnumDefine.EEditFlag.Registered Then
 							' Qualifying sources fill the collected rows in order: the first
 							' qualifying source goes into the first edited or added row, and so
 							' on. Rows are overwritten in place and destList never grows.

@@ -13,20 +13,20 @@ Public Class CCommon
         Dim ReturnValue As DataObjectV74.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add
-                ReturnValue = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NonEdit
-                ReturnValue = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NonEdit
-            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Update
-                ReturnValue = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Initialize
-                ReturnValue = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Initialize
-            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Delete
-                ReturnValue = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.IndividualData
-                ReturnValue = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.IndividualData
-            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Copy
-                ReturnValue = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Copy
+            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return ReturnValue

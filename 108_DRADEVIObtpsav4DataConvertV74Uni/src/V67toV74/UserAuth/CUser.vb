@@ -52,7 +52,7 @@ Public Class CUser
                     iFlagState = .Item(i).EditFlag
                     ' Only slots flagged Add or Modify may be overwritten. Their indexes are
                     ' recorded in list order.
-                    If iFlagState = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add OrElse iFlagState = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify Then
+                    If iFlagState = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended OrElse iFlagState = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified Then
                         ' Grows the index array by one per hit. Example: with intStartIndex 1 and
                         ' Add/Modify at indexes 2 and 5, intNewItem ends as {2, 5}.
                         ReDim Preserve intNewItem(icount)
@@ -69,7 +69,7 @@ Public Class CUser
                         Dim sourceFlag As DataObjectV67.Device.Common.CEnumDefine.EEditFlag = item.EditFlag
                         ' Items flagged None are moved too, not just Add and Modify. Any other
                         ' flag is skipped and uses up no slot.
-                        If sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.None OrElse sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add OrElse sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modify Then
+                        If sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Registered OrElse sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended OrElse sourceFlag = DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified Then
                             ConvertItem(item, .Item(intNewItem(j)), oAppOption, IsMonochrome)
 
                             j += 1

@@ -105,7 +105,7 @@ Namespace V70toV74.Address
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV70.Device.Address.CAbbr) As Boolean
 
             Select Case source.WhatIsMySendMode
-                Case SendModeType.Group, SendModeType.UserBox, SendModeType.SenderSelfAddress
+                Case SendModeType.NotRegistered, SendModeType.NotRegistered, SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

@@ -13,25 +13,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV70.Device.Common.CEnumDefine.EEditFlag) As Device.Common.CEnumDefine.EEditFlag
         Dim Ret As Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NoUse
-                Ret = Device.Common.CEnumDefine.EEditFlag.NoUse
-            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.New_
-                Ret = Device.Common.CEnumDefine.EEditFlag.New_
-            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Update
-                Ret = Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Append
-                Ret = Device.Common.CEnumDefine.EEditFlag.Append
-            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Delete
-                Ret = Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Lock
-                Ret = Device.Common.CEnumDefine.EEditFlag.Lock
-            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Unlock
-                Ret = Device.Common.CEnumDefine.EEditFlag.Unlock
-            ' A value with no matching Case leaves Ret at its default, which is the zero value of
-            ' the V74 EEditFlag enum. Any flag added to the V70 enum therefore needs its own Case
-            ' here.
-            Case Else
-
+            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return Ret

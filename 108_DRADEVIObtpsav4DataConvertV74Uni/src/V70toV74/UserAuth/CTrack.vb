@@ -57,8 +57,8 @@ Namespace V70toV74.UserAuth
                         ' Only target records flagged Add or Copy from intStartIndex onward are
                         ' overwritten. All other target records are left as they are.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Copy
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' The array grows by one per match and stays Nothing when nothing
                                 ' matches. The intAddIndex > 0 check below keeps it from being
@@ -78,9 +78,9 @@ Namespace V70toV74.UserAuth
                             ' included, so its flag reaches the target. Records with any other
                             ' flag are skipped and use no slot.
                             Select Case value.EditFlag
-                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Dirty, _
-                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
                                     ' Slots are filled in ascending index order, one per
                                     ' qualifying source record. There must be no more qualifying
                                     ' records than Add/Copy slots collected, or the index runs

@@ -52,7 +52,7 @@ Namespace V70toV74.UserAuth
                         ' data. Their indexes are kept in list order.
                         Select Case .Item(intDestLoop).EditFlag
 
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The array grows by one slot for each match, keeping the indexes
                                 ' already recorded.
@@ -75,7 +75,7 @@ Namespace V70toV74.UserAuth
 
                             Select Case sourceItem.EditFlag
 
-                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Delete
+                                Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                     ' The destination item is changed in place, so its existing
                                     ' fields not touched by ConvertItem survive.

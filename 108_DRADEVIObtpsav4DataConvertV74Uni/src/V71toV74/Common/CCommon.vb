@@ -11,20 +11,20 @@ Public Class CCommon
         ' which returns the zero value of the V74 EEditFlag, so a flag added to V71 needs its own
         ' Case here.
         Select Case objEditFlag
-            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotUse
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotUse
-            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.SerialCheck
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.SerialCheck
-            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.EditPartially
-                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditPartially
+            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
         End Select
 
     End Function

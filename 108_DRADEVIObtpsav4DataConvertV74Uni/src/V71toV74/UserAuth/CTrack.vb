@@ -57,8 +57,8 @@ Namespace V71toV74.UserAuth
             ' Collects, in ascending order, the positions of destination items flagged Update or
             ' Overwrite; these are the only slots that source items are written into.
             Select Case .Item(i).EditFlag
-              Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update _
-                , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Overwrite
+              Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified _
+                , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                 ' Grows the array by one per match and keeps the earlier entries, so inte(k) is
                 ' the k-th matching slot.
                 ReDim Preserve inte(loopCount)
@@ -77,9 +77,9 @@ Namespace V71toV74.UserAuth
               ' The chosen destination item is changed in place, so the returned reference is not
               ' needed.
               Select Case item.EditFlag
-                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None _
-                    , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add _
-                    , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered _
+                    , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended _
+                    , DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
                   'カウンタ情報_コレクションからv74トラック情報_コレクションへ変換
                   ConvertItem(item, .Item(inte(sIndex)), IsMonochrome)
                   sIndex += 1

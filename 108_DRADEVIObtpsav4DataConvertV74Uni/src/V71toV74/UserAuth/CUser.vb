@@ -65,7 +65,7 @@ Namespace V71toV74.UserAuth
                     ' Only destination slots flagged edit or delete from intStartIndex onward can
                     ' be reused. Their indices are collected in ascending order.
                     Select Case destList(i).EditFlag
-                        Case CEnumDefineV74.EEditFlag.edit, CEnumDefineV74.EEditFlag.delete
+                        Case CEnumDefineV74.EEditFlag.Modified, CEnumDefineV74.EEditFlag.Deleted
                             ReDim Preserve keys(keyCount)
                             keys(keyCount) = i
                             keyCount += 1
@@ -77,9 +77,9 @@ Namespace V71toV74.UserAuth
                     '編集対象のユーザグループを移送
                     For Each source As DRADEVIO.bt.psa.v4.DataObjectV71.Device.UserAuth.CUserInfo In sourceList
                         Select Case source.EditFlag
-                            Case CEnumDefineV71.EEditFlag.none, _
-                                 CEnumDefineV71.EEditFlag.add, _
-                                 CEnumDefineV71.EEditFlag.all
+                            Case CEnumDefineV71.EEditFlag.Registered, _
+                                 CEnumDefineV71.EEditFlag.Appended, _
+                                 CEnumDefineV71.EEditFlag.Registered
                                 ' Each source flagged none, add or all overwrites the next
                                 ' collected slot in order. Example: slots 2 and 4 are flagged
                                 ' edit/delete and two sources are flagged add, so the sources go

@@ -32,26 +32,26 @@ Namespace V74toV30.Common
             ' the V30 enum without raising an error.
             Select Case objEditFlag
 
-                Case NewMode
-                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NewMode
+                Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified
 
-                Case NoSel
-                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NoSel
+                Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended
 
-                Case KeepMode
-                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.KeepMode
+                Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
 
-                Case EditMode
-                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditMode
+                Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered
 
-                Case DeleteMode
-                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DeleteMode
+                Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotRegistered
 
-                Case EditOverWrite
-                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.EditOverWrite
+                Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError
 
-                Case DeleteOverWrite
-                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DeleteOverWrite
+                Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 
             End Select
 

@@ -29,7 +29,7 @@ Namespace V74toV30.UserAuth
 				Dim intDestIndex As Integer
 				For intDestIndex = intStartIndex To destList.Count - 1
 					Select Case destList(intDestIndex).EditFlag
-						Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted
 							' The map grows by one for each matching slot, so it holds the slot
 							' indexes in ascending order.
 							ReDim Preserve intChangeMap(intChangeCount)
@@ -42,9 +42,9 @@ Namespace V74toV30.UserAuth
 						' Only New_Add, Update and Not_Change records take a slot. Other source
 						' records are skipped and leave the slot for the next one.
 						Select Case item.EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.New_Add, _
-								DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update, _
-								DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Not_Change
+							Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+								DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 								' The map must have at least as many entries as there are
 								' qualifying source records, or indexing past its end throws. The
 								' returned object is not stored back into destList.

@@ -7,20 +7,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag) As V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
         Dim ret As V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                ret = V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add
-            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                ret = V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                ret = V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Raw
-                ret = V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Raw
-            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.IgnoreRaw
-                ret = V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.IgnoreRaw
-            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ToSeries
-                ret = V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.ToSeries
-            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FromSeries
-                ret = V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.FromSeries
+            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case V4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return V3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         Return ret
     End Function

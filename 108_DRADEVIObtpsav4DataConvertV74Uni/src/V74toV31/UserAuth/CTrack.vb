@@ -55,7 +55,7 @@ Namespace V74toV31.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For intIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case V31Common.CEnumDefine.EEditFlag.Change, V31Common.CEnumDefine.EEditFlag.Add
+                            Case V31Common.CEnumDefine.EEditFlag.Modified, V31Common.CEnumDefine.EEditFlag.Appended
                                 ' The array grows by one slot for each destination entry flagged
                                 ' Change or Add.
                                 ReDim Preserve intArrDestUpdateUser(intDestUpdateCount)  ' Redim at update
@@ -69,7 +69,7 @@ Namespace V74toV31.UserAuth
                             ' Source entries with any other flag are skipped and use up no
                             ' destination slot.
                             Select Case src.EditFlag
-                                Case V74Common.CEnumDefine.EEditFlag.NoChange, V74Common.CEnumDefine.EEditFlag.Change, V74Common.CEnumDefine.EEditFlag.Add
+                                Case V74Common.CEnumDefine.EEditFlag.Registered, V74Common.CEnumDefine.EEditFlag.Modified, V74Common.CEnumDefine.EEditFlag.Appended
                                     ' The nth source entry flagged NoChange, Change or Add is
                                     ' written into the nth destination entry flagged Change or
                                     ' Add, matched by position and not by TrackID. intCount

@@ -66,7 +66,7 @@ Namespace V74toV31.UserAuth
                             ' Only entries from intStartIndex onward flagged Add or Update become
                             ' target slots; entries with any other flag are passed over and never
                             ' written.
-                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended, v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 'Index配列更新
                                 ReDim Preserve IndexList(intCrCount)
@@ -86,7 +86,7 @@ Namespace V74toV31.UserAuth
                         '移動を実行する
                         For Each source As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CUserInfo In sourceList
                             Select Case source.EditFlag
-                                Case v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing entry is updated in place, so fields that
                                     ' ConvertItem does not set keep their previous values.
                                     ConvertItem(source, .Item(IndexList(intCount)), oAppOption)

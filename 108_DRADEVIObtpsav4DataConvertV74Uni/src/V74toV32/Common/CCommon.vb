@@ -12,20 +12,20 @@ Public Class CCommon
         Dim objReturn As DataObjectV32.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.SetBulk
-                objReturn = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.SetBulk
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                objReturn = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditConvertImportStart
-                objReturn = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EditConvertImportStart
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditImportStart
-                objReturn = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EditImportStart
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                objReturn = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditFromRemote
-                objReturn = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EditFromRemote
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditPublicUser
-                objReturn = DataObjectV32.Device.Common.CEnumDefine.EEditFlag.EditPublicUser
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV32.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return objReturn

@@ -33,7 +33,7 @@ Public Class CTrack
 			If intStartIndex < .Count - 1 Then
 				For intIndex = intStartIndex To .Count - 1
 					Select Case .Item(intIndex).EditFlag
-						Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted
 							' Grows the array by one for each matching slot.
 							ReDim Preserve arrEditFoundIndex(intEditFoundCount)
 							arrEditFoundIndex(intEditFoundCount) = intIndex
@@ -49,8 +49,8 @@ Public Class CTrack
 					' IndexOutOfRangeException.
 					For Each source In sourceList
 						Select Case source.EditFlag
-							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify, _
-								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoChange
+							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 								ConvertItem(source, .Item(arrEditFoundIndex(intEditCount)))
 								intEditCount += 1
 						End Select

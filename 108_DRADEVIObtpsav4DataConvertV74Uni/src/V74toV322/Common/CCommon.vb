@@ -18,21 +18,20 @@ Namespace V74toV322.Common
             Dim outEditFlag As DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag
             ' A value that no Case assigns leaves outEditFlag at the enum's default value.
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoChange
-                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NoChange
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.[New]
-                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.[New]
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.GroupMemberDelete
-                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.GroupMemberDelete
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.GroupMemberAdd
-                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.GroupMemberAdd
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Select
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended
                 Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
-                    outEditFlag = DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV322.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return outEditFlag

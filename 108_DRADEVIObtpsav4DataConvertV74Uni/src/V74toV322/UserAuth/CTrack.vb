@@ -36,7 +36,7 @@ Public Class CTrack
                     ' order from intStartIndex. For example, flags none, addedit, delete, none
                     ' with start 0 give slots 1 and 2.
                     Select Case .Item(intLoopCount).EditFlag
-                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.addedit, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.delete
+                        Case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve intAddList(0 To intAddCount)
                             intAddList(intAddCount) = intLoopCount
                             intAddCount += 1
@@ -49,7 +49,7 @@ Public Class CTrack
                         ' other flag is skipped. If more source items qualify than there are
                         ' slots, intAddList is indexed past its end and throws.
                         Select Case sourceItem.EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.none, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.edit, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.addedit
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(sourceItem, .Item(intAddList(intSourceIndex)))
                                 intSourceIndex += 1
                             Case Else

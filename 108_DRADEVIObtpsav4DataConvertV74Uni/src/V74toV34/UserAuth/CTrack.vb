@@ -32,8 +32,8 @@ Namespace V74toV34.UserAuth
                 ' TrackCounterについて、変更、削除のもの数を調べる。
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             ' Slot indexes are collected in ascending order, so source items fill
                             ' the earliest reusable slots first.
                             ReDim Preserve setIndex(count)
@@ -46,9 +46,9 @@ Namespace V74toV34.UserAuth
                     For Each trackInfo As DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
                         ' Source items flagged Delete are skipped, so they use up no slot.
                         Select Case trackInfo.EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The existing slot object is overwritten in place, so destList
                                 ' keeps its object references.
                                 ConvertItem(trackInfo, destList(setIndex(sum)))

@@ -55,8 +55,8 @@ Namespace V74toV34.UserAuth
 				With destList
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Changed, _
-								DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NewData
+							Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+								DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
 								' Grows the index array by one per match, so it holds exactly
 								' intNewAuthNoCounter positions.
 								ReDim Preserve intNewAuthNo(intNewAuthNoCounter)
@@ -72,8 +72,8 @@ Namespace V74toV34.UserAuth
 						With sourceItem
 							Select Case .EditFlag
 								Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Changed, _
-									DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Unchange, _
-									DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NewData
+									DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+									DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 									' Pairs items by order: the n-th source item flagged Changed,
 									' Unchange or NewData overwrites the n-th collected position.
 									ConvertItem(sourceItem, destList.Item(intNewAuthNo(intSetSourceItem)), oAppOption)

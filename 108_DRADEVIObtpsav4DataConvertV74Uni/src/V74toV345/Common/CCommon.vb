@@ -18,20 +18,20 @@ Namespace V74toV345.Common
             ' falls out of the Select, and the function then returns the enum's default (zero)
             ' value without raising an error.
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.create
-                    Return CEnumDefine.EEditFlag.create
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.delete
-                    Return CEnumDefine.EEditFlag.delete
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.duplicate
-                    Return CEnumDefine.EEditFlag.duplicate
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.fix
-                    Return CEnumDefine.EEditFlag.fix
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.none
-                    Return CEnumDefine.EEditFlag.none
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.nothing
-                    Return CEnumDefine.EEditFlag.nothing
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.update
-                    Return CEnumDefine.EEditFlag.update
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
         End Function

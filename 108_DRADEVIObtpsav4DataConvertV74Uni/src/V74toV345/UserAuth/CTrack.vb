@@ -53,7 +53,7 @@ Namespace V74toV345.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intEditFlagIndex = intStartIndex To .Count - 1
                         Select Case .Item(intEditFlagIndex).EditFlag
-                            Case OBJ_V345COMMON.CEnumDefine.EEditFlag.Change, OBJ_V345COMMON.CEnumDefine.EEditFlag.Delete
+                            Case OBJ_V345COMMON.CEnumDefine.EEditFlag.Modified, OBJ_V345COMMON.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve aryIndex(intFindIndex)
                                 aryIndex(intFindIndex) = intEditFlagIndex
                                 intFindIndex += 1
@@ -68,7 +68,7 @@ Namespace V74toV345.UserAuth
                     ' slot. Nothing is copied when no slot was found.
                     For Each oSource As OBJ_V74.CTrackInfo In sourceList
                         Select Case oSource.EditFlag
-                            Case OBJ_V74COMMON.CEnumDefine.EEditFlag.Change, OBJ_V74COMMON.CEnumDefine.EEditFlag.Delete, OBJ_V74COMMON.CEnumDefine.EEditFlag.Non
+                            Case OBJ_V74COMMON.CEnumDefine.EEditFlag.Modified, OBJ_V74COMMON.CEnumDefine.EEditFlag.Deleted, OBJ_V74COMMON.CEnumDefine.EEditFlag.Registered
                                 ' Passing the existing item makes ConvertItem fill it in place
                                 ' instead of creating a new entry.
                                 ConvertItem(oSource, .Item(aryIndex(intNo)))

@@ -48,8 +48,8 @@ Namespace V74toV345.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.UPDATED, _
-                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.ADD_UPDATED
+                            Case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' The index array grows by one slot for each matching entry and
                                 ' stays Nothing when none match.
                                 ReDim Preserve arrIndexes(j)
@@ -66,8 +66,8 @@ Namespace V74toV345.UserAuth
                             Select Case sourceItem.EditFlag
                                 ' Added items are skipped because they have no matching edited
                                 ' slot in destList.
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATED, _
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
                                      DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DELETED
 
                                     ' Eligible source items are written onto the collected target

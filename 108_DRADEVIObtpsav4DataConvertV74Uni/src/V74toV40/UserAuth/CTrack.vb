@@ -35,7 +35,7 @@ Public Class CTrack
                 ' These are the only slots that get overwritten.
                 For i = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DELETE, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted, DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve idx(index)
                             idx(index) = i
                             index = index + 1
@@ -47,7 +47,7 @@ Public Class CTrack
                     ' slots, or idx(cc) throws.
                     For Each item As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
                         Select Case item.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.INVALID, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.REFERENCE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(item, .Item(idx(cc)))
                                 cc = cc + 1
                         End Select

@@ -24,7 +24,7 @@ Public Class CTrack
 				'編集数カウント
 				For i As Integer = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
-						Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Delete
+						Case DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV401.Device.Common.CEnumDefine.EEditFlag.Deleted
 							ReDim Preserve indexMap(editCount)
 							indexMap(editCount) = i
 							editCount += 1
@@ -38,9 +38,9 @@ Public Class CTrack
 					'変更項目転記
 					For Each source As DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
 						Select Case source.EditFlag
-							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoOperation, _
-								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Regist, _
-								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 								ConvertItem(source, .Item(indexMap(editIndex)))
 								editIndex += 1
 						End Select

@@ -67,7 +67,7 @@ Namespace V74toV401.UserAuth
             If (intStartIndex < destList.Count - 1) Then
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case V401.Common.CEnumDefine.EEditFlag.Add, V401.Common.CEnumDefine.EEditFlag.None
+                        Case V401.Common.CEnumDefine.EEditFlag.Appended, V401.Common.CEnumDefine.EEditFlag.Registered
                             ' The array grows by one element per free slot, so intEnableIndexCount
                             ' always equals its length.
                             ReDim Preserve intEnableIndex(intEnableIndexCount)
@@ -83,7 +83,7 @@ Namespace V74toV401.UserAuth
                     For Each oSource As V74.UserAuth.CUserInfo In sourceList
                         ' Sources with any other edit flag are skipped and use up no slot.
                         Select Case oSource.EditFlag
-                            Case V74.Common.CEnumDefine.EEditFlag.Add, V74.Common.CEnumDefine.EEditFlag.None, V74.Common.CEnumDefine.EEditFlag.Update
+                            Case V74.Common.CEnumDefine.EEditFlag.Appended, V74.Common.CEnumDefine.EEditFlag.Registered, V74.Common.CEnumDefine.EEditFlag.Modified
                                 ' Each converted source takes the next free slot in ascending
                                 ' index order, so intGetCount is both the slot cursor and the
                                 ' count returned to the caller.

@@ -13,20 +13,20 @@ Namespace V74toV41.Common
             Dim result As DataObjectV41.Device.Common.CEnumDefine.EEditFlag
 
             Select objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.cAdd
-                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.cAdd
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.cNone
-                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.cNone
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.cUpdate
-                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.cUpdate
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.cDelete
-                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.cDelete
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.cInquiry
-                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.cInquiry
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.cError
-                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.cError
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.cOverWrite
-                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.cOverWrite
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    result = DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
             End Select
 
             Return result

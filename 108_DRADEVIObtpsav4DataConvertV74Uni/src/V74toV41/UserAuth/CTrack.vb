@@ -43,7 +43,7 @@ Namespace V74toV41.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For intIndex As Integer = intStartIndex To .Count - 1
                         Select Case .Item(intIndex).EditFlag
-                            Case DataObjV4441Common.CEnumDefine.EEditFlag.Add, DataObjV4441Common.CEnumDefine.EEditFlag.AddandUpdate
+                            Case DataObjV4441Common.CEnumDefine.EEditFlag.Appended, DataObjV4441Common.CEnumDefine.EEditFlag.Appended
                                 ReDim Preserve intWorkTargetIndex(intTargetCount)
                                 intWorkTargetIndex(intTargetCount) = intIndex
                                 intTargetCount += 1
@@ -53,7 +53,7 @@ Namespace V74toV41.UserAuth
                     If intTargetCount > 0 Then
                         For Each srcItem As DataObjV7441.Device.UserAuth.CTrackInfo In sourceList
                             Select Case srcItem.EditFlag
-                                Case DataObjV7441Common.CEnumDefine.EEditFlag.Add, DataObjV7441Common.CEnumDefine.EEditFlag.NoEdited, DataObjV7441Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjV7441Common.CEnumDefine.EEditFlag.Appended, DataObjV7441Common.CEnumDefine.EEditFlag.Registered, DataObjV7441Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(srcItem, .Item(intWorkTargetIndex(intCurrent)))
                                     intCurrent += 1
                             End Select

@@ -39,8 +39,8 @@ Namespace V74toV41.UserAuth
                 If intStartIndex < .Count - 1 Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UPDATE, _
-                            DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UPDATE_DELETE
+                            Case DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one for each match, so it holds exactly imax
                                 ' indices.
                                 ReDim Preserve intIndexCol(imax)
@@ -52,9 +52,9 @@ Namespace V74toV41.UserAuth
                         For Each oSource As DataObjectV74.Device.UserAuth.CUserInfo In sourceList
                             Select Case oSource.EditFlag
                                 Case _
-                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DELETE, _
-                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.INSERT, _
-                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NOCHANGE
+                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted, _
+                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' Source entries with any other flag are skipped and do not
                                     ' use up a slot.

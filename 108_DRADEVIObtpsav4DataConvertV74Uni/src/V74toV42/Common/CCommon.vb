@@ -12,20 +12,20 @@ Namespace V74toV42.Common
 			Dim NewEditFlag As DataObjectV42.Device.Common.CEnumDefine.EEditFlag
 
 			Select Case objEditFlag
-				Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-					NewEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Add
-				Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-					NewEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Delete
-				Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-					NewEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Edit
-				Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Immediate
-					NewEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Immediate
-				Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ImmediateCanEdit
-					NewEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ImmediateCanEdit
-				Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ImmediateCanDelete
-					NewEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ImmediateCanDelete
-				Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ImmediateCanEditDelete
-					NewEditFlag = DataObjectV42.Device.Common.CEnumDefine.EEditFlag.ImmediateCanEditDelete
+			    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DataObjectV42.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 
 			Return NewEditFlag

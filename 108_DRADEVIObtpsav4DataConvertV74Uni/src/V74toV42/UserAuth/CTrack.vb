@@ -50,7 +50,7 @@ Public Class CTrack
             ' the end. Only these slots are overwritten.
             For intLoop As Integer = intStartIndex To destList.Count - 1
                 Select Case destList.Item(intLoop).EditFlag
-                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.CHANGED, _
+                    Case DataObjectV42.Device.Common.CEnumDefine.EEditFlag.Modified, _
                          DataObjectV42.Device.Common.CEnumDefine.EEditFlag.DELETED
                         ReDim Preserve arrIndex(intSameArrCount)
                         arrIndex(intSameArrCount) = intLoop
@@ -62,7 +62,7 @@ Public Class CTrack
 
                 For Each item As DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
                     Select Case (item.EditFlag)
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NEW1, _
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
                              DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CHANGED, _
                              DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DELETED
 

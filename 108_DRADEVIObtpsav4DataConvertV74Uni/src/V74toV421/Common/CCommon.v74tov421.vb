@@ -12,20 +12,20 @@ Namespace V74toV421.Common
             Dim returnValue As DataObjectV421.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                    returnValue = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                    returnValue = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                    returnValue = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Invalid
-                    returnValue = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Invalid
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                    returnValue = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Order
-                    returnValue = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Order
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Copy
-                    returnValue = DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Copy
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return returnValue

@@ -78,7 +78,7 @@ Namespace V74toV421.UserAuth
                         Select Case .Item(intListIndex).EditFlag
                             ' Destination entries flagged _None are not targets, so unchanged
                             ' entries are never overwritten.
-                            Case EEditFlag.Add, EEditFlag.Modify
+                            Case EEditFlag.Appended, EEditFlag.Modified
                                 ' Add intIndex to array.
                                 ReDim Preserve arrUpdateIndexes(intUpdateCount)
                                 ' The array stays Nothing until the first match and then grows by
@@ -97,9 +97,9 @@ Namespace V74toV421.UserAuth
                             ' Only add, update and none operation are available in the list.
                             Select Case sourceItem.EditFlag
                                 ' Items with any other flag are skipped and use up no slot.
-                                Case V74.Device.Common.CEnumDefine.EEditFlag._None, _
-                                     V74.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     V74.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case V74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The number of qualifying source items must not be more than
                                     ' intUpdateCount. One extra item indexes past arrUpdateIndexes
                                     ' and raises IndexOutOfRangeException.

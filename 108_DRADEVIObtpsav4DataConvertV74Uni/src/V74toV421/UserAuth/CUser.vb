@@ -50,7 +50,7 @@ Public Class CUser
         If intStartIndex < destList.Count - 1 Then
             For i = intStartIndex To destList.Count - 1
                 Select Case destList.Item(i).EditFlag
-                    Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Reset, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Delete
+                    Case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted
                         ' The array grows one element per free entry. For example, free entries at
                         ' indexes 2 and 5 give {2, 5}: the first qualifying source item fills
                         ' entry 2 and the second fills entry 5.
@@ -64,9 +64,9 @@ Public Class CUser
                     Select Case oSourceItem.EditFlag
                         ' Source items flagged Reset or Delete are skipped and use up no free
                         ' entry.
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                             DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                             DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' There must be at least as many free entries as qualifying source
                             ' items, or oExtractList(j) throws IndexOutOfRangeException. The entry
                             ' is filled in place, so the returned object is not needed.

@@ -66,8 +66,8 @@ Public Class CTrack
                 ' stay untouched, and source items fill these recorded positions in list order.
                 For intSourceIndex = intStartIndex To .Count - 1 Step 1
                     ' 作成モード（追加・更新）の時のみ値をセット
-                    If .Item(intSourceIndex).EditFlag = DstDefine.EEditFlag.Create _
-                       OrElse .Item(intSourceIndex).EditFlag = DstDefine.EEditFlag.Write Then
+                    If .Item(intSourceIndex).EditFlag = DstDefine.EEditFlag.Appended _
+                       OrElse .Item(intSourceIndex).EditFlag = DstDefine.EEditFlag.Registered Then
                         '-- 書込みできる項目数をカウント
                         ReDim Preserve intIndex(intCreateCnt)
                         intIndex(intCreateCnt) = intSourceIndex
@@ -87,7 +87,7 @@ Public Class CTrack
                         ' IndexOutOfRangeException.
                         Select Case itemIn.EditFlag
                             ' 追加モードの場合処理
-                            Case SrcDefine.EEditFlag.Create, SrcDefine.EEditFlag.Write, SrcDefine.EEditFlag.Update
+                            Case SrcDefine.EEditFlag.Appended, SrcDefine.EEditFlag.Registered, SrcDefine.EEditFlag.Modified
                                 ConvertItem(itemIn, .Item(intIndex(intWriteCnt)))
                                 ' 追加した数を更新
                                 intWriteCnt += 1

@@ -52,7 +52,7 @@ Namespace V74toV422.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For intcounter As Integer = intStartIndex To .Count - 1
 						Select Case .Item(intcounter).EditFlag
-							Case DstCommonDefine.CEnumDefine.EEditFlag.UPDATE, DstCommonDefine.CEnumDefine.EEditFlag.DELETE
+							Case DstCommonDefine.CEnumDefine.EEditFlag.Modified, DstCommonDefine.CEnumDefine.EEditFlag.Deleted
 								ReDim Preserve intEditDestIndex(intEditDestIndexCounter)
 								intEditDestIndex(intEditDestIndexCounter) = intcounter
 								intEditDestIndexCounter += 1
@@ -61,9 +61,9 @@ Namespace V74toV422.UserAuth
 					If intEditDestIndexCounter > 0 Then
 						For Each source In sourceList
 							Select Case source.EditFlag
-								Case CEnumDefine.EEditFlag.NONE, _
-								 CEnumDefine.EEditFlag.ADD, _
-								 CEnumDefine.EEditFlag.UPDATE
+								Case CEnumDefine.EEditFlag.Registered, _
+								 CEnumDefine.EEditFlag.Appended, _
+								 CEnumDefine.EEditFlag.Modified
 									' Each source flagged NONE, ADD or UPDATE overwrites the next
 									' collected slot; sources with other flags use no slot.
 									' Example: destination flags NONE, UPDATE, ADD, DELETE with

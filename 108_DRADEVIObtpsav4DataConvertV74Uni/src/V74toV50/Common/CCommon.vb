@@ -18,28 +18,20 @@ Namespace V74toV50.Common
 
             ' 更新フラグの設定
             Select Case objEditFlag
-                ' 変更
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
-                    enumEditFlagV50 = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modify
-                    ' 新規
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NewRegist
-                    enumEditFlagV50 = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NewRegist
-                    ' 削除
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                    enumEditFlagV50 = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete
-                ' 新規(HDがない場合)
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NewRegistWithoutHD
-                    enumEditFlagV50 = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NewRegistWithoutHD
-                ' OnlyでもGetでもSetされないもの
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotEdit
-                    enumEditFlagV50 = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotEdit
-                ' 変更(HDがない場合)
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ModifyWithoutHD
-                    enumEditFlagV50 = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.ModifyWithoutHD
-                ' 削除(HDがない場合)
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DeleteWithoutHD
-                    enumEditFlagV50 = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.DeleteWithoutHD
-
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return enumEditFlagV50

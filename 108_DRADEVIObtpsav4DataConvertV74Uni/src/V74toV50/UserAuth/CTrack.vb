@@ -51,7 +51,7 @@ Namespace V74toV50.UserAuth
 						' Only entries flagged New or add are collected as merge slots, in list
 						' order.
 						Select Case .Item(i).EditFlag
-							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.[New], DataObjectV50.Device.Common.CEnumDefine.EEditFlag.add
+							Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended
 								ReDim Preserve MarginIndexArray(add)
 								MarginIndexArray(add) = i
 								add += 1
@@ -64,7 +64,7 @@ Namespace V74toV50.UserAuth
 								' next collected slot in order. Items with other flags use no
 								' slot. For example, with slots at 5 and 7, the first matching
 								' source item fills 5 and the second fills 7.
-								Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.none, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.update, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.delete
+								Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
 									' ConvertItem writes into the existing destination item, so
 									' destList keeps its size and item references.
 									ConvertItem(sourceItem, .Item(MarginIndexArray(mergeCount)), oAppOption, IsMonochrome)

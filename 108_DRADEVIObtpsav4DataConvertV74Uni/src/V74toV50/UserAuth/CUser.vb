@@ -46,7 +46,7 @@ Namespace V74toV50.UserAuth
                 If intStartIndex < (.Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update
+                            Case DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ReDim Preserve intMoveList(intMoveCount)
                                 intMoveList(intMoveCount) = i
                                 intMoveCount = intMoveCount + 1
@@ -56,9 +56,9 @@ Namespace V74toV50.UserAuth
                     If intMoveCount > 0 Then
                         For Each oUserInfo In sourceList
                             Select Case oUserInfo.EditFlag
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The qualifying source entries must not outnumber the
                                     ' collected slots, or intMoveList is indexed past its end and
                                     ' throws. ConvertItem fills the existing dest item itself, so

@@ -63,8 +63,8 @@ Namespace V74toV51.UserAuth
                 With destList
                     For Index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(Index).EditFlag()
-                            Case V51.Device.Common.CEnumDefine.EEditFlag.EDIT_NEW, _
-                                 V51.Device.Common.CEnumDefine.EEditFlag.EDIT_MODIFY
+                            Case V51.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 V51.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element per matching slot, so after the
                                 ' loop it holds exactly intDestModifyCount entries.
                                 ReDim Preserve arrDestModifyIndex(intDestModifyCount)
@@ -79,9 +79,9 @@ Namespace V74toV51.UserAuth
                         ' skipped and use no slot.
                         For Each infItem As V74.Device.UserAuth.CTrackInfo In sourceList
                             Select Case infItem.EditFlag
-                                Case V74.Device.Common.CEnumDefine.EEditFlag.NEW, _
-                                        V74.Device.Common.CEnumDefine.EEditFlag.MODIFY, _
-                                        V74.Device.Common.CEnumDefine.EEditFlag.NONE
+                                Case V74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        V74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                        V74.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The return value is ignored because the existing destination
                                     ' object is filled in place.
                                     CTrack.ConvertItem(infItem, destList.Item(arrDestModifyIndex(intDestIndex)), oAppOption, IsMonochrome)

@@ -59,8 +59,8 @@ Namespace V74toV51.UserAuth
 				If (intStartIndex < .Count - 1) Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case device_v51.Common.CEnumDefine.EEditFlag.EDIT_FLAG_UPDATE, _
-								 device_v51.Common.CEnumDefine.EEditFlag.EDIT_FLAG_DELETE
+							Case device_v51.Common.CEnumDefine.EEditFlag.Modified, _
+								 device_v51.Common.CEnumDefine.EEditFlag.Modified
 								' The index array grows by one slot for each flagged item.
 								ReDim Preserve index(indexIndex)
 								index(indexIndex) = i
@@ -72,9 +72,9 @@ Namespace V74toV51.UserAuth
 					If (indexIndex > 0) Then
 						For Each userV74 As device_v74.UserAuth.CUserInfo In sourceList
 							Select Case userV74.EditFlag
-								Case device_v74.Common.CEnumDefine.EEditFlag.EDIT_FLAG_NONE, _
-									 device_v74.Common.CEnumDefine.EEditFlag.EDIT_FLAG_ADD, _
-									 device_v74.Common.CEnumDefine.EEditFlag.EDIT_FLAG_UPDATE
+								Case device_v74.Common.CEnumDefine.EEditFlag.Modified, _
+									 device_v74.Common.CEnumDefine.EEditFlag.Modified, _
+									 device_v74.Common.CEnumDefine.EEditFlag.Modified
 									ConvertItem(userV74, .Item(index(j)), oAppOption)
 									j += 1
 							End Select

@@ -6,20 +6,20 @@ Public Class CCommon
     Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag) As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag
         Dim editFlag As DataObjectV511s.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.none
-                editFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.none
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.true
-                editFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.true
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.add
-                editFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.add
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.del
-                editFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.del
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.reset
-                editFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.reset
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.replace
-                editFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.replace
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.available
-                editFlag = DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.available
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
         ' A value outside the seven cases leaves editFlag unassigned, so the enum's zero value is
         ' returned.

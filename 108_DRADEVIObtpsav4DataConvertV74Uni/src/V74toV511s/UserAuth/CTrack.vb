@@ -32,7 +32,7 @@ Public Class CTrack
         '編集対象権数量算出
         For i As Integer = intStartIndex To destList.Count - 1
             Select Case destList.Item(i).EditFlag
-                Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eEdit, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.eDelete
+                Case v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified, v4.DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted
                     ' The array grows by one element per match. It stays Nothing when nothing
                     ' matches, which the count check below handles.
                     ReDim Preserve arrEditTarget(intEditTargetCount)
@@ -48,9 +48,9 @@ Public Class CTrack
         'それぞれのデータを代入する
         For Each source As DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
             Select Case source.EditFlag
-                Case v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eNotEdit,
-                     v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eAdd,
-                     v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eDelete
+                Case v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered,
+                     v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended,
+                     v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     ConvertItem(source, destList.Item(arrEditTarget(intResultCount)))
                     intResultCount += 1

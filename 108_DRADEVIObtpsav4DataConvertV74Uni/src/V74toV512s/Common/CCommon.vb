@@ -7,20 +7,20 @@ Namespace V74toV512s.Common
 		''' </summary>
 		Public Overloads Shared Function GetEditFlag(ByVal objEditFlag As bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag) As bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag
 			Select Case objEditFlag
-				Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Added
-					Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Added
-				Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Default
-					Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Default
-				Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
-					Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
-				Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited
-					Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Edited
-				Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditDeleted
-					Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.EditDeleted
-				Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Removing
-					Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Removing
-				Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.WaitAdding
-					Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.WaitAdding
+			    Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

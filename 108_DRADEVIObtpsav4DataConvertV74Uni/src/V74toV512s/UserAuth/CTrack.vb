@@ -62,7 +62,7 @@ Namespace V74toV512s.UserAuth
                     ' indices are kept in ascending order. Example: from intStartIndex 3, flags
                     ' Add, None, Change give slots 3 and 5.
                     Select Case dest(i).EditFlag
-                        Case V512s.Device.Common.CEnumDefine.EEditFlag.Add, V512s.Device.Common.CEnumDefine.EEditFlag.Change
+                        Case V512s.Device.Common.CEnumDefine.EEditFlag.Appended, V512s.Device.Common.CEnumDefine.EEditFlag.Modified
                             ReDim Preserve arrDestIndex(ni)
                             arrDestIndex(ni) = i
                             ni += 1
@@ -75,7 +75,7 @@ Namespace V74toV512s.UserAuth
                     ' relies on both lists being in the same ascending order.
                     For Each src In sourceList
                         Select Case src.EditFlag
-                            Case EEditFlag.None, EEditFlag.Change, EEditFlag.Delete
+                            Case EEditFlag.Registered, EEditFlag.Modified, EEditFlag.Deleted
                                 '---------------------------
                                 'New out Set
                                 '----------------------------

@@ -69,7 +69,7 @@ Namespace V74toV512s.UserAuth
                         ' overwrite, in list order. Items with any other flag keep their current
                         ' data.
                         Select Case .Item(intCounter).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Edit, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve arrDest(intDestCount)
                                 arrDest(intDestCount) = intCounter
                                 intDestCount += 1
@@ -83,7 +83,7 @@ Namespace V74toV512s.UserAuth
                         ' since each one reads arrDest at the running counter.
                         For Each objInfo In sourceList
                             Select Case objInfo.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Normal, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The result is discarded because ConvertItem writes into the
                                     ' existing destination object passed in.
                                     ConvertItem(objInfo, .Item(arrDest(intSourceCounter)), oAppOption)

@@ -14,20 +14,20 @@ Public Class CCommon
         ' Each V74 member maps to the V515s member of the same name; a member added to V74 needs
         ' its own Case.
         Select Case objEditFlag
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                Flag = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                Flag = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
-                Flag = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Update
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                Flag = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ResetPassword
-                Flag = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.ResetPassword
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CardReload
-                Flag = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.CardReload
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.IdReload
-                Flag = DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.IdReload
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return Flag

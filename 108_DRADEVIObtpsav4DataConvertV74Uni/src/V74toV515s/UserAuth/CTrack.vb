@@ -53,7 +53,7 @@ Namespace V74toV515s.UserAuth
 				If intStartIndex < .Count - 1 Then
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case EEditFlag.EditFlag_Modify, EEditFlag.EditFlag_Add
+							Case EEditFlag.Modified, EEditFlag.Modified
 								' The index list grows by one slot for each destination entry
 								' flagged Modify or Add. For example, with flags (NoChanged, Add,
 								' Modify) from index 0, it holds 1 and 2.
@@ -68,7 +68,7 @@ Namespace V74toV515s.UserAuth
 						' Source entries with any other flag are skipped and use up no slot.
 						For Each destMember As DRADEVIO.bt.psa.v4.DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
 							Select Case destMember.EditFlag
-								Case EEditFlag.EditFlag_NoChanged, EEditFlag.EditFlag_Modify, EEditFlag.EditFlag_Delete
+								Case EEditFlag.Modified, EEditFlag.Modified, EEditFlag.Modified
 									' ConvertItem fills the existing destination object in place,
 									' so destList sees the change without a reassignment.
 									ConvertItem(destMember, .Item(intEditTargetIndexArray(intDestMemberCounter)))

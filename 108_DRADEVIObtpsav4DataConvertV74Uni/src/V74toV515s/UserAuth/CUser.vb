@@ -54,8 +54,8 @@ Namespace V74toV515s.UserAuth
                 ' ascending order. Only these slots may receive converted data. For example, if
                 ' entries 3 and 5 qualify, arrEditFlag becomes {3, 5} and j becomes 2.
                 For i = intStartIndex To dat515List.Count - 1
-                    If dat515List(i).EditFlag = EEditFlag.Update OrElse _
-                      dat515List(i).EditFlag = EEditFlag.NoChange Then
+                    If dat515List(i).EditFlag = EEditFlag.Modified OrElse _
+                      dat515List(i).EditFlag = EEditFlag.Registered Then
                         ReDim Preserve arrEditFlag(j)
                         arrEditFlag(j) = i
                         j = j + 1
@@ -69,9 +69,9 @@ Namespace V74toV515s.UserAuth
                         Select Case dat74.EditFlag
                             ' Source items with any other edit flag are skipped and do not use up
                             ' a slot.
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoChange, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update, _
-                                 DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(dat74, dat515List(arrEditFlag(idxInDestList)), oAppOption)
                                 idxInDestList = idxInDestList + 1
                         End Select

@@ -13,28 +13,20 @@ Public Class CCommon
 
 
         Select Case objEditFlag
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                objEditFlagResult = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.None
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                objEditFlagResult = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Edit
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditLock
-                objEditFlagResult = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.EditLock
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.IcCardLock
-                objEditFlagResult = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.IcCardLock
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.PasswordLock
-                objEditFlagResult = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.PasswordLock
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CommonKeyLock
-                objEditFlagResult = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.CommonKeyLock
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.CommonKeyPasswordLock
-                objEditFlagResult = DataObjectV52.Device.Common.CEnumDefine.EEditFlag.CommonKeyPasswordLock
-
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV52.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return objEditFlagResult

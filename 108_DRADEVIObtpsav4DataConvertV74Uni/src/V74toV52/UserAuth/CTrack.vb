@@ -34,7 +34,7 @@ Namespace V74toV52.UserAuth
 				' ascending order, so they are filled front to back.
 				For i = intStartIndex To destList.Count - 1
 					Select Case destList(i).EditFlag
-						Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Add
+						Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended
 							ReDim Preserve aryDeleteIndex(index)
 							aryDeleteIndex(index) = i
 							index = index + 1
@@ -45,7 +45,7 @@ Namespace V74toV52.UserAuth
 						Select Case item.EditFlag
 							' Source records flagged Delete are skipped and use no slot. Each
 							' other record takes the next free slot in order.
-							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoChange, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 								' The returned object is ignored because ConvertItem fills the
 								' given slot object itself.
 								ConvertItem(item, destList(aryDeleteIndex(moveCounter)), oAppOption, IsMonochrome)

@@ -36,7 +36,7 @@ Namespace V74toV52.UserAuth
                         ' Only edNew or edRefrence entries count as free. Their positions are kept
                         ' in ascending order so the sources fill them front to back.
                         Select Case .Item(iPos).EditFlag
-                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.edNew, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.edRefrence
+                            Case DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ReDim Preserve iIndex(i)
                                 iIndex(i) = iPos
                                 i = i + 1
@@ -51,7 +51,7 @@ Namespace V74toV52.UserAuth
                                 ' flags are skipped and do not advance j. There must be at least
                                 ' as many free slots as qualifying sources, or iIndex(j) throws
                                 ' IndexOutOfRangeException.
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.edNew, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.edModify, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.edRefrence
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' The slot object is filled in place, so the return value is
                                     ' not needed. Its AuthUserSetting is still replaced by a new
                                     ' object.

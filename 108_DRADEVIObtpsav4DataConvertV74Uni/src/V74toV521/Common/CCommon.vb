@@ -11,21 +11,20 @@ Public Class CCommon
     ''' </summary>
     Public Shared Function GetEditFlag(ByVal objEditFlag As EEditFlag) As DataObjectV521.Device.Common.CEnumDefine.EEditFlag
         Select Case objEditFlag
-
-            Case EEditFlag.Add
-                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add
-            Case EEditFlag.Delete
-                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case EEditFlag.Modify
-                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case EEditFlag.NoUpdate
-                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NoUpdate
-            Case EEditFlag.Production
-                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Production
-            Case EEditFlag.Regist
-                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Regist
-            Case EEditFlag.Refresh
-                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Refresh
+            Case EEditFlag.Modified
+                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case EEditFlag.Appended
+                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case EEditFlag.Deleted
+                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case EEditFlag.Registered
+                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case EEditFlag.NotRegistered
+                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case EEditFlag.OnError
+                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case EEditFlag.OnErrorDuplicate
+                Return DataObjectV521.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -40,8 +40,8 @@ Public Class CTrack
             ' or Updated, IndexTable becomes {1, 3, 4}.
             For i = intStartIndex To destList.Count - 1
                 Select Case destList(i).EditFlag
-                    Case DestCommon.CEnumDefine.EEditFlag.None, _
-                                DestCommon.CEnumDefine.EEditFlag.Updated
+                    Case DestCommon.CEnumDefine.EEditFlag.Registered, _
+                                DestCommon.CEnumDefine.EEditFlag.Modified
                         ReDim Preserve IndexTable(Counter)
                         IndexTable(Counter) = i
                         Counter += 1
@@ -54,9 +54,9 @@ Public Class CTrack
             If (Counter > 0) Then
                 For Each source As SrcAuth.CTrackInfo In sourceList
                     Select Case source.EditFlag
-                        Case SrcCommon.CEnumDefine.EEditFlag.None, _
-                                    SrcCommon.CEnumDefine.EEditFlag.Updated, _
-                                    SrcCommon.CEnumDefine.EEditFlag.Restored
+                        Case SrcCommon.CEnumDefine.EEditFlag.Registered, _
+                                    SrcCommon.CEnumDefine.EEditFlag.Modified, _
+                                    SrcCommon.CEnumDefine.EEditFlag.Registered
                             ' The converted data goes straight into the existing target object
                             ' through its properties, so the return value is not needed here.
                             CTrack.ConvertItem(source:=source, dest:=destList(IndexTable(Cell)), oAppOption:=oAppOption, IsMonochrome:=IsMonochrome)

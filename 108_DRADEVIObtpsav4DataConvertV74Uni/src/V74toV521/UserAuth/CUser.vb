@@ -45,7 +45,7 @@ Namespace V74toV521.UserAuth
 					' are flagged Add or Update. Only those positions receive converted data.
 					For i = intStartIndex To .Count - 1
 						Select Case .Item(i).EditFlag
-							Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Update
+							Case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Modified
 								ReDim Preserve aNewIndex(intUpdatedCount)
 								aNewIndex(intUpdatedCount) = i
 								intUpdatedCount += 1
@@ -60,7 +60,7 @@ Namespace V74toV521.UserAuth
 								' Source items flagged None are also converted, unlike on the
 								' destination side. The nth qualifying source item overwrites the
 								' entry at the nth collected position.
-								Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+								Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 									ConvertItem(item, destList(aNewIndex(intUpdatedCount)), oAppOption)
 									intUpdatedCount += 1
 							End Select

@@ -23,20 +23,20 @@ Namespace V74toV53.Common
             ' Each value maps to the V53 member of the same name. A value outside these seven
             ' leaves retData at its zero default instead of raising an error.
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD
-                    retData = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.APPLY
-                    retData = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.APPLY
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FULL
-                    retData = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.FULL
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NONE
-                    retData = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NONE
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-                    retData = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.SKIP
-                    retData = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.SKIP
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    retData = DataObjectV53.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV53.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return retData

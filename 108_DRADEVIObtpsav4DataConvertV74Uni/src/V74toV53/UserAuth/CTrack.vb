@@ -24,7 +24,7 @@ Namespace V74toV53.UserAuth
                         ' data. Their indexes are kept in list order so they can be paired with
                         ' source entries in that same order.
                         Select Case .Item(i).EditFlag
-                            Case V53.Device.Common.CEnumDefine.EEditFlag.Add, V53.Device.Common.CEnumDefine.EEditFlag.ChangeSendParam
+                            Case V53.Device.Common.CEnumDefine.EEditFlag.Appended, V53.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The array grows by one element per match. For example, matches
                                 ' at indexes 3 and 7 give arrSrc = {3, 7} and cnt = 2.
                                 ReDim Preserve arrSrc(cnt)
@@ -36,9 +36,9 @@ Namespace V74toV53.UserAuth
                     If cnt > 0 Then
                         For Each element As V74.Device.UserAuth.CTrackInfo In sourceList
                             Select Case element.EditFlag
-                                Case V74.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                    V74.Device.Common.CEnumDefine.EEditFlag.ChangeUserAuthInfo, _
-                                    V74.Device.Common.CEnumDefine.EEditFlag.ChangeAll
+                                Case V74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                    V74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                    V74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The nth qualifying source entry overwrites the nth collected
                                     ' destination slot in place, and the return value is not
                                     ' needed. There must be no more qualifying source entries than

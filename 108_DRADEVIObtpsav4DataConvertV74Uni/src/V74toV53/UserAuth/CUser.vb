@@ -67,7 +67,7 @@ Namespace V74toV53.UserAuth
                 If (intStartIndex < .Count - 1) Then
                     For i = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case Global.DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Edit, EEditFlag.Delete
+                            Case Global.DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified, EEditFlag.Deleted
                                 ReDim Preserve arrayCheck(j)
                                 arrayCheck(j) = i
                                 j = j + 1
@@ -78,9 +78,9 @@ Namespace V74toV53.UserAuth
                             ' Source items flagged with anything other than NoEdit, New_ or Change
                             ' are skipped and use no slot.
                             Select Case source.EditFlag
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoEdit, _
-                                        DataObjectV74.Device.Common.CEnumDefine.EEditFlag.New_, _
-                                        DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Change
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                        DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' Each qualifying source item overwrites the next collected
                                     ' slot in order. For example, with intStartIndex 3 and flags
                                     ' Edit, NoEdit, Delete, Edit at indices 3 to 6, arrayCheck is

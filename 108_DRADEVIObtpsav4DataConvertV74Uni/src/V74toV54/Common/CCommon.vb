@@ -13,27 +13,20 @@ Namespace V74toV54.Common
             Dim EditFlag As DataObjectV54.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                    EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Normal
-                    EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Normal
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                    EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Delete
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Change
-                    EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Change
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.MailMod
-                    EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.MailMod
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.TitleMod
-                    EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.TitleMod
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Both
-                    EditFlag = DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Both
-
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV54.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return EditFlag

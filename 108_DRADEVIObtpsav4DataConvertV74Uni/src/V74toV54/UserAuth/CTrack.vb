@@ -59,8 +59,8 @@ Public Class CTrack
             If intStartIndex < (.Count - 1) Then
                 For i As Integer = intStartIndex To (.Count - 1)
                     Select Case .Item(i).EditFlag
-                        Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV54.Device.Common.CEnumDefine.EEditFlag.AddDel
+                        Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended
 
                             ' The array grows by one per match, so arrTrackIndex holds the indices
                             ' of Add/AddDel entries in ascending order.
@@ -77,9 +77,9 @@ Public Class CTrack
                     ' slot 3 is filled from the first item and slot 5 from the third.
                     For Each Item As CSTrack74 In sourceList
                         Select Case Item.EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Del
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                 DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The return value is not used, because ConvertItem overwrites the
                                 ' existing destination object in place.
                                 ConvertItem(Item, _

@@ -39,8 +39,8 @@ Namespace V74toV54.UserAuth
                     '出力対象の添え字配列を作成
                     For intDestIdx = intStartIndex To .Count - 1
                         Select Case .Item(intDestIdx).EditFlag()
-                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.NEW, _
-                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modify
+                            Case DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                 DataObjectV54.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' The slot array grows by one per flagged entry, so after the scan
                                 ' it holds exactly intMoveCnt indices. For example, flags Normal,
                                 ' NEW, Modify starting at index 0 give arrIdx = {1, 2}.
@@ -55,8 +55,8 @@ Namespace V74toV54.UserAuth
                         ' Source users with any other edit flag are skipped and consume no slot.
                         For Each sSource In sourceList
                             Select Case sSource.EditFlag
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NORMAL, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD, _
-                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is filled in place, so the
                                     ' collection keeps its own instance.
                                     ConvertItem(sSource, .Item(arrIdx(intSrcIdx)), oAppOption)

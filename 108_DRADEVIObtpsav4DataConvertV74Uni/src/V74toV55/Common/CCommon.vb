@@ -10,20 +10,20 @@ Public Class CCommon
                     As DataObjectV55.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Add
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Delete
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.None
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotSpecified
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotSpecified
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Overwrite
-                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Overwrite
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV55.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
     End Function

@@ -53,7 +53,7 @@ Namespace V74toV55.UserAuth
                     ' 削除・更新の競合がある場合に更新の直前に移し替えるためのIndex配列作成
                     For index As Integer = intStartIndex To .Count - 1
                         Select Case .Item(index).EditFlag
-                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Same
+                            Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ' ReDim Preserve grows the array by one for each Modify or Same
                                 ' entry and keeps the earlier indexes. Entries with any other flag
                                 ' are skipped and left untouched.
@@ -67,9 +67,9 @@ Namespace V74toV55.UserAuth
                     If intIndexCounter > 0 Then
                         For Each item As DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
                             Select Case item.EditFlag
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Same,
-                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify,
-                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DbNull
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified,
+                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                                     ' Pairing is by position, not by TrackID. The n-th source item
                                     ' flagged Same, Modify or DbNull overwrites the n-th collected
                                     ' slot. Such source items must not outnumber the collected

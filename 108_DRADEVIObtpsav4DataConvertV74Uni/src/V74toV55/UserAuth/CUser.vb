@@ -36,11 +36,11 @@ Namespace V74toV55.UserAuth
 				' 処理単位の開始位置から要素数分のループ
 				For intDestIndex = intStartIndex To destinationList.Count - 1
 					Select Case destinationList.Item(intDestIndex).EditFlag
-						Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Upload
+						Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Registered
 							ReDim Preserve arrIntIndex(intCntConvert)
 							arrIntIndex(intCntConvert) = intDestIndex
 							intCntConvert += 1
-						Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edit
+						Case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified
 							ReDim Preserve arrIntIndex(intCntConvert)
 							arrIntIndex(intCntConvert) = intDestIndex
 							intCntConvert += 1
@@ -53,8 +53,8 @@ Namespace V74toV55.UserAuth
 					' 処理単位のインデックスを取得して、変換処理を実行する
 					For Each sourceItem As DataObjectV74.Device.UserAuth.CUserInfo In sourceList
 						Select Case sourceItem.EditFlag
-							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Upload, _
-								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+							Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+								DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
 								ConvertItem(sourceItem, destinationList.Item(arrIntIndex(intCntSrc)), oAppOption)
 								intCntSrc += 1
 							Case Else

@@ -9,20 +9,20 @@ Namespace V74toV60.Common
 			' needs its own Case here.
 			Dim retEditFlag As DestV60.Device.Common.CEnumDefine.EEditFlag = Nothing
 			Select Case objEditFlag
-				Case SourceV74.Device.Common.CEnumDefine.EEditFlag.UNDEF
-					retEditFlag = DestV60.Device.Common.CEnumDefine.EEditFlag.UNDEF
-				Case SourceV74.Device.Common.CEnumDefine.EEditFlag.ADD
-					retEditFlag = DestV60.Device.Common.CEnumDefine.EEditFlag.ADD
-				Case SourceV74.Device.Common.CEnumDefine.EEditFlag.MOD
-					retEditFlag = DestV60.Device.Common.CEnumDefine.EEditFlag.MOD
-				Case SourceV74.Device.Common.CEnumDefine.EEditFlag.DEL
-					retEditFlag = DestV60.Device.Common.CEnumDefine.EEditFlag.DEL
-				Case SourceV74.Device.Common.CEnumDefine.EEditFlag.NON
-					retEditFlag = DestV60.Device.Common.CEnumDefine.EEditFlag.NON
-				Case SourceV74.Device.Common.CEnumDefine.EEditFlag.NON2
-					retEditFlag = DestV60.Device.Common.CEnumDefine.EEditFlag.NON2
-				Case SourceV74.Device.Common.CEnumDefine.EEditFlag.NON3
-					retEditFlag = DestV60.Device.Common.CEnumDefine.EEditFlag.NON3
+			    Case SourceV74.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return DestV60.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case SourceV74.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return DestV60.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case SourceV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return DestV60.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case SourceV74.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return DestV60.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case SourceV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return DestV60.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case SourceV74.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return DestV60.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case SourceV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return DestV60.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 			Return retEditFlag
 		End Function

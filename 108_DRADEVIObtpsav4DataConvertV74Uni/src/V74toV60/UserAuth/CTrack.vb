@@ -65,7 +65,7 @@ Public Class CTrack
                     ' Records, in order, the indices of destination items flagged UPDATE or ADD.
                     ' These are the only slots that converted sources may overwrite.
                     Select Case (.Item(i).EditFlag)
-                        Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.UPDATE, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.ADD
+                        Case DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' Grows the slot array by one for each match, keeping earlier entries.
                             ' After three matches it holds indices 0 to 2.
                             ReDim Preserve arrCopyFlag(intCopyCounter)
@@ -83,7 +83,7 @@ Public Class CTrack
                         ' Only sources flagged NO_EDIT, UPDATE or ADD use up a slot. Sources with
                         ' any other flag are skipped and do not advance arrCopyFlagCount.
                         Select Case source.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NO_EDIT, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ' ConvertItem writes into the existing destination object, so the
                                 ' destList item is changed in place and the return value is not
                                 ' needed. The nth source with a matching flag fills the nth

@@ -56,8 +56,8 @@ Namespace V74toV60.UserAuth
             If intStartIndex < destList.Count - 1 Then
                 For intDestCount = intStartIndex To destList.Count - 1
                     Dim EditFlag As DataObjectV60.Device.Common.CEnumDefine.EEditFlag = destList(intDestCount).EditFlag
-                    If EditFlag = DataObjectV60.Device.Common.CEnumDefine.EEditFlag.UpDate _
-                    OrElse EditFlag = DataObjectV60.Device.Common.CEnumDefine.EEditFlag.dDelete Then
+                    If EditFlag = DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified _
+                    OrElse EditFlag = DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted Then
 
                         ' The array grows by one slot per match. It stays Nothing when no
                         ' destination entry is flagged UpDate or dDelete.
@@ -72,9 +72,9 @@ Namespace V74toV60.UserAuth
                     For Each oinfo As DataObjectV74.Device.UserAuth.CUserInfo In sourceList
                         Dim EditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag = oinfo.EditFlag
 
-                        If EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Original _
-                      OrElse EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Queued _
-                      OrElse EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.dDelete Then
+                        If EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered _
+                      OrElse EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered _
+                      OrElse EditFlag = DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                             ' Pairing is by position: the nth source item flagged Original, Queued
                             ' or dDelete overwrites the nth recorded destination entry. The number
                             ' of such source items must not exceed the recorded positions, or

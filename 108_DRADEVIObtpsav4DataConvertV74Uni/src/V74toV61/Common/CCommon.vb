@@ -8,20 +8,20 @@ Namespace V74toV61.Common
         ''' </summary>
         Public Shared Function GetEditFlag(objEditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag) As DataObjectV61.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.[Nothing]
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.All
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.All
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Clear
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Clear
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ClearAll
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ClearAll
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnlyList
-                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnlyList
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV61.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

@@ -47,7 +47,7 @@ Namespace V74toV61.UserAuth
 				' whose flag is insert or delete are collected.
 				For i As Integer = intStartIndex To .Count - 1
 					Select Case .Item(i).EditFlag
-						Case CEnumDefine.EEditFlag.iNsert, CEnumDefine.EEditFlag.delete
+						Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.Deleted
 							ReDim Preserve intIndex1(intLoopCount1)
 							intIndex1(intLoopCount1) = i
 							intLoopCount1 += 1
@@ -60,7 +60,7 @@ Namespace V74toV61.UserAuth
 					' slot.
 					For Each item As C74_UserAuth.CTrackInfo In sourceList
 						Select Case item.EditFlag
-							Case C74_Common.CEnumDefine.EEditFlag.delete, C74_Common.CEnumDefine.EEditFlag.Unknown, C74_Common.CEnumDefine.EEditFlag.update
+							Case C74_Common.CEnumDefine.EEditFlag.Deleted, C74_Common.CEnumDefine.EEditFlag.Registered, C74_Common.CEnumDefine.EEditFlag.Modified
 								' The existing destination object is overwritten in place, so the
 								' collection keeps the same item references.
 								ConvertItem(item, .Item(intIndex1(intLoopCount2)), oAppOption, IsMonochrome)

@@ -49,7 +49,7 @@ Public Class CUser
                         ' A destination item flagged Add or Delete counts as a free slot. Its
                         ' contents are overwritten by ConvertItem, which also replaces its
                         ' EditFlag with the mapped source flag.
-                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted
                             '追加削除
 
                             '空きインデックスの格納場所を拡張し、インデックスを格納
@@ -70,9 +70,9 @@ Public Class CUser
                             ' Source items flagged Add or Delete are skipped and use no slot. For
                             ' example, with 3 free slots and source flags None, Add, Change, only
                             ' two slots are filled and 2 is returned.
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Change, _
-                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OrderChange
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 ' Free slots are filled in ascending index order, one per
                                 ' qualifying source item. intIndex is not checked against

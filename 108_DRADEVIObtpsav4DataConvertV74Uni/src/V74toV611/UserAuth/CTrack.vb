@@ -58,7 +58,7 @@ Namespace V74toV611.UserAuth
                         ' Only items already flagged MODIFY or DELETE are reusable slots. Their
                         ' indices are collected in list order.
                         Select Case .Item(index).EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.MODIFY, DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.DELETE
+                            Case DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                                 ' The array grows by one element per match, so targetIndex holds
                                 ' exactly targetCount entries.
@@ -76,9 +76,9 @@ Namespace V74toV611.UserAuth
                             ' Source items with any other edit flag are skipped and use up no
                             ' slot.
                             Select Case item.EditFlag
-                                Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NONE, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.MODIFY, _
-                                     DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FIXED
+                                Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                     DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
 
                                     ' The n-th accepted source item overwrites the n-th collected
                                     ' slot. The slot already exists, so ConvertItem fills it in

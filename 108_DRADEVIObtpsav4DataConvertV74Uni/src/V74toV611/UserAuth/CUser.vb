@@ -59,7 +59,7 @@ Public Class CUser
             For intDestIndex = intStartIndex To .Count - 1
                 Select Case .Item(intDestIndex).EditFlag
                     '削除か変更の場合、編集対象&通常情報をコピー
-                    Case CEnumDefine.EEditFlag.eDelete, CEnumDefine.EEditFlag.eEdit
+                    Case CEnumDefine.EEditFlag.Deleted, CEnumDefine.EEditFlag.Modified
                         ' Each match grows the array by one and keeps the indexes already stored.
                         ReDim Preserve iTemp(intCounter)
                         iTemp(intCounter) = intDestIndex
@@ -79,7 +79,7 @@ Public Class CUser
                     If intCounter2 >= intCounter Then Exit For
                     Select Case source.EditFlag
                         '新規か変更の場合に更新
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eNone, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eNew, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eEdit
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Example: destination flags from the start index are None, Edit,
                             ' Delete, None, Edit at indexes 2 to 6, so the slots are 3, 4 and 6.
                             ' Sources flagged New, Delete, Edit, None then fill 3, 4 and 6 from

@@ -17,34 +17,20 @@ Namespace V74toV612.Common
             ' An edit flag not listed below leaves objEdit at the enum's zero value.
             Dim objEdit As DataObjectV612.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD
-                    '追加
-                    objEdit = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.ADD
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NOTEDIT
-                    '編集なし
-                    objEdit = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NOTEDIT
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    '更新
-                    objEdit = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.UPDATE
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    '削除
-                    objEdit = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.DELETE
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-                    '上書き
-                    objEdit = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OVERWRITE
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.RENAME
-                    'リネーム
-                    objEdit = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.RENAME
-
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.PRIORITY
-                    '優先度
-                    objEdit = DataObjectV612.Device.Common.CEnumDefine.EEditFlag.PRIORITY
-
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV612.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return objEdit

@@ -51,7 +51,7 @@ Public Class CTrack
                     ' Only slots flagged Delete or Empty are reused. Live entries in destList are
                     ' never overwritten.
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Delete, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Empty
+                        Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Deleted, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             ReDim Preserve arrItemIndex(intItemCount)
                             arrItemIndex(intItemCount) = intIndex
                             intItemCount = intItemCount + 1
@@ -67,7 +67,7 @@ Public Class CTrack
                             ' the next free slot. Items with other flags are skipped and use no
                             ' slot. There must be at least as many free slots as such items, or
                             ' arrItemIndex is read past its end.
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modify, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Reference
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
                                 ConvertItem(item, .Item(arrItemIndex(nextIndex)), oAppOption, IsMonochrome)
 
                                 nextIndex = nextIndex + 1

@@ -47,7 +47,7 @@ Namespace V74toV612.UserAuth
           ''更新もしくは追加のインデックスリストを作る
           For intDestIndex As Integer = intStartIndex To .Count - 1
             Select Case .Item(intDestIndex).EditFlag
-              Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Add
+              Case DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Appended
                 ReDim Preserve arrEditIndex(intEditCount)
                 arrEditIndex(intEditCount) = intDestIndex
                 intEditCount += 1
@@ -58,7 +58,7 @@ Namespace V74toV612.UserAuth
               Select Case source.EditFlag
                 ' Only source users flagged None, Add or Update take a slot. Others are skipped
                 ' without using up a target.
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                   ConvertItem(source, .Item(arrEditIndex(intSourceIndex)), oAppOption)
                   intSourceIndex += 1
               End Select

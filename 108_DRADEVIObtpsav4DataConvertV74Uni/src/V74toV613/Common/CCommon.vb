@@ -10,20 +10,20 @@ Namespace V74toV613.Common
             Dim rtnEditFlag As DataObjectV613.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                    rtnEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                    rtnEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Change
-                    rtnEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Change
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ChangeNonParameter
-                    rtnEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ChangeNonParameter
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ChangePassword
-                    rtnEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.ChangePassword
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Stamp
-                    rtnEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Stamp
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.StampSerial
-                    rtnEditFlag = DataObjectV613.Device.Common.CEnumDefine.EEditFlag.StampSerial
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV613.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return rtnEditFlag
         End Function

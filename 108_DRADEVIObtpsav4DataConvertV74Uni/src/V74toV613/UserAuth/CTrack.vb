@@ -52,7 +52,7 @@ Public Class CTrack
                 'EditFlagがUpdate or Insertの移動先インデックスを求める
                 For lngCounter As Integer = intStartIndex To .Count - 1
                     Select Case .Item(lngCounter).EditFlag
-                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Insert
+                        Case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended
                             'Update or Insertのものが見つかった場合配列の要素を拡張して格納する
                             ReDim Preserve arrDestIndex(intCheckIndex)
                             arrDestIndex(intCheckIndex) = lngCounter
@@ -67,9 +67,9 @@ Public Class CTrack
                     '同じ数だけデータの移し替えが行われる
                     For Each srcItem As DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
                         Select Case srcItem.EditFlag
-                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None _
-                               , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Insert _
-                               , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered _
+                               , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended _
+                               , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' Each source item flagged None, Insert or Delete fills the next
                                 ' collected slot, in source order. There must be no more such
                                 ' items than collected slots, or arrDestIndex(intMoveCount) throws

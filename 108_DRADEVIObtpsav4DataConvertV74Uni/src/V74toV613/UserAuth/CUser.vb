@@ -57,8 +57,8 @@ Namespace V74toV613.UserAuth
                     If cntSourceAdd > 0 Then
                         For Each source In sourceList
                             Select Case source.EditFlag
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, _
-                                        DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                        DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
                                         DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited
                                     ' Pairing is by position: the n-th source item flagged None,
                                     ' Add or Edited is written into the n-th collected slot, and

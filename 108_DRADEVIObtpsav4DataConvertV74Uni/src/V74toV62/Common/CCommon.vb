@@ -15,20 +15,20 @@ Namespace V74toV62.Common
 			' Maps each edit flag by name. A value not listed falls out of the Select and returns
 			' the V62 enum's zero value.
 			Select Case objEditFlag
-				Case ObjV74.Device.Common.CEnumDefine.EEditFlag.Edited
-					Return ObjV62.Device.Common.CEnumDefine.EEditFlag.Edited
-				Case ObjV74.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT
-					Return ObjV62.Device.Common.CEnumDefine.EEditFlag.NOT_EDIT
-				Case ObjV74.Device.Common.CEnumDefine.EEditFlag.NOT_EXTRACT
-					Return ObjV62.Device.Common.CEnumDefine.EEditFlag.NOT_EXTRACT
-				Case ObjV74.Device.Common.CEnumDefine.EEditFlag.NOT_OPTION
-					Return ObjV62.Device.Common.CEnumDefine.EEditFlag.NOT_OPTION
-				Case ObjV74.Device.Common.CEnumDefine.EEditFlag.NOT_TARGET_MODEL
-					Return ObjV62.Device.Common.CEnumDefine.EEditFlag.NOT_TARGET_MODEL
-				Case ObjV74.Device.Common.CEnumDefine.EEditFlag.SEARCH_DEV_ADDRESS_BOOK
-					Return ObjV62.Device.Common.CEnumDefine.EEditFlag.SEARCH_DEV_ADDRESS_BOOK
-				Case ObjV74.Device.Common.CEnumDefine.EEditFlag.SEARCH_DEV_FAILED
-					Return ObjV62.Device.Common.CEnumDefine.EEditFlag.SEARCH_DEV_FAILED
+			    Case ObjV74.Device.Common.CEnumDefine.EEditFlag.Modified
+			        Return ObjV62.Device.Common.CEnumDefine.EEditFlag.Modified
+			    Case ObjV74.Device.Common.CEnumDefine.EEditFlag.Appended
+			        Return ObjV62.Device.Common.CEnumDefine.EEditFlag.Appended
+			    Case ObjV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+			        Return ObjV62.Device.Common.CEnumDefine.EEditFlag.Deleted
+			    Case ObjV74.Device.Common.CEnumDefine.EEditFlag.Registered
+			        Return ObjV62.Device.Common.CEnumDefine.EEditFlag.Registered
+			    Case ObjV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			        Return ObjV62.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+			    Case ObjV74.Device.Common.CEnumDefine.EEditFlag.OnError
+			        Return ObjV62.Device.Common.CEnumDefine.EEditFlag.OnError
+			    Case ObjV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+			        Return ObjV62.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
 			End Select
 		End Function
 

@@ -43,7 +43,7 @@ Public Class CTrack
             For i As Integer = intStartIndex To destList2.Count - 1
                 ' Only destination entries flagged Add or Modify count as slots. Their positions
                 ' are recorded in ascending order from intStartIndex.
-                If destList2.Item(i).EditFlag = V62.Device.Common.CEnumDefine.EEditFlag.Add OrElse destList2.Item(i).EditFlag = V62.Device.Common.CEnumDefine.EEditFlag.Modify Then
+                If destList2.Item(i).EditFlag = V62.Device.Common.CEnumDefine.EEditFlag.Appended OrElse destList2.Item(i).EditFlag = V62.Device.Common.CEnumDefine.EEditFlag.Modified Then
                     ReDim Preserve intIndexList(intCounter)
                     intIndexList(intCounter) = i
                     intCounter = intCounter + 1
@@ -53,9 +53,9 @@ Public Class CTrack
             If intCounter > 0 Then          '移動できるものがある
                 For Each oSource As V74.Device.UserAuth.CTrackInfo In sourceList
                     Select Case oSource.EditFlag
-                        Case V74.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             V74.Device.Common.CEnumDefine.EEditFlag.Modify, _
-                             V74.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case V74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             V74.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             V74.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                             ' Each Add, Modify or Delete source takes the next collected slot, in
                             ' order. Reference items use no slot. The caller must supply at least
@@ -63,7 +63,7 @@ Public Class CTrack
                             ' past its end.
                             ConvertItem(oSource, destList2.Item(intIndexList(intIndex)), oAppOption, IsMonochrome)
                             intIndex = intIndex + 1
-                        Case V74.Device.Common.CEnumDefine.EEditFlag.Reference
+                        Case V74.Device.Common.CEnumDefine.EEditFlag.Registered
                             '処理不要
                     End Select
                 Next

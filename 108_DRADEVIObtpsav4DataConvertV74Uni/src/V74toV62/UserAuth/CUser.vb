@@ -57,7 +57,7 @@ Namespace V74toV62.UserAuth
                     ' Modify or Delete; these are the only slots that get overwritten.
                     For i As Integer = intStartIndex To .Count - 1
                         Select Case .Item(i).EditFlag
-                            Case CEnumDefine.EEditFlag.Modify, CEnumDefine.EEditFlag.Delete
+                            Case CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve intEditItems(intEditCount)
                                 intEditItems(intEditCount) = i
                                 intEditCount += 1
@@ -70,9 +70,9 @@ Namespace V74toV62.UserAuth
                         ' to 3, the third to 5, and 2 is returned.
                         For Each item As V74.Device.UserAuth.CUserInfo In sourceList
                             Select Case item.EditFlag
-                                Case V74.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     V74.Device.Common.CEnumDefine.EEditFlag.None, _
-                                     V74.Device.Common.CEnumDefine.EEditFlag.Modify
+                                Case V74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     V74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     V74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ConvertItem(item, .Item(intEditItems(intItemCount)), oAppOption)
                                     intItemCount += 1
                             End Select

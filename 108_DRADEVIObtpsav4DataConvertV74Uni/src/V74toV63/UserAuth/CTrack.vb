@@ -53,7 +53,7 @@ Namespace V74toV63.UserAuth
                 ' 2 and 3.
                 For i As Integer = intStartIndex To destList.Count - 1
                     Select Case destList(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended
                             ReDim Preserve intDestIndex(count)
                             intDestIndex(count) = i
                             count = count + 1
@@ -68,7 +68,7 @@ Namespace V74toV63.UserAuth
                     ' intDestIndex(intIndex) is out of range.
                     For Each objTrackInfo In sourceList
                         Select Case objTrackInfo.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
                                 ConvertItem(objTrackInfo, destList(intDestIndex(intIndex)), oAppOption, IsMonochrome)
                                 intIndex = intIndex + 1
                         End Select

@@ -63,7 +63,7 @@ Namespace V74toV63.UserAuth
 
                     ' 設定可能領域の場合
                     Select Case destList.Item(lngDestTempIndex).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.InsertData, DestCommon.CEnumDefine.EEditFlag.Replace
+                        Case DestCommon.CEnumDefine.EEditFlag.Appended, DestCommon.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per free slot, so it stays Nothing when none
                             ' is found.
                             ReDim Preserve aryIndex(lngIndexCount)
@@ -81,9 +81,9 @@ Namespace V74toV63.UserAuth
                     For Each oSourceUserInfo As SrcUserAuth.CUserInfo In sourceList
 
                         Select Case oSourceUserInfo.EditFlag
-                            Case SrcCommon.CEnumDefine.EEditFlag.None,
-                                 SrcCommon.CEnumDefine.EEditFlag.Update,
-                                 SrcCommon.CEnumDefine.EEditFlag.Delete
+                            Case SrcCommon.CEnumDefine.EEditFlag.Registered,
+                                 SrcCommon.CEnumDefine.EEditFlag.Modified,
+                                 SrcCommon.CEnumDefine.EEditFlag.Deleted
 
                                 ' 未設定領域にデータ移送
                                 ConvertItem(oSourceUserInfo,

@@ -11,20 +11,20 @@ Namespace V74toV64.Common
         Public Shared Function GetEditFlag(objEditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag) As DataObjectV64.Device.Common.CEnumDefine.EEditFlag
             Dim editFlag As CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.ADD
-                    editFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.ADD
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.DELETE
-                    editFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                    editFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UPDATE
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.PASSWORD_UPDATE
-                    editFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.PASSWORD_UPDATE
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FILE_ADD
-                    editFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.FILE_ADD
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FILE_DELETE
-                    editFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.FILE_DELETE
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.FILE_UPDATE
-                    editFlag = DataObjectV64.Device.Common.CEnumDefine.EEditFlag.FILE_UPDATE
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
             Return editFlag
         End Function

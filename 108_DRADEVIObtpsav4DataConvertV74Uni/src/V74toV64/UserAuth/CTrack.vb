@@ -51,7 +51,7 @@ Namespace V74toV64.UserAuth
                 ' UpDateAll, other, UpDateButIPFax, UpDateAll, the slots are 2, 4 and 5.
                 For index = intStartIndex To .Count - 1
                     Select Case .Item(index).EditFlag
-                        Case V64.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UpDateAll, V64.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.UpDateButIPFax
+                        Case V64.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified, V64.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified
                             '削除以外は有効なインデックスかチェック
                             ReDim Preserve intUpdateArr(intUpdateCounter)
                             intUpdateArr(intUpdateCounter) = index
@@ -72,9 +72,9 @@ Namespace V74toV64.UserAuth
             ' and use no slot.
             For Each tmp As V74.DataObjectV74.Device.UserAuth.CTrackInfo In sourceList
                 Select Case tmp.EditFlag
-                    Case V74.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UpDateAll,
-                         V74.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UpDateButIPFax,
-                         V74.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UpDateButHDD
+                    Case V74.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified,
+                         V74.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified,
+                         V74.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                         ' 有効な設定（ユーザーカウンター）なら・・・
                         ConvertItem(tmp, destList.Item(intUpdateArr(intSourceCounter)), oAppOption, IsMonochrome)
                         intSourceCounter += 1

@@ -43,13 +43,13 @@ Namespace V74toV64.UserAuth
 
                 For intIndex As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case DestCommon.CEnumDefine.EEditFlag.Modify _
-                            , DestCommon.CEnumDefine.EEditFlag.Delete
+                        Case DestCommon.CEnumDefine.EEditFlag.Modified _
+                            , DestCommon.CEnumDefine.EEditFlag.Deleted
                             ReDim Preserve arrEditFlag(intEditFlagCount)
                             arrEditFlag(intEditFlagCount) = intIndex
                             intEditFlagCount += 1
-                        Case DestCommon.CEnumDefine.EEditFlag.Add _
-                            , DestCommon.CEnumDefine.EEditFlag.None
+                        Case DestCommon.CEnumDefine.EEditFlag.Appended _
+                            , DestCommon.CEnumDefine.EEditFlag.Registered
                             Continue For
                     End Select
                 Next
@@ -59,15 +59,15 @@ Namespace V74toV64.UserAuth
                 If intEditFlagCount <= 0 Then Return 0
                 For Each obj As SrcUserAuth.CUserInfo In sourceList
                     Select Case obj.EditFlag
-                        Case SrcCommon.CEnumDefine.EEditFlag.Add _
-                            , SrcCommon.CEnumDefine.EEditFlag.None _
-                            , SrcCommon.CEnumDefine.EEditFlag.Modify
+                        Case SrcCommon.CEnumDefine.EEditFlag.Appended _
+                            , SrcCommon.CEnumDefine.EEditFlag.Registered _
+                            , SrcCommon.CEnumDefine.EEditFlag.Modified
                             ' The existing object is filled in place, so the return value is not
                             ' needed. Its AuthUserSetting and, when the source has one, its
                             ' AuthCounter are replaced by new objects rather than merged.
                             ConvertItem(obj, .Item(arrEditFlag(intResultCount)), oAppOption)
                             intResultCount += 1
-                        Case SrcCommon.CEnumDefine.EEditFlag.Delete
+                        Case SrcCommon.CEnumDefine.EEditFlag.Deleted
                             Continue For
                     End Select
                 Next

@@ -7,20 +7,20 @@ Namespace V74toV65.Common
         ''' </summary>
         Public Shared Function GetEditFlag(ByVal objEditFlag As DataObjectV74.Device.Common.CEnumDefine.EEditFlag) As DataObjectV65.Device.Common.CEnumDefine.EEditFlag
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Edit
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditAdd
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EditAdd
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.EditRemove
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.EditRemove
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.All
-                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.All
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV65.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
         End Function
 

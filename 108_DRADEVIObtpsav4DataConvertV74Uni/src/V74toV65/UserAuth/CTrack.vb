@@ -39,7 +39,7 @@ Public Class CTrack
         If intStartIndex < destList.Count - 1 Then
             For index As Integer = intStartIndex To destList.Count - 1 Step 1
                 Select Case destList.Item(index).EditFlag
-                    Case EEditFlag.OLD, EEditFlag.DELETE
+                    Case EEditFlag.Registered, EEditFlag.Deleted
                         ' Grows the array by one for each reusable slot; ids keeps ascending
                         ' destList order.
                         ReDim Preserve ids(idsCount)
@@ -55,9 +55,9 @@ Public Class CTrack
                     ' be at least as many as those items. For example, three slots and two NONE,
                     ' NEW or UPDATE items fill ids(0) and ids(1) and return 2.
                     Select Case sourceItem.EditFlag
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NONE,
-                             DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NEW,
-                             DataObjectV74.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered,
+                             DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended,
+                             DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' データ追加
                             ConvertItem(sourceItem, destList.Item(ids(copyCount)), oAppOption, IsMonochrome)
                             copyCount += 1

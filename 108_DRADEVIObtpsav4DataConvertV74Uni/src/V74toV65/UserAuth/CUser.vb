@@ -29,7 +29,7 @@ Public Class CUser
                 For i = intStartIndex To .Count - 1
 
                     Select Case .Item(i).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The array grows by one per match, so after the loop its length
                             ' equals cnt_AddIndex. For example, matches at 3 and 5 give {3, 5}.
                             ReDim Preserve intAddIndex(cnt_AddIndex)
@@ -42,7 +42,7 @@ Public Class CUser
                 If cnt_AddIndex > 0 Then    'データが追加された場合
                     For Each userInfo As Device.UserAuth.CUserInfo In sourceList
                         Select Case userInfo.EditFlag
-                            Case Device.Common.CEnumDefine.EEditFlag.Unknown, Device.Common.CEnumDefine.EEditFlag.NoChange, Device.Common.CEnumDefine.EEditFlag.Update
+                            Case Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Registered, Device.Common.CEnumDefine.EEditFlag.Modified
                                 ' Pairing is by position. The nth source user flagged Unknown,
                                 ' NoChange or Update overwrites the nth destination entry recorded
                                 ' above. If more source users qualify than entries were recorded,

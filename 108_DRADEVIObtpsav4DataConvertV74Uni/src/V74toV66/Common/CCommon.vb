@@ -21,20 +21,20 @@ Public Class CCommon
         Dim ConvertFlagV66 As CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NeedCreate
-                ConvertFlagV66 = CEnumDefine.EEditFlag.NeedCreate
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NeedDelete
-                ConvertFlagV66 = CEnumDefine.EEditFlag.NeedDelete
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NeedModify
-                ConvertFlagV66 = CEnumDefine.EEditFlag.NeedModify
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NeedNothing
-                ConvertFlagV66 = CEnumDefine.EEditFlag.NeedNothing
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotExistCreate
-                ConvertFlagV66 = CEnumDefine.EEditFlag.NotExistCreate
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotExistDelete
-                ConvertFlagV66 = CEnumDefine.EEditFlag.NotExistDelete
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotExistNothing
-                ConvertFlagV66 = CEnumDefine.EEditFlag.NotExistNothing
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return CEnumDefine.EEditFlag.Modified
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return CEnumDefine.EEditFlag.Appended
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return CEnumDefine.EEditFlag.Registered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return CEnumDefine.EEditFlag.OnError
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return ConvertFlagV66

@@ -43,8 +43,8 @@ Public Class CTrack
             If intStartIndex < .Count - 1 Then
                 For intIndex = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case V66.Device.Common.CEnumDefine.EEditFlag.Add _
-                            , V66.Device.Common.CEnumDefine.EEditFlag.None
+                        Case V66.Device.Common.CEnumDefine.EEditFlag.Appended _
+                            , V66.Device.Common.CEnumDefine.EEditFlag.Registered
                             ReDim Preserve arryDestIndex(intDestLength)
                             arryDestIndex(intDestLength) = intIndex
                             intDestLength += 1
@@ -54,9 +54,9 @@ Public Class CTrack
                 If intDestLength > 0 Then
                     For Each oItem In sourceList
                         Select Case oItem.EditFlag
-                            Case V74.Device.Common.CEnumDefine.EEditFlag.Delete _
-                                , V74.Device.Common.CEnumDefine.EEditFlag.FromDevice _
-                                , V74.Device.Common.CEnumDefine.EEditFlag.Edit
+                            Case V74.Device.Common.CEnumDefine.EEditFlag.Deleted _
+                                , V74.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                , V74.Device.Common.CEnumDefine.EEditFlag.Modified
                                 ConvertItem(oItem, .Item(arryDestIndex(intDestIndex)), oAppOption, IsMonochrome)
                                 intDestIndex += 1
                         End Select

@@ -56,7 +56,7 @@ Namespace V74toV66.UserAuth
                     Select Case destList.Item(iIndex).EditFlag
                         ' Only slots flagged InsertDiff or RemoveDiff receive source data. Other
                         ' slots are left untouched.
-                        Case EEditFlag.InsertDiff, EEditFlag.RemoveDiff
+                        Case EEditFlag.Appended, EEditFlag.Deleted
                             'データ有
                             ReDim Preserve iEditIndex(intEdidIndexCount)
                             iEditIndex(intEdidIndexCount) = iIndex
@@ -71,7 +71,7 @@ Namespace V74toV66.UserAuth
                     For Each sourceItem As DataObjectV74.Device.UserAuth.CUserInfo In sourceList
                         Select Case sourceItem.EditFlag
                             ' Source items with any other edit flag are skipped and not counted.
-                            Case EEditFlag.None, EEditFlag.New_, EEditFlag.Detail
+                            Case EEditFlag.Registered, EEditFlag.Appended, EEditFlag.Registered
                                 '確定更新/新規ログイン情報/詳細ログイン情報
                                 ConvertItem(sourceItem, destList.Item(iEditIndex(iCnt)), oAppOption)
                                 '移動件数加算

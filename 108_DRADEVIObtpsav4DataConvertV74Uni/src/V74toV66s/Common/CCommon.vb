@@ -17,30 +17,20 @@ Public Class CCommon
         Dim EditFlag As DataObjectV66s.Device.Common.CEnumDefine.EEditFlag
 
         Select Case objEditFlag
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eAdd
-                EditFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.eAdd
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eDelete
-                EditFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.eDelete
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eEdit
-                EditFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.eEdit
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eNone
-                EditFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.eNone
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eAddMfp
-
-                EditFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.eAddMfp
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eEditMfp
-
-                EditFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.eEditMfp
-
-            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.eDeleteMfp
-
-                EditFlag = DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.eDeleteMfp
-
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnError
+            Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                Return DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
         End Select
 
         Return EditFlag

@@ -39,8 +39,8 @@ Namespace V74toV66s.UserAuth
                 ' for search target's index
                 For intDestIndex = intStartIndex To destList.Count - 1
                     Select Case destList(intDestIndex).EditFlag
-                        Case DataObjectV66sDevice.Common.CEnumDefine.EEditFlag.Modify, _
-                            DataObjectV66sDevice.Common.CEnumDefine.EEditFlag.Copy
+                        Case DataObjectV66sDevice.Common.CEnumDefine.EEditFlag.Modified, _
+                            DataObjectV66sDevice.Common.CEnumDefine.EEditFlag.Registered
 
                             ' Grows the index array by one per match, keeping the earlier entries.
                             ReDim Preserve aintSearchIndex(intSearchIndexCnt)
@@ -53,9 +53,9 @@ Namespace V74toV66s.UserAuth
                 If intSearchIndexCnt > 0 Then
                     For Each oData In sourceList
                         Select Case oData.EditFlag
-                            Case DataObjectV74Device.Common.CEnumDefine.EEditFlag.None, _
-                                DataObjectV74Device.Common.CEnumDefine.EEditFlag.Modify, _
-                                DataObjectV74Device.Common.CEnumDefine.EEditFlag.Copy
+                            Case DataObjectV74Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                DataObjectV74Device.Common.CEnumDefine.EEditFlag.Modified, _
+                                DataObjectV74Device.Common.CEnumDefine.EEditFlag.Registered
 
                                 ' Source items are paired by position with the collected
                                 ' destination indexes. The first matching source item overwrites

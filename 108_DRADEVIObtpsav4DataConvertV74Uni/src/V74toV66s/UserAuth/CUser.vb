@@ -68,7 +68,7 @@ Namespace V74toV66s.UserAuth
                 If intStartIndex < (CType(destList, System.Collections.ICollection).Count - 1) Then
                     For i = intStartIndex To CType(destList, System.Collections.ICollection).Count - 1
                         Select Case destList(i).EditFlag
-                            Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Change, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ' The array grows by one slot per match, so it holds the matching
                                 ' indices in ascending order.
                                 ReDim Preserve ModifyDeletePosition(MDPNum)
@@ -84,9 +84,9 @@ Namespace V74toV66s.UserAuth
                             ' Source entries flagged NoChanged, Add or Change take the next
                             ' collected position in turn; any other flag takes no position.
                             Select Case sourceItem.EditFlag
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NoChanged, _
-                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Change
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, _
+                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                     DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                                     ' The existing destination object is converted in place, so no
                                     ' entry is added to or removed from destList.
                                     ConvertItem(sourceItem, .Item(ModifyDeletePosition(ii)), oAppOption)

@@ -12,20 +12,20 @@ Namespace V74toV67.Common
         Public Shared Function GetEditFlag(ByVal objEditFlag As v74device.EEditFlag) As v67device.EEditFlag
             Dim nEditFlag As v67device.EEditFlag
             Select Case objEditFlag
-                Case v74device.EEditFlag.eAdd
-                    nEditFlag = v67device.EEditFlag.eAdd
-                Case v74device.EEditFlag.eNone
-                    nEditFlag = v67device.EEditFlag.eNone
-                Case v74device.EEditFlag.eDelete
-                    nEditFlag = v67device.EEditFlag.eDelete
-                Case v74device.EEditFlag.eUpdate
-                    nEditFlag = v67device.EEditFlag.eUpdate
-                Case v74device.EEditFlag.eReadFromMFP
-                    nEditFlag = v67device.EEditFlag.eReadFromMFP
-                Case v74device.EEditFlag.eReadFromFile
-                    nEditFlag = v67device.EEditFlag.eReadFromFile
-                Case v74device.EEditFlag.eImport
-                    nEditFlag = v67device.EEditFlag.eImport
+                Case v74device.EEditFlag.Modified
+                    Return v67device.EEditFlag.Modified
+                Case v74device.EEditFlag.Appended
+                    Return v67device.EEditFlag.Appended
+                Case v74device.EEditFlag.Deleted
+                    Return v67device.EEditFlag.Deleted
+                Case v74device.EEditFlag.Registered
+                    Return v67device.EEditFlag.Registered
+                Case v74device.EEditFlag.NotRegistered
+                    Return v67device.EEditFlag.NotRegistered
+                Case v74device.EEditFlag.OnError
+                    Return v67device.EEditFlag.OnError
+                Case v74device.EEditFlag.OnErrorDuplicate
+                    Return v67device.EEditFlag.OnErrorDuplicate
             End Select
             Return nEditFlag
         End Function

@@ -48,7 +48,7 @@ Namespace V74toV67.UserAuth
                         ' Record the indexes of destination items marked Edited or Added. These
                         ' are the only slots that source items may overwrite.
                         Select Case .Item(i).EditFlag
-                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Edited, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Added ' 変更、追加
+                            Case DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended ' 変更、追加
                                 ReDim Preserve iCurrent(intIndex)
                                 iCurrent(intIndex) = i
                                 intIndex += 1
@@ -59,7 +59,7 @@ Namespace V74toV67.UserAuth
                     If intIndex > 0 Then
                         For Each itm As CTrackInfo In sourceList
                             Select Case itm.EditFlag
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited ' 一覧表取得、追加、変更
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Added, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edited ' 一覧表取得、追加、変更
                                     ' The n-th source item with flag None, Added or Edited
                                     ' overwrites the n-th Edited/Added destination slot found from
                                     ' intStartIndex. Items with other flags are skipped and use no

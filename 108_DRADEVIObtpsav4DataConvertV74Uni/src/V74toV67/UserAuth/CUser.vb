@@ -43,7 +43,7 @@ Public Class CUser
             If intStartIndex < .Count - 1 Then
                 For i As Integer = intStartIndex To .Count - 1
                     Select Case .Item(i).EditFlag
-                        Case V67.Device.Common.CEnumDefine.EEditFlag.INSERT, V67.Device.Common.CEnumDefine.EEditFlag.UPDATE
+                        Case V67.Device.Common.CEnumDefine.EEditFlag.Appended, V67.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' The slot list grows by one element per match, so it stays Nothing
                             ' when no entry is INSERT or UPDATE. The intIndex check below keeps
                             ' Nothing from being indexed.
@@ -58,7 +58,7 @@ Public Class CUser
                         Select Case oSource.EditFlag
                             ' Only unchanged, deleted or option-mismatched sources are moved. Each
                             ' one consumes the next slot in ascending index order.
-                            Case V74.Device.Common.CEnumDefine.EEditFlag.None, V74.Device.Common.CEnumDefine.EEditFlag.DELETE, V74.Device.Common.CEnumDefine.EEditFlag.OPTION_UNMATCH
+                            Case V74.Device.Common.CEnumDefine.EEditFlag.Registered, V74.Device.Common.CEnumDefine.EEditFlag.Deleted, V74.Device.Common.CEnumDefine.EEditFlag.Registered
                                 CUser.ConvertItem(oSource, .Item(intIndexList(intMoveIndex)), oAppOption)
                                 intMoveIndex += 1
                         End Select

@@ -38,7 +38,7 @@ Namespace V74toV70.Address
                 End If
                 For intIndex As Integer = intStartIndex To .Count - 1
                     Select Case .Item(intIndex).EditFlag
-                        Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Update, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Add
+                        Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
                             ' The array grows by one for each flagged item, so it holds their
                             ' indexes in ascending order.
                             ReDim Preserve intTargetIndex(intCount)
@@ -55,14 +55,14 @@ Namespace V74toV70.Address
                     Select Case source.EditFlag
                         ' Only Add, Read and Update entries that pass the send-mode check take a
                         ' slot. Delete entries and any other flag are skipped and take no slot.
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Read, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
                             If IsEnableSendMode(source) Then
                                 ' Each eligible source takes the next collected index in turn, so
                                 ' sources and flagged items are paired strictly by order.
                                 ConvertItem(source, .Item(intTargetIndex(intReturn)))
                                 intReturn += 1
                             End If
-                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                     End Select
                 Next
             End With
@@ -75,7 +75,7 @@ Namespace V74toV70.Address
         ''' </summary>
         Private Shared Function IsEnableSendMode(ByVal source As DataObjectV74.Device.Address.CAbbr) As Boolean
             Select Case source.WhatIsMySendMode()
-                Case DataObjectV74.Device.Common.CEnumDefine.SendModeType.Help, DataObjectV74.Device.Common.CEnumDefine.SendModeType.MeMyself, DataObjectV74.Device.Common.CEnumDefine.SendModeType.WordEntry
+                Case DataObjectV74.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV74.Device.Common.CEnumDefine.SendModeType.NotRegistered, DataObjectV74.Device.Common.CEnumDefine.SendModeType.NotRegistered
                     Return False
                 Case Else
                     Return True

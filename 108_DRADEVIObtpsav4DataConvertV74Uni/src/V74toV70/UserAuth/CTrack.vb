@@ -70,8 +70,8 @@ Namespace V74toV70.UserAuth
                         Select Case .Item(i).EditFlag
                             ' Only destination records flagged AddToHost or UpdateToHost from
                             ' intStartIndex onward can receive converted data.
-                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.AddToHost _
-                                , DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UpdateToHost
+                            Case DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended _
+                                , DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
 
                                 'EditFlag = AddもしくはUpdateだった場合、インデックスを配列に格納
                                 ReDim Preserve targetIndex(targetCount)
@@ -94,9 +94,9 @@ Namespace V74toV70.UserAuth
                             ' destination slot and are counted. Other sources are skipped without
                             ' using a slot.
                             Select Case source.EditFlag
-                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None _
-                                        , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.InvalidTrackID _
-                                        , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.AddToMFP
+                                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                        , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered _
+                                        , DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
 
                                     '一個変換
                                     ConvertItem(source, .Item(targetIndex(sourceCount)), oAppOption, IsMonochrome)

@@ -72,7 +72,7 @@ Public Class CUser
                 For Each source As cDO.Device.UserAuth.CUserInfo In sourceList
 
                     Select Case source.EditFlag
-                        Case cDO.Device.Common.CEnumDefine.EEditFlag.None, cDO.Device.Common.CEnumDefine.EEditFlag.Added, cDO.Device.Common.CEnumDefine.EEditFlag.Modified
+                        Case cDO.Device.Common.CEnumDefine.EEditFlag.Registered, cDO.Device.Common.CEnumDefine.EEditFlag.Added, cDO.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ' The existing destination object is overwritten in place, so the
                             ' caller's collection sees the change.

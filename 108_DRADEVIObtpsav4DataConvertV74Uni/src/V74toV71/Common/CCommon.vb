@@ -15,20 +15,20 @@ Namespace V74toV71.Common
             Dim Result As DataObjectV71.Device.Common.CEnumDefine.EEditFlag
 
             Select Case objEditFlag
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Update
-                    Result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.None
-                    Result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.None
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Insert
-                    Result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Insert
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Reference
-                    Result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Reference
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Copy
-                    Result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Copy
-                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Undefined
-                    Result = DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Undefined
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnError
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnError
+                Case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
+                    Return DataObjectV71.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
             End Select
 
             Return Result

@@ -56,7 +56,7 @@ Namespace V74toV71.UserAuth
                         Select Case destParams.EditFlag
                             ' Only slots flagged SET or DEL can be overwritten. Their indexes are
                             ' collected in ascending order, starting at intStartIndex.
-                            Case CEnumDefine.EEditFlag.SET, CEnumDefine.EEditFlag.DEL
+                            Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Deleted
                                 ReDim Preserve indexList(editListCountIndex)
                                 indexList(editListCountIndex) = i
                                 editListCountIndex += 1
@@ -67,9 +67,9 @@ Namespace V74toV71.UserAuth
                             Select Case sourceParams.EditFlag
                                 ' Only source items flagged UNDEF, GET or ADD are written. Each
                                 ' one takes the next collected slot, in list order.
-                                Case v74.Device.Common.CEnumDefine.EEditFlag.UNDEF,
-                                     v74.Device.Common.CEnumDefine.EEditFlag.GET,
-                                     v74.Device.Common.CEnumDefine.EEditFlag.ADD
+                                Case v74.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     v74.Device.Common.CEnumDefine.EEditFlag.Registered,
+                                     v74.Device.Common.CEnumDefine.EEditFlag.Appended
                                     ' The slot object is filled in place, so the return value is
                                     ' not needed. ConvertItem replaces the slot's SET/DEL flag
                                     ' with the converted source flag.

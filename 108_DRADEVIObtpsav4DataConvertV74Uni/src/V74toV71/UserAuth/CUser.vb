@@ -70,7 +70,7 @@ Public Class CUser
                     ' Only entries flagged Add or Update are collected as targets, in index order.
                     ' Same and Delete entries keep their contents.
                     Select Case .Item(intDestCount).EditFlag
-                        Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Update
+                        Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified
 
                             ReDim Preserve intChangedArray(intLoop)
 
@@ -78,7 +78,7 @@ Public Class CUser
                             intChangedArray(intLoop) = intDestCount
                             intLoop += 1
 
-                        Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Same, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted
 
                     End Select
 
@@ -92,7 +92,7 @@ Public Class CUser
                         ' collected targets, the first with the first. Source items with any other
                         ' flag are skipped and take no target.
                         Select Case objTempData.EditFlag
-                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Same, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered, DRADEVIO.bt.psa.v4.DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 ConvertItem(objTempData, .Item(intChangedArray(intSearchIndex)), oAppOption)
 
                                 intSearchIndex += 1

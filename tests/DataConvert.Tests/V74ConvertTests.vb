@@ -1,0 +1,39 @@
+Imports V20 = DRADEVIO.bt.psa.v2.DataObject.Device
+Imports V23 = DRADEVIO.bt.psa.v2.DataObjectV23.Device
+Imports V30 = DRADEVIO.bt.psa.v3.DataObjectV30.Device
+Imports V74 = DRADEVIO.bt.psa.v4.DataObjectV74.Device
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v4.DataConvertV74.UnityToUnity
+
+''' <summary>Part 108: V2.0 data up to V7.4 (e-mail entries left out on the way), and V7.4 data down the older formats.</summary>
+Public Class V74ConvertTests
+
+    <Fact>
+    Public Sub DeviceDataGoesUpToV74AndDownTheOlderFormats()
+        Dim opt As New CAppOption
+        Dim v74Data As V74.CDeviceData = V20toV74.CConvertDevice.DataDatatoV74(V23ConvertTests.NewV20Data(), opt, False)
+
+        ' V30toV74 leaves out e-mail entries: the fax and the box entry remain.
+        Assert.Equal(2, v74Data.Address.AbbrCollection.Count)
+        Assert.Equal("Office fax", v74Data.Address.AbbrCollection(0).Name)
+        Assert.Equal("bob-pw", v74Data.Authentication.UserCollection(1).AuthUserSetting.Password)
+        Assert.Equal("Accounting", v74Data.Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Assert.Equal("Scans", V74toV71.CConvertDevice.DataDatatoV71(v74Data, opt, False).Address.AbbrCollection(1).Name)
+        Assert.Equal("alice", V74toV65.CConvertDevice.DataDatatoV65(v74Data, opt, False).Authentication.UserCollection(0).AuthUserSetting.UserName)
+        Assert.Equal("bob", V74toV53.CConvertDevice.DataDataToV53(v74Data, opt, False).Authentication.UserCollection(1).AuthUserSetting.UserName)
+        Assert.Equal("Accounting", V74toV515s.CConvertDevice.DataDatatoV515s(v74Data, opt).Authentication.TrackCollection(0).TrackSetting.TrackName)
+        Assert.Equal("bob", V74toV42.CConvertDevice.DataDataToV42(v74Data, opt).Authentication.UserCollection(1).AuthUserSetting.UserName)
+
+        Assert.Equal("Office fax", V74toV34.CConvertDevice.DataDataToV34(v74Data, opt).Address.AbbrCollection(0).Name)
+        Dim v30Data As V30.CDeviceData = V31toV30.CConvertDevice.DataDataToV30(V74toV31.CConvertDevice.DataDataToV31(v74Data, opt))
+        Dim v23Data As V23.CDeviceData = V30toV23.CConvertDevice.DataDataToV23(v30Data)
+        Assert.Equal("alice-pw", v23Data.Authentication.UserCollection(0).AuthUserSetting.Password)
+        Assert.Equal("Accounting", V30toV20.CConvertDevice.DataDataToV20(v30Data).Authentication.TrackCollection(0).TrackSetting.TrackName)
+
+        Dim v20Data As V20.CDeviceData = V74toV20.CConvertDevice.DataDataToV20(v74Data, opt)
+        Assert.Equal("0123456789", v20Data.Address.AbbrCollection(0).SendConfiguration.AddressInfo.FaxMode.PhoneNumber)
+        Assert.Equal("bob", v20Data.Authentication.UserCollection(1).AuthUserSetting.UserName)
+    End Sub
+
+End Class
