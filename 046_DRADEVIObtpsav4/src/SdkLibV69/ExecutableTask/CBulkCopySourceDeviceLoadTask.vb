@@ -167,7 +167,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                 ' successful load into a failure. Only the first matching condition sets
                 ' FaultStatus.
                 If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.None OrElse _
-                    m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.NONE_Config Then
+                    m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                     m_ExecuteResult = False
                     '2012 7.18
                     m_DeviceManagementInfo.FaultStatus = CDeviceManagementInfo.EFaultStatus.AuthDataError
@@ -371,9 +371,8 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
                     Return False
                 End If
                 ' シンプル認証がなし
-                If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.NONE_Config Then
-                    ' Only NONE_Config stops loading here. The None value is rejected later in
-                    ' Execute, after the result has already been written to the local file.
+                If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV69.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
+                    ' A device without simple authentication (None) stops loading here.
                     Me.LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
                     Return False
                 End If
@@ -518,7 +517,7 @@ Public Class CBulkCopySourceDeviceLoadTask : Inherits ComSequence.CSdkSequence :
 
     Public Event TaskEnd() Implements IExecutableTask.TaskEnd
 
-    Public Property DeviceManagementInfo() As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo
+    Public Property DeviceManagementInfo() As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo Implements IExecutableTask.DeviceManagementInfo
         Get
             Return m_DeviceManagementInfo
         End Get
