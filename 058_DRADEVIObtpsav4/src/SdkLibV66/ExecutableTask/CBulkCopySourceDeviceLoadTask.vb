@@ -136,11 +136,11 @@ Namespace SdkLibV66.ExecutableTask
 
                 ' This check runs whether the data came from the device or from the local file,
                 ' and it can turn a successful load into a failure. Auth loading switched on with
-                ' SERVICE_MANAGEMENT or NONE gives CONFLICT_AUTH_DATA. A server-type auth mode
+                ' TrackAccount or None gives CONFLICT_AUTH_DATA. A server-type auth mode
                 ' gives CONFLICT_AUTH_SERV.
                 If Me.m_DeviceManagementInfo.LoadConfigList.get_ItemByFunction _
                 (CEnumDefine.EFunction.FUNC_USER_AUTH).DoLoad Then
-                    If Me.m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObject_V66.Device.UserAuth.CAuthSetting.EAuthModeSimple.SERVICE_MANAGEMENT OrElse _
+                    If Me.m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObject_V66.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount OrElse _
                         Me.m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObject_V66.Device.UserAuth.CAuthSetting.EAuthModeSimple.NONE Then
                         Me.m_ExecuteResult = False
                         Me.m_DeviceManagementInfo.FaultStatus = DeviceManagement.CDeviceManagementInfo.EFaultStatus.CONFLICT_AUTH_DATA
@@ -275,7 +275,7 @@ Namespace SdkLibV66.ExecutableTask
                 Next
                 ' A nonzero AFTER_LOGIN_WAIT both turns the wait on and gives the sleep length in
                 ' milliseconds. Zero skips it.
-                If CSdkSequence.AFTER_LOGIN_WAIT Then System.Threading.Thread.Sleep(CSdkSequence.AFTER_LOGIN_WAIT)
+                If Me.AFTER_LOGIN_WAIT Then System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
 
                 Me.GetSupportMessage()
                 Me.GetWsdlInf()
@@ -370,11 +370,11 @@ Namespace SdkLibV66.ExecutableTask
                         End Select
                     End If
 
-                    If CSdkSequence.AFTER_LOGIN_WAIT Then System.Threading.Thread.Sleep(CSdkSequence.AFTER_LOGIN_WAIT)
+                    If Me.AFTER_LOGIN_WAIT Then System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
 
                     Me.Logout()
 
-                    If CSdkSequence.AFTER_LOGIN_WAIT Then System.Threading.Thread.Sleep(CSdkSequence.AFTER_LOGIN_WAIT)
+                    If Me.AFTER_LOGIN_WAIT Then System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
                     Try
                         If Me.myLogger IsNot Nothing Then
                             Me.myLogger.Close()
