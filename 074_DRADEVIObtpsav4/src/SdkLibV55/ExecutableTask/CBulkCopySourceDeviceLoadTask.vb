@@ -111,11 +111,11 @@ Namespace SdkLibV55.ExecutableTask
                     End If
                 End If
                 ' This check runs for both local-file and device results. It can turn an otherwise
-                ' successful load into a failure. Simple auth modes PresersedType and Off give
+                ' successful load into a failure. Simple auth modes TrackAccount and None give
                 ' OLD_AUTH_TYPE, and server authentication gives AUTH_TYPE_SERVER.
                 If (Me.m_DeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.eAuthentication).DoLoad) Then
-                    If (Me.m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.PresersedType) _
-                    OrElse (Me.m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.Off) Then
+                    If (Me.m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount) _
+                    OrElse (Me.m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.None) Then
                         Me.m_ExecuteResult = False
                         Me.m_DeviceManagementInfo.FaultStatus = DeviceManagement.CDeviceManagementInfo.EFaultStatus.OLD_AUTH_TYPE
                     ElseIf (Me.m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer) Then
@@ -261,9 +261,9 @@ Namespace SdkLibV55.ExecutableTask
                     If Not Me.GetAuthData() Then
                         Return False
                     Else
-                        ' When simple authentication is Off, auth data from the device conflicts
+                        ' When simple authentication is None, auth data from the device conflicts
                         ' with the load, and the load stops here.
-                        If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.Off) Then
+                        If (Me.m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV55.Device.UserAuth.CAuthSetting.EAuthModeSimple.None) Then
                             Me.LastError = CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA
                             Return False
                         End If
