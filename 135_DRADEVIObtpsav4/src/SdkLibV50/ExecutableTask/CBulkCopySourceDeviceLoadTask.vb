@@ -129,14 +129,14 @@ Namespace SdkLibV50.ExecutableTask
                     End If
                 End If
 
-                '認証方式(Server認証及び、簡易認証(StartApp、MICRのいずれか))が設定されている場合はエラーとする
+                '認証方式(Server認証及び、簡易認証(TrackAccount、TrackPasswordOnlyのいずれか))が設定されている場合はエラーとする
                 If (m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.USER_AUTH).DoLoad) Then
                     ' This check needs only DoLoad, not LoadOption, so it also applies to data
                     ' that came from the local file. The simple-mode test comes first, so a device
-                    ' that has both StartApp or Micr and server authentication is reported as
+                    ' that has both TrackAccount or TrackPasswordOnly and server authentication is reported as
                     ' CheckNeeded, not AuthServerFunctionConflict.
-                    If (m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.StartApp OrElse _
-                        m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.Micr) Then
+                    If (m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount OrElse _
+                        m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly) Then
                         m_ExecuteResult = False                                         ' コピー元装置管理情報としての実行結果を失敗とする
                         m_DeviceManagementInfo.FaultStatus = CDeviceManagementInfo.EFaultStatus.CheckNeeded                'チェック必要のError設定
                     ElseIf m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer = True Then
@@ -171,7 +171,7 @@ Namespace SdkLibV50.ExecutableTask
             MyBase.m_LastError = ESDKLIBERROR.NO_ERROR                  '初期化
             ' Both error fields are reset so that a value from an earlier run cannot be mapped in
             ' the Finally block.
-            MyBase.m_LastSdkError = 0
+            MyBase.LastSdkError = 0
 
             If m_targetDevice Is Nothing Then
                 m_targetDevice = New CDevice
@@ -328,12 +328,12 @@ Namespace SdkLibV50.ExecutableTask
                     If Not GetAuthData() Then
                         Return False
                     Else
-                        '認証方式がStartApp、Micrの場合、エラーとする
-                        If (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.StartApp Or _
-                            m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.Micr) Then
+                        '認証方式がTrackAccount、TrackPasswordOnlyの場合、エラーとする
+                        If (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount Or _
+                            m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV50.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly) Then
                             'Error
                             MyBase.m_LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
-                            ' StartApp or Micr stops the load here, before the address book and
+                            ' TrackAccount or TrackPasswordOnly stops the load here, before the address book and
                             ' box data are read.
                             Return False
                         ElseIf (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer) Then
@@ -455,7 +455,7 @@ Namespace SdkLibV50.ExecutableTask
         ''' </summary>
         ''' <returns></returns>
         ''' <remarks></remarks>
-        Public ReadOnly Property ExecuteResult() As Boolean
+        Public ReadOnly Property ExecuteResult() As Boolean Implements IExecutableTask.ExecuteResult
             Get
                 Return m_ExecuteResult
             End Get
