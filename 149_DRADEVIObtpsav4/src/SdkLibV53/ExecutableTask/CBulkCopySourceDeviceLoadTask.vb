@@ -130,10 +130,10 @@ Namespace SdkLibV53.ExecutableTask
                 End If
 
                 ' This check runs on the final result whatever its source, local file or device.
-                ' It can turn a successful load into a failure. Unknown or None simple mode gives
+                ' It can turn a successful load into a failure. TrackAccount or None simple mode gives
                 ' ConflictAuthData, and server authentication gives ConflictAuthServer.
                 If m_DeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.EFunction_Authentication).DoLoad Then
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.Unknown OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackAccount OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.None Then
                         m_ExecuteResult = False
                         m_DeviceManagementInfo.FaultStatus = CDeviceManagementInfo.EFaultStatus.ConflictAuthData
                     ElseIf m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer() Then
