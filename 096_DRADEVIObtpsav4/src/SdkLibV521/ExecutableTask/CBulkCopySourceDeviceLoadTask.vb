@@ -154,9 +154,9 @@ Namespace SdkLibV521.ExecutableTask
                     ' This check runs for both the local file and the device source.
                     ' LoadDeviceInfo returns True for a server authentication mode, with only
                     ' CONFLICT_AUTHSERVER recorded, so it is this check that marks the task
-                    ' failed. Conformance mode fails here too, although LoadDeviceInfo stops only
-                    ' on INCONFORMANCE.
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.AUTHENTMODE_CONFORMANCEMODE OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.AUTHENTMODE_INCONFORMANCE Then
+                    ' failed. TrackAccount fails here too, although LoadDeviceInfo stops only
+                    ' on TrackPasswordOnly.
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
                         m_ExecuteResult = False
                         ' FaultStatus is set on the management info, not in LastError, so
                         ' ErrorCode does not change here.
@@ -186,7 +186,7 @@ Namespace SdkLibV521.ExecutableTask
             ' Errors are reset at the start so that a value left from an earlier run cannot be
             ' mapped to an error code in the Finally block.
             Me.LastError = ESDKLIBERROR.NO_ERROR 'ERRORID_SUCCESS
-            Me.LastSdkError = SdkFunctionError.NoError
+            Me.LastSdkError = 0
 
             ' An empty device guards against a missing local file so that later reads have an
             ' object to fill.
@@ -353,11 +353,11 @@ Namespace SdkLibV521.ExecutableTask
                         End If
 
                         '201608_rev02_e_r06_r.pptx 対応
-                        If (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.AUTHENTMODE_INCONFORMANCE) Then
+                        If (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV521.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly) Then
                             LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
                             Return False
                         ElseIf (m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer) Then
-                            ' Unlike INCONFORMANCE this does not return, so address and box data
+                            ' Unlike TrackPasswordOnly this does not return, so address and box data
                             ' are still read, LoadDeviceInfo returns True, and the Finally block
                             ' maps the error to AUTHSERVER_ERROR.
                             LastError = ESDKLIBERROR.CONFLICT_AUTHSERVER
