@@ -100,7 +100,7 @@ Namespace SdkLibV422.ExecutableTask
                 '①
                 If m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Authentication).DoLoad Then
                     '単一認証1の場合はロード失敗
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.Mode1 _
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount _
                         OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV422.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                         ' This check also covers results that came only from the local file, so a
                         ' stored copy with an unusable mode fails too.
