@@ -105,11 +105,11 @@ Namespace SdkLibV64.ExecutableTask
 
                 ' This check runs for both the local-file result and the device result, and it can
                 ' turn an earlier success into a failure. With authentication requested, the
-                ' simple modes USER_SERVER and NOT_USED give UnSupportedByLocal, and a server auth
+                ' simple modes TrackAccount and None give UnSupportedByLocal, and a server auth
                 ' type gives ServerAuthenticated.
                 If m_DeviceManagementInfo.LoadConfigList.ItemByFunction(CEnumDefine.EFunction.Authentication).DoLoad Then
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.USER_SERVER _
-                    OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.NOT_USED Then
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount _
+                    OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                         m_ExecuteResult = False
                         m_DeviceManagementInfo.FaultStatus = CDeviceManagementInfo.EFaultStatus.UnSupportedByLocal
                     ElseIf m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer Then
@@ -248,8 +248,8 @@ Namespace SdkLibV64.ExecutableTask
 
                 ' A zero AFTER_LOGIN_WAIT skips the pause. Any other value blocks the calling
                 ' thread for that many milliseconds.
-                If ComSequence.CSdkSequence.AFTER_LOGIN_WAIT <> 0 Then
-                    System.Threading.Thread.Sleep(ComSequence.CSdkSequence.AFTER_LOGIN_WAIT)
+                If Me.AFTER_LOGIN_WAIT <> 0 Then
+                    System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
                 End If
 
                 GetSupportMessage()
@@ -277,13 +277,13 @@ Namespace SdkLibV64.ExecutableTask
                         If (Not Me.GetAuthData) Then
                             Return False
                         End If
-                        ' A device that reports NOT_USED cannot supply user authentication data.
+                        ' A device that reports None cannot supply user authentication data.
                         ' This conflict stops the load.
-                        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.NOT_USED Then
+                        If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV64.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                             LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHDATA
                             Return False
                         ElseIf m_targetDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer Then
-                            ' Unlike NOT_USED, CONFLICT_AUTHSERVER does not stop the load. The
+                            ' Unlike None, CONFLICT_AUTHSERVER does not stop the load. The
                             ' remaining steps still run, the method can return True, and the
                             ' Finally block still maps the code to ERR_LOAD_CONFLICT_AUTHSERVER.
                             LastError = ComSequence.CSdkSequence.ESDKLIBERROR.CONFLICT_AUTHSERVER
@@ -343,16 +343,16 @@ Namespace SdkLibV64.ExecutableTask
 
                     End If
 
-                    If ComSequence.CSdkSequence.AFTER_LOGIN_WAIT <> 0 Then
-                        System.Threading.Thread.Sleep(ComSequence.CSdkSequence.AFTER_LOGIN_WAIT)
+                    If Me.AFTER_LOGIN_WAIT <> 0 Then
+                        System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
                     End If
 
                     ' Logout runs on every exit path, including cancel, connect failure and
                     ' exceptions. The optional waits come before and after it.
                     Me.Logout()
 
-                    If ComSequence.CSdkSequence.AFTER_LOGIN_WAIT <> 0 Then
-                        System.Threading.Thread.Sleep(ComSequence.CSdkSequence.AFTER_LOGIN_WAIT)
+                    If Me.AFTER_LOGIN_WAIT <> 0 Then
+                        System.Threading.Thread.Sleep(Me.AFTER_LOGIN_WAIT)
                     End If
 
                     'ログファイル書き込み
