@@ -118,10 +118,10 @@ Namespace SdkLibV322.ExecutableTask
                     End If
                 End If
 
-                ' This check runs whatever the data source was, cache included. NotSet is treated
-                ' as a conflict here, while LoadDeviceInfo rejects only NotAuthenticate.
+                ' This check runs whatever the data source was, cache included. TrackAccount is treated
+                ' as a conflict here, while LoadDeviceInfo rejects only None.
                 If m_DeviceManagementInfo.LoadConfigList.ItemByFunction(EFunction.Authentication).DoLoad Then
-                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.NotSet OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.NotAuthenticate Then
+                    If m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount OrElse m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                         m_ExecuteResult = False
                         m_DeviceManagementInfo.FaultStatus = CDeviceManagementInfo.EFaultStatus.AuthenticationDataConflict
                     ElseIf m_ResultDevice.DeviceDataB02.Authentication.AuthSetting.AuthMode.IsAuthTypeServer Then
@@ -278,7 +278,7 @@ Namespace SdkLibV322.ExecutableTask
                     If Not GetAuthData() Then
                         Return False
                     End If
-                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.NotAuthenticate Then
+                    If m_targetDevice.DeviceDataB02.Authentication.AuthSetting.SimpleAuthenticateMode = DataObjectV322.Device.UserAuth.CAuthSetting.EAuthModeSimple.None Then
                         'ログイン認証→ログインなし認証→中断
                         LastError = ESDKLIBERROR.CONFLICT_AUTHDATA
                         Exit Function
@@ -564,7 +564,7 @@ Namespace SdkLibV322.ExecutableTask
         ''' デバイスを取得する
         ''' </summary>
         ''' <param name="key">キー（version)</param>
-        Public Function GetDevice(key As String) As v2.DataObject.IDevice
+        Public Function GetDevice(key As String) As v2.DataObject.IDevice Implements IExecutableTask.GetDevice
             ' Reads m_DeviceDataList directly, so entries are found only after DeviceDataList has
             ' been read or set. The key match is exact, and Nothing is returned when no key
             ' matches.
