@@ -273,6 +273,8 @@ Partial Public Class CParameterInfo
 
         'メニューツリーのFunction定数とノード構造体の関連付け
         ReDim FunctionNodeArray(UBound(FunctionValueArray))
+        ReDim myIsErrorNode(UBound(FunctionValueArray))
+        ReDim myIsEditedNode(UBound(FunctionValueArray))
 
         'アイコン情報の設定
         Dim IconFilePath As String = ""
@@ -326,26 +328,26 @@ Partial Public Class CParameterInfo
     Public Function GetStatusMessage(ByVal objEditFlag As DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag) As String
 
         Select Case objEditFlag
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Add
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Appended
                 Return Me.myEditModeString(0)
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Edit
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Modified
                 Return Me.myEditModeString(1)
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Delete
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
                 Return Me.myEditModeString(2)
 
             ' No edit state shows an empty status rather than a text from the table.
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.None
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return ""
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Detail
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return Me.myEditModeString(4)
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.View
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return Me.myEditModeString(5)
 
-            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Snapshot
+            Case DataObject.Device.Common.CEnumDefine.EEditFlag.Registered
                 Return Me.myEditModeString(6)
 
             ' Any flag value not listed above also gives an empty string, not an exception.

@@ -734,18 +734,18 @@ Namespace GUI
             UpdateAuthTree(objDevice)
             UpdateAddressTree(objDevice)
 
-            If myAbstractMfpView(View_AddressSetting) IsNot Nothing Then
-                DirectCast(myAbstractMfpView(View_AddressSetting), MdiChild.AddressSetting.MfpAddressInfo).DispData()
+            If myAbstractMfpView(TreeItem_AddressInfo) IsNot Nothing Then
+                DirectCast(myAbstractMfpView(TreeItem_AddressInfo), MdiChild.AddressSetting.MfpAddressInfo).DispData()
             End If
 
             If blnUpdateTrackList Then
-                If myAbstractMfpView(View_Track) IsNot Nothing Then
-                    DirectCast(myAbstractMfpView(View_Track), MdiChild.AuthSetting.MfpTrackSetting).DispListView()
+                If myAbstractMfpView(TreeItem_TrackSetting) IsNot Nothing Then
+                    DirectCast(myAbstractMfpView(TreeItem_TrackSetting), MdiChild.AuthSetting.MfpTrackSetting).DispListView()
                 End If
             End If
             If blnUpdateUserList Then
-                If myAbstractMfpView(View_User) IsNot Nothing Then
-                    DirectCast(myAbstractMfpView(View_User), MdiChild.AuthSetting.MfpUserSetting).DispListView()
+                If myAbstractMfpView(TreeItem_UserSetting) IsNot Nothing Then
+                    DirectCast(myAbstractMfpView(TreeItem_UserSetting), MdiChild.AuthSetting.MfpUserSetting).DispListView()
                 End If
             End If
 
@@ -755,7 +755,7 @@ Namespace GUI
             If myDeviceManagementInfo.LoadConfigList.ItemByFunction(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.EnumAdminSetting).DoLoad = True Then
                 UpdateAdminTree(enmAdminResult, objDevice)
             Else
-                enmAdminResult = Device.Common.CEnumDefine.EEditFlag.EnumNoEdit
+                enmAdminResult = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             End If
 
             ' Runs after all trees have been rebuilt, so the menu sees the current state.
@@ -789,7 +789,7 @@ Namespace GUI
             If myDeviceManagementInfo.LoadConfigList.ItemByFunction(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.EnumAdminSetting).DoLoad = True Then
                 UpdateAdminTree(enmAdminResult, objDevice)
             Else
-                enmAdminResult = Device.Common.CEnumDefine.EEditFlag.EnumNoEdit
+                enmAdminResult = Device.Common.CEnumDefine.EEditFlag.NotRegistered
             End If
 
             myFDeviceView.SetMenuEnabled()

@@ -66,11 +66,11 @@ Partial Public Class CParameterInfo
             If IsAuthSettingError() Then
                 ' Error outranks edited, so the parent shows the error mark if any one of its four
                 ' children is in error, even when others are only edited.
-                SetNodeText(NodeType.OnError, CiOpPh20PluginTypes.FunctionTreeNodeType.UserAuthSetting)
+                SetNodeText(NodeType.OnError, TreeItem_AuthSetting)
             ElseIf IsAuthSettingEdited() Then
-                SetNodeText(NodeType.Edited, CiOpPh20PluginTypes.FunctionTreeNodeType.UserAuthSetting)
+                SetNodeText(NodeType.Edited, TreeItem_AuthSetting)
             Else
-                SetNodeText(NodeType.Normal, CiOpPh20PluginTypes.FunctionTreeNodeType.UserAuthSetting)
+                SetNodeText(NodeType.Normal, TreeItem_AuthSetting)
             End If
         Catch ex As Exception
             '問題の場合、何もしない
@@ -88,10 +88,10 @@ Partial Public Class CParameterInfo
         IsAuthSettingError = False
         ' These are the same four nodes, in the same order, as IsAuthSettingEdited. Keep the two
         ' lists matching.
-        If myIsErrorNode(CiOpPh20PluginTypes.FunctionTreeNodeType.UserAuthSetting) _
+        If myIsErrorNode(TreeItem_AuthSetting) _
           OrElse myIsErrorNode(TreeItem_AuthModeServer) _
-          OrElse myIsErrorNode(CiOpPh20PluginTypes.FunctionTreeNodeType.TrackIDSetting) _
-          OrElse myIsErrorNode(CiOpPh20PluginTypes.FunctionTreeNodeType.UserInfoSetting) Then
+          OrElse myIsErrorNode(TreeItem_TrackSetting) _
+          OrElse myIsErrorNode(TreeItem_UserSetting) Then
             IsAuthSettingError = True
         End If
     End Function
@@ -104,10 +104,10 @@ Partial Public Class CParameterInfo
     Private Function IsAuthSettingEdited() As Boolean
         IsAuthSettingEdited = False
         ' This must list the same nodes as IsAuthSettingError.
-        If myIsEditedNode(CiOpPh20PluginTypes.FunctionTreeNodeType.UserAuthSetting) _
+        If myIsEditedNode(TreeItem_AuthSetting) _
           OrElse myIsEditedNode(TreeItem_AuthModeServer) _
-          OrElse myIsEditedNode(CiOpPh20PluginTypes.FunctionTreeNodeType.TrackIDSetting) _
-          OrElse myIsEditedNode(CiOpPh20PluginTypes.FunctionTreeNodeType.UserInfoSetting) Then
+          OrElse myIsEditedNode(TreeItem_TrackSetting) _
+          OrElse myIsEditedNode(TreeItem_UserSetting) Then
             IsAuthSettingEdited = True
         End If
     End Function
@@ -122,10 +122,10 @@ Partial Public Class CParameterInfo
         ' set later from the combined result.
         If CAuthSetting.IsError(objAuthSetting) Then
             '認証設定エラー
-            myIsErrorNode(CiOpPh20PluginTypes.FunctionTreeNodeType.UserAuthSetting) = True
+            myIsErrorNode(TreeItem_AuthSetting) = True
         ElseIf CAuthSetting.IsEdited(objAuthSetting) Then
             'Deviceの認証設定とGUIのSetting値との違いを判断
-            myIsEditedNode(CiOpPh20PluginTypes.FunctionTreeNodeType.UserAuthSetting) = True
+            myIsEditedNode(TreeItem_AuthSetting) = True
         End If
     End Sub
 
@@ -136,7 +136,7 @@ Partial Public Class CParameterInfo
     ''' <remarks></remarks>
     Private Sub CheckTrackUpdate(ByVal objTrackCollection As DataObjectV34.Device.UserAuth.CTrackInfoCollection)
         ' Error is tested first, so an entry in error never gets its edited flag set.
-        Dim intTrackNode As Integer = CiOpPh20PluginTypes.FunctionTreeNodeType.TrackIDSetting
+        Dim intTrackNode As Integer = TreeItem_TrackSetting
 
         'デバイスからの取得した情報を元にエラーの場合
         If CTrack.IsError(objTrackCollection) Then
@@ -163,7 +163,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objUserCollection"></param>
     ''' <remarks></remarks>
     Private Sub CheckUserUpdate(ByVal objUserCollection As DataObjectV34.Device.UserAuth.CUserInfoCollection)
-        Dim intUserNode As Integer = CiOpPh20PluginTypes.FunctionTreeNodeType.UserInfoSetting 'UserInfomation
+        Dim intUserNode As Integer = TreeItem_UserSetting 'UserInfomation
 
         'デバイスからの取得した情報を元にエラーの場合
         If CUser.IsError(objUserCollection) Then
@@ -241,11 +241,11 @@ Partial Public Class CParameterInfo
             If IsAddressSettingError() Then
                 ' AddressSetting is derived from six child flags, and any error among them
                 ' outranks any edit.
-                SetNodeText(NodeType.OnError, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSetting)
+                SetNodeText(NodeType.OnError, TreeItem_AddressInfo)
             ElseIf IsAddressSettingEdited() Then
-                SetNodeText(NodeType.Edited, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSetting)
+                SetNodeText(NodeType.Edited, TreeItem_AddressInfo)
             Else
-                SetNodeText(NodeType.Normal, CiOpPh20PluginTypes.FunctionTreeNodeType.AddressSetting)
+                SetNodeText(NodeType.Normal, TreeItem_AddressInfo)
             End If
         Catch ex As Exception
             '問題の場合、何もしない
@@ -262,8 +262,8 @@ Partial Public Class CParameterInfo
     Private Function IsAddressSettingError() As Boolean
         IsAddressSettingError = False
         ' These are the same six nodes as IsAddressSettingEdited. Keep the two lists matching.
-        If myIsErrorNode(CiOpPh20PluginTypes.FunctionTreeNodeType.AddressBook) _
-          OrElse myIsErrorNode(CiOpPh20PluginTypes.FunctionTreeNodeType.GroupAbbrSetting) _
+        If myIsErrorNode(TreeItem_AddressSetting) _
+          OrElse myIsErrorNode(TreeItem_GroupSetting) _
           OrElse myIsErrorNode(TreeItem_ProgramKeySetting) _
           OrElse myIsErrorNode(TreeItem_TitleSetting) _
           OrElse myIsErrorNode(TreeItem_TextSetting) _
@@ -280,8 +280,8 @@ Partial Public Class CParameterInfo
     Private Function IsAddressSettingEdited() As Boolean
         IsAddressSettingEdited = False
         ' This must list the same nodes as IsAddressSettingError.
-        If myIsEditedNode(CiOpPh20PluginTypes.FunctionTreeNodeType.AddressBook) _
-          OrElse myIsEditedNode(CiOpPh20PluginTypes.FunctionTreeNodeType.GroupAbbrSetting) _
+        If myIsEditedNode(TreeItem_AddressSetting) _
+          OrElse myIsEditedNode(TreeItem_GroupSetting) _
           OrElse myIsEditedNode(TreeItem_ProgramKeySetting) _
           OrElse myIsEditedNode(TreeItem_TitleSetting) _
           OrElse myIsEditedNode(TreeItem_TextSetting) _
@@ -300,8 +300,8 @@ Partial Public Class CParameterInfo
 
         ' Only these two flags count as errors; any other flag returns False.
         Select Case enmEditFlag
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditFlag_ErrorCommon, _
-            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditFlag_ErrorAddressEntire
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError, _
+            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                 ret = True
         End Select
 
@@ -318,9 +318,9 @@ Partial Public Class CParameterInfo
 
         ' Only these three flags return True; any other flag returns False.
         Select Case enmEditFlag
-            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditFlag_NoEdit, _
-            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditFlag_Edit, _
-            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditFlag_EditAddressEntire
+            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, _
+            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+            DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                 ret = True
         End Select
 
@@ -333,7 +333,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objAbbrCollection"></param>
     ''' <remarks></remarks>
     Private Sub CheckAbbrUpdate(ByVal objAbbrCollection As DataObjectV34.Device.Address.CAbbrCollection)
-        Dim intAddBookNode As Integer = CiOpPh20PluginTypes.FunctionTreeNodeType.AddressBook 'アドレス帳
+        Dim intAddBookNode As Integer = TreeItem_AddressSetting 'アドレス帳
 
         'デバイスからの取得した情報を元にエラーの場合
         If CAbbr.IsError(objAbbrCollection) Then
@@ -360,7 +360,7 @@ Partial Public Class CParameterInfo
     ''' <param name="objGroupAbbrCollection"></param>
     ''' <remarks></remarks>
     Private Sub CheckGroupAbbrUpdate(ByVal objGroupAbbrCollection As DataObjectV34.Device.Address.CGroupAbbrCollection)
-        Dim intGroupNode As Integer = CiOpPh20PluginTypes.FunctionTreeNodeType.GroupAbbrSetting 'グループ
+        Dim intGroupNode As Integer = TreeItem_GroupSetting 'グループ
 
         'デバイスからの取得した情報を元にエラーの場合
         If CGroupAbbr.IsError(objGroupAbbrCollection) Then

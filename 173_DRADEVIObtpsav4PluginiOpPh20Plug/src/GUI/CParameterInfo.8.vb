@@ -106,7 +106,7 @@ Partial Public Class CParameterInfo
 
         ' TrackOnly_ is the mode that GetAuthModeDisplayExpression shows with the
         ' TrackPasswordOnly resource.
-        If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackOnly_ Then
+        If objDeviceInfo.DeviceData.Authentication.AuthSetting.SimpleAuthenticateMode = CAuthSetting.EAuthModeSimple.TrackPasswordOnly Then
             Return True
         End If
 
@@ -140,16 +140,16 @@ Partial Public Class CParameterInfo
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
                 Return CResource.GetResource("AuthModeSimple_None", "", "")
-            Case CAuthSetting.EAuthModeSimple.TrackOnly
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return CResource.GetResource("AuthModeSimple_TrackAccount", "", "")
-            Case CAuthSetting.EAuthModeSimple.TrackOnly_
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return CResource.GetResource("AuthModeSimple_TrackPasswordOnly", "", "")
-            Case CAuthSetting.EAuthModeSimple.UserAuthOnly
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
             ' CardAuth_, None_ and any unknown mode all show as an empty string.
-            Case CAuthSetting.EAuthModeSimple.CardAuth_
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return ""
             Case Else
                 Return ""
@@ -162,7 +162,7 @@ Partial Public Class CParameterInfo
     ''' </summary>
     Public Function DoAuthServerSetting(ByVal objAuthSetting As CAuthSetting) As Boolean
         Select Case objAuthSetting.SimpleAuthenticateMode
-            Case CAuthSetting.EAuthModeSimple.None_
+            Case CAuthSetting.EAuthModeSimple.ErrorMode
                 Return False
         End Select
         Return True
@@ -176,15 +176,15 @@ Partial Public Class CParameterInfo
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
                 Return False
-            Case CAuthSetting.EAuthModeSimple.TrackOnly
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return False
-            Case CAuthSetting.EAuthModeSimple.UserAuthOnly
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return True
-            Case CAuthSetting.EAuthModeSimple.TrackOnly_
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return False
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.CardAuth_
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
             Case Else
                 Return False
@@ -199,15 +199,15 @@ Partial Public Class CParameterInfo
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
                 Return False
-            Case CAuthSetting.EAuthModeSimple.TrackOnly
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return True
-            Case CAuthSetting.EAuthModeSimple.TrackOnly_
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return True
-            Case CAuthSetting.EAuthModeSimple.UserAuthOnly
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return False
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.CardAuth_
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
             Case Else
                 Return False
@@ -222,17 +222,17 @@ Partial Public Class CParameterInfo
         Select Case objAuthSetting.SimpleAuthenticateMode
             Case CAuthSetting.EAuthModeSimple.None
                 Return False
-            Case CAuthSetting.EAuthModeSimple.TrackOnly
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return True
-            Case CAuthSetting.EAuthModeSimple.TrackOnly_
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return True
-            Case CAuthSetting.EAuthModeSimple.UserAuthOnly
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return True
             Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
-            Case CAuthSetting.EAuthModeSimple.CardAuth_
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
-            Case CAuthSetting.EAuthModeSimple.None_
+            Case CAuthSetting.EAuthModeSimple.ErrorMode
                 Return False
             Case Else
                 Return True
@@ -331,7 +331,7 @@ Partial Public Class CParameterInfo
                     frmMdi.GetDataCount()
                     frmMdi = Nothing
                 Case TreeItem_ProgramKeySetting
-                    Dim frmMdi As MdiChild.AddressSetting.MfpProgramKeySetting = CType(myAbstractMfpView(intFunctionItem), MdiChild.AddressSetting.MfpProgramKeySetting)
+                    Dim frmMdi As Object = myAbstractMfpView(intFunctionItem) ' MfpProgramKeySetting: out of the build
                     frmMdi.ReDispListView()
                     frmMdi.GetDataCount()
                     frmMdi = Nothing
@@ -389,13 +389,13 @@ Partial Public Class CParameterInfo
 
         ' The admission and rejection views are both cast directly from slots 29 and 30 with no
         ' Nothing check. Each one reloads the same admin setting and then re-checks its sub items.
-        With CType(myAbstractMfpView(TreeItem_IpFilterAdmission), MfpAdmissionSetting)
+        With CObj(myAbstractMfpView(TreeItem_IpFilterAdmission)) ' MfpAdmissionSetting: out of the build
             'Reset Object to GUI
             .ResetObjectToGUI(objDeviceAdminSetting)
             .ReviewSubItem()
         End With
 
-        With CType(myAbstractMfpView(TreeItem_IpFilterRejection), MfpRejectionSetting)
+        With CObj(myAbstractMfpView(TreeItem_IpFilterRejection)) ' MfpRejectionSetting: out of the build
             'Reset Object to GUI
             .ResetObjectToGUI(objDeviceAdminSetting)
             .ReviewSubItem()
@@ -415,9 +415,9 @@ Partial Public Class CParameterInfo
                     Case AuthServerType.Nds
                         Return .NdsInfo.NdsTree
                     ' NT4_0 and NT3_51 both read their domain from NtlmInfo.
-                    Case AuthServerType.NT4_0
+                    Case AuthServerType.Ntlmv2
                         Return .NtlmInfo.NtlmDomain
-                    Case AuthServerType.NT3_51
+                    Case AuthServerType.Ntlm
                         Return .NtlmInfo.NtlmDomain
                     Case Else
                         Return ""
@@ -453,9 +453,9 @@ Partial Public Class CParameterInfo
                         Return myServerType(1)
                     Case AuthServerType.Nds
                         Return myServerType(2)
-                    Case AuthServerType.NT4_0
+                    Case AuthServerType.Ntlmv2
                         Return myServerType(3)
-                    Case AuthServerType.NT3_51
+                    Case AuthServerType.Ntlm
                         Return myServerType(4)
                     Case Else
                         Return ""

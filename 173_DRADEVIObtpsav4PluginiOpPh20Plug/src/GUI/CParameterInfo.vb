@@ -207,27 +207,27 @@ Namespace GUI
         ''' Member veriable that includes edit mode strings
         ''' </summary>
         ''' <remarks></remarks>
-        Private myEditModeString() As String
+        Private myEditModeString(6) As String
         ''' <summary>
         ''' Member veriable that includes send mode strings
         ''' </summary>
         ''' <remarks></remarks>
-        Private mySendModeString() As String
+        Private mySendModeString(13) As String
         ''' <summary>
         ''' Member veriable that includes send group strings
         ''' </summary>
         ''' <remarks></remarks>
-        Private mySendGroupString() As String
+        Private mySendGroupString(2) As String
         ''' <summary>
         ''' Member veriable that includes targetmodel strings
         ''' </summary>
         ''' <remarks></remarks>
-        Private myTargetModelString() As String
+        Private myTargetModelString(1) As String
         ''' <summary>
         ''' Member veriable that includes search key strings
         ''' </summary>
         ''' <remarks></remarks>
-        Private mySearchKey() As String
+        Private mySearchKey(20) As String
         ''' <summary>
         ''' Member veriable that includes use well strings
         ''' </summary>
@@ -237,7 +237,7 @@ Namespace GUI
         ''' Member veriable that includes server type strings
         ''' </summary>
         ''' <remarks></remarks>
-        Private myServerType() As String
+        Private myServerType(4) As String
 
         '   キャビネットデバイスのチェックされない場合に表示される文字を設定する
         ''' <summary>
@@ -648,7 +648,7 @@ Namespace GUI
         ''' Member veriable that includes week day name
         ''' </summary>
         ''' <remarks></remarks>
-        Private myWeekDayName() As String
+        Private myWeekDayName(6) As String
 
 #Region "RunSetting"
         ''' <summary>

@@ -210,7 +210,7 @@ Namespace MainControl
                 For Count As Integer = 1 To 2000
                     address = New DataObjectV34.Device.Address.CAbbr
                     address.AbbrNo = Count.ToString("D3")
-                    address.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                    address.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .AbbrCollection.Add(address.Copy)
                 Next
 
@@ -220,7 +220,7 @@ Namespace MainControl
                     groupaddress = New DataObjectV34.Device.Address.CGroupAbbr
                     ' Group numbers use the same padding: 1 becomes "001" and 100 stays "100".
                     groupaddress.GroupAbbrNo = Count.ToString("D3")
-                    groupaddress.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                    groupaddress.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .GroupAbbrCollection.Add(groupaddress.Copy)
                 Next
 
@@ -230,7 +230,7 @@ Namespace MainControl
                     programkey = New DataObjectV34.Device.Address.CProgramKey
                     ' Program key numbers are padded the same way, from "001" to "400".
                     programkey.KeyNo = Count.ToString("D3")
-                    programkey.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                    programkey.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     .ProgramKeyCollection.Add(programkey.Copy)
                 Next
 
@@ -924,8 +924,8 @@ Namespace MainControl
                 For i As Integer = 0 To .DeviceData.Address.AbbrCollection.Count - 1
                     abbrOrigin = .DeviceData.Address.AbbrCollection.Item(i)
                     Select Case abbrOrigin.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' An address that sends to a box with a blank BoxID gets a new public
                             ' box. Group abbreviations have no such pass.
                             If abbrOrigin.SendConfiguration.AddressInfo.SendMode = "Box" Then
@@ -954,8 +954,8 @@ Namespace MainControl
                 For i As Integer = 0 To .DeviceData.Address.ProgramKeyCollection.Count - 1
                     programkeyOrigin = .DeviceData.Address.ProgramKeyCollection.Item(i)
                     Select Case programkeyOrigin.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             ' Program keys follow the same rule as addresses: a box send with a
                             ' blank BoxID creates a public box.
                             If programkeyOrigin.SendConfiguration.AddressInfo.SendMode = "Box" Then
@@ -980,21 +980,21 @@ Namespace MainControl
                 For i As Integer = 0 To .DeviceData.Address.AbbrCollection.Count - 1
                     abbrOrigin = .DeviceData.Address.AbbrCollection.Item(i)
                     Select Case abbrOrigin.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                            abbrOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                            abbrOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             ''SentInfoのSmbPrinter名称を更新する
                             Utility.CAddressSetting.UpdateSmbData(abbrOrigin.SendConfiguration.AddressInfo)
                             Exit Select
                         ' A deleted address is not removed. It is replaced by an empty entry that
                         ' keeps only its AbbrNo and the Del flag, so the collection keeps the same
                         ' length and slot numbers.
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'Deleteだった場合も配列として残す
                             Dim abbr As DataObjectV34.Device.Address.CAbbr
                             abbr = New DataObjectV34.Device.Address.CAbbr
                             abbr.AbbrNo = abbrOrigin.AbbrNo
-                            abbr.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                            abbr.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             abbrOrigin = abbr
                             Exit Select
                     End Select
@@ -1004,18 +1004,18 @@ Namespace MainControl
                 For i As Integer = 0 To .DeviceData.Address.GroupAbbrCollection.Count - 1
                     groupabbrOrigin = .DeviceData.Address.GroupAbbrCollection.Item(i)
                     Select Case groupabbrOrigin.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                            groupabbrOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                            groupabbrOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             Exit Select
                         ' Deleted group entries are handled the same way: the slot stays, with
                         ' only GroupAbbrNo and Del.
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'Deleteだった場合も配列として残す
                             Dim groupabbr As DataObjectV34.Device.Address.CGroupAbbr
                             groupabbr = New DataObjectV34.Device.Address.CGroupAbbr
                             groupabbr.GroupAbbrNo = groupabbrOrigin.GroupAbbrNo
-                            groupabbr.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                            groupabbr.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             groupabbrOrigin = groupabbr
                             Exit Select
                     End Select
@@ -1025,19 +1025,19 @@ Namespace MainControl
                 For i As Integer = 0 To .DeviceData.Address.ProgramKeyCollection.Count - 1
                     programkeyOrigin = .DeviceData.Address.ProgramKeyCollection.Item(i)
                     Select Case programkeyOrigin.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                            programkeyOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                            programkeyOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             ''SentInfoのSmbPrinter名称を更新する
                             Utility.CAddressSetting.UpdateSmbData(programkeyOrigin.SendConfiguration.AddressInfo)
                             Exit Select
                         ' Deleted program keys keep their slot too, holding only KeyNo and Del.
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             'Deleteだった場合も配列として残す
                             Dim programkey As DataObjectV34.Device.Address.CProgramKey
                             programkey = New DataObjectV34.Device.Address.CProgramKey
                             programkey.KeyNo = programkeyOrigin.KeyNo
-                            programkey.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                            programkey.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             programkeyOrigin = programkey
                             Exit Select
                     End Select
@@ -1052,15 +1052,15 @@ Namespace MainControl
                         ''全部ClearするとNGです。
                         subject = .SubjectSettingList.Item(intCount)
                         Select Case subject.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                                subject.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                                subject.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' Unlike the address lists, a deleted subject stays the same object.
                             ' It is cleared in place, marked as not an entry, and flagged Del.
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 subject.Entry = Boolean.FalseString
                                 subject.ClearData()
-                                subject.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                                subject.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End Select
                     Next
                     ''end
@@ -1071,14 +1071,14 @@ Namespace MainControl
                         ''全部ClearするとNGです。
                         content = .ContentSettingList.Item(intCount)
                         Select Case content.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                                content.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                                content.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             ' A deleted content entry is cleared in place and flagged Del. Its
                             ' slot number stays.
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 content.ClearData()
-                                content.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                                content.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End Select
                     Next
                     ''end
@@ -1089,12 +1089,12 @@ Namespace MainControl
                         ''全部ClearするとNGです。
                         prefix = .PrefixSettingList.Item(intCount)
                         Select Case prefix.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                                prefix.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                                prefix.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 prefix.ClearData()
-                                prefix.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                                prefix.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End Select
                     Next
                     ''end
@@ -1105,12 +1105,12 @@ Namespace MainControl
                         ''全部ClearするとNGです。
                         suffix = .SuffixSettingList.Item(intCount)
                         Select Case suffix.EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
-                                suffix.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                                DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                                suffix.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                 suffix.ClearData()
-                                suffix.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                                suffix.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                         End Select
                     Next
                     ''end
@@ -1123,14 +1123,14 @@ Namespace MainControl
                 Utility.CAuthSetting.UpdateSmbData(_Device.DeviceData.Authentication.AuthSetting)
                 ' The auth settings are flagged Upload every time, whether or not they were
                 ' edited.
-                _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                _Device.DeviceData.Authentication.AuthSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                 ' Deleted users are removed back to front, so RemoveAt never shifts an entry this
                 ' loop has still to visit.
                 For i As Integer = _Device.DeviceData.Authentication.UserCollection.Count - 1 To 0 Step -1
 
                     userOrigin = .DeviceData.Authentication.UserCollection.Item(i)
                     Select Case userOrigin.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .DeviceData.Authentication.UserCollection.RemoveAt(i)
                         Case Else
                     End Select
@@ -1149,7 +1149,7 @@ Namespace MainControl
                         For i As Integer = 0 To .DeviceData.Authentication.UserCollection.Count - 1
                             userOrigin = .DeviceData.Authentication.UserCollection.Item(i)
                             Select Case userOrigin.EditFlag
-                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+                                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                                     boxInf = New DataObjectV34.Device.Box.CBoxInfo
                                     ' The box is named after the user's renumbered AuthNo and
                                     ' marked private.
@@ -1169,10 +1169,10 @@ Namespace MainControl
                     Select Case userOrigin.EditFlag
                         ' Upload is included alongside Add and Edit, so the flag stays Upload on
                         ' every save. Users with other flags keep them.
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
-                            userOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                            userOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                     End Select
                     .DeviceData.Authentication.UserCollection.Item(i) = userOrigin
                 Next
@@ -1182,7 +1182,7 @@ Namespace MainControl
                 For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                     trackOrigin = .DeviceData.Authentication.TrackCollection.Item(i)
                     Select Case trackOrigin.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             .DeviceData.Authentication.TrackCollection.RemoveAt(i)
                         Case Else
                     End Select
@@ -1191,10 +1191,10 @@ Namespace MainControl
                 For i As Integer = _Device.DeviceData.Authentication.TrackCollection.Count - 1 To 0 Step -1
                     trackOrigin = .DeviceData.Authentication.TrackCollection.Item(i)
                     Select Case trackOrigin.EditFlag
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
-                            trackOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                            trackOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                     End Select
                     .DeviceData.Authentication.TrackCollection.Item(i) = trackOrigin
                 Next
@@ -1213,19 +1213,19 @@ Namespace MainControl
                     authenticationServerInfoOrigin = .DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i)
                     Select Case authenticationServerInfoOrigin.EditFlag
                         '' 不具合No.44
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit, _
-                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
-                            authenticationServerInfoOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Upload
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, _
+                             DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                            authenticationServerInfoOrigin.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             authenticationServerInfoOrigin.IsEntryInfo = True
                         ' A deleted server becomes an empty entry with the same Index and
                         ' IsEntryInfo False. The list therefore keeps all its slots.
-                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                        Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                             Dim authenticationServerInfo As DataObjectV34.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             authenticationServerInfo = New DataObjectV34.Device.UserAuth.Parameter.CAuthenticationServerInfo
                             authenticationServerInfo.Index = authenticationServerInfoOrigin.Index
                             authenticationServerInfo.IsEntryInfo = False
-                            authenticationServerInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Del
+                            authenticationServerInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                             authenticationServerInfoOrigin = authenticationServerInfo
                     End Select
                     .DeviceData.Authentication.AuthSetting.AuthMode.ServerSetting.AuthenticationServerInfoList.Item(i) = authenticationServerInfoOrigin

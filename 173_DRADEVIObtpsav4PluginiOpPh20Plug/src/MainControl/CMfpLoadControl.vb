@@ -205,7 +205,7 @@ Public Class CMfpLoadControl
         If Not m_Reload Then
           Select Case m_LastError
             ' No message is shown for a plain cancel or when no SDK error was recorded.
-            Case CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_NONE, CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_CANCEL
+            Case CSdkSequence.ESDKLIBERROR.NO_ERROR, CSdkSequence.ESDKLIBERROR.USER_CANCEL
             Case Else
               Dim msg As New CMessageBox(m_iOpPh20Plugin.MessageBoxTitle)
               ' This Open API error code gets its own message. Every other failure shows the
@@ -233,6 +233,20 @@ Public Class CMfpLoadControl
 
 #Region "Call Load"
   ''' <summary>
+  ''' Reads from the local file when the device is managed from one, else from the device.
+  ''' </summary>
+  Private Function executeLoad() As Boolean
+    If m_DeviceManagementInfo.IsLocalFileManagement Then
+      loadLocalMfpInfoV4()
+      AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+      RaiseEvent OnNextLocal(100)
+    Else
+      loadMfpInfo()
+    End If
+    Return m_LoadResult
+  End Function
+
+  ''' <summary>
   ''' Unlike loadLocalMfpInfoV4, this leaves decimal values as stored and does not clear
   ''' m_LoadResult when the file cannot be read.
   ''' </summary>
@@ -240,7 +254,7 @@ Public Class CMfpLoadControl
     m_Device = CLocalFileConctol.LoadLocalFile(m_DataFolderPath, m_DeviceManagementInfo, m_iOpPh20Plugin.CryptoKey)
     If Not m_Device Is Nothing Then
       m_LoadResult = True
-      m_LastError = CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_NONE
+      m_LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR
     End If
   End Sub
 #End Region
@@ -265,7 +279,7 @@ Public Class CMfpLoadControl
     If Not m_Device Is Nothing Then
       ChgDecimalpoint(m_Device)
       m_LoadResult = True
-      m_LastError = CSdkSequence.ESDKLIBERROR.ESDKLIBERROR_NONE
+      m_LastError = CSdkSequence.ESDKLIBERROR.NO_ERROR
     Else
       m_LoadResult = False
     End If

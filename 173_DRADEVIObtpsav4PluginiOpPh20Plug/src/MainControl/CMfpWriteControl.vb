@@ -92,6 +92,20 @@ Public Class CMfpWriteControl
   End Function
 
   ''' <summary>
+  ''' Writes to the local file when the device is managed from one, else to the device.
+  ''' </summary>
+  Private Function executeWrite() As Boolean
+    If m_DeviceManagementInfo.IsLocalFileManagement Then
+      writeMfpToFile()
+      AddHandler OnNextLocal, AddressOf m_Parent.OnNextProgress
+      RaiseEvent OnNextLocal(100)
+    Else
+      writeMfpInfo()
+    End If
+    Return m_LoadResult
+  End Function
+
+  ''' <summary>
   ''' m_Device is replaced by what is read back from the file, even when the write reports failure.
   ''' </summary>
   Private Sub writeMfpToFile()
@@ -128,17 +142,17 @@ Public Class CMfpWriteControl
     Dim tmp As DataObjectV34.Device.Common.CEnumDefine.EEditFlag
     For iCnt As Integer = 0 To targetData.Address.AbbrCollection.Count - 1
       tmp = targetData.Address.AbbrCollection(iCnt).EditFlag
-      If tmp = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add OrElse tmp = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify Then
+      If tmp = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended OrElse tmp = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified Then
         CAddressSetting.UpdateSmbData(targetData.Address.AbbrCollection(iCnt).SendConfiguration.AddressInfo)
       End If
     Next
     For iCnt As Integer = 0 To targetData.Address.ProgramKeyCollection.Count - 1
       tmp = targetData.Address.ProgramKeyCollection(iCnt).EditFlag
-      If tmp = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add OrElse tmp = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify Then
+      If tmp = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended OrElse tmp = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified Then
         CAddressSetting.UpdateSmbData(targetData.Address.ProgramKeyCollection(iCnt).SendConfiguration.AddressInfo)
       End If
     Next
-    If targetData.Authentication.AuthSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify Then
+    If targetData.Authentication.AuthSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified Then
       CAuthSetting.UpdateSmbData(targetData.Authentication.AuthSetting)
     End If
 

@@ -94,7 +94,7 @@ Namespace Utility
             For Each objAbbr In objAbbrCollection
                 If objAbbr.IsEntry = True Then
                     If Validator(objAbbr, strErrorResource, sUseBoxID, devDate) = False Then
-                        objAbbr.EditFlag = CEnumDefine.EEditFlag.IMPORT_ERROR
+                        objAbbr.EditFlag = CEnumDefine.EEditFlag.OnError
                     End If
                 End If
             Next
@@ -156,9 +156,9 @@ Namespace Utility
 
             For Each objAbbr In objAbbrCollection
                 Select Case objAbbr.EditFlag
-                    Case CEnumDefine.EEditFlag.NORMAL, CEnumDefine.EEditFlag.EDITED, CEnumDefine.EEditFlag.IMPORT
+                    Case CEnumDefine.EEditFlag.Registered, CEnumDefine.EEditFlag.Modified, CEnumDefine.EEditFlag.Appended
                         intEntryCount += 1
-                    Case Else        'Except CEnumDefine.EEditFlag.DELETE
+                    Case Else        'Except CEnumDefine.EEditFlag.Deleted
                         '今回はなにもしない
                 End Select
             Next
@@ -238,18 +238,18 @@ Namespace Utility
                 ' 2, PASTE_ENABLE at rows 3 and 5, and three sources, rows 3 and 5 get sources 0
                 ' and 1, source 2 is not pasted, and 2 is returned.
                 For intToCount = intToStartRow To objToData.Count - 1
-                    If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.PASTE_ENABLE Then
-                        objFromData.Item(intFromCount).EditFlag = CEnumDefine.EEditFlag.IMPORT_MODIFY_CUSTOMER 'こちらが貼付け元のデータ なんのためか余計なことをする
+                    If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.Registered Then
+                        objFromData.Item(intFromCount).EditFlag = CEnumDefine.EEditFlag.Modified 'こちらが貼付け元のデータ なんのためか余計なことをする
                         ' The source entry takes the target slot's AbbrNo before conversion so
                         ' that the converted entry lands on that slot's number. This changes the
                         ' caller's source collection as well.
                         objFromData.Item(intFromCount).AbbrNo = objToData.Item(intToCount).AbbrNo
-                        objToData.Item(intToCount) = DataConvertV34.UnityToUnity.V20toV34.Address.CAbbr.ConvertItem(objFromData.Item(intFromCount))
+                        objToData.Item(intToCount) = DataConvertV34.UnityToUnity.V20toV34.Address.CAbbr.ConvertItem(objFromData.Item(intFromCount), Nothing)
                         ' Boolean.TrueString makes the Box check run with True, and Now.ToString
                         ' makes the S/MIME expiry test compare against the current time. A failure
                         ' replaces the flag with BYPASS_ERROR, so the row is kept but marked.
                         If Validator(objToData.Item(intToCount), strErrorResource, Boolean.TrueString, Now.ToString) = False Then
-                            objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.BYPASS_ERROR
+                            objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
                         intToStartRow = intToCount + 1
                         intCount += 1
@@ -358,7 +358,7 @@ Namespace Utility
         ''' <param name="objMyDeviceManagementInfo">対象デバイス管理情報</param>
         ''' <param name="objParameterInfo">ParameterInfo</param>
         ''' <returns>貼り付け可能なキー情報の一覧</returns>
-        Public Shared Function GetPasteEnableData(ByVal objClipDeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal objClipAbbrCollection As CAbbrCollection, ByVal objMyDeviceInfo As CDevice, ByVal objMyDeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal objParameterInfo As GUI.CParameterInfo) As CAbbrCollection
+        Public Shared Function GetPasteEnableData(ByVal objClipDeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal objClipAbbrCollection As CAbbrCollection, ByVal objMyDeviceInfo As DataObjectV34.CDevice, ByVal objMyDeviceManagementInfo As v2.Plugin.InterfaceDefine.DeviceManagement.CDeviceManagementInfo, ByVal objParameterInfo As GUI.CParameterInfo) As CAbbrCollection
 
             Dim objClipAbbr As DataObjectV34.Device.Address.CAbbr    'コピー元デバイス(対象デバイスではない)
             Dim objMyAbbr As DataObjectV34.Device.Address.CAbbr      '対象デバイスに貼り付ける時に使用
@@ -436,7 +436,7 @@ Namespace Utility
             Next
 
             ' Kana search keys are replaced only for targets outside the Japanese market.
-            If objMyDeviceInfo.WhatIsMyMarketArea <> CEnumDefine.MarketAreaType.Japanese Then
+            If objMyDeviceInfo.WhatIsMyMarketArea <> CEnumDefine.MarketAreaType.Japan Then
                 ConvertItemData(objReValue)
             End If
 
@@ -465,7 +465,7 @@ Namespace Utility
             objEditSendGroupType = GetSendGroupType(objEditAbbr.SendConfiguration.AddressInfo.SendMode)
 
             '追加した場合、対象外
-            If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.PASTE_ENABLE Then
+            If objEditAbbr.EditFlag = CEnumDefine.EEditFlag.Registered Then
                 Return DialogResult.OK
             End If
 
@@ -493,7 +493,7 @@ Namespace Utility
                     If .IsEntry Or .IsError Then
                         ' Links are removed only when the new type is not Address, and only from
                         ' groups of a different type than the new one.
-                        If (objEditSendGroupType <> CEnumDefine.SendGroupType.Address) Then
+                        If (objEditSendGroupType <> CEnumDefine.SendGroupType.DoNotCare) Then
                             If .WhatIsMySendGroup <> objEditSendGroupType Then
                                 intTargetRow = -1
                                 intDeleteCount = .AbbrNoList.Count
@@ -514,8 +514,8 @@ Namespace Utility
 
                                     ' After a member is removed, an EDITED group is set back to
                                     ' NORMAL; other flags are left as they are.
-                                    If .EditFlag = CEnumDefine.EEditFlag.EDITED Then
-                                        .EditFlag = CEnumDefine.EEditFlag.NORMAL
+                                    If .EditFlag = CEnumDefine.EEditFlag.Modified Then
+                                        .EditFlag = CEnumDefine.EEditFlag.Registered
                                     End If
 
                                     intDeleteCount -= 1
@@ -541,7 +541,7 @@ Namespace Utility
             For Each objProgramKey In objProgramKeyCollection
                 With objProgramKey
                     If .IsEntry Or .IsError Then
-                        If (objEditSendGroupType <> CEnumDefine.SendGroupType.Address) Then
+                        If (objEditSendGroupType <> CEnumDefine.SendGroupType.DoNotCare) Then
                             If .WhatIsMySendGroup <> objEditSendGroupType Then
                                 ' Only program keys that send through this speed-dial number are
                                 ' deleted.
@@ -572,17 +572,17 @@ Namespace Utility
             ' Email, Box, Ifax, Abbr, GroupAbbr, UniversalSend, None and an empty mode all map to
             ' Address, and Smb shares the Ftp group.
             Select Case strSendMode
-                Case "Email" : Return CEnumDefine.SendGroupType.Address
-                Case "Ftp" : Return CEnumDefine.SendGroupType.Ftp
-                Case "Smb" : Return CEnumDefine.SendGroupType.Ftp
+                Case "Email" : Return CEnumDefine.SendGroupType.DoNotCare
+                Case "Ftp" : Return CEnumDefine.SendGroupType.Scan
+                Case "Smb" : Return CEnumDefine.SendGroupType.Scan
                 Case "Fax" : Return CEnumDefine.SendGroupType.Fax
-                Case "Box" : Return CEnumDefine.SendGroupType.Address
-                Case "Ifax" : Return CEnumDefine.SendGroupType.Address                 'i-Option対応
-                Case "Abbr" : Return CEnumDefine.SendGroupType.Address
-                Case "GroupAbbr" : Return CEnumDefine.SendGroupType.Address
-                Case "UniversalSend" : Return CEnumDefine.SendGroupType.Address
-                Case "None" : Return CEnumDefine.SendGroupType.Address
-                Case "" : Return CEnumDefine.SendGroupType.Address
+                Case "Box" : Return CEnumDefine.SendGroupType.DoNotCare
+                Case "Ifax" : Return CEnumDefine.SendGroupType.DoNotCare                 'i-Option対応
+                Case "Abbr" : Return CEnumDefine.SendGroupType.DoNotCare
+                Case "GroupAbbr" : Return CEnumDefine.SendGroupType.DoNotCare
+                Case "UniversalSend" : Return CEnumDefine.SendGroupType.DoNotCare
+                Case "None" : Return CEnumDefine.SendGroupType.DoNotCare
+                Case "" : Return CEnumDefine.SendGroupType.DoNotCare
 
                 Case "SipFax"
 
@@ -627,7 +627,7 @@ Namespace Utility
             Dim intCount As Integer
 
             For intCount = 0 To objFromData.Count - 1
-                objToData.Add(DataConvertV34.UnityToUnity.V20toV34.Address.CAbbr.ConvertItem(objFromData.Item(intCount)))
+                objToData.Add(DataConvertV34.UnityToUnity.V20toV34.Address.CAbbr.ConvertItem(objFromData.Item(intCount), Nothing))
             Next
 
         End Sub
@@ -642,8 +642,8 @@ Namespace Utility
             intCount = 0
             For intFromCount = 0 To objFromData.Count - 1
                 For intToCount = intToStartRow To objToData.Count - 1
-                    If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.PASTE_ENABLE Then
-                        objFromData.Item(intFromCount).EditFlag = CEnumDefine.EEditFlag.IMPORT_MODIFY_CUSTOMER
+                    If objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.Registered Then
+                        objFromData.Item(intFromCount).EditFlag = CEnumDefine.EEditFlag.Modified
                         objFromData.Item(intFromCount).AbbrNo = objToData.Item(intToCount).AbbrNo
                         ' The target row now holds the same object as the source row, not a copy,
                         ' so the flag and number set above show in both collections.
@@ -660,7 +660,7 @@ Namespace Utility
                             End If
                         End If
                         If Validator(objToData.Item(intToCount), strErrorResource, Boolean.TrueString, Now.ToString) = False Then
-                            objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.BYPASS_ERROR
+                            objToData.Item(intToCount).EditFlag = CEnumDefine.EEditFlag.OnError
                         End If
                         intToStartRow = intToCount + 1
                         intCount += 1

@@ -41,7 +41,7 @@ Namespace Utility
                         If objAbbrOriginalCollection(i).IsEntry Then
                             .EditFlag = EEditFlag.Modified
                         Else
-                            .EditFlag = EEditFlag.Add
+                            .EditFlag = EEditFlag.Appended
                         End If
                     Else
 						' Empty slots without an error are left unchanged and get no flag.
@@ -50,8 +50,8 @@ Namespace Utility
 							Select Case .EditFlag
 								' A slot pending deletion now holds default data, so it is written
 								' back as a new entry.
-								Case EEditFlag.Delete
-									.EditFlag = EEditFlag.Add
+								Case EEditFlag.Deleted
+									.EditFlag = EEditFlag.Appended
 								Case Else
 									.EditFlag = EEditFlag.Modified
 							End Select
@@ -75,14 +75,14 @@ Namespace Utility
                         If objGroupAbbrOriginalCollection(i).IsEntry Then
                             .EditFlag = EEditFlag.Modified
                         Else
-                            .EditFlag = EEditFlag.Add
+                            .EditFlag = EEditFlag.Appended
                         End If
                     Else
 						If .IsEntry Then
 							.SetDefault(False)
 							Select Case .EditFlag
-								Case EEditFlag.Delete
-									.EditFlag = EEditFlag.Add
+								Case EEditFlag.Deleted
+									.EditFlag = EEditFlag.Appended
 								Case Else
 									.EditFlag = EEditFlag.Modified
 							End Select
@@ -106,14 +106,14 @@ Namespace Utility
                         If objProgramKeyOriginalCollection(i).IsEntry Then
                             .EditFlag = EEditFlag.Modified
                         Else
-                            .EditFlag = EEditFlag.Add
+                            .EditFlag = EEditFlag.Appended
                         End If
                     Else
 						If .IsEntry Then
 							.SetDefault(False)
 							Select Case .EditFlag
-								Case EEditFlag.Delete
-									.EditFlag = EEditFlag.Add
+								Case EEditFlag.Deleted
+									.EditFlag = EEditFlag.Appended
 								Case Else
 									.EditFlag = EEditFlag.Modified
 							End Select

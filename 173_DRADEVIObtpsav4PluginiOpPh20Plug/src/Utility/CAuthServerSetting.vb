@@ -84,7 +84,7 @@ Namespace Utility
             End If
             If IsDuplicate(objAuthenticationServerInfo, intListIndex, objAuthenticationServerInfoList) Then
                 ' AllValidator later replaces this Duplicate flag with Error.
-                objAuthenticationServerInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Duplicate
+                objAuthenticationServerInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 strErrorResource = "ValidateError_ServerNameDuplicated"
                 ' Records ServerName as the field in error.
                 Define.Validater.ErrorItem_AUTH_SETTING_AUTHENTICATION_SERVER_INFO = Define.Constant.Fixed.AUTH_SETTING_AUTHENTICATION_SERVER_INFO.ServerName
@@ -110,7 +110,7 @@ Namespace Utility
                 For i = 0 To .Count - 1
                     If .Item(i).IsEntry Then
                         If Validator(.Item(i), i, objAuthenticationServerInfoList, strErrorResource) = False Then
-                            .Item(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Error
+                            .Item(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                         End If
                     End If
                 Next

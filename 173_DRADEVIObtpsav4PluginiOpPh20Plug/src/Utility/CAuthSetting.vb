@@ -44,7 +44,7 @@ Namespace Utility
             If SecurityValidator(objAuthSetting, objSecurity, strSecurityErrorResourceList, objSecurityErrorItemList) = False Then
                 ' Only a security failure sets Error here; after a field-rule failure EditFlag is
                 ' left as it was.
-                objAuthSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Error
+                objAuthSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                 Return False
             End If
 

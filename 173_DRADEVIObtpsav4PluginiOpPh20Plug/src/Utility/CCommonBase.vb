@@ -49,7 +49,7 @@ Namespace Utility
             intEntryCount = 0 : intEmptyCount = 0 : intErrorCount = 0
             For Each objGroupAbbr As DataObjectV34.Device.Address.CGroupAbbr In objGroupAbbrCollection
                 Select Case objGroupAbbr.EditFlag
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                         intEntryCount += 1
                 End Select
             Next
@@ -112,17 +112,17 @@ Namespace Utility
                             ' left empty is reset, and only then are its program keys and TSI link
                             ' dropped.
                             If .AbbrNoList.Count > 0 Then
-                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit
+                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             Else
                                 ' The flag is read before SetDefault(False), so the branch below
                                 ' uses the state the group had before its reset.
                                 Dim EEdit As DataObjectV34.Device.Common.CEnumDefine.EEditFlag = .EditFlag
                                 .SetDefault(False)
                                 Select Case EEdit
-                                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     Case Else
-                                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                                         If CGroupAbbr.IsLinkToTsi(TsiList, groupAbbr) = True Then
                                             ' Only a group that had an EditFlag other than Add
                                             ' loses its TSI routing here. An Add group goes back
@@ -221,7 +221,7 @@ Namespace Utility
             With objEditGroupAbbr
                 ' Returns OK without asking when the group is unedited or its send group is
                 ' unchanged. Program keys are then left alone.
-                If .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None Then Return DialogResult.OK
+                If .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered Then Return DialogResult.OK
                 If .WhatIsMySendGroup = objOriginalGroupAbbr.WhatIsMySendGroup() Then Return DialogResult.OK
 
 
@@ -265,12 +265,12 @@ Namespace Utility
                 ' become Delete. Default and CommonType become None. Any other flag is kept as it
                 ' is.
                 Select Case .EditFlag
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edit, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
-                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Default, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.CommonType
-                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                 End Select
                 ' The reset and the program-key cleanup always run, whatever the flag was. TSI
                 ' entries are not changed here.

@@ -134,7 +134,7 @@ Namespace Utility
             If strErrorResource = "" Then
                 ' The certificate check runs only when every earlier check passed, and only for
                 ' Mail keys whose SmimeData is exactly "Exist".
-                If objProgramKey.WhatIsMySendMode() = BizCommon.CEnumDefine.SendModeType.Mail Then
+                If objProgramKey.WhatIsMySendMode() = BizCommon.CEnumDefine.SendModeType.Email Then
                     Dim objAddressInfo As BizParameter.CAddressInfo = objProgramKey.SendConfiguration.AddressInfo
 
                     '' 証明書関連のデータ保持有？
@@ -192,7 +192,7 @@ Namespace Utility
             For Each SpProgramKey As BizAddress.CProgramKey In objProgramKeyCollection
                 If (SpProgramKey.IsEntry()) Then
                     If Not Validator(SpProgramKey, ErrorStatus, sUseBoxID, False, devDate) Then
-                        SpProgramKey.EditFlag = BizCommon.CEnumDefine.EEditFlag.Add_Error
+                        SpProgramKey.EditFlag = BizCommon.CEnumDefine.EEditFlag.OnError
                     End If
                 End If
             Next
@@ -212,9 +212,9 @@ Namespace Utility
 
             For Each SpProgramKey As BizAddress.CProgramKey In objProgramKeyCollection
                 Select Case SpProgramKey.EditFlag
-                    Case BizCommon.CEnumDefine.EEditFlag.NoEdit, _
-                         BizCommon.CEnumDefine.EEditFlag.Add_NoError, _
-                         BizCommon.CEnumDefine.EEditFlag.Update_NoError
+                    Case BizCommon.CEnumDefine.EEditFlag.Registered, _
+                         BizCommon.CEnumDefine.EEditFlag.Appended, _
+                         BizCommon.CEnumDefine.EEditFlag.Modified
                         intEntryCount = intEntryCount + 1
                 End Select
             Next
@@ -349,12 +349,12 @@ Namespace Utility
                             .SetDefault(False)
 
                             Select Case editFlagTemp
-                                Case BizCommon.CEnumDefine.EEditFlag.Add_NoError
+                                Case BizCommon.CEnumDefine.EEditFlag.Appended
                                     '' 追加項目なら初期値へ戻す
-                                    .EditFlag = BizCommon.CEnumDefine.EEditFlag.Add_Init
+                                    .EditFlag = BizCommon.CEnumDefine.EEditFlag.Appended
                                 Case Else
                                     '' 登録済の項目は削除扱いにする
-                                    .EditFlag = BizCommon.CEnumDefine.EEditFlag.Delete_NoError
+                                    .EditFlag = BizCommon.CEnumDefine.EEditFlag.Deleted
                             End Select
 
                         End If
@@ -439,12 +439,12 @@ Namespace Utility
                             .SetDefault(False)
 
                             Select Case editFlagTemp
-                                Case BizCommon.CEnumDefine.EEditFlag.Add_NoError
+                                Case BizCommon.CEnumDefine.EEditFlag.Appended
                                     '' 追加項目なら初期値へ戻す
-                                    .EditFlag = BizCommon.CEnumDefine.EEditFlag.Add_Init
+                                    .EditFlag = BizCommon.CEnumDefine.EEditFlag.Appended
                                 Case Else
                                     '' 登録済の項目は削除扱いにする
-                                    .EditFlag = BizCommon.CEnumDefine.EEditFlag.Delete_NoError
+                                    .EditFlag = BizCommon.CEnumDefine.EEditFlag.Deleted
                             End Select
                         End If
 
@@ -559,7 +559,7 @@ Namespace Utility
                                 Select Case objProgramKey.WhatIsMyTargetModel()
                                     Case BizCommon.CEnumDefine.TargetModelType.Color
                                         .Add(New CComboBoxListItem("Pdf", CResource.GetResource("ScanFaxType_Pdf")))
-                                    Case BizCommon.CEnumDefine.TargetModelType.Mono_BlackWhite
+                                    Case BizCommon.CEnumDefine.TargetModelType.Monochrome
                                         .Add(New CComboBoxListItem("Tiff", CResource.GetResource("FaxIfaxType_Tiff")))
                                 End Select
 
@@ -1376,7 +1376,7 @@ Namespace Utility
                         .Add(New CComboBoxListItem("PhotoE", CResource.GetResource("SizeCode_PhotoE")))
                         .Add(New CComboBoxListItem("PhotoL", CResource.GetResource("SizeCode_PhotoL")))
 
-                    Case BizCommon.CEnumDefine.MarketAreaType.USLetter
+                    Case BizCommon.CEnumDefine.MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("In4x6", CResource.GetResource("SizeCode_In4x6")))
                         .Add(New CComboBoxListItem("In3x5", CResource.GetResource("SizeCode_In3x5")))
                         .Add(New CComboBoxListItem("In225x325", CResource.GetResource("SizeCode_In225x325")))
@@ -1647,16 +1647,16 @@ Namespace Utility
                 ' here as never registered. Keys with any other flag keep it; they are still
                 ' cleared below.
                 Select Case .EditFlag
-                    Case BizCommon.CEnumDefine.EEditFlag.NoEdit, _
-                        BizCommon.CEnumDefine.EEditFlag.Update_NoError
-                        .EditFlag = BizCommon.CEnumDefine.EEditFlag.Delete_NoError
+                    Case BizCommon.CEnumDefine.EEditFlag.Registered, _
+                        BizCommon.CEnumDefine.EEditFlag.Modified
+                        .EditFlag = BizCommon.CEnumDefine.EEditFlag.Deleted
 
-                    Case BizCommon.CEnumDefine.EEditFlag.Add_NoError
-                        .EditFlag = BizCommon.CEnumDefine.EEditFlag.Add_Init
+                    Case BizCommon.CEnumDefine.EEditFlag.Appended
+                        .EditFlag = BizCommon.CEnumDefine.EEditFlag.Appended
 
-                    Case BizCommon.CEnumDefine.EEditFlag.Add_Error, _
-                        BizCommon.CEnumDefine.EEditFlag.Update_Error
-                        .EditFlag = BizCommon.CEnumDefine.EEditFlag.Add_Init
+                    Case BizCommon.CEnumDefine.EEditFlag.OnError, _
+                        BizCommon.CEnumDefine.EEditFlag.OnError
+                        .EditFlag = BizCommon.CEnumDefine.EEditFlag.Appended
 
                 End Select
 
@@ -1715,7 +1715,7 @@ Namespace Utility
                     ' For USLetter the stored values stay A3, B4 and A4; only the labels change to
                     ' Ledger, Legal and Letter. Any code reading the value sees the same codes in
                     ' every market.
-                    Case BizCommon.CEnumDefine.MarketAreaType.USLetter
+                    Case BizCommon.CEnumDefine.MarketAreaType.NorthAmerica
                         .Add(New CComboBoxListItem("A3", CResource.GetResource("Ifax_Paper_Ledger")))
                         .Add(New CComboBoxListItem("B4", CResource.GetResource("Ifax_Paper_Legal")))
                         .Add(New CComboBoxListItem("A4", CResource.GetResource("Ifax_Paper_Letter")))

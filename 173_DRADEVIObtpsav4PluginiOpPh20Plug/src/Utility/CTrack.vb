@@ -38,7 +38,7 @@ Namespace Utility
             ' password rule, then duplicates. Only that first error is reported in
             ' strErrorResource, and a valid entry's EditFlag is left unchanged.
             If Not Define.Validater.Execute(objAuthSetting, objTrackInfo.TrackSetting) Then
-                objTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Illegal
+                objTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, Define.Validater.ErrorFormatPatternValue)
                 Return False
             End If
@@ -47,13 +47,13 @@ Namespace Utility
             ' password.
             If Not SecurityValidator(objTrackInfo, objSecurity) Then
                 Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
-                objTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Illegal
+                objTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = "Error_PasswordAgreement"
                 Return False
             End If
 
             If IsDuplicate(objTrackInfo, intListIndex, objTrackCollection, objAuthSetting.TrackMode.TrackType) Then
-                objTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Duplicate
+                objTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                 If objAuthSetting.TrackMode.TrackType = "Password" Then
                     Define.Validater.ErrorItem_TRACK_SETTING = Define.Constant.Fixed.TRACK_SETTING.TrackPassword
                     strErrorResource = "ValidateError_PasswordDuplicated"
@@ -85,7 +85,7 @@ Namespace Utility
                 ' left as they are.
                 With objTrackInfo
                     '変換した値で上書き
-                    If .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add Then
+                    If .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended Then
                         If Not objTrackInfo Is Nothing Then
                             With objTrackInfo
                                 InitLimitValue(.TrackSetting)
@@ -129,19 +129,19 @@ Namespace Utility
                     ' Deleted entries are neither validated nor reflagged, so their Delete flag
                     ' survives. Entries that fail validation keep the Illegal or Duplicate flag
                     ' that Validator set.
-                    If .Item(intListIndex).EditFlag <> DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete Then
+                    If .Item(intListIndex).EditFlag <> DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         If Validator(objAuthSetting, objSecurity, .Item(intListIndex), intListIndex, objTrackCollection, strErrorResource) Then
                             ' Flags are recomputed by position. An entry past the end of the
                             ' original collection is new; any other entry is compared with the
                             ' original entry at the same index. Both collections must therefore
                             ' keep the same order for the entries they share.
                             If intListIndex > objOriginalTrackCollection.Count - 1 Then
-                                .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+                                .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                             Else
                                 If .Item(intListIndex).Equals(objOriginalTrackCollection.Item(intListIndex)) Then
-                                    .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                                    .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                 Else
-                                    .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modify
+                                    .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                 End If
                             End If
                         End If
@@ -284,7 +284,7 @@ Namespace Utility
 
                 ' Every converted entry is flagged Add, and the return value is the number of
                 ' entries appended.
-                objTrackInf.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+                objTrackInf.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 DataConvertV34.UnityToUnity.V20toV34.UserAuth.CTrack.ConvertTrackSetting(objFromData.Item(i).TrackSetting, objTrackInf.TrackSetting)
 
@@ -319,7 +319,7 @@ Namespace Utility
 
             For i = 0 To objFromData.Count - 1
                 ' This overload changes the source entries in place rather than building new ones.
-                objFromData.Item(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
+                objFromData.Item(i).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 If blnDoEnableInit Then
                     With objFromData.Item(i).TrackSetting

@@ -73,7 +73,7 @@ Namespace Utility
             ' Field-level checks come first. Validater keeps the failing item and pattern, which
             ' ToResource turns into the message key.
             If Not Validater.Execute(objUserInfo.AuthUserSetting) Then
-                objUserInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ERROR
+                objUserInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = CValidateError.ToResource(Validater.ErrorStatus, Validater.ErrorFormatPatternValue)
                 Return False
             End If
@@ -81,7 +81,7 @@ Namespace Utility
             'ユーザー＿パスワード て セキュリティ設定と整合性が取れていない場合にエラー
             If Not objAuthSetting.AuthMode.IsAuthTypeServer AndAlso Not SecurityValidator(objUserInfo, objSecurity) Then
                 Validater.ErrorItem_AUTH_USER_SETTING = AUTH_USER_SETTING.Password
-                objUserInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ERROR
+                objUserInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                 strErrorResource = "Error_PasswordAgreement"
                 Return False
             End If
@@ -101,7 +101,7 @@ Namespace Utility
                         Next
 
                         If blnEnableID = False Then
-                            objUserInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ERROR
+                            objUserInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                             strErrorResource = "ValidateError_TrackNameNoEntry"
                             Return False
                         End If
@@ -138,7 +138,7 @@ Namespace Utility
                 ' comparison is case-sensitive, so "abc" and "ABC" can coexist.
                 Dim intFoundIndex As Integer = Array.BinarySearch(strbufUserName, objUserInfo.AuthUserSetting.UserName)
                 If intFoundIndex > -1 Then
-                    objUserInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DUPULICATION
+                    objUserInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate
                     strErrorResource = "ValidateError_UserNameDuplicated"
                     Return False
                 End If
@@ -270,7 +270,7 @@ Namespace Utility
 
             For Each objUserInfo As DataObjectV34.Device.UserAuth.CUserInfo In objUserCollection
                 Select Case objUserInfo.EditFlag
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                         If Not objUserInfo Is Nothing Then
                             InitLimitValue(objUserInfo.AuthUserSetting)
                         End If
@@ -336,19 +336,19 @@ Namespace Utility
 
                     ' Deleted entries keep their DELETE flag and are neither validated nor
                     ' reclassified. Their limits were already reset above.
-                    If .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE Then
+                    If .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted Then
                         Continue For
                     End If
 
                     If Validator(.Item(intListIndex), objSecurity, objAuthSetting, intListIndex, objUserCollection, objTrackCollection, blnDoTrackSetting, strErrorResource, objDeviceInfo) Then
 
                         If (intListIndex > objOriginalUserCollection.Count - 1) Then
-                            .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW
+                            .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                         Else
                             If .Item(intListIndex).Equals(objOriginalUserCollection.Item(intListIndex)) Then
-                                .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NODATA
+                                .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                             Else
-                                .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EDIT
+                                .Item(intListIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                             End If
                         End If
                     End If
@@ -488,7 +488,7 @@ Namespace Utility
             For intCount As Integer = 0 To objFromData.Count - 1
 
                 ' Every pasted user counts as new on the target device.
-                objFromData.Item(intCount).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW
+                objFromData.Item(intCount).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
 
                 InitReferGroupList(objFromData.Item(intCount))
                 ' Either all function permissions are switched on, or the permissions are kept and

@@ -142,19 +142,19 @@ Public Class AuthRestoreConfirmPanel
             Case CAuthSetting.EAuthModeSimple.NONE
                 Return False
 
-            Case CAuthSetting.EAuthModeSimple.IC
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return False
 
-            Case CAuthSetting.EAuthModeSimple.BIO
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return False
 
-            Case CAuthSetting.EAuthModeSimple.IDFAX
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return True
 
-            Case CAuthSetting.EAuthModeSimple.IDP
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
 
-            Case CAuthSetting.EAuthModeSimple.OTHERS
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
 
             Case Else
@@ -172,19 +172,19 @@ Public Class AuthRestoreConfirmPanel
             Case CAuthSetting.EAuthModeSimple.NONE
                 Return False
 
-            Case CAuthSetting.EAuthModeSimple.IC
+            Case CAuthSetting.EAuthModeSimple.TrackAccount
                 Return True
 
-            Case CAuthSetting.EAuthModeSimple.BIO
+            Case CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return True
 
-            Case CAuthSetting.EAuthModeSimple.IDFAX
+            Case CAuthSetting.EAuthModeSimple.UserAuth
                 Return False
 
-            Case CAuthSetting.EAuthModeSimple.IDP
+            Case CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return True
 
-            Case CAuthSetting.EAuthModeSimple.OTHERS
+            Case CAuthSetting.EAuthModeSimple.MiddleServer
                 Return False
 
             Case Else

@@ -26,7 +26,7 @@ Namespace GUI.Main.AuthRestore
                     Return CResource.GetResource("AuthModeSimple_UserAuth", "", "")
                 Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return CResource.GetResource("AuthModeSimple_UserAuthAndTrack", "", "")
-                Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.NOTSet
+                Case DataObjectV34.Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                     Return ""
                 Case Else
                     Return ""

@@ -91,17 +91,17 @@ Namespace GUI.MdiChild.AddressSetting
         ''' NoEntry. NoChange paired with NoEntry, in either order, gives NoChange. Any other pair
         ''' takes the prefix flag.
         ''' </summary>
-        Default Private Property EditFlagData(ByVal intIndex As Integer) As CEnumDefine.EEditFlag
+        Private Property EditFlagData(ByVal intIndex As Integer) As CEnumDefine.EEditFlag
             Get
                 Dim entryPre As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(intIndex).EditFlag
                 Dim entrySuf As EEditFlag = m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SuffixSettingList(intIndex).EditFlag
 
-                If entryPre = EEditFlag.NoEntry And entrySuf = EEditFlag.NoEntry Then
-                    Return EEditFlag.NoEntry
-                ElseIf entryPre = EEditFlag.NoChange And entrySuf = EEditFlag.NoEntry Then
-                    Return EEditFlag.NoChange
-                ElseIf entryPre = EEditFlag.NoEntry And entrySuf = EEditFlag.NoChange Then
-                    Return EEditFlag.NoChange
+                If entryPre = EEditFlag.NotRegistered And entrySuf = EEditFlag.NotRegistered Then
+                    Return EEditFlag.NotRegistered
+                ElseIf entryPre = EEditFlag.Registered And entrySuf = EEditFlag.NotRegistered Then
+                    Return EEditFlag.Registered
+                ElseIf entryPre = EEditFlag.NotRegistered And entrySuf = EEditFlag.Registered Then
+                    Return EEditFlag.Registered
                 Else
                     Return entryPre
                 End If
@@ -124,10 +124,10 @@ Namespace GUI.MdiChild.AddressSetting
                 Dim scanSetting As CScan = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.Scan
                 ' Only two results are possible: NoEntry when both sides were empty there,
                 ' otherwise NoChange.
-                If scanSetting.PrefixSettingList(intIndex).EditFlag = CEnumDefine.EEditFlag.NoEntry And scanSetting.SuffixSettingList(intIndex).EditFlag = CEnumDefine.EEditFlag.NoEntry Then
-                    Return CEnumDefine.EEditFlag.NoEntry
+                If scanSetting.PrefixSettingList(intIndex).EditFlag = CEnumDefine.EEditFlag.NotRegistered And scanSetting.SuffixSettingList(intIndex).EditFlag = CEnumDefine.EEditFlag.NotRegistered Then
+                    Return CEnumDefine.EEditFlag.NotRegistered
                 Else
-                    Return CEnumDefine.EEditFlag.NoChange
+                    Return CEnumDefine.EEditFlag.Registered
                 End If
 
             End Get
@@ -201,11 +201,11 @@ Namespace GUI.MdiChild.AddressSetting
             Select Case EditFlagData(intIndex)
                 ' Add and ComeAndGo rows use the no-entry icon. Any flag not listed here, such as
                 ' NoChange, Edit or ComeAndGoEdit, gets the registered icon.
-                Case CEnumDefine.EEditFlag.Add, CEnumDefine.EEditFlag.NoEntry
+                Case CEnumDefine.EEditFlag.Appended, CEnumDefine.EEditFlag.NotRegistered
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
-                Case CEnumDefine.EEditFlag.Delete
+                Case CEnumDefine.EEditFlag.Deleted
                     intImageIndex = IMAGE_INDEX_DELETE
-                Case CEnumDefine.EEditFlag.ComeAndGo
+                Case CEnumDefine.EEditFlag.NotRegistered
                     intImageIndex = IMAGE_INDEX_NO_ENTRY
                 Case Else
                     intImageIndex = IMAGE_INDEX_REGISTED
@@ -322,7 +322,7 @@ Namespace GUI.MdiChild.AddressSetting
                     Select Case EditFlagData(index)
                         ' A row already marked Delete, or one that is empty, has nothing left to
                         ' delete.
-                        Case EEditFlag.Delete, EEditFlag.NoEntry
+                        Case EEditFlag.Deleted, EEditFlag.NotRegistered
                             SetEnabledDeleteButton(False)
 
                         Case Else
@@ -398,15 +398,15 @@ Namespace GUI.MdiChild.AddressSetting
                     ' that were only added here, Add or ComeAndGo variants, drop back to NoEntry.
                     ' Rows already Delete or NoEntry keep their flag.
                     Select Case EditFlagData(index)
-                        Case EEditFlag.Edit, EEditFlag.NoChange
+                        Case EEditFlag.Modified, EEditFlag.Registered
                             '削除フラグ
-                            EditFlagData(index) = EEditFlag.Delete
-                        Case EEditFlag.Add
+                            EditFlagData(index) = EEditFlag.Deleted
+                        Case EEditFlag.Appended
                             '登録除外
-                            EditFlagData(index) = EEditFlag.NoEntry
-                        Case EEditFlag.ComeAndGo, EEditFlag.ComeAndGoEdit
+                            EditFlagData(index) = EEditFlag.NotRegistered
+                        Case EEditFlag.NotRegistered, EEditFlag.Modified
                             '一時登録除外
-                            EditFlagData(index) = EEditFlag.NoEntry
+                            EditFlagData(index) = EEditFlag.NotRegistered
                     End Select
 
                     ' The text is cleared for every selected row, whatever its flag was.
@@ -446,10 +446,10 @@ Namespace GUI.MdiChild.AddressSetting
                             Select Case orgEditFlag
                                 ' A row that was empty becomes Add. A row that already existed
                                 ' becomes Edit.
-                                Case CEnumDefine.EEditFlag.NoEntry
-                                    EditFlagData(intIndex) = CEnumDefine.EEditFlag.Add
-                                Case CEnumDefine.EEditFlag.NoChange
-                                    EditFlagData(intIndex) = CEnumDefine.EEditFlag.Edit
+                                Case CEnumDefine.EEditFlag.NotRegistered
+                                    EditFlagData(intIndex) = CEnumDefine.EEditFlag.Appended
+                                Case CEnumDefine.EEditFlag.Registered
+                                    EditFlagData(intIndex) = CEnumDefine.EEditFlag.Modified
                                 Case Else
                                     '設定しない
                             End Select
@@ -490,7 +490,7 @@ Namespace GUI.MdiChild.AddressSetting
 
                 With m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.PrefixSettingList(index)
                     ' Reads only the prefix entry's flag, not the combined EditFlagData.
-                    If .EditFlag = EEditFlag.Edit Or .EditFlag = EEditFlag.ComeAndGo Or .EditFlag = EEditFlag.NoChange Or .EditFlag = EEditFlag.Add Then
+                    If .EditFlag = EEditFlag.Modified Or .EditFlag = EEditFlag.NotRegistered Or .EditFlag = EEditFlag.Registered Or .EditFlag = EEditFlag.Appended Then
                         Return True
                     End If
                 End With

@@ -276,7 +276,7 @@ Public Class MfpProgramKeySetting
                 objProgramKey = Me.SelectedObject(0)
 
                 ' A key marked Delete cannot be edited, even when its send mode is editable.
-                If Me.SelectedObject(0).EditFlag = EEditFlag.Delete Then
+                If Me.SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                     Me.SetEnabledEditButton(False)
                 Else
                     Me.SetEnabledEditButton(bolEnableEdit)
@@ -292,7 +292,7 @@ Public Class MfpProgramKeySetting
                 Else
                     Me.SetEnabledDeleteButton(False)
                     Me.SetEnabledCopyButton(False)
-                    If Me.SelectedObject(0).EditFlag = EEditFlag.Delete Then
+                    If Me.SelectedObject(0).EditFlag = EEditFlag.Deleted Then
                         Me.SetEnabledPasteButton(False)
                     Else
                         ' An empty key takes a paste only when the clipboard is not empty and
@@ -491,7 +491,7 @@ Public Class MfpProgramKeySetting
     ''' -----------------------------------------------------------------------------
     ''' <summary>短縮データへのインデクサ（ListViewItem用）</summary>
     ''' -----------------------------------------------------------------------------
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As CProgramKey
+    Private Property GetObject(ByVal intObjectIndex As Integer) As CProgramKey
         Get
             ' The index is a collection index taken from a row Tag, never a list row number.
             Return m_DeviceInfo.DeviceData.Address.ProgramKeyCollection(intObjectIndex)
@@ -601,21 +601,21 @@ Public Class MfpProgramKeySetting
         ' The baseline for the edit comparison. For an unregistered original, it is the edited key
         ' passed through SettingDefault and flagged UnsetDelete.
         Select Case GetOriginalInfo(intIndex).EditFlag
-            Case EEditFlag.UnsetDelete
+            Case EEditFlag.Deleted
                 Dim objOriginal As CProgramKey = objEditProgramKey.Copy
                 Utility.CProgramKey.SettingDefault(objOriginal)
-                objOriginal.EditFlag = EEditFlag.UnsetDelete
+                objOriginal.EditFlag = EEditFlag.Deleted
                 Return objOriginal
 
-            Case EEditFlag.Normal
+            Case EEditFlag.Registered
                 Select Case objEditProgramKey.EditFlag
                     ' A registered key that is now deleted is compared against a defaulted copy of
                     ' itself flagged Normal. Every other case compares against a copy of the
                     ' DeviceDataB02 entry at the same index.
-                    Case EEditFlag.Delete
+                    Case EEditFlag.Deleted
                         Dim objOriginal As CProgramKey = objEditProgramKey.Copy
                         Utility.CProgramKey.SettingDefault(objOriginal)
-                        objOriginal.EditFlag = EEditFlag.Normal
+                        objOriginal.EditFlag = EEditFlag.Registered
                         Return objOriginal
 
                     Case Else   '/編集/が＊指定状態でない場合
@@ -698,15 +698,15 @@ Public Class MfpProgramKeySetting
                             .EditProgramKey.EditFlag = objFlag
                         Else     ''変化ありの場合
                             Select Case objFlag
-                                Case EEditFlag.Normal       '（登録状態の場合）
+                                Case EEditFlag.Registered       '（登録状態の場合）
                                     '（修正状態とする）
 
-                                    .EditProgramKey.EditFlag = EEditFlag.Modify
+                                    .EditProgramKey.EditFlag = EEditFlag.Modified
 
-                                Case EEditFlag.UnsetDelete      '（未登録の場合）
+                                Case EEditFlag.Deleted      '（未登録の場合）
                                     '（追加状態とする）
 
-                                    .EditProgramKey.EditFlag = EEditFlag.Add
+                                    .EditProgramKey.EditFlag = EEditFlag.Appended
 
                             End Select
                         End If
@@ -789,10 +789,10 @@ Public Class MfpProgramKeySetting
                             objEditProgramKey.EditFlag = objAbbrFlag
                         Else
                             Select Case objAbbrFlag
-                                Case EEditFlag.Normal
-                                    objEditProgramKey.EditFlag = EEditFlag.Modify
-                                Case EEditFlag.UnsetDelete
-                                    objEditProgramKey.EditFlag = EEditFlag.Add
+                                Case EEditFlag.Registered
+                                    objEditProgramKey.EditFlag = EEditFlag.Modified
+                                Case EEditFlag.Deleted
+                                    objEditProgramKey.EditFlag = EEditFlag.Appended
                             End Select
 
                         End If
@@ -901,15 +901,15 @@ Public Class MfpProgramKeySetting
                             ' session become UnsetDelete, as do the other unset states. Keys
                             ' already Delete or UnsetDelete keep their flag, but their fields are
                             ' still reset below.
-                            Case EEditFlag.Modify, EEditFlag.Normal
+                            Case EEditFlag.Modified, EEditFlag.Registered
                                 '   登録状態／修正中から削除する場合
-                                .EditFlag = EEditFlag.Delete
-                            Case EEditFlag.Add
+                                .EditFlag = EEditFlag.Deleted
+                            Case EEditFlag.Appended
                                 '   追加中から削除する場合（未登録状態扱い）
-                                .EditFlag = EEditFlag.UnsetDelete
-                            Case EEditFlag.UnsetAdd, EEditFlag.UnsetModify
+                                .EditFlag = EEditFlag.Deleted
+                            Case EEditFlag.Appended, EEditFlag.Modified
                                 '   ＊状態で削除する場合
-                                .EditFlag = EEditFlag.UnsetDelete
+                                .EditFlag = EEditFlag.Deleted
                         End Select
                         '   各種属性の初期化
                         .Name = ""
@@ -1015,7 +1015,7 @@ Public Class MfpProgramKeySetting
                 'オリジナルのKeyNo,AddressNoを貼り付けプログラムキーのKeyNo,AddressNoに上書き
                 With .Item(intDestIndex)
                     ' Pasted keys are always flagged Add, whatever flag the slot had before.
-                    .EditFlag = EEditFlag.Add
+                    .EditFlag = EEditFlag.Appended
                     .KeyNo = strKeyNo
                     ' The address number is set to the slot's KeyNo as well, so it matches the key
                     ' it now sits on.

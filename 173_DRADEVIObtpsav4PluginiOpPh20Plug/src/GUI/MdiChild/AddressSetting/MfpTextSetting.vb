@@ -94,9 +94,9 @@ Public Class MfpTextSetting
             ' NoEntry and Delete decide the icon regardless of IsEntry. Every other flag shows as
             ' registered only when IsEntry is set.
             Select Case .EditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Return IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return IMAGE_INDEX_DELETE
                 Case Else
                     If .IsEntry Then
@@ -331,14 +331,14 @@ Public Class MfpTextSetting
                 ' Flags the device already holds become Delete. A NewRegist entry drops back to
                 ' NoEntry. Other flags are left unchanged.
                 Select Case objItemData.EditFlag
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited _
-                        , DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Register
-                        objItemData.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NewRegist
-                        objItemData.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoEntry
-                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoEntry2 _
-                        , DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoEntry3
-                        objItemData.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoEntry
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified _
+                        , DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                        objItemData.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                        objItemData.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                    Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered _
+                        , DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                        objItemData.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                 End Select
 
                 'ADD 2007/12/10 Change Default Flag to default Content then Delete it.
@@ -437,10 +437,10 @@ Public Class MfpTextSetting
 
 
                         Select Case intOrgEditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Register
-                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NoEntry
-                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NewRegist
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                         End Select
                     End If
                     .Content = fdlg.EditScan.ContentSettingList(index).Content

@@ -94,9 +94,9 @@ Public Class MfpTitleSetting
         With objSubjectSetting
             ' A DELETE or NO_ENTRY flag decides the icon before IsEntry is looked at.
             Select Case .EditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
                     Return IMAGE_INDEX_NO_ENTRY
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
                     Return IMAGE_INDEX_DELETE
 
                 Case Else
@@ -184,7 +184,7 @@ Public Class MfpTitleSetting
 
     End Sub
 
-    Default Private Property [GetObject](ByVal intObjectIndex As Integer) As DataObjectV34.Device.AdminSetting.Permanent.Parameter.CSubjectSetting
+    Private Property [GetObject](ByVal intObjectIndex As Integer) As DataObjectV34.Device.AdminSetting.Permanent.Parameter.CSubjectSetting
         Get
             Return m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Scan.SubjectSettingList(intObjectIndex)
         End Get
@@ -325,15 +325,15 @@ Public Class MfpTitleSetting
             ' NO_ENTRY. Entries already DELETE or NO_ENTRY keep their flag, but every row loses
             ' its default mark.
             Select Case objSubjectSetting.EditFlag
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EDIT, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UNCHANGED
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                     '更新・有効 -> 削除・無効
-                    objSubjectSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW
+                    objSubjectSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                     '追加 -> 追加無効
-                    objSubjectSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
-                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DELETE_RES_IMPOSSIBLE, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EDIT_RES_IMPOSSIBLE
+                    objSubjectSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError, DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                     '更削・無効になった時に無効だったもの
-                    objSubjectSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
+                    objSubjectSetting.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             End Select
 
             '****追加↓****
@@ -418,10 +418,10 @@ Public Class MfpTitleSetting
                         .EditFlag = EditFlag
                     Else
                         Select Case EditFlag
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.UNCHANGED
-                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EDIT
-                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NO_ENTRY
-                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NEW
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                            Case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                                .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                         End Select
                     End If
                     .SubjectTitle = objForm.EditScan.SubjectSettingList.Item(intIndex).SubjectTitle

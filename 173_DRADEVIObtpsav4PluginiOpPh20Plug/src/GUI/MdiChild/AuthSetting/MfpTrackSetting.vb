@@ -118,11 +118,11 @@ Public Class MfpTrackSetting
                 Case 5 'カラーメール送信
                     Return m_ParameterInfo.GetFunctionEnabled(.TrackSetting.ColorSend.IsSend)
                 Case 6 '総印刷回数制限
-                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, .TrackCounter.TotalCounter)
+                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.TotalPrint.IsLimitOn, .TrackSetting.TotalPrint.Limit, .TrackCounter.TotalCounter(False))
                 Case 7 'カラー印刷枚数制限
-                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.ColorPrint.IsLimitOn, .TrackSetting.ColorPrint.Limit, .TrackCounter.ColorCounter)
+                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.ColorPrint.IsLimitOn, .TrackSetting.ColorPrint.Limit, .TrackCounter.ColorCounter(New DataObjectV34.Device.UserAuth.Parameter.CUserAndTrack))
                 Case 8 '白黒印刷枚数制限
-                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.BwPrint.IsLimitOn, .TrackSetting.BwPrint.Limit, .TrackCounter.BwCounter)
+                    Return m_ParameterInfo.GetCounterLimit(.TrackSetting.BwPrint.IsLimitOn, .TrackSetting.BwPrint.Limit, .TrackCounter.BwCounter(New DataObjectV34.Device.UserAuth.Parameter.CUserAndTrack))
                 Case 9 'パスワード
                     Return .TrackSetting.TrackPassword
 
@@ -310,7 +310,7 @@ Public Class MfpTrackSetting
         If newobjTrack Is Nothing = False Then
             dialogEdit = New GUI.Setting.Authentication.Track.FEdit(m_ParameterInfo, m_DeviceInfo, True)
             newobjTrack.IsDisplayValue = False
-            newobjTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Empty
+            newobjTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.NotRegistered
             With dialogEdit
                 ' The new track is appended, so its row index is the current row count.
                 .ListIndex = lstTrack.Items.Count
@@ -318,7 +318,7 @@ Public Class MfpTrackSetting
                 .OriginalTrackInfo = newobjTrack.Copy
                 .TrackBoxCount = 0
                 If .ShowDialog() = Windows.Forms.DialogResult.OK Then
-                    .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Entry
+                    .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                     .EditTrackInfo.IsDisplayValue = True
                     m_DeviceInfo.DeviceData.Authentication.TrackCollection.Add(.EditTrackInfo)
                     ' GetDataCount returns the entry count, and that row minus one is selected;
@@ -430,17 +430,17 @@ Public Class MfpTrackSetting
             ' example, with 10 originals, index 10 is always an entry.
             If CTrack.Validator(m_DeviceInfo.DeviceData.Authentication.AuthSetting, m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.Security, objTrack, intObjectIndex, m_DeviceInfo.DeviceData.Authentication.TrackCollection, strValue) = False Then
                 ' エラー
-                objTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.[Error]
+                objTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
             ElseIf intObjectIndex + 1 > GetOriginalCollection.Count Then
                 ' 新規追加
-                objTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Entry
+                objTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
             Else
                 If objTrack.Equals(GetOriginalInfo(intObjectIndex)) = True Then
                     ' 同じデータのとき
-                    objTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                    objTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
                     ' 編集済み
-                    objTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
+                    objTrack.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
             End If
 
@@ -508,7 +508,7 @@ Public Class MfpTrackSetting
 
                 objTrackInfoOriginal = New DataObjectV34.Device.UserAuth.CTrackInfo
                 objTrackInfoOriginal.SetDefault()
-            ElseIf Me.GetObject(intObjectIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Entry Then
+            ElseIf Me.GetObject(intObjectIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended Then
                 'デフォルトオブジェクトを参照用に割り当てる
                 objTrackInfoOriginal = New DataObjectV34.Device.UserAuth.CTrackInfo
                 objTrackInfoOriginal.SetDefault()
@@ -526,11 +526,11 @@ Public Class MfpTrackSetting
                 ' Uses the same flag rule as SetList but without per-item validation; AllValidator
                 ' below revalidates the whole collection.
                 If intObjectIndex + 1 > GetOriginalCollection.Count Then
-                    .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Entry
+                    .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                 ElseIf objEditDialog.EditTrackInfo.Equals(GetOriginalInfo(intObjectIndex)) Then
-                    .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                    .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                 Else
-                    .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
+                    .EditTrackInfo.EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                 End If
                 ' The dialog worked on a copy, so only OK replaces the track in the collection.
                 Me.GetObject(intObjectIndex) = .EditTrackInfo
@@ -663,7 +663,7 @@ Public Class MfpTrackSetting
 #Region "  ListView操作  "
 
     '情報取得（オブジェクトは常に１つ）
-    Default Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV34.Device.UserAuth.CTrackInfo
+    Private Property GetObject(ByVal intObjectIndex As Integer) As DataObjectV34.Device.UserAuth.CTrackInfo
         Get
             Return m_DeviceInfo.DeviceData.Authentication.TrackCollection(intObjectIndex)
         End Get
@@ -775,9 +775,9 @@ Public Class MfpTrackSetting
 
         For Each objItem As ListViewItem In lstTrack.SelectedItems
             Dim objEditFlag = Me.GetObject(GetObjectIndex(objItem)).EditFlag
-            If objEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.[Error] Then
+            If objEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError Then
                 Return True
-            ElseIf objEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EntryError Then
+            ElseIf objEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError Then
                 Return True
             End If
 
@@ -1154,7 +1154,7 @@ Public Class MfpTrackSetting
                     ' An appended item's ID is the new collection size; for example, with 5 tracks
                     ' already present it gets "6".
                     strID = CStr(m_DeviceInfo.DeviceData.Authentication.TrackCollection.Count)
-                    objEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Entry
+                    objEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
                 Else
                     '空欄あり
 
@@ -1162,7 +1162,7 @@ Public Class MfpTrackSetting
                     ' An overwritten slot keeps its own TrackID; only the settings come from the
                     ' clipboard.
                     strID = .Item(intObjectIndex).TrackSetting.TrackID
-                    objEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
+                    objEditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
 
                     ' データを上書きする
                     .Item(intObjectIndex) = objPasteEnableData.Item(intArrayIndex).Copy
@@ -1186,7 +1186,7 @@ Public Class MfpTrackSetting
                                     , strError) = False Then
                     ' エラー
                     ' マークをつけに行く
-                    .Item(intObjectIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.[Error]
+                    .Item(intObjectIndex).EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OnError
                 End If
             End With
 
@@ -1293,15 +1293,15 @@ Public Class MfpTrackSetting
                                 ' flag.
                                 objOriginalUserInfo = m_DeviceInfo.DeviceDataB02.Authentication.UserCollection.ItemByAuthNo(CInt(.AuthUserSetting.AuthNo)).Copy
 
-                                If .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None Then
+                                If .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered Then
                                     If objOriginalUserInfo Is Nothing = False AndAlso _
                                      .Equals(objOriginalUserInfo) = False Then
-                                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited
+                                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
                                     End If
-                                ElseIf .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Edited Then
+                                ElseIf .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified Then
                                     If objOriginalUserInfo Is Nothing = False AndAlso _
                                      .Equals(objOriginalUserInfo) = True Then
-                                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None
+                                        .EditFlag = DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
                                     End If
                                 End If
                             End If

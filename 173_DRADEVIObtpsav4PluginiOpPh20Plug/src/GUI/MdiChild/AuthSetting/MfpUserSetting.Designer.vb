@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.AuthSetting
 Partial Class MfpUserSetting
-    Inherits DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.MdiChild.AuthSetting.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.MdiChild.AbstractMfpView
 
     'UserControl はコンポーネント デザイナをサポートするために 
     'Dispose をオーバーライドします。

@@ -465,7 +465,7 @@ Namespace GUI.MdiChild.AuthSetting
                     Select Case .ShowDialog()
                         Case DialogResult.OK
                             '追加
-                            .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.ADD_DATA
+                            .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                             .EditUserInfo.IsDisplayValue = True
                             m_DeviceInfo.DeviceData.Authentication.UserCollection.Add(.EditUserInfo)
                             intObjectIndex = GetDataCount()
@@ -617,13 +617,13 @@ Namespace GUI.MdiChild.AuthSetting
                                        , CUser.IsVisibleTrackSetting(m_DeviceInfo) _
                                        , strErrorCode _
                                        , .DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.ERROR_DATA
+                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.OnError
                     ElseIf intIndex + 1 > GetOriginalCollection.Count Then
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.ADD_DATA
+                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                     ElseIf objUserInfo.Equals(GetOriginalInfo(intIndex)) Then
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.NORMAL
+                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                     Else
-                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.EDIT_DATA
+                        objUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                     End If
                 End With
 
@@ -742,7 +742,7 @@ Namespace GUI.MdiChild.AuthSetting
                 If Me.GetObject(intIndex).IsError() = True Then
                     objOriginalUserInfo = New CUserInfo
                     objOriginalUserInfo.SetDefault()
-                ElseIf Me.GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.ADD_DATA Then
+                ElseIf Me.GetObject(intIndex).EditFlag = CEnumDefine.EEditFlag.Appended Then
                     objOriginalUserInfo = New CUserInfo
                     objOriginalUserInfo.SetDefault()
                 Else
@@ -766,11 +766,11 @@ Namespace GUI.MdiChild.AuthSetting
                         'EditFlagをコピーする。
                         '====================================================
                         If intIndex + 1 > GetOriginalCollection.Count Then
-                            .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.ADD_DATA
+                            .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                         ElseIf .EditUserInfo.Equals(GetOriginalInfo(intIndex)) Then
-                            .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.NORMAL
+                            .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Registered
                         Else
-                            .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.EDIT_DATA
+                            .EditUserInfo.EditFlag = CEnumDefine.EEditFlag.Modified
                         End If
                         Me.GetObject(intIndex) = .EditUserInfo
 
@@ -880,7 +880,7 @@ Namespace GUI.MdiChild.AuthSetting
                             lstUser.Items(intIndex).Selected = False
                             lstUser.Items(intIndex).Remove()
                         Else
-                            .EditFlag = CEnumDefine.EEditFlag.DELETE_DATA
+                            .EditFlag = CEnumDefine.EEditFlag.Deleted
                             .AuthUserSetting.AuthNo = strAuthNo
                         End If
                     End With
@@ -1054,7 +1054,7 @@ Namespace GUI.MdiChild.AuthSetting
             For Each lvi As ListViewItem In lstUser.SelectedItems
                 With GetObject(GetObjectIndex(lvi))
                     Select Case .EditFlag
-                        Case CEnumDefine.EEditFlag.ERROR_DATA, CEnumDefine.EEditFlag.ERROR_IMPORT
+                        Case CEnumDefine.EEditFlag.OnError, CEnumDefine.EEditFlag.OnError
                             Return True
                     End Select
                 End With
@@ -1566,14 +1566,14 @@ Namespace GUI.MdiChild.AuthSetting
                             intReturnListIndex = .Count - 1
                             'AuthNo設定
                             strAuthNo = m_DeviceInfo.DeviceData.Authentication.UserCollection.Count.ToString
-                            eNewFlag = CEnumDefine.EEditFlag.ADD_DATA
+                            eNewFlag = CEnumDefine.EEditFlag.Appended
                         End If
                     Else
                         intReturnListIndex = intNewObjectIndex
                         '上書きする場合はAuthNoを残す。
                         strAuthNo = .Item(intReturnListIndex).AuthUserSetting.AuthNo
 
-                        eNewFlag = CEnumDefine.EEditFlag.EDIT_DATA
+                        eNewFlag = CEnumDefine.EEditFlag.Modified
                         .Item(intReturnListIndex) = objClipBoardData.Item(i).Copy
                     End If
 
@@ -1596,7 +1596,7 @@ Namespace GUI.MdiChild.AuthSetting
                                             , m_DeviceInfo.DeviceData.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting) = False Then
                         ' Each pasted user is validated on its own. A failure keeps the user in
                         ' the list, flagged ERROR_DATA.
-                        .Item(intReturnListIndex).EditFlag = CEnumDefine.EEditFlag.ERROR_DATA
+                        .Item(intReturnListIndex).EditFlag = CEnumDefine.EEditFlag.OnError
                     End If
 
                 End With
@@ -1779,7 +1779,7 @@ Namespace GUI.MdiChild.AuthSetting
                         objUser.UserAuthData.CardType = m_DeviceInfo.DeviceDataB02.DeviceAdminSetting.PermanentSetting.AuthDeviceSetting.CardAuthSetting.CardType
 
                         If GetOriginalInfo(GetObjectIndex(lvi)).Equals(objUser) = False Then
-                            objUser.EditFlag = CEnumDefine.EEditFlag.EDIT_DATA
+                            objUser.EditFlag = CEnumDefine.EEditFlag.Modified
                         End If
 
                         GetObject(GetObjectIndex(lvi)) = objUser

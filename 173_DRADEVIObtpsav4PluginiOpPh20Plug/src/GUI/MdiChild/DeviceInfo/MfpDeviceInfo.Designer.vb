@@ -1,6 +1,6 @@
 Namespace GUI.MdiChild.DeviceInfo
 Partial Class MfpDeviceInfo
-    Inherits DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.MdiChild.DeviceInfo.AbstractMfpView
+    Inherits DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.GUI.MdiChild.AbstractMfpView
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

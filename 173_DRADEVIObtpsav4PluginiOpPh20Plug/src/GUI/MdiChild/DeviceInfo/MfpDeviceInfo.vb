@@ -112,19 +112,19 @@ Partial Public Class MfpDeviceInfo
         ' lstDeviceStatus: 0 for working, busy or unknown states, 1 for waiting, and 2 for fault
         ' states. A value not listed here falls through and returns 0, the default for Integer.
         Select Case currentStatus
-            Case CPrinterStatus.EDevicePrinterStatus.BUSY
+            Case CPrinterStatus.EDevicePrinterStatus.Attention
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.CALIBRATION
+            Case CPrinterStatus.EDevicePrinterStatus.Caution
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.DOWN
+            Case CPrinterStatus.EDevicePrinterStatus.Fatal
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.JAM
+            Case CPrinterStatus.EDevicePrinterStatus.Error1
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.NOPAPER
+            Case CPrinterStatus.EDevicePrinterStatus.Error2
                 Return 2
-            Case CPrinterStatus.EDevicePrinterStatus.PRINTING
+            Case CPrinterStatus.EDevicePrinterStatus.NotReady
                 Return 0
-            Case CPrinterStatus.EDevicePrinterStatus.WAITING
+            Case CPrinterStatus.EDevicePrinterStatus.Ready
                 Return 1
             Case CPrinterStatus.EDevicePrinterStatus.UNKNOWN
                 Return 0
@@ -141,19 +141,19 @@ Partial Public Class MfpDeviceInfo
         ' Same icon scheme as the printer overload, so the scanner and printer rows share one
         ' image list; NODADF counts as a fault.
         Select Case currentStatus
-            Case CScannerStatus.EDeviceScannerStatus.BUSY
+            Case CScannerStatus.EDeviceScannerStatus.Attention
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.CALIBRATION
+            Case CScannerStatus.EDeviceScannerStatus.Caution
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.DOWN
+            Case CScannerStatus.EDeviceScannerStatus.Fatal
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.JAM
+            Case CScannerStatus.EDeviceScannerStatus.Error1
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.NODADF
+            Case CScannerStatus.EDeviceScannerStatus.Error2
                 Return 2
-            Case CScannerStatus.EDeviceScannerStatus.SCANNING
+            Case CScannerStatus.EDeviceScannerStatus.NotReady
                 Return 0
-            Case CScannerStatus.EDeviceScannerStatus.WAITING
+            Case CScannerStatus.EDeviceScannerStatus.Ready
                 Return 1
             Case CScannerStatus.EDeviceScannerStatus.UNKNOWN
                 Return 0

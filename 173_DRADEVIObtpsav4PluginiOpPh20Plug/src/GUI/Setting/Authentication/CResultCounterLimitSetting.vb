@@ -461,13 +461,13 @@ Namespace GUI.Setting.Authentication
                 If mySettingValueTotal > 0 Then
                     ' The properties are passed ByRef, so Visual Basic writes the new switch and
                     ' limit text back to them after the call.
-                    blnTotalChanged = SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, mySettingValueTotal, .TotalPrint.LimitValue, objTrackInfo.TrackCounter.TotalCounter, myLimitMaxTotal, blnIsCalcValue)
+                    blnTotalChanged = SetLimitSetting(.TotalPrint.IsLimitOn, .TotalPrint.Limit, mySettingValueTotal, .TotalPrint.LimitValue, objTrackInfo.TrackCounter.TotalCounter(False), myLimitMaxTotal, blnIsCalcValue)
                 End If
                 If mySettingValueColor > 0 Then
-                    blnColorChanged = SetLimitSetting(.ColorPrint.IsLimitOn, .ColorPrint.Limit, mySettingValueColor, .ColorPrint.LimitValue, objTrackInfo.TrackCounter.ColorCounter, myLimitMaxColor, blnIsCalcValue)
+                    blnColorChanged = SetLimitSetting(.ColorPrint.IsLimitOn, .ColorPrint.Limit, mySettingValueColor, .ColorPrint.LimitValue, objTrackInfo.TrackCounter.ColorCounter(New DataObjectV34.Device.UserAuth.Parameter.CUserAndTrack), myLimitMaxColor, blnIsCalcValue)
                 End If
                 If mySettingValueBw > 0 Then
-                    blnBwChanged = SetLimitSetting(.BwPrint.IsLimitOn, .BwPrint.Limit, mySettingValueBw, .BwPrint.LimitValue, objTrackInfo.TrackCounter.BwCounter, myLimitMaxBw, blnIsCalcValue)
+                    blnBwChanged = SetLimitSetting(.BwPrint.IsLimitOn, .BwPrint.Limit, mySettingValueBw, .BwPrint.LimitValue, objTrackInfo.TrackCounter.BwCounter(New DataObjectV34.Device.UserAuth.Parameter.CUserAndTrack), myLimitMaxBw, blnIsCalcValue)
                 End If
 
             End With
@@ -475,8 +475,8 @@ Namespace GUI.Setting.Authentication
             If (blnTotalChanged Or blnColorChanged Or blnBwChanged) Then
                 ' A row flagged EDIT becomes NONE once any limit changes. Rows with other flags
                 ' keep theirs.
-                If (objTrackInfo.EditFlag = EEditFlag.EDIT) Then
-                    objTrackInfo.EditFlag = EEditFlag.NONE
+                If (objTrackInfo.EditFlag = EEditFlag.Modified) Then
+                    objTrackInfo.EditFlag = EEditFlag.Registered
                 End If
             End If
 
@@ -515,8 +515,8 @@ Namespace GUI.Setting.Authentication
             End With
             '変更があるものをリスト編集とする
             If (blnTotalChanged Or blnColorChanged Or blnBwChanged) Then
-                If (objUserInfo.EditFlag = EEditFlag.EDIT) Then
-                    objUserInfo.EditFlag = EEditFlag.NONE
+                If (objUserInfo.EditFlag = EEditFlag.Modified) Then
+                    objUserInfo.EditFlag = EEditFlag.Registered
                 End If
             End If
 
@@ -587,7 +587,7 @@ Namespace GUI.Setting.Authentication
             With objTrackInfo
                 If .IsEntry Then
                     ' 追加行なら設定なし
-                    If (.EditFlag = EEditFlag.ADD) Then
+                    If (.EditFlag = EEditFlag.Appended) Then
                         ' Rows flagged ADD get no counter clear and keep their flag.
                         Return
                     Else
@@ -595,9 +595,9 @@ Namespace GUI.Setting.Authentication
                     End If
 
                     ' 編集フラグ更新
-                    If (.EditFlag = EEditFlag.EDIT) Then
+                    If (.EditFlag = EEditFlag.Modified) Then
                         ' Only EDIT is reset to NONE. Other flags stay.
-                        .EditFlag = EEditFlag.NONE
+                        .EditFlag = EEditFlag.Registered
                     End If
                 End If
             End With
@@ -615,15 +615,15 @@ Namespace GUI.Setting.Authentication
             With objUserInfo
                 If .IsEntry Then
                     ' 追加行なら設定なし
-                    If (.EditFlag = EEditFlag.ADD) Then
+                    If (.EditFlag = EEditFlag.Appended) Then
                         Return
                     Else
                         .IsExecuteCounterClear = True
                     End If
 
                     ' 編集フラグ更新
-                    If (.EditFlag = EEditFlag.EDIT) Then
-                        .EditFlag = EEditFlag.NONE
+                    If (.EditFlag = EEditFlag.Modified) Then
+                        .EditFlag = EEditFlag.Registered
                     End If
                 End If
             End With

@@ -69,9 +69,9 @@ Public Class UCtlIconListAddress
             ' always gets that icon, whatever its send mode.
             Select Case .EditFlag
 
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     iimageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     iimageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
                 Case Else
                     Select Case .WhatIsMySendMode
@@ -90,14 +90,14 @@ Public Class UCtlIconListAddress
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_Ifax
                         ' A plain address entry with no send mode, or Other, uses the same empty
                         ' icon, 0.
-                        Case SendModeType.NoEntry, SendModeType.Other
+                        Case SendModeType.NotRegistered, SendModeType.None
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
                             ' v3.2 Fax sip
-                        Case SendModeType.AbbrSipFax
+                        Case SendModeType.SipFax
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_AbbrIPAddressFax
-                        Case SendModeType.AbbrIPAddressFax
+                        Case SendModeType.IPAddressFax
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_AbbrSipFax
-                        Case SendModeType.AbbrWebDav
+                        Case SendModeType.WebDav
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_AbbrWebDav
                             ' ----------------------------------------
                         Case Else
@@ -119,9 +119,9 @@ Public Class UCtlIconListAddress
             ' no send-mode lookup.
             Select Case .EditFlag
 
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     iimageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     iimageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
                 Case Else
                     iimageIndex = 8
@@ -139,9 +139,9 @@ Public Class UCtlIconListAddress
         With objProgramKey
             Select Case .EditFlag
 
-                Case EEditFlag.NoEntry
+                Case EEditFlag.NotRegistered
                     iimageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
-                Case EEditFlag.Delete
+                Case EEditFlag.Deleted
                     iimageIndex = UCtlIconListAddress.IMAGE_INDEX_DELETE
                 Case Else
 
@@ -161,19 +161,19 @@ Public Class UCtlIconListAddress
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_Ifax
                         ' An empty program key gets the program-specific empty icon, 16, not the
                         ' shared 0 used for Other and unknown modes.
-                        Case SendModeType.NoEntry
+                        Case SendModeType.NotRegistered
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramNO_ENTRY
-                        Case SendModeType.Other
+                        Case SendModeType.None
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_NO_ENTRY
-                        Case SendModeType.ProgramSipFax
+                        Case SendModeType.SipFax
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramIPAddressFax
-                        Case SendModeType.ProgramIPAddressFax
+                        Case SendModeType.IPAddressFax
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramSipFax
-                        Case SendModeType.ProgramAbbr
+                        Case SendModeType.Abbr
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramAbbr
-                        Case SendModeType.ProgramGroup
+                        Case SendModeType.GroupAbbr
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramGroup
-                        Case SendModeType.ProgramWebDav
+                        Case SendModeType.WebDav
                             iimageIndex = UCtlIconListAddress.IMAGE_INDEX_ProgramWebDav
 
                         Case Else

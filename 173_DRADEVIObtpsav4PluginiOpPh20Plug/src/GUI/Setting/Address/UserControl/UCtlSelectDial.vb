@@ -150,23 +150,23 @@ Public Class UCtlSelectDial
         ' the device supports them, and any send mode not listed here is hidden.
         If objAbbr.IsEntry Then
             Select Case objAbbr.WhatIsMySendMode
-                Case CEnumDefine.SendModeType.CIFS_SMB
+                Case CEnumDefine.SendModeType.Smb
                     Return True
                 Case CEnumDefine.SendModeType.FTP
                     Return True
-                Case CEnumDefine.SendModeType.WebDAV_HTTP
+                Case CEnumDefine.SendModeType.WebDav
                     Return True
                 Case CEnumDefine.SendModeType.Fax
                     Return True
-                Case CEnumDefine.SendModeType.UserBox_Cabinet
+                Case CEnumDefine.SendModeType.Box
                     Return True
-                Case CEnumDefine.SendModeType.UserBox_Personal
+                Case CEnumDefine.SendModeType.BoxBody
                     Return True
-                Case CEnumDefine.SendModeType.NCP_PServer
+                Case CEnumDefine.SendModeType.UniversalSend
                     Return True
-                Case CEnumDefine.SendModeType.EFax
+                Case CEnumDefine.SendModeType.Ifax
                     Return True
-                Case CEnumDefine.SendModeType.IpFax
+                Case CEnumDefine.SendModeType.IPAddressFax
                     If myParameterInfo.IsSupportIPAddressFax(myDeviceInfo) Then
                         Return True
                     Else

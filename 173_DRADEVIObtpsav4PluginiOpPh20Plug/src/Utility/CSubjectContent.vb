@@ -1,0 +1,377 @@
+Option Explicit On
+Option Infer Off
+
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.AdminSetting
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.AdminSetting.Permanent
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.AdminSetting.Permanent.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address.Parameter
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common
+Imports DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.MainControl.CListView
+Imports DRADEVIO.bt.psa.v4.Plugin.iOpPh20Plugin.Library
+
+Namespace Utility
+
+    Public Class CSubjectContent
+
+#Region "Definition"
+
+        '' Part of Item
+        Public Const SUBITEM_EDIT_MODE As Integer = 0
+        ''' <summary>
+        ''' These subitem indexes match the column numbers 0, 1 and 2 used by the column builders
+        ''' below. Keep them in step if the column order changes.
+        ''' </summary>
+        Public Const SUBITEM_NUMBER As Integer = 1
+        Public Const SUBITEM_NAME As Integer = 2
+
+#End Region ' Definition
+
+#Region "Check Data Format"
+
+        ''' <summary>
+        ''' Check 1 CScan 's validity.
+        ''' </summary>
+        ''' <param name="objScan">Scan setting to check.</param>
+        ''' <param name="strErrorResource">[out] Return value of error resource.</param>
+        ''' <returns>True when valid, False when invalid</returns>
+        Public Shared Function Validator(ByVal objScan As CScan, ByRef strErrorResource As String) As Boolean
+
+            ' Cleared first so that a True result always comes with "", even if the caller passes
+            ' in text from an earlier failed call.
+            strErrorResource = ""
+
+            '-----------------------------------------
+            ' check key format, not duplicate key
+            '-----------------------------------------
+            If Define.Validater.Execute(objScan) = False Then
+
+                ' The error status and pattern are read back from Define.Validater straight after
+                ' the failed Execute, so no other validation may run in between.
+                strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, _
+                   Define.Validater.ErrorFormatPatternValue)
+                Return False
+
+            End If
+
+            Return True
+
+        End Function
+
+        ''' <summary>
+        ''' Check 1 CProgramPageName 's validity.
+        ''' </summary>
+        ''' <param name="objPageName">Page name to check.</param>
+        ''' <param name="strErrorResource">[out] Return value of error resource.</param>
+        ''' <returns>True when valid, False when invalid</returns>
+        Public Shared Function Validator(ByVal objPageName As CProgramPageName, ByRef strErrorResource As String) As Boolean
+
+            strErrorResource = ""
+
+            '-----------------------------------------
+            ' check key format, not duplicate key
+            '-----------------------------------------
+            If Define.Validater.Executes(objPageName) = False Then
+
+                ' As above, the error details come from the Executes call that just failed on this
+                ' page name.
+                strErrorResource = CValidateError.ToResource(Define.Validater.ErrorStatus, _
+                   Define.Validater.ErrorFormatPatternValue)
+                Return False
+
+            End If
+
+            Return True
+
+        End Function
+
+        ''' <summary>
+        ''' Check validity of each entered page name.
+        ''' Mark invalid page names as error.
+        ''' </summary>
+        Public Shared Sub ImportDataValidator(ByVal objPageNameList As CProgramPageNameList)
+            ' The error text from each check is discarded. Only the EditFlag records a failure.
+            Dim strErrorResource As String = ""
+            Dim i As Integer
+
+            '' Change Data Status if data error
+            For i = 0 To objPageNameList.Count - 1
+
+                ' Entries whose IsEntry is False are skipped and keep their EditFlag unchanged.
+                If objPageNameList.Item(i).IsEntry = True Then
+
+                    If Validator(objPageNameList.Item(i), strErrorResource) = False Then
+
+                        ' Only failures are marked. A valid entry is not reset, so an ERR flag set
+                        ' earlier stays until something else clears it.
+                        objPageNameList.Item(i).EditFlag = EEditFlag.OnError
+
+                    End If
+
+                End If
+            Next
+        End Sub
+
+#End Region ' Check Data Format
+
+#Region "Check Subject"
+
+        ''' <summary>
+        ''' Check if Subject was edited
+        ''' </summary>
+        ''' <param name="objDevicePermanentSetting"></param>
+        ''' <param name="objOriginalDevicePermanentSetting"></param>
+        ''' <returns> True when edited, False when not edited</returns>
+        Public Shared Function IsSubjectEdited(ByVal objDevicePermanentSetting As CDevicePermanentSetting, _
+                                              ByVal objOriginalDevicePermanentSetting As CDevicePermanentSetting) As Boolean
+            Dim iDeviceValue As Integer
+            Dim iOriginalValue As Integer
+
+            ' Any SubjectNo that IsNumeric rejects, including an empty or missing value, counts as
+            ' 0. So "" and "0" compare as unchanged. CInt rounds half to even, so "2.5" and "2"
+            ' are also equal. A numeric text beyond Integer range passes IsNumeric but makes CInt
+            ' throw OverflowException.
+            If IsNumeric(objDevicePermanentSetting.Scan.ScanDefault.SendDetailMode.Email.SubjectNo) Then
+                iDeviceValue = CInt(objDevicePermanentSetting.Scan.ScanDefault.SendDetailMode.Email.SubjectNo)
+            Else
+                iDeviceValue = 0
+            End If
+            If IsNumeric(objOriginalDevicePermanentSetting.Scan.ScanDefault.SendDetailMode.Email.SubjectNo) Then
+                iOriginalValue = CInt(objOriginalDevicePermanentSetting.Scan.ScanDefault.SendDetailMode.Email.SubjectNo)
+            Else
+                iOriginalValue = 0
+            End If
+            ' A change in the selected subject number alone is enough to report an edit; the list
+            ' is not checked then.
+            If iDeviceValue <> iOriginalValue Then
+                Return True
+            End If
+            ' The original setting is used only for the number. Edits to the subject entries come
+            ' from the current list's own IsEdited.
+            Return objDevicePermanentSetting.Scan.SubjectSettingList.IsEdited
+        End Function
+
+        ''' <summary>
+        ''' Check Validity of Subjects contained in objSubjectSettingCollection 
+        ''' </summary>
+        ''' <param name="objSubjectSettingCollection"></param>
+        ''' <returns> True if there is an error in any subject otherwise False</returns>
+        Public Shared Function IsSubjectError(ByVal objSubjectSettingCollection As CSubjectSettingCollection) As Boolean
+            Return objSubjectSettingCollection.IsError
+        End Function
+
+#End Region ' Check Subject
+
+#Region "Check Content"
+
+        ''' <summary>
+        ''' Check if Content was edited
+        ''' </summary>
+        ''' <param name="objDevicePermanentSetting"></param>
+        ''' <param name="objOriginalDevicePermanentSetting"></param>
+        ''' <returns> True when edited, False when not edited</returns>
+        Public Shared Function IsContentEdited(ByVal objDevicePermanentSetting As CDevicePermanentSetting, _
+                                              ByVal objOriginalDevicePermanentSetting As CDevicePermanentSetting) As Boolean
+            Dim iDeviceValue As Integer
+            Dim iOriginalValue As Integer
+
+            ' ContentNo uses the same rules as SubjectNo above: a non-numeric value counts as 0,
+            ' and an out-of-range numeric text throws in CInt.
+            If IsNumeric(objDevicePermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo) Then
+                iDeviceValue = CInt(objDevicePermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo)
+            Else
+                iDeviceValue = 0
+            End If
+            If IsNumeric(objOriginalDevicePermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo) Then
+                iOriginalValue = CInt(objOriginalDevicePermanentSetting.Scan.ScanDefault.SendDetailMode.Email.ContentNo)
+            Else
+                iOriginalValue = 0
+            End If
+            ' A change in the selected content number reports an edit without consulting the list.
+            If iDeviceValue <> iOriginalValue Then
+                Return True
+            End If
+            ' The original setting's ContentSettingList is never compared. Only the current list's
+            ' IsEdited is used.
+            Return objDevicePermanentSetting.Scan.ContentSettingList.IsEdited
+        End Function
+
+        ''' <summary>
+        ''' Check Validity of Contents contained in objContentSettingCollection 
+        ''' </summary>
+        ''' <param name="objContentSettingCollection"></param>
+        ''' <returns> True if there is an error in any contents otherwise False</returns>
+        Public Shared Function IsContentError(ByVal objContentSettingCollection As CContentSettingCollection) As Boolean
+            Return objContentSettingCollection.IsError
+        End Function
+
+#End Region ' Check Content
+
+#Region "SettingList ListView"
+
+        ''' <summary>
+        ''' Set ListColumn of Content list setting
+        ''' </summary>
+        ''' <remarks>return column collection</remarks>
+        Public Shared Function CreateListContentColumns() As CListColumnCollection
+
+            ' The column layout is status, number, then mail text, matching the SUBITEM_ indexes.
+            Dim objListColumnCollection As CListColumnCollection = New CListColumnCollection
+            With objListColumnCollection
+
+                ''--------------------------------------
+                '' add ListColumn titleSTATUS(0)
+                ''--------------------------------------
+                .Add(New CListColumn(0, _
+                     Library.CResource.GetResource("ListColumn_Status", "", ""), 65, HorizontalAlignment.Left, True))
+
+                ''--------------------------------------
+                '' add ListColumn title No(1)
+                ''--------------------------------------
+                .Add(New CListColumn(1, _
+                     Library.CResource.GetResource("ListColumn_No", "", ""), 40, HorizontalAlignment.Center, True))
+
+                ''--------------------------------------
+                '' add ListColumn title MailText
+                ''--------------------------------------
+                .Add(New CListColumn(2, _
+                     Library.CResource.GetResource("ListColumn_MailText", "", ""), -2, HorizontalAlignment.Left, True))
+
+            End With
+
+            Return objListColumnCollection
+
+        End Function
+
+        ''' <summary>
+        ''' Set ListColumn of Subject List setting
+        ''' </summary>
+        ''' <remarks>return column collection</remarks>
+        Public Shared Function CreateListSubjectColumns() As CListColumnCollection
+
+            ' This uses the same layout as the content columns, with only the title of column 2
+            ' differing.
+            Dim objListColumnCollection As CListColumnCollection = New CListColumnCollection
+            With objListColumnCollection
+
+                ''--------------------------------------
+                '' add ListColumn titleSTATUS(0)
+                ''--------------------------------------
+                .Add(New CListColumn(0, _
+                     Library.CResource.GetResource("ListColumn_Status", "", ""), 65, HorizontalAlignment.Left, True))
+
+                ''--------------------------------------
+                '' add ListColumn title No(1)
+                ''--------------------------------------
+                .Add(New CListColumn(1, _
+                     Library.CResource.GetResource("ListColumn_No", "", ""), 40, HorizontalAlignment.Center, True))
+
+                ''--------------------------------------
+                '' add ListColumn title MailTitle
+                ''--------------------------------------
+                .Add(New CListColumn(2, _
+                     Library.CResource.GetResource("ListColumn_MailTitle", "", ""), -2, HorizontalAlignment.Left, True))
+
+            End With
+
+            Return objListColumnCollection
+
+        End Function
+
+        ''' <summary>
+        ''' Create Columns for ListView
+        ''' </summary>
+        Public Shared Sub ResetListColumns(ByVal objListColumnCollection As CListColumnCollection, _
+                                           ByVal lstView As ListView)
+            Dim objListColumn As CListColumn
+
+            ' Clear drops the existing columns as well as the items, so calling this again
+            ' replaces the columns rather than doubling them.
+            With lstView
+
+                ''------------------------------------
+                '' reset item
+                ''------------------------------------
+                .Clear()
+
+                ''-------------------------------------
+                '' reset column
+                ''------------------------------------
+                For Each objListColumn In objListColumnCollection
+
+                    ' Columns are added in the collection's order, so the SUBITEM_ indexes only
+                    ' hold if the collection was built in index order.
+                    objListColumn.AddColumn(.Columns)
+
+                Next    ' For Each
+
+            End With    ' With lstView
+
+            Exit Sub
+
+        End Sub
+
+
+        ''' <summary>
+        ''' Set ListColumn of PageName list setting
+        ''' </summary>
+        ''' <remarks>return column collection</remarks>
+        Public Shared Function CreateListPageNameColumns() As CListColumnCollection
+
+            ' The status, number and name order matches the SUBITEM_ indexes. Here the number
+            ' column is 70 wide instead of 40.
+            Dim objListColumnCollection As CListColumnCollection = New CListColumnCollection
+            With objListColumnCollection
+
+                ''--------------------------------------
+                '' add ListColumn titleSTATUS(0)
+                ''--------------------------------------
+                .Add(New CListColumn(0, _
+                     Library.CResource.GetResource("ListColumn_Status", "", ""), 65, HorizontalAlignment.Left, True))
+
+                ''--------------------------------------
+                '' add ListColumn title No(1)
+                ''--------------------------------------
+                .Add(New CListColumn(1, _
+                     Library.CResource.GetResource("ListColumn_No", "", ""), 70, HorizontalAlignment.Center, True))
+
+                ''--------------------------------------
+                '' add ListColumn title PageName
+                ''--------------------------------------
+                .Add(New CListColumn(2, _
+                     Library.CResource.GetResource("ListColumn_PageName", "", ""), -2, HorizontalAlignment.Left, True))
+
+            End With
+
+            Return objListColumnCollection
+        End Function
+#End Region ' SettingList ListView
+
+#Region "PageName"
+
+        ''' <summary>
+        ''' Check Validity of PageNames contained in objPageNameSettingCollection 
+        ''' </summary>
+        ''' <param name="objPageNameSettingCollection"></param>
+        ''' <returns> True if there is an error in any PageNames otherwise False</returns>
+        Public Shared Function IsPageNameError(ByVal objPageNameSettingCollection As CProgramPageNameList) As Boolean
+            ' This reports the list's own error state. ImportDataValidator is what sets ERR on
+            ' invalid entries.
+            Return objPageNameSettingCollection.IsError
+        End Function
+
+        ''' <summary>
+        ''' Check if PageName was edited
+        ''' </summary>
+        ''' <param name="objPageNameSetting"></param>
+        ''' <returns> True when edited, False when not edited</returns>
+        Public Shared Function IsPageNameEdited(ByVal objPageNameSetting As CProgramPageNameList) As Boolean
+            Return objPageNameSetting.IsEdited
+        End Function
+
+#End Region ' PageName
+
+    End Class
+
+End Namespace
