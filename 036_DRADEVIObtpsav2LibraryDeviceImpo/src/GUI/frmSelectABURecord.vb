@@ -350,7 +350,7 @@ Friend Class frmSelectABURecord
                         ' as copies and DeviceAbbrData keeps its own entries. Entries are added in
                         ' the list's current order, which may be sorted.
                         CopyAbbr = myDeviceImportController.DeviceAbbrData(aIdx).Copy
-                        CopyAbbr.EditFlag = CEnumDefine.EEditFlag.EditSet
+                        CopyAbbr.EditFlag = CEnumDefine.EEditFlag.Appended
                         myDeviceImportController.LoadAbbrData.Add(CopyAbbr)
                     End If
                 Next

@@ -358,7 +358,7 @@ Friend Class frmSelectTrackRecord
                         objTrackInfo = myDeviceImportController.DeviceTrackData(lngDataTag).Copy
 
                         'リストの追加
-                        objTrackInfo.EditFlag = CEnumDefine.EEditFlag.NEW_EDIT Or CEnumDefine.EEditFlag.EDIT
+                        objTrackInfo.EditFlag = CEnumDefine.EEditFlag.Appended
                         myDeviceImportController.LoadTrackData.Add(objTrackInfo)
 
                     End If

@@ -13,7 +13,7 @@ Namespace FindDeviceWithSNMP.Progress
 ''' <remarks></remarks>
 Public Class FCommonProgress
     Inherits System.Windows.Forms.Form
-    Implements Common.IProgress
+    Implements IProgress
     ''' <summary>
     ''' Every position on the bar uses this fixed scale; SetMaxStep ignores its argument, so callers
     ''' cannot change it.
@@ -71,7 +71,7 @@ Public Class FCommonProgress
     ''' Close this dialog
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub EndStep() Implements Common.IProgress.EndStep
+    Public Sub EndStep() Implements IProgress.EndStep
 
         ' This only disables Cancel; it does not close the form.
         btnCancel.Enabled = False
@@ -87,7 +87,7 @@ Public Class FCommonProgress
     ''' Progress 1 step
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub NextStep() Implements Common.IProgress.NextStep
+    Public Sub NextStep() Implements IProgress.NextStep
         Dim stepValue As Integer
         ' myNextStepLength defaults to 12,000 (1%). SetSequenceLoopCount resizes it to a fraction
         ' of one sequence slot.
@@ -110,7 +110,7 @@ Public Class FCommonProgress
     ''' </summary>
     ''' <param name="sMax"></param>
     ''' <remarks></remarks>
-    Public Sub SetMaxStep(ByVal sMax As Integer) Implements Common.IProgress.SetMaxStep
+    Public Sub SetMaxStep(ByVal sMax As Integer) Implements IProgress.SetMaxStep
 
     End Sub
     Private myDescription As String
@@ -119,7 +119,7 @@ Public Class FCommonProgress
     ''' </summary>
     ''' <param name="sMessage"></param>
     ''' <remarks></remarks>
-    Public Sub SetMessage(ByVal sMessage As String) Implements Common.IProgress.SetMessage
+    Public Sub SetMessage(ByVal sMessage As String) Implements IProgress.SetMessage
         ' Nothing or an empty string leaves the current label text in place.
         If (sMessage Is Nothing) Then Return
         If (sMessage = "") Then Return
@@ -134,7 +134,7 @@ Public Class FCommonProgress
     ''' </summary>
     ''' <param name="start"></param>
     ''' <remarks></remarks>
-    Public Sub SetStartDelegate(ByVal start As Common.ProgressStart) Implements Common.IProgress.SetStartDelegate
+    Public Sub SetStartDelegate(ByVal start As Common.ProgressStart) Implements IProgress.SetStartDelegate
         startDelegate = start
 
     End Sub
@@ -144,7 +144,7 @@ Public Class FCommonProgress
     ''' </summary>
     ''' <param name="_CancelCallback"></param>
     ''' <remarks></remarks>
-    Public Sub SetCancelCallback(ByVal _CancelCallback As Common.NotifyCancelDelegate) Implements Common.IProgress.SetCancelCallback
+    Public Sub SetCancelCallback(ByVal _CancelCallback As Common.NotifyCancelDelegate) Implements IProgress.SetCancelCallback
 
         notifyCancel = _CancelCallback
 
@@ -162,7 +162,7 @@ Public Class FCommonProgress
         End If
     End Sub
 
-    Public Sub SetProgressByPercent(ByVal nPercent As Integer) Implements Common.IProgress.SetProgressByPercent
+    Public Sub SetProgressByPercent(ByVal nPercent As Integer) Implements IProgress.SetProgressByPercent
         ' nPercent must stay within 0..100, or ProgressBar.Value rejects the result; 10 gives
         ' 120,000. Unlike the step methods, this is not capped at the step limit.
         myStepValue = MAX_PROGRESS * nPercent / 100
@@ -171,7 +171,7 @@ Public Class FCommonProgress
 
     Dim myDeviceCount As Integer = 1
     Dim mySequenceCount As Integer = 1
-    Public Sub InitProgress(ByVal nDeviceCount As Integer, ByVal nSequenceCount As Integer) Implements Common.IProgress.InitProgress
+    Public Sub InitProgress(ByVal nDeviceCount As Integer, ByVal nSequenceCount As Integer) Implements IProgress.InitProgress
         ' A zero count is ignored and the earlier counts stay in force, which keeps setProgress
         ' from dividing by zero.
         If (nDeviceCount = 0) Then Return
@@ -198,7 +198,7 @@ Public Class FCommonProgress
     ''' Notify the progress bar to the next device
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub NextDevice() Implements Common.IProgress.NextDevice
+    Public Sub NextDevice() Implements IProgress.NextDevice
         If (myCurrentDevice < myDeviceCount) Then
             myCurrentDevice += 1
         End If
@@ -211,7 +211,7 @@ Public Class FCommonProgress
     ''' Notify the progress bar to the nex sequence
     ''' </summary>
     ''' <remarks></remarks>
-    Public Sub NextSequence() Implements Common.IProgress.NextSequence
+    Public Sub NextSequence() Implements IProgress.NextSequence
         If (myCurrentSequence < mySequenceCount) Then
             myCurrentSequence += 1
         End If
@@ -257,7 +257,7 @@ Public Class FCommonProgress
     ''' </summary>
     ''' <param name="nCount"></param>
     ''' <remarks></remarks>
-    Public Sub SetSequenceLoopCount(ByVal nCount As Integer) Implements Common.IProgress.SetSequenceLoopCount
+    Public Sub SetSequenceLoopCount(ByVal nCount As Integer) Implements IProgress.SetSequenceLoopCount
         If (nCount = 0) Then Return
 
         If (myDeviceCount = 0) Then Return

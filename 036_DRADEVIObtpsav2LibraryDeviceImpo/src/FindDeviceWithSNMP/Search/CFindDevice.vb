@@ -6,7 +6,7 @@ Imports bfConstants = DRADEVIO.bt.psa.v2.Library.DeviceImportLib.FindDeviceWithS
 Imports bfPLResult = DRADEVIO.bt.psa.v2.Library.DeviceImportLib.FindDeviceWithSNMP.Common.PLResult
 Imports bfSearchConstants = DRADEVIO.bt.psa.v2.Library.DeviceImportLib.FindDeviceWithSNMP.Search.Constants
 Imports bfPLLogProcess = DRADEVIO.bt.psa.v2.Library.DeviceImportLib.FindDeviceWithSNMP.PLLogProcess
-Imports bfSuperSequence = DRADEVIO.bt.psa.v2.Library.DeviceImportLib.FindDeviceWithSNMP.Search.Search.CSuperSequence
+Imports bfSuperSequence = DRADEVIO.bt.psa.v2.Library.DeviceImportLib.FindDeviceWithSNMP.Search.CSuperSequence
 
 Imports bfDevicePassword = DRADEVIO.bt.psa.v2.Library.DeviceImportLib.Library.DevicePassword
 Imports bfConvertFunc = DRADEVIO.bt.psa.v2.Library.DeviceImportLib.Library.Function.ConvertFunc

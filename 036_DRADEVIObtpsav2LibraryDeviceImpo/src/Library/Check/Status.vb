@@ -7,6 +7,7 @@ Public Class Status
     Public Enum Type
         Exclusion
         NoOperation
+        Change
     End Enum
 
     ''' <summary>

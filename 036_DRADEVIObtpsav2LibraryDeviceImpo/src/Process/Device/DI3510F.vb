@@ -184,7 +184,7 @@ Namespace Process.Device
                                     With objWorkAbbrData
                                         ' The search key is built from the one-touch name, the
                                         ' same text stored as the entry name.
-                                        .SearchKey = Library.DeviceImportLib.Data.Info.SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
+                                        .SearchKey = SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
                                         .Name = strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount)
                                         With .SendConfiguration
                                             .SendGroup = "Scan"
@@ -207,7 +207,7 @@ Namespace Process.Device
                                     'FAX
                                     objWorkAbbrData = New DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr
                                     With objWorkAbbrData
-                                        .SearchKey = Library.DeviceImportLib.Data.Info.SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
+                                        .SearchKey = SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
                                         .Name = strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount)
                                         With .SendConfiguration
                                             .SendGroup = "Fax"
@@ -251,7 +251,7 @@ Namespace Process.Device
                                     'IFAX
                                     objWorkAbbrData = New DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr
                                     With objWorkAbbrData
-                                        .SearchKey = Library.DeviceImportLib.Data.Info.SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
+                                        .SearchKey = SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
                                         .Name = strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount)
                                         With .SendConfiguration
                                             .SendGroup = "Scan"
@@ -321,7 +321,7 @@ Namespace Process.Device
                                     'FTP
                                     objWorkAbbrData = New DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr
                                     With objWorkAbbrData
-                                        .SearchKey = Library.DeviceImportLib.Data.Info.SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
+                                        .SearchKey = SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
                                         .Name = strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount)
                                         With .SendConfiguration
                                             .SendGroup = "Scan"
@@ -347,7 +347,7 @@ Namespace Process.Device
                                 If (objAbbrRequestItems.AutoChange = True) AndAlso (objAbbrRequestItems.SendModeOptions.Scanner = True) Then  '20140123 追加
                                     objWorkAbbrData = New DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr
                                     With objWorkAbbrData
-                                        .SearchKey = Library.DeviceImportLib.Data.Info.SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
+                                        .SearchKey = SearchKeySetting.GetSearchKey(handle, strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
                                         .Name = strResultArray(FIELD_DEST_ONE_TOUCH_NAME, RowCount)
                                         'Scanner
                                         With .SendConfiguration

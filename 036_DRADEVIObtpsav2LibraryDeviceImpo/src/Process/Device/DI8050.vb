@@ -41,7 +41,7 @@ Namespace Process.Device
                 For RowCount = 2 To strResultArray.GetUpperBound(1)
                     objWorkAbbrData = New DRADEVIO.bt.psa.v2.DataObject.Device.Address.CAbbr
                     With objWorkAbbrData
-                        .SearchKey = Library.DeviceImportLib.Data.Info.SearchKeySetting.GetSearchKey(handle, strResultArray(0, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
+                        .SearchKey = SearchKeySetting.GetSearchKey(handle, strResultArray(0, RowCount), objAbbrRequestItems.SendModeOptions.IsJapan)
                         .Name = strResultArray(0, RowCount)
                         With .SendConfiguration
                             .SendGroup = "Scan"

@@ -23,8 +23,8 @@ Namespace FindDeviceWithSNMP.Parameter.Discover
         '
         '----------------------------------------------------------------------
         Private Declare Function GetMltDiscover Lib "MltDiscover.dll" _
-            (ByVal strCommunity As String, ByVal strIPAddress As String, ByVal lWaittime1 As Integer, ByVal lWaittime2 As Integer, ByVal lTryCnt As Integer, _
-            ByRef strOutIpAddress As String, ByRef strOutObjID As String, ByRef strOutMacAddress As String) As Integer
+            (<MarshalAs(UnmanagedType.LPStr)> ByVal strCommunity As String, <MarshalAs(UnmanagedType.LPStr)> ByVal strIPAddress As String, ByVal lWaittime1 As Integer, ByVal lWaittime2 As Integer, ByVal lTryCnt As Integer, _
+            <MarshalAs(UnmanagedType.LPStr)> ByRef strOutIpAddress As String, <MarshalAs(UnmanagedType.LPStr)> ByRef strOutObjID As String, <MarshalAs(UnmanagedType.LPStr)> ByRef strOutMacAddress As String) As Integer
         '----------------------------------------------------------------------
         ' 機器情報取得関数
         '
@@ -36,9 +36,9 @@ Namespace FindDeviceWithSNMP.Parameter.Discover
         '
         '----------------------------------------------------------------------
         Private Declare Function GetMibValue Lib "MltDiscover.dll" Alias "GetMibValue" _
-                                                (ByVal strCommunity As String, ByVal strIPAddress As String, _
-                                                 ByVal strIdentifier As String, ByVal lWaittime As Integer, _
-                                                 ByRef strMibValue As String) As Integer
+                                                (<MarshalAs(UnmanagedType.LPStr)> ByVal strCommunity As String, <MarshalAs(UnmanagedType.LPStr)> ByVal strIPAddress As String, _
+                                                 <MarshalAs(UnmanagedType.LPStr)> ByVal strIdentifier As String, ByVal lWaittime As Integer, _
+                                                 <MarshalAs(UnmanagedType.LPStr)> ByRef strMibValue As String) As Integer
 
         '----------------------------------------------------------------------
         ' 関数名 : discoverMltFindDevice
