@@ -30,7 +30,7 @@ Friend Class WizardDriver
             m_Handled(dialog) += 1
             If m_Handled(dialog) = 50 Then
                 Dialogs.Add("stuck:" & dialog.GetType().Name)
-                dialog.DialogResult = DialogResult.Cancel
+                dialog.BeginInvoke(New MethodInvoker(Sub() dialog.DialogResult = DialogResult.Cancel))
             End If
             Return
         End If
@@ -38,6 +38,16 @@ Friend Class WizardDriver
 
         If Not Dialogs.Contains(dialog.GetType().Name) Then Dialogs.Add(dialog.GetType().Name)
         Titles.Add(dialog.Text)
+        ' An address book from CSV/TEXT: the first offered send mode is ticked, as Next needs one.
+        If dialog.GetType().Name = "FFileImportFileSelecter" Then
+            Dim modes As CheckedListBox = CType(Find(dialog, "clbSendMode"), CheckedListBox)
+            If modes.Visible AndAlso modes.Items.Count > 0 AndAlso modes.CheckedItems.Count = 0 Then
+                modes.SelectedIndex = 0
+                modes.SetItemChecked(0, True)
+            End If
+        End If
+        ' The LDIF page, too, sets itself up on its first activation.
+        If dialog.GetType().Name = "FLdifItemSetting" AndAlso Not CBool(dialog.GetType().GetField("myActivate", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)) Then Activate(dialog)
         Select Case dialog.GetType().Name
             Case "MessageBoxForm"
                 Messages.Add(CStr(dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)))
