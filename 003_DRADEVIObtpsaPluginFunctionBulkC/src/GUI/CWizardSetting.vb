@@ -70,6 +70,11 @@ Public Class CWizardSetting
         l_LoadConfig.CanOperate = True
         l_LoadConfig.LoadOption = CEnumDefine.ELoadOption.Normal
         Me.m_LoadConfigList.Add(l_LoadConfig.Copy)
+        l_LoadConfig = New CLoadConfig(CEnumDefine.EFunction.Authentication)
+        l_LoadConfig.DoLoad = False
+        l_LoadConfig.CanOperate = True
+        l_LoadConfig.LoadOption = CEnumDefine.ELoadOption.Normal
+        Me.m_LoadConfigList.Add(l_LoadConfig.Copy)
 
         ' Width keys must match the ColumnName values used in DeviceListSetting, or the override
         ' is skipped for that column.

@@ -73,7 +73,7 @@ Public Class FWizardMain
         CFormUtility.InitFormStyle(Me)
 
         ' 言語リソースを設定する
-        CResourceUtility.SetResource(Me, ToolTip1, Nothing)
+        CResourceUtility.SetResource(Me, ToolTip1, CType(Nothing, MainMenu))
 
         ' Each name must match a panel class in this form's namespace, because getPanel builds the
         ' type from it by reflection.

@@ -384,6 +384,22 @@ Partial Public Class SelectSourceDevicePanel
     End Sub
 #End Region
 
+#Region "リストビュー初期化"
+    ''' <summary>
+    ''' Sets up the columns of lstDevice: the status column first (its text is the row's own), then
+    ''' the device-list columns of the wizard's settings, each titled by its Column_ resource.
+    ''' </summary>
+    Private Sub initListView()
+        m_ListViewControl = m_WizardSetting.DeviceListSetting.DeviceListListSetting
+        m_ListViewControl.ListViewColumnDefineCollection.Insert(0, New CListViewColumnDefine("SelectStatus", "", 100))
+        For Each column As CListViewColumnDefine In m_ListViewControl.ListViewColumnDefineCollection
+            column.Title = CResourceUtility.GetResourceMessage("Column_" & column.ColumnName)
+        Next
+        m_ListViewControl.InitListView(lstDevice)
+        AddHandler lstDevice.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+#End Region
+
 #Region "ソート"
     ''' <summary>
     ''' ソート

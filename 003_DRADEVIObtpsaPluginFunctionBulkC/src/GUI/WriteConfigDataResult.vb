@@ -187,6 +187,20 @@ Public Class WriteConfigDataResult
         setCurrentSetting()
     End Sub
 
+    ''' <summary>
+    ''' Sets up the columns of Me.ltvDeviceList: the status column first (its text is the row's own), then
+    ''' the device-list columns of the wizard's settings, each titled by its Column_ resource.
+    ''' </summary>
+    Private Sub initListView()
+        m_ListViewControl = m_WizardSetting.DeviceListSetting.DeviceListListSetting
+        m_ListViewControl.ListViewColumnDefineCollection.Insert(0, New CListViewColumnDefine("SelectStatus", "", 100))
+        For Each column As CListViewColumnDefine In m_ListViewControl.ListViewColumnDefineCollection
+            column.Title = CResourceUtility.GetResourceMessage("Column_" & column.ColumnName)
+        Next
+        m_ListViewControl.InitListView(Me.ltvDeviceList)
+        AddHandler Me.ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
         Me.m_SortColumn = e.Column
         Me.m_ListViewControl.SortColumn(Me.m_SortColumn)

@@ -72,11 +72,11 @@ Public Class CMessage
                 Return CConst.LABEL_AUTHMODE_TRACKACCOUNT
             Case Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                 Return CConst.LABEL_AUTHMODE_TRACKPASSWORDONLY
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserOnly
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                 Return CConst.LABEL_AUTHMODE_USERONLY
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAndTrack
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                 Return CConst.LABEL_AUTHMODE_USERANDTRACK
-            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.Error
+            Case Device.UserAuth.CAuthSetting.EAuthModeSimple.ErrorMode
                 Return CConst.LABEL_AUTHMODE_ERROR
             Case Else
                 Return CConst.LABEL_AUTHMODE_ERROR

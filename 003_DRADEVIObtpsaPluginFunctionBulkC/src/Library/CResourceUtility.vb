@@ -45,7 +45,7 @@ Namespace Library
         ''' Ends in a dot so that a message ID can be appended directly, e.g. "Msg1" becomes
         ''' "DRADEVIO.bt.psa.PluginFunction.BulkConfigFileSetting.Msg1".
         ''' </summary>
-        Private Const DEFAULT_NAMESPACE As String = "DRADEVIO.bt.psa.PluginFunction.BulkConfigFileSetting."
+        Private Shared ReadOnly DEFAULT_NAMESPACE As String = GetType(CResourceUtility).Namespace.Substring(0, GetType(CResourceUtility).Namespace.Length - "Library".Length)
         'コントロール名末尾の文字。この文字で終わるコントロールは翻訳対象外
         Private Const NOT_TARGET_SUFFIX As String = "_No"
 

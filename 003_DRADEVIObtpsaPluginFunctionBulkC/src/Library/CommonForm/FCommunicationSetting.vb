@@ -91,7 +91,7 @@ Public Class FCommunicationSetting
         CFormUtility.SetCommonFormStyle(Me, ToolTip1)
 
         'コロン追加
-        Call CFormUtility.AddColonMark(Me.Controls, lblUserDescription)
+        Call CFormUtility.AddColonMark(Me.Controls, New Control() {lblUserDescription})
 
         'ファイルから既定のフォントオブジェクトを取得しコントロールに設定
         Call CFormUtility.InitFont(Me.Controls)

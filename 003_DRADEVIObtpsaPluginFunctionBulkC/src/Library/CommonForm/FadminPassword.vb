@@ -103,7 +103,7 @@ Public Class FAdminPassword
 
         'フォームのスタイルを共通スタイルに変更する
         CFormUtility.SetCommonFormStyle(Me, Me.ToolTip1)
-        CFormUtility.AddColonMark(Me.Controls, lblTopDescription)
+        CFormUtility.AddColonMark(Me.Controls, New Control() {lblTopDescription})
 
         'フォントの設定
         CFormUtility.InitFont(Controls)

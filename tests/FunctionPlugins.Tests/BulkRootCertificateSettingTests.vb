@@ -1,0 +1,43 @@
+Imports DRADEVIO.bt.psa.PluginFunction.BulkRootCertificateSetting.GUI
+Imports DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption
+Imports DRADEVIO.bt.psa.v3.DataObjectV30B
+Imports DRADEVIO.bt.psa.v3.DataObjectV30B.Device.AdminSetting.ExternalCertificateInfo
+Imports DRADEVIO.bt.psa.v3.Library.Sdk2Com
+
+''' <summary>
+''' Plug-in 141 as the host's Functions menu runs it: its CWizardControl over the device list, the
+''' wizard answered by WizardDriver, against a stand-in device (stubs/OpenApiDevice).
+''' </summary>
+Public Class BulkRootCertificateSettingTests
+    Implements IDisposable
+
+    Private ReadOnly m_Device As New OpenApiDevice.DeviceServer(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "device-certificates.xml"))
+    Private ReadOnly m_Folder As String = Path.Combine(Path.GetTempPath(), "FunctionPluginsTests" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New()
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", m_Folder)
+        Directory.CreateDirectory(m_Folder)
+        m_Device.Start(0)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_Device.Stop()
+        Directory.Delete(m_Folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub AnAddedRootCertificateIsOnTheDeviceAtTheNextRead()
+        Dim devices = BulkConfigFileSettingTests.DeviceList({m_Device})
+        devices(0).LoadConfigList.Add(New DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.DeviceManagement.CLoadConfig(DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.CEnumDefine.EFunction.RootCertificateExport))
+        Dim wizard As New CWizardControl(devices, Path.Combine(m_Folder, "AppGuiSetting.xml"), New CAppOption)
+        Using driver As New WizardDriver With {.FilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "test-root.cer")}
+            Assert.True(wizard.Execute(), String.Join(",", driver.Pages) & String.Join(",", driver.Messages))
+        End Using
+
+        Dim read As New Sequence.CGetRootCertificateSetting(New BackgroundWorker, m_Folder) With {.HostAddress = devices(0).HostAddress, .AdminPassword = devices(0).AdminInfo.Password, .TargetDevice = New CDevice}
+        Assert.True(read.Execute())
+        Dim certs = read.TargetDevice.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList.Cast(Of CExternalCertificateInfo)()
+        Assert.Contains("Test Root", certs.Select(Function(c) c.ExternalCertificateDetails.Subject.CommonName))
+    End Sub
+
+End Class

@@ -1,0 +1,130 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+
+''' <summary>
+''' Answers a function plug-in's wizard the way a person would: a timer on the test thread ticks
+''' inside each modal loop. On each wizard page it marks every listed device and goes on when Next
+''' is enabled; file dialogs (Mono's own form) take FilePath, password dialogs Password, and
+''' message boxes are confirmed with their texts kept.
+''' </summary>
+Friend Class WizardDriver
+    Implements IDisposable
+
+    Private ReadOnly m_Timer As New Timer With {.Interval = 100}
+    Private ReadOnly m_Done As New HashSet(Of Object)
+    Private m_Ticks As Integer
+
+    Public FilePath As String = ""
+    Public Password As String = ""
+    Public ReadOnly Messages As New List(Of String)
+    ''' <summary>The wizard pages seen, in order.</summary>
+    Public ReadOnly Pages As New List(Of String)
+
+    Public Sub New()
+        AddHandler m_Timer.Tick, AddressOf Answer
+        AddHandler Application.ThreadException, AddressOf Failed
+        m_Timer.Start()
+    End Sub
+
+    Private Sub Answer(ByVal sender As Object, ByVal e As EventArgs)
+        Try
+            AnswerTop()
+        Catch ex As Exception
+            ' A failure here is the test's own; it is kept and the wizard ended.
+            Pages.Add("error:" & ex.ToString())
+            If Application.OpenForms.Count > 0 Then Application.OpenForms(Application.OpenForms.Count - 1).DialogResult = DialogResult.Cancel
+        End Try
+    End Sub
+
+    Private Sub AnswerTop()
+        If Application.OpenForms.Count = 0 Then Return
+        Dim dialog As Form = Application.OpenForms(Application.OpenForms.Count - 1)
+        If Not dialog.Visible Then Return
+        m_Ticks += 1
+        If m_Ticks = 600 Then
+            ' A wizard that does not end in a minute is ended instead of hanging the run.
+            Pages.Add("stuck:" & dialog.GetType().Name)
+            dialog.DialogResult = DialogResult.Cancel
+            Return
+        End If
+        Dim owner As FieldInfo = dialog.GetType().GetField("owner", BindingFlags.NonPublic Or BindingFlags.Instance)
+        If owner IsNot Nothing AndAlso TypeOf owner.GetValue(dialog) Is FileDialog Then
+            If Not m_Done.Add(dialog) Then Return
+            For Each box As Control In dialog.Controls
+                If box.GetType() Is GetType(ComboBox) AndAlso CType(box, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then box.Text = FilePath
+            Next
+            Click(dialog, CType(dialog.AcceptButton, Button))
+            Return
+        End If
+        Select Case dialog.GetType().Name
+            Case "MessageBoxForm"
+                If Not m_Done.Add(dialog) Then Return
+                Messages.Add(CStr(dialog.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dialog)))
+                Click(dialog, CType(dialog.AcceptButton, Button))
+            Case "FSelectCertType"
+                If Not m_Done.Add(dialog) Then Return
+                CType(Find(dialog, "rdoRoot"), RadioButton).Checked = True
+                Click(dialog, Find(dialog, "OK_Button"))
+            Case "FShowCertInfoDetail"
+                If Not m_Done.Add(dialog) Then Return
+                Click(dialog, Find(dialog, "OK_Button"))
+            Case "FInputPass"
+                If Not m_Done.Add(dialog) Then Return
+                Find(dialog, "txtPassword").Text = Password
+                Click(dialog, Find(dialog, "OK_Button"))
+            Case "FWizardMain"
+                Dim page As Control = Find(dialog, "pnlClient_No").Controls(0)
+                If m_Done.Add(page) Then
+                    Pages.Add(page.GetType().Name)
+                    ' The first page that has a file to pick opens its file dialog; a page that
+                    ' lists devices gets them all marked.
+                    Dim pick As Control = Find(page, "btnSelect_Acs")
+                    Dim list As ListView = CType(Find(page, "lstDevice"), ListView)
+                    If list IsNot Nothing Then
+                        For Each item As ListViewItem In list.Items
+                            item.Selected = True
+                        Next
+                        ' as with the mouse, so that the page enables its buttons
+                        GetType(Control).GetMethod("OnMouseUp", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(list, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+                        CType(pick, Button).PerformClick()
+                    ElseIf pick IsNot Nothing Then
+                        Click(dialog, pick)
+                        Return
+                    End If
+                End If
+                Dim nextButton As Button = CType(Find(dialog, "btnNext_Acs"), Button)
+                If nextButton.Enabled AndAlso m_Done.Add(page.GetType().Name & ":next") Then Click(dialog, nextButton)
+        End Select
+    End Sub
+
+    ''' <summary>Clicks after this tick has returned, so that a dialog the click opens gets its own ticks.</summary>
+    Private Sub Click(ByVal dialog As Form, ByVal button As Control)
+        dialog.BeginInvoke(New MethodInvoker(Sub()
+                                                 Try
+                                                     CType(button, Button).PerformClick()
+                                                 Catch ex As Exception
+                                                     Messages.Add(ex.ToString())
+                                                 End Try
+                                             End Sub))
+    End Sub
+
+    ''' <summary>The named control anywhere below parent, Nothing when none.</summary>
+    Private Shared Function Find(ByVal parent As Control, ByVal name As String) As Control
+        For Each child As Control In parent.Controls
+            If child.Name = name Then Return child
+            Dim found As Control = Find(child, name)
+            If found IsNot Nothing Then Return found
+        Next
+        Return Nothing
+    End Function
+
+    ''' <summary>An exception that a click ends in is kept, as the wizard would show it.</summary>
+    Private Sub Failed(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        Messages.Add(e.Exception.ToString())
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        RemoveHandler Application.ThreadException, AddressOf Failed
+        m_Timer.Dispose()
+    End Sub
+End Class
