@@ -45,7 +45,7 @@ Public Class Sdk2ComTests
         Dim device As New CDevice
         Dim cert As New CExternalCertificateInfo With {.CertType = "Root", .Issuer = "CN=Test Root, O=Example, OU=Lab", _
                                                      .Subject = "CN=Test Root, O=Example, OU=Lab", .CertRawData = {1, 2, 3, 4}, .EditFlag = EEditFlag.Append}
-        device.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList.Add(cert)
+        device.DeviceData.DeviceAdminSetting.ExternalCertificateInfoList.Add(cert)
         Return device
     End Function
 
@@ -64,8 +64,8 @@ Public Class Sdk2ComTests
     <Fact>
     Public Sub ADeletedCertificateIsGoneAndUneditedOnesAreLeft()
         Dim device As CDevice = NewRoot()
-        device.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList(0).EditFlag = EEditFlag.NoEdit
-        device.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList.Add(New CExternalCertificateInfo With {.CertId = "1", .EditFlag = EEditFlag.Delete})
+        device.DeviceData.DeviceAdminSetting.ExternalCertificateInfoList(0).EditFlag = EEditFlag.NoEdit
+        device.DeviceData.DeviceAdminSetting.ExternalCertificateInfoList.Add(New CExternalCertificateInfo With {.CertId = "1", .EditFlag = EEditFlag.Delete})
 
         Dim result = Run(New CWriteRootCertificateSetting(New BackgroundWorker, m_Folder), device)
 

@@ -110,6 +110,20 @@ Namespace GUI
 
         End Function
 
+        ''' <summary>
+        ''' Sets up listView with the named columns, each titled by its Column_ resource (else its
+        ''' name), and returns the control that sorts it.
+        ''' </summary>
+        Public Shared Function InitListView(ByVal listView As ListView, ByVal ParamArray columnNames As String()) As v2.Library.GUI.ListViewLibrary.CListViewControl
+            Dim control As New v2.Library.GUI.ListViewLibrary.CListViewControl
+            For Each name As String In columnNames
+                Dim title As String = CResourceUtility.GetResourceMessage("Column_" & name)
+                control.ListViewColumnDefineCollection.Add(New v2.Library.GUI.ListViewLibrary.CListViewColumnDefine(name, If(String.IsNullOrEmpty(title), name, title), 100))
+            Next
+            control.InitListView(listView)
+            Return control
+        End Function
+
     End Class
 
 End Namespace

@@ -150,6 +150,11 @@ Public Class ConnectSourceDevicePanel
         getCurrentSetting()
     End Sub
 
+    Private Sub initListView()
+        m_ListViewControl = CGuiUtility.InitListView(ltvDeviceList, "SelectStatus", "GroupName", "RegisterName", "SysName", "HostAddress", "ModelName")
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As ColumnClickEventArgs)
         m_SortColumn = e.Column
         m_ListViewControl.SortColumn(m_SortColumn)

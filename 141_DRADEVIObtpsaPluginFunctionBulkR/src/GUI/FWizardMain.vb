@@ -39,7 +39,7 @@ Public Class FWizardMain
 
     Private Sub FWizardMain_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Library.CFormUtility.InitFormStyle(Me)
-        Library.CResourceUtility.SetResource(Me, ToolTip1, Nothing)
+        Library.CResourceUtility.SetResource(Me, ToolTip1, CType(Nothing, MainMenu))
         ' Six slots for five counted pages. Index 5 is reached only when gotoNext skips index 4.
         m_PanelNameList = New String(5) {}
         m_PanelNameList(0) = "SelectSourceDevicePanel"

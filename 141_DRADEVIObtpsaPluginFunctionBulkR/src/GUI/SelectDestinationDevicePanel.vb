@@ -267,6 +267,11 @@ Partial Public Class SelectDestinationDevicePanel
         ButtonEnableControl()
     End Sub
 
+    Private Sub initListView()
+        m_ListViewControl = CGuiUtility.InitListView(ltvDeviceList, "CertType", "Issuer", "Subject", "DateLimit", "RegistCount")
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
         m_SortColumn = e.Column
 

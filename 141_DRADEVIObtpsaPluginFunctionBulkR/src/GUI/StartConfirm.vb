@@ -159,6 +159,11 @@ Namespace GUI
         ''' Sorts the list by the clicked column.
         ''' </summary>
         ''' <remarks></remarks>
+        Private Sub initListView()
+            m_ListViewControl = CGuiUtility.InitListView(ltvDeviceList, "SelectStatus", "GroupName", "RegisterName", "SysName", "HostAddress", "ModelName", "DeleteCount", "AppendCount")
+            AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+        End Sub
+
         Private Sub listView_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs)
             m_SortColumn = e.Column
 

@@ -204,6 +204,11 @@ Public Class WriteCertDataResult
         setCurrentSetting()
     End Sub
 
+    Private Sub initListView()
+        m_ListViewControl = CGuiUtility.InitListView(ltvDeviceList, "SelectStatus", "GroupName", "RegisterName", "SysName", "HostAddress", "ModelName", "DeleteCount", "AppendCount")
+        AddHandler ltvDeviceList.ColumnClick, AddressOf listView_ColumnClick
+    End Sub
+
     Private Sub listView_ColumnClick(sender As Object, e As ColumnClickEventArgs)
         m_SortColumn = e.Column
         m_ListViewControl.SortColumn(m_SortColumn)

@@ -33,13 +33,13 @@ Namespace Library
             Select Case authSetting.SimpleAuthenticateMode
                 Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.None
                     Return CConst.LABEL_AUTHMODE_NONE
-                Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.Account
+                Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackAccount
                     Return CConst.LABEL_AUTHMODE_TRACKACCOUNT
-                Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.Password
+                Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.TrackPasswordOnly
                     Return CConst.LABEL_AUTHMODE_TRACKPASSWORDONLY
-                Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserName
+                Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuth
                     Return CConst.LABEL_AUTHMODE_USERONLY
-                Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserNameAndAccount
+                Case v3.DataObjectV30B.Device.UserAuth.CAuthSetting.EAuthModeSimple.UserAuthAndTrack
                     Return CConst.LABEL_AUTHMODE_USERANDTRACK
                 ' Any mode not listed here shows the error label.
                 Case Else

@@ -4,7 +4,7 @@ Imports EEditFlag = DRADEVIO.bt.psa.v3.DataObjectV30B.Device.Common.CEnumDefine.
 Namespace BulkCertificate
 
     ''' <summary>
-    ''' Writes the certificate edits of TargetDevice.DeviceDataB02's ExternalCertificateInfoList to
+    ''' Writes the certificate edits of TargetDevice.DeviceData's ExternalCertificateInfoList to
     ''' the locked device: an added one is set, a changed one set again under its CertId, a deleted
     ''' one deleted by its CertId; the others are left. The list is then read back from the device.
     ''' </summary>
@@ -20,7 +20,7 @@ Namespace BulkCertificate
         End Function
 
         Private Function WriteCertificates() As Boolean
-            Dim list = TargetDevice.DeviceDataB02.DeviceAdminSetting.ExternalCertificateInfoList
+            Dim list = TargetDevice.DeviceData.DeviceAdminSetting.ExternalCertificateInfoList
             For i As Integer = 0 To list.Count - 1
                 Dim info As CExternalCertificateInfo = list(i)
                 Dim sent As XmlDocument

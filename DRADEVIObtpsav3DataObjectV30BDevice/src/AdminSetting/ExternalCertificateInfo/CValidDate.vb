@@ -184,6 +184,13 @@ Public Class CValidDate
         Return True
     End Function
 
+    ''' <summary>
+    ''' 一覧表示用の日付文字列（Year/Month/Day）
+    ''' </summary>
+    Public Function GetDateStrings() As String
+        Return Me.Year & "/" & Me.Month & "/" & Me.Day
+    End Function
+
 #End Region
 
 End Class

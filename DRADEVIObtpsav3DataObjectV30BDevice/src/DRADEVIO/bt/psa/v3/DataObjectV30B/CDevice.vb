@@ -181,6 +181,12 @@ Public Class CDevice
         End Set
     End Property
 
+    ''' <summary>Poseidon 世代以降の機種か</summary>
+    ''' <remarks>
+    ''' <para>注意事項：nothing else in this data tells the generation; the loaded data sets it, False by default.</para>
+    ''' </remarks>
+    Public Property IsOverPoseidon() As Boolean
+
 #End Region
 
 #Region "Constructor"
@@ -212,6 +218,7 @@ Public Class CDevice
             .SysObjectId = Me.SysObjectId
             .SysName = Me.SysName
             .FWVersion = Me.FWVersion
+            .IsOverPoseidon = Me.IsOverPoseidon
             .DeviceData = Me.DeviceData.Copy
             .DeviceDataB01 = Me.DeviceDataB01.Copy
             .DeviceDataB02 = Me.DeviceDataB02.Copy
