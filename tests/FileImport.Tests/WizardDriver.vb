@@ -18,6 +18,11 @@ Friend Class WizardDriver
 
     Public Sub New(ByVal headerRow As Boolean)
         m_HeaderRow = headerRow
+        ' A page of an earlier import whose own load threw may still be open: hidden, it is not
+        ' taken for one of this import's dialogs.
+        For Each left As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            left.Hide()
+        Next
         AddHandler m_Timer.Tick, AddressOf Answer
         m_Timer.Start()
     End Sub
