@@ -42,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20
         {
             // The steps run from the inside out: V7.22 to V3.0, then V3.0 to V2.3, then V2.3 to
             // V2.0. oAppOption is used only in the first step.
-            return V23toV20.CConvertDevice.DataDataToV23(V30toV23.CConvertDevice.DataDataToV23(V722toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
+            return V23toV20.CConvertDevice.DataDataToV23(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(V722toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
         }
         #endregion
     }

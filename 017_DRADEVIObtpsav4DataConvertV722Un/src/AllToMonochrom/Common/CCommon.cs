@@ -1,4 +1,4 @@
-using DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine;
+using static DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.AllToMonochrom.Common
 {
@@ -14,33 +14,24 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.AllToMonochrom.Common
 		/// <returns>編集判定結果</returns>
 		public static EEditFlag GetEditFlag(EEditFlag objEditFlag)
         {
-            // Each listed flag maps to itself, and any value not listed, including All, returns
-            // All.
+            // Each listed flag maps to itself, and any value not listed returns
+            // Registered.
             switch (objEditFlag)
             {
-                case EEditFlag.None:
-                    return EEditFlag.None;
+                case EEditFlag.Registered:
+                    return EEditFlag.Registered;
 
-                case EEditFlag.Add:
-                    return EEditFlag.Add;
+                case EEditFlag.Appended:
+                    return EEditFlag.Appended;
 
-                case EEditFlag.Delete:
-                    return EEditFlag.Delete;
+                case EEditFlag.Deleted:
+                    return EEditFlag.Deleted;
 
-                case EEditFlag.Edit:
-                    return EEditFlag.Edit;
-
-                case EEditFlag.Obslete:
-                    return EEditFlag.Obslete;
-
-                case EEditFlag.ReSet:
-                    return EEditFlag.ReSet;
-
-                case  EEditFlag.Other:
-                    return EEditFlag.Other;
+                case EEditFlag.Modified:
+                    return EEditFlag.Modified;
 
                 default:
-                    return EEditFlag.All;
+                    return EEditFlag.Registered;
             }
         }
 

@@ -1,5 +1,5 @@
 using DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine;
+using static DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V20toV722.Common
 {
@@ -15,8 +15,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V20toV722.Common
         /// <returns>v7.22 Edit flag</returns>
         public static EEditFlag GetEditFlag(DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag objEditFlag)
         {
-            // objEditFlag is not read. Every v2.0 value maps to Edit_Create_All.
-            return EEditFlag.Edit_Create_All;
+            // objEditFlag is not read. Every v2.0 value maps to Modified.
+            return EEditFlag.Modified;
         }
     }
 }

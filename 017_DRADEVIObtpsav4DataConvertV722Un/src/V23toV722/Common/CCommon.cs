@@ -20,31 +20,22 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V23toV722.Common
 			// modify and delete state survives the conversion.
 			switch (objEditFlag)
 			{
-				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.NONE:
-					return CEnumDefine.EEditFlag.NONE;
+				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered:
+					return CEnumDefine.EEditFlag.Registered;
 
-				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.ADD:
-					return CEnumDefine.EEditFlag.ADD;
+				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended:
+					return CEnumDefine.EEditFlag.Appended;
 
-				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.MODIFY:
-					return CEnumDefine.EEditFlag.MODIFY;
+				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified:
+					return CEnumDefine.EEditFlag.Modified;
 
-				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.DELETE:
-					return CEnumDefine.EEditFlag.DELETE;
+				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted:
+					return CEnumDefine.EEditFlag.Deleted;
 					
-				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.RELATION_MODIFY:
-					return CEnumDefine.EEditFlag.RELATION_MODIFY;
-
-				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.RELATION_OK:
-					return CEnumDefine.EEditFlag.RELATION_OK;
-
-				case DataObjectV23.Device.Common.CEnumDefine.EEditFlag.RELATION_NG:
-					return CEnumDefine.EEditFlag.RELATION_NG;
-
-				// Any V23 value not listed above becomes DELETE, so an unknown flag drops the item
+				// Any V23 value not listed above becomes Deleted, so an unknown flag drops the item
 				// rather than keeping it.
 				default:
-					return CEnumDefine.EEditFlag.DELETE;
+					return CEnumDefine.EEditFlag.Deleted;
 			}
 		}
 

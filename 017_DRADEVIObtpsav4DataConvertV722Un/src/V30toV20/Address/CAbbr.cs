@@ -13,7 +13,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Address
             sourceList)
         {
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList));
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList));
         }
         /// <summary>V3.0の略称管理クラスをV2.7の略称管理クラスにV3.0の情報を移動します。</summary>
         /// <param name="sourceList"> 略称管理クラス(V3.0)</param>
@@ -27,7 +27,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Address
             // The whole source collection is converted to V2.3 before moving. The start index and
             // the returned next index refer to the V2.3 collection handled by the final step.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList),
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList),
                 ref destList,
                 intStartIndex);
         }
@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Address
 
             // The caller's dest is passed by ref to the final step, so it may be replaced there.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, ref rdest), ref dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, ref rdest), ref dest);
 
         }
     }

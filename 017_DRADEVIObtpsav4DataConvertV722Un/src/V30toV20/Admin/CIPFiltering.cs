@@ -20,7 +20,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Admin
             // The first step's return value feeds the second step, and the caller's dest is passed
             // by ref to that second step.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref rdest), ref dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref rdest), ref dest);
         }
         /// <summary>
         /// IPフィルタリング情報リストをV3.0からV2.7に変換
@@ -33,7 +33,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Admin
         {
             // The address range list goes through V2.3 in full before the V2.x list is built.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList));
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList));
         }
     }
 }

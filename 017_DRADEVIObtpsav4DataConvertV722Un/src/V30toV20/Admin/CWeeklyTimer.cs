@@ -18,7 +18,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Admin
 
             // The V2.3 result is kept in a local so that the destination check can run between the
             // two steps.
-            var ldata = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source,ref ldest);
+            var ldata = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source,ref ldest);
 
             // Because of this line, the V2.3 to V2.x step never receives a null dest from these
             // methods.
@@ -37,7 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Admin
         {
             // The list conversion has no destination argument, so no null check is needed here.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(sourceList));
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(sourceList));
         }
 
         /// <summary>ウィークリータイマ機能昼休み管理情報をV3.0からV2.7に変換</summary>
@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Admin
 
             // This is the same two-step pattern as ConvertItem: convert to V2.3 first, then ensure
             // dest exists.
-            var ldata = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source,ref ltdest);
+            var ldata = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source,ref ltdest);
 
             // A null dest is replaced with a new V2.x lunch-time object. The caller sees the new
             // instance through ref.
@@ -72,7 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.Admin
         {
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime ltdest = null;
 
-            var ldata = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, ref ltdest);
+            var ldata = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, ref ltdest);
 
             // A null dest is replaced with a new V2.x overtime object, which the caller receives
             // back through ref.

@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // The inner call runs first and its V2.3 result feeds the outer call. Swapping the
             // order would not compile, because each step accepts only its own version's types.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList));
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList));
         }
         /// <summary>V3.0のトラック権限情報管理クラスをV2.7のトラック権限情報管理クラスにV3.0の情報を移動します。</summary>
         /// <param name="sourceList">トラック権限情報管理クラス(V3.0)</param>
@@ -32,7 +32,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // applied only by the V2.3 to V2.x step, so it counts positions in the V2.3
             // collection.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList),
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList),
                 ref destList,
                 intStartIndex);
         }
@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // Null is passed as the intermediate destination, so the V3.0 to V2.3 step builds its
             // own V2.3 object. The caller's dest is handed only to the final step.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null), dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null), dest);
         }
 
         /// <summary>トラック設定クラスでV3.0のトラック設定クラスからV2.7トラック設定クラスにV3.0の情報を移動</summary>
@@ -63,7 +63,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTrackSetting rdest = null;
             // The caller's dest is passed by ref to the final step, so that step may replace it.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, ref rdest), ref dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, ref rdest), ref dest);
         }
 
         /// <summary>カウンタクラスでV3.0の種類別カウンタクラスからV2.7の種類別カウンタクラスにV3.0の情報を移動</summary>
@@ -78,7 +78,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // returned counter is passed on.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter rdest = null;
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref rdest), ref dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref rdest), ref dest);
         }
 
         /// <summary>カウンタクラスでV3.0のサイズ別カウンタクラスからV2.7のサイズ別カウンタクラスにV3.0の情報を移動</summary>
@@ -93,7 +93,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // returned counter is passed on.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter rdest = null;
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref rdest), ref dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref rdest), ref dest);
         }
     }
 }

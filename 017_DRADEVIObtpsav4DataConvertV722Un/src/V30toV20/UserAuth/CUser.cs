@@ -16,7 +16,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // The inner call produces a V2.3 collection, and the outer call builds the V2.x
             // collection from it.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList));
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList));
         }
         /// <summary>V3.0のユーザ認証管理クラスをV2.7のユーザ認証管理クラスにV3.0の情報を移動します。</summary>
         /// <param name="sourceList">ユーザ認証管理クラス(V3.0)</param>
@@ -30,7 +30,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // The full source is converted to V2.3 on every call, even when the start index skips
             // most entries. The returned next index comes from the V2.3 to V2.x step.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList),
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList),
                 ref destList,
                 intStartIndex);
         }
@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // Null is passed as the intermediate destination, so a fresh V2.3 object is produced.
             // The caller's dest reaches only the final step.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null), dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null), dest);
         }
         /// <summary>認証ユーザ設定クラスでV3.0の認証ユーザ設定クラスからV2.7認証ユーザ設定クラスにV3.0の情報を移動</summary>
         /// <param name="source">認証ユーザ設定クラス(V3.0)</param>
@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CAuthUserSetting rdest = null;
             // The caller's dest may be replaced by the final step, since it is passed by ref.
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref rdest), ref dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref rdest), ref dest);
         }
         /// <summary>カウンタクラスでV3.0の種類別カウンタクラスからV20の種類別カウンタクラスにV3.0の情報を移動</summary>
         /// <param name="source">カウンタクラス(V3.0)</param>
@@ -74,7 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // feeds the second step.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter rdest = null;
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref rdest), ref dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref rdest), ref dest);
         }
 
         /// <summary>カウンタクラスでV3.0のサイズ別カウンタクラスからV20のサイズ別カウンタクラスにV3.0の情報を移動</summary>
@@ -89,7 +89,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV20.UserAuth
             // feeds the second step.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter rdest = null;
             return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(
-                DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref rdest), ref dest);
+                DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref rdest), ref dest);
         }
     }
 }

@@ -483,9 +483,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV50.UserAuth
         /// </summary>
         private static void SetEditFlag(ref DestV50.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == DestV50.Device.Common.CEnumDefine.EEditFlag.MakeNew)
+            if (enmEditFlag == DestV50.Device.Common.CEnumDefine.EEditFlag.Appended)
             {
-                enmEditFlag = DestV50.Device.Common.CEnumDefine.EEditFlag.Changed;
+                enmEditFlag = DestV50.Device.Common.CEnumDefine.EEditFlag.Modified;
             }
         }
 

@@ -429,7 +429,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
                             withBlock.ServerName = source.ActiveDirectoryDomain;
                             withBlock.ServerType = "ActiveDirectory";
                             withBlock.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                            SetEditFlag(ref withBlock.EditFlag);
+                            { var refEditFlag = withBlock.EditFlag; SetEditFlag(ref refEditFlag); withBlock.EditFlag = refEditFlag; }
                             break;
                         }
                     case "Nds":
@@ -437,7 +437,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
                             // Nds sets neither Index nor ServerName, so only IsEntryInfo and the
                             // edit flag differ from the defaults.
                             withBlock.IsEntryInfo = false;
-                            SetEditFlag(ref withBlock.EditFlag);
+                            { var refEditFlag = withBlock.EditFlag; SetEditFlag(ref refEditFlag); withBlock.EditFlag = refEditFlag; }
                             break;
                         }
                     case "Ntlm":
@@ -447,7 +447,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
                             withBlock.ServerType = "Ntlm";
                             withBlock.ServerName = source.NtlmDomain;
                             withBlock.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                            SetEditFlag(ref withBlock.EditFlag);
+                            { var refEditFlag = withBlock.EditFlag; SetEditFlag(ref refEditFlag); withBlock.EditFlag = refEditFlag; }
                             break;
                         }
                 }
@@ -479,7 +479,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
 
             // A new object's flag is DELETE only if the constructor defaults to it, and this call
             // turns it into a change.
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
 
             return dest;
         }
@@ -490,10 +490,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V30toV722.UserAuth
 		/// <param name="enmEditFlag">編集フラグ</param>
 		private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
 		{
-			// A DELETE flag is turned into a change, and every other flag value is left as is.
-			if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.DELETE)
+			// A Deleted flag is turned into Modified, and every other flag value is left as is.
+			if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Deleted)
 			{
-				enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.CAHGNE;
+				enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Modified;
 			}
 		}
 	}

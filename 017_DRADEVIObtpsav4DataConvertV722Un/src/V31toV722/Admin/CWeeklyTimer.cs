@@ -32,8 +32,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.Admin
             }
             // The lunch time and overtime fields are passed by ref and also assigned the return
             // value; both point to the same object, so either path sets it.
-            switchDest.LunchTime = ConvertLunchTime(source.LunchTime, ref switchDest.LunchTime);
-            switchDest.OverTime = ConvertOverTime(source.OverTime, ref switchDest.OverTime);
+            { var refLunchTime = switchDest.LunchTime; switchDest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); switchDest.LunchTime = refLunchTime; }
+            { var refOverTime = switchDest.OverTime; switchDest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); switchDest.OverTime = refOverTime; }
 
             // Permission
             CPermission oPermission = switchDest.Permission;

@@ -8,27 +8,21 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.Common
     {
         /// <summary>
         /// Maps V31 edit flags to their V722 counterparts by name. Any value not listed falls back
-        /// to RELOAD instead of throwing.
+        /// to Registered instead of throwing.
         /// </summary>
         public static CEnumDefine.EEditFlag GetEditFlag(DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag objEditFlag)
         {
             switch (objEditFlag)
             {
-                case V31.Device.Common.CEnumDefine.EEditFlag.ADD:
-                    return CEnumDefine.EEditFlag.ADD;
-                case V31.Device.Common.CEnumDefine.EEditFlag.NONE:
-                    return CEnumDefine.EEditFlag.NONE;
-                case V31.Device.Common.CEnumDefine.EEditFlag.DOWNLOAD:
-                    return CEnumDefine.EEditFlag.DOWNLOAD;
-                case V31.Device.Common.CEnumDefine.EEditFlag.MULDATASEARCH:
-                    return CEnumDefine.EEditFlag.MULDATASEARCH;
-                case V31.Device.Common.CEnumDefine.EEditFlag.RELOAD:
-                    return CEnumDefine.EEditFlag.RELOAD;
-                case V31.Device.Common.CEnumDefine.EEditFlag.OMIT:
-                    return CEnumDefine.EEditFlag.OMIT;
-                case V31.Device.Common.CEnumDefine.EEditFlag.READ:
-                    return CEnumDefine.EEditFlag.READ;
-                default: return CEnumDefine.EEditFlag.RELOAD;
+                case V31.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return CEnumDefine.EEditFlag.Appended;
+                case V31.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return CEnumDefine.EEditFlag.Registered;
+                case V31.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return CEnumDefine.EEditFlag.Modified;
+                case V31.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return CEnumDefine.EEditFlag.Deleted;
+                default: return CEnumDefine.EEditFlag.Registered;
             }
         }
 

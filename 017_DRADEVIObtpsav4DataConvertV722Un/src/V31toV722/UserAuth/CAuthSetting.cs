@@ -359,11 +359,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 					obj.ActiveDirectoryInfo.ActiveDirectoryDomain= source.ActiveDirectoryDomain;
 					// A freshly built entry flagged Added is downgraded to Noop, so generated
 					// entries are not treated as new additions.
-					SetEditFlag( ref obj.EditFlag );
+					{ var refEditFlag = obj.EditFlag; SetEditFlag( ref refEditFlag ); obj.EditFlag = refEditFlag; }
 					break;
 				case "Nds":
 					obj.IsEntryInfo	= false;
-					SetEditFlag( ref obj.EditFlag );
+					{ var refEditFlag = obj.EditFlag; SetEditFlag( ref refEditFlag ); obj.EditFlag = refEditFlag; }
 					break;
 				case "Ntlm":
 					obj.Index						= "1";
@@ -371,7 +371,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 					obj.ServerType					= "Ntlm";
 					obj.ServerName					= source.NtlmDomain;
 					obj.NtlmInfo.NtlmDomain			= source.NtlmDomain;
-					SetEditFlag( ref obj.EditFlag );
+					{ var refEditFlag = obj.EditFlag; SetEditFlag( ref refEditFlag ); obj.EditFlag = refEditFlag; }
 					break;
 			}
 			return dest;
@@ -392,7 +392,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 				ServerName					= source.ActiveDirectoryDomain,
 				ActiveDirectoryInfo =		{ ActiveDirectoryDomain = source.ActiveDirectoryDomain }
 			};
-			SetEditFlag( ref dest.EditFlag );
+			{ var refEditFlag = dest.EditFlag; SetEditFlag( ref refEditFlag ); dest.EditFlag = refEditFlag; }
 			return dest;
 		}
 
@@ -405,7 +405,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 			// Only Added is changed; every other flag passes through untouched.
 			if (enmEditFlag == DevCommonV722.CEnumDefine.EEditFlag.Added)
 			{
-				enmEditFlag = DevCommonV722.CEnumDefine.EEditFlag.Noop;
+				enmEditFlag = DevCommonV722.CEnumDefine.EEditFlag.Registered;
 			}
 		}
 		#endregion

@@ -90,8 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
 				{
 					switch (sourceList[intIndex].EditFlag)
 					{
-						case CEnumDefine.EEditFlag.Noop:
-						case CEnumDefine.EEditFlag.Analyzed:
+						case CEnumDefine.EEditFlag.Registered:
 						case CEnumDefine.EEditFlag.Deleted:
 							// ConvertItem fills the existing cache object in place rather than
 							// replacing it in the list.

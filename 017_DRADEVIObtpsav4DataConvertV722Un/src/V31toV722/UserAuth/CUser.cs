@@ -49,8 +49,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
                 {
                     switch (destList[intLoop].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.ADD:
-                        case CEnumDefine.EEditFlag.MULDATASEARCH:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Registered:
                             // The index array grows by one per matching slot; with slots 2 and 5
                             // flagged ADD it ends as {2, 5}.
                             Array.Resize(ref intLoopIndex, intConvertCountAfterAdd + 1);
@@ -69,9 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V31toV722.UserAuth
                     {
                         switch (item.EditFlag)
                         {
-                            case V31.Device.Common.CEnumDefine.EEditFlag.NONE:
-                            case V31.Device.Common.CEnumDefine.EEditFlag.READ:
-                            case V31.Device.Common.CEnumDefine.EEditFlag.RELOAD:
+                            case V31.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 ConvertItem(item, destList[intLoopIndex[intResultCount]], oAppOption);
                                 intResultCount++;
                                 break;

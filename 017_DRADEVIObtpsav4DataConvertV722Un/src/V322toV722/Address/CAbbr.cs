@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.Address
             for (var iNo = intStartIndex; iNo <= destList1.Count - 1; iNo++)
             {
                 var editFlag = destList1[iNo].EditFlag;
-                if (editFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.eSend || editFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.eResend)
+                if (editFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Registered || editFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Registered)
                 {
                     Array.Resize(ref aryEditIndex, iEditCount + 1);
                     aryEditIndex.SetValue(iNo, iEditCount);
@@ -86,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.Address
                 // Only source entries flagged eDelete, eNothing or eFromMachine with an allowed
                 // send mode use up a slot. Example: collected slots {3, 7} and three such entries
                 // give 7 as the last slot written.
-                if (editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eDelete || editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eNothing || editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.eFromMachine)
+                if (editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted || editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered || editFlag == DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered)
                 {
                     if (IsEnableSendMode((item)))
                     {
@@ -116,8 +116,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.Address
             // Returns false only for the three excluded send modes. Any other mode, including ones
             // added later, is converted.
             var p = source.WhatIsMySendMode();
-            if (p == DataObjectV322.Device.Common.CEnumDefine.SendModeType.eAppMode ||
-               p == DataObjectV322.Device.Common.CEnumDefine.SendModeType.eQrIndNoIfaxIndMode || p == DataObjectV322.Device.Common.CEnumDefine.SendModeType.eQrIndNoIfaxGrpMode)
+            if (p == DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+               p == DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered || p == DataObjectV322.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -38,8 +38,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.Admin
 
             // The sub-objects are filled in place when dest already has them. A new one is created
             // only when the field is null, and the result is assigned back.
-            dest1.LunchTime = ConvertLunchTime(source.LunchTime, ref dest1.LunchTime);
-            dest1.OverTime = ConvertOverTime(source.OverTime, ref dest1.OverTime);
+            { var refLunchTime = dest1.LunchTime; dest1.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); dest1.LunchTime = refLunchTime; }
+            { var refOverTime = dest1.OverTime; dest1.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); dest1.OverTime = refOverTime; }
             // Permission is not null-checked, so dest must already have one. Only FaxPrint and
             // PcPrint are copied across.
             var obj = dest1.Permission;

@@ -18,25 +18,19 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.Common
         public static EEditFlag_real GetEditFlag(EEditFlag_integer objEditFlag)
         {
             // Each known edit flag maps to the V722 member of the same name. Any other value
-            // becomes eNothing, so an unknown flag never gets passed on as a pending send.
+            // becomes Registered, so an unknown flag never gets passed on as a pending change.
             switch (objEditFlag)
             {
-                case EEditFlag_integer.eSend:
-                    return EEditFlag_real.eSend;
-                case EEditFlag_integer.eDelete:
-                    return EEditFlag_real.eDelete;
-                case EEditFlag_integer.eAdd:
-                    return EEditFlag_real.eAdd;
-                case EEditFlag_integer.eNothing:
-                    return EEditFlag_real.eNothing;
-                case EEditFlag_integer.eDoNotSend:
-                    return EEditFlag_real.eDoNotSend;
-                case EEditFlag_integer.eResend:
-                    return EEditFlag_real.eResend;
-                case EEditFlag_integer.eFromMachine:
-                    return EEditFlag_real.eFromMachine;
+                case EEditFlag_integer.Registered:
+                    return EEditFlag_real.Registered;
+                case EEditFlag_integer.Deleted:
+                    return EEditFlag_real.Deleted;
+                case EEditFlag_integer.Appended:
+                    return EEditFlag_real.Appended;
+                case EEditFlag_integer.Modified:
+                    return EEditFlag_real.Modified;
                 default:
-                    return EEditFlag_real.eNothing;
+                    return EEditFlag_real.Registered;
             }
         }
 

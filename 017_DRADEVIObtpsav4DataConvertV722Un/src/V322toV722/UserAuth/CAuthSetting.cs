@@ -345,13 +345,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
                     item.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // A freshly created item's flag is only changed if it reads DELETE, which is
                     // then turned into NONE.
-                    SetEditFlag(ref item.EditFlag);
+                    { var refEditFlag = item.EditFlag; SetEditFlag(ref refEditFlag); item.EditFlag = refEditFlag; }
                     break;
                 // An Nds entry gets no Index, no ServerName and no ServerType, and is marked as
                 // not entered. A ServerType matching none of the cases returns an empty item.
                 case "Nds":
                     item.IsEntryInfo = false;
-                    SetEditFlag(ref item.EditFlag);
+                    { var refEditFlag = item.EditFlag; SetEditFlag(ref refEditFlag); item.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     item.Index = "1";
@@ -359,7 +359,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
                     item.ServerType = "Ntlm";
                     item.ServerName = source.NtlmDomain;
                     item.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref item.EditFlag);
+                    { var refEditFlag = item.EditFlag; SetEditFlag(ref refEditFlag); item.EditFlag = refEditFlag; }
                     break;
             }
 
@@ -385,18 +385,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V322toV722.UserAuth
                 ActiveDirectoryDomain = source.ActiveDirectoryDomain
             }
             };
-            SetEditFlag(ref v722Item.EditFlag);
+            { var refEditFlag = v722Item.EditFlag; SetEditFlag(ref refEditFlag); v722Item.EditFlag = refEditFlag; }
             return v722Item;
         }
 
         /// <summary>
-        /// Turns DELETE into NONE and leaves every other edit flag as it is.
+        /// Turns Deleted into Registered and leaves every other edit flag as it is.
         /// </summary>
         private static void SetEditFlag(ref DataObjectV722.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.DELETE)
+            if (enmEditFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Deleted)
             {
-                enmEditFlag = DataObjectV722.Device.Common.CEnumDefine.EEditFlag.NONE;
+                enmEditFlag = DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Registered;
             }
         }
     }

@@ -361,11 +361,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
                     tempDst.ServerName = source.ActiveDirectoryDomain;
                     tempDst.ServerType = "ActiveDirectory";
                     tempDst.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref tempDst.EditFlag);
+                    { var refEditFlag = tempDst.EditFlag; SetEditFlag(ref refEditFlag); tempDst.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     tempDst.IsEntryInfo = false;
-                    SetEditFlag(ref tempDst.EditFlag);
+                    { var refEditFlag = tempDst.EditFlag; SetEditFlag(ref refEditFlag); tempDst.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     tempDst.Index = "1";
@@ -373,7 +373,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
                     tempDst.ServerType = "Ntlm";
                     tempDst.ServerName = source.NtlmDomain;
                     tempDst.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref tempDst.EditFlag);
+                    { var refEditFlag = tempDst.EditFlag; SetEditFlag(ref refEditFlag); tempDst.EditFlag = refEditFlag; }
                     break;
                 default:
                     break;
@@ -397,19 +397,19 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
             };
             // The edit flag here is the default of a new object, because it is not copied from the
             // source.
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             return dest;
         }
 
         /// <summary>
-        /// A Delete flag is turned into Reference, so generated server entries are never marked for
+        /// A Deleted flag is turned into Registered, so generated server entries are never marked for
         /// deletion; any other flag stays as it is.
         /// </summary>
         private static void SetEditFlag(ref DataObjectV722.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == CEnumDefine.EEditFlag.Delete)
+            if (enmEditFlag == CEnumDefine.EEditFlag.Deleted)
             {
-                enmEditFlag = CEnumDefine.EEditFlag.Reference;
+                enmEditFlag = CEnumDefine.EEditFlag.Registered;
             }
         }
     }

@@ -64,8 +64,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
                 {
                     //更新・削除を行おうとするのならば
                     DataObjectV722.Device.Common.CEnumDefine.EEditFlag enmEditFlag = tempDest[i].EditFlag;
-                    if (enmEditFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Update
-                        || enmEditFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Delete)
+                    if (enmEditFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Modified
+                        || enmEditFlag == DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         //配列に一時的な場合にそなえて退避させる
                         int[] tempIndex = intArrayUpdateOrDelete;
@@ -97,9 +97,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V32toV722.UserAuth
                         DataObjectV32.Device.Common.CEnumDefine.EEditFlag enmEditFlag = sourceItem.EditFlag;
                         // Only Reference, Update and Create source items consume a slot; each one
                         // fills the next collected dest index in turn.
-                        if (enmEditFlag == DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Reference
-                            || enmEditFlag == DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update
-                            || enmEditFlag == DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Create)
+                        if (enmEditFlag == DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered
+                            || enmEditFlag == DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified
+                            || enmEditFlag == DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {
                             // If more source items qualify than slots were collected, the array
                             // index goes out of range and this throws.

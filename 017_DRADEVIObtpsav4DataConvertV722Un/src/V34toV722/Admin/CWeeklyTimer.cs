@@ -40,10 +40,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.Admin
             }
 
             // 昼休み設定
-            destWork.LunchTime = ConvertLunchTime(source.LunchTime, ref destWork.LunchTime);
+            { var refLunchTime = destWork.LunchTime; destWork.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); destWork.LunchTime = refLunchTime; }
 
             // 残業時間 
-            destWork.OverTime = ConvertOverTime(source.OverTime, ref destWork.OverTime);
+            { var refOverTime = destWork.OverTime; destWork.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); destWork.OverTime = refOverTime; }
 
             // 印刷権限
             DataObjectV722.Device.AdminSetting.Permanent.Parameter.CPermission varPermission = destWork.Permission;

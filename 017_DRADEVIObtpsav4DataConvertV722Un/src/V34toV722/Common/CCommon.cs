@@ -12,15 +12,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.Common
             // Every older flag maps to the same-named newer flag.
             switch (objEditFlag)
             {
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OverWrite: return CEnumDefine.EEditFlag.OverWrite;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None:      return CEnumDefine.EEditFlag.None;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add:       return CEnumDefine.EEditFlag.Add;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete:    return CEnumDefine.EEditFlag.Delete;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Destroy:   return CEnumDefine.EEditFlag.Destroy;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Backup:    return CEnumDefine.EEditFlag.Backup;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Restore:   return CEnumDefine.EEditFlag.Restore;
-                // Any unlisted value becomes Delete.
-                default:                return CEnumDefine.EEditFlag.Delete;
+                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified: return CEnumDefine.EEditFlag.Modified;
+                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:      return CEnumDefine.EEditFlag.Registered;
+                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:       return CEnumDefine.EEditFlag.Appended;
+                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:    return CEnumDefine.EEditFlag.Deleted;
+                // Any unlisted value becomes Deleted.
+                default:                return CEnumDefine.EEditFlag.Deleted;
             }
         }
         //ブール型変換処理

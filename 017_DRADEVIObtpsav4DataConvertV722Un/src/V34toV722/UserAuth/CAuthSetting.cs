@@ -375,12 +375,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 					objDest.ServerName = source.ActiveDirectoryDomain;
 					objDest.ServerType = "ActiveDirectory";
 					objDest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-					SetEditFlag(ref objDest.EditFlag);
+					{ var refEditFlag = objDest.EditFlag; SetEditFlag(ref refEditFlag); objDest.EditFlag = refEditFlag; }
 					break;
 
 				case "Nds":
 					objDest.IsEntryInfo = false;
-					SetEditFlag(ref objDest.EditFlag);
+					{ var refEditFlag = objDest.EditFlag; SetEditFlag(ref refEditFlag); objDest.EditFlag = refEditFlag; }
 					break;
 
 				case "Ntlm":
@@ -389,7 +389,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 					objDest.ServerType = "Ntlm";
 					objDest.ServerName = source.NtlmDomain;
 					objDest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-					SetEditFlag(ref objDest.EditFlag);
+					{ var refEditFlag = objDest.EditFlag; SetEditFlag(ref refEditFlag); objDest.EditFlag = refEditFlag; }
 					break;
 			}
 			return objInfo;
@@ -413,7 +413,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 						ActiveDirectoryDomain = source.ActiveDirectoryDomain,
 					},
 				};
-			SetEditFlag(ref objInfo.EditFlag);
+			{ var refEditFlag = objInfo.EditFlag; SetEditFlag(ref refEditFlag); objInfo.EditFlag = refEditFlag; }
 			return objInfo;
 		}
 
@@ -424,9 +424,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 		private static void SetEditFlag(ref CEnumDefine.EEditFlag enmEditFlag)
 		{
 			//情報の新規登録時は、編集フラグをAddにする
-			if (enmEditFlag == CEnumDefine.EEditFlag.DeleteRun)
+			if (enmEditFlag == CEnumDefine.EEditFlag.Deleted)
 			{
-				enmEditFlag = CEnumDefine.EEditFlag.Add;
+				enmEditFlag = CEnumDefine.EEditFlag.Appended;
 			}
 		}
 	}

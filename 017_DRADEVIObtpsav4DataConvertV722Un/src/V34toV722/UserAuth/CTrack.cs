@@ -53,8 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 				{
 					v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag destListEditFlag = destList[intCounter].EditFlag;
 
-					if (destListEditFlag == v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Edit
-					    || destListEditFlag == v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.DeleteRun)
+					if (destListEditFlag == v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Modified
+					    || destListEditFlag == v4.DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Deleted)
 					{
 
 					    // Grows the index array by one for each match while keeping earlier
@@ -82,9 +82,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
 
 						switch (co)
 						{
-							case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None:
-							case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add:
-							case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.DeleteRun:
+							case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:
+							case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:
+							case v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
 								// ConvertItem updates the existing destination object in place, so
 								// its return value is not needed here.
 								ConvertItem(track, destList[changedIndices[intConvertCounter]]);

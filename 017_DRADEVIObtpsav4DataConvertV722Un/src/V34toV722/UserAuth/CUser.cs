@@ -67,9 +67,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
                 {
                     // EditFlagが追加または破棄かを判定
                     if (homeList[Index].EditFlag ==
-                        DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Add
+                        DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Appended
                         || homeList[Index].EditFlag ==
-                        DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Destroy)
+                        DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
 
                         int[] tmpArray = IntArrayDestIndex;
@@ -93,9 +93,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V34toV722.UserAuth
                         // Source entries flagged OverWrite, Delete or None are paired in order
                         // with destination entries flagged Add or Destroy; the first match goes
                         // into the first collected slot, and so on.
-                        if (element.EditFlag == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.OverWrite
-                            || element.EditFlag == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete
-                            || element.EditFlag == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None)
+                        if (element.EditFlag == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified
+                            || element.EditFlag == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            || element.EditFlag == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered)
                         {
                             // Throws IndexOutOfRange when the source has more such entries than
                             // destination slots were collected.

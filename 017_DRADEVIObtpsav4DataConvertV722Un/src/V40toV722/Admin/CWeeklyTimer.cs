@@ -25,8 +25,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.Admin
                 weeklyTimer.WeeklyTimerSettingList = CWeeklyTimer.ConvertList(source.WeeklyTimerSettingList);
             // Passes the field by ref, so a null LunchTime is created in place, and the return
             // value is the same object.
-            weeklyTimer.LunchTime = CWeeklyTimer.ConvertLunchTime(source.LunchTime, ref weeklyTimer.LunchTime);
-            weeklyTimer.OverTime = CWeeklyTimer.ConvertOverTime(source.OverTime, ref weeklyTimer.OverTime);
+            { var refLunchTime = weeklyTimer.LunchTime; weeklyTimer.LunchTime = CWeeklyTimer.ConvertLunchTime(source.LunchTime, ref refLunchTime); weeklyTimer.LunchTime = refLunchTime; }
+            { var refOverTime = weeklyTimer.OverTime; weeklyTimer.OverTime = CWeeklyTimer.ConvertOverTime(source.OverTime, ref refOverTime); weeklyTimer.OverTime = refOverTime; }
             CPermission permission = weeklyTimer.Permission;
             permission.FaxPrint = source.Permission.FaxPrint;
             permission.PcPrint = source.Permission.PcPrint;

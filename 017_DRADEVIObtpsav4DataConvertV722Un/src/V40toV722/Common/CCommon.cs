@@ -5,29 +5,23 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.Common
     public class CCommon
     {
         /// <summary>
-        /// Maps V40 edit flags onto V722 ones by name. Any value that is not listed becomes None,
+        /// Maps V40 edit flags onto V722 ones by name. Any value that is not listed becomes Registered,
         /// so new V40 members are silently treated as unchanged.
         /// </summary>
         public static CEnumDefine.EEditFlag GetEditFlag(DataObjectV40.Device.Common.CEnumDefine.EEditFlag objEditFlag)
         {
             switch (objEditFlag)
             {
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Change:
-                    return CEnumDefine.EEditFlag.Change;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.New:
-                    return CEnumDefine.EEditFlag.New;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete:
-                    return CEnumDefine.EEditFlag.Delete;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None:
-                    return CEnumDefine.EEditFlag.None;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.MoveUp:
-                    return CEnumDefine.EEditFlag.MoveUp;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.MoveDown:
-                    return CEnumDefine.EEditFlag.MoveDown;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.DivideNew:
-                    return CEnumDefine.EEditFlag.DivideNew;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return CEnumDefine.EEditFlag.Modified;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return CEnumDefine.EEditFlag.Appended;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return CEnumDefine.EEditFlag.Deleted;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return CEnumDefine.EEditFlag.Registered;
                 default:
-                    return CEnumDefine.EEditFlag.None;
+                    return CEnumDefine.EEditFlag.Registered;
             }
         }
 

@@ -388,14 +388,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                     CAuthenticationServerInfo.ServerName = source.ActiveDirectoryDomain;
                     CAuthenticationServerInfo.ServerType = "ActiveDirectory";
                     CAuthenticationServerInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref CAuthenticationServerInfo.EditFlag);
+                    { var refEditFlag = CAuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); CAuthenticationServerInfo.EditFlag = refEditFlag; }
                     break;
 
                 // An NDS entry sets no Index, server type or name; only the entry flag and
                 // EditFlag are set.
                 case "Nds":
                     CAuthenticationServerInfo.IsEntryInfo = false;
-                    SetEditFlag(ref CAuthenticationServerInfo.EditFlag);
+                    { var refEditFlag = CAuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); CAuthenticationServerInfo.EditFlag = refEditFlag; }
                     break;
 
                 case "Ntlm":
@@ -404,7 +404,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                     CAuthenticationServerInfo.ServerType = "Ntlm";
                     CAuthenticationServerInfo.ServerName = source.NtlmDomain;
                     CAuthenticationServerInfo.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref CAuthenticationServerInfo.EditFlag);
+                    { var refEditFlag = CAuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); CAuthenticationServerInfo.EditFlag = refEditFlag; }
                     break;
             }
 
@@ -429,7 +429,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                     ServerName = source.ActiveDirectoryDomain,
                     ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
                 };
-            SetEditFlag(ref item.EditFlag);
+            { var refEditFlag = item.EditFlag; SetEditFlag(ref refEditFlag); item.EditFlag = refEditFlag; }
 
             return item;
         }
@@ -441,9 +441,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
         private static void SetEditFlag(ref V722.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only ChangeInvalid is promoted to Change; every other flag is kept unchanged.
-            if (enmEditFlag == V722.Device.Common.CEnumDefine.EEditFlag.ChangeInvalid)
+            if (enmEditFlag == V722.Device.Common.CEnumDefine.EEditFlag.Modified)
             {
-                enmEditFlag = V722.Device.Common.CEnumDefine.EEditFlag.Change;
+                enmEditFlag = V722.Device.Common.CEnumDefine.EEditFlag.Modified;
             }
         }
 

@@ -90,8 +90,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                     editFlag = destList[index].EditFlag;
                     switch (editFlag)
                     {
-                        case V722.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case V722.Device.Common.CEnumDefine.EEditFlag.ChangeInvalid:
+                        case V722.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case V722.Device.Common.CEnumDefine.EEditFlag.Modified:
                             {
                                 // 空き判定
                                 int[] aryAddIndexTemp = aryAddIndex;
@@ -123,9 +123,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                         {
                             // Only NoChange, Change and Delete source tracks are placed. Tracks
                             // with other flags are skipped and use no slot.
-                            case V40.Device.Common.CEnumDefine.EEditFlag.NoChange:
-                            case V40.Device.Common.CEnumDefine.EEditFlag.Change:
-                            case V40.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case V40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case V40.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case V40.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 {
                                     // Fills the next open slot in place. If there are more
                                     // qualifying source tracks than open slots,

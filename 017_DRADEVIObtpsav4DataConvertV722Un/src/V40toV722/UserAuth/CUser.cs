@@ -51,8 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                 {
                     switch (destList[num4].EditFlag)
                     {
-                        case DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Delete:
-                        case DataObjectV722.Device.Common.CEnumDefine.EEditFlag.MoveUp:
+                        case DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                        case DataObjectV722.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // Grows the slot array by one per match; the copy keeps the earlier
                             // indices so that the order of the slots is preserved.
                             int[] destinationArray = numArray;
@@ -73,9 +73,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V40toV722.UserAuth
                     {
                         switch (source.EditFlag)
                         {
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.New:
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Change:
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 // More qualifying source users than free slots would index past
                                 // the end of numArray.
                                 CUser.ConvertItem(source, destList[numArray[num2]], oAppOption);

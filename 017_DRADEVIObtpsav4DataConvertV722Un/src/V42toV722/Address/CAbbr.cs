@@ -53,8 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V42toV722.Address
                 {
                     switch (destList[iCounter1].EditFlag)
                     {
-                        case V722Common.CEnumDefine.EEditFlag.Edit:  // 変更
-                        case V722Common.CEnumDefine.EEditFlag.Add:   // 追加
+                        case V722Common.CEnumDefine.EEditFlag.Modified:  // 変更
+                        case V722Common.CEnumDefine.EEditFlag.Appended:   // 追加
                         {
                             // The index array grows by one slot per match, keeping earlier
                             // entries; after matches at 2 and 5 it holds {2, 5}.
@@ -78,9 +78,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V42toV722.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case V42Common.CEnumDefine.EEditFlag.NoEdit:
-                            case V42Common.CEnumDefine.EEditFlag.Edit:
-                            case V42Common.CEnumDefine.EEditFlag.Add:
+                            case V42Common.CEnumDefine.EEditFlag.Registered:
+                            case V42Common.CEnumDefine.EEditFlag.Modified:
+                            case V42Common.CEnumDefine.EEditFlag.Appended:
                             {
                                     // Entries the newer version cannot send to are skipped without
                                     // using a slot, so later sources move up one position.
@@ -111,9 +111,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V42toV722.Address
         {
             V42Common.CEnumDefine.SendModeType sendMode;
             sendMode = source.WhatIsMySendMode();
-            if ((sendMode == V42Common.CEnumDefine.SendModeType.InvalidSetting) ||
-                 (sendMode == V42Common.CEnumDefine.SendModeType.EDocuprintMode) ||
-                 (sendMode == V42Common.CEnumDefine.SendModeType.BT2DocuprintMode))
+            if ((sendMode == V42Common.CEnumDefine.SendModeType.NotRegistered) ||
+                 (sendMode == V42Common.CEnumDefine.SendModeType.NotRegistered) ||
+                 (sendMode == V42Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

@@ -19,7 +19,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Address
             DRADEVIO.bt.psa.v4.DataObjectV722.Device.Address.CAbbrCollection sourceList)
         {
             // The entire address book is converted at every stage.
-            return V23toV20.Address.CAbbr.CreateCollection(V30toV23.Address.CAbbr.CreateCollection(V722toV30.Address.CAbbr.CreateCollection(sourceList)));
+            return V23toV20.Address.CAbbr.CreateCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(V722toV30.Address.CAbbr.CreateCollection(sourceList)));
         }
 
         /// <summary>
@@ -34,7 +34,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Address
         {
             // The whole list is converted down to V2.3, and only then does the V2.0 step copy the
             // entries starting at intStartIndex. The return value is the count it reports.
-            return V23toV20.Address.CAbbr.MoveCollection(V30toV23.Address.CAbbr.CreateCollection(V722toV30.Address.CAbbr.CreateCollection(sourceList)), ref destList, intStartIndex);
+            return V23toV20.Address.CAbbr.MoveCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(V722toV30.Address.CAbbr.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Address
             // fills the caller's dest.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.CAbbr v23 = null;
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr v30 = null;
-            return V23toV20.Address.CAbbr.ConvertItem(V30toV23.Address.CAbbr.ConvertItem(V722toV30.Address.CAbbr.ConvertItem(source, ref v30), ref v23), ref dest);
+            return V23toV20.Address.CAbbr.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(V722toV30.Address.CAbbr.ConvertItem(source, ref v30), ref v23), ref dest);
         }
         #endregion
     }

@@ -24,7 +24,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Admin
             // is filled by the last step.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network.CIPFiltering v23 = null;
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Network.CIPFiltering v30 = null;
-            return V23toV20.Admin.CIPFiltering.ConvertItem(V30toV23.Admin.CIPFiltering.ConvertItem(V722toV30.Admin.CIPFiltering.ConvertItem(source, ref v30), ref v23), ref dest);
+            return V23toV20.Admin.CIPFiltering.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(V722toV30.Admin.CIPFiltering.ConvertItem(source, ref v30), ref v23), ref dest);
 
         }
 
@@ -38,7 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Admin
             DRADEVIO.bt.psa.v4.DataObjectV722.Device.AdminSetting.Network.Parameter.CFilteringAddressRange sourceList)
         {
             // An address range follows the same three-step path with no target object.
-            return V23toV20.Admin.CIPFiltering.ConvertList(V30toV23.Admin.CIPFiltering.ConvertList(V722toV30.Admin.CIPFiltering.ConvertList(sourceList)));
+            return V23toV20.Admin.CIPFiltering.ConvertList(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(V722toV30.Admin.CIPFiltering.ConvertList(sourceList)));
         }
         #endregion
     }

@@ -27,7 +27,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Admin
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.CWeeklyTimer v30 = null;
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer v20 =
                 
-                V30toV23.Admin.CWeeklyTimer.ConvertItem(V722toV30.Admin.CWeeklyTimer.ConvertItem(source, ref v30), ref v23);
+                global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(V722toV30.Admin.CWeeklyTimer.ConvertItem(source, ref v30), ref v23);
 
             // A null dest is replaced with a new object, so the V2.3 to V2.0 step always gets a
             // target to fill.
@@ -51,7 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Admin
         {
 
             // The list takes the same three steps, and each stage returns a new collection.
-            return V23toV20.Admin.CWeeklyTimer.ConvertList(V30toV23.Admin.CWeeklyTimer.ConvertList(V722toV30.Admin.CWeeklyTimer.ConvertList(sourceList)));
+            return V23toV20.Admin.CWeeklyTimer.ConvertList(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(V722toV30.Admin.CWeeklyTimer.ConvertList(sourceList)));
         }
 
         /// <summary>
@@ -71,7 +71,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Admin
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.Parameter.CLunchTime v31 = null;
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime v20 =
                 
-                 V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(V722toV30.Admin.CWeeklyTimer.ConvertLunchTime(source, ref v31),ref v23);
+                 global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(V722toV30.Admin.CWeeklyTimer.ConvertLunchTime(source, ref v31),ref v23);
             // A null dest is replaced with a new object before the final step fills it.
             if (dest == null)
             {
@@ -97,7 +97,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.Admin
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.Parameter.COverTime v31 = null;
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime v20 =
                 
-                 V30toV23.Admin.CWeeklyTimer.ConvertOverTime(V722toV30.Admin.CWeeklyTimer.ConvertOverTime(source, ref v31),ref v23);
+                 global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(V722toV30.Admin.CWeeklyTimer.ConvertOverTime(source, ref v31),ref v23);
             // A null dest is replaced with a new object before the final step fills it.
             if (dest == null)
             {

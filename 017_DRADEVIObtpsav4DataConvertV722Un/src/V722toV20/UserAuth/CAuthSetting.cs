@@ -29,7 +29,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
 
             // IsNeedTrack is passed only to the V7.22 to V3.0 step. The caller's dest is filled by
             // the final V2.3 to V2.0 step.
-            return V23toV20.UserAuth.CAuthSetting.ConvertItem(V30toV23.UserAuth.CAuthSetting.ConvertItem(V722toV30.UserAuth.CAuthSetting.ConvertItem(source, ref v30, IsNeedTrack), ref v23), ref dest);
+            return V23toV20.UserAuth.CAuthSetting.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(V722toV30.UserAuth.CAuthSetting.ConvertItem(source, ref v30, IsNeedTrack), ref v23), ref dest);
 
         }
 
@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
         {
             // Active Directory domain information follows the same three steps with no target
             // object.
-            return V23toV20.UserAuth.CAuthSetting.ConvertList(V30toV23.UserAuth.CAuthSetting.ConvertList(V722toV30.UserAuth.CAuthSetting.ConvertList(source)));
+            return V23toV20.UserAuth.CAuthSetting.ConvertList(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertList(V722toV30.UserAuth.CAuthSetting.ConvertList(source)));
         }
         #endregion
     }

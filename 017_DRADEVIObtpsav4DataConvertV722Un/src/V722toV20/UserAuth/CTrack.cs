@@ -22,7 +22,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
 
             // The whole list is converted at each stage, so every step holds every record in
             // memory.
-            return V23toV20.UserAuth.CTrack.CreateCollection(V30toV23.UserAuth.CTrack.CreateCollection(V722toV30.UserAuth.CTrack.CreateCollection(sourceList)));
+            return V23toV20.UserAuth.CTrack.CreateCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(V722toV30.UserAuth.CTrack.CreateCollection(sourceList)));
         }
 
         /// <summary>
@@ -41,7 +41,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
             // The source is first converted in full down to V2.3, and only then does the V2.0 step
             // copy the records starting at intStartIndex. The return value is the count that step
             // reports.
-            return V23toV20.UserAuth.CTrack.MoveCollection(V30toV23.UserAuth.CTrack.CreateCollection(V722toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
+            return V23toV20.UserAuth.CTrack.MoveCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(V722toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -58,7 +58,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
 
             // The inner steps get null targets, and only the final V2.0 step writes into the
             // caller's dest.
-            return V23toV20.UserAuth.CTrack.ConvertItem(V30toV23.UserAuth.CTrack.ConvertItem(V722toV30.UserAuth.CTrack.ConvertItem(source, null), null), dest);
+            return V23toV20.UserAuth.CTrack.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(V722toV30.UserAuth.CTrack.ConvertItem(source, null), null), dest);
         }
 
         /// <summary>
@@ -77,7 +77,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
             // then fills the caller's dest.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTrackSetting v23 = null;
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTrackSetting v30 = null;
-            return V23toV20.UserAuth.CTrack.ConvertTrackSetting(V30toV23.UserAuth.CTrack.ConvertTrackSetting(V722toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref v30), ref v23), ref dest);
+            return V23toV20.UserAuth.CTrack.ConvertTrackSetting(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(V722toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref v30), ref v23), ref dest);
         }
 
         /// <summary>
@@ -96,7 +96,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
             // each call.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter v23 = null;
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter v30 = null;
-            return V23toV20.UserAuth.CTrack.ConvertTypeCounter(V30toV23.UserAuth.CTrack.ConvertTypeCounter(V722toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref v30), ref v23), ref dest);
+            return V23toV20.UserAuth.CTrack.ConvertTypeCounter(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(V722toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref v30), ref v23), ref dest);
         }
 
         /// <summary>
@@ -114,7 +114,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
             // The size counter takes the same three-step path as the type counter.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter v23 = null;
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter v30 = null;
-            return V23toV20.UserAuth.CTrack.ConvertSizeCounter(V30toV23.UserAuth.CTrack.ConvertSizeCounter(V722toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref v30), ref v23), ref dest);
+            return V23toV20.UserAuth.CTrack.ConvertSizeCounter(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(V722toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref v30), ref v23), ref dest);
         }
         #endregion
     }

@@ -23,7 +23,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
         {
             // Only the V7.22 to V3.0 step takes oAppOption. The later steps work from its output
             // alone.
-            return V23toV20.UserAuth.CUser.CreateCollection(V30toV23.UserAuth.CUser.CreateCollection(V722toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
+            return V23toV20.UserAuth.CUser.CreateCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(V722toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
           
         }
 
@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
         {
             // The source is converted in full down to V2.3, and only then does the V2.0 step copy
             // the users starting at intStartIndex. The return value is the count it reports.
-            return V23toV20.UserAuth.CUser.MoveCollection(V30toV23.UserAuth.CUser.CreateCollection(V722toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
+            return V23toV20.UserAuth.CUser.MoveCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(V722toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
 
             // The inner steps get null targets, and only the final V2.0 step writes into the
             // caller's dest.
-            return V23toV20.UserAuth.CUser.ConvertItem(V30toV23.UserAuth.CUser.ConvertItem(V722toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
+            return V23toV20.UserAuth.CUser.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(V722toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
         }
 
         /// <summary>
@@ -81,7 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
             // only to the V7.22 step.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CAuthUserSetting v23 = null;
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting v30 = null;
-            return V23toV20.UserAuth.CUser.ConvertAuthUserSetting(V30toV23.UserAuth.CUser.ConvertAuthUserSetting(V722toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref v30, oAppOption), ref v23), ref dest);
+            return V23toV20.UserAuth.CUser.ConvertAuthUserSetting(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(V722toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref v30, oAppOption), ref v23), ref dest);
         }
 
         /// <summary>
@@ -100,7 +100,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
             // converters.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter v23 = null;
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter v30 = null;
-            return V23toV20.UserAuth.CUser.ConvertTypeCounter(V30toV23.UserAuth.CUser.ConvertTypeCounter(V722toV30.UserAuth.CUser.ConvertTypeCounter(source, ref v30), ref v23), ref dest);
+            return V23toV20.UserAuth.CUser.ConvertTypeCounter(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(V722toV30.UserAuth.CUser.ConvertTypeCounter(source, ref v30), ref v23), ref dest);
         }
 
         /// <summary>
@@ -118,7 +118,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20.UserAuth
             // The size counter takes the same three-step path as the type counter.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter v23 = null;
             DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter v30 = null;
-            return V23toV20.UserAuth.CUser.ConvertSizeCounter(V30toV23.UserAuth.CUser.ConvertSizeCounter(V722toV30.UserAuth.CUser.ConvertSizeCounter(source, ref v30), ref v23), ref dest);
+            return V23toV20.UserAuth.CUser.ConvertSizeCounter(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(V722toV30.UserAuth.CUser.ConvertSizeCounter(source, ref v30), ref v23), ref dest);
         }
         #endregion
     }

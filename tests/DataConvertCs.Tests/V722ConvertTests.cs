@@ -1,0 +1,50 @@
+using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
+using Xunit;
+using V20 = DRADEVIO.bt.psa.v2.DataObject.Device;
+using V722 = DRADEVIO.bt.psa.v4.DataObjectV722.Device;
+using V20toV722 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V20toV722;
+using V722toV20 = DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity.V722toV20;
+
+namespace DataConvertCs.Tests
+{
+    /// <summary>Part 017: a V2.0 device's data converted up to V7.22 and back down to V2.0.</summary>
+    public class V722ConvertTests
+    {
+        [Fact]
+        public void V20DataGoesUpToV722AndBack()
+        {
+            var data = new V20.CDeviceData();
+            var mail = new V20.Address.CAbbr();
+            mail.AbbrNo = "0001";
+            mail.Name = "Sales";
+            mail.EditFlag = V20.Common.CEnumDefine.EEditFlag.Registered;
+            mail.SendConfiguration.AddressInfo.SendMode = "Email";
+            mail.SendConfiguration.AddressInfo.EmailMode.ToInfo = "sales@example.com";
+            data.Address.AbbrCollection.Add(mail);
+            var user = new V20.UserAuth.CUserInfo();
+            user.AuthUserSetting.UserName = "alice";
+            user.AuthUserSetting.AuthNo = "1";
+            user.EditFlag = V20.Common.CEnumDefine.EEditFlag.Appended;
+            data.Authentication.UserCollection.Add(user);
+            var track = new V20.UserAuth.CTrackInfo();
+            track.TrackSetting.TrackID = "10";
+            track.TrackSetting.TrackName = "Accounting";
+            data.Authentication.TrackCollection.Add(track);
+
+            V722.CDeviceData v722 = V20toV722.CConvertDevice.DataDatatoV722(data, new CAppOption(), false);
+
+            V722.Address.CAbbr abbr = v722.Address.AbbrCollection[0];
+            Assert.Equal("Sales", abbr.Name);
+            Assert.Equal("sales@example.com", abbr.SendConfiguration.AddressInfo.EmailMode.ToInfo);
+            Assert.Equal("alice", v722.Authentication.UserCollection[0].AuthUserSetting.UserName);
+            Assert.Equal(V722.Common.CEnumDefine.EEditFlag.Appended, v722.Authentication.UserCollection[0].EditFlag);
+            Assert.Equal("Accounting", v722.Authentication.TrackCollection[0].TrackSetting.TrackName);
+
+            V20.CDeviceData back = V722toV20.CConvertDevice.DataDataToV20(v722, new CAppOption());
+
+            Assert.Equal("sales@example.com", back.Address.AbbrCollection[0].SendConfiguration.AddressInfo.EmailMode.ToInfo);
+            Assert.Equal("alice", back.Authentication.UserCollection[0].AuthUserSetting.UserName);
+            Assert.Equal("10", back.Authentication.TrackCollection[0].TrackSetting.TrackID);
+        }
+    }
+}
