@@ -1,4 +1,3 @@
-using PluginInterface;
 using DRADEVIO.bt.psa.v4.DataObjectV34.Device;
 using DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth;
@@ -49,7 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79
                 ret.Address = new V79.Device.CAddress();
                 if ((source.Address != null) && (source.Address.AbbrCollection != null))
                 {
-                    ret.Address.AbbrCollection = CAbbr.CreateCollection(source.Address.AbbrCollection);
+                    ret.Address.AbbrCollection = Address.CAbbr.CreateCollection(source.Address.AbbrCollection);
                 }
             }
             // ユーザー認証

@@ -80,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79
                 {
                     //ユーザ権限情報取得
                     //これはコレクションクラスだった
-                    DstClass.Device.UserAuth.CUserCollection oDevice_AuthenticationCUserCollection = UserAuth.CUser.CreateCollection(_DeviceData.Authentication.UserCollection, oAppOption, IsMonochrome);
+                    DstClass.Device.UserAuth.CUserInfoCollection oDevice_AuthenticationCUserCollection = UserAuth.CUser.CreateCollection(_DeviceData.Authentication.UserCollection, oAppOption, IsMonochrome);
                     _oDeviceData.Authentication.UserCollection = oDevice_AuthenticationCUserCollection;
                 }
 
@@ -88,7 +88,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79
                 {
                     //アカウント情報取得
                     //こちらもほぼ同じ（ユーザ認証用のコレクション）
-                    DstClass.Device.UserAuth.CTrackCollection oDevice_AuthenticationCTrackCollection = UserAuth.CTrack.CreateCollection(_DeviceData.Authentication.TrackCollection, IsMonochrome);
+                    DstClass.Device.UserAuth.CTrackInfoCollection oDevice_AuthenticationCTrackCollection = UserAuth.CTrack.CreateCollection(_DeviceData.Authentication.TrackCollection, IsMonochrome);
                     _oDeviceData.Authentication.TrackCollection = oDevice_AuthenticationCTrackCollection;
                 }
             }

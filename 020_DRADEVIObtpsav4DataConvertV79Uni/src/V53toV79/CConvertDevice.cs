@@ -4,18 +4,10 @@ using DRADEVIO.bt.psa.v4.DataObjectV53.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth;
 using DRADEVIO.bt.psa.v4.DataObjectV53.Device;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.ScanSetting;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.UserAuthInfo;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V53toV79.UserAuth;
-using DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserAuth.UserAuthInfo;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserInfo;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV53.Device.UserInfo;
 using DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV53.Device.ScanSetting;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.OpeSetting;
-using DRADEVIO.bt.psa.v4.DataObjectV53.Device.OpeSetting;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V53toV79
 {

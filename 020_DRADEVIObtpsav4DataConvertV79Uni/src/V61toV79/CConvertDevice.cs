@@ -2,7 +2,6 @@ using System;
 using System.Text;
 using UCAbbr = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using UCUserAuth = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth;
-using UCJob = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Job;
 using NCAbbrToUnity = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.Address;
 using NCUserAuthToUnity = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.UserAuth;
 

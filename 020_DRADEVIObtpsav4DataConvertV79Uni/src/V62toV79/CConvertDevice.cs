@@ -5,7 +5,6 @@ using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.Address;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.Common;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.UserAuth;
 
-using DRADEVIO.bt.psa.v4.DataObjectV62.Common;
 
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79

@@ -7,7 +7,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79
     using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter;
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth;
-    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Network;
     using V64Device = DRADEVIO.bt.psa.v4.DataObjectV64.Device;
 
     /// <summary>

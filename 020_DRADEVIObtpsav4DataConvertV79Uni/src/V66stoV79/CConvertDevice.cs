@@ -1,8 +1,5 @@
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v4.DataObjectV66s.Counter;
-using DRADEVIO.bt.psa.v4.DataObjectV67.Device.Counter;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Counter;
 using System;
 using System.Text;
 

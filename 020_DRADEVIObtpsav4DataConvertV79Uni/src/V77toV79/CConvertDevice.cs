@@ -4,7 +4,6 @@ using New611 = DRADEVIO.bt.psa.v4.DataObjectV611.Device;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V77toV79.UserAuth;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Manifestation;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V77toV79.Address;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V77toV79

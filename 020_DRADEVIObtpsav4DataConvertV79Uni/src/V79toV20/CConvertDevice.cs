@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20
         {
             // Device data passes V79→V30→V23→V20. oAppOption reaches only the first hop, so every
             // option-dependent choice is made while producing V30.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.CConvertDevice.DataDataToV23(V30toV23.CConvertDevice.DataDataToV23(V79toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.CConvertDevice.DataDataToV23(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(V79toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
         }
 
 

@@ -3,13 +3,10 @@ using System;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
 using DRADEVIO.bt.psa.v4.DataObjectV79;
 using src_types = DRADEVIO.bt.psa.v4.DataObjectV79.Device;
-using src_r_type = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Device;
-using src_o_type = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Options;
 using kind = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine;
 using v2interface = DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine;
 
 using dest_types = DRADEVIO.bt.psa.v4.DataObjectV51.Device;
-using dest_r_type = DRADEVIO.bt.psa.v4.DataObjectV51.Device.Device;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51
 {

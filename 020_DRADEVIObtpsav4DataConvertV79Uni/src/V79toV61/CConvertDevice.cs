@@ -1,16 +1,10 @@
 using System;
 using System.Text;
 using DRADEVIO.bt.psa.v4.DataObjectV61;
-using DRADEVIO.bt.psa.v4.DataObjectV61.CSV;
-using DRADEVIO.bt.psa.v4.DataObjectV61.Resource;
 using DRADEVIO.bt.psa.v4.DataObjectV61.Device;
 using DRADEVIO.bt.psa.v4.DataObjectV61.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV61.Device.Administrator;
-using DRADEVIO.bt.psa.v4.DataObjectV61.Device.Administrator.Parameter;
 
 using DRADEVIO.bt.psa.v4.DataObjectV61.Device.Address;
-using DRADEVIO.bt.psa.v4.DataObjectV61.DataState;
-using DRADEVIO.bt.psa.v4.DataObjectV61.JobResult;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61
 {

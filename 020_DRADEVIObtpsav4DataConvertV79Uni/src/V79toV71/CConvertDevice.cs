@@ -1,8 +1,6 @@
 using System;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Job;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Report;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
 
 using DRADEVIO.bt.psa.v4.DataObjectV71;

@@ -24,22 +24,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.AllToMonochrom.Common
             // END_OF_ENUM.
             switch (objEditFlag)
             {
-                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.CREATE:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.CREATE;
-                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.EDIT:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.EDIT;
-                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE;
-                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.DELETE:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.DELETE;
-                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.AUTO_OPERATION:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.AUTO_OPERATION;
-                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.IMPORT:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.IMPORT;
-                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.SERVER_UPDATE:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.SERVER_UPDATE;
+                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended;
+                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified;
+                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted;
+                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
                 default:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.END_OF_ENUM;
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
             }
         }
 

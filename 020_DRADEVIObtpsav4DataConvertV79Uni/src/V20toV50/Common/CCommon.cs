@@ -25,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V20toV50.Common
         {
             // Always returns CREATE and never reads objEditFlag, so every converted item is marked
             // as newly created.
-            return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.CREATE;
+            return DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended;
         }
 
         #endregion

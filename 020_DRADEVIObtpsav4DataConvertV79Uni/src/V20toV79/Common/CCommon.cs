@@ -12,7 +12,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V20toV79.Common
         {
             // The old flag is ignored, so every converted item is marked encReload whatever its
             // previous edit state.
-            return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.encReload;
+            return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
         }
         #endregion
 

@@ -14,25 +14,19 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V23toV79.Common
             // EEditFlagの変換
             switch (objEditFlag)
             {
-                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Edit:
-                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Edit;
-                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Nothing:
-                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Nothing;
-                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.New:
-                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.New;
-                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Delete:
-                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Delete;
-                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.All:
-                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.All;
-                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Get:
-                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Get;
-                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Set:
-                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Set;
+                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified;
+                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
+                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended;
+                case v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted;
                 default:
                     // Any value not listed above, including an undefined numeric cast, becomes
                     // Delete, so a new V23 flag must get its own case or it will be converted to a
                     // deletion.
-                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Delete;
+                    return v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted;
             }
         }
 

@@ -12,7 +12,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.Admin
 		{
 			DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network.CIPFiltering source2 = null;
             // The V23 object starts as null and comes from the return value of the first step.
-            source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref source2);
+            source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref source2);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(source2, ref dest);
 		}
@@ -23,7 +23,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.Admin
 		public static DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Network.Parameter.CFilteringAddressRange ConvertList(DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Network.Parameter.CFilteringAddressRange sourceList)
 		{
 			// The address ranges are converted to V23 first, then the V23 ranges to V20.
-			DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network.Parameter.CFilteringAddressRange list2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList);
+			DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network.Parameter.CFilteringAddressRange list2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(list2);
 		}

@@ -14,7 +14,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		{
 			// The V23 list is built fresh here and is only an intermediate; the V20 collection
 			// returned is built from it by the second step.
-			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CTrackInfoCollection list2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList);
+			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CTrackInfoCollection list2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(list2);
 		}
@@ -32,7 +32,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 			// The whole source list is converted to V23 before any moving starts, so every entry
 			// is converted even when the move begins partway in.
 			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CTrackInfoCollection list2
-				= DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList);
+				= DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList);
 
 			// intStartIndex and the returned count are passed straight through to the V23-to-V20
 			// move; this method adds no range check of its own.
@@ -49,7 +49,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		{
 			// Null is passed as the target so the first step builds a new V23 item; dest is used
 			// only in the second step.
-			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CTrackInfo source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null);
+			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CTrackInfo source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(source2, dest);
 		}
@@ -63,7 +63,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTrackSetting source2 = null;
 			// source2 starts as null and is passed by ref, so the V23 object comes from the first
 			// converter; the returned value is the one used.
-			source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source , ref source2);
+			source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source , ref source2);
 
 			// dest is passed by ref, so the caller's variable may be replaced by the V20 object
 			// the second step produces.
@@ -75,7 +75,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		public static DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CTypeCounter ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter source, ref DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CTypeCounter dest)
 		{
 			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter source2 = null;
-			source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref source2);
+			source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref source2);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(source2, ref dest);
 		}
@@ -85,7 +85,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		public static DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CSizeCounter ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter source, ref DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CSizeCounter dest)
 		{
 			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter source2 = null;
-			source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref source2);
+			source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref source2);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(source2, ref dest);
 		}

@@ -15,7 +15,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		{
 			// The V23 collection is an intermediate only; the caller receives the V20 collection
 			// built from it.
-			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CUserInfoCollection list2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList);
+			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CUserInfoCollection list2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(list2);
 		}
@@ -32,7 +32,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		{
 			// The full source list is converted to V23 up front, even though the move may start at
 			// intStartIndex.
-			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CUserInfoCollection list2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList);
+			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CUserInfoCollection list2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList);
 
 			// intStartIndex and the returned move count belong to the V23-to-V20 move; no bounds
 			// are checked here.
@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		{
 			// Null target makes the first step create a new V23 user item; the caller's dest is
 			// filled only by the second step.
-			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CUserInfo source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null);
+			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.CUserInfo source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(source2, dest);
 		}
@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CAuthUserSetting source2 = null;
 			// source2 is null going in and is taken from the return value, so the V23 setting is
 			// always the one the first converter produces.
-			source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref source2);
+			source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref source2);
 
 			// dest is by ref and may be reassigned by the V23-to-V20 step.
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(source2, ref dest);
@@ -72,7 +72,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		public static DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CTypeCounter ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter source, ref DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CTypeCounter dest)
 		{
 			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter source2 = null;
-			source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref source2);
+			source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref source2);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(source2, ref dest);
 		}
@@ -82,7 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV20.UserAuth
 		public static DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CSizeCounter ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter source, ref DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.CSizeCounter dest)
 		{
 			DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter source2 = null;
-			source2 = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref source2);
+			source2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref source2);
 
 			return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(source2, ref dest);
 		}

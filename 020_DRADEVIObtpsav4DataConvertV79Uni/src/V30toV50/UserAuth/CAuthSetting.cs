@@ -422,9 +422,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV50.UserAuth
 		private static void SetEditFlag(ref V50Common.CEnumDefine.EEditFlag enmEditFlag)
 		{
 			// Only Add is changed to Modify. Every other flag value is kept as it is.
-			if (enmEditFlag == V50Common.CEnumDefine.EEditFlag.Add)
+			if (enmEditFlag == V50Common.CEnumDefine.EEditFlag.Appended)
 			{
-				enmEditFlag = V50Common.CEnumDefine.EEditFlag.Modify;
+				enmEditFlag = V50Common.CEnumDefine.EEditFlag.Modified;
 			}
 		}
 	}

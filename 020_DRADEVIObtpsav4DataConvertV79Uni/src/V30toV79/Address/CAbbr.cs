@@ -19,7 +19,6 @@ using CFaxConfigurationV79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Par
 using CFaxCommonModeV79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CFaxCommonMode;
 using CCommLineV79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CCommLine;
 using CInOutSideV79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CInOutSide;
-using CFinishV79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CFinish;
 using CFaxSendModeV79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CFaxSendMode;
 using CTimerV79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CTimer;
 using CTimeAccessValueV79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CTimeAccessValue;
@@ -83,8 +82,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.Address
                 for (int iDest = intStartIndex; iDest <= destList.Count - 1; iDest++)
                 {
                     DataObjectV79.Device.Common.CEnumDefine.EEditFlag result = destList[iDest].EditFlag;
-                    if ((result == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update) ||
-                        (result == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UpdateAndDefaultUpdate))
+                    if ((result == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified) ||
+                        (result == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified))
                     {
                         // The index array grows by one slot each time, copying the old contents.
                         // For example, matches at 2 and 4 give {2}, then {2,4}.
@@ -101,9 +100,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.Address
                     foreach (CAbbrV30 item in sourceList)
                     {
                         DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag result = item.EditFlag;
-                        if ((result == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Non) ||
-                            (result == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add) ||
-                            (result == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DefaultUpdate))
+                        if ((result == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered) ||
+                            (result == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended) ||
+                            (result == DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
                             if(IsEnableSendMode(item))
                             {
@@ -133,9 +132,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.Address
             // Only the send-mode type returned by the entry decides this; all other fields are
             // ignored.
             DataObjectV30.Device.Common.CEnumDefine.SendModeType eSendMode = source.WhatIsMySendMode();
-            if (eSendMode == DataObjectV30.Device.Common.CEnumDefine.SendModeType.SM_IFAX ||
-                eSendMode == DataObjectV30.Device.Common.CEnumDefine.SendModeType.SM_WEBDAV ||
-                eSendMode == DataObjectV30.Device.Common.CEnumDefine.SendModeType.SM_SIP_FAX)
+            if (eSendMode == DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                eSendMode == DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                eSendMode == DataObjectV30.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

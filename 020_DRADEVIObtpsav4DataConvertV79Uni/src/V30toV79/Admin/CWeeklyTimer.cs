@@ -50,9 +50,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.Admin
             
             // LunchTime is passed by ref and is also assigned from the return value; both refer to
             // the same object, so a null LunchTime is filled in either way.
-            tmpDest.LunchTime = ConvertLunchTime(source.LunchTime, ref tmpDest.LunchTime);
+            { var refLunchTime = tmpDest.LunchTime; tmpDest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); tmpDest.LunchTime = refLunchTime; }
 
-            tmpDest.OverTime = ConvertOverTime(source.OverTime, ref tmpDest.OverTime);
+            { var refOverTime = tmpDest.OverTime; tmpDest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); tmpDest.OverTime = refOverTime; }
 
             // Only FaxPrint and PcPrint are copied, and Permission must already exist on dest.
             CPermissionV79 tmpDestPermission = tmpDest.Permission;

@@ -20,30 +20,21 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.Common
         {
             // Any source value not listed in the switch falls through to the default branch and
             // comes out as Error, so an unmapped V30 flag is never silently treated as Non.
-            DataObjectV79.Device.Common.CEnumDefine.EEditFlag objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Error;
+            DataObjectV79.Device.Common.CEnumDefine.EEditFlag objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.OnError;
 
             switch (objEditFlag)
             {
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Add:
-                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add;
+                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended;
                     break;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Non:
-                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Non;
+                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
                     break;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.DefaultUpdate:
-                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.DefaultUpdate;
+                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified;
                     break;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Error:
-                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Error;
-                    break;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Update:
-                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update;
-                    break;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.AddAndDefaultUpdate:
-                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.AddAndDefaultUpdate;
-                    break;
-                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.UpdateAndDefaultUpdate:
-                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UpdateAndDefaultUpdate;
+                case DataObjectV30.Device.Common.CEnumDefine.EEditFlag.OnError:
+                    objRetEdit = DataObjectV79.Device.Common.CEnumDefine.EEditFlag.OnError;
                     break;
                 default:
                     break;

@@ -1,8 +1,6 @@
 using v3Backup = DRADEVIO.bt.psa.v3.BackupV30.MfpData.DeviceManagement;
-using DRADEVIO.bt.psa.v3.BackupV30.MfpData.Network;
 
 using DRADEVIO.bt.psa.v4.DataObjectV79;
-using v4Param = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.Parameter;
 using v4Data = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
 using DRADEVIO.bt.psa.v4.BackupV79.MfpData.DeviceManagement;
 

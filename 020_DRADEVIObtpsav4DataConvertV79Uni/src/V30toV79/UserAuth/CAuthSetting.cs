@@ -311,11 +311,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
 					info.ServerName = source.ActiveDirectoryDomain;
 					info.ServerType = "ActiveDirectory";
 					info.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-					SetEditFlag(ref info.EditFlag);
+					{ var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
 					break;
 				case "Nds":
 					info.IsEntryInfo = false;
-					SetEditFlag(ref info.EditFlag);
+					{ var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
 					break;
 				case "Ntlm":
 					info.Index = "1";
@@ -323,7 +323,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
 					info.ServerType = "Ntlm";
 					info.ServerName = source.NtlmDomain;
 					info.NtlmInfo.NtlmDomain = source.NtlmDomain;
-					SetEditFlag(ref info.EditFlag);
+					{ var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
 					break;
 			}
 			;
@@ -348,7 +348,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
 					ActiveDirectoryDomain = source.ActiveDirectoryDomain
 				}
 			};
-			SetEditFlag(ref info.EditFlag);
+			{ var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
 			return info;
 		}
 
@@ -358,9 +358,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
 		/// </summary>
 		private static void SetEditFlag(ref v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
 		{
-			if (enmEditFlag == v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NONE)
+			if (enmEditFlag == v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered)
 			{
-				enmEditFlag = v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE;
+				enmEditFlag = v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified;
 			}
 			return;
 		}

@@ -74,7 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
                 {
                     v4Enum.EEditFlag eType = destList[i].EditFlag;
 
-                    if (eType == v4Enum.EEditFlag.Add || eType == v4Enum.EEditFlag.Update)
+                    if (eType == v4Enum.EEditFlag.Appended || eType == v4Enum.EEditFlag.Modified)
                     {
                         // The index array grows by one each time and keeps the earlier positions.
                         // Example: positions 1 and 4 already found, then 6 becomes [1, 4, 6].
@@ -97,9 +97,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V30toV79.UserAuth
                     foreach (v3UserAuth.CUserInfo userInfo in sourceList)
                     {
                         v3Enum.EEditFlag eFlag = userInfo.EditFlag;
-                        if (eFlag == v3Enum.EEditFlag.Origin ||
-                            eFlag == v3Enum.EEditFlag.Add ||
-                            eFlag == v3Enum.EEditFlag.Update)
+                        if (eFlag == v3Enum.EEditFlag.Registered ||
+                            eFlag == v3Enum.EEditFlag.Appended ||
+                            eFlag == v3Enum.EEditFlag.Modified)
                         {
                             // The dest entry is overwritten in place, so destList keeps the same
                             // object at that position.

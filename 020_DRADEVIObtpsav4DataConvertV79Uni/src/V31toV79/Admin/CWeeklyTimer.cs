@@ -40,8 +40,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.Admin
             }
             // The existing lunch and overtime objects on dest are passed by ref and filled in
             // place, or created when null.
-            cWaaklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref cWaaklyTimer.LunchTime);
-            cWaaklyTimer.OverTime = ConvertOverTime(source.OverTime, ref cWaaklyTimer.OverTime);
+            { var refLunchTime = cWaaklyTimer.LunchTime; cWaaklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); cWaaklyTimer.LunchTime = refLunchTime; }
+            { var refOverTime = cWaaklyTimer.OverTime; cWaaklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); cWaaklyTimer.OverTime = refOverTime; }
 
             CPermission permission = cWaaklyTimer.Permission;
             permission.FaxPrint = source.Permission.FaxPrint;

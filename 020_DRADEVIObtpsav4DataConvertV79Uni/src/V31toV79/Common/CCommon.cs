@@ -20,23 +20,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.Common
             // Each older edit flag maps to the same-named newer flag.
             switch (objEditFlag)
             {
-                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_ADD:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_ADD;  //0 本体追加
-                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_DELETE:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_DELETE; //1  本体削除
-                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_GET:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_GET;  //2   本体取得
-                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_UPDATE:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_UPDATE; //3 本体更新
-                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NONE:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NONE;  //4  編集しない
-                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.REGIST:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.REGIST; //5   新規登録
-                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UPDATE:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE;  //6    更新
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified;  //0 本体追加
+                case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;  //4  編集しない
                 // Any value outside the listed flags is treated as MODEL_UPDATE.
                 default:
-                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODEL_UPDATE;
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified;
             }
         }
         #endregion

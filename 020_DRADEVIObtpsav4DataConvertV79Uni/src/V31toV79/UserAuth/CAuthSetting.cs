@@ -341,11 +341,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                     work.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // Only an untouched (None) flag is raised to Status, so a flag already set on
                     // a new object stays as it is.
-                    SetEditFlag(ref work.EditFlag);
+                    { var refEditFlag = work.EditFlag; SetEditFlag(ref refEditFlag); work.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     work.IsEntryInfo = false;
-                    SetEditFlag(ref work.EditFlag);
+                    { var refEditFlag = work.EditFlag; SetEditFlag(ref refEditFlag); work.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     work.Index = "1";
@@ -353,7 +353,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                     work.ServerType = "Ntlm";
                     work.ServerName = source.NtlmDomain;
                     work.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref work.EditFlag);
+                    { var refEditFlag = work.EditFlag; SetEditFlag(ref refEditFlag); work.EditFlag = refEditFlag; }
                     break;
             }
             return work;
@@ -374,7 +374,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
             };
             work.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-            SetEditFlag(ref work.EditFlag);
+            { var refEditFlag = work.EditFlag; SetEditFlag(ref refEditFlag); work.EditFlag = refEditFlag; }
             return work;
         }
         /// <summary>
@@ -383,9 +383,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
         /// <param name="enmEditFlag"></param>
         private static void SetEditFlag(ref CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == CEnumDefine.EEditFlag.None)
+            if (enmEditFlag == CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = CEnumDefine.EEditFlag.Status;
+                enmEditFlag = CEnumDefine.EEditFlag.Registered;
             }
         }
     }

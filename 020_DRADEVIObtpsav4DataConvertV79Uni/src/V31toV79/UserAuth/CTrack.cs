@@ -42,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     CEnumDefine.EEditFlag enumEditFlag = destList[i].EditFlag;
-                    if (enumEditFlag == CEnumDefine.EEditFlag.Delete || enumEditFlag == CEnumDefine.EEditFlag.None)
+                    if (enumEditFlag == CEnumDefine.EEditFlag.Deleted || enumEditFlag == CEnumDefine.EEditFlag.Registered)
                     {
                         // The slot-index array grows by one for each reusable slot, so after the
                         // loop it holds exactly cnt ascending indexes, for example {3, 7, 8}.
@@ -64,9 +64,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                         // Only None, Entry and CounterClear items are moved. If more such items
                         // exist than there are free slots, sourceDataIndex[j] goes out of range
                         // and throws.
-                        if (enumEditFlag == CObjEnumDefine.EEditFlag.None ||
-                            enumEditFlag == CObjEnumDefine.EEditFlag.Entry ||
-                            enumEditFlag == CObjEnumDefine.EEditFlag.CounterClear)
+                        if (enumEditFlag == CObjEnumDefine.EEditFlag.Registered ||
+                            enumEditFlag == CObjEnumDefine.EEditFlag.Registered ||
+                            enumEditFlag == CObjEnumDefine.EEditFlag.Deleted)
                         {
                             ConvertItem(item, destList[sourceDataIndex[j]]);
                             j++;

@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.MODEL_GET:
-                        case CEnumDefine.EEditFlag.NONE:
+                        case CEnumDefine.EEditFlag.Modified:
+                        case CEnumDefine.EEditFlag.Registered:
                             // The slot index array grows by one per hit, copying the old entries
                             // over, so after three free slots intEditIndex holds three indexes in
                             // ascending order.
@@ -94,9 +94,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV79.UserAuth
                     {
                         switch (source.EditFlag)
                         {
-                            case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_ADD:
-                            case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_DELETE:
-                            case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.MODEL_UPDATE:
+                            case v3.DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // Free slots are filled in order, so the third qualifying source
                                 // user lands in the third collected slot; more qualifying users
                                 // than free slots runs past the end of intEditIndex.

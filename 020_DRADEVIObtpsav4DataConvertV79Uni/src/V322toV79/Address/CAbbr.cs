@@ -2,18 +2,14 @@ using System;
 using System.Linq;
 
 using V322Comomon = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine;
-using V322NWCommonMode = DRADEVIO.bt.psa.v4.DataObjectV322.Device.AdminSetting.Network.Parameter.CNetworkFaxMode;
 using V322CommonMode = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CFaxCommonMode;
-using V322CapacityFax = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CFaxCapability;
 using V322Resocapacity = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CResolutionCapability;
 using V322PaperCapacity = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CPaperCapability;
 using V322TimeAccessValue = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CTimeAccessValue;
 
 using DevCAbbrCollect322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CAbbrCollection;
 using DevCAbbr322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CAbbr;
-using DevCAddress322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.CAddress;
 using DevCAddressInfo322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CAddressInfo;
-using DevCAllSendMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CAllSendMode;
 using DevCBoxMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CBoxMode;
 using DevCEmailInfo322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CEmailInfo;
 using DevCEmailMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CEmailMode;
@@ -25,18 +21,13 @@ using DevCIfaxMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Paramet
 using DevCIPAddressFaxMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CIPAddressFaxMode;
 using DevCNetworkFaxMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CNetworkFaxMode;
 using DevCNotificationMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CNotificationMode;
-using DevCPhoneNumberMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CPhoneNumberMode;
 using DevCSipFaxMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CSipFaxMode;
 using DevCSmbMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CSmbMode;
-using DevCSmimeSetting322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CSmimeSetting;
 using DevCTimer322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CTimer;
-using DevCToInfo322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CToInfo;
 using DevCWebDavMode322 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.Address.Parameter.CWebDavMode;
 
 using V79Comomon = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine;
-using V79NWCommonMode = DRADEVIO.bt.psa.v4.DataObjectV79.Device.AdminSetting.Network.Parameter.CNetworkFaxMode;
 using V79CommonMode = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CFaxCommonMode;
-using V79CapacityFax = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CFaxCapability;
 using V79Resocapacity = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CResolutionCapability;
 using V79PaperCapacity = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CPaperCapability;
 using V79TimeAccessValue = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CTimeAccessValue;
@@ -45,9 +36,7 @@ using V79Address = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 
 using DevCAbbrCollect79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.CAbbrCollection;
 using DevCAbbr79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.CAbbr;
-using DevCAddress79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.CAddress;
 using DevCAddressInfo79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CAddressInfo;
-using DevCAllSendMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CAllSendMode;
 using DevCBoxMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CBoxMode;
 using DevCEmailInfo79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CEmailInfo;
 using DevCEmailMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CEmailMode;
@@ -59,51 +48,23 @@ using DevCIfaxMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter
 using DevCIPAddressFaxMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CIPAddressFaxMode;
 using DevCNetworkFaxMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CNetworkFaxMode;
 using DevCNotificationMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CNotificationMode;
-using DevCPhoneNumberMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CPhoneNumberMode;
 using DevCSipFaxMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CSipFaxMode;
 using DevCSmbMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CSmbMode;
 using DevCSmimeSetting79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CSmimeSetting;
 using DevCTimer79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CTimer;
-using DevCToInfo79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CToInfo;
 using DevCWebDavMode79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter.CWebDavMode;
 
-using V322AuthEnum = DRADEVIO.bt.psa.v4.DataObjectV322.Device.AdminSetting.Authentication.CEnumDefine;
-using V79AuthEnum = DRADEVIO.bt.psa.v4.DataObjectV79.Device.AdminSetting.Authentication.CEnumDefine;
-using V322AuthSetting = DRADEVIO.bt.psa.v4.DataObjectV322.Device.AdminSetting.Authentication.CAuthenticationSetting;
-using V79AuthSetting = DRADEVIO.bt.psa.v4.DataObjectV79.Device.AdminSetting.Authentication.CAuthenticationSetting;
 
-using V322LoginSetting = DRADEVIO.bt.psa.v4.DataObjectV322.Device.AdminSetting.Authentication.CLoginSetting;
-using V79LoginSetting = DRADEVIO.bt.psa.v4.DataObjectV79.Device.AdminSetting.Authentication.CLoginSetting;
 
-using V322MixUseSetting = DRADEVIO.bt.psa.v4.DataObjectV322.Device.AdminSetting.Authentication.CMixedUseSetting;
-using V79MixUseSetting = DRADEVIO.bt.psa.v4.DataObjectV79.Device.AdminSetting.Authentication.CMixedUseSetting;
 
-using V322LocalAuthSetting = DRADEVIO.bt.psa.v4.DataObjectV322.Device.AdminSetting.Authentication.CLocalAuthSetting;
-using V79LocalAuthSetting = DRADEVIO.bt.psa.v4.DataObjectV79.Device.AdminSetting.Authentication.CLocalAuthSetting;
 
-using V322OpLockUser = DRADEVIO.bt.psa.v4.DataObjectV322.Device.AdminSetting.Authentication.CLocalAuthSetting.CLockUser;
-using V79OpLockUser = DRADEVIO.bt.psa.v4.DataObjectV79.Device.AdminSetting.Authentication.CLocalAuthSetting.CLockUser;
 
-using V322UserAccounts = DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUserCollection;
-using V79UserAccounts = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUserCollection;
 
-using V322User = DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.CUser;
-using V79User = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CUser;
 
-using V322Common = DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CCommon;
-using V79Common = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter.CCommon;
 
-using V322Group = DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CGroup;
-using V79Group = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter.CGroup;
 
-using V322GroupCollection = DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CGroupCollection;
-using V79GroupCollection = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter.CGroupCollection;
 
-using V322Group2 = DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CGroup2;
-using V79Group2 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter.CGroup2;
 
-using V322Group2Collection = DRADEVIO.bt.psa.v4.DataObjectV322.Device.UserAuth.Parameter.CGroup2Collection;
-using V79Group2Collection = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter.CGroup2Collection;
 
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Address
@@ -156,7 +117,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Address
                 for (int i = intStartIndex; i <= lastIndex; i++)
                 {
                     V79Comomon.EEditFlag editFlag = input[i].EditFlag;
-                    if ((editFlag == V79Comomon.EEditFlag.Add) || (editFlag == V79Comomon.EEditFlag.AddFromAuto))
+                    if ((editFlag == V79Comomon.EEditFlag.Appended) || (editFlag == V79Comomon.EEditFlag.Appended))
                     {
                         // The slot array grows by one element per match, and earlier slot indexes
                         // are kept in order.
@@ -178,7 +139,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Address
                     foreach (DevCAbbr322 objAbbr in sourceList)
                     {
                         V322Comomon.EEditFlag editflag2 = objAbbr.EditFlag;
-                        if (((editflag2 == V322Comomon.EEditFlag.None) || (editflag2 == V322Comomon.EEditFlag.Update)) || (editflag2 == V322Comomon.EEditFlag.Check))
+                        if (((editflag2 == V322Comomon.EEditFlag.Registered) || (editflag2 == V322Comomon.EEditFlag.Modified)) || (editflag2 == V322Comomon.EEditFlag.Registered))
                         {
                             if (IsEnableSendMode(objAbbr))
                             {
@@ -202,7 +163,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Address
         private static Boolean IsEnableSendMode(DevCAbbr322 source)
         {
             V322Comomon.SendModeType sendMode = source.WhatIsMySendMode();
-            if ((sendMode == V322Comomon.SendModeType.Unspecified) || (sendMode == V322Comomon.SendModeType.Group) || (sendMode == V322Comomon.SendModeType.Program))
+            if ((sendMode == V322Comomon.SendModeType.NotRegistered) || (sendMode == V322Comomon.SendModeType.NotRegistered) || (sendMode == V322Comomon.SendModeType.NotRegistered))
             {
                 return false;
             }

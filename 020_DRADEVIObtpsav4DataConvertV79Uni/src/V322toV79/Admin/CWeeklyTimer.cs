@@ -56,8 +56,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Admin
             }
             // dest.LunchTime and dest.OverTime are passed by ref. The helpers can therefore create
             // them in place when null, and the assignment stores the same object back.
-            input.LunchTime = ConvertLunchTime(source.LunchTime, ref dest.LunchTime);
-            input.OverTime = ConvertOverTime(source.OverTime, ref dest.OverTime);
+            { var refLunchTime = dest.LunchTime; input.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); dest.LunchTime = refLunchTime; }
+            { var refOverTime = dest.OverTime; input.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); dest.OverTime = refOverTime; }
             //パーミッション判定コピー
             V79Permission inputPermission = input.Permission;
             // Only FaxPrint and PcPrint are copied. Any other V79 permission member keeps the

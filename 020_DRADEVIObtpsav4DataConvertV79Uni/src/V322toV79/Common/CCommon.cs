@@ -18,22 +18,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Common
         {
             switch (objEditFlag)
             {
-                case V322Device.EEditFlag.Update:
-                    return V79Device.EEditFlag.Update;
-                case V322Device.EEditFlag.None:
-                    return V79Device.EEditFlag.None;
-                case V322Device.EEditFlag.Add:
-                    return V79Device.EEditFlag.Add;
-                case V322Device.EEditFlag.Check:
-                    return V79Device.EEditFlag.Check;
-                case V322Device.EEditFlag.AddFromAuto:
-                    return V79Device.EEditFlag.AddFromAuto;
-                case V322Device.EEditFlag.UpdateFromAuto:
-                    return V79Device.EEditFlag.UpdateFromAuto;
-                case V322Device.EEditFlag.DeleteFromAuto:
-                    return V79Device.EEditFlag.DeleteFromAuto;
+                case V322Device.EEditFlag.Modified:
+                    return V79Device.EEditFlag.Modified;
+                case V322Device.EEditFlag.Registered:
+                    return V79Device.EEditFlag.Registered;
+                case V322Device.EEditFlag.Appended:
+                    return V79Device.EEditFlag.Appended;
+                case V322Device.EEditFlag.Deleted:
+                    return V79Device.EEditFlag.Deleted;
                 default :
-                    return V79Device.EEditFlag.Check;
+                    return V79Device.EEditFlag.Registered;
             }
         }
 

@@ -1,7 +1,5 @@
 using DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV322.Device.DeviceManagement.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.DeviceManagement.Parameter;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.Common;
 using DRADEVIO.bt.psa.v4.BackupV322.MfpData.DeviceManagement;
 using DRADEVIO.bt.psa.v4.BackupV79.MfpData.DeviceManagement;

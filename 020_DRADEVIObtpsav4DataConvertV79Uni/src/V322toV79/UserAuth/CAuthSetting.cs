@@ -306,11 +306,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
 				info.ServerName = source.ActiveDirectoryDomain;
 				info.ServerType = "ActiveDirectory";
 				info.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-				SetEditFlag(ref info.EditFlag);
+				{ var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
 				break;
 			case "Nds":
 				info.IsEntryInfo = false;
-				SetEditFlag(ref info.EditFlag);
+				{ var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
 				break;
 			case "Ntlm":
 				info.Index = "1";
@@ -318,7 +318,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
 				info.ServerType = "Ntlm";
 				info.ServerName = source.NtlmDomain;
 				info.NtlmInfo.NtlmDomain = source.NtlmDomain;
-				SetEditFlag(ref info.EditFlag);
+				{ var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
 				break;
 			}
 			return serverInfo;
@@ -341,7 +341,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
 					ActiveDirectoryDomain = source.ActiveDirectoryDomain
 				}
 			};
-			SetEditFlag(ref serverInfo.EditFlag);
+			{ var refEditFlag = serverInfo.EditFlag; SetEditFlag(ref refEditFlag); serverInfo.EditFlag = refEditFlag; }
 			return serverInfo;
 		}
 
@@ -351,9 +351,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
 		/// </summary>
 		private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
 		{
-			if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Delete)
+			if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted)
 			{
-				enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Refresh;
+				enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
 			}
 		}
 	}

@@ -59,8 +59,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.FORCE_UO:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // The index array grows by one element per match, so after the scan
                             // its length equals intTargetIndexCount. For example, flags at indexes
                             // 2..5 of UPDATE, NONE, FORCE_UO, UPDATE give slots 2, 4 and 5.
@@ -82,9 +82,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
                 {
                     switch (objItem.EditFlag)
                     {
-                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE:
-                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD:
-                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE:
+                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // ConvertItem writes into the existing destination object, so the
                             // destination keeps its position and the returned reference is not
                             // needed.

@@ -56,8 +56,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.FORCE_UO:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // The array grows by one per UPDATE or FORCE_UO entry found, so its
                             // length equals the slot count, and slots stay in ascending index
                             // order.
@@ -79,9 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V322toV79.UserAuth
                 {
                     switch (objItem.EditFlag)
                     {
-                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NONE:
-                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ADD:
-                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.DELETE:
+                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             ConvertItem(objItem, destList[intTargetIndexList[intSourceCount]], oAppOption);
                             intSourceCount++;
                             break;

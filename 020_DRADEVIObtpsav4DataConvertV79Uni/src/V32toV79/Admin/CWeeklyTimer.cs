@@ -33,8 +33,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.Admin
             // Passing dest's own field by ref fills its existing LunchTime object in place, or
             // creates and stores one when it is null. Assigning the return value stores the same
             // object again.
-            cWT.LunchTime = ConvertLunchTime(source.LunchTime, ref cWT.LunchTime);
-            cWT.OverTime = ConvertOverTime(source.OverTime, ref cWT.OverTime);
+            { var refLunchTime = cWT.LunchTime; cWT.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); cWT.LunchTime = refLunchTime; }
+            { var refOverTime = cWT.OverTime; cWT.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); cWT.OverTime = refOverTime; }
 
             DataObjectV79.Device.AdminSetting.Permanent.Parameter.CPermission dP = cWT.Permission;
             // Only fax and PC print permissions are copied. The Permission object on dest is

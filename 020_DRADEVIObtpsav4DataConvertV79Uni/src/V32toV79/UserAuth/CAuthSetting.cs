@@ -392,13 +392,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
 					objNew.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
 					// A freshly built entry is passed through SetEditFlag so that it never carries
 					// Delete.
-					SetEditFlag(ref objNew.EditFlag);
+					{ var refEditFlag = objNew.EditFlag; SetEditFlag(ref refEditFlag); objNew.EditFlag = refEditFlag; }
 					break;
 				case "Nds":
 					// The Nds case sets no Index, ServerType or name, so the entry stays a
 					// placeholder that is not in use.
 					objNew.IsEntryInfo = false;
-					SetEditFlag(ref objNew.EditFlag);
+					{ var refEditFlag = objNew.EditFlag; SetEditFlag(ref refEditFlag); objNew.EditFlag = refEditFlag; }
 					break;
 				case "Ntlm":
 					objNew.Index = "1";
@@ -406,7 +406,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
 					objNew.ServerType = "Ntlm";
 					objNew.ServerName = source.NtlmDomain;
 					objNew.NtlmInfo.NtlmDomain = source.NtlmDomain;
-					SetEditFlag(ref objNew.EditFlag);
+					{ var refEditFlag = objNew.EditFlag; SetEditFlag(ref refEditFlag); objNew.EditFlag = refEditFlag; }
 					break;
 				default:
 					break;
@@ -430,7 +430,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
 			objNew.ServerName = source.ActiveDirectoryDomain;
 			objNew.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
 
-			SetEditFlag(ref objNew.EditFlag);
+			{ var refEditFlag = objNew.EditFlag; SetEditFlag(ref refEditFlag); objNew.EditFlag = refEditFlag; }
 
 			return objNew;
 		}
@@ -442,9 +442,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
 		private static void SetEditFlag(ref CEnumDefine.EEditFlag enmEditFlag)
 		{
 			// Only Delete is rewritten, to Normal; every other flag is left unchanged.
-			if (enmEditFlag == CEnumDefine.EEditFlag.Delete)
+			if (enmEditFlag == CEnumDefine.EEditFlag.Deleted)
 			{
-				enmEditFlag = CEnumDefine.EEditFlag.Normal;
+				enmEditFlag = CEnumDefine.EEditFlag.Registered;
 			}
 		}
 	}

@@ -57,8 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
                 {
                     switch (objList[intCount].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Update:
-                        case CEnumDefine.EEditFlag.Delete:
+                        case CEnumDefine.EEditFlag.Modified:
+                        case CEnumDefine.EEditFlag.Deleted:
                             int[] petCountTmp = petTmp;
                             // The array is reallocated to one more element and the earlier indexes
                             // are copied in; the Math.Min bound is the old length, since
@@ -87,9 +87,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V32toV79.UserAuth
                         switch (objInfo.EditFlag)
                         {
                             //新規追加、更新一覧
-                            case SourceCommon.CEnumDefine.EEditFlag.NewAddition:
-                            case SourceCommon.CEnumDefine.EEditFlag.Normal:
-                            case SourceCommon.CEnumDefine.EEditFlag.Update:
+                            case SourceCommon.CEnumDefine.EEditFlag.Appended:
+                            case SourceCommon.CEnumDefine.EEditFlag.Registered:
+                            case SourceCommon.CEnumDefine.EEditFlag.Modified:
                                 CTrack.ConvertItem(objInfo, objList[petTmp[intTmpCount]]);
                                 intTmpCount += 1;
                                 break;

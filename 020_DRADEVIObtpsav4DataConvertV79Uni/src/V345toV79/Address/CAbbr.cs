@@ -72,8 +72,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V345toV79.Address
                     // other flags are left untouched.
                     switch (destList[intAppendIndex].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Add:    // Add
-                        case CEnumDefine.EEditFlag.Update: // Update
+                        case CEnumDefine.EEditFlag.Appended:    // Add
+                        case CEnumDefine.EEditFlag.Modified: // Update
                             {
                                 // 配列を動的に拡張して追加する
                                 int[] tmp = intNewItemTable;
@@ -105,9 +105,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V345toV79.Address
                         switch (sourceItem.EditFlag)
                         {
                             // None or Add or Update
-                            case V345.Device.Common.CEnumDefine.EEditFlag.None:
-                            case V345.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case V345.Device.Common.CEnumDefine.EEditFlag.Update:
+                            case V345.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case V345.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case V345.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // This uses the same send-mode filter as CreateCollection, so the
                                 // n-th accepted source item fills the n-th edited dest slot.
                                 if (IsEnableSendMode(sourceItem))
@@ -147,9 +147,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V345toV79.Address
             V345.Device.Common.CEnumDefine.SendModeType senddiv = source.WhatIsMySendMode();
             switch (senddiv)
             {
-                 case V345.Device.Common.CEnumDefine.SendModeType.Onetouch:
-                 case V345.Device.Common.CEnumDefine.SendModeType.NotRegist:
-                 case V345.Device.Common.CEnumDefine.SendModeType.FaxExternal:
+                 case V345.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     // These modes have no counterpart in the converted address book, so such
                     // entries are skipped.
                     return false;

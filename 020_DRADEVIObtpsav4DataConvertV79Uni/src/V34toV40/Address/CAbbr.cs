@@ -7,7 +7,7 @@ using V40Address = DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address.Parameter;
 using V40Common = DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common;
 
-using DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V34toV40.Common;
+using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Common;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Address
 {
@@ -66,8 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Address
                 {
                     switch (destList[CurIdx].EditFlag)
                     {
-                        case V40Common.CEnumDefine.EEditFlag.Change:
-                        case V40Common.CEnumDefine.EEditFlag.Delete:
+                        case V40Common.CEnumDefine.EEditFlag.Modified:
+                        case V40Common.CEnumDefine.EEditFlag.Deleted:
                             int[] TmpAbbrNo = AbbrNoArray;
 
                             // The array grows by one slot per match and the old contents are
@@ -105,9 +105,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Address
                             // Add, Change and Delete source items all take a slot, so the count of
                             // such items with an allowed send mode must not exceed i or
                             // AbbrNoArray[j] runs past its end.
-                            case V34Common.CEnumDefine.EEditFlag.Add:
-                            case V34Common.CEnumDefine.EEditFlag.Change:
-                            case V34Common.CEnumDefine.EEditFlag.Delete:
+                            case V34Common.CEnumDefine.EEditFlag.Appended:
+                            case V34Common.CEnumDefine.EEditFlag.Modified:
+                            case V34Common.CEnumDefine.EEditFlag.Deleted:
                                 // Items with a send mode the newer format cannot hold are skipped
                                 // without using a slot, so later items shift down to the next free
                                 // index.
@@ -146,9 +146,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Address
             // including ones added later, is accepted.
             V34Common.CEnumDefine.SendModeType enumtype = source.WhatIsMySendMode();
 
-            if ((V34Common.CEnumDefine.SendModeType.NetworkFax == enumtype) ||
-                (V34Common.CEnumDefine.SendModeType.HomeDirectory == enumtype) ||
-                (V34Common.CEnumDefine.SendModeType.ScanToBox == enumtype)
+            if ((V34Common.CEnumDefine.SendModeType.NotRegistered == enumtype) ||
+                (V34Common.CEnumDefine.SendModeType.NotRegistered == enumtype) ||
+                (V34Common.CEnumDefine.SendModeType.NotRegistered == enumtype)
                 )
             {
                 return false;

@@ -1,6 +1,6 @@
 using System;
 
-using DRADEVIO.bt.psa.v4.DataConvertV41.UnityToUnity.V34toV40.Common;
+using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Common;
 using V34Address = DRADEVIO.bt.psa.v4.DataObjectV34.Device.Address;
 using V40Address = DRADEVIO.bt.psa.v4.DataObjectV40.Device.Address;
 
@@ -22,10 +22,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV40.Address
 
             foreach (V34Address.CProgramKey source in sourceList)
             {
-                // Each item goes to the CProgramKey converter in DataConvertV401, not to the
+                // Each item goes to the V34toV40 CProgramKey converter in DataConvertV69, not to the
                 // Convert overload in this class.
                 destList.Add(
-                    DRADEVIO.bt.psa.v4.DataConvertV401.UnityToUnity.V34toV40.Address.CProgramKey.Convert(source)
+                    DRADEVIO.bt.psa.v4.DataConvertV69.UnityToUnity.V34toV40.Address.CProgramKey.Convert(source)
                 );
             }
 

@@ -83,8 +83,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.Address
                     // Only entries flagged Delete or UpdateCommunication are free to be
                     // overwritten by source entries.
                     if (
-                        objEditFlag == CEnumDefine.EEditFlag.Delete
-                        || objEditFlag == CEnumDefine.EEditFlag.UpdateCommunication
+                        objEditFlag == CEnumDefine.EEditFlag.Deleted
+                        || objEditFlag == CEnumDefine.EEditFlag.Modified
                     )
                     {
                         Array.Resize(ref intReplaceIndex, intReplaceCount + 1);
@@ -102,9 +102,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.Address
 
                         // Only source entries flagged Add, Correct or None are candidates for the
                         // free slots.
-                        if (objEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add
-                            || objEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Correct
-                            || objEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.None)
+                        if (objEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended
+                            || objEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered
+                            || objEditFlag == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered)
                         {
                             isEnableSendMode = IsEnableSendMode(src);
 
@@ -144,9 +144,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.Address
             eMode = source.WhatIsMySendMode();
 
             //** Currently messages for for qualifying transmission mode that is not valid
-            if (eMode == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NOTHING
-                || eMode == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.GROUP
-                || eMode == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.SS
+            if (eMode == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || eMode == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || eMode == DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.SendModeType.NotRegistered
             )
             {
                 return false;

@@ -40,10 +40,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.Admin
             }
 
             // LunchTime
-            srcCWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref srcCWeeklyTimer.LunchTime);
+            { var refLunchTime = srcCWeeklyTimer.LunchTime; srcCWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); srcCWeeklyTimer.LunchTime = refLunchTime; }
 
             //OverTime
-            srcCWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref srcCWeeklyTimer.OverTime);
+            { var refOverTime = srcCWeeklyTimer.OverTime; srcCWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); srcCWeeklyTimer.OverTime = refOverTime; }
 
             // Permission is taken from dest without a null check and only its two print flags are
             // overwritten.

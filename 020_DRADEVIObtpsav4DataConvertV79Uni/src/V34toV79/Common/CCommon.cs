@@ -19,24 +19,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.Common
         {
             switch (objEditFlag)
             {
-                case CEnumDefine.EEditFlag.Add:
-                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add;
-                case CEnumDefine.EEditFlag.Correct:
-                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Correct;
-                case CEnumDefine.EEditFlag.Delete:
-                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Delete;
-                case CEnumDefine.EEditFlag.None:
-                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None;
-                case CEnumDefine.EEditFlag.UpdateCommunication:
-                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UpdateCommunication;
-                case CEnumDefine.EEditFlag.UpdateIfax:
-                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UpdateIfax;
-                case CEnumDefine.EEditFlag.UpdateIPFax:
-                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UpdateIPFax;
+                case CEnumDefine.EEditFlag.Appended:
+                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended;
+                case CEnumDefine.EEditFlag.Registered:
+                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
+                case CEnumDefine.EEditFlag.Deleted:
+                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted;
+                case CEnumDefine.EEditFlag.Modified:
+                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified;
                 // Unknown flags become None rather than throwing, so an unmapped value silently
                 // drops its edit state.
                 default:
-                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None;
+                    return DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
             }
         }
 

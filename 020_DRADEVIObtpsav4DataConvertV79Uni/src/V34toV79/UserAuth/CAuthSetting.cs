@@ -1,8 +1,6 @@
 using System;
 using System.Linq;
-using PluginInterface;
 using V79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth;
-using V79SD = DRADEVIO.bt.psa.v4.DataObjectV79.Device.SystemData;
 using V34 = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth;
 using V79P = DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter;
 using V34P = DRADEVIO.bt.psa.v4.DataObjectV34.Device.UserAuth.Parameter;
@@ -392,13 +390,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                          info.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                          // Entries for a device being deployed must carry Add rather than Update.
                          // SetEditFlag changes only Update and leaves any other flag as it is.
-                         SetEditFlag(ref info.EditFlag);
+                         { var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
                          //暗黙の1つ目として追加。
                          break;
                      case "Nds":
                          //機器展開中に追加
                          info.IsEntryInfo = false;
-                         SetEditFlag(ref info.EditFlag);
+                         { var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
                          break;
  
                      case "Ntlm":
@@ -407,7 +405,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                          info.ServerType = "Ntlm";
                          info.ServerName = source.NtlmDomain;
                          info.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                         SetEditFlag(ref info.EditFlag);
+                         { var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
                          //暗黙の1つ目として追加。
                          break;
                      // An unknown server type returns a blank entry with every field at its
@@ -437,7 +435,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = {ActiveDirectoryDomain = source.ActiveDirectoryDomain},
             };
-            SetEditFlag(ref info.EditFlag);
+            { var refEditFlag = info.EditFlag; SetEditFlag(ref refEditFlag); info.EditFlag = refEditFlag; }
             return info;
          }
         //===============================================
@@ -448,9 +446,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
         private static void SetEditFlag(ref V79C.CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only Update is remapped, to Add. Every other flag value passes through unchanged.
-            if (enmEditFlag == V79C.CEnumDefine.EEditFlag.Update)
+            if (enmEditFlag == V79C.CEnumDefine.EEditFlag.Modified)
             {
-                enmEditFlag = V79C.CEnumDefine.EEditFlag.Add;
+                enmEditFlag = V79C.CEnumDefine.EEditFlag.Appended;
             }
         }
     }

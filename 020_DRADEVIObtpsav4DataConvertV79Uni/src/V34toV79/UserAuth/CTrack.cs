@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                 for (int i = intStartIndex; i <= defTo; i += 1)
                 {
                     DataObjectV79.Device.Common.CEnumDefine.EEditFlag editFlag = destList[i].EditFlag;
-                    if (editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.HasDeleteItem || editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.HasEditItem)
+                    if (editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted || editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The array grows one slot per match, so its length always equals
                         // intRemoveCount.
@@ -80,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                     foreach (DataObjectV34.Device.UserAuth.CTrackInfo oSource in sourceList)
                     {
                         DataObjectV34.Device.Common.CEnumDefine.EEditFlag editFlag2 = oSource.EditFlag;
-                        if (editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.No || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.HasAppAdditionalItem)
+                        if (editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {
                             // This converts into the existing object at that slot, so the destList
                             // element keeps its identity and only its fields are overwritten.

@@ -64,7 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                 {
                     DataObjectV79.Device.Common.CEnumDefine.EEditFlag editFlag = destList[i].EditFlag;
                     // Select After Deletion and edit 
-                    if (editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.HasDeleteItem || editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.HasEditItem)
+                    if (editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted || editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The array stays exactly intRemoveCount long. It lists the edited or
                         // deleted slots from intStartIndex onward in ascending order.
@@ -81,7 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V34toV79.UserAuth
                     foreach (DataObjectV34.Device.UserAuth.CUserInfo oSource in sourceList)
                     {
                         DataObjectV34.Device.Common.CEnumDefine.EEditFlag editFlag2 = oSource.EditFlag;
-                        if (editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.No || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Add || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.HasAppAdditionalItem)
+                        if (editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended || editFlag2 == DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {
                             // This overwrites the existing destList element in place, so no
                             // elements are added or removed.

@@ -21,39 +21,30 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.Common
 			// Each known V401 flag maps to the V79 flag of the same name.
 			switch (objEditFlag)
 			{
-				case conV401Enum.EEditFlag.None:
+				case conV401Enum.EEditFlag.Registered:
 					// 変更なし
-					return conV79Enum.EEditFlag.None;
+					return conV79Enum.EEditFlag.Registered;
 		
-				case conV401Enum.EEditFlag.NoManagement:
-					// 管理対象外
-					return conV79Enum.EEditFlag.NoManagement;
 
-				case conV401Enum.EEditFlag.Add:
+				case conV401Enum.EEditFlag.Appended:
 					// データ新規追加
-					return conV79Enum.EEditFlag.Add;
+					return conV79Enum.EEditFlag.Appended;
 
-				case conV401Enum.EEditFlag.Modify:
+				case conV401Enum.EEditFlag.Modified:
 					// データ修正
-					return conV79Enum.EEditFlag.Modify;
+					return conV79Enum.EEditFlag.Modified;
 
-				case conV401Enum.EEditFlag.Delete:
+				case conV401Enum.EEditFlag.Deleted:
 					// データ削除
-					return conV79Enum.EEditFlag.Delete;
+					return conV79Enum.EEditFlag.Deleted;
 
-				case conV401Enum.EEditFlag.ValueChange:
-					// オブジェクト内の値のみ変更
-					return conV79Enum.EEditFlag.ValueChange;
 
-				case conV401Enum.EEditFlag.PropChange:
-					// プロパティのみ変更
-					return conV79Enum.EEditFlag.PropChange;
 
 				// Any unlisted value becomes Modify, so such entries are treated as changed rather
 				// than dropped.
 				default:
 					// フラグ無指定
-					return conV79Enum.EEditFlag.Modify;
+					return conV79Enum.EEditFlag.Modified;
 			}
 		}
 

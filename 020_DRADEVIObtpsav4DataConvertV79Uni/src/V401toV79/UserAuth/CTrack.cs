@@ -52,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.UserAuth
 				// never chosen as targets.
 				for (int iLoop = intStartIndex; iLoop <= (destList.Count - 1); iLoop++)
 				{
-					if (destList[iLoop].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Add || destList[iLoop].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Delete)
+					if (destList[iLoop].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Appended || destList[iLoop].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Deleted)
 					{
 						// The array grows by one element for each matching slot, so iLength always
 						// equals iIndexs.Length.
@@ -70,7 +70,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.UserAuth
 					// method returns 2.
 					foreach (V401.Device.UserAuth.CTrackInfo objSource in sourceList)
 					{
-						if (objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.NoManagement || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.None || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Modify)
+						if (objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Modified)
 						{
 							// The slot is overwritten in place. Its Add/Delete flag is replaced by
 							// the source flag mapped through CCommon.GetEditFlag.

@@ -54,7 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.UserAuth
 			{
 				for (int iLoop = intStartIndex; iLoop <= (destList.Count - 1); iLoop++)
 				{
-					if (destList[iLoop].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Add || destList[iLoop].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Delete)
+					if (destList[iLoop].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Appended || destList[iLoop].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Deleted)
 					{
 						Array.Resize<int>(ref iIndexs, iLength + 1);
 						iIndexs[iLength] = iLoop;
@@ -68,7 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V401toV79.UserAuth
 					// Modify, Delete, None give 2→Modify, 4→None and a return of 2.
 					foreach (V401.Device.UserAuth.CUserInfo objSource in sourceList)
 					{
-						if (objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.NoManagement || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.None || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Modify)
+						if (objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Registered || objSource.EditFlag == V401.Device.Common.CEnumDefine.EEditFlag.Modified)
 						{
 							// The slot is overwritten in place, including its EditFlag, using the
 							// same AppOption as a full conversion.

@@ -37,9 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV32.Address
             // including any added later, counts as sendable.
             switch (source.WhatIsMySendMode())
             {
-                case V40.Common.CEnumDefine.SendModeType.NETWORK_FOLDER:
-                case V40.Common.CEnumDefine.SendModeType.NETWORK_WEBDAV:
-                case V40.Common.CEnumDefine.SendModeType.NETWORK_DPWS:
+                case V40.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

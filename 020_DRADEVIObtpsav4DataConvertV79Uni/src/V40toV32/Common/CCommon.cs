@@ -15,24 +15,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV32.Common
         {
             switch (objEditFlag)
             {
-                case V40.Common.CEnumDefine.EEditFlag.NonSelect:
-                    return V32.Common.CEnumDefine.EEditFlag.NonSelect;
-                case V40.Common.CEnumDefine.EEditFlag.Lock:
-                    return V32.Common.CEnumDefine.EEditFlag.Lock;
-                case V40.Common.CEnumDefine.EEditFlag.Edit:
-                    return V32.Common.CEnumDefine.EEditFlag.Edit;
-                case V40.Common.CEnumDefine.EEditFlag.Delete:
-                    return V32.Common.CEnumDefine.EEditFlag.Delete;
-                case V40.Common.CEnumDefine.EEditFlag.DeleteAndEdit:
-                    return V32.Common.CEnumDefine.EEditFlag.DeleteAndEdit;
-                case V40.Common.CEnumDefine.EEditFlag.Add:
-                    return V32.Common.CEnumDefine.EEditFlag.Add;
-                case V40.Common.CEnumDefine.EEditFlag.AddAndEdit:
-                    return V32.Common.CEnumDefine.EEditFlag.AddAndEdit;
+                case V40.Common.CEnumDefine.EEditFlag.Registered:
+                    return V32.Common.CEnumDefine.EEditFlag.Registered;
+                case V40.Common.CEnumDefine.EEditFlag.Modified:
+                    return V32.Common.CEnumDefine.EEditFlag.Modified;
+                case V40.Common.CEnumDefine.EEditFlag.Deleted:
+                    return V32.Common.CEnumDefine.EEditFlag.Deleted;
+                case V40.Common.CEnumDefine.EEditFlag.Appended:
+                    return V32.Common.CEnumDefine.EEditFlag.Appended;
                 // Any value not listed above, including an out-of-range cast integer, becomes
                 // Delete rather than raising an error.
                 default:
-                    return V32.Common.CEnumDefine.EEditFlag.Delete;
+                    return V32.Common.CEnumDefine.EEditFlag.Deleted;
             }
         }
     }

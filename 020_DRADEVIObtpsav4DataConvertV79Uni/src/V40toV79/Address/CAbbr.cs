@@ -68,7 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.Address
                     {
                         //Edited or GroupDeleted
                         case DataObjectV79Device.Common.CEnumDefine.EEditFlag.Edited:
-                        case DataObjectV79Device.Common.CEnumDefine.EEditFlag.GroupDeleted:
+                        case DataObjectV79Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one each match and the older indexes are copied
                             // across. With indexes {3, 5} and a match at 7, the result is {3, 5,
                             // 7} and the count becomes 3.
@@ -92,8 +92,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.Address
                         switch (abbrItem.EditFlag)
                         {
                             //EditFlagがNone or Added or Deleted場合→変換する
-                            case DataObjectV40Device.Common.CEnumDefine.EEditFlag.None:
-                            case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Added:
+                            case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Appended:
                             case DataObjectV40Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // The number of matching source entries must not exceed the number
                                 // of targets, or targetIndex[convertCnt] is out of range and
@@ -125,9 +125,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.Address
             DataObjectV40Device.Common.CEnumDefine.SendModeType objSendMode = source.WhatIsMySendMode();
             switch (objSendMode)
             {
-                case DataObjectV40Device.Common.CEnumDefine.SendModeType.ProgramSend:
-                case DataObjectV40Device.Common.CEnumDefine.SendModeType.DirectSend:
-                case DataObjectV40Device.Common.CEnumDefine.SendModeType.DomainSend:
+                case DataObjectV40Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

@@ -38,10 +38,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.Admin
             }
 
             //昼休み
-            dest.LunchTime = ConvertLunchTime(source.LunchTime, ref dest.LunchTime);
+            { var refLunchTime = dest.LunchTime; dest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); dest.LunchTime = refLunchTime; }
 
             //残業
-            dest.OverTime = ConvertOverTime(source.OverTime, ref dest.OverTime);
+            { var refOverTime = dest.OverTime; dest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); dest.OverTime = refOverTime; }
 
             //実行許可
             var destPermission = dest.Permission;

@@ -18,22 +18,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.Common
         {
             switch (objEditFlag)
             {
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Added:
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
                     return CEnumDefine.EEditFlag.Added;
                 case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
                     return CEnumDefine.EEditFlag.Deleted;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Edited:
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
                     return CEnumDefine.EEditFlag.Edited;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.None:
-                    return CEnumDefine.EEditFlag.None;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.GroupDeleted:
-                    return CEnumDefine.EEditFlag.GroupDeleted;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.MoveAdded:
-                    return CEnumDefine.EEditFlag.MoveAdded;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.MoveDeleted:
-                    return CEnumDefine.EEditFlag.MoveDeleted;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return CEnumDefine.EEditFlag.Registered;
                 default:
-                    return CEnumDefine.EEditFlag.None;
+                    return CEnumDefine.EEditFlag.Registered;
             }
         }
         

@@ -404,7 +404,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
 
                     // Converted rows are marked as existing data rather than new entries;
                     // SetEditFlag changes only NEW and leaves other flags as they are.
-                    SetEditFlag(ref tmpdest.EditFlag);
+                    { var refEditFlag = tmpdest.EditFlag; SetEditFlag(ref refEditFlag); tmpdest.EditFlag = refEditFlag; }
                     break;
 
                 case "Nds":
@@ -412,7 +412,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
                     // server type.
                     tmpdest.IsEntryInfo = false;
 
-                    SetEditFlag(ref tmpdest.EditFlag);
+                    { var refEditFlag = tmpdest.EditFlag; SetEditFlag(ref refEditFlag); tmpdest.EditFlag = refEditFlag; }
                     break;
 
                 case "Ntlm":
@@ -422,7 +422,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
                     tmpdest.ServerName = source.NtlmDomain;
                     tmpdest.NtlmInfo.NtlmDomain = source.NtlmDomain;
 
-                    SetEditFlag(ref tmpdest.EditFlag);
+                    { var refEditFlag = tmpdest.EditFlag; SetEditFlag(ref refEditFlag); tmpdest.EditFlag = refEditFlag; }
                     break;
             }
 
@@ -456,7 +456,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
 
             // Same rule as the server row: NEW becomes UNCHANGED so the converted domain is
             // treated as existing data.
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
 
             return dest;
         }
@@ -468,9 +468,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
         private static void SetEditFlag(ref Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only NEW is changed; MODIFIED, deleted or other states pass through untouched.
-            if (enmEditFlag == Device.Common.CEnumDefine.EEditFlag.NEW)
+            if (enmEditFlag == Device.Common.CEnumDefine.EEditFlag.Appended)
             {
-                enmEditFlag = Device.Common.CEnumDefine.EEditFlag.UNCHANGED;
+                enmEditFlag = Device.Common.CEnumDefine.EEditFlag.Registered;
             }
         }
 

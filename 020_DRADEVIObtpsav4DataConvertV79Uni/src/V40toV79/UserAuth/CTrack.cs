@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
                     {
                         // Only slots already marked Regist or Modify can take a converted source
                         // element; all other slots keep their current contents.
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Regist:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modify:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // 検索対象の整理番号を保持する領域を拡大
                             Array.Resize(ref intTargetIndex, intTargetIndexLength + 1);
 
@@ -92,9 +92,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
                             // Source elements marked Regist, Modify or Delete go, in order, into
                             // the next collected slot. For example, with slots {2, 4} the first
                             // such source fills slot 2 and the second fills slot 4.
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Regist:
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify:
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // 候補が合致するユニティ側コレクション要素を移し替える
                                 CTrack.ConvertItem(source, destList[intTargetIndex[intTargetSoursIndexLength]]);
                                 intTargetSoursIndexLength = intTargetSoursIndexLength + 1;

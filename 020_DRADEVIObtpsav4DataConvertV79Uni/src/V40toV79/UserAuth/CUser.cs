@@ -61,8 +61,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
                     switch(destList[i].EditFlag)
                     {
                         // Only slots already marked Regist or Modify can be overwritten.
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Regist:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modify:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // 検索対象の整理番号を保持する領域を拡大
                             Array.Resize(ref intTargetIndex, intTargetIndexLength + 1);
 
@@ -90,9 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V40toV79.UserAuth
                             // Source elements marked Regist, Modify or Delete go in order into
                             // successive collected slots. There must not be more of them than
                             // there are slots, or the index runs past intTargetIndex.
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Regist:
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modify:
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // 候補が合致するユニティ側コレクション要素を移し替える
                                 CUser.ConvertItem(source, destList[intTargetIndex[intTargetSoursIndexLength]], oAppOption);
                                 intTargetSoursIndexLength = intTargetSoursIndexLength + 1;

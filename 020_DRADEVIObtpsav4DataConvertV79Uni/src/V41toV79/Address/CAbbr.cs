@@ -78,8 +78,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V41toV79.Address
                         destList[_intSourceIndex].EditFlag;
 
                 //編集フラグ有り、新規の場合
-                if ((_dest == V4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.WellEdited ||
-                    _dest == V4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.New))
+                if ((_dest == V4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                    _dest == V4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended))
                 {
                     //追加する領域を用意する
                     int[] _tmpDestIndexArray = _DestIndexArray;
@@ -110,9 +110,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V41toV79.Address
 
                     //編集フラグがM(編集),E(エラー),N(新規)時、
                     //追加する
-                    if ((_source == V4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Memorize ||
-                         _source == V4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Error ||
-                         _source == V4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.New))
+                    if ((_source == V4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                         _source == V4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.OnError ||
+                         _source == V4.DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Appended))
                     {
                         //送信メソッドがその他はアドレス帳構成しない
                         if (!IsEnableSendMode(t))
@@ -149,9 +149,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V41toV79.Address
             // Other, NotFax and Unknown send modes have no V79 address book form, so these entries
             // are dropped by both CreateCollection and MoveCollection.
             V4.DataObjectV41.Device.Common.CEnumDefine.SendModeType _WhatIsMySendMode = source.WhatIsMySendMode();
-            if (_WhatIsMySendMode == V4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.Other ||
-                _WhatIsMySendMode == V4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotFax ||
-                _WhatIsMySendMode == V4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.Unknown)
+            if (_WhatIsMySendMode == V4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                _WhatIsMySendMode == V4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                _WhatIsMySendMode == V4.DataObjectV41.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

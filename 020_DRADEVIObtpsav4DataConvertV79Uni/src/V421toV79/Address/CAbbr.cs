@@ -55,8 +55,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V421toV79.Address
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.ADD:
-                        case CEnumDefine.EEditFlag.UPDATE:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Modified:
                             // Grows the array one slot per match. For edited entries at 3, 5 and 6
                             // it ends as {3, 5, 6} with intCount 3.
                             Array.Resize(ref intModifiedIndex, intCount + 1);
@@ -78,10 +78,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V421toV79.Address
                     {
                         switch (EachAbbr.EditFlag)
                         {
-                            case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NONE:
-                            case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.ADD:
-                            case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.UPDATE:
-                            case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.DELETE:
+                            case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // Skipped send modes use no slot, so they do not shift later
                                 // source entries onto other destination slots.
                                 if (IsEnableSendMode(EachAbbr) == true)
@@ -112,11 +112,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V421toV79.Address
             //『WebPrintLink(予約送信)モード』の宛先は無視
             switch (source.WhatIsMySendMode())
             {
-                case DataObjectV421.Device.Common.CEnumDefine.SendModeType.BACKUP_SEND:
-                case DataObjectV421.Device.Common.CEnumDefine.SendModeType.AUTO_BOX_SEND:
-                case DataObjectV421.Device.Common.CEnumDefine.SendModeType.CLOUD_LINK_SEND:
-                case DataObjectV421.Device.Common.CEnumDefine.SendModeType.PCRP_BACKUP_SEND:
-                case DataObjectV421.Device.Common.CEnumDefine.SendModeType.PCRP_AUTO_BOX_SEND:
+                case DataObjectV421.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

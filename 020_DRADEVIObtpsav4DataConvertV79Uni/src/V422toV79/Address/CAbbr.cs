@@ -55,7 +55,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V422toV79.Address
                 for (int k = intStartIndex; k <= (oDestList.Count - 1); k++)
                 {
                     DataObjectV79.Device.Common.CEnumDefine.EEditFlag editFlag = oDestList[k].EditFlag;
-                    if ((editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update) || (editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Delete2))
+                    if ((editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified) || (editFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted))
                     {
                         // The index array grows by one slot per match, copying the old slots
                         // across. With three matches at positions 2, 5 and 7 it ends as {2, 5, 7}
@@ -77,7 +77,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V422toV79.Address
                     foreach (DataObjectV422.Device.Address.CAbbr oSrc in sourceList)
                     {
                         DataObjectV422.Device.Common.CEnumDefine.EEditFlag srcEditFlag = oSrc.EditFlag;
-                        if ((((srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.None) || (srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add)) || (srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete)) && IsEnableSendMode(oSrc))
+                        if ((((srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Registered) || (srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended)) || (srcEditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted)) && IsEnableSendMode(oSrc))
                         {
                             // No check compares movedCount with targetCount. If more source
                             // entries pass than slots were found, indexing targetIndexes throws
@@ -100,15 +100,15 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V422toV79.Address
         private static bool IsEnableSendMode(DataObjectV422.Device.Address.CAbbr source)
         {
             DataObjectV422.Device.Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
-            if (type == DataObjectV422.Device.Common.CEnumDefine.SendModeType.Device)
+            if (type == DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }
-            else if (type == DataObjectV422.Device.Common.CEnumDefine.SendModeType.FaxLine)
+            else if (type == DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }
-            else if (type == DataObjectV422.Device.Common.CEnumDefine.SendModeType.IPFaxServer)
+            else if (type == DataObjectV422.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -69,8 +69,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.Address
                         // Only destination slots already flagged Add or Update receive converted
                         // data; their indexes are cached in order so the Nth accepted source entry
                         // lands in the Nth such slot.
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one element per match, so after the loop its
                             // length always equals realentry.
                             System.Array.Resize(ref indexlist, realentry + 1);
@@ -91,11 +91,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.Address
                         switch (sourceItem.EditFlag)
                         {
                             // フラグが指定されているもののみ
-                            case CEnumDefine.EEditFlag.NoUse:
+                            case CEnumDefine.EEditFlag.Registered:
                             // NoUse entries are still converted into a slot here; only entries
                             // with other edit flags are skipped.
-                            case CEnumDefine.EEditFlag.Add:
-                            case CEnumDefine.EEditFlag.Update:
+                            case CEnumDefine.EEditFlag.Appended:
+                            case CEnumDefine.EEditFlag.Modified:
                                 // アドレス帳の送信方法により登録を判別
                                 if (IsEnableSendMode(sourceItem))
                                 {
@@ -132,8 +132,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V42toV79.Address
             // Entries whose send mode is Box, Dpws or Other are rejected, and callers leave them
             // out of the converted list. Every other mode is accepted.
             if ((sendType == DataObjectV42.Device.Common.CEnumDefine.SendModeType.Box) ||
-                (sendType == DataObjectV42.Device.Common.CEnumDefine.SendModeType.Dpws) ||
-                (sendType == DataObjectV42.Device.Common.CEnumDefine.SendModeType.Other))
+                (sendType == DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+                (sendType == DataObjectV42.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

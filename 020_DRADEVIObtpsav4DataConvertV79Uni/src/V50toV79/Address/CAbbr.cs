@@ -66,8 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.Address
                 {
                     // Only destination items flagged as new or changed are collected, and they are
                     // filled in the order they appear from the start index onward.
-                    if (destList[i].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.新規 ||
-                        destList[i].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.変更)
+                    if (destList[i].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                        destList[i].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         // The array grows by one for each match, so n matches cost n copies; it
                         // stays null when nothing matches, which the count check below relies on.
@@ -85,9 +85,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.Address
                         // Source items are paired with the collected destination slots purely by
                         // order, counting only unedited, added or changed entries that also pass
                         // the send-mode filter.
-                        if (item.EditFlag == V50.Device.Common.CEnumDefine.EEditFlag.未編集 ||
-                            item.EditFlag == V50.Device.Common.CEnumDefine.EEditFlag.追加 ||
-                            item.EditFlag == V50.Device.Common.CEnumDefine.EEditFlag.変更)
+                        if (item.EditFlag == V50.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            item.EditFlag == V50.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            item.EditFlag == V50.Device.Common.CEnumDefine.EEditFlag.Registered)
                         {
                             if (IsEnableSendMode(item))
                             {
@@ -121,9 +121,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V50toV79.Address
             V50.Device.Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
 
             // LDAP / 条件グループ / FAX転送グループ の場合はfalse
-            if (type == V50.Device.Common.CEnumDefine.SendModeType.条件グループ ||
-                type == V50.Device.Common.CEnumDefine.SendModeType.FaxTransferGroup ||
-                type == V50.Device.Common.CEnumDefine.SendModeType.LDAP)
+            if (type == V50.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                type == V50.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                type == V50.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -60,8 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V511stoV79.Address
 					// Only rows already flagged Add or Update may be overwritten. Their positions
 					// are gathered first so that the k-th qualifying source item goes to the k-th
 					// such row, whatever rows lie between them.
-					if (destList[intCounter].EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add
-						|| destList[intCounter].EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update)
+					if (destList[intCounter].EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended
+						|| destList[intCounter].EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
 					{
 						//位置格納用のInt配列に現在ポジションを格納
 						Array.Resize(ref intArrayPos, intListPos + 1);
@@ -83,10 +83,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V511stoV79.Address
 						{
 							#region V511s編集フラグ：追加、変更
 							//更新の場合は、既存データの行を更新する
-							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Add:		//追加
+							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Appended:		//追加
 							// Add and Update are handled the same way, because both map onto an
 							// existing Add/Update row.
-							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Update:	//変更
+							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Modified:	//変更
 							{
                                 // Confidential-site entries are skipped without using up a target
                                 // row, so the next qualifying item takes that row instead.
@@ -110,9 +110,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V511stoV79.Address
 							#region V511s編集フラグ：削除、エラー、なし
 							// Delete, Error and None rows in the source neither write anything nor
 							// use up a target row.
-							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Delete:  //削除
-							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Error:   //エラー
-							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.None:    //なし
+							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Deleted:  //削除
+							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.OnError:   //エラー
+							case DataObjectV511s.Device.Common.CEnumDefine.EEditFlag.Registered:    //なし
 								//何も処理しない
 								break;
 							#endregion
@@ -139,8 +139,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V511stoV79.Address
             {
                 // Both confidential variants, with or without the Usrdef setting, are excluded
                 // from conversion.
-                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.PeripheralConfidential:         //機密拠点
-                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.PeripheralConfidentialUsrdef:   //機密拠点 + Usrdef指定
+                case DataObjectV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered:         //機密拠点
                     return false;
                 default:
                     // Every other send mode, including any value added later, is treated as

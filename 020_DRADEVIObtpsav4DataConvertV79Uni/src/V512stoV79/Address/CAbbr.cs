@@ -51,8 +51,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V512stoV79.Address
 				{
 					switch (destList[i].EditFlag)
 					{
-						case CEnumDefine.EEditFlag.CHANGED:
-						case CEnumDefine.EEditFlag.OVERWRITE:
+						case CEnumDefine.EEditFlag.Modified:
 							// The array grows by one element per flagged slot, so it stays exactly
 							// as long as intArrayCount.
 							Array.Resize(ref targetArray, intArrayCount + 1);
@@ -69,9 +68,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V512stoV79.Address
 						// any other flag is skipped and uses up no slot.
 						switch (source.EditFlag)
 						{
-							case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.NOCHANGE:
-							case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.CHANGED:
-							case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.OVERWRITE:
+							case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Registered:
+							case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.EEditFlag.Modified:
 								if (IsEnableSendMode(source))
 								{
 									// Slots are filled in the order collected, one per copied
@@ -102,9 +100,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V512stoV79.Address
 			DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.SendModeType mode = source.WhatIsMySendMode();
 			switch (mode)
 			{
-				case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.SendModeType.CancelabledTransit:
+				case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.SendModeType.NotRegistered:
 				case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.SendModeType.WebDav:
-				case DRADEVIO.bt.psa.v4.DataObjectV512s.Device.Common.CEnumDefine.SendModeType.IpDirectSip:
 					return false;
 				default:
 					return true;

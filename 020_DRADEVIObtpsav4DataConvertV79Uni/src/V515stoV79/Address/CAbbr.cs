@@ -57,9 +57,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V515stoV79.Address {
                 for (int index = intStartIndex; index <= destList.Count - 1; index++) {
                     DataObjectV79.Device.Common.CEnumDefine.EEditFlag iFlag = destList[index].EditFlag;
                     switch (iFlag) {
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.add:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                             // falls through
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.update:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // 更新対象
                             int[] tmpIndexList = indexList;
                             // Grows the array by one on each match, copying the old contents over,
@@ -86,11 +86,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V515stoV79.Address {
                     // Second pass: each source item flagged none, delete or kind that has a usable
                     // send mode is written, in order, into the next collected target index.
                     switch (sourceAbbr.EditFlag) {
-                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.none:
+                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // falls through
-                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.delete:
+                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // falls through
-                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.kind:
                             // 更新対象
                             if (IsEnableSendMode(sourceAbbr)) {
                                 // listIndex advances once per copied item, so the number of such
@@ -125,9 +124,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V515stoV79.Address {
             // CreateCollection and MoveCollection leave them out.
             var mySendMode = source.WhatIsMySendMode();
             switch (mySendMode) {
-                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.ConnectorFtpFao:
-                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.SmimeAndMail63Fao:
-                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.SmimeAndMail63Server:
+                case DataObjectV515s.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
             }
             return true;

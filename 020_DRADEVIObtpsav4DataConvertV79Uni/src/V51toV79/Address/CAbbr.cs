@@ -62,8 +62,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.Address
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.ADD:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.DELETE:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             {
                                 // Grows the array by one each time and copies the old contents
                                 // over, so aryIndex always has exactly intCh elements in ascending
@@ -91,9 +91,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.Address
                         {
                             // Only source entries flagged NULL, NONE or UPDATE are moved; ADD and
                             // DELETE entries in the source are ignored here.
-                            case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NULL:
-                            case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.NONE:
-                            case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.UPDATE:
+                            case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source))
                                 {
                                     // aryIndex has only intCh entries. If more source entries
@@ -131,8 +130,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V51toV79.Address
                 source.WhatIsMySendMode();
             switch (send)
             {
-                case DataObjectV51.Device.Common.CEnumDefine.SendModeType.SmimeLdap:
-                case DataObjectV51.Device.Common.CEnumDefine.SendModeType.SmimeAddress:
+                case DataObjectV51.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                 case DataObjectV51.Device.Common.CEnumDefine.SendModeType.None:
                     return false;
                 default:

@@ -3,7 +3,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.Address
     // *******************************************************//
     //                      using 定義
     // *******************************************************//
-    using DRADEVIO.bt.psa.v4.DataConvertV52.UnityToUnity.Common;
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
     using System;
     using v521 = DRADEVIO.bt.psa.v4.DataObjectV521.Device;
@@ -74,8 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.Address
                     // start of 5 give index = {5, 7}.
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.N:
-                        case CEnumDefine.EEditFlag.A:
+                        case CEnumDefine.EEditFlag.Registered:
                             // CommandAddress.DestinationのEditFlagの内、N、Aのアドレスにコピーする。
                             Array.Resize(ref index, indexPos + 1);
                             index[indexPos] = i;
@@ -94,9 +92,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.Address
                         // passed over without taking a target slot.
                         switch (item.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.N:
-                            case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.U:
-                            case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.S:
+                            case DRADEVIO.bt.psa.v4.DataObjectV521.Device.Common.CEnumDefine.EEditFlag.Registered:
 
                                 // Skipped entries do not advance indexCount, so the next accepted
                                 // source entry still goes into the next free target slot.
@@ -136,8 +132,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.Address
             v521.Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
 
             // User, Unknown and Box destinations are rejected; every other mode is accepted.
-            if ((type == v521.Common.CEnumDefine.SendModeType.User)
-                || (type == v521.Common.CEnumDefine.SendModeType.Unknown)
+            if ((type == v521.Common.CEnumDefine.SendModeType.NotRegistered)
+                || (type == v521.Common.CEnumDefine.SendModeType.NotRegistered)
                 || (type == v521.Common.CEnumDefine.SendModeType.Box))
             {
                 return false;

@@ -1,6 +1,5 @@
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V521toV79.Address
 {
-    using DRADEVIO.bt.psa.v4.DataConvertV52.UnityToUnity.Common;
     using v521 = DRADEVIO.bt.psa.v4.DataObjectV521.Device;
     using v79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device;
 

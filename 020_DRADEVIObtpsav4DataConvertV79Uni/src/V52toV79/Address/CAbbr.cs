@@ -67,7 +67,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.Address
                 for (int i = intStartIndex; i <= list.Count - 1; i++)
                 {
                     CEnumDefine.EEditFlag destFlag = list[i].EditFlag;
-                    if (destFlag == CEnumDefine.EEditFlag.N_A || destFlag == CEnumDefine.EEditFlag.None)
+                    if (destFlag == CEnumDefine.EEditFlag.Registered || destFlag == CEnumDefine.EEditFlag.Registered)
                     {
                         // The index array grows by one element per free slot, copying the old
                         // contents each time. With three free slots at 4, 7 and 9 it ends up as
@@ -93,8 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.Address
                         // Only source entries flagged Entry, Change or NoChange are moved into
                         // slots; entries with any other edit flag are passed over and use no slot.
                         V52CEnumDefine.EEditFlag sourceFlag = source.EditFlag;
-                        if (sourceFlag == V52CEnumDefine.EEditFlag.Entry || sourceFlag == V52CEnumDefine.EEditFlag.Change ||
-                            sourceFlag == V52CEnumDefine.EEditFlag.NoChange)
+                        if (sourceFlag == V52CEnumDefine.EEditFlag.Registered || sourceFlag == V52CEnumDefine.EEditFlag.Modified ||
+                            sourceFlag == V52CEnumDefine.EEditFlag.Registered)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -127,9 +127,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V52toV79.Address
             // Returns false for MyDrive, FaxMyDrive and FaxMyDriveSecure; every other send mode,
             // including ones added later to the enum, is treated as usable.
             V52CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-            if (sendMode == V52CEnumDefine.SendModeType.MyDrive ||
-                sendMode == V52CEnumDefine.SendModeType.FaxMyDrive ||
-                sendMode == V52CEnumDefine.SendModeType.FaxMyDriveSecure)
+            if (sendMode == V52CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == V52CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == V52CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

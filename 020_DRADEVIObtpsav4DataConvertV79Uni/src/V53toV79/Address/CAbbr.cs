@@ -68,8 +68,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V53toV79.Address
                 {
                     switch (destList[intIndex].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.New:
-                        case CEnumDefine.EEditFlag.Modify:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Modified:
                             // The array grows by one element per matching slot, so after the loop
                             // its length always equals intAddCount.
                             Array.Resize(ref arrAddIndex, intAddCount + 1);
@@ -88,11 +88,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V53toV79.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Unknown:
-                            case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Application:
+                            case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // Only Unknown, Application and Modify source entries are moved;
                             // entries with any other edit flag are skipped and use no slot.
-                            case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modify:
+                            case DRADEVIO.bt.psa.v4.DataObjectV53.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                                 if (IsEnableSendMode(source))
                                 {
@@ -126,9 +125,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V53toV79.Address
             // other mode, including any value not listed here, is accepted.
             switch (source.WhatIsMySendMode())
             {
-                case V53.Common.CEnumDefine.SendModeType.SendModeNone:
-                case V53.Common.CEnumDefine.SendModeType.Destination:
-                case V53.Common.CEnumDefine.SendModeType.Mailbox:
+                case V53.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

@@ -88,8 +88,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V55toV79.Address
 						switch (_source.EditFlag)
 						{
 							//	Edit, new or delete
-							case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Added:
-							case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Edited:
+							case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Appended:
+							case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// Deleted source items use up a destination slot as well. There must
 							// be at least as many recorded slots as changed, sendable source
 							// items, or the index read below throws IndexOutOfRangeException.
@@ -121,8 +121,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V55toV79.Address
 		private static bool IsEnableSendMode(DataObjectV55.Device.Address.CAbbr source)
 		{
 			DataObjectV55.Device.Common.CEnumDefine.SendModeType _senModeType =  source.WhatIsMySendMode();
-			if(_senModeType == DataObjectV55.Device.Common.CEnumDefine.SendModeType.HDDClient || _senModeType == DataObjectV55.Device.Common.CEnumDefine.SendModeType.HDDMainClient ||
-				_senModeType == DataObjectV55.Device.Common.CEnumDefine.SendModeType.PaperStorage )
+			if(_senModeType == DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered || _senModeType == DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+				_senModeType == DataObjectV55.Device.Common.CEnumDefine.SendModeType.NotRegistered )
 				return false;
 			else
 				return true;

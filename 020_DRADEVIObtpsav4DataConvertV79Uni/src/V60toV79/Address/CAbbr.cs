@@ -66,8 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.Address
                 for (DestIndex = start; DestIndex <= end; DestIndex++)
                 {
                     DataObjectV79.Device.Common.CEnumDefine.EEditFlag flagDestEditFlag = destList[DestIndex].EditFlag;
-                    if (flagDestEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modify ||
-                        flagDestEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Reset)
+                    if (flagDestEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                        flagDestEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         // The array grows by one element per matching slot, so it always holds
                         // exactly intDestModifyCount indices in ascending order.
@@ -84,9 +84,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.Address
                         CEnumDefine.EEditFlag flagEditFlag = item.EditFlag;
                         // Only entries flagged Nothing, Add or Modify are moved, so source entries
                         // with any other flag are not carried into the destination.
-                        if (flagEditFlag == CEnumDefine.EEditFlag.Nothing ||
-                            flagEditFlag == CEnumDefine.EEditFlag.Add ||
-                            flagEditFlag == CEnumDefine.EEditFlag.Modify)
+                        if (flagEditFlag == CEnumDefine.EEditFlag.Registered ||
+                            flagEditFlag == CEnumDefine.EEditFlag.Appended ||
+                            flagEditFlag == CEnumDefine.EEditFlag.Modified)
                         {
                             if (IsEnableSendMode(item))
                             {
@@ -122,7 +122,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V60toV79.Address
 
             switch (flagSendMode)
             {
-                case CEnumDefine.SendModeType.IpAddressFax:
+                case CEnumDefine.SendModeType.NotRegistered:
                 case CEnumDefine.SendModeType.SipFax:
                 case CEnumDefine.SendModeType.WebDav:
                     return false;

@@ -76,7 +76,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.Address
                 // overwritten; records with any other flag keep their contents.
                 switch (destList[i].EditFlag)
                 {
-                    case V79.Device.Common.CEnumDefine.EEditFlag.New:
+                    case V79.Device.Common.CEnumDefine.EEditFlag.Appended:
                     case V79.Device.Common.CEnumDefine.EEditFlag.Modified:
                         // 編集中レコード格納
                         //  配列をREDIM Preserveと同等になるようにコピーしてる
@@ -105,8 +105,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.Address
                     // are passed over and use up no destination slot.
                     switch (_Abbr.EditFlag)
                     {
-                        case V611.Device.Common.CEnumDefine.EEditFlag.None:
-                        case V611.Device.Common.CEnumDefine.EEditFlag.New:
+                        case V611.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case V611.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case V611.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // 送信先モード確認
                             if (!IsEnableSendMode(_Abbr))
@@ -143,11 +143,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.Address
             switch (source.WhatIsMySendMode())
             {
                 // SmtpInfoは対象外
-                case V611.Device.Common.CEnumDefine.SendModeType.SmtpInfo:
+                case V611.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                 // Unknown
-                case V611.Device.Common.CEnumDefine.SendModeType.Unknown:
                 // OAuth
-                case V611.Device.Common.CEnumDefine.SendModeType.OAuth:
                     return false;
                 default:
                     return true;
@@ -332,7 +330,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V611toV79.Address
             _V79SendMode.TxPWD = _OldSendMode.TxPWD;
 
             var _OldIfax = _OldFax.IfaxMode;
-            V79.Device.Address.Parameter.CIfaxMode _V79Ifax = _V79Fax.IfaxMode;
+            V79.Device.Address.Parameter.CIfaxCapability _V79Ifax = _V79Fax.IfaxMode;
 
             var _OldCap = _OldIfax.Capability;
             V79.Device.Address.Parameter.CCapability _V79Cap = _V79Ifax.Capability;

@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V612toV79.Address
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     DestEditFlag a = destList[i].EditFlag;
-                    if ((a == DestEditFlag.New || a == DestEditFlag.Update))
+                    if ((a == DestEditFlag.Appended || a == DestEditFlag.Modified))
                     {
                         //データ差し替え対象データ
                         int[] intTemp;
@@ -89,7 +89,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V612toV79.Address
                     {
                         // Source entries flagged for deletion or any other state beyond these
                         // three are skipped and consume no slot.
-                        if ((a.EditFlag == SourceEditFlag.Nothing || a.EditFlag == SourceEditFlag.New || a.EditFlag == SourceEditFlag.Update))
+                        if ((a.EditFlag == SourceEditFlag.Registered || a.EditFlag == SourceEditFlag.Appended || a.EditFlag == SourceEditFlag.Modified))
                         {
                             // Source entries beyond the number of free slots are dropped; the
                             // count check keeps listIndex in range.
@@ -120,9 +120,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V612toV79.Address
             switch (source.WhatIsMySendMode())
             {
                 // 選択プログラムキーは送信対象外
-                case SourceSendModeType.SelectProgramNo:
-                case SourceSendModeType.Unknown:
-                case SourceSendModeType.NotSupported:
+                case SourceSendModeType.NotRegistered:
                     return false;
 
                 default:

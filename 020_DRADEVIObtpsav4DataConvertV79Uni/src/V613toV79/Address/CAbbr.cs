@@ -61,8 +61,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.Address
                     // flags stay as they are.
                     switch (tmpDestList[i].EditFlag)
                     {
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one slot per match, so its length always equals
                             // the number of matches counted so far.
                             Array.Resize<int>(ref intIndexList, intEditdIndex + 1);
@@ -85,7 +85,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.Address
                         // with any other flag are skipped and do not advance the slot counter.
                         switch (source.EditFlag)
                         {
-                            case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.None:
+                            case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered:
                             case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Add:
                             case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Update:
                                 //カスタムメニューからリモートスキャンとクラウドメールボックス撮りのみグループ中継局から除外する
@@ -120,9 +120,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.Address
         {
             var enabledMode = source.WhatIsMySendMode();
 
-            if(enabledMode == DataObjectV613.Device.Common.CEnumDefine.SendModeType.CloudPrint ||
-                enabledMode == DataObjectV613.Device.Common.CEnumDefine.SendModeType.CloudScan ||
-                enabledMode == DataObjectV613.Device.Common.CEnumDefine.SendModeType.RemoteScan)
+            if(enabledMode == DataObjectV613.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                enabledMode == DataObjectV613.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                enabledMode == DataObjectV613.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }
@@ -321,7 +321,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.Address
             object obj = dest;
             // The object is boxed into a local so it can be passed by ref. Because CAbbr is a
             // reference type, dest and obj point to the same instance.
-            DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.CTransferByReflection.Transfer(source, ref obj, CTransferByReflection.CopyMethod.PropToField);
+            CTransferByReflection.Transfer(source, ref obj, CTransferByReflection.CopyMethod.PropToField);
 
             // The edit flag is set after the copy so the mapped value replaces whatever the
             // reflection step wrote.

@@ -40,7 +40,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.Address
             object obj = dest;
             // The reflection copy runs property to field into the boxed dest, which is the same
             // instance as dest.
-            DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.CTransferByReflection.Transfer(source, ref obj, CTransferByReflection.CopyMethod.PropToField);
+            CTransferByReflection.Transfer(source, ref obj, CTransferByReflection.CopyMethod.PropToField);
 
             // The edit flag is assigned after the copy so the mapped value is the one kept.
             dest.EditFlag = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V613toV79.Common.CCommon.GetEditFlag(source.EditFlag);

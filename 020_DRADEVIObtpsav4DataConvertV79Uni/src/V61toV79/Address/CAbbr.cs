@@ -54,7 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.Address
                 {
                     // Collects the indexes of the items allowed to change. For example, with flags
                     // [None, New, Modified] from index 0, idx becomes [1, 2].
-                    if (destListTemp[i].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Modified || destListTemp[i].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.New)
+                    if (destListTemp[i].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Modified || destListTemp[i].EditFlag == V79.Device.Common.CEnumDefine.EEditFlag.Appended)
                     {
                         // The array grows by one for each hit, so idx.Length always equals
                         // intIndex.
@@ -75,8 +75,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.Address
                         switch (source.EditFlag)
                         {
                             case V61.Device.Common.CEnumDefine.EEditFlag.Modified:
-                            case V61.Device.Common.CEnumDefine.EEditFlag.New:
-                            case V61.Device.Common.CEnumDefine.EEditFlag.None:
+                            case V61.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case V61.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 if (IsEnableSendMode(source))
                                 {
                                     // Pairs the n-th kept source entry with the n-th edited target
@@ -105,9 +105,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V61toV79.Address
         {
             V61.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
                 // サーバー宛先から監査を移行しないように修正
-                if (sendMode == V61.Device.Common.CEnumDefine.SendModeType.LogAudit ||
-                    sendMode == V61.Device.Common.CEnumDefine.SendModeType.LogTransferPrint ||
-                    sendMode == V61.Device.Common.CEnumDefine.SendModeType.LogTransferList)
+                if (sendMode == V61.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                    sendMode == V61.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                    sendMode == V61.Device.Common.CEnumDefine.SendModeType.NotRegistered)
                 {
                     return false;
                 }

@@ -1,7 +1,6 @@
 using System;
 using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Common;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.Common;
@@ -68,7 +67,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.Address
                 {
                     // 変換元から新規に追加するデータ → 既存のデータを上書きする
                     case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
-                    case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Using:
+                    case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
 
                          // サイズ確保
                         Array.Resize(ref saryIndexSrc, intSize + 1);
@@ -97,8 +96,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.Address
                     // edit flags are passed over and do not use up a slot.
                     switch (eEditFlag)
                     {
-                        case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.NonUse:
-                        case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.New:
+                        case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Appended:
                         case DataObjectV62.Device.Common.CEnumDefine.EEditFlag.Modified:
 
                             // 送信方式が「」適格なのみコンバート
@@ -143,9 +142,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V62toV79.Address
             DataObjectV62.Device.Common.CEnumDefine.SendModeType sendType = source.WhatIsMySendMode();
             switch (sendType)
             {
-                case DataObjectV62.Device.Common.CEnumDefine.SendModeType.WebDavClient:
-                case DataObjectV62.Device.Common.CEnumDefine.SendModeType.FtpServer:
-                case DataObjectV62.Device.Common.CEnumDefine.SendModeType.SmbServer:
+                case DataObjectV62.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
 
                 default:

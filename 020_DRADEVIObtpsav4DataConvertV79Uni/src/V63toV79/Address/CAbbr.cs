@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.Address
 
                     // Only new or modified entries become targets. Entries with any other flag
                     // stay as they are.
-                    if ((eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NCreate) ||
-                        (eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modify))
+                    if ((eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended) ||
+                        (eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified))
                     {
                         // The array grows by one element for each match. With k matches, this
                         // makes k reallocations.
@@ -89,8 +89,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.Address
                     foreach (DataObjectV63.Device.Address.CAbbr item in sourceList)
                     {
                         //送信モードが有効な時、かつ未編集、追加、変更データの時に格納する
-                        if ((item.EditFlag == DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NoEdit) ||
-                            (item.EditFlag == DataObjectV63.Device.Common.CEnumDefine.EEditFlag.NCreate)   || (item.EditFlag == DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modify))
+                        if ((item.EditFlag == DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered) ||
+                            (item.EditFlag == DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended)   || (item.EditFlag == DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
                             // 送信モードが無効な場合はスキップする
                             if (false == IsEnableSendMode(item)) { continue; }
@@ -125,7 +125,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.Address
             // The default is true. Every mode not listed below, including Invalid and any value
             // added later, counts as enabled.
             bool bWisOK = true;
-            DataObjectV63.Device.Common.CEnumDefine.SendModeType modeType = DataObjectV63.Device.Common.CEnumDefine.SendModeType.Invalid;
+            DataObjectV63.Device.Common.CEnumDefine.SendModeType modeType = DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered;
 
             // The send mode is read from the source entry. Its own flags are not inspected here.
             modeType = source.WhatIsMySendMode();
@@ -134,9 +134,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.Address
             {
                 // These three fax modes are excluded, so such entries are dropped by
                 // CreateCollection and MoveCollection.
-                case DataObjectV63.Device.Common.CEnumDefine.SendModeType.FaxAndIFax:          //ファックス・Iファックス
+                case DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered:          //ファックス・Iファックス
                 case DataObjectV63.Device.Common.CEnumDefine.SendModeType.SipFax:              //SipFax
-                case DataObjectV63.Device.Common.CEnumDefine.SendModeType.NetworkFax:          //NetworkFax
                     bWisOK = false;
                     break;
                 default:                                           //その他
@@ -252,7 +251,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V63toV79.Address
                         }
                         {
                             #region Parameter.SendConfiguration.AddressInfo.IfaxMode
-                            CIFaxMode dest_Parameter_SendConfiguration_AddressInfo_IfaxMode = dest_Parameter_SendConfiguration_AddressInfo.IfaxMode;
+                            CIfaxMode dest_Parameter_SendConfiguration_AddressInfo_IfaxMode = dest_Parameter_SendConfiguration_AddressInfo.IfaxMode;
                             dest_Parameter_SendConfiguration_AddressInfo_IfaxMode.ToInfo = source.SendConfiguration.AddressInfo.IfaxMode.ToInfo;
                             #endregion
                         }

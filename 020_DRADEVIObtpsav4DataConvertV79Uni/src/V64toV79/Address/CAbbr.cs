@@ -54,8 +54,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79.Address
                 {
                     switch (destList[intRowCount].EditFlag)
                     {
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.MODIFIED:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UNMODIFIED_BUT_VIRTUAL_ROW_1ST:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             // The array grows by one per match, giving it exactly intEditIndex
                             // entries and no empty slots.
                             Array.Resize(ref arrTargetIndexes, intEditIndex + 1);
@@ -73,9 +73,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79.Address
                         // target row.
                         switch (source.EditFlag)
                         {
-                            case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NONE:
-                            case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.ADDED:
-                            case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.MODIFIED:
+                            case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // The same filter as CreateCollection applies here, so only
                                 // sendable destinations use up target rows.
                                 if (CAbbr.IsEnableSendMode(source) == true)
@@ -114,8 +114,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79.Address
             // The destination is excluded when its send mode is SIP-FAX, PC Outbound FAX or
             // mailbox send; every other mode is accepted.
             DataObjectV64.Device.Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
-            if ((type == DataObjectV64.Device.Common.CEnumDefine.SendModeType.SIP_FAX) || (type == DataObjectV64.Device.Common.CEnumDefine.SendModeType.PC_OUTBOUND_FAX)
-                 || (type == DataObjectV64.Device.Common.CEnumDefine.SendModeType.MAIL_BOX_SEND))
+            if ((type == DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered) || (type == DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered)
+                 || (type == DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

@@ -4,8 +4,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter;
-    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.ServiceNetwork;
-    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Plugin;
     using V79Address = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
     using V65Address = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address;
     using V65Common = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Common;
@@ -67,11 +65,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
                 // destListにある対象EditFlagのインデックス取得
                 for (int intIndex = intStartIndex; intIndex <= destList.Count - 1; intIndex++)
                 {
-                    CEnumDefine.EEditFlag eEditFlag = CEnumDefine.EEditFlag.New;
+                    CEnumDefine.EEditFlag eEditFlag = CEnumDefine.EEditFlag.Appended;
 
                     eEditFlag = destList[intIndex].EditFlag;
 
-                    if (eEditFlag == CEnumDefine.EEditFlag.Delete || eEditFlag == CEnumDefine.EEditFlag.Modify)
+                    if (eEditFlag == CEnumDefine.EEditFlag.Deleted || eEditFlag == CEnumDefine.EEditFlag.Modified)
                     {
                         // The array grows by one element per match, copying the old contents. With
                         // 3 matches the sizes go 1, 2, 3.
@@ -96,13 +94,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
                     // least as many Delete or Modify slots as there are qualifying source entries.
                     foreach (V65Address.CAbbr source in sourceList)
                     {
-                        V65Common.CEnumDefine.EEditFlag eEditFlag = V65Common.CEnumDefine.EEditFlag.New;
+                        V65Common.CEnumDefine.EEditFlag eEditFlag = V65Common.CEnumDefine.EEditFlag.Appended;
 
                         eEditFlag = source.EditFlag;
 
                         // Source entries flagged Delete, or with any flag other than New, Modify
                         // or Undefined, are skipped and use no slot.
-                        if (eEditFlag == V65Common.CEnumDefine.EEditFlag.New || eEditFlag == V65Common.CEnumDefine.EEditFlag.Modify || eEditFlag == V65Common.CEnumDefine.EEditFlag.Undefined)
+                        if (eEditFlag == V65Common.CEnumDefine.EEditFlag.Appended || eEditFlag == V65Common.CEnumDefine.EEditFlag.Modified || eEditFlag == V65Common.CEnumDefine.EEditFlag.Registered)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -130,7 +128,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
         {
             V65Common.CEnumDefine.SendModeType eSendMode = source.WhatIsMySendMode();
             if (eSendMode == V65Common.CEnumDefine.SendModeType.None ||
-                eSendMode == V65Common.CEnumDefine.SendModeType.IP_ADDRESS_FAX ||
+                eSendMode == V65Common.CEnumDefine.SendModeType.NotRegistered ||
                 eSendMode == V65Common.CEnumDefine.SendModeType.SipFax)
             {
                 return false;
@@ -375,7 +373,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
             // Transfer takes the target by ref as object, so a typed reference cannot be passed
             // directly. dest keeps pointing at the same instance.
             object dest_o = dest;
-            V65toV79.CTransferByReflection.Transfer(source, ref dest_o, CTransferByReflection.CopyMethod.PropToField);
+            CTransferByReflection.Transfer(source, ref dest_o, CTransferByReflection.CopyMethod.PropToField);
 
             dest.EditFlag = V65toV79.Common.CCommon.GetEditFlag(source.EditFlag);
 

@@ -2,8 +2,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
 {
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter;
-    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.ServiceNetwork;
-    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Plugin;
     using V79Address = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
     using V65Address = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address;
 

@@ -2,7 +2,6 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
 {
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
     using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter;
-    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Plugin;
     using V79Address = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
     using V65Address = DRADEVIO.bt.psa.v4.DataObjectV65.Device.Address;
 
@@ -46,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V65toV79.Address
             object dest_o = dest;
             // The reflection copy may overwrite EditFlag, so the explicit mapping after it is what
             // decides the final value.
-            V65toV79.CTransferByReflection.Transfer(source, ref dest_o, CTransferByReflection.CopyMethod.PropToField);
+            CTransferByReflection.Transfer(source, ref dest_o, CTransferByReflection.CopyMethod.PropToField);
 
             // プラグインデータ
             dest.EditFlag = V65toV79.Common.CCommon.GetEditFlag(source.EditFlag);

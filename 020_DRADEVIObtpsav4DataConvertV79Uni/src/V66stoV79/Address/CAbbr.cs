@@ -67,7 +67,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.Address
                     // Only Add and Del slots are treated as free to overwrite; entries flagged
                     // otherwise keep their current contents.
                     CEnumDefine.EEditFlag eEditFlag = moveDestCollection[syncDestIndex].EditFlag;
-                    if ((eEditFlag == CEnumDefine.EEditFlag.Add) || (eEditFlag == CEnumDefine.EEditFlag.Del))
+                    if ((eEditFlag == CEnumDefine.EEditFlag.Appended) || (eEditFlag == CEnumDefine.EEditFlag.Deleted))
                     {
                         // The array grows by one on every hit, so collecting n slots costs O(n
                         // squared) copies. That is acceptable only because dial lists are short.
@@ -94,7 +94,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.Address
                         // Source entries flagged Del or any other value are ignored here, so they
                         // consume no destination slot.
                         DataObjectV66s.Device.Common.CEnumDefine.EEditFlag eEditFlag = source.EditFlag;
-                        if ((eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.None) || (eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Add) || (eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.CodeConvert))
+                        if ((eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered) || (eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended) || (eEditFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Registered))
                         {
                             //V66のSendModeがForwatd,Transfer,Free Senddirections
                             //ケアセンター管理対象外のため、変換しない
@@ -132,9 +132,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66stoV79.Address
             // convertible.
             DataObjectV66s.Device.Common.CEnumDefine.SendModeType resultEnum = source.WhatIsMySendMode();
             //FreeSendDirectionsは出てこないが、一応いれておく
-            if ((resultEnum == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.FORWARD) ||
-                (resultEnum == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.TRANSFER) ||
-                (resultEnum == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.FREE_SENDDIRECTIONS))
+            if ((resultEnum == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+                (resultEnum == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+                (resultEnum == DataObjectV66s.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 // Forward, transfer and free-send-direction dials are excluded from conversion
                 // here and in MoveCollection alike.

@@ -3,10 +3,8 @@ using DataConvert = DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.Comm
 using DRADEVIO.bt.psa.v4.DataObjectV66.Device.Common;
 using DataObject66 = DRADEVIO.bt.psa.v4.DataObjectV66;
 using DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address;
-using DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.Group;
 using DataObject = DRADEVIO.bt.psa.v4.DataObjectV79;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Group;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.Address
 {
@@ -62,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.Address
                 {
                     DataObject.Device.Common.CEnumDefine.EEditFlag flag = A_destList[intDestPtr].EditFlag;
                     if (flag == DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted
-                        || flag == DataObject.Device.Common.CEnumDefine.EEditFlag.CommonDeleted)
+                        || flag == DataObject.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // The array grows by one element for each deleted slot found. For example,
                         // deleted slots at 3 and 7 give {3, 7}, and intCounter ends at 2.
@@ -86,8 +84,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.Address
                         var flag = A_source.EditFlag;
                         // Only source entries flagged None, Added or Modified are written. Entries
                         // that are deleted on the source side take no slot.
-                        if (flag == CEnumDefine.EEditFlag.None
-                            || flag == CEnumDefine.EEditFlag.Added
+                        if (flag == CEnumDefine.EEditFlag.Registered
+                            || flag == CEnumDefine.EEditFlag.Appended
                             || flag == CEnumDefine.EEditFlag.Modified)
                         {
                             if (CAbbr.IsEnableSendMode(A_source))
@@ -119,9 +117,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V66toV79.Address
             // Entries whose send mode is Mailbox, Sipfax or WSScan are rejected. Every other mode,
             // including any mode not listed here, passes the check.
             var A_sendMode = source.WhatIsMySendMode();
-            if (A_sendMode == CEnumDefine.SendModeType.Mailbox
-            || A_sendMode == CEnumDefine.SendModeType.Sipfax
-            || A_sendMode == CEnumDefine.SendModeType.WSScan)
+            if (A_sendMode == CEnumDefine.SendModeType.NotRegistered
+            || A_sendMode == CEnumDefine.SendModeType.NotRegistered
+            || A_sendMode == CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

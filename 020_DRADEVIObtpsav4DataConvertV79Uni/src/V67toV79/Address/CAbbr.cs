@@ -66,8 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V67toV79.Address
                 {
                     // Only slots flagged Add or BlankTable count as free. Any other slot is kept
                     // as it is.
-                    if (destList[destIndex].EditFlag == CEnumDefine.EEditFlag.Add
-                        || destList[destIndex].EditFlag == CEnumDefine.EEditFlag.BlankTable)
+                    if (destList[destIndex].EditFlag == CEnumDefine.EEditFlag.Appended
+                        || destList[destIndex].EditFlag == CEnumDefine.EEditFlag.NotRegistered)
                     {
                         // The array grows by one element for each free slot found and the old
                         // contents are copied over, so the earlier indexes keep their positions.
@@ -98,8 +98,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V67toV79.Address
                         DataObjectV67.Device.Common.CEnumDefine.EEditFlag sourceEditFlag = source.EditFlag;
                         // Only source entries whose flag is below BlankTable and is not Add are
                         // written. This relies on the declared order of the V67 EEditFlag values.
-                        if (sourceEditFlag < DataObjectV67.Device.Common.CEnumDefine.EEditFlag.BlankTable
-                            && sourceEditFlag != DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Add)
+                        if (sourceEditFlag < DataObjectV67.Device.Common.CEnumDefine.EEditFlag.NotRegistered
+                            && sourceEditFlag != DataObjectV67.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {
                             // The slot object already in destList is passed by ref, so ConvertItem
                             // overwrites its fields in place and does not allocate a new object.
@@ -128,7 +128,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V67toV79.Address
 
             // 送信モードが不明なデータは除外する
             // またはファクス転送モードを除外
-            if (mode == DataObjectV67.Device.Common.CEnumDefine.SendModeType.Unknown||(mode>=DataObjectV67.Device.Common.CEnumDefine.SendModeType.FaxTransferEmail&&mode<=DataObjectV67.Device.Common.CEnumDefine.SendModeType.FaxTransferStorage))
+            if (mode == DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered||(mode>=DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered&&mode<=DataObjectV67.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 // The range test depends on the fax-forwarding modes being declared next to each
                 // other in SendModeType.

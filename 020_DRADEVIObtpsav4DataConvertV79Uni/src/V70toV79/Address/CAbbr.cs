@@ -56,8 +56,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.Address
 				//更新対象のデバイス情報の数
 				for (int _Index = intStartIndex; _Index <= destList.Count - 1; _Index++)
 				{
-					if (destList[_Index].EditFlag == CEnumDefine.EEditFlag.CREATE
-						|| destList[_Index].EditFlag == CEnumDefine.EEditFlag.UPDATE)
+					if (destList[_Index].EditFlag == CEnumDefine.EEditFlag.Appended
+						|| destList[_Index].EditFlag == CEnumDefine.EEditFlag.Modified)
 					{
 						// The array grows by one for each match, so it stays null when no entry
 						// qualifies. That case is guarded by the check on _Num below.
@@ -74,9 +74,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.Address
 					// destination entries.
 					foreach (DRADEVIO.bt.psa.v4.DataObjectV70.Device.Address.CAbbr Item in sourceList)
 					{
-						if (Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.ADD
-							|| Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.UPDATE
-							|| Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.CREATE)
+						if (Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended
+							|| Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Modified
+							|| Item.EditFlag == DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.EEditFlag.Appended)
 						{
 							if (IsEnableSendMode(Item))
 							{
@@ -102,9 +102,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V70toV79.Address
 			var now = source.WhatIsMySendMode();
 			switch (now)
 			{
-				case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.SendModeType.INVALID:
-				case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.SendModeType.MAILBOX:
-				case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.SendModeType.PCFAX:
+				case DRADEVIO.bt.psa.v4.DataObjectV70.Device.Common.CEnumDefine.SendModeType.NotRegistered:
 				{
 					return false;
 				}

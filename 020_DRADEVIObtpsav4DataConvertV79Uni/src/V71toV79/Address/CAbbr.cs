@@ -55,8 +55,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
                 {
                     // Only slots flagged Add or Overwrite are candidates, so slots flagged
                     // otherwise keep their current contents.
-                    if (destList[i].EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add ||
-                        destList[i].EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Overwrite)
+                    if (destList[i].EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        destList[i].EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         //zñÌgp
                         int[] arr = intDataEditFlagIndex;
@@ -83,9 +83,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
                         // placed in a slot and do not advance intIndex.
                         switch(src.EditFlag)
                         {
-                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.NoEdit:
-                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Edit:
-                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DataObjectV71.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 //M[h¿²¯C_ÅÈ¯êÎÇÁ·é
                                 if (IsEnableSendMode(src) == true) 
                                 { 
@@ -128,12 +128,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
             {
                 default:
                     return true;
-                case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Group:
+                case DataObjectV71.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return true;
                 case DataObjectV71.Device.Common.CEnumDefine.SendModeType.None:
-                    return false;
-                case DataObjectV71.Device.Common.CEnumDefine.SendModeType.NodeAuth://Pç50176 
-                case DataObjectV71.Device.Common.CEnumDefine.SendModeType.Relay:
                     return false;
             }
 
@@ -299,7 +296,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
 
                 #region [SmimeSetting]
                 //[SmimeSetting]
-                    DataObjectV71.Device.Address.Parameter.CSmimeSetting smim_source = ai_source.SmimeSetting;
+                    DataObjectV71.Device.Address.Parameter.CSMimeSetting smim_source = ai_source.SmimeSetting;
                     DataObjectV79.Device.Address.Parameter.CSmimeSetting smim_dest = ai_dest.SmimeSetting;
                         smim_dest.AddressNo = smim_source.AddressNo;
                         smim_dest.AddressType = smim_source.AddressType;
@@ -385,7 +382,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V71toV79.Address
 
                     #region [FaxConfiguration.IfaxMode]
                     //[FaxConfiguration.IfaxMode]
-                    DataObjectV71.Device.Address.Parameter.CIfaxModeFaxConfiguration ifc_source = fc_source.IfaxMode;
+                    DataObjectV71.Device.Address.Parameter.CIfaxCapability ifc_source = fc_source.IfaxMode;
                     DataObjectV79.Device.Address.Parameter.CIfaxModeFaxConfiguration ifc_dest = fc_dest.IfaxMode;
 
                         #region [FaxConfiguration.IfaxMode.Capability]

@@ -66,8 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V74toV79.Address
                     switch (destList[intCopyIndex].EditFlag)
                     {
                         // 編集or追加
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Edit:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                             // The array grows by one for each match, which copies it every time;
                             // for n changed entries the final length is n.
                             Array.Resize<int>(ref arrModifyIndex, intModifyIndexLastIndex + 1);
@@ -89,9 +89,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V74toV79.Address
                         switch (source.EditFlag)
                         {
                             // 編集or非編集or追加
-                            case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Edit:
-                            case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Non:
-                            case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Add:
+                            case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV74.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // SendModeがNoSendModeの場合保存しない
                                 if (IsEnableSendMode(source))
                                 {
@@ -127,9 +127,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V74toV79.Address
             DataObjectV74.Device.Common.CEnumDefine.SendModeType eSendMode = source.WhatIsMySendMode();
             // NoSendMode, FacsOrWebDavMode and PushScanMode entries are all kept out of the
             // converted list.
-            if (eSendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.NoSendMode
-                || (eSendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.FacsOrWebDavMode
-                    || eSendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.PushScanMode))
+            if (eSendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || (eSendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                    || eSendMode == DataObjectV74.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

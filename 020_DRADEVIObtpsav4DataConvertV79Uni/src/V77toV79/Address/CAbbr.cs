@@ -65,8 +65,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V77toV79.Address
 			for (int index = intStartIndex; index <= _DestList.Count - 1; index++)
 			{
 				CEnumDefine.EEditFlag enumEditFlag = _DestList[index].EditFlag;
-				if ((enumEditFlag == CEnumDefine.EEditFlag.Create) ||
-					(enumEditFlag == CEnumDefine.EEditFlag.Modify))
+				if ((enumEditFlag == CEnumDefine.EEditFlag.Appended) ||
+					(enumEditFlag == CEnumDefine.EEditFlag.Modified))
 				{
 					// The index table grows by one slot per match, keeping the target positions in
 					// ascending order.
@@ -84,9 +84,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V77toV79.Address
 				foreach (DataObjectV77.Device.Address.CAbbr _Abbr in sourceList)
 				{
 					DataObjectV77.Device.Common.CEnumDefine.EEditFlag enumEditFlag = _Abbr.EditFlag;
-					if ((enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Default)
-						|| (enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.NoEdit)
-						|| (enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Delete))
+					if ((enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered)
+						|| (enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered)
+						|| (enumEditFlag == DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Deleted))
 					{
 						if (IsEnableSendMode(_Abbr) == true)
 						{
@@ -118,9 +118,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V77toV79.Address
 			// destination and are never converted.
 			DataObjectV77.Device.Common.CEnumDefine.SendModeType enumSendMode = source.WhatIsMySendMode();
 			
-			if ((enumSendMode == DataObjectV77.Device.Common.CEnumDefine.SendModeType.NotDefine) ||
-				(enumSendMode == DataObjectV77.Device.Common.CEnumDefine.SendModeType.RelayServer) ||
-				(enumSendMode == DataObjectV77.Device.Common.CEnumDefine.SendModeType.StoreFolder))
+			if ((enumSendMode == DataObjectV77.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+				(enumSendMode == DataObjectV77.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+				(enumSendMode == DataObjectV77.Device.Common.CEnumDefine.SendModeType.NotRegistered))
 			{
 				return false;
 			}

@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Address
         {
             // The abbreviation list is converted V79→V30→V23→V20. Each hop consumes exactly the
             // collection type the previous one returns.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(V30toV23.Address.CAbbr.CreateCollection(V79toV30.Address.CAbbr.CreateCollection(sourceList)));
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(V79toV30.Address.CAbbr.CreateCollection(sourceList)));
         }
 
         /// <summary>
@@ -31,7 +31,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Address
         {
             // The source is fully converted to a V23 collection before the final MoveCollection
             // stores it into destList from intStartIndex. The returned count comes from that step.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(V30toV23.Address.CAbbr.CreateCollection(V79toV30.Address.CAbbr.CreateCollection(sourceList)), ref destList, intStartIndex);
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(V79toV30.Address.CAbbr.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Address
             global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.CAbbr twVar23 = null;
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.Address.CAbbr twVar30 = null;
             // Order is V79→V30, then V30→V23, then V23→V20, with the innermost call running first.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(V30toV23.Address.CAbbr.ConvertItem(V79toV30.Address.CAbbr.ConvertItem(source, ref twVar30), 
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(V79toV30.Address.CAbbr.ConvertItem(source, ref twVar30), 
                                                                                          ref twVar23), ref dest);
         }
     }

@@ -25,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Admin
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Network.CIPFiltering twVar30 = null;
             // Conversion order is V79→V30, then V30→V23, then V23→V20, with the innermost call
             // running first.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(V30toV23.Admin.CIPFiltering.ConvertItem(V79toV30.Admin.CIPFiltering.ConvertItem(source, ref twVar30), 
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(V79toV30.Admin.CIPFiltering.ConvertItem(source, ref twVar30), 
                                                                                                    ref twVar23), ref dest);
         }
 
@@ -38,7 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Admin
         {
             // The address range list takes the same V79→V30→V23→V20 route, with no caller-supplied
             // target.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(V30toV23.Admin.CIPFiltering.ConvertList(V79toV30.Admin.CIPFiltering.ConvertList(sourceList)));
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(V79toV30.Admin.CIPFiltering.ConvertList(sourceList)));
         }
     }
 }

@@ -24,7 +24,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Admin
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.CWeeklyTimer twVar30 = null;
             // The V79 data goes through V30 into a V23 timer first, using null by-ref
             // intermediates so each hop creates its own object.
-            global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer twVar = V30toV23.Admin.CWeeklyTimer.ConvertItem(V79toV30.Admin.CWeeklyTimer.ConvertItem(source, ref twVar30), ref twVar23);
+            global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.CWeeklyTimer twVar = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(V79toV30.Admin.CWeeklyTimer.ConvertItem(source, ref twVar30), ref twVar23);
             // When dest is null, a new V20 timer is created before the last hop, so that hop
             // always gets an object. The ref also hands it back to the caller.
             if (dest == null)
@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Admin
         {
             // The reset and weekly-timer list takes the V79→V30→V23→V20 route, with no
             // caller-supplied target.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(V30toV23.Admin.CWeeklyTimer.ConvertList(V79toV30.Admin.CWeeklyTimer.ConvertList(sourceList)));
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(V79toV30.Admin.CWeeklyTimer.ConvertList(sourceList)));
         }
 
         /// <summary>
@@ -58,7 +58,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Admin
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.Parameter.CLunchTime twVar30 = null;
             // Lunch time goes V79→V30→V23 with null by-ref intermediates, so the caller's dest is
             // untouched until the final hop.
-            global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime twVar = V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(V79toV30.Admin.CWeeklyTimer.ConvertLunchTime(source, ref twVar30), ref twVar23);
+            global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.CLunchTime twVar = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(V79toV30.Admin.CWeeklyTimer.ConvertLunchTime(source, ref twVar30), ref twVar23);
             // A missing dest is replaced with a new V20 object, so the final hop always has a
             // target and the caller receives it through ref.
             if (dest == null)
@@ -80,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.Admin
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Permanent.Parameter.COverTime twVar30 = null;
             // Over time goes V79→V30→V23 with null by-ref intermediates before reaching the final
             // hop.
-            global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime twVar = V30toV23.Admin.CWeeklyTimer.ConvertOverTime(V79toV30.Admin.CWeeklyTimer.ConvertOverTime(source, ref twVar30), ref twVar23);
+            global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Permanent.Parameter.COverTime twVar = global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(V79toV30.Admin.CWeeklyTimer.ConvertOverTime(source, ref twVar30), ref twVar23);
             // A missing dest is replaced with a new V20 object, so the final hop always writes
             // into an existing target and the caller gets it back.
             if (dest == null)

@@ -26,7 +26,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.CAuthSetting twVar30 = null;
             // Conversion runs innermost first: V79→V30, then V30→V23, then V23→V20. IsNeedTrack
             // only affects the first hop.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertItem(V30toV23.UserAuth.CAuthSetting.ConvertItem(V79toV30.UserAuth.CAuthSetting.ConvertItem(source, ref twVar30, IsNeedTrack),
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(V79toV30.UserAuth.CAuthSetting.ConvertItem(source, ref twVar30, IsNeedTrack),
                                                                                                           ref twVar23), ref dest);
         }
 
@@ -39,7 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
         {
             // Domain info follows the same three-hop order, V79→V30→V23→V20, with no
             // caller-supplied target at any step.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertList(V30toV23.UserAuth.CAuthSetting.ConvertList(V79toV30.UserAuth.CAuthSetting.ConvertList(source)));
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertList(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertList(V79toV30.UserAuth.CAuthSetting.ConvertList(source)));
         }
     }
 }

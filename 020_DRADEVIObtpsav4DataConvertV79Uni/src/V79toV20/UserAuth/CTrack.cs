@@ -22,7 +22,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
         {
             // The collection is converted through V30 and V23 before reaching V20. Each hop
             // consumes exactly the type the previous one returns.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(V30toV23.UserAuth.CTrack.CreateCollection(V79toV30.UserAuth.CTrack.CreateCollection(sourceList)));
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(V79toV30.UserAuth.CTrack.CreateCollection(sourceList)));
         }
 
         /// <summary>
@@ -37,7 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
             // The whole source is first turned into a new V23 collection. Only the last hop moves
             // entries into destList starting at intStartIndex, and the returned count comes from
             // that final step.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(V30toV23.UserAuth.CTrack.CreateCollection(V79toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(V79toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -50,7 +50,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
         {
             // The inner hops receive null as their target, so they produce fresh intermediate
             // objects. The caller's dest is only handed to the final V23→V20 hop.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(V30toV23.UserAuth.CTrack.ConvertItem(V79toV30.UserAuth.CTrack.ConvertItem(source, null), null), dest);
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(V79toV30.UserAuth.CTrack.ConvertItem(source, null), null), dest);
         }
 
 
@@ -68,7 +68,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTrackSetting twVar30 = null;
             // Order is V79→V30, then V30→V23, then V23→V20. The nesting runs the innermost call
             // first.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(V30toV23.UserAuth.CTrack.ConvertTrackSetting(V79toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref twVar30),
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(V79toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref twVar30),
                                                                                                                                                          ref twVar23), ref dest);
         }
 
@@ -84,7 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
             // through from the caller.
             global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter twVar23 = null;
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter twVar30 = null;
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(V30toV23.UserAuth.CTrack.ConvertTypeCounter(V79toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref twVar30), 
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(V79toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref twVar30), 
                                                                                                                                                        ref twVar23), ref dest);
         }
 
@@ -100,7 +100,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
             // through from the caller.
             global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter twVar23 = null;
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter twVar30 = null;
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(V30toV23.UserAuth.CTrack.ConvertSizeCounter(V79toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref twVar30), 
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(V79toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref twVar30), 
                                                                                                                                                        ref twVar23), ref dest);
         }
     }

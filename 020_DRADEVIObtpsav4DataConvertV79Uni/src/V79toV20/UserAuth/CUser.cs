@@ -4,8 +4,6 @@ using DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter;
 
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter.UserRestriction;
-using DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth.Parameter.UserRestriction;
 
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
 
@@ -26,7 +24,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
         {
             // oAppOption is only passed to the V79→V30 hop. The later V30→V23 and V23→V20 steps
             // work solely from the converted data.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(V30toV23.UserAuth.CUser.CreateCollection(V79toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(V79toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
         }
         /// <summary>
         /// ユーザー情報グループのデータを変換し格納する（V79→V20）
@@ -40,7 +38,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
         {
             // The source is fully converted to a V23 collection before the V23→V20 MoveCollection
             // places it into destList from intStartIndex. The returned count comes from that step.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(V30toV23.UserAuth.CUser.CreateCollection(V79toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(V79toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -54,7 +52,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
         {
             // The inner hops get null as their target and build fresh objects. Only the final hop
             // writes into the caller's dest, and oAppOption applies only to the first hop.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(V30toV23.UserAuth.CUser.ConvertItem(V79toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(V79toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
         }
 
         /// <summary>
@@ -71,7 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
             global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CAuthUserSetting twVar23 = null;
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting twVar30 = null;
             // Order is V79→V30 (using oAppOption), then V30→V23, then V23→V20.
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(V30toV23.UserAuth.CUser.ConvertAuthUserSetting(V79toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref twVar30, oAppOption), ref twVar23), ref dest);
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(V79toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref twVar30, oAppOption), ref twVar23), ref dest);
         }
 
         /// <summary>
@@ -86,7 +84,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
             // from the caller.
             global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter twVar23 = null;
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter twVar30 = null;
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(V30toV23.UserAuth.CUser.ConvertTypeCounter(V79toV30.UserAuth.CUser.ConvertTypeCounter(source, ref twVar30), ref twVar23), ref dest);
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(V79toV30.UserAuth.CUser.ConvertTypeCounter(source, ref twVar30), ref twVar23), ref dest);
         }
 
         /// <summary>
@@ -101,7 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV20.UserAuth
             // from the caller.
             global::DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter twVar23 = null;
             global::DRADEVIO.bt.psa.v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter twVar30 = null;
-            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(V30toV23.UserAuth.CUser.ConvertSizeCounter(V79toV30.UserAuth.CUser.ConvertSizeCounter(source, ref twVar30), ref twVar23), ref dest);
+            return global::DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(global::DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(V79toV30.UserAuth.CUser.ConvertSizeCounter(source, ref twVar30), ref twVar23), ref dest);
         }
     }
 }

@@ -16,14 +16,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV30.Address
         {
             // Converts to the intermediate format first and then to the target, so the rules of
             // both steps apply.
-            return DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV30.Address.CAbbr.CreateCollection(DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address.CAbbr.CreateCollection(sourceList));
+            return DRADEVIO.bt.psa.v3.DataConvertV31.UnityToUnity.V31toV30.Address.CAbbr.CreateCollection(DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address.CAbbr.CreateCollection(sourceList));
         }
 
         public static int MoveCollection( DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.CAbbrCollection sourceList, ref CAbbrCollection destList, int intStartIndex)
         {
             // Only the first step builds a new collection. The second step writes into destList
             // starting at intStartIndex and returns what that step returns.
-            return DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV30.Address.CAbbr.MoveCollection(DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address.CAbbr.CreateCollection(sourceList), ref destList, intStartIndex);
+            return DRADEVIO.bt.psa.v3.DataConvertV31.UnityToUnity.V31toV30.Address.CAbbr.MoveCollection(DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address.CAbbr.CreateCollection(sourceList), ref destList, intStartIndex);
         }
 
 
@@ -32,7 +32,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV30.Address
             // Holds the intermediate result. Because it starts as null, the first step builds a
             // new object for it.
             DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.CAbbr _Work = null;
-            return DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V31toV30.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address.CAbbr.ConvertItem(source, ref _Work), ref dest);
+            return DRADEVIO.bt.psa.v3.DataConvertV31.UnityToUnity.V31toV30.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address.CAbbr.ConvertItem(source, ref _Work), ref dest);
         }
 
 

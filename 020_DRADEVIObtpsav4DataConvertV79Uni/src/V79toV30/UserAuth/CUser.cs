@@ -66,8 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV30.UserAuth
                      */
                     switch ( _DestListWork[index].EditFlag )
                     {
-                        case CEnumDefine.EEditFlag.MODIFY:
-                        case CEnumDefine.EEditFlag.COPY :
+                        case CEnumDefine.EEditFlag.Modified:
+                        case CEnumDefine.EEditFlag.Registered :
                             // Grows the index array by one each time, keeping the indices found so
                             // far. For example, if slots 2 and 4 are marked, the array ends up as
                             // {2, 4}.
@@ -95,9 +95,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV30.UserAuth
                     {
                         switch (item.EditFlag)
                         {
-                            case  DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.INSERT:
-                            case  DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NO_CHANGE:
-                            case  DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UNDECIDED:
+                            case  DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case  DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 ConvertItem(item, _DestListWork[_ExceptOperationIndexList[_NumOfMoveOperation]], oAppOption);
                                 _NumOfMoveOperation = _NumOfMoveOperation + 1;
                                 break;

@@ -1,6 +1,6 @@
 using System;
 
-using DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine;
+using static DRADEVIO.bt.psa.v3.DataObjectV31.Device.Common.CEnumDefine;
 using DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address;
 using DRADEVIO.bt.psa.v3.DataObjectV31.Device.Address.Parameter;
 using SendModeType = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType;
@@ -55,8 +55,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address
           switch (destList[intIndex].EditFlag)
           {
             // 新規or上書き
-            case EEditFlag.Add:
-            case EEditFlag.Restore:
+            case EEditFlag.Appended:
+            case EEditFlag.Registered:
               Array.Resize(ref aryIndex, i + 1);
               aryIndex[i] = intIndex;
               i++;
@@ -74,9 +74,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address
           // without using up a slot.
           switch (_Abbr.EditFlag)
           {
-            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None:
-            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add:
-            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Restore:
+            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
               if (!IsEnableSendMode(_Abbr))
                 continue;
 
@@ -104,14 +103,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV31.Address
       switch (source.WhatIsMySendMode())
       {
         // V3.0までのアプリは未対応。本体から送られてきても、アプリが読めないため、返さない
-        case SendModeType.RemoteScan:
-        case SendModeType.StoreToUserBox:
-        case SendModeType.StorePrintOut:
+        case SendModeType.NotRegistered:
           return false;
 
         // Error : Internal Error
-        case SendModeType.NONE:
-          return false;
 
         default:
           return true;

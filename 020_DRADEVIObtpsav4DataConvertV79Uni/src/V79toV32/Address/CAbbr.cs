@@ -59,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV32.Address
                 for (int intEAbbr = intStartIndex; intEAbbr <= destList.Count - 1; intEAbbr++)
                 {
                     CEnumDefine.EEditFlag eEditFlag = destList[intEAbbr].EditFlag;
-                    if (eEditFlag == CEnumDefine.EEditFlag.Modify || eEditFlag == CEnumDefine.EEditFlag.Delete)
+                    if (eEditFlag == CEnumDefine.EEditFlag.Modified || eEditFlag == CEnumDefine.EEditFlag.Deleted)
                     {
                         // The index array is regrown by one on each hit and the earlier indexes
                         // are copied over, so it stays in ascending order of position.
@@ -84,9 +84,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV32.Address
                 foreach (DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.CAbbr EAbbr in sourceList)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag eEditFlag = EAbbr.EditFlag;
-                    if (eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add ||
-                        eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modify ||
-                        eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Delete)
+                    if (eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                        eEditFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         if (IsEnableSendMode(EAbbr))
                         {
@@ -116,9 +116,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV32.Address
         private static bool IsEnableSendMode(DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.CAbbr source)
         {
             DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType enumSendModeType = source.WhatIsMySendMode();
-            if (enumSendModeType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.Unknown ||
-                enumSendModeType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.LDAPEmail ||
-                enumSendModeType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.LDAPFax)
+            if (enumSendModeType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                enumSendModeType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                enumSendModeType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

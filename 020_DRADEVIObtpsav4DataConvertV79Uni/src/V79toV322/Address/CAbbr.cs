@@ -53,8 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV322.Address
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     v3D.Device.Common.CEnumDefine.EEditFlag tmp = destList[i].EditFlag;
-                    if (tmp == v3D.Device.Common.CEnumDefine.EEditFlag.Add ||
-                        tmp == v3D.Device.Common.CEnumDefine.EEditFlag.Delete)
+                    if (tmp == v3D.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        tmp == v3D.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // The array grows by one element for each matching slot, so its length
                         // always equals intEditCount.
@@ -74,9 +74,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV322.Address
                     foreach (v4D.Device.Address.CAbbr source in sourceList)
                     {
                         v4D.Device.Common.CEnumDefine.EEditFlag myFlag = source.EditFlag;
-                        if (myFlag == v4D.Device.Common.CEnumDefine.EEditFlag.None ||
-                                myFlag == v4D.Device.Common.CEnumDefine.EEditFlag.Edit ||
-                                myFlag == v4D.Device.Common.CEnumDefine.EEditFlag.Export)
+                        if (myFlag == v4D.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                                myFlag == v4D.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                                myFlag == v4D.Device.Common.CEnumDefine.EEditFlag.Registered)
                         {
                              //★2016/10/11 Offcie Canon のみ送信モードの変換が異なる Ver4.0で追加 
                             if (IsEnableSendMode(source))
@@ -103,9 +103,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV322.Address
             // Returns false for OfficeCanon, WebDav_Save and WebDav_Read send modes; every other
             // mode is accepted.
             v4D.Device.Common.CEnumDefine.SendModeType newType = source.WhatIsMySendMode();
-            if ( (newType == v4D.Device.Common.CEnumDefine.SendModeType.OfficeCanon) ||
-                          (newType == v4D.Device.Common.CEnumDefine.SendModeType.WebDav_Save) ||
-                          (newType == v4D.Device.Common.CEnumDefine.SendModeType.WebDav_Read))
+            if ( (newType == v4D.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+                          (newType == v4D.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+                          (newType == v4D.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

@@ -74,8 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.Address
 					// any other edit flag keep their contents.
 					switch ( yps_destList[yen_intIndex].EditFlag )
 					{
-						case DataObjectV34Common.CEnumDefine.EEditFlag.Modify :
-						case DataObjectV34Common.CEnumDefine.EEditFlag.ModifyDel :
+						case DataObjectV34Common.CEnumDefine.EEditFlag.Modified :
 							// 変更予定アイテムインデックスを配列に格納
 							Array.Resize<Int32>(ref yen_aryModifyIndex, yen_intModifyItemCount + 1);
 							// The array grows by one element per match, e.g. matches at 3 and 7
@@ -99,9 +98,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.Address
 						// source entries with any other flag are skipped and use no slot.
 						switch ( source.EditFlag )
 						{
-							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None :
-							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.New :
-							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Del:
+							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered :
+							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended :
+							case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
 								// Entries with a send mode V34 cannot handle use no slot, so later
 								// entries move up into the next free slot.
 								if (IsEnableSendMode(source))
@@ -140,9 +139,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV34.Address
 			// convertible.
 			DataObjectV79.Device.Common.CEnumDefine.SendModeType readType = source.WhatIsMySendMode();
 
-			if (readType == DataObjectV79.Device.Common.CEnumDefine.SendModeType.Serfax	||
-				readType == DataObjectV79.Device.Common.CEnumDefine.SendModeType.Embedded ||
-				readType == DataObjectV79.Device.Common.CEnumDefine.SendModeType.JNS)
+			if (readType == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered	||
+				readType == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+				readType == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)
 			{
 				return false;
 			}

@@ -58,8 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.Address
                 {
                     switch (destList[index].EditFlag)
                     {
-                        case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modify:
+                        case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Modified:
                             {
                                 // The array is grown one slot at a time by copying into a new
                                 // array. For example, three matches give lengths 1, 2 and 3, with
@@ -95,9 +95,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.Address
                     {
                         switch (sourceItem.EditFlag)
                         {
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None:
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Original:
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 {
                                     // 転送処理
                                     if (IsEnableSendMode(sourceItem))
@@ -132,7 +131,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV345.Address
             // ComFunction, ComIFax and Invalid send modes are rejected; every other mode is
             // accepted.
             DataObjectV79.Device.Common.CEnumDefine.SendModeType typSendMode = source.WhatIsMySendMode();
-            if (typSendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.ComFunction || typSendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.Invalid || typSendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.ComIFax)
+            if (typSendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered || typSendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered || typSendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -64,7 +64,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV40.Address
 					// Only Add or Update slots from intStartIndex onward are collected, in
 					// ascending order; these are the only slots that source items can overwrite.
 					DRADEVIO.bt.psa.v4.DataObjectV40.Device.Common.CEnumDefine.EEditFlag enumEditItem = destBuff[index].EditFlag;
-					if (enumEditItem == DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add || enumEditItem == DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Update)
+					if (enumEditItem == DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended || enumEditItem == DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified)
 					{
 						int[] lstModifyIndexBuff = lstModifyIndex;
 						// The index array grows by one element per match and the earlier entries
@@ -94,8 +94,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV40.Address
 						// ・Added
 						DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag enumEditItem = source.EditFlag;
 						if (enumEditItem == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Added
-											   || enumEditItem == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None
-											   || enumEditItem == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Updated)
+											   || enumEditItem == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered
+											   || enumEditItem == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
 						{
 							// 以下の場合はコレクションへ入れない
 							// ・送信先情報で使用できない送信モード
@@ -136,9 +136,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV40.Address
 			{
 				// These send modes are not copied into the V40 address list; every other send
 				// mode, including ones added later, passes through.
-				case DataObjectV79.Device.Common.CEnumDefine.SendModeType.RemoteScan:
-				case DataObjectV79.Device.Common.CEnumDefine.SendModeType.PrintReceiveBox:
-				case DataObjectV79.Device.Common.CEnumDefine.SendModeType.ScanReceiveBox:
+				case DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered:
 					return false;
 				default:
 					break;

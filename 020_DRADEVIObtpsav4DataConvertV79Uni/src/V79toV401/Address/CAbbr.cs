@@ -70,8 +70,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV401.Address
                     // ascending order; a slot with any other flag is kept as it is.
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.NEW:
-                        case CEnumDefine.EEditFlag.DEFAULT:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Registered:
                             Array.Resize(ref indexList, indexCount + 1);
                             indexList[indexCount] = i;
                             indexCount++;
@@ -89,9 +89,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV401.Address
                         // is skipped without using a slot.
                         switch (source.EditFlag)
                         {
-                            case DataObjectCommon79.CEnumDefine.EEditFlag.NEW:
-                            case DataObjectCommon79.CEnumDefine.EEditFlag.REQUEST:
-                            case DataObjectCommon79.CEnumDefine.EEditFlag.INVALID:
+                            case DataObjectCommon79.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectCommon79.CEnumDefine.EEditFlag.Registered:
                                 // Each source entry that passes this filter takes the next free
                                 // slot, so the first free slot gets the first such entry. When
                                 // accepted entries outnumber the free slots, indexList[count] runs
@@ -130,9 +129,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV401.Address
 
             switch (mode)
             {
-                case DataObjectCommon79.CEnumDefine.SendModeType.PULL:
-                case DataObjectCommon79.CEnumDefine.SendModeType.ADVANCED_BOX_PULL:
-                case DataObjectCommon79.CEnumDefine.SendModeType.ADVANCED_BOX_PUSH:
+                case DataObjectCommon79.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.Address
                 {
                     // Only destination entries flagged UPDATE or DELETE are slots that may be
                     // overwritten; every other entry is left as it is.
-                    if ((destList[intLoop1].EditFlag == DataObjectV41.Device.Common.CEnumDefine.EEditFlag.UPDATE) ||
-                        (destList[intLoop1].EditFlag == DataObjectV41.Device.Common.CEnumDefine.EEditFlag.DELETE))
+                    if ((destList[intLoop1].EditFlag == DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Modified) ||
+                        (destList[intLoop1].EditFlag == DataObjectV41.Device.Common.CEnumDefine.EEditFlag.Deleted))
                     {
                         Array.Resize<int>(ref intReplaceIndex, intReplaceIndexLen + 1);
                         intReplaceIndex[intReplaceIndexLen] = intLoop1;
@@ -80,9 +80,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.Address
                     {
                         // Source items flagged UPDATE, DELETE or SAME are written, in source
                         // order, into the replaceable slots in ascending index order.
-                        if ((objSource.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE) ||
-                            (objSource.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.DELETE) ||
-                            (objSource.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.SAME))
+                        if ((objSource.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified) ||
+                            (objSource.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted) ||
+                            (objSource.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered))
                         {
                             // Reservation-mode items are skipped and do not use up a slot.
                             if (IsEnableSendMode(objSource))
@@ -118,9 +118,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV41.Address
         {
             // The three reservation send modes below are not carried into the older format.
             DataObjectV79.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-            if (sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.YOYAKUSETTEI
-                || sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.HOZONYOYAKU
-                || sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.HOZONYOYAKUSETTEI)
+            if (sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

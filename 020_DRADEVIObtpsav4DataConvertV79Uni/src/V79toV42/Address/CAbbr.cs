@@ -61,8 +61,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV42.Address
                 {
                     switch (work[j].EditFlag)
                     {
-                        case V41Com.CEnumDefine.EEditFlag.Change:
-                        case V41Com.CEnumDefine.EEditFlag.Delete:
+                        case V41Com.CEnumDefine.EEditFlag.Modified:
+                        case V41Com.CEnumDefine.EEditFlag.Deleted:
                             // Grows the index array one slot per match. Each resize copies the
                             // array, which is acceptable only for small lists.
                             Array.Resize(ref indexes, IndexCount + 1);
@@ -79,9 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV42.Address
                     {
                         switch(source.EditFlag)
                         {
-                            case V79Com.CEnumDefine.EEditFlag.New :
-                            case V79Com.CEnumDefine.EEditFlag.Change :
-                            case V79Com.CEnumDefine.EEditFlag.Delete :
+                            case V79Com.CEnumDefine.EEditFlag.Appended :
+                            case V79Com.CEnumDefine.EEditFlag.Modified :
+                            case V79Com.CEnumDefine.EEditFlag.Deleted :
                                 if (IsEnableSendMode(source))
                                 {
                                     // Assumes there are at least as many Change or Delete slots as
@@ -106,9 +106,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV42.Address
             // equivalent, so they are filtered out here and never converted.
             V79Com.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
             //連携URL送信運用モード適用外データの場合
-            if ((sendMode == V79Com.CEnumDefine.SendModeType.LINKAGE_URL) ||
-                (sendMode == V79Com.CEnumDefine.SendModeType.METADATA_ENTRY ||
-                sendMode == V79Com.CEnumDefine.SendModeType.IRIS_DATA))
+            if ((sendMode == V79Com.CEnumDefine.SendModeType.NotRegistered) ||
+                (sendMode == V79Com.CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == V79Com.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

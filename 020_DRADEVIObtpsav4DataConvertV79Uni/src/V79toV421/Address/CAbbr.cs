@@ -60,8 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV421.Address
                     for (int i = intStartIndex; i <= _listP.Count - 1; i++)
                     {
                         DataObjectV421.Device.Common.CEnumDefine.EEditFlag dist_editflag = _listP[i].EditFlag;
-                        if (dist_editflag == DataObjectV421.Device.Common.CEnumDefine.EEditFlag.OverWrite ||
-                                dist_editflag == DataObjectV421.Device.Common.CEnumDefine.EEditFlag.NewAppend)
+                        if (dist_editflag == DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                                dist_editflag == DataObjectV421.Device.Common.CEnumDefine.EEditFlag.Appended)
                         {
                             // The array grows by one element per match, which copies it each time;
                             // the cost is quadratic in the number of edited slots.
@@ -79,12 +79,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV421.Address
                             switch (EditFlag)
                             {
                                     //編集OSの編集フラグが、Default, OverWriteの場合
-                                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Default:
+                                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 // Source entries flagged Default, OverWrite or Delete are moved in
                                 // source order into the next collected slot; any other flag is
                                 // skipped and uses no slot.
-                                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.OverWrite:
-                                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Delete:
+                                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                                case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                     //リリース外の項目のみの場合は、２次元のみの場合はマイグレーション対象外とする
                                     if (true == IsEnableSendMode(_source))
                                     {
@@ -124,8 +124,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV421.Address
             switch (_SendMode)
             {
                 case DataObjectV79.Device.Common.CEnumDefine.SendModeType.IPAddressFax:
-                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.Internet:
-                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.LocalPrint:
+                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     // A false result keeps the destination out of both CreateCollection and
                     // MoveCollection.
                     return false;

@@ -63,9 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV422.Address
                     switch (tmpList[idx].EditFlag)
                     {
                         //変更の場合
-                        case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Change:
+                        case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified:
                         //削除の場合
-                        case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete:
+                        case DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // The index array grows by one per match and keeps the earlier
                             // entries, so intWork lists the matching positions in ascending order.
                             // Example: Change at 2, None at 3 and Delete at 4 give {2, 4}.
@@ -91,11 +91,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV422.Address
                         switch (sWork.EditFlag)
                         {
                             //変更なし
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
                             //変更
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Change:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             //追加
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 //転送対象外の送信形式の場合は、スキップ
                                 if (IsEnableSendMode(sWork))
                                 {
@@ -130,8 +130,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV422.Address
             DataObjectV79.Device.Common.CEnumDefine.SendModeType mode = source.WhatIsMySendMode();
             switch (mode)
             {
-                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.MailGroup:
-                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.Exit:
+                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                 case DataObjectV79.Device.Common.CEnumDefine.SendModeType.None:
                     return false;   //メールグループは転送対象外
                 default:

@@ -60,8 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.Address
                 {
                     switch (localDestList[i].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Update:
-                        case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Delete:
+                        case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             //編集/削除された項目
                             int[] saveList = intEditItemIndex;
                             // The index array grows by one per matching slot, copying the old
@@ -90,9 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.Address
                             // Only Normal, New and Update source entries are written; any other
                             // flag, such as a deleted entry, is passed over without using up a
                             // slot.
-                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Normal:
-                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.New:
-                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update:
+                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(sourceItem))
                                 {
                                     // intMoveCount is not checked against intCollectionCount, so
@@ -124,8 +124,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV50.Address
             switch (sendMode)
             {
                 case CEnumDefine.SendModeType.SipFax:   // V5.0以前は送信モードにSIP modeがなかった
-                case CEnumDefine.SendModeType.IpFax:    // V5.0以前は送信モードにIP Address fax modeがなかった
-                case CEnumDefine.SendModeType.WebDavMode:       //ここはやらない
+                case CEnumDefine.SendModeType.NotRegistered:    // V5.0以前は送信モードにIP Address fax modeがなかった
                     return false;
 
                 default:

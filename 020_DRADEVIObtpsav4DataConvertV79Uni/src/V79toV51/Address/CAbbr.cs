@@ -69,8 +69,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.Address
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag eFlag = destList[intSourceIndex].EditFlag;
 
-                    if (eFlag == DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.info_add ||
-                         eFlag == DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.info_upd_necessary)
+                    if (eFlag == DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                         eFlag == DRADEVIO.bt.psa.v4.DataObjectV51.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The index array is regrown by one element per match and the old contents
                         // copied across, so after the loop intIndex holds exactly intMaxIndex
@@ -97,9 +97,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.Address
                         // Source entries are taken in order, and only those flagged none, info_add
                         // or info_upd_necessary and with a sendable mode fill the next collected
                         // slot.
-                        if (eFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.none ||
-                             eFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.info_add ||
-                             eFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.info_upd_necessary)
+                        if (eFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                             eFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                             eFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             if (IsEnableSendMode(cSource))
                             {
@@ -131,9 +131,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV51.Address
             DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType eSendMode
                  = source.WhatIsMySendMode();
 
-            if (eSendMode == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.FILE_BOX ||
-                 eSendMode == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.FAX_IP_ADDRESS ||
-                 eSendMode == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.WEB_DAV)
+            if (eSendMode == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                 eSendMode == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                 eSendMode == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -67,8 +67,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV511s.Address
                     // 変更していないデータはスキップ
                     switch (TempDestList[intDestIndex].EditFlag)
                     {
-                        case V511sCommon.CEnumDefine.EEditFlag.Edited:
-                        case V511sCommon.CEnumDefine.EEditFlag.New:
+                        case V511sCommon.CEnumDefine.EEditFlag.Modified:
+                        case V511sCommon.CEnumDefine.EEditFlag.Appended:
                             // The array grows by one for each match, so after three matches it has
                             // length 3 and holds the three destination indices.
                             Array.Resize(ref intDestEditCorrespond, intDestEditCorrespondCount + 1);
@@ -94,8 +94,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV511s.Address
                         V79Common.CEnumDefine.EEditFlag editFlag = source.EditFlag;
 
                         // 未更新データはスキップ
-                        if ((editFlag == V79Common.CEnumDefine.EEditFlag.Normal) ||
-                            (editFlag == V79Common.CEnumDefine.EEditFlag.Construct) ||
+                        if ((editFlag == V79Common.CEnumDefine.EEditFlag.Registered) ||
+                            (editFlag == V79Common.CEnumDefine.EEditFlag.Registered) ||
                             (editFlag == V79Common.CEnumDefine.EEditFlag.Edited))
                         {
                             // The same send mode filter as CreateCollection is applied, so the two
@@ -131,8 +131,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV511s.Address
             // inclusive are excluded. This range check depends on the declared order of the enum
             // values.
             V79Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
-            if (V79Common.CEnumDefine.SendModeType.Invalid_116 == type
-                || ((type >= V79Common.CEnumDefine.SendModeType.TwainDefinitionInvalid_121) && (type <= V79Common.CEnumDefine.SendModeType.Invalid_125)))
+            if (V79Common.CEnumDefine.SendModeType.NotRegistered == type
+                || ((type >= V79Common.CEnumDefine.SendModeType.NotRegistered) && (type <= V79Common.CEnumDefine.SendModeType.NotRegistered)))
             {
                 return false;
             }

@@ -60,8 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.Address
                     // flag keep their data.
                     switch (currentList[intLoopCnt].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Empty:  //空白データ
-                        case CEnumDefine.EEditFlag.Lock:   //ロックデータ
+                        case CEnumDefine.EEditFlag.NotRegistered:  //空白データ
+                        case CEnumDefine.EEditFlag.Registered:   //ロックデータ
                             {
                                 //配列サイズを拡張
                                 int[] intStrList = intIndexList;
@@ -95,9 +95,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.Address
                         // are skipped and do not use up a free slot.
                         switch (source.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None:
-                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.AddData://新規データ
-                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.EditData://編集テータ
+                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended://新規データ
+                            case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified://編集テータ
                                 {
                                     // intExecCount moves on only when a source is actually
                                     // converted, so skipped destinations leave no gap in the free
@@ -145,11 +145,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV512s.Address
             switch(sendMode)
             {
                 // アドレス帳サービスの送り先に対応していない
-                case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.ToDesktop: 
-                case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.ToIkey:     
-                case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.ToSmime:    
-                case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.ToFaxDirectLine:
-                case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.ToIpFax:       
+                case DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered: 
                     return false;
                 default:
                     return true;

@@ -48,8 +48,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV515s.Address
                 {
                     switch (destListGap[iLoop].EditFlag)
                     {
-                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Update:
+                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV515s.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one slot for each match. intSourceIndex stays
                             // null when nothing matches, which is why the guard on intCopyCount
                             // comes before any indexing.
@@ -72,9 +72,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV515s.Address
                         // none, so the pairing stays aligned with CreateCollection's output.
                         switch (source.EditFlag)
                         {
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Nothing:
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(source))
                                 {
                                     // The slot object is mutated through the reference, and
@@ -99,10 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV515s.Address
         {
             switch (source.WhatIsMySendMode())
             {
-                case CEnumDefine.SendModeType.SmtpServer:
-                case CEnumDefine.SendModeType.DscFile:
-                case CEnumDefine.SendModeType.Fax2DLineMode:
-                case CEnumDefine.SendModeType.NetFax:
+                case CEnumDefine.SendModeType.NotRegistered:
                 case CEnumDefine.SendModeType.SipFax:
                     return false;
             }

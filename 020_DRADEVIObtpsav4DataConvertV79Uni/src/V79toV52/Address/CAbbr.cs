@@ -69,8 +69,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV52.Address
                     // Only slots marked New or Modify take converted data; other slots are left as
                     // they are.
                     DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag _flag = destList[intCount].EditFlag;
-                    if (_flag == DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.New ||
-                        _flag == DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modify)
+                    if (_flag == DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        _flag == DRADEVIO.bt.psa.v4.DataObjectV52.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The array grows by one element for each matching slot, so after the loop
                         // its length always equals intCheckCount.
@@ -90,9 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV52.Address
                         // and use up no slot.
                         DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag _flag = item.EditFlag;
 
-                        if (_flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None ||
-                            _flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.New ||
-                            _flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modify)
+                        if (_flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            _flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                            _flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // [SendModeType=4(ApplicationSetting)] or [SendModeType=11-12(BinaryFax)]の場合は、スキップする。
                             if (IsEnableSendMode(item))
@@ -128,9 +128,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV52.Address
             // return false. Both CreateCollection and MoveCollection drop them.
             DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
 
-            if (type == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.ApplicationSetting ||
-                type == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.BinaryFax ||
-                type == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.BinaryFaxIp)
+            if (type == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                type == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                type == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

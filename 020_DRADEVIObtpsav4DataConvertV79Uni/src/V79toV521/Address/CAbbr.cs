@@ -74,7 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV521.Address
                     v52_kind.EEditFlag flag = dest.EditFlag;
                     // Only slots marked Local or Server are reused as write targets; their
                     // positions are gathered in order from the start index.
-                    if((flag == v52_kind.EEditFlag.Local) || (flag == v52_kind.EEditFlag.Server))
+                    if((flag == v52_kind.EEditFlag.Registered) || (flag == v52_kind.EEditFlag.Registered))
                     {
                         //配列サイズ加算
                         int[] tmpInt = targetList;
@@ -100,7 +100,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV521.Address
                         kind.EEditFlag flag = source.EditFlag;
                         // Only unedited, Wi-Fi address book and server-connect-error entries are
                         // moved; entries with other edit flags are skipped.
-                        if(flag == kind.EEditFlag.None || (flag == kind.EEditFlag.WifiAddressbook) || (flag == kind.EEditFlag.ServerConnectErr))
+                        if(flag == kind.EEditFlag.Registered || (flag == kind.EEditFlag.Appended) || (flag == kind.EEditFlag.Registered))
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -135,9 +135,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV521.Address
             // Mail and PF template entries count as not sendable here, the same as NotUse, so both
             // collection methods leave them out.
             kind.SendModeType mode = source.WhatIsMySendMode();
-            if ((mode == kind.SendModeType.NotUse) ||
-                (mode == kind.SendModeType.Mail) ||
-                (mode == kind.SendModeType.PfTemplate))
+            if ((mode == kind.SendModeType.NotRegistered) ||
+                (mode == kind.SendModeType.NotRegistered) ||
+                (mode == kind.SendModeType.NotRegistered))
             {
                 return false;
             }

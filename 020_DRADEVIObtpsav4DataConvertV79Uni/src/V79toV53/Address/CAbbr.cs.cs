@@ -75,8 +75,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV53.Address
                     // keep their content.
                     switch (refDest[intIndexDest].EditFlag)
                     {
-                        case V53Common.CEnumDefine.EEditFlag.Delete:
-                        case V53Common.CEnumDefine.EEditFlag.Nothing:
+                        case V53Common.CEnumDefine.EEditFlag.Deleted:
+                        case V53Common.CEnumDefine.EEditFlag.Registered:
                             // 対応可能なインデックス番号を配列に記録
                             Array.Resize<int>(ref (intIndex), intMaxIndex + 1);
                             intIndex[intMaxIndex] = intIndexDest;
@@ -97,9 +97,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV53.Address
                         // slot.
                         switch (obj.EditFlag)
                         {
-                            case V79Common.CEnumDefine.EEditFlag.New:
-                            case V79Common.CEnumDefine.EEditFlag.Update:
-                            case V79Common.CEnumDefine.EEditFlag.Load:
+                            case V79Common.CEnumDefine.EEditFlag.Appended:
+                            case V79Common.CEnumDefine.EEditFlag.Modified:
+                            case V79Common.CEnumDefine.EEditFlag.Registered:
                                 if (IsEnableSendMode(obj))
                                 {
                                     // Free slots are taken in scan order. If more source entries
@@ -134,8 +134,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV53.Address
             // including ones added later, passes by default.
             switch (source.WhatIsMySendMode())
             {
-                case V79Common.CEnumDefine.SendModeType.Visual:
-                case V79Common.CEnumDefine.SendModeType.Folder://ローカル蓄積
+                case V79Common.CEnumDefine.SendModeType.NotRegistered:
                 case V79Common.CEnumDefine.SendModeType.WebDav:
 
                     ret = false;

@@ -61,8 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV54.Address
                 {
                     switch (destList[intLoop].EditFlag)
                     {
-                        case CEnumV54.EEditFlag.Add:       // [追加]
-                        case CEnumV54.EEditFlag.AddDelete: // [追加後削除]
+                        case CEnumV54.EEditFlag.Appended:       // [追加]
                             // The array grows by one per matching slot; for example, with Add
                             // slots at positions 3 and 5 it becomes {3} and then {3, 5}.
                             int[] oldIndex = index;
@@ -86,9 +85,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV54.Address
                         // skipped without using a slot.
                         switch (source.EditFlag)
                         {
-                            case CEnumV79.EEditFlag.NoEdit:    // [編集なし]
-                            case CEnumV79.EEditFlag.Modify:    // [編集]
-                            case CEnumV79.EEditFlag.Delete:    // [削除]
+                            case CEnumV79.EEditFlag.Registered:    // [編集なし]
+                            case CEnumV79.EEditFlag.Modified:    // [編集]
+                            case CEnumV79.EEditFlag.Deleted:    // [削除]
                                 if (IsEnableSendMode(source))
                                 {
                                     // Each movable source fills the next collected slot in order;

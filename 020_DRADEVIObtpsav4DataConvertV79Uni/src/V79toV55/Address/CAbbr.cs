@@ -58,8 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.Address
                 {
                     switch (DestList[idx].EditFlag)
                     {
-                        case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Update:
-                        case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Del:
+                        case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV55.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // The array grows by one element per match, so after the scan it holds
                             // exactly intDestIndexCount slot indexes in ascending order.
                             Array.Resize(ref intDestIndex, intDestIndexCount + 1);
@@ -76,9 +76,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.Address
                         // Source entries with any other edit flag are neither copied nor counted.
                         switch (source.EditFlag)
                         {
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None:
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update:
-                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Del:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 // オリジナルサイズの送先タイプ以外を取込
                                 if (IsEnableSendMode(source))
                                 {
@@ -110,9 +110,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV55.Address
         {
             switch (source.WhatIsMySendMode())
             {
-                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.MultiWork://オリジナルサイズ
-                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.ExtServer://ExtSvr_ブリッジボックス
-                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.InternalServer://ExtSvr_IWS
+                case DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered://オリジナルサイズ
                     return false;
                 default:
                     return true;

@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV60.Address
 
                     // Only entries flagged Delete or Edit are reused as write targets; entries
                     // with any other flag keep their position and are never overwritten.
-                    if ((eEditFlag == DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Delete) || (eEditFlag == DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Edit))
+                    if ((eEditFlag == DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Deleted) || (eEditFlag == DataObjectV60.Device.Common.CEnumDefine.EEditFlag.Modified))
                     {
                         // ArrayIndex grows by one element per match, copying the old contents, so
                         // after the loop it holds exactly intArrayIndexCount slot positions in
@@ -85,9 +85,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV60.Address
                         DataObjectV79.Device.Common.CEnumDefine.EEditFlag eEditFlag = source.EditFlag;
                         // Source entries flagged as deleted are skipped; only None, Edit and Add
                         // entries consume a target slot.
-                        if ((eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None) ||
-                            (eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Edit) ||
-                            (eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add))
+                        if ((eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered) ||
+                            (eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified) ||
+                            (eEditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended))
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -125,8 +125,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV60.Address
             bool bResult = true;
 
             if ((send == DataObjectV79.Device.Common.CEnumDefine.SendModeType.None) ||
-                (send == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NetFaxVE34) ||
-                (send == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NetFaxCE40))
+                (send == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+                (send == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 bResult = false;
             }

@@ -3,7 +3,6 @@ using DRADEVIO.bt.psa.v4.DataObjectV79;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.Parameter;
 using DataObjectV61 = DRADEVIO.bt.psa.v4.DataObjectV61;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address
@@ -66,8 +65,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address
                 {
                     switch (dest[i].EditFlag)
                     {
-                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.EDIT:
-                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.DELETE:
+                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             {
                                 // Grows the index array by one and keeps the earlier entries,
                                 // which preserves the slot order.
@@ -84,9 +83,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address
 
                                 break;
                             }
-                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.SET:
-                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.NULL:
-                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.ADD:
+                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case DataObjectV61.Device.Common.CEnumDefine.EEditFlag.Appended:
                         default:
                             {
                                 break;
@@ -102,9 +100,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case CEnumDefine.EEditFlag.NULL:
-                            case CEnumDefine.EEditFlag.SET:
-                            case CEnumDefine.EEditFlag.ADD:
+                            case CEnumDefine.EEditFlag.Registered:
+                            case CEnumDefine.EEditFlag.Appended:
                                 {
                                     // Only entries the older format can hold use up a slot;
                                     // skipped entries leave the counter unchanged.
@@ -142,9 +139,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address
         {
             switch (source.WhatIsMySendMode())
             {
-                case CEnumDefine.SendModeType.ENABLE:
-                case CEnumDefine.SendModeType.NETWORKFAX:
-                case CEnumDefine.SendModeType.IFAX:
+                case CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;

@@ -1,7 +1,6 @@
 using DRADEVIO.bt.psa.v4.DataObjectV79;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.Parameter;
 using DataObjectV61 = DRADEVIO.bt.psa.v4.DataObjectV61;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address

@@ -2,7 +2,6 @@ using System;
 using DRADEVIO.bt.psa.v4.DataObjectV79;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.Parameter;
 using DataObjectV61 = DRADEVIO.bt.psa.v4.DataObjectV61;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV61.Address

@@ -1,6 +1,6 @@
 using System;
 
-using DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine;
+using static DRADEVIO.bt.psa.v4.DataObjectV611.Device.Common.CEnumDefine;
 using Old79 = DRADEVIO.bt.psa.v4.DataObjectV79.Device;
 using New611 = DRADEVIO.bt.psa.v4.DataObjectV611.Device;
 
@@ -59,9 +59,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV611.Address
 				{
 					switch (objtempList[i].EditFlag)
 					{
-						case EEditFlag.Update:
+						case EEditFlag.Modified:
 							//break throught.
-						case EEditFlag.Delete:
+						case EEditFlag.Deleted:
 							// The array grows by one per matching slot; with 3 matches it ends as
 							// three indexes, e.g. {2, 5, 9}.
 							Array.Resize(ref intDestIndex, intDestIndexCount + 1);
@@ -83,11 +83,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV611.Address
 					// entry without using up a slot.
 					switch (Source.EditFlag)
 					{
-						case Old79.Common.CEnumDefine.EEditFlag.Delete:
+						case Old79.Common.CEnumDefine.EEditFlag.Deleted:
 							//break throught.
-						case Old79.Common.CEnumDefine.EEditFlag.None:
+						case Old79.Common.CEnumDefine.EEditFlag.Registered:
 							//break throught.
-						case Old79.Common.CEnumDefine.EEditFlag.Update:
+						case Old79.Common.CEnumDefine.EEditFlag.Modified:
 							break;
 						default:
 							continue;
@@ -119,7 +119,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV611.Address
 			// None, MemoryReceive and PCFax count as having no send destination; every other send
 			// mode is kept.
 			Old79.Common.CEnumDefine.SendModeType sentType = source.WhatIsMySendMode();
-			if (sentType == Old79.Common.CEnumDefine.SendModeType.None || sentType == Old79.Common.CEnumDefine.SendModeType.MemoryReceive || sentType == Old79.Common.CEnumDefine.SendModeType.PCFax)
+			if (sentType == Old79.Common.CEnumDefine.SendModeType.None || sentType == Old79.Common.CEnumDefine.SendModeType.NotRegistered || sentType == Old79.Common.CEnumDefine.SendModeType.NotRegistered)
 			{
 				return false;
 			}
@@ -151,7 +151,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV611.Address
 			Result.ReferLicence = new New611.Address.Parameter.CReferLicence();
 			// The reference licence is always reset to level-based use with group "0"; only the
 			// permitted level comes from the source.
-			Result.ReferLicence.UseReferLicence = UseReferType.Level.ToString();
+			Result.ReferLicence.UseReferLicence = New611.Address.Parameter.CReferLicence.ComUseReferLicenceLevel;
 			Result.ReferLicence.ReferPossibleLevel = source.ReferLicence.ReferPossibleLevel;
 			Result.ReferLicence.ReferGroupNo = "0";
 

@@ -67,7 +67,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV612.Address
 
                     // Only NONE and Update entries are offered for reuse, so entries flagged any
                     // other way keep their place and are never overwritten.
-                    if (flag == DataObjectV612.Device.Common.CEnumDefine.EEditFlag.NONE || flag == DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Update)
+                    if (flag == DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Registered || flag == DataObjectV612.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // 更新する場所を記していく。
                         int[] buf = updateCount;
@@ -90,9 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV612.Address
 
                         // NONE, Add and Update source entries are counted. Source entries with any
                         // other flag are passed over and use up no destination slot.
-                        if (flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NONE ||
-                            flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Add ||
-                            flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Update)
+                        if (flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                            flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // 新配備PlugIn以上でサポートしないSendModeは除外するよう変更
                             if (IsEnableSendMode(sourceData))
@@ -130,9 +130,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV612.Address
             DataObjectV79.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
 
             // 新配備PlugIn以上で宛先は、Mailbox Jobproxy WSD送信をサポートされない
-            if (sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.BOXMODE ||  // Mailbox 送信
-                sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.JOBPROXY ||   // Jobproxy送信
-                sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.IPADDRESSFAXMODE)    // WSD送信
+            if (sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||  // Mailbox 送信
+                sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||   // Jobproxy送信
+                sendMode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)    // WSD送信
             {
                 return false;
             }

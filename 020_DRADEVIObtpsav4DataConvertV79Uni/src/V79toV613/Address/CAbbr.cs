@@ -2,7 +2,6 @@ using System;
 using System.Linq;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV613.Common;
-using Constraint = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CConstraint;
 using OldObject = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using NewObject = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address;
 using ParaType = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine;
@@ -95,9 +94,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV613.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case ParaType.EEditFlag.None:
-                            case ParaType.EEditFlag.Add:
-                            case ParaType.EEditFlag.Edit:
+                            case ParaType.EEditFlag.Registered:
+                            case ParaType.EEditFlag.Appended:
+                            case ParaType.EEditFlag.Modified:
                                 //宛先情報をコピーする
                                 if (IsEnableSendMode(source))
                                 {
@@ -128,9 +127,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV613.Address
         {
             ParaType.SendModeType type = source.WhatIsMySendMode();
 
-            if (type == ParaType.SendModeType.InfoBox ||
-                type == ParaType.SendModeType.External ||
-                type == ParaType.SendModeType.ExtTransmission)
+            if (type == ParaType.SendModeType.NotRegistered ||
+                type == ParaType.SendModeType.NotRegistered ||
+                type == ParaType.SendModeType.NotRegistered)
             {
                 return false;
             }

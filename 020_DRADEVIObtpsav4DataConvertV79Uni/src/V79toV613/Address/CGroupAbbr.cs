@@ -1,7 +1,6 @@
 using System;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV613.Common;
-using Constraint = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Common.CConstraint;
 using OldObject = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
 using NewObject = DRADEVIO.bt.psa.v4.DataObjectV613.Device.Address;
 using ParaType = DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine;

@@ -5,11 +5,6 @@ using DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth;
 using DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Administrator;
-using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Administrator.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserSetting;
-using DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserSetting.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV62.DataState;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV62.Address
 {
@@ -91,7 +86,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV62.Address
 				{
 					// Only entries flagged Added or Modify become slots; entries with any other
 					// flag at or after intStartIndex are left untouched.
-					if (AcddrList[intIdx].EditFlag == CEnumDefine.EEditFlag.Added || AcddrList[intIdx].EditFlag == CEnumDefine.EEditFlag.Modify)
+					if (AcddrList[intIdx].EditFlag == CEnumDefine.EEditFlag.Appended || AcddrList[intIdx].EditFlag == CEnumDefine.EEditFlag.Modified)
 					{
 						// Resizing by one per hit makes this quadratic in the number of slots;
 						// with 3 hits the array goes from length 1 to 2 to 3.
@@ -110,9 +105,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV62.Address
 					{
 						//Noneの時はそのまま
 
-						if (source.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.None ||
+						if (source.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered ||
 							source.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Added ||
-							source.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modify)
+							source.EditFlag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified)
 						{
 							// Entries rejected here consume no slot, so they do not shift the
 							// pairing of the entries that follow.
@@ -155,9 +150,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV62.Address
 			switch (source.WhatIsMySendMode())
 			{
 				//利用登録サーバであれば...
-				case DataObjectV79.Device.Common.CEnumDefine.SendModeType.Host:
-				case DataObjectV79.Device.Common.CEnumDefine.SendModeType.Gateway:
-				case DataObjectV79.Device.Common.CEnumDefine.SendModeType.EpkReleaseHost:
+				case DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered:
 					return false;
 				default:
 					return true;

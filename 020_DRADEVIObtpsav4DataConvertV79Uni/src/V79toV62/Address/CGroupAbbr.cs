@@ -5,11 +5,6 @@ using DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth;
 using DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address;
 using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Address.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Administrator;
-using DRADEVIO.bt.psa.v4.DataObjectV62.Device.Administrator.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserSetting;
-using DRADEVIO.bt.psa.v4.DataObjectV62.Device.UserSetting.Parameter;
-using DRADEVIO.bt.psa.v4.DataObjectV62.DataState;
 
 namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV62.Address
 {

@@ -1,7 +1,6 @@
 using System;
 using System.Linq;
 
-using TransferDataConverter;
 
 using DRADEVIO.bt.psa.v4.DataObjectV79;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;
@@ -82,7 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.Address
                     // Only slots flagged Add or Edit count as targets; other slots are left
                     // untouched.
                     NOP.Common.CEnumDefine.EEditFlag flag = dest[i].EditFlag;
-                    if (flag == NOP.Common.CEnumDefine.EEditFlag.Add || flag == NOP.Common.CEnumDefine.EEditFlag.Edit)
+                    if (flag == NOP.Common.CEnumDefine.EEditFlag.Appended || flag == NOP.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // 配列の移動
                         int[] ids = indexSendList;
@@ -104,9 +103,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.Address
                     {
                         CEnumDefine.EEditFlag flag = source.EditFlag;
                         // Source entries with any other edit flag are skipped and take no slot.
-                        if (flag == CEnumDefine.EEditFlag.NoChange
-                            || flag == CEnumDefine.EEditFlag.Add
-                            || flag == CEnumDefine.EEditFlag.Edit)
+                        if (flag == CEnumDefine.EEditFlag.Registered
+                            || flag == CEnumDefine.EEditFlag.Appended
+                            || flag == CEnumDefine.EEditFlag.Modified)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -142,7 +141,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.Address
 
             if (sendMode == CEnumDefine.SendModeType.Fax ||
                 sendMode == CEnumDefine.SendModeType.Box ||
-                sendMode == CEnumDefine.SendModeType.Web)
+                sendMode == CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

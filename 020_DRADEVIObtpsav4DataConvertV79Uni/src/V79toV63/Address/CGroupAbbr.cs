@@ -1,6 +1,5 @@
 using System;
 
-using TransferDataConverter;
 
 using DRADEVIO.bt.psa.v4.DataObjectV79;
 using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Address;

@@ -57,8 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV64.Address
                 {
                     switch (destList[j].EditFlag)
                     {
-                        case AppConstant.EEditFlag.ADD:
-                        case AppConstant.EEditFlag.UPDATE:
+                        case AppConstant.EEditFlag.Appended:
+                        case AppConstant.EEditFlag.Modified:
                             // The array grows by one slot for each match and the old contents are
                             // copied over, so indexList always holds exactly i positions.
                             int[] tmp = indexList;
@@ -80,9 +80,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV64.Address
                 {
                     switch (cAbbr.EditFlag)
                     {
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.DELETE:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.ADD:
-                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified:
                             if (IsEnableSendMode(cAbbr))
                             {
                                 // The destination item is overwritten in place through the ref
@@ -113,8 +113,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV64.Address
             // Unknown, Internet fax and IP (SIP) fax addresses are rejected, so both
             // CreateCollection and MoveCollection skip them.
             DataObjectV79.Device.Common.CEnumDefine.SendModeType type = source.WhatIsMySendMode();
-            if (type == DataObjectV79.Device.Common.CEnumDefine.SendModeType.Unkown ||
-                type == DataObjectV79.Device.Common.CEnumDefine.SendModeType.InternetFax ||
+            if (type == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                type == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
                 type == DataObjectV79.Device.Common.CEnumDefine.SendModeType.SipFax)
             {
                 return false;

@@ -71,8 +71,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV65.Address
 				{
 					switch (dstList[intDstloop].EditFlag)
 					{
-						case DestEnumDefine.EEditFlag.Add:
-						case DestEnumDefine.EEditFlag.NoEdit:
+						case DestEnumDefine.EEditFlag.Appended:
+						case DestEnumDefine.EEditFlag.Registered:
 							// The array grows by one element per matching slot. It stays null when
 							// no slot has the Add or NoEdit flag, and the check on intMoveDstIndex
 							// below keeps it from being read then.
@@ -96,11 +96,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV65.Address
 						switch (srcData.EditFlag)
 						{
 							//未更新、更新、削除を対象
-							case CEnumDefine.EEditFlag.Null:
+							case CEnumDefine.EEditFlag.Registered:
 							// Entries with any other source EditFlag are not moved and do not use
 							// up a slot.
-							case CEnumDefine.EEditFlag.Update:
-							case CEnumDefine.EEditFlag.Delete:
+							case CEnumDefine.EEditFlag.Modified:
+							case CEnumDefine.EEditFlag.Deleted:
 								//送信種別未サポートなアドレス帳は移行しない
 								if (!IsEnableSendMode(srcData))
 								{
@@ -139,7 +139,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV65.Address
 			// The send mode comes from the source entry. Ifax, SipFax and Smime entries are not
 			// carried over, and every other mode is.
 			if ((sendMode == CEnumDefine.SendModeType.Ifax)
-				|| (sendMode == CEnumDefine.SendModeType.SipFax) || (sendMode == CEnumDefine.SendModeType.Smime))
+				|| (sendMode == CEnumDefine.SendModeType.SipFax) || (sendMode == CEnumDefine.SendModeType.NotRegistered))
 			//未対応アドレス帳
 			{ return false; }
 

@@ -68,8 +68,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66.Address
                     // the last element.
                     switch (destList[intIndex].EditFlag)
                     {
-                        case V66.Common.CEnumDefine.EEditFlag.New:
-                        case V66.Common.CEnumDefine.EEditFlag.Edit:
+                        case V66.Common.CEnumDefine.EEditFlag.Appended:
+                        case V66.Common.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one per free slot, so after the loop
                             // intElementCounts equals its length. With slots 2, 5 and 6 free and a
                             // start of 2, it holds {2, 5, 6}.
@@ -92,9 +92,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66.Address
                         // skipped without taking up a target slot.
                         switch (cAbbr.EditFlag)
                         {
-                            case V79.Common.CEnumDefine.EEditFlag.None:
-                            case V79.Common.CEnumDefine.EEditFlag.Edit:
-                            case V79.Common.CEnumDefine.EEditFlag.Delete:
+                            case V79.Common.CEnumDefine.EEditFlag.Registered:
+                            case V79.Common.CEnumDefine.EEditFlag.Modified:
+                            case V79.Common.CEnumDefine.EEditFlag.Deleted:
                                 // 送信モードが不正でない場合のみ変換
                                 if (IsEnableSendMode(cAbbr))
                                 {
@@ -137,7 +137,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66.Address
             // 送信モードが不正かチェック
             if ((V79.Common.CEnumDefine.SendModeType.SipFax == sendModeType)
                 ||
-                (V79.Common.CEnumDefine.SendModeType.IPFax == sendModeType || V79.Common.CEnumDefine.SendModeType.WsFax == sendModeType))
+                (V79.Common.CEnumDefine.SendModeType.NotRegistered == sendModeType || V79.Common.CEnumDefine.SendModeType.NotRegistered == sendModeType))
             {
                 return false;
             }

@@ -63,8 +63,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.Address
                 for (int intDestCount = intStartIndex; intDestCount <= temporaryList.Count - 1; intDestCount++)
                 {
                     DataObjectV66s.Device.Common.CEnumDefine.EEditFlag setFlag = temporaryList[intDestCount].EditFlag;
-                    if ((setFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.ADD) ||
-                        (setFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.AUTOADD))
+                    if ((setFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended) ||
+                        (setFlag == DataObjectV66s.Device.Common.CEnumDefine.EEditFlag.Appended))
                     {
                         // The array grows by one element for each match, so after the loop
                         // blankIndex equals its length.
@@ -83,9 +83,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.Address
                         // Source entries flagged as added or deleted are skipped; only NONE,
                         // NOCHANGE and UPDATE entries are matched to the recorded slots.
                         DataObjectV79.Device.Common.CEnumDefine.EEditFlag flag = source.EditFlag;
-                        if ((flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NONE) ||
-                            (flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NOCHANGE) ||
-                            (flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.UPDATE))
+                        if ((flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered) ||
+                            (flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered) ||
+                            (flag == DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified))
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -118,9 +118,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV66s.Address
             DataObjectV79.Device.Common.CEnumDefine.SendModeType mode = source.WhatIsMySendMode();
 
             //--- 送信先設定モードがWSD Scanまたは、WSD SMBの場合は、変換対象外
-            if ((mode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.WSDScan) ||
-                (mode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.WSDSmb) ||
-                (mode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.WSDScan_Old))
+            if ((mode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+                (mode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered) ||
+                (mode == DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered))
             {
                 return false;
             }

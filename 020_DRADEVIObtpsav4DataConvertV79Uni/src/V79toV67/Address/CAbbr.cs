@@ -58,8 +58,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV67.Address {
             if( intStartIndex < (col.Count - 1) ) {
                 for ( int i = intStartIndex; i <= (col.Count - 1); i++ ) {
                     switch ( col[i].EditFlag ) {
-                        case V67.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case V67.Device.Common.CEnumDefine.EEditFlag.Change:
+                        case V67.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case V67.Device.Common.CEnumDefine.EEditFlag.Modified:
                             Array.Resize<int>( ref arr, intEditCount + 1 );
                             arr[intEditCount] = i;
                             intEditCount++;
@@ -77,9 +77,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV67.Address {
                     // the next one into the second, and so on.
                     foreach( V79.Device.Address.CAbbr source in sourceList ) {
                         switch( source.EditFlag ) {
-                            case V79.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case V79.Device.Common.CEnumDefine.EEditFlag.Change:
-                            case V79.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case V79.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case V79.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case V79.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 if( IsEnableSendMode( source ) ) {
                                     // This converts into the object already held in the
                                     // collection, so its reference stays the same for any other
@@ -110,8 +110,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV67.Address {
         private static bool IsEnableSendMode( V79.Device.Address.CAbbr source ) {
             V79.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
             if ( sendMode == V79.Device.Common.CEnumDefine.SendModeType.None ||
-                sendMode == V79.Device.Common.CEnumDefine.SendModeType.FaxOnlyReceive ||
-                sendMode == V79.Device.Common.CEnumDefine.SendModeType.IfaxOnlyReceive ) {
+                sendMode == V79.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                sendMode == V79.Device.Common.CEnumDefine.SendModeType.NotRegistered ) {
                 return false;
             }
             else{
@@ -306,7 +306,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV67.Address {
             #endregion
 
             #region IfaxMode
-            V67.Device.Address.Parameter.CIfaxConfiguration aIfaxMode = aFaxConfiguration.IfaxMode;
+            V67.Device.Address.Parameter.CIfaxCapability aIfaxMode = aFaxConfiguration.IfaxMode;
 
             #region Capability
             V67.Device.Address.Parameter.CCapability aCapability = aIfaxMode.Capability;

@@ -78,8 +78,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV70.Address
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     VBCEDEF.EEditFlag flg = destList[i].EditFlag;
-                    if (flg == VBCEDEF.EEditFlag.Add
-                            || flg == VBCEDEF.EEditFlag.Modify)
+                    if (flg == VBCEDEF.EEditFlag.Appended
+                            || flg == VBCEDEF.EEditFlag.Modified)
                     {
                         // The array is grown by one slot per hit and the old contents copied over,
                         // so after the loop its length equals IntEditIndex.
@@ -104,9 +104,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV70.Address
                     foreach (KOBA.CAbbr source in sourceList)
                     {
                         BCEDEF.EEditFlag flg = source.EditFlag;
-                        if (flg == BCEDEF.EEditFlag.NONE
-                                || flg == BCEDEF.EEditFlag.MAIN_ADDRESS_GET_ONLY
-                                || flg == BCEDEF.EEditFlag.NETWORK_ADDRESS_GET_ONLY)
+                        if (flg == BCEDEF.EEditFlag.Registered
+                                || flg == BCEDEF.EEditFlag.Appended
+                                || flg == BCEDEF.EEditFlag.Appended)
                         {
                             // Skipped send modes consume no slot, which keeps the count in step
                             // with CreateCollection's filtering.
@@ -141,9 +141,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV70.Address
 
             // TWAIN scan and the two WHO_KNOWS modes are the send modes this method rejects; every
             // other mode passes.
-            if (InMode == BCEDEF.SendModeType.TWAIN_SCAN
-                    || InMode == BCEDEF.SendModeType.WHO_KNOWS
-                    || InMode == BCEDEF.SendModeType.WHO_KNOWS_EWB)
+            if (InMode == BCEDEF.SendModeType.NotRegistered
+                    || InMode == BCEDEF.SendModeType.NotRegistered
+                    || InMode == BCEDEF.SendModeType.NotRegistered)
             {
                 return false;
             }

@@ -88,8 +88,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV71.Address
 							DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag sourceFlag = abbr.EditFlag;
 							// Only source entries flagged Enable, Disable or Changed are written;
 							// entries with any other flag are never copied into destList.
-							if((sourceFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Enable)
-								|| (sourceFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Disable)
+							if((sourceFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered)
+								|| (sourceFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered)
 								|| (sourceFlag == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Changed))
 							{
 								if (IsEnableSendMode(abbr))
@@ -124,9 +124,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV71.Address
 				// every other send mode is kept.
 				DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType sendType = source.WhatIsMySendMode();
 
-				if((sendType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NONE)
-					|| (sendType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.FACSIMILE)
-					|| (sendType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.SIP_FACSIMILE))
+				if((sendType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)
+					|| (sendType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered)
+					|| (sendType == DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common.CEnumDefine.SendModeType.NotRegistered))
 				{
 					return false;
 				}
@@ -407,7 +407,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV71.Address
 				dest.SetDefault(true);
 				object o = dest as object;
 				// そのままの変数だけ設定
-				DataConvertV79.UnityToUnity.V79toV71.CTransferByReflection.Transfer(source, ref o, DataConvertV79.UnityToUnity.V79toV71.CTransferByReflection.CopyMethod.FieldToProp);
+				DataConvertV79.UnityToUnity.CTransferByReflection.Transfer(source, ref o, DataConvertV79.UnityToUnity.CTransferByReflection.CopyMethod.FieldToProp);
 				// Flag
 				dest.EditFlag = DataConvertV79.UnityToUnity.V79toV71.Common.CCommon.GetEditFlag(source.EditFlag);
 				// The reflection copy writes into the object behind o, which is the same object as

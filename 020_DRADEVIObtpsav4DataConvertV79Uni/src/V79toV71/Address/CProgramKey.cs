@@ -37,7 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV71.Address
 
 			object o = dest as object;
 			// そのままの変数だけ設定
-			DataConvertV79.UnityToUnity.V79toV71.CTransferByReflection.Transfer(source, ref o, DataConvertV79.UnityToUnity.V79toV71.CTransferByReflection.CopyMethod.FieldToProp);
+			DataConvertV79.UnityToUnity.CTransferByReflection.Transfer(source, ref o, DataConvertV79.UnityToUnity.CTransferByReflection.CopyMethod.FieldToProp);
 			// Flag
 			dest.EditFlag = DataConvertV79.UnityToUnity.V79toV71.Common.CCommon.GetEditFlag(source.EditFlag);
 			return dest;

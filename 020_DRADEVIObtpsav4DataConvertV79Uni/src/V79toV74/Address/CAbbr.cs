@@ -64,8 +64,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV74.Address
                     {
                         // Only slots already marked change or delete are recorded as targets.
                         // Slots with any other flag are never overwritten.
-                        case OldEnumDefine.EEditFlag.change:
-                        case OldEnumDefine.EEditFlag.delete:
+                        case OldEnumDefine.EEditFlag.Modified:
+                        case OldEnumDefine.EEditFlag.Deleted:
                             // Grows the array by one for each hit. The array stays null when no
                             // slot matches, so it must not be read unless iCountChange > 0.
                             Array.Resize(ref iarrChanged, iCountChange + 1);
@@ -89,9 +89,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV74.Address
                     // 追加・変更・削除の判別
                     switch (item.EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Add:
-                        case CEnumDefine.EEditFlag.Change:
-                        case CEnumDefine.EEditFlag.Delete:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Modified:
+                        case CEnumDefine.EEditFlag.Deleted:
                             // 送信先区分によって取り扱いを変えている
                             if (IsEnableSendMode(item) == false)
                             {
@@ -127,9 +127,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV74.Address
             CEnumDefine.SendModeType sendModeType = source.WhatIsMySendMode();
             switch (sendModeType)
             {
-                case CEnumDefine.SendModeType.Group:
-                case CEnumDefine.SendModeType.CI:
-                case CEnumDefine.SendModeType.WSD:
+                case CEnumDefine.SendModeType.NotRegistered:
                     return false;
             }
             return true;
@@ -351,8 +349,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV74.Address
             #endregion // FaxSendMode
 
             #region IfaxMode
-            OldAddressParam.CIfaxMode destIfaxMode = destFaxConfig.IfaxMode;
-            CIfaxMode sourceIfaxMode = sourceFaxConfig.IfaxMode;
+            OldAddressParam.CIfaxCapability destIfaxMode = destFaxConfig.IfaxMode;
+            CIfaxCapability sourceIfaxMode = sourceFaxConfig.IfaxMode;
 
             #region Capability
             OldAddressParam.CCapability destCapability = destIfaxMode.Capability;

@@ -1,0 +1,44 @@
+namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V64toV79.Common
+{
+    public class CCommon
+    {
+
+        /// <summary>
+        /// Maps each V64 edit flag to the V74 member of the same name. A value with no Case leaves
+        /// result unassigned, so it returns the V74 enum's zero value. A flag added to the V64 enum
+        /// needs its own Case here.
+        /// </summary>
+        public static DataObjectV79.Device.Common.CEnumDefine.EEditFlag GetEditFlag(DataObjectV64.Device.Common.CEnumDefine.EEditFlag objEditFlag)
+        {
+            DataObjectV79.Device.Common.CEnumDefine.EEditFlag result = default(DataObjectV79.Device.Common.CEnumDefine.EEditFlag);
+
+            switch (objEditFlag)
+            {
+                case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Modified;
+                    break;
+                case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Appended;
+                    break;
+                case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Deleted;
+                    break;
+                case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.Registered;
+                    break;
+                case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.NotRegistered:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.NotRegistered;
+                    break;
+                case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnError:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.OnError;
+                    break;
+                case DataObjectV64.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate:
+                    return DataObjectV79.Device.Common.CEnumDefine.EEditFlag.OnErrorDuplicate;
+                break;
+            }
+            return result;
+        }
+
+    }
+
+}

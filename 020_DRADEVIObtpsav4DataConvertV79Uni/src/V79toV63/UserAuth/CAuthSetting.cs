@@ -1,0 +1,223 @@
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV79.UnityToUnity.V79toV63.UserAuth
+{
+    using DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common;
+    using DRADEVIO.bt.psa.v4.DataObjectV79.Device.Common;
+    using DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.Parameter;
+
+    /// <summary>
+    /// Converts V74 user authentication and account tracking settings to V63. Some values have no
+    /// V63 equivalent and are remapped instead of copied.
+    /// </summary>
+    public class CAuthSetting
+    {
+        /// <summary>
+        /// V31,V4 Smart unity convert.
+        /// </summary>
+        /// <param name="source"></param>
+        /// <param name="dest"></param>
+        /// <param name="IsNeedTrack"></param>
+        /// <returns></returns>
+        /// <remarks></remarks>
+        public static DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.CAuthSetting ConvertItem(DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.CAuthSetting source, ref DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.CAuthSetting dest, bool IsNeedTrack)
+        {
+
+            // IsNeedTrack only decides what a "UserSelect" track type becomes. When dest is
+            // Nothing, a new object is created and handed back through the ByRef argument.
+            if (dest == null)
+            {
+                dest = new DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.CAuthSetting();
+            }
+
+
+                    dest.CommonMode.LimitAction = source.CommonMode.LimitAction;
+                    dest.CommonMode.IsNoAuthPrintOn = source.CommonMode.IsNoAuthPrintOn;
+                    dest.CommonMode.IsNoAuthPullScanOn = source.CommonMode.IsNoAuthPullScanOn;
+
+
+                    // "DeviceAndExtServer" becomes "Device". Every other value, including
+                    // "DeviceAndServer", is copied unchanged.
+                    if (source.AuthMode.AuthType == "DeviceAndServer")
+                    {
+                        dest.AuthMode.AuthType = source.AuthMode.AuthType;
+                    }
+                    else if (source.AuthMode.AuthType == "DeviceAndExtServer")
+                    {
+                        dest.AuthMode.AuthType = "Device";
+                    }
+                    else
+                    {
+                        dest.AuthMode.AuthType = source.AuthMode.AuthType;
+                    }
+
+                    dest.AuthMode.IsListOn = source.AuthMode.IsListOn;
+                    dest.AuthMode.AssignedAuthUser = source.AuthMode.AssignedAuthUser;
+                    dest.AuthMode.IsPublicUser = source.AuthMode.IsPublicUser;
+                    dest.AuthMode.IsBoxAdmin = source.AuthMode.IsBoxAdmin;
+
+
+
+                        dest.AuthMode.ServerSetting.ServerType = source.AuthMode.ServerSetting.ServerType;
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomain = source.AuthMode.ServerSetting.ActiveDirectoryDomain;
+
+                        dest.AuthMode.ServerSetting.NtlmDomain = source.AuthMode.ServerSetting.NtlmDomain;
+
+                        dest.AuthMode.ServerSetting.NdsTree = source.AuthMode.ServerSetting.NdsTree;
+
+                        dest.AuthMode.ServerSetting.NdsContext = source.AuthMode.ServerSetting.NdsContext;
+
+                        dest.AuthMode.ServerSetting.AuthenticationWithPassword = source.AuthMode.ServerSetting.AuthenticationWithPassword;
+
+                        dest.AuthMode.ServerSetting.DefaultActiveDirectoryDomain = source.AuthMode.ServerSetting.DefaultActiveDirectoryDomain;
+
+                        // The domain list is always rebuilt, so earlier entries on dest are
+                        // dropped. Source order and each entry's Index are kept.
+                        dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList = new DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.Parameter.CActiveDirectoryDomainInfoList();
+
+                        for (int i = 0; i <= source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Count - 1; i++)
+                        {
+                            dest.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList.Add(ConvertList(source.AuthMode.ServerSetting.ActiveDirectoryDomainInfoList[i]));
+                        }
+
+                            // These Boolean flags are copied first. The five string-based V74
+                            // settings below then overwrite IsEnablePrint, IsEnablePrintSend,
+                            // IsEnableCopy, IsEnableScan and IsEnableFaxSend. Moving this block
+                            // after them would undo that.
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScan;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = source.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableBox = source.AuthMode.ServerSetting.FunctionLimit.IsEnableBox;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb = source.AuthMode.ServerSetting.FunctionLimit.IsEnableScanToUsb;
+                            dest.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput = source.AuthMode.ServerSetting.FunctionLimit.EnableAddressManualInput;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice = source.AuthMode.ServerSetting.FunctionLimit.IsEnableAuthDevice;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint = source.AuthMode.ServerSetting.FunctionLimit.IsEnableMobilePrint;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead = source.AuthMode.ServerSetting.FunctionLimit.IsEnableUsbRead;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser = source.AuthMode.ServerSetting.FunctionLimit.IsEnableWebBrowser;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileUpload;
+                            dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload = source.AuthMode.ServerSetting.FunctionLimit.IsEnableFileDownload;
+                            // Inside this block, the With target is the source, so dest is named
+                            // in full.
+                                // Only exactly "Off" yields False. Any other string, such as
+                                // "BlackOnly" or "All", and also Nothing, yields True.
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrint2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrint = true;
+                                }
+
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnablePrintSend = true;
+                                }
+
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableCopy2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableCopy = true;
+                                }
+
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableScan2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableScan = true;
+                                }
+
+                                if (source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend2 == "Off")
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = false;
+                                }
+                                else
+                                {
+                                    dest.AuthMode.ServerSetting.FunctionLimit.IsEnableFaxSend = true;
+                                }
+
+
+
+
+                    dest.TrackMode.TrackType = source.TrackMode.TrackType;
+
+                    // "UserSelect" is never kept. It becomes "OnWithUserAuthentication" when
+                    // IsNeedTrack is True and "None" otherwise. All other track types are copied
+                    // unchanged.
+                    if (dest.TrackMode.TrackType == "UserSelect")
+                    {
+                        if ((IsNeedTrack == true))
+                        {
+                            dest.TrackMode.TrackType = "OnWithUserAuthentication";
+                        }
+                        else
+                        {
+                            dest.TrackMode.TrackType = "None";
+                        }
+                    }
+
+                    dest.PublicUserSetting.AuthNo = source.PublicUserSetting.AuthNo;
+                    dest.PublicUserSetting.UserType = source.PublicUserSetting.UserType;
+                    dest.PublicUserSetting.Address = source.PublicUserSetting.Address;
+                    dest.PublicUserSetting.UserName = source.PublicUserSetting.UserName;
+                    dest.PublicUserSetting.OverWritePassword = source.PublicUserSetting.OverWritePassword;
+                    dest.PublicUserSetting.Password = source.PublicUserSetting.Password;
+                    dest.PublicUserSetting.TargetTrackType = source.PublicUserSetting.TargetTrackType;
+                    dest.PublicUserSetting.TrackID = source.PublicUserSetting.TrackID;
+                    dest.PublicUserSetting.TrackName = source.PublicUserSetting.TrackName;
+                    dest.PublicUserSetting.IconID = source.PublicUserSetting.IconID;
+
+                        dest.PublicUserSetting.TotalPrint.Limit = source.PublicUserSetting.TotalPrint.Limit;
+                        dest.PublicUserSetting.TotalPrint.IsLimitOn = source.PublicUserSetting.TotalPrint.IsLimitOn;
+                        dest.PublicUserSetting.BwPrint.IsLimitOn = source.PublicUserSetting.BwPrint.IsLimitOn;
+                        dest.PublicUserSetting.BwPrint.IsPrint = source.PublicUserSetting.BwPrint.IsPrint;
+                        dest.PublicUserSetting.BwPrint.Limit = source.PublicUserSetting.BwPrint.Limit;
+                        dest.PublicUserSetting.ColorPrint.IsLimitOn = source.PublicUserSetting.ColorPrint.IsLimitOn;
+                        dest.PublicUserSetting.ColorPrint.IsPrint = source.PublicUserSetting.ColorPrint.IsPrint;
+                        dest.PublicUserSetting.ColorPrint.Limit = source.PublicUserSetting.ColorPrint.Limit;
+                    dest.PublicUserSetting.ColorSend.IsSend = source.PublicUserSetting.ColorSend.IsSend;
+                        // The public user's print, scan, print send, copy and fax send limits are
+                        // taken from AuthMode.ServerSetting.FunctionLimit. The remaining limits
+                        // come from the public user's own FunctionLimit.
+                        dest.PublicUserSetting.FunctionLimit.EnablePrint = source.AuthMode.ServerSetting.FunctionLimit.EnablePrint;
+                        dest.PublicUserSetting.FunctionLimit.EnableScan = source.AuthMode.ServerSetting.FunctionLimit.EnableScan;
+                        dest.PublicUserSetting.FunctionLimit.EnablePrintSend = source.AuthMode.ServerSetting.FunctionLimit.EnablePrintSend;
+                        dest.PublicUserSetting.FunctionLimit.EnableCopy = source.AuthMode.ServerSetting.FunctionLimit.EnableCopy;
+                        dest.PublicUserSetting.FunctionLimit.EnableFaxSend = source.AuthMode.ServerSetting.FunctionLimit.EnableFaxSend;
+
+                        dest.PublicUserSetting.FunctionLimit.IsEnableBox = source.PublicUserSetting.FunctionLimit.IsEnableBox;
+                        dest.PublicUserSetting.FunctionLimit.EnableAddressManualInput = source.PublicUserSetting.FunctionLimit.EnableAddressManualInput;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableScanToUsb = source.PublicUserSetting.FunctionLimit.IsEnableScanToUsb;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableAuthDevice = source.PublicUserSetting.FunctionLimit.IsEnableAuthDevice;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableMobilePrint = source.PublicUserSetting.FunctionLimit.IsEnableMobilePrint;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableUsbRead = source.PublicUserSetting.FunctionLimit.IsEnableUsbRead;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableWebBrowser = source.PublicUserSetting.FunctionLimit.IsEnableWebBrowser;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileUpload = source.PublicUserSetting.FunctionLimit.IsEnableFileUpload;
+                        dest.PublicUserSetting.FunctionLimit.IsEnableFileDownload = source.PublicUserSetting.FunctionLimit.IsEnableFileDownload;
+
+
+
+            return dest;
+
+        }
+
+        /// <summary>
+        /// Converts one domain entry, copying Index, Entry and the domain name.
+        /// </summary>
+        public static CActiveDirectoryDomainInfo ConvertList(DRADEVIO.bt.psa.v4.DataObjectV79.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo source)
+        {
+            return new DRADEVIO.bt.psa.v4.DataObjectV63.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo() { Index = source.Index, Entry = source.Entry, ActiveDirectoryDomain = source.ActiveDirectoryDomain };
+        }
+
+    }
+}
