@@ -231,7 +231,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV722.UnityToUnity
                 //フィールドからフィールド
                 else if (ObjCopyMethod.Equals(CopyMethod.FieldToField))
                 {
-                    _flds = outTarget.GetType().GetFields();
+                    // Instance fields only: constants such as Int32.MaxValue would otherwise recurse without end.
+                    _flds = outTarget.GetType().GetFields(BindingFlags.Public | BindingFlags.Instance);
                     if (_sourceType.BaseType.Name.Equals("CollectionBase"))
                     {
                         return;
