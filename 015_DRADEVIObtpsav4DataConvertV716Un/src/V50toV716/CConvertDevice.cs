@@ -1,5 +1,4 @@
 using System;
-using DRADEVIO.BasicTechnology.psa2.Data.DataObjectManager;
 using DataObjV50=DRADEVIO.bt.psa.v4.DataObjectV50;
 using DataObjV716=DRADEVIO.bt.psa.v4.DataObjectV716;
 

@@ -39,7 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20
             // This chains V7.16 to V3.0, then V3.0 to V2.3, then V2.3 to V2.0, innermost first.
             // The application option is only passed to the first step; the later steps do not take
             // it.
-            v2.DataObject.Device.CDeviceData v20Device = v2.DataConvertV23.UnityToUnity.V23toV20.CConvertDevice.DataDataToV23(v4.DataConvertV716.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(v4.DataConvertV716.UnityToUnity.V716toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
+            v2.DataObject.Device.CDeviceData v20Device = v2.DataConvertV23.UnityToUnity.V23toV20.CConvertDevice.DataDataToV23(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(v4.DataConvertV716.UnityToUnity.V716toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
             return v20Device;
         }
     }

@@ -3,19 +3,13 @@ using System.Text;
 
 
 using DRADEVIO.bt.psa.v4.DataObjectV71.Device;
-using DRADEVIO.bt.psa.v4.DataObjectV71.Device.Border;
 using DRADEVIO.bt.psa.v4.DataObjectV71.Device.Common;
 
 using DEV79 = DRADEVIO.bt.psa.v4.DataObjectV716;
 
-using DRADEVIO.bt.psa.v4.DataObjectV716.Device.Border;
-using DRADEVIO.bt.psa.v4.DataObjectV716.Device.Border.Parameter;
 
-using DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.Parameter;
-using DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V74toV716.Border;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V74toV716.UserAuth;
 using DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V74toV716.Address;
 
 

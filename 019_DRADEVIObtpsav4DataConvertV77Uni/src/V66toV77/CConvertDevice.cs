@@ -1,10 +1,8 @@
 using System;
 
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
-using DRADEVIO.bt.psa.v4.DataObjectV66.Common;
 using DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V66toV77.Address;
 using DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V66toV77.UserAuth;
-using DataObjectV66_Sheet = DRADEVIO.bt.psa.v4.DataObjectV66.Device.Address.Sheet;
 using DataObjectV77_Parameter = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.Parameter;
 using DataObjectV77_Address = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address;
 using DataObjectV77_Device = DRADEVIO.bt.psa.v4.DataObjectV77.Device;

@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20
             v2_DataObject.Device.CDeviceData target = null;
 
             // V30→V20(確認メッセージを介して)に変換
-            target = V23.UnityToUnity.V23toV20.CConvertDevice.DataDataToV23(UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(UnityToUnity.V77toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
+            target = V23.UnityToUnity.V23toV20.CConvertDevice.DataDataToV23(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.CConvertDevice.DataDataToV23(UnityToUnity.V77toV30.CConvertDevice.DataDataToV30(source, oAppOption)));
 
             return target;
 

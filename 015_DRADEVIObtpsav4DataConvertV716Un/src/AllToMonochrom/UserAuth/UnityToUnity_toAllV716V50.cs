@@ -136,23 +136,17 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.AllToMonochrom.Common
         {
             switch (objEditFlag)
             {
-                case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.None:
-                    return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.None;
-                case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.New:
-                    return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.New;
+                case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered;
+                case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended;
                 case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:
                     return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified;
                 case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Deleted:
                     return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Deleted;
-                case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Copied:
-                    return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Copied;
-                case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Replace:
-                    return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Replace;
-                case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Multiple:
-                    return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Multiple;
             }
             // Any value not listed above gives Unknown.
-            return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Unknown;
+            return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered;
         }
         /// <summary>
         /// 機能制限値変換Function

@@ -11,7 +11,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V20toV716.Common
     public static V85.EEditFlag GetEditFlag(
       V2.EEditFlag objEditFlag)
     {
-      return V85.EEditFlag.EditFlag;
+      return V85.EEditFlag.Modified;
     }
   }
 }

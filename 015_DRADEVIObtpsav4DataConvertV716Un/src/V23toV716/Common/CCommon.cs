@@ -27,16 +27,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V23toV716.Common
             // here, so this conversion does not go through the V23 to V30 routine.
             switch (objEditFlag)
             {
-                case EEditFlagV30.ADD: return EEditFlagV30toV716.ADD;
-                case EEditFlagV30.DEL: return EEditFlagV30toV716.DEL;
-                case EEditFlagV30.DEVICE_DEL: return EEditFlagV30toV716.DEVICE_DEL;
-                case EEditFlagV30.UPDATE: return EEditFlagV30toV716.UPDATE;
-                case EEditFlagV30.NORMAL: return EEditFlagV30toV716.NORMAL;
-                case EEditFlagV30.NO_CHANGE: return EEditFlagV30toV716.NO_CHANGE;
-                case EEditFlagV30.TEMP_ADD: return EEditFlagV30toV716.TEMP_ADD;
+                case EEditFlagV30.Appended: return EEditFlagV30toV716.Appended;
+                case EEditFlagV30.Deleted: return EEditFlagV30toV716.Deleted;
+                case EEditFlagV30.Modified: return EEditFlagV30toV716.Modified;
+                case EEditFlagV30.Registered: return EEditFlagV30toV716.Registered;
                 // Any value not listed above, including one added to the V23 enum later, becomes
                 // UPDATE rather than throwing, so unknown flags are still treated as edited data.
-                default: return EEditFlagV30toV716.UPDATE;
+                default: return EEditFlagV30toV716.Modified;
             }
         }
 

@@ -16,7 +16,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.Address
         {
             // The inner call builds a version 2.3 collection, which the outer call converts to
             // version 2.0.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(V30toV23.Address.CAbbr.CreateCollection(sourceList));
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList));
         }
 
         /// <summary>
@@ -30,7 +30,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.Address
         {
             // Only the second hop writes into destList, starting at intStartIndex. The returned
             // count is the one reported by that hop.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(V30toV23.Address.CAbbr.CreateCollection(sourceList), ref destList, intStartIndex);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList), ref destList, intStartIndex);
         }
 
 
@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.Address
             // The intermediate version 2.3 entry starts null, so the first hop supplies its own
             // instance.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.Address.CAbbr _dest = null;
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(V30toV23.Address.CAbbr.ConvertItem(source, ref _dest), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, ref _dest), ref dest);
         }
     }
 }

@@ -12,7 +12,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.Admin
             // The intermediate version 2.3 object starts null, so the first hop supplies its own
             // instance.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.AdminSetting.Network.CIPFiltering _dest = null;
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(V30toV23.Admin.CIPFiltering.ConvertItem(source, ref _dest), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref _dest), ref dest);
         }
 
         /// <summary>
@@ -21,7 +21,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.Admin
         /// </summary>
         static public DRADEVIO.bt.psa.v2.DataObject.Device.AdminSetting.Network.Parameter.CFilteringAddressRange ConvertList(DRADEVIO.bt.psa.v3.DataObjectV30.Device.AdminSetting.Network.Parameter.CFilteringAddressRange sourceList)
         {
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(V30toV23.Admin.CIPFiltering.ConvertList(sourceList));
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(sourceList));
          }
     }
 }

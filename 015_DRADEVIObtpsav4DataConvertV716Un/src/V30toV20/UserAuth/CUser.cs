@@ -17,7 +17,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.UserAuth
         {
             // The inner call produces a version 2.3 collection, which the outer call converts to
             // version 2.0.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(V30toV23.UserAuth.CUser.CreateCollection(sourceList));
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList));
         }
 
         /// <summary>
@@ -31,7 +31,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.UserAuth
         {
             // Only the second hop writes into destList, starting at intStartIndex. The returned
             // count is the one reported by that hop.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(V30toV23.UserAuth.CUser.CreateCollection(sourceList), ref destList, intStartIndex);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -44,7 +44,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.UserAuth
         {
             // The intermediate item is built with a null destination, and the caller's dest is
             // used only by the second hop.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(V30toV23.UserAuth.CUser.ConvertItem(source, null), dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null), dest);
         }
 
         /// <summary>
@@ -59,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.UserAuth
             // instance.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CAuthUserSetting _dest = null;
             // The caller's dest is passed by ref only to the version 2.3 to 2.0 step.
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref _dest), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref _dest), ref dest);
         }
 
         /// <summary>
@@ -73,7 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.UserAuth
             // The intermediate version 2.3 counter starts null, so the first hop supplies its own
             // instance.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CTypeCounter _dest = null;
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref _dest), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref _dest), ref dest);
         }
 
         /// <summary>
@@ -87,7 +87,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV20.UserAuth
             // The intermediate version 2.3 counter starts null, so the first hop supplies its own
             // instance.
             DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter.CSizeCounter _dest = null;
-            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref _dest), ref dest);
+            return DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref _dest), ref dest);
         }
     }
 }

@@ -512,9 +512,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV50.UserAuth
         /// </summary>
         private static void SetEditFlag(ref DataObjectV50.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eUpdateAfterDelete)
+            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified)
             {
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.eUpdate;
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Modified;
             }
         }
     }

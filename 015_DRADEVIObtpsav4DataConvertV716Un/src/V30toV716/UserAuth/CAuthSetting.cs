@@ -448,13 +448,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                     dest.ServerName = source.ActiveDirectoryDomain;
                     dest.ServerType = "ActiveDirectory";
                     dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     // NDS has no entry info and no index, so its slot keeps the default Index
                     // value even though idx moves to 2.
                     dest.IsEntryInfo = false;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     dest.Index = "1";
@@ -462,7 +462,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                     dest.ServerType = "Ntlm";
                     dest.ServerName = source.NtlmDomain;
                     dest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
             }
             return dest;
@@ -486,7 +486,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
             };
             // A new entry must not show NotModified; SetEditFlag turns that into None so the entry
             // still counts as unedited but new.
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             
             return dest;
         }
@@ -499,9 +499,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
         private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only NotModified is rewritten; every other flag value passes through unchanged.
-            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.NotModified)
+            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.None;
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered;
             }
         }
     }

@@ -61,8 +61,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                 {
                     switch (destList2[intIndex].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modify:
-                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Delete:
+                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // Resizing a null array creates it, so the first match needs no
                             // separate allocation.
                             Array.Resize(array: ref intEditIndexArray, newSize: intEditArrayCount + 1);
@@ -86,9 +86,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                         {
                             // NotEdit, Modify and Delete source entries all take a slot. Any other
                             // flag is passed over without using up a destination position.
-                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotEdit:
-                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify:
-                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
                                 DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.CTrackInfoCollection oCollection = destList2;
 

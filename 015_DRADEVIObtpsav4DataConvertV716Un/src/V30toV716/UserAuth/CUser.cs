@@ -57,8 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                 {
                     switch (destList2[intIndex].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modify:
-                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Delete:
+                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             Array.Resize(array: ref intEditIndexArray, newSize: intEditArrayCount + 1);
                             intEditIndexArray[intEditArrayCount] = intIndex;
                             intEditArrayCount = (intEditArrayCount + 1);
@@ -77,9 +77,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V30toV716.UserAuth
                     {
                         switch (oItem.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.NotEdit:
-                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modify:
-                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DRADEVIO.bt.psa.v3.DataObjectV30.Device.Common.CEnumDefine.EEditFlag.Deleted:
 
                                 DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.CUserInfoCollection oCollection = destList2;
 

@@ -37,9 +37,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.Admin
                 oWeeklyTimer.WeeklyTimerSettingList = ConvertList(source.WeeklyTimerSettingList);
             }
             // お昼休み
-            oWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref oWeeklyTimer.LunchTime);
+            { var refLunchTime = oWeeklyTimer.LunchTime; oWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); oWeeklyTimer.LunchTime = refLunchTime; }
             // 時間延長
-            oWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref oWeeklyTimer.OverTime);
+            { var refOverTime = oWeeklyTimer.OverTime; oWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); oWeeklyTimer.OverTime = refOverTime; }
 
             // 印刷許可
             DataObjectV716.Device.AdminSetting.Permanent.Parameter.CPermission oPermission = oWeeklyTimer.Permission;

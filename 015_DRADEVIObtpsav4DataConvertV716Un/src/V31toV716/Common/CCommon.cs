@@ -19,40 +19,28 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.Common
             // Each V31 edit flag maps to the V716 flag of the same name.
             switch (objEditFlag)
             {
-                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete:
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted:
                     {
-                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Delete;
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Deleted;
                     }
 
-                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None:
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered:
                     {
-                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.None;
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered;
                     }
 
-                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Created:
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended:
                     {
-                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Created;
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended;
                     }
 
-                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Updated:
+                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified:
                     {
-                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Updated;
+                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified;
                     }
 
-                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.CreatedInContact:
-                    {
-                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.CreatedInContact;
-                    }
 
-                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.UpdatedInContact:
-                    {
-                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.UpdatedInContact;
-                    }
 
-                case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.DeletedInContact:
-                    {
-                        return DataObjectV716.Device.Common.CEnumDefine.EEditFlag.DeletedInContact;
-                    }
 
                 default:
                     {

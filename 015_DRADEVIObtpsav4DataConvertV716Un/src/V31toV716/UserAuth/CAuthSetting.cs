@@ -373,7 +373,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                         dest.ServerName = source.ActiveDirectoryDomain;
                         dest.ServerType = "ActiveDirectory";
                         dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                        SetEditFlag(ref dest.EditFlag);
+                        { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
 
                         break;
                     }
@@ -383,7 +383,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                     {
                         dest.IsEntryInfo = false;
 
-                        SetEditFlag(ref dest.EditFlag);
+                        { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                         break;
                     }
                 case "Ntlm":
@@ -393,7 +393,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                         dest.ServerType = "Ntlm";
                         dest.ServerName = source.NtlmDomain;
                         dest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                        SetEditFlag(ref dest.EditFlag);
+                        { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                         break;
                     }
 
@@ -417,7 +417,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
             };
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             return dest;
         }
 
@@ -427,9 +427,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
         /// <param name="enmEditFlag">修正区分</param>
         private static void SetEditFlag(ref DataObjectV716.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.NoMethod)
+            if (enmEditFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Set;
+                enmEditFlag = DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered;
             }
         }
 

@@ -51,8 +51,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                 {
                     switch (list[i].EditFlag)
                     {
-                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.NoMethod:
+                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered:
                             {
                                 // The index array grows by one element for each free slot, with
                                 // the earlier entries copied across. Example: free slots at 3 and
@@ -82,9 +82,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                         // arrCreateIndexs goes out of range.
                         switch (item.EditFlag)
                         {
-                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.NoMethod:
-                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Set:
+                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 {
                                     // The existing destination object is updated in place, so the
                                     // list keeps its instances and no assignment back is needed.

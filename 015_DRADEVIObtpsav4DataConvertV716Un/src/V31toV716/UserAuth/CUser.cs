@@ -57,8 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                 {
                     switch (destList[intSourceViewUserNameLoopCounter].EditFlag)
                     {
-                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Created:
-                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.CreatedInContact:
+                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended:
                             {
                                 //intEditItemsを１増やす
                                 int[] intWork = intEditItems;
@@ -91,9 +90,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V31toV716.UserAuth
                         // intEditItems.
                         switch (item.EditFlag)
                         {
-                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.None:
-                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Delete:
-                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Updated:
+                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                            case DataObjectV31.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 {
                                     // The slot entry is changed in place; the return value is not
                                     // needed here.

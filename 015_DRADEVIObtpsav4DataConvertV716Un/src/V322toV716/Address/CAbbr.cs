@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Address
                 for (int i = intStartIndex; i <= destList.Count - 1; i++)
                 {
                     CEnumDefine.EEditFlag objEditFlag = destList[i].EditFlag;
-                    if (objEditFlag == CEnumDefine.EEditFlag.Change || objEditFlag == CEnumDefine.EEditFlag.ProtectChange)
+                    if (objEditFlag == CEnumDefine.EEditFlag.Modified || objEditFlag == CEnumDefine.EEditFlag.Modified)
                     {
                         intTempCnt += 1;
                         Array.Resize(ref intIndexs, intTempCnt);
@@ -85,9 +85,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Address
                         {
                             // Only source entries flagged Unknow, Add or Delete are moved; Change,
                             // protect and encryption flagged entries are left out.
-                            case V322EnumDefine.EEditFlag.Unknow:
-                            case V322EnumDefine.EEditFlag.Add:
-                            case V322EnumDefine.EEditFlag.Delete:
+                            case V322EnumDefine.EEditFlag.Registered:
+                            case V322EnumDefine.EEditFlag.Appended:
+                            case V322EnumDefine.EEditFlag.Deleted:
                                 if (IsEnableSendMode(objFromListItem))
                                 {
                                     // The existing target object is updated in place, so its
@@ -122,9 +122,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Address
             // every other send mode, including ones added later, is kept.
             switch (enumSendModeType)
             {
-                case V322EnumDefine.SendModeType.Scan2:
-                case V322EnumDefine.SendModeType.ScanSnap:
-                case V322EnumDefine.SendModeType.ScanSnapSS:
+                case V322EnumDefine.SendModeType.NotRegistered:
                     //送信機モード不正
                     return false;
                 default:

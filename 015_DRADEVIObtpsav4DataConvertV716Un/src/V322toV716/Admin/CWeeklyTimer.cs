@@ -40,8 +40,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Admin
             }
             // The target's own lunch and overtime objects are passed by ref, so they are filled in
             // place, or created when null, and then assigned back.
-            objDest.LunchTime = ConvertLunchTime(source.LunchTime, ref objDest.LunchTime);
-            objDest.OverTime = ConvertOverTime(source.OverTime, ref objDest.OverTime);
+            { var refLunchTime = objDest.LunchTime; objDest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); objDest.LunchTime = refLunchTime; }
+            { var refOverTime = objDest.OverTime; objDest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); objDest.OverTime = refOverTime; }
             // Permission must already exist on the target; it is not created here.
             CPermission objPermissionDest = objDest.Permission;
             objPermissionDest.FaxPrint = source.Permission.FaxPrint;

@@ -21,22 +21,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.Common
             // it.
             switch (objEditFlag)
             {
-                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add:
-                    return CEnumDefine.EEditFlag.Add;
-                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Unknow:
-                    return CEnumDefine.EEditFlag.Unknow;
-                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Change:
-                    return CEnumDefine.EEditFlag.Change;
-                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Delete:
-                    return CEnumDefine.EEditFlag.Delete;
-                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ProtectChange:
-                    return CEnumDefine.EEditFlag.ProtectChange;
-                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.ProtectDelete:
-                    return CEnumDefine.EEditFlag.ProtectDelete;
-                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.CriptControl:
-                    return CEnumDefine.EEditFlag.CriptControl;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return CEnumDefine.EEditFlag.Appended;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return CEnumDefine.EEditFlag.Registered;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return CEnumDefine.EEditFlag.Modified;
+                case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return CEnumDefine.EEditFlag.Deleted;
                 default:
-                    return CEnumDefine.EEditFlag.Delete;
+                    return CEnumDefine.EEditFlag.Deleted;
             }
         }
 

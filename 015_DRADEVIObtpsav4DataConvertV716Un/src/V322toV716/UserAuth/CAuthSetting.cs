@@ -315,11 +315,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
                     authServer.ServerName = source.ActiveDirectoryDomain;
                     authServer.ServerType = "ActiveDirectory";
                     authServer.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref authServer.EditFlag);
+                    { var refEditFlag = authServer.EditFlag; SetEditFlag(ref refEditFlag); authServer.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     authServer.IsEntryInfo = false;
-                    SetEditFlag(ref authServer.EditFlag);
+                    { var refEditFlag = authServer.EditFlag; SetEditFlag(ref refEditFlag); authServer.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     authServer.Index = "1";
@@ -327,7 +327,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
                     authServer.ServerType = "Ntlm";
                     authServer.ServerName = source.NtlmDomain;
                     authServer.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref authServer.EditFlag);
+                    { var refEditFlag = authServer.EditFlag; SetEditFlag(ref refEditFlag); authServer.EditFlag = refEditFlag; }
                     break;
             }
             return ConvertList;
@@ -347,7 +347,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain },
             };
-            SetEditFlag(ref ConvertList.EditFlag);
+            { var refEditFlag = ConvertList.EditFlag; SetEditFlag(ref refEditFlag); ConvertList.EditFlag = refEditFlag; }
 
             return ConvertList;
         }
@@ -359,9 +359,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
         private static void SetEditFlag(
           ref DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag != DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.AppendCommon)
+            if (enmEditFlag != DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended)
               return;
-            enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Edit;
+            enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified;
         }
         #endregion
     }

@@ -59,8 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 				{
 					switch (destList[i].EditFlag)
 					{
-						case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modify:
-						case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.ModifyWrote:
+						case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// このIndexを指定ぶんだけ探す
 							int[] arrOld = arrIndex;
 							arrIndex = new int[intAdd + 1];
@@ -93,9 +92,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 					// skipped and does not advance the index.
 					switch (oSource.EditFlag)
 					{
-						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotEdited:
-						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add:
-						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify:
+						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
+						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
+						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// Source entries are matched to modified dest slots in order: the
 							// third qualifying source fills the third modified entry found. More
 							// qualifying sources than modified slots runs past the end of arrIndex

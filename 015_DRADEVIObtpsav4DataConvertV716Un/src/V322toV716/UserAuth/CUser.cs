@@ -57,8 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 				{
 					switch (destList[i].EditFlag)
 					{
-						case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modify:
-						case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.ModifyWrote:
+						case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// このIndexを指定ぶんだけ探す
 							int[] arrOld = arrIndex;
 							arrIndex = new int[intAdd + 1];
@@ -86,9 +85,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V322toV716.UserAuth
 				{
 					switch (oSource.EditFlag)
 					{
-						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.NotEdited:
-						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Add:
-						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modify:
+						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered:
+						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended:
+						case DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// Qualifying source entries fill the modified dest entries in the
 							// order they were found; if there are more sources than modified
 							// slots, arrIndex is overrun and this throws.

@@ -35,10 +35,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.Admin
 			}
 
 			//[ Lunch Time ]
-			Item002.LunchTime = ConvertLunchTime(source.LunchTime, ref Item002.LunchTime);
+			{ var refLunchTime = Item002.LunchTime; Item002.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); Item002.LunchTime = refLunchTime; }
 
 			//[ Over Time ]
-			Item002.OverTime = ConvertOverTime(source.OverTime, ref Item002.OverTime);
+			{ var refOverTime = Item002.OverTime; Item002.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); Item002.OverTime = refOverTime; }
 
 			//[ Permission ]
 			CPermission Item008 = Item002.Permission;

@@ -13,24 +13,20 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.Common {
 		public static CEnumDefine.EEditFlag GetEditFlag(DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag objEditFlag) {
 			// Maps each V32 edit flag to its V716 counterpart, with V32 Empty becoming V716 None.
 			switch((DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag)objEditFlag) {
-				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Change:
-					return CEnumDefine.EEditFlag.Change;
-				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete:
-					return CEnumDefine.EEditFlag.Delete;
-				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add:
-					return CEnumDefine.EEditFlag.Add;
-				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Empty:
-					return CEnumDefine.EEditFlag.None;
-				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ChangeKey:
-					return CEnumDefine.EEditFlag.ChangeKey;
-				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Read:
-					return CEnumDefine.EEditFlag.Read;
-				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.ReadFail:
-					return CEnumDefine.EEditFlag.ReadFail;
+				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified:
+					return CEnumDefine.EEditFlag.Modified;
+				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted:
+					return CEnumDefine.EEditFlag.Deleted;
+				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended:
+					return CEnumDefine.EEditFlag.Appended;
+				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered:
+					return CEnumDefine.EEditFlag.Registered;
+				case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered:
+					return CEnumDefine.EEditFlag.Registered;
 
 			}
 			// Any value not listed above becomes None.
-			return CEnumDefine.EEditFlag.None;
+			return CEnumDefine.EEditFlag.Registered;
 		}
 
 		/// <summary>

@@ -383,7 +383,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
 
                     // An entry marked for deletion is turned into a new one; every other flag is
                     // kept as it is.
-                    SetEditFlag(ref assi.EditFlag);
+                    { var refEditFlag = assi.EditFlag; SetEditFlag(ref refEditFlag); assi.EditFlag = refEditFlag; }
                     break;
                 // NDS gets no Index and no server name, so slot 1 keeps the default Index of a new
                 // object.
@@ -391,7 +391,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                     // NDSは登録しない
                     assi.IsEntryInfo = false;
 
-                    SetEditFlag(ref assi.EditFlag);
+                    { var refEditFlag = assi.EditFlag; SetEditFlag(ref refEditFlag); assi.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     assi.Index = "1";
@@ -400,7 +400,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                     assi.ServerName = source.NtlmDomain;
                     assi.NtlmInfo.NtlmDomain = source.NtlmDomain;
 
-                    SetEditFlag(ref assi.EditFlag);
+                    { var refEditFlag = assi.EditFlag; SetEditFlag(ref refEditFlag); assi.EditFlag = refEditFlag; }
                     break;
             }
             return obj;
@@ -422,7 +422,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                         ActiveDirectoryDomain = source.ActiveDirectoryDomain,
                     }
             };
-            SetEditFlag(ref obj.EditFlag);
+            { var refEditFlag = obj.EditFlag; SetEditFlag(ref refEditFlag); obj.EditFlag = refEditFlag; }
             return obj;
         }
         /// <summary>
@@ -431,9 +431,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
         /// </summary>
         private static void SetEditFlag(ref v71.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == v71.Device.Common.CEnumDefine.EEditFlag.enmDelete)
+            if (enmEditFlag == v71.Device.Common.CEnumDefine.EEditFlag.Deleted)
             {
-                enmEditFlag = v71.Device.Common.CEnumDefine.EEditFlag.enmNew;
+                enmEditFlag = v71.Device.Common.CEnumDefine.EEditFlag.Appended;
             }
         }
     }

@@ -54,8 +54,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                 {
                     switch (destList[intIndex].EditFlag)
                     {
-                        case v71.Device.Common.CEnumDefine.EEditFlag.enmModify:
-                        case v71.Device.Common.CEnumDefine.EEditFlag.enmDelete:
+                        case v71.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case v71.Device.Common.CEnumDefine.EEditFlag.Deleted:
                             // Grows the array by one slot for each match, keeping the earlier
                             // indexes. Matched positions are collected in ascending order.
                             int[] oldlist = IndexList;
@@ -81,9 +81,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                         {
                             // Source items with other flags, such as delete, are skipped and use
                             // up no slot.
-                            case v32.Device.Common.CEnumDefine.EEditFlag.enmNothing:
-                            case v32.Device.Common.CEnumDefine.EEditFlag.enmModify:
-                            case v32.Device.Common.CEnumDefine.EEditFlag.enmNew:
+                            case v32.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case v32.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case v32.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // The destination item is overwritten in place, EditFlag included,
                                 // because ConvertItem sets it from the source.
                                 ConvertItem(item, destList[IndexList[intTrackNum]]);

@@ -67,8 +67,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                     // ascending index order.
                     switch (objList[i].EditFlag)
                     {
-                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Add:
-                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.ChangeKey:
+                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:
                             // The index array grows by one per match, so it stays exactly
                             // intIndexCount long and starts null when nothing matches.
                             Array.Resize(ref intArrayIndex, intIndexCount + 1);
@@ -88,9 +88,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V32toV716.UserAuth
                         // IndexOutOfRangeException.
                         switch (type.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Empty:
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Change:
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NotRegistered:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 CUser.ConvertItem(type, destList[intArrayIndex[intConvertedCount]], oAppOption);
                                 intConvertedCount += 1;
                                 break;

@@ -66,8 +66,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V345toV716.Address
             {
                 CEnumDefine.EEditFlag eEditFlag = clDestCollection[intIndex].EditFlag;
 
-                if (eEditFlag == CEnumDefine.EEditFlag.Null
-                    || eEditFlag == CEnumDefine.EEditFlag.Delete)
+                if (eEditFlag == CEnumDefine.EEditFlag.Registered
+                    || eEditFlag == CEnumDefine.EEditFlag.Deleted)
                 //無登録情報の場合
                 {
                     // The free-index array grows by one element per free slot, copying the
@@ -98,9 +98,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V345toV716.Address
 
                     // Source entries flagged Null, Delete or Setting are taken; an entry with any
                     // other flag is skipped and does not use a slot.
-                    if (eEditFlag == DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Null
-                            || eEditFlag == DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Delete
-                            || eEditFlag == DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Setting)
+                    if (eEditFlag == DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered
+                            || eEditFlag == DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            || eEditFlag == DataObjectV345.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         // Fax-only destinations are skipped and do not use a slot, so the slot
                         // count advances only on an actual conversion.
@@ -130,9 +130,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V345toV716.Address
             // Returns false for fax, IP fax and SIP fax send modes and true for every other mode,
             // including modes added later.
             DataObjectV345.Device.Common.CEnumDefine.SendModeType eSendModeType = source.WhatIsMySendMode();
-            if (eSendModeType == DataObjectV345.Device.Common.CEnumDefine.SendModeType.FaxMode
-                || eSendModeType == DataObjectV345.Device.Common.CEnumDefine.SendModeType.IpFaxMode
-                || eSendModeType == DataObjectV345.Device.Common.CEnumDefine.SendModeType.SipFaxMode)
+            if (eSendModeType == DataObjectV345.Device.Common.CEnumDefine.SendModeType.Fax
+                || eSendModeType == DataObjectV345.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || eSendModeType == DataObjectV345.Device.Common.CEnumDefine.SendModeType.SipFax)
             {
                 return false;
             }

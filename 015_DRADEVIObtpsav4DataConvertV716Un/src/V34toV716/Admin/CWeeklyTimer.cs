@@ -42,8 +42,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.Admin
             }
             // The existing lunch-time and overtime objects on dest are passed by ref and updated
             // in place; new objects are made only if they are null.
-            dest.LunchTime = ConvertLunchTime(source.LunchTime, ref dest.LunchTime);
-            dest.OverTime = ConvertOverTime(source.OverTime, ref dest.OverTime);
+            { var refLunchTime = dest.LunchTime; dest.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); dest.LunchTime = refLunchTime; }
+            { var refOverTime = dest.OverTime; dest.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); dest.OverTime = refOverTime; }
             // Permission must already exist on dest, because only its members are assigned.
             dest.Permission.FaxPrint = source.Permission.FaxPrint;
             dest.Permission.PcPrint = source.Permission.PcPrint;

@@ -22,24 +22,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.Common
             // Every V34 flag maps to the V7.16 flag of the same name.
             switch (objEditFlag)
             {
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Reference:
-                    return CEnumDefine.EEditFlag.Reference;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.New:
-                    return CEnumDefine.EEditFlag.New;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Update:
-                    return CEnumDefine.EEditFlag.Update;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete:
-                    return CEnumDefine.EEditFlag.Delete;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Execute:
-                    return CEnumDefine.EEditFlag.Execute;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ExecuteUpdate:
-                    return CEnumDefine.EEditFlag.ExecuteUpdate;
-                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.ExecuteDelete:
-                    return CEnumDefine.EEditFlag.ExecuteDelete;
+                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return CEnumDefine.EEditFlag.Registered;
+                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return CEnumDefine.EEditFlag.Appended;
+                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return CEnumDefine.EEditFlag.Modified;
+                case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return CEnumDefine.EEditFlag.Deleted;
                 // A value with no mapping becomes Delete, so an unknown flag marks the item for
                 // deletion rather than keeping it.
                 default:
-                    return CEnumDefine.EEditFlag.Delete;
+                    return CEnumDefine.EEditFlag.Deleted;
             }
         }
         ///<summary>文字列をBolean値に変換します</summary>

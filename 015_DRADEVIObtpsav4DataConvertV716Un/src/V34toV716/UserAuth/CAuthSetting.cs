@@ -390,12 +390,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                     destInstance.ServerName = source.ActiveDirectoryDomain;
                     destInstance.ServerType = "ActiveDirectory";
                     destInstance.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref destInstance.EditFlag);
+                    { var refEditFlag = destInstance.EditFlag; SetEditFlag(ref refEditFlag); destInstance.EditFlag = refEditFlag; }
                     break;
 
                 case "Nds":
                     destInstance.IsEntryInfo = false;
-                    SetEditFlag(ref destInstance.EditFlag);
+                    { var refEditFlag = destInstance.EditFlag; SetEditFlag(ref refEditFlag); destInstance.EditFlag = refEditFlag; }
                     break;
 
                 case "Ntlm":
@@ -404,7 +404,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                     destInstance.ServerType = "Ntlm";
                     destInstance.ServerName = source.NtlmDomain;
                     destInstance.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref destInstance.EditFlag);
+                    { var refEditFlag = destInstance.EditFlag; SetEditFlag(ref refEditFlag); destInstance.EditFlag = refEditFlag; }
                     break;
             }
             return dest;
@@ -426,7 +426,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
             };
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             return dest;
         }
 
@@ -436,9 +436,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
         /// </summary>
         private static void SetEditFlag(ref DataObjectV716.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Nonactive)
+            if (enmEditFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Add;
+                enmEditFlag = DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Appended;
             }
         }
     }

@@ -50,8 +50,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                         // Check EditFlag and Save the index
                         switch (withBlock[intDestIndex].EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Edit:
-                            case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Nonactive:
+                            case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered:
                                 int[] copyarray = intEdtIndex;
                                 // The array grows by one on each hit and the old contents are
                                 // copied across. For example, hits at 3 and 5 give {3, 5}.
@@ -78,9 +78,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                         // If EditFlag = No change, Add or Change, save the data
                         switch (sourceInstance.EditFlag)
                         {
-                            case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditFlagNormal:
-                            case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditFlagAdd:
-                            case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.EditFlagEdit:
+                            case DRADEVIO.bt.psa.v4.DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 CTrack.ConvertItem(sourceInstance, destList[intEdtIndex[intSourceIndex]]);
                                 intSourceIndex += 1;
                                 break;

@@ -60,8 +60,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                     // in destination order so the source items can be laid onto them one by one.
                     switch (destList[destIndex].EditFlag)
                     {
-                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Update:     //更新
-                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Execute:    //実行
+                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:     //更新
+                        case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered:    //実行
                             //更新対象のインデックスを配列に設定
                             System.Array.Resize<int>(ref updateTargetIndex, updateTargetNumber + 1);
                             updateTargetIndex[updateTargetNumber] = destIndex;
@@ -83,9 +83,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V34toV716.UserAuth
                             // each is written over the next target in order. If more such source
                             // items exist than targets, updateTargetIndex[convertCount] goes past
                             // the end and throws IndexOutOfRangeException.
-                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.New:           //新規追加
-                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Reference:     //参照
-                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete:        //削除
+                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Appended:           //新規追加
+                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Registered:     //参照
+                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:        //削除
                                 // The existing destination item is overwritten in place; its
                                 // EditFlag is replaced by the source flag, and its reference-group
                                 // list receives another 20 entries on top of any it already holds.

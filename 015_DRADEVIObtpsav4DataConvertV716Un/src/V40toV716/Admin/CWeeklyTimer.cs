@@ -29,8 +29,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V40toV716.Admin
             }
             // Lunch and overtime are filled into dest's existing objects when present, or new ones
             // when null. The assignment stores the same reference the ref already set.
-            oWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref oWeeklyTimer.LunchTime);
-            oWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref oWeeklyTimer.OverTime);
+            { var refLunchTime = oWeeklyTimer.LunchTime; oWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); oWeeklyTimer.LunchTime = refLunchTime; }
+            { var refOverTime = oWeeklyTimer.OverTime; oWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); oWeeklyTimer.OverTime = refOverTime; }
             oWeeklyTimer.Permission.FaxPrint = source.Permission.FaxPrint;
             oWeeklyTimer.Permission.PcPrint = source.Permission.PcPrint;
 

@@ -11,22 +11,16 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V40toV716.Common
         {
             switch (objEditFlag)
             {
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NI:
-                    return CEnumDefine.EEditFlag.NI;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add:
-                    return CEnumDefine.EEditFlag.Add;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Del:
-                    return CEnumDefine.EEditFlag.Del;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Up:
-                    return CEnumDefine.EEditFlag.Up;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Lock:
-                    return CEnumDefine.EEditFlag.Lock;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Unlock:
-                    return CEnumDefine.EEditFlag.Unlock;
-                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Init:
-                    return CEnumDefine.EEditFlag.Init;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                    return CEnumDefine.EEditFlag.Registered;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
+                    return CEnumDefine.EEditFlag.Appended;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    return CEnumDefine.EEditFlag.Deleted;
+                case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Modified:
+                    return CEnumDefine.EEditFlag.Modified;
                 default:
-                    return CEnumDefine.EEditFlag.Up;
+                    return CEnumDefine.EEditFlag.Modified;
             }
         }
 

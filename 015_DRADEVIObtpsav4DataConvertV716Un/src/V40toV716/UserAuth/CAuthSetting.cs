@@ -321,11 +321,11 @@ public class CAuthSetting
 			obj.ServerName = source.ActiveDirectoryDomain;
 			obj.ServerType = "ActiveDirectory";
 			obj.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-			SetEditFlag(ref obj.EditFlag);
+			{ var refEditFlag = obj.EditFlag; SetEditFlag(ref refEditFlag); obj.EditFlag = refEditFlag; }
 			break;
 		case "Nds":
 			obj.IsEntryInfo = false;
-			SetEditFlag(ref obj.EditFlag);
+			{ var refEditFlag = obj.EditFlag; SetEditFlag(ref refEditFlag); obj.EditFlag = refEditFlag; }
 			break;
 		case "Ntlm":
 			obj.Index = "1";
@@ -333,7 +333,7 @@ public class CAuthSetting
 			obj.ServerType = "Ntlm";
 			obj.ServerName = source.NtlmDomain;
 			obj.NtlmInfo.NtlmDomain = source.NtlmDomain;
-			SetEditFlag(ref obj.EditFlag);
+			{ var refEditFlag = obj.EditFlag; SetEditFlag(ref refEditFlag); obj.EditFlag = refEditFlag; }
 			break;
 		}
 		return cAuthenticationServerInfo;
@@ -354,7 +354,7 @@ public class CAuthSetting
 			ServerName = source.ActiveDirectoryDomain,
 			ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
 		};
-		SetEditFlag(ref cAuthenticationServerInfo.EditFlag);
+		{ var refEditFlag = cAuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); cAuthenticationServerInfo.EditFlag = refEditFlag; }
 		return cAuthenticationServerInfo;
 	}
 
@@ -363,9 +363,9 @@ public class CAuthSetting
 	/// </summary>
 	private static void SetEditFlag(ref DataObjectV716.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
 	{
-		if (enmEditFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Other)
+		if (enmEditFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered)
 		{
-			enmEditFlag = DataObjectV716.Device.Common.CEnumDefine.EEditFlag.None;
+			enmEditFlag = DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered;
 		}
 	}
 }

@@ -41,7 +41,7 @@ public class CTrack
 			while (num4 <= num3)
 			{
 				DataObjectV716.Device.Common.CEnumDefine.EEditFlag editFlag = cTrackInfoCollection[num4].EditFlag;
-				if (editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified || editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Other)
+				if (editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified || editFlag == DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Registered)
 				{
 					// Grows the index array by one on every match by copying the old array, which
 					// makes the whole scan quadratic.
@@ -61,7 +61,7 @@ public class CTrack
 				foreach (DataObjectV40.Device.UserAuth.CTrackInfo source in sourceList)
 				{
 					DataObjectV40.Device.Common.CEnumDefine.EEditFlag editFlag2 = source.EditFlag;
-					if ((uint)editFlag2 <= 1u || editFlag2 == DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Other)
+					if ((uint)editFlag2 <= 1u || editFlag2 == DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered)
 					{
 						// Nothing checks num2 against num. If more source records qualify than
 						// there are free slots, array[num2] throws IndexOutOfRangeException.

@@ -2,7 +2,6 @@ using System;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.AppOption;
 using DRADEVIO.bt.psa.v2.Plugin.InterfaceDefine.ConvertResult;
 using DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common;
-using DRADEVIO.bt.psa.v4.DataObjectV716.Device.Common.User;
 using DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth;
 using DRADEVIO.bt.psa.v4.DataObjectV716.Device.UserAuth.Parameter;
 using DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V40toV716.Common;
@@ -56,8 +55,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V40toV716.UserAuth
                 {
                     switch (userInfoCollection[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Del:
-                        case CEnumDefine.EEditFlag.Lock:
+                        case CEnumDefine.EEditFlag.Deleted:
+                        case CEnumDefine.EEditFlag.Registered:
                             //ソート結果復元の為の順番記録
                             Array.Resize(ref intNo, no + 1);
                             intNo.SetValue(i, no);
@@ -76,9 +75,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V40toV716.UserAuth
 
                         switch (obj)
                         {
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.NI:
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Up:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV40.Device.Common.CEnumDefine.EEditFlag.Appended:
 
                                 // The nth qualifying source user overwrites the nth recorded
                                 // destination slot. If there are more qualifying sources than

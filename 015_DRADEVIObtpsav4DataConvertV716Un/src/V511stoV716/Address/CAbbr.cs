@@ -1,5 +1,4 @@
 using System;
-using DRADEVIO.BasicTechnology.psa2.Data.DataObjectManager;
 using DataObjV511s=DRADEVIO.bt.psa.v4.DataObjectV511s;
 using DataObjV716=DRADEVIO.bt.psa.v4.DataObjectV716;
 using DataConvCommon=DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V511stoV716.Common;
@@ -65,8 +64,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V511stoV716.Address
 				{
 					switch (oAbbrCollectionDest[index].EditFlag)
 					{
-						case DataObjV716.Device.Common.CEnumDefine.EEditFlag.CommuicatePlasticRequest:
-						case DataObjV716.Device.Common.CEnumDefine.EEditFlag.UpdateRequest:
+						case DataObjV716.Device.Common.CEnumDefine.EEditFlag.Registered:
+						case DataObjV716.Device.Common.CEnumDefine.EEditFlag.Modified:
 							//ArrayCopyを使用して配列を拡張。
 							int[] wkEditFlagCheckSubscript = arrEditFlagCheckSubscript;
 							// The array grows by one per matching slot, keeping earlier indexes.
@@ -95,9 +94,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V511stoV716.Address
 					{
 						switch (item.EditFlag)
 						{
-							case DataObjV511s.Device.Common.CEnumDefine.EEditFlag.NoCommunicate:
-							case DataObjV511s.Device.Common.CEnumDefine.EEditFlag.UpdateCommplete:
-							case DataObjV511s.Device.Common.CEnumDefine.EEditFlag.UpdateError:
+							case DataObjV511s.Device.Common.CEnumDefine.EEditFlag.Registered:
+							case DataObjV511s.Device.Common.CEnumDefine.EEditFlag.Modified:
 								// Source entries with an unset send mode neither consume a slot
 								// nor count toward the result.
 								if (IsEnableSendMode(item))
@@ -133,9 +131,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V511stoV716.Address
 		{
 			// The three NoSetting variants mean the entry holds no destination.
 			DataObjV511s.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-			if (( sendMode == DataObjV511s.Device.Common.CEnumDefine.SendModeType.NoSettingEx)
-			|| ((sendMode == DataObjV511s.Device.Common.CEnumDefine.SendModeType.NoSetttingEx2)
-			|| (sendMode == DataObjV511s.Device.Common.CEnumDefine.SendModeType.NoSetting)))
+			if (( sendMode == DataObjV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered)
+			|| ((sendMode == DataObjV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered)
+			|| (sendMode == DataObjV511s.Device.Common.CEnumDefine.SendModeType.NotRegistered)))
 			{
 				return false;
 			}

@@ -1,5 +1,4 @@
 using System;
-using DRADEVIO.BasicTechnology.psa2.Data.DataObjectManager;
 using DataObjV511s = DRADEVIO.bt.psa.v4.DataObjectV511s;
 using DataObjV716 = DRADEVIO.bt.psa.v4.DataObjectV716;
 using DataConvCommon = DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V511stoV716.Common;

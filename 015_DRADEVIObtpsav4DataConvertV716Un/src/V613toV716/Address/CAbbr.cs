@@ -54,8 +54,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V613toV716.Address
                 // overwritten; slots with any other flag are left as they are.
                 switch (destList[i].EditFlag)
                 {
-                    case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.BeDeleted:
-                    case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.CouldnotChange:
+                    case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                    case DataObjectV716.Device.Common.CEnumDefine.EEditFlag.Modified:
                         {
                             // The array grows by one element for each free slot, so it holds
                             // exactly intTgtCount indexes in ascending order.
@@ -77,9 +77,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V613toV716.Address
                     {
                         // Only source entries flagged NoCare, BeAdded or BeChanged are carried
                         // over; any other flag is skipped and uses no slot.
-                        case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.NoCare:
-                        case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.BeAdded:
-                        case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.BeChanged :
+                        case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Registered:
+                        case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Appended:
+                        case DataObjectV613.Device.Common.CEnumDefine.EEditFlag.Modified :
                             {
                                 // Free slots are filled in order; once j reaches intTgtCount, the
                                 // remaining source entries are dropped without error.
@@ -111,8 +111,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V613toV716.Address
 		{
             DataObjectV613.Device.Common.CEnumDefine.SendModeType sendModeType = source.WhatIsMySendMode();
             if (sendModeType == DataObjectV613.Device.Common.CEnumDefine.SendModeType.WebDav ||
-                sendModeType == DataObjectV613.Device.Common.CEnumDefine.SendModeType.WsScan ||
-                sendModeType == DataObjectV613.Device.Common.CEnumDefine.SendModeType.WsScavengerBox)
+                sendModeType == DataObjectV613.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                sendModeType == DataObjectV613.Device.Common.CEnumDefine.SendModeType.NotRegistered)
 			{
 				return false;
 			}

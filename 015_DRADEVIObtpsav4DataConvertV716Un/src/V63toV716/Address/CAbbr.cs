@@ -76,8 +76,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V63toV716.Address
                     // incoming entries. Slots with any other flag are kept as they are.
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.ED_MODIFY:
-                        case CEnumDefine.EEditFlag.ED_DELETED:
+                        case CEnumDefine.EEditFlag.Modified:
+                        case CEnumDefine.EEditFlag.Deleted:
                             {
                                 int[] idxArray;
                                 idxArray = AbbrIndexArray;
@@ -104,9 +104,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V63toV716.Address
                         {
                             // Only source entries marked ED_ADD, ED_DELETED_YET or ED_MODIFY_YET
                             // are imported. Other states, including ED_DATA_ERROR, are ignored.
-                            case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ED_ADD:
-                            case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ED_DELETED_YET:
-                            case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ED_MODIFY_YET:
+                            case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted:
+                            case DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 {
                                     // 送信宛先が対象モード時のみ変換
                                     if (IsEnableSendMode(source))
@@ -144,13 +144,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V63toV716.Address
             DataObjectV63.Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
 
             // PC-FAX モードは対象外
-            if (sendMode == DataObjectV63.Device.Common.CEnumDefine.SendModeType.PCFAX
+            if (sendMode == DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 // OpenAPI モードは対象外
-                || sendMode == DataObjectV63.Device.Common.CEnumDefine.SendModeType.OpenAPI_1
+                || sendMode == DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
 
                 // OpenAPI モードは対象外
-                || sendMode == DataObjectV63.Device.Common.CEnumDefine.SendModeType.OpenAPI_2)
+                || sendMode == DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 // These modes have no counterpart in the converted data, so the entry is left out
                 // entirely.

@@ -53,8 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V66stoV716.Address
                 ///■番号宛先をインクリメント検索　□操作種別＝追加or更新　list化
                 for (int i = intStartIndex; i < destList.Count; i++)
                 {
-                    if (destList[i].EditFlag == V716Common.CEnumDefine.EEditFlag.Add
-                        || destList[i].EditFlag == V716Common.CEnumDefine.EEditFlag.Update)
+                    if (destList[i].EditFlag == V716Common.CEnumDefine.EEditFlag.Appended
+                        || destList[i].EditFlag == V716Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The index array grows by one element per match, so finding n targets
                         // costs n reallocations; this only matters for very long lists.
@@ -71,9 +71,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V66stoV716.Address
                     {
                         // Entries flagged with anything other than Normal, Add or Update, such as
                         // a deletion, are not copied and use up no target slot.
-                        if (source.EditFlag == V66sCommon.CEnumDefine.EEditFlag.Normal
-                            || source.EditFlag == V66sCommon.CEnumDefine.EEditFlag.Add
-                            || source.EditFlag == V66sCommon.CEnumDefine.EEditFlag.Update)
+                        if (source.EditFlag == V66sCommon.CEnumDefine.EEditFlag.Registered
+                            || source.EditFlag == V66sCommon.CEnumDefine.EEditFlag.Appended
+                            || source.EditFlag == V66sCommon.CEnumDefine.EEditFlag.Modified)
                         {
                             if (IsEnableSendMode(source) == true)
                             {
@@ -99,9 +99,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V66stoV716.Address
         private static bool IsEnableSendMode(V66sAddress.CAbbr source)
         {
             V66sCommon.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
-            if (sendMode == V66sCommon.CEnumDefine.SendModeType.FETP
-                || sendMode == V66sCommon.CEnumDefine.SendModeType.FILE
-                || sendMode == V66sCommon.CEnumDefine.SendModeType.OT)
+            if (sendMode == V66sCommon.CEnumDefine.SendModeType.NotRegistered
+                || sendMode == V66sCommon.CEnumDefine.SendModeType.NotRegistered
+                || sendMode == V66sCommon.CEnumDefine.SendModeType.NotRegistered)
             {
 
                 return false;

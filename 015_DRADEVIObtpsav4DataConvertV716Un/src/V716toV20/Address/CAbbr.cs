@@ -16,7 +16,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.Address
         {
             // The whole collection is built at each step, V7.16 to V3.0 to V2.3 to V2.0, innermost
             // first.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(v4.DataConvertV716.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.Address.CAbbr.CreateCollection(sourceList)));
+            return v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.Address.CAbbr.CreateCollection(sourceList)));
         }
 
         /// <summary>
@@ -30,7 +30,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.Address
         {
             // The full V2.3 collection is built first. Only the last step applies intStartIndex,
             // moves entries into destList and returns the reported count.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(v4.DataConvertV716.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.Address.CAbbr.CreateCollection(sourceList)), ref destList, intStartIndex);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.Address.CAbbr.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -47,7 +47,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.Address
             v3.DataObjectV30.Device.Address.CAbbr V30 = null;
             // The V7.16 to V3.0 and V3.0 to V2.3 steps run here. Unlike CWeeklyTimer, a null dest
             // is passed on to the final step unchanged.
-            v2.DataObjectV23.Device.Address.CAbbr target = v4.DataConvertV716.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.Address.CAbbr.ConvertItem(source, ref V30), ref V23);
+            v2.DataObjectV23.Device.Address.CAbbr target = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.Address.CAbbr.ConvertItem(source, ref V30), ref V23);
             return v2.DataConvertV23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(target, ref dest);
         }
     }

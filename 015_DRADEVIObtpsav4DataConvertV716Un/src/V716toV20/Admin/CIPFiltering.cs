@@ -23,7 +23,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.Admin
             v3.DataObjectV30.Device.AdminSetting.Network.CIPFiltering V30 = null;
             // The IPv4 filtering goes V7.16 to V3.0, then V3.0 to V2.3, then V2.3 to V2.0. Only
             // the final step writes into dest.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(v4.DataConvertV716.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.Admin.CIPFiltering.ConvertItem(source, ref V30), ref V23), ref dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.Admin.CIPFiltering.ConvertItem(source, ref V30), ref V23), ref dest);
         }
 
         /// <summary>
@@ -35,7 +35,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.Admin
         {
             // The address range list goes through the same three steps as the filtering setting
             // itself.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(v4.DataConvertV716.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(v4.DataConvertV716.UnityToUnity.V716toV30.Admin.CIPFiltering.ConvertList(sourceList)));
+            return v2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(v4.DataConvertV716.UnityToUnity.V716toV30.Admin.CIPFiltering.ConvertList(sourceList)));
         }
     }
 }

@@ -25,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
             // The calls nest V7.16 to V3.0, then V3.0 to V2.3, then V2.3 to V2.0. Only the last
             // step writes into the caller's dest, and the tracking flag reaches only the first
             // step.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertItem(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CAuthSetting.ConvertItem(source, ref V30, IsNeedTrack), ref V23), ref dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CAuthSetting.ConvertItem(source, ref V30, IsNeedTrack), ref V23), ref dest);
         }
 
         /// <summary>
@@ -37,7 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
         {
             // The domain list goes through the same three steps as the setting itself, V7.16 to
             // V3.0 to V2.3 to V2.0.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertList(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertList(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CAuthSetting.ConvertList(source)));
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertList(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CAuthSetting.ConvertList(source)));
         }
     }
 }

@@ -18,7 +18,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
         {
             // This builds the whole collection at each step, V7.16 to V3.0 to V2.3 to V2.0,
             // innermost first.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.CreateCollection(sourceList)));
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.CreateCollection(sourceList)));
         }
 
         /// <summary>
@@ -32,7 +32,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
         {
             // The full V2.3 collection is built first. Only the final step applies intStartIndex
             // and moves entries into destList, and its count is what gets returned.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -45,7 +45,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
         {
             // Null is passed as dest to both intermediate steps so they create fresh objects. Only
             // the final V2.3 to V2.0 step uses the caller's dest.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.ConvertItem(source, null), null), dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.ConvertItem(source, null), null), dest);
         }
 
         /// <summary>
@@ -62,7 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
             v3.DataObjectV30.Device.UserAuth.Parameter.CTrackSetting V30 = null;
             // The steps run V7.16 to V3.0, then V3.0 to V2.3, then V2.3 to V2.0. Only the last one
             // writes into the caller's dest.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref V30), ref V23), ref dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref V30), ref V23), ref dest);
         }
 
         /// <summary>
@@ -79,7 +79,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
             v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter V30 = null;
             // The total counters go V7.16 to V3.0, then V3.0 to V2.3, then V2.3 to V2.0. The
             // caller's dest is touched only by the final step.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref V30), ref V23), ref dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref V30), ref V23), ref dest);
         }
         /// <summary>
         /// アカウント集計情報サイズ別情報変換前REST[v4.0]→後COM[v2.0]
@@ -95,7 +95,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
             v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter V30 = null;
             // The size counters go V7.16 to V3.0, then V3.0 to V2.3, then V2.3 to V2.0. The
             // caller's dest is touched only by the final step.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref V30), ref V23), ref dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref V30), ref V23), ref dest);
         }
     }
 }

@@ -19,7 +19,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
         {
             // The application option is only passed to the first step, V7.16 to V3.0. The V2.3 and
             // V2.0 steps convert without it.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
         }
 
         /// <summary>
@@ -35,7 +35,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
         {
             // The full V2.3 collection is built first. Only the final step applies intStartIndex,
             // moves entries into destList and returns the count.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -48,7 +48,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
         {
             // Null is passed as dest to both intermediate steps so they create fresh objects. Only
             // the last step writes into the caller's dest.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
         }
 
         /// <summary>
@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
             v3.DataObjectV30.Device.UserAuth.Parameter.CAuthUserSetting V30 = null;
             // The application option only reaches the first step, V7.16 to V3.0. After that the
             // chain is V3.0 to V2.3, then V2.3 to V2.0 into dest.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref V30, oAppOption), ref V23), ref dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref V30, oAppOption), ref V23), ref dest);
         }
 
         /// <summary>
@@ -82,7 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
             v3.DataObjectV30.Device.UserAuth.Parameter.CTypeCounter V30 = null;
             // The user total counters go V7.16 to V3.0, then V3.0 to V2.3, then V2.3 to V2.0. Only
             // the final step writes into dest.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.ConvertTypeCounter(source, ref V30), ref V23), ref dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.ConvertTypeCounter(source, ref V30), ref V23), ref dest);
         }
 
         /// <summary>
@@ -99,7 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV20.UserAuth
             v3.DataObjectV30.Device.UserAuth.Parameter.CSizeCounter V30 = null;
             // The user size counters go V7.16 to V3.0, then V3.0 to V2.3, then V2.3 to V2.0. Only
             // the final step writes into dest.
-            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(v4.DataConvertV716.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.ConvertSizeCounter(source, ref V30), ref V23), ref dest);
+            return v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(v4.DataConvertV716.UnityToUnity.V716toV30.UserAuth.CUser.ConvertSizeCounter(source, ref V30), ref V23), ref dest);
         }
     }
 }

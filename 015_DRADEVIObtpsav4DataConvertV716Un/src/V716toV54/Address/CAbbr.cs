@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.Address
                 for (int _EditArrayCnt = intStartIndex; _EditArrayCnt <= destList.Count - 1; _EditArrayCnt++)
                 {
                     Inherit.Device.Common.CEnumDefine.EEditFlag _EditFlag = destList[_EditArrayCnt].EditFlag;
-                    if(_EditFlag == Inherit.Device.Common.CEnumDefine.EEditFlag.Add || _EditFlag == Inherit.Device.Common.CEnumDefine.EEditFlag.Modify)
+                    if(_EditFlag == Inherit.Device.Common.CEnumDefine.EEditFlag.Appended || _EditFlag == Inherit.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The array grows by one per hit, so after the loop editcount always
                         // equals editArray.Length.
@@ -80,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.Address
                     Source.Device.Common.CEnumDefine.EEditFlag _EditFlag = _SourceAbbr.EditFlag;
                     // Delete-flagged source entries are moved too, so a deletion still consumes
                     // one destination slot; None or other flags are passed over.
-                    if(_EditFlag==Source.Device.Common.CEnumDefine.EEditFlag.Add || _EditFlag== Source.Device.Common.CEnumDefine.EEditFlag.Modify || _EditFlag == Source.Device.Common.CEnumDefine.EEditFlag.Delete)
+                    if(_EditFlag==Source.Device.Common.CEnumDefine.EEditFlag.Appended || _EditFlag== Source.Device.Common.CEnumDefine.EEditFlag.Modified || _EditFlag == Source.Device.Common.CEnumDefine.EEditFlag.Deleted)
                     {
                         // Entries with a send mode the older model cannot hold never use up a
                         // slot, matching the filter in CreateCollection.
@@ -115,10 +115,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.Address
         {
             switch (source.WhatIsMySendMode())
             {
-                case Source.Device.Common.CEnumDefine.SendModeType.AddressNo:
-                    return false;
-                case Source.Device.Common.CEnumDefine.SendModeType.IfaxNet2:
-                case Source.Device.Common.CEnumDefine.SendModeType.IfaxWeb:
+                case Source.Device.Common.CEnumDefine.SendModeType.NotRegistered:
                     return false;
                 default:
                     return true;
@@ -284,7 +281,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.Address
             Object o = (Object)dest;
             // Copies by reflection from source fields to destination properties, and through o so
             // the destination can be passed by ref as an object.
-            DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.CTransferByReflection.Transfer(source, ref o, DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.CTransferByReflection.CopyMethod.FieldToProp);
+            CTransferByReflection.Transfer(source, ref o, CTransferByReflection.CopyMethod.FieldToProp);
             // Set after the reflection copy so the mapped edit flag wins over whatever the copy
             // wrote.
             dest.EditFlag = Common.CCommon.GetEditFlag( source.EditFlag);

@@ -39,7 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.Address
             // defaults after the reflection copy.
             dest.SetDefault(true);
             Object o = (Object)dest;
-            DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.CTransferByReflection.Transfer(source, ref o, DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V716toV54.CTransferByReflection.CopyMethod.FieldToProp);
+            CTransferByReflection.Transfer(source, ref o, CTransferByReflection.CopyMethod.FieldToProp);
 
             // Applied after the reflection copy so the mapped edit flag is the final value.
             dest.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag);

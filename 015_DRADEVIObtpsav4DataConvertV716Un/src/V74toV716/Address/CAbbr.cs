@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V74toV716.Address
                     CMN716.CEnumDefine.EEditFlag tprSts;
 
                     tprSts = destList[wDestCnt].EditFlag;
-                    if ((tprSts == CMN716.CEnumDefine.EEditFlag.CHANGE) || (tprSts == CMN716.CEnumDefine.EEditFlag.DELETE))
+                    if ((tprSts == CMN716.CEnumDefine.EEditFlag.Modified) || (tprSts == CMN716.CEnumDefine.EEditFlag.Deleted))
                     {
                         // The array is grown by one element on each hit by copying the old
                         // contents, so the cost is quadratic in the number of reusable slots.
@@ -89,9 +89,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V74toV716.Address
 
                         // Only NOCHANGE, ADD and CHANGE source entries are copied; any other flag
                         // is skipped and uses no slot.
-                        if (tprSts == CMN74.CEnumDefine.EEditFlag.NOCHANGE
-                            || tprSts == CMN74.CEnumDefine.EEditFlag.ADD
-                            || tprSts == CMN74.CEnumDefine.EEditFlag.CHANGE)
+                        if (tprSts == CMN74.CEnumDefine.EEditFlag.Registered
+                            || tprSts == CMN74.CEnumDefine.EEditFlag.Appended
+                            || tprSts == CMN74.CEnumDefine.EEditFlag.Modified)
                         {
                             if (IsEnableSendMode(sourceItem))
                             {
@@ -127,9 +127,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV716.UnityToUnity.V74toV716.Address
             CMN74.CEnumDefine.SendModeType tprSendMode = source.WhatIsMySendMode();
 
             // 可能な送信モードか
-            if ((tprSendMode == CMN74.CEnumDefine.SendModeType.Fax_fax)
-                || (tprSendMode == CMN74.CEnumDefine.SendModeType.SipFax_fax)
-                || (tprSendMode == CMN74.CEnumDefine.SendModeType.IPAddressFax_fax))
+            if ((tprSendMode == CMN74.CEnumDefine.SendModeType.NotRegistered)
+                || (tprSendMode == CMN74.CEnumDefine.SendModeType.NotRegistered)
+                || (tprSendMode == CMN74.CEnumDefine.SendModeType.NotRegistered))
             {
 
                 return false;

@@ -19,24 +19,18 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.AllToMonochrom.Common
             switch (objEditFlag)
             {
                 // The listed edit flags keep their value.
-                case EEditFlag.USER_COUNTER:
-                    return EEditFlag.USER_COUNTER;
-                case EEditFlag.NONE:
-                    return EEditFlag.NONE;
-                case EEditFlag.AUTH_USER_LIST:
-                    return EEditFlag.AUTH_USER_LIST;
-                case EEditFlag.AUTH_USER_SETTING:
-                    return EEditFlag.AUTH_USER_SETTING;
-                case EEditFlag.JOB_TRACK_COUNTER:
-                    return EEditFlag.JOB_TRACK_COUNTER;
-                case EEditFlag.TRACK_LIST:
-                    return EEditFlag.TRACK_LIST;
-                case EEditFlag.TRACK_SETTING:
-                    return EEditFlag.TRACK_SETTING;
+                case EEditFlag.Registered:
+                    return EEditFlag.Registered;
+                case EEditFlag.Appended:
+                    return EEditFlag.Appended;
+                case EEditFlag.Modified:
+                    return EEditFlag.Modified;
+                case EEditFlag.Deleted:
+                    return EEditFlag.Deleted;
                 
-                // Any flag not listed above is widened to ALL.
+                // Any flag not listed above becomes Registered.
                 default:
-                    return EEditFlag.ALL;
+                    return EEditFlag.Registered;
             }
         }
 

@@ -15,7 +15,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V20toV50.Common
         public static EEditFlag GetEditFlag(DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag objEditFlag)
         {
             // 変換不要
-            return EEditFlag.AUTH_USER_SETTING;
+            return EEditFlag.Registered;
         }
     }
 }

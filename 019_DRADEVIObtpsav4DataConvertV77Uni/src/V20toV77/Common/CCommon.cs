@@ -8,8 +8,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V20toV77.Common
         /// </summary>
         public static DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag GetEditFlag(DRADEVIO.bt.psa.v2.DataObject.Device.Common.CEnumDefine.EEditFlag objEditFlag)
         {
-            // objEditFlag is never read, so every input maps to DONTCARE.
-            return DataObjectV77.Device.Common.CEnumDefine.EEditFlag.DONTCARE;
+            // objEditFlag is never read, so every input maps to Registered.
+            return DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered;
         }
     }
 }

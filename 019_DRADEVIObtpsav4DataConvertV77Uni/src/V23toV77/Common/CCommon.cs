@@ -13,24 +13,20 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V23toV77.Common
 		{
 			switch (objEditFlag)
 			{
-			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.CreateFile:
-				return CEnumDefine.EEditFlag.CreateFile;
-			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.None:
-				return CEnumDefine.EEditFlag.None;
-			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Format:
-				return CEnumDefine.EEditFlag.Format;
-			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.HddError:
-				return CEnumDefine.EEditFlag.HddError;
-			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.FormatNeed:
-				return CEnumDefine.EEditFlag.FormatNeed;
-			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.FormatComplete:
-				return CEnumDefine.EEditFlag.FormatComplete;
-			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.FormatFailed:
-				return CEnumDefine.EEditFlag.FormatFailed;
-			// Any value not listed above is treated as an HDD error, so a new V23 flag added later
+			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Appended:
+				return CEnumDefine.EEditFlag.Appended;
+			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Registered:
+				return CEnumDefine.EEditFlag.Registered;
+			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Modified:
+				return CEnumDefine.EEditFlag.Modified;
+			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.Deleted:
+				return CEnumDefine.EEditFlag.Deleted;
+			case DRADEVIO.bt.psa.v2.DataObjectV23.Device.Common.CEnumDefine.EEditFlag.OnError:
+				return CEnumDefine.EEditFlag.OnError;
+			// Any value not listed above is treated as an error, so a new V23 flag added later
 			// falls into that state until it gets its own case.
 			default:
-				return CEnumDefine.EEditFlag.HddError;
+				return CEnumDefine.EEditFlag.OnError;
 			}
 		}
 		public static bool ChengeBoolean(string strParam)

@@ -2,7 +2,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Address
 {
   using DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.Address;
   using DRADEVIO.bt.psa.v2.DataObject.Device.Address;
-  using DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV23.Address;
+  using DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address;
   using V2 = DRADEVIO.bt.psa.v2;
   using V23toV20 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20;
 
@@ -22,7 +22,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Address
       // The V30 abbreviated address list goes first to V23 and then to V20, and each step takes
       // the type the previous one returns.
       return V23toV20.Address.CAbbr.CreateCollection(
-        V30toV23.Address.CAbbr.CreateCollection(sourceList));
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList));
     }
 
     /// <summary>
@@ -40,7 +40,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Address
       // The whole source list is converted to V23 first, and then the V23toV20 step stores the
       // items into destList from intStartIndex and returns the count.
       return V23toV20.Address.CAbbr.MoveCollection(
-        V30toV23.Address.CAbbr.CreateCollection(sourceList),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(sourceList),
         ref destList,
         intStartIndex);
     }
@@ -60,7 +60,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Address
       // tmp holds the V23 intermediate of the entry and starts as null. The second step writes the
       // V20 result into the dest passed by reference.
       return V23toV20.Address.CAbbr.ConvertItem(
-        V30toV23.Address.CAbbr.ConvertItem(source, ref tmp),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(source, ref tmp),
         ref dest);
     }
   }

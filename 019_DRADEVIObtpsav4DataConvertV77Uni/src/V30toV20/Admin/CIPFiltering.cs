@@ -27,7 +27,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Admin
       // The inner call converts V30 filtering data into a V23 object held in tmpSource, which
       // starts as null. The outer call then writes that result into dest as V20.
       return V2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(
-          V4.DataConvertV77.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref tmpSource),
+          DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(source, ref tmpSource),
           ref dest);
     }
 
@@ -42,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Admin
       // The address range list goes from V30 to V23 and then from V23 to V20, and this method
       // returns the V20 list.
       return V2.DataConvertV23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(
-          V4.DataConvertV77.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(
+          DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(
           sourceList));
     }
   }

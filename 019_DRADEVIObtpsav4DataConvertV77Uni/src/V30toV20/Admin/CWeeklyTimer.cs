@@ -30,7 +30,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Admin
 
       // The V30toV23 step has to finish before dest is touched, because its result is the input to
       // the V20 step.
-      var wRet = V4.DataConvertV77.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source, ref temp);
+      var wRet = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(source, ref temp);
 
       // Unlike the sibling converters, this method creates dest when it is null, so the V23toV20
       // step always receives an existing object to fill.
@@ -57,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Admin
       // The weekly timer setting list takes two steps, V30 to V23 and then V23 to V20, and no
       // destination is passed.
       return V20.CWeeklyTimer.ConvertList(
-          V4.DataConvertV77.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(
+          DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(
           sourceList));
     }
 
@@ -76,7 +76,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Admin
 
       // The V30 lunch time is converted to V23 first, because the V20 converter only accepts V23
       // input.
-      var wRet = V4.DataConvertV77.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source, ref temp);
+      var wRet = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(source, ref temp);
 
       // dest is created when it is null, so a caller can pass null and still get back a filled V20
       // object.
@@ -106,7 +106,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.Admin
 
       // The V30 overtime is converted to V23 first, because the V20 converter only accepts V23
       // input.
-      var wRet = V4.DataConvertV77.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, ref temp);
+      var wRet = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(source, ref temp);
 
       // dest is created when it is null, so the caller always gets back a filled V20 overtime
       // object.

@@ -3,7 +3,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
   using DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth;
   using DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter;
   using DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth;
-  using DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV23.UserAuth;
+  using DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth;
   using V2 = DRADEVIO.bt.psa.v2;
   using V3 = DRADEVIO.bt.psa.v3;
   using V23toV20 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20;
@@ -25,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // V30toV23, then V23toV20. The order is fixed because each step takes the previous step's
       // output type.
       return V23toV20.UserAuth.CTrack.CreateCollection(
-        V30toV23.UserAuth.CTrack.CreateCollection(sourceList));
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList));
     }
 
     /// <summary>
@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // Only the source list is converted to V23 here. The V23toV20 step then stores the items
       // into destList from intStartIndex, and its count is what this method returns.
       return V23toV20.UserAuth.CTrack.MoveCollection(
-        V30toV23.UserAuth.CTrack.CreateCollection(sourceList),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(sourceList),
         ref destList,
         intStartIndex);
     }
@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // The V30toV23 step gets a null destination, so the caller's dest is used only by the second
       // step, V23toV20.
       return V23toV20.UserAuth.CTrack.ConvertItem(
-        V30toV23.UserAuth.CTrack.ConvertItem(source, null),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(source, null),
         dest);
     }
 
@@ -80,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // tmp holds the V23 intermediate setting. It starts as null, so the first step has no
       // existing object to fill, and the value it returns is passed on to the second step.
       return V23toV20.UserAuth.CTrack.ConvertTrackSetting(
-        V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, ref tmp),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(source, ref tmp),
         ref dest);
     }
 
@@ -99,7 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // This works the same way as the track setting conversion: the V30 counter becomes a V23
       // counter held in tmp, and that result is then converted into dest as V20.
       return V23toV20.UserAuth.CTrack.ConvertTypeCounter(
-        V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref tmp),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(source, ref tmp),
         ref dest);
     }
 
@@ -118,7 +118,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // The size counter takes the same two steps, V30 to V23 and then V23 to V20, and only the
       // second step writes into the caller's dest.
       return V23toV20.UserAuth.CTrack.ConvertSizeCounter(
-        V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref tmp),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(source, ref tmp),
         ref dest);
     }
   }

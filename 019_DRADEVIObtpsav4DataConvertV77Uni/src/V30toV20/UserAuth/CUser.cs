@@ -3,7 +3,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
   using DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20.UserAuth;
   using DRADEVIO.bt.psa.v2.DataObjectV23.Device.UserAuth.Parameter;
   using DRADEVIO.bt.psa.v2.DataObject.Device.UserAuth;
-  using DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV23.UserAuth;
+  using DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth;
   using V2 = DRADEVIO.bt.psa.v2;
   using V3 = DRADEVIO.bt.psa.v3;
   using V23toV20 = DRADEVIO.bt.psa.v2.DataConvertV23.UnityToUnity.V23toV20;
@@ -24,7 +24,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // The V30 user list is first turned into a V23 collection, and that collection is then
       // turned into the V20 collection this method returns.
       return V23toV20.UserAuth.CUser.CreateCollection(
-        V30toV23.UserAuth.CUser.CreateCollection(sourceList));
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList));
     }
 
     /// <summary>
@@ -43,7 +43,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // receives only items that have already been through both conversions, starting at
       // intStartIndex.
       return V23toV20.UserAuth.CUser.MoveCollection(
-        V30toV23.UserAuth.CUser.CreateCollection(sourceList),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(sourceList),
         ref destList,
         intStartIndex);
     }
@@ -61,7 +61,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // The first step is given null instead of dest, because dest is a V20 object and cannot hold
       // the V23 intermediate.
       return V23toV20.UserAuth.CUser.ConvertItem(
-        V30toV23.UserAuth.CUser.ConvertItem(source, null),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(source, null),
         dest);
     }
 
@@ -80,7 +80,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // The intermediate is a V23 CAuthUserSetting and starts as null. The second step fills the
       // V20 dest passed by reference.
       return V23toV20.UserAuth.CUser.ConvertAuthUserSetting(
-        V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref tmp),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(source, ref tmp),
         ref dest);
     }
 
@@ -99,7 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // The type counter takes two steps, V30 to V23 and then V23 to V20. The intermediate lives
       // only for the length of this call.
       return V23toV20.UserAuth.CUser.ConvertTypeCounter(
-        V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref tmp),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(source, ref tmp),
         ref dest);
     }
 
@@ -118,7 +118,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV20.UserAuth
       // The size counter goes through the same V23 intermediate, and dest is updated by reference
       // in the second step.
       return V23toV20.UserAuth.CUser.ConvertSizeCounter(
-        V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref tmp),
+        DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(source, ref tmp),
         ref dest);
     }
   }

@@ -452,9 +452,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV50.UserAuth
         private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV50.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only AddNoOverWrite is changed, to Add. Every other value is left as it is.
-            if (enmEditFlag == DataObjectV50.Device.Common.CEnumDefine.EEditFlag.AddNoOverWrite)
+            if (enmEditFlag == DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended)
             {
-                enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Add;
+                enmEditFlag = DataObjectV50.Device.Common.CEnumDefine.EEditFlag.Appended;
             }
         }
     }

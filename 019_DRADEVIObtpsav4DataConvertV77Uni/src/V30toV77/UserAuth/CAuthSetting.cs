@@ -388,12 +388,12 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
                     DestData.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // An edit flag of Delete is turned into Modified so the primary entry is not
                     // treated as deleted.
-                    SetEditFlag(ref DestData.EditFlag);
+                    { var refEditFlag = DestData.EditFlag; SetEditFlag(ref refEditFlag); DestData.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     // For NDS, the entry is marked not registered and gets no index, type or name.
                     DestData.IsEntryInfo = false;
-                    SetEditFlag(ref DestData.EditFlag);
+                    { var refEditFlag = DestData.EditFlag; SetEditFlag(ref refEditFlag); DestData.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     DestData.Index = "1";
@@ -401,7 +401,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
                     DestData.ServerType = "Ntlm";
                     DestData.ServerName = source.NtlmDomain;
                     DestData.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref DestData.EditFlag);
+                    { var refEditFlag = DestData.EditFlag; SetEditFlag(ref refEditFlag); DestData.EditFlag = refEditFlag; }
                     break;
             }
             return sAuthenticationServerInfo;
@@ -423,7 +423,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
             };
 
-            SetEditFlag(ref sAuthenticationServerInfo.EditFlag);
+            { var refEditFlag = sAuthenticationServerInfo.EditFlag; SetEditFlag(ref refEditFlag); sAuthenticationServerInfo.EditFlag = refEditFlag; }
 
             return sAuthenticationServerInfo;
         }
@@ -434,7 +434,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V30toV77.UserAuth
         /// </summary>
         private static void SetEditFlag(ref CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == CEnumDefine.EEditFlag.Delete)
+            if (enmEditFlag == CEnumDefine.EEditFlag.Deleted)
             {
                 enmEditFlag = CEnumDefine.EEditFlag.Modified;
             }

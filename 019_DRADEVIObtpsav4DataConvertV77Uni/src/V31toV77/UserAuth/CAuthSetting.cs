@@ -385,13 +385,13 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
                     dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                     // ProhibitChange is brought down to NONE, so the converted entry does not stay
                     // locked against editing.
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 // Nds gets no index, name or server type here. The entry is only marked as not in
                 // use.
                 case "Nds": // NDSはV5000で使わないので"false"で入れておく
                     dest.IsEntryInfo = false;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     dest.Index = "1";
@@ -399,7 +399,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
                     dest.ServerType = "Ntlm";
                     dest.ServerName = source.NtlmDomain;
                     dest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
             }
             return dest;
@@ -422,7 +422,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain }
             };
-            SetEditFlag(ref dest.EditFlag);
+            { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
             return dest;
         }
 
@@ -434,9 +434,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
         private static void SetEditFlag(ref CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only ProhibitChange is rewritten. Every other flag value passes through unchanged.
-            if (enmEditFlag == CEnumDefine.EEditFlag.ProhibitChange)
+            if (enmEditFlag == CEnumDefine.EEditFlag.Modified)
             {
-                enmEditFlag = CEnumDefine.EEditFlag.NONE;
+                enmEditFlag = CEnumDefine.EEditFlag.Registered;
             }
         }
 

@@ -62,8 +62,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
                     destItem = destCollection[intDestCount];
                     switch (destItem.EditFlag)
                     {
-                        case NEWCOMMON.CEnumDefine.EEditFlag.Update:
-                        case NEWCOMMON.CEnumDefine.EEditFlag.ProhibitChange:
+                        case NEWCOMMON.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one for each match, and records the dest
                             // positions flagged Update or ProhibitChange in list order.
                             Array.Resize(ref aryConvertIndex, i + 1);
@@ -83,9 +82,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V31toV77.UserAuth
                     {
                         switch (objItem.EditFlag)
                         {
-                            case OLDCOMMON.CEnumDefine.EEditFlag.NONE:
-                            case OLDCOMMON.CEnumDefine.EEditFlag.ProhibitWriteOnly:
-                            case OLDCOMMON.CEnumDefine.EEditFlag.Add:
+                            case OLDCOMMON.CEnumDefine.EEditFlag.Registered:
+                            case OLDCOMMON.CEnumDefine.EEditFlag.Appended:
                                 // If there are more matching source items than recorded dest
                                 // positions, aryConvertIndex[j] goes past the array and throws.
                                 ConvertItem(objItem, destCollection[aryConvertIndex[j]]);

@@ -381,7 +381,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
                         svrInfo.ServerName = source.ActiveDirectoryDomain;
                         svrInfo.ServerType = "ActiveDirectory";
                         svrInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                        SetEditFlag(ref svrInfo.EditFlag);
+                        { var refEditFlag = svrInfo.EditFlag; SetEditFlag(ref refEditFlag); svrInfo.EditFlag = refEditFlag; }
                         break;
                     }
 
@@ -391,7 +391,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
                         // takes slot 1 in the list, because the caller sets num = 2 after adding
                         // it.
                         svrInfo.IsEntryInfo = false;
-                        SetEditFlag(ref svrInfo.EditFlag);
+                        { var refEditFlag = svrInfo.EditFlag; SetEditFlag(ref refEditFlag); svrInfo.EditFlag = refEditFlag; }
                         break;
                     }
 
@@ -402,7 +402,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
                         svrInfo.ServerType = "Ntlm";
                         svrInfo.ServerName = source.NtlmDomain;
                         svrInfo.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                        SetEditFlag(ref svrInfo.EditFlag);
+                        { var refEditFlag = svrInfo.EditFlag; SetEditFlag(ref refEditFlag); svrInfo.EditFlag = refEditFlag; }
                         break;
                     }
             }
@@ -421,7 +421,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
             };
             svrInfo.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
 
-            SetEditFlag(ref svrInfo.EditFlag);
+            { var refEditFlag = svrInfo.EditFlag; SetEditFlag(ref refEditFlag); svrInfo.EditFlag = refEditFlag; }
 
             return svrInfo;
         }
@@ -431,9 +431,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
             // Only UPDATE_DEL is rewritten to INSERT_UPD. Entries are newly added to the
             // destination list, so a delete-style flag is not carried over. Every other flag value
             // is left unchanged.
-            if (enmEditFlag == CEnumDefine.EEditFlag.UPDATE_DEL)
+            if (enmEditFlag == CEnumDefine.EEditFlag.Modified)
             {
-                enmEditFlag = CEnumDefine.EEditFlag.INSERT_UPD;
+                enmEditFlag = CEnumDefine.EEditFlag.Appended;
             }
         }
     }

@@ -61,8 +61,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
                 for (int i = intStartIndex; i <= convertedList.Count - 1; i++)
                 {
                     var flag = convertedList[i].EditFlag;
-                    if (flag == DataDefineV77.Device.Common.CEnumDefine.EEditFlag.Edit ||
-                        flag == DataDefineV77.Device.Common.CEnumDefine.EEditFlag.EditDelete)
+                    if (flag == DataDefineV77.Device.Common.CEnumDefine.EEditFlag.Modified ||
+                        flag == DataDefineV77.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         int[] objParameterTmp = moveTargetIndexList;
                         // The array grows by one slot per hit and keeps the earlier entries, so
@@ -88,9 +88,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V322toV77.UserAuth
                     foreach (DataDefineV322.Device.UserAuth.CUserInfo item in sourceList)
                     {
                         var flag = item.EditFlag;
-                        if (flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.None ||
-                            flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.New ||
-                            flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Edit)
+                        if (flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Registered ||
+                            flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                            flag == DRADEVIO.bt.psa.v4.DataObjectV322.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             ConvertItem(item, convertedList[moveTargetIndexList[seq]], oAppOption);
                             seq++;

@@ -37,8 +37,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.Admin
 
             // LunchTime is passed by ref and also assigned from the result, so an existing object
             // is filled in place and a null one is replaced by a new instance.
-            destCWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref destCWeeklyTimer.LunchTime);
-            destCWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref destCWeeklyTimer.OverTime);
+            { var refLunchTime = destCWeeklyTimer.LunchTime; destCWeeklyTimer.LunchTime = ConvertLunchTime(source.LunchTime, ref refLunchTime); destCWeeklyTimer.LunchTime = refLunchTime; }
+            { var refOverTime = destCWeeklyTimer.OverTime; destCWeeklyTimer.OverTime = ConvertOverTime(source.OverTime, ref refOverTime); destCWeeklyTimer.OverTime = refOverTime; }
 
             DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Permanent.Parameter.CPermission destCPermission;
             destCPermission = destCWeeklyTimer.Permission;

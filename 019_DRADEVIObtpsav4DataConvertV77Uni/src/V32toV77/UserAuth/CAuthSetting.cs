@@ -392,14 +392,14 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                             withBlock.ServerType = "ActiveDirectory";
                             withBlock.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
                             // ADTemp must not survive into the newer data; it is changed to Add.
-                            SetEditFlag(ref withBlock.EditFlag);
+                            { var refEditFlag = withBlock.EditFlag; SetEditFlag(ref refEditFlag); withBlock.EditFlag = refEditFlag; }
                             break;
                         }
 
                     case "Nds":
                         {
                             withBlock.IsEntryInfo = false;
-                            SetEditFlag(ref withBlock.EditFlag);
+                            { var refEditFlag = withBlock.EditFlag; SetEditFlag(ref refEditFlag); withBlock.EditFlag = refEditFlag; }
                             break;
                         }
 
@@ -410,7 +410,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                             withBlock.ServerType = "Ntlm";
                             withBlock.ServerName = source.NtlmDomain;
                             withBlock.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                            SetEditFlag(ref withBlock.EditFlag);
+                            { var refEditFlag = withBlock.EditFlag; SetEditFlag(ref refEditFlag); withBlock.EditFlag = refEditFlag; }
                             break;
                         }
                 }
@@ -433,7 +433,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                 withBlock.ServerType = "ActiveDirectory";
                 withBlock.ServerName = source.ActiveDirectoryDomain;
                 withBlock.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                SetEditFlag(ref withBlock.EditFlag);
+                { var refEditFlag = withBlock.EditFlag; SetEditFlag(ref refEditFlag); withBlock.EditFlag = refEditFlag; }
             }
             return dest;
         }
@@ -443,9 +443,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
         private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             // if edit flag is ADTemp convert to Add
-            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.ADTemp)
+            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Add;
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Appended;
             }
         }
     }

@@ -37,7 +37,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                 for (intLoopIndex = intStartIndex; intLoopIndex <= destList.Count - 1; intLoopIndex++)
                 {
                     var withBlock = destList[intLoopIndex].EditFlag;
-                    if (withBlock == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Update || withBlock == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.ADTemp)
+                    if (withBlock == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Modified || withBlock == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered)
                     {
                         // The array grows by one on each match so that it records, in order, the
                         // destination indexes that are eligible to be overwritten.
@@ -63,9 +63,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                         var withBlock1 = srcItem.EditFlag;
                         switch (withBlock1)
                         {
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoChange:
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Update:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 {
                                     // The return value is ignored because the existing destination
                                     // object is filled in place.

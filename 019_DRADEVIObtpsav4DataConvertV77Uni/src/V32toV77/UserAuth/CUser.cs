@@ -69,8 +69,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                     // Only destination rows flagged UpdateOnly or New can receive converted data;
                     // their indexes are collected in scan order.
                     switch (convertedDestList[intIndex].EditFlag) {
-                        case DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.UpdateOnly:
-                        case DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.New:
+                        case DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Modified:
+                        case DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Appended:
                             // 更新可能配列のサイズ変更
                             int[] preserveTemp = arrConvertTarget;
                             // The index array grows by one slot per match, keeping earlier
@@ -100,9 +100,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V32toV77.UserAuth
                     // first collected index.
                     foreach (CUserInfo item in sourceList) {
                         switch (item.EditFlag) {
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NoModify:
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modify:
-                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.NewNoModify:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Modified:
+                            case DRADEVIO.bt.psa.v3.DataObjectV32.Device.Common.CEnumDefine.EEditFlag.Appended:
                                 // This assumes there are at least as many writable destination
                                 // rows as matching source rows; if there are more matching source
                                 // rows, the index into the array runs past its end.

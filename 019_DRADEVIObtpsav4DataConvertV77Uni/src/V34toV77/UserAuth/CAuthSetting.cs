@@ -308,11 +308,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                     dest.ServerName = source.ActiveDirectoryDomain;
                     dest.ServerType = "ActiveDirectory";
                     dest.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     dest.IsEntryInfo = false;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     dest.Index = "1";
@@ -320,7 +320,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                     dest.ServerType = "Ntlm";
                     dest.ServerName = source.NtlmDomain;
                     dest.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref dest.EditFlag);
+                    { var refEditFlag = dest.EditFlag; SetEditFlag(ref refEditFlag); dest.EditFlag = refEditFlag; }
                     break;
             }
             return dest;
@@ -341,7 +341,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 ServerName = source.ActiveDirectoryDomain,
                 ActiveDirectoryInfo = { ActiveDirectoryDomain = source.ActiveDirectoryDomain },
             };
-            SetEditFlag(ref ret.EditFlag);
+            { var refEditFlag = ret.EditFlag; SetEditFlag(ref refEditFlag); ret.EditFlag = refEditFlag; }
             return ret;
         }
         /// <summary>
@@ -349,8 +349,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
         /// </summary>
         private static void SetEditFlag(ref DataObjectV77.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
-            if (enmEditFlag == CEnumDefine.EEditFlag.SetPartial)
-                enmEditFlag = CEnumDefine.EEditFlag.SetRequire;
+            if (enmEditFlag == CEnumDefine.EEditFlag.Registered)
+                enmEditFlag = CEnumDefine.EEditFlag.Registered;
         }
     }
 }

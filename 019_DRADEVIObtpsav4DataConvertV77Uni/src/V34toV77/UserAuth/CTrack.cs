@@ -53,8 +53,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Add:
-                        case CEnumDefine.EEditFlag.Edit:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Modified:
                             // The array grows by one per match, so its length always equals count.
                             Array.Resize(ref indexes, count + 1);
                             indexes[count] = i;
@@ -78,7 +78,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                         {
                             // Entries marked for deletion are skipped and use up no destination
                             // slot.
-                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 //変換しない
                                 break;
                             default:

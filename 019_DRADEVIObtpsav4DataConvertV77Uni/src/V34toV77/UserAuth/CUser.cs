@@ -52,8 +52,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Add:
-                        case CEnumDefine.EEditFlag.Edit:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Modified:
                             Array.Resize(ref indexes, count + 1);
                             indexes[count] = i;
                             count++;
@@ -73,7 +73,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V34toV77.UserAuth
                     {
                         switch (item.EditFlag)
                         {
-                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Delete:
+                            case DataObjectV34.Device.Common.CEnumDefine.EEditFlag.Deleted:
                                 //変換しない
                                 break;
                             default:

@@ -369,11 +369,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                     item.ServerName = source.ActiveDirectoryDomain;
                     item.ServerType = "ActiveDirectory";
                     item.ActiveDirectoryInfo.ActiveDirectoryDomain = source.ActiveDirectoryDomain;
-                    SetEditFlag(ref item.EditFlag);
+                    { var refEditFlag = item.EditFlag; SetEditFlag(ref refEditFlag); item.EditFlag = refEditFlag; }
                     break;
                 case "Nds":
                     item.IsEntryInfo = false;
-                    SetEditFlag(ref item.EditFlag);
+                    { var refEditFlag = item.EditFlag; SetEditFlag(ref refEditFlag); item.EditFlag = refEditFlag; }
                     break;
                 case "Ntlm":
                     item.Index = "1";
@@ -381,7 +381,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                     item.ServerType = "Ntlm";
                     item.ServerName = source.NtlmDomain;
                     item.NtlmInfo.NtlmDomain = source.NtlmDomain;
-                    SetEditFlag(ref item.EditFlag);
+                    { var refEditFlag = item.EditFlag; SetEditFlag(ref refEditFlag); item.EditFlag = refEditFlag; }
                     break;
             }
             return psa77;
@@ -406,7 +406,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
             };
             // Converted entries are marked writable so they are not left read only after
             // conversion.
-            SetEditFlag(ref psa77.EditFlag);
+            { var refEditFlag = psa77.EditFlag; SetEditFlag(ref refEditFlag); psa77.EditFlag = refEditFlag; }
             return psa77;
         }
         
@@ -416,9 +416,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
         private static void SetEditFlag(ref DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag enmEditFlag)
         {
             // Only R is promoted to W; any other flag value is kept as is.
-            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.R)
+            if (enmEditFlag == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered)
             {
-                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.W;
+                enmEditFlag = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered;
             }
         }
     }

@@ -62,8 +62,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                 {
                     CEnumDefine.EEditFlag createFlag = destList[intLoop].EditFlag;
 
-                    if ((createFlag == CEnumDefine.EEditFlag.Modify)
-                        || (createFlag == CEnumDefine.EEditFlag.Delete))
+                    if ((createFlag == CEnumDefine.EEditFlag.Modified)
+                        || (createFlag == CEnumDefine.EEditFlag.Deleted))
                     {
                         // Grows the index array by one for each hit, keeping earlier entries. With
                         // three hits at 2, 4 and 7 the array ends as {2, 4, 7}.
@@ -84,9 +84,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                     {
                         // Source entries with any other edit flag are skipped and use up no slot.
                         V40Common.CEnumDefine.EEditFlag src = data.EditFlag;
-                        if ((src == V40Common.CEnumDefine.EEditFlag.Current)
-                            || (src == V40Common.CEnumDefine.EEditFlag.Delete)
-                            || (src == V40Common.CEnumDefine.EEditFlag.Create))
+                        if ((src == V40Common.CEnumDefine.EEditFlag.Registered)
+                            || (src == V40Common.CEnumDefine.EEditFlag.Deleted)
+                            || (src == V40Common.CEnumDefine.EEditFlag.Appended))
                         {
                             // The n-th qualifying source entry overwrites the n-th flagged slot in
                             // place. There must be no more qualifying source entries than flagged

@@ -57,8 +57,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                 {
                     CEnumDefine.EEditFlag createFlag = destList[intLoop].EditFlag;
 
-                    if ((createFlag == CEnumDefine.EEditFlag.Modify)
-                        || (createFlag == CEnumDefine.EEditFlag.Delete))
+                    if ((createFlag == CEnumDefine.EEditFlag.Modified)
+                        || (createFlag == CEnumDefine.EEditFlag.Deleted))
                     {
                         // Grows the index array by one element per flagged slot, keeping the
                         // earlier indices in order.
@@ -79,9 +79,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V40toV77.UserAuth
                         // Each qualifying source user consumes the next flagged slot. More
                         // qualifying users than flagged slots would index past the end of
                         // NeedMoveFlags.
-                        if ((src == V40Common.CEnumDefine.EEditFlag.Current)
-                            || (src == V40Common.CEnumDefine.EEditFlag.Delete)
-                            || (src == V40Common.CEnumDefine.EEditFlag.Create))
+                        if ((src == V40Common.CEnumDefine.EEditFlag.Registered)
+                            || (src == V40Common.CEnumDefine.EEditFlag.Deleted)
+                            || (src == V40Common.CEnumDefine.EEditFlag.Appended))
                         {
                             ConvertItem(data, destList[NeedMoveFlags[moveCount]], oAppOption);
                             // Returned so the caller can check the processed count for overflow.

@@ -67,7 +67,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V422toV77.Address
                 {
                     V77.Device.Common.CEnumDefine.EEditFlag eEditType = tmpDestList[i].EditFlag;
 
-                    if (eEditType == V77.Device.Common.CEnumDefine.EEditFlag.Add || eEditType == V77.Device.Common.CEnumDefine.EEditFlag.Modify)
+                    if (eEditType == V77.Device.Common.CEnumDefine.EEditFlag.Appended || eEditType == V77.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The index array grows by one element per hit, copying the old contents;
                         // with three edited slots found at 5, 8 and 9 it ends as {5, 8, 9}.
@@ -93,8 +93,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V422toV77.Address
                         // counts can differ.
                         DRADEVIO.bt.psa.v4.DataObjectV422.Device.Common.CEnumDefine.EEditFlag eEditType = source.EditFlag;
 
-                        if (eEditType == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Add || eEditType == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Delete
-                            || eEditType == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modify)
+                        if (eEditType == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended || eEditType == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Deleted
+                            || eEditType == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // 送信可能な宛先であるかどうかを判断する
                             if (IsEnableSendMode(source))
@@ -128,21 +128,20 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V422toV77.Address
             switch (eSendMode)
             {
                 // サポート対象外の場合
-                case CEnumDefine.SendModeType.SendModeTypeInvalid:
-                case CEnumDefine.SendModeType.AddressInfoTypeSetError:
-                case CEnumDefine.SendModeType.SendModeTypeGroup:
+                case CEnumDefine.SendModeType.NotRegistered:
+                case CEnumDefine.SendModeType.GroupAbbr:
                     return false;
 
                 // サポート対象の場合
-                case CEnumDefine.SendModeType.EMailMode:
-                case CEnumDefine.SendModeType.FtpMode:
-                case CEnumDefine.SendModeType.SMBMode:
-                case CEnumDefine.SendModeType.BoxMode:
-                case CEnumDefine.SendModeType.FaxMode:
-                case CEnumDefine.SendModeType.IFaxMode:
-                case CEnumDefine.SendModeType.SIPFaxMode:
-                case CEnumDefine.SendModeType.IPAddressFaxMode:
-                case CEnumDefine.SendModeType.WebDAVMode:
+                case CEnumDefine.SendModeType.Email:
+                case CEnumDefine.SendModeType.Ftp:
+                case CEnumDefine.SendModeType.Smb:
+                case CEnumDefine.SendModeType.Box:
+                case CEnumDefine.SendModeType.Fax:
+                case CEnumDefine.SendModeType.Ifax:
+                case CEnumDefine.SendModeType.SipFax:
+                case CEnumDefine.SendModeType.IPAddressFax:
+                case CEnumDefine.SendModeType.WebDav:
                 default:
                     break;
             }

@@ -65,7 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V61toV77.Address
 				for (int i = intStartIndex; i <= newList.Count - 1; i++)
 				{
 					V77.Device.Common.CEnumDefine.EEditFlag type = newList[i].EditFlag;
-					if (type == V77.Device.Common.CEnumDefine.EEditFlag.New || type == V77.Device.Common.CEnumDefine.EEditFlag.Edit)
+					if (type == V77.Device.Common.CEnumDefine.EEditFlag.Appended || type == V77.Device.Common.CEnumDefine.EEditFlag.Modified)
 					{
 						// Resizing from null creates a one-element array, so the first hit needs
 						// no separate allocation.
@@ -86,11 +86,11 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V61toV77.Address
 						//編集状態が都合いい奴だけ処理
 						switch (source.EditFlag)
 						{
-							case V61.Device.Common.CEnumDefine.EEditFlag.New:
-							case V61.Device.Common.CEnumDefine.EEditFlag.Edit:
+							case V61.Device.Common.CEnumDefine.EEditFlag.Appended:
+							case V61.Device.Common.CEnumDefine.EEditFlag.Modified:
 							// Deleted source entries also take a slot, so their converted data,
 							// including the Delete flag, lands on a slot that was New or Edit.
-							case V61.Device.Common.CEnumDefine.EEditFlag.Delete:
+							case V61.Device.Common.CEnumDefine.EEditFlag.Deleted:
 								
 								if (IsEnableSendMode(source))
 								{
@@ -130,13 +130,10 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V61toV77.Address
 			// and takes no slot in MoveCollection.
 			switch (mode)
 			{
-				case V61Common.CEnumDefine.SendModeType.PageTag:
+				case V61Common.CEnumDefine.SendModeType.NotRegistered:
 					return false;
 				// The newer format has no matching destination type for these modes, so such
 				// entries are dropped instead of converted.
-				case V61Common.CEnumDefine.SendModeType.FaxDepartment: //V77未対応タイプ
-				case V61Common.CEnumDefine.SendModeType.FaxPublicBox://V77未対応タイプ
-					return false;
 				default:
 					return true;
 			}

@@ -46,7 +46,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address
                 for (int index_destList = intStartIndex; index_destList <= destList.Count - 1; index_destList++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag editcode = destList[index_destList].EditFlag;
-                    if (editcode == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.ADD || editcode == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.UPDATE)
+                    if (editcode == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Appended || editcode == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // Grows the slot list by one element on each match. Existing indexes are
                         // copied across, so for slots {2, 4} a match at 6 gives {2, 4, 6}.
@@ -67,8 +67,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address
                     foreach (DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbr source in sourceList)
                     {
                         DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag editflag = source.EditFlag;
-                        if (editflag == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.IGNORE || editflag == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.ADD ||
-                        editflag == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.DELETE)
+                        if (editflag == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Registered || editflag == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Appended ||
+                        editflag == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.EEditFlag.Deleted)
                         {
                             if (IsEnableSendMode(source))
                             {
@@ -95,9 +95,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address
         private static bool IsEnableSendMode(DRADEVIO.bt.psa.v4.DataObjectV63.Device.Address.CAbbr source)
         {
             DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType SendMode = source.WhatIsMySendMode();
-            if (SendMode == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NOTSEND
-                || SendMode == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.REFER_LICENCE
-                || SendMode == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.REFER_LICENCE_GROUP)
+            if (SendMode == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.None
+                || SendMode == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered
+                || SendMode == DRADEVIO.bt.psa.v4.DataObjectV63.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }
@@ -255,7 +255,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address
 
             // Boxed into an Object so it can be passed by ref to Transfer.
             Object doObject = dest;
-            DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address.CTransferByReflection.Transfer(source, ref doObject, CTransferByReflection.CopyMethod.PropToField);
+            CTransferByReflection.Transfer(source, ref doObject, CTransferByReflection.CopyMethod.PropToField);
             // Set after the reflection copy so the mapped edit flag overrides whatever value the
             // copy wrote.
             dest.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag);

@@ -24,7 +24,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address
             dest.SetDefault(true);
 
             Object doObject = dest;
-            DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Address.CTransferByReflection.Transfer(source, ref doObject, CTransferByReflection.CopyMethod.PropToField);
+            CTransferByReflection.Transfer(source, ref doObject, CTransferByReflection.CopyMethod.PropToField);
             // Assigned after Transfer so the mapped edit flag wins over the copied value.
             dest.EditFlag = DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V63toV77.Common.CCommon.GetEditFlag(source.EditFlag);
 

@@ -68,8 +68,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.Address
                 for (int i = intStartIndex; i <= destCollection.Count - 1; i++)
                 {
                     DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag destEditFlag = destCollection[i].EditFlag;
-                    if (destEditFlag == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Delete
-                        || destEditFlag == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Edit)
+                    if (destEditFlag == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Deleted
+                        || destEditFlag == DRADEVIO.bt.psa.v4.DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Modified)
                     {
                         // The array grows by one slot for each match. For example, if the matches
                         // are 2, 5 and 7, it goes from [2] to [2,5] to [2,5,7], and each step
@@ -103,9 +103,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.Address
                     {
 
                         DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag sourceEditFlag = item.EditFlag;
-                        if (sourceEditFlag == DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.New
-                            || sourceEditFlag == DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.None
-                            || sourceEditFlag == DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Edit)
+                        if (sourceEditFlag == DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Appended
+                            || sourceEditFlag == DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Registered
+                            || sourceEditFlag == DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.EEditFlag.Modified)
                         {
                             // The same send mode filter as CreateCollection. Entries skipped here
                             // take no slot, so the later source entries move up into the free
@@ -141,9 +141,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V64toV77.Address
             // Entries whose send mode is Application, DirectMail or DirectMail0102 are dropped.
             // Every other mode, including ones added later, is kept.
             DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType mode = source.WhatIsMySendMode();
-            if (mode != DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.Application &&
-                mode != DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.DirectMail &&
-                mode != DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.DirectMail0102)
+            if (mode != DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered &&
+                mode != DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered &&
+                mode != DRADEVIO.bt.psa.v4.DataObjectV64.Device.Common.CEnumDefine.SendModeType.NotRegistered)
                 return true;
 
             return false;

@@ -62,8 +62,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V65toV77.Address
                     // keep their contents.
                     switch (destList[i].EditFlag)
                     {
-                        case CEnumDefine.EEditFlag.Add:
-                        case CEnumDefine.EEditFlag.Modify:
+                        case CEnumDefine.EEditFlag.Appended:
+                        case CEnumDefine.EEditFlag.Modified:
                             // Resizing a null array creates it, so the first hit yields a
                             // one-element array.
                             Array.Resize(ref iarrEditIndex, iarrCnt + 1);
@@ -83,9 +83,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V65toV77.Address
                         // skipped without consuming a slot.
                         switch (sourceItem.EditFlag)
                         {
-                            case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.None:
-                            case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Add:
-                            case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modify:
+                            case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Appended:
+                            case DataObjectV65.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 if (IsEnableSendMode(sourceItem))
                                 {
                                     // retMoveCnt both counts the moves and picks the next writable
@@ -114,9 +114,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V65toV77.Address
             var  sendMode = source.WhatIsMySendMode();
             switch (sendMode)
             {
-                case DataObjectV65.Device.Common.CEnumDefine.SendModeType.BoxMode:
-                case DataObjectV65.Device.Common.CEnumDefine.SendModeType.IfaxMode:
-                case DataObjectV65.Device.Common.CEnumDefine.SendModeType.EmailMode:
+                case DataObjectV65.Device.Common.CEnumDefine.SendModeType.Box:
+                case DataObjectV65.Device.Common.CEnumDefine.SendModeType.Ifax:
+                case DataObjectV65.Device.Common.CEnumDefine.SendModeType.Email:
                     return false;
                     
             }

@@ -59,8 +59,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V70toV77.Address
                 {
                     switch (destList[i].EditFlag)
                     {
-                        case DestCommon.CEnumDefine.EEditFlag.create:
-                        case DestCommon.CEnumDefine.EEditFlag.update:
+                        case DestCommon.CEnumDefine.EEditFlag.Appended:
+                        case DestCommon.CEnumDefine.EEditFlag.Modified:
                             // The array grows by one per match, e.g. matches at 3 and 5 give {3,
                             // 5}.
                             Array.Resize(ref intDestIndex, intIndex + 1);
@@ -82,9 +82,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V70toV77.Address
                     {
                         switch (source.EditFlag)
                         {
-                            case SourceCommon.CEnumDefine.EEditFlag.none:
-                            case SourceCommon.CEnumDefine.EEditFlag.create:
-                            case SourceCommon.CEnumDefine.EEditFlag.update:
+                            case SourceCommon.CEnumDefine.EEditFlag.Registered:
+                            case SourceCommon.CEnumDefine.EEditFlag.Appended:
+                            case SourceCommon.CEnumDefine.EEditFlag.Modified:
                                 // Rejected send modes consume no slot, matching how
                                 // CreateCollection skips them.
                                 if (IsEnableSendMode(source))
@@ -113,9 +113,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V70toV77.Address
             switch (source.WhatIsMySendMode())
             {
                 // 無効
-                case SourceCommon.CEnumDefine.SendModeType.none:
-                case SourceCommon.CEnumDefine.SendModeType.emailModeReport:
-                case SourceCommon.CEnumDefine.SendModeType.ifaxModeBackup:
+                case SourceCommon.CEnumDefine.SendModeType.None:
+                case SourceCommon.CEnumDefine.SendModeType.NotRegistered:
                     return false;
 
                 default:

@@ -22,7 +22,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Address
         public static v2_DataObject.Device.Address.CAbbrCollection CreateCollection(v4_DataObject.Device.Address.CAbbrCollection sourceList)
         {
             // The collection goes through V30 and V23 before reaching V20.
-            return V23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(UnityToUnity.V77toV30.Address.CAbbr.CreateCollection(sourceList)));
+            return V23.UnityToUnity.V23toV20.Address.CAbbr.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(UnityToUnity.V77toV30.Address.CAbbr.CreateCollection(sourceList)));
         }
 
         /// <summary>
@@ -36,7 +36,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Address
 	    {
             // All entries are converted to V23 first. The final step copies into destList starting
             // at intStartIndex and returns the total count.
-            return V23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(UnityToUnity.V77toV30.Address.CAbbr.CreateCollection(sourceList)),ref destList,intStartIndex);
+            return V23.UnityToUnity.V23toV20.Address.CAbbr.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.CreateCollection(UnityToUnity.V77toV30.Address.CAbbr.CreateCollection(sourceList)),ref destList,intStartIndex);
 	    }
 
         /// <summary>
@@ -54,7 +54,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Address
 
             // This runs V77 to V30, then V30 to V23, then V23 to V20, and the last step fills or
             // replaces dest.
-            return V23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(UnityToUnity.V77toV30.Address.CAbbr.ConvertItem(source, ref v3), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.Address.CAbbr.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Address.CAbbr.ConvertItem(UnityToUnity.V77toV30.Address.CAbbr.ConvertItem(source, ref v3), ref v2), ref dest);
         }
         #endregion
     }

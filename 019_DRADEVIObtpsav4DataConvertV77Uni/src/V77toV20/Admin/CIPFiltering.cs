@@ -1,7 +1,6 @@
 using DRADEVIO.bt.psa.v4.DataObjectV77;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting;
-using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Logic;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Network;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Network.Parameter;
 
@@ -31,7 +30,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Admin
             // the value the V23 to V20 step writes into dest.
             v2_DataObject_v2.Device.AdminSetting.Network.CIPFiltering v2 = null;
             v3_DataObject.Device.AdminSetting.Network.CIPFiltering v3 = null;
-            return V23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(UnityToUnity.V77toV30.Admin.CIPFiltering.ConvertItem(source, ref v3), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertItem(UnityToUnity.V77toV30.Admin.CIPFiltering.ConvertItem(source, ref v3), ref v2), ref dest);
         }
 
         /// <summary>
@@ -42,7 +41,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Admin
         public static v2_DataObject.Device.AdminSetting.Network.Parameter.CFilteringAddressRange ConvertList(v4_DataObject.Device.AdminSetting.Network.Parameter.CFilteringAddressRange sourceList)
         {
             // The address range goes through V30 and V23 with no target objects passed in.
-            return V23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(UnityToUnity.V77toV30.Admin.CIPFiltering.ConvertList(sourceList)));
+            return V23.UnityToUnity.V23toV20.Admin.CIPFiltering.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CIPFiltering.ConvertList(UnityToUnity.V77toV30.Admin.CIPFiltering.ConvertList(sourceList)));
         }
         #endregion
     }

@@ -2,7 +2,6 @@ using System;
 using DRADEVIO.bt.psa.v4.DataObjectV77;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting;
-using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Logic;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Network;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Network.Parameter;
 

@@ -1,6 +1,5 @@
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Permanent;
-using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Permanent.Logic;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Permanent.Parameter;
 using v2_DataObject = DRADEVIO.bt.psa.v2.DataObject;
 using v2_DataObject_v2 = DRADEVIO.bt.psa.v2.DataObjectV23;
@@ -26,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Admin
             // The V77 to V30 and V30 to V23 steps run first; only then is the V20 target prepared.
             v2_DataObject_v2.Device.AdminSetting.Permanent.CWeeklyTimer v2 = null;
             v3_DataObject.Device.AdminSetting.Permanent.CWeeklyTimer v30 = null;
-            v2 = UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(UnityToUnity.V77toV30.Admin.CWeeklyTimer.ConvertItem(source, ref v30),ref v2);
+            v2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertItem(UnityToUnity.V77toV30.Admin.CWeeklyTimer.ConvertItem(source, ref v30),ref v2);
             // A null dest is replaced with a new timer before the last step, so it always receives
             // a target. The caller then sees that new object through ref.
             if (dest == null)
@@ -45,7 +44,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Admin
         public static v2_DataObject.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection ConvertList(DRADEVIO.bt.psa.v4.DataObjectV77.Device.AdminSetting.Permanent.Parameter.CWeeklyTimerSettingCollection sourceList)
         {
             // The collection goes through V30 and V23 and yields a new V20 collection.
-            return V23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(UnityToUnity.V77toV30.Admin.CWeeklyTimer.ConvertList(sourceList)));
+            return V23.UnityToUnity.V23toV20.Admin.CWeeklyTimer.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertList(UnityToUnity.V77toV30.Admin.CWeeklyTimer.ConvertList(sourceList)));
         }
 
         /// <summary>
@@ -60,7 +59,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Admin
             // target only when dest is null.
             v2_DataObject_v2.Device.AdminSetting.Permanent.Parameter.CLunchTime v2 = null;
             v3_DataObject.Device.AdminSetting.Permanent.Parameter.CLunchTime v30 = null;
-            v2 = UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(UnityToUnity.V77toV30.Admin.CWeeklyTimer.ConvertLunchTime(source, ref v30), ref v2);
+            v2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertLunchTime(UnityToUnity.V77toV30.Admin.CWeeklyTimer.ConvertLunchTime(source, ref v30), ref v2);
             // Creating the target here means the V23 to V20 lunch-time step never receives a null
             // target.
             if (dest == null)
@@ -82,7 +81,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.Admin
             // This follows the same pattern for the over-time setting.
             v2_DataObject_v2.Device.AdminSetting.Permanent.Parameter.COverTime v2 = null;
             v3_DataObject.Device.AdminSetting.Permanent.Parameter.COverTime v30 = null;
-            v2 = UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(UnityToUnity.V77toV30.Admin.CWeeklyTimer.ConvertOverTime(source, ref v30), ref v2);
+            v2 = DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.Admin.CWeeklyTimer.ConvertOverTime(UnityToUnity.V77toV30.Admin.CWeeklyTimer.ConvertOverTime(source, ref v30), ref v2);
             // A null dest is filled with a new object, which the caller sees through ref.
             if (dest == null)
             {

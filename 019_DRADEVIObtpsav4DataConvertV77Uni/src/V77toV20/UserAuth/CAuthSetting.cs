@@ -1,5 +1,4 @@
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth;
-using DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.Logic;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.Parameter;
 using v2_DataObject = DRADEVIO.bt.psa.v2.DataObject;
 using v2_DataObject_v2 = DRADEVIO.bt.psa.v2.DataObjectV23;
@@ -32,7 +31,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
             // This runs V77 to V30, then V30 to V23, then V23 to V20. The track flag is used only
             // in the first step. The caller's dest is passed by ref to the last step, which may
             // replace it.
-            return V23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertItem(UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(UnityToUnity.V77toV30.UserAuth.CAuthSetting.ConvertItem(source, ref v3, IsNeedTrack), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertItem(UnityToUnity.V77toV30.UserAuth.CAuthSetting.ConvertItem(source, ref v3, IsNeedTrack), ref v2), ref dest);
         }
 
         /// <summary>
@@ -43,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
         public static v2_DataObject.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo ConvertList(v4_DataObject.Device.UserAuth.Parameter.CActiveDirectoryDomainInfo source)
         {
             // The domain info goes through the same three steps, with no target object passed in.
-            return V23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertList(UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertList(UnityToUnity.V77toV30.UserAuth.CAuthSetting.ConvertList(source)));
+            return V23.UnityToUnity.V23toV20.UserAuth.CAuthSetting.ConvertList(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CAuthSetting.ConvertList(UnityToUnity.V77toV30.UserAuth.CAuthSetting.ConvertList(source)));
         }
         #endregion
     }

@@ -22,7 +22,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
         public static v2_DataObject.Device.UserAuth.CTrackInfoCollection CreateCollection(v4_DataObject.Device.UserAuth.CTrackInfoCollection sourceList)
         {
             // The list goes through V30 and V23 before reaching V20.
-            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(UnityToUnity.V77toV30.UserAuth.CTrack.CreateCollection(sourceList)));
+            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(UnityToUnity.V77toV30.UserAuth.CTrack.CreateCollection(sourceList)));
         }
 
         /// <summary>
@@ -39,7 +39,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
             // The V23 list is built in full before the move step runs. The V23 to V20 move then
             // copies into destList starting at intStartIndex and returns the total count. The
             // earlier steps always convert the whole source, whatever start index is given.
-            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(UnityToUnity.V77toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
+            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.CreateCollection(UnityToUnity.V77toV30.UserAuth.CTrack.CreateCollection(sourceList)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -53,7 +53,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
         {
             // The intermediate steps get null targets, so each builds a new object. Only the final
             // V20 step writes into the caller's dest.
-            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(UnityToUnity.V77toV30.UserAuth.CTrack.ConvertItem(source, null)  ,null), dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertItem(UnityToUnity.V77toV30.UserAuth.CTrack.ConvertItem(source, null)  ,null), dest);
         }
 
         /// <summary>
@@ -69,7 +69,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
             // object. Only dest belongs to the caller.
             v2_DataObject_v2.Device.UserAuth.Parameter.CTrackSetting v2 = null;
             v3_DataObject.Device.UserAuth.Parameter.CTrackSetting v3 = null;
-            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(UnityToUnity.V77toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref v3), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTrackSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTrackSetting(UnityToUnity.V77toV30.UserAuth.CTrack.ConvertTrackSetting(source, ref v3), ref v2), ref dest);
         }
 
         /// <summary>
@@ -85,7 +85,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
             // with the caller's dest filled last.
             v2_DataObject_v2.Device.UserAuth.Parameter.CTypeCounter v2 = null;
             v3_DataObject.Device.UserAuth.Parameter.CTypeCounter v3 = null;
-            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(UnityToUnity.V77toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref v3), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertTypeCounter(UnityToUnity.V77toV30.UserAuth.CTrack.ConvertTypeCounter(source, ref v3), ref v2), ref dest);
         }
         /// <summary>
         /// カウンタ情報を作成する
@@ -99,7 +99,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
             // This is the same chain as the type counter, applied to the size counter.
             v2_DataObject_v2.Device.UserAuth.Parameter.CSizeCounter v2 = null;
             v3_DataObject.Device.UserAuth.Parameter.CSizeCounter v3 = null;
-            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(UnityToUnity.V77toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref v3), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CTrack.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CTrack.ConvertSizeCounter(UnityToUnity.V77toV30.UserAuth.CTrack.ConvertSizeCounter(source, ref v3), ref v2), ref dest);
         }
         #endregion
     }

@@ -1,5 +1,4 @@
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth;
-using DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.Logic;
 using DRADEVIO.bt.psa.v4.DataObjectV77.Device.UserAuth.Parameter;
 using v2_DataObject = DRADEVIO.bt.psa.v2.DataObject;
 using v2_DataObject_v2 = DRADEVIO.bt.psa.v2.DataObjectV23;
@@ -26,7 +25,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
         {
             // The application option is used only in the V77 to V30 step; the later steps do not
             // take it.
-            return V23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(UnityToUnity.V77toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
+            return V23.UnityToUnity.V23toV20.UserAuth.CUser.CreateCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(UnityToUnity.V77toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)));
         }
 
         /// <summary>
@@ -43,7 +42,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
         {
             // The whole list is converted to V23 first, with the option applied in the V77 step.
             // Only the last step uses intStartIndex and destList, and it returns the total count.
-            return V23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(UnityToUnity.V77toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
+            return V23.UnityToUnity.V23toV20.UserAuth.CUser.MoveCollection(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.CreateCollection(UnityToUnity.V77toV30.UserAuth.CUser.CreateCollection(sourceList, oAppOption)), ref destList, intStartIndex);
         }
 
         /// <summary>
@@ -58,7 +57,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
         {
             // The intermediate targets are null, so new objects are built. The option goes only to
             // the first step, and the caller's dest is filled by the V23 to V20 step.
-            return V23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(UnityToUnity.V77toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertItem(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertItem(UnityToUnity.V77toV30.UserAuth.CUser.ConvertItem(source, null, oAppOption), null), dest);
         }
         
         /// <summary>
@@ -75,7 +74,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
             // intermediate object.
             v2_DataObject_v2.Device.UserAuth.Parameter.CAuthUserSetting v2 = null;
             v3_DataObject.Device.UserAuth.Parameter.CAuthUserSetting v3 = null;
-            return V23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(UnityToUnity.V77toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref v3, oAppOption), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertAuthUserSetting(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertAuthUserSetting(UnityToUnity.V77toV30.UserAuth.CUser.ConvertAuthUserSetting(source, ref v3, oAppOption), ref v2), ref dest);
         }
 
         /// <summary>
@@ -91,7 +90,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
             // converters, not the CTrack ones.
             v2_DataObject_v2.Device.UserAuth.Parameter.CTypeCounter v2 = null;
             v3_DataObject.Device.UserAuth.Parameter.CTypeCounter v3 = null;
-            return V23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(UnityToUnity.V77toV30.UserAuth.CUser.ConvertTypeCounter(source, ref v3), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertTypeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertTypeCounter(UnityToUnity.V77toV30.UserAuth.CUser.ConvertTypeCounter(source, ref v3), ref v2), ref dest);
         }
         /// <summary>
         /// カウンタ情報を作成する
@@ -105,7 +104,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV20.UserAuth
             // This converts the size counter along the same CUser chain as the type counter.
             v2_DataObject_v2.Device.UserAuth.Parameter.CSizeCounter v2 = null;
             v3_DataObject.Device.UserAuth.Parameter.CSizeCounter v3 = null;
-            return V23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(UnityToUnity.V77toV30.UserAuth.CUser.ConvertSizeCounter(source, ref v3), ref v2), ref dest);
+            return V23.UnityToUnity.V23toV20.UserAuth.CUser.ConvertSizeCounter(DRADEVIO.bt.psa.v3.DataConvertV30.UnityToUnity.V30toV23.UserAuth.CUser.ConvertSizeCounter(UnityToUnity.V77toV30.UserAuth.CUser.ConvertSizeCounter(source, ref v3), ref v2), ref dest);
         }
         #endregion
     }

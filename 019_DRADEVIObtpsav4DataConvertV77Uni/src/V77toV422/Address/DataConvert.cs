@@ -48,8 +48,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV422.Address
 			{
 				for (int i = intStartIndex; i <= destList.Count - 1; i++)
 				{
-					if ((destList[i].EditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Update) ||
-						(destList[i].EditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Insert))
+					if ((destList[i].EditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Modified) ||
+						(destList[i].EditFlag == DataObjectV422.Device.Common.CEnumDefine.EEditFlag.Appended))
 					{
 						// The array grows by one per hit, so with 3 changed entries it is resized
 						// 3 times to lengths 1, 2 and 3.
@@ -68,9 +68,8 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV422.Address
                         // changeIndex.
                         switch (sourceItr.EditFlag)
                         {
-                            case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.None:
-                            case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Update:
-                            case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Original:
+                            case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Registered:
+                            case DataObjectV77.Device.Common.CEnumDefine.EEditFlag.Modified:
                                 // 拡張送信先かどうかチェック
                                 if (IsEnableSendMode(sourceItr) == true)
                                 {
@@ -101,9 +100,9 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV422.Address
             // true.
             DataObjectV77.Device.Common.CEnumDefine.SendModeType tmpType;
             tmpType = source.WhatIsMySendMode();
-            if (tmpType == DataObjectV77.Device.Common.CEnumDefine.SendModeType.POD_Distribution ||
-                tmpType == DataObjectV77.Device.Common.CEnumDefine.SendModeType.Hotfolder ||
-                tmpType == DataObjectV77.Device.Common.CEnumDefine.SendModeType.AddNewSendMode)
+            if (tmpType == DataObjectV77.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                tmpType == DataObjectV77.Device.Common.CEnumDefine.SendModeType.NotRegistered ||
+                tmpType == DataObjectV77.Device.Common.CEnumDefine.SendModeType.NotRegistered)
             {
                 return false;
             }

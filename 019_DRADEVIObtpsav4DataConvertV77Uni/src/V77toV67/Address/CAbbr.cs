@@ -3,10 +3,7 @@ using System;
 using DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV67.Common;
 using DataObjectV77_Address = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address;
 using DataObjectV77_Parameter = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.Parameter;
-using DataObjectV67_Sheet = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Sheet;
 using DataObjectV67_Parameter = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter;
-using DataObjectV77_Module = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.Module;
-using DataObjectV67_Module = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Module;
 using DataObjectV67_Device = DRADEVIO.bt.psa.v4.DataObjectV67.Device;
 using DataObjectV77_Device = DRADEVIO.bt.psa.v4.DataObjectV77.Device;
 
@@ -68,8 +65,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV67.Address
 					// 新規追加になった部分の抽出
 					switch (Alreadys[index].EditFlag)
 					{
-						case DataObjectV67_Device.Common.CEnumDefine.EEditFlag.New:
-						case DataObjectV67_Device.Common.CEnumDefine.EEditFlag.Add:
+						case DataObjectV67_Device.Common.CEnumDefine.EEditFlag.Appended:
 							Array.Resize(ref intAddIndex, i + 1);
 							intAddIndex[i] = index;
 							i += 1;
@@ -86,8 +82,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV67.Address
 					{
 						switch (item.EditFlag)
 						{
-							case DataObjectV77_Device.Common.CEnumDefine.EEditFlag.New:
-							case DataObjectV77_Device.Common.CEnumDefine.EEditFlag.Add:
+							case DataObjectV77_Device.Common.CEnumDefine.EEditFlag.Appended:
 								break;
 							default:
 								if (IsEnableSendMode(item))
@@ -123,9 +118,7 @@ namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV67.Address
 			DataObjectV77_Device.Common.CEnumDefine.SendModeType sendMode = source.WhatIsMySendMode();
 			switch (sendMode)
 			{
-				case DataObjectV77_Device.Common.CEnumDefine.SendModeType.EGDT:
-				case DataObjectV77_Device.Common.CEnumDefine.SendModeType.EPHTNC:
-				case DataObjectV77_Device.Common.CEnumDefine.SendModeType.ETIFF:
+				case DataObjectV77_Device.Common.CEnumDefine.SendModeType.NotRegistered:
 					return false;
 			}
 			return true;

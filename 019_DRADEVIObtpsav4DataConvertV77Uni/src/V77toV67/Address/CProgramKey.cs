@@ -3,10 +3,7 @@ using System;
 using DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V77toV67.Common;
 using DataObjectV77_Address = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address;
 using DataObjectV77_Parameter = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.Parameter;
-using DataObjectV67_Sheet = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Sheet;
 using DataObjectV67_Parameter = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Parameter;
-using DataObjectV77_Module = DRADEVIO.bt.psa.v4.DataObjectV77.Device.Address.Module;
-using DataObjectV67_Module = DRADEVIO.bt.psa.v4.DataObjectV67.Device.Address.Module;
 using DataObjectV67_Device = DRADEVIO.bt.psa.v4.DataObjectV67.Device;
 using DataObjectV77_Device = DRADEVIO.bt.psa.v4.DataObjectV77.Device;
 

@@ -1,0 +1,54 @@
+// Written from the V66toV711 copy of this class in DataConvertV711 (014), read as V7.7.
+
+namespace DRADEVIO.bt.psa.v4.DataConvertV77.UnityToUnity.V66toV77.Address
+{
+    using V66 = DRADEVIO.bt.psa.v4.DataObjectV66.Device;
+    using V72 = DRADEVIO.bt.psa.v4.DataObjectV77.Device;
+
+/// <summary>
+/// Converts program keys from V66 to V72, one for one, in source order.
+/// </summary>
+public class CProgramKey
+{
+    //-------------------------------------------------------------------------
+    //機能　：Convert関数（List）
+    //引数　：sourceList: 変換前List(CurrentVersion)
+    //戻り値：変換後List(NewVersion)
+    //機能説明：List(v1_0)の内容をList(v2_0)の内容にコピーする
+    //備考　：
+    //-------------------------------------------------------------------------
+    public static V72.Address.CProgramKeyCollection Convert(V66.Address.CProgramKeyCollection sourceList)
+    {
+        V72.Address.CProgramKeyCollection destList = new V72.Address.CProgramKeyCollection();
+        foreach (V66.Address.CProgramKey source in sourceList)
+        {
+            destList.Add(CProgramKey.Convert(source));
+        }
+        return destList;
+    }
+
+    //-------------------------------------------------------------------------
+    //機能　：Convert関数（Parameter）
+    //引数　：source: 変換前Parameter(CurrentVersion)
+    //戻り値：変換後Parameter(NewVersion)
+    //機能説明：Parameter(v1_0)の内容をParameter(v2_0)の内容にコピーする
+    //備考　：
+    //-------------------------------------------------------------------------
+    public static V72.Address.CProgramKey Convert(V66.Address.CProgramKey source)
+    {
+        V72.Address.CProgramKey dest = new V72.Address.CProgramKey();
+        // Defaults are set first, then the reflection transfer fills the matching members. Members
+        // it does not fill keep their V72 defaults. EditFlag is assigned after the transfer so the
+        // mapped value is the one kept.
+        dest.SetDefault(true);
+        object obj = dest;
+        CTransferByReflection.Transfer(source, ref obj, CTransferByReflection.CopyMethod.PropToProp);
+        // from 6.5 start
+        dest.EditFlag = Common.CCommon.GetEditFlag(source.EditFlag);
+        // from 6.5 end
+
+        return dest;
+    }
+
+}
+}
