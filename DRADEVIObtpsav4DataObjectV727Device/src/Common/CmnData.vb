@@ -120,6 +120,32 @@ Namespace Common
             ErrorWriteToDevice
         End Enum
 
+        ''' <summary>
+        ''' Indexes of the twenty reference groups of a user's reference licence (ReferGroupNo "1" .. "20").
+        ''' </summary>
+        Public Enum EReferGroupIndex
+            Group1 = 1
+            Group2 = 2
+            Group3 = 3
+            Group4 = 4
+            Group5 = 5
+            Group6 = 6
+            Group7 = 7
+            Group8 = 8
+            Group9 = 9
+            Group10 = 10
+            Group11 = 11
+            Group12 = 12
+            Group13 = 13
+            Group14 = 14
+            Group15 = 15
+            Group16 = 16
+            Group17 = 17
+            Group18 = 18
+            Group19 = 19
+            Group20 = 20
+        End Enum
+
         '[20091126]Table  Version12.30
         Public Enum SendGroupType
             Scan
